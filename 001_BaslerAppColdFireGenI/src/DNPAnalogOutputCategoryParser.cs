@@ -1,0 +1,79 @@
+using System;
+using System.IO;
+
+namespace Basler.AppColdFireGenI {
+	/// <summary>
+	/// Creates one copy of every analog output category in each model, with Order matching the file
+	/// row.
+	/// </summary>
+	public class DNPAnalogOutputCategoryParser : IDataSourceParser {
+		enum HdrIndex {Name, Description}
+		static string[] hdr = {"Name", "Description"};
+		IProduct product;
+
+		public string DataSourceName {get{return "DNPAnalogOutputCategories";}}
+		public IProduct Product {
+			get {return product;}
+			set {product = value;}
+		}
+		public int ParseCSVFile(Stream strm, string filename) {
+			string[] row;
+			CSVFile csv = new CSVFile(strm);
+			CSVStatistics stats = new CSVStatistics();
+
+			// process the header row as column names
+			row = csv.GetLine();
+			CSVFile.VerifyHeader(row, hdr);
+			stats.IncrementParsedLines();
+
+			int order = 0;
+
+			while ((row = csv.GetLine()) != null) {
+				row = CSVFile.NormalizeRow(row, hdr.Length);
+				string val;
+
+				val = row[(int)HdrIndex.Name].Trim();
+				if (val == string.Empty) {
+					ThrowFieldEmptyError(HdrIndex.Name, filename, stats.CurrentLine);
+				}
+				string name = val;
+
+				val = row[(int)HdrIndex.Description].Trim();
+				if (val == string.Empty) {
+					ThrowFieldEmptyError(HdrIndex.Description, filename, stats.CurrentLine);
+				}
+				string description = val;
+
+
+				// With no models loaded, rows are still counted but nothing is created.
+				foreach(Model model in Product.Models){
+
+					var category = new DNPAnalogOutputCategory() {
+						Name = name,
+						Description = description,
+						Order = order
+					};
+
+					// Each model holds its own category object, so point lists never mix between
+					// models.
+					model.DNPEnviron.AnalogOutputCategories.Add(category);
+					category.Model = model;
+				}
+				// Order goes up once per row, so all copies of a category share the same value.
+				order += 1;
+
+				stats.IncrementParsedLines();
+			}
+
+			return stats.CurrentLine - 2;		//We subtract 2 because of the header line and the extra one at the end.
+		}
+
+		void ThrowFieldEmptyError(HdrIndex indx, string file, int line) {
+			throw new CSVParsingFieldEmptyException(DataSourceName,
+													indx.ToString(),
+													string.Format("{0}:{1}",
+														file, line)
+												   );
+		}
+	}
+} // namespace Basler.AppColdFireGenI

@@ -1,0 +1,17 @@
+''' <summary>
+''' Every alarm indicator starts Disabled, as set in the designer.
+''' </summary>
+Public Class AlarmSummary
+    ''' <summary>
+    ''' Controls are Nothing until InitializeComponent runs.
+    ''' </summary>
+    Public Sub New()
+
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+
+    End Sub
+
+End Class

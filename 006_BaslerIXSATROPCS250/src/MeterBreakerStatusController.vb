@@ -1,0 +1,6 @@
+''' <summary>
+''' Adds nothing; all behaviour comes from BaseMeterController.
+''' </summary>
+Public Class MeterBreakerStatusController
+    Inherits MainLibrary.BaseMeterController
+End Class

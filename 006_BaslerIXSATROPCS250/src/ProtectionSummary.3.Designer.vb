@@ -1,0 +1,62 @@
+Partial Class ProtectionSummary
+    Inherits Basler.IXSATRO.MainLibrary.BaseSettingsView
+
+    Friend WithEvents ui27X_2LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui27X_1LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui59X_4LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui59X_3LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui59X_2LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui59X_1LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents uiVoltageMode2 As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui25LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui27P_5Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui27P_4Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui27P_2Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui27P_3Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui59P_2Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui27P_2LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui59P_3Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui27P_5LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui59P_4Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui27P_4LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui27P_3LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui27P_1Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents uiVoltageMode1 As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui59P_1Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui27P_1LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui59P_4LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui24LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui59P_1LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui59P_2LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui59P_3LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents uiLegend1Group As Basler.IXSATRO.CustomControls.BaslerGroupBox
+    Friend WithEvents uiLegend4 As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents uiLegend3 As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents uiLegend2 As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents uiLegend1 As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents uiToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents uiPowerGroup As Basler.IXSATRO.CustomControls.BaslerGroupBox
+    Friend WithEvents ui40ZLED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui40QLED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui32_2Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui32_1Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents uiPowerMode1 As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui32_2LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui32_1LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents uiCurrentDifferentialGroup As Basler.IXSATRO.CustomControls.BaslerGroupBox
+    Friend WithEvents ui87_1Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui87_1LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents BaslerResizingLabel1 As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui87N_1LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents ui37_1Mode As Basler.IXSATRO.CustomControls.BaslerResizingLabel
+    Friend WithEvents ui37_1LED As Basler.IXSATRO.CustomControls.SummaryLEDAndLabel
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label1 As Basler.IXSATRO.CustomControls.BaslerTitle
+
+End Class

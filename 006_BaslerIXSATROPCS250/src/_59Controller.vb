@@ -1,0 +1,70 @@
+Imports Basler.IXSATRO.CustomControls
+Imports Basler.IXSATRO.ScreenLibrary
+Imports Basler.IXSATRO.MainLibrary
+
+''' <summary>
+''' Overvoltage screen that shows Pickup in primary volts when a mode is selected.
+''' </summary>
+Public Class _59Controller
+    Inherits ScreenLibrary._59Controller
+
+    Const sgMode As String = "Mode" 'Setting group mode
+
+    Private _conversionApp As IConversionHelpers
+
+#Region " Initialization "
+
+    Protected Overrides Sub Initialize(ByVal app As MainLibrary.IApplication, ByVal viewNameSuffix As String, ByVal viewText As String)
+        _conversionApp = CType(app, IConversionHelpers)
+        MyBase.Initialize(app, viewNameSuffix, viewText)
+    End Sub
+
+#End Region
+
+#Region "Event Handlers"
+
+    Private Sub _59Controller_AutoGenControlsAdded() Handles Me.AutoGenControlsAdded
+        InitPrimaryConversions()
+    End Sub
+
+#End Region
+
+#Region "Unit Conversions"
+
+    Protected Overrides Function UseSpecialDisplayUnit(ByVal ctl As INumericControl) As Boolean
+        Dim dispMode As String = App.GetSettingValue("ThresholdDisplayMode")
+        Dim displayInPrimary As Boolean
+
+        Dim mode As Integer = GetSelectedIndex(sgMode)
+
+        ' Primary units apply only when ThresholdDisplayMode is "1" and Mode is not at index
+        ' 0.
+        If dispMode = "1" AndAlso mode <> 0 Then
+            ctl.UnitFormat = ProgramData.PrimaryUnitFormat
+            displayInPrimary = True
+        Else
+            ctl.UnitFormat = ProgramData.SecondaryUnitFormat
+            displayInPrimary = False
+        End If
+
+        Return displayInPrimary
+    End Function
+
+    Private Sub InitPrimaryConversions()
+        AddSpecialDisplayUnit("Pickup", "V", AddressOf PrimaryVoltageConversion, "", False)
+    End Sub
+
+
+    ''' <summary>
+    ''' The phase main VT ratio is used in every mode. In Disable, UseSpecialDisplayUnit already
+    ''' returns False.
+    ''' </summary>
+    Private Function PrimaryVoltageConversion(ByVal controlName As String, ByVal e As SpecialConversionEventArgs) As Double
+        Dim ratio As Double = _conversionApp.GetVTRatio(IConversionHelpers.VTCircuit.PhaseMainVT)
+        Return SettingDisplayFunctions.PrimaryVoltageConversion(e.Value, ratio, e.Undo)
+    End Function
+
+
+#End Region
+
+End Class

@@ -1,0 +1,4 @@
+Public Class MeterGeneratorController
+    Inherits AppMeterController
+
+End Class

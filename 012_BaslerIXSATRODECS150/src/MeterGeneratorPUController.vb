@@ -1,0 +1,4 @@
+Public Class MeterGeneratorPUController
+    Inherits AppMeterController
+
+End Class

@@ -1,0 +1,4 @@
+Public Class MeterPowerController
+    Inherits AppMeterController
+
+End Class

@@ -1,0 +1,4 @@
+Public Class MeterPowerPUController
+    Inherits AppMeterController
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Sync metering view. All behavior is inherited from AppMeterController.
+''' </summary>
+Public Class MeterSyncController
+    Inherits AppMeterController
+
+End Class

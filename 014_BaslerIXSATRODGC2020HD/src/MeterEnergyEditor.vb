@@ -1,0 +1,5 @@
+''' <summary>
+''' All controls and layout are set in InitializeComponent, not here.
+''' </summary>
+Public Class MeterEnergyEditor
+End Class

@@ -1,0 +1,26 @@
+Imports Basler.IXSATRO.MainLibrary
+Imports Basler.IXSATRO.CustomControls
+Imports Basler.IXSATRO.MainShellLibrary
+Imports Basler.IXSATRO.DGC_2020HD.MLString
+Imports WeifenLuo.WinFormsUI.Docking
+Imports Basler.IXSATRO.ScreenLibrary
+Imports Basler.Logger
+
+Public Class OELController
+    Inherits AppController
+
+    Public Sub New()
+
+    End Sub
+
+    ''' <summary>
+    ''' The screen is disabled when the device style disables CurrentLimiter.
+    ''' </summary>
+    Protected Overrides Sub DisplayFunctionDisabledMessage()
+        View.ShowFunctionDisabledMessage(AppController.DisabledByDeviceSettingsMessage, String.Empty, True)
+    End Sub
+
+    Protected Overrides Function FunctionDisabledCheck() As Boolean
+        Return FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.CurrentLimiter)
+    End Function
+End Class

@@ -1,0 +1,106 @@
+Option Explicit On
+Option Strict On
+Option Infer On
+
+Imports Basler.IXSATRO.ScreenLibrary.ICustomCurveApp
+
+''' <summary>
+''' Reset curve table screen. The table number comes from the view-name suffix with trailing "R"
+''' characters removed, so "3R" gives table 3. A suffix that leaves no number makes CInt throw.
+''' </summary>
+Public Class CustomCurveControllerReset
+	Inherits BaseCustomCurveController
+
+#Region "Fields"
+	Private _curveXAxisRange As ICustomCurveApp.Range
+	Private _curveYAxisRange As ICustomCurveApp.Range
+	Private _tableNumber As Integer
+#End Region
+
+#Region "Overridables"
+	Protected Overrides ReadOnly Property TableNumber As Integer
+		Get
+			Return _tableNumber
+		End Get
+	End Property
+	Protected Overrides ReadOnly Property TableType As TableCurveTypeEnum
+		Get
+			Return TableCurveTypeEnum._51ResetCurve
+		End Get
+	End Property
+	''' <summary>
+	''' Only the reset controller overrides this and returns True. The pickup controller leaves it
+	''' as the base defines it.
+	''' </summary>
+	Protected Overrides ReadOnly Property IsPositiveSlope As Boolean
+		Get
+			Return True
+		End Get
+	End Property
+#End Region
+
+#Region "Graph Axises"
+	Protected Overrides ReadOnly Property X_AXIS_MAX As Double
+		Get
+			Return _curveXAxisRange.Maximum
+		End Get
+	End Property
+	Protected Overrides ReadOnly Property X_AXIS_MIN As Double
+		Get
+			Return _curveXAxisRange.Minimum
+		End Get
+	End Property
+	Protected Overrides ReadOnly Property Y_AXIS_MAX As Double
+		Get
+			Return _curveYAxisRange.Maximum
+		End Get
+	End Property
+	Protected Overrides ReadOnly Property Y_AXIS_MIN As Double
+		Get
+			Return _curveYAxisRange.Minimum
+		End Get
+	End Property
+
+#End Region
+#Region "Constructor(s)"
+
+	''' <remarks>This is to bind the app in SettingsPages##.xml to this controller</remarks>
+	Public Sub New()
+		MyBase.New()
+
+	End Sub
+
+#End Region
+
+#Region "Initialization Method"
+
+	''' <remarks> 
+	''' Do NOT put any controller initialization here. 
+	''' There is no guarantee the controller has had its IDs set by Settings Pages file. 
+	''' Put any initialization into Custom_InitializeController for correct order of events.
+	''' </remarks>
+	Protected Overrides Sub Initialize(ByVal app As MainLibrary.IApplication, ByVal viewNameSuffix As String, ByVal viewText As String)
+		'remove the R from the name
+		_tableNumber = CInt(viewNameSuffix.TrimEnd("R"c))
+		' This check runs before the casts below, so an app without custom curves fails with this
+		' message instead of an InvalidCastException.
+		If Not TypeOf app Is ICustomCurveApp Then
+			Throw New Exception("Operation not valid for this device.")
+		End If
+
+		' The axis properties return these fields, so they are filled before the base
+		' initialization runs.
+		_curveXAxisRange = DirectCast(app, ICustomCurveApp).GetAxisRange(Me.TableType, Me.TableNumber, ICustomCurveApp.AxisEnum.XAxis)
+		_curveYAxisRange = DirectCast(app, ICustomCurveApp).GetAxisRange(Me.TableType, Me.TableNumber, ICustomCurveApp.AxisEnum.YAxis)
+
+		MyBase.Initialize(app, viewNameSuffix, viewText)
+
+		Me.View.Text = String.Format(ml_string(626, "Table Curve {0} - Reset"), _tableNumber).ToString()
+		' The tab copies the title, so it is set after View.Text. The view must be a DockContent
+		' or this cast throws.
+		DirectCast(Me.View, WeifenLuo.WinFormsUI.Docking.DockContent).TabText = Me.View.Text
+	End Sub
+
+#End Region
+
+End Class

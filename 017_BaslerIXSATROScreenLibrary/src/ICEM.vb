@@ -1,0 +1,27 @@
+Imports Basler.IXSATRO.DataLibrary
+
+Public Interface ICEM
+
+#Region " Properties "
+
+    ''' <summary>
+    ''' Omitting dataType reads the Configuration collection, as IAEM.AemEnabled does.
+    ''' </summary>
+    ReadOnly Property CemEnabled(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Configuration) As Boolean
+  ''' <summary>
+  ''' _18 is 0 and _24 is 1. The numbers exist only in the names, not the values.
+  ''' </summary>
+  Enum CEMOutputStyles
+    _18
+    _24
+  End Enum
+
+  Function GetCemOutputStyle(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Configuration) As CEMOutputStyles
+
+    ReadOnly Property RemoteInputLabels() As String()
+
+    ReadOnly Property RemoteOutputLabels() As String()
+
+#End Region 'Properties
+
+End Interface

@@ -1,0 +1,38 @@
+Imports System.ComponentModel
+
+Public Interface ICtApp
+
+
+#Region " Properties "
+
+#End Region 'Properties
+
+#Region " Methods "
+
+#End Region 'Methods
+
+#Region " Enumerations "
+
+  ''' <summary>
+  ''' None 0, SEF 1, _1A 2, _5A 3. Underscores let the names begin with digits.
+  ''' </summary>
+  Enum CtMode
+    None
+    SEF
+    _1A
+    _5A
+  End Enum
+
+#End Region 'Enumerations
+
+#Region " Variables "
+
+  ''' <summary>
+  ''' Omitting circuit passes 1.
+  ''' </summary>
+  ReadOnly Property PhaseCTMode(Optional circuit As Integer = 1) As CtMode
+  ReadOnly Property GroundCTMode(Optional circuit As Integer = 1) As CtMode
+
+#End Region 'Variables
+
+End Interface

@@ -1,0 +1,27 @@
+Public Interface IRS485App
+
+#Region " Methods "
+
+#End Region 'Methods
+
+#Region " Properties "
+
+  Property RS485Mode() As RS485Modes
+
+#End Region 'Properties
+
+#Region " Enumerations "
+
+  ''' <summary>
+  ''' Nested in the interface, so outside code writes IRS485App.RS485Modes. N is 0 and R is 1.
+  ''' </summary>
+  Enum RS485Modes
+    ''' <summary>Unknown</summary>
+    N
+    ''' <summary>Rain Tuner</summary>
+    R
+  End Enum
+
+#End Region 'Enumerations
+
+End Interface

@@ -1,0 +1,6 @@
+''' <summary>
+''' Behavior comes from the designer part and BaseMeterView only.
+''' </summary>
+Public Class MeterTargets
+
+End Class

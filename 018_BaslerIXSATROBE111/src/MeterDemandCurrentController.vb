@@ -1,0 +1,21 @@
+Imports Basler.IXSATRO.MainLibrary
+Public Class MeterDemandCurrentController
+    Inherits BaseMeterCurrentController
+
+    Private Sub AutoGenControlsAdded_Handler() Handles MyBase.AutoGenControlsAdded
+        AddHandler AutoGenView.ControlTable("EditButton").Click, AddressOf EditButtonClicked
+    End Sub
+
+    ''' <summary>
+    ''' Opens the current demand editor as a modal dialog owned by this view, which blocks the
+    ''' meter screen until it closes.
+    ''' </summary>
+    Private Sub EditButtonClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim editController As New DemandEditorController
+        Dim pView As BaseView = Me.View
+        Dim TabText As String = ml_string(204, "Demand Current Editor")
+        editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "DemandCurrentEditor", "DemandEditorController")
+        CType(editController.View, Form).ShowDialog(Me.View)
+    End Sub
+
+End Class

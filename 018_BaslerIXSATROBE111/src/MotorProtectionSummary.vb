@@ -1,0 +1,6 @@
+''' <summary>
+''' View for the Motor Protection Summary.
+''' </summary>
+Public Class MotorProtectionSummary
+
+End Class

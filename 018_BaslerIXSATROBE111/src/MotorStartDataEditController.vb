@@ -1,0 +1,8 @@
+Imports Basler.IXSATRO.ScreenLibrary
+''' <summary>
+''' Adds no members; all editor behaviour comes from BaseEditController.
+''' </summary>
+Public Class MotorStartDataEditController
+    Inherits BaseEditController
+
+End Class

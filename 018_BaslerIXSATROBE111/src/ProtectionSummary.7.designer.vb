@@ -1,0 +1,4 @@
+Partial Class ProtectionSummary
+    Inherits Basler.IXSATRO.MainLibrary.BaseSettingsView
+
+End Class

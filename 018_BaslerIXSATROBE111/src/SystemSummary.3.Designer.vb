@@ -1,0 +1,4 @@
+Partial Class SystemSummary
+    Inherits Basler.IXSATRO.MainLibrary.BaseSettingsView
+
+End Class

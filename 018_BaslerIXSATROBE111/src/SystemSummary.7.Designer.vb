@@ -1,0 +1,4 @@
+Partial Public Class SystemSummary
+    Inherits MainLibrary.BaseSettingsView
+
+End Class

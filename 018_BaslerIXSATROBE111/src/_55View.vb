@@ -1,0 +1,6 @@
+''' <summary>
+''' Base class BaseSettingsView and all controls are declared in the designer partial.
+''' </summary>
+Public Class _55View
+
+End Class

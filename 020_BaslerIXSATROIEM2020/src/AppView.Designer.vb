@@ -1,0 +1,25 @@
+Partial Class AppView
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AppView))
+        Me.SuspendLayout()
+        '
+        'AppView
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.Name = "AppView"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,11 @@
+Public Enum ColumnControlAlignment
+    Left = 0
+    Center = 1
+    Right = 2
+    ''' <summary>
+    ''' ParentLeft is 5, after ParentRight's 4, so declaration order differs from value.
+    ''' </summary>
+    ParentLeft = 5
+    ParentCenter = 3
+    ParentRight = 4
+End Enum

@@ -1,0 +1,37 @@
+''' <summary>
+''' Specifies the layout of the container that contains Combo boxes and Text boxes.
+''' </summary>
+''' <remarks>
+''' None: No layout class is used
+''' Default: The <see cref="ContainerLayoutColumn"/> is used
+''' Columns: The <see cref="ContainerColumns"/> is used
+''' AlignInRowsByTops: The <see cref="ContainerAlignControlsInRowsByTops"/> is used
+''' AlignInRowsByCenters: The <see cref="ContainerAlignControlsInRowsByCenters"/> is used
+''' AlignInRowsByBottoms: The <see cref="ContainerAlignControlsInRowsByBottoms"/> is used
+''' '''</remarks>
+Public Enum ContainerLayoutType
+    ''' <summary>
+    ''' None is -1, so Default is 0, the value an unset ContainerLayoutType field holds.
+    ''' </summary>
+    None = -1
+    [Default] = 0
+    Columns = 1
+    AlignInRowsByTops = 2
+    AlignInRowsByCenters = 3
+    AlignInRowsByBottoms = 4
+    AlignInRowsEvenHeights = 5
+End Enum
+
+''' <summary>
+''' Specifies the size behavior of the container to ignore size of invisible controls.
+''' </summary>
+Public Enum ContainerIgnoreInvisibleControlSizeType
+    ''' <summary>
+    ''' WidthAndHeight (3) equals Width (1) Or Height (2), so a bitwise test for either also matches
+    ''' it.
+    ''' </summary>
+    None = 0
+    Width = 1
+    Height = 2
+    WidthAndHeight = 3
+End Enum

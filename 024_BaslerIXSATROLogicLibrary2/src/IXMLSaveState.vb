@@ -1,0 +1,8 @@
+Imports System.Xml
+
+Public Interface IXMLSaveState
+    ''' <summary>
+    ''' The caller supplies the XmlWriter; testMode defaults to False when omitted.
+    ''' </summary>
+    Sub SaveObjectState(ByVal xmlWriter As XmlWriter, Optional ByVal testMode As Boolean = False)
+End Interface

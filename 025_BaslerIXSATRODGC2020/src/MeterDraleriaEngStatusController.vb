@@ -1,0 +1,20 @@
+Imports Basler.IXSATRO.MainLibrary
+Imports Basler.IXSATRO.DataLibrary
+Imports Basler.IXSATRO.CustomControls
+Imports Basler.Utilities
+
+Public Class MeterDraleriaEngStatusController
+    Inherits AppMeterController
+
+    ''' <summary>
+    ''' Runs after every update. Each "." in the oil pressure text becomes the regional
+    ''' separator; nothing changes where that separator is already ".".
+    ''' </summary>
+    Private Sub MeterDraleriaEngStatusController_ControlsUpdated(initializedState As Boolean) Handles MyBase.ControlsUpdated
+        Dim pressureControl As BaslerMeterValue = View.ControlTable("DraleriaEngDataOilPres")
+        Dim separator As String = FormatUtils.GetRegionalDecimalSeparator
+        If separator <> "." Then
+            pressureControl.Value = pressureControl.Value.Replace(".", separator)
+        End If
+    End Sub
+End Class

@@ -1,0 +1,4 @@
+Public Class ModemSettingsController
+    Inherits ScreenLibrary.BaseModemSettingsController
+
+End Class
