@@ -144,6 +144,10 @@ Public Class DataFile
         End If
     End Function
 
+    Public Function CheckLogicLibraryFileVersion(dataVersionWanted As String, databaseFileAndPath As String, fileUpdater As ILogicLibraryUpdater) As DataFileStatus
+        Return CheckLogicLibraryFileVersion(dataVersionWanted, fileUpdater)
+    End Function
+
     Public Function CheckWindowWorkspaceFileVersion(dataVersionWanted As String, fileUpdater As ILogicLibraryUpdater) As DataFileStatus
         Dim thisFileVersion As Integer
         Dim wantedFileVersion As Integer
@@ -210,7 +214,7 @@ Public Class DataFile
             End If
             ' The converter reads the original file, not the temp copy, and writes the converted
             ' database to the second temp path.
-            x = Process.Start(New ProcessStartInfo(String.Format("{0}\SettingsFileConverter\SettingsFileConverter_CLI.exe", exeDirectory), _
+            x = Process.Start(New ProcessStartInfo(Path.Combine(exeDirectory, "SettingsFileConverter", "SettingsFileConverter_CLI.exe"), _
                                           String.Format("""{0}"" ""{1}""", settingsFile, tempFileList(1))) _
                                           With {.WindowStyle = ProcessWindowStyle.Hidden})
 
@@ -932,6 +936,14 @@ Public Class DataFile
         DataFileSaveError = 4
         WrongDeviceName = 5
         FileTypeError = 6
+        NoFileToOpen = 7
+        NO_GS_ENTRY = 8
+        ' Names callers use for the same errors.
+        NoError = NoErrors
+        NONE = NoErrors
+        PasswordError = BadUserPassword
+        OldVersion = OldIXSATRODataFile
+        DeviceFamilyMismatch = WrongDeviceName
     End Enum
 
     Public Enum DataFileStatus
@@ -940,5 +952,18 @@ Public Class DataFile
         ErrorUpdating
         NewIXSATRONeeded
         CreatedWithBETAVersion
+        ' Names callers use for the same results.
+        NewIXSATRO = NewIXSATRONeeded
+        NewerIXSATRO = NewIXSATRONeeded
+        NeedsNewerIXSATRO = NewIXSATRONeeded
+        UpgradeNeeded = NewIXSATRONeeded
+        TooOld = NewIXSATRONeeded
+        VersionTooLow = NewIXSATRONeeded
+        InvalidFileVersionTooHigh = NewIXSATRONeeded
+        [Error] = ErrorUpdating
+        UpdateFailed = ErrorUpdating
+        LoadFailed = ErrorUpdating
+        InvalidFileVersion = ErrorUpdating
+        OldIXSATRO = Updated
     End Enum
 End Class

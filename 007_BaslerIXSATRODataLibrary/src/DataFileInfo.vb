@@ -374,6 +374,14 @@ Public Class DataFileInfo
         SettingsFile = 1
         LogicLibraryFile = 2
         WindowWorkspaceFile = 3
+        ' Names callers use for the same types.
+        DataFileNotSet = Unknown
+        Settings = SettingsFile
+        EventHistory = SettingsFile
+        Logic = LogicLibraryFile
+        LogicLibrary = LogicLibraryFile
+        Workspace = WindowWorkspaceFile
+        WINDOW_WORKSPACE_FILE = WindowWorkspaceFile
     End Enum
 #End Region
 End Class

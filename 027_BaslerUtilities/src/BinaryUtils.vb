@@ -905,6 +905,9 @@ Public Class BinaryUtils
                 Case DeviceDataType.ByteArray
                     asciiAsByteArray = BinaryUtils.HexToByteArray(asciiValue, 0)
 
+                Case DeviceDataType.IPAddress
+                    asciiAsByteArray = System.Net.IPAddress.Parse(asciiValue).GetAddressBytes()
+
             End Select
 
         Catch ex As Exception

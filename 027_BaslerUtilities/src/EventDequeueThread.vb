@@ -1,5 +1,5 @@
 Imports System.Threading
-Imports CustomThreading
+Imports Basler.Utilities.CustomThreading
 
 ''' <summary>
 ''' Takes events from the EventQueue, places them into the listQueue, and then empties the ListQueue and appends it into the EventLogForm's listBox.

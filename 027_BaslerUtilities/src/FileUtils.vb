@@ -307,4 +307,11 @@ Public Class FileUtils
         End Using
         Return b
     End Function
+
+    ''' <summary>
+    ''' Orders file names as Windows treats them, without regard to case: a.txt and A.TXT are equal.
+    ''' </summary>
+    Public Shared Function FileNameComparer(ByVal x As String, ByVal y As String) As Integer
+        Return StringComparer.OrdinalIgnoreCase.Compare(x, y)
+    End Function
 End Class

@@ -126,6 +126,9 @@ Public Class MiscUtilities
 
 #Region " Validation "
 
+   ''' <summary>Characters Windows refuses in a file name.</summary>
+   Private Shared ReadOnly INVALID_FILENAME_CHARS As Char() = "\/:*?""<>|".ToCharArray()
+
    Public Shared Function Validate(enteredText As String) As String
       Dim isValid As Boolean = True
       ' These checks run on the text as entered, and trimming only changes the name that is

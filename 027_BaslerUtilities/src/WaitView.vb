@@ -233,13 +233,13 @@ Public Class WaitView
     ''' "*EMPTY*" means use the default text, while an actual empty string blanks the line. Can be
     ''' called again on an open dialog to reuse it for another job.
     ''' </summary>
-    Public Sub InitializeStatus(Optional ByVal title As String = "*EMPTY*", Optional ByVal messageLine1 As String = "*EMPTY*", Optional ByVal messageLine2 As String = "*EMPTY*", _
+    Public Sub Initialize(Optional ByVal title As String = "*EMPTY*", Optional ByVal messageLine1 As String = "*EMPTY*", Optional ByVal messageLine2 As String = "*EMPTY*", _
                   Optional ByVal showProgressBar As Boolean = False, Optional ByVal progressBarMax As Integer = 100, Optional ByVal progressBarStep As Integer = 1, _
                   Optional ByVal isTopMost As Boolean = True, Optional ByVal theDelegate As WaitViewDelegate = Nothing, Optional ByVal delegateState As Object = Nothing, _
                   Optional ByVal showCancelButton As Boolean = False) Implements IStatusView.InitializeStatus
 
         If Me.InvokeRequired = True Then
-            Me.Invoke(New InitializeDelegate(AddressOf InitializeStatus), title, messageLine1, messageLine2, showProgressBar, progressBarMax, progressBarStep, isTopMost, theDelegate, delegateState, showCancelButton)
+            Me.Invoke(New InitializeDelegate(AddressOf Initialize), title, messageLine1, messageLine2, showProgressBar, progressBarMax, progressBarStep, isTopMost, theDelegate, delegateState, showCancelButton)
         Else
 
             ' Do we want default values?

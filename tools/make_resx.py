@@ -1,0 +1,421 @@
+#!/usr/bin/env python3
+"""Write the .resx that a WinForms designer file reads (the first commit ships none).
+
+Usage:  python3 tools/make_resx.py PATH/Foo.Designer.vb [...]     (writes PATH/Foo.resx)
+        python3 tools/make_resx.py NNN_Part/src                    (every *.Designer.vb below it)
+        add --force to rewrite entries of an existing .resx; without it they are kept as they are.
+
+Entries: every key the designer reads with resources.GetString/GetObject (typed by its cast, values
+that leave the screen usable), and for every resources.ApplyResources(Me.X, "X") a caption
+(X.Text, or X.Caption for DevExpress bar items and columns) derived from the name, X.Size and
+X.Location from a simple flow layout within the parent, plus $this.Text and $this.ClientSize.
+Non-strings are stored as Visual Studio stores them (type-converter strings), which the build
+embeds as preserialized resources (GenerateResourceUsePreserializedResources + System.Resources.Extensions).
+Colors, icons, chars and images are left out (GetObject gives Nothing, which sets the default), except
+the image of a control without a caption (a plain framed picture) and ImageList streams (plain pictures,
+as many as Images.SetKeyName names).
+For net48 the SDK names Foo.resx "<RootNamespace>.Foo.resources" (VB adds no folders, and the DependentUpon
+convention is off); where the form's class is not <RootNamespace>.Foo (a Namespace block, a Foo.2.Designer.vb),
+the script prints the <EmbeddedResource Update=... LogicalName=...> line the vbproj needs.
+"""
+import base64, glob, os, re, struct, sys
+from xml.sax.saxutils import escape, quoteattr
+
+PAD, GAP, MAX_H, FONT = 8, 6, 640, "Microsoft Sans Serif, 8.25pt"
+MIME = "mime:application/x-microsoft.net.object.binary.base64"
+BITMAP = "bitmap"
+SWF = "System.Windows.Forms, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089"
+ASM = {"System.Drawing": "System.Drawing", "System.Windows.Forms": "System.Windows.Forms"}
+PRIM = {"Integer": "System.Int32", "Boolean": "System.Boolean", "Single": "System.Single",
+        "Double": "System.Double", "String": "System.String", "Int32": "System.Int32"}
+ENUMS = {"RightToLeft": "No", "ImeMode": "NoControl", "AnchorStyles": "Top, Left", "FlatStyle": "Standard",
+         "HorizontalAlignment": "Left", "ScrollBars": "None", "RichTextBoxScrollBars": "Both",
+         "FormStartPosition": "WindowsDefaultLocation", "Appearance": "Normal", "PictureBoxSizeMode": "Normal",
+         "Orientation": "Horizontal", "LinearGradientMode": "Horizontal", "FontStyle": "Regular",
+         "ListViewAlignment": "Top", "LeftRightAlignment": "Left", "DefaultBoolean": "Default",
+         "ToolTipIconType": "None", "MaskType": "None", "ButtonPredefines": "Combo", "DockStyle": "None"}
+INTS = {"ImageIndex": -1, "MaxLength": 32767, "MaxDropDownItems": 8, "ItemHeight": 13, "Width": 100}
+BOOLS = {"Visible": True, "Enabled": True, "WordWrap": True, "IntegralHeight": True}
+SIZES = [(r"BarDockControl", (0, 0)), (r"(Menu|Tool|Status)Strip$", (400, 24)),
+         (r"AndLabel|LEDAndLabel|Container$", (260, 24)), (r"Title$", (300, 24)),
+         (r"CheckBox$|RadioButton$|CheckEdit$|LED$", (160, 20)), (r"(Button|ButtonItem)$", (90, 23)),
+         (r"(Line|Spacer)$", (300, 6)), (r"PictureBox$", (32, 32)), (r"ProgressBar$", (250, 20)),
+         (r"ListView|ListBox|TreeView|TreeList|Grid|RichTextBox|Graph|Chart|MeterList|RadioGroup", (320, 150)),
+         (r"Label|LabelControl", (150, 20)), (r"TextBox|ComboBox|Edit$|Numeric|IpAddress|DateTime|Meter", (120, 20))]
+NO_TEXT = r"TextBox|ComboBox|Panel|TableLayout|FlowLayout|List|Tree|Grid|PictureBox|ProgressBar|Split|TabControl" \
+          r"|Numeric|Meter|Line$|Spacer|Graph|IpAddress|DateTime|Edit$|Strip$|DockControl|ToolTip|Timer|ImageList|Manager"
+CAPTIONED = r"Label|Button|Check|Radio(?!Group)|Group(?!.*Edit)|Title|Page|Item|LED"
+CONTROLLESS = r"(Item|Column|ColumnHeader|ToolTip|ToolTipController|Timer|ImageList|Bar|BarManager|Container|" \
+              r"DataColumn|DataTable|DataSet|Menu|Provider|Dialog|Document|Category)$"
+
+
+def words(name):
+    return re.sub(r"(?<=[a-z0-9])(?=[A-Z])|(?<=[A-Z])(?=[A-Z][a-z])|(?<=[A-Za-z])(?=[0-9])", " ", name).strip()
+
+
+def caption(name, form=False):
+    s = name.lstrip("_")
+    if form:
+        s = re.sub(r"(View|Form|Dialog)$", "", s) or s
+        return words(s)
+    s = re.sub(r"^(m_)?[a-z]+(?=[A-Z0-9])", "", s) or s
+    t = re.sub(r"(Button|Btn|Label|Lbl|TextBox|Text|Txt|CheckBox|Chk|Check|ComboBox|Combo|Cbo|GroupBox|Group|"
+               r"RadioButton|Radio|MenuItem|Menu|Item|Caption|Title|Tab|Page)$", "", s)
+    return words(t or s)
+
+
+def item_text(obj, prop):
+    """uiMode.Items, uiMode.Items1... -> "Mode 1", "Mode 2"..."""
+    return "%s %d" % (caption(obj), int(re.sub(r"\D", "", prop) or 0) + 1)
+
+
+def short(t):
+    return t.split(".")[-1]
+
+
+def default_size(typ, text):
+    for pat, wh in SIZES:
+        if re.search(pat, short(typ)):
+            if pat.startswith(r"Label") and text:
+                return (max(150, 7 * len(text) + 10), 20)
+            return wh
+    return (150, 23)
+
+
+def find_up(start, pattern):
+    d = os.path.abspath(start)
+    while d != "/":
+        hits = glob.glob(os.path.join(d, pattern))
+        if hits:
+            return hits[0]
+        d = os.path.dirname(d)
+    return None
+
+
+def stub_assemblies(root):
+    """Map "Namespace.Type" -> stub assembly name for the enums, and the classes with a TypeConverter,
+    of stubs/**/*.cs."""
+    m = {}
+    for cs in glob.glob(os.path.join(root, "stubs", "**", "*.cs"), recursive=True):
+        proj = find_up(os.path.dirname(cs), "*.csproj")
+        if not proj:
+            continue
+        pt = open(proj, encoding="utf-8-sig", errors="replace").read()
+        an = re.search(r"<AssemblyName>([^<]+)<", pt)
+        asm = an.group(1) if an else os.path.splitext(os.path.basename(proj))[0]
+        ns, text = "", open(cs, encoding="utf-8-sig", errors="replace").read()
+        for tok in re.finditer(r"\bnamespace\s+([\w.]+)|\benum\s+(\w+)|\[TypeConverter\b[^\]]*\]\s*public\s+(?:sealed\s+)?"
+                               r"class\s+(\w+)", text):
+            if tok.group(1):
+                ns = tok.group(1)
+            else:
+                m[ns + "." + (tok.group(2) or tok.group(3))] = asm
+    return m
+
+
+def type_name(cast, stubs):
+    if cast in PRIM:
+        return PRIM[cast] + ", mscorlib"
+    if "." not in cast:
+        cast = {"Font": "System.Drawing.Font", "Size": "System.Drawing.Size", "Point": "System.Drawing.Point"}.get(cast, cast)
+    for ns, asm in ASM.items():
+        if cast.startswith(ns + "."):
+            return cast + ", " + asm
+    return cast + ", " + stubs[cast] if cast in stubs else None
+
+
+def first_class(src):
+    """(namespace, class, end offset) of the first class declared in VB source."""
+    src = re.sub(r"(?m)^[ \t]*'.*$", lambda c: " " * len(c.group(0)), src)  # keeps offsets
+    m = re.search(r"^[ \t]*(?:<[^>\n]*>\s*_?\s*)*(?:(?:Partial|Public|Friend|Private|Protected|MustInherit|"
+                  r"NotInheritable)\s+)*Class\s+(\w+)", src, re.M | re.I)
+    if not m:
+        return "", None, 0
+    return ".".join(re.findall(r"^[ \t]*Namespace\s+([\w.]+)", src[:m.start()], re.M | re.I)), m.group(1), m.end()
+
+
+def framed_bmp(w, h, cx=16, cy=16):
+    """24-bit BMP of plain framed cx x cy tiles."""
+    row = lambda y: b"".join(b"\x80\x80\x80" if x % cx in (1, cx - 2) or y % cy in (1, cy - 2) else b"\xe0\xe0\xe0"
+                             for x in range(w)).ljust((w * 3 + 3) & ~3, b"\0")
+    px = b"".join(row(y) for y in range(h))
+    return b"BM" + struct.pack("<IHHIIiiHHIIiiII", 54 + len(px), 0, 0, 54, 40, w, h, 1, 24, 0, 0, 0, 0, 0, 0) + px
+
+
+def image_stream(count, cx, cy):
+    """Base64 of a BinaryFormatter ImageListStreamer holding `count` plain framed images (4 a row,
+    24-bit BMP in the "MSFt" run-length "IL" stream that Mono and Windows read)."""
+    bmp = framed_bmp(4 * cx, ((count + 3) // 4) * cy, cx, cy)
+    il = b"IL" + struct.pack("<HHHHHHIH4h", 0x101, count, count, 4, cx, cy, 0xFFFFFFFF, 0x18, -1, -1, -1, -1) + bmp
+    rle, i = bytearray(b"MSFt"), 0
+    while i < len(il):
+        j = i
+        while j < len(il) and j - i < 255 and il[j] == il[i]:
+            j += 1
+        rle += bytes([j - i, il[i]])
+        i = j
+    lps = lambda t: bytes([len(t)]) + t.encode()  # names here are < 128 bytes
+    nrbf = (struct.pack("<BiiIIBi", 0, 1, -1, 1, 0, 12, 2) + lps(SWF) + struct.pack("<Bi", 5, 1)
+            + lps("System.Windows.Forms.ImageListStreamer") + struct.pack("<i", 1) + lps("Data") + bytes([7, 2])
+            + struct.pack("<iBiBiiB", 2, 9, 3, 15, 3, len(rle), 2) + bytes(rle) + b"\x0b")
+    return base64.b64encode(nrbf).decode()
+
+
+class Form:
+    def __init__(self, path):
+        raw = open(path, encoding="utf-8-sig", errors="replace").read()
+        self.src = re.sub(r"[ \t]+_[ \t]*\r?\n", " ", raw)
+        self.ns, self.cls, end = first_class(self.src)
+        inh = re.search(r"^\s*Inherits\s+([\w.]+)", self.src[end:], re.M)
+        self.base = inh.group(1) if inh else "Form"
+        self.types = {"$this": self.base}
+        for n, t in re.findall(r"(?:Friend|Public|Private|Protected|Dim)\s+(?:WithEvents\s+)?(\w+)\s+As\s+(?:New\s+)?([\w.]+)", self.src):
+            self.types.setdefault(n, t)
+        for n, t in re.findall(r"Me\.(\w+)\s*=\s*New\s+([\w.]+)", self.src):
+            self.types[n] = t
+        self.order = {}
+        for i, n in enumerate(re.findall(r"Me\.(\w+)", self.src)):
+            self.order.setdefault(n, i)
+        self.parent, self.cell, self.kids = {}, {}, {}
+        for p, args in re.findall(r"\bMe((?:\.\w+)*)\.(?:Controls|TabPages)\.Add(?:Range)?\((.*)\)", self.src):
+            p = p[1:] or "$this"
+            if "." in p:  # SplitContainer.Panel1: a pseudo container inside the split
+                self.types.setdefault(p, "SplitterPanel")
+                self.add(p, p.split(".")[0])
+            cell = re.match(r"\s*Me\.(\w+)\s*,\s*(\d+)\s*,\s*(\d+)", args)
+            for c in re.findall(r"Me\.(\w+)", args):
+                self.add(c, p)
+            if cell:
+                self.cell[cell.group(1)] = (int(cell.group(2)), int(cell.group(3)))
+        self.applied = re.findall(r"resources\.ApplyResources\(Me(?:\.\w+)?\s*,\s*\"([^\"]+)\"\)", self.src)
+        self.coded_dock = set(re.findall(r"Me\.(\w+)\.Dock\s*=\s*(?!CType\(resources)", self.src))
+        self.pos, self.size = {}, {}
+        self.size["$this"] = self.measure("$this")
+
+    def add(self, c, p):
+        if c not in self.parent:
+            self.parent[c] = p
+            self.kids.setdefault(p, []).append(c)
+
+    def typ(self, n):
+        return short(self.types.get(n, ""))
+
+    def text(self, n):
+        if n == "$this":
+            return caption(self.cls, True)
+        t = self.typ(n)
+        return caption(n) if re.search(CAPTIONED, t) or not re.search(NO_TEXT, t) else ""
+
+    def measure(self, n):
+        """Size of n; places its children (self.pos) on the way."""
+        kids = sorted(self.kids.get(n, []), key=lambda k: self.order.get(k, 0))
+        t = self.typ(n)
+        if not kids:
+            return (300, 200) if n == "$this" else default_size(t, self.text(n))
+        sizes = {k: self.measure(k) for k in kids}
+        for k in kids:
+            self.size[k] = sizes[k]
+        if t == "TableLayoutPanel":
+            cw, rh = {}, {}
+            for i, k in enumerate(kids):
+                c, r = self.cell.get(k, (0, i))
+                cw[c] = max(cw.get(c, 0), sizes[k][0] + GAP)
+                rh[r] = max(rh.get(r, 0), sizes[k][1] + GAP)
+            self.grid = getattr(self, "grid", {})
+            self.grid[n] = (max(cw) + 1, max(rh) + 1)
+            return (sum(cw.values()) + GAP, sum(rh.values()) + GAP)
+        if t == "TabControl":
+            return (max(w for w, h in sizes.values()) + 8, max(h for w, h in sizes.values()) + 26)
+        if t == "SplitContainer":
+            w1 = sizes.get(n + ".Panel1", (100, 100))[0]
+            self.split = getattr(self, "split", {})
+            self.split[n] = w1
+            return (w1 + 4 + sizes.get(n + ".Panel2", (100, 100))[0], max(h for w, h in sizes.values()))
+        free = [k for k in kids if not re.search(r"Strip$|DockControl", self.typ(k))]
+        top = 28 if len(free) < len(kids) else 0
+        top += 14 if re.search(r"Group", t) else 0
+        width = max([360] + [sizes[k][0] + 2 * PAD for k in free])
+        rows, x, prev_big = [], PAD, False  # rows of a flow `width` wide; a label or a wide control starts a row
+        for k in free:
+            w, h = sizes[k]
+            big = w > width / 2
+            label = re.search(r"Label$|LabelControl$|Title$", self.typ(k)) is not None
+            if not rows or x > PAD and (x + w > width - PAD or big or prev_big or label):
+                rows.append([])
+                x = PAD
+            rows[-1].append(k)
+            x, prev_big = x + w + GAP, big
+        high = max(MAX_H, int(sum(sizes[k][0] * sizes[k][1] for k in free) ** 0.5))  # about square when large
+        col_x, y, col_w, right, bottom = PAD, PAD + top, 0, 0, 0  # rows fill columns `high` high
+        for r in rows:
+            rw = sum(sizes[k][0] + GAP for k in r) - GAP
+            rh = max(sizes[k][1] for k in r)
+            if y + rh > high and y > PAD + top:
+                col_x, y, col_w = col_x + col_w + 3 * GAP, PAD + top, 0
+            x = col_x
+            for k in r:
+                self.pos[k] = (x, y)
+                x += sizes[k][0] + GAP
+            col_w, right, bottom, y = max(col_w, rw), max(right, col_x + rw), max(bottom, y + rh), y + rh + GAP
+        return (max(width, right + PAD), bottom + PAD + (4 if top else 0))
+
+    def fills(self, n):
+        """A lone child that is a container or a big control fills its parent (Dock Fill)."""
+        p = self.parent.get(n)
+        return p is not None and self.kids[p] == [n] and n not in self.coded_dock and \
+            (n in self.kids or self.size.get(n, (0, 0))[0] >= 300) and self.typ(p) != "FlowLayoutPanel"
+
+    def value(self, key, cast, idx):
+        """(type, text) for a GetObject key cast to `cast`; None leaves it out."""
+        obj, _, prop = key.rpartition(".")
+        s = short(cast)
+        if s == "Size" and prop in ("Size", "ClientSize"):
+            w, h = self.size.get(obj) or default_size(self.typ(obj), self.text(obj))
+            return "%d, %d" % (w, h)
+        if s == "Size":
+            return "5, 13" if prop == "AutoScaleBaseSize" else "0, 0"
+        if s == "Point":
+            return "%d, %d" % self.pos.get(obj, (0, 0))
+        if s == "Font":
+            return FONT
+        if s == "Boolean":
+            return str(BOOLS.get(prop, False))
+        if s == "Integer":
+            return str(idx if prop == "TabIndex" else INTS.get(prop, 0))
+        if s == "Single":
+            return "1" if prop == "ZoomFactor" else "0"
+        if s == "Object":
+            return item_text(obj, prop)
+        if s == "ContentAlignment":
+            return {"CheckAlign": "MiddleLeft", "ImageAlign": "MiddleCenter"}.get(
+                prop, "MiddleCenter" if re.search(r"Button$", self.typ(obj)) else "MiddleLeft")
+        if s == "DockStyle" and self.fills(obj):
+            return "Fill"
+        if s == "DockStyle":
+            for side in ("Top", "Bottom", "Left", "Right"):
+                if re.search(r"DockControl|Strip", self.typ(obj)) and side.lower() in obj.lower():
+                    return side
+            return "Top" if re.search(r"(Menu|Tool)Strip$", self.typ(obj)) else \
+                "Bottom" if self.typ(obj) == "StatusStrip" else "None"
+        if s == "BarManagerCategory":  # "name|guid", the guids in the order the items name them
+            guids = list(dict.fromkeys(re.findall(r"CategoryGuid\s*=\s*New\s+System\.Guid\(\"([^\"]+)\"\)", self.src)))
+            i = int(re.sub(r"\D", "", prop) or 0)
+            return "Category %d" % (i + 1) + ("|" + guids[i] if i < len(guids) else "")
+        return ENUMS.get(s)
+
+
+def entries(f, stubs):
+    out, tab = {}, 0
+    for n in f.applied:
+        t = f.typ(n)
+        if n == "$this":
+            out["$this.Text"] = (None, f.text(n))
+            out["$this.ClientSize"] = ("System.Drawing.Size, System.Drawing", "%d, %d" % f.size["$this"])
+            continue
+        cap = f.text(n)
+        if cap:
+            prop = "Caption" if re.search(r"Bar\w*Item$|TreeListColumn$|GridColumn$", t) else \
+                "HeaderText" if re.search(r"DataGridView\w*Column$", t) else "Text"
+            out[n + "." + prop] = (None, cap)
+        if re.search(CONTROLLESS, t) and n not in f.parent:
+            continue
+        out[n + ".Size"] = ("System.Drawing.Size, System.Drawing", "%d, %d" % (f.size.get(n) or default_size(t, cap)))
+        if f.fills(n):
+            out[n + ".Dock"] = ("System.Windows.Forms.DockStyle, System.Windows.Forms", "Fill")
+        elif n in f.pos and n not in f.coded_dock:
+            out[n + ".Location"] = ("System.Drawing.Point, System.Drawing", "%d, %d" % f.pos[n])
+        if n in getattr(f, "grid", {}):
+            out[n + ".ColumnCount"] = ("System.Int32, mscorlib", str(f.grid[n][0]))
+            out[n + ".RowCount"] = ("System.Int32, mscorlib", str(f.grid[n][1]))
+        if n in getattr(f, "split", {}):
+            out[n + ".SplitterDistance"] = ("System.Int32, mscorlib", str(f.split[n]))
+    for key in re.findall(r"resources\.GetString\(\"([^\"]+)\"\)", f.src):
+        obj, _, prop = key.rpartition(".")
+        val = item_text(obj, prop) if re.match(r"Items\d*$", prop) else \
+            (f.text(obj) or caption(obj)) if prop in ("Text", "Caption", "TabText", "HeaderText") else ""
+        out.setdefault(key, (None, val))
+    for m in re.finditer(r"(CType|DirectCast|TryCast)?\(?resources\.GetObject\(\"([^\"]+)\"\)(?:\s*,\s*([\w.]+)\))?", f.src):
+        key, cast = m.group(2), m.group(3) if m.group(1) else None
+        if key in out:
+            continue
+        if cast is None:  # uncast: RadioGroupItem values (Items, Items2, Items4...) are 0, 1, 2...
+            n = re.search(r"(\d*)$", key).group(1)
+            out[key] = ("System.Int32, mscorlib", str(int(n or 0) // 2))
+            continue
+        obj, _, prop = key.rpartition(".")
+        if prop == "TabIndex":
+            tab += 1
+        if short(cast) == "ImageListStreamer":  # Images.SetKeyName(i, ...) follows: the list needs i + 1 images
+            n = max([int(i) + 1 for i in re.findall(r"Me\.%s\.Images\.SetKeyName\((\d+)" % obj, f.src)] + [1])
+            wh = re.search(r"Me\.%s\.ImageSize\s*=\s*New\s+[\w.]*Size\((\d+),\s*(\d+)\)" % obj, f.src)
+            out[key] = (MIME, image_stream(n, *(map(int, wh.groups()) if wh else (16, 16))))
+            continue
+        if prop == "Image" and obj + ".Text" not in out and not re.search(r"Me\.%s\.Text\s*=\s*(?!\"\")\S|\"%s\.Text\"" % (obj, obj), f.src):
+            out[key] = (BITMAP, base64.b64encode(framed_bmp(16, 16)).decode())  # an image-only button needs a face
+            continue
+        if short(cast) in ("Color", "Image", "Bitmap", "Icon", "Char", "LinkArea"):
+            continue
+        val, tn = f.value(key, cast, tab - 1), type_name(cast, stubs)
+        if short(cast) == "Object":
+            out[key] = (None, val)
+        elif val is None or tn is None:
+            print("  %s: left out %s (%s): no default known" % (f.cls, key, cast), file=sys.stderr)
+        else:
+            out[key] = (tn, val)
+    return out
+
+
+HEADER = """<?xml version="1.0" encoding="utf-8"?>
+<root>
+  <resheader name="resmimetype"><value>text/microsoft-resx</value></resheader>
+  <resheader name="version"><value>2.0</value></resheader>
+  <resheader name="reader"><value>System.Resources.ResXResourceReader, System.Windows.Forms, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089</value></resheader>
+  <resheader name="writer"><value>System.Resources.ResXResourceWriter, System.Windows.Forms, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089</value></resheader>
+"""
+
+
+def data_xml(name, typ, val):
+    attr = ' mimetype="%s"' % typ[5:] if typ == MIME else ' type=%s' % quoteattr(typ) if typ else ' xml:space="preserve"'
+    if typ == BITMAP:
+        attr = ' type="System.Drawing.Bitmap, System.Drawing" mimetype="application/x-microsoft.net.object.bytearray.base64"'
+    return "  <data name=%s%s>\n    <value>%s</value>\n  </data>\n" % (quoteattr(name), attr, escape(val))
+
+
+def manifest_check(f, designer, resx):
+    proj = find_up(os.path.dirname(designer), "*.vbproj")
+    root_ns = re.search(r"<RootNamespace>([^<]*)<", open(proj).read()).group(1) if proj else ""
+    ns = f.ns[len("Global."):] if f.ns.startswith("Global.") else ".".join(x for x in (root_ns, f.ns) if x)
+    want = ".".join(x for x in (ns, f.cls) if x)
+    got = ".".join(x for x in (root_ns, os.path.basename(resx)[:-5]) if x)  # net48: no DependentUpon convention
+    if got != want:
+        rel = os.path.relpath(resx, os.path.dirname(proj)) if proj else resx
+        print('  %s: add to the vbproj: <EmbeddedResource Update="%s" LogicalName="%s.resources" />'
+              % (f.cls, rel, want), file=sys.stderr)
+
+
+def main(args):
+    force = "--force" in args
+    paths = []
+    for a in (a for a in args if a != "--force"):
+        paths += sorted(glob.glob(os.path.join(a, "**", "*.[Dd]esigner.vb"), recursive=True)) if os.path.isdir(a) else [a]
+    stubs = stub_assemblies(os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
+    for p in paths:
+        src = open(p, encoding="utf-8-sig", errors="replace").read()
+        if not re.search(r"resources\.(ApplyResources|GetObject|GetString)", src):
+            continue
+        f = Form(p)
+        resx = re.sub(r"\.[Dd]esigner\.vb$", ".resx", p)
+        new = entries(f, stubs)
+        keep = {}
+        if os.path.exists(resx) and not force:
+            old = open(resx, encoding="utf-8-sig").read()
+            keep = {m.group(1): m.group(0) for m in re.finditer(r'  <data name="([^"]+)".*?</data>\n', old, re.S)}
+        body = [keep.pop(k) if k in keep else data_xml(k, *v) for k, v in new.items()] + list(keep.values())
+        with open(resx, "w", encoding="utf-8") as o:
+            o.write(HEADER + "".join(body) + "</root>\n")
+        print("%s: %d entries" % (resx, len(body)))
+        manifest_check(f, p, resx)
+
+
+if __name__ == "__main__":
+    main(sys.argv[1:] or sys.exit(__doc__))
