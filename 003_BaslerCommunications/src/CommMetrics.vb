@@ -144,6 +144,24 @@ Public Class CommMetrics
         SerialFraming_ReadUntilSize
         SerialFraming_WriteFrame
         HighLevelResetRequested
+        ' States of the request layer (Basler.IXSATRO.Communications.Comm) and of its callers.
+        Opening
+        Open
+        [ReadOnly]
+        Resetting
+        Failed
+        Transmitting
+        Waiting
+        WaitingOnPacketWait
+        Scanning
+        GettingLastRxByteTime
+        BekoOpMode
+        TryingDeviceMode2
+        ConnectionTimeout
+        RequestTimeout
+        ResponseTimeOut_NoResponse
+        CTSDropped_NoResponse
+        ValidationError
     End Enum
 
     ' General device
@@ -502,13 +520,16 @@ Public Class CommMetrics
             Return _commState
         End Get
         Set(ByVal value As CommState)
+            Dim previous As CommState
             SyncLock _syncCommStateChanged
                 ' The previous state must be captured before the overwrite; swapping these two
                 ' lines would record the new state as its own predecessor. Assigning the
                 ' current state again makes the previous state equal to it.
                 _prevState = _commState
                 _commState = value
+                previous = _prevState
             End SyncLock
+            RaiseEvent StateChanged(previous, value)
         End Set
     End Property
 
@@ -582,6 +603,19 @@ Public Class CommMetrics
             _lastDataRxTime = Value
         End Set
     End Property
+
+    ' Request-level figures, kept by the protocol layer for each request and shown by the
+    ' metrics view. Sizes and times start at -1 like the counters above; TotalRequests starts at
+    ' 0 because callers add to it directly.
+    Public Property TotalRequests() As Long = 0
+    Public Property TXinfo() As String = String.Empty
+    Public Property RXinfo() As String = String.Empty
+    Public Property ERRinfo() As String = String.Empty
+    Public Property WaitTimeMs() As Integer = -1
+    Public Property SizeOfLastRead() As Integer = -1
+    Public Property SizeOfLastWrite() As Integer = -1
+    Public Property MaxTxLimit() As Integer = -1
+    Public Property ImplementsFraming() As Boolean
 
 #End Region
 

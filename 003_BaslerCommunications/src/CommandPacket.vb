@@ -67,6 +67,12 @@ Public Class CommandPacket
         MeterPacketHiLow = 5
         ProtoEcho = 6
         ModelName = 7
+        ' The names the metering callers use: the three punts ask for the high, high+medium and
+        ' high+low rate metering packets; a general interrogation reads the keys it lists.
+        HiPeriodPunt = MeterPacketHi
+        MedPeriodPunt = MeterPacketHiMed
+        LoPeriodPunt = MeterPacketHiLow
+        GeneralInterrogation = Read
     End Enum
 
     ''' <summary>

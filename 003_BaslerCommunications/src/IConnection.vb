@@ -31,6 +31,40 @@ Public Interface IConnection
         USB = 2
         SerialRS232 = 4
         Modem = 8
+        ' The names the callers use for the same methods.
+        None = Unknown
+        EthernetTCP = Ethernet
+        Tcp = Ethernet
+        TCPIP = Ethernet
+        TCP_IP = Ethernet
+        Network = Ethernet
+        TcpIpConnect = Ethernet
+        cmTcpip = Ethernet
+        cmBaslerTcpIp = Ethernet
+        Usb_HID = USB
+        usb_direct = USB
+        USB5 = USB
+        UsbConnect = USB
+        Serial = SerialRS232
+        RS232 = SerialRS232
+        DirectSerial = SerialRS232
+        COM1 = SerialRS232
+        ComPort = SerialRS232
+        cmSerial = SerialRS232
+        Serial_RJ10 = SerialRS232
+        Serial_Fiber = SerialRS232
+        USBViaSerial = SerialRS232
+        SerialRS232Modem = Modem
+        cmModem = Modem
+        ' The device directory entry's own default, and a camera link that no class here drives.
+        UserDirectory = 16
+        CameraLink = 32
+        ' Sets of methods.
+        Serial_USB_Ethernet = SerialRS232 Or USB Or Ethernet
+        Serial_Usb_Ethernet_Ldr = Serial_USB_Ethernet
+        ComDefaultComm = Serial_USB_Ethernet
+        All = Ethernet Or USB Or SerialRS232 Or Modem
+        CONN_ALL = All
     End Enum
 
     ''' <summary>
@@ -41,6 +75,10 @@ Public Interface IConnection
         USB
         SerialOrModem
         DeviceDirectory
+        Unknown
+        ' The names the callers use for the same categories.
+        SerialModem = SerialOrModem
+        UserDirectory = DeviceDirectory
     End Enum
 
     Enum ErrorFlags

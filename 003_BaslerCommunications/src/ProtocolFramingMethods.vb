@@ -171,7 +171,7 @@ Public Class ProtocolFramingMethods
             If dataLength > 0 Then
                 Array.Copy(data, 0, dataAndOptions, 1, data.Length)
             End If
-            Dim crc() As Byte = Crc.GetCrc16(dataAndOptions)
+            Dim crc() As Byte = Global.Basler.Communications.Crc.GetCrc16(dataAndOptions)
             'build an intermediate frame with the SOF, Options, data, and CRC.
             '+5 is for SOF+Options+CRC+EOF
             Dim intermediateFrame(0 To dataLength + 5 - 1) As Byte
@@ -434,7 +434,7 @@ Public Class ProtocolFramingMethods
 
         Dim isValid As Boolean = False
 
-        Dim calc_crc() As Byte = Crc.GetCrc16(data)
+        Dim calc_crc() As Byte = Global.Basler.Communications.Crc.GetCrc16(data)
 
         If calc_crc(0) = crc(0) AndAlso calc_crc(1) = crc(1) Then
             isValid = True

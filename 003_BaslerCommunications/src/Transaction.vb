@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 Imports System.Threading
 Imports System.Windows.Forms
-Imports CommandPacket
+Imports Basler.Communications.CommandPacket
 Imports CommandPacket.CommandHeader
 Imports Basler.Communications.CommUtils
 

@@ -1,0 +1,163 @@
+// Stand-in for a device of the suite: the state a device keeps (its settings by 32-bit key, the
+// keys with a special role, the logins, the error codes) and the answer to each request of the
+// packet protocol. Device access over the network is in Server.cs and Discovery.cs.
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Text;
+
+namespace DeviceSimulator
+{
+    /// <summary>A key-value pair of the packet protocol: u16 length (itself, key, value), u32 key, value.</summary>
+    public sealed class Pair
+    {
+        public uint Key;
+        public byte[] Value;
+        public Pair(uint key, byte[] value) { Key = key; Value = value ?? new byte[0]; }
+    }
+
+    /// <summary>One error entry of an error reply: the code and the key it concerns.</summary>
+    public sealed class ErrorEntry
+    {
+        public int Code;
+        public uint Key;
+        public ErrorEntry(int code, uint key) { Code = code; Key = key; }
+    }
+
+    /// <summary>The answer to one request: pairs, or error entries.</summary>
+    public sealed class Reply
+    {
+        public readonly List<Pair> Pairs = new List<Pair>();
+        public readonly List<ErrorEntry> Errors = new List<ErrorEntry>();
+    }
+
+    /// <summary>What a connection has been granted: its access level after logins.</summary>
+    public sealed class Session
+    {
+        public int AccessLevel;
+    }
+
+    public sealed class Device
+    {
+        public const ushort Read = 1, Edit = 2, MeterHi = 3, MeterHiMed = 4, MeterHiLow = 5, ProtoEcho = 6, ModelName = 7;
+
+        /// <summary>Error names the suite reacts to, with the codes this device sends for them.</summary>
+        public readonly Dictionary<string, int> ErrorCodes = new Dictionary<string, int>(StringComparer.OrdinalIgnoreCase)
+        {
+            { "ACCESS ERROR", 1 }, { "OUT OF RANGE", 2 }, { "LOGIN FAILED", 3 }, { "INVALID KEY", 4 },
+            { "SAVING IN PROGRESS", 5 }, { "OPERATION NOT PERMITTED", 6 }, { "OTHER RESTRICTED USER ONLINE", 7 },
+        };
+
+        /// <summary>Keys with a role: Login, Logout, PortAccess, PortConnection, Save, Activate.</summary>
+        public readonly Dictionary<string, uint> RoleKeys = new Dictionary<string, uint>(StringComparer.OrdinalIgnoreCase);
+
+        /// <summary>Login strings as the suite sends them (e.g. "user|password") and the level each grants.</summary>
+        public readonly Dictionary<string, int> Logins = new Dictionary<string, int>(StringComparer.Ordinal);
+
+        /// <summary>Keys whose values are files: the pairs of one request are joined.</summary>
+        public readonly HashSet<uint> FileKeys = new HashSet<uint>();
+
+        /// <summary>Keys returned by the metering punts, with values that change on every punt.</summary>
+        public readonly List<uint> MeterKeys = new List<uint>();
+
+        public string Model = "DEVICE";
+        public int InitialAccessLevel;
+        public int WriteAccessLevel = 1;
+        public int SaveCount, ActivateCount, MeterPunts;
+
+        private readonly Dictionary<uint, byte[]> _values = new Dictionary<uint, byte[]>();
+        private readonly object _lock = new object();
+
+        public byte[] GetValue(uint key) { lock (_lock) { byte[] v; return _values.TryGetValue(key, out v) ? v : null; } }
+        public void SetValue(uint key, byte[] value) { lock (_lock) { _values[key] = value; } }
+
+        private bool Is(string role, uint key) { uint k; return RoleKeys.TryGetValue(role, out k) && k == key; }
+
+        private int Code(string name) { int c; return ErrorCodes.TryGetValue(name, out c) ? c : ErrorCodes["OPERATION NOT PERMITTED"]; }
+
+        /// <summary>Answers a complete request (all its packets' pairs joined).</summary>
+        public Reply Handle(ushort command, List<Pair> pairs, Session session)
+        {
+            var reply = new Reply();
+            switch (command)
+            {
+                case ModelName:
+                    reply.Pairs.Add(new Pair(0, Encoding.ASCII.GetBytes(Model)));
+                    break;
+                case Read:
+                    foreach (var pair in pairs)
+                    {
+                        byte[] value = Is("PortAccess", pair.Key) ? new[] { (byte)session.AccessLevel } : GetValue(pair.Key);
+                        if (value == null) reply.Errors.Add(new ErrorEntry(Code("INVALID KEY"), pair.Key));
+                        else reply.Pairs.Add(new Pair(pair.Key, value));
+                    }
+                    break;
+                case Edit:
+                    EditKeys(pairs, session, reply);
+                    break;
+                case MeterHi:
+                case MeterHiMed:
+                case MeterHiLow:
+                    MeterPunts++;
+                    for (int i = 0; i < MeterKeys.Count; i++)
+                    {
+                        float reading = (float)(100.0 * Math.Sin(MeterPunts / 10.0 + i) + 100.0 * (i + 1));
+                        byte[] bytes = BitConverter.GetBytes(reading);
+                        if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
+                        reply.Pairs.Add(new Pair(MeterKeys[i], bytes));
+                    }
+                    break;
+                case ProtoEcho:
+                    reply.Pairs.AddRange(pairs);
+                    break;
+                default:
+                    reply.Errors.Add(new ErrorEntry(Code("OPERATION NOT PERMITTED"), 0));
+                    break;
+            }
+            return reply;
+        }
+
+        private void EditKeys(List<Pair> pairs, Session session, Reply reply)
+        {
+            // Pairs of a file key that came in several pieces are joined first.
+            var edits = new List<Pair>();
+            foreach (var pair in pairs)
+            {
+                Pair last = edits.LastOrDefault(p => p.Key == pair.Key);
+                if (last != null && FileKeys.Contains(pair.Key)) last.Value = last.Value.Concat(pair.Value).ToArray();
+                else edits.Add(new Pair(pair.Key, pair.Value));
+            }
+
+            foreach (var pair in edits)
+            {
+                string text = Encoding.ASCII.GetString(pair.Value).TrimEnd('\0');
+                if (Is("Login", pair.Key))
+                {
+                    int level;
+                    if (Logins.TryGetValue(text, out level)) session.AccessLevel = level;
+                    else reply.Errors.Add(new ErrorEntry(Code("LOGIN FAILED"), pair.Key));
+                }
+                else if (Is("Logout", pair.Key)) session.AccessLevel = InitialAccessLevel;
+                else if (Is("PortConnection", pair.Key)) SetValue(pair.Key, pair.Value);
+                else if (session.AccessLevel < WriteAccessLevel) reply.Errors.Add(new ErrorEntry(Code("ACCESS ERROR"), pair.Key));
+                else
+                {
+                    SetValue(pair.Key, pair.Value);
+                    if (Is("Save", pair.Key)) SaveCount++;
+                    if (Is("Activate", pair.Key)) ActivateCount++;
+                }
+            }
+        }
+
+        /// <summary>
+        /// Hook for a plug-in's Data/&lt;Device&gt;.dat: its settings table gives the keys with their
+        /// default values, types (file keys) and role names, its error-code table the codes. The
+        /// tables are not defined yet, so only the file's presence is checked here.
+        /// </summary>
+        public string LoadDatabase(string path)
+        {
+            if (!System.IO.File.Exists(path)) throw new System.IO.FileNotFoundException("Device database not found", path);
+            return string.Format("{0}: no table layout is defined for device databases yet, so no defaults were loaded", path);
+        }
+    }
+}
