@@ -171,9 +171,9 @@ Public Class DeviceColdFireGenI : Implements ICommonDeviceData, IColdFireGenI, U
                 settingReturned.WriteAccess = attribElement.WriteAccess.Value
                 settingReturned.Description = attribElement.Description
                 If attribElement.Group.SettingGroupValue = -1 Then
-                    settingReturned.ObjectType = SettingProperties.ElementType.PRIMITIVE
+                    settingReturned.ObjectType = ObjectTypes.PRIMITIVE
                 Else
-                    settingReturned.ObjectType = SettingProperties.ElementType.STRUCTURE
+                    settingReturned.ObjectType = ObjectTypes.STRUCTURE
                 End If
                 settingReturned.Min = ""
                 settingReturned.Max = ""
@@ -487,7 +487,7 @@ Public Class DeviceColdFireGenI : Implements ICommonDeviceData, IColdFireGenI, U
     ''' Returns False for a missing file without raising an event. Other failures are logged and
     ''' also return False.
     ''' </summary>
-    Public Function CreateNewProductData(ByVal archiveFileNameAndPath As String) As Boolean Implements ICommonDeviceData.CreateNewProductData
+    Public Function CreateNewProductData(ByVal archiveFileNameAndPath As String) As Boolean Implements IColdFireGenI.CreateNewProductData
 
         Try
             If (File.Exists(archiveFileNameAndPath)) Then

@@ -208,7 +208,7 @@ Public Class DeviceColdFireGenII
 #End Region
 
 #Region " Public Functions "
-    Public Function GetString(ByVal stringID As String, Optional ByVal langID As String = DEFAULT_LANG_ID) As String Implements ICommonDeviceData.GetString
+    Public Function GetString(ByVal stringID As String, Optional ByVal langID As String = DEFAULT_LANG_ID) As String Implements IColdFireGenII.GetString
         Return GetString(_tables, stringID, langID)
     End Function
 

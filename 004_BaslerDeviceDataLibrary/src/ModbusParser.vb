@@ -136,7 +136,7 @@ Public Class ModbusParser
                 ' A DBNull in KeyType, Writable, ModbusCategory or the columns below fails the
                 ' conversion and ends the whole load through the Catch.
                 Dim keyTypeStr As String = row("KeyType")
-                Dim keyType As ModbusCollection.ModbusKeyType = ModbusCollection.ModbusKeyType.Setting
+                Dim keyType As ModbusCollection.ModbusKeyType = ModbusCollection.ModbusKeyType.Object
                 Dim writable As Boolean = row("Writable")
 
                 category = row("ModbusCategory")
@@ -145,11 +145,11 @@ Public Class ModbusParser
                 'get enum value from keyTypeString
                 Select Case keyTypeStr.ToUpper
                     ' Matched case-insensitively through ToUpper; any other key type text
-                    ' becomes Setting.
+                    ' becomes Object.
                     Case "MODBUS_KEY_TYPE_BIN_PT"
                         keyType = ModbusCollection.ModbusKeyType.BinaryPoint
                     Case Else
-                        keyType = ModbusCollection.ModbusKeyType.Setting
+                        keyType = ModbusCollection.ModbusKeyType.Object
                 End Select
 
                 If keyType = ModbusCollection.ModbusKeyType.BinaryPoint Then

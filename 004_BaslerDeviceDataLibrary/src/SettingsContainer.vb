@@ -53,10 +53,13 @@ Public Class SettingsContainer
         End Get
     End Property
 
-    Public ReadOnly Property GetString() As GetStringDelegate
+    Public Property GetString() As GetStringDelegate
         Get
             Return _getString
         End Get
+        Set(ByVal value As GetStringDelegate)
+            _getString = value
+        End Set
     End Property
 #End Region
 

@@ -21,11 +21,13 @@ Public Class ModbusCollection
         [ReadOnly]
         ReadWrite
         [WriteOnly]
+        None
     End Enum
 
     Public Enum ModbusKeyType
         [Object]
         BinaryPoint
+        BitMapped = BinaryPoint
     End Enum
 
     ''' <summary>

@@ -74,6 +74,11 @@ Public Class AutoGenControl
         Normal
         [Long]
         ExtraLong
+        XS = ExtraShort
+        S = [Short]
+        M = Normal
+        L = [Long]
+        XL = ExtraLong
     End Enum
     ''' <summary>
     ''' Known ControlType strings. ControlType is a plain String and is not checked against this

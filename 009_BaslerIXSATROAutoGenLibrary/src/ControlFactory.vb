@@ -100,7 +100,7 @@ Friend Class ControlFactory
                         ' ReadOnlyTextBox shares this branch and differs only in the read-only
                         ' flag.
                         If ctltype = "ReadOnlyTextBox" Then
-                            .TextBoxReadOnly = True
+                            .ReadOnly = True
                         End If
                     End With
                 Case "NumericTextBox", "NumericTextBoxwAltView"

@@ -20,7 +20,7 @@ Public Class MeterGridGenerator
             ' add one extra column for the row label
             columnContainer.NumberOfColumns = meterGrid.ColumnNames.Count + 1
             'we should take control of the layout as well
-            CType(containerControl, IColumnContainer).LayoutType = ContainerLayoutType.GRID
+            CType(containerControl, IColumnContainer).LayoutType = ContainerLayoutType.Columns
             ' With 4 grid columns this gives "0,0,8" at a scale factor of 1. Only the gap before
             ' the row label column is non-zero.
             columnContainer.SpacingHorizontal = GetHorizontalSpacing(columnContainer.NumberOfColumns, view)
@@ -40,7 +40,7 @@ Public Class MeterGridGenerator
         ' start at the top padding.
         If IsHeaderBlank = True Then
             'set the Ignore invisible control sizing property
-            CType(containerControl, IColumnContainer).IgnoreInvisibleControlSize = ContainerIgnoreInvisibleControlSizeType.HeightOnlyWhenInvisible
+            CType(containerControl, IColumnContainer).IgnoreInvisibleControlSize = ContainerIgnoreInvisibleControlSizeType.HeightOnly
         End If
     End Sub
     ''' <summary>

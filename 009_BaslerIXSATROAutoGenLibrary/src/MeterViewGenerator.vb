@@ -83,7 +83,7 @@ Public Class MeterViewGenerator
         group.Location = New System.Drawing.Point(x, y)
         group.Size = New System.Drawing.Size(16, 16)
         group.TabIndex = tabOrder
-        group.ContainerLayoutType = ContainerLayoutType.SINGLE_COLUMN
+        group.LayoutType = ContainerLayoutType.Default
         Utils.SetAttributes(group)
         group.Font = FormUtils.GetHeadingFont()
         parent.Controls.Add(group)

@@ -476,7 +476,7 @@ Public Class ViewGenerator
         gb.Location = New Point(x, y)
         gb.TabIndex = tabOrder
         ' Group boxes created here always use column layout.
-        gb.ContainerLayoutType = ContainerLayoutType.Column
+        gb.LayoutType = ContainerLayoutType.Columns
         Utils.SetAttributes(gb)
         Utils.SetFont(gb, FormUtils.GetNormalFont)
         parent.Controls.Add(gb)
@@ -544,7 +544,7 @@ Public Class ViewGenerator
             ' Every column container starts in column layout; a control's own LayoutType property,
             ' if given, can still change it in the reflection pass below.
             If TypeOf c Is IColumnContainer Then
-                DirectCast(c, IColumnContainer).LayoutType = ContainerLayoutType.Column
+                DirectCast(c, IColumnContainer).LayoutType = ContainerLayoutType.Columns
             End If
 
             'scale control length for metering only

@@ -212,7 +212,7 @@ Public Class BaslerComboBox
 #Region "IComboBox Implementation"
 
     ''' <summary>The index of the selected combobox item.</summary>
-    Public Shadows Property SelectedIndex() As Integer
+    Public Shadows Property SelectedIndex() As Integer Implements IComboBox.SelectedIndex
         Get
             Return MyBase.SelectedIndex
         End Get
@@ -263,7 +263,7 @@ Public Class BaslerComboBox
     End Property
 
     ''' <summary>Strings that may be found in the combobox.</summary>
-    Public Shadows ReadOnly Property Items() As BaslerComboBoxObjectCollection
+    Public Shadows ReadOnly Property Items() As BaslerComboBoxObjectCollection Implements IComboBox.Items
         Get
             Return MyBase.Items
         End Get
@@ -271,10 +271,13 @@ Public Class BaslerComboBox
 
     ''' <summary>Name of the combobox.</summary>
     <System.ComponentModel.Browsable(False)> _
-    Public Shadows ReadOnly Property Name() As String Implements IComboBox.Name
+    Public Shadows Property Name() As String Implements IComboBox.Name
         Get
             Return MyBase.Name
         End Get
+        Set(ByVal value As String)
+            MyBase.Name = value
+        End Set
     End Property
 
 

@@ -303,7 +303,7 @@ Public Class BaslerComboBoxAndLabel
         End Get
     End Property
 
-    Public Property SelectedIndex() As Integer
+    Public Property SelectedIndex() As Integer Implements IComboBox.SelectedIndex
         Get
             Return Me.uiComboBox.SelectedIndex
         End Get
@@ -320,10 +320,13 @@ Public Class BaslerComboBoxAndLabel
     End Property
 
     <Browsable(False)> _
-    Public Shadows ReadOnly Property Name() As String Implements IComboBox.Name
+    Public Shadows Property Name() As String Implements IComboBox.Name
         Get
             Return MyBase.Name
         End Get
+        Set(ByVal value As String)
+            MyBase.Name = value
+        End Set
     End Property
 
     <Browsable(False)> _
@@ -373,7 +376,7 @@ Public Class BaslerComboBoxAndLabel
         End Set
     End Property
 
-    Public ReadOnly Property Items() As BaslerComboBoxObjectCollection
+    Public ReadOnly Property Items() As BaslerComboBoxObjectCollection Implements IComboBox.Items
         Get
             Return Me.uiComboBox.Items
         End Get

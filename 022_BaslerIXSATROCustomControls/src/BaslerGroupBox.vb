@@ -323,7 +323,7 @@ Public Class BaslerGroupBox
     End Sub
 
     ''' <param name="fnt">Sets the font of the control</param>
-    Public Sub SetFont(ByVal fnt As Font)
+    Public Sub SetFont(ByVal fnt As Font) Implements IColumnContainer.SetFont
 
         ' Only direct children are assigned this font. The group box keeps its own Font.
         For Each ctrl As Control In Me.Controls

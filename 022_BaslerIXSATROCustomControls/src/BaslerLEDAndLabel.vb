@@ -382,6 +382,20 @@ Public Property IsCompatible() As Boolean Implements ICompatibilityControl.IsCom
     Public Enum LEDStyleEnum As Integer
         Round
         Rectangle
+        ' Names the screens use.
+        Circle = Round
+        Standard = Round
+        ShowStateTextIfNotDescription = Round
+        Square3D = Rectangle
+    End Enum
+
+    ''' <summary>LEDState values: 0 off (gray), 1 green, 2 red, with the default colour schemes.</summary>
+    Public Enum LEDStateEnum As Integer
+        Off = 0
+        Green = 1
+        Offline = Off
+        Healthy = Green
+        Unhealthy = 2
     End Enum
 
     Public Function GetLEDState() As Int32

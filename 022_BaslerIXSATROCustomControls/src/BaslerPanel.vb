@@ -280,7 +280,7 @@ Public Class BaslerPanel
         Me.Refresh()
     End Sub
 
-    Public Sub SetFont(ByVal fnt As Font)
+    Public Sub SetFont(ByVal fnt As Font) Implements IColumnContainer.SetFont
 
         ' Only direct children get the new font; nested controls keep their own.
         For Each cntrl As Control In Me.Controls

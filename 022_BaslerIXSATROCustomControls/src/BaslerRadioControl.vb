@@ -32,10 +32,29 @@ Public Class BaslerRadioControl
     Public Enum BinaryBitStateType
         High
         Low
+        ' Names the screens use: the bit set when checked ...
+        HighIsEnabled = High
+        Unknown = High
+        ' ... or the reversed sense (checked clears the bit; a zero bit selects the button).
+        InvertedBitChecked = Low
+        DisabledEnabled = Low
+        Zero = Low
+        S0 = Low
+        Clear = Low
+        Passive = Low
+        uiPosition0OnOff = Low
     End Enum
     Public Enum RadioButtonModeType
         Standard
         Binary
+        ' Names the screens use: one value per button ...
+        Normal = Standard
+        Horizontal = Standard
+        uiDefault = Standard
+        ' ... or one bit of the value.
+        EnumBitValue = Binary
+        OneBitMode = Binary
+        HighButtonEnabled = Binary
     End Enum
     ''' <summary>
     ''' -1 means no index is assigned, and it matches DefaultValue(-1) so the designer does not

@@ -113,7 +113,7 @@ Public Class BaslerResizingGroupBox
     End Property
 
     <Browsable(False)> _
-    Public Property SizeChangedEventInitialized() As Boolean Implements Basler.IXSATRO.CustomControls.IColumnControl.SizeChangedEventInitialized
+    Public Property SizeChangedEventInitialized() As Boolean Implements IResizingParentControl.SizeChangedEventInitialized
         Get
             Return _SizeChangedEventInitialized
         End Get
@@ -175,7 +175,7 @@ Public Class BaslerResizingGroupBox
     <Description("Property used to set the number of columns in this Group Box."), _
      DefaultValue(1), _
      Category("Basler Properties")> _
-    Public Property NumberOfColumns() As Integer
+    Public Property NumberOfColumns() As Integer Implements IResizingParentControl.NumberOfColumns
         Get
             Return _numberOfColumns
         End Get
@@ -314,7 +314,7 @@ Public Class BaslerResizingGroupBox
         End If
 
     End Sub
-    Public Sub UpdateContainerSize()
+    Public Sub UpdateContainerSize() Implements IResizingParentControl.UpdateContainerSize
 
         ' ContainerSizeChanged fires only after a real change to the column data.
         If _columnDataChanged = False Then Exit Sub
@@ -424,7 +424,7 @@ Public Class BaslerResizingGroupBox
     ''' </summary>
     <Description("Column alignment (left,center,right) default is left"), Category("Basler Properties")> _
     <DefaultValue(GetType(ColumnControlAlignment), "Left")> _
-    Public Property ColumnAlignment() As ColumnControlAlignment
+    Public Property ColumnAlignment() As ColumnControlAlignment Implements IColumnControl.ColumnAlignment
         Get
             Return _columnAlignment
         End Get

@@ -62,7 +62,7 @@ Imports System.ComponentModel
 #Region " Public Properties "
     <Description("Column alignment (left,center,right) default is left"), Category("Basler Properties")> _
     <DefaultValue(GetType(ColumnControlAlignment), "Left")> _
-    Public Property ColumnAlignment() As ColumnControlAlignment
+    Public Property ColumnAlignment() As ColumnControlAlignment Implements IColumnControl.ColumnAlignment
         Get
             Return _columnAlignment
         End Get
@@ -107,7 +107,7 @@ Imports System.ComponentModel
     End Property
 
     <Browsable(False)> _
-        Public Property SizeChangedEventInitialized() As Boolean Implements IColumnControl.SizeChangedEventInitialized
+        Public Property SizeChangedEventInitialized() As Boolean Implements IResizingParentControl.SizeChangedEventInitialized
         Get
             Return _SizeChangedEventInitialized
         End Get
@@ -168,7 +168,7 @@ Imports System.ComponentModel
     <Description("Property used to set the number of columns in this Group Box."), _
      DefaultValue(1), _
      Category("Basler Properties")> _
-    Public Property NumberOfColumns() As Integer
+    Public Property NumberOfColumns() As Integer Implements IResizingParentControl.NumberOfColumns
         Get
             Return _numberOfColumns
         End Get
@@ -280,7 +280,7 @@ Imports System.ComponentModel
 
     End Sub
 
-    Public Sub UpdateContainerSize()
+    Public Sub UpdateContainerSize() Implements IResizingParentControl.UpdateContainerSize
 
         If _columnDataChanged = False Then Exit Sub
         ' The panel width has no caption floor, unlike the resizing group box.

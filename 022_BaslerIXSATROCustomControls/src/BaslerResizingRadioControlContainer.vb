@@ -87,7 +87,7 @@ Partial Public Class BaslerResizingRadioControlContainer
     <DefaultValue(0), _
      Category("Basler Properties"), _
      Description("Property used to set the size of the gap between columns.")> _
-    Public Property ColumnGapSize() As Integer Implements CustomControls.IColumnControl.ColumnGapSize
+    Public Property ColumnGapSize() As Integer
         Get
 
             Return _columnGapSize
@@ -225,7 +225,7 @@ Partial Public Class BaslerResizingRadioControlContainer
     <DefaultValue(1), _
      Category("Basler Properties"), _
      Description("Property used to set the number of columns in this Group Box.")> _
-    Public Property NumberOfColumns() As Integer
+    Public Property NumberOfColumns() As Integer Implements IResizingParentControl.NumberOfColumns
         Get
             Return _numberOfColumns
 
@@ -277,7 +277,7 @@ Partial Public Class BaslerResizingRadioControlContainer
 
 #Region " Column Control Methods "
 
-    Public Sub ResetColumnDetails(Optional ByVal forceReset As Boolean = False) Implements CustomControls.IColumnControl.ResetColumnDetails
+    Public Sub ResetColumnDetails(Optional ByVal forceReset As Boolean = False) Implements IResizingParentControl.ResetColumnDetails
         ' A Static local is kept per instance, so without forceReset only the first call on each
         ' control rebuilds the details.
         Static runOnce As Boolean = False
@@ -292,7 +292,7 @@ Partial Public Class BaslerResizingRadioControlContainer
 
     End Sub
 
-    Public Sub UpdateColumnData(ByVal ctl As Control) Implements CustomControls.IColumnControl.UpdateColumnData
+    Public Sub UpdateColumnData(ByVal ctl As Control) Implements IResizingParentControl.UpdateColumnData
 
         Dim columnNumber As Integer
         Dim columnDetails As ColumnDetailsData
@@ -505,7 +505,7 @@ Partial Public Class BaslerResizingRadioControlContainer
     <Description("Column alignment (left,center,right) default is left"), _
      DefaultValue(GetType(ColumnControlAlignment), "Left"), _
      Category("Basler Properties")> _
-    Public Property ColumnAlignment As ColumnControlAlignment
+    Public Property ColumnAlignment As ColumnControlAlignment Implements IColumnControl.ColumnAlignment
         Get
             Return _columnAlignment
         End Get

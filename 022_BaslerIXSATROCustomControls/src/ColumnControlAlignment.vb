@@ -8,4 +8,13 @@ Public Enum ColumnControlAlignment
     ParentLeft = 5
     ParentCenter = 3
     ParentRight = 4
+    ' Names the screens use.
+    Near = Left
+    Far = Right
+    Top = Left
+    Bottom = Left
+    LeftColumnControls = Left
+    CenterColumnControls = Center
+    RightColumnControls = Right
+    DialogRightLabel = Right
 End Enum

@@ -286,7 +286,7 @@ Public Class BaslerComboBoxObjectCollection
 
     Public Sub AddRange(ByVal items As Object())
         ' Adds one item at a time, so the selection is restored after each item.
-        For Each item In items
+        For Each item As Object In items
             Add(item)
         Next item
     End Sub

@@ -20,6 +20,29 @@ Public Enum ContainerLayoutType
     AlignInRowsByCenters = 3
     AlignInRowsByBottoms = 4
     AlignInRowsEvenHeights = 5
+    ' Names the screens use: one column ...
+    NotSet = [Default]
+    Vertical = [Default]
+    OneCol = [Default]
+    Fill = [Default]
+    Dynamic = [Default]
+    StandardCollapsed = [Default]
+    STANDARD_CONTAINER = [Default]
+    ' ... columns ...
+    AlignInColumns = Columns
+    Table = Columns
+    HorizontalTable = Columns
+    FitColumns = Columns
+    Grid2 = Columns
+    AlignLabelRight = Columns
+    ' ... rows ...
+    Horizontal = AlignInRowsByTops
+    FlowHorizontal = AlignInRowsByTops
+    LayoutTopRightAligned = AlignInRowsByTops
+    FlowHorizontal2 = AlignInRowsByCenters
+    ' ... or no layout.
+    Dock = None
+    NO_CONTAINER = None
 End Enum
 
 ''' <summary>
@@ -34,4 +57,36 @@ Public Enum ContainerIgnoreInvisibleControlSizeType
     Width = 1
     Height = 2
     WidthAndHeight = 3
+    WidthOnly = Width
+    HeightOnly = Height
+    ' Names the screens use.
+    Horizontal = Width
+    IgnoreWidthProperty = Width
+    Both = WidthAndHeight
+    All = WidthAndHeight
+    [Default] = WidthAndHeight
+    DefaultSettingIsIgnoreControlSize = WidthAndHeight
+    BothHeightAndWidth = WidthAndHeight
+    BothHorizontalAndVerticalDimension = WidthAndHeight
+    Both_Vertical_And_Horizontal = WidthAndHeight
+    BothTopAndLeft = WidthAndHeight
+    ColumnAndRow = WidthAndHeight
+    CONTAINER_IGNORE_WIDTH_AND_HEIGHT = WidthAndHeight
+    Height_And_Width = WidthAndHeight
+    IgnoreBoth = WidthAndHeight
+    IgnoreBothVisibleAndInvisible = WidthAndHeight
+    IgnoreHeightAndWidth = WidthAndHeight
+    IgnoreRowWhenControlInvisibleOrIgnoreColumnWhenControlInvisible = WidthAndHeight
+    IgnoreTopAndLeftMostInvisibleControls = WidthAndHeight
+    InvisibleWidthAndHeight = WidthAndHeight
+    Invisible_And_Disabled = WidthAndHeight
+    X_and_Y = WidthAndHeight
+    AdjustForHiddenControls = WidthAndHeight
+    AutoResize = WidthAndHeight
+    ShrinkWhenNotVisible = WidthAndHeight
+    Neither = None
+    NeverIgnore = None
+    NotUsed = None
+    VisibleAndInvisible = None
+    Prespective = None
 End Enum

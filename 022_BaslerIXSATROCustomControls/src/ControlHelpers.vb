@@ -45,6 +45,14 @@ Public Class ControlHelpers
         OutOfRangeError
         NumIncrementError
         NotNumericError
+        ' Names the screens use.
+        OutOfRange = OutOfRangeError
+        MinMax = OutOfRangeError
+        Increment = NumIncrementError
+        InvalidIncrement = NumIncrementError
+        NotNumeric = NotNumericError
+        NonNumeric = NotNumericError
+        NumericInvalid = NotNumericError
     End Enum
 
     ''' <summary>

@@ -81,10 +81,10 @@ Public Class HMICheckedTreeView
     Public Property AutoResize As Boolean = False
 
     <Browsable(True)> _
-   <DefaultValue(BinaryUtils.BitOrderingEnum.LittleEndian)> _
+   <DefaultValue(BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)> _
    <Category("Basler Properties")> _
     <Description("Define the bit ordering inside each byte of the data")> _
-    Public Property BitOrder As BinaryUtils.BitOrderingEnum = BinaryUtils.BitOrderingEnum.LittleEndian
+    Public Property BitOrder As BinaryUtils.BitOrderingEnum = BinaryUtils.BitOrderingEnum.Bit0LocationOnRight
 
     '******************************************************************************************
     ' This event will be called when a device is under Remote testing

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Interface IColumnContainer
 
-    Event ContainerSizeChanged()
+    Event ContainerSizeChanged(ByVal sender As Object, ByVal e As EventArgs)
 
     Property NumberOfColumns() As Integer
     Property MinimumColumnWidth() As Integer
@@ -43,6 +43,8 @@ Public Interface IColumnContainer
     Sub SetColumnMinWidths(ByVal widths As List(Of Integer))
 
     Sub RefreshContainer(Optional ByVal recursive As Boolean = True)
+
+    Sub SetFont(ByVal fnt As Font)
 
     ''' <summary>
     ''' Returns one inner list of controls per column; GetColumn returns a single column by number.

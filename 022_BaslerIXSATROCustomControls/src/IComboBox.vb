@@ -41,6 +41,13 @@ Public Interface IComboBox
     Property Tag() As Object
 
     ''' <summary>
+    ''' The selected item's index, -1 when none; Items holds the entries.
+    ''' </summary>
+    Property SelectedIndex() As Integer
+
+    ReadOnly Property Items() As BaslerComboBoxObjectCollection
+
+    ''' <summary>
     ''' Name, Text and Parent are read-only here, so code using this interface cannot change them.
     ''' </summary>
     ReadOnly Property Name() As String

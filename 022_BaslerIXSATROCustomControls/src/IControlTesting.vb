@@ -4,7 +4,9 @@ Public Interface IControlTesting
     ''' </summary>
     Enum KeyUpTestOptions
         Unknown = 0
+        None = Unknown
         Control_T = 1
+        SetFocusOnTestingControls = Control_T
         Control_Question = 2
     End Enum
 

@@ -226,6 +226,18 @@ Public Interface INumericControl
     Overloads Property Text() As String
 
     ''' <summary>
+    ''' The selected part of the text; a key typed over a full selection replaces the whole text.
+    ''' </summary>
+    <Browsable(False)>
+    ReadOnly Property SelectedText() As String
+
+    ''' <summary>
+    ''' Why the last validation failed, NoErrors when it passed.
+    ''' </summary>
+    <Browsable(False)>
+    ReadOnly Property GetErrorType() As ControlHelpers.NumericErrorType
+
+    ''' <summary>
     ''' Test for the data value and vadidate for eleigable range.
     ''' </summary>
     ''' <param name="e"></param>
@@ -299,5 +311,16 @@ Public Interface INumericControl
     ''' convert only if applicable.
     ''' </summary>
     Function RequiresConversion() As Boolean
+
+    ''' <summary>
+    ''' Gives display unit index (0: the unit the value is shown in) a special conversion.
+    ''' </summary>
+    Sub AddDisplayUnitDelegate(ByVal index As Integer, ByVal conversion As NumericDisplayUnitAttribute.SpecialConversionDelegate)
+
+    <Browsable(False)>
+    Property Visible() As Boolean
+
+    <Browsable(False)>
+    Property Enabled() As Boolean
 
 End Interface

@@ -45,9 +45,9 @@ Public Class LEDState
             Return Me._colorScheme
         End Get
         Set(ByVal Value As ColorScheme)
-            ' Enum ToString gives the member name, e.g. ColorScheme.Green gives "Green". It must
-            ' equal the matching ColorSchemeNames constant, or no colours are applied.
-            SetColorScheme(Value.ToString())
+            ' The scheme is applied through its ColorSchemeNames constant, e.g. ColorScheme.Green
+            ' (or a name standing for it) gives "Green".
+            SetColorScheme(SchemeName(Value))
             _colorScheme = Value
         End Set
     End Property
@@ -94,7 +94,50 @@ Public Class LEDState
         Red
         Blue
         Yellow
+        ' Names the screens use: the schemes whose colours their designer sets itself ...
+        SolidColor = Custom
+        Standard = Custom
+        Custom_Color = Custom
+        [Nothing] = Custom
+        Color = Custom
+        Traditional_Light = Custom
+        Preset = Custom
+        HighLow = Custom
+        Flat = Custom
+        GradientColor = Custom
+        ' ... and two-colour names, by the colour of the state they are given to.
+        RedGreen = Red
+        GreenRed = Green
+        Panel = Green
     End Enum
+
+    ''' <summary>LEDState value of an LED that is off (gray, the LEDState1 colours).</summary>
+    Public Const Off As Integer = 0
+    Public Const OffGraySolidStateFlag As Integer = Off
+
+    ''' <summary>LEDState values by state number; State1 is the off state.</summary>
+    Public Enum States
+        State1 = 0
+    End Enum
+
+    Public Enum LEDStateValue
+        Off = 0
+    End Enum
+
+    ''' <summary>
+    ''' The ColorSchemeNames constant of a scheme. Several names stand for one value, so the
+    ''' value's ToString may give any of them.
+    ''' </summary>
+    Private Shared Function SchemeName(ByVal scheme As ColorScheme) As String
+        Select Case scheme
+            Case ColorScheme.Gray : Return ColorSchemeNames.Gray
+            Case ColorScheme.Green : Return ColorSchemeNames.Green
+            Case ColorScheme.Red : Return ColorSchemeNames.Red
+            Case ColorScheme.Blue : Return ColorSchemeNames.Blue
+            Case ColorScheme.Yellow : Return ColorSchemeNames.Yellow
+            Case Else : Return ColorSchemeNames.Custom
+        End Select
+    End Function
 
     ''' <summary>
     ''' Provides the list of color scheme names available in the ColorScheme enum

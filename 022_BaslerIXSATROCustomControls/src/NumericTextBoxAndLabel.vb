@@ -348,7 +348,7 @@ Public Class NumericTextBoxAndLabel
     End Property
 
     <Browsable(False)> _
-    ReadOnly Property GetErrorType() As ControlHelpers.NumericErrorType
+    ReadOnly Property GetErrorType() As ControlHelpers.NumericErrorType Implements INumericControl.GetErrorType
         Get
             Return _errorType
         End Get
@@ -1258,7 +1258,7 @@ defaultcheck:
         Me.Height += 3
     End Sub
 
-    ReadOnly Property SelectedText() As String
+    ReadOnly Property SelectedText() As String Implements INumericControl.SelectedText
         Get
             Return uiTextBox.SelectedText
         End Get

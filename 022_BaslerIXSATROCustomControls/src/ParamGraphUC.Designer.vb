@@ -155,7 +155,7 @@ Partial Class ParamGraphUC
         Me.ucZGph.Cursor2Color = System.Drawing.Color.OrangeRed
         Me.ucZGph.DisplayDataPoints = False
         resources.ApplyResources(Me.ucZGph, "ucZGph")
-        Me.ucZGph.LineType = Basler.Utilities.ZGphUtils.Line.LineType.Zedgraph
+        Me.ucZGph.LineType = Basler.Utilities.ZGphUtils.Line.LineType.Normal
         Me.ucZGph.Name = "ucZGph"
         Me.ucZGph.ShowCursors = False
         Me.ucZGph.ShowGridLines = True

@@ -8,6 +8,15 @@ Partial Public Class ParamGraphUC
     Public Enum AxisType
         XAxis
         YAxis
+        Ymin = YAxis
+    End Enum
+
+    ''' <summary>
+    ''' Values of AutoYScaleType, the number of points from the end that Y auto-scaling looks at:
+    ''' AutoMinMax (0) scales to all points.
+    ''' </summary>
+    Public Enum AutoScaleType
+        AutoMinMax = 0
     End Enum
 
     Public Event Expanded(ByVal sender As Object, ByVal e As EventArgs)
@@ -58,17 +67,17 @@ Partial Public Class ParamGraphUC
         Using log.VerboseCall()
             Select Case axis
                 Case AxisType.XAxis
-                    ucZGph.uiGph.SetAutoXMinMax(value)
+                    Basler.Utilities.ZGphUtils.SetAutoXMinMax(ucZGph.uiGph, value)
 
                 Case AxisType.YAxis
-                    ucZGph.uiGph.SetAutoYMinMax(value)
+                    Basler.Utilities.ZGphUtils.SetAutoYMinMax(ucZGph.uiGph, value)
             End Select
         End Using
     End Sub
 
     ''' <summary> Sets the title of the graph. </summary>
     Public Sub SetTitle(ByVal value As String)
-        ucZGph.uiGph.SetTitle(value)
+        Basler.Utilities.ZGphUtils.SetTitle(ucZGph.uiGph, value)
     End Sub
 
     ''' <summary>
@@ -130,7 +139,7 @@ Partial Public Class ParamGraphUC
         If IsAutoScale(AxisType.YAxis) Then
             ' the scale is set to auto range, query zedgraph to find
             ' the min max for this sample data.
-            ucZGph.uiGph.AutoSizeYAxis(0, False)
+            Basler.Utilities.ZGphUtils.AutoSizeYAxis(ucZGph.uiGph, 0, False)
             Basler.Utilities.ZGphUtils.Refresh(ucZGph.uiGph)
 
             ' get what zedgraph sets the min max to.
@@ -288,7 +297,7 @@ Partial Public Class ParamGraphUC
             If Not IgnoreUserInputForYScaling Then
                 Dim shiftAuto As Boolean
                 ' shiftAuto is never assigned, so False is always passed.
-                ucZGph.uiGph.AutoSizeYAxis(AutoYScaleType, shiftAuto)
+                Basler.Utilities.ZGphUtils.AutoSizeYAxis(ucZGph.uiGph, AutoYScaleType, shiftAuto)
                 ucZGph.RefreshGraph()
 
                 uiYMin.Text = String.Format(_YAxisFormat, ucZGph.uiGph.GraphPane.YAxis.Scale.Min)

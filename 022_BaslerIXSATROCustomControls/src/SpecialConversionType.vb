@@ -16,4 +16,7 @@ Public Enum SpecialConversionType
     Value = 0
     MinMax = 1
     Increment = 2
+    ' Names the screens use: a limit being shown, and no special handling.
+    Output = MinMax
+    None = Unknown
 End Enum

@@ -52,10 +52,10 @@ Public Class SummaryLEDAndLabel : Inherits UserControl : Implements IColumnContr
     <DefaultValue(GetType(Integer), "_summaryLEDState.SummaryLEDStates.Disabled")> _
     Public Property SummaryLEDState() As SummaryLEDState.SummaryLEDStates
         Get
-            Return _summaryLEDState.ah
+            Return _summaryLEDState.SummaryState
         End Get
         Set(ByVal value As SummaryLEDState.SummaryLEDStates)
-            _summaryLEDState.ah = value
+            _summaryLEDState.SummaryState = value
             Me.SetSummaryLEDState(value)
         End Set
     End Property

@@ -24,6 +24,51 @@ Public Class SummaryLEDState
       SettingDisabled_ModeEnabled
       ModeDisabled_SettingEnabled
       Enabled
+      ' Names the screens use: gray ...
+      Off = Disabled
+      LedOff = Disabled
+      LedDisabled = Disabled
+      SummaryState_DISABLED = Disabled
+      SUMMARY_STATE_GRAY = Disabled
+      None = Disabled
+      Unused = Disabled
+      SummaryLEDNotUsed = Disabled
+      UnDefined = Disabled
+      NoConfig = Disabled
+      No_Color = Disabled
+      BLANK = Disabled
+      White = Disabled
+      Hidden = Disabled
+      Inhibited = Disabled
+      Blocked = Disabled
+      OOS = Disabled
+      OUT = Disabled
+      Nonfunctional = Disabled
+      TestMode = Disabled
+      ' ... yellow (an alarm or a setting that disables) ...
+      Yellow = SettingDisabled_ModeEnabled
+      DisabledBySetting = SettingDisabled_ModeEnabled
+      UserDisabled = SettingDisabled_ModeEnabled
+      Alarm = SettingDisabled_ModeEnabled
+      Stage_3_Alarm = SettingDisabled_ModeEnabled
+      Orange = SettingDisabled_ModeEnabled
+      Red = SettingDisabled_ModeEnabled
+      RedLed = SettingDisabled_ModeEnabled
+      Set_Red = SettingDisabled_ModeEnabled
+      Trip = SettingDisabled_ModeEnabled
+      TripAlarm = SettingDisabled_ModeEnabled
+      ' ... blue (a mode that disables, a pickup) ...
+      DisabledByMode = ModeDisabled_SettingEnabled
+      Pickup_Flash_Blue = ModeDisabled_SettingEnabled
+      Assert_Blue = ModeDisabled_SettingEnabled
+      Output_and_report = ModeDisabled_SettingEnabled
+      ' ... green.
+      Green = Enabled
+      Dark_Green = Enabled
+      Off_Green = Enabled
+      Good = Enabled
+      Connect = Enabled
+      SummaryState_ENABLED = Enabled
    End Enum
 
    ''' <summary>

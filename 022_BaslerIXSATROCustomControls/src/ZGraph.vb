@@ -40,7 +40,7 @@ Public Class ZGraph
       _LineType = value
     End Set
   End Property
-  Private _LineType As ZGphUtils.Line.LineType = ZGphUtils.Line.LineType.Interpolated_line
+  Private _LineType As ZGphUtils.Line.LineType = ZGphUtils.Line.LineType.Normal
   Public Property DisplayDataPoints() As Boolean
     Get
       Return _displayDataPoints
@@ -489,9 +489,9 @@ Public Class ZGraph
         ZGphUtils.Menu.AddContextMenu(lineMenu, MLString.ml_string(346, "Show Point Values"), AddressOf uiZGphContextMenuShowPointValues_Click, 202, _ShowPointValues)
 
         ZGphUtils.Menu.AddContextMenuSeparator(lineMenu)
-        ZGphUtils.Menu.AddContextMenu(lineMenu, MLString.ml_string(347, "Interpolated"), AddressOf uiZGphContextMenuSetLineTypeInterpolated_Click, 203, _LineType = ZGphUtils.Line.LineType.Interpolated_line)
-        ZGphUtils.Menu.AddContextMenu(lineMenu, MLString.ml_string(348, "Smooth"), AddressOf uiZGphContextMenuSetLineTypeSmooth_Click, 204, _LineType = ZGphUtils.Line.LineType.Smooth_line)
-        ZGphUtils.Menu.AddContextMenu(lineMenu, MLString.ml_string(349, "Step"), AddressOf uiZGphContextMenuSetLineTypeStep_Click, 205, _LineType = ZGphUtils.Line.LineType.Step_line)
+        ZGphUtils.Menu.AddContextMenu(lineMenu, MLString.ml_string(347, "Interpolated"), AddressOf uiZGphContextMenuSetLineTypeInterpolated_Click, 203, _LineType = ZGphUtils.Line.LineType.Normal)
+        ZGphUtils.Menu.AddContextMenu(lineMenu, MLString.ml_string(348, "Smooth"), AddressOf uiZGphContextMenuSetLineTypeSmooth_Click, 204, _LineType = ZGphUtils.Line.LineType.Smooth)
+        ZGphUtils.Menu.AddContextMenu(lineMenu, MLString.ml_string(349, "Step"), AddressOf uiZGphContextMenuSetLineTypeStep_Click, 205, _LineType = ZGphUtils.Line.LineType.StepF)
 
         menuStrip.Items.Add(lineMenu)
 
@@ -505,17 +505,17 @@ Public Class ZGraph
     End Sub
 
     Private Sub uiZGphContextMenuSetLineTypeInterpolated_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-      _LineType = ZGphUtils.Line.LineType.Interpolated_line
+      _LineType = ZGphUtils.Line.LineType.Normal
       SetLineType(_LineType)
     End Sub
     
     Private Sub uiZGphContextMenuSetLineTypeSmooth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-      _LineType = ZGphUtils.Line.LineType.Smooth_line
+      _LineType = ZGphUtils.Line.LineType.Smooth
       SetLineType(_LineType)
     End Sub
 
     Private Sub uiZGphContextMenuSetLineTypeStep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-      _LineType = ZGphUtils.Line.LineType.Step_line
+      _LineType = ZGphUtils.Line.LineType.StepF
       SetLineType(_LineType)
     End Sub
 

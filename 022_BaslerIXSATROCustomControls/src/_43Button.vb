@@ -12,12 +12,21 @@ Public Class _43Button
     Public Enum ButtonState
         DeEnergized
         Energized
+        ' Names the screens use.
+        Low = DeEnergized
+        Released = DeEnergized
+        Deselected = DeEnergized
+        High = Energized
     End Enum
     Public Enum Modes
         Disable
         SwitchPulse
         Switch
         Pulse
+        ' Names the screens use.
+        Off = Disable
+        MultiMode = SwitchPulse
+        MomentaryFixed = Pulse
     End Enum
     ''' <summary>
     ''' Set keys apply when de-energized and Reset keys when energized.

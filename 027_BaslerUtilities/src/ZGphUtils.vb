@@ -1551,6 +1551,7 @@ Optional curveName As String = "curve") As Boolean
                         offset = CSng(ci.Points(i).Y)
                         min = CSng(ci.Points(i).Y)
                         max = min
+                        bFound = True
                     ElseIf bFound = False Then
                         min = CSng(ci.Points(i).Y)
                         max = CSng(ci.Points(i).Y)

@@ -13,19 +13,16 @@ using DevExpress.XtraEditors.Controls;
 
 namespace DevExpress.XtraEditors
 {
-    public enum LabelAutoSizeMode { Default, None, Horizontal, Vertical }
-
     public class LabelControl : Label, ISupportInitialize
     {
         public LabelControl()
         {
             AutoSize = true;
+            AppearanceObject.UseDefaultFont(this);
             Appearance.Changed += (s, e) => ApplyLook();
         }
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public UserLookAndFeel LookAndFeel { get; } = new UserLookAndFeel();
-        public LabelAutoSizeMode AutoSizeMode { get => autoSizeMode; set { autoSizeMode = value; AutoSize = value != LabelAutoSizeMode.None && value != LabelAutoSizeMode.Vertical; } }
-        LabelAutoSizeMode autoSizeMode;
         public void BeginInit() { }
         public void EndInit() => ApplyLook();
         /// <summary>Font, colours and text alignment from Appearance (wrapping turns automatic sizing off).</summary>
@@ -36,44 +33,31 @@ namespace DevExpress.XtraEditors
             int h = t.HAlignment == HorzAlignment.Center ? 1 : t.HAlignment == HorzAlignment.Far ? 2 : 0;
             int v = t.VAlignment == VertAlignment.Center ? 1 : t.VAlignment == VertAlignment.Bottom ? 2 : 0;
             TextAlign = (ContentAlignment)(1 << (v * 4 + h));
-            if (t.WordWrap == WordWrap.Wrap && AutoSize && autoSizeMode != LabelAutoSizeMode.Horizontal) AutoSize = false;
+            if (t.WordWrap == WordWrap.Wrap && AutoSize) AutoSize = false;
         }
     }
 
     public class SimpleButton : Button, ISupportInitialize
     {
-        public SimpleButton() { Appearance.Changed += (s, e) => BaseControl.ApplyAppearance(this, Appearance); }
+        public SimpleButton() { AppearanceObject.UseDefaultFont(this); Appearance.Changed += (s, e) => BaseControl.ApplyAppearance(this, Appearance); }
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public UserLookAndFeel LookAndFeel { get; } = new UserLookAndFeel();
         public void BeginInit() { }
         public void EndInit() { }
     }
 
-    /// <summary>A button whose arrow (or click) opens DropDownControl: a context menu or anything with a Show(Control, Point).</summary>
+    /// <summary>A button with a drop-down arrow; ShowDropDown opens DropDownControl below it.</summary>
     public class DropDownButton : SimpleButton
     {
         public DropDownArrowStyle DropDownArrowStyle { get; set; }
+        /// <summary>The menu ShowDropDown opens below the button: a context menu, or a popup menu with ShowPopup(Point).</summary>
         public object DropDownControl { get; set; }
-        public bool ActAsDropDown { get; set; }
-        public event EventHandler ShowDropDownControl;
         public void ShowDropDown()
         {
-            ShowDropDownControl?.Invoke(this, EventArgs.Empty);
             var at = new Point(0, Height);
             if (DropDownControl is ContextMenuStrip cms) { cms.Show(this, at); return; }
             var show = DropDownControl?.GetType().GetMethod("ShowPopup", new[] { typeof(Point) });
             if (show != null) show.Invoke(DropDownControl, new object[] { PointToScreen(at) });
-        }
-        bool OnArrow(Point p) => DropDownArrowStyle != DropDownArrowStyle.Hidden && p.X >= Width - 18;
-        protected override void OnMouseUp(MouseEventArgs e)
-        {
-            if (e.Button == MouseButtons.Left && DropDownControl != null && (ActAsDropDown || OnArrow(e.Location))) { ShowDropDown(); return; }
-            base.OnMouseUp(e);
-        }
-        protected override void OnClick(EventArgs e)
-        {
-            if (DropDownControl != null && (ActAsDropDown || OnArrow(PointToClient(MousePosition)))) return;
-            base.OnClick(e);
         }
         protected override void OnPaint(PaintEventArgs e)
         {
@@ -87,7 +71,7 @@ namespace DevExpress.XtraEditors
 
     public class PanelControl : Panel, ISupportInitialize
     {
-        public PanelControl() { Appearance.Changed += (s, e) => BaseControl.ApplyAppearance(this, Appearance); }
+        public PanelControl() { AppearanceObject.UseDefaultFont(this); Appearance.Changed += (s, e) => BaseControl.ApplyAppearance(this, Appearance); }
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public UserLookAndFeel LookAndFeel { get; } = new UserLookAndFeel();
         public new BorderStyles BorderStyle
@@ -102,23 +86,16 @@ namespace DevExpress.XtraEditors
 
     public class GroupControl : GroupBox, ISupportInitialize
     {
-        public GroupControl() { Appearance.Changed += (s, e) => BaseControl.ApplyAppearance(this, Appearance); AppearanceCaption.Changed += (s, e) => { if (AppearanceCaption.Options.UseForeColor) ForeColor = AppearanceCaption.ForeColor; }; }
+        public GroupControl() { AppearanceObject.UseDefaultFont(this); Appearance.Changed += (s, e) => BaseControl.ApplyAppearance(this, Appearance); }
         public AppearanceObject Appearance { get; } = new AppearanceObject();
-        public AppearanceObject AppearanceCaption { get; } = new AppearanceObject();
         public UserLookAndFeel LookAndFeel { get; } = new UserLookAndFeel();
-        /// <summary>Hiding the caption clears the text drawn in the frame; the caller's Text is kept.</summary>
-        public bool ShowCaption { get => showCaption; set { showCaption = value; base.Text = value ? caption : ""; } }
-        bool showCaption = true;
-        string caption = "";
-        public override string Text { get => caption; set { caption = value ?? ""; base.Text = showCaption ? caption : ""; } }
-        public BorderStyles BorderStyle { get; set; }
         public void BeginInit() { }
         public void EndInit() { }
     }
 
     public class XtraScrollableControl : ScrollableControl, ISupportInitialize
     {
-        public XtraScrollableControl() { AutoScroll = true; Appearance.Changed += (s, e) => BaseControl.ApplyAppearance(this, Appearance); }
+        public XtraScrollableControl() { AutoScroll = true; AppearanceObject.UseDefaultFont(this); Appearance.Changed += (s, e) => BaseControl.ApplyAppearance(this, Appearance); }
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public UserLookAndFeel LookAndFeel { get; } = new UserLookAndFeel();
         public void BeginInit() { }
@@ -134,7 +111,7 @@ namespace DevExpress.XtraEditors
 
     public class ListBoxControl : ListBox, ISupportInitialize
     {
-        public ListBoxControl() { Appearance.Changed += (s, e) => BaseControl.ApplyAppearance(this, Appearance); }
+        public ListBoxControl() { AppearanceObject.UseDefaultFont(this); Appearance.Changed += (s, e) => BaseControl.ApplyAppearance(this, Appearance); }
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public UserLookAndFeel LookAndFeel { get; } = new UserLookAndFeel();
         public void BeginInit() { }
@@ -168,11 +145,6 @@ namespace DevExpress.XtraEditors
         public object SelectedItem => box.SelectedIndex >= 0 ? Items[box.SelectedIndex] : null;
         public CheckedItemCollection CheckedItems => new CheckedItemCollection(Items.Where(i => i.CheckState == CheckState.Checked).Cast<object>());
         public void CheckAll() => SetAll(CheckState.Checked);
-        public void UnCheckAll() => SetAll(CheckState.Unchecked);
-        public CheckState GetItemCheckState(int index) => Items[index].CheckState;
-        public void SetItemCheckState(int index, CheckState state) => box.SetItemCheckState(index, state);
-        public bool GetItemChecked(int index) => Items[index].CheckState == CheckState.Checked;
-        public void SetItemChecked(int index, bool value) => SetItemCheckState(index, value ? CheckState.Checked : CheckState.Unchecked);
         void SetAll(CheckState state) { for (int i = 0; i < Items.Count; i++) box.SetItemCheckState(i, state); }
         void Reload()
         {

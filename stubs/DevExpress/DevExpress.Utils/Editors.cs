@@ -1,6 +1,6 @@
 // Stand-in for DevExpress (no registry serves it): editor controls written from the callers.
 // Each editor is a Control that hosts a plain Windows Forms control (TextBox, ComboBox, CheckBox, NumericUpDown, radio
-// buttons, ProgressBar, TrackBar) and takes its settings from a RepositoryItem ("Properties").
+// buttons, TrackBar, or a drawn bar for progress) and takes its settings from a RepositoryItem ("Properties").
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -21,15 +21,13 @@ namespace DevExpress.XtraEditors
     /// <summary>Base of the stand-in controls: look settings, tool tips and the designer's BeginInit/EndInit.</summary>
     public class BaseControl : Control, ISupportInitialize
     {
-        public BaseControl() { Appearance.Changed += (s, e) => ApplyAppearance(this, Appearance); }
+        public BaseControl()
+        {
+            AppearanceObject.UseDefaultFont(this);
+            Appearance.Changed += (s, e) => ApplyAppearance(this, Appearance);
+        }
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public UserLookAndFeel LookAndFeel { get; } = new UserLookAndFeel();
-        public ToolTipController ToolTipController { get; set; }
-        public string ToolTip { get; set; }
-        public ToolTipIconType ToolTipIconType { get; set; }
-        public string ToolTipTitle { get; set; }
-        public SuperToolTip SuperTip { get; set; }
-        public virtual BorderStyles BorderStyle { get; set; }
         public bool AutoSizeInLayoutControl { get; set; }
         public virtual void BeginInit() { }
         public virtual void EndInit() { }
@@ -158,6 +156,8 @@ namespace DevExpress.XtraEditors
             ApplyAppearance(Inner, properties.Appearance);
             if (Inner is TextBoxBase t) t.ReadOnly = properties.ReadOnly;
         }
+        /// <summary>Focus goes to the hosted control.</summary>
+        public new bool Focus() => Inner.Focus();
         protected override void OnGotFocus(EventArgs e) { base.OnGotFocus(e); Inner.Focus(); }
         protected override void OnEnabledChanged(EventArgs e) { base.OnEnabledChanged(e); Inner.Enabled = Enabled; }
         protected override void OnBackColorChanged(EventArgs e) { base.OnBackColorChanged(e); Inner.BackColor = BackColor; }
@@ -236,8 +236,6 @@ namespace DevExpress.XtraEditors
                 SetValueFromInner(c.SelectedIndex >= 0 ? c.SelectedItem : c.Text);
                 OnSelectedIndexChanged();
             };
-            c.DropDown += (s, e) => QueryPopUp?.Invoke(this, new CancelEventArgs());
-            c.DropDownClosed += (s, e) => Closed?.Invoke(this, EventArgs.Empty);
             return c;
         }
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemComboBox();
@@ -245,12 +243,12 @@ namespace DevExpress.XtraEditors
         protected override bool ShowsButtons => false;
         ComboBox Combo => (ComboBox)Inner;
         public event EventHandler SelectedIndexChanged;
-        public event CancelEventHandler QueryPopUp;
-        public event EventHandler Closed;
+        public event EventHandler SelectedValueChanged;
         protected virtual void OnSelectedIndexChanged()
         {
             Properties.RaiseSelectedIndexChanged(this);
             SelectedIndexChanged?.Invoke(this, EventArgs.Empty);
+            SelectedValueChanged?.Invoke(this, EventArgs.Empty);
         }
         public int SelectedIndex
         {
@@ -258,8 +256,6 @@ namespace DevExpress.XtraEditors
             set { EditValue = value >= 0 && value < Properties.Items.Count ? Properties.Items[value] : null; }
         }
         public object SelectedItem { get => SelectedIndex >= 0 ? Properties.Items[SelectedIndex] : null; set => EditValue = value; }
-        public void ShowPopup() => Combo.DroppedDown = true;
-        public void ClosePopup() => Combo.DroppedDown = false;
         protected override void OnInnerTextChanged()
         {
             if (Combo.DropDownStyle == ComboBoxStyle.DropDown && Combo.SelectedIndex < 0) SetValueFromInner(Combo.Text);
@@ -279,7 +275,6 @@ namespace DevExpress.XtraEditors
             var p = Properties;
             Combo.DropDownStyle = p.TextEditStyle == TextEditStyles.Standard && !p.ReadOnly ? ComboBoxStyle.DropDown : ComboBoxStyle.DropDownList;
             Combo.Enabled = Enabled && !p.ReadOnly;
-            Combo.MaxDropDownItems = Math.Max(1, p.DropDownRows);
             var items = p.Items.ToArray();
             if (!Combo.Items.Cast<object>().SequenceEqual(items))
             {
@@ -303,6 +298,8 @@ namespace DevExpress.XtraEditors
         public new RepositoryItemSpinEdit Properties => (RepositoryItemSpinEdit)base.Properties;
         protected override bool ShowsButtons => false;
         NumericUpDown Spin => (NumericUpDown)Inner;
+        public event EventHandler ValueChanged;
+        protected override void OnEditValueChanged() { base.OnEditValueChanged(); ValueChanged?.Invoke(this, EventArgs.Empty); }
         public decimal Value
         {
             get { decimal d; return EditValue != null && decimal.TryParse(Convert.ToString(EditValue), out d) ? d : 0m; }
@@ -330,7 +327,7 @@ namespace DevExpress.XtraEditors
         }
     }
 
-    /// <summary>Check box (or radio button when CheckStyle is Radio) on Windows Forms.</summary>
+    /// <summary>Check box on a Windows Forms CheckBox; EditValue is true or false.</summary>
     public class CheckEdit : BaseEdit
     {
         protected override Control CreateInner()
@@ -343,31 +340,15 @@ namespace DevExpress.XtraEditors
         public new RepositoryItemCheckEdit Properties => (RepositoryItemCheckEdit)base.Properties;
         CheckBox Box => (CheckBox)Inner;
         public event EventHandler CheckedChanged;
-        public event EventHandler CheckStateChanged;
         public override string Text { get => Properties.Caption; set { Properties.Caption = value; Box.Text = value ?? ""; } }
         public bool Checked { get => Box.Checked; set => EditValue = value ? Properties.ValueChecked : Properties.ValueUnchecked; }
-        public CheckState CheckState
-        {
-            get => Box.CheckState;
-            set { if (value == CheckState.Indeterminate) { Box.CheckState = value; CheckStateChanged?.Invoke(this, EventArgs.Empty); } else Checked = value == CheckState.Checked; }
-        }
-        void Toggle()
-        {
-            // A radio-style check in a group only turns on; turning it on turns off the others of its group.
-            if (Properties.CheckStyle == CheckStyles.Radio && Checked) return;
-            Checked = !Checked;
-        }
+        void Toggle() => Checked = !Checked;
         protected override void OnInnerTextChanged() { }
         protected override void ShowValueCore(object value)
         {
             bool was = Box.Checked;
             Box.Checked = Properties.IsChecked(value);
-            if (was == Box.Checked) return;
-            if (Box.Checked && Properties.RadioGroupIndex >= 0 && Parent != null)
-                foreach (var other in Parent.Controls.OfType<CheckEdit>())
-                    if (other != this && other.Properties.RadioGroupIndex == Properties.RadioGroupIndex) other.Checked = false;
-            CheckedChanged?.Invoke(this, EventArgs.Empty);
-            CheckStateChanged?.Invoke(this, EventArgs.Empty);
+            if (was != Box.Checked) CheckedChanged?.Invoke(this, EventArgs.Empty);
         }
         protected override void ApplyProperties()
         {
@@ -377,7 +358,7 @@ namespace DevExpress.XtraEditors
         protected override Size DefaultSize => new Size(75, 19);
     }
 
-    /// <summary>Radio buttons for Properties.Items, laid out top to bottom (or in Properties.Columns columns).</summary>
+    /// <summary>Radio buttons for Properties.Items on a panel.</summary>
     public class RadioGroup : BaseEdit
     {
         readonly List<RadioButton> buttons = new List<RadioButton>();
@@ -386,20 +367,36 @@ namespace DevExpress.XtraEditors
         public new RepositoryItemRadioGroup Properties => (RepositoryItemRadioGroup)base.Properties;
         public event EventHandler SelectedIndexChanged;
         int selected = -1;
+        /// <summary>The chosen item; choosing one sets EditValue to its value (items may share a value).</summary>
         public int SelectedIndex
         {
             get => selected;
-            set => EditValue = value >= 0 && value < Properties.Items.Count ? Properties.Items[value].Value : null;
+            set
+            {
+                if (value < -1 || value >= Properties.Items.Count) value = -1;
+                if (value == selected) return;
+                ShowSelected(value);
+                SetValueFromInner(value >= 0 ? Properties.Items[value].Value : null);
+                RaiseSelectedIndexChanged();
+            }
+        }
+        void ShowSelected(int index)
+        {
+            selected = index;
+            for (int k = 0; k < buttons.Count; k++) buttons[k].Checked = k == index;
+        }
+        void RaiseSelectedIndexChanged()
+        {
+            Properties.RaiseSelectedIndexChanged(this);
+            SelectedIndexChanged?.Invoke(this, EventArgs.Empty);
         }
         protected override void OnInnerTextChanged() { }
         protected override void ShowValueCore(object value)
         {
             int i = Properties.Items.GetItemIndexByValue(value);
-            for (int k = 0; k < buttons.Count; k++) buttons[k].Checked = k == i;
-            if (i == selected) return;
-            selected = i;
-            Properties.RaiseSelectedIndexChanged(this);
-            SelectedIndexChanged?.Invoke(this, EventArgs.Empty);
+            if (i == selected || (selected >= 0 && Equals(Properties.Items[selected].Value, value))) return;
+            ShowSelected(i);
+            RaiseSelectedIndexChanged();
         }
         protected override void ApplyProperties()
         {
@@ -419,43 +416,56 @@ namespace DevExpress.XtraEditors
             }
             LayoutButtons();
         }
+        /// <summary>As many rows as fit (about 20 pixels each), then further columns.</summary>
         void LayoutButtons()
         {
             if (buttons.Count == 0) return;
-            int cols = Properties.Columns > 0 ? Properties.Columns : 1;
-            int rows = (buttons.Count + cols - 1) / cols;
+            int rows = Math.Max(1, Math.Min(buttons.Count, Inner.ClientSize.Height / 20));
+            int cols = (buttons.Count + rows - 1) / rows;
             int w = Math.Max(1, Inner.ClientSize.Width / cols), h = Math.Max(1, Inner.ClientSize.Height / rows);
             for (int i = 0; i < buttons.Count; i++)
-                buttons[i].SetBounds(4 + (i / rows) * w, (i % rows) * h, Math.Max(1, w - 4), Math.Min(h, 24) < 16 ? h : Math.Max(h, 16));
+                buttons[i].SetBounds(4 + (i / rows) * w, (i % rows) * h + Math.Max(0, (h - 20) / 2), Math.Max(1, w - 4), Math.Min(h, 20));
         }
         protected override void OnResize(EventArgs e) { base.OnResize(e); LayoutButtons(); }
     }
 
-    /// <summary>Progress bar on a Windows Forms ProgressBar.</summary>
+    /// <summary>Progress bar drawn by a plain control: the filled share of EditValue between Minimum and Maximum, and with
+    /// ShowTitle the value's display text (the percentage, or what CustomDisplayText makes of it) over it.</summary>
     public class ProgressBarControl : BaseEdit
     {
-        protected override Control CreateInner() => new ProgressBar();
+        sealed class Bar : Control
+        {
+            internal double fraction;
+            internal string title = "";
+            internal bool solid;
+            public Bar() { SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.UserPaint | ControlStyles.ResizeRedraw, true); }
+            protected override void OnPaint(PaintEventArgs e)
+            {
+                var r = ClientRectangle;
+                e.Graphics.FillRectangle(SystemBrushes.Window, r);
+                int w = (int)((r.Width - 2) * fraction);
+                if (solid) e.Graphics.FillRectangle(SystemBrushes.Highlight, 1, 1, w, r.Height - 2);
+                else for (int x = 1; x < w; x += 10) e.Graphics.FillRectangle(SystemBrushes.Highlight, x, 2, Math.Min(8, w - x), r.Height - 4);
+                ControlPaint.DrawBorder(e.Graphics, r, SystemColors.ControlDark, ButtonBorderStyle.Solid);
+                if (title.Length > 0) TextRenderer.DrawText(e.Graphics, title, Font, r, ForeColor, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+            }
+        }
+        protected override Control CreateInner() => new Bar();
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemProgressBar();
         public new RepositoryItemProgressBar Properties => (RepositoryItemProgressBar)base.Properties;
-        ProgressBar Bar => (ProgressBar)Inner;
-        public int Position { get => Bar.Value; set => EditValue = value; }
-        public void PerformStep() => Position = Math.Min(Properties.Maximum, Position + Properties.Step);
-        public void Increment(int value) => Position = Math.Max(Properties.Minimum, Math.Min(Properties.Maximum, Position + value));
-        public void Reset() => Position = Properties.Minimum;
+        Bar Drawn => (Bar)Inner;
         protected override void OnInnerTextChanged() { }
         protected override void ShowValueCore(object value)
         {
-            int v;
-            if (value == null || !int.TryParse(Convert.ToString(value), out v)) v = Properties.Minimum;
-            Bar.Value = Math.Max(Bar.Minimum, Math.Min(Bar.Maximum, v));
+            Drawn.fraction = Properties.Fraction(value);
+            Drawn.title = Properties.ShowTitle ? DisplayText(value) ?? "" : "";
+            Drawn.Invalidate();
         }
         protected override void ApplyProperties()
         {
             base.ApplyProperties();
-            Bar.Minimum = Properties.Minimum;
-            Bar.Maximum = Math.Max(Properties.Minimum, Properties.Maximum);
-            Bar.Step = Properties.Step;
-            Bar.Style = Properties.ProgressViewStyle == ProgressViewStyle.Solid ? ProgressBarStyle.Continuous : ProgressBarStyle.Blocks;
+            Drawn.solid = Properties.ProgressViewStyle == ProgressViewStyle.Solid;
+            ShowValue();
         }
     }
 
@@ -503,19 +513,14 @@ namespace DevExpress.XtraEditors
         protected override Control CreateInner()
         {
             var c = new ComboBox { DropDownStyle = ComboBoxStyle.DropDown, AutoCompleteMode = AutoCompleteMode.SuggestAppend, AutoCompleteSource = AutoCompleteSource.ListItems };
-            c.SelectedIndexChanged += (s, e) => { if (!Syncing) SetValueFromInner(SelectedValue(c)); };
+            c.SelectedIndexChanged += (s, e) => { if (!Syncing) SetValueFromInner(c.SelectedItem); };
             return c;
         }
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemGridLookUpEdit();
         public new RepositoryItemGridLookUpEdit Properties => (RepositoryItemGridLookUpEdit)base.Properties;
         protected override bool ShowsButtons => false;
         ComboBox Combo => (ComboBox)Inner;
-        object SelectedValue(ComboBox c)
-        {
-            if (c.SelectedIndex < 0) return null;
-            return string.IsNullOrEmpty(Properties.ValueMember) ? c.SelectedItem : c.SelectedValue;
-        }
-        /// <summary>The data row (DataRowView or list item) whose value is EditValue.</summary>
+        /// <summary>The chosen row of the data source (a DataRowView for a table), which is also EditValue.</summary>
         public object GetSelectedDataRow() => Combo.SelectedItem;
         protected override void OnInnerTextChanged()
         {
@@ -524,8 +529,7 @@ namespace DevExpress.XtraEditors
         protected override void ShowValueCore(object value)
         {
             if (value == null) { Combo.SelectedIndex = -1; Combo.Text = Properties.NullText ?? ""; return; }
-            if (!string.IsNullOrEmpty(Properties.ValueMember)) Combo.SelectedValue = value;
-            else Combo.SelectedItem = value;
+            Combo.SelectedItem = value;
         }
         protected override void ApplyProperties()
         {
@@ -539,7 +543,6 @@ namespace DevExpress.XtraEditors
                 {
                     Combo.DataSource = null;
                     Combo.DisplayMember = p.DisplayMember ?? "";
-                    if (!string.IsNullOrEmpty(p.ValueMember)) Combo.ValueMember = p.ValueMember;
                     Combo.DataSource = p.DataSource;
                     Combo.SelectedIndex = -1;
                 }

@@ -39,7 +39,7 @@ namespace DevExpress.XtraGrid
         internal readonly Panel findPanel = new Panel { Dock = DockStyle.Top, Height = 28, Visible = false, Padding = new Padding(4) };
         internal readonly TextBox findBox = new TextBox { Dock = DockStyle.Fill };
         internal readonly Label findLabel = new Label { Dock = DockStyle.Left, AutoSize = true, TextAlign = ContentAlignment.MiddleLeft };
-        internal readonly Button clearButton = new Button { Dock = DockStyle.Right, AutoSize = true, Visible = false };
+        internal readonly Button clearButton = new Button { Dock = DockStyle.Right, Width = 70, Visible = false };
         internal readonly Label captionLabel = new Label { Dock = DockStyle.Top, Height = 22, Visible = false, TextAlign = ContentAlignment.MiddleCenter, BackColor = SystemColors.ControlLight };
         GridView mainView;
         object dataSource;
@@ -52,7 +52,6 @@ namespace DevExpress.XtraGrid
             Controls.Add(grid);
             Controls.Add(findPanel);
             Controls.Add(captionLabel);
-            if (AppearanceObject.DefaultFont != null) Font = AppearanceObject.DefaultFont;
         }
         public ViewCollection ViewCollection { get; } = new ViewCollection();
         public BaseView MainView
@@ -60,7 +59,6 @@ namespace DevExpress.XtraGrid
             get => mainView;
             set { mainView = value as GridView; if (mainView != null && mainView.GridControl != this) mainView.GridControl = this; }
         }
-        public BaseView DefaultView => mainView;
         public object DataSource
         {
             get => dataSource;
@@ -68,7 +66,6 @@ namespace DevExpress.XtraGrid
         }
         public string DataMember { get; set; } = "";
         public void RefreshDataSource() => mainView?.RefreshData();
-        public void ForceInitialize() => mainView?.RefreshData();
         protected override Size DefaultSize => new Size(400, 200);
     }
 }
@@ -129,7 +126,6 @@ namespace DevExpress.XtraGrid.Views.Grid
         public bool Editable { get; set; } = true;
         public bool ReadOnly { get; set; }
         public DefaultBoolean AllowAddRows { get; set; } = DefaultBoolean.Default;
-        public DefaultBoolean AllowDeleteRows { get; set; } = DefaultBoolean.Default;
     }
     public class GridOptionsClipboard { public DefaultBoolean CopyColumnHeaders { get; set; } = DefaultBoolean.Default; }
     public class GridOptionsCustomization
@@ -152,7 +148,6 @@ namespace DevExpress.XtraGrid.Views.Grid
         public bool HighlightFindResults { get; set; } = true;
         public bool ShowCloseButton { get; set; } = true;
         public bool ShowFindButton { get; set; } = true;
-        public bool ShowClearButton { get; set; } = true;
     }
     public class GridOptionsMenu
     {
@@ -169,7 +164,6 @@ namespace DevExpress.XtraGrid.Views.Grid
         public bool AutoWidth { get; set; } = true;
         public bool ExpandAllDetails { get; set; }
         public bool PrintDetails { get; set; }
-        public bool PrintHeader { get; set; } = true;
     }
     public class GridOptionsSelection
     {
@@ -196,7 +190,6 @@ namespace DevExpress.XtraGrid.Views.Grid
         public AppearanceObject FocusedRow { get; } = new AppearanceObject();
         public AppearanceObject HeaderPanel { get; } = new AppearanceObject();
         public AppearanceObject Row { get; } = new AppearanceObject();
-        public AppearanceObject EvenRow { get; } = new AppearanceObject();
         public AppearanceObject ViewCaption { get; } = new AppearanceObject();
     }
 
@@ -242,7 +235,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         List<int> rows = new List<int>();
         int focusedHandle = GridControl.InvalidRowHandle;
         readonly Timer findTimer = new Timer();
-        bool wiring;
+        bool wiring, autoColumns;
 
         public GridView()
         {
@@ -289,11 +282,19 @@ namespace DevExpress.XtraGrid.Views.Grid
         /// <summary>The list the rows come from (a DataTable's view, or the list given).</summary>
         public object DataSource => list;
         public int RowCount => rows.Count;
-        public int DataRowCount => rows.Count;
         public int FocusedRowHandle
         {
             get => focusedHandle;
-            set { if (control != null && value >= 0 && value < rows.Count && control.grid.ColumnCount > 0) control.grid.CurrentCell = control.grid[FirstShownColumn(), value]; else SetFocused(value); }
+            set
+            {
+                if (value < 0 || value >= rows.Count) value = GridControl.InvalidRowHandle;
+                if (control != null && value >= 0 && control.grid.ColumnCount > 0)
+                {
+                    wiring = true;
+                    try { control.grid.CurrentCell = control.grid[FirstShownColumn(), value]; } finally { wiring = false; }
+                }
+                SetFocused(value);
+            }
         }
         public GridColumn FocusedColumn => control?.grid.CurrentCell == null ? null : ColumnOf(control.grid.CurrentCell.ColumnIndex);
 
@@ -304,7 +305,8 @@ namespace DevExpress.XtraGrid.Views.Grid
             list = source is DataTable t ? t.DefaultView : source is IListSource ls ? ls.GetList() : source as IList ?? (source is IEnumerable e ? e.Cast<object>().ToList() : null);
             if (list is IBindingList bl) bl.ListChanged += ListChanged;
             props = list == null ? null : ListBindingHelper.GetListItemProperties(list);
-            if (Columns.Count == 0) PopulateColumns();
+            // Columns made from an earlier source are made again from the new one; columns the caller made stay.
+            if (Columns.Count == 0 || autoColumns) { PopulateColumns(); autoColumns = true; }
             RefreshData();
         }
         void ListChanged(object sender, ListChangedEventArgs e)
@@ -313,7 +315,7 @@ namespace DevExpress.XtraGrid.Views.Grid
                 props = ListBindingHelper.GetListItemProperties(list);
             RefreshData();
         }
-        public void PopulateColumns()
+        void PopulateColumns()
         {
             Columns.Clear();
             if (props == null) return;
@@ -362,7 +364,6 @@ namespace DevExpress.XtraGrid.Views.Grid
             int newHandle = keepSource >= 0 ? rows.IndexOf(keepSource) : (rows.Count > 0 ? 0 : GridControl.InvalidRowHandle);
             if (newHandle < 0 && rows.Count > 0) newHandle = 0;
             FocusedRowHandle = newHandle;
-            if (newHandle == GridControl.InvalidRowHandle) SetFocused(newHandle);
         }
         static int CompareValues(object x, object y)
         {
@@ -381,7 +382,7 @@ namespace DevExpress.XtraGrid.Views.Grid
             IEnumerable<string> fields = spec == "*" || spec.Length == 0 ? Columns.Where(c => c.Visible).Select(c => c.FieldName) : spec.Split(';').Select(f => f.Trim());
             return fields.Any(f => (Convert.ToString(GetListSourceRowCellValue(sourceRow, f)) ?? "").IndexOf(text, StringComparison.CurrentCultureIgnoreCase) >= 0);
         }
-        public void ApplyFindFilter(string text)
+        void ApplyFindFilter(string text)
         {
             FindFilterText = text ?? "";
             if (control != null && control.findBox.Text != FindFilterText) control.findBox.Text = FindFilterText;
@@ -389,20 +390,15 @@ namespace DevExpress.XtraGrid.Views.Grid
             RefreshData();
         }
 
-        public object GetListSourceRowCellValue(int listSourceRow, string fieldName)
+        object GetListSourceRowCellValue(int listSourceRow, string fieldName)
         {
             if (list == null || listSourceRow < 0 || listSourceRow >= list.Count) return null;
             var p = props?.Find(fieldName, true);
             return p?.GetValue(list[listSourceRow]);
         }
-        public int GetDataSourceRowIndex(int rowHandle) => rowHandle >= 0 && rowHandle < rows.Count ? rows[rowHandle] : -1;
-        public object GetRow(int rowHandle) { int i = GetDataSourceRowIndex(rowHandle); return i < 0 ? null : list[i]; }
-        public object GetFocusedRow() => GetRow(focusedHandle);
-        public object GetRowCellValue(int rowHandle, string fieldName) => GetListSourceRowCellValue(GetDataSourceRowIndex(rowHandle), fieldName);
-        public object GetRowCellValue(int rowHandle, GridColumn column) => column == null ? null : GetRowCellValue(rowHandle, column.FieldName);
-        public object GetFocusedRowCellValue(string fieldName) => GetRowCellValue(focusedHandle, fieldName);
-        public object GetFocusedRowCellValue(GridColumn column) => GetRowCellValue(focusedHandle, column);
-        public void SetRowCellValue(int rowHandle, GridColumn column, object value)
+        int GetDataSourceRowIndex(int rowHandle) => rowHandle >= 0 && rowHandle < rows.Count ? rows[rowHandle] : -1;
+        public object GetFocusedRowCellValue(string fieldName) => GetListSourceRowCellValue(GetDataSourceRowIndex(focusedHandle), fieldName);
+        void SetRowCellValue(int rowHandle, GridColumn column, object value)
         {
             int i = GetDataSourceRowIndex(rowHandle);
             var p = column == null ? null : props?.Find(column.FieldName, true);
@@ -417,7 +413,6 @@ namespace DevExpress.XtraGrid.Views.Grid
             control.grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells);
             foreach (DataGridViewColumn c in control.grid.Columns) ((GridColumn)c.Tag).width = c.Width;
         }
-        public void ClearSorting() => SortInfo.Clear();
         internal void SortChanged()
         {
             foreach (var c in Columns) c.sortOrder = ColumnSortOrder.None;
@@ -486,7 +481,7 @@ namespace DevExpress.XtraGrid.Views.Grid
             control.captionLabel.Visible = v.ShowViewCaption;
             control.captionLabel.Text = viewCaption ?? "";
             control.findPanel.Visible = OptionsFind.AlwaysVisible;
-            control.clearButton.Visible = OptionsFind.ShowFindButton || OptionsFind.ShowClearButton && OptionsFind.ShowCloseButton;
+            control.clearButton.Visible = OptionsFind.ShowFindButton;
             control.clearButton.Text = GridLocalizer.Active.GetLocalizedString(GridStringId.FindControlClearButton);
             control.findLabel.Text = GridLocalizer.Active.GetLocalizedString(GridStringId.FindNullPrompt);
         }
@@ -582,7 +577,6 @@ namespace DevExpress.XtraGrid.Columns
             if (visible && visibleIndex < 0 && view != null)
                 visibleIndex = view.Columns.Where(c => c != this && c.Visible).Select(c => c.VisibleIndex).DefaultIfEmpty(-1).Max() + 1;
         }
-        public void BestFit() => view?.BestFitColumns();
         public override string ToString() => Caption;
     }
 
@@ -591,9 +585,7 @@ namespace DevExpress.XtraGrid.Columns
         readonly GridView view;
         internal GridColumnCollection(GridView view) { this.view = view; }
         public GridColumn this[string fieldName] => this.FirstOrDefault(c => c.FieldName == fieldName) ?? this.FirstOrDefault(c => c.Name == fieldName);
-        public GridColumn ColumnByFieldName(string fieldName) => this.FirstOrDefault(c => c.FieldName == fieldName);
         public void AddRange(GridColumn[] columns) { foreach (var c in columns) Add(c); }
-        public GridColumn AddField(string fieldName) { var c = new GridColumn { FieldName = fieldName }; Add(c); return c; }
         protected override void InsertItem(int index, GridColumn item) { base.InsertItem(index, item); item.view = view; item.PlaceLast(); view.ColumnsChanged(); }
         protected override void RemoveItem(int index) { this[index].view = null; base.RemoveItem(index); view.ColumnsChanged(); }
         protected override void ClearItems() { foreach (var c in this) c.view = null; base.ClearItems(); view.ColumnsChanged(); }

@@ -41,14 +41,15 @@ namespace DevExpress.XtraEditors.Repository
             return !e.Cancel;
         }
         /// <summary>Text shown for a value, after the CustomDisplayText handlers.</summary>
-        public virtual string GetDisplayText(object value)
+        public string GetDisplayText(object value)
         {
-            var text = value == null || value is DBNull ? "" : Convert.ToString(value);
+            var text = FormatValue(value);
             if (CustomDisplayText == null) return text;
             var e = new CustomDisplayTextEventArgs(value, text);
             CustomDisplayText(this, e);
             return e.DisplayText;
         }
+        protected virtual string FormatValue(object value) => value == null || value is DBNull ? "" : Convert.ToString(value);
         /// <summary>Makes an editor control that uses these settings and raises this item's events, with itself as sender
         /// (in-place editors of bar items and tree cells). The plain item has no editor: its cell only shows text.</summary>
         public virtual Control CreateEditor() => null;
@@ -116,7 +117,6 @@ namespace DevExpress.XtraEditors.Repository
         public bool AllowFocused { get; set; } = true;
         public bool PopupSizeable { get; set; }
         public bool ImmediatePopup { get; set; }
-        public int DropDownRows { get; set; } = 7;
         public KeyShortcut CloseUpKey { get; set; }
         public event EventHandler SelectedIndexChanged;
         internal void RaiseSelectedIndexChanged(object sender) => SelectedIndexChanged?.Invoke(sender, EventArgs.Empty);
@@ -158,9 +158,8 @@ namespace DevExpress.XtraEditors.Repository
     {
         public string Caption { get; set; } = "";
         public CheckStyles CheckStyle { get; set; }
-        public int RadioGroupIndex { get; set; } = -1;
-        public object ValueChecked { get; set; } = true;
-        public object ValueUnchecked { get; set; } = false;
+        internal object ValueChecked => true;
+        internal object ValueUnchecked => false;
         public override Control CreateEditor() => new CheckEdit().Bind(this);
         internal bool IsChecked(object value) => value != null && !(value is DBNull) && (Equals(value, ValueChecked) || Convert.ToString(value) == Convert.ToString(ValueChecked));
     }
@@ -169,7 +168,6 @@ namespace DevExpress.XtraEditors.Repository
     {
         public RepositoryItemRadioGroup() { Items.CollectionChanged += (s, e) => OnPropertiesChanged(); }
         public RadioGroupItemCollection Items { get; } = new RadioGroupItemCollection();
-        public int Columns { get; set; }
         public event EventHandler SelectedIndexChanged;
         internal void RaiseSelectedIndexChanged(object sender) => SelectedIndexChanged?.Invoke(sender, EventArgs.Empty);
     }
@@ -183,6 +181,16 @@ namespace DevExpress.XtraEditors.Repository
         public bool PercentView { get; set; } = true;
         public bool ShowTitle { get; set; }
         public ProgressViewStyle ProgressViewStyle { get; set; }
+        /// <summary>Where a value lies between Minimum and Maximum, from 0 to 1.</summary>
+        internal double Fraction(object value)
+        {
+            double v;
+            try { v = value == null || value is DBNull ? minimum : Convert.ToDouble(value); } catch (FormatException) { v = minimum; }
+            return maximum <= minimum ? 0 : Math.Max(0, Math.Min(1, (v - minimum) / (maximum - minimum)));
+        }
+        /// <summary>The title: the percentage with PercentView, else the position.</summary>
+        protected override string FormatValue(object value) =>
+            PercentView ? Math.Round(Fraction(value) * 100) + "%" : ((int)Math.Round(minimum + Fraction(value) * (maximum - minimum))).ToString();
     }
 
     public class RepositoryItemTrackBar : RepositoryItem
@@ -213,7 +221,6 @@ namespace DevExpress.XtraEditors.Repository
         object dataSource;
         public string DisplayMember { get => displayMember; set { displayMember = value; OnPropertiesChanged(); } }
         string displayMember = "";
-        public string ValueMember { get; set; } = "";
         public bool AutoComplete { get; set; } = true;
         public bool ImmediatePopup { get; set; }
         public DefaultBoolean AllowNullInput { get; set; } = DefaultBoolean.Default;

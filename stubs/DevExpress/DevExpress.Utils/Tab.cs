@@ -22,30 +22,12 @@ namespace DevExpress.XtraTab
     {
         public AppearanceObject Header { get; } = new AppearanceObject();
         public AppearanceObject HeaderActive { get; } = new AppearanceObject();
-        public AppearanceObject HeaderDisabled { get; } = new AppearanceObject();
-        public AppearanceObject HeaderHotTracked { get; } = new AppearanceObject();
         public AppearanceObject PageClient { get; } = new AppearanceObject();
     }
 
     public class XtraTabPage : TabPage
     {
         public XtraTabPage() { UseVisualStyleBackColor = true; }
-        public PageAppearance Appearance { get; } = new PageAppearance();
-        /// <summary>A hidden page keeps its place: it is taken off the tab strip and put back where it was.</summary>
-        public bool PageVisible
-        {
-            get => pageVisible;
-            set
-            {
-                if (pageVisible == value) return;
-                pageVisible = value;
-                (Parent as XtraTabControl ?? owner)?.SetPageShown(this, value);
-            }
-        }
-        bool pageVisible = true;
-        internal XtraTabControl owner;
-        public bool PageEnabled { get => Enabled; set => Enabled = value; }
-        public string Tooltip { get => ToolTipText; set => ToolTipText = value; }
     }
 
     /// <summary>Pages shown as a Windows Forms tab strip; page colours come from AppearancePage (drawn by the control).</summary>
@@ -54,6 +36,7 @@ namespace DevExpress.XtraTab
         XtraTabPage previous;
         public XtraTabControl()
         {
+            AppearanceObject.UseDefaultFont(this);
             Appearance.Changed += (s, e) => ApplyLook();
             AppearancePage.PageClient.Changed += (s, e) => ApplyLook();
             AppearancePage.Header.Changed += (s, e) => UseOwnerDraw();
@@ -66,20 +49,11 @@ namespace DevExpress.XtraTab
         public BorderStyles BorderStylePage { get; set; }
         public string PaintStyleName { get; set; } = "Default";
         public event TabPageChangedEventHandler SelectedPageChanged;
-        public event TabPageChangingEventHandler SelectedPageChanging;
         public XtraTabPage SelectedTabPage { get => SelectedTab as XtraTabPage; set => SelectedTab = value; }
         public int SelectedTabPageIndex { get => SelectedIndex; set => SelectedIndex = value; }
         public void BeginInit() { }
         public void EndInit() { previous = SelectedTabPage; ApplyLook(); }
 
-        protected override void OnSelecting(TabControlCancelEventArgs e)
-        {
-            base.OnSelecting(e);
-            if (SelectedPageChanging == null || e.Cancel) return;
-            var a = new TabPageChangingEventArgs(SelectedTabPage, e.TabPage as XtraTabPage);
-            SelectedPageChanging(this, a);
-            e.Cancel = a.Cancel;
-        }
         protected override void OnSelectedIndexChanged(EventArgs e)
         {
             base.OnSelectedIndexChanged(e);
@@ -92,7 +66,7 @@ namespace DevExpress.XtraTab
         protected override void OnControlAdded(ControlEventArgs e)
         {
             base.OnControlAdded(e);
-            if (e.Control is XtraTabPage p) { p.owner = this; ApplyPageLook(p); }
+            if (e.Control is TabPage p) ApplyPageLook(p);
             if (previous == null) previous = SelectedTabPage;
         }
         protected override void OnControlRemoved(ControlEventArgs e)
@@ -101,12 +75,6 @@ namespace DevExpress.XtraTab
             if (e.Control == previous && TabPages.Count == 0) previous = null;
         }
 
-        readonly System.Collections.Generic.Dictionary<XtraTabPage, int> hidden = new System.Collections.Generic.Dictionary<XtraTabPage, int>();
-        internal void SetPageShown(XtraTabPage page, bool shown)
-        {
-            if (!shown && TabPages.Contains(page)) { hidden[page] = TabPages.IndexOf(page); TabPages.Remove(page); }
-            else if (shown && hidden.TryGetValue(page, out int at)) { hidden.Remove(page); TabPages.Insert(Math.Min(at, TabPages.Count), page); }
-        }
 
         void ApplyLook()
         {
@@ -133,12 +101,4 @@ namespace DevExpress.XtraTab
             TextRenderer.DrawText(e.Graphics, TabPages[e.Index].Text, a.Font ?? Font, e.Bounds, fore, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
         }
     }
-
-    public class TabPageChangingEventArgs : CancelEventArgs
-    {
-        public TabPageChangingEventArgs(XtraTabPage prevPage, XtraTabPage page) { PrevPage = prevPage; Page = page; }
-        public XtraTabPage PrevPage { get; }
-        public XtraTabPage Page { get; }
-    }
-    public delegate void TabPageChangingEventHandler(object sender, TabPageChangingEventArgs e);
 }

@@ -28,8 +28,6 @@ namespace DevExpress.XtraTreeList
         public bool Editable { get; set; } = true;
         public bool EnableFiltering { get; set; }
         public bool ResizeNodes { get; set; } = true;
-        public bool AllowIncrementalSearch { get; set; }
-        public bool ImmediateEditor { get; set; } = true;
     }
     public class TreeListOptionsCustomization
     {
@@ -61,14 +59,13 @@ namespace DevExpress.XtraTreeList
     public class TreeListOptionsView
     {
         internal event EventHandler Changed;
-        bool showRoot = true, showHorzLines = true, showVertLines = true, evenRow, autoWidth = true, showColumns = true;
+        bool showRoot = true, showHorzLines = true, showVertLines = true, evenRow, autoWidth = true;
         void Set(ref bool f, bool v) { f = v; Changed?.Invoke(this, EventArgs.Empty); }
         public ShowFilterPanelMode ShowFilterPanelMode { get; set; }
         public bool ShowHorzLines { get => showHorzLines; set => Set(ref showHorzLines, value); }
         public bool ShowVertLines { get => showVertLines; set => Set(ref showVertLines, value); }
         public bool ShowIndicator { get; set; } = true;
         public bool ShowRoot { get => showRoot; set => Set(ref showRoot, value); }
-        public bool ShowColumns { get => showColumns; set => Set(ref showColumns, value); }
         public bool EnableAppearanceEvenRow { get => evenRow; set => Set(ref evenRow, value); }
         public bool AutoWidth { get => autoWidth; set => Set(ref autoWidth, value); }
     }
@@ -77,11 +74,7 @@ namespace DevExpress.XtraTreeList
     {
         public AppearanceObject Row { get; } = new AppearanceObject();
         public AppearanceObject EvenRow { get; } = new AppearanceObject();
-        public AppearanceObject OddRow { get; } = new AppearanceObject();
         public AppearanceObject HeaderPanel { get; } = new AppearanceObject();
-        public AppearanceObject FocusedNode { get; } = new AppearanceObject();
-        public AppearanceObject FocusedCell { get; } = new AppearanceObject();
-        public AppearanceObject SelectedRow { get; } = new AppearanceObject();
     }
 
     public class NodeEventArgs : EventArgs
@@ -151,7 +144,6 @@ namespace DevExpress.XtraTreeList
         public TreeListNode Node { get; }
         public TreeListColumn Column { get; }
         public string CellText { get; set; }
-        public object CellValue => Node?.GetValue(Column);
     }
     public delegate void CustomDrawNodeCellEventHandler(object sender, CustomDrawNodeCellEventArgs e);
     public class CustomDrawColumnHeaderEventArgs : CustomDrawEventArgs
@@ -173,6 +165,7 @@ namespace DevExpress.XtraTreeList
         IList list;
         PropertyDescriptorCollection props;
         int nextId, lockCount;
+        bool autoColumns;
         bool rebuildPending, syncingFocus;
         TreeListNode focusedNode;
         TreeListColumn focusedColumn;
@@ -194,9 +187,8 @@ namespace DevExpress.XtraTreeList
             header = new HeaderPanel(this) { Dock = DockStyle.Top };
             Controls.Add(view);
             Controls.Add(header);
-            if (AppearanceObject.DefaultFont != null) Font = AppearanceObject.DefaultFont;
             Appearance.Row.Changed += (s, e) => { if (Appearance.Row.Options.UseFont && Appearance.Row.Font != null) view.Font = Appearance.Row.Font; ResizeHeader(); };
-            OptionsView.Changed += (s, e) => { view.ShowRootLines = OptionsView.ShowRoot; view.ShowLines = OptionsView.ShowRoot; header.Visible = OptionsView.ShowColumns; Rebuild(); };
+            OptionsView.Changed += (s, e) => { view.ShowRootLines = OptionsView.ShowRoot; view.ShowLines = OptionsView.ShowRoot; Rebuild(); };
             view.DrawNode += DrawNode;
             view.AfterSelect += (s, e) => { if (!syncingFocus) SetFocusedNode(e.Node?.Tag as TreeListNode); };
             view.AfterExpand += (s, e) => { var n = e.Node.Tag as TreeListNode; if (n != null && !n.expanded) { n.expanded = true; RaiseNodeChanged(n, NodeChangeTypeEnum.Expanded); } };
@@ -232,7 +224,6 @@ namespace DevExpress.XtraTreeList
         object rootValue = 0;
         public int ColumnPanelRowHeight { get => columnPanelRowHeight; set { columnPanelRowHeight = value; ResizeHeader(); } }
         int columnPanelRowHeight = -1;
-        public int RowHeight { get => view.ItemHeight; set { if (value > 0) view.ItemHeight = value; } }
 
         public event FocusedNodeChangedEventHandler FocusedNodeChanged;
         public event NodeChangedEventHandler NodeChanged;
@@ -240,8 +231,6 @@ namespace DevExpress.XtraTreeList
         public event ValidateNodeEventHandler ValidateNode;
         public event InvalidNodeExceptionEventHandler InvalidNodeException;
         public event CancelEventHandler ShowingEditor;
-        public event EventHandler ShownEditor;
-        public event EventHandler HiddenEditor;
         public event CustomDrawNodeCellEventHandler CustomDrawNodeCell;
         public event CustomDrawColumnHeaderEventHandler CustomDrawColumnHeader;
         public event GetCustomNodeCellEditEventHandler CustomNodeCellEdit;
@@ -259,7 +248,8 @@ namespace DevExpress.XtraTreeList
                 list = value is DataTable t ? t.DefaultView : value is IListSource ls ? ls.GetList() : value as IList;
                 if (list is IBindingList bl) bl.ListChanged += SourceListChanged;
                 props = list == null ? null : ListBindingHelper.GetListItemProperties(list);
-                if (list != null && Columns.Count == 0) PopulateColumns();
+                // Columns made from an earlier source are made again from the new one; columns the caller made stay.
+                if (list != null && (Columns.Count == 0 || autoColumns)) { PopulateColumns(); autoColumns = true; }
                 LoadFromSource();
             }
         }
@@ -313,13 +303,13 @@ namespace DevExpress.XtraTreeList
 
         /// <summary>The data row (list item) behind a node, or its values when the node was appended.</summary>
         public object GetDataRecordByNode(TreeListNode node) => node?.record;
-        public TreeListNode FindNodeByID(int id) => AllNodes().FirstOrDefault(n => n.Id == id);
-        public TreeListNode FindNodeByFieldValue(string fieldName, object value) => AllNodes().FirstOrDefault(n => Equals(n[fieldName], value) || Convert.ToString(n[fieldName]) == Convert.ToString(value));
+        TreeListNode FindNodeByID(int id) => AllNodes().FirstOrDefault(n => n.Id == id);
         internal IEnumerable<TreeListNode> AllNodes() => Nodes.SelectMany(n => n.Self());
 
         /// <summary>Makes one column per field of the data source (the key and parent fields excepted).</summary>
         public void PopulateColumns()
         {
+            autoColumns = false;
             Columns.Clear();
             if (props == null) return;
             foreach (PropertyDescriptor p in props)
@@ -359,14 +349,6 @@ namespace DevExpress.XtraTreeList
             Nodes.ClearInternal();
             nextId = 0;
             focusedNode = null;
-            Rebuild();
-        }
-        public void DeleteNode(TreeListNode node)
-        {
-            if (node == null) return;
-            (node.ParentNode?.Nodes ?? Nodes).RemoveInternal(node);
-            RaiseNodeChanged(node, NodeChangeTypeEnum.Remove);
-            if (focusedNode != null && (focusedNode == node || focusedNode.IsDescendantOf(node))) focusedNode = null;
             Rebuild();
         }
         #endregion
@@ -678,7 +660,6 @@ namespace DevExpress.XtraTreeList
                 var newValue = check.IsChecked(n.GetValue(c)) ? check.ValueUnchecked : check.ValueChecked;
                 if (n.GetValue(c) is bool) newValue = Convert.ToBoolean(newValue);
                 pendingCheck = newValue; hasPendingCheck = true;
-                ShownEditor?.Invoke(this, EventArgs.Empty);
                 item.RaiseEditValueChanged(this);
                 PostEditor();
                 CloseEditor();
@@ -700,7 +681,6 @@ namespace DevExpress.XtraTreeList
             };
             ctl.Leave += (s, e) => { if (editor == ctl) { PostEditor(); CloseEditor(); } };
             ctl.Focus();
-            ShownEditor?.Invoke(this, EventArgs.Empty);
         }
 
         /// <summary>Writes the open editor's value into its cell (CellValueChanged follows a change).</summary>
@@ -715,7 +695,7 @@ namespace DevExpress.XtraTreeList
             modifiedNode = editNode;
             CellValueChanged?.Invoke(this, new CellValueChangedEventArgs(editNode, editColumn, editNode.GetValue(editColumn)));
         }
-        public void CloseEditor()
+        internal void CloseEditor()
         {
             hasPendingCheck = false;
             var ctl = editor;
@@ -727,10 +707,8 @@ namespace DevExpress.XtraTreeList
                 view.Controls.Remove(ctl);
                 if (IsHandleCreated) BeginInvoke((Action)ctl.Dispose); else ctl.Dispose();
             }
-            if (had) { view.Invalidate(); HiddenEditor?.Invoke(this, EventArgs.Empty); }
+            if (had) view.Invalidate();
         }
-        public void HideEditor() => CloseEditor();
-        public Control ActiveEditor => editor;
         #endregion
 
         /// <summary>The drawn column header: captions, resizing by dragging a right edge, sorting by a click.</summary>
@@ -826,7 +804,6 @@ namespace DevExpress.XtraTreeList.Columns
         public bool AllowSort { get; set; } = true;
         public bool FixedWidth { get; set; }
         public bool ReadOnly { get; set; }
-        public bool ShowInCustomizationForm { get; set; } = true;
     }
     public class TreeListOptionsColumnFilter { public bool AllowFilter { get; set; } = true; }
 
@@ -880,7 +857,6 @@ namespace DevExpress.XtraTreeList.Columns
         public AppearanceObject AppearanceCell { get; } = new AppearanceObject();
         public DevExpress.Data.ColumnSortOrder SortOrder { get => sortOrder; set { sortOrder = value; owner?.ApplySort(); } }
         public object Tag { get; set; }
-        public void BestFit() => owner?.BestFitColumns();
         public override string ToString() => Caption;
     }
 
@@ -891,9 +867,7 @@ namespace DevExpress.XtraTreeList.Columns
         public TreeList TreeList { get; }
         public TreeListColumn this[string fieldName] => this.FirstOrDefault(c => c.FieldName == fieldName) ?? this.FirstOrDefault(c => c.Name == fieldName);
         public TreeListColumn ColumnByFieldName(string fieldName) => this.FirstOrDefault(c => c.FieldName == fieldName);
-        public TreeListColumn ColumnByName(string name) => this.FirstOrDefault(c => c.Name == name);
         public void AddRange(TreeListColumn[] columns) { foreach (var c in columns) Add(c); }
-        public TreeListColumn AddField(string fieldName) { var c = new TreeListColumn { FieldName = fieldName }; Add(c); return c; }
         protected override void InsertItem(int index, TreeListColumn item)
         {
             base.InsertItem(index, item);
@@ -917,7 +891,6 @@ namespace DevExpress.XtraTreeList.Nodes
         internal bool expanded, visible = true;
         internal TreeNode viewNode;
         TreeList owner;
-        bool isChecked;
         object tag;
         internal TreeListNode(TreeList owner, int id)
         {
@@ -931,7 +904,6 @@ namespace DevExpress.XtraTreeList.Nodes
         public TreeListNode ParentNode { get; internal set; }
         public int Level => ParentNode == null ? 0 : ParentNode.Level + 1;
         public bool HasChildren => Nodes.Count > 0;
-        public TreeListNode FirstNode => Nodes.Count > 0 ? Nodes[0] : null;
         public object Tag { get => tag; set { tag = value; owner?.RaiseNodeChanged(this, NodeChangeTypeEnum.Tag); } }
         public bool Expanded
         {
@@ -945,10 +917,6 @@ namespace DevExpress.XtraTreeList.Nodes
             }
         }
         public bool Visible { get => visible; set { if (visible == value) return; visible = value; owner?.Rebuild(); } }
-        public bool Checked { get => isChecked; set { if (isChecked == value) return; isChecked = value; owner?.RaiseNodeChanged(this, NodeChangeTypeEnum.CheckedState); } }
-        public CheckState CheckState { get => isChecked ? CheckState.Checked : CheckState.Unchecked; set => Checked = value == CheckState.Checked; }
-        public bool Selected => owner?.FocusedNode == this;
-        public bool Focused => owner?.FocusedNode == this;
 
         /// <summary>Cell value by column, column index or field name.</summary>
         public object this[object columnOrField]
@@ -991,11 +959,6 @@ namespace DevExpress.XtraTreeList.Nodes
             }
             owner?.RefreshNode(this);
         }
-        public string GetDisplayText(object columnOrField)
-        {
-            var col = Resolve(columnOrField, out string field);
-            return col != null ? owner.GetDisplayText(this, col) : Convert.ToString(GetValue(field));
-        }
         TreeListColumn Resolve(object key, out string field)
         {
             field = null;
@@ -1008,9 +971,7 @@ namespace DevExpress.XtraTreeList.Nodes
             }
             return null;
         }
-        public void ExpandAll() { foreach (var n in Self()) n.Expanded = true; }
         internal IEnumerable<TreeListNode> Self() => new[] { this }.Concat(Nodes.SelectMany(n => n.Self()));
-        internal bool IsDescendantOf(TreeListNode n) { for (var p = ParentNode; p != null; p = p.ParentNode) if (p == n) return true; return false; }
         internal void Detach() { owner = null; foreach (var n in Nodes) n.Detach(); }
     }
 
@@ -1022,16 +983,8 @@ namespace DevExpress.XtraTreeList.Nodes
         internal TreeListNodes(TreeList owner, TreeListNode parent) { this.owner = owner; this.parent = parent; }
         public int Count => items.Count;
         public TreeListNode this[int index] => items[index];
-        public TreeListNode ParentNode => parent;
-        public TreeList TreeList => owner;
-        public TreeListNode FirstNode => items.Count > 0 ? items[0] : null;
-        public TreeListNode LastNode => items.Count > 0 ? items[items.Count - 1] : null;
         public int IndexOf(TreeListNode node) => items.IndexOf(node);
-        public TreeListNode Add(object nodeData) => owner.AppendNode(nodeData, parent);
-        public void Remove(TreeListNode node) => owner.DeleteNode(node);
-        public void Clear() { if (parent == null) owner.ClearNodes(); else foreach (var n in items.ToList()) owner.DeleteNode(n); }
         internal void AddInternal(TreeListNode n) { n.ParentNode = parent; items.Add(n); }
-        internal void RemoveInternal(TreeListNode n) { items.Remove(n); n.Detach(); }
         internal void ClearInternal() { foreach (var n in items) n.Detach(); items.Clear(); }
         internal void SortDeep(Comparison<TreeListNode> cmp)
         {

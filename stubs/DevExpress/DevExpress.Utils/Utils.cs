@@ -15,7 +15,7 @@ namespace DevExpress.Utils
     public enum ToolTipIconType { None, Application, Asterisk, Error, Exclamation, Hand, Information, Question, Warning, WindLogo }
     public enum HorzAlignment { Default, Near, Center, Far }
     public enum VertAlignment { Default, Top, Center, Bottom }
-    public enum WordWrap { Default, Wrap, NoWrap }
+    public enum WordWrap { Default = 0, NoWrap = 1, Wrap = 2 }
 
     public class AppearanceOptions
     {
@@ -24,7 +24,6 @@ namespace DevExpress.Utils
         public bool UseFont { get; set; }
         public bool UseForeColor { get; set; }
         public bool UseTextOptions { get; set; }
-        public bool UseImage { get; set; }
     }
 
     public class TextOptions
@@ -53,6 +52,7 @@ namespace DevExpress.Utils
         public AppearanceObject() { TextOptions.Changed += (s, e) => OnChanged(); }
         /// <summary>Font the stand-in controls made after it is set start with.</summary>
         public static Font DefaultFont { get; set; }
+        internal static void UseDefaultFont(Control c) { if (DefaultFont != null) c.Font = DefaultFont; }
         public event EventHandler Changed;
         public AppearanceOptions Options { get; } = new AppearanceOptions();
         public TextOptions TextOptions { get; } = new TextOptions();
@@ -124,7 +124,6 @@ namespace DevExpress.Utils
             if (allow == DefaultBoolean.True) html.Add(control); else html.Remove(control);
             Refresh(control);
         }
-        public void SetSuperTip(Control control, SuperToolTip superTip) => SetToolTip(control, superTip?.ToString());
         /// <summary>Shows a tip at a screen point, over the active form.</summary>
         public void ShowHint(string text, Point screenPoint)
         {
@@ -183,7 +182,5 @@ namespace DevExpress.LookAndFeel
         public bool UseDefaultLookAndFeel { get; set; } = true;
         public string SkinName { get => UseDefaultLookAndFeel && this != Default ? Default.SkinName : skinName; set => skinName = value; }
         public LookAndFeelStyle Style { get => UseDefaultLookAndFeel && this != Default ? Default.Style : style; set => style = value; }
-        public UserLookAndFeel ActiveLookAndFeel => UseDefaultLookAndFeel ? Default : this;
-        public void SetSkinStyle(string name) { SkinName = name; Style = LookAndFeelStyle.Skin; UseDefaultLookAndFeel = false; }
     }
 }

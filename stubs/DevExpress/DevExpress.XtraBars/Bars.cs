@@ -1,4 +1,4 @@
-// Stand-in for DevExpress (no registry serves it): bar manager, bars and bar items written from the callers.
+// Stand-in for DevExpress (no registry serves it): bar items, their links and event arguments, written from the callers.
 // Bars are shown as MenuStrip/ToolStrip/StatusStrip; clicks raise ItemPress/ItemClick with the item.
 using System;
 using System.Collections;

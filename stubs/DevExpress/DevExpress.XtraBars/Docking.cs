@@ -1,5 +1,5 @@
-// Stand-in for DevExpress (no registry serves it): dock panels and the tabbed document manager, written from
-// the callers. A dock panel is a plain panel with a caption docked on its side of the form; documents are tab pages.
+// Stand-in for DevExpress (no registry serves it): the dock manager and its dock panels, written from
+// the callers. A dock panel is a plain panel with a caption, docked on its side of the form.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -21,7 +21,15 @@ namespace DevExpress.XtraBars.Docking
         public DockPanelCollection RootPanels { get; } = new DockPanelCollection();
         public List<string> TopZIndexControls { get; } = new List<string>();
         public void BeginInit() { }
-        public void EndInit() { }
+
+        /// <summary>Docks the root panels at the form's edges, outside its other controls but inside the controls
+        /// whose types TopZIndexControls names (bars, status bars): the last control in the collection docks first.</summary>
+        public void EndInit()
+        {
+            if (Form == null) return;
+            foreach (var p in RootPanels.Where(p => p.Parent == Form)) p.SendToBack();
+            foreach (var c in Form.Controls.Cast<Control>().Where(c => TopZIndexControls.Contains(c.GetType().FullName)).ToList()) c.SendToBack();
+        }
     }
 
     public class DockPanelCollection : System.Collections.ObjectModel.Collection<DockPanel>

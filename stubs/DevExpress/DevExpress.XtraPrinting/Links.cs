@@ -110,7 +110,7 @@ namespace DevExpress.XtraPrinting
         public LinkImageCollection Images { get; } = new LinkImageCollection();
     }
 
-    /// <summary>A link that prints a component: the grid, list or tree it shows, its data table, or else its picture.</summary>
+    /// <summary>A link that prints a component: the grid or list it shows, its bound table, its tree, or else its picture.</summary>
     public class PrintableComponentLink : LinkBase
     {
         public object Component { get; set; }
@@ -124,11 +124,12 @@ namespace DevExpress.XtraPrinting
                 if (grid != null) { TablePrinter.DrawGrid(graph, grid); return; }
                 var list = Find<ListView>(control);
                 if (list != null) { TablePrinter.DrawListView(graph, list); return; }
-                var tree = Find<TreeView>(control);
-                if (tree != null) { TablePrinter.DrawTree(graph, tree); return; }
             }
+            // A tree's nodes show one text each, so its bound table (all columns) is printed rather than the tree.
             var table = TablePrinter.TableOf(Component?.GetType().GetProperty("DataSource")?.GetValue(Component, null));
             if (table != null) { TablePrinter.DrawTable(graph, table); return; }
+            var tree = control == null ? null : Find<TreeView>(control);
+            if (tree != null) { TablePrinter.DrawTree(graph, tree); return; }
             if (control != null && control.Width > 0 && control.Height > 0)
             {
                 var bmp = new Bitmap(control.Width, control.Height);

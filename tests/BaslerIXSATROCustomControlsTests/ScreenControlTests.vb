@@ -1,0 +1,98 @@
+Imports Basler.ShapeControls
+
+''' <summary>
+''' Indicators and layout as the screens use them: an LED coloured by its state, and a column
+''' container placing its controls by column number.
+''' </summary>
+Public Class ScreenControlTests
+
+    ''' <summary>The colour drawn at the centre of the LED's shape.</summary>
+    Private Shared Function LedCentreColour(led As BaslerLEDAndLabel) As Color
+        Dim shape As ShapeEx = led.Controls.OfType(Of ShapeEx)().Single()
+        Using bmp As New Bitmap(shape.Width, shape.Height)
+            shape.DrawToBitmap(bmp, New Rectangle(0, 0, shape.Width, shape.Height))
+            Return bmp.GetPixel(shape.Width \ 2, shape.Height \ 2)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub LED_DrawsTheColoursOfItsState_AndHoldsWhileUpdatesAreDisabled()
+        Using form As New Form
+            Dim led As New BaslerLEDAndLabel With {.Description = "Breaker Closed"}
+            form.Controls.Add(led)
+            form.Show()
+
+            Dim off As Color = LedCentreColour(led)
+            Assert.True(Math.Abs(CInt(off.R) - off.G) < 16 AndAlso Math.Abs(CInt(off.G) - off.B) < 16, off.ToString)
+
+            led.LEDState = 1
+            Dim onColour As Color = LedCentreColour(led)
+            Assert.True(onColour.G > onColour.R + 40 AndAlso onColour.G > onColour.B + 40, onColour.ToString)
+
+            led.DisableUpdates = True
+            led.LEDState = 2
+            Assert.Equal(1, led.LEDState)
+            Assert.True(led.SetLEDState(2, True))
+            Assert.Equal(2, led.LEDState)
+            Dim alarm As Color = LedCentreColour(led)
+            Assert.True(alarm.R > alarm.G + 40 AndAlso alarm.R > alarm.B + 40, alarm.ToString)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LedColourScheme_GivesItsColoursWhateverNameTheScreenUses()
+        Dim state As New LEDState
+        state.LEDColor = LEDState.ColorScheme.Red
+        Assert.Equal(Color.LightSalmon, state.StartColor)
+        Assert.Equal(Color.Red, state.EndColor)
+        state.LEDColor = LEDState.ColorScheme.GreenRed
+        Assert.Equal(Color.Green, state.EndColor)
+        Assert.Equal(LEDState.ColorScheme.Green, state.LEDColor)
+    End Sub
+
+    <Fact>
+    Public Sub ParameterGraph_AutoScalesItsYAxisToTheData_WithTenPercentMargin()
+        Using form As New Form
+            Dim graph As New ParamGraphUC
+            form.Controls.Add(graph)
+            form.Show()
+            graph.ucZGph.uiGph.GraphPane.AddCurve("Volts", New Double() {0, 1, 2, 3}, New Double() {30, 10, 50, 20}, Color.Blue)
+            graph.SetTitle("Bus Volts")
+            Assert.Equal("Bus Volts", graph.GetTitle())
+
+            graph.SetAutoScale(ParamGraphUC.AxisType.YAxis)
+            Assert.True(graph.IsAutoScale(ParamGraphUC.AxisType.YAxis))
+            graph.RefreshYMinMaxFromGraphData()
+            Assert.Equal(9.0, CDbl(graph.GetYMin()), 3)
+            Assert.Equal(55.0, CDbl(graph.GetYMax()), 3)
+
+            graph.SetAutoScale(ParamGraphUC.AxisType.YAxis, False)
+            Assert.False(graph.IsAutoScale(ParamGraphUC.AxisType.YAxis))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GroupBox_PlacesControlsInTheirColumns()
+        Using form As New Form
+            Dim box As New BaslerGroupBox With {.LayoutType = ContainerLayoutType.Columns, .NumberOfColumns = 2}
+            form.Controls.Add(box)
+            Dim cells As New List(Of BaslerTextBoxAndLabel)
+            For i As Integer = 0 To 3
+                Dim cell As New BaslerTextBoxAndLabel With {.Name = "uiCell" & i, .Description = "Setting " & i, .ColumnNumber = 1 + i \ 2, .TabIndex = i}
+                cells.Add(cell)
+                box.Controls.Add(cell)
+            Next
+            form.Show()
+            box.RefreshContainer()
+
+            ' Column 1 holds cells 0 and 1 one above the other; column 2 starts right of column 1.
+            Assert.Equal(cells(0).Left, cells(1).Left)
+            Assert.True(cells(1).Top >= cells(0).Bottom, $"{cells(0).Bounds} {cells(1).Bounds}")
+            Assert.Equal(cells(2).Left, cells(3).Left)
+            Assert.True(cells(2).Left >= cells(0).Right, $"{cells(0).Bounds} {cells(2).Bounds}")
+            Assert.Equal(cells(0).Top, cells(2).Top)
+            Assert.True(box.Width >= cells(2).Right AndAlso box.Height >= cells(3).Bottom, $"{box.Size} {cells(3).Bounds}")
+        End Using
+    End Sub
+
+End Class
