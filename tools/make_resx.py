@@ -397,14 +397,14 @@ def main(args):
     force = "--force" in args
     paths = []
     for a in (a for a in args if a != "--force"):
-        paths += sorted(glob.glob(os.path.join(a, "**", "*.[Dd]esigner.vb"), recursive=True)) if os.path.isdir(a) else [a]
+        paths += sorted(glob.glob(os.path.join(a, "**", "*.[Dd]esigner.[Vv][Bb]"), recursive=True)) if os.path.isdir(a) else [a]
     stubs = stub_assemblies(os.path.dirname(os.path.dirname(os.path.abspath(__file__))))
     for p in paths:
         src = open(p, encoding="utf-8-sig", errors="replace").read()
         if not re.search(r"resources\.(ApplyResources|GetObject|GetString)", src):
             continue
         f = Form(p)
-        resx = re.sub(r"\.[Dd]esigner\.vb$", ".resx", p)
+        resx = re.sub(r"\.designer\.vb$", ".resx", p, flags=re.I)
         new = entries(f, stubs)
         keep = {}
         if os.path.exists(resx) and not force:

@@ -371,6 +371,10 @@ Public Class BaseNumericControl
     ''' Checks the text against range and step; on success DeviceData takes the value (base units).
     ''' A subclass that keeps its own baseline and dirty flag overrides this.
     ''' </summary>
+    Public Sub AfterValidating() Implements INumericControl.AfterValidating
+        RaiseEvent DeviceDataChanged()
+    End Sub
+
     Public Overridable Sub ValidateData(ByVal e As CancelEventArgs) Implements INumericControl.ValidateData
         If Not _isValidObject Then Exit Sub
         Dim dirty As Boolean

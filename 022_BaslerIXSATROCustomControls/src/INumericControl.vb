@@ -323,4 +323,9 @@ Public Interface INumericControl
     <Browsable(False)>
     Property Enabled() As Boolean
 
+    ''' <summary>
+    ''' Shows the validated value again in the control's display format, before the screen saves it.
+    ''' </summary>
+    Sub AfterValidating()
+
 End Interface

@@ -823,6 +823,10 @@ defaultcheck:
         _controlDataDirty = False
     End Sub
 
+    Public Sub AfterValidating() Implements INumericControl.AfterValidating
+        NumericTextBoxAndLabel_DeviceDataChanged()
+    End Sub
+
     Public Sub ValidateData(ByVal e As System.ComponentModel.CancelEventArgs) Implements INumericControl.ValidateData
         ' The focused box decides which unit validation uses; otherwise the main box is assumed.
         If Me.uiAltTextBox.Focused Then

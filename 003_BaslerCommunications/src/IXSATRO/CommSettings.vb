@@ -54,6 +54,19 @@ Namespace Global.Basler.IXSATRO.Communications
     ''' </summary>
     Public Class CommSettings
 
+        Public Sub New()
+        End Sub
+
+        ''' <summary>A copy of other whose profile lists can be changed without changing other's.</summary>
+        Public Sub New(ByVal other As CommSettings)
+            Me.New()
+            For Each p As Reflection.PropertyInfo In GetType(CommSettings).GetProperties()
+                p.SetValue(Me, p.GetValue(other, Nothing), Nothing)
+            Next
+            SerialPortParameters = New List(Of SerialPortSettings)(other.SerialPortParameters)
+            ModemParameters = New List(Of SerialPortSettings)(other.ModemParameters)
+        End Sub
+
         Public Property ConnIPPort() As String = "2102"
         Public Property GatewayIPPort() As String = String.Empty
         Public Property SupportsPhysicalRS232() As Boolean
