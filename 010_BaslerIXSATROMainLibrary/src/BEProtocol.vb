@@ -617,7 +617,7 @@ Public Class BEProtocol
 
                 ' Set the status view label1 text to the current access type.
                 statusString = CStr(BaseSecurity.GetAccessTypeItems()(access))
-                status.UpdateMessLine1(
+                status.UpdateMessage1(
                     String.Format(MLString.ml_string(767, "Accessing Settings ({0})"), statusString))
                 ' Set the progress bar for use.
                 status.ResetProgressIndication()
@@ -898,7 +898,7 @@ Public Class BEProtocol
 
                     If (.Success AndAlso .Access = ISecurity.AccessType.Edit) Then
                         .StatusView.DisplayProgress = False
-                        .StatusView.UpdateMessLine1(MLString.ml_string(379, "Saving Data..."))
+                        .StatusView.UpdateMessage1(MLString.ml_string(379, "Saving Data..."))
                         ' Save the file to EEPROM (Request Save Settings).
                         Dim saveCanceled As Boolean = False
                         ' A save the user cancelled does not fail the transfer.
@@ -964,7 +964,7 @@ Public Class BEProtocol
 
                 ' Set the status view label1 text to the current access type.
                 Dim statusString As String = CStr(BaseSecurity.GetAccessTypeItems()(.Access))
-                .StatusView.UpdateMessLine1(String.Format(MLString.ml_string(381, "Accessing Security Settings ({0})"), statusString))
+                .StatusView.UpdateMessage1(String.Format(MLString.ml_string(381, "Accessing Security Settings ({0})"), statusString))
 
                 ' Set the progress bar for use.
                 .StatusView.ResetProgressIndication()
@@ -1028,7 +1028,7 @@ Public Class BEProtocol
                 If .SaveAfterwards AndAlso
                         .Success AndAlso .Access = ISecurity.AccessType.Edit Then
                     .StatusView.DisplayProgress = False
-                    .StatusView.UpdateMessLine1(MLString.ml_string(379, "Saving Data..."))
+                    .StatusView.UpdateMessage1(MLString.ml_string(379, "Saving Data..."))
                     ' Save the file to EEPROM (Request Save Settings).
                     Dim saveCanceled As Boolean = False
                     ' This calls the base save overload directly, so the settings-file name is not
@@ -1205,7 +1205,7 @@ Public Class BEProtocol
                 If .SaveAfterwards AndAlso
                                         .Success AndAlso .Access = ISecurity.AccessType.Edit Then
                     .StatusView.DisplayProgress = False
-                    .StatusView.UpdateMessLine1(MLString.ml_string(379, "Saving Data..."))
+                    .StatusView.UpdateMessage1(MLString.ml_string(379, "Saving Data..."))
                     Dim saveCanceled As Boolean = False
                     ' This uses the overload in this class, so a logic save also updates the
                     ' settings-file name.

@@ -11,11 +11,7 @@ Partial Public MustInherit Class BaseController
 
 #Region "Member Variables"
 
-    ''' <summary>
-    ''' As a WithEvents field, assigning a new view moves any Handles bindings from the old view to
-    ''' the new one.
-    ''' </summary>
-    Public WithEvents View As BaseView
+    ' View is the property in BaseController.vb (over the WithEvents field _view).
 
 #End Region
 

@@ -643,7 +643,7 @@ Partial Public MustInherit Class BaseController
                                 Case "Basler.IXSATRO.CustomControls.NumericTextBox", "Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel"
                                     ' AfterValidating runs on the numeric control before its
                                     ' value is saved.
-                                    DirectCast(workObject.Control, INumericControl).AfterValidating()
+                                    DirectCast(ctl, INumericControl).AfterValidating()
                                     SaveNumericTextBoxData(sender, workObject)
                             End Select
                         End If

@@ -723,7 +723,7 @@ Partial Public MustInherit Class BaseController
                 End If
             Next
 
-            sourceArr = BinaryUtils.ToggleBitInByteArray(sourceArr, CInt(deviceDatas(deviceData)))
+            sourceArr = BinaryUtils.ToggleBitInByteArray(sourceArr, CInt(deviceDatas(deviceData)), BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)
             Dim hexData As String = BinaryUtils.ByteArrayToHex(sourceArr, False)
             'This method ensures that the string isn't blank before performing Save operation    
             If Not SaveAndSendDataToDevice(hexData, key, True, False) Then

@@ -75,7 +75,7 @@ Partial Public MustInherit Class BaseController
                     Dim state As Boolean
                     ' Bit numbers count from the right within the converted bytes. This
                     ' ordering is fixed here, while the tree view uses its own BitOrder.
-                    state = GetBitFromByteArray(bpiData, CInt(cbxSelIdx(i)), BinaryUtils.BitOrderingEnum.RightToLeft)
+                    state = GetBitFromByteArray(bpiData, CInt(cbxSelIdx(i)), BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)
 
                     lbx.Items.Add(cbxValues(i), state)
                 Next
@@ -950,7 +950,7 @@ Partial Public MustInherit Class BaseController
 
         ' Reads bit bpi of the AllBitsBitmap hex value with the default bit order of
         ' GetBitFromByteArray. The result is 1 for set and 0 otherwise.
-        If BinaryUtils.GetBitFromByteArray(BinaryUtils.HexToByteArray(sp, startPos), bpi) Then
+        If BinaryUtils.GetBitFromByteArray(BinaryUtils.HexToByteArray(sp, startPos), bpi, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight) Then
             Return 1
         End If
 
@@ -965,7 +965,7 @@ Partial Public MustInherit Class BaseController
     ''' <returns></returns>
     ''' <remarks></remarks>
     Protected Function GetBpiValue(ByVal data() As Byte, ByVal bpi As Integer) As Integer
-        If BinaryUtils.GetBitFromByteArray(data, bpi) Then
+        If BinaryUtils.GetBitFromByteArray(data, bpi, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight) Then
             Return 1
         End If
 
@@ -987,7 +987,7 @@ Partial Public MustInherit Class BaseController
 
     Protected Overridable Sub DisplayFunctionDisabledMessage()
         ' FDApp must be set before this runs; otherwise _fdApp is Nothing and this throws.
-        View.ShowFunctionDisabledMessage(_fdApp.FunctionDisabled)
+        View.ShowFunctionDisabledMessage(_fdApp.DeviceNameWithApplication())
     End Sub
 
 #Region "FunctionDisabled and FunctionDisabledMask Using FDApp Methods"
@@ -1065,7 +1065,7 @@ Partial Public MustInherit Class BaseController
 
     Protected ReadOnly Property IsPartialAutoGen As Boolean
         Get
-            Return IsAutoGen And Not TypeOf (Me.View) Is AutoGenLibrary.IView
+            Return IsAutoGen And Not TypeOf (Me.View) Is IView
         End Get
     End Property
 

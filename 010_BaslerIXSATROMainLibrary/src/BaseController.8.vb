@@ -529,13 +529,13 @@ End Sub
     Protected Delegate Sub SetTopDelegate(ByVal controls() As Control, ByVal dependentCtl As Control, ByVal gapSize As Integer)
     Protected Delegate Sub SetToMaxWidthDelegate(ByVal controls() As Control)
 
-Protected Delegate Sub AppConnectionCreatedEventHandler()
-Protected Delegate Sub AppConnectionDestroyedEventHandler()
-Protected Delegate Sub AppStyleNumberChangedEventHandler(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum)
+Public Delegate Sub AppConnectionCreatedEventHandler()
+Public Delegate Sub AppConnectionDestroyedEventHandler()
+Public Delegate Sub AppStyleNumberChangedEventHandler(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum)
 Private Delegate Sub AutoScrollPositionDelegate(ByVal p As Point)
 Public Delegate Sub BeforeViewUpdatedEventHandler()
 Public Delegate Sub BeginInitUpdateAllControlsEventHandler()
-Protected Delegate Sub BeginRefreshElementAttributeEventHandler(ByVal ctl As INumericControl)
+Public Delegate Sub BeginRefreshElementAttributeEventHandler(ByVal ctl As INumericControl)
 Public Delegate Sub BeginUpdateAllControlsEventHandler()
 
 Public Enum ControlState As Integer
@@ -547,7 +547,7 @@ Public Delegate Sub ControlsUpdatedEventHandler(ByVal initializedState As Boolea
 Public Delegate Sub EndInitUpdateAllControlsEventHandler()
 Public Delegate Sub EndUpdateAllControlsEventHandler()
 Public Delegate Sub InitViewUpdatedEventHandler()
-Protected Delegate Sub InitializeObjEditorEventHandler()
+Public Delegate Sub InitializeObjEditorEventHandler()
 
 ''' <summary>
 ''' Values are bit flags and combine. DNP Or Modbus equals 3.
@@ -566,7 +566,7 @@ Protected Delegate Sub SetControlValueDelegate(ByVal workObject As ScreenObjectC
 Protected Delegate Sub SetCtlEnabledStateEventHandler(ByVal ctl As Control)
 Protected Delegate Sub SetupDelegate(ByVal ctl As Control)
 Protected Delegate Sub SetupResizingParentControlDelegate(ByVal ctl As Control, ByVal actualUpdateMethod As SetupDelegate)
-Protected Delegate Sub UpdateOtherControlEventHandler(ByVal ctl As Control)
+Public Delegate Sub UpdateOtherControlEventHandler(ByVal ctl As Control)
 Private Delegate Sub UpdateResizingContainerDelegate(ByVal ctl As Control, ByVal actualUpdateMethod As SetupDelegate)
 Public Delegate Sub ViewUpdatedEventHandler()
 

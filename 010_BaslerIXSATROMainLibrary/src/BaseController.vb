@@ -11,20 +11,7 @@ Partial Public MustInherit Class BaseController
 
 #Region "Events"
 #Region "Delegates"
-    Protected Delegate Sub BeginRefreshElementAttributeEventHandler(sender As Object, element As System.Xml.XmlElement, control As Control, handler As ElementAttributeEventHandler)
-
-    Protected Delegate Sub InitializeObjEditorEventHandler(sender As Object, ctl As ObjEditControl)
-
-    Protected Delegate Sub SetCtlEnabledStateEventHandler()
-
-    'if a control changes iin one controller, this may require an update of a control in another controller
-    Public Delegate Sub UpdateOtherControlEventHandler(sender As Object, controlName As String)
-
-    Protected Delegate Sub AppConnectionCreatedEventHandler(sender As Object, e As EventArgs)
-
-    Protected Delegate Sub AppConnectionDestroyedEventHandler(sender As Object, e As EventArgs)
-
-    Protected Delegate Sub AppStyleNumberChangedEventHandler(sender As Object, e As EventArgs)
+    ' The event delegates are declared in BaseController.8.vb.
 #End Region
 
     Protected Event SetCtlEnabledState As SetCtlEnabledStateEventHandler
@@ -35,9 +22,9 @@ Partial Public MustInherit Class BaseController
     'serialized to the UI. Consequently, a form that takes a while to load will load like a BaseEditForm,
     'and an initializing screen won't be needed.
     ''' <summary>Called by UpdateAllControls before it takes any action </summary>
-    Public Event BeginUpdateAllControls()
+    Public Event BeginUpdateAllControls As BeginUpdateAllControlsEventHandler
     ''' <summary>Called by UpdateAllControls after it is completely finished, but before IsBusy is reset to False.</summary>
-    Public Event ControlsUpdated()
+    Public Event ControlsUpdated As ControlsUpdatedEventHandler
 
 #End Region
 
@@ -365,23 +352,23 @@ Partial Public MustInherit Class BaseController
 #Region "Partitioned Events"
     ' Defined in Legacy controller too
 
-    Public Event BeginInitUpdateAllControls()
+    Public Event BeginInitUpdateAllControls As BeginInitUpdateAllControlsEventHandler
 
-    Public Event EndUpdateAllControls()
+    Public Event EndUpdateAllControls As EndUpdateAllControlsEventHandler
 
-    Public Event EndInitUpdateAllControls()
+    Public Event EndInitUpdateAllControls As EndInitUpdateAllControlsEventHandler
 #End Region
 
 #Region "AutoGen Events"
 
     ''' <summary>BaseController, Controller, LegacyEditController raise this event</summary>
-    Public Event BeforeViewUpdated()
+    Public Event BeforeViewUpdated As BeforeViewUpdatedEventHandler
 
     ''' <summary>Controller raises this event, BaseController Handles it, and calls SetUpUI()</summary>
-    Public Event ViewUpdated() ' View is Soc, Dfr, Com, Mdl, ...
+    Public Event ViewUpdated As ViewUpdatedEventHandler ' View is Soc, Dfr, Com, Mdl, ...
 
     ''' <summary>Controller raises this event, BaseController Handles it, and calls SetUpUI()</summary>
-    Public Event InitViewUpdated() ' View is Soc, Dfr, Com, Mdl, ...
+    Public Event InitViewUpdated As InitViewUpdatedEventHandler ' View is Soc, Dfr, Com, Mdl, ...
 
 #End Region
 

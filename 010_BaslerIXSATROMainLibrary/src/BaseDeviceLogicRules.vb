@@ -157,7 +157,7 @@ Public MustInherit Class BaseDeviceLogicRules
     ''' _app is assigned before the cast. If app does not implement IFunctionDisabledApp,
     ''' DirectCast throws and the logic data is not loaded.
     ''' </summary>
-    Public Overridable Sub Initialize(app As IApplication) Implements IDeviceLogicRules.Initialize
+    Public Overridable Sub Initialize(app As IApplication)
         _app = app
         _fdApp = DirectCast(app, IFunctionDisabledApp)
         LoadLogicDataFromSettingsFile()
@@ -419,7 +419,7 @@ Public MustInherit Class BaseDeviceLogicRules
 
                 ' Every branch's result is passed through this lookup, including custom and
                 ' translated names.
-                allSettingsName = _app.GetDescFromSettingNameRef(allSettingsName)
+                allSettingsName = _app.GetDescFromSettingNameRef(allSettingsName, SettingsCollection.SettingCollectionTypeEnum.SettingsFile)
 
                 logicUserSettings.UpdateLogicUserSetting(logicUserSetting.LogicStringID, allSettingsName)
 

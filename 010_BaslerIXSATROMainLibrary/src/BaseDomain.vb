@@ -16,7 +16,7 @@ Imports System.IO
 ''' </summary>
 ''' <remarks></remarks>
 Public MustInherit Class BaseDomain
-    Implements IApplication, IDeviceConnection, ISimpleConnectMethods
+    Implements IApplication, IDeviceConnection, ISimpleConnectMethods, ISetRulesMethods, ILogicObjectMethods
 
     Public Event ConnectingToDevice() Implements IApplication.ConnectingToDevice
     Public Event ConnectionCreated(e As ConnectedEventArgs) Implements IApplication.ConnectionCreated
@@ -79,13 +79,22 @@ Public MustInherit Class BaseDomain
     Private Const MAIN_LIB_NAMESPACE As String = "Basler.IXSATRO.MainLibrary"
 
     Protected MustOverride ReadOnly Property MainMDIViewController As IMainMDIViewController
-    Public MustOverride ReadOnly Property UseLanguageInfo(Optional forceRead As Boolean = False) As Boolean
-    Public MustOverride ReadOnly Property UseFontInfo(Optional forceRead As Boolean = False) As Boolean
+    Public MustOverride ReadOnly Property UseLanguageInfo(Optional forceRead As Boolean = False) As Boolean Implements IApplication.UseLanguageInfo
+    Public MustOverride ReadOnly Property UseFontInfo(Optional forceRead As Boolean = False) As Boolean Implements IApplication.UseFontInfo
     Protected MustOverride Sub InitVersionInfo()
     Protected MustOverride Sub InitSecurity()
     Protected MustOverride Sub InitAppSpecificTests()
     Protected MustOverride Sub InitRules()
     Protected MustOverride Sub DestroyObjects()
+    Public MustOverride ReadOnly Property ProgramData As IProgramData Implements IApplication.ProgramData
+    Public MustOverride ReadOnly Property Security As ISecurity Implements IApplication.Security
+    Public MustOverride ReadOnly Property CustomAppRules As ICustomAppRules Implements IApplication.CustomAppRules
+    Public MustOverride ReadOnly Property DatabaseStrings As IDatabaseStrings Implements IApplication.DatabaseStrings
+    Public MustOverride ReadOnly Property DeviceIDSettingName As String Implements IApplication.DeviceIDSettingName
+    Public MustOverride ReadOnly Property NUM_SETTING_GROUPS As Integer Implements IApplication.NUM_SETTING_GROUPS
+    Public MustOverride ReadOnly Property MaxTxPacketSize As Integer Implements IApplication.MaxTxPacketSize
+    Public MustOverride ReadOnly Property Version As VersionUtils.BaslerVersion Implements IApplication.Version
+    Public MustOverride ReadOnly Property SystemUnits(Optional settingType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As IApplication.SystemUnitModes Implements IApplication.SystemUnits
 
     Public Event FactoryDefaultChange(supportsLoadFactoryDefaults As Boolean, unitHasFactoryDefaults As Boolean, connectionState As Boolean)
 
@@ -306,7 +315,7 @@ Public MustInherit Class BaseDomain
         End Set
     End Property
 
-    Public Overridable Function GetRealTimeCCData() As DeviceCCData
+    Public Overridable Function GetRealTimeCCData() As DeviceCCData Implements IApplication.GetRealTimeCCData
         Return ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.RealTime)
     End Function
 
@@ -340,13 +349,13 @@ Public MustInherit Class BaseDomain
     ''' <param name="styleNumber">Style number offered by the device</param>
     ''' <returns>Application option value</returns>
     ''' <remarks>Returns a multi-character wildcard by default.</remarks>
-    Public Overridable ReadOnly Property ApplicationOption(styleNumber As String) As String Implements ISetRulesMethods.ApplicationOption
+    Public Overridable ReadOnly Property ApplicationOption(styleNumber As String) As String Implements ISetRulesMethods.ApplicationOption, IApplication.ApplicationOption
         Get
             Return "*"
         End Get
     End Property
 
-    Public Overridable ReadOnly Property CheckBootCCOnFirmwareUpload As Boolean Implements ISetRulesMethods.CheckBootCCOnFirmwareUpload
+    Public Overridable ReadOnly Property CheckBootCCOnFirmwareUpload As Boolean Implements ISetRulesMethods.CheckBootCCOnFirmwareUpload, IApplication.CheckBootCCOnFirmwareUpload
         Get
             Return False
         End Get
@@ -394,7 +403,7 @@ Public MustInherit Class BaseDomain
     End Property
     Private _autoGenControllers As New AutoGenControllerCollection
 
-    Public ReadOnly Property MainShellVersion As String
+    Public ReadOnly Property MainShellVersion As String Implements IApplication.MainShellVersion
         Get
             Dim version As String = String.Empty
             RaiseEvent GetMainShellVersion(version)
@@ -460,19 +469,19 @@ Public MustInherit Class BaseDomain
     End Property
     Protected _specialRTThreadDelaysMs As New System.Collections.Generic.Dictionary(Of Communications.IConnection.ConnectionMethod, Integer)
 
-    Public Overridable ReadOnly Property StationIDSettingName As String
+    Public Overridable ReadOnly Property StationIDSettingName As String Implements IApplication.StationIDSettingName
         Get
             Return "**NA**"
         End Get
     End Property
 
-    Public Overridable ReadOnly Property UserIDSettingName As String
+    Public Overridable ReadOnly Property UserIDSettingName As String Implements IApplication.UserIDSettingName
         Get
             Return "**NA**"
         End Get
     End Property
 
-    Public Overridable ReadOnly Property PrintInLandscape As Boolean
+    Public Overridable ReadOnly Property PrintInLandscape As Boolean Implements IApplication.PrintInLandscape
         Get
             Dim cultureName = System.Threading.Thread.CurrentThread.CurrentUICulture.Name
             ' UICulture names are compared exactly, so only neutral cultures match. "de"
@@ -481,7 +490,7 @@ Public MustInherit Class BaseDomain
         End Get
     End Property
 
-    Public Overridable ReadOnly Property SuppressedMessages As StringBuilder
+    Public Overridable ReadOnly Property SuppressedMessages As StringBuilder Implements IApplication.SuppressedMessages
         Get
             ' The builder is created on first access. After Destroy clears it, the next access
             ' creates a new one.
@@ -509,7 +518,7 @@ Public MustInherit Class BaseDomain
         RaiseEvent FactoryDefaultChange(SupportsLoadFactoryDefaults, UnitHasFactoryDefaults, IsConnected)
     End Sub
 
-    Public Overridable Sub RefreshActiveSettingsScreen(ByVal logicDataChanged As Boolean, ByVal settingGroupChanged As Boolean)
+    Public Overridable Sub RefreshActiveSettingsScreen(ByVal logicDataChanged As Boolean, ByVal settingGroupChanged As Boolean) Implements IApplication.RefreshActiveSettingsScreen
         Using log.VerboseCall()
             ' If there is no active view, just clear the screen object cache and return.
             If ActiveView Is Nothing Then
@@ -574,7 +583,7 @@ Public MustInherit Class BaseDomain
         Next
     End Sub
 
-    Public Overridable Sub ProcessShellCommand(command As ShellCommands.Command, Optional e As CancelEventArgs = Nothing)
+    Public Overridable Sub ProcessShellCommand(command As ShellCommands.Command, Optional e As CancelEventArgs = Nothing) Implements IApplication.ProcessShellCommand
         Try
             StartProcessShellCommand()
 
@@ -695,11 +704,11 @@ Public MustInherit Class BaseDomain
         End If
     End Sub
 
-    Public Overridable Function AllowMultipleFirmwareFileSelection(ByRef fileFilter As String()) As Boolean Implements ISetRulesMethods.AllowMultipleFirmwareFileSelection
+    Public Overridable Function AllowMultipleFirmwareFileSelection(ByRef fileFilter As String()) As Boolean Implements ISetRulesMethods.AllowMultipleFirmwareFileSelection, IApplication.AllowMultipleFirmwareFileSelection
         Return True
     End Function
 
-    Public Sub SaveRTSetting(settingName As String, newData As String)
+    Public Sub SaveRTSetting(settingName As String, newData As String) Implements IApplication.SaveRTSetting
         SaveSetting(settingName, newData, SettingsCollection.SettingCollectionTypeEnum.RealTime)
     End Sub
 
@@ -709,7 +718,7 @@ Public MustInherit Class BaseDomain
     ''' know goes to the settings file as ProgramCCData, which the private SaveSetting stores as
     ''' plain text.
     ''' </summary>
-    Public Sub SaveSetting(settingName As String, newData As String)
+    Public Sub SaveSetting(settingName As String, newData As String) Implements IApplication.SaveSetting
         Dim workSettingName As SettingNameCollection.SettingName = Nothing
 
         If Dac.SettingNames.TryGetValue(settingName, workSettingName) Then
@@ -726,7 +735,7 @@ Public MustInherit Class BaseDomain
         End If
     End Sub
 
-    Public Sub SaveSetting(ByVal settingName As String, ByVal newData As String, ByVal dataType As SettingsCollection.SettingCollectionTypeEnum)
+    Public Sub SaveSetting(ByVal settingName As String, ByVal newData As String, ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) Implements IApplication.SaveSetting
         Dim workSettingName As SettingNameCollection.SettingName = Nothing
 
         If Dac.SettingNames.TryGetValue(settingName, workSettingName) Then
@@ -739,17 +748,17 @@ Public MustInherit Class BaseDomain
         End If
     End Sub
 
-    Public Sub SaveSettingByKey(settingKey As String, newData As String)
+    Public Sub SaveSettingByKey(settingKey As String, newData As String) Implements IApplication.SaveSettingByKey
         Dim settingName As String = GetSettingName(settingKey)
         SaveSetting(settingName, newData)
     End Sub
 
-    Public Sub SaveSettingByKey(settingKey As String, newData As String, dataType As SettingsCollection.SettingCollectionTypeEnum)
+    Public Sub SaveSettingByKey(settingKey As String, newData As String, dataType As SettingsCollection.SettingCollectionTypeEnum) Implements IApplication.SaveSettingByKey
         Dim settingName As String = GetSettingName(settingKey)
         SaveSetting(settingName, newData, dataType)
     End Sub
 
-    Public Sub NotifySettingControlHasFocus(info As SettingInfoController.SettingInfo)
+    Public Sub NotifySettingControlHasFocus(info As SettingInfoController.SettingInfo) Implements IApplication.NotifySettingControlHasFocus
         RaiseEvent SettingControlHasFocus(info)
     End Sub
 
@@ -757,7 +766,7 @@ Public MustInherit Class BaseDomain
     ''' This is used to test the introduced new CommonKeys which are not yet implemented in the database setting file. 
     ''' This is a printout and does not have right/wrong action.
     ''' </summary>
-    Public Sub CheckCommonKeys()
+    Public Sub CheckCommonKeys() Implements IApplication.CheckCommonKeys
         Try
             ' The DirectCast requires the concrete CommonKeys type. Any other ICommonKeys
             ' implementation is logged by the outer Catch.
@@ -781,7 +790,7 @@ Public MustInherit Class BaseDomain
         End Try
     End Sub
 
-    Public Sub NotifyAllSettingsDownloadComplete(success As Boolean)
+    Public Sub NotifyAllSettingsDownloadComplete(success As Boolean) Implements IApplication.NotifyAllSettingsDownloadComplete
         RaiseEvent AllSettingsDownloadComplete(success)
     End Sub
     ''' <summary>
@@ -795,7 +804,7 @@ Public MustInherit Class BaseDomain
     ''' <summary>
     ''' The base class has no logic rules and returns Nothing.
     ''' </summary>
-    Public Overridable Function GetDeviceLogicRules() As IDeviceLogicRules
+    Public Overridable Function GetDeviceLogicRules() As IDeviceLogicRules Implements IApplication.GetDeviceLogicRules
 
         Return Nothing
 
@@ -900,7 +909,7 @@ Public MustInherit Class BaseDomain
         Return settingValue
     End Function
 
-    Public Function GetSettingValueByKey(settingKey As String) As String
+    Public Function GetSettingValueByKey(settingKey As String) As String Implements IApplication.GetSettingValueByKey
         Dim settingName As String
         Dim settingValue As String
 
@@ -937,7 +946,7 @@ Public MustInherit Class BaseDomain
         Return GetSettingValue(rtSettingName, SettingsCollection.SettingCollectionTypeEnum.RealTime)
     End Function
 
-    Public Function GetRTSettingValueByKey(ByVal settingKey As String) As String
+    Public Function GetRTSettingValueByKey(ByVal settingKey As String) As String Implements IApplication.GetRTSettingValueByKey
         Dim settingName As String
         Dim settingValue As String
 
@@ -973,7 +982,7 @@ Public MustInherit Class BaseDomain
         Return settingValues
     End Function
 
-    Public Function GetSettingValueByControl(ByVal viewName As String, ByVal controlName As String, viewNameSuffix As String, Optional ByVal valueWhenNotFound As String = "") As String
+    Public Function GetSettingValueByControl(ByVal viewName As String, ByVal controlName As String, viewNameSuffix As String, Optional ByVal valueWhenNotFound As String = "") As String Implements IApplication.GetSettingValueByControl
         Dim value As String
         Dim screenObj As ScreenObjectCollection.ScreenObjectItem = GetScreenObject(viewName, controlName, viewNameSuffix)
 
@@ -1057,11 +1066,11 @@ Public MustInherit Class BaseDomain
         Return _dac.ScreenObjects(objectID, Me.ActiveCCData)(vbNullString).Increment.ToString
     End Function
 
-    Public Function GetComboProgramString(settingKey As String, Optional isRTSetting As Boolean = False) As String
+    Public Function GetComboProgramString(settingKey As String, Optional isRTSetting As Boolean = False) As String Implements IApplication.GetComboProgramString
         Return GetComboProgramString(settingKey, Me.ActiveCCData, isRTSetting)
     End Function
 
-    Public Function GetComboProgramString(settingKey As String, ccData As DeviceCCData, Optional isRTSetting As Boolean = False) As String
+    Public Function GetComboProgramString(settingKey As String, ccData As DeviceCCData, Optional isRTSetting As Boolean = False) As String Implements IApplication.GetComboProgramString
         ' Get a virgin ScreenObject that has not yet been restricted for App or StyleNumber
         Dim objectID As String = Dac.SettingKeys(settingKey).ObjectId
         ' The object comes from the DAC before any App or StyleNumber changes, and it is
@@ -1086,7 +1095,7 @@ Public MustInherit Class BaseDomain
         Return GetComboProgramString(workObject, settingValue, isRTSetting)
     End Function
 
-    Public Function GetComboProgramString(workObject As ScreenObjectCollection.ScreenObjectItem, Optional ByVal isRTSetting As Boolean = False) As String
+    Public Function GetComboProgramString(workObject As ScreenObjectCollection.ScreenObjectItem, Optional ByVal isRTSetting As Boolean = False) As String Implements IApplication.GetComboProgramString
         ' Load the setting data based on whether the WorkObject came from a realtime setting or not.
         Dim settingValue As String = String.Empty
         If isRTSetting Then
@@ -1106,13 +1115,13 @@ Public MustInherit Class BaseDomain
     ''' i of the other. The first exact string match on the device value wins. No match returns
     ''' String.Empty.
     ''' </summary>
-    Public Function GetComboProgramString(workObject As ScreenObjectCollection.ScreenObjectItem, settingValue As String, Optional isRTSetting As Boolean = False) As String
+    Public Function GetComboProgramString(workObject As ScreenObjectCollection.ScreenObjectItem, settingValue As String, Optional isRTSetting As Boolean = False) As String Implements IApplication.GetComboProgramString
         Dim dataIdx As Integer = 0
         For Each dat As String In workObject.ComboDeviceData
             If dat = settingValue Then
                 ' We found our data value, now lets find the corresponding program value.
                 ' The program value at this same index
-                Dim tempString As String = workObject.ComboProgramData.Item(dataIdx)
+                Dim tempString As String = workObject.ComboProgramData(dataIdx)
                 ' The program text may itself be a setting-name reference, so it is resolved
                 ' against the same collection type the value came from.
                 If isRTSetting Then
@@ -1130,7 +1139,7 @@ Public MustInherit Class BaseDomain
         Return String.Empty
     End Function
 
-    Public Overridable Function GetDescFromSettingNameRef(settingNameRef As String, dataType As SettingsCollection.SettingCollectionTypeEnum) As String
+    Public Overridable Function GetDescFromSettingNameRef(settingNameRef As String, dataType As SettingsCollection.SettingCollectionTypeEnum) As String Implements IApplication.GetDescFromSettingNameRef
         Return SettingNameParser.GetDescFromSettingNameRef(Me, settingNameRef, dataType)
     End Function
 
@@ -1159,7 +1168,7 @@ Public MustInherit Class BaseDomain
         Return _dac.SettingsFileData.SettingsFileInfo.IsNewFile
     End Function
 
-    Public Sub CreateNewFile(Optional customDefaultTableName As String = "**EMPTY**")
+    Public Sub CreateNewFile(Optional customDefaultTableName As String = "**EMPTY**") Implements IApplication.CreateNewFile
         ' Defaults are reloaded before the new file is started.
         Me._dac.ReloadDefaults(Me.DatabaseFileNamenPath, Me.IsConnected, customDefaultTableName)
         Me._dac.SettingsFileData.SettingsFileInfo.StartNewFile()
@@ -1251,7 +1260,7 @@ Public MustInherit Class BaseDomain
     ''' <returns></returns>
     ''' <remarks></remarks>
     <DebuggerStepThrough()>
-    Public Overridable Function CreateView(viewName As String) As BaseView
+    Public Overridable Function CreateView(viewName As String) As BaseView Implements IApplication.CreateView
         Dim view As Runtime.Remoting.ObjectHandle
 
         Try
@@ -1290,7 +1299,7 @@ Public MustInherit Class BaseDomain
     ''' <returns></returns>
     ''' <remarks></remarks>
     <DebuggerStepThrough()>
-    Public Overridable Function CreateMeterView(viewName As String) As BaseMeterView
+    Public Overridable Function CreateMeterView(viewName As String) As BaseMeterView Implements IApplication.CreateMeterView
         Dim view As Runtime.Remoting.ObjectHandle
 
         Try
@@ -1506,7 +1515,7 @@ Public MustInherit Class BaseDomain
         RegisteredMeterController.UnRegisterMeteringView(controller)
     End Sub
 
-    Public Overridable Function GetRTThreadTimeoutMsec(connMethod As Communications.IConnection.ConnectionMethod) As Integer
+    Public Overridable Function GetRTThreadTimeoutMsec(connMethod As Communications.IConnection.ConnectionMethod) As Integer Implements IApplication.GetRTThreadTimeoutMsec
         'When overridden in the applibrary use case of connMethod values otherwise this value is always returned.
         Return 5000
     End Function
@@ -1799,7 +1808,7 @@ Public MustInherit Class BaseDomain
                 Dac.SettingsFileData = dataFileToUse.SettingsFileData
                 ' Handlers are re-hooked after the swap because the settings collection object
                 ' has changed.
-                Me.UpdateMRUPath(DeviceMRUList.KeyTypes.SettingsFile, dataFileToUse.SettingsFileData.SettingsFileInfo.SettingsFilePath)
+                Me.UpdateMRUPath(DeviceMRUList.KeyTypes.SettingFiles, dataFileToUse.SettingsFileData.SettingsFileInfo.SettingsFilePath)
                 ' This is set only on the valid-file path and never reset to False, so on any
                 ' other path the caller's value stays as it was.
                 dataFileIsValid = True
@@ -1852,11 +1861,11 @@ Public MustInherit Class BaseDomain
             Dim success As Boolean = ShellCommands.SaveSettingsFileAs(_dac.SettingsFileData, _
                                                                       ProgramData.DataFileVersion, _
                                                                       cancel, _
-                                                                      Me.GetMRUPath(DeviceMRUList.KeyTypes.SettingsFile))
+                                                                      Me.GetMRUPath(DeviceMRUList.KeyTypes.SettingFiles))
             If success Then
                 SetMainFormCaption()
                 RaiseEvent UpdateMRUList(_dac.SettingsFileData.SettingsFileInfo.SettingsFile)
-                Me.UpdateMRUPath(DeviceMRUList.KeyTypes.SettingsFile, Path.GetDirectoryName(_dac.SettingsFileData.SettingsFileInfo.SettingsFile))
+                Me.UpdateMRUPath(DeviceMRUList.KeyTypes.SettingFiles, Path.GetDirectoryName(_dac.SettingsFileData.SettingsFileInfo.SettingsFile))
                 log.Info("Successfully Saved Settings File")
             End If
 
@@ -1876,7 +1885,7 @@ Public MustInherit Class BaseDomain
                 If success Then
                     SetMainFormCaption()
                     RaiseEvent UpdateMRUList(_dac.SettingsFileData.SettingsFileInfo.SettingsFile)
-                    Me.UpdateMRUPath(DeviceMRUList.KeyTypes.SettingsFile, Path.GetDirectoryName(_dac.SettingsFileData.SettingsFileInfo.SettingsFile))
+                    Me.UpdateMRUPath(DeviceMRUList.KeyTypes.SettingFiles, Path.GetDirectoryName(_dac.SettingsFileData.SettingsFileInfo.SettingsFile))
                     log.Info("Successfully Saved Settings File")
                 End If
             End If
@@ -2011,7 +2020,7 @@ Public MustInherit Class BaseDomain
             .CheckFileExists = True
 
             Using fd As OpenFileDialog = openFileDialog1
-                fd.InitialDirectory = Me.GetMRUPath(DeviceMRUList.KeyTypes.SettingsFile)
+                fd.InitialDirectory = Me.GetMRUPath(DeviceMRUList.KeyTypes.SettingFiles)
                 If fd.ShowDialog = DialogResult.Cancel Then Return False
                 filename = fd.FileName
             End Using
@@ -2081,7 +2090,7 @@ Public MustInherit Class BaseDomain
             Me.InitializeSettingCollectionHandlers()
             ' The folder of the opened file is stored as the next starting folder for settings
             ' files.
-            Me.UpdateMRUPath(DeviceMRUList.KeyTypes.SettingsFile, Path.GetDirectoryName(_dac.SettingsFileData.SettingsFileInfo.SettingsFile))
+            Me.UpdateMRUPath(DeviceMRUList.KeyTypes.SettingFiles, Path.GetDirectoryName(_dac.SettingsFileData.SettingsFileInfo.SettingsFile))
 
             SetMainFormCaption()
 
@@ -2153,7 +2162,7 @@ Public MustInherit Class BaseDomain
     ''' </summary>
     Protected Overridable Sub OpenFileAsText()
         Dim filename As String = ""
-        FileUtils.OpenTextFileAndDisplay(filename, True, Nothing, False, GetMRUPath(DeviceMRUList.KeyTypes.CSVFile))
+        FileUtils.OpenTextFileAndDisplay(filename, True, Nothing, False, GetMRUPath(DeviceMRUList.KeyTypes.MiscellaneousFiles))
 
     End Sub
 
@@ -2453,7 +2462,7 @@ Public MustInherit Class BaseDomain
         _serviceManager.DoDelayWithSleepOption(500, False)
 
         ' The 500 ms delay above runs before the package controller is launched.
-        _serviceManager.FileTransferManager.LaunchPackageController(BasePackageController2.PackageModes.UpgradeStyleNumber)
+        _serviceManager.FileTransferManager.LaunchPackageController(BasePackageController2.PackageModes.StyleUpgrade)
 
     End Sub
 
@@ -2488,7 +2497,7 @@ Public MustInherit Class BaseDomain
             ' Allow a little delay - for some cases the firmware transfer could fail
             _serviceManager.DoDelayWithSleepOption(500, False)
 
-            _serviceManager.FileTransferManager.LaunchPackageController(BasePackageController2.PackageModes.UploadStyleNumber)
+            _serviceManager.FileTransferManager.LaunchPackageController(BasePackageController2.PackageModes.Firmware)
 
         End If
 
@@ -3053,7 +3062,7 @@ Public MustInherit Class BaseDomain
 
                                     For i As Integer = 0 To .ComboDeviceData.Length - 1
                                         If si.Data = .ComboDeviceData(i) Then
-                                            exportTextStr = .ComboProgramData.Item(i)
+                                            exportTextStr = .ComboProgramData(i)
                                             Exit For
                                         End If
                                     Next
@@ -3096,7 +3105,7 @@ Public MustInherit Class BaseDomain
                                                String.Format("{0}|*.csv", filter), _
                                                1, _
                                                title, _
-                                               Me.GetMRUPath(DeviceMRUList.KeyTypes.CSVFile), _
+                                               Me.GetMRUPath(DeviceMRUList.KeyTypes.MiscellaneousFiles), _
                                                suppressMessages, _
                                                exportDefaultExtension)
 
@@ -3173,7 +3182,7 @@ Public MustInherit Class BaseDomain
         DeviceMRUList.UpdateMRUPath(ProgramData.DeviceName, type, path)
     End Sub
 
-    Public Overridable Function EnableAllMeteringControls() As Boolean
+    Public Overridable Function EnableAllMeteringControls() As Boolean Implements IApplication.EnableAllMeteringControls
         Return False
     End Function
 

@@ -7,7 +7,6 @@ Imports Basler.IXSATRO.LogicLibrary.LogicDescriptionList
 Imports Basler.Utilities
 Imports Basler.IXSATRO.DataLibrary
 Imports Basler.IXSATRO.LogicLibrary
-Imports Basler.IXSATRO.LogicLibrary.ILogicCompiler
 Imports Basler.IXSATRO.LogicLibrary.XMLLogicFileRoutines
 Imports Basler.DeviceDataLibrary
 Imports System.Windows.Forms
@@ -116,7 +115,7 @@ Public MustInherit Class BaseLogicRules : Inherits BaseSettingsController : Impl
 	''' Saves the logic library settings into the settings collection.
 	''' </summary>
 	''' <param name="settings">Settings collection object.</param>
-	Public Sub SaveLogicLibrarySettings(ByVal settings As SettingsCollection)
+	Public Sub SaveLogicLibrarySettings(ByVal settings As SettingsCollection) Implements IlogicRoutines.SaveLogicLibrarySettings
 		Dim item As SettingsCollection.SettingItem
 		' Each item is written under its own name. Descriptions are refreshed afterwards so they
 		' show the new values.
@@ -128,9 +127,20 @@ Public MustInherit Class BaseLogicRules : Inherits BaseSettingsController : Impl
 	End Sub
 
 
-	Protected Overridable Function UpdateLogicLibraryFile() As Boolean
+	Protected Overridable Function UpdateLogicLibraryFile() As Boolean Implements ILogicLibraryUpdater.UpdateLogicLibraryFile
 		Return True
 	End Function
+
+	''' <summary>Device rules adjust the logic elements (names, availability) after a logic load.</summary>
+	Protected Overridable Sub UpdateLogicElements(ByVal logicElements As LogicElementList)
+	End Sub
+
+	''' <summary>Device rules adjust the device logic variables after a logic load.</summary>
+	Protected Overridable Sub UpdateLogicVariables(ByVal logicVariables As DeviceLogicVariableList)
+	End Sub
+
+	''' <summary>The logic library file of the device (each device's rules name it).</summary>
+	Protected MustOverride Function GetLogicLibraryFileName() As String Implements IlogicRoutines.GetLogicLibraryFileName
 
 	Private Sub UpdateLogicLibrarySetting(ByVal setting As LogicLibraryUserSetting, _
 								   ByVal settingName As String)
@@ -235,8 +245,7 @@ Public MustInherit Class BaseLogicRules : Inherits BaseSettingsController : Impl
 	''' <returns></returns>
 	''' <remarks></remarks>
 	Public Function GetLastMRUPath() As String Implements IlogicRoutines.GetLastMRUPath
-		' Throws InvalidCastException if App is not a BaseDomain.
-		Return CType(Me.App, BaseDomain).LastMRUPath(DeviceMRUList.keyTypes.All)
+		Return Me.App.GetMRUPath(DeviceMRUList.keyTypes.LogicLibraryFiles)
 	End Function
 
 	''' <summary>
@@ -245,8 +254,7 @@ Public MustInherit Class BaseLogicRules : Inherits BaseSettingsController : Impl
 	''' </summary>
 	''' <remarks></remarks>
 	Public Sub UpdateDeviceMRU(ByVal fileName As String) Implements IlogicRoutines.UpdateDeviceMRU
-		' Throws InvalidCastException if App is not a BaseDomain.
-		CType(Me.App, BaseDomain).UpdateDeviceMRU(fileName, DeviceMRUList.keyTypes.All)
+		Me.App.UpdateMRUPath(DeviceMRUList.keyTypes.LogicLibraryFiles, Path.GetDirectoryName(fileName))
 	End Sub
 
 	''' <summary>
@@ -478,6 +486,14 @@ Public MustInherit Class BaseLogicRules : Inherits BaseSettingsController : Impl
 		' Descriptions are refreshed last, after elements and variables are updated.
 		Me.UpdateChangableDescriptions()
 	End Sub
+
+	''' <summary>
+	''' Brings a logic diagram file of an older version up to the current one; device rules that
+	''' changed their logic format override it. True when the file is usable.
+	''' </summary>
+	Protected Overridable Overloads Function UpdateXMLPicFile(ByVal currentVersion As String, ByVal fileName As String) As Boolean
+		Return True
+	End Function
 
 	Protected Overloads Sub UpdateXMLPicFile(ByVal sender As Object, ByVal e As UpdateXMLPicFileEventArgs)
 		' Reports the result of the version update back to LogicSetup through e.Success.

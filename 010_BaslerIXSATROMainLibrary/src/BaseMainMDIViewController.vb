@@ -350,7 +350,7 @@ Public MustInherit Class BaseMainMDIViewController
             ccData = App.ActiveCCData(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.MeteringSetting)
             tree = _mainMDIView.uiMeteringExplorer.uiTreeView
             ApplyDPITreeFixes(tree)
-            _mainMDIView.uiMeteringExplorer.AutoScaleMode = AutoScaleMode.Dpi
+            _mainMDIView.uiMeteringExplorer.AutoScaleMode = Windows.Forms.AutoScaleMode.Dpi
             _mainMDIView.uiMeteringExplorer.Refresh()
         End If
 
@@ -788,10 +788,10 @@ Public MustInherit Class BaseMainMDIViewController
                 ' first, and cancelling that dialog also aborts. No synchronizes straight away
                 ' and overwrites the local settings.
                 Select Case result
-                    Case DialogResult.Cancel
+                    Case Windows.Forms.DialogResult.Cancel
                         activateOnly = True
                         Exit Select
-                    Case DialogResult.Yes
+                    Case Windows.Forms.DialogResult.Yes
                         Dim eIn As New CancelEventArgs
                         _app.ProcessShellCommand(ShellCommands.Command.SaveAs, eIn)
                         activateOnly = eIn.Cancel
@@ -1149,7 +1149,7 @@ Public MustInherit Class BaseMainMDIViewController
     ''' activation instead.
     ''' </summary>
     Private Sub ViewAdded_Handler(ByVal content As IDockContent, viewType As TreeViewCollection.TreeViewLoadType) Handles _mainMDIView.ChildViewAdded
-        Dim key As String = content.DockHandler.Tag.ToString
+        Dim key As String = DirectCast(content, Control).Tag.ToString
 
         log.InfoFormat("{0}.ViewAdded()", DirectCast(content, DockContent).Name)
 
@@ -1165,7 +1165,7 @@ Public MustInherit Class BaseMainMDIViewController
     ''' set back to True afterwards.
     ''' </summary>
     Private Sub ViewActivated_Handler(ByVal content As IDockContent, viewType As TreeViewCollection.TreeViewLoadType) Handles _mainMDIView.ChildViewActivated
-        Dim key As String = content.DockHandler.Tag.ToString
+        Dim key As String = DirectCast(content, Control).Tag.ToString
 
         log.InfoFormat("{0}.ViewActivated()", DirectCast(content, DockContent).Name)
 
@@ -1200,7 +1200,7 @@ Public MustInherit Class BaseMainMDIViewController
     ''' stays valid for the first two calls.
     ''' </summary>
     Private Sub ViewClosed_Handler(ByVal content As IDockContent, viewType As TreeViewCollection.TreeViewLoadType) Handles _mainMDIView.ChildViewClosed
-        Dim key As String = content.DockHandler.Tag.ToString
+        Dim key As String = DirectCast(content, Control).Tag.ToString
         Dim controllers As BaseControllerCollection
 
         If viewType = TreeViewCollection.TreeViewLoadType.Metering Then
@@ -1508,7 +1508,7 @@ Public MustInherit Class BaseMainMDIViewController
     ''' message. Yes saves each dirty view and returns False, with a warning, if any view is
     ''' still dirty afterwards. No returns True without saving.
     ''' </summary>
-    Public Function CheckPendingChanges() As Boolean
+    Public Function CheckPendingChanges() As Boolean Implements IMainMDIViewController.CheckPendingChanges
         Dim allSettingsSaved As Boolean = True
         Dim settingControllerCount As Integer = SettingControllers.Count
         Dim ctlrKeys As List(Of String) = SettingControllers.GetKeys
@@ -1579,7 +1579,7 @@ Public MustInherit Class BaseMainMDIViewController
 
     Private Sub WorkspaceOpenHandler()
         Using wks As New WindowWorkspaceView(WindowWorkspaceView.FormMode.Load, Me, Nothing, Nothing)
-            If wks.ShowDialog <> DialogResult.Cancel Then
+            If wks.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
                 WorkSpaceRestore(wks.WorkSpaceDataFile)
             End If
             wks.Close()
@@ -1639,12 +1639,14 @@ Public MustInherit Class BaseMainMDIViewController
                     Dim metering, settings As MemoryStream
                     metering = Nothing
                     settings = Nothing
-                    If .LogicData(DataLibrary.LogicFileDataElement.LogicFileDestination.USER).PLCCodeValid Then
-                        Dim bytes() As Byte = ZipTools.DecompressByteArray(.LogicData(DataLibrary.LogicFileDataElement.LogicFileDestination.USER).LogicPicFile)
+                    ' A workspace file keeps the metering panel layout in logic slot 0 and the settings
+                    ' panel layout in slot 1 (WindowWorkspaceView).
+                    If .LogicData(0).PLCCodeValid Then
+                        Dim bytes() As Byte = ZipTools.DecompressByteArray(.LogicData(0).LogicPicFile)
                         metering = New MemoryStream(bytes)
                     End If
-                    If .LogicData(DataLibrary.LogicFileDataElement.LogicFileDestination.STARTUP).PLCCodeValid Then
-                        Dim bytes() As Byte = ZipTools.DecompressByteArray(.LogicData(DataLibrary.LogicFileDataElement.LogicFileDestination.STARTUP).LogicPicFile)
+                    If .LogicData(1).PLCCodeValid Then
+                        Dim bytes() As Byte = ZipTools.DecompressByteArray(.LogicData(1).LogicPicFile)
                         settings = New MemoryStream(bytes)
                     End If
 

@@ -191,7 +191,7 @@ Public Class BaseMeterController
       Dim viewTypeToGenerate As AutoGenLibrary.ViewGeneratorFactory.ViewGeneratedType = AutoGenLibrary.ViewGeneratorFactory.ViewGeneratedType.None
       AutoGenLibrary.ViewGeneratorFactory.Create(app.AutoGenViews, View, viewTypeToGenerate, viewType, viewText)
       IsAutoGen = True
-      AutoGenView = TryCast(View, AutoGenLibrary.IView)
+      AutoGenView = TryCast(View, IView)
       View.ControlTable.Init(View)
     Else
       View.ControlTable = New AutoGenLibrary.ControlTable
@@ -286,7 +286,7 @@ Public Class BaseMeterController
     Else
       dataType = SettingsCollection.SettingCollectionTypeEnum.Active
     End If
-    View.ShowFunctionDisabledMessage(message, FDApp(dataType), False)
+    View.ShowFunctionDisabledMessage(message, FDApp.DeviceNameWithApplication(dataType), False)
   End Sub
 
   ''' <summary>
@@ -603,7 +603,7 @@ Public Class BaseMeterController
           Dim tempLedState As Integer = 0
           ' Bit numbers use LeastSignificant ordering, the same as the list box and button
           ' updates.
-          If (BinaryUtils.GetBitFromByteArray(bits, led.Bit, BinaryUtils.BitOrderingEnum.LeastSignificant) = True) Then
+          If (BinaryUtils.GetBitFromByteArray(bits, led.Bit, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight) = True) Then
             tempLedState = 1
           End If
           ' State
@@ -636,7 +636,7 @@ Public Class BaseMeterController
   ''' <param name="workObject"></param>
   ''' <returns></returns>
   Public Function GetBitmappedLEDstate(bitNumber As Integer, workObject As ScreenObjectCollection.ScreenObjectItem) As Boolean
-    Return BinaryUtils.GetBitFromByteArray(GetBitMappedData(workObject), bitNumber, BinaryUtils.BitOrderingEnum.LeastSignificant)
+    Return BinaryUtils.GetBitFromByteArray(GetBitMappedData(workObject), bitNumber, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)
   End Function
 #End Region
 
@@ -1183,7 +1183,7 @@ Public Class BaseMeterController
 
             ' A set bit puts its description at the top and a cleared bit removes it, so the
             ' list shows only the currently active entries.
-            If (BinaryUtils.GetBitFromByteArray(current, RTDBbp, BinaryUtils.BitOrderingEnum.LeastSignificant) = True) Then
+            If (BinaryUtils.GetBitFromByteArray(current, RTDBbp, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight) = True) Then
               meterListBox.InsertItemAtBeginning(description)
             Else
               If (meterListBox.Items.Contains(description) = True) Then
@@ -1310,7 +1310,7 @@ Public Class BaseMeterController
 
         Dim bits As Byte() = GetBitMappedData(workObject)
         Dim buttonState As CustomControls._43Button.ButtonState = CustomControls._43Button.ButtonState.Low
-        If (BinaryUtils.GetBitFromByteArray(bits, bpi, BinaryUtils.BitOrderingEnum.LeastSignificant) = True) Then
+        If (BinaryUtils.GetBitFromByteArray(bits, bpi, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight) = True) Then
           buttonState = CustomControls._43Button.ButtonState.High
         End If
 

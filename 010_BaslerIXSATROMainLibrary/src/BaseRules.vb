@@ -29,7 +29,7 @@ Partial Public MustInherit Class BaseRules
 
 #Region "Properties"
 
-    Public Property App() As IApplication Implements ICustomAppRules.App
+    Public Property App() As IApplication
         Get
             Return _app
         End Get
@@ -59,12 +59,28 @@ Partial Public MustInherit Class BaseRules
     ''' <summary>Initializes the rules</summary>
     ''' <param name="app">Inherited Application Object</param>
     ''' <remarks></remarks>
-    Public Overridable Sub Initialize(ByVal app As IApplication) Implements ICustomAppRules.Initialize
+    Public Overridable Sub Initialize(ByVal app As IApplication)
         Me._app = app
         ' The protocol is taken from the service manager. Initialize must run before any key read,
         ' since those use _proto directly.
         Me._proto = _app.ServiceManager.Protocol
     End Sub
+
+    ''' <summary>Checks the style number against the device before an upload.</summary>
+    Protected MustOverride Function CheckStyleNumber(ByVal status As Utilities.WaitView, ByVal logicUploadOnlyChecks As Boolean) As Boolean
+
+    ''' <summary>Brings the style number of the given collection in line with the device options.</summary>
+    Protected MustOverride Function UpdateStyleNumber(Optional ByVal dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.SettingsData) As Boolean Implements ICustomAppRules.UpdateStyleNumber
+
+    ''' <summary>The logic version that goes with a CC version; by default the CC version itself.</summary>
+    Public Overridable Function GetCompatibleLogicVersion(ByVal activeCCVersion As Integer) As Integer Implements ICustomAppRules.GetCompatibleLogicVersion
+        Return activeCCVersion
+    End Function
+
+    ''' <summary>Whether a node of a checked tree view is shown for the CC data: its CC expression must include it.</summary>
+    Public Overridable Function HMICheckedTreeViewCustomAppRuleCheck(ByVal ccExpression As String, ByVal ccData As DeviceCCData) As Boolean Implements ICustomAppRules.HMICheckedTreeViewCustomAppRuleCheck
+        Return CCIsIncludedInCCField(ccExpression, ccData)
+    End Function
 
     Public Function CCIsIncludedInCCField(ByVal ccExpression As String,
                                           ByVal ccData As DeviceCCData,
@@ -85,16 +101,16 @@ Partial Public MustInherit Class BaseRules
             'Split by , 
             Dim options As String() = ccExpression.Split(","c)
 
-            ' Parts are evaluated left to right and only set result, never read it. Later parts
-            ' therefore win: in "0-10,-3", a CC of 5 ends False because the "-3" part clears
-            ' result without looking at its number.
+            ' Parts are evaluated left to right and later parts win: in "0-10,-3", a CC of 3 ends
+            ' False because the "-3" part excludes it, while a CC of 5 stays True.
             For Each ccPart As String In options
 
                 'See if it begins with a -
                 If (ccPart.IndexOf("-"c) = 0) Then
-                    'this is an exclusion.  we want to expclusions checked first and subsequent statements have prescedence
-                    'adds nothing to the options, but remove all
-                    result = False
+                    'this is an exclusion of the one CC it names; subsequent statements have prescedence
+                    If (ccData.CCValue = CInt(ccPart.Substring(1))) Then
+                        result = False
+                    End If
                 ElseIf (ccPart.IndexOf("+"c) > -1) Then
                     'Convert to Int
                     Dim ccLowVal As Integer = CInt(ccPart.TrimEnd("+"c))
@@ -490,7 +506,7 @@ Partial Public MustInherit Class BaseRules
     End Function
 
     Public Overridable Function GetLangFileUploadMethod(ByVal deviceAppVer As VersionUtils.BaslerVersion) As BasePackageController2.LanguageUploadMethods Implements ICustomAppRules.GetLangFileUploadMethod
-        Return BasePackageController2.LanguageUploadMethods.LanguageString
+        Return BasePackageController2.LanguageUploadMethods.Normal
     End Function
 
     ''' <summary>

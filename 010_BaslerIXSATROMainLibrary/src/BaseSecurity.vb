@@ -281,7 +281,7 @@ Public MustInherit Class BaseSecurity
         Return success
     End Function
 
-    Public Function AccessCheck(ByVal owner As System.Windows.Forms.ContainerControl, ByVal requiredAccess As ISecurity.AccessLevels, ByVal infoMsg As String, Optional ByVal e As DeviceLibrary.RequestEventArgs = Nothing) As Boolean
+    Public Function AccessCheck(ByVal owner As System.Windows.Forms.ContainerControl, ByVal requiredAccess As ISecurity.AccessLevels, ByVal infoMsg As String, Optional ByVal e As DeviceLibrary.RequestEventArgs = Nothing) As Boolean Implements ISecurity.AccessCheck
 
         Dim success As Boolean = True
         Dim promptResult As DialogResult = DialogResult.No
@@ -316,7 +316,7 @@ Public MustInherit Class BaseSecurity
         Return success
     End Function
 
-    Public Function RequiredAccessCheck(ByVal owner As System.Windows.Forms.ContainerControl, ByVal requiredAccess As ISecurity.AccessLevels, Optional ByVal e As DeviceLibrary.RequestEventArgs = Nothing) As Boolean
+    Public Function RequiredAccessCheck(ByVal owner As System.Windows.Forms.ContainerControl, ByVal requiredAccess As ISecurity.AccessLevels, Optional ByVal e As DeviceLibrary.RequestEventArgs = Nothing) As Boolean Implements ISecurity.RequiredAccessCheck
 
         Dim success As Boolean
         Dim alwaysPrompt As Boolean = False
@@ -378,7 +378,7 @@ Public MustInherit Class BaseSecurity
         Return result
     End Function
 
-    Public Function IsSecureKey(ByVal keyAccessLevel As ISecurity.AccessLevels) As Boolean
+    Public Function IsSecureKey(ByVal keyAccessLevel As ISecurity.AccessLevels) As Boolean Implements ISecurity.IsSecureKey
         Dim result As Boolean = True
         If keyAccessLevel <= Port.ActiveAccess Then
             result = True
@@ -511,7 +511,7 @@ Public MustInherit Class BaseSecurity
 
     Public Function PromptAndRequestLogOn(ByVal promptText As String, Optional ByVal e As RequestEventArgs = Nothing,
         Optional ByVal owner As System.Windows.Forms.ContainerControl = Nothing, Optional ByVal userInfo As ISecurity.UserInformation = Nothing
-    ) As Boolean
+    ) As Boolean Implements ISecurity.PromptAndRequestLogOn
         If owner IsNot Nothing AndAlso owner.InvokeRequired Then
             Return owner.Invoke(New PromptAndRequestLogOnDelgate(AddressOf PromptAndRequestLogOn),
                 promptText, e, owner)
@@ -627,14 +627,14 @@ Public MustInherit Class BaseSecurity
     ''' <summary>
     ''' The log off and logout keys and their data types come from App.CommonKeys.
     ''' </summary>
-    Public Function RequestLogOff(ByVal save As Boolean, ByVal promptForSave As Boolean, Optional ByVal deviceDesc As String = EMTPY_DEVICE_DESCRIPTOR) As Boolean
+    Public Function RequestLogOff(ByVal save As Boolean, ByVal promptForSave As Boolean, Optional ByVal deviceDesc As String = EMTPY_DEVICE_DESCRIPTOR) As Boolean Implements ISecurity.RequestLogOff
         If deviceDesc = EMTPY_DEVICE_DESCRIPTOR Then
             deviceDesc = MLString.ml_string(51, "Device")
         End If
         Return RequestLogOff(save, promptForSave, App.CommonKeys.Logout, App.GetSettingDataType(App.CommonKeys.Logout), deviceDesc)
     End Function
 
-    Public Function RequestPortAccess(Optional ByVal deviceDesc As String = EMTPY_DEVICE_DESCRIPTOR, Optional ByVal bypassIsAppConnected As Boolean = False) As Boolean
+    Public Function RequestPortAccess(Optional ByVal deviceDesc As String = EMTPY_DEVICE_DESCRIPTOR, Optional ByVal bypassIsAppConnected As Boolean = False) As Boolean Implements ISecurity.RequestPortAccess
         If deviceDesc = EMTPY_DEVICE_DESCRIPTOR Then
             deviceDesc = MLString.ml_string(51, "Device")
         End If
@@ -649,48 +649,48 @@ Public MustInherit Class BaseSecurity
 
     Protected MustOverride Function CreateLoginString(ByVal password As String, ByVal userName As String) As String
 
-    Public Overridable Function IsExpirationDaysEnabled() As Boolean
+    Public Overridable Function IsExpirationDaysEnabled() As Boolean Implements ISecurity.IsExpirationDaysEnabled
         Return True
     End Function
 
-    Public Overridable Function GetExpirationDaysKey(ByVal index As Integer) As String
+    Public Overridable Function GetExpirationDaysKey(ByVal index As Integer) As String Implements ISecurity.GetExpirationDaysKey
         Return String.Empty
     End Function
 
-    Public Overridable Function GetAllowedChars() As String
+    Public Overridable Function GetAllowedChars() As String Implements ISecurity.GetAllowedChars
         ' Only upper-case letters and digits are allowed. The pattern also matches an empty
         ' string, so it does not enforce length.
         Return "^[A-Z0-9]*$"
     End Function
-    Public Overridable Function GetAllowedCharsPW() As String
+    Public Overridable Function GetAllowedCharsPW() As String Implements ISecurity.GetAllowedCharsPW
         Return GetAllowedChars()
     End Function
 
-    Public Overridable Function InvalidCharMessage() As String
+    Public Overridable Function InvalidCharMessage() As String Implements ISecurity.InvalidCharMessage
         Return MLString.ml_string(4819, "Valid characters include A-Z, 0-9")
     End Function
-    Public Overridable Function InvalidCharMessagePW() As String
+    Public Overridable Function InvalidCharMessagePW() As String Implements ISecurity.InvalidCharMessagePW
         Return InvalidCharMessage()
     End Function
 
-    Public Overridable Function GetCertificateTypes() As List(Of String)
+    Public Overridable Function GetCertificateTypes() As List(Of String) Implements ISecurity.GetCertificateTypes
         Return New List(Of String) From {"SSL Certificate"}
     End Function
 
 
-    Public Overridable ReadOnly Property AllowCommasInUserNames As Boolean
+    Public Overridable ReadOnly Property AllowCommasInUserNames As Boolean Implements ISecurity.AllowCommasInUserNames
         Get
             Return True
         End Get
     End Property
 
-    Public Overridable ReadOnly Property RequireAtLeastOneLocalAdmin As Boolean
+    Public Overridable ReadOnly Property RequireAtLeastOneLocalAdmin As Boolean Implements ISecurity.RequireAtLeastOneLocalAdmin
         Get
             Return True
         End Get
     End Property
 
-    Public Overridable ReadOnly Property HasNonAdminAccessLevels As Boolean
+    Public Overridable ReadOnly Property HasNonAdminAccessLevels As Boolean Implements ISecurity.HasNonAdminAccessLevels
         Get
             Return True
         End Get

@@ -122,7 +122,7 @@ Public Class BaseSettingsController
     End Sub
 
     ''' <param name="app">The main application object.</param>
-    Public Overridable Sub Initialize(app As IApplication, viewNameSuffix As String, viewText As String, useSettingGroups As Boolean,
+    Public Overridable Overloads Sub Initialize(app As IApplication, viewNameSuffix As String, viewText As String, useSettingGroups As Boolean,
                              viewName As String, controllerName As String)
 
         ' The Name is set here because Initialize looks up the generated layout by the view's
@@ -134,7 +134,7 @@ Public Class BaseSettingsController
     End Sub
 
     ''' <param name="app">The main application object.</param>
-    Public Overridable Sub Initialize(app As IApplication, viewNameSuffix As String, viewText As String, useSettingGroups As Boolean, baseview As BaseView, controllerName As String)
+    Public Overridable Overloads Sub Initialize(app As IApplication, viewNameSuffix As String, viewText As String, useSettingGroups As Boolean, baseview As BaseView, controllerName As String)
         _controllerName = controllerName
 
         'Me.App is used in CreateLayoutController

@@ -580,7 +580,7 @@ Public MustInherit Class BaseVersionRules
                                     BPI = App.Dac.BinaryPoints.GetBPI(SettingName)
                                     ' Bit index counts from the least significant bit of each
                                     ' byte.
-                                    arrayOfBits = BinaryUtils.SetBitInByteArray(arrayOfBits, BPI, SetBPIInSOEMask(BPI), BinaryUtils.BitOrderingEnum.LSBFirst)
+                                    arrayOfBits = BinaryUtils.SetBitInByteArray(arrayOfBits, BPI, SetBPIInSOEMask(BPI), BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)
                                 End If
                             End If
                         End If
@@ -594,7 +594,7 @@ Public MustInherit Class BaseVersionRules
                 ' Done after the table pass, so an override of SetBPIInSOEMask that returns
                 ' False cannot clear an AlwaysLog point.
                 If bpiItem.Attributes.Contains("AlwaysLog") Then
-                    arrayOfBits = BinaryUtils.SetBitInByteArray(arrayOfBits, bpiItem.BPI, True, BinaryUtils.BitOrderingEnum.LSBFirst)
+                    arrayOfBits = BinaryUtils.SetBitInByteArray(arrayOfBits, bpiItem.BPI, True, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)
                 End If
             Next
 

@@ -64,7 +64,7 @@ Partial Public Class CertificateUploadController
         Dim OFD As New System.Windows.Forms.OpenFileDialog()
         OFD.Filter = "Certificate files (*.cer;*.crt;*.der;*.pem;*.pfx)|*.cer;*.crt;*.der;*.pem;*.pfx|" &
              "All files (*.*)|*.*"
-        OFD.InitialDirectory = DeviceMRUList.GetMRUPath(_app.ProgramData.DeviceName, DeviceMRUList.KeyTypes.Certificates)
+        OFD.InitialDirectory = DeviceMRUList.GetMRUPath(_app.ProgramData.DeviceName, DeviceMRUList.KeyTypes.MiscellaneousFiles)
         If OFD.ShowDialog() = Windows.Forms.DialogResult.OK Then
             _view.uiCertificateFileName.Text = OFD.FileName
             ImportCertificate()
@@ -76,7 +76,7 @@ Partial Public Class CertificateUploadController
         Dim OFD As New System.Windows.Forms.OpenFileDialog()
         OFD.Filter = "Private Key files (*.key;*.der;*.pem)|*.key;*.der;*.pem|" &
              "All files (*.*)|*.*"
-        OFD.InitialDirectory = DeviceMRUList.GetMRUPath(_app.ProgramData.DeviceName, DeviceMRUList.KeyTypes.Certificates)
+        OFD.InitialDirectory = DeviceMRUList.GetMRUPath(_app.ProgramData.DeviceName, DeviceMRUList.KeyTypes.MiscellaneousFiles)
         If OFD.ShowDialog() = Windows.Forms.DialogResult.OK Then
             _view.uiPrivateKeyFileName.Text = OFD.FileName
             ' Picking a key file moves straight to NeedPrivateKeyPassword, which enables Upload
@@ -441,6 +441,47 @@ Partial Public Class CertificateUploadController
         End Try
         Return success
     End Function
+
+    ''' <summary>
+    ''' Reads the PEM private key file (decrypted with the typed key password when it is encrypted)
+    ''' and joins the key to the imported certificate, which Upload then sends with it.
+    ''' </summary>
+    Private Function ImportPrivateKey() As Boolean
+        Try
+            Dim keyObject As Object
+            Using reader As New StreamReader(_view.uiPrivateKeyFileName.Text)
+                keyObject = New PemReader(reader, New KeyFilePassword(_view.uiPassword2.Text)).ReadObject()
+            End Using
+            Dim privateKey As AsymmetricKeyParameter = TryCast(keyObject, AsymmetricKeyParameter)
+            If TypeOf keyObject Is AsymmetricCipherKeyPair Then privateKey = DirectCast(keyObject, AsymmetricCipherKeyPair).Private
+            Dim rsaKey As Parameters.RsaPrivateCrtKeyParameters = TryCast(privateKey, Parameters.RsaPrivateCrtKeyParameters)
+            If rsaKey Is Nothing Then Throw New InvalidDataException("The file holds no RSA private key.")
+
+            Cert.PrivateKey = DotNetUtilities.ToRSA(rsaKey)
+            UpdateGui(state.CertComplete)
+            Return True
+        Catch ex As Exception
+            MessageBox.Show(MLString.ml_string(5078, "Failed To load the private key."),
+                            _msgCaption,
+                            MessageBoxButtons.OK,
+                            MessageBoxIcon.Error)
+            Log.Error(ex)
+            UpdateGui(state.NeedPrivateKeyPassword)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>The password of an encrypted PEM key file.</summary>
+    Private Class KeyFilePassword
+        Implements IPasswordFinder
+        Private ReadOnly _password As String
+        Public Sub New(ByVal password As String)
+            _password = If(password, String.Empty)
+        End Sub
+        Public Function GetPassword() As Char() Implements IPasswordFinder.GetPassword
+            Return _password.ToCharArray()
+        End Function
+    End Class
 
 #End Region
 

@@ -530,10 +530,10 @@ Public Class CommonKeys
     End Property
 
     ''' <summary>
-    ''' This implements MotorDataReportSelection but reads "MotorReportSelection", so it returns
-    ''' the same key as MotorReportSelection. Renaming either entry affects both.
+    ''' Reads "MotorReportSelection", so it returns the same key as MotorReportSelection. Renaming
+    ''' either entry affects both.
     ''' </summary>
-    Public ReadOnly Property MotorDataSelection() As String Implements Basler.DeviceLibrary.ICommonKeys.MotorDataReportSelection
+    Public ReadOnly Property MotorDataSelection() As String Implements Basler.DeviceLibrary.ICommonKeys.MotorDataSelection
         Get
             Return _dac.SettingNames("MotorReportSelection").SettingKey
         End Get

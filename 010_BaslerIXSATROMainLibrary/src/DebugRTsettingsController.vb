@@ -438,7 +438,7 @@ Public Class DebugRTsettingsController
             Dim foundLength As Integer = 0
             bitArray = Utilities.BinaryUtils.HexToByteArray(currentDataCell, foundLength)
             'set-clear bit for each bit in foundLength
-            bitArray = Utilities.BinaryUtils.SetBitInByteArray(bitArray, BitNumber, Value)
+            bitArray = Utilities.BinaryUtils.SetBitInByteArray(bitArray, BitNumber, Value, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)
             Dim allBitsString As String = Utilities.BinaryUtils.ByteArrayToHex(bitArray)
             Try
                 Dim settingName As String = _view.dgRT.Item("SettingName", currentRowIndx).Value.ToString()
@@ -480,7 +480,7 @@ Public Class DebugRTsettingsController
                     ' validate the current value for the control
                     Dim byteArray() As Byte = Utilities.BinaryUtils.ConvertAsciiToByteArray(_app.Dac.RTSettings(objectSO.SettingName).Data, _
                                             objectSO.SettingDataType, True)
-                    Call Utilities.BinaryUtils.SetBitInByteArray(byteArray, BitNumber, Value)
+                    Call Utilities.BinaryUtils.SetBitInByteArray(byteArray, BitNumber, Value, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)
                     ' once validated reassign the value to the control/anddevice
                     Dim data As String = Basler.Utilities.BinaryUtils.ConvertDeviceDataTypeFromByteArrayToString(byteArray, objectSO.SettingDataType, True)
 

@@ -132,7 +132,7 @@ Public Class EventsView
                 Dim allbits As String = app.Dac.RTSettings(setting).Data
                 Dim newBits As String
                 Dim ndx As Integer = 0
-                newBits = BinaryUtils.ByteArrayToHex(BinaryUtils.SetBitInByteArray(BinaryUtils.HexToByteArray(allbits, ndx), BinaryPointIndex, Value))
+                newBits = BinaryUtils.ByteArrayToHex(BinaryUtils.SetBitInByteArray(BinaryUtils.HexToByteArray(allbits, ndx), BinaryPointIndex, Value, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight))
 
                 app.Dac.RTSettings(setting).Data = newBits
 
@@ -190,7 +190,7 @@ Public Class EventsView
                             arBytes = BinaryUtils.ConvertAsciiToByteArray(app.Dac.RTSettings(scrItem.SettingName).Data, scrItem.SettingDataType)
                             ' Only the LED's own bit changes. All other bits in the setting keep
                             ' their current values.
-                            BinaryUtils.SetBitInByteArray(arBytes, leddAndLbl.Bit, Value)
+                            BinaryUtils.SetBitInByteArray(arBytes, leddAndLbl.Bit, Value, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)
                             Dim newValue As String = BinaryUtils.ConvertDeviceDataTypeFromByteArrayToString(arBytes, scrItem.SettingDataType)
 
                             If Not scrItem Is Nothing Then

@@ -287,7 +287,7 @@ Public Class FileTransferManager
   End Sub
 
   Private Sub pc_updatePackageMRUList(ByVal filename As String)
-    _app.UpdateMRUPath(DeviceMRUList.KeyTypes.Package, Path.GetDirectoryName(filename))
+    _app.UpdateMRUPath(DeviceMRUList.KeyTypes.PackageFiles, Path.GetDirectoryName(filename))
   End Sub
 
 #End Region
@@ -746,7 +746,7 @@ Public Class FileTransferManager
       ' success and the transfer is reported successful without saving in the device.
       If result = Windows.Forms.DialogResult.Yes Then
         ' REQUEST SAVE (VIA 'X SAVE' KEY)
-        Dim FileEventArgs As DeviceLibrary.RequestEventArgs = _app.ServiceManager.GetNewRequestArgs(requiresResponse:=True)
+        Dim FileEventArgs As DeviceLibrary.RequestEventArgs = _app.ServiceManager.GetNewRequestArgs()
         ' A response is required, and the save request waits up to 3000 ms.
         saveStatus = _app.ServiceManager.Protocol.RequestSave(FileEventArgs, False, False, True, 3000, False)
       End If
@@ -995,7 +995,7 @@ Public Class FileTransferManager
           waitView.SetProgressValue(progressBytesProgrammed)
           ' The wait view range is firmwareSize in bytes, while the text shows kB with one
           ' decimal. For example, 52224 bytes programmed reads "51.0 kB Programmed".
-          waitView.UpdateMessLine2(String.Format(MLString.ml_string(487, "{0} kB Programmed"), Format(CSng(progressBytesProgrammed / 1024), "#,##0.0")))
+          waitView.UpdateMessage2(String.Format(MLString.ml_string(487, "{0} kB Programmed"), Format(CSng(progressBytesProgrammed / 1024), "#,##0.0")))
           Thread.Sleep(250)
         End If
 

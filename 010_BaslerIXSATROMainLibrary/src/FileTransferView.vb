@@ -73,13 +73,13 @@ Public Class FileTransferView
     Protected Overridable Sub uiFileDialog_Click(ByVal sender As Object, ByVal e As EventArgs) Handles uiFileDialog.Click
         Dim result As DialogResult = DialogResult.Cancel
         Dim filepath As String = ""
-        ' Types that do not set a key, such as logic, unknown files and saving, share the None MRU
+        ' Types that do not set a key, such as logic, unknown files and saving, share the MiscellaneousFiles MRU
         ' entry and so share one remembered folder.
-        Dim pathType As DeviceMRUList.KeyTypes = DeviceMRUList.KeyTypes.None
+        Dim pathType As DeviceMRUList.KeyTypes = DeviceMRUList.KeyTypes.MiscellaneousFiles
         Select Case _transferType
             Case FileTransferManager.FileTransferType.DownloadUnknownFile
                 Using saveDlg As New SaveFileDialog
-                    ' The save dialog always reads the None entry, because pathType is not changed
+                    ' The save dialog always reads the MiscellaneousFiles entry, because pathType is not changed
                     ' in this branch.
                     saveDlg.InitialDirectory = _controller.App.GetMRUPath(pathType)
                     saveDlg.Filter = MLString.ml_string(496, "Text Files (*.txt)|*.txt|All Files (*.*)|*.*") 'Don't translate
@@ -100,15 +100,15 @@ Public Class FileTransferView
                         Select Case _transferType
                             Case FileTransferManager.FileTransferType.FirmwareUpgrade
                                 .Filter = MLString.ml_string(498, "Basler Device Firmware Files (*.bhx)|*.bhx|All Files (*.*)|*.*") 'Don't translate
-                                pathType = DeviceMRUList.KeyTypes.Firmware
+                                pathType = DeviceMRUList.KeyTypes.PackageFiles
                             Case FileTransferManager.FileTransferType.RMFirmwareUpgrade
                                 .Filter = MLString.ml_string(499, "Basler Remote Module Firmware Files (*.s19)|*.s19|All Files (*.*)|*.*") 'Don't translate
-                                pathType = DeviceMRUList.KeyTypes.Firmware
+                                pathType = DeviceMRUList.KeyTypes.PackageFiles
                             Case FileTransferManager.FileTransferType.UploadLogic
                                 .Filter = MLString.ml_string(500, "Basler Logic Files (*.txt)|*.txt|All Files (*.*)|*.*") 'Don't translate
                             Case FileTransferManager.FileTransferType.UploadLanguageModule
                                 .Filter = MLString.ml_string(501, "Basler Language Modules (*.bin)|*.bin|All Files (*.*)|*.*") 'Don't translate
-                                pathType = DeviceMRUList.KeyTypes.Firmware
+                                pathType = DeviceMRUList.KeyTypes.PackageFiles
                             Case Else
                                 .Filter = MLString.ml_string(502, "All Files (*.*)|*.*")
                         End Select

@@ -57,7 +57,7 @@ Public Class GridSettingsRules
                                 ByVal settings As SettingsCollection) As Boolean
         Dim retVal As Boolean = True
 
-        status.UpdateMessLine1(String.Format(ml_string(4836, "Accessing {0} ({1})"), gridDescription, accessType.ToString))
+        status.UpdateMessage1(String.Format(ml_string(4836, "Accessing {0} ({1})"), gridDescription, accessType.ToString))
         status.ResetProgressIndication()
         ' Progress maximum is the row count. Reads use step 1 and perform a step per saved value.
         ' Edits use the chunk size as the step and perform one step per chunk.

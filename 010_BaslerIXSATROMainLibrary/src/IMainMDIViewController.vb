@@ -56,6 +56,8 @@ Public Interface IMainMDIViewController
     ''' <param name="viewType">The tree view type to check this item for.</param>
     ''' <returns>True if the view was found to already be open.  False otherwise.</returns>
     ''' <remarks>A side effect is that the view is selected and brought on top if it is already open.</remarks>
+    ''' <summary>True when no open settings view has unsaved changes the user wants to keep.</summary>
+    Function CheckPendingChanges() As Boolean
     Function CheckAllOpenViews(treeItem As TreeViewCollection.TreeViewItem, viewType As TreeViewCollection.TreeViewLoadType) As Boolean
     ''' <summary>
     ''' The index is zero-based and matches the "Group 0".."Group N-1" selector entries.

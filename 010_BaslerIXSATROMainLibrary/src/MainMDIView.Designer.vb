@@ -56,10 +56,10 @@ Partial Class MainMDIView
         Dim TabGradient13 As WeifenLuo.WinFormsUI.Docking.TabGradient = New WeifenLuo.WinFormsUI.Docking.TabGradient()
         Dim TabGradient14 As WeifenLuo.WinFormsUI.Docking.TabGradient = New WeifenLuo.WinFormsUI.Docking.TabGradient()
         Me.uiMeteringPanel = New System.Windows.Forms.Panel()
-        Me.uiMeteringDockPanel = New WeifenLuo.WinFormsUI.Docking.DockPanel()
+        Me.uiMeteringDockPanel = New ValidatingDockPanel()
         Me.uiSplitter = New System.Windows.Forms.Splitter()
         Me.uiSettingsPanel = New System.Windows.Forms.Panel()
-        Me.uiSettingsDockPanel = New WeifenLuo.WinFormsUI.Docking.DockPanel()
+        Me.uiSettingsDockPanel = New ValidatingDockPanel()
         Me.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.BarManager = New DevExpress.XtraBars.BarManager(Me.components)
         Me.uiMainToolBar = New DevExpress.XtraBars.Bar()
@@ -165,7 +165,7 @@ Partial Class MainMDIView
         DockPaneStripToolWindowGradient1.InactiveTabGradient = TabGradient7
         DockPaneStripSkin1.ToolWindowGradient = DockPaneStripToolWindowGradient1
         DockPanelSkin1.DockPaneStripSkin = DockPaneStripSkin1
-        Me.uiMeteringDockPanel.Skin = DockPanelSkin1
+        ' DockPanelSuite 3 takes its skin from DockPanel.Theme (Skin is read-only there).
         '
         'uiSplitter
         '
@@ -232,7 +232,7 @@ Partial Class MainMDIView
         DockPaneStripToolWindowGradient2.InactiveTabGradient = TabGradient14
         DockPaneStripSkin2.ToolWindowGradient = DockPaneStripToolWindowGradient2
         DockPanelSkin2.DockPaneStripSkin = DockPaneStripSkin2
-        Me.uiSettingsDockPanel.Skin = DockPanelSkin2
+        ' DockPanelSuite 3 takes its skin from DockPanel.Theme (Skin is read-only there).
         '
         'BarManager
         '
@@ -586,8 +586,8 @@ Partial Class MainMDIView
 
     Public WithEvents uiSplitter As System.Windows.Forms.Splitter
     Friend WithEvents uiSettingsPanel As System.Windows.Forms.Panel
-    Public WithEvents uiSettingsDockPanel As WeifenLuo.WinFormsUI.Docking.DockPanel
-    Public WithEvents uiMeteringDockPanel As WeifenLuo.WinFormsUI.Docking.DockPanel
+    Public WithEvents uiSettingsDockPanel As ValidatingDockPanel
+    Public WithEvents uiMeteringDockPanel As ValidatingDockPanel
     Friend WithEvents uiMeteringPanel As System.Windows.Forms.Panel
     Protected WithEvents ToolTip As System.Windows.Forms.ToolTip
     Friend WithEvents BarManager As DevExpress.XtraBars.BarManager

@@ -161,7 +161,7 @@ Public Class ModbusMappingRules
 
                 ' In live mode the register IDs themselves are the values written under each
                 ' setting key. Offline they are saved as text into the Dac settings.
-                result = Me._app.SaveAndSendDataToDevice(registerIDs, settingNames, owner, info, True, False, disableSecureMode, False, useRetries)
+                result = Me._app.SaveAndSendDataToDevice(registerIDs, settingNames, owner, info, True, False, disableSecureMode, False, False, useRetries)
 
             Else
                 result = Me.SaveDataToMemory(registerIDs, Me._app.Dac.SettingsFileData.Settings)
@@ -235,7 +235,7 @@ Public Class ModbusMappingRules
         ' This is not deprecated. Don't change these numbers without adding new numbers. 
         Return New ModbusCollection.ModbusItem(newID, ModbusMappingRules.RESERVED_REG_NAME, name, _
                                                ModbusMappingRules.RESERVED_REG_ID, 2, UNKNOWN_FIELD, _
-                                               ModbusCollection.ModbusKeyType.Reserved_0, UNKNOWN_FIELD, UNKNOWN_FIELD, UNKNOWN_FIELD, 1, ModbusCollection.ModbusAccess.Read, Nothing, -1)
+                                               ModbusCollection.ModbusKeyType.Object, UNKNOWN_FIELD, UNKNOWN_FIELD, UNKNOWN_FIELD, 1, ModbusCollection.ModbusAccess.ReadOnly, Nothing, -1)
     End Function
 
     ''' <summary>

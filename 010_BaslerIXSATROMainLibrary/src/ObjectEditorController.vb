@@ -175,7 +175,7 @@ Public Class ObjectEditorController
             End If
 
             objectIDString = objectIDFinder.ObjectID
-            settingNameString = objectIDFinder.SettingNameSpace
+            settingNameString = objectIDFinder.SettingNameSpace.ObjectName
         End If
 
         InitObjectEditorView()
@@ -430,7 +430,7 @@ Public Class ObjectEditorController
                 Dim settingDataType As String = settingDataNames(integer_index)
                 _view.uiSettingDataType.Items.Add(settingDataType)
             Next
-            _view.uiSettingDataType.SelectedIndex = 4
+            _view.uiSettingDataType.SelectedItem = [Enum].GetName(settingDataNameType, 4)
             'Set the access level
             Dim ac As Type = GetType(Basler.DeviceLibrary.ISecurity.AccessLevels)
             _view.uiAccessRead.Items.Clear()
@@ -629,7 +629,7 @@ Public Class ObjectEditorController
 
         _view.uiSettingName.Text = selectedObj("SettingName").ToString
         _view.uiSettingKey.Text = selectedObj("SettingKey").ToString
-        _view.uiSettingDataType.SelectedIndex = CType(selectedObj("SettingDataType"), Integer)
+        _view.uiSettingDataType.SelectedItem = [Enum].GetName(GetType(DeviceDataType), CType(selectedObj("SettingDataType"), Integer))
 
         _view.uiHelpAreaShortDescID.Text = selectedObj("HelpAreaShortDescriptionID").ToString
         _view.uiHelpFileID.Text = selectedObj("HelpFileID").ToString
@@ -708,7 +708,7 @@ Public Class ObjectEditorController
                 _view.uiObjectType.SelectedIndex = .ObjectType
                 _view.uiSettingName.Text = .SettingName
                 _view.uiSettingKey.Text = .SettingKey
-                _view.uiSettingDataType.SelectedIndex = .SettingDataType
+                _view.uiSettingDataType.SelectedItem = [Enum].GetName(GetType(DeviceDataType), .SettingDataType)
                 ' A single attribute is fetched with the empty key. With several names, the list
                 ' below fetches them by the index strings "0", "1", …, so "Min,Max" gives keys "0"
                 ' and "1".
@@ -811,7 +811,7 @@ Public Class ObjectEditorController
         _view.uiSettingName.Text = ""
         _view.uiSettingKey.Text = ""
         _view.uiUnits.Text = ""
-        _view.uiSettingDataType.SelectedIndex = 4
+        _view.uiSettingDataType.SelectedItem = [Enum].GetName(GetType(DeviceDataType), 4)
         _view.uiNumMinimum.Text = ""
         _view.uiNumMaximum.Text = ""
         _view.uiNumIncrement.Text = ""
@@ -906,7 +906,7 @@ Public Class ObjectEditorController
             .SettingName = _view.uiSettingName.Text.Trim
             .SettingKey = _view.uiSettingKey.Text.Trim()
 
-            .SettingDataType = _view.uiSettingDataType.SelectedIndex
+            .SettingDataType = [Enum].Parse(GetType(DeviceDataType), _view.uiSettingDataType.SelectedItem.ToString())
             .Description = _view.uiDescription.Text
             ' IsNumeric accepts decimals, and CInt rounds to even, so "2.5" stores 2 and "3.5"
             ' stores 4. A value beyond the Int32 range passes IsNumeric, but CInt then throws

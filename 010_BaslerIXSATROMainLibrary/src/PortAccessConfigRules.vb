@@ -83,7 +83,7 @@ Public Class PortAccessConfigRules
     End Function
 
     Public Function AccessCheck(ByVal owner As System.Windows.Forms.ContainerControl, ByVal userInfo As DeviceLibrary.ISecurity.UserInformation) As Boolean
-        Return AccessCheck(owner, MLString.ml_string(728, "You will not be able to view or modify any port access levels."), userInfo)
+        Return MyBase.AccessCheck(owner, MLString.ml_string(728, "You will not be able to view or modify any port access levels."), userInfo)
     End Function
 
     Protected Overrides Function GetSaveFailedMsg() As String

@@ -158,7 +158,7 @@ Partial Public Class RegisteredMeteringController
             Using wv As New WaitView
                 Dim mainText As String = MLString.ml_string(5024, "Metering Key Registration")
                 Dim subtext As String = MLString.ml_string(5025, "Registering keys for open metering views")
-                wv.Initialize(mainText, subtext, "*EMPTY*", False, 100, WaitView.HideReasonEnum.Completed, True, _
+                wv.Initialize(mainText, subtext, "*EMPTY*", False, 100, 1, True, _
                              Sub(closeFormDelegate As WaitView.CloseFormDelegate, statusView As IStatusView, statusArgs As Object)
                                  ' Real-time polling is paused for the whole batch and then
                                  ' restored to its earlier state, not simply turned back on.
@@ -263,6 +263,37 @@ Partial Public Class RegisteredMeteringController
         Next
         Return sb.ToString
     End Function
+
+    ''' <summary>
+    ''' Stages the registered binary points with this view's added: the points its controls on the
+    ''' all-binary-points setting name (ControlSpecificData) and those its controller registers. The
+    ''' register key goes out with the whole sorted point list; the staged order replaces the current
+    ''' one once the device accepts it.
+    ''' </summary>
+    Private Sub RegisterBinaryPoints(ByVal controller As BaseMeterController, ByVal settings As ArrayList, ByVal values As ArrayList)
+        Dim points As New List(Of Integer)
+        controller.RegisterAdditionalBinaryPoints(points)
+        For Each ctl As Control In controller.View.ControlTable.Items
+            Dim scrObj As ScreenObjectCollection.ScreenObjectItem = _app.GetScreenObject(controller.View, ctl, SettingsCollection.SettingCollectionTypeEnum.EditCopy)
+            If scrObj IsNot Nothing AndAlso scrObj.HasValidSettingItem AndAlso scrObj.SettingKey = _regMtrApp.AllBinaryPointsKey AndAlso
+                Not String.IsNullOrWhiteSpace(scrObj.ControlSpecificData) Then
+                Try
+                    points.Add(_app.Dac.BinaryPoints.GetBPI(scrObj.ControlSpecificData.Trim()))
+                Catch ex As Exception
+                    log.Warn(ex.Message)
+                End Try
+            End If
+        Next
+
+        SyncLock Me._syncObject
+            Me._workingBpiList.Clear()
+            Me._workingBpiList.AddRange(Me._dictBPI.Keys.Union(points).Distinct().OrderBy(Function(bpi) bpi))
+        End SyncLock
+        If Me._workingBpiList.Count > 0 Then
+            settings.Add(_regMtrApp.RegisterBinaryPointsKey)
+            values.Add(ParseSettings(Me._workingBpiList))
+        End If
+    End Sub
 
     Private Function RegisterMeteringView(ByVal controller As BaseMeterController, ByVal showStatusView As Boolean) As Boolean
         Dim retVal As Boolean = True
@@ -374,7 +405,7 @@ Partial Public Class RegisteredMeteringController
                 Using wv As New WaitView
                     Dim mainText As String = MLString.ml_string(5024, "Metering Key Registration")
                     Dim subtext As String = description
-                    wv.Initialize(mainText, subtext, "*EMPTY*", False, 100, WaitView.HideReasonEnum.Completed, True, _
+                    wv.Initialize(mainText, subtext, "*EMPTY*", False, 100, 1, True, _
                                  Sub(closeFormDelegate As WaitView.CloseFormDelegate, statusView As IStatusView, statusArgs As Object)
                                      Try
                                          ' With four arguments this call binds to the overload
@@ -528,11 +559,11 @@ Partial Public Class RegisteredMeteringController
                                 ' _sortedBpiList, and that point's number is the bit set in the
                                 ' full field. For example, a sorted list {3, 17} maps reply bits 0
                                 ' and 1 to field bits 3 and 17.
-                                Dim bpiState As Boolean = BinaryUtils.GetBitFromByteArray(deviceBpiValue, idx)
+                                Dim bpiState As Boolean = BinaryUtils.GetBitFromByteArray(deviceBpiValue, idx, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)
                                 ' Points numbered beyond the local field are dropped rather than
                                 ' written past its end.
                                 If Me._sortedBpiList(idx) < (binaryPtsBitField.Count * 8) Then
-                                    BinaryUtils.SetBitInByteArray(binaryPtsBitField, Me._sortedBpiList(idx), bpiState)
+                                    BinaryUtils.SetBitInByteArray(binaryPtsBitField, Me._sortedBpiList(idx), bpiState, BinaryUtils.BitOrderingEnum.Bit0LocationOnRight)
                                 End If
                             Next
                         Else

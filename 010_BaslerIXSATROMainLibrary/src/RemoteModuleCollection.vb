@@ -25,6 +25,8 @@ Public Class RemoteModuleCollection
         Analog_IO = 1
         RTD = 2
         HMI = 3
+        ' Types from here up (besides the listed modules) are shown only while online.
+        BSL_TEMP_NO_LCD_NO_ANALOG = 4
         BE1__600DG = 100
     End Enum
 

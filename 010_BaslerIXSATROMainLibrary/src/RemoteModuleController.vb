@@ -202,7 +202,7 @@ Public Class RemoteModuleController
         If _view.uiRemoteModules.Items.Count > 0 Then
             ' column clicked, sort listview items
             _view.uiRemoteModules.ListViewItemSorter = New ListViewItemComparer(e.Column,
-                SortOrder.Ascending, ListViewItemComparer.SortType.NaturalOrderIgnoringCase)
+                SortOrder.Ascending, ListViewItemComparer.SortType.String)
             _view.uiRemoteModules.Sort()
         End If
     End Sub

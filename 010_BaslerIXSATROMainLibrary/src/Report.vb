@@ -323,7 +323,7 @@ Public Class Report
 				End Select
 
 				'Update the MRU Path for the exported file.
-				_app.UpdateMRUPath(DeviceMRUList.KeyTypes.Report, Path.GetDirectoryName(fileName))
+				_app.UpdateMRUPath(DeviceMRUList.KeyTypes.MiscellaneousFiles, Path.GetDirectoryName(fileName))
 			Else
 				returnSuccess = False
 			End If

@@ -60,7 +60,7 @@ Public Class ScreenObjectCollection
 
     'Retrieves ScreenObjectItem by control name and ccData
 
-    Public Property Item(controlID As String, ccData As DeviceCCData) As ScreenObjectItem
+    Default Public Property Item(controlID As String, ccData As DeviceCCData) As ScreenObjectItem
         Get
             'Even though this is not a read, the indexer on this class works like a read-through cache.
             Dim objectID As String = GetObjectID(controlID, ccData)
@@ -880,6 +880,13 @@ Public Class ScreenObjectCollection
         ''' With no membership given, this returns the first attribute, or Nothing when there
         ''' are none. A membership with no match returns Nothing and logs at verbose level.
         ''' </summary>
+        ''' <summary>The element attribute of a configuration membership (ElementAttribute by index).</summary>
+        Default Public ReadOnly Property Item(configurationMembership As String) As ElementAttribute
+            Get
+                Return ElementAttribute(If(configurationMembership, String.Empty))
+            End Get
+        End Property
+
         Public ReadOnly Property ElementAttribute(Optional configurationMembership As String = "") As ElementAttribute
             Get
                 If configurationMembership = String.Empty Then Return (From itm In ElementAttributes Select itm).FirstOrDefault

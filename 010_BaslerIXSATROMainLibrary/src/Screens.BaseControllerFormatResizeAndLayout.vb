@@ -250,7 +250,7 @@ Public Class BaseControllerFormatResizeAndLayout
                                     SetToGrowOnly(controls, True)
                                 Case LayoutRules.SetChildrenToMaxHeight
                                     For Each ctl As Control In controls
-                                        Dim children As List(Of Control) = ScreenLayoutUtils.GetChildren(ctl, includeRootInList:=False)
+                                        Dim children As List(Of Control) = ScreenLayoutUtils.GetChildren(ctl)
                                         slu.SetTarget(children)
                                         slu.SetToMaxHeight()
                                         SetToGrowOnly(children, True)
@@ -273,7 +273,7 @@ Public Class BaseControllerFormatResizeAndLayout
                                     SetToGrowOnly(controls, True)
                                 Case LayoutRules.SetChildrenVerticalMargins
                                     For Each ctl In controls
-                                        Dim children As List(Of Control) = ScreenLayoutUtils.GetChildren(ctl, includeRootInList:=False)
+                                        Dim children As List(Of Control) = ScreenLayoutUtils.GetChildren(ctl)
                                         slu.SetTarget(children)
                                         slu.SetTopAndBottomMargins(gap)
                                         If TypeOf ctl Is IColumnContainer Then
@@ -305,12 +305,12 @@ Public Class BaseControllerFormatResizeAndLayout
                                 Case LayoutRules.StretchToMaxBottoms
                                     ' A rule naming a single control applies to that control's
                                     ' children instead of the control itself.
-                                    If controls.Count = 1 Then controls = ScreenLayoutUtils.GetChildren(controls(0), includeRootInList:=False)
+                                    If controls.Count = 1 Then controls = ScreenLayoutUtils.GetChildren(controls(0))
                                     slu.SetTarget(controls)
                                     slu.StretchToMaxBottoms()
                                     SetToGrowOnly(controls, True)
                                 Case LayoutRules.StretchToMaxBottomsByColumns
-                                    If controls.Count = 1 Then controls = ScreenLayoutUtils.GetChildren(controls(0), includeRootInList:=False)
+                                    If controls.Count = 1 Then controls = ScreenLayoutUtils.GetChildren(controls(0))
                                     slu.SetTarget(controls)
                                     Dim modifiedCtls As List(Of Control) = slu.StretchToMaxBottomsByColumns()
                                     SetToGrowOnly(modifiedCtls, True)
@@ -377,7 +377,7 @@ Public Class BaseControllerFormatResizeAndLayout
                                     slu.StackVertically()
                                 Case LayoutRules.SpaceEvenlyInColumns
                                     For Each ctl In controls
-                                        Dim children As List(Of Control) = ScreenLayoutUtils.GetChildren(ctl, includeRootInList:=False)
+                                        Dim children As List(Of Control) = ScreenLayoutUtils.GetChildren(ctl)
                                         slu.SetTarget(children)
                                         slu.SpaceEvenlyInColumns()
                                         ' Every control named by this rule must be an
@@ -412,7 +412,7 @@ Public Class BaseControllerFormatResizeAndLayout
                                     SetToGrowOnly(controls, True)
                                 Case LayoutRules.SetChildrenToGrowOnly
                                     For Each ctl In controls
-                                        SetToGrowOnly(ScreenLayoutUtils.GetChildren(ctl, includeRootInList:=False), True)
+                                        SetToGrowOnly(ScreenLayoutUtils.GetChildren(ctl), True)
                                     Next
                                 Case LayoutRules.ResetGrowOnly
                                     SetToGrowOnly(controls, False)

@@ -636,7 +636,7 @@ Public Class ServiceManager : Implements IServiceManager
         Return DeviceLibrary.BaseConnectionHandler.IsValidComms(_comm)
     End Function
 
-    Public Function GetNewRequestArgs(Optional ByVal request As Communications.RequestParameters = Nothing, Optional ByVal showTxEvents As Boolean = True) As DeviceLibrary.RequestEventArgs
+    Public Function GetNewRequestArgs(Optional ByVal request As Communications.RequestParameters = Nothing, Optional ByVal showTxEvents As Boolean = True) As DeviceLibrary.RequestEventArgs Implements IServiceManager.GetNewRequestArgs
         Dim args As New DeviceLibrary.RequestEventArgs(request, showTxEvents, _connParams.Description)
 
         Return args
@@ -977,8 +977,7 @@ Public Class ServiceManager : Implements IServiceManager
 
     Private Sub OnError_Handler(ByVal e As Basler.IXSATRO.Communications.ErrorEventArgs) _
     Handles _comm.OnError
-        ' This relies on the error arguments being a ConnectedEventArgs.
-        log.ErrorFormat("{0} = {1}", CType(e, Communications.ConnectedEventArgs).StatusCode, CType(e, Communications.ConnectedEventArgs).Description)
+        log.ErrorFormat("{0} = {1}", e.StatusCode, e.Description)
     End Sub
 
     Private Sub TimeOutOccurred_Handler() Handles _rtThread.TimeOutOccurred

@@ -447,7 +447,7 @@ Public Class SettingsCompareController
         Dim modbusApp As IModbusMappingApp = TryCast(_app, IModbusMappingApp)
         Dim comparisonList As New SettingsCollection
         If dnpApp IsNot Nothing Then
-            If dnpApp.Item(styleNumber) Then
+            If dnpApp.DnpEnableByStyleNumber(styleNumber) Then
                 Dim dnpObject As Dnp = dnpApp.Rules.DnpObject
 
                 'Compare Binary Inputs
@@ -465,7 +465,7 @@ Public Class SettingsCompareController
         End If
 
         If modbusApp IsNot Nothing Then
-            If modbusApp.Item(styleNumber) Then
+            If modbusApp.ModEnableByStyleNumber(styleNumber) Then
                 Dim modbusTermCollection As ModbusCollection = modbusApp.ModbusRules.DefaultMappingItems
                 Dim modbusItem As ModbusCollection.ModbusItem = Nothing
 

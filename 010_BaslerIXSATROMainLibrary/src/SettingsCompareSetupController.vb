@@ -161,7 +161,7 @@ Public Class SettingsCompareSetupController
     Private Function OpenSettingsFile() As String
         Try
             Using openFileDlg As New OpenFileDialog() With {.Filter = DataFile.SETTINGS_FILE_OPENFILTER, .FilterIndex = 1, .Title = String.Format(ml_string(327, "Open {0} Settings File..."), _app.ProgramData.DeviceName)}
-                openFileDlg.InitialDirectory = _app.GetMRUPath(DeviceMRUList.KeyTypes.SettingsFile)
+                openFileDlg.InitialDirectory = _app.GetMRUPath(DeviceMRUList.KeyTypes.SettingFiles)
                 If openFileDlg.ShowDialog() = DialogResult.Cancel Then Return ""
                 Return openFileDlg.FileName
             End Using

@@ -54,6 +54,10 @@ Public Class ShellCommands
         ToolsAutoExportMetering
         ToolsGenerateCertificate
 
+        ' Metering reports a plug-in offers from its own menu.
+        FileCreateRealTimeMeterReport
+        FileCreateDefaultMeterReport
+
     End Enum
 
     ''' <summary>

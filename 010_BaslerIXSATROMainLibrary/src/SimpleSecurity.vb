@@ -485,7 +485,7 @@ Public Class SimpleSecurity
 			Dim curLevel As String = ConvertEnumToString(Port.ActiveAccess)
 			result = CustomMessageBoxController.ShowMessage(owner, String.Format(MLString.ml_string(736, "You are currently logged in with {0} access. {1}"), curLevel, loginFailedMsg) & ControlChars.CrLf & MLString.ml_string(662, "Do you want to proceed with this current login access?"), "", _
 											String.Format(MLString.ml_string(395, "{0} Access Granted"), curLevel), _
-											MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, False, canProceed:=True)
+											MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, False)
 
 			If ((result = DialogResult.Cancel) AndAlso (Not (e Is Nothing))) Then e.Cancelled = True
 

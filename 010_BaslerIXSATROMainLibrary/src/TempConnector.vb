@@ -18,19 +18,19 @@ Public Class TempConnector
 
 	Private _proto As BEProtocol
 	Private _security As ISecurity
-	Public ReadOnly Property BaseProtocol As BaseBEProtocol Implements IConnector.BaseProtocol
+	Public ReadOnly Property BaseProtocol As BaseBEProtocol Implements IConnector.BaseProtocol, ISimpleConnectMethods.BaseProtocol
 		Get
 			Return _proto
 		End Get
 	End Property
 
-	Public ReadOnly Property IsConnected() As Boolean Implements IConnector.IsConnected
+	Public ReadOnly Property IsConnected() As Boolean Implements IConnector.IsConnected, ISimpleConnectMethods.IsConnected
 		Get
 			Return IsValidComms(Comm)
 		End Get
 	End Property
 
-	Public ReadOnly Property Security As ISecurity Implements IConnector.Security
+	Public ReadOnly Property Security As ISecurity Implements IConnector.Security, ISimpleConnectMethods.Security
 		Get
 			Return _security
 		End Get
@@ -99,7 +99,7 @@ Public Class TempConnector
 		Return success
 	End Function
 
-	Public Function SendLogic(logicItem As DataLibrary.LogicDataCollection.LogicDataItem, saveAfterwards As Boolean, owner As System.Windows.Forms.ContainerControl) As Boolean Implements ISimpleConnectMethods.SendLogic
+	Public Function SendLogic(logicItem As DataLibrary.LogicDataCollection.LogicDataItem, saveAfterwards As Boolean, owner As System.Windows.Forms.ContainerControl) As Boolean
 		Dim success As Boolean = True
 		Try
 			Dim logicEvent As New RequestEventArgs(Nothing, True)

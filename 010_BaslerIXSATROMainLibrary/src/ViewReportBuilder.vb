@@ -128,7 +128,7 @@ Public Class ViewReportBuilder
                  "Basler.IXSATRO.CustomControls.BaslerTextBoxAndLabel"
                 Dim txt As ITextBoxControl = CType(ctl, ITextBoxControl)
                 dataText = txt.DeviceData
-                descriptionText = txt.Description
+                descriptionText = CType(ctl, IBaseTextBoxControl).Description
 
             Case "Basler.IXSATRO.CustomControls.IpAddressControl"
                 Dim ip As IpAddressControl = CType(ctl, IpAddressControl)

@@ -1,4 +1,4 @@
-Imports PluginCollection
+Imports Basler.IXSATRO.MainShellLibrary.PluginCollection
 Imports System.Text
 
 Public Class NoTranslationsView

@@ -31,6 +31,9 @@ Public Class PluginActivation
 	Public Enum ActivationFormMode
 		RequestActivation
 		EnterActivation
+		' The names the shell uses: a named plug-in that needs activation, and Tools > Activate.
+		ActivateSpecific = RequestActivation
+		ActivateCustom = EnterActivation
 	End Enum
 #End Region
 #Region " Form Interactions "

@@ -1,0 +1,62 @@
+Imports System.ComponentModel
+Imports WeifenLuo.WinFormsUI.Docking
+
+''' <summary>
+''' A DockPanel that asks before another document becomes the active one. When a document is
+''' activated, BeforeActiveDocumentChange is raised while ActiveDocument still returns the document
+''' that was active; if a handler cancels, that document is activated again and ActiveDocumentChanged
+''' is not raised for the refused change.
+''' </summary>
+Public Class ValidatingDockPanel
+    Inherits DockPanel
+
+    Public Event BeforeActiveDocumentChange As CancelEventHandler
+
+    Private _lastActive As IDockContent
+    Private _asking As Boolean
+    Private _restoring As Boolean
+
+    Public Sub New()
+        MyBase.New()
+        Theme = New PlainDockTheme()
+    End Sub
+
+    Public Shadows ReadOnly Property ActiveDocument As IDockContent
+        Get
+            If _asking Then Return _lastActive
+            Return MyBase.ActiveDocument
+        End Get
+    End Property
+
+    Protected Overrides Sub OnActiveDocumentChanged(ByVal e As EventArgs)
+        Dim current As IDockContent = MyBase.ActiveDocument
+        If _restoring OrElse current Is _lastActive Then
+            MyBase.OnActiveDocumentChanged(e)
+            Return
+        End If
+
+        Dim args As New CancelEventArgs()
+        If _lastActive IsNot Nothing AndAlso Contents.Contains(_lastActive) Then
+            _asking = True
+            Try
+                RaiseEvent BeforeActiveDocumentChange(Me, args)
+            Finally
+                _asking = False
+            End Try
+        End If
+
+        If args.Cancel Then
+            _restoring = True
+            Try
+                _lastActive.DockHandler.Activate()
+            Finally
+                _restoring = False
+            End Try
+            Return
+        End If
+
+        _lastActive = current
+        MyBase.OnActiveDocumentChanged(e)
+    End Sub
+
+End Class

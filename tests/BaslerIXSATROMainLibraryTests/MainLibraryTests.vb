@@ -1,0 +1,116 @@
+Imports System.IO
+Imports System.Windows.Forms
+
+''' <summary>The CC field rules of BaseRules.</summary>
+Public Class CCFieldTests
+
+    Private Shared Function Included(ByVal expression As String, ByVal cc As Integer, Optional ByVal appOption As String = "") As Boolean
+        Return New TestRules().CCIsIncludedInCCField(expression, New DeviceCCData(cc), appOption)
+    End Function
+
+    <Theory>
+    <InlineData(0, True)>
+    <InlineData(3, False)>
+    <InlineData(10, True)>
+    <InlineData(11, True)>
+    <InlineData(12, True)>
+    <InlineData(40, True)>
+    Public Sub RangesSinglesOpenEndsAndExclusions(ByVal cc As Integer, ByVal expected As Boolean)
+        ' 0-10 and 12 and everything from 5 on, except 3.
+        Assert.Equal(expected, Included("0-10,12,5+,-3", cc))
+    End Sub
+
+    <Fact>
+    Public Sub ExclusionOnlyRemovesItsOwnCC_AndALaterPartIncludesItAgain()
+        Assert.False(Included("0-10", 11))
+        Assert.True(Included("0-10,-3", 5))
+        Assert.True(Included("0-10,-3,3", 3))
+    End Sub
+
+    <Fact>
+    Public Sub CustomExpressionsPickThePartOfTheApplicationOption_OrTheDefault()
+        Assert.True(Included("Custom:A:0-5,*:6+", 3, "A"))
+        Assert.False(Included("Custom:A:0-5,*:6+", 7, "A"))
+        Assert.True(Included("Custom:A:0-5,*:6+", 7, "B"))
+        Assert.False(Included("Custom:A:0-5,*:6+", 3, "B"))
+        Assert.False(Included("Custom:A:0-5", 3, "B"))
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyPartIsRejected()
+        Assert.ThrowsAny(Of Exception)(Function() Included("1,,2", 1))
+    End Sub
+
+End Class
+
+''' <summary>Export and compare of settings through a domain on a small main database.</summary>
+Public Class SettingsTests
+    Implements IDisposable
+
+    Private ReadOnly _folder As String = Path.Combine(Path.GetTempPath(), "mainlib-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _domain As TestDomain
+
+    Public Sub New()
+        Directory.CreateDirectory(_folder)
+        Dim database As String = Path.Combine(_folder, "Test.dat")
+        TestDomain.CreateDatabase(database)
+        _domain = New TestDomain(database)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(_folder, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExportToCsv_WritesTheDeviceSettingsSortedWithComboTextAndQuotedCommas()
+        Dim csv As String = Path.Combine(_folder, "export.csv")
+
+        Assert.True(_domain.ExportToFileCommand(csv, True))
+
+        Dim lines As String() = File.ReadAllLines(csv)
+        Assert.Equal({"Name,Data", "AppVersionList,3", "General.Mode,On", "General.Name,""Unit, One""", "StyleNumber.StyleNumber,AB"}, lines)
+    End Sub
+
+    <Fact>
+    Public Sub Compare_ListsTheDifferingAndTheMissingSettings()
+        Dim left As SettingsFileData = _domain.Dac.SettingsFileData
+        Dim right As New SettingsFileData
+        For Each item As SettingsCollection.SettingItem In left.Settings.SettingItems
+            If item.Name <> "General.Name" Then right.Settings.Add(item.Name, item.Data)
+        Next
+        right.Settings.SaveSetting("General.Mode", "0")
+
+        Dim rows As SettingsCompareController.SettingComparison() = Nothing
+        Using closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                            Dim grid As Control = open.Controls.Find("uiSettingsList", True).FirstOrDefault()
+                                            If grid IsNot Nothing Then rows = CType(CObj(grid).DataSource, SettingsCompareController.SettingComparison())
+                                            open.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            Call New SettingsCompareController().Initialize(left, right, "Left", "Right", Nothing, False, _domain)
+            closer.Stop()
+        End Using
+
+        Assert.NotNull(rows)
+        Dim settingRows = rows.Where(Function(r) r.Type = SettingsCompareController.SettingType.Setting).ToList()
+        ' The mode differs and is shown with its list text; the name is missing on the right; the
+        ' CC version is the same on both sides.
+        Dim mode = settingRows.Single(Function(r) r.LeftSetting.StartsWith("General.Mode"))
+        Assert.Equal("General.Mode = On", mode.LeftSetting)
+        Assert.Equal("General.Mode = Off", mode.RightSetting)
+        Assert.Equal(SettingsCompareController.NOT_EQUALS_SIGN, mode.Sign)
+        Dim name = settingRows.Single(Function(r) r.LeftSetting.StartsWith("General.Name"))
+        Assert.Equal("", name.RightSetting)
+        Assert.Equal("", name.Sign)
+        Assert.Equal(SettingsCompareController.EQUALS_SIGN, settingRows.Single(Function(r) r.LeftSetting.StartsWith("AppVersionList")).Sign)
+        ' A program setting is no device setting and is not compared.
+        Assert.DoesNotContain(settingRows, Function(r) r.LeftSetting.StartsWith("Program.Note"))
+    End Sub
+
+End Class
