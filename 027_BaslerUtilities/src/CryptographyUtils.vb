@@ -20,6 +20,7 @@ Public NotInheritable Class CryptographyUtils : Implements IDisposable
       RC2
       Rijndael
       TripleDES
+      Blowfish
    End Enum
 
 #End Region
@@ -57,6 +58,8 @@ Public NotInheritable Class CryptographyUtils : Implements IDisposable
             _crypto = New RijndaelManaged()
          Case EncryptionType.TripleDES
             _crypto = New TripleDESCryptoServiceProvider()
+         Case EncryptionType.Blowfish
+            _crypto = New BlowfishAlgorithm()
       End Select
 
       Dim keyBytes As Byte() = BinaryUtils.AsciiToByteArray(key)

@@ -63,6 +63,10 @@ Public Interface IStatusView
         MSG_INVALID_LANGUAGE_FILE
         expDevNotConnected
         wrongDevConnected
+        SystemError
+        FirmwareSendSuccess
+        WrongDevice
+        UnknownDevice
     End Enum
 
     Property Status() As StatusMessages

@@ -146,10 +146,10 @@ Public Class WaitView
 #Region "Event Handlers"
 
     ''' <summary>
-    ''' Activated fires each time the dialog gains focus, so the delegate is started only while
-    ''' RunCode has not yet marked it as run.
+    ''' Activated fires each time the dialog gains focus (and, where no window manager activates
+    ''' it, only Shown fires), so the delegate is started only once: the first of them marks it as run.
     ''' </summary>
-    Private Sub WaitView_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub WaitView_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
 
         Dim delegateHasRun As Boolean
 
@@ -158,6 +158,7 @@ Public Class WaitView
 
             SyncLock (_lock)
                 delegateHasRun = Me._delegateHasRun
+                Me._delegateHasRun = True
             End SyncLock
 
             If delegateHasRun = False Then

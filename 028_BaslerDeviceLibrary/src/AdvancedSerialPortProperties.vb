@@ -1,3 +1,4 @@
+Imports System.IO
 Imports Basler.IXSATRO.Communications
 
 Public Class AdvancedSerialPortProperties

@@ -86,7 +86,9 @@ Public MustInherit Class BaseBEProtocol
     Public Sub Initialize(ByVal services As IBEProtocolService)
         ' services must not be Nothing, because the log line below reads from it.
         _services = services
-        log.VerboseFormat("BE Protocol Initialized with max packet limit of {0} bytes.", _services.AppMaxTxLimit)
+        ' A file sent as the first request reads the connection before InitRequest binds it.
+        _comm = TryCast(services, ICommunications)
+        log.VerboseFormat("BE Protocol Initialized with max packet limit of {0} bytes.", _services.GetProtocolMaxTxLimit)
     End Sub
 #End Region
 
@@ -189,7 +191,7 @@ Public MustInherit Class BaseBEProtocol
     End Function
 
     Public Function GetRxBuffersAsHex(ByVal request As RequestParameters) As String
-        Return Utilities.BinaryUtils.ByteArrayToHex(request.RxBuffers.ToArray, False)
+        Return Utilities.BinaryUtils.ByteArrayToHex(CType(request.RxBuffers.ToArray(GetType(Byte)), Byte()), False)
     End Function
 
 #End Region

@@ -38,7 +38,7 @@ Public Class BaseCommunications
     End Property
 
     Private _deviceInfo As DeviceInfo = New DeviceInfo
-    Public ReadOnly Property DeviceInfo As DeviceInfo
+    Public ReadOnly Property DeviceInfo As DeviceInfo Implements ICommunications.DeviceInfo
         Get
             Return _deviceInfo
         End Get

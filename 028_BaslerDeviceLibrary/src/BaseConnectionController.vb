@@ -211,10 +211,11 @@ Public MustInherit Class BaseConnectionController
         ' Enum.GetValues returns members in ascending numeric order. GetConnectMethodsList
         ' filters the same way, so position i here names the same method as position i there;
         ' keep both filters alike.
-        For Each value As IConnection.ConnectionMethod In [Enum].GetValues(GetType(IConnection.ConnectionMethod))
+        For Each value As IConnection.ConnectionMethod In [Enum].GetValues(GetType(IConnection.ConnectionMethod)).Cast(Of IConnection.ConnectionMethod)().Distinct()
             ' A member is kept only when all its bits are set in connList, and Unknown is
             ' never offered.
-            If value <> IConnection.ConnectionMethod.Unknown AndAlso (connList And value) = value Then items.Add(ConvertEnumToString(value, isUsbViaSerial))
+            ' The enum gives one method several names and names sets of methods: each single method is listed once.
+            If value <> IConnection.ConnectionMethod.Unknown AndAlso (connList And value) = value AndAlso (value And (value - 1)) = 0 Then items.Add(ConvertEnumToString(value, isUsbViaSerial))
         Next
         ' An empty connList gives a zero-length array, since the upper bound is then -1.
         Dim cMethods(items.Count - 1) As String
@@ -289,8 +290,9 @@ Public MustInherit Class BaseConnectionController
     ''' <returns>Array of connection methods</returns>
     Public Shared Function GetConnectMethodsList(ByVal connList As IConnection.ConnectionMethod) As IConnection.ConnectionMethod()
         Dim items As ArrayList = New ArrayList()
-        For Each value As IConnection.ConnectionMethod In [Enum].GetValues(GetType(IConnection.ConnectionMethod))
-            If value <> IConnection.ConnectionMethod.Unknown AndAlso (connList And value) = value Then items.Add(value)
+        For Each value As IConnection.ConnectionMethod In [Enum].GetValues(GetType(IConnection.ConnectionMethod)).Cast(Of IConnection.ConnectionMethod)().Distinct()
+            ' The enum gives one method several names and names sets of methods: each single method is listed once.
+            If value <> IConnection.ConnectionMethod.Unknown AndAlso (connList And value) = value AndAlso (value And (value - 1)) = 0 Then items.Add(value)
         Next
         Dim cMethods(items.Count - 1) As IConnection.ConnectionMethod
         Array.Copy(items.ToArray, cMethods, cMethods.Length)
@@ -387,7 +389,7 @@ Public MustInherit Class BaseConnectionController
             ReDim maxWidth(lstView.Columns.Count - 1)
 
             Dim bLstView As BaslerListView = lstView
-            bLstView.AutoResizeColumns(ColumnHeaderAutoResizeStyle.None)
+            CType(bLstView, ListView).AutoResizeColumns(ColumnHeaderAutoResizeStyle.None)
             bLstView.BeginUpdate()
             bLstView.ClearBaslerItems()
 

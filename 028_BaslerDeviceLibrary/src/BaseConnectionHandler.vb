@@ -12,6 +12,7 @@ Imports Basler.Utilities
 ''' closed.
 ''' </summary>
 Public MustInherit Class BaseConnectionHandler
+    Implements IConnectionHandler
 
     Private Const RS232_CONNECTION_TIMEOUT_MS As Integer = 17500 ' 17.5 seconds
 
@@ -39,7 +40,7 @@ Public MustInherit Class BaseConnectionHandler
     Private ReadOnly _proto As BaseBEProtocol
     Private ReadOnly log As TracerX.Logger = TracerX.Logger.GetLogger("Basler.DeviceLibrary.BaseConnectionHandler")
 
-    Public ReadOnly Property ModelName() As String
+    Public ReadOnly Property ModelName() As String Implements IConnectionHandler.ModelName
         Get
             Return _modelName
         End Get
@@ -93,7 +94,7 @@ Public MustInherit Class BaseConnectionHandler
         Return isValid
     End Function
 
-    Public Overridable Function CreateConnection(ByVal connMethod As IConnection.ConnectionMethod, ByVal deviceParams As DeviceDirectory, Optional view As IStatusView = Nothing, Optional hideFailMessage As Boolean = False) As Boolean
+    Public Overridable Function CreateConnection(ByVal connMethod As IConnection.ConnectionMethod, ByVal deviceParams As DeviceDirectory, Optional view As IStatusView = Nothing, Optional hideFailMessage As Boolean = False) As Boolean Implements IConnectionHandler.CreateConnection
         Dim success As Boolean = True
         Try
             Dim params As New CreateConnectionParams(success, connMethod, deviceParams)
@@ -141,7 +142,7 @@ Public MustInherit Class BaseConnectionHandler
         Return success
     End Function
 
-    Public Overridable Function DestroyConnection(ByVal e As DisconnectedEventArgs, Optional ByVal showDisconnectStatus As Boolean = True, Optional view As IStatusView = Nothing) As Boolean
+    Public Overridable Function DestroyConnection(ByVal e As DisconnectedEventArgs, Optional ByVal showDisconnectStatus As Boolean = True, Optional view As IStatusView = Nothing) As Boolean Implements IConnectionHandler.DestroyConnection
         Dim success As Boolean = True
         Try
             ' Guards against re-entry. _destroyingConnection stays set for the whole private
@@ -204,7 +205,7 @@ Public MustInherit Class BaseConnectionHandler
     End Function
 
     Protected Overridable Sub ConnectToDevice()
-        _comm.Connect()
+        _comm.ConnectDevice()
     End Sub
 
     Private Function IsValidComms() As Boolean
@@ -429,6 +430,7 @@ Public MustInherit Class BaseConnectionHandler
             Thread.CurrentThread.Name = "OpenConnection Thread"
         End If
         ConnectToDevice()
+        OnConnectionAttemptComplete(state)
         _openConnectionInProcess = False
     End Sub
 #End Region
@@ -457,7 +459,7 @@ Public MustInherit Class BaseConnectionHandler
 
         Try
             If _comm IsNot Nothing Then
-                _comm.Disconnect()
+                _comm.DisconnectDevice()
             End If
         Catch ex As Exception
             log.Error(ex)

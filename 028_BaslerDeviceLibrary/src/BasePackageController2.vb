@@ -1239,7 +1239,7 @@ Public Class BasePackageController2
 				Directory.CreateDirectory(_tempPath)
 			End If
 
-			Using gZipIn As New GZip.GZipInputStream(File.Open(fileNameAndPath, FileMode.Open, FileAccess.Read))
+			Using gZipIn As New GZipInputStream(File.Open(fileNameAndPath, FileMode.Open, FileAccess.Read))
 				Using tarIn As New Tar.TarInputStream(gZipIn)
 					' Open our tar file and read the manifest
 					_tempFiles = New List(Of String)()

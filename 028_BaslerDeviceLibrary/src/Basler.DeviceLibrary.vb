@@ -1,5 +1,8 @@
-Imports Basler.Communications
+Imports Basler.IXSATRO.Communications
 
+' The device entry the program uses is Basler.IXSATRO.Communications.DeviceDirectory (003), which
+' holds every field below and the serial, USB, modem and gateway ones; this first version stays out.
+#If False Then
 ''' <summary>Serializable class to hold all the information that defines a device in the device directory.</summary>
 Public Class DeviceDirectory
     ''' <summary>
@@ -164,6 +167,7 @@ Public Class DeviceDirectory
         End Set
     End Property
 End Class
+#End If
 
 ''' <summary>Class to hold all the devices in the device directory accessible by name as a string key.</summary>
 Public Class DeviceDirectoryCollection

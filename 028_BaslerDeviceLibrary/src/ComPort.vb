@@ -22,7 +22,7 @@ Public Class ComPort
         For Each p In searcher.Get()
             ' Entries without a DeviceID are skipped rather than added as empty.
             If p.Item("DeviceID") IsNot Nothing AndAlso p.Properties IsNot Nothing Then
-                Dim dIDVal As System.Management.PropertyValue = p.Properties("DeviceID")
+                Dim dIDVal As System.Management.PropertyData = p.Properties("DeviceID")
                 Dim dIDStr As String = CStr(dIDVal.Value)
 
                 Dim isMatch As Boolean = False

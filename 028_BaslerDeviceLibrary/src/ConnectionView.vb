@@ -13,33 +13,33 @@ Public Class ConnectionView
 
     Private Event AddExceptionToLog As IConnectionView.AddExceptionToLogEventHandler Implements IConnectionView.AddExceptionToLog
 
-    Friend Event InitListView As IConnectionView.InitListViewEventHandler
-    Friend Event ViewLoading As IConnectionView.ViewLoadingEventHandler
-    Friend Event ViewClosing As IConnectionView.ViewClosingEventHandler
+    Friend Event InitListView As IConnectionView.InitListViewEventHandler Implements IConnectionView.InitListView
+    Friend Event ViewLoading As IConnectionView.ViewLoadingEventHandler Implements IConnectionView.ViewLoading
+    Friend Event ViewClosing As IConnectionView.ViewClosingEventHandler Implements IConnectionView.ViewClosing
 
-    Friend Event SetSelectedDevice As IConnectionView.SetSelectedDeviceEventHandler
-    Friend Event SetConnectMethod As IConnectionView.SetConnectMethodEventHandler
-    Friend Event SetSelectedCategory As IConnectionView.SetSelectedCategoryEventHandler
-    Friend Event UpdateSelectedDeviceFromListView As IConnectionView.UpdateSelectedDeviceFromListViewEventHandler
-    Friend Event UpdateListViewFromDeviceDirectory As IConnectionView.UpdateListViewFromDeviceDirectoryEventHandler
-    Friend Event AddDevice As IConnectionView.AddDeviceEventHandler
-    Friend Event EditSelectedDevice As IConnectionView.EditSelectedDeviceEventHandler
-    Friend Event DeleteSelectedDevice As IConnectionView.DeleteSelectedDeviceEventHandler
-    Friend Event AddDiscoveredDevice As IConnectionView.AddDiscoveredDeviceEventHandler
-    Friend Event AddDiscoveredUSBDevice As IConnectionView.AddDiscoveredUSBDeviceEventHandler
+    Friend Event SetSelectedDevice As IConnectionView.SetSelectedDeviceEventHandler Implements IConnectionView.SetSelectedDevice
+    Friend Event SetConnectMethod As IConnectionView.SetConnectMethodEventHandler Implements IConnectionView.SetConnectMethod
+    Friend Event SetSelectedCategory As IConnectionView.SetSelectedCategoryEventHandler Implements IConnectionView.SetSelectedCategory
+    Friend Event UpdateSelectedDeviceFromListView As IConnectionView.UpdateSelectedDeviceFromListViewEventHandler Implements IConnectionView.UpdateSelectedDeviceFromListView
+    Friend Event UpdateListViewFromDeviceDirectory As IConnectionView.UpdateListViewFromDeviceDirectoryEventHandler Implements IConnectionView.UpdateListViewFromDeviceDirectory
+    Friend Event AddDevice As IConnectionView.AddDeviceEventHandler Implements IConnectionView.AddDevice
+    Friend Event EditSelectedDevice As IConnectionView.EditSelectedDeviceEventHandler Implements IConnectionView.EditSelectedDevice
+    Friend Event DeleteSelectedDevice As IConnectionView.DeleteSelectedDeviceEventHandler Implements IConnectionView.DeleteSelectedDevice
+    Friend Event AddDiscoveredDevice As IConnectionView.AddDiscoveredDeviceEventHandler Implements IConnectionView.AddDiscoveredDevice
+    Friend Event AddDiscoveredUSBDevice As IConnectionView.AddDiscoveredUSBDeviceEventHandler Implements IConnectionView.AddDiscoveredUSBDevice
 
 
-    Friend Event GetDeviceCount As IConnectionView.GetDeviceCountEventHandler
-    Friend Event GetConnectMethod As IConnectionView.GetConnectMethodEventHandler
-    Friend Event GetConnectMethodByIndex As IConnectionView.GetConnectMethodByIndexEventHandler
+    Friend Event GetDeviceCount As IConnectionView.GetDeviceCountEventHandler Implements IConnectionView.GetDeviceCount
+    Friend Event GetConnectMethod As IConnectionView.GetConnectMethodEventHandler Implements IConnectionView.GetConnectMethod
+    Friend Event GetConnectMethodByIndex As IConnectionView.GetConnectMethodByIndexEventHandler Implements IConnectionView.GetConnectMethodByIndex
 
-    Friend Event GetIndexOfConnectMethod As IConnectionView.GetIndexOfConnectMethodEventHandler
+    Friend Event GetIndexOfConnectMethod As IConnectionView.GetIndexOfConnectMethodEventHandler Implements IConnectionView.GetIndexOfConnectMethod
 
-    Friend Event GetDeviceInfoFromSelectedItem As IConnectionView.GetDeviceInfoFromSelectedItemEventHandler
-    Friend Event GetConnectMethodItems As IConnectionView.GetConnectMethodItemsEventHandler
+    Friend Event GetDeviceInfoFromSelectedItem As IConnectionView.GetDeviceInfoFromSelectedItemEventHandler Implements IConnectionView.GetDeviceInfoFromSelectedItem
+    Friend Event GetConnectMethodItems As IConnectionView.GetConnectMethodItemsEventHandler Implements IConnectionView.GetConnectMethodItems
 
-    Friend Event IsValidDeviceInfo As IConnectionView.IsValidDeviceInfoEventHandler
-    Friend Event OpenAdvancedProperties As IConnectionView.OpenAdvancedPropertiesEventHandler
+    Friend Event IsValidDeviceInfo As IConnectionView.IsValidDeviceInfoEventHandler Implements IConnectionView.IsValidDeviceInfo
+    Friend Event OpenAdvancedProperties As IConnectionView.OpenAdvancedPropertiesEventHandler Implements IConnectionView.OpenAdvancedProperties
 
 #End Region
 

@@ -19,13 +19,13 @@ Public Class DeviceDirectoryFormConfigSettings
         PhoneNumber = String.Empty
         ' The three flags are held as strings so that a value missing from saved data comes
         ' back empty. Restore then keeps the default set here instead of reading False.
-        AutoReconnectEnable = Boolean.FalseString
+        Me.AutoReconnectEnable = Boolean.FalseString
         ' Restore copies these two integers without a check, so any stored value replaces
         ' these defaults.
         AutoReconnectDelay = 30000
         AutoReconnectMaxAttempts = 999999999
-        DownloadAfterReconnect = Boolean.TrueString
-        DownloadAfterInitConnect = Boolean.TrueString
+        Me.DownloadAfterReconnect = Boolean.TrueString
+        Me.DownloadAfterInitConnect = Boolean.TrueString
         BaudRate = Basler.IXSATRO.Communications.SerialPortSettings.BaudRates.AutoDetect
         EnableFlowControl = True
         DataBits = Basler.IXSATRO.Communications.SerialPortSettings.DataBitSettings.Eight
@@ -37,9 +37,9 @@ Public Class DeviceDirectoryFormConfigSettings
         ' DownloadAfterReconnect "True" and DownloadAfterInitConnect "True".
         If appName <> "*EMPTY*" Then
             _appName = appName
-            AutoReconnectEnable = autoReconnectEnable.ToString()
-            DownloadAfterReconnect = downloadAfterReconnect.ToString()
-            DownloadAfterInitConnect = downloadAfterInitConnect.ToString()
+            Me.AutoReconnectEnable = autoReconnectEnable.ToString()
+            Me.DownloadAfterReconnect = downloadAfterReconnect.ToString()
+            Me.DownloadAfterInitConnect = downloadAfterInitConnect.ToString()
         End If
     End Sub
 

@@ -176,9 +176,9 @@ Public Class DiscoveryController
 
         ' Serial number and name sort as text. The IP:port column sorts by address.
         If (e.Column = DeviceListColumns.SerialNumber Or e.Column = DeviceListColumns.IDName) Then
-            SortListView(e.Column, ListViewItemComparer.SortType.ALPHABETICAL)
+            SortListView(e.Column, ListViewItemComparer.SortType.String)
         Else
-            SortListView(e.Column, ListViewItemComparer.SortType.IP_ADDRESS)
+            SortListView(e.Column, ListViewItemComparer.SortType.IP4Address_wPort)
         End If
 
         _view.uiDeviceList.EndUpdate()
@@ -492,7 +492,7 @@ Public Class DiscoveryController
     ''' Sort the ListView according to the selected column.
     ''' </summary>
     Private Sub SortListView(ByVal columnIndex As Integer, _
-                             Optional ByVal sortType As ListViewItemComparer.SortType = ListViewItemComparer.SortType.ALPHABETICAL)
+                             Optional ByVal sortType As ListViewItemComparer.SortType = ListViewItemComparer.SortType.String)
 
         'Remove any sortings previously set
         _view.uiDeviceList.ListViewItemSorter = Nothing

@@ -428,7 +428,7 @@ Public Class FirmwareManager2
 
       firmwareConnection.Initialize(New CommMetrics(), CUShort(fmArgs.MaxTxPacketSize), False)
 
-      If view IsNot Nothing Then view.UpdateMessLine1(MLString.ml_string(875, "Connecting to Device."))
+      If view IsNot Nothing Then view.UpdateMessage1(MLString.ml_string(875, "Connecting to Device."))
 
       ' Waits 5 s before opening the serial port.
       PCHelper.DoDelayWithSleepOption(5000, False)
@@ -455,7 +455,7 @@ Public Class FirmwareManager2
       ' Create a communications instance for the upload of the firmware.
       firmwareConnection.Initialize(New CommMetrics(), CUShort(fmArgs.MaxTxPacketSize), False)
 
-      If view IsNot Nothing Then view.UpdateMessLine1(MLString.ml_string(875, "Connecting to Device."))
+      If view IsNot Nothing Then view.UpdateMessage1(MLString.ml_string(875, "Connecting to Device."))
 
       ' You have to do an active delay here.  The firmware section of the boot code uses the USB CPU to re-flash itself.  If you start sending data to
       '       the device over USB before it has had a chance to initialize the USB interface then you can get flash data corruption.

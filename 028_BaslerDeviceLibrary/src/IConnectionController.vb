@@ -1,4 +1,3 @@
-Imports Basler.Communications.IConnection
 Imports Basler.Communications.IConnection.ConnectionMethod
 Imports Basler.Communications.IConnection.ConnectionCategory
 
@@ -13,6 +12,9 @@ Public Interface IConnectionController
     Inherits IController
 
 #Region "Invoked Events"
+    ' The view raises these through IConnectionView now (NewConnectionController handles them there),
+    ' so the controller no longer declares them.
+#If False Then
     Event SetSelectedDevice(ByVal device As DeviceDirectory)
     Event SetConnectMethod(ByVal connectMethod As Basler.Communications.IConnection.ConnectionMethod)
 
@@ -43,6 +45,7 @@ Public Interface IConnectionController
     Event IsValidDeviceInfo(ByVal deviceInfo As DeviceDirectory, ByRef isValid As Boolean)
 
     Event OpenAdvancedProperties(ByVal advancedProperties As AdvancedConnectionProperties)
+#End If
 #End Region
 
 

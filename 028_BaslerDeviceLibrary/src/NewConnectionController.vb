@@ -1,3 +1,4 @@
+Imports Basler.IXSATRO
 Imports Basler.IXSATRO.Communications
 Imports Basler.TracerX
 
@@ -49,7 +50,7 @@ Public Class NewConnectionController
 
         InitializeBase(defaultConnection, availableDevices, MyBase.CommSettings.IsUsbViaSerial)
 
-        Dim ipPort As ConnIPPort
+        Dim ipPort As String
         If String.IsNullOrEmpty(PluginName) = False Then
             ipPort = availableDevices(PluginName).Conn_IPPort
         End If

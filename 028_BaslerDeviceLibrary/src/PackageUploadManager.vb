@@ -1,7 +1,6 @@
 Imports System.Threading
 Imports System.Windows.Forms
 Imports Basler.IXSATRO.Communications
-Imports Basler.IXSATRO.Communications.IConnection
 Imports Basler.IXSATRO.DataLibrary
 Imports Basler.TracerX
 Imports Basler.Utilities

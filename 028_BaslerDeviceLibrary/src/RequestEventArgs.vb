@@ -2,7 +2,6 @@ Imports System.Collections
 Imports System.Text
 Imports System.Windows.Forms
 
-Imports Basler.IXSATRO.Communications.IConnection
 Imports Basler.IXSATRO.Communications
 Imports Basler.Utilities
 

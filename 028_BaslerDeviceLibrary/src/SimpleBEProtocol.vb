@@ -18,7 +18,7 @@ Public Class SimpleBEProtocol
     ''' <param name="errorCodeValue"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overrides Function GetErrorCode(ByVal errorCodeValue As Integer) As DeviceDataLibrary.ErrorCodeCollection.ErrorCode
+    Public Overrides Function GetErrorCode(ByVal errorCodeValue As Integer) As ErrorCodeCollection.ErrorCode
         ' No error codes are defined, so every lookup gives Nothing and callers must handle a
         ' missing ErrorCode.
         Return Nothing
@@ -53,7 +53,7 @@ Public Class SimpleBEProtocol
     ''' <param name="promptText"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overrides Function PromptForLogOn(ByVal owner As Form, ByVal e As RequestEventArgs, Optional ByVal promptText As String = "*EMPTY*") As Boolean
+    Public Overrides Function PromptForLogOn(ByVal owner As ContainerControl, ByVal e As RequestEventArgs, Optional ByVal promptText As String = "*EMPTY*") As Boolean
         ' Always reports that no logon took place.
         Return False
     End Function

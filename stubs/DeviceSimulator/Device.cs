@@ -3,6 +3,7 @@
 // packet protocol. Device access over the network is in Server.cs and Discovery.cs.
 using System;
 using System.Collections.Generic;
+using System.Globalization;
 using System.Linq;
 using System.Text;
 
@@ -150,14 +151,91 @@ namespace DeviceSimulator
         }
 
         /// <summary>
-        /// Hook for a plug-in's Data/&lt;Device&gt;.dat: its settings table gives the keys with their
-        /// default values, types (file keys) and role names, its error-code table the codes. The
-        /// tables are not defined yet, so only the file's presence is checked here.
+        /// Loads a plug-in's Data/&lt;Device&gt;.dat (pattern: /tmp/team/DB_PATTERN.md): every key of
+        /// ObjectDefinitions starts from its DefaultSettings value, encoded by its type (ElementAttributes
+        /// -> Types); keys named Login, Logout, PortAccess, PortConnection, Save or Activate take that role,
+        /// FileStream keys are file keys, and the ErrorCodes table gives the codes. Keys, roles and values
+        /// given on the command line are kept.
         /// </summary>
         public string LoadDatabase(string path)
         {
             if (!System.IO.File.Exists(path)) throw new System.IO.FileNotFoundException("Device database not found", path);
-            return string.Format("{0}: no table layout is defined for device databases yet, so no defaults were loaded", path);
+            var types = new Dictionary<string, int>(StringComparer.Ordinal);
+            var defaults = new Dictionary<string, string>(StringComparer.Ordinal);
+            int keys = 0, values = 0;
+            using (var conn = new Mono.Data.Sqlite.SqliteConnection("Data Source=" + path + ";Read Only=True"))
+            {
+                conn.Open();
+                foreach (var row in Rows(conn, "SELECT e.\"Group\", t.EnumValue FROM ElementAttributes e JOIN Types t ON t.Name = e.DataType"))
+                    if (!types.ContainsKey(row[0])) types[row[0]] = int.Parse(row[1]);
+                foreach (var row in Rows(conn, "SELECT SettingName, Data FROM DefaultSettings")) defaults[row[0]] = row[1];
+                foreach (var row in Rows(conn, "SELECT Code, Name FROM ErrorCodes")) ErrorCodes[row[1]] = int.Parse(row[0]);
+                foreach (var row in Rows(conn, "SELECT SettingName, SettingKey, ElementAttribute FROM ObjectDefinitions"))
+                {
+                    int type;
+                    if (!types.TryGetValue(row[2], out type)) type = 8;
+                    string[] parts = row[1].Split(',');
+                    for (int i = 0; i < parts.Length; i++)
+                    {
+                        uint key;
+                        if (!uint.TryParse(parts[i].Trim(), out key)) continue;
+                        string name = row[0].Replace("#", i.ToString(CultureInfo.InvariantCulture));
+                        keys++;
+                        if (Array.IndexOf(Roles, name) >= 0 && !RoleKeys.ContainsKey(name)) RoleKeys[name] = key;
+                        if (type == 9) FileKeys.Add(key);
+                        string data;
+                        if (defaults.TryGetValue(name, out data) && GetValue(key) == null) { SetValue(key, Encode(data, type)); values++; }
+                    }
+                }
+            }
+            return string.Format("{0}: {1} keys, {2} default values, {3} roles, {4} error codes", path, keys, values, RoleKeys.Count, ErrorCodes.Count);
+        }
+
+        private static readonly string[] Roles = { "Login", "Logout", "PortAccess", "PortConnection", "Save", "Activate" };
+
+        private static List<string[]> Rows(System.Data.IDbConnection conn, string sql)
+        {
+            var rows = new List<string[]>();
+            using (var cmd = conn.CreateCommand())
+            {
+                cmd.CommandText = sql;
+                using (var reader = cmd.ExecuteReader())
+                    while (reader.Read())
+                    {
+                        var row = new string[reader.FieldCount];
+                        for (int i = 0; i < row.Length; i++) row[i] = Convert.ToString(reader.GetValue(i), CultureInfo.InvariantCulture);
+                        rows.Add(row);
+                    }
+            }
+            return rows;
+        }
+
+        /// <summary>A value's text as the suite puts it on the wire for its type (027 DeviceDataType): numbers big-endian.</summary>
+        public static byte[] Encode(string text, int type)
+        {
+            if (string.IsNullOrEmpty(text)) return new byte[0];
+            var inv = CultureInfo.InvariantCulture;
+            byte[] bytes;
+            switch (type)
+            {
+                case 0: return new[] { byte.Parse(text, inv) };
+                case 1: return new[] { unchecked((byte)sbyte.Parse(text, inv)) };
+                case 2: bytes = BitConverter.GetBytes(ushort.Parse(text, inv)); break;
+                case 3: bytes = BitConverter.GetBytes(short.Parse(text, inv)); break;
+                case 4: bytes = BitConverter.GetBytes(uint.Parse(text, inv)); break;
+                case 5: bytes = BitConverter.GetBytes(int.Parse(text, inv)); break;
+                case 6: bytes = BitConverter.GetBytes(float.Parse(text, inv)); break;
+                case 7: bytes = BitConverter.GetBytes(double.Parse(text, inv)); break;
+                case 9:
+                case 10:
+                    bytes = new byte[text.Length / 2];
+                    for (int i = 0; i < bytes.Length; i++) bytes[i] = byte.Parse(text.Substring(2 * i, 2), NumberStyles.HexNumber);
+                    return bytes;
+                case 11: return System.Net.IPAddress.Parse(text).GetAddressBytes();
+                default: return Encoding.UTF8.GetBytes(text);
+            }
+            if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
+            return bytes;
         }
     }
 }

@@ -56,6 +56,7 @@ namespace DeviceSimulator
                 try { client = _listener.AcceptTcpClient(); }
                 catch (SocketException) { return; }
                 catch (ObjectDisposedException) { return; }
+                catch (InvalidOperationException) { return; }
                 lock (_clients) _clients.Add(client);
                 new Thread(() => Serve(client)) { IsBackground = true, Name = "client" }.Start();
             }

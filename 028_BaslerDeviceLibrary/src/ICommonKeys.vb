@@ -1,0 +1,90 @@
+''' <summary>
+''' The keys every device shares (clock, identity, versions, save/activate, security ...). The main
+''' library's CommonKeys reads each from the device database; DeviceLibrary code reaches them here.
+''' </summary>
+Public Interface ICommonKeys
+
+    ReadOnly Property Activate() As String
+    ReadOnly Property ActiveGraphicsModule() As String
+    ReadOnly Property AlternateGraphicsModuleDesc() As String
+    ReadOnly Property AlternateGraphicsModuleVer() As String
+    ReadOnly Property AppBuildInfo() As String
+    ReadOnly Property AppPartNum() As String
+    ReadOnly Property AppVersionInfo() As String
+    ReadOnly Property BootVersionInfo() As String
+    ReadOnly Property ClockDate() As String
+    ReadOnly Property ClockDay() As String
+    ReadOnly Property ClockDaylightSavingsEnable() As String
+    ReadOnly Property ClockDnpPriority() As String
+    ReadOnly Property ClockHour() As String
+    ReadOnly Property ClockIrigBPriority() As String
+    ReadOnly Property ClockMinute() As String
+    ReadOnly Property ClockMonth() As String
+    ReadOnly Property ClockNtpPriority() As String
+    ReadOnly Property ClockRtcPriority() As String
+    ReadOnly Property ClockSecond() As String
+    ReadOnly Property ClockTime() As String
+    ReadOnly Property ClockTimeZoneHourOffset() As String
+    ReadOnly Property ClockTimeZoneIndex() As String
+    ReadOnly Property ClockTimeZoneMinuteOffset() As String
+    ReadOnly Property ClockYear() As String
+    ReadOnly Property DataLogReadAll() As String
+    ReadOnly Property DefaultGraphicsModuleDesc() As String
+    ReadOnly Property DefaultGraphicsModuleLoad() As String
+    ReadOnly Property DefaultGraphicsModuleVer() As String
+    ReadOnly Property FaultReportReadAll() As String
+    ReadOnly Property FaultReportReadLatestFaultID() As String
+    ReadOnly Property FaultReportReadNew() As String
+    ReadOnly Property FaultReportReadSelected() As String
+    ReadOnly Property FaultReportReset() As String
+    ReadOnly Property FaultReportSelection() As String
+    ReadOnly Property FaultReportTrigger() As String
+    ReadOnly Property FirmwareFlashStatus() As String
+    ReadOnly Property FontModulePartNum() As String
+    ReadOnly Property FontModuleVersion() As String
+    ReadOnly Property Language1() As String
+    ReadOnly Property LanguageCompatibilityVer() As String
+    ReadOnly Property LanguageModulePartNum() As String
+    ReadOnly Property LanguageModuleVersion() As String
+    ReadOnly Property LogicSettings() As String
+    ReadOnly Property LogicSettingsPic() As String
+    ReadOnly Property Login() As String
+    ReadOnly Property Logout() As String
+    ReadOnly Property ModelNum() As String
+    ReadOnly Property MotorDataReadConfig() As String
+    ReadOnly Property MotorDataReadData() As String
+    ReadOnly Property MotorDataSelection() As String
+    ReadOnly Property MotorReportReadAll() As String
+    ReadOnly Property MotorReportReadLatestFaultID() As String
+    ReadOnly Property MotorReportReadNew() As String
+    ReadOnly Property MotorReportReadSelected() As String
+    ReadOnly Property MotorReportReset() As String
+    ReadOnly Property MotorReportSelection() As String
+    ReadOnly Property OscReportReadConfig() As String
+    ReadOnly Property OscReportReadData() As String
+    ReadOnly Property OscReportReadHeader() As String
+    ReadOnly Property OscReportSelection() As String
+    ReadOnly Property PCDataVersionInfo() As String
+    ReadOnly Property PortAccess() As String
+    ReadOnly Property PortConnection() As String
+    ReadOnly Property RMFirmwareByteCount() As String
+    ReadOnly Property RemoteModuleActivate() As String
+    ReadOnly Property RemoteModuleAddressSelect() As String
+    ReadOnly Property RemoteModuleAddressTable() As String
+    ReadOnly Property RemoteModuleSerialNumberTable() As String
+    ReadOnly Property RemoteModuleSoftwareVersion() As String
+    ReadOnly Property RemoteModuleStatus() As String
+    ReadOnly Property Restore() As String
+    ReadOnly Property Save() As String
+    ReadOnly Property SerialNum() As String
+    ReadOnly Property SettingsFileName() As String
+    ReadOnly Property SoeEventNumber() As String
+    ReadOnly Property SoeReadAll() As String
+    ReadOnly Property SoeReadFault() As String
+    ReadOnly Property SoeReadNew() As String
+    ReadOnly Property SoeReset() As String
+    ReadOnly Property StyleNum() As String
+    ReadOnly Property UnitDefaultedSetting() As String
+    ReadOnly Property UploadFirmware() As String
+
+End Interface

@@ -1,0 +1,66 @@
+Imports Basler.Communication.BinaryProtocol
+
+''' <summary>The new-connection dialog: the methods it offers and what each connection view shows here.</summary>
+Public Class ConnectionSelectorTests
+
+    ''' <summary>
+    ''' Each method a plug-in allows is offered once, in the same order as the methods themselves;
+    ''' a device taking USB through its serial port names the serial method so.
+    ''' </summary>
+    <Fact>
+    Public Sub MethodsOfferedMatchTheAllowedListOncePerMethod()
+        Dim allowed As IConnection.ConnectionMethod = IConnection.ConnectionMethod.Ethernet Or IConnection.ConnectionMethod.USB Or IConnection.ConnectionMethod.SerialRS232
+
+        Assert.Equal(New String() {"Ethernet", "USB", "Serial RS232"}, BaseConnectionController.GetConnectMethodItems(allowed, False))
+        Assert.Equal(New String() {"Ethernet", "USB", "USB via Serial RS232"}, BaseConnectionController.GetConnectMethodItems(allowed, True))
+        Assert.Equal(New IConnection.ConnectionMethod() {IConnection.ConnectionMethod.Ethernet, IConnection.ConnectionMethod.USB, IConnection.ConnectionMethod.SerialRS232},
+                     BaseConnectionController.GetConnectMethodsList(allowed))
+        Assert.Equal(4, BaseConnectionController.GetConnectMethodItems(IConnection.ConnectionMethod.CONN_ALL, False).Length)
+    End Sub
+
+    ''' <summary>
+    ''' The selector opens the connection view for a plug-in: its Ethernet fields start at the
+    ''' plug-in's port, the serial list holds no COM port on this machine, and the USB list finds no
+    ''' device. Cancelling returns no device.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectorShowsThePortAndNoSerialOrUsbDeviceHere()
+        Dim settings As New CommSettings With {.ConnIPPort = "2102"}
+        Dim plugin As String = "DeviceLibraryTests_" & Guid.NewGuid().ToString("N")
+        Dim devices As New AvailableDevices()
+        devices.Add(plugin, "2102")
+        Dim shown As DeviceDirectoryFormConfigSettings = Nothing
+        Dim comPorts As Integer = -1
+
+        Using watch As New Timer With {.Interval = 200}
+            AddHandler watch.Tick, Sub()
+                                       Dim view As ConnectionView = Application.OpenForms.OfType(Of ConnectionView)().FirstOrDefault()
+                                       If view Is Nothing OrElse Not view.Visible Then Return
+                                       watch.Stop()
+                                       shown = New DeviceDirectoryFormConfigSettings()
+                                       view.GetViewUserValues(shown)
+                                       comPorts = CType(view.Controls.Find("uiComPort", True).Single(), ComboBox).Items.Count
+                                       view.DialogResult = DialogResult.Cancel
+                                   End Sub
+            watch.Start()
+            Dim selector As New NewConnectionSelector(plugin)
+            Try
+                Assert.Null(selector.GetSelectedDevice(IConnection.ConnectionMethod.CONN_ALL, devices, settings))
+            Finally
+                DeleteUserSettings(plugin)
+            End Try
+        End Using
+
+        Assert.NotNull(shown)
+        Assert.Equal("2102", shown.IPPort)
+        Assert.Equal("N/A", shown.ComPort)
+        Assert.Equal(1, comPorts)
+
+        Using usb As New ConnectedUSB()
+            usb.UpdateListView(BinaryProtocolConnection.GetConnectedUsb(), MODEL)
+            Assert.Empty(usb.uiDeviceList.Items)
+            Assert.False(usb.uiOK.Enabled)
+        End Using
+    End Sub
+
+End Class
