@@ -313,7 +313,7 @@ Public Class BPICollection
 
 							' Only communications control bit points are passed as outputs.
 							' Rows from LogicInputsOutputs are always passed as not outputs.
-							If (CInt(reader("PointType")) = Logic.PointTypes.CommunicationsControlBit) Then
+							If (CInt(reader("PointType")) = LogicElementData.PointTypeEnum.Output) Then
 								read_data = True
 							End If
 							AddDatabaseData(embeddedPointName, pointName, bpi, description, read_data)

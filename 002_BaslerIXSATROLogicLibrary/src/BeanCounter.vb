@@ -140,11 +140,11 @@ Public Class BeanCounter
         layerItem.InvalidLogicObjects -= 1
     End Sub
 
-    Public Sub AddLink(ByVal graphlink As BaslerGoObjects.GraphLink, ByVal layerName As String)
+    Public Sub AddLink(ByVal graphlink As GraphLink, ByVal layerName As String)
         Dim layerItem As BeanCounterItem = Item(layerName)
         ' RemoveLink must see the same LinkType for this link. A link whose type changes
         ' between add and remove leaves both counters off by one.
-        If graphlink.LinkType = BaslerGoObjects.GraphLink.GraphLinkType.Invisible Then
+        If graphlink.LinkType = GraphLink.GraphLinkType.Invisible Then
             _totals.InvisibleGraphLinks += 1
             layerItem.InvisibleGraphLinks += 1
         Else
@@ -253,10 +253,10 @@ Public Class BeanCounter
             nodeToRemove = DirectCast(graphNode, LogicComponents.LogicBlocksBase)
             ' Example: ElementName "B" with Version 2 gives "B:2".
             nodeName = String.Format("{0}:{1}", nodeToRemove.ElementName, nodeToRemove.Version)
-        ElseIf TypeOf graphNode Is BaslerGoObjects.BaslerGoNode Then
-            Dim nodeToRemove As BaslerGoObjects.BaslerGoNode
+        ElseIf TypeOf graphNode Is BaslerGoNode Then
+            Dim nodeToRemove As BaslerGoNode
             Dim userMarker As BaslerMarkers.NodeMarker
-            nodeToRemove = DirectCast(graphNode, BaslerGoObjects.BaslerGoNode)
+            nodeToRemove = DirectCast(graphNode, BaslerGoNode)
             ' The node's UserObject must be a NodeMarker, or DirectCast throws.
             userMarker = DirectCast(nodeToRemove.UserObject, BaslerMarkers.NodeMarker)
             nodeName = userMarker.Name
@@ -281,9 +281,9 @@ Public Class BeanCounter
         End If
     End Sub
 
-    Public Sub RemoveLink(ByVal graphLink As BaslerGoObjects.GraphLink, ByVal layerName As String)
+    Public Sub RemoveLink(ByVal graphLink As GraphLink, ByVal layerName As String)
         Dim layerItem As BeanCounterItem = Item(layerName)
-        If graphLink.LinkType = BaslerGoObjects.GraphLink.GraphLinkType.Invisible Then
+        If graphLink.LinkType = GraphLink.GraphLinkType.Invisible Then
             _totals.InvisibleGraphLinks -= 1
             layerItem.InvisibleGraphLinks -= 1
         Else
@@ -311,7 +311,7 @@ Public Class BeanCounter
     End Sub
 
     Public Sub RemoveLinkConnection(ByVal outputPort As BaslerGoObjects.OutputPort, _
-        ByVal workingLink As BaslerGoObjects.GraphLink, _
+        ByVal workingLink As GraphLink, _
         ByVal layerName As String)
         Dim layerItem As BeanCounterItem
         ' Only a drop from 1 to 0 links marks the port unlinked again.

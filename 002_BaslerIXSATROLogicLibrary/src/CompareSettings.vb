@@ -354,7 +354,7 @@ Public Class CompareSettings
         Try
             ' Only CR separates lines; the Trim calls in DecodeLines remove any LF left at the
             ' start of a line.
-            lines = plcString.Split(ControlChars.Cr)
+            lines = plcString.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).Split(ControlChars.Cr)
         Catch ex As Exception
             _totalNodes.Clear()
             Throw New Exception(MLString.ml_string(129, "Error Loading the First PLC File : "))

@@ -65,7 +65,7 @@ Partial Class FixedLogicSelector
         Me.uiFixed1.Anchor = CType(resources.GetObject("uiFixed1.Anchor"), System.Windows.Forms.AnchorStyles)
         Me.uiFixed1.Appearance = CType(resources.GetObject("uiFixed1.Appearance"), System.Windows.Forms.Appearance)
         Me.uiFixed1.BackgroundImage = CType(resources.GetObject("uiFixed1.BackgroundImage"), System.Drawing.Image)
-        Me.uiFixed1.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.ON
+        Me.uiFixed1.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.High
         Me.uiFixed1.CheckAlign = CType(resources.GetObject("uiFixed1.CheckAlign"), System.Drawing.ContentAlignment)
         Me.uiFixed1.Dock = CType(resources.GetObject("uiFixed1.Dock"), System.Windows.Forms.DockStyle)
         Me.uiFixed1.Enabled = CType(resources.GetObject("uiFixed1.Enabled"), Boolean)
@@ -77,7 +77,7 @@ Partial Class FixedLogicSelector
         Me.uiFixed1.ImeMode = CType(resources.GetObject("uiFixed1.ImeMode"), System.Windows.Forms.ImeMode)
         Me.uiFixed1.Location = CType(resources.GetObject("uiFixed1.Location"), System.Drawing.Point)
         Me.uiFixed1.Name = "uiFixed1"
-        Me.uiFixed1.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.AUTO
+        Me.uiFixed1.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
         Me.uiFixed1.RightToLeft = CType(resources.GetObject("uiFixed1.RightToLeft"), System.Windows.Forms.RightToLeft)
         Me.uiFixed1.Size = CType(resources.GetObject("uiFixed1.Size"), System.Drawing.Size)
         Me.uiFixed1.TabIndex = CType(resources.GetObject("uiFixed1.TabIndex"), Integer)
@@ -93,7 +93,7 @@ Partial Class FixedLogicSelector
         Me.uiFixed0.Anchor = CType(resources.GetObject("uiFixed0.Anchor"), System.Windows.Forms.AnchorStyles)
         Me.uiFixed0.Appearance = CType(resources.GetObject("uiFixed0.Appearance"), System.Windows.Forms.Appearance)
         Me.uiFixed0.BackgroundImage = CType(resources.GetObject("uiFixed0.BackgroundImage"), System.Drawing.Image)
-        Me.uiFixed0.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.ON
+        Me.uiFixed0.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.High
         Me.uiFixed0.CheckAlign = CType(resources.GetObject("uiFixed0.CheckAlign"), System.Drawing.ContentAlignment)
         Me.uiFixed0.Dock = CType(resources.GetObject("uiFixed0.Dock"), System.Windows.Forms.DockStyle)
         Me.uiFixed0.Enabled = CType(resources.GetObject("uiFixed0.Enabled"), Boolean)
@@ -105,7 +105,7 @@ Partial Class FixedLogicSelector
         Me.uiFixed0.ImeMode = CType(resources.GetObject("uiFixed0.ImeMode"), System.Windows.Forms.ImeMode)
         Me.uiFixed0.Location = CType(resources.GetObject("uiFixed0.Location"), System.Drawing.Point)
         Me.uiFixed0.Name = "uiFixed0"
-        Me.uiFixed0.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.AUTO
+        Me.uiFixed0.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
         Me.uiFixed0.RightToLeft = CType(resources.GetObject("uiFixed0.RightToLeft"), System.Windows.Forms.RightToLeft)
         Me.uiFixed0.Size = CType(resources.GetObject("uiFixed0.Size"), System.Drawing.Size)
         Me.uiFixed0.TabIndex = CType(resources.GetObject("uiFixed0.TabIndex"), Integer)

@@ -246,7 +246,7 @@ Imports Basler.IXSATRO.LogicLibrary.LogicInOuts
             outputConnectorPortID = physicalOutputConnector.OutputPortID
         End If
 
-        Dim invisiblePortGraphLink As New BaslerGoObjects.GraphLink(BaslerGoObjects.GraphLink.GraphLinkType.Invisible, False)
+        Dim invisiblePortGraphLink As New GraphLink(GraphLink.GraphLinkType.Invisible, False)
         ' The invisible link joins the output symbol's invisible port to the connector's invisible
         ' port. If SetupLink returns False, no link is added and no error is raised.
         If invisiblePortGraphLink.SetupLink(graphDoc, invisiblePortID, outputConnectorPartID) Then
@@ -268,7 +268,7 @@ Imports Basler.IXSATRO.LogicLibrary.LogicInOuts
             'Need to check to see if we had a single connect link part made and delete it.
             If outputItem.SingleConnectorLinkPartID <> -1 Then
 
-                Dim sigleConnectorLinkPart As BaslerGoObjects.GraphLink = CType(graphDoc.FindPart(outputItem.SingleConnectorLinkPartID), BaslerGoObjects.GraphLink)
+                Dim sigleConnectorLinkPart As GraphLink = CType(graphDoc.FindPart(outputItem.SingleConnectorLinkPartID), GraphLink)
                 graphDoc.Remove(sigleConnectorLinkPart)
             End If
 
@@ -288,14 +288,14 @@ Imports Basler.IXSATRO.LogicLibrary.LogicInOuts
                 ' already in the collection.
                 For Each outputConnector In outputItem.OutputConnectors.Connectors
                     ' link source ports and the HardwareOr in ports
-                    Dim outputLink As New BaslerGoObjects.GraphLink(BaslerGoObjects.GraphLink.GraphLinkType.Connector, False)
+                    Dim outputLink As New GraphLink(GraphLink.GraphLinkType.Connector, False)
                     If outputLink.SetupLink(graphDoc, outputConnector.OutputPortID, outputItem.OutputOrGate.AutoPortPartID) Then
                         graphDoc.Add(outputLink)
                     End If
                 Next
 
                 ' link the HardwareOr out ports to the HardwareOutput port                        
-                Dim orGateToHardwareOutput As New BaslerGoObjects.GraphLink(BaslerGoObjects.GraphLink.GraphLinkType.Connector, False)
+                Dim orGateToHardwareOutput As New GraphLink(GraphLink.GraphLinkType.Connector, False)
                 If orGateToHardwareOutput.SetupLink(graphDoc, outputItem.OutputOrGate.OutputPortPartID, outputItem.HardwareOutputDetails.InputPortID) Then
                     graphDoc.Add(orGateToHardwareOutput)
                 End If
@@ -303,7 +303,7 @@ Imports Basler.IXSATRO.LogicLibrary.LogicInOuts
 
             Else
                 'The output or gate exists, lets just link the two output points
-                Dim newOutputLink As New BaslerGoObjects.GraphLink(BaslerGoObjects.GraphLink.GraphLinkType.Connector, False)
+                Dim newOutputLink As New GraphLink(GraphLink.GraphLinkType.Connector, False)
                 ' With the gate already present, only the new connector needs a link. Existing
                 ' connectors keep their links to the gate.
                 If newOutputLink.SetupLink(graphDoc, outputConnectorPortID, outputItem.OutputOrGate.AutoPortPartID) Then
@@ -321,7 +321,7 @@ Imports Basler.IXSATRO.LogicLibrary.LogicInOuts
             End If
 
             'if the output is only linked to on thing then connect them directly
-            Dim singleConnectorLink As New BaslerGoObjects.GraphLink(BaslerGoObjects.GraphLink.GraphLinkType.Connector, False)
+            Dim singleConnectorLink As New GraphLink(GraphLink.GraphLinkType.Connector, False)
             If singleConnectorLink.SetupLink(graphDoc, outputConnectorPortID, outputItem.HardwareOutputDetails.InputPortID) Then
                 ' The flag and the output name mark this link as the direct link of that output,
                 ' unlike ordinary connector links.
@@ -378,7 +378,7 @@ Imports Basler.IXSATRO.LogicLibrary.LogicInOuts
             If deletedOutput.OutputType = HardwareOutputCollection.OutputType.Remote Then
 
                 Dim remoteOutputConnectorItem As OutputConnectorsCollection.OutputConnector = outputItem.OutputConnectors.GetFirstConnector
-                Dim singleConnectorLink As New BaslerGoObjects.GraphLink(BaslerGoObjects.GraphLink.GraphLinkType.Connector, False)
+                Dim singleConnectorLink As New GraphLink(GraphLink.GraphLinkType.Connector, False)
 
                 ' AndAlso stops SetupLink from being called when a direct link is already
                 ' recorded, so a second direct link is never made.
@@ -390,7 +390,7 @@ Imports Basler.IXSATRO.LogicLibrary.LogicInOuts
                 End If
             ElseIf deletedOutput.OutputType = HardwareOutputCollection.OutputType.LogicControlRelay Then
                 Dim logicControlOutputConnectorItem As OutputConnectorsCollection.OutputConnector = outputItem.OutputConnectors.GetFirstConnector
-                Dim singleConnectorLink As New BaslerGoObjects.GraphLink(BaslerGoObjects.GraphLink.GraphLinkType.Connector, False)
+                Dim singleConnectorLink As New GraphLink(GraphLink.GraphLinkType.Connector, False)
 
                 If outputItem.SingleConnectorLinkPartID = -1 AndAlso _
                 singleConnectorLink.SetupLink(graphDoc, logicControlOutputConnectorItem.OutputPortID, outputItem.HardwareOutputDetails.InputPortID) Then
@@ -400,7 +400,7 @@ Imports Basler.IXSATRO.LogicLibrary.LogicInOuts
                 End If
             ElseIf deletedOutput.OutputType = HardwareOutputCollection.OutputType._61850Protocol Then
                 Dim _61850OutputConnectorItem As OutputConnectorsCollection.OutputConnector = outputItem.OutputConnectors.GetFirstConnector
-                Dim singleConnectorLink As New BaslerGoObjects.GraphLink(BaslerGoObjects.GraphLink.GraphLinkType.Connector, False)
+                Dim singleConnectorLink As New GraphLink(GraphLink.GraphLinkType.Connector, False)
 
                 If outputItem.SingleConnectorLinkPartID = -1 AndAlso _
                 singleConnectorLink.SetupLink(graphDoc, _61850OutputConnectorItem.OutputPortID, outputItem.HardwareOutputDetails.InputPortID) Then
@@ -412,7 +412,7 @@ Imports Basler.IXSATRO.LogicLibrary.LogicInOuts
 
             Else
                 Dim physicalOutputConnectorItem As OutputConnectorsCollection.OutputConnector = outputItem.OutputConnectors.GetFirstConnector
-                Dim singleConnectorLink As New BaslerGoObjects.GraphLink(BaslerGoObjects.GraphLink.GraphLinkType.Connector, False)
+                Dim singleConnectorLink As New GraphLink(GraphLink.GraphLinkType.Connector, False)
 
                 If outputItem.SingleConnectorLinkPartID = -1 AndAlso _
                 singleConnectorLink.SetupLink(graphDoc, physicalOutputConnectorItem.OutputPortID, outputItem.HardwareOutputDetails.InputPortID) Then

@@ -110,7 +110,7 @@ Public Class HardwareOutputViewer
         If (_hardwareOutputs.Contains(_selectedOutputName)) Then
             uiOutputConnectorsLabel.Text = String.Format("{0} - Output Connectors", _selectedOutputName)
 
-            item = _hardwareOutputs.Item(_selectedOutputName)
+            item = _hardwareOutputs(_selectedOutputName)
             ' An output with no connectors gets a heading but no rows.
             If (item.OutputConnectorCount <> 0) Then
                 For Each connector In item.OutputConnectors.Connectors
@@ -184,7 +184,7 @@ Public Class HardwareOutputViewer
             uiOutputPartIDLabel.Visible = True
 
             Dim item As LogicLibrary.HardwareOutputCollection.HardwareOutputItem = _
-                _hardwareOutputs.Item(_selectedOutputName)
+                _hardwareOutputs(_selectedOutputName)
 
             uiPartID.Text = item.OutputOrGate.PartID.ToString()
             uiAutoPartID.Text = item.OutputOrGate.AutoPortPartID.ToString()

@@ -8,11 +8,16 @@ Public Interface ILogicCompiler
 
     ReadOnly Property MyFileHandler() As ICompilerFileHandler
     ''' <summary>
-    ''' Original2020Released is 0 and LatestVersion is 1.
+    ''' Original2020Released is 0 and LatestVersion is 1. The names the device rules use stand for
+    ''' these two: V2 (the original release's code) for Original2020Released, V3 and LogicWorks for
+    ''' LatestVersion.
     ''' </summary>
     Enum CompilerVersion
         Original2020Released
         LatestVersion
+        V2 = Original2020Released
+        V3 = LatestVersion
+        LogicWorks = LatestVersion
     End Enum
     ''' <summary>
     ''' Normal is first, so its value is 0. It is also the default compileMode for PartialCompile

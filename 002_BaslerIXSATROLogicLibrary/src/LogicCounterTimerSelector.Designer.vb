@@ -334,7 +334,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction16
         '
-        Me.uiFunction16.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction16.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction16, "uiFunction16")
         Me.uiFunction16.Name = "uiFunction16"
         Me.uiFunction16.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -342,7 +342,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction15
         '
-        Me.uiFunction15.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction15.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction15, "uiFunction15")
         Me.uiFunction15.Name = "uiFunction15"
         Me.uiFunction15.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -350,7 +350,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction14
         '
-        Me.uiFunction14.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction14.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction14, "uiFunction14")
         Me.uiFunction14.Name = "uiFunction14"
         Me.uiFunction14.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -358,7 +358,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction13
         '
-        Me.uiFunction13.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction13.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction13, "uiFunction13")
         Me.uiFunction13.Name = "uiFunction13"
         Me.uiFunction13.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -366,7 +366,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction12
         '
-        Me.uiFunction12.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction12.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction12, "uiFunction12")
         Me.uiFunction12.Name = "uiFunction12"
         Me.uiFunction12.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -374,7 +374,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction11
         '
-        Me.uiFunction11.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction11.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction11, "uiFunction11")
         Me.uiFunction11.Name = "uiFunction11"
         Me.uiFunction11.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -382,7 +382,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction10
         '
-        Me.uiFunction10.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction10.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction10, "uiFunction10")
         Me.uiFunction10.Name = "uiFunction10"
         Me.uiFunction10.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -390,7 +390,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction9
         '
-        Me.uiFunction9.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction9.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction9, "uiFunction9")
         Me.uiFunction9.Name = "uiFunction9"
         Me.uiFunction9.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -398,7 +398,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction8
         '
-        Me.uiFunction8.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction8.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction8, "uiFunction8")
         Me.uiFunction8.Name = "uiFunction8"
         Me.uiFunction8.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -406,7 +406,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction7
         '
-        Me.uiFunction7.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction7.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction7, "uiFunction7")
         Me.uiFunction7.Name = "uiFunction7"
         Me.uiFunction7.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -414,7 +414,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction6
         '
-        Me.uiFunction6.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction6.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction6, "uiFunction6")
         Me.uiFunction6.Name = "uiFunction6"
         Me.uiFunction6.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -422,7 +422,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction5
         '
-        Me.uiFunction5.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction5.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction5, "uiFunction5")
         Me.uiFunction5.Name = "uiFunction5"
         Me.uiFunction5.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -430,7 +430,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction4
         '
-        Me.uiFunction4.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction4.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction4, "uiFunction4")
         Me.uiFunction4.Name = "uiFunction4"
         Me.uiFunction4.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -438,7 +438,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction3
         '
-        Me.uiFunction3.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction3.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction3, "uiFunction3")
         Me.uiFunction3.Name = "uiFunction3"
         Me.uiFunction3.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -446,7 +446,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction2
         '
-        Me.uiFunction2.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction2.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction2, "uiFunction2")
         Me.uiFunction2.Name = "uiFunction2"
         Me.uiFunction2.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
@@ -454,7 +454,7 @@ Partial Class LogicCounterTimerSelector
         '
         'uiFunction1
         '
-        Me.uiFunction1.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.FALSE
+        Me.uiFunction1.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         resources.ApplyResources(Me.uiFunction1, "uiFunction1")
         Me.uiFunction1.Name = "uiFunction1"
         Me.uiFunction1.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard

@@ -63,7 +63,7 @@ Public Class LogicDataFileViewer
         SortListViewByEmbeddedPointName()
         'sort on column if pass through clicks are not made
         If e.Column > 1 Then
-            Me.SortListView(e.Column, Utilities.ListViewItemComparer.SortType.NumericCompare)
+            Me.SortListView(e.Column, Utilities.ListViewItemComparer.SortType.Integer)
         End If
         uiDataListView.EndUpdate()
     End Sub
@@ -462,7 +462,7 @@ Public Class LogicDataFileViewer
         End Select
         Me.Tag = "TestView"
     End Sub
-    Private Sub SortListView(ByVal columnIndex As Integer, Optional ByVal sortType As Utilities.ListViewItemComparer.SortType = Utilities.ListViewItemComparer.SortType.StringCompare)
+    Private Sub SortListView(ByVal columnIndex As Integer, Optional ByVal sortType As Utilities.ListViewItemComparer.SortType = Utilities.ListViewItemComparer.SortType.String)
         uiDataListView.ListViewItemSorter = Nothing
         Dim order As SortOrder
         ' Any value other than "Ascending" sorts descending, so this text must match the selector
@@ -483,7 +483,7 @@ Public Class LogicDataFileViewer
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub SortListViewByEmbeddedPointName()
-        SortListView(0, Utilities.ListViewItemComparer.SortType.StringCompare)
+        SortListView(0, Utilities.ListViewItemComparer.SortType.String)
     End Sub
     ''' <summary>
     ''' Turns compiled logic text into one readable expression per output. Records are separated by

@@ -497,7 +497,7 @@ Partial Class LogicDesigner
         dockPaneStripToolWindowGradient1.InactiveTabGradient = tabGradient7
         dockPaneStripSkin1.ToolWindowGradient = dockPaneStripToolWindowGradient1
         dockPanelSkin1.DockPaneStripSkin = dockPaneStripSkin1
-        Me.uiDockPanel.Skin = dockPanelSkin1
+        Me.uiDockPanel.Theme = New Basler.IXSATRO.LogicLibrary2.DockPanelSkinTheme(dockPanelSkin1)
         '
         'LogicDesigner
         '

@@ -62,7 +62,7 @@ Partial Class LogicEdgeSelector
         Me.uiFallingEdge.Anchor = CType(resources.GetObject("uiFallingEdge.Anchor"), System.Windows.Forms.AnchorStyles)
         Me.uiFallingEdge.Appearance = CType(resources.GetObject("uiFallingEdge.Appearance"), System.Windows.Forms.Appearance)
         Me.uiFallingEdge.BackgroundImage = CType(resources.GetObject("uiFallingEdge.BackgroundImage"), System.Drawing.Image)
-        Me.uiFallingEdge.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.OverSize
+        Me.uiFallingEdge.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.High
         Me.uiFallingEdge.CheckAlign = CType(resources.GetObject("uiFallingEdge.CheckAlign"), System.Drawing.ContentAlignment)
         Me.uiFallingEdge.Dock = CType(resources.GetObject("uiFallingEdge.Dock"), System.Windows.Forms.DockStyle)
         Me.uiFallingEdge.Enabled = CType(resources.GetObject("uiFallingEdge.Enabled"), Boolean)
@@ -74,7 +74,7 @@ Partial Class LogicEdgeSelector
         Me.uiFallingEdge.ImeMode = CType(resources.GetObject("uiFallingEdge.ImeMode"), System.Windows.Forms.ImeMode)
         Me.uiFallingEdge.Location = CType(resources.GetObject("uiFallingEdge.Location"), System.Drawing.Point)
         Me.uiFallingEdge.Name = "uiFallingEdge"
-        Me.uiFallingEdge.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Normal
+        Me.uiFallingEdge.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
         Me.uiFallingEdge.RightToLeft = CType(resources.GetObject("uiFallingEdge.RightToLeft"), System.Windows.Forms.RightToLeft)
         Me.uiFallingEdge.Size = CType(resources.GetObject("uiFallingEdge.Size"), System.Drawing.Size)
         Me.uiFallingEdge.TabIndex = CType(resources.GetObject("uiFallingEdge.TabIndex"), Integer)
@@ -90,7 +90,7 @@ Partial Class LogicEdgeSelector
         Me.uiRisingEdge.Anchor = CType(resources.GetObject("uiRisingEdge.Anchor"), System.Windows.Forms.AnchorStyles)
         Me.uiRisingEdge.Appearance = CType(resources.GetObject("uiRisingEdge.Appearance"), System.Windows.Forms.Appearance)
         Me.uiRisingEdge.BackgroundImage = CType(resources.GetObject("uiRisingEdge.BackgroundImage"), System.Drawing.Image)
-        Me.uiRisingEdge.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.OverSize
+        Me.uiRisingEdge.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.High
         Me.uiRisingEdge.CheckAlign = CType(resources.GetObject("uiRisingEdge.CheckAlign"), System.Drawing.ContentAlignment)
         Me.uiRisingEdge.Dock = CType(resources.GetObject("uiRisingEdge.Dock"), System.Windows.Forms.DockStyle)
         Me.uiRisingEdge.Enabled = CType(resources.GetObject("uiRisingEdge.Enabled"), Boolean)
@@ -102,7 +102,7 @@ Partial Class LogicEdgeSelector
         Me.uiRisingEdge.ImeMode = CType(resources.GetObject("uiRisingEdge.ImeMode"), System.Windows.Forms.ImeMode)
         Me.uiRisingEdge.Location = CType(resources.GetObject("uiRisingEdge.Location"), System.Drawing.Point)
         Me.uiRisingEdge.Name = "uiRisingEdge"
-        Me.uiRisingEdge.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Normal
+        Me.uiRisingEdge.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
         Me.uiRisingEdge.RightToLeft = CType(resources.GetObject("uiRisingEdge.RightToLeft"), System.Windows.Forms.RightToLeft)
         Me.uiRisingEdge.Size = CType(resources.GetObject("uiRisingEdge.Size"), System.Drawing.Size)
         Me.uiRisingEdge.TabIndex = CType(resources.GetObject("uiRisingEdge.TabIndex"), Integer)

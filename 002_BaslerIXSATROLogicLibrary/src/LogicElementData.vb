@@ -157,6 +157,15 @@ Public Class LogicElementData
 
 #End Region
 
+''' <summary>
+    ''' The PointType column of LogicElementDefinitions: title line, input or output.
+    ''' </summary>
+    Public Enum PointTypeEnum As Integer
+        Title = 0
+        Input = 1
+        Output = 2
+    End Enum
+
 #Region " ElementPointData Class "
     <Serializable()> _
     Public Class ElementPointData

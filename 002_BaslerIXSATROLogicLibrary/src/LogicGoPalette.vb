@@ -311,13 +311,13 @@ Public Class LogicGoPalette
 
         ' Child segments of joined function blocks are never shown. A False result tells the
         ' caller not to add the block.
-        If (_logicSetup.LogicElements.LogicElementDictionary(logicFunctionElementName, logicFunction.Version).HideFunctionBlock) Then
+        If (_logicSetup.LogicElements.Item(logicFunctionElementName, logicFunction.Version).HideFunctionBlock) Then
             'This function block segment is a child segment in a jointed function block - don't display
             Return False
         End If
 
         Dim enabledStatus As LogicHelpers.LogicElementEnabledStatusEnum = _
-             _logicSetup.LogicElements.LogicElementDictionary(logicFunctionElementName, logicFunction.Version).EnabledStatus
+             _logicSetup.LogicElements.Item(logicFunctionElementName, logicFunction.Version).EnabledStatus
 
         If (enabledStatus <> logicFunction.EnabledStatus) Then
             logicFunction.SetEnabledStatus(enabledStatus, True)
@@ -342,7 +342,7 @@ Public Class LogicGoPalette
         Dim logicElementOrder As List(Of LogicElementList.LogicElementOrderItem) = _logicSetup.LogicElements.ElementOrder
         For idx As Int32 = 0 To logicElementOrder.Count - 1
             Dim logicElementOrderTableItem As LogicElementList.LogicElementOrderItem = logicElementOrder(idx)
-            Dim logicElement As LogicElementList.LogicElement = _logicSetup.LogicElements.LogicElementDictionary(logicElementOrderTableItem.ElementName, logicElementOrderTableItem.Version)
+            Dim logicElement As LogicElementList.LogicElement = _logicSetup.LogicElements.Item(logicElementOrderTableItem.ElementName, logicElementOrderTableItem.Version)
             ' Only elements whose view ID range includes the active view are added.
             If (LogicHelpers.ViewIDIncludedInViewIDRange(_activeViewIDNumber, logicElement.ViewIDField)) Then
                 'Instantiate a logic function object and add to the palette
@@ -390,14 +390,14 @@ Public Class LogicGoPalette
             Dim elementsTreeListItem As LogicElementList.LogicElementTreeListItem = elementsTreeList(idx)
             ' "NA" marks a group entry rather than a logic element.
             If elementsTreeListItem.ElementName <> "NA" Then
-                Dim logicElement As LogicElementList.LogicElement = _logicSetup.LogicElements.LogicElementDictionary(elementsTreeListItem.ElementName, elementsTreeListItem.Version)
+                Dim logicElement As LogicElementList.LogicElement = _logicSetup.LogicElements.Item(elementsTreeListItem.ElementName, elementsTreeListItem.Version)
                 'Check the logic element's view ID range - make sure it's included in the current view ID (PSB,CTL,IO)
                 If (LogicHelpers.ViewIDIncludedInViewIDRange(_activeViewIDNumber, logicElement.ViewIDField) AndAlso _
                     logicElement.HideFunctionBlock = False) Then
                     treeNodeData = New LogicElementTreeNodeData(elementsTreeListItem.ElementName, elementsTreeListItem.Version)
 
                     Dim enabledStatus As LogicHelpers.LogicElementEnabledStatusEnum = _
-                         _logicSetup.LogicElements.LogicElementDictionary(elementsTreeListItem.ElementName, elementsTreeListItem.Version).EnabledStatus
+                         _logicSetup.LogicElements.Item(elementsTreeListItem.ElementName, elementsTreeListItem.Version).EnabledStatus
 
                     ' Set the disabled by usage status (flag to disable USED logic functions that can only be used ONCE)
                     usageCount = _logicSetup.GraphDoc.BeanCounter.NodeTracker.GetNodeCount(String.Format("{0}:{1}", elementsTreeListItem.ElementName, elementsTreeListItem.Version))

@@ -57,14 +57,14 @@ Partial Public Class LogicGraphView
         Me.DragsRealtime = True
 
         ' Create NewLinkClass objects of type GraphLink...
-        Me.NewLinkClass = GetType(BaslerGoObjects.GraphLink)
+        Me.NewLinkClass = GetType(GraphLink)
 
         ' Replace the existing GoToolLinkingNew and GoToolRelinking Go Mouse Tools
         ' with BaslerToolLinkingNew and BaslerToolRelinking which restrict link
         ' creation so an OutputPort can only have one link and replaces the link
         ' if a second link is created from that OutputPort...
-        Me.ReplaceMouseTool(GetType(GoToolLinkingNew), New BaslerGoObjects.BaslerToolLinkingNew(Me))
-        Me.ReplaceMouseTool(GetType(GoToolRelinking), New BaslerGoObjects.BaslerToolRelinking(Me))
+        Me.ReplaceMouseTool(GetType(GoToolLinkingNew), New BaslerToolLinkingNew(Me))
+        Me.ReplaceMouseTool(GetType(GoToolRelinking), New BaslerToolRelinking(Me))
 
     End Sub
 
@@ -503,7 +503,7 @@ Partial Public Class LogicGraphView
         ' Set the LogicFunctionBlock's enabled status and set the EnabledStatus property.
         ' Setting the Is Enabled flag to false will force the LogicHelpers.LogicElementEnabledStatusEnum
         ' Value to be set by the DescriptorTitle object...
-        logicBlock.SetEnabledStatus(enabledStatus, False)
+        logicBlock.SetEnabledStatus(CType(enabledStatus, LogicLibrary2.LogicHelpers.EnabledStatusEnum), False)
 
         Dim mousePoint As Point
         Dim docPoint As PointF
@@ -601,7 +601,7 @@ Partial Public Class LogicGraphView
             ' The limit check runs before the transaction opens, so a refused drop leaves
             ' nothing to undo. Example: with a limit of 4 and the output already placed 4
             ' times, the next drop is refused with a message.
-            Dim linkCnt As Integer = graphDoc.HardwareOutputs.Item(logicOutput.PointName).OutputConnectors.Count
+            Dim linkCnt As Integer = graphDoc.HardwareOutputs(logicOutput.PointName).OutputConnectors.Count
 
             ' Check to see if this Output has already been inserted into the diagram
             ' the maximum number of times...
@@ -654,7 +654,7 @@ Partial Public Class LogicGraphView
             Dim invisiblePartID As Integer = graphDoc.OffPageTracker(offPageIn.PointName).InvisiblePortPartID
             Dim visiblePartID As Integer = offPageIn.InvisiblePortPartID
 
-            Dim newLink As New Basler.IXSATRO.LogicLibrary.BaslerGoObjects.GraphLink(BaslerGoObjects.GraphLink.GraphLinkType.Invisible, False)
+            Dim newLink As New GraphLink(GraphLink.GraphLinkType.Invisible, False)
 
             ' Check to see if an invisible link can be added between the two invisible ports...
             If newLink.SetupLink(graphDoc, invisiblePartID, visiblePartID) Then
@@ -1701,7 +1701,7 @@ Partial Public Class LogicGraphView
                 invisiblePartID = graphDoc.OffPageTracker.Item(offPageIn.PointName).InvisiblePortPartID
                 visiblePartID = offPageIn.InvisiblePortPartID
 
-                Dim newLink As New Basler.IXSATRO.LogicLibrary.BaslerGoObjects.GraphLink(Basler.IXSATRO.LogicLibrary.BaslerGoObjects.GraphLink.GraphLinkType.Invisible, False)
+                Dim newLink As New GraphLink(GraphLink.GraphLinkType.Invisible, False)
                 If newLink.SetupLink(graphDoc, invisiblePartID, visiblePartID) Then
                     Me.Document.Add(newLink)
                 End If
@@ -2161,13 +2161,13 @@ Partial Public Class LogicGraphView
                             layerMarkerName = _logicSetup.LogicLayerMarkers.Item(outputTitleParentNodeLayerIdentifier).Name
 
                             If undo Then
-                                Dim oldLinkPtr As BaslerGoObjects.GraphLink
+                                Dim oldLinkPtr As GraphLink
 
                                 ' When undoing, the link handed to RemoveLinkConnection is
                                 ' read from the change's NewValue, so the specific link can be
                                 ' dropped. The redo path adds the connection by port and layer
                                 ' alone.
-                                oldLinkPtr = DirectCast(evt.NewValue, BaslerGoObjects.GraphLink)
+                                oldLinkPtr = DirectCast(evt.NewValue, GraphLink)
                                 graphDoc.BeanCounter.RemoveLinkConnection(outPort, oldLinkPtr, layerMarkerName)
                             Else
                                 graphDoc.BeanCounter.AddLinkConnection(outPort, layerMarkerName)
@@ -2217,20 +2217,20 @@ Partial Public Class LogicGraphView
                             If undo Then
                                 graphDoc.BeanCounter.AddLinkConnection(outPort, layerMarkerName)
                             Else
-                                Dim newLinkPtr As BaslerGoObjects.GraphLink
+                                Dim newLinkPtr As GraphLink
 
                                 ' Mirror of the earlier OutputPort case. Here it is redo that
                                 ' needs the link from NewValue, and undo that adds by port and
                                 ' layer.
-                                newLinkPtr = DirectCast(evt.NewValue, BaslerGoObjects.GraphLink)
+                                newLinkPtr = DirectCast(evt.NewValue, GraphLink)
                                 graphDoc.BeanCounter.RemoveLinkConnection(outPort, newLinkPtr, layerMarkerName)
                             End If
                         End If
                 End Select
 
             Case 902
-                If TypeOf evt.Object Is BaslerGoObjects.GraphLink Then
-                    Dim newLink As BaslerGoObjects.GraphLink = DirectCast(evt.Object, BaslerGoObjects.GraphLink)
+                If TypeOf evt.Object Is GraphLink Then
+                    Dim newLink As GraphLink = DirectCast(evt.Object, GraphLink)
                     Dim layerIdentifier As String = newLink.LayerIdentifier
                     ' Links resolve their marker through GetNodeLayerName, whereas comment
                     ' blocks and nodes use Item with their own layer identifier. The two
@@ -2292,8 +2292,8 @@ Partial Public Class LogicGraphView
                 End If
 
             Case 903
-                If TypeOf evt.Object Is BaslerGoObjects.GraphLink Then
-                    Dim newLink As BaslerGoObjects.GraphLink = DirectCast(evt.Object, BaslerGoObjects.GraphLink)
+                If TypeOf evt.Object Is GraphLink Then
+                    Dim newLink As GraphLink = DirectCast(evt.Object, GraphLink)
                     Dim layerIdentifier As String = newLink.LayerIdentifier
                     Dim layerMarkerName As String = _logicSetup.LogicLayerMarkers.GetNodeLayerName(layerIdentifier).Name
 

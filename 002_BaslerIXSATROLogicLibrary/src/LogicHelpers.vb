@@ -106,7 +106,7 @@ Public Class LogicHelpers
         ' list.
         Dim autoLogic0Variable As DeviceLogicVariableList.DeviceLogicVariableItem = graphDoc.DeviceLogicVariableList.Item("AUTOLOGIC_0")
         Dim autoLogic0 As Basler.IXSATRO.LogicLibrary.LogicInOuts.FixedInput = New Basler.IXSATRO.LogicLibrary.LogicInOuts.FixedInput(autoLogic0Variable)
-        Dim autoLogicLink As BaslerGoObjects.GraphLink
+        Dim autoLogicLink As GraphLink
         ' The fixed input sits 55 units left of the block and is centred on a point 1.9 above
         ' the port's bottom edge. With port Top 100, Height 10 and a fixed input 20 high, Y =
         ' 100 + 8.1 - 10 = 98.1.
@@ -116,7 +116,7 @@ Public Class LogicHelpers
         ' Registers the fixed input as an observer of the block, so it follows updates from
         ' that block.
         LogicHelpers.AddObserverObject(graphDoc, logicBlock, autoLogic0)
-        autoLogicLink = New BaslerGoObjects.GraphLink(GraphLink.GraphLinkType.AutoLogic, False)
+        autoLogicLink = New GraphLink(GraphLink.GraphLinkType.AutoLogic, False)
         ' The link is added only when SetupLink succeeds. Otherwise the fixed input stays in
         ' the document with no link.
         If autoLogicLink.SetupLink(graphDoc, autoLogic0.OutputPortID, port.PartID) Then
@@ -130,7 +130,7 @@ Public Class LogicHelpers
     ''' <param name="logicBlock"></param>
     ''' <param name="color"></param>
     ''' <remarks></remarks>
-    Public Shared Sub InsertStatusMarker(ByVal node As Basler.IXSATRO.LogicLibrary.BaslerGoObjects.BaslerGoNode, ByVal logicBlock As GoRectangle, ByVal color As Color)
+    Public Shared Sub InsertStatusMarker(ByVal node As BaslerGoNode, ByVal logicBlock As GoRectangle, ByVal color As Color)
         ' Draws two diagonal strokes across the bounds of logicBlock, forming an X over the
         ' node. Calling this again replaces the old X, so the colour of the last call wins.
         Dim sl1 As GoStroke
@@ -219,7 +219,7 @@ Public Class LogicHelpers
     ''' </summary>
     ''' <param name="node"></param>
     ''' <remarks></remarks>
-    Public Shared Sub RemoveStatusMarker(ByVal node As Basler.IXSATRO.LogicLibrary.BaslerGoObjects.BaslerGoNode)
+    Public Shared Sub RemoveStatusMarker(ByVal node As BaslerGoNode)
         ' Each line is checked and removed on its own, so a node that has only one of the two
         ' lines is still cleared.
         Dim disableLine1 As GoObject = node.FindChild("DisabledLine1")

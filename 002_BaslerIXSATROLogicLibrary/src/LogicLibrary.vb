@@ -286,7 +286,7 @@ Public Class LogicLibraryProxy
         ' logicFileData is optional. When it is given, the same code, validity flag and
         ' compressed diagram are recorded under group 0.
         If logicFileData IsNot Nothing Then
-            logicFileData.LogicData.Add(0, plcCode, codeValid, _logicSetup.LogicPLCCodeCCValue, 0)
+            logicFileData.LogicData.Add(0, plcCode, codeValid, _logicSetup.LogicPLCCodeCCValue, String.Empty, 0)
             logicFileData.LogicData(0).LogicPicFile = xmlFile
         End If
 
@@ -315,7 +315,7 @@ Public Class LogicLibraryProxy
     Public Sub InitializeLogicCompiler()
         ' Only the Original2020Released version uses the separate compiler, and every other
         ' version uses LogicCompiler.
-        If _logicSetup.LogicPLCCodeVersion = ILogicCompiler.CompilerVersion.Original2020Released Then
+        If _logicSetup.CompilerVersion = ILogicCompiler.CompilerVersion.Original2020Released Then
             _compiler = New LogicCompilerOrg2020.Compiler(_logicSetup.LogicPLCCodeVersion, _logicSetup.LogicSetupData)
         Else
             _compiler = New LogicCompiler.Compiler(_logicSetup.LogicPLCCodeVersion, _logicSetup.LogicSetupData)

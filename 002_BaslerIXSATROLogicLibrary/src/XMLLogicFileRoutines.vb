@@ -11,6 +11,21 @@ Imports Basler.IXSATRO.LogicLibrary.LogicFunctions
 Imports Basler.IXSATRO.LogicLibrary.BaslerMarkers
 
 Public Class XMLLogicFileRoutines
+
+    ' Element and attribute names of the logic diagram file, as the node writers use them.
+    Friend Const NODE_TAG As String = "Node"
+    Friend Const PORT_TAG As String = "Port"
+    Friend Const TYPE_ATTRIBUTE As String = "Type"
+    Friend Const TYPE_NAME_ATTRIBUTE As String = "TypeName"
+    Friend Const POINTNAME_ATTRIBUTE As String = "PointName"
+    Friend Const PARTID_ATTRIBUTE As String = "PartID"
+    Friend Const LOCKED_ATTRIBUTE As String = "Locked"
+    Friend Const BPI_ATTRIBUTE As String = "BPI"
+    Friend Const OUTPUTID_ATTRIBUTE As String = "OutputID"
+    Friend Const XCORD_ATTRIBUTE As String = "X"
+    Friend Const YCORD_ATTRIBUTE As String = "Y"
+    Friend Const PORT_LINKS_ATTRIBUTE As String = "PortLinks"
+
     Private Enum XMLFileValidType
         Valid = 0
         DeviceError = 1
@@ -553,6 +568,49 @@ Public Class XMLLogicFileRoutines
         Return "**ERROR**"
 
     End Function
+
+    ''' <summary>
+    ''' Creates one link from its file element (PartID, Locked, From and To port part IDs, and the
+    ''' stroke points X0/Y0...), adds it to the document and counts it for the layer. A link whose
+    ''' ports cannot be joined is reported in badLinks, or in a message when badLinks is Nothing.
+    ''' </summary>
+    Private Sub InsertLink(ByVal node As XmlNode, ByVal linkType As GraphLink.GraphLinkType, ByVal graphDoc As LogicGraphDocument, ByVal layer As LayerMarker, Optional ByVal badLinks As List(Of String) = Nothing)
+        Dim newLink As New GraphLink(linkType, GetAttribute_Boolean(node, "Locked", False))
+        newLink.PartID = GetAttribute_Integer(node, "PartID", -1)
+        Dim fromID As Integer = GetAttribute_Integer(node, "From", -1)
+        Dim toID As Integer = GetAttribute_Integer(node, "To", -1)
+
+        Dim numPoints As Integer = GetAttribute_Integer(node, "Points", 0)
+        If numPoints > 0 Then
+            Dim points(numPoints - 1) As PointF
+            For i As Integer = 0 To numPoints - 1
+                points(i) = New PointF(GetAttribute_Single(node, String.Format("X{0}", i), 0), GetAttribute_Single(node, String.Format("Y{0}", i), 0))
+            Next
+            DirectCast(newLink.RealLink, GoStroke).SetPoints(points)
+        End If
+
+        If newLink.SetupLink(graphDoc, fromID, toID) Then
+            graphDoc.Add(newLink)
+
+            ' A connector link straight into a hardware output is that output's single-connector link.
+            If linkType = GraphLink.GraphLinkType.Connector AndAlso TypeOf newLink.ToNode Is HardwareOutput AndAlso TypeOf newLink.FromNode Is LogicInOutsBase Then
+                Dim outputName As String = DirectCast(newLink.ToNode, HardwareOutput).PointName
+                graphDoc.HardwareOutputs(outputName).SingleConnectorLinkPartID = newLink.PartID
+                newLink.IsSingleConnectorLink = True
+                newLink.OutputPointName = outputName
+            End If
+
+            graphDoc.BeanCounter.AddLink(newLink, layer.Name)
+            If linkType <> GraphLink.GraphLinkType.Invisible Then
+                graphDoc.BeanCounter.AddLinkConnection(DirectCast(newLink.FromPort, OutputPort), layer.Name)
+                graphDoc.BeanCounter.AddLinkConnection(DirectCast(newLink.ToPort, InputPort), layer.Name)
+            End If
+        ElseIf badLinks Is Nothing Then
+            MsgBox(String.Format(MLString.ml_string(494, "Link {0} could not be connected, so it was removed."), newLink.PartID))
+        Else
+            badLinks.Add(String.Format("{0}) {1}", badLinks.Count + 1, GetBadLinksDetails(fromID, toID, layer.DisplayName, graphDoc)))
+        End If
+    End Sub
 
     'Inserts the links that could not be created while the node layers
     'were loaded from the file, due to order limitations.

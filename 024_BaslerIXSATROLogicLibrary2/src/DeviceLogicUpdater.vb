@@ -60,7 +60,7 @@ Public Class DeviceLogicUpdater
         Dim lController As New LogicDiagramController(_databaseStrings, _databaseFileHandler, _deviceLogicRules)
 
         If saveFile Then
-            If lController.VerifyLogicDiagram(LogicDiagramController.VerifyLevelType.LoadCompileandSave) = LogicDiagramController.VerifyResultType.Successful Then
+            If lController.VerifyLogicDiagram(LogicDiagramController.VerifyLevelType.LoadCompileandSave) = LogicDiagramController.VerifyResultType.Success Then
                 ret = True
             Else
                 ret = False
@@ -68,7 +68,7 @@ Public Class DeviceLogicUpdater
 
         Else
             Select Case lController.VerifyLogicDiagram(LogicDiagramController.VerifyLevelType.LoadandCompile)
-                Case LogicDiagramController.VerifyResultType.Successful
+                Case LogicDiagramController.VerifyResultType.Success
                     ret = True
                 ' Only the compile-only path reports PLC verification failures.
                 ' verificationError is set to True here and never reset, so a True passed in

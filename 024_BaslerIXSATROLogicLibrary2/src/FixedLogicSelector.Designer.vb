@@ -49,7 +49,7 @@ Partial Class FixedLogicSelector
         'uiFixed1
         '
         resources.ApplyResources(Me.uiFixed1, "uiFixed1")
-        Me.uiFixed1.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Off
+        Me.uiFixed1.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         Me.uiFixed1.Description = ""
         Me.uiFixed1.Name = "uiFixed1"
         Me.uiFixed1.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Binary
@@ -58,7 +58,7 @@ Partial Class FixedLogicSelector
         'uiFixed0
         '
         resources.ApplyResources(Me.uiFixed0, "uiFixed0")
-        Me.uiFixed0.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Off
+        Me.uiFixed0.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Low
         Me.uiFixed0.Description = ""
         Me.uiFixed0.Name = "uiFixed0"
         Me.uiFixed0.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Binary

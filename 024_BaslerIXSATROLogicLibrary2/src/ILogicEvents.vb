@@ -1,6 +1,6 @@
 ''' <summary>
-''' Holds delegate types only and declares no members; because the interface is Friend, these
-''' delegates are usable only inside this assembly.
+''' The logic designer's data-changed events and their delegate types; because the interface is
+''' Friend, they are usable only inside this assembly.
 ''' </summary>
 Friend Interface ILogicEvents
 
@@ -30,5 +30,9 @@ Friend Interface ILogicEvents
                                                    ByVal plcDecoder As LogicCompiler2.PLCDecoder)
 
 #End Region
+
+    Event BPIDataChanged As BPIDataChangedEventHandler
+    Event PLCCodeDataChanged As PLCCodeDataChangedEventHandler
+    Event UpdatePLCCodeDataView As UpdatePLCCodeDataViewEventHandler
 
 End Interface

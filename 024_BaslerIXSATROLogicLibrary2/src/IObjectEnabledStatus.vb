@@ -1,6 +1,6 @@
 Imports Basler.IXSATRO.LogicLibrary2.LogicHelpers
 
-Friend Interface IObjectEnabledStatus
+Public Interface IObjectEnabledStatus
 
 
     ''' <summary>

@@ -923,7 +923,7 @@ Public Class LogicComparer
         Dim layerNumber As Int32 = XMLLogicFileRoutines.GetAttribute_Integer(node, "LayerNumber", -1)
         Dim layerName As String = XMLLogicFileRoutines.GetAttribute_String(node, "LayerName", "*ERROR*")
         Dim isLinksLayer As Boolean = XMLLogicFileRoutines.GetAttribute_Boolean(node, "LinksLayer", False)
-        Dim layerID As Guid = BaslerMarkers.LayerMarker.GenerateLayerIdentifier(layerNumber)
+        Dim layerID As String = BaslerMarkers.LayerMarker.GenerateLayerIdentifier(layerNumber)
         ' Layers whose names mark physical, remote or LCR outputs are neither loaded nor
         ' walked.
         If Not layerName.Contains("Physical Output") And Not layerName.Contains("Remote Output") And Not layerName.Contains("LCR Outputs") Then

@@ -92,7 +92,7 @@ Friend Class LogicDataFileViewer
         ' A click on column 0 or 1 leaves the list in EPN order. From column 2 on, cells are
         ' compared as parsed numbers after the EPN sort.
         If e.Column > 1 Then
-            SortListView(e.Column, ListViewItemComparer.SortType.SortParsedNumbers)
+            SortListView(e.Column, ListViewItemComparer.SortType.Integer)
         End If
         uiDataListView.EndUpdate()
     End Sub
@@ -517,7 +517,7 @@ Friend Class LogicDataFileViewer
     End Sub
 
     Private Sub SortListViewByEmbeddedPointName()
-        SortListView(0, ListViewItemComparer.SortType.DefaultSort)
+        SortListView(0, ListViewItemComparer.SortType.String)
     End Sub
 
     Private Function DecodePLC(ByVal plc As String) As String

@@ -613,7 +613,7 @@ Partial Class LogicDesigner
         DockPaneStripToolWindowGradient1.InactiveTabGradient = TabGradient7
         DockPaneStripSkin1.ToolWindowGradient = DockPaneStripToolWindowGradient1
         DockPanelSkin1.DockPaneStripSkin = DockPaneStripSkin1
-        Me.uiDockPanel.Skin = DockPanelSkin1
+        Me.uiDockPanel.Theme = New DockPanelSkinTheme(DockPanelSkin1)
         '
         'uiBusyPanel
         '

@@ -161,15 +161,15 @@ Public Class LogicDesignerController
     ''' <summary>
     ' '''Event fired to whom ever has subscribed to it to broacast the BPI data has changed
     ' '''</summary>
-    Friend Event BPIDataChanged As ILogicEvents.BPIDataChangedEventHandler
+    Friend Event BPIDataChanged As ILogicEvents.BPIDataChangedEventHandler Implements ILogicEvents.BPIDataChanged
 
     ''' <summary>
     ' '''Event fired to whom ever has subscribed to the event to notify that the PLC Code Data has been updated
     ' '''</summary>
-    Friend Event PLCCodeDataChanged As ILogicEvents.PLCCodeDataChangedEventHandler
+    Friend Event PLCCodeDataChanged As ILogicEvents.PLCCodeDataChangedEventHandler Implements ILogicEvents.PLCCodeDataChanged
 
 
-    Friend Event UpdatePLCCodeDataView As ILogicEvents.UpdatePLCCodeDataViewEventHandler
+    Friend Event UpdatePLCCodeDataView As ILogicEvents.UpdatePLCCodeDataViewEventHandler Implements ILogicEvents.UpdatePLCCodeDataView
 
     Private Sub _logicSimulatorTimer_Elapsed(sender As Object, e As Timers.ElapsedEventArgs) Handles _logicSimulatorTimer.Elapsed
         ' The timer switches itself off at the first tick after simulation mode ends.
@@ -424,13 +424,13 @@ Public Class LogicDesignerController
             .Title = String.Format(ml_string(370, "Open {0} Logic Library File..."), FILE_TYPE),
             .CheckFileExists = True
         }
-            openFileDialog1.InitialDirectory = DeviceMRUList.GetMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.General)
+            openFileDialog1.InitialDirectory = DeviceMRUList.GetMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.LogicLibraryFiles)
             ' Any result other than Cancel goes on to open the chosen file.
             If openFileDialog1.ShowDialog = DialogResult.Cancel Then Return
             fileName = openFileDialog1.FileName
         End Using
 
-        DeviceMRUList.UpdateMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.General, Path.GetDirectoryName(fileName))
+        DeviceMRUList.UpdateMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.LogicLibraryFiles, Path.GetDirectoryName(fileName))
         OpenLogicLibraryFile(fileName)
 
     End Sub
@@ -468,7 +468,7 @@ Public Class LogicDesignerController
             Dim errorMessage As String = String.Empty
             ' Library settings and device logic are updated only when the diagram loads;
             ' descriptions and designer setup run even after a failed load.
-            If (_diagramController.LoadDiagram(fileName, errorMessage, True) = LoadDiagramStatus.DiagramLoadSucess) Then
+            If (_diagramController.LoadDiagram(fileName, errorMessage, True) = LogicDiagramController.XMLPicFileLoadStatus.Success) Then
                 RaiseEvent PLCCodeDataChanged(String.Empty)
                 _deviceLogicRules.SaveLogicLibrarySettings(dataFile.SettingsFileData.Settings)
                 _deviceLogicRules.UpdateDeviceLogic(DiagramController.DeviceData)
@@ -488,7 +488,7 @@ Public Class LogicDesignerController
         {
             .Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*",
             .FilterIndex = 1,
-            .InitialDirectory = DeviceMRUList.GetMRUPath(DeviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.TestXmlFiles),
+            .InitialDirectory = DeviceMRUList.GetMRUPath(DeviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.MiscellaneousFiles),
             .Title = "Open BESTlogic XML File."
         }
             If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
@@ -502,12 +502,12 @@ Public Class LogicDesignerController
                 End If
 
                 Dim errorMessage As String = String.Empty
-                If (_diagramController.LoadDiagram(fileName, errorMessage, True) = LoadDiagramStatus.DiagramLoadSucess) Then
+                If (_diagramController.LoadDiagram(fileName, errorMessage, True) = LogicDiagramController.XMLPicFileLoadStatus.Success) Then
                     RaiseEvent PLCCodeDataChanged(String.Empty)
                 End If
 
                 System.IO.File.Delete(fileName)
-                DeviceMRUList.UpdateMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.General, Path.GetDirectoryName(openFileDialog1.FileName))
+                DeviceMRUList.UpdateMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.LogicLibraryFiles, Path.GetDirectoryName(openFileDialog1.FileName))
                 UpdateUserDescriptions()
                 SetupDiagramInLogicDesigner(False, True)
             End If
@@ -520,11 +520,11 @@ Public Class LogicDesignerController
         {
             .Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*",
             .FilterIndex = 1,
-            .InitialDirectory = DeviceMRUList.GetMRUPath(DeviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.TestXmlFiles),
+            .InitialDirectory = DeviceMRUList.GetMRUPath(DeviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.MiscellaneousFiles),
             .Title = "Save BESTlogic to XML file."
         }
             If saveFileDialog1.ShowDialog() = DialogResult.OK Then
-                DeviceMRUList.UpdateMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.General, Path.GetDirectoryName(saveFileDialog1.FileName))
+                DeviceMRUList.UpdateMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.LogicLibraryFiles, Path.GetDirectoryName(saveFileDialog1.FileName))
                 Try
                     Dim xmlStorage As XMLLogicFileRoutines = New XMLLogicFileRoutines(_diagramController)
                     xmlStorage.Store(saveFileDialog1.FileName, "NA", _diagramController.TestMode)
@@ -571,7 +571,7 @@ Public Class LogicDesignerController
             .Filter = DataFile.LOGICLIBRARY_FILE_SAVEFILTER,
             .FilterIndex = 1,
             .Title = String.Format(ml_string(374, "Save {0} Logic Library File As..."), FILE_TYPE),
-            .InitialDirectory = DeviceMRUList.GetMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.General)
+            .InitialDirectory = DeviceMRUList.GetMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.LogicLibraryFiles)
         }
             ' '''Get the database file name that will be used
             If saveFileDialog1.ShowDialog() = DialogResult.Cancel Then Exit Sub
@@ -586,7 +586,7 @@ Public Class LogicDesignerController
 
         End Using
 
-        DeviceMRUList.UpdateMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.General, Path.GetDirectoryName(fileName))
+        DeviceMRUList.UpdateMRUPath(_deviceLogicRules.DeviceName, DeviceMRUList.KeyTypes.LogicLibraryFiles, Path.GetDirectoryName(fileName))
 
         ' '''Create the settings file info
         settingFileData.SettingsFileInfo.SetupSaveFile(fileName, False)
@@ -912,7 +912,7 @@ Public Class LogicDesignerController
         ' message, the stored code is flagged valid, and the verifier then rejects it.
         Dim errorMessage As String = ("NA")
         Dim invalidLogic As Boolean = False
-        If (_diagramController.LoadDiagram(fileName, errorMessage, True) = LoadDiagramStatus.DiagramLoadSucess) Then
+        If (_diagramController.LoadDiagram(fileName, errorMessage, True) = LogicDiagramController.XMLPicFileLoadStatus.Success) Then
 
             RaiseEvent PLCCodeDataChanged(plcCode.PLCCode)
             _diagramController.GraphDoc.ValidPLCCodeGenerated = plcCode.PLCCodeValid

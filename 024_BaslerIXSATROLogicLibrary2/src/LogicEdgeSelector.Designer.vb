@@ -49,19 +49,19 @@ Partial Class LogicEdgeSelector
         'uiFallingEdge
         '
         resources.ApplyResources(Me.uiFallingEdge, "uiFallingEdge")
-        Me.uiFallingEdge.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Set
+        Me.uiFallingEdge.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.High
         Me.uiFallingEdge.Description = ""
         Me.uiFallingEdge.Name = "uiFallingEdge"
-        Me.uiFallingEdge.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.[True]
+        Me.uiFallingEdge.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
         Me.uiFallingEdge.TabStop = True
         '
         'uiRisingEdge
         '
         resources.ApplyResources(Me.uiRisingEdge, "uiRisingEdge")
-        Me.uiRisingEdge.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.Set
+        Me.uiRisingEdge.BinaryBitState = Basler.IXSATRO.CustomControls.BaslerRadioControl.BinaryBitStateType.High
         Me.uiRisingEdge.Description = ""
         Me.uiRisingEdge.Name = "uiRisingEdge"
-        Me.uiRisingEdge.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.[True]
+        Me.uiRisingEdge.RadioButtonMode = Basler.IXSATRO.CustomControls.BaslerRadioControl.RadioButtonModeType.Standard
         Me.uiRisingEdge.TabStop = True
         '
         'uiOK

@@ -49,7 +49,7 @@ Partial Class LogicGateSelector
         'uiOK
         '
         resources.ApplyResources(Me.uiOK, "uiOK")
-        Me.uiOK.ColumnAlignment = Basler.IXSATRO.CustomControls.ColumnControlAlignment.MiddleRight
+        Me.uiOK.ColumnAlignment = Basler.IXSATRO.CustomControls.ColumnControlAlignment.Right
         Me.uiOK.Initialized = False
         Me.uiOK.Name = "uiOK"
         Me.uiOK.PromptAcceptResult = System.Windows.Forms.DialogResult.Yes
@@ -60,7 +60,7 @@ Partial Class LogicGateSelector
         'uiCancel
         '
         resources.ApplyResources(Me.uiCancel, "uiCancel")
-        Me.uiCancel.ColumnAlignment = Basler.IXSATRO.CustomControls.ColumnControlAlignment.MiddleRight
+        Me.uiCancel.ColumnAlignment = Basler.IXSATRO.CustomControls.ColumnControlAlignment.Right
         Me.uiCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.uiCancel.Initialized = False
         Me.uiCancel.Name = "uiCancel"

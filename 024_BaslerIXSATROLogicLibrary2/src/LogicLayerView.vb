@@ -111,7 +111,7 @@ Friend Class LogicLayerView
                 End If
             Next
 
-            If Me.ViewType <> LogicViews.LogicViewType.Single Then
+            If Me.ViewType <> LogicViews.LogicViewType.General Then
                 uiBaslerGoView.AutoLayoutLogicLayerView(Me)
             End If
 
@@ -140,9 +140,9 @@ Friend Class LogicLayerView
     Private Sub UpdateSimulationMode()
         With (uiBaslerGoView)
             .AllowMove = Not SimulationMode
-            ' Views that are not Single only lock moving. Copy, delete, drag, drop, insert and
-            ' link are toggled only for Single views.
-            If ViewType = LogicViews.LogicViewType.Single Then
+            ' Views that are not General only lock moving. Copy, delete, drag, drop, insert and
+            ' link are toggled only for General views.
+            If ViewType = LogicViews.LogicViewType.General Then
                 .AllowCopy = Not SimulationMode
                 .AllowDelete = Not SimulationMode
                 .AllowDragOut = Not SimulationMode

@@ -47,7 +47,7 @@ Friend Class LogicPrintPreview
 
         ' Generate report, then show the preview dialog.
         RefreshReport()
-        ShowPreview(_ps)
+        MyBase.ShowPreview(_ps)
     End Sub
 
     Private Sub DrawTableBorder(ByVal graph As BrickGraphics, ByVal lineColor As Color, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal borderWidth As Integer)

@@ -124,7 +124,7 @@ Friend Class PLCCodeDataView
         saveFileDialog.Filter = "Excel Files (*.xlsx)|*.xlsx"
         saveFileDialog.FilterIndex = 1
         saveFileDialog.Title = String.Format("Save PLC Data As...", "IXSATROPlus")
-        saveFileDialog.InitialDirectory = DeviceMRUList.GetMRUPath(_deviceName, DeviceMRUList.KeyTypes.ComTrade)
+        saveFileDialog.InitialDirectory = DeviceMRUList.GetMRUPath(_deviceName, DeviceMRUList.KeyTypes.OscillographicFiles)
 
         Using saveDialog As SaveFileDialog = saveFileDialog
             If saveDialog.ShowDialog() = DialogResult.Cancel Then
@@ -141,7 +141,7 @@ Friend Class PLCCodeDataView
 
         ' The folder is stored under the same key it is read from, so the next export opens
         ' there.
-        DeviceMRUList.UpdateMRUPath(_deviceName, DeviceMRUList.KeyTypes.ComTrade, Path.GetDirectoryName(saveFileName))
+        DeviceMRUList.UpdateMRUPath(_deviceName, DeviceMRUList.KeyTypes.OscillographicFiles, Path.GetDirectoryName(saveFileName))
 
         SavePLCDataToSpreadsheet(saveFileName)
     End Sub

@@ -4,12 +4,14 @@ Public Module StringExtensions
     ''' </summary>
     ''' <param name="text">The string to search.</param>
     ''' <returns>The logic string ID string instance.</returns>
+    <System.Runtime.CompilerServices.Extension()>
     Public Function GetLogicStringID(text As String) As String
         ' Uses the first match only; the greedy capture ends at the last "}" reachable without
         ' crossing ")". With no match, the ID is empty.
         Return System.Text.RegularExpressions.Regex.Match(text, "{LS_([^)]*)}").Groups(1).Value
     End Function
 
+    <System.Runtime.CompilerServices.Extension()>
     Public Function ReplaceLogicStringID(text As String, logicUserSettings As DeviceData.LogicUserSettings) As String
         Dim logicStringID = GetLogicStringID(text)
         ' Replaces every occurrence of that one placeholder with its user text.

@@ -8,6 +8,8 @@ Namespace BaslerGoObjects
     <Serializable()> _
     Public Class InputPort
         Inherits BaseInputPort
+        ''' <summary>The child name a node gives its input port.</summary>
+        Public Const FIND_CHILD_NAME As String = "InputPort"
         Private _allowAutoFixedLogic As Boolean
 
         Public Sub New(ByVal connectionRequired As Boolean, ByVal allowAutoFixedLogic As Boolean)

@@ -20,6 +20,7 @@ Namespace BaslerGoObjects
 	<Serializable()> _
 	Public Class LogicGraphDocument
 		Inherits GoDocument
+		Implements ILogicDocument
         '*******************************************************************************************
         Private _beanCounter As BeanCounter
         Private _deviceLogicVariableList As DeviceLogicVariableList
@@ -75,7 +76,7 @@ Namespace BaslerGoObjects
             End Set
         End Property
         '*******************************************************************************************
-        Public Property LogicDocumentProtected() As Boolean
+        Public Property LogicDocumentProtected() As Boolean Implements ILogicDocument.LogicDocumentProtected
             Get
                 Return Me._logicDocumentProtected
             End Get
@@ -84,7 +85,14 @@ Namespace BaslerGoObjects
             End Set
         End Property
         '*******************************************************************************************
-        Public Property LogicDocumentShowLockStatus() As Boolean
+        ''' <summary>This generation's diagrams have no simulation.</summary>
+        Public ReadOnly Property SimulationMode() As Boolean Implements ILogicDocument.SimulationMode
+            Get
+                Return False
+            End Get
+        End Property
+        '*******************************************************************************************
+        Public Property LogicDocumentShowLockStatus() As Boolean Implements ILogicDocument.LogicDocumentShowLockStatus
             Get
                 Return Me._logicDocumentShowLockStatus
             End Get
@@ -193,6 +201,20 @@ Namespace BaslerGoObjects
                 End If
             Next
             Me.SkipsUndoManager = holdSkipsUndoManagerState
+        End Sub
+        ''' <summary>
+        ''' Every link in this document carries the link marker its compilers keep their traverse
+        ''' counts and feedback in; a link added without one (the shared GraphLink has none) gets a
+        ''' new marker, outside the undo history.
+        ''' </summary>
+        Protected Overrides Sub OnChanged(ByVal evt As GoChangedEventArgs)
+            If evt.Hint = GoDocument.InsertedObject AndAlso TypeOf evt.Object Is GraphLink AndAlso Not TypeOf DirectCast(evt.Object, GraphLink).UserObject Is BaslerMarkers.LinkMarker Then
+                Dim skipsUndo As Boolean = SkipsUndoManager
+                SkipsUndoManager = True
+                DirectCast(evt.Object, GraphLink).UserObject = New BaslerMarkers.LinkMarker()
+                SkipsUndoManager = skipsUndo
+            End If
+            MyBase.OnChanged(evt)
         End Sub
         '*******************************************************************************************
 		Public Overrides Function CopyFromCollection(ByVal coll As Northwoods.Go.IGoCollection, ByVal copyableOnly As Boolean, ByVal dragging As Boolean, ByVal offset As System.Drawing.SizeF, ByVal env As Northwoods.Go.GoCopyDictionary) As GoCopyDictionary
@@ -494,6 +516,8 @@ Namespace BaslerGoObjects
     <Serializable()> _
     Public Class OutputPort
         Inherits BaseOutputPort
+        ''' <summary>The child name a node gives its output port.</summary>
+        Public Const FIND_CHILD_NAME As String = "OutputPort"
         Public Sub New(ByVal connectionRequired As Boolean)
             MyBase.New(connectionRequired)
         End Sub

@@ -83,7 +83,7 @@ Namespace LogicCompiler
                 inputStream.Close()
                 ' Splitting on CR alone leaves the LF of each CR LF pair at the start of the next
                 ' element. The Trim calls during parsing remove it.
-                PLCcode = inputText.Split(Chr(13))
+                PLCcode = inputText.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).Split(Chr(13))
 
             Catch ex As Exception
                 ' The original exception is not kept, so every failure, such as a missing file,
@@ -102,7 +102,7 @@ Namespace LogicCompiler
                 inputText = stream_reader.ReadToEnd
                 ' The caller's reader is closed here and cannot be used afterwards.
                 stream_reader.Close()
-                PLCcode = inputText.Split(Chr(13))
+                PLCcode = inputText.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).Split(Chr(13))
 
             Catch ex As Exception
                 Throw New Exception(ml_string(398, "Error Loading PLC File Name"))
@@ -117,7 +117,7 @@ Namespace LogicCompiler
                 Dim inputText As String
                 Try
                     inputText = stream_reader.ReadToEnd
-                    PLCcode = inputText.Split(Chr(13))
+                    PLCcode = inputText.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).Split(Chr(13))
                 Catch ex As Exception
                     Throw New Exception(ml_string(399, "Error Loading PLC code stream into string"))
                 End Try

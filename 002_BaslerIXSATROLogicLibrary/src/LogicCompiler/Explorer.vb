@@ -54,7 +54,7 @@ Namespace LogicCompiler
                     Me.CompilerMode = ILogicCompiler.CompilerModes.Test Then
                   BPI = port.PartID
                 Else
-                  BPI = CType(port, Basler.IXSATRO.LogicLibrary.BaslerGoObjects.BaseInputPort).BinaryPointIndex
+                  BPI = CType(port, BaseInputPort).BinaryPointIndex
                 End If
                 NewPort.BinaryPointIndex = BPI
                 port.UserObject = NewPort
@@ -69,7 +69,7 @@ Namespace LogicCompiler
                     Me.CompilerMode = ILogicCompiler.CompilerModes.Test Then
                   BPI = port.PartID
                 Else
-                  BPI = CType(port, Basler.IXSATRO.LogicLibrary.BaslerGoObjects.BaseOutputPort).BinaryPointIndex
+                  BPI = CType(port, BaseOutputPort).BinaryPointIndex
                 End If
                 NewPort.BinaryPointIndex = BPI
                 port.UserObject = NewPort
@@ -199,7 +199,7 @@ Namespace LogicCompiler
       _myFileHandler.WriteStuff(ICompilerFileHandler.Files.CalcList, "->->->- Find and Trace non-Traversed Out-LinkS from link # " & LastLink.PartID.ToString)
       If stepIntoNode.LogicCompMnemonic <> LogicComponentMnemonics.FunctionBlock Then
         For Each outgoinglink As IGoLink In LastLink.FromNode.DestinationLinks
-          Dim outgoingGoLink As BaslerGoObjects.GraphLink = CType(outgoinglink, BaslerGoObjects.GraphLink)
+          Dim outgoingGoLink As GraphLink = CType(outgoinglink, GraphLink)
           Dim ThisLinkMarker As LinkMarker = CType(outgoingGoLink.UserObject, LinkMarker)
           Dim ToNodeMaker As NodeMarker = CType(outgoingGoLink.ToNode.UserObject, NodeMarker)
 
@@ -286,7 +286,7 @@ Namespace LogicCompiler
 
       Dim isStopPath As Boolean = False
       If Not toPortMarker.ExitPort Then
-        Dim goToNode As BaslerGoObjects.BaslerGoNode = CType(Link.ToNode, BaslerGoObjects.BaslerGoNode)
+        Dim goToNode As BaslerGoNode = CType(Link.ToNode, BaslerGoNode)
         ' A fresh enumerator whose first MoveNext is False means the ToNode has no out-links.
         If Not goToNode.DestinationLinks.MoveNext Then
           'if the toNode has no out-links then its a dead end, and we won't continue beyond this.
@@ -393,7 +393,7 @@ Namespace LogicCompiler
       Dim fromNodeMarker As NodeMarker = CType(ThisLink.FromNode.UserObject, NodeMarker)
       If MyPathFinder.BackPedaling Then
         'the port is pretty much always an entry port, but if at a function block then it can't be entry port, go figure .. a function block :)
-        Dim fromNode As BaslerGoObjects.BaslerGoNode = CType(ThisLink.FromNode, BaslerGoObjects.BaslerGoNode)
+        Dim fromNode As BaslerGoNode = CType(ThisLink.FromNode, BaslerGoNode)
         Dim lnkCount As Integer = 0
         For Each link As IGoLink In fromNode.DestinationLinks
           lnkCount += 1

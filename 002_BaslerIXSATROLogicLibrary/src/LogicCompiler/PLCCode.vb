@@ -385,7 +385,7 @@ Public Class PLCCode
                 s = sr.ReadToEnd()
                 ' Splitting only on Cr leaves the Lf of a CrLf at the start of the next line. The
                 ' Trim calls in Parse remove it.
-                _plcCode = s.Split(ControlChars.Cr)
+                _plcCode = s.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).Split(ControlChars.Cr)
             Catch ex As Exception
                 ' The original exception and its message are replaced by this generic one.
                 Throw New Exception(MLString.ml_string(399, "Error Loading PLC code stream into string"))

@@ -13,7 +13,7 @@ Namespace LogicCompiler
         Private PathComplete As Boolean = True
         Private MyPathRepository As PathRepository
         Private Navigating As Boolean = False
-        Private _myFileHandler As Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler
+        Private _myFileHandler As ICompilerFileHandler
         Public FilesPath As String = "../BestLogicOutputs"
         Private _plLevel As Integer
         Public Property PLlevel() As Integer
@@ -26,9 +26,9 @@ Namespace LogicCompiler
                 ' PathMaxPLlevel is never below the last PLlevel set since its last reset.
                 PathMaxPLlevel = Math.Max(_pathMaxPLlevel, value)
                 If Navigating = True Then
-                    _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "PL Level = " + _plLevel.ToString())
+                    _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "PL Level = " + _plLevel.ToString())
                 Else
-                    _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder1, "PL Level = " + _plLevel.ToString())
+                    _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder1, "PL Level = " + _plLevel.ToString())
                 End If
             End Set
         End Property
@@ -40,9 +40,9 @@ Namespace LogicCompiler
             Set(ByVal value As Integer)
                 _pathMaxPLlevel = value
                 If Navigating = True Then
-                    _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "Path's Max PL Level = " + _pathMaxPLlevel.ToString())
+                    _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "Path's Max PL Level = " + _pathMaxPLlevel.ToString())
                 Else
-                    _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder1, "Path's Max PL Level = " + _pathMaxPLlevel.ToString())
+                    _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder1, "Path's Max PL Level = " + _pathMaxPLlevel.ToString())
                 End If
             End Set
         End Property
@@ -58,7 +58,7 @@ Namespace LogicCompiler
                 If value = 0 Then
                     PathMaxPLlevel = 0
                 End If
-                _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder1, "Max PL Level = " + _maxPLlevel.ToString())
+                _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder1, "Max PL Level = " + _maxPLlevel.ToString())
             End Set
         End Property
         Dim _pathNumber As Integer = 0
@@ -89,7 +89,7 @@ Namespace LogicCompiler
             End Get
             Set(ByVal value As Integer)
                 _traverseNumber = value
-                _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder1, "Traverse Number = " + _traverseNumber.ToString())
+                _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder1, "Traverse Number = " + _traverseNumber.ToString())
             End Set
         End Property
         Private _navigationList As New ArrayList
@@ -132,7 +132,7 @@ Namespace LogicCompiler
 
 
         Public MyMessageBox As New ComplierMessages()
-        Public Sub New(ByVal fileHandler As Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler, ByVal logicSetupData As LogicSetupData)
+        Public Sub New(ByVal fileHandler As ICompilerFileHandler, ByVal logicSetupData As LogicSetupData)
             _myFileHandler = fileHandler
             MyPathRepository = New PathRepository(_myFileHandler, logicSetupData)
         End Sub
@@ -203,7 +203,7 @@ Namespace LogicCompiler
         End Function
 
         Public Sub StartExploring()
-            _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder1, "PathFinder has started exploring.")
+            _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder1, "PathFinder has started exploring.")
             Navigating = False
             MyPathRepository.StartRecording()
             TraverseNumber = 0
@@ -218,7 +218,7 @@ Namespace LogicCompiler
         End Sub
 
         Public Sub StopExploring(ByVal Quiet As Boolean)
-            _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder1, "PathFinder has stopped exploring.")
+            _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder1, "PathFinder has stopped exploring.")
             MyPathRepository.StopRecording()
             If _badPaths > 0 Then
                 MyMessageBox.QuietMode = Quiet
@@ -241,13 +241,13 @@ Namespace LogicCompiler
         Public Sub NewCalcPath(Optional ByVal AnyFanOut As Boolean = False, Optional ByVal FromNodePartID As Integer = -1)
             ' An unfinished previous path is only logged. The new path still starts.
             If Not PathComplete Then
-                _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder1, "Path Finder starting a new path without completing previous path.")
+                _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder1, "Path Finder starting a new path without completing previous path.")
             End If
 
             PathComplete = False
             PathNumber += 1
             PathMaxPLlevel = 0
-            _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder1, "New Path # " + PathNumber.ToString() + " started.")
+            _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder1, "New Path # " + PathNumber.ToString() + " started.")
             MyPathRepository.StartNewPath(PathNumber, TraverseNumber, BoxNumber, AnyFanOut, FromNodePartID)
         End Sub
 
@@ -266,7 +266,7 @@ Namespace LogicCompiler
         End Function
 
         Public Sub CompletePath()
-            _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder1, "Path # " + PathNumber.ToString() + " complete.")
+            _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder1, "Path # " + PathNumber.ToString() + " complete.")
             ' Folds this path's maximum into the overall maximum. A nonzero result never resets
             ' PathMaxPLlevel.
             MaxPLlevel = Math.Max(_maxPLlevel, _pathMaxPLlevel)
@@ -278,7 +278,7 @@ Namespace LogicCompiler
 
 #Region "Starting of Path Traversing Process"
         Public Sub StartNavigating()
-            _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "PathFinder has started navigating.")
+            _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "PathFinder has started navigating.")
             ' Set before PLlevel is reset, so that this and all later level logs go to
             ' PathFinder2. TraverseNumber and MaxPLlevel always log to PathFinder1.
             Navigating = True
@@ -292,14 +292,14 @@ Namespace LogicCompiler
             _navigationList.Clear()
             Dim PathsLink As Integer = MyPathRepository.GetFirstPath
             _navigationList.Add(PathsLink)
-            _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "Ready for first path # 0 (link #) " + PathsLink.ToString())
+            _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "Ready for first path # 0 (link #) " + PathsLink.ToString())
 
             Return PathsLink
         End Function
 
         Public Function ReadyForNewPath() As Integer
             PathNumber += 1
-            _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "Ready for new Path # " + PathNumber.ToString())
+            _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "Ready for new Path # " + PathNumber.ToString())
             Dim PathsLink As Integer = MyPathRepository.GetNextPath
             ' A link already visited in this traverse is skipped. The loop keeps asking the
             ' repository and exits only when it returns a link that is not in the navigation list.
@@ -310,21 +310,21 @@ Namespace LogicCompiler
                 Do While NotDonePrevTraversing
                     PathsLink = MyPathRepository.GetNextPath
                     If Not _navigationList.Contains(PathsLink) Then
-                        _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "Found new link # " + PathsLink.ToString() + " to traverse.")
+                        _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "Found new link # " + PathsLink.ToString() + " to traverse.")
                         NotDonePrevTraversing = False
                     End If
                 Loop
                 ReadyForNewPath = PathsLink
-                _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "Traversing next path step (link #): " + PathsLink.ToString())
+                _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "Traversing next path step (link #): " + PathsLink.ToString())
             Else
                 ' Logged before the increment, so the number shown is the traverse just finished.
-                _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "Traverse # " + TraverseNumber.ToString() + " start.")
+                _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "Traverse # " + TraverseNumber.ToString() + " start.")
                 TraverseNumber += 1
                 ' A link not seen in this traverse starts a new traverse, and the visited list
                 ' restarts with that link alone.
                 _navigationList.Clear()
                 _navigationList.Add(PathsLink)
-                _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "Providing next path step (link #): " + PathsLink.ToString())
+                _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "Providing next path step (link #): " + PathsLink.ToString())
                 Return PathsLink
             End If
         End Function
@@ -334,7 +334,7 @@ Namespace LogicCompiler
             ' Each step of the current traverse is remembered, so ReadyForNewPath can skip links
             ' already walked.
             _navigationList.Add(PathsLink)
-            _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "Providing next path step (link #): " + PathsLink.ToString())
+            _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "Providing next path step (link #): " + PathsLink.ToString())
             Return PathsLink
         End Function
 
@@ -352,7 +352,7 @@ Namespace LogicCompiler
         End Function
 
         Public Sub StopNavigating()
-            _myFileHandler.WriteStuff(Basler.IXSATRO.LogicLibrary.LogicCompiler.ICompilerFileHandler.Files.PathFinder2, "PathFinder has stopped navigating.")
+            _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PathFinder2, "PathFinder has stopped navigating.")
         End Sub
 #End Region
 

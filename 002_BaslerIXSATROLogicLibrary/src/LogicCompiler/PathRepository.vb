@@ -127,7 +127,7 @@ Namespace LogicCompiler
         ''' when it is complete, bad or loops back. Returns True when the step was found to be
         ''' feedback.
         ''' </summary>
-        Public Function StorePath(ByVal graphLink As BaslerGoObjects.GraphLink, ByVal from3DNode As Node3D, ByVal to3DNode As Node3D, ByVal completePath As Boolean, ByVal badPath As Boolean) As Boolean
+        Public Function StorePath(ByVal graphLink As GraphLink, ByVal from3DNode As Node3D, ByVal to3DNode As Node3D, ByVal completePath As Boolean, ByVal badPath As Boolean) As Boolean
             Dim isFeedback As Boolean = False
 
             Dim _tempStep As New PathRepository.PathStep
@@ -301,7 +301,7 @@ Namespace LogicCompiler
             ' Invisible links are stepped over and never returned.
             While linkNumber = -1 'if pathStep returns anything but a step with invisible link, linkNumber is not longer -1
                 Dim pathStep As PathRepository.PathStep = singlePath.Steps.Item(_stepNoPLC)
-                If pathStep.LinkType = BaslerGoObjects.GraphLink.GraphLinkType.Invisible Then
+                If pathStep.LinkType = GraphLink.GraphLinkType.Invisible Then
                     _stepNoPLC = _stepNoPLC + 1
                 Else
                     linkNumber = pathStep.LinkNumber
@@ -414,7 +414,7 @@ Namespace LogicCompiler
                 Select Case .LinkType
                     ' A connector's source is not stored in _logicNodes. It only takes the current
                     ' path level.
-                    Case BaslerGoObjects.GraphLink.GraphLinkType.Connector
+                    Case GraphLink.GraphLinkType.Connector
                         _myFileHandler.WriteStuff(ICompilerFileHandler.Files.GatesStore, "-- Connector Link " & .LinkNumber.ToString)
 
                         _myFileHandler.WriteStuff(ICompilerFileHandler.Files.GatesStore, "--- From Gate skipped again on level " & _pathPLLevel.ToString)
@@ -450,7 +450,7 @@ Namespace LogicCompiler
 
                     ' An invisible link steps back one level, never below 0, and removes its
                     ' source gate from _logicNodes so the gate is not counted.
-                    Case BaslerGoObjects.GraphLink.GraphLinkType.Invisible
+                    Case GraphLink.GraphLinkType.Invisible
                         _myFileHandler.WriteStuff(ICompilerFileHandler.Files.GatesStore, "-- Invisible Link " & .LinkNumber.ToString)
 
                         ' The decrement bypasses the property. The check below then clamps the
@@ -472,7 +472,7 @@ Namespace LogicCompiler
                     ' The path level becomes the larger of itself and the source gate's stored
                     ' level. The target then sits one level above the source, or higher if it
                     ' already has a higher level.
-                    Case BaslerGoObjects.GraphLink.GraphLinkType.Standard
+                    Case GraphLink.GraphLinkType.Standard
                         _myFileHandler.WriteStuff(ICompilerFileHandler.Files.GatesStore, "-- Standard Link " & .LinkNumber.ToString)
 
                         If _logicNodes.Contains(fromGate) Then
@@ -659,7 +659,7 @@ Namespace LogicCompiler
         ''' </summary>
         Public Class PathStep
             Public LinkNumber As Integer
-            Public LinkType As BaslerGoObjects.GraphLink.GraphLinkType
+            Public LinkType As GraphLink.GraphLinkType
 
             Public fromNodeName As String
             Public fromNodePartId As Integer

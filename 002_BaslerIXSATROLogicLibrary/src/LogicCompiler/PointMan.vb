@@ -17,7 +17,7 @@ Namespace LogicCompiler
     ''' from earlier walks.
     ''' </summary>
     Public MaxPLLPresently As Integer = 0
-    Private ThisLink As BaslerGoObjects.GraphLink = New GraphLink()
+    Private ThisLink As GraphLink = New GraphLink()
     Private FromNodeMarker As NodeMarker = New NodeMarker()
     Private ToNodeMarker As NodeMarker = New NodeMarker()
     Private FromPortMarker As OutputPortMarker = New OutputPortMarker()
@@ -38,7 +38,7 @@ Namespace LogicCompiler
     ''' <remarks>
     ''' <para>Setting the topological rank for a traversed node updates the overall depth of the graph if its rank happens to be greater than the previously encountered ranks. The first node in a train always has rank 0.</para>
     ''' </remarks>
-    Public Function ResetPLLsOutwardFromLink(ByVal StartingLink As BaslerGoObjects.GraphLink) As Boolean
+    Public Function ResetPLLsOutwardFromLink(ByVal StartingLink As GraphLink) As Boolean
 
       ' Remembered so the walk recognises this link when it comes back to it, and skips it.
       JustDrawnLinkPartID = StartingLink.PartID
@@ -138,7 +138,7 @@ Namespace LogicCompiler
     Private Sub TraceAnOutLink()
       ' Now traverse all of current node's output links
       Dim FromIGoLink As IGoLink
-      Dim FromLink As BaslerGoObjects.GraphLink
+      Dim FromLink As GraphLink
       Dim FromLinkMarker As LinkMarker
       Dim FromToNodeMarker As NodeMarker
       Dim FromPortMarker As OutputPortMarker
@@ -152,7 +152,7 @@ Namespace LogicCompiler
       ' The collection is read once, so reassigning ThisLink inside the loop does not change which
       ' links are iterated.
       For Each FromIGoLink In ThisLink.ToNode.DestinationLinks
-        FromLink = CType(FromIGoLink, BaslerGoObjects.GraphLink)
+        FromLink = CType(FromIGoLink, GraphLink)
         FromToNodeMarker = CType(CType(FromLink.ToNode, IGoGraphPart).UserObject, NodeMarker)
         FromLinkMarker = CType(FromLink.UserObject, LinkMarker)
 
@@ -197,7 +197,7 @@ Namespace LogicCompiler
     End Sub
 
     Private Sub BackToPreviousNode()
-      Dim Link As BaslerGoObjects.GraphLink
+      Dim Link As GraphLink
 
       ' Never reset in this class, so every later TraceThisLink counts the from node's out links.
       BackPedaling = True
@@ -279,7 +279,7 @@ Namespace LogicCompiler
       End If
 
       For Each FromIGoLink As IGoLink In ThisLink.FromNode.DestinationLinks
-        FromLink = CType(FromIGoLink, BaslerGoObjects.GraphLink)
+        FromLink = CType(FromIGoLink, GraphLink)
         FromLinkMarker = CType(FromLink.UserObject, LinkMarker)
         ToNodeMarker = CType(CType(FromLink.ToNode, IGoGraphPart).UserObject, NodeMarker)
 

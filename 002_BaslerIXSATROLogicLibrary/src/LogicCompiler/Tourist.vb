@@ -62,7 +62,7 @@ Namespace LogicCompiler
             Dim gp As GoPort
             Dim ipm, ipmClone As BaslerMarkers.InputPortMarker
             Dim opm, opmClone As BaslerMarkers.OutputPortMarker
-            Dim glk As BaslerGoObjects.GraphLink
+            Dim glk As GraphLink
             Dim lm, lmClone As BaslerMarkers.LinkMarker
 
             ' Nodes get their flag set and their port markers cloned, but node markers themselves
@@ -112,11 +112,11 @@ Namespace LogicCompiler
         ''' recursing, until it reaches a link whose from port is an entry port.
         ''' RecursiveBackingUpCount follows the depth of this recursion.
         ''' </summary>
-        Private Sub BackToPreviousNode(ByVal LastLink As BaslerGoObjects.GraphLink)
+        Private Sub BackToPreviousNode(ByVal LastLink As GraphLink)
             'Figure out the previous link by looking at the Node, then find that link.
             'Node marker will contain a list of the out links exploreed. Necessary for when more than one
             'out link stems from that node.
-            Dim thisNodeMarker As BaslerMarkers.NodeMarker, ThisLinksFU As IGoIdentifiablePart, GLkPreviousLink As BaslerGoObjects.GraphLink
+            Dim thisNodeMarker As BaslerMarkers.NodeMarker, ThisLinksFU As IGoIdentifiablePart, GLkPreviousLink As GraphLink
             Dim OkToProceed As Boolean = True
             Dim PreviousLinkNumber As Integer, InLinksLinkMarker As BaslerMarkers.LinkMarker
             Dim oops As IGoLink
@@ -136,7 +136,7 @@ Namespace LogicCompiler
                 While StillOops
                     PreviousLinkNumber = MyPathFinder.GetNextPathsLink
                     ThisLinksFU = workingDoc.FindPart(PreviousLinkNumber)
-                    GLkPreviousLink = CType(ThisLinksFU, BaslerGoObjects.GraphLink)
+                    GLkPreviousLink = CType(ThisLinksFU, GraphLink)
                     InLinksLinkMarker = CType(oops.UserObject, BaslerMarkers.LinkMarker)
                     'need to make sure all of the input links to the ToNode have been explored.
                     If InLinksLinkMarker.TraverseCount < MyPathFinder.TraverseNumber Then
@@ -167,9 +167,9 @@ Namespace LogicCompiler
                         Exit Sub
 
                     End If
-                    Dim LinksPreviousLink As BaslerGoObjects.GraphLink
+                    Dim LinksPreviousLink As GraphLink
                     ' Pop removes the link, so each stacked in-link is backed over at most once.
-                    LinksPreviousLink = CType(thisNodeMarker.InLinkStack.Pop, BaslerGoObjects.GraphLink)
+                    LinksPreviousLink = CType(thisNodeMarker.InLinkStack.Pop, GraphLink)
 
                     BackToPreviousNode(LinksPreviousLink)
 
@@ -183,7 +183,7 @@ Namespace LogicCompiler
         ''' Stamps a link with the current traverse number. It also records, on the from port, which
         ''' in-link of the from node led to this link.
         ''' </summary>
-        Private Sub MarkAndSavePath(ByVal Link As BaslerGoObjects.GraphLink)
+        Private Sub MarkAndSavePath(ByVal Link As GraphLink)
             'this is called after all nuances of the link have been handled
             'a good time to mark that we have been on this link.
             'We get here after encodinging an entire string of links.
@@ -212,7 +212,7 @@ Namespace LogicCompiler
                 Try
                     ' Peek rather than Pop, so the in-link stays on the stack for
                     ' BackToPreviousNode to pop.
-                    inLinkNumber = CType(nodeMarker.InLinkStack.Peek, BaslerGoObjects.GraphLink).PartID
+                    inLinkNumber = CType(nodeMarker.InLinkStack.Peek, GraphLink).PartID
                     portMarker = CType(Link.FromPort.UserObject, BaslerMarkers.OutputPortMarker)
                 Catch ex As Exception
                     ' An empty in-link stack ends up here. -29 is recorded in place of a link id,
@@ -229,7 +229,7 @@ Namespace LogicCompiler
         ''' buffer index and marks the link. Then it either ends the path or encodes the link and
         ''' moves on through TraceAnOutLink, which recurses back into this method.
         ''' </summary>
-        Private Sub TraceThisLink(ByVal ThisLink As BaslerGoObjects.GraphLink)
+        Private Sub TraceThisLink(ByVal ThisLink As GraphLink)
             'the link, first time through, should always be an 'exit' to begin;
             'However, we should be able to use this subroutine to-trace the link.
             Dim ThisLinksLM As BaslerMarkers.LinkMarker, ThisFNM As BaslerMarkers.NodeMarker
@@ -336,18 +336,18 @@ Namespace LogicCompiler
         ''' The next link is chosen by the path finder, not from the to node's out-links. The list
         ''' built here only serves the error message.
         ''' </summary>
-        Private Sub TraceAnOutLink(ByVal ThisLink As BaslerGoObjects.GraphLink)
+        Private Sub TraceAnOutLink(ByVal ThisLink As GraphLink)
             Dim s As String = "Out Links-> "
-            Dim lnk As BaslerGoObjects.GraphLink
+            Dim lnk As GraphLink
             For Each lnk In ThisLink.ToNode.DestinationLinks
-                Dim lk As BaslerGoObjects.GraphLink = lnk
+                Dim lk As GraphLink = lnk
                 s += lk.PartID & ", "
             Next
-            Dim nextLnkPartID As Integer, nextFU As IGoIdentifiablePart, LinkToTrace As BaslerGoObjects.GraphLink
+            Dim nextLnkPartID As Integer, nextFU As IGoIdentifiablePart, LinkToTrace As GraphLink
             Try
                 nextLnkPartID = MyPathFinder.GetNextPathsLink
                 nextFU = workingDoc.FindPart(nextLnkPartID)
-                LinkToTrace = CType(nextFU, BaslerGoObjects.GraphLink)
+                LinkToTrace = CType(nextFU, GraphLink)
                 TraceThisLink(LinkToTrace)
             Catch ex As Exception
                 System.Console.Error.WriteLine("Error attempting to get a Link (most likely one of these: " & s & " ).")
@@ -382,7 +382,7 @@ Namespace LogicCompiler
             PrepAllNodesAndLinks(graphDoc)
             'TFS 1640
             'objects were missed by this loop-- triggered by the feedback path number.
-            Dim i As Integer, currentLinksPartID As Integer, nextFU As IGoIdentifiablePart, LinkToTrace As BaslerGoObjects.GraphLink
+            Dim i As Integer, currentLinksPartID As Integer, nextFU As IGoIdentifiablePart, LinkToTrace As GraphLink
             ' The first path's start link comes from GetFirstPathsLink. Later paths are started by
             ' ReadyForNewPath.
             currentLinksPartID = MyPathFinder.GetFirstPathsLink
@@ -401,7 +401,7 @@ Namespace LogicCompiler
                     End Try
                 End If
                 nextFU = graphDoc.FindPart(currentLinksPartID)
-                LinkToTrace = CType(nextFU, BaslerGoObjects.GraphLink)
+                LinkToTrace = CType(nextFU, GraphLink)
                 Dim lm As BaslerMarkers.LinkMarker
                 lm = CType(LinkToTrace.UserObject, BaslerMarkers.LinkMarker)
                 Dim NodePort As BaslerMarkers.BasePortMarker
@@ -431,7 +431,7 @@ Namespace LogicCompiler
                         Exit For
                     End Try
                     nextFU = graphDoc.FindPart(currentLinksPartID)
-                    LinkToTrace = CType(nextFU, BaslerGoObjects.GraphLink)
+                    LinkToTrace = CType(nextFU, GraphLink)
                     TraceThisLink(LinkToTrace)
                 End If
             Next
@@ -497,23 +497,23 @@ Namespace LogicCompiler
             BOXname = PullBoxNameFromLink(link)
 
             'make these nodes the right - most point
-            Dim Thisfromnode As BaslerGoObjects.BaslerGoNode, ThisFromMarker As BaslerMarkers.NodeMarker
+            Dim Thisfromnode As BaslerGoNode, ThisFromMarker As BaslerMarkers.NodeMarker
             Dim ThisFromPort As BaslerMarkers.OutputPortMarker
-            Thisfromnode = CType(link.FromNode, BaslerGoObjects.BaslerGoNode)
+            Thisfromnode = CType(link.FromNode, BaslerGoNode)
             ThisFromMarker = CType(Thisfromnode.UserObject, BaslerMarkers.NodeMarker)
             ThisFromPort = CType(link.FromPort.UserObject, BaslerMarkers.OutputPortMarker)
             Dim rightMost As Node3D
 
-            Dim ThisToNode As BaslerGoObjects.BaslerGoNode, ThisToMarker As BaslerMarkers.NodeMarker
+            Dim ThisToNode As BaslerGoNode, ThisToMarker As BaslerMarkers.NodeMarker
             Dim ThisToPort As BaslerMarkers.BasePortMarker, leftMost As Node3D, CurLayerNumber As Integer
-            ThisToNode = CType(link.ToNode, BaslerGoObjects.BaslerGoNode)
+            ThisToNode = CType(link.ToNode, BaslerGoNode)
             ThisToMarker = CType(ThisToNode.UserObject, BaslerMarkers.NodeMarker)
             ThisToMarker.IsToNode = True
             ThisToPort = CType(link.ToPort.UserObject, BaslerMarkers.BasePortMarker)
 
             rightMost = New Node3D
             With rightMost
-                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(Thisfromnode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(Thisfromnode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
                 .UpperLeft = Point.Round(Thisfromnode.Location)
@@ -539,7 +539,7 @@ Namespace LogicCompiler
             'make a "dummy" node for the fake FBO
             rightMost = New Node3D
             With rightMost
-                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
                 .UpperLeft = Point.Round(ThisToNode.Location)
@@ -565,24 +565,24 @@ Namespace LogicCompiler
             BOXname = PullBoxNameFromLink(link)
 
             'make these nodes the right - most point
-            Dim ThisFromNode As BaslerGoObjects.BaslerGoNode, ThisFromMarker As BaslerMarkers.NodeMarker
+            Dim ThisFromNode As BaslerGoNode, ThisFromMarker As BaslerMarkers.NodeMarker
             Dim ThisFromPort As BaslerMarkers.BasePortMarker, CurLayerNumber As Integer
             Dim rightMost As Node3D, leftMost As Node3D
-            ThisFromNode = CType(link.FromNode, BaslerGoObjects.BaslerGoNode)
+            ThisFromNode = CType(link.FromNode, BaslerGoNode)
             ThisFromMarker = CType(ThisFromNode.UserObject, BaslerMarkers.NodeMarker)
             ThisFromMarker.IsToNode = False
             ThisFromPort = CType(link.FromPort.UserObject, BaslerMarkers.BasePortMarker)
 
-            Dim ThisToNode As BaslerGoObjects.BaslerGoNode, ThisToMarker As BaslerMarkers.NodeMarker
+            Dim ThisToNode As BaslerGoNode, ThisToMarker As BaslerMarkers.NodeMarker
             Dim ThisToPort As BaslerMarkers.BasePortMarker
-            ThisToNode = CType(link.ToNode, BaslerGoObjects.BaslerGoNode)
+            ThisToNode = CType(link.ToNode, BaslerGoNode)
             ThisToMarker = CType(ThisToNode.UserObject, BaslerMarkers.NodeMarker)
             ThisToMarker.IsToNode = True
             ThisToPort = CType(link.ToPort.UserObject, BaslerMarkers.BasePortMarker)
 
             rightMost = New Node3D
             With rightMost
-                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
                 .UpperLeft = Point.Round(ThisToNode.Location)
@@ -605,7 +605,7 @@ Namespace LogicCompiler
             Dim RightMostSideFinal As Node3D
             RightMostSideFinal = New Node3D
             With RightMostSideFinal
-                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
                 .UpperLeft = Point.Round(ThisToNode.Location)
@@ -631,7 +631,7 @@ Namespace LogicCompiler
         ''' link's buffered index as its pass-through index. Returns the first link reached whose to
         ''' node is not hopped.
         ''' </summary>
-        Private Function HopTillWeDrop(ByVal hopLinkStart As BaslerGoObjects.GraphLink) As BaslerGoObjects.GraphLink
+        Private Function HopTillWeDrop(ByVal hopLinkStart As GraphLink) As GraphLink
             Dim LastFU As IGoIdentifiablePart, HopOn As Boolean, HopNodeMarker As BaslerMarkers.NodeMarker
             'Replica/Repeat Steps 1.
             'the current outPort of the fromNode is an Entry port.
@@ -648,10 +648,10 @@ Namespace LogicCompiler
             tempN = htpm.BufferedToIndex
             'the next node actually has to be a cm_input_node. interrogate it's "out links(links out to", and set the input node's passthrough 
             'index to it's (current) out BPI. tabula rasa
-            Dim curLinksToNode As BaslerGoObjects.GraphLink = Nothing
+            Dim curLinksToNode As GraphLink = Nothing
             ' Every node fed by the first hopped node gets tempN up front, before the loop walks
             ' the chain.
-            For Each lnk As BaslerGoObjects.GraphLink In hopLinkStart.ToNode.DestinationLinks
+            For Each lnk As GraphLink In hopLinkStart.ToNode.DestinationLinks
                 nmn = CType(lnk.ToNode.UserObject, BaslerMarkers.NodeMarker)
                 nmn.PassThroughBufferIndex = tempN
             Next
@@ -667,7 +667,7 @@ Namespace LogicCompiler
                     'And I think, I would not be playing with this "next" link
 
                     nuf = workingDoc.FindPart(Nnextlink)
-                    curLinksToNode = CType(nuf, BaslerGoObjects.GraphLink)
+                    curLinksToNode = CType(nuf, GraphLink)
 
                 End If
                 'propogate this 'passthrough' index through each subsequent link's toNode (aka current link's fromNode)
@@ -678,7 +678,7 @@ Namespace LogicCompiler
                 ifp = CType(curLinksToNode.ToPort.UserObject, BaslerMarkers.InputPortMarker)
                 nextLinkNumber = Nnextlink
                 LastFU = workingDoc.FindPart(nextLinkNumber)
-                curLinksToNode = CType(LastFU, BaslerGoObjects.GraphLink)
+                curLinksToNode = CType(LastFU, GraphLink)
                 tpm = CType(curLinksToNode.ToPort.UserObject, BaslerMarkers.InputPortMarker)
                 tpm.BufferedToIndex = ifp.BufferedToIndex
 
@@ -696,7 +696,7 @@ Namespace LogicCompiler
         ''' link is ByRef. After a hop chain, and after the extra step at the end, the caller's link
         ''' is the last link encoded here.
         ''' </summary>
-        Private Sub EncodeThisEntryLink(ByRef link As BaslerGoObjects.GraphLink)
+        Private Sub EncodeThisEntryLink(ByRef link As GraphLink)
             'an entry link  is not necessarily an 'entryPort'.
             '(On page Inputs FU have eps, but no Immd. and the on page inputs AND offpage inputs output links have the appearance of being 'entryPorts')
             'the record keeping is all independent of this codecreator though.
@@ -707,16 +707,16 @@ Namespace LogicCompiler
             BOXNumber = PullBoxNumberFromLink(link)
             BOXname = PullBoxNameFromLink(link)
 
-            Dim ThisFromNode As BaslerGoObjects.BaslerGoNode, ThisFromMarker As BaslerMarkers.NodeMarker
+            Dim ThisFromNode As BaslerGoNode, ThisFromMarker As BaslerMarkers.NodeMarker
             Dim ThisFromPort As BaslerMarkers.BasePortMarker, LinkThatWasNotEncoded As Boolean = False
-            ThisFromNode = CType(link.FromNode, BaslerGoObjects.BaslerGoNode)
+            ThisFromNode = CType(link.FromNode, BaslerGoNode)
             ThisFromMarker = CType(link.FromNode.UserObject, BaslerMarkers.NodeMarker)
             ThisFromMarker.IsToNode = False
             ThisFromPort = CType(link.FromPort.UserObject, BaslerMarkers.BasePortMarker)
 
-            Dim ThisToNode As BaslerGoObjects.BaslerGoNode, ThisToMarker As BaslerMarkers.NodeMarker
+            Dim ThisToNode As BaslerGoNode, ThisToMarker As BaslerMarkers.NodeMarker
             Dim ThisToPort As BaslerMarkers.BasePortMarker
-            ThisToNode = CType(link.ToNode, BaslerGoObjects.BaslerGoNode)
+            ThisToNode = CType(link.ToNode, BaslerGoNode)
             ThisToMarker = CType(link.ToNode.UserObject, BaslerMarkers.NodeMarker)
             ThisToMarker.IsToNode = True
             ThisToPort = CType(link.ToPort.UserObject, BaslerMarkers.BasePortMarker)
@@ -742,7 +742,7 @@ Namespace LogicCompiler
                     'in the other part, the RMS is retrieved from a previous traversed link, i.e. the last 'link before a string
                     ' of links normal to this block, the previous link goes into an entry port, the /next/ link is an exitport
                     ' and the buffer indices can come from either the "out" or "to" data members
-                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisFromNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisFromNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                     'i.e. the "from" point (the first signal, if you will)
                     .boxnumber = BOXNumber
                     .LayerNumber = CurLayerNumber
@@ -762,7 +762,7 @@ Namespace LogicCompiler
                 'make these nodes the left - most point
                 RightMostSignal = New Node3D
                 With RightMostSignal '(This.First, This.Current)
-                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                     .boxnumber = BOXNumber
                     .LayerNumber = CurLayerNumber
                     .UpperLeft = Point.Round(ThisToNode.Location)
@@ -789,7 +789,7 @@ Namespace LogicCompiler
             Else
                 RightMostSignal = New Node3D
                 With RightMostSignal
-                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisFromNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisFromNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                     .LayerNumber = CurLayerNumber
                     .UpperLeft = Point.Round(ThisFromNode.Location)
                     .BPI = ThisFromPort.BinaryPointIndex
@@ -827,7 +827,7 @@ Namespace LogicCompiler
                         LinkThatWasNotEncoded = True
                         BOXNumber = PullBoxNumberFromLink(link)
                         BOXname = PullBoxNameFromLink(link)
-                        ThisToNode = CType(link.ToNode, BaslerGoObjects.BaslerGoNode)
+                        ThisToNode = CType(link.ToNode, BaslerGoNode)
                         ThisToMarker = CType(ThisToNode.UserObject, BaslerMarkers.NodeMarker)
                         ThisToMarker.IsToNode = True
                         ThisToPort = CType(link.ToPort.UserObject, BaslerMarkers.BasePortMarker)
@@ -840,7 +840,7 @@ Namespace LogicCompiler
 
                     RightMostSigFinal = New Node3D
                     With RightMostSigFinal
-                        CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                        CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                         .boxnumber = BOXNumber
                         .LayerNumber = CurLayerNumber
                         .UpperLeft = Point.Round(ThisToNode.Location)
@@ -861,7 +861,7 @@ Namespace LogicCompiler
 
                     Dim RMS As New Node3D
                     With RMS
-                        CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                        CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                         .boxnumber = BOXNumber
                         .LayerNumber = CurLayerNumber
                         .UpperLeft = Point.Round(ThisToNode.Location)
@@ -886,7 +886,7 @@ Namespace LogicCompiler
                         'to find a new path each time tourist goes thru this routine.
                         nextLink = MyPathFinder.GetNextPathsLink
                         ThisFU = workingDoc.FindPart(nextLink)
-                        link = CType(ThisFU, BaslerGoObjects.GraphLink)
+                        link = CType(ThisFU, GraphLink)
                         ThisToPort = CType(link.ToPort.UserObject, BaslerMarkers.BasePortMarker)
                         If ThisToPort.ExitPort Then
                             EncodeThisExitLink(link)
@@ -903,7 +903,7 @@ Namespace LogicCompiler
         ''' Returns the counter or timer number for counter and timer nodes, and 1 for every other
         ''' mnemonic. The node must be of the component type its mnemonic names, or the cast throws.
         ''' </summary>
-        Private Function GetCounterTimerNumber(ByVal AnyNode As BaslerGoObjects.BaslerGoNode, ByVal ItsMarker As BaslerMarkers.NodeMarker) As Integer
+        Private Function GetCounterTimerNumber(ByVal AnyNode As BaslerGoNode, ByVal ItsMarker As BaslerMarkers.NodeMarker) As Integer
             GetCounterTimerNumber = 1
             If ItsMarker.LogicCompMnemonic = BaslerMarkers.LogicComponentMnemonics.Counter Then
                 Dim ThisCounter As LogicComponents.Counter
@@ -922,11 +922,11 @@ Namespace LogicCompiler
         ''' hops over pass-through nodes, then writes an exit point if the final to port is an exit
         ''' port and a next-left point otherwise.
         ''' </summary>
-        Private Sub EncodeInternalLink(ByRef link As BaslerGoObjects.GraphLink)
+        Private Sub EncodeInternalLink(ByRef link As GraphLink)
             _myFileHandler.WriteStuff(ICompilerFileHandler.Files.TouristLog, "Encoding an Internal Link " & link.PartID.ToString)
-            Dim ThisFromNode As BaslerGoObjects.BaslerGoNode, ThisFromMarker As BaslerMarkers.NodeMarker
+            Dim ThisFromNode As BaslerGoNode, ThisFromMarker As BaslerMarkers.NodeMarker
             Dim ThisFromPort As BaslerMarkers.BasePortMarker, BufferIndex As Integer, BOXname As String
-            Dim ThisToNode As BaslerGoObjects.BaslerGoNode, ThisToMarker As BaslerMarkers.NodeMarker
+            Dim ThisToNode As BaslerGoNode, ThisToMarker As BaslerMarkers.NodeMarker
             Dim ThisToPort As BaslerMarkers.BasePortMarker, OriginalToMarker As BaslerMarkers.NodeMarker
             Dim CurLayerNumber As Integer, BOXNumber As Integer, LeftMostSignal As Node3D
 
@@ -937,11 +937,11 @@ Namespace LogicCompiler
             'Then, determine if the from port is an entry
             BOXNumber = PullBoxNumberFromLink(link)
             BOXname = PullBoxNameFromLink(link)
-            ThisFromNode = CType(link.FromNode, BaslerGoObjects.BaslerGoNode)
+            ThisFromNode = CType(link.FromNode, BaslerGoNode)
             ThisFromMarker = CType(ThisFromNode.UserObject, BaslerMarkers.NodeMarker)
             ThisFromMarker.IsToNode = False
             ThisFromPort = CType(link.FromPort.UserObject, BaslerMarkers.BasePortMarker)
-            ThisToNode = CType(link.ToNode, BaslerGoObjects.BaslerGoNode)
+            ThisToNode = CType(link.ToNode, BaslerGoNode)
             ThisToMarker = CType(link.ToNode.UserObject, BaslerMarkers.NodeMarker)
             OriginalToMarker = ThisToMarker
             ThisToMarker.IsToNode = True
@@ -952,7 +952,7 @@ Namespace LogicCompiler
             'next automic block) is also NOW the {control_device_input}.
             LeftMostSignal = New Node3D
             With LeftMostSignal '(This.First, This.Current)
-                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
                 .UpperLeft = Point.Round(ThisToNode.Location)
@@ -1015,7 +1015,7 @@ Namespace LogicCompiler
             Dim RightMostSignalNext As Node3D
 
             RightMostSignalNext = New Node3D
-            CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+            CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
             With RightMostSignalNext
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
@@ -1041,7 +1041,7 @@ Namespace LogicCompiler
                 BOXname = PullBoxNameFromLink(link)
                 ' RightMostSignalNext was filled from the to node as it was before the hop. Only
                 ' its BPI is set again below.
-                ThisToNode = CType(link.ToNode, BaslerGoObjects.BaslerGoNode)
+                ThisToNode = CType(link.ToNode, BaslerGoNode)
                 ThisToMarker = CType(ThisToNode.UserObject, BaslerMarkers.NodeMarker)
                 ThisToMarker.PassThroughBufferIndex = BufferIndex
 
@@ -1081,26 +1081,26 @@ Namespace LogicCompiler
         ''' point. Otherwise a right point for the from node comes first, except when the from node
         ''' is an off-page input.
         ''' </summary>
-        Private Sub EncodeThisExitLink(ByVal link As BaslerGoObjects.GraphLink)
+        Private Sub EncodeThisExitLink(ByVal link As GraphLink)
             'It is an exitLink; However, we still need to get the BPI for the exitLink, it's not buffered.
             'this "HereIsLastPoint" now should be
             'renamed to "HereIsLastPointWeCanGetTheBufferTo" to make things clearer.
             'This "last" point needs to be exclusive of normal, i.e. the left reads cm_null and every "middle" node (other than first 
             'and last) reads a any other mnemonic (i.e., the "last_pll_right_code". Then the LeftMostSignal is a cm_input and RightMostSignal
             'is a cm_null
-            Dim ThisFromNode As BaslerGoObjects.BaslerGoNode, ThisFromMarker As BaslerMarkers.NodeMarker
+            Dim ThisFromNode As BaslerGoNode, ThisFromMarker As BaslerMarkers.NodeMarker
             Dim ThisFromPort As BaslerMarkers.BasePortMarker
-            Dim ThisToNode As BaslerGoObjects.BaslerGoNode, ThisToMarker As BaslerMarkers.NodeMarker
+            Dim ThisToNode As BaslerGoNode, ThisToMarker As BaslerMarkers.NodeMarker
             Dim ThisToPort As BaslerMarkers.BasePortMarker
             Dim RightMostSignal As Node3D, LeftMostSignal As Node3D
             Dim BOXNumber As Integer, BOXname As String
             BOXNumber = PullBoxNumberFromLink(link)
             BOXname = PullBoxNameFromLink(link)
-            ThisFromNode = CType(link.FromNode, BaslerGoObjects.BaslerGoNode)
+            ThisFromNode = CType(link.FromNode, BaslerGoNode)
             ThisFromMarker = CType(link.FromNode.UserObject, BaslerMarkers.NodeMarker)
             ThisFromMarker.IsToNode = False
             ThisFromPort = CType(link.FromPort.UserObject, BaslerMarkers.BasePortMarker)
-            ThisToNode = CType(link.ToNode, BaslerGoObjects.BaslerGoNode)
+            ThisToNode = CType(link.ToNode, BaslerGoNode)
             ThisToMarker = CType(link.ToNode.UserObject, BaslerMarkers.NodeMarker)
             ThisToMarker.IsToNode = True
             ThisToPort = CType(link.ToPort.UserObject, BaslerMarkers.BasePortMarker)
@@ -1116,7 +1116,7 @@ Namespace LogicCompiler
             If ThisFromPort.EntryPort Then
                 With RightMostSignal '(This.First, This.Current)
                     Dim CurLayerNumber As Integer
-                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                     .boxnumber = BOXNumber
                     .LayerNumber = CurLayerNumber
                     .UpperLeft = Point.Round(ThisToNode.Location)
@@ -1139,7 +1139,7 @@ Namespace LogicCompiler
                     'do nuthin, nope, nothing, nuthin
                 Else
                     Dim curLayerNumber As Integer
-                    curLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisFromNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                    curLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisFromNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                     With RightMostSignal '(This.Previous, This.Current)
                         .LayerNumber = curLayerNumber
                         .UpperLeft = Point.Round(ThisFromNode.Location)
@@ -1165,7 +1165,7 @@ Namespace LogicCompiler
                 End If
 
                 Dim curlayer As Integer
-                curlayer = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LogicLayerMarker).LayerNumber
+                curlayer = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
                 ' The same Node3D objects given to AddRightPoint are filled again here for the
                 ' exit point on the to node.
                 With RightMostSignal
@@ -1188,7 +1188,7 @@ Namespace LogicCompiler
         ''' The box number does not depend on the link. It is 0 whenever the link's layer identifier
         ''' can be read, and -29 if reading it throws.
         ''' </summary>
-        Private Function PullBoxNumberFromLink(ByVal link As BaslerGoObjects.GraphLink) As Integer
+        Private Function PullBoxNumberFromLink(ByVal link As GraphLink) As Integer
             Try
                 Dim LayerID As String
                 LayerID = CType(link, GoObject).Layer.Identifier
@@ -1202,7 +1202,7 @@ Namespace LogicCompiler
         ''' Unlike the box number, this has no exception handling, so a link without a layer fails
         ''' in the caller.
         ''' </summary>
-        Private Function PullBoxNameFromLink(ByVal link As BaslerGoObjects.GraphLink) As String
+        Private Function PullBoxNameFromLink(ByVal link As GraphLink) As String
             Return CType(link, GoObject).Layer.Document.Name
         End Function
 

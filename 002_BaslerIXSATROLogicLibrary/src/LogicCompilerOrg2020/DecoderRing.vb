@@ -1504,7 +1504,7 @@ Public Class DecoderRing
             stream_reader.Close()
             ' Splitting on CR alone leaves the LF of each CRLF at the start of the next element.
             ' The parsers trim it away and skip elements left blank.
-            Me.PLCcode = file_dump.Split(vbCr)
+            Me.PLCcode = file_dump.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).Split(vbCr)
         Catch ex As Exception
             ' The original exception is replaced by a localized message.
             Throw New Exception(MLString.ml_string(398, "Error Loading PLC File Name"))
@@ -1516,7 +1516,7 @@ Public Class DecoderRing
         Dim file_dump As String
         Try
             file_dump = stream_reader.ReadToEnd()
-            Me.PLCcode = file_dump.Split(vbCr)
+            Me.PLCcode = file_dump.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).Split(vbCr)
         Catch ex As Exception
             Throw New Exception(MLString.ml_string(399, "Error Loading PLC code stream into string"))
         Finally

@@ -78,7 +78,7 @@ Public Class Explorer
                                 pbasePtIndex = CType(aPort, GoPort).PartID
 
                             Else
-                                pbasePtIndex = CType(aPort, BaslerGoObjects.BaseInputPort).BinaryPointIndex
+                                pbasePtIndex = CType(aPort, BaseInputPort).BinaryPointIndex
                             End If
                             pInputPortMarkerClone.BinaryPointIndex = pbasePtIndex
                             aPort.UserObject = pInputPortMarkerClone
@@ -90,7 +90,7 @@ Public Class Explorer
                             Or CompilerMode = Basler.IXSATRO.LogicLibrary.ILogicCompiler.CompilerModes.Test Then
                                 http = CType(aPort, GoPort).PartID
                             Else
-                                http = CType(aPort, BaslerGoObjects.BaseOutputPort).BinaryPointIndex
+                                http = CType(aPort, BaseOutputPort).BinaryPointIndex
                             End If
                             pOutputPortMarkerClone.BinaryPointIndex = http
                             aPort.UserObject = pOutputPortMarkerClone

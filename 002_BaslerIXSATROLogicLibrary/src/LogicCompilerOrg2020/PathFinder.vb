@@ -19,7 +19,7 @@ Public Class LinkHopper
     Private RecursiveTransversingCount As Integer = 1
 
 
-    Private NextVisibleLink As BaslerGoObjects.GraphLink
+    Private NextVisibleLink As GraphLink
 
     Private FromNodeMarker As BaslerMarkers.NodeMarker = Nothing
     Private SpoofedNodeMarker As BaslerMarkers.NodeMarker
@@ -28,7 +28,7 @@ Public Class LinkHopper
     Private ToNodeMarker As BaslerMarkers.NodeMarker
     Private LinkMarker As BaslerMarkers.LinkMarker
 
-    Public Function HopThis(ByVal link As BaslerGoObjects.GraphLink) As BaslerGoObjects.GraphLink
+    Public Function HopThis(ByVal link As GraphLink) As GraphLink
 
         Me.RecursiveTransversingCount = 1
 
@@ -38,7 +38,7 @@ Public Class LinkHopper
         Return NextVisibleLink
     End Function
 
-    Private Sub TraceThisLink(ByVal ThisLink As BaslerGoObjects.GraphLink)
+    Private Sub TraceThisLink(ByVal ThisLink As GraphLink)
 
 
         SetMarkers(ThisLink)
@@ -55,7 +55,7 @@ Public Class LinkHopper
         Dim Links As String
         Dim ThisTraverseNumber As Integer
         Dim ThisFromPortMarker As BaslerMarkers.BasePortMarker
-        Dim l As BaslerGoObjects.GraphLink
+        Dim l As GraphLink
 
 
         ThisTraverseNumber = Me.LinkMarker.TraverseCount
@@ -74,7 +74,7 @@ Public Class LinkHopper
 
         Links = "Out Links-> "
         For Each l In ThisLink.ToNode.DestinationLinks
-            Dim ThisLink2 As BaslerGoObjects.GraphLink = DirectCast(l, BaslerGoObjects.GraphLink)
+            Dim ThisLink2 As GraphLink = DirectCast(l, GraphLink)
             Links = Links & DirectCast(ThisLink2, GraphLink).PartID & ", "
         Next
 
@@ -93,12 +93,12 @@ Public Class LinkHopper
         Return WeAreGoingToHop
 
     End Function
-    Private Sub TraceAnOutLink(ByVal ThisLink As BaslerGoObjects.GraphLink)
-        Dim ThisLink2 As BaslerGoObjects.GraphLink
+    Private Sub TraceAnOutLink(ByVal ThisLink As GraphLink)
+        Dim ThisLink2 As GraphLink
 
 
         For Each link As IGoLink In ThisLink.ToNode.DestinationLinks
-            ThisLink2 = DirectCast(link, BaslerGoObjects.GraphLink)
+            ThisLink2 = DirectCast(link, GraphLink)
             ' Markers are set again on every pass because the recursive calls below change them.
             SetMarkers(ThisLink2)
             ' A count below TraverseNumber means the link has not been visited in this traverse.
@@ -153,7 +153,7 @@ Public Class LinkHopper
 
     End Sub
 
-    Private Sub MarkAndSavePath(ByVal Link As BaslerGoObjects.GraphLink)
+    Private Sub MarkAndSavePath(ByVal Link As GraphLink)
 
         ' A link already marked StopTraversing keeps that mark. Any other count becomes the
         ' current traverse number.
@@ -172,7 +172,7 @@ Public Class LinkHopper
             Try
                 ' Records which in-link most recently reached the from-node. If this lookup fails,
                 ' -29 is recorded instead.
-                InPort = DirectCast(FromNodeMarker.InLinkStack.Peek, BaslerGoObjects.GraphLink).PartID
+                InPort = DirectCast(FromNodeMarker.InLinkStack.Peek, GraphLink).PartID
 
 
                 FromPortMarker = DirectCast(Link.FromPort.UserObject, OutputPortMarker)
@@ -188,10 +188,10 @@ Public Class LinkHopper
 
     End Sub
 
-    Public Function GetNonTraversedOutLink(ByVal ThisLink As BaslerGoObjects.GraphLink) As BaslerGoObjects.GraphLink
+    Public Function GetNonTraversedOutLink(ByVal ThisLink As GraphLink) As GraphLink
         Dim link As IGoLink
         Dim Links As String
-        Dim TraversedLink As BaslerGoObjects.GraphLink
+        Dim TraversedLink As GraphLink
         Dim tfnToNodeMarker As BaslerMarkers.NodeMarker
 
         Dim tfnToNode As IGoNode = ThisLink.ToNode
@@ -208,7 +208,7 @@ Public Class LinkHopper
         ' node has no out-links or all of them were visited.
         For Each link In tfnToNode.DestinationLinks
 
-            Dim ThisLink2 As BaslerGoObjects.GraphLink = DirectCast(link, BaslerGoObjects.GraphLink)
+            Dim ThisLink2 As GraphLink = DirectCast(link, GraphLink)
             Dim LinkMarker As BaslerMarkers.LinkMarker = DirectCast(ThisLink2.UserObject, BaslerMarkers.LinkMarker)
 
             If LinkMarker.TraverseCount < Me.TraverseNumber Then
@@ -228,7 +228,7 @@ Public Class LinkHopper
 
 #Region " Markup Code "
 
-    Private Sub SetMarkers(ByVal thisLink As BaslerGoObjects.GraphLink)
+    Private Sub SetMarkers(ByVal thisLink As GraphLink)
 
         If Me.FromNodeMarker Is Nothing Then
             ' FromNodeMarker starts as Nothing and is never cleared, so the spoofed markers come
@@ -287,15 +287,15 @@ Public Class NetList
 
         writer.WriteLine("GraphDoc/GoDocument " & graphDoc.Name)
         For Each part As Northwoods.Go.GoObject In graphDoc
-            If TypeOf part Is BaslerGoObjects.GraphLink Then
-                Dim link As BaslerGoObjects.GraphLink = DirectCast(part, BaslerGoObjects.GraphLink)
+            If TypeOf part Is GraphLink Then
+                Dim link As GraphLink = DirectCast(part, GraphLink)
                 writer.Write(link.PartID.ToString & ", ")
 
                 Dim LnkMarker As LinkMarker = DirectCast(link.UserObject, LinkMarker)
                 writer.Write(LnkMarker.TraverseCount.ToString & ", ")
 
 
-                Dim fromNode As BaslerGoObjects.BaslerGoNode = DirectCast(link.FromNode, BaslerGoObjects.BaslerGoNode)
+                Dim fromNode As BaslerGoNode = DirectCast(link.FromNode, BaslerGoNode)
                 Dim fromNodeMarker As NodeMarker = DirectCast(fromNode.UserObject, NodeMarker)
                 writer.Write(fromNodeMarker.ProgrammableLogicLevel & ", ")
                 writer.Write(fromNode.PartID.ToString & ", ")
@@ -325,7 +325,7 @@ Public Class NetList
 
                 End If
 
-                Dim toNode As BaslerGoObjects.BaslerGoNode = DirectCast(link.ToNode, BaslerGoObjects.BaslerGoNode)
+                Dim toNode As BaslerGoNode = DirectCast(link.ToNode, BaslerGoNode)
                 Dim toNodeMarker As NodeMarker = DirectCast(toNode.UserObject, NodeMarker)
                 writer.Write(toNodeMarker.ProgrammableLogicLevel & ", ")
                 writer.Write(toNode.PartID.ToString & ", ")
@@ -602,7 +602,7 @@ Public Class PathFinder
         MyPathRepository.StartNewPath(PathNumber, TraverseNumber, BoxNumber, AnyFanOut, FromNodePartID)
     End Sub
 
-    Public Function AddToPath(ByVal graphLink As BaslerGoObjects.GraphLink, ByVal FromNode3 As Node3D, ByVal ToNode3 As Node3D, ByVal IsExitLink As Boolean, ByVal IsBadPath As Boolean) As Boolean
+    Public Function AddToPath(ByVal graphLink As GraphLink, ByVal FromNode3 As Node3D, ByVal ToNode3 As Node3D, ByVal IsExitLink As Boolean, ByVal IsBadPath As Boolean) As Boolean
         ' Appends the link id to CalcList whether or not the repository stores it. This keeps
         ' CalcList non-empty for WriteALine below.
         LinkPartID = graphLink.PartID

@@ -59,7 +59,7 @@ Public MustInherit Class LogicBlocksBase
         End Get
     End Property
 
-    Default Public ReadOnly Property InputPortPartID(ByVal inputPointName As String) As InputPort
+    Default Public ReadOnly Property Item(ByVal inputPointName As String) As InputPort
         Get
             Dim childName As String
             Dim nodeInputPort As InputPort

@@ -294,7 +294,7 @@ Namespace LogicComponents
 
         Dim inputPort As InputPort               ' input port
         Dim outputPort As OutputPort             ' output port
-        Dim stringBuilder As Text.StringBuilder  ' string used to build text
+        Dim stringBuilder As System.Text.StringBuilder  ' string used to build text
         Dim testInfoText As GoText               ' test info 
 
         SuspendsUpdates = True
@@ -316,7 +316,7 @@ Namespace LogicComponents
           End If
 
           ' Text is the node PartID followed by any port PartIDs, for example "12, 13, 14".
-          stringBuilder = New Text.StringBuilder
+          stringBuilder = New System.Text.StringBuilder
           stringBuilder.Append(PartID.ToString)
 
           ' get ports and stick part ID's on them

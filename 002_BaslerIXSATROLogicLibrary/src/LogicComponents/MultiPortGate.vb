@@ -10,7 +10,7 @@ Namespace LogicComponents
     ''' </summary>
     ''' <remarks></remarks>
     <Serializable()> _
-    Public MustInherit Class MultiPortGate : Inherits BaslerGoNode
+    Public MustInherit Class MultiPortGate : Inherits BaslerGoNode : Implements IMultiPortGate
 
         ''' <summary>
         ''' Ports are 9 by 9. RepositionPorts later shrinks the height of input ports as their
@@ -34,7 +34,7 @@ Namespace LogicComponents
         End Property
 
         Private _maxInputLimit As Integer
-        Public Property MaxInputLimit() As Integer
+        Public Property MaxInputLimit() As Integer Implements IMultiPortGate.MaxInputLimit
             ' get/set the max number of inputs
             Get
                 Return _maxInputLimit
@@ -138,6 +138,28 @@ Namespace LogicComponents
         ''' Must run before AddInputPort, RepositionPorts, RestoreAllPorts or
         ''' CheckForUnLinkedInputPorts, which all use _inputPorts without a Nothing check.
         ''' </summary>
+        Private ReadOnly Property InputPortCount As Integer Implements IMultiPortGate.InputPortCount
+            Get
+                Return If(_inputPorts Is Nothing, -1, _inputPorts.Count)
+            End Get
+        End Property
+
+        Private ReadOnly Property LockedGate As Boolean Implements IMultiPortGate.IsLocked
+            Get
+                Return IsLocked
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The input port an AutoLinkingPort hands a new link to: a multi-input port added below
+        ''' the others.
+        ''' </summary>
+        Private Function AddMultiInputPort() As Northwoods.Go.GoPort Implements IMultiPortGate.AddMultiInputPort
+            Dim newInputPort As InputPort = CreateInputPort(New InputPortMarker())
+            AddInputPort(newInputPort, ShapeHeight)
+            Return newInputPort
+        End Function
+
         Protected Sub SetupPortCollection()
             ' This sub & the "InputPorts" property from the Gate has been moved out to the
             ' MultiPortGate base class, because the New object inherits this Gates old version

@@ -223,7 +223,7 @@ Namespace LogicInOuts
     ''' <summary>
     ''' These interface members forward to the base class values without change.
     ''' </summary>
-    Public ReadOnly Property OutputPortID() As Integer Implements LogicLibrary.LogicInOuts.IOutputConnectorInfo.OutputPortID
+    Public ReadOnly Property OutputPortID() As Integer Implements IOutputConnectorInfo.OutputPortID
       Get
         Return MyBase.OutputPortID
       End Get

@@ -103,6 +103,11 @@ Namespace LogicInOuts
 Public MustInherit Class LogicPassThruOutput
     Inherits LogicInOutsBase
 
+    ''' <summary>The hidden port that ties a pass-thru output to its connector.</summary>
+    Public NotInheritable Class InvisiblePort
+        Public Const FIND_CHILD_NAME As String = "InvisiblePort"
+    End Class
+
 #Region " Public Methods "
 
     ''' <summary>
@@ -130,7 +135,7 @@ Public MustInherit Class LogicPassThruOutput
           If (TypeOf (link2.ToNode) Is LogicComponents.LogicGate) Then
             lgate = CType(link2.ToNode, LogicComponents.LogicGate)
             ' A gate reached by two links is added twice, once for each link's PartID.
-            logicgates.Add(New LogicGatenLinkStructure(lgate, CType(link2, BaslerGoObjects.GraphLink).PartID))
+            logicgates.Add(New LogicGatenLinkStructure(lgate, CType(link2, GraphLink).PartID))
           ElseIf (TypeOf (link2.ToNode) Is LogicPassThruOutput) Then
             CType(link2.ToNode, LogicPassThruOutput).GetConnectedLogicGates(logicgates)
           End If

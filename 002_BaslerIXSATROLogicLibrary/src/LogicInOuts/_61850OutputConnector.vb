@@ -230,7 +230,7 @@ Public Class _61850OutputConnector
     ''' <summary>
     ''' These interface members only forward to the base class values.
     ''' </summary>
-    Public ReadOnly Property OutputPortID() As Integer Implements LogicLibrary.LogicInOuts.IOutputConnectorInfo.OutputPortID
+    Public ReadOnly Property OutputPortID() As Integer Implements IOutputConnectorInfo.OutputPortID
       Get
         Return MyBase.OutputPortID
       End Get

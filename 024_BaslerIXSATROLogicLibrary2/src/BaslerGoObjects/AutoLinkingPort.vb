@@ -34,15 +34,8 @@ Namespace BaslerGoObjects
     Public Overrides Sub AddSourceLink(link As IGoLink)
       ' MyBase.AddSourceLink is never called, so the link does not stay on this port. On any other
       ' parent this override does nothing.
-      If TypeOf Parent Is MultiPortGate Then
-        Dim mpg As MultiPortGate = CType(Parent, MultiPortGate)
-        Dim marker = New PortMarker() With {.Name = "Multi-Input", .InternalExitPort = True}
-
-        Dim newInputPort = mpg.CreateInputPort(marker)
-
-        mpg.AddInputPort(newInputPort, mpg.ShapeHeight)
-
-        link.ToPort = newInputPort
+      If TypeOf Parent Is IMultiPortGate Then
+        link.ToPort = CType(Parent, IMultiPortGate).AddMultiInputPort()
       End If
     End Sub
 
@@ -55,10 +48,10 @@ Namespace BaslerGoObjects
         If Node Is Nothing Then
           Brush = Brushes.Red
         Else
-          Dim mpg As MultiPortGate = CType(Node, MultiPortGate)
+          Dim mpg As IMultiPortGate = CType(Node, IMultiPortGate)
 
-          If mpg.InputPorts IsNot Nothing Then
-            If mpg.InputPorts.Count < 2 Then
+          If mpg.InputPortCount <> -1 Then
+            If mpg.InputPortCount < 2 Then
               Brush = Brushes.Red
             End If
           End If
@@ -67,9 +60,9 @@ Namespace BaslerGoObjects
     End Sub
 
     Public Overrides Function CanLinkTo() As Boolean
-      If TypeOf Parent Is MultiPortGate Then
-        Dim document As BaslerGoDocument = CType(Parent.Document, BaslerGoDocument)
-        Dim mpg As MultiPortGate = CType(Parent, MultiPortGate)
+      If TypeOf Parent Is IMultiPortGate Then
+        Dim document As ILogicDocument = CType(Parent.Document, ILogicDocument)
+        Dim mpg As IMultiPortGate = CType(Parent, IMultiPortGate)
 
         'TFS#3791 - Can't add another link into a LOCKED Multi-Port object.    
         Dim isDocLocked As Boolean = False
@@ -80,7 +73,7 @@ Namespace BaslerGoObjects
 
         ' Refuse when the gate is locked in a protected document, or is full. For example, a limit
         ' of 4 with 4 inputs refuses a fifth link.
-        If (isDocLocked AndAlso mpg.IsLocked) OrElse mpg.InputPorts.Count >= mpg.MaxInputLimit Then
+        If (isDocLocked AndAlso mpg.IsLocked) OrElse mpg.InputPortCount >= mpg.MaxInputLimit Then
           Return False
         End If
       End If

@@ -11,7 +11,7 @@ Namespace BaslerGoObjects
   ''' black once linked. In simulation mode it takes the document's logic colours instead.
   ''' </summary>
   <Serializable()>
-  Friend MustInherit Class BaseInputPort
+  Public MustInherit Class BaseInputPort
     Inherits GoPort
 
     Private ReadOnly _connectionRequired As Boolean

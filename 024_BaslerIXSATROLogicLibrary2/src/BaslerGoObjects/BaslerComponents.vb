@@ -81,7 +81,7 @@ Namespace BaslerGoObjects
             ' document must be a BaslerGoDocument.
             If Link IsNot Nothing AndAlso CurrentObject.Document IsNot Nothing Then
                 Dim linkIsLocked As Boolean = CType(Link, GraphLink).IsLocked
-                Dim logicisLocked As Boolean = CType(CurrentObject.Document, BaslerGoDocument).LogicDocumentProtected
+                Dim logicisLocked As Boolean = CType(CurrentObject.Document, ILogicDocument).LogicDocumentProtected
 
                 If linkIsLocked Then
                     If logicisLocked Then
@@ -151,7 +151,7 @@ Namespace BaslerGoObjects
     ''' Not selectable, so a click selects the surrounding comment block instead of this text.
     ''' </summary>
     <Serializable()> _
-    Friend Class CommentBlockGoText
+    Public Class CommentBlockGoText
         Inherits GoText
 
         Public Sub New()
@@ -203,7 +203,7 @@ Namespace BaslerGoObjects
 
 #Region "Graph Link"
     <Serializable()> _
-    Friend Class GraphLink
+    Public Class GraphLink
         Inherits GoLabeledLink
         Implements IGoObjectRefresh
         Implements ILogicLockObject
@@ -336,15 +336,15 @@ Namespace BaslerGoObjects
             Dim deleteAllowed As Boolean = MyBase.CanDelete()
 
             If Me.IsLockable Then
-                Dim ParentDoc As BaslerGoDocument = Nothing
+                Dim ParentDoc As ILogicDocument = Nothing
                 If Me.Document Is Nothing Then
                     If Me.FromNode.GoObject.Document IsNot Nothing Then
-                        ParentDoc = CType(Me.FromNode.GoObject.Document, BaslerGoDocument)
+                        ParentDoc = CType(Me.FromNode.GoObject.Document, ILogicDocument)
                     ElseIf Me.ToNode.GoObject.Document IsNot Nothing Then
-                        ParentDoc = CType(Me.ToNode.GoObject.Document, BaslerGoDocument)
+                        ParentDoc = CType(Me.ToNode.GoObject.Document, ILogicDocument)
                     End If
                 Else
-                    ParentDoc = CType(Document, BaslerGoDocument)
+                    ParentDoc = CType(Document, ILogicDocument)
                 End If
 
                 If ParentDoc IsNot Nothing AndAlso ParentDoc.LogicDocumentProtected And _isLocked Then
@@ -658,11 +658,11 @@ Namespace BaslerGoObjects
         Public Sub UpdateLockMarkerState() Implements ILogicLockObject.UpdateLockMarkerState
             If Document IsNot Nothing AndAlso Me.IsLockable Then
 
-                Dim parentDoc As BaslerGoDocument = CType(Document, BaslerGoDocument)
+                Dim parentDoc As GoDocument = Document
                 Dim oldSkipsUndoManager As Boolean = parentDoc.SkipsUndoManager
                 parentDoc.SkipsUndoManager = True
 
-                If parentDoc.LogicDocumentShowLockStatus Then
+                If CType(parentDoc, ILogicDocument).LogicDocumentShowLockStatus Then
                     ShowLockStatus()
                 Else
                     HideLockStatus()
@@ -840,7 +840,7 @@ Namespace BaslerGoObjects
         ''' must be a GoImage. The marker is not selectable, so clicking it selects the link.
         ''' </summary>
         Private Sub ShowLockStatus()
-            If CType(Document, BaslerGoDocument).LogicDocumentShowLockStatus Then
+            If CType(Document, ILogicDocument).LogicDocumentShowLockStatus Then
 
                 Dim LockLabel As GoImage
                 If MidLabel IsNot Nothing Then
@@ -885,7 +885,7 @@ Namespace BaslerGoObjects
         Private Function CheckInputPortType(ByVal port As GoPort) As Boolean
             If _linkType <> GraphLinkType.Invisible Then
                 'Check for Standard Link Input Port
-                If TypeOf port Is InputPort OrElse TypeOf port Is AutoLinkingPort Then
+                If (TypeOf port Is BaseInputPort AndAlso Not TypeOf port Is InvisibleInputPort) OrElse TypeOf port Is AutoLinkingPort Then
                     Return True
                 End If
             Else
@@ -901,7 +901,7 @@ Namespace BaslerGoObjects
         Private Function CheckOutputPortType(ByVal port As GoPort) As Boolean
             If _linkType <> GraphLinkType.Invisible Then
                 'Check for Standard Link OutputPort
-                If TypeOf port Is OutputPort Then
+                If TypeOf port Is BaseOutputPort AndAlso Not TypeOf port Is InvisibleOutputPort Then
                     Return True
                 End If
             Else

@@ -11,6 +11,7 @@ Namespace BaslerGoObjects
 ''' </summary>
 <Serializable()> Friend Class BaslerGoDocument
     Inherits GoDocument
+    Implements ILogicDocument
 
     ''' <summary>
     ''' The logger is left out of serialization. A copy restored without running constructors or
@@ -115,9 +116,9 @@ Namespace BaslerGoObjects
     End Property
 
     Public Property LogicDocumentPassword As String
-    Public Property LogicDocumentProtected As Boolean
-    Public Property LogicDocumentShowLockStatus As Boolean
-    Public Property SimulationMode As Boolean
+    Public Property LogicDocumentProtected As Boolean Implements ILogicDocument.LogicDocumentProtected
+    Public Property LogicDocumentShowLockStatus As Boolean Implements ILogicDocument.LogicDocumentShowLockStatus
+    Public Property SimulationMode As Boolean Implements ILogicDocument.SimulationMode
     Public Property TestMode As Boolean
     Public Property ValidPLCCodeGenerated As Boolean
 

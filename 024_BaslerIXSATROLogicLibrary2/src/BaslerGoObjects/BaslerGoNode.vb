@@ -12,7 +12,7 @@ Namespace BaslerGoObjects
   ''' provides basic functionality for the logic diagram objects. </remarks>
 
   <Serializable()>
-  Friend MustInherit Class BaslerGoNode
+  Public MustInherit Class BaslerGoNode
     Inherits GoNode
     Implements ILogicLockObject
     Implements ILogicObjectInfo
@@ -78,7 +78,7 @@ Namespace BaslerGoObjects
       If (Me.IsLockable) Then
         ' The node must sit in a BaslerGoDocument here. Both operands of And are evaluated, so the
         ' document is read even when the node is unlocked.
-        If (CType(Me.Document, BaslerGoDocument).LogicDocumentProtected And Me._isLocked) Then
+        If (CType(Me.Document, ILogicDocument).LogicDocumentProtected And Me._isLocked) Then
           Return False
         Else
           Return MyBase.CanDelete()
@@ -211,7 +211,7 @@ Namespace BaslerGoObjects
         Return False
       End If
 
-      If CType(Me.Document, BaslerGoDocument).SimulationMode = True Then
+      If CType(Me.Document, ILogicDocument).SimulationMode = True Then
         Return False
       End If
 
@@ -256,7 +256,7 @@ Namespace BaslerGoObjects
 #Region "Public Shared Methods"
 
     ''' <summary> Returns a formatted string to use in a LogicDataPair's Name. </summary>
-    Public Shared Function GetPortNodeName(node As BaslerGoNode, portMarker As PortMarker) As String
+    Friend Shared Function GetPortNodeName(node As BaslerGoNode, portMarker As PortMarker) As String
       ' Returned when no branch matches, including a function block with no port marker.
       Dim logicDataNodeName As String = "**ERROR**"
       Dim fixedInputNode As FixedInput
@@ -372,10 +372,10 @@ Namespace BaslerGoObjects
       ' never creates undo entries.
       If Me.Document IsNot Nothing Then
         If (Me.HasLockImage()) Then
-          Dim tempDocument As BaslerGoDocument = CType(Me.Document, BaslerGoDocument)
+          Dim tempDocument As GoDocument = Me.Document
           Dim oldSkipsUndo As Boolean = tempDocument.SkipsUndoManager
           tempDocument.SkipsUndoManager = True
-          If tempDocument.LogicDocumentShowLockStatus Then
+          If CType(tempDocument, ILogicDocument).LogicDocumentShowLockStatus Then
             Me.ShowLockStatus()
           Else
             Me.HideLockStatus()

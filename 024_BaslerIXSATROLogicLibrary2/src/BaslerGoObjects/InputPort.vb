@@ -119,7 +119,7 @@ Namespace BaslerGoObjects
     End Class
 
     <Serializable()>
-    Friend Class InvisibleInputPort
+    Public Class InvisibleInputPort
         Inherits BaseInputPort
 
 #Region "Constructors"

@@ -77,8 +77,8 @@ Namespace BaslerMarkers
         End Function
 
         Public Function IsOutputLayer() As Boolean
-            ' Every view type except AdditionPage counts as an output layer.
-            Return (Me.ViewType <> LogicViews.LogicViewType.AdditionPage)
+            ' Every view type except General counts as an output layer.
+            Return (Me.ViewType <> LogicViews.LogicViewType.General)
         End Function
 
         Public Shared Function GenerateLayerIdentifier(layerNumber As Integer) As String

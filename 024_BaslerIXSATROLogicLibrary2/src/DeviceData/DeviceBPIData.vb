@@ -81,7 +81,7 @@ Namespace DeviceData
               Dim isOutput As Boolean = False
 
               ' Only status points count as outputs.
-              If pointType = PointTypeEnum.IsStatus Then
+              If pointType = LogicElementData.ElementPointType.Output Then
                 isOutput = True
               End If
 

@@ -1,5 +1,5 @@
 Imports Basler.IXSATRO.DataLibrary
-Imports Basler.IXSATRO.LogicLibrary2.LogicElementData
+Imports Basler.IXSATRO.LogicLibrary2.DeviceData.LogicElementData
 Imports Basler.TracerX
 
 Namespace DeviceData

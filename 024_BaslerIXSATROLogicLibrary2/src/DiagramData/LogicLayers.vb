@@ -123,7 +123,7 @@ Namespace DiagramData
         ''' <value></value>
         ''' <returns>LayerMarker associated with the layerIdentifier.</returns>
         ''' <remarks></remarks>
-        Default Public ReadOnly Property Layer(layerIdentifier As String) As BaslerMarkers.LayerMarker
+        Default Public ReadOnly Property Item(layerIdentifier As String) As BaslerMarkers.LayerMarker
             Get
                 If _logicLayers.ContainsKey(layerIdentifier) Then
                     Return _logicLayers(layerIdentifier)
@@ -209,7 +209,7 @@ Namespace DiagramData
                 Throw New Exception(String.Format("Layer Identifier '{0}' does not exist.", linksLayerIdentifier))
             End If
 
-            If Not (Layer(linksLayerIdentifier).IsLinksLayer) Then
+            If Not (Item(linksLayerIdentifier).IsLinksLayer) Then
                 Throw New Exception(String.Format("Layer Identifier '{0}' is not a links layer.", linksLayerIdentifier))
             End If
 
@@ -220,7 +220,7 @@ Namespace DiagramData
             Dim layerNumber = CInt(layerNumberString) - 1
             Dim nodeLayerIdentifier As String = BaslerMarkers.LayerMarker.GenerateLayerIdentifier(layerNumber)
 
-            Return Layer(nodeLayerIdentifier)
+            Return Item(nodeLayerIdentifier)
         End Function
 
         ''' <summary>

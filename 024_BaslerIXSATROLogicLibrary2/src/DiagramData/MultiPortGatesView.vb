@@ -78,7 +78,7 @@ Namespace DiagramData
 
 			' The list was cleared above, so an empty collection leaves it blank.
 			If data.Count <> 0 Then
-				For Each mpg As MultiPortGates.MultiPortGateData In data.bt
+				For Each mpg As MultiPortGates.MultiPortGateData In data.MultiPortGateList
 					Dim itm As ListViewItem = uiMPGListView.Items.Add(mpg.MultiPortGatePartID.ToString)
 					' Gates whose IsInDiagram is False get a yellow row. By default sub-items take
 					' the item's style, so the whole row is coloured.

@@ -306,7 +306,7 @@ Friend Class LogicLevel
     ''' "BUF:3,7:0,1:|gate|gate;".
     ''' </summary>
     Public Function ToPLCString() As String
-        Dim plcString As New Text.StringBuilder
+        Dim plcString As New System.Text.StringBuilder
 
         plcString.Append(GetBufferData)
 
@@ -332,7 +332,7 @@ Friend Class LogicLevel
     ''' the nth entry of each list is one transfer. For example, with two items: "BUF:3,7:0,1:".
     ''' </summary>
     Private Function GetBufferData() As String
-        Dim bufferData As New Text.StringBuilder("BUF:")
+        Dim bufferData As New System.Text.StringBuilder("BUF:")
 
         ' The early return is needed: with no items, the Remove below would cut the colon from
         ' "BUF:".

@@ -673,7 +673,7 @@ Namespace LogicComponents
     ''' </summary>
     ''' <remarks></remarks>
     <Serializable()>
-    Class DropoutTimer
+    Class DropOutTimer
         Inherits LogicTimer
 
 #Region " Constructors "
@@ -698,7 +698,7 @@ Namespace LogicComponents
     ''' </summary>
     ''' <remarks></remarks>
     <Serializable()> _
-    Class DropoutTimer2
+    Class DropOutTimer2
         Inherits LogicTimer
 
 #Region " Constructors "

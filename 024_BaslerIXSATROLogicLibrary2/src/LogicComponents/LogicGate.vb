@@ -510,7 +510,7 @@ Friend MustInherit Class LogicGate
                     status = GetGateEnabledStatus(gateTypeValue)
 
                     'do not show the Logic gate if it doesn't exist (disabled by PLC Code CC value)
-                    If status <> LogicHelpers.EnabledStatusEnum.DoesNotExist Then
+                    If status <> LogicHelpers.EnabledStatusEnum.DisabledByPLCCodeCCValue Then
                         Dim isEnabled As Boolean = True
                         If status <> LogicHelpers.EnabledStatusEnum.Enabled Then
                             'enabled is true only when it's really enabled

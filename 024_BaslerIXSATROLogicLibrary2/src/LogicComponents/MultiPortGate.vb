@@ -13,6 +13,7 @@ Namespace LogicComponents
   <Serializable()> _
    Friend MustInherit Class MultiPortGate
     Inherits BaslerGoNode
+    Implements IMultiPortGate
 
 #Region "Consts"
 
@@ -40,7 +41,7 @@ Namespace LogicComponents
       End Get
     End Property
 
-    Public Property MaxInputLimit As Integer
+    Public Property MaxInputLimit As Integer Implements IMultiPortGate.MaxInputLimit
 
     Public Property ShapeHeight As Single
 
@@ -111,6 +112,28 @@ Namespace LogicComponents
     Protected Sub SetupPortCollection()
       _inputPorts = New LogicPorts
     End Sub
+
+    Private ReadOnly Property InputPortCount As Integer Implements IMultiPortGate.InputPortCount
+      Get
+        Return If(_inputPorts Is Nothing, -1, _inputPorts.Count)
+      End Get
+    End Property
+
+    Private ReadOnly Property LockedGate As Boolean Implements IMultiPortGate.IsLocked
+      Get
+        Return IsLocked
+      End Get
+    End Property
+
+    ''' <summary>
+    ''' The input port an AutoLinkingPort hands a new link to: a multi-input port added below the
+    ''' others.
+    ''' </summary>
+    Private Function AddMultiInputPort() As Northwoods.Go.GoPort Implements IMultiPortGate.AddMultiInputPort
+      Dim newInputPort As InputPort = CreateInputPort(New PortMarker() With {.InternalExitPort = True})
+      AddInputPort(newInputPort, ShapeHeight)
+      Return newInputPort
+    End Function
 
     ''' <summary>
     ''' Returns True at the first input port without links. Every name in _inputPorts must match a

@@ -191,7 +191,7 @@ Namespace LogicInOuts
     Public Overrides Function GetToolTip(ByVal view As GoView) As String
       ' A disabled or missing point always shows its status message in place of the normal
       ' tooltip.
-      If Me.EnabledStatus = LogicHelpers.EnabledStatusEnum.NotInDevice Then
+      If Me.EnabledStatus = LogicHelpers.EnabledStatusEnum.Disabled Then
         Return String.Format(MLString.ml_string(404, "The {0} logic point is no longer a valid object for use in logic diagrams."), PointName)
       ElseIf Me.EnabledStatus = LogicHelpers.EnabledStatusEnum.DisabledByDeviceSettings Then
         Return String.Format(MLString.ml_string(405, "The {0} logic point is disabled by the current device settings."), PointName)

@@ -193,7 +193,7 @@ Namespace LogicInOuts
     ''' <summary>
     ''' This function should return the output ID associated with this particular output connector input
     ''' </summary>
-    Public ReadOnly Property OutputID() As Integer Implements DeviceData.IOutputConnectorInfo.OutputID
+    Public ReadOnly Property OutputID() As Integer Implements IOutputConnectorInfo.OutputID
       Get
         ' Exposes the stored ID unchanged, including -1 when none was assigned or loaded.
         Return _outputID
@@ -203,7 +203,7 @@ Namespace LogicInOuts
     ''' <summary>
     ''' This function should return the Part ID of the port child of the output connector.
     ''' </summary>
-    Public ReadOnly Property OutputPortID() As Integer Implements DeviceData.IOutputConnectorInfo.OutputPortID
+    Public ReadOnly Property OutputPortID() As Integer Implements IOutputConnectorInfo.OutputPortID
       Get
         Return MyBase.OutputPortID
       End Get
@@ -213,7 +213,7 @@ Namespace LogicInOuts
     ''' This function should return the Part ID associated with this particular output connector input 
     ''' (e.g. this is the parent and the InputPort (or OutputPort) and InvisiblePort are children)
     ''' </summary>
-    Public Shadows ReadOnly Property PartID() As Integer Implements DeviceData.IOutputConnectorInfo.PartID
+    Public Shadows ReadOnly Property PartID() As Integer Implements IOutputConnectorInfo.PartID
       Get
         ' Shadows hides the base member only for calls through this type. Both routes return the
         ' same value, so callers see one PartID either way.
@@ -224,7 +224,7 @@ Namespace LogicInOuts
     ''' <summary>
     ''' This function should return the pointname for the particular output connector input
     ''' </summary>
-    Public Shadows ReadOnly Property PointName() As String Implements DeviceData.IOutputConnectorInfo.PointName
+    Public Shadows ReadOnly Property PointName() As String Implements IOutputConnectorInfo.PointName
       Get
         ' Same value as the base PointName, so the inside text and tooltip agree with what the
         ' interface reports.

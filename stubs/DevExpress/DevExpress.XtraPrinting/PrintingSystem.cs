@@ -50,12 +50,12 @@ namespace DevExpress.XtraPrinting
         }
 
         /// <summary>The area inside the margins, in pixels at 96 per inch.</summary>
-        public SizeF UsablePageSizeInPixels
+        public Size UsablePageSizeInPixels
         {
             get
             {
                 var p = PaperSize;
-                return new SizeF((p.Width - margins.Left - margins.Right) * 0.96f, (p.Height - margins.Top - margins.Bottom) * 0.96f);
+                return Size.Truncate(new SizeF((p.Width - margins.Left - margins.Right) * 0.96f, (p.Height - margins.Top - margins.Bottom) * 0.96f));
             }
         }
 
