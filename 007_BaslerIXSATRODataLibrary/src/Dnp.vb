@@ -310,6 +310,8 @@ Public Class Dnp
     Public Enum DnpMappingTypes
         Binary
         Analog
+        BinaryInputMapping = Binary
+        AnalogInputMapping = Analog
     End Enum
 
     ''' <summary>

@@ -100,6 +100,7 @@ End Interface
 ''' <summary>An application with a configurable alarm list (DynamicAlarms settings).</summary>
 Public Interface IAlarmListApp
     ReadOnly Property AlarmRules As GridSettingsRules
+    Sub InitializeAlarmRules(Optional ByVal currentCCData As DeviceCCData = Nothing)
 End Interface
 
 ''' <summary>An application with a configurable target list (DynamicTargets settings).</summary>

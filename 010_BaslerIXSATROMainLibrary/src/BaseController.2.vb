@@ -353,6 +353,24 @@ Partial Public MustInherit Class BaseController
     End Function
 
     ''' <summary>
+    ''' Shows a control in one of its two display units: 0 its own unit, any other index its special
+    ''' display unit (when it has one).
+    ''' </summary>
+    Protected Sub InitDisplayUnit(ByVal ctl As INumericControl, ByVal unitIndex As Integer)
+        ctl.UseSpecialDisplayUnit = (unitIndex <> 0 AndAlso ctl.SpecialDisplayUnit IsNot Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Gives a control the limits of its element attribute number rangeIndex (in the order of their
+    ''' configuration memberships). An index the control has no attribute for leaves it unchanged.
+    ''' </summary>
+    Protected Sub InitRangeAttribute(ByVal ctl As INumericControl, ByVal rangeIndex As Integer)
+        If rangeIndex >= 0 AndAlso rangeIndex < ctl.ElementAttributes.Count Then
+            ctl.SetConfigurationMembership(ctl.ElementAttributes.Keys(rangeIndex))
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Gets the selected index of the combobox.  We needed to put this here because silverlight does not support the
     ''' dynamic keyword or ambiguous datatypes.
     ''' </summary>
@@ -605,7 +623,7 @@ Partial Public MustInherit Class BaseController
     ''' <history>
     ''' 	2/17/2010	Created
     ''' </history>
-    Protected Sub SetEnabledDependency(ByVal masterCtlName As String, ByVal disabledValue As Integer, ByVal dependentControlNames() As String)
+    Protected Sub SetEnabledDependency(ByVal masterCtlName As String, ByVal disabledValue As Integer, ByVal ParamArray dependentControlNames() As String)
 
         Dim value As Integer = GetSelectedIndex(masterCtlName)
 
@@ -1006,7 +1024,7 @@ Partial Public MustInherit Class BaseController
     ''' <history>
     ''' 	4/6/2010	Created
     ''' </history>
-    Protected Sub SetToMaxWidth(ByVal controls() As Control)
+    Protected Sub SetToMaxWidth(ByVal ParamArray controls() As Control)
 
         ' Called from another thread, the method re-enters itself on the UI thread through Invoke
         ' and waits there. All control changes happen on the UI thread.

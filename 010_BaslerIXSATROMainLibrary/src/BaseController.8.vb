@@ -557,6 +557,11 @@ Public Enum PrintFlags As Integer
 None = 0
 DNP = 1
 Modbus = 2
+ExcludeHeader = 4
+DoNotPrintInProtectionMode = 8
+UseEditable = 16
+AdjustableFontSize = 32
+DNP_BINARY_INPUT_MAPPING = 64
 End Enum
 
 Protected Delegate Sub RuleDelegate()

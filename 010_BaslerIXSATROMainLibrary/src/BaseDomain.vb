@@ -810,6 +810,15 @@ Public MustInherit Class BaseDomain
 
     End Function
 
+    ''' <summary>
+    ''' The logic screen's rules; the base class has none and returns Nothing.
+    ''' </summary>
+    Public Overridable ReadOnly Property LogicRules As BaseLogicRules Implements IApplication.LogicRules
+        Get
+            Return Nothing
+        End Get
+    End Property
+
     Public Function GetScreenObject(ByVal thisView As BaseView, ByVal thisObject As Control, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = 0) As ScreenObjectCollection.ScreenObjectItem Implements IApplication.GetScreenObject
         Dim objectID As String = ScreenUtils.GetObjectID(thisView, thisObject, True, True)
         Dim workObj As ScreenObjectCollection.ScreenObjectItem = Nothing
@@ -885,7 +894,7 @@ Public MustInherit Class BaseDomain
         Return settingValue
     End Function
 
-    Public Function GetSettingValue(settingName As String, dataType As SettingsCollection.SettingCollectionTypeEnum) As String
+    Public Function GetSettingValue(settingName As String, dataType As SettingsCollection.SettingCollectionTypeEnum) As String Implements IApplication.GetSettingValue
         Dim settingValue As String
 
         Dim workSettingName As SettingNameCollection.SettingName = Nothing

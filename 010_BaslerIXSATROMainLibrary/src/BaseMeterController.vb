@@ -31,6 +31,17 @@ Public Class BaseMeterController
     ''' </summary>
     HandledOnController = 2
     Hidden = 3
+    ' Names the screen library's meter controllers use.
+    Enabled = [True]
+    Normal = [True]
+    ReadWrite = [True]
+    Visible = [True]
+    Online = [True]
+    Disable = [False]
+    viewonly = [False]
+    Offline = [False]
+    DisabledWithoutColorChange = [False]
+    Invisible = Hidden
   End Enum
 
   ''' <summary>
@@ -518,7 +529,7 @@ Public Class BaseMeterController
     Return ControlStateEnum.False
   End Function
 
-  Protected Overridable Sub SetEnabled(ctl As Control, state As Boolean)
+  Protected Overridable Overloads Sub SetEnabled(ctl As Control, state As Boolean)
     ' Skipping unchanged states also avoids an Invoke to the UI thread on every cycle.
     If (ctl.Enabled = state) Then
       Exit Sub

@@ -21,6 +21,13 @@ Public MustInherit Class BaseView
 
 
     Public Event ViewOnLoad()
+
+    ''' <summary>
+    ''' Set by a view when one of its column containers changes size; its controller lines the
+    ''' columns up again and clears it.
+    ''' </summary>
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+    Public Property ContainerSizeChanged As Boolean
     ''' <summary>
     ''' Note: only applicable for non enhanced versions
     ''' </summary>

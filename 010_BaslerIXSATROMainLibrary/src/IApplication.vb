@@ -95,6 +95,7 @@ Public Interface IApplication
     Function GetCustomSettingExportData(ByVal setting As SettingsCollection.SettingItem, ByVal screenObj As ScreenObjectCollection.ScreenObjectItem) As String
     Function GetScreenObject(ByVal thisView As BaseView, ByVal thisObject As Control, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = 0) As ScreenObjectCollection.ScreenObjectItem
     Function GetSettingValue(ByVal settingName As String) As String
+    Function GetSettingValue(settingName As String, dataType As SettingsCollection.SettingCollectionTypeEnum) As String
     Function GetSettingValuesByKey(settingKeys() As String) As String()
     Function GetRTSettingValue(rtSettingName As String) As String
     Function GetRTSettingValuesByKey(settingKeys() As String) As String()
@@ -147,6 +148,7 @@ Public Interface IApplication
     Sub CheckCommonKeys()
     Sub NotifyAllSettingsDownloadComplete(success As Boolean)
     Function GetDeviceLogicRules() As IDeviceLogicRules
+    ReadOnly Property LogicRules As BaseLogicRules
     Function GetSettingValueByKey(settingKey As String) As String
     Function GetRTSettingValueByKey(ByVal settingKey As String) As String
     Function GetSettingValueByControl(ByVal viewName As String, ByVal controlName As String, viewNameSuffix As String, Optional ByVal valueWhenNotFound As String = "") As String

@@ -49,6 +49,10 @@ Public Class Report
 		MatchColumns
 		MatchData
 		RichTextData
+		' Names the metering data-log report uses.
+		[Default] = Setting
+		ListBox = ListColumns
+		RowHeaderIndex = ListData
 	End Enum
 
 	Public Enum Command
@@ -62,6 +66,7 @@ Public Class Report
 		CSV
 		XLS
 		XLSX
+		CSV_All = CSV
 	End Enum
 
 	'For ViewItem data we will include an enum to indicate what type of data is being stored

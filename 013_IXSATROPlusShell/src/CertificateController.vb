@@ -281,7 +281,7 @@ Public Class CertificateController
         End If
         Dim rsa As RsaPrivateKeyStructure = RsaPrivateKeyStructure.GetInstance(seq)
         Dim rsaparams As New RsaPrivateCrtKeyParameters(rsa.Modulus, rsa.PublicExponent, rsa.PrivateExponent, rsa.Prime1, rsa.Prime2, rsa.Exponent1, rsa.Exponent2, rsa.Coefficient)
-        x509ret.PrivateKey = DotNetUtilities.ToRSA(rsaparams)
+        x509ret = x509ret.CopyWithPrivateKey(DotNetUtilities.ToRSA(rsaparams))
 
 
         Return x509ret

@@ -264,7 +264,7 @@ Public Class MainShell
     End Sub
 
     Private Sub uiFileHistory_ItemClick(sender As Object, e As ItemClickEventArgs) Handles uiFileHistory.ItemClick
-        SendPluginMessage(ShellCommands.Command.History)
+        SendPluginMessage(ShellCommands.Command.FileHistory)
     End Sub
 
     Private Sub uiFileOpen_ItemClick(sender As Object, e As ItemClickEventArgs) Handles uiFileOpen.ItemClick
@@ -292,7 +292,7 @@ Public Class MainShell
     End Sub
 
     Private Sub uiFileExport_ItemClick(sender As Object, e As ItemClickEventArgs) Handles uiFileExport.ItemClick
-        SendPluginMessage(ShellCommands.Command.Export)
+        SendPluginMessage(ShellCommands.Command.ExportTo)
     End Sub
 
     Private Sub uiFilePrint_ItemClick(sender As Object, e As ItemClickEventArgs) Handles uiFilePrint.ItemClick
@@ -300,7 +300,7 @@ Public Class MainShell
     End Sub
 
     Private Sub uiFileProperties_ItemClick(sender As Object, e As ItemClickEventArgs) Handles uiFileProperties.ItemClick
-        SendPluginMessage(ShellCommands.Command.Properties)
+        SendPluginMessage(ShellCommands.Command.FileProperties)
     End Sub
 
     Private Sub uiFileSave_ItemClick(sender As Object, e As ItemClickEventArgs) Handles uiFileSave.ItemClick
@@ -313,9 +313,9 @@ Public Class MainShell
 
     Private Sub uiFileNewList_ListItemClick(sender As System.Object, e As DevExpress.XtraBars.ListItemClickEventArgs) _
                                                     Handles uiFileNewList.ListItemClick
-        ' The clicked caption is the device name added in PopulateFileNewList, and it serves
-        ' directly as the plug-in key.
-        Dim pluginName = CType(sender, BarListItem).Strings.Item(e.Index)
+        ' The device name added in PopulateFileNewList serves as the plug-in key; the caption
+        ' may also carry the not-activated mark (MarkFileNewList).
+        Dim pluginName = FileNewListDeviceName(e.Index)
         Cursor = Cursors.WaitCursor
         LaunchPlugin(pluginName)
         Cursor = Cursors.Default
@@ -354,75 +354,75 @@ Public Class MainShell
 
     Private Sub uiCommCloseConnection_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) _
                     Handles uiCommCloseConnection.ItemClick
-        SendPluginMessage(ShellCommands.Command.Disconnect)
+        SendPluginMessage(ShellCommands.Command.CommCloseConnection)
     End Sub
 
     Private Sub uiCommDownloadSettings_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) _
                     Handles uiCommDownloadSettings.ItemClick
-        SendPluginMessage(ShellCommands.Command.Download)
+        SendPluginMessage(ShellCommands.Command.CommDownloadSettings)
     End Sub
 
     Private Sub uiCommUploadSettings_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommUploadSettings.ItemClick
-        SendPluginMessage(ShellCommands.Command.Upload)
+        SendPluginMessage(ShellCommands.Command.CommUploadSettings)
     End Sub
 
     Private Sub uiCommUploadLogic_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommUploadLogic.ItemClick
-        SendPluginMessage(ShellCommands.Command.UploadSVL)
+        SendPluginMessage(ShellCommands.Command.CommUploadLogic)
     End Sub
 
     Private Sub uiCommUploadSettingsAndLogic_ItemClick(sender As Object, e As ItemClickEventArgs) Handles uiCommUploadSettingsAndLogic.ItemClick
-        SendPluginMessage(ShellCommands.Command.UploadSAL)
+        SendPluginMessage(ShellCommands.Command.CommUploadSettingsAndLogic)
     End Sub
 
     Private Sub uiCommUploadSecurity_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommUploadSecurity.ItemClick
-        SendPluginMessage(ShellCommands.Command.UploadSecurity)
+        SendPluginMessage(ShellCommands.Command.CommUploadSecurity)
     End Sub
 
     Private Sub uiCommDownloadSecurity_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommDownloadSecurity.ItemClick
-        SendPluginMessage(ShellCommands.Command.DownloadSecurity)
+        SendPluginMessage(ShellCommands.Command.CommDownloadSecurity)
     End Sub
 
     Private Sub uiCommCertificateUpload_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommCertificateUpload.ItemClick
-        SendPluginMessage(ShellCommands.Command.UploadCertificate)
+        SendPluginMessage(ShellCommands.Command.CommCertificateUpload)
     End Sub
 
     ''' <summary>
     ''' This handler is bound to the certificate Remove item and sends EraseCertificate.
     ''' </summary>
     Private Sub uiCommUploadCertificate_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommCertificateRemove.ItemClick
-        SendPluginMessage(ShellCommands.Command.EraseCertificate)
+        SendPluginMessage(ShellCommands.Command.CommCertificateRemove)
     End Sub
 
     ''' <summary>
     ''' Bound to the dongle Upgrade item.
     ''' </summary>
     Private Sub uiCommUploadDongle_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommDongleUpgrade.ItemClick
-        SendPluginMessage(ShellCommands.Command.UploadDonglePackage)
+        SendPluginMessage(ShellCommands.Command.CommDongleUpgrade)
     End Sub
 
     Private Sub uiCommDownloadDongleStatus_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommDongleStatus.ItemClick
-        SendPluginMessage(ShellCommands.Command.CreateDongleStatusReport)
+        SendPluginMessage(ShellCommands.Command.CommDongleStatus)
     End Sub
 
     Private Sub uiCommConfigureEthernet_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommConfigureEthernet.ItemClick
-        SendPluginMessage(ShellCommands.Command.ConfigureEthernet)
+        SendPluginMessage(ShellCommands.Command.CommConfigureEthernet)
     End Sub
 
     Private Sub uiCommUploadDeviceFiles_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommUploadDeviceFiles.ItemClick
         'load files into BESTsrvr
-        SendPluginMessage(ShellCommands.Command.UploadFileCollection)
+        SendPluginMessage(ShellCommands.Command.CommUploadDeviceFiles)
     End Sub
 
     Private Sub uiCommUpgradeStyleNumber_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommUpgradeStyleNumber.ItemClick
-        SendPluginMessage(ShellCommands.Command.UpgradeStyleNumber)
+        SendPluginMessage(ShellCommands.Command.CommUpgradeStyleNumber)
     End Sub
 
     Private Sub uiCommUploadDefaults_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommUploadDefaults.ItemClick
-        SendPluginMessage(ShellCommands.Command.UploadFactoryDefaults)
+        SendPluginMessage(ShellCommands.Command.CommUploadFactoryDefaults)
     End Sub
 
     Private Sub uiCommUploadAll_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCommUploadAll.ItemClick
-        SendPluginMessage(ShellCommands.Command.UploadAll)
+        SendPluginMessage(ShellCommands.Command.CommUploadAll)
     End Sub
 
     Private Sub uiToolsActivateDevice_ItemClick(sender As Object, e As ItemClickEventArgs) Handles uiToolsActivateDevice.ItemClick
@@ -441,7 +441,7 @@ Public Class MainShell
         'Password is toggled based upon current state .  If no password is present
         'toggle sends up a password.  If a password is present, user has to release with the
         'unit search routine.
-        SendPluginMessage(ShellCommands.Command.TogglePassword)
+        SendPluginMessage(ShellCommands.Command.SetPassword)
     End Sub
 
     ''' <summary>
@@ -501,11 +501,11 @@ Public Class MainShell
 
     Private Sub uiToolsCompareSettings_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiToolsCompareSettings.ItemClick
         'compare settings with open file
-        SendPluginMessage(ShellCommands.Command.CompareDesigns)
+        SendPluginMessage(ShellCommands.Command.ToolsCompareSettings)
     End Sub
 
     Private Sub uiToolsCopy_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiToolsCopy.ItemClick
-        SendPluginMessage(ShellCommands.Command.Copy)
+        SendPluginMessage(ShellCommands.Command.CopySettingsGroup)
     End Sub
 
     Private Sub uiToolsLaunchBEST61850(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiLaunchBEST61850.ItemClick
@@ -536,7 +536,7 @@ Public Class MainShell
     End Sub
 
     Private Sub uiAutoExportMetering_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiAutoExportMetering.ItemClick
-        SendPluginMessage(ShellCommands.Command.AutoExportMetering)
+        SendPluginMessage(ShellCommands.Command.ToolsAutoExportMetering)
     End Sub
 
     Private Sub uiGenerateCertificate_ItemClick(sender As System.Object, e As ItemClickEventArgs) Handles uiToolsGenerateCertificate.ItemClick
@@ -916,7 +916,7 @@ Public Class MainShell
 
     Private Sub ShowNoTranslationMessage(requestedPlugin As String, _
                                          supportedLangauges As List(Of PluginCollection.SupportedLanguageItem))
-        Using nt As New NoTranslationsView(requestedPlugin, supportedLangauges)
+        Using nt As New Basler.IXSATRO.MainShellLibrary.NoTranslationsView(requestedPlugin, supportedLangauges)
             nt.ShowDialog()
         End Using
     End Sub

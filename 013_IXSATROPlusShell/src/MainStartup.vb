@@ -264,7 +264,7 @@ Module MainStartup
         Dim sversion As String = "00.00.00.00"
 
         Try
-            Dim cryptographyUtils As New CryptographyUtils(CryptographyUtils.EncryptionType.Rinjdael, "YOUR_ENCRYPTION_KEY", "YOUR_SALT")
+            Dim cryptographyUtils As New CryptographyUtils(CryptographyUtils.EncryptionType.Rijndael, "YOUR_ENCRYPTION_KEY", "YOUR_SALT")
 
             'Decrypt
             Dim encryptedString = System.Configuration.ConfigurationManager.AppSettings("IXSATROPlusVersion")

@@ -78,9 +78,6 @@ Public Class SelectLanguage
     Public Sub LoadSettingsAndShow(Optional ByVal ForceShow As Boolean = False)
         LoadSettings()
 
-        'Set the mode
-        If StartupMode = Nothing Then StartupMode = enumStartupMode.ShowDialog
-
         ' ForceShow opens the dialog even when the saved mode would skip it.
         If ForceShow OrElse StartupMode = enumStartupMode.ShowDialog Then
 

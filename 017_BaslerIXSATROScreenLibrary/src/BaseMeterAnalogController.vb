@@ -58,7 +58,7 @@ Public MustInherit Class BaseMeterAnalogController
    ''' <returns></returns>
    ''' <remarks></remarks>
    Protected Overridable Function IsEnabled() As Boolean
-      Return Aem(SettingsCollection.SettingCollectionTypeEnum.Settings)
+      Return Aem.AemEnabled(SettingsCollection.SettingCollectionTypeEnum.Settings)
    End Function
 
    ''' <summary>

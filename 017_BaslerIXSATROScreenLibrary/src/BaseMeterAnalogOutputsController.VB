@@ -25,10 +25,10 @@ Public MustInherit Class BaseMeterAnalogOutputsController
     '- @Override 
     Protected Overrides Sub SetCtlEnabledState_Handler(ByVal ctl As Control)
         ' always disable controls if we are not in configure mode.
-        If Not _aem.Configure Then
+        If Not _aem.AemEnabled() Then
             ctl.Enabled = False
         Else
-            Me.SetCtlEnabledState(ctl)
+            MyBase.SetCtlEnabledState_Handler(ctl)
         End If
 
     End Sub

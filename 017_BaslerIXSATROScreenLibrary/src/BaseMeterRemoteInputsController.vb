@@ -25,7 +25,7 @@ Public MustInherit Class BaseMeterRemoteInputsController
     Protected Overrides Sub SetCtlEnabledState_Handler(ctl As System.Windows.Forms.Control)
         ' Without the Remote settings collection, controls are forced off instead of following
         ' the base rule.
-        If Not _cem(SettingsCollection.SettingCollectionTypeEnum.Remote) Then
+        If Not _cem.CemEnabled(SettingsCollection.SettingCollectionTypeEnum.Remote) Then
             ctl.Enabled = False
         Else
             MyBase.SetCtlEnabledState_Handler(ctl)

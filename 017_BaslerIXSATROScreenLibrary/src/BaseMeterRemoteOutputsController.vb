@@ -28,7 +28,7 @@ Public Class BaseMeterRemoteOutputsController
     Protected Overrides Sub SetCtlEnabledState_Handler(ByVal ctl As System.Windows.Forms.Control)
         ' When Cem reports false for the Remote settings collection, every control is disabled
         ' whatever the base rules say.
-        If Cem(SettingsCollection.SettingCollectionTypeEnum.Remote) Then
+        If Cem.CemEnabled(SettingsCollection.SettingCollectionTypeEnum.Remote) Then
             MyBase.SetCtlEnabledState_Handler(ctl)
         Else
             ctl.Enabled = False

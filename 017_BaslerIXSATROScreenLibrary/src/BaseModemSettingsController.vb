@@ -114,13 +114,13 @@ Public Class BaseModemSettingsController
 
    Private Sub AddDialoutConditionsHelper(ByRef list() As BitMaskItem, ByVal objId As String, ByVal startIndex As Integer)
       Dim screenObjItem As ScreenObjectCollection.ScreenObjectItem
-      screenObjItem = App.Dac.ScreenObjects(objId, App.ActiveCCNumber)
+      screenObjItem = App.Dac.ScreenObjects(objId, App.ActiveCCData)
 
       Dim dipArrays() As String
       Dim valArrays() As String
 
-      dipArrays = screenObjItem.ComboProgramData.Split(CChar(","))
-      valArrays = screenObjItem.ComboDeviceData.Split(CChar(","))
+      dipArrays = screenObjItem.RawComboProgramData.Split(CChar(","))
+      valArrays = screenObjItem.RawComboDeviceData.Split(CChar(","))
 
       ' Labels in ComboProgramData and bit numbers in ComboDeviceData are paired by position.
       ' Both lists need the same count, and the bit numbers must be 0 to 31.
@@ -167,7 +167,7 @@ Public Class BaseModemSettingsController
             End If
          Next
       Catch ex As Exception
-         App.AddExceptionToEventQueue(ex, True)
+         Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
       End Try
    End Sub
 
@@ -218,7 +218,7 @@ Public Class BaseModemSettingsController
             End If
          End If
       Catch ex As Exception
-         App.AddExceptionToEventQueue(ex, True)
+         Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
       End Try
    End Sub
 
@@ -242,7 +242,7 @@ Public Class BaseModemSettingsController
 
    Private Function AppendDataToByteArray(ByVal objId As String, ByVal byteArray() As Byte) As Byte()
       Dim settingName, settingValue As String
-      settingName = App.Dac.ScreenObjects(objId, App.ActiveCCNumber).SettingName
+      settingName = App.Dac.ScreenObjects(objId, App.ActiveCCData).SettingName
       settingValue = App.GetSettingValue(settingName)
 
       Dim bytes() As Byte = Utilities.BinaryUtils.ConvertAsciiToByteArray(settingValue, DeviceDataType.DEC, True)

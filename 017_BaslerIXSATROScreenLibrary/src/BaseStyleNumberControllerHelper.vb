@@ -334,7 +334,7 @@ Public MustInherit Class BaseStyleNumberControllerHelper
     ''' Returns False for an empty argument list.
     ''' </summary>
     Protected Function BaseIsAnyOptionSelected(ParamArray vals() As Integer) As Boolean
-        For Each val In vals
+        For Each val As Integer In vals
             If BaseIsOptionSelected(val) Then Return True
         Next
 
@@ -344,7 +344,7 @@ Public MustInherit Class BaseStyleNumberControllerHelper
     ''' Returns True for an empty argument list.
     ''' </summary>
     Protected Function BaseAreAllOptionsSelected(ParamArray vals() As Integer) As Boolean
-        For Each val In vals
+        For Each val As Integer In vals
             If Not BaseIsOptionSelected(val) Then Return False
         Next
 
@@ -405,7 +405,7 @@ Public MustInherit Class BaseStyleNumberControllerHelper
         ' find the optionNames for the given identifier
         Dim vc = _styleViewCtrls.GetOptionControlsByOptionName(optionName)
         If vc.TopCbo IsNot Nothing Then
-            Return BaseGetSelectedStyle(vc.TopCbo)
+            Return BaseGetSelectedStyle(CType(vc.TopCbo, Control))
         Else
             ' Returned when the category has no top combo box.
             Return -1

@@ -64,7 +64,7 @@ Public Class CanbusSettingsController
    End Sub
 
    Private Sub CheckCanbusAddrRange()
-      Dim activeCC As Integer = App.ActiveCCNumber
+      Dim activeCC As Integer = App.ActiveCCData.CCValue
       ' CC numbers below 4 use the first address range. All others use the second.
       If activeCC < 4 Then
          InitRangeAttribute(_view.uiCanAddress, CanbusAddrRange._0to3)

@@ -136,7 +136,7 @@ Public Class CustomCurve
             Return Me.uiDataGrid
         End Get
     End Property
-    Protected ReadOnly Property MessageLabel As Label Implements ICustomCurveView.MessageLabel
+    Protected ReadOnly Property MessageLabel As System.Windows.Forms.Label Implements ICustomCurveView.MessageLabel
         Get
             Return Me.uiMsgLabel
         End Get

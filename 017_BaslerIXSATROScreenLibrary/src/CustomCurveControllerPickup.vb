@@ -2,7 +2,7 @@ Option Explicit On
 Option Strict On
 Option Infer On
 
-Imports Basler.IXSATRO.ScreenLibrary.ICustomCurveApp
+Imports TableCurveTypeEnum = Basler.IXSATRO.ScreenLibrary.ICustomCurveApp.TableCurveTypeEnum
 
 ''' <summary>
 ''' Pickup curve table screen. The table number comes from the view-name suffix with trailing "P"

@@ -50,7 +50,7 @@ Public Class DeviceInfoController
 
     Protected Overrides Sub ControlSelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         ' Only a change in the application version list triggers a full refresh.
-        If CType(sender, Control).Name = "uiAppVerList" Then UpdateAllControls(CType(Me.View, Control))
+        If CType(sender, Control).Name = "uiAppVerList" Then UpdateAllControls()
     End Sub
 
     Public Overrides Sub Destroy()
@@ -68,7 +68,7 @@ Public Class DeviceInfoController
 
     Private Sub _app_ConnectionDestroyed(ByVal e As Basler.Communications.DisconnectedEventArgs) Handles _app.ConnectionDestroyed
         Me.ViewActive = False
-        UpdateAllControls(CType(Me.View, Control))
+        UpdateAllControls()
         Me.ViewActive = True
     End Sub
 
@@ -103,8 +103,8 @@ Public Class DeviceInfoController
 
         ' AndAlso chains the steps: once one fails, the later ones are skipped.
         OK = OK AndAlso Me.App.ServiceManager.ReadDeviceInfo
-        OK = OK AndAlso Me.App.CustomAppRules.RequestExtraDeviceInfo
-        OK = OK AndAlso Me.App.CustomAppRules.SaveDeviceInfo
+        OK = OK AndAlso Me.App.CustomAppRules.RequestExtraDeviceInfo(SettingsCollection.SettingCollectionTypeEnum.Settings)
+        OK = OK AndAlso Me.App.CustomAppRules.SaveDeviceInfo(SettingsCollection.SettingCollectionTypeEnum.Settings)
 
         Me.App.ServiceManager.PauseRealTimeService = PauseRealTime
 
@@ -190,7 +190,7 @@ Public Class DeviceInfoController
 
         Catch ex As Exception
             ' Errors are queued for reporting instead of escaping the ControlsUpdated handler.
-            Me.App.AddExceptionToEventQueue(ex, True)
+            Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
         End Try
     End Sub
 

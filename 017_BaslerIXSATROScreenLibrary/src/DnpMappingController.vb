@@ -168,7 +168,7 @@ Public MustInherit Class DnpMappingController
 
             ' Points not included by the current CC settings, active and staged, are left out
             ' of the source list.
-            If _app.CustomAppRules.CCIsIncludedInCCField(dnpItem.CC, _app.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.ActiveAndStaged)) Then
+            If App.CustomAppRules.CCIsIncludedInCCField(dnpItem.CC, App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.ActiveAndStaged)) Then
 
                 _defaultSourceItems.Add(dnpItem)
 
@@ -204,7 +204,7 @@ Public MustInherit Class DnpMappingController
                 dnpItem = CreateNewDestinationItem(i)
 
                 ' Only include in list to the user if it is visible with the current CC settings
-                If _app.CustomAppRules.CCIsIncludedInCCField(dnpItem.CC, _app.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.ActiveAndStaged)) Then
+                If App.CustomAppRules.CCIsIncludedInCCField(dnpItem.CC, App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.ActiveAndStaged)) Then
 
                     ' Add default item
                     _defaultDestinationItems.Add(CreateNewDestinationReservedItem(i))

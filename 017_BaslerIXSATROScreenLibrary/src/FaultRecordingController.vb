@@ -856,7 +856,7 @@ Public Class FaultRecordingController
     End If
     ' Columns are cleared first so those from the previous report do not pile up.
     view.uiSerListView.Columns.Clear()
-    ReportController.UpdateListViewDisplay(view.uiSerListView, value)
+    ReportController.UpdateListViewDisplay(view.uiSerListView, value, vbCrLf, ",")
     ' The text box and the SER list share one area, and exactly one is visible after each
     ' update.
     view.uiFaultReport.Visible = False

@@ -14,6 +14,10 @@ Public Interface ICEM
   Enum CEMOutputStyles
     _18
     _24
+    ''' <summary>
+    ''' Outputs served in turn: the 18-output style (the last six outputs are not used).
+    ''' </summary>
+    RoundRobin = _18
   End Enum
 
   Function GetCemOutputStyle(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Configuration) As CEMOutputStyles

@@ -1,6 +1,7 @@
 Imports System.ComponentModel
 
 Public Interface ICtApp
+  Inherits IConversionHelpers, IPhaseConnectionApp
 
 
 #Region " Properties "
@@ -21,6 +22,26 @@ Public Interface ICtApp
     SEF
     _1A
     _5A
+    ''' <summary>
+    ''' Sensitive (high-sensitivity ground) input: the SEF range.
+    ''' </summary>
+    SensH = SEF
+    ' Modes of devices whose CT inputs are not chosen by range.
+    [Single] = 4
+    Independent
+    SingleRatio
+    DualRatio
+    DisabledShowZero
+    SinglePhase1AntiAliasing
+    SinglePhase1Standard
+  End Enum
+
+  ''' <summary>
+  ''' The CT group a mode is asked for (passed as PhaseCTMode's circuit).
+  ''' </summary>
+  Enum Group
+    Input = 1
+    Output = 2
   End Enum
 
 #End Region 'Enumerations

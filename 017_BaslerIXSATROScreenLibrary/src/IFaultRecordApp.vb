@@ -6,5 +6,10 @@ Public Interface IFaultRecordApp
   ReadOnly Property NumRecordKey() As String
   ReadOnly Property CyclesPerRecordKey() As String
   ReadOnly Property MaxSamples() As Integer
+  ''' <summary>
+  ''' Keys of the record's configuration and data files.
+  ''' </summary>
+  ReadOnly Property ConfigKey() As String
+  ReadOnly Property DatKey() As String
 #End Region 'Properties
 End Interface

@@ -1,15 +1,11 @@
 Public Interface IIoGenApp
+  Inherits IConfigInputOutputElement
 
 #Region " Properties "
 
-  ReadOnly Property InputLabels() As String()
-  ''' <summary>
-  ''' Counts are separate from the label arrays, and nothing here requires them to match in
-  ''' length.
-  ''' </summary>
-  ReadOnly Property NumInputs() As Integer
-  ReadOnly Property OutputLabels() As String()
-  ReadOnly Property NumOutputs() As Integer
+  ' InputLabels, NumInputs, OutputLabels and NumOutputs come from IConfigInputOutputElement.
+  ' Counts are separate from the label arrays, and nothing there requires them to match in
+  ' length.
 
 #End Region 'Properties
 

@@ -1,9 +1,8 @@
 Public Interface ILoadProfileApp
+  Inherits IFaultRecordApp
 #Region " Properties "
 
-  ReadOnly Property ConfigKey() As String
-
-  ReadOnly Property DatKey() As String
+  ' ConfigKey and DatKey come from IFaultRecordApp.
 
   ''' <summary>
   ''' A fixed point count, separate from the config and data file keys.

@@ -5,6 +5,7 @@
 ''' what the matching setter stored.
 ''' </summary>
 Public Interface IRTM
+  Inherits IConfigInputOutputElement
 #Region "Properties"
   ''' <summary>
   ''' One entry per parameter, returned by LoadParameterDeviceData. YMin and YMax carry that

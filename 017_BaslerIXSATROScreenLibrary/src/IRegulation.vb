@@ -89,6 +89,11 @@ Public Interface IRegulation
   Enum FieldType
     ExciterField
     MainField
+    ' Names the devices and the auto-tune analysis give the same two fields.
+    Exciter = ExciterField
+    Shunt = ExciterField
+    Internal = ExciterField
+    GenField = MainField
   End Enum
 
   ''' <summary>

@@ -142,7 +142,7 @@ Public Class LimiterController
 					uiCompViewCheck_CheckedChanged()
 			End Select
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 
@@ -156,7 +156,7 @@ Public Class LimiterController
 		If (Not _view.ActiveControl Is Nothing) Then
 			' Validate raises validation on the active control, which reaches ControlValidated.
 			If (Not _view.Validate()) Then
-				App.Events.Enqueue(String.Format(ml_string(518, "Error Validating Control: {0}.{1}"), _view.Name, _view.ActiveControl.Name))
+				Basler.Utilities.EventUtils.AddEventToEventLog(String.Format(ml_string(518, "Error Validating Control: {0}.{1}"), _view.Name, _view.ActiveControl.Name))
 			End If
 		End If
 	End Sub
@@ -203,7 +203,7 @@ Public Class LimiterController
 				End Select
 			End If
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 
 		' Any selection change clears a pending warning.
@@ -237,7 +237,7 @@ Public Class LimiterController
 			_view.uiZedGraphControl.GraphPane.CurveList(9).IsVisible = _view.uiCompViewCheck.Checked And _view.uiQuadraticCheck.Checked
 			_view.uiZedGraphControl.Refresh()
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 
@@ -281,7 +281,7 @@ Public Class LimiterController
 
 			_view.uiPointPairList.SelectedIndex = 0
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 
@@ -368,7 +368,7 @@ Public Class LimiterController
 			End If
 		Catch ex As Exception
 			' Add exception to Event Log
-			Basler.IXSATRO.MainLibrary.BaseDomain.AddExceptionToEventLog(ex, True)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 
@@ -427,7 +427,7 @@ Public Class LimiterController
 			mygraphics.Dispose()
 			_view.uiZedGraphControl.Refresh()
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 
@@ -479,7 +479,7 @@ Public Class LimiterController
 			CreateGraph()
 			_tempPointPairList = _pointPairLists(0)
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 
@@ -503,10 +503,10 @@ Public Class LimiterController
 	Private Sub LoadPointPairLists()
 
 		If Not LoadCurveValues(_pointPairLists(Curve.Normal), Curve.Normal) Then
-			App.Events.Enqueue(ml_string(519, "UEL Error: Unable to load Normal curve values"))
+			Basler.Utilities.EventUtils.AddEventToEventLog(ml_string(519, "UEL Error: Unable to load Normal curve values"))
 		End If
 		If Not LoadCurveValues(_pointPairLists(Curve.Compensated), Curve.Compensated) Then
-			App.Events.Enqueue(ml_string(520, "UEL Error: Unable to load Compensated curve values"))
+			Basler.Utilities.EventUtils.AddEventToEventLog(ml_string(520, "UEL Error: Unable to load Compensated curve values"))
 		End If
 
 		RefreshGraph()
@@ -626,7 +626,7 @@ Public Class LimiterController
 			_view.uiZedGraphControl.GraphPane = mygraph
 			_view.uiZedGraphControl.IsShowPointValues = True
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 
 	End Sub
@@ -808,7 +808,7 @@ Public Class LimiterController
 				_pointPairLists(9)(index) = New PointPair(ExponentialEquation(index, 2, False, False))
 			Next
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 
@@ -919,7 +919,7 @@ Public Class LimiterController
 					End If
 			End Select
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 			success = False
 		End Try
 		If (_dragTurnedOn = False) Then
@@ -996,7 +996,7 @@ Public Class LimiterController
 				End If
 			End If
 		Catch ex As Exception
-			Basler.IXSATRO.MainLibrary.BaseDomain.AddExceptionToEventLog(ex, True)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 	'---------------------------------------------------------------------------------------------
@@ -1047,7 +1047,7 @@ Public Class LimiterController
 						AddressOf SaveAndSendDataToDevice, NUM_POINTS, INVALID_VALUE)
 			End Select
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 			success = False
 		End Try
 		Return success
@@ -1086,7 +1086,7 @@ Public Class LimiterController
 
 			End Select
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 			success = False
 		End Try
 
@@ -1153,7 +1153,7 @@ Public Class LimiterController
 				End If
 			End If
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 
@@ -1193,7 +1193,7 @@ Public Class LimiterController
 				End If
 			End If
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 
@@ -1225,7 +1225,7 @@ Public Class LimiterController
 				End If
 			End If
 		Catch ex As Exception
-			App.Events.AddExceptionEvent(ex.Message, ex.StackTrace)
+			Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
 		End Try
 	End Sub
 End Class

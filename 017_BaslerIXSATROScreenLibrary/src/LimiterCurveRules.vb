@@ -65,11 +65,11 @@ Public Class LimiterCurveRules
 
          For i As Integer = 0 To xKeys.Length - 1
             ' Each key pair is recorded as a test event before its values are read.
-            BaseDomain.AddEventForTesting(String.Format("'({0},{1})'", xKeys(i), yKeys(i)))
+            Basler.Utilities.EventUtils.AddEventForTesting(String.Format("'({0},{1})'", xKeys(i), yKeys(i)))
             ' The decimal separator is normalized before CDbl parses the value. CDbl throws on
             ' any non-numeric text, and the exception reaches the caller.
-            Dim Pp As New PointPair(CDbl(FormatUtils.SetDecimalSeparator((_app.GetNumericSettingValue(xKeys(i), "*EMPTY*")))), _
-               CDbl(FormatUtils.SetDecimalSeparator((_app.GetNumericSettingValue(yKeys(i), "*EMPTY*")))))
+            Dim Pp As New PointPair(CDbl(FormatUtils.SetDecimalSeparator((_app.Dac.SettingsFileData.Settings.GetNumericSetting(xKeys(i), "*EMPTY*")))), _
+               CDbl(FormatUtils.SetDecimalSeparator((_app.Dac.SettingsFileData.Settings.GetNumericSetting(yKeys(i), "*EMPTY*")))))
             LoadLimiterCurveFromMemory.Add(Pp)
          Next
       End If

@@ -38,7 +38,7 @@ Public MustInherit Class LogicControllerBase
                 logicView.uiLogicDesigner.Visible = True
                 logicView.uiInitializing.Visible = False
             Catch ex As Exception
-                BaseDomain.AddExceptionToEventLog(ex, True)
+                Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
                 logicView.uiInitializing.Text = MLString.ml_string(4186, "Error loading logic file.")
             End Try
         Else
@@ -54,7 +54,7 @@ Public MustInherit Class LogicControllerBase
             logicView.uiLogicDesigner.ActivateViewNumber(_selectViewNumber)
             logicView.uiLogicDesigner.CheckLogicPLCCodeVersions()
             _logicLibraryProxy.UpdateUserDescriptions()
-            logicView.uiLogicDesigner.UpdateLogicDesignerState()
+            logicView.uiLogicDesigner.UpdateLogicDesignerState(True)
             logicView.uiLogicDesigner.UpdateToolBarButtonsState()
             ' A requested view number is applied once. Later activations pass -1 until
             ' SetSelectViewNumber supplies a new one.
@@ -78,7 +78,7 @@ Public MustInherit Class LogicControllerBase
     ''' <summary>
     ''' Takes effect on the next ViewActivated, not immediately.
     ''' </summary>
-    Public Sub SetSelectViewNumber(ByVal viewNumber As Integer) Implements Basler.IXSATRO.MainLibrary.ILogicController.SetSelectViewNumber
+    Public Sub SetSelectViewNumber(ByVal viewNumber As Integer)
         _selectViewNumber = viewNumber
     End Sub
 

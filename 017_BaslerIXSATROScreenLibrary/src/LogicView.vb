@@ -25,7 +25,7 @@ Public Class LogicView
         End Get
     End Property
 
-    Public Sub SelectViewNumber(ByVal viewNumber As Integer, ByVal isActiveDocument As Boolean) Implements ILogicView.SelectViewNumber
+    Public Sub SelectViewNumber(ByVal viewNumber As Integer, ByVal isActiveDocument As Boolean)
         ' Only the active document switches pages directly. Otherwise the controller receives the
         ' number.
         If isActiveDocument Then
@@ -33,6 +33,14 @@ Public Class LogicView
         Else
             _controller.SetSelectViewNumber(viewNumber)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Saves a modified diagram into the settings before logic is sent. The designer's only public
+    ''' save path asks the user first (Yes saves).
+    ''' </summary>
+    Public Sub SaveLogicDiagram() Implements ILogicView.SaveLogicDiagram
+        uiLogicDesigner.ValidateLogicDiagramSaveStatus()
     End Sub
 
     Public Function ValidateLogicSaveStatus() As Boolean Implements ILogicView.ValidateLogicSaveStatus

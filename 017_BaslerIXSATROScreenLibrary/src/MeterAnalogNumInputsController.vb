@@ -61,7 +61,7 @@ Public Class MeterAnalogNumInputsController
     Protected Overrides Sub SetCtlEnabledState_Handler(ByVal ctl As System.Windows.Forms.Control)
         ' Unless the remote collection indexer is true, every control is disabled regardless
         ' of the base rules.
-        If Me._aem(SettingsCollection.SettingCollectionTypeEnum.RemoteCollectionType) Then
+        If Me._aem.AemEnabled(SettingsCollection.SettingCollectionTypeEnum.RemoteCollectionType) Then
             MyBase.SetCtlEnabledState_Handler(ctl)
         Else
             ctl.Enabled = False

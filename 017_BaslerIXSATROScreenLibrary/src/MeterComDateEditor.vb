@@ -29,7 +29,7 @@ Public Class MeterComDateEditor
             _app = app
 
         Catch ex As Exception
-            BaseDomain.AddExceptionToEventLog(ex, True)
+            Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
             ' The Exception is caught and added to the EventLog, the program can continue execution
         End Try
     End Sub
@@ -58,7 +58,7 @@ Public Class MeterComDateEditor
                 End If
 
             Catch ex As Exception
-                BaseDomain.AddExceptionToEventLog(ex, True)
+                Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
             End Try
         Finally
         End Try

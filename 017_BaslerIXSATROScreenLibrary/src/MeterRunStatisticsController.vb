@@ -83,7 +83,7 @@ Public Class MeterRunStatisticsController
             _editorIsOpen = False
         Catch ex As Exception
             ' Any failure while building or showing the editor is logged, not rethrown.
-            BaseDomain.AddExceptionToEventLog(ex, True)
+            Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
         End Try
     End Sub
 

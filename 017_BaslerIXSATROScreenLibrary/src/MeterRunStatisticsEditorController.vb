@@ -123,7 +123,7 @@ Public Class MeterRunStatisticsEditorController
         Catch ex As Exception
             ' A non-numeric hour or minute entry makes CInt throw. It ends up here and is logged,
             ' so nothing is uploaded.
-            BaseDomain.AddExceptionToEventLog(ex, True)
+            Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
         Finally
         End Try
     End Sub
@@ -152,21 +152,21 @@ Public Class MeterRunStatisticsEditorController
     ''' Copies the device's max, min, increment and format onto the control and marks it valid.
     ''' </summary>
     Private Sub SetupControl(ByRef numCtl As INumericControl, ByVal obj As ScreenObjectCollection.ScreenObjectItem)
-        With obj.NumericAttribute
-            numCtl.DeviceNumMax = .NumMax
-            numCtl.DeviceNumMin = .NumMin
-            numCtl.DeviceNumIncrement = .NumIncrement
+        With obj.ElementAttribute
+            numCtl.DeviceNumMax = .Maximum.ToString
+            numCtl.DeviceNumMin = .Minimum.ToString
+            numCtl.DeviceNumIncrement = .Increment.ToString
             numCtl.IsValidObject = True
             numCtl.DeviceFormat = .NumFormat
         End With
     End Sub
 
     Private Sub SetupTimeControls(ByRef hrNumCtl As INumericControl, ByRef minNumCtl As INumericControl, ByVal obj As ScreenObjectCollection.ScreenObjectItem)
-        With obj.NumericAttribute
+        With obj.ElementAttribute
             ' Device limits are in minutes. The hour box takes whole hours by integer division, so
             ' a limit of 1000 minutes allows at most 16 hours.
-            hrNumCtl.DeviceNumMax = (CInt(.NumMax) \ 60).ToString
-            hrNumCtl.DeviceNumMin = (CInt(.NumMin) \ 60).ToString
+            hrNumCtl.DeviceNumMax = (CInt(.Maximum) \ 60).ToString
+            hrNumCtl.DeviceNumMin = (CInt(.Minimum) \ 60).ToString
             hrNumCtl.DeviceNumIncrement = "1"
             hrNumCtl.IsValidObject = True
             hrNumCtl.DeviceFormat = "#0"

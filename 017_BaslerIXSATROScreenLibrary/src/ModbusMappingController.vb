@@ -483,7 +483,7 @@ Public Class ModbusMappingController
         Dim registers As New List(Of Integer)
         ' The list only supplies the slot count, which is EndIDX minus StartIDX. For example, a
         ' start of 0 and an end of 30 give 30 slots.
-        For i As Integer = Basler.IXSATRO.MainLibrary.BESTCommDef.ModbusDefaultDestinationStartIDX + 1 To Basler.IXSATRO.MainLibrary.BESTCommDef.ModbusDefaultDestinationEndIDX
+        For i As Integer = ModbusMappingRules.RESERVED_REG_ID + 1 To ModbusMappingRules.MAX_MAPPING_REG_ID
             registers.Add(i)
         Next
 
@@ -503,7 +503,7 @@ Public Class ModbusMappingController
             ' A BaseRegister equal to StartIDX marks a slot with no source item. Any other base
             ' register is looked up in _defaultSourceItems, and that entry is taken out of the
             ' source list so it cannot be mapped twice.
-            If baseReg <> Basler.IXSATRO.MainLibrary.BESTCommDef.ModbusDefaultDestinationStartIDX Then
+            If baseReg <> ModbusMappingRules.RESERVED_REG_ID Then
                 Dim modP As ModbusItem = _defaultSourceItems(baseReg)
                 If _sourceItems.Contains(modP) Then
                     _sourceItems.Remove(modP)
@@ -608,7 +608,7 @@ Public Class ModbusMappingController
     ''' </summary>
     Private Sub CheckStyleNumber()
 
-        If _modbusApp.ModEnableByStyleNumber = False Then
+        If _modbusApp.ModEnableByStyleNumber(App.StyleNumber) = False Then
             SetEnabledAllControls(False)
         Else
             SetEnabledAllControls(True)

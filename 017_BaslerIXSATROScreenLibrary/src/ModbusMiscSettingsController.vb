@@ -11,7 +11,7 @@ Public Class ModbusMiscSettingsController
     End Sub
     Private Sub CheckStyleNumber()
         ' One flag decides the whole screen: all controls on or all off.
-        If Not _modbusApp.ModEnableByStyleNumber Then
+        If Not _modbusApp.ModEnableByStyleNumber(App.StyleNumber) Then
             SetEnabledAllControls(False)
         Else
             SetEnabledAllControls(True)

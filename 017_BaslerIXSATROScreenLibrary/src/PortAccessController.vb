@@ -140,7 +140,7 @@ Public Class PortAccessController
   Private Sub PortAccessController_BeginUpdateAllControls() Handles Me.BeginUpdateAllControls
     ' With a style-disabled function in live mode, only the message is shown. AccessCheck is
     ' skipped and the message stays visible.
-    If FDApp.IsFunctionDisabledbyStyle(App.MainView, "") AndAlso App.IsConnected AndAlso App.IsLiveMode Then
+    If FunctionDisabledCheck() AndAlso App.IsConnected AndAlso App.IsLiveMode Then
       Dim functionDisabledMessage = DirectCast(View.Controls("FunctionDisabledMessageControl"), CustomControls.FunctionDisabledMessage)
       functionDisabledMessage.ErrorMessage = MLString.ml_string(4383, "You cannot access security while in Live Mode")
       functionDisabledMessage.Visible = True

@@ -19,7 +19,7 @@ Public Class RS485
     ''' <summary>
     ''' Typed copy of the base controller, set only in Initialize.
     ''' </summary>
-    Private _controller As Basler.IXSATRO.AutoGenLibrary.RS485Controller2020
+    Private _controller As RS485Controller2020
 #End Region
 
 #Region " Public Methods "
@@ -27,7 +27,7 @@ Public Class RS485
 
         ' CType throws unless the controller is an RS485Controller2020, so a wrong type fails
         ' before MyBase.Controller is set.
-        _controller = CType(controller, Basler.IXSATRO.AutoGenLibrary.RS485Controller2020)
+        _controller = CType(controller, RS485Controller2020)
 
         'Initializes the baseclass with the controller
         MyBase.Controller = controller

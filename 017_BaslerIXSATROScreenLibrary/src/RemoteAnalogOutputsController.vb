@@ -44,7 +44,7 @@ Public Class RemoteAnalogOutputsController
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub SetEnabledState()
-        MyBase.SetEnabled("Output", _aem.SupportsThisClass(SettingCollectionTypeEnum.ActiveSetting))
+        MyBase.SetEnabled("Output", _aem.AemEnabled(SettingCollectionTypeEnum.ActiveSetting))
 
         Me.SetEnabledDependency("OutputSetupMode", OutputMode.Votlage, "OutputRangeVoltMax", "OutputRangeVoltMin")
         Me.SetEnabledDependency("OutputSetupMode", OutputMode.Current, "OutputRangeCurrMax", "OutputRangeCurrMin")

@@ -25,7 +25,7 @@ Public Class RemoteContactOutputsController
 
         ' When the module isn't supported every control is disabled and the output style is
         ' ignored.
-        If _cem.SupportsThisClass(SettingCollectionTypeEnum.ActiveSetting) Then
+        If _cem.CemEnabled(SettingCollectionTypeEnum.ActiveSetting) Then
             ' All outputs enabled by default
             Me.SetEnabledAllControls(True)
 

@@ -25,7 +25,7 @@ Public Class RemoteRTDInputsController
     Private Sub RemoteRTDInputsController_ControlsUpdated(initializedState As Boolean) Handles MyBase.ControlsUpdated
         ' Reapplied on every controls update, so all fields switch together with module
         ' support; this screen has no per-field rules.
-        MyBase.SetEnabledAllControls(_aem.SupportsThisClass(SettingCollectionTypeEnum.ActiveSetting))
+        MyBase.SetEnabledAllControls(_aem.AemEnabled(SettingCollectionTypeEnum.ActiveSetting))
 
     End Sub
 End Class

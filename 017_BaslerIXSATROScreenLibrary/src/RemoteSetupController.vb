@@ -42,7 +42,7 @@ Public Class RemoteSetupController
 
         ' CemOutputs is enabled again after every controls update, but only when CemEnable is
         ' checked and the active settings collection number is 8 or higher.
-        If Me.App.ActiveCCNumber(IApplication.SettingCollectionEnum.Settings) >= 8 Then
+        If Me.App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.Settings).CCValue >= 8 Then
             If Me.GetChecked("CemEnable") Then
                 Me.SetEnabled("CemOutputs", True)
             End If

@@ -25,7 +25,7 @@ Public Class RemoteThermoInputsController
     Private Sub RemoteThermoInputsController_ControlsUpdated(initializedState As Boolean) Handles MyBase.ControlsUpdated
         ' All fields follow one flag: enabled only while the module is supported, checked
         ' again after each controls update.
-        MyBase.SetEnabledAllControls(_aem.SupportsThisClass(SettingCollectionTypeEnum.ActiveSetting))
+        MyBase.SetEnabledAllControls(_aem.AemEnabled(SettingCollectionTypeEnum.ActiveSetting))
 
     End Sub
 End Class

@@ -116,7 +116,7 @@ Public Class SecurityController
             End If
 
             ' Admin is allowed to delete users unless the empty user is selected
-            If _rules.IsAdmin AndAlso .SettingValues.Item(0) <> App.Security.EmptyUserInfo AndAlso _view.uiUsers.Items.Count > 1 Then
+            If _rules.IsAdmin AndAlso .SettingValues(0) <> App.Security.EmptyUserInfo AndAlso _view.uiUsers.Items.Count > 1 Then
                 _view.uiDeleteUser.Enabled = True
             Else
                 _view.uiDeleteUser.Enabled = False

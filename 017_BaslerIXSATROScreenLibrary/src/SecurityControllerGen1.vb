@@ -326,9 +326,10 @@ Public MustInherit Class SecurityControllerGen1
           'read password off device
           Dim dd As New Basler.IXSATRO.Communications.SendDataEventArgs.DeviceData("", key, App.GetSettingDataType(key))
           Dim request As New Communications.RequestParameters(String.Format("Reading {0} Password", accesslevel), dd, 10000, True)
-          With App.ServiceManager.GetNewRequestArgs(request, True)
+          Dim args As RequestEventArgs = App.ServiceManager.GetNewRequestArgs(request, True)
+          With args
 
-            If CType(App.ServiceManager.Protocol, BaseBEProtocol).RequestReadKey(.Request, False, True) Then
+            If CType(App.ServiceManager.Protocol, BaseBEProtocol).RequestReadKey(args, False, True) Then
 
               If .Request.ResponseHadError Then
                 ' Returns before list.Add, so a failed level gets no row.

@@ -4,4 +4,10 @@
 Public Enum SettingGroup
   Primary
   Secondary
+  PrimarySettings = Primary
+  SecondarySettings = Secondary
+  ''' <summary>
+  ''' Settings that belong to no group (2).
+  ''' </summary>
+  [Global]
 End Enum

@@ -28,7 +28,7 @@ Public Class SyncSettingsController
     End Sub
 
     Protected Overrides Function FunctionDisabledCheck() As Boolean
-        Return FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.Synchronous_Check, , IApplication.SettingCollectionEnum.Settings)
+        Return FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.Synchronous_Check, , SettingsCollection.SettingCollectionTypeEnum.Settings)
     End Function
 
     Protected Overrides Sub DisplayFunctionDisabledMessage()

@@ -6,7 +6,6 @@ Imports Basler.IXSATRO.Communications
 Imports Basler.DeviceLibrary
 Imports Basler.DeviceLibrary.StringUtils
 Imports Basler.Utilities
-Imports ZEDGRAPH = ZedGraph
 Imports System.Linq
 
 ''' <summary>
@@ -41,7 +40,7 @@ Public Class ThermalCurveRules
     Public Function AccessAllThermalCurves(ByVal status As WaitView, ByVal accessType As ISecurity.AccessType, ByVal settings As SettingsCollection) As Boolean
         Dim success As Boolean = True
 
-        status.UpdateMessLine1(String.Format(ml_string(4283, "Accessing Thermal Curves ({0})"), accessType.ToString))
+        status.UpdateMessage1(String.Format(ml_string(4283, "Accessing Thermal Curves ({0})"), accessType.ToString))
         status.ResetProgressIndication()
         status.UpdateProgressStep(1)
         ' Each curve takes one progress step here, against a fixed maximum of 6.

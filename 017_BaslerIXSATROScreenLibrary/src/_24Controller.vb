@@ -2,7 +2,6 @@ Imports System.Windows.Forms
 Imports System.ComponentModel
 Imports Basler.IXSATRO.CustomControls
 Imports Basler.IXSATRO.CustomControls.SpecialConversion
-Imports Basler.Utilities.ZGphUtils.Ctl
 Imports System.Drawing
 Imports ZedGraph
 Imports Basler.Utilities.ZGphUtils
@@ -331,7 +330,7 @@ Public MustInherit Class _24Controller
                                           ByVal mousePt As Point, ByVal objState As ZedGraphControl.ContextMenuObjectState) _
                                           Handles _graph.ContextMenuBuilder
         ' ZedGraph raises this each time the menu opens, so the menu is rebuilt every time.
-        Menu.SetMenuToPrintCopyAndSave(menuStrip)
+        ZGphUtils.Menu.SetMenuToPrintCopyAndSave(menuStrip)
     End Sub
 
     ''' <summary>

@@ -213,10 +213,10 @@ Public Class _27Controller
         Dim fill As Fill
         If enable Then
             fill = New Fill(Color.White, Color.LightSteelBlue, 45)
-            Utilities.ZGphUtils.FormatGraph(_graph, fill)
+            Utilities.ZGphUtils.FormatGraph(_graph, fill, Nothing)
         Else
             fill = New Fill(Color.White, Color.Gray, 45)
-            Utilities.ZGphUtils.FormatGraph(_graph, fill)
+            Utilities.ZGphUtils.FormatGraph(_graph, fill, Nothing)
         End If
         If _graph.GraphPane.CurveList.Count > 0 Then
             _graph.GraphPane.CurveList.Item(0).Color = If(enable, Color.Blue, Color.Gray)

@@ -234,10 +234,10 @@ Public Class _27XController
         Dim fill As Fill
         If enable Then
             fill = New Fill(Color.White, Color.LightSteelBlue, 45)
-            Utilities.ZGphUtils.FormatGraph(_graph, fill)
+            Utilities.ZGphUtils.FormatGraph(_graph, fill, Nothing)
         Else
             fill = New Fill(Color.White, Color.Gray, 45)
-            Utilities.ZGphUtils.FormatGraph(_graph, fill)
+            Utilities.ZGphUtils.FormatGraph(_graph, fill, Nothing)
         End If
         _graph.Enabled = enable
         If _graph.GraphPane.CurveList.Count > 0 Then

@@ -7,7 +7,6 @@ Imports Basler.IXSATRO.Communications
 Imports Basler.DeviceLibrary
 Imports Basler.DeviceLibrary.StringUtils
 Imports Basler.Utilities
-Imports ZEDGRAPH = ZedGraph
 Imports Basler.TracerX
 
 ''' <summary>
@@ -57,7 +56,7 @@ Public Class _51CurveRules
     Public Function AccessAll51TableCurves(ByVal status As WaitView, ByVal accessType As ISecurity.AccessType, ByVal settings As SettingsCollection, Optional ByVal curveType As ICustomCurveApp.TimeCurveTypeEnum = ICustomCurveApp.TimeCurveTypeEnum.OverCurrent) As Boolean
         Dim success As Boolean = True
 
-        status.UpdateMessLine1(String.Format(ml_string(572, "Accessing Table Curves ({0})"), accessType.ToString))
+        status.UpdateMessage1(String.Format(ml_string(572, "Accessing Table Curves ({0})"), accessType.ToString))
         status.ResetProgressIndication()
         status.UpdateProgressStep(1)
         ' Each curve number takes two progress steps, pickup then reset, so the fixed maximum

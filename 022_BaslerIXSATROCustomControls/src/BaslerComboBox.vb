@@ -294,10 +294,13 @@ Public Class BaslerComboBox
 
     ''' <summary>Current text in the combobox or combobox edit box.</summary>
     <System.ComponentModel.Browsable(False)> _
-    Public Shadows ReadOnly Property Text() As String Implements IComboBox.Text
+    Public Shadows Property Text() As String Implements IComboBox.Text
         Get
             Return MyBase.Text
         End Get
+        Set(ByVal value As String)
+            MyBase.Text = value
+        End Set
     End Property
 
     <System.ComponentModel.Browsable(False)> _

@@ -343,10 +343,13 @@ Public Class BaslerComboBoxAndLabel
     ''' Returns the combo box text, not the user control's Text.
     ''' </summary>
     <Browsable(False)> _
-    Public Shadows ReadOnly Property Text() As String Implements IComboBox.Text
+    Public Shadows Property Text() As String Implements IComboBox.Text
         Get
             Return uiComboBox.Text
         End Get
+        Set(ByVal value As String)
+            uiComboBox.Text = value
+        End Set
     End Property
 
     ''' <summary>

@@ -63,6 +63,7 @@ Public Enum ContainerIgnoreInvisibleControlSizeType
     Horizontal = Width
     IgnoreWidthProperty = Width
     Both = WidthAndHeight
+    [True] = WidthAndHeight
     All = WidthAndHeight
     [Default] = WidthAndHeight
     DefaultSettingIsIgnoreControlSize = WidthAndHeight

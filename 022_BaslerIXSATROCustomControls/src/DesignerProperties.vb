@@ -89,6 +89,16 @@ Partial Public Class BaslerPanel
     End Property
 
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+    Public Property ContainerMinimumColumnWidth() As Integer
+        Get
+            Return MinimumColumnWidth
+        End Get
+        Set(ByVal value As Integer)
+            MinimumColumnWidth = value
+        End Set
+    End Property
+
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Property ContainerSpacingHorizontal() As String
         Get
             Return SpacingHorizontal

@@ -242,7 +242,7 @@ Public Class NumericTextBoxAndLabel
 
     <Browsable(False), _
     DefaultValue(1)> _
-    Public ReadOnly Property DeviceScalingFactor() As Double Implements INumericControl.DeviceScalingFactor
+    Public Property DeviceScalingFactor() As Double Implements INumericControl.DeviceScalingFactor
         Get
             ' A special display unit carries its own conversion, so the device scaling factor is
             ' not applied on top of it.
@@ -252,6 +252,9 @@ Public Class NumericTextBoxAndLabel
                 Return 1
             End If
         End Get
+        Set(ByVal value As Double)
+            SetDeviceScalingFactor(value)
+        End Set
     End Property
 
     <Browsable(False), _

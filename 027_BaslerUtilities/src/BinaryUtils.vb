@@ -32,6 +32,8 @@ Public Class BinaryUtils
         ''' </summary>
         Bit0LocationOnRight
 
+        BitZeroRight = Bit0LocationOnRight
+        ZeroIsMSB = Bit0LocationOnLeft
     End Enum
 #End Region
 
@@ -1150,7 +1152,7 @@ Public Class BinaryUtils
     ' -------------------------
     Public Shared Function GetBitFromByteArray(ByVal byteArray() As Byte,
                                                ByVal bitNumber As Integer,
-                                               ByVal bitOrder As BitOrderingEnum) As Boolean
+                                               Optional ByVal bitOrder As BitOrderingEnum = BitOrderingEnum.Bit0LocationOnRight) As Boolean
 
         Dim tempValue As Integer = 0
         Dim byteIndex As Integer
@@ -1185,7 +1187,7 @@ Public Class BinaryUtils
     '---------------------------
     Public Shared Function ToggleBitInByteArray(ByVal byteArray() As Byte,
                                                 ByVal bitNumber As Integer,
-                                                ByVal bitOrder As BitOrderingEnum) As Byte()
+                                                Optional ByVal bitOrder As BitOrderingEnum = BitOrderingEnum.Bit0LocationOnRight) As Byte()
         Dim byteIndex As Integer
         Dim bitIndex As Integer
 

@@ -15,6 +15,9 @@ Public Class DeviceMRUList
         SettingFiles
         WorkspaceFiles
         MiscellaneousFiles
+        ' Curve files and exported reports share the miscellaneous files path.
+        CurveFilePath = MiscellaneousFiles
+        Report = MiscellaneousFiles
     End Enum
 #End Region
 

@@ -164,6 +164,9 @@ Public Class ListViewItemComparer
 		[Date]
 		IP4Address
         IP4Address_wPort
+        StringSort = [String]
+        NumberSort = [Integer]
+        DateSort = [Date]
     End Enum
 End Class
 

@@ -37,6 +37,9 @@ Public Class TimeCurve
         PickupUnder = Pickup Or Under
         ResetUnder = Reset Or Under
         PickupOver46 = Pickup Or Over Or [_46]
+        ' Under-voltage curves whose shape the user selects are plotted to 3.0 multiples of pickup.
+        Selectable_Voltage_Curve_Shape = 32
+        UndervoltageU1 = PickupUnder
     End Enum
 
     Private Shared log As TracerX.Logger = TracerX.Logger.GetLogger("Basler.Utilities.TimeCurve")

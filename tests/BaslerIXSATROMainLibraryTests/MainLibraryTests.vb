@@ -114,3 +114,40 @@ Public Class SettingsTests
     End Sub
 
 End Class
+
+''' <summary>The keys a firmware upload reads from its file's screen object.</summary>
+Public Class PackageKeyTests
+
+    <Fact>
+    Public Sub UploadKeyTypesReadTheSettingKeyAndTheFileStatusAndRebootFields()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "mainlib-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            Dim database As String = Path.Combine(folder, "Test.dat")
+            TestDomain.CreateDatabase(database)
+            Using cn As New System.Data.SqlServerCe.SqlCeConnection(String.Format("Data Source={0}", database))
+                cn.Open()
+                Using cmd As New System.Data.SqlServerCe.SqlCeCommand("INSERT INTO ObjectDefinitions VALUES ('Package______File', 2, 'Package.File', 'K9', 'TXT', '', -1, 0, @data, 'Package.File', -1, '', -1, 0, 0, '0+', 1, 1, 'True', '', '')", cn)
+                    cmd.Parameters.AddWithValue("@data", " F1 , a, b, S1 , R1 ")
+                    cmd.ExecuteNonQuery()
+                End Using
+            End Using
+            Dim domain As New TestDomain(database)
+            Dim helper As New PackageControllerHelper(domain)
+            Dim cc As DeviceCCData = domain.ActiveCCData
+
+            Assert.Equal("F1", helper.GetKey(Basler.DeviceLibrary.BasePackageController2.KeyTypes.UploadFile, cc, "Package______File"))
+            Assert.Equal("K9", helper.GetKey(Basler.DeviceLibrary.BasePackageController2.KeyTypes.PreUploadVersion, cc, "Package______File"))
+            Assert.Equal("S1", helper.GetKey(Basler.DeviceLibrary.BasePackageController2.KeyTypes.PostUploadStatus, cc, "Package______File"))
+            Assert.Equal("R1", helper.GetKey(Basler.DeviceLibrary.BasePackageController2.KeyTypes.PostUploadReboot, cc, "Package______File"))
+            ' A screen object the database does not have gives no key.
+            Assert.Equal("", helper.GetKey(Basler.DeviceLibrary.BasePackageController2.KeyTypes.UploadFile, cc, "Package______None"))
+        Finally
+            Try
+                Directory.Delete(folder, True)
+            Catch ex As IOException
+            End Try
+        End Try
+    End Sub
+
+End Class

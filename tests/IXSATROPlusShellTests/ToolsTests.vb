@@ -1,0 +1,82 @@
+Imports System.IO
+Imports System.Runtime.Serialization
+Imports System.Security
+Imports System.Security.Cryptography
+Imports System.Security.Cryptography.X509Certificates
+
+''' <summary>
+''' Tools jobs: the self-signed certificate the shell generates, and the activation dialog refusing
+''' a wrong key.
+''' </summary>
+Public Class ToolsTests
+
+    Private Shared Function Secure(text As String) As SecureString
+        Dim s As New SecureString
+        For Each c As Char In text
+            s.AppendChar(c)
+        Next
+        Return s
+    End Function
+
+    <Fact>
+    Public Sub GeneratedCertificate_LoadsBackFromPfxWithItsKey()
+        ' The controller's constructor shows its dialog; the generator needs none of its state.
+        Dim controller = CType(FormatterServices.GetUninitializedObject(GetType(CertificateController)), CertificateController)
+        Dim validTo As Date = Date.Today.AddDays(30)
+        Dim cert As X509Certificate2 = controller.GenerateSelfSignedCertificate(
+            "C=US, ST=IL, L=Town, O=Org, CN=device.local", {"device.local", "alt.local"}, Date.Today, validTo, 1024, Secure("secret"), "user@example.com")
+        Assert.True(cert.HasPrivateKey)
+
+        Dim pfx As Byte() = cert.Export(X509ContentType.Pfx, "secret")
+        Dim back As New X509Certificate2(pfx, "secret", X509KeyStorageFlags.Exportable)
+        Assert.Equal(cert.Thumbprint, back.Thumbprint)
+        Assert.Contains("CN=device.local", back.Subject)
+        Assert.Equal(back.Subject, back.Issuer)
+        Assert.Equal(validTo.AddDays(1).AddSeconds(-1), back.NotAfter) ' to the last second of its last day
+        Assert.True(back.HasPrivateKey)
+
+        ' The key that came back signs what the certificate's public key verifies.
+        Dim data As Byte() = {1, 2, 3, 4}
+        Dim signature As Byte() = CType(back.PrivateKey, RSACryptoServiceProvider).SignData(data, "SHA256")
+        Assert.True(CType(back.PublicKey.Key, RSACryptoServiceProvider).VerifyData(data, "SHA256", signature))
+
+        Assert.ThrowsAny(Of CryptographicException)(Function() New X509Certificate2(pfx, "wrong"))
+    End Sub
+
+    <Fact>
+    Public Sub ToolsActivate_RefusesAWrongKey()
+        Dim plugins As PluginCollection = FindTestPlugins()
+        Using shell As MainShell = NewShell(plugins)
+            Dim errors As New List(Of String)
+            Dim stage As Integer = 0
+            WithDialogs(
+                Sub(f)
+                    Dim activation = TryCast(f, PluginActivation)
+                    If activation IsNot Nothing Then
+                        If stage = 0 Then
+                            stage = 1
+                            Find(Of ComboBox)(activation, "uiDevice").SelectedItem = TEST_DEVICE
+                            Find(Of TextBox)(activation, "uiEmailAddress").Text = "user@example.com"
+                            Find(Of TextBox)(activation, "uiActivationKey").Text = "0123456789ABCDEF0123"
+                            activation.BeginInvoke(Sub() Find(Of Button)(activation, "uiActivatePlugin").PerformClick())
+                        ElseIf stage = 2 Then
+                            stage = 3
+                            activation.BeginInvoke(Sub() Find(Of Button)(activation, "uiCancel").PerformClick())
+                        End If
+                    ElseIf stage = 1 AndAlso f.Text <> "" Then
+                        ' The refusal's message box.
+                        stage = 2
+                        errors.Add(f.Text)
+                        f.BeginInvoke(Sub() f.Close())
+                    End If
+                End Sub,
+                Sub() shell.uiToolsActivateDevice.PerformClick())
+
+            Assert.Equal({"Activation Error"}, errors)
+            Assert.Equal(3, stage)
+            Assert.False(plugins(TEST_DEVICE).PluginActive)
+            Assert.False(File.Exists(PluginCollection.ActivationStoreFile))
+        End Using
+    End Sub
+
+End Class
