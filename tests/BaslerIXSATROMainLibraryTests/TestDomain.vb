@@ -74,8 +74,11 @@ Friend Class TestDomain
         Dac.InitializeBaseDac(databaseFile, Nothing, Me, False, False)
     End Sub
 
-    ''' <summary>Writes the main database: one screen, four device settings and a program setting.</summary>
-    Public Shared Sub CreateDatabase(ByVal file As String)
+    ''' <summary>
+    ''' Writes the main database: one screen and the given objects (object ID, object type, name, key, list,
+    ''' default data), by default four device settings and a program setting.
+    ''' </summary>
+    Public Shared Sub CreateDatabase(ByVal file As String, Optional ByVal objects As String(,) = Nothing)
         Dim connection As String = String.Format("Data Source={0}", file)
         Using engine As New SqlCeEngine(connection)
             engine.CreateDatabase()
@@ -108,7 +111,7 @@ Friend Class TestDomain
                 End Using
             Next
             ' Object ID (screen prefix padded to 15), object type (2 device, 1 program), name, key, list, data.
-            Dim objects As String(,) = {
+            If objects Is Nothing Then objects = {
                 {"General________Name", "2", "General.Name", "K1", "", "Unit, One"},
                 {"General________Mode", "2", "General.Mode", "K2", "Modes", "1"},
                 {"General________Ver", "2", "AppVersionList", "K3", "", "3"},

@@ -15,7 +15,13 @@ Public Class CurveRulesTests
     Public Sub New()
         Directory.CreateDirectory(_folder)
         Dim database As String = Path.Combine(_folder, "Test.dat")
-        TestDomain.CreateDatabase(database)
+        ' The X and Y lists of thermal curve A and a device name.
+        TestDomain.CreateDatabase(database, {
+            {"Thermal________AX", "2", "ThermalCurve.CurveA.X", "K1", "", "1,2,0"},
+            {"Thermal________AY", "2", "ThermalCurve.CurveA.Y", "K2", "", "10,5,0"},
+            {"General________Name", "2", "General.Name", "K3", "", "Unit"},
+            {"General________Ver", "2", "AppVersionList", "K4", "", "3"},
+            {"General________Style", "2", "StyleNumber.StyleNumber", "K5", "", "AB"}})
         _domain = New TestDomain(database)
         ' Selection keys 100 (write) and 101 (read), point keys 102 (X) and 103 (Y), one curve.
         _rules = New ThermalCurveRules(_domain, "100", "101", "102", "103", 1)
