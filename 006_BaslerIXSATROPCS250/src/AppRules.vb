@@ -606,8 +606,8 @@ Public Class AppRules
 
         'Set all IRated accordingly
         If PhaseCurrentChanged Then
-            ' A single bushing CT gives a rated current of 1 A; any other mode gives 5 A.
-            If _pcs250.CT(CurrentTransformer.WindingType.Bushing) = ICtApp.CtMode.Single Then
+            ' A single phase CT gives a rated current of 1 A; any other mode gives 5 A.
+            If _pcs250.PhaseCurrentMode() = ICtApp.CtMode.Single Then
                 defaultValues.Add(DEFAULT_IRATED_1A)
             Else
                 defaultValues.Add(DEFAULT_IRATED_5A)

@@ -140,7 +140,7 @@ Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property Rules() As AppRules Implements ICtApp.Rules, IPCS_250.Rules, IIoApp.Rules
+    Public ReadOnly Property Rules() As AppRules Implements IPCS_250.Rules
         Get
             Return _rules
         End Get
@@ -149,7 +149,7 @@ Public Class Domain
     ''' <summary>
     ''' This returns Independent for every circuit number.
     ''' </summary>
-    Public ReadOnly Property PhaseCtMode(Optional ByVal circuit As Integer = 1) As ICtApp.CtMode Implements ICtApp.PhaseCtMode, IPCS_250.Item
+    Public ReadOnly Property PhaseCtMode(Optional ByVal circuit As Integer = 1) As ICtApp.CtMode Implements ICtApp.PhaseCtMode, IPCS_250.PhaseCurrentMode
         Get
             Return ICtApp.CtMode.Independent
         End Get
@@ -180,25 +180,25 @@ Public Class Domain
     End Property
 
 
-    Public ReadOnly Property ConfigKey() As String Implements IFaultRecordApp.ConfigKey, I25App.ConfigKey, IPCS_250.ConfigKey
+    Public ReadOnly Property ConfigKey() As String Implements IFaultRecordApp.ConfigKey, IPCS_250.ConfigKey
         Get
             Return "401200003"
         End Get
     End Property
 
-    Public ReadOnly Property DatKey() As String Implements IFaultRecordApp.DatKey, I25App.DatKey, IPCS_250.DatKey
+    Public ReadOnly Property DatKey() As String Implements IFaultRecordApp.DatKey, IPCS_250.DatKey
         Get
             Return "401200004"
         End Get
     End Property
 
-    Public ReadOnly Property DebugKey() As String Implements IFaultRecordApp.DebugKey, IPCS_250.DebugKey
+    Public ReadOnly Property DebugKey() As String Implements IPCS_250.DebugKey
         Get
             Return "600704000"
         End Get
     End Property
 
-    Public ReadOnly Property ConfigFile() As String Implements IFaultRecordApp.ConfigFile, I25App.ConfigFile, IPCS_250.ConfigFile
+    Public ReadOnly Property ConfigFile() As String Implements IPCS_250.ConfigFile
         Get
             ' This relies on _logDirectory ending in a separator. Before InitRules it returns just
             ' "log.cfg".
@@ -206,19 +206,19 @@ Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property DatFile() As String Implements IFaultRecordApp.DatFile, I25App.DatFile, IPCS_250.DatFile
+    Public ReadOnly Property DatFile() As String Implements IPCS_250.DatFile
         Get
             Return _logDirectory & "log.dat"
         End Get
     End Property
 
-    Public ReadOnly Property DebugFile() As String Implements IFaultRecordApp.DebugFile, IPCS_250.DebugFile
+    Public ReadOnly Property DebugFile() As String Implements IPCS_250.DebugFile
         Get
             Return _logDirectory & "debug.txt"
         End Get
     End Property
 
-    Public ReadOnly Property LogDirectory As String Implements IFaultRecordApp.LogDirectory, IPCS_250.LogDirectory
+    Public ReadOnly Property LogDirectory As String Implements IPCS_250.LogDirectory
         Get
             Return _logDirectory
         End Get
@@ -259,7 +259,7 @@ Public Class Domain
             Return CType(GetSettingValueByKey("500000101"), Integer)
         End Get
     End Property
-    Public ReadOnly Property PhaseConnection() As IPhaseConnectionApp.PhaseConnectionMode Implements IPhaseConnectionApp.PhaseConnection, ICtApp.PhaseConnection, I24App.PhaseConnection
+    Public ReadOnly Property PhaseConnection() As IPhaseConnectionApp.PhaseConnectionMode Implements IPhaseConnectionApp.PhaseConnection, I24App.PhaseConnection
         Get
             Return CType(GetSettingValueByKey("500000001"), Integer)
         End Get
@@ -292,13 +292,13 @@ Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property RatedAuxVoltage() As Double Implements IRatedApp.RatedAuxVoltage, I24App.RatedAuxVoltage
+    Public ReadOnly Property RatedAuxVoltage() As Double Implements IRatedApp.RatedAuxVoltage
         Get
             Return CType(GetSettingValueByKey("500000110"), Double)
         End Get
     End Property
 
-    Public ReadOnly Property RatedCurrent(ByVal ctCircuit As IRatedApp.CTCircuitEnum) As Double Implements IRatedApp.RatedCurrent, I24App.RatedCurrent
+    Public ReadOnly Property RatedCurrent(ByVal ctCircuit As IRatedApp.CTCircuitEnum) As Double Implements IRatedApp.RatedCurrent
         Get
             Select Case ctCircuit
                 Case IRatedApp.CTCircuitEnum.CTCircuit1
@@ -342,7 +342,7 @@ Public Class Domain
     End Property
 
     ''' <summary>Sets up rules for Alarm Reset.</summary>
-    Public Sub InitializeAlarmRules(Optional ByVal currentCCData As DeviceCCData = Nothing)
+    Public Sub InitializeAlarmRules(Optional ByVal currentCCData As DeviceCCData = Nothing) Implements IAlarmListApp.InitializeAlarmRules
         If currentCCData Is Nothing Then
             currentCCData = ActiveCCData()
         End If
@@ -454,19 +454,19 @@ Public Class Domain
 
 #Region "Implements IFaultRecordApp"
 
-    Public ReadOnly Property CyclesPerRecordKey() As String Implements IFaultRecordApp.CyclesPerRecordKey, I25App.CyclesPerRecordKey
+    Public ReadOnly Property CyclesPerRecordKey() As String Implements IFaultRecordApp.CyclesPerRecordKey
         Get
             Return "600210000"
         End Get
     End Property
 
-    Public ReadOnly Property MaxSamples() As Integer Implements IFaultRecordApp.MaxSamples, I25App.MaxSamples
+    Public ReadOnly Property MaxSamples() As Integer Implements IFaultRecordApp.MaxSamples
         Get
             Return 16384
         End Get
     End Property
 
-    Public ReadOnly Property NumRecordKey() As String Implements IFaultRecordApp.NumRecordKey, I25App.NumRecordKey
+    Public ReadOnly Property NumRecordKey() As String Implements IFaultRecordApp.NumRecordKey
         Get
             Return "600210001"
         End Get
@@ -527,7 +527,7 @@ Public Class Domain
 #End Region
 
 #Region "Modbus Mapping"
-    Public ReadOnly Property ModEnableByStyleNumber() As Boolean Implements IModbusMappingApp.ModEnableByStyleNumber
+    Public ReadOnly Property ModEnableByStyleNumber() As Boolean
         Get
             ' This overload checks the style number of the current configuration.
             Return ModEnableByStyleNumber(StyleNumber)
@@ -637,7 +637,7 @@ Public Class Domain
 
 #Region "Meter Phasor"
 
-    Public ReadOnly Property DeviceNameWithApplication(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As String Implements IMeterPhasorApp.DeviceNameWithApplication
+    Public ReadOnly Property DeviceNameWithApplication(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As String Implements IFunctionDisabledApp.DeviceNameWithApplication
         Get
             Dim application As String = ApplicationOption(dataType)
             ' The application option is appended with no separator. For example, device name "X"
@@ -898,12 +898,12 @@ Public Class Domain
         ' logged at verbose level.
         Dim ctratio As Double = 1.0F
 
-        If ct = IConversionHelpers.CTCircuit.Phase Then
+        If ct = IConversionHelpers.CTCircuit.Phase OrElse ct = IConversionHelpers.CTCircuit.PhaseMainCT Then
             'these calculations repeat many times throughout BESTCOMMS
             '   it would be nice to centralize them.
             ctratio = Convert.ToDouble(GetSettingValue("ThreePhaseBus1.CtPrimary"))
 
-        ElseIf ct = IConversionHelpers.CTCircuit.Ground1 Then
+        ElseIf ct = IConversionHelpers.CTCircuit.Ground1 OrElse ct = IConversionHelpers.CTCircuit.GroundCT OrElse ct = IConversionHelpers.CTCircuit.Ground Then
             ctratio = Convert.ToDouble(GetSettingValue("System_Configure.GroundCT"))
 
         ElseIf ct = IConversionHelpers.CTCircuit.Ground2 Then
@@ -929,13 +929,14 @@ Public Class Domain
     ''' </summary>
     ''' <returns>The VT ratio for the specified device</returns>
     Public Function GetVTRatio(ByVal vt As IConversionHelpers.VTCircuit) As Double Implements ICtApp.GetVTRatio
-        ' Any circuit other than VT1 or VT2 returns a ratio of 1.
+        ' The phase VT (VT1, PhaseMainVT, PhaseCircuit1) and the auxiliary VT (VT2, ReferenceVT, VX) have ratios;
+        ' any other circuit returns a ratio of 1.
         Dim vtratio As Double = 1
 
-        If vt = IConversionHelpers.VTCircuit.VT1 Then
+        If vt = IConversionHelpers.VTCircuit.VT1 OrElse vt = IConversionHelpers.VTCircuit.PhaseMainVT OrElse vt = IConversionHelpers.VTCircuit.PhaseCircuit1 Then
             vtratio = Convert.ToDouble(GetSettingValue("ThreePhaseBus1.PtPrimary"))
 
-        ElseIf vt = IConversionHelpers.VTCircuit.VT2 Then
+        ElseIf vt = IConversionHelpers.VTCircuit.VT2 OrElse vt = IConversionHelpers.VTCircuit.ReferenceVT OrElse vt = IConversionHelpers.VTCircuit.VX Then
             vtratio = Convert.ToDouble(GetSettingValue("ThreePhaseBus2.PtPrimary"))
         End If
 

@@ -67,7 +67,7 @@ Public Class ProgramData
     Public Const DEVICE_LANGUAGE_IS_ENABLED As Boolean = False
     Public Const DEVICE_FONT_IS_ENABLED As Boolean = False
     Public Const NUM_SETTING_GROUPS As Integer = 4
-    Public Const LIVE_MODE_OP As IApplication.LiveModeOperations = IApplication.LiveModeOperations.Polling
+    Public Const LIVE_MODE_OP As IApplication.LiveModeOperations = IApplication.LiveModeOperations.SendOnly
     Public Const HAS_BINARY_POINTS As Boolean = True
 
     Private Const DOWNLOAD_AFTER_INIT_CONNECT As Boolean = False

@@ -5,6 +5,8 @@ Imports Basler.IXSATRO.CustomControls
 Public Class _24Controller
     Inherits ScreenLibrary._24Controller
 
+    Private Const UNIT_VHZ As String = ProgramData.UNITS_V_HZ
+
     ''' <summary>
     ''' All four pickup and threshold controls share the V/Hz unit and the same voltage
     ''' conversion.

@@ -1,0 +1,1068 @@
+-- Device database of the PCS-250 plug-in (ProgramData.DATABASE_FILENAME = PCS-250.dat).
+-- The build runs this text through sqlite3 into bin/Data/PCS-250.dat (see the vbproj), which the
+-- plug-in reads through the SQL CE stand-in. Pattern, table by table: the 031 plug-in's data/LoadShareModule.sql.
+-- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
+
+-- ===================================================================================================
+-- Schema: the tables the shared libraries read at start, new file, open, download, upload (the same in
+-- every plug-in). A table may be empty, but it must exist: the readers do not check for it.
+-- ===================================================================================================
+
+-- 010 ScreenObjectCollection.LoadScreenObjects. ObjectID = view name cut or padded with "_" to 15
+-- characters + view name suffix + ":" + control name (010 ScreenUtils.GetObjectID); a setting no screen
+-- shows has its setting name as ObjectID. ObjectType: 0 HelpMessageOnly (a key only), 1 ProgramSetting (kept
+-- in the file, never sent), 2 GlobalDeviceSetting (downloaded and uploaded), 3 GroupDeviceSetting, 4
+-- SecuritySetting (passwords), 5 ProgramRTSetting. Access levels (028 ISecurity.AccessLevels): 0 none, 1 read,
+-- 6 OEM, 7 engineer; write access 0 = never written. Orders of 32767 = no order. CCField like "0+".
+-- A DescriptionID >= 0 takes the text from the plug-in's DatabaseStrings.GetMLString.
+CREATE TABLE ObjectDefinitions (
+    ObjectID TEXT NOT NULL PRIMARY KEY, ObjectType INTEGER NOT NULL, SettingName TEXT NOT NULL,
+    SettingKey TEXT NOT NULL, ElementAttribute TEXT NOT NULL,
+    HelpAreaShortDescription TEXT NOT NULL DEFAULT '', HelpAreaShortDescriptionID INTEGER NOT NULL DEFAULT -1,
+    HelpFileID INTEGER NOT NULL DEFAULT 0, ControlSpecificData TEXT NOT NULL DEFAULT '',
+    Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
+    FullDescription TEXT NOT NULL DEFAULT '', FullDescriptionID INTEGER NOT NULL DEFAULT -1,
+    ReadAccess INTEGER NOT NULL DEFAULT 1, WriteAccess INTEGER NOT NULL DEFAULT 0, CCField TEXT NOT NULL DEFAULT '0+',
+    DownloadOrder INTEGER NOT NULL DEFAULT 32767, UploadOrder INTEGER NOT NULL DEFAULT 32767,
+    PrintSetting bit NOT NULL DEFAULT 1, ListMapping TEXT NOT NULL DEFAULT '', SelectedListMapping TEXT NOT NULL DEFAULT '');
+-- 010 CompatibilityObjectCollection: an old control ID answered by another object ID.
+CREATE TABLE ObjectCompatibility (ControlID TEXT NOT NULL, ObjectID TEXT NOT NULL);
+-- Names (Units.Abbreviation) -> English text, or EnglishStringID >= 0 for DatabaseStrings.
+CREATE TABLE Strings (Name TEXT NOT NULL, English TEXT NOT NULL, EnglishStringID INTEGER NOT NULL DEFAULT -1);
+-- ElementAttributes.DataType names -> 027 DeviceDataType values (the wire format of a key's value).
+CREATE TABLE Types (Name TEXT NOT NULL, EnumValue INTEGER NOT NULL);
+CREATE TABLE ConfigOptions (Name TEXT NOT NULL);
+CREATE TABLE DisplayFormats (Name TEXT NOT NULL, Description TEXT NOT NULL, PlatformEncoding TEXT NOT NULL);
+CREATE TABLE ConversionFactors (Name TEXT NOT NULL, Description TEXT NOT NULL, ANumerator TEXT NOT NULL,
+    ADenominator TEXT NOT NULL, BNumerator TEXT NOT NULL, BDenominator TEXT NOT NULL);
+CREATE TABLE Units (Name TEXT NOT NULL, Abbreviation TEXT NOT NULL, UnitBase TEXT NOT NULL, Conversion TEXT NOT NULL DEFAULT '');
+CREATE TABLE DisplayRangeAttributes ("Group" TEXT NOT NULL, Name TEXT NOT NULL, MinimumValue TEXT NOT NULL,
+    MinimumInclusive bit NOT NULL, MaximumValue TEXT NOT NULL, MaximumInclusive bit NOT NULL, OutOfRange bit NOT NULL,
+    DisplayFormats TEXT NOT NULL, IxsatroEncoding TEXT NOT NULL, Unit TEXT NOT NULL DEFAULT '');
+-- A setting's type, range and unit: ObjectDefinitions.ElementAttribute names a Group (every group named
+-- there needs a row, or the screen shows "ElementAttribute could not be found").
+CREATE TABLE ElementAttributes ("Group" TEXT NOT NULL, Name TEXT NOT NULL, DataType TEXT NOT NULL,
+    ConfigurationMembership TEXT NOT NULL DEFAULT '', Minimum TEXT NOT NULL DEFAULT '', Maximum TEXT NOT NULL DEFAULT '',
+    Increment TEXT NOT NULL DEFAULT '', ZeroDisable bit NOT NULL DEFAULT 0, CCField TEXT NOT NULL DEFAULT '0+',
+    DisplayRangeAttribute TEXT NOT NULL DEFAULT '', Unit TEXT NOT NULL DEFAULT '');
+-- Combo lists: ObjectDefinitions.ListMapping names a list; EnumValue is the stored value, Description the text.
+CREATE TABLE ListMapping (Name TEXT NOT NULL, SortOrder INTEGER NOT NULL, Abbreviation TEXT NOT NULL DEFAULT '',
+    EnumValue TEXT NOT NULL, Description TEXT NOT NULL, DescriptionID INTEGER NOT NULL DEFAULT -1, CCField TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE UserSettingNames (SettingName TEXT NOT NULL, UserSettingName TEXT NOT NULL, UserSettingNameID INTEGER NOT NULL DEFAULT -1);
+-- 028 ErrorCodeCollection: the codes of a device's error replies.
+CREATE TABLE ErrorCodes (Code INTEGER NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL);
+-- 007 SettingsCollection: the settings of a new file (every setting a screen or rule reads) and their defaults.
+CREATE TABLE DefaultSettings (SettingName TEXT NOT NULL PRIMARY KEY, Data TEXT NOT NULL);
+CREATE TABLE DefaultRTSettings (SettingName TEXT NOT NULL PRIMARY KEY, Data TEXT NOT NULL,
+    CustomReadItem bit NOT NULL DEFAULT 0, CustomReadCCRange TEXT NOT NULL DEFAULT '');
+CREATE TABLE DefaultLogicData (GroupNumber INTEGER NOT NULL, PLCCode TEXT NOT NULL, PLCCodeCCValue INTEGER NOT NULL,
+    PLCCodeApplicationOption TEXT NOT NULL DEFAULT '', LogicPicFile BLOB);
+-- Settings-file upgrades: Operation ADD | REMOVE | RENAME | COMMACHECK, OldVersion the file version it applies from.
+CREATE TABLE DataFileUpdate (SettingName TEXT NOT NULL, Data TEXT NOT NULL DEFAULT '', Operation TEXT NOT NULL, OldVersion INTEGER NOT NULL);
+-- 009 AutoGen: generated screens (a tree ViewName found here opens a generated view). ControlName
+-- "Container.Control" places a control in a container; ControlTextID >= 0 takes DatabaseStrings text;
+-- ControlLength XS|S|M|L|XL; Properties "name=value, ...".
+CREATE TABLE AutoGenViews (ViewName TEXT NOT NULL PRIMARY KEY, ViewStyle TEXT NOT NULL DEFAULT '', X_Max INTEGER NOT NULL,
+    Y_Max INTEGER NOT NULL, IsHorizontalAlignment bit NOT NULL DEFAULT 0, Properties TEXT NOT NULL DEFAULT '');
+CREATE TABLE AutoGenControls (ViewName TEXT NOT NULL, ControlName TEXT NOT NULL, ControlType TEXT NOT NULL,
+    Taborder INTEGER NOT NULL, ControlText TEXT NOT NULL DEFAULT '', ControlTextID INTEGER NOT NULL DEFAULT -1,
+    ControlLength TEXT NOT NULL DEFAULT 'M', Properties TEXT NOT NULL DEFAULT '');
+CREATE TABLE ResizingRules (ViewName TEXT NOT NULL, RuleOrder INTEGER NOT NULL, RuleName TEXT NOT NULL,
+    ControlNames TEXT NOT NULL, DependentControlName TEXT NOT NULL DEFAULT '', GapSize INTEGER NOT NULL DEFAULT 0);
+CREATE TABLE AutoGenRules (ControllerName TEXT NOT NULL, RuleOrder INTEGER NOT NULL, TriggerName TEXT NOT NULL,
+    TriggerValues TEXT NOT NULL DEFAULT '', Action TEXT NOT NULL, ActionValues TEXT NOT NULL DEFAULT '', ActionNames TEXT NOT NULL DEFAULT '');
+CREATE TABLE AutoGenComposites (CompositeName TEXT NOT NULL, X_Max INTEGER NOT NULL, Y_Max INTEGER NOT NULL,
+    IsHorizontalAlignment bit NOT NULL DEFAULT 0, IsResizing bit NOT NULL DEFAULT 0, IsPanel bit NOT NULL DEFAULT 0);
+CREATE TABLE AutoGenCompositeControls (CompositeName TEXT NOT NULL, ControlName TEXT NOT NULL, ControlType TEXT NOT NULL,
+    TabOrder INTEGER NOT NULL, ControlText TEXT NOT NULL DEFAULT '', ControlTextID INTEGER NOT NULL DEFAULT -1,
+    ControlLength TEXT NOT NULL DEFAULT 'M', Properties TEXT NOT NULL DEFAULT '');
+CREATE TABLE AutoGenMeterGrids (MeterGridName TEXT NOT NULL, ColumnNames TEXT NOT NULL, ColumnNamesID INTEGER NOT NULL DEFAULT -1,
+    RowNames TEXT NOT NULL, RowNamesID INTEGER NOT NULL DEFAULT -1, ColumnLengths TEXT NOT NULL, ControlNameSuffix TEXT NOT NULL DEFAULT '');
+-- 010 TreeViewCollection: the settings explorer (MeteringTreeView, same columns, for devices with metering).
+-- TreeAddress is a dotted path ("1", "1.2"); a node without ViewName is a folder. TreeNodeNameID >= 0 takes
+-- DatabaseStrings text. ViewName/ControllerName: class names in the plug-in, else in 017 ScreenLibrary, or an
+-- AutoGenViews name; the controller is the plug-in's, else ScreenLibrary's, else a plain BaseSettingsController.
+CREATE TABLE SettingsTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
+    ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
+    IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
+
+
+-- The metering explorer (same columns as SettingsTreeView).
+CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
+    ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
+    IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
+-- 017 BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
+-- the ListMapping list of its options (Abbreviation = the option's character).
+CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
+    OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
+    AlwaysDisabled bit NOT NULL DEFAULT 0, Editable bit NOT NULL DEFAULT 1, SettingAndListMapping TEXT NOT NULL);
+
+-- 010 GridSettingsCollection (Domain.InitializeAlarmRules / InitializeTargetRules): the alarm and target lists,
+-- one row a binary point (NodeAddress dotted, parents first; Description empty takes the binary point's name).
+CREATE TABLE AlarmSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NOT NULL, BinaryPoint INTEGER NOT NULL DEFAULT 0,
+    DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
+    CCField TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE TargetSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NOT NULL, BinaryPoint INTEGER NOT NULL DEFAULT 0,
+    DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
+    CCField TEXT NOT NULL DEFAULT '0+');
+
+-- ===================================================================================================
+-- Rows: the PCS-250
+-- ===================================================================================================
+
+INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32', 4), ('Single', 6), ('String', 8),
+    ('FileStream', 9), ('IPAddress', 11);
+
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Volts', 'V', 'V'), ('Amps', 'A', 'A'), ('Hertz', 'Hz', 'Hz'),
+    ('Degrees', 'deg', 'deg'), ('Milliseconds', 'ms', 's'), ('Ohms', 'Ohms', 'Ohms'), ('Miles', 'mi', 'mi');
+INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('A', 'A'), ('Hz', 'Hz'), ('deg', 'deg'), ('ms', 'ms'),
+    ('Ohms', 'Ohms'), ('mi', 'mi');
+
+-- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('Text', 'Text', 'String', '', '', '', ''),
+    ('Password', 'Password', 'String', '', '', '', ''),
+    ('IPAddress', 'IPAddress', 'IPAddress', '', '', '', ''),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', ''),
+    ('List', 'List', 'Byte', '0', '255', '1', ''),
+    ('Command', 'Command', 'Byte', '0', '255', '1', ''),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
+    ('Days', 'Days', 'UINT16', '0', '999', '1', ''),
+    ('File', 'File', 'FileStream', '', '', '', ''),
+    ('Ratio', 'Ratio', 'Single', '1', '10000', '0.01', ''),
+    ('Voltage', 'Voltage', 'Single', '1', '600', '0.1', 'V'),
+    ('Current', 'Current', 'Single', '0.5', '10', '0.01', 'A'),
+    ('Angle', 'Angle', 'Single', '0', '90', '0.1', 'deg'),
+    ('Impedance', 'Impedance', 'Single', '0.05', '200', '0.01', 'Ohms'),
+    ('Length', 'Length', 'Single', '0.01', '600', '0.01', 'mi'),
+    ('Pickup', 'Pickup', 'Single', '0', '150', '0.01', 'A'),
+    ('Time', 'Time', 'UINT32', '0', '600000', '1', 'ms'),
+    ('PF', 'PF', 'Single', '-1', '1', '0.01', ''),
+    ('PFLimit', 'PFLimit', 'Single', '-1', '1', '0.01', '');
+
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('AppVersionList', 0, '', '1', '1.00.01'),
+    ('AppVersionListTestMode', 0, '', '1', '1.00.01.00.01'),
+    ('OnOffList', 0, '', '0', 'Disabled'), ('OnOffList', 1, '', '1', 'Enabled'),
+    ('NomFrequencyList', 0, '', '0', '60 Hz'), ('NomFrequencyList', 1, '', '1', '50 Hz'),
+    ('PhaseRotationList', 0, '', '0', 'ABC'), ('PhaseRotationList', 1, '', '1', 'ACB'),
+    ('PhaseVTConnectionList', 0, '', '0', '3W Delta'), ('PhaseVTConnectionList', 1, '', '1', '4W Wye'),
+    ('PhaseVTConnectionList', 2, '', '2', 'AB'), ('PhaseVTConnectionList', 3, '', '3', 'BC'),
+    ('PhaseVTConnectionList', 4, '', '4', 'CA'),
+    ('AuxVTConnectionList', 0, '', '0', 'AB'), ('AuxVTConnectionList', 1, '', '1', 'BC'), ('AuxVTConnectionList', 2, '', '2', 'CA'),
+    ('AuxVTConnectionList', 3, '', '3', 'AN'), ('AuxVTConnectionList', 4, '', '4', 'BN'), ('AuxVTConnectionList', 5, '', '5', 'CN'),
+    ('PPPNList', 0, '', '0', 'PN'), ('PPPNList', 1, '', '1', 'PP'),
+    ('SystemUnitsList', 0, '', '0', 'English'), ('SystemUnitsList', 1, '', '1', 'Metric'),
+    ('BusCTList', 0, '', '0', 'CT Circuit 1'), ('BusCTList', 1, '', '1', 'CT Circuit 2'),
+    ('_79ModeList', 0, '', '0', 'Disabled'), ('_79ModeList', 1, '', '1', 'Power Up to Lockout'), ('_79ModeList', 2, '', '2', 'Power Up to Close'),
+    -- Style-number options (the list of each StyleChart part; Abbreviation = the character in the style number)
+    ('StyleNumber.Listing', 0, 'U', '0', 'UL 1741'), ('StyleNumber.Listing', 1, 'Z', '1', 'Other grid code'),
+    ('StyleNumber.Transformer', 0, '1', '0', 'Transformer 1'), ('StyleNumber.Transformer', 1, '2', '1', 'Transformer 2'),
+    ('StyleNumber.Input', 0, '1', '0', '1 A current inputs'), ('StyleNumber.Input', 1, '5', '1', '5 A current inputs'),
+    ('StyleNumber.Ground', 0, '1', '0', '1 A ground input'), ('StyleNumber.Ground', 1, '5', '1', '5 A ground input'),
+    ('StyleNumber.NumDcInputs', 0, '1', '0', 'One DC input'), ('StyleNumber.NumDcInputs', 1, '2', '1', 'Two DC inputs'),
+    ('StyleNumber.Output', 0, 'A', '0', 'Standard outputs'), ('StyleNumber.Output', 1, 'B', '1', 'High-speed outputs'),
+    ('StyleNumber.HMI', 0, 'N', '0', 'No front panel'), ('StyleNumber.HMI', 1, 'H', '1', 'Front panel'),
+    ('StyleNumber.Communication', 0, '1', '1', 'Modbus'), ('StyleNumber.Communication', 1, '3', '3', 'Modbus and DNP'),
+    ('StyleNumber.Language', 0, 'E', '0', 'English');
+
+INSERT INTO StyleChart (ID, OptionName, OptionText, StyleIndex, PartLength, SettingAndListMapping) VALUES
+    (1, 'Listing', 'Listing', 8, 1, 'StyleNumber.Listing'),
+    (2, 'Transformer', 'Transformer', 9, 1, 'StyleNumber.Transformer'),
+    (3, 'Input', 'Current Input', 10, 1, 'StyleNumber.Input'),
+    (4, 'Ground', 'Ground Input', 11, 1, 'StyleNumber.Ground'),
+    (5, 'NumDcInputs', 'DC Inputs', 12, 1, 'StyleNumber.NumDcInputs'),
+    (6, 'Output', 'Outputs', 13, 1, 'StyleNumber.Output'),
+    (7, 'HMI', 'Front Panel', 14, 1, 'StyleNumber.HMI'),
+    (8, 'Communication', 'Communication', 15, 1, 'StyleNumber.Communication'),
+    (9, 'Language', 'Language', 16, 1, 'StyleNumber.Language');
+
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    -- Device Info (generated DeviceInfoView, DeviceInfoController): read from the device, never written
+    ('DeviceInfoView_:DeviceInfoAppVersion', 2, 'AppVersionInfo', '2147549220', 'Text', 'Application Version', 1, 0, '', 1),
+    ('DeviceInfoView_:DeviceInfoBuildDate', 2, 'AppBuildInfo', '2147549221', 'Text', 'Application Build Date', 1, 0, '', 1),
+    ('DeviceInfoView_:DeviceInfoBootCodeVersion', 2, 'BootVersionInfo', '2147549222', 'Text', 'Boot Code Version', 1, 0, '', 1),
+    ('DeviceInfoView_:DeviceInfoPartNum', 2, 'AppPartNum', '2147549223', 'Text', 'Part Number', 1, 0, '', 1),
+    ('DeviceInfoView_:DeviceInfoModelNum', 2, 'ModelNum', '2147549224', 'Text', 'Model Number', 1, 0, '', 1),
+    ('DeviceInfoView_:DeviceInfoSerialNum', 2, 'SerialNum', '2147549225', 'Text', 'Serial Number', 1, 0, '', 1),
+    ('DeviceInfoView_:CtrlAppVersion', 2, 'CtrlAppVersionInfo', '600704005', 'Text', 'Control Application Version', 1, 0, '', 1),
+    ('DeviceInfoView_:HmiAppVersion', 2, 'HMIAppVersionInfo', '600704010', 'Text', 'HMI Application Version', 1, 0, '', 1),
+    ('StyleNum', 2, 'StyleNum', '2147549226', 'Text', 'Style Number', 1, 0, '', 0),
+    ('DeviceInfoView_:DeviceInfoAppVersionList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 1, 1, 'AppVersionList', 1),
+    -- Style number: the whole number (device) and its parts (file, with the StyleChart lists)
+    ('StyleNumber.StyleNumber', 2, 'StyleNumber.StyleNumber', '600000100', 'Text', 'Style Number', 1, 7, '', 1),
+    ('StyleNumber.Listing', 1, 'StyleNumber.Listing', '', 'List', 'Listing', 1, 1, 'StyleNumber.Listing', 0),
+    ('StyleNumber.Transformer', 1, 'StyleNumber.Transformer', '', 'List', 'Transformer', 1, 1, 'StyleNumber.Transformer', 0),
+    ('StyleNumber.Input', 1, 'StyleNumber.Input', '', 'List', 'Current Input', 1, 1, 'StyleNumber.Input', 0),
+    ('StyleNumber.Ground', 1, 'StyleNumber.Ground', '', 'List', 'Ground Input', 1, 1, 'StyleNumber.Ground', 0),
+    ('StyleNumber.NumDcInputs', 1, 'StyleNumber.NumDcInputs', '', 'List', 'DC Inputs', 1, 1, 'StyleNumber.NumDcInputs', 0),
+    ('StyleNumber.Output', 1, 'StyleNumber.Output', '', 'List', 'Outputs', 1, 1, 'StyleNumber.Output', 0),
+    ('StyleNumber.HMI', 1, 'StyleNumber.HMI', '', 'List', 'Front Panel', 1, 1, 'StyleNumber.HMI', 0),
+    ('StyleNumber.Communication', 1, 'StyleNumber.Communication', '', 'List', 'Communication', 1, 1, 'StyleNumber.Communication', 0),
+    ('StyleNumber.Language', 1, 'StyleNumber.Language', '', 'List', 'Language', 1, 1, 'StyleNumber.Language', 0),
+    -- Labels (Domain.DeviceIDSettingName, StationIDSettingName, UserIDSettingName)
+    ('DeviceName', 2, 'DeviceName', '600000001', 'Text', 'Device ID', 1, 6, '', 1),
+    ('UserProgrammableLabels.StationNameLabel', 2, 'UserProgrammableLabels.StationNameLabel', '600000002', 'Text', 'Station ID', 1, 6, '', 1),
+    ('UserProgrammableLabels.UserID', 2, 'UserProgrammableLabels.UserID', '600000003', 'Text', 'User ID', 1, 6, '', 1),
+    -- IP settings (Domain IEthernetApp keys; generated EthernetView, 017 EthernetController)
+    ('EthernetView___:UseDHCP', 2, 'UseDHCP', '600110003', 'OnOff', 'Use DHCP', 1, 6, '', 1),
+    ('EthernetView___:IP', 2, 'IPAddress', '600110000', 'IPAddress', 'IP Address', 1, 6, '', 1),
+    ('EthernetView___:Subnet', 2, 'SubnetMask', '600110002', 'IPAddress', 'Subnet Mask', 1, 6, '', 1),
+    ('EthernetView___:Gateway', 2, 'Gateway', '600110001', 'IPAddress', 'Default Gateway', 1, 6, '', 1),
+    -- Power system (PowerSystemView, PowerSystemController; Domain IRatedApp keys)
+    ('PowerSystemView:uiNomFrequency', 2, 'System_Configure.NOM_FREQ_SEL', '500200000', 'List', 'Nominal Frequency', 1, 6, 'NomFrequencyList', 1),
+    ('PowerSystemView:uiNomPhaseVoltage', 2, 'ThreePhaseBus1.Vrated', '500000010', 'Voltage', 'Nominal Phase Voltage', 1, 6, '', 1),
+    ('PowerSystemView:uiNomPhaseCurrent1', 2, 'ThreePhaseBus1.Irated', '500000011', 'Current', 'Nominal Phase Current', 1, 6, '', 1),
+    ('PowerSystemView:uiNomAuxVoltage', 2, 'ThreePhaseBus2.Vrated', '500000110', 'Voltage', 'Nominal Aux Voltage', 1, 6, '', 1),
+    ('PowerSystemView:uiPhaseRotation', 2, 'System_Configure.PhaseRotation', '500200001', 'List', 'Phase Rotation', 1, 6, 'PhaseRotationList', 1),
+    ('PowerSystemView:uiZ1Magnitude', 2, 'LineParameters.Z1Mag', '500300000', 'Impedance', 'Z1 Magnitude', 1, 6, '', 1),
+    ('PowerSystemView:uiZ1Angle', 2, 'LineParameters.Z1Angle', '500300001', 'Angle', 'Z1 Angle', 1, 6, '', 1),
+    ('PowerSystemView:uiZ0Magnitude', 2, 'LineParameters.Z0Mag', '500300002', 'Impedance', 'Z0 Magnitude', 1, 6, '', 1),
+    ('PowerSystemView:uiZ0Angle', 2, 'LineParameters.Z0Angle', '500300003', 'Angle', 'Z0 Angle', 1, 6, '', 1),
+    ('PowerSystemView:uiLineLength', 2, 'LineParameters.Length', '500300004', 'Length', 'Line Length', 1, 6, '', 1),
+    ('PowerSystemView:uiMTZ1Angle', 2, 'LineParameters.MTZ1Angle', '500300005', 'Angle', 'Max Torque Z1 Angle', 1, 6, '', 1),
+    ('PowerSystemView:uiMTZ2Angle', 2, 'LineParameters.MTZ2Angle', '500300006', 'Angle', 'Max Torque Z2 Angle', 1, 6, '', 1),
+    ('PowerSystemView:uiMTZ0Angle', 2, 'LineParameters.MTZ0Angle', '500300007', 'Angle', 'Max Torque Z0 Angle', 1, 6, '', 1),
+    ('System_Configure.SystemUnits', 2, 'System_Configure.SystemUnits', '500200009', 'List', 'System Units', 1, 6, 'SystemUnitsList', 1),
+    ('System_Configure.NOM_FREQ', 1, 'System_Configure.NOM_FREQ', '', 'Text', 'Nominal Frequency (Hz)', 1, 1, '', 0),
+    ('Bus1.PhaseCurrSource', 2, 'Bus1.PhaseCurrSource', '500000120', 'List', 'Bus Phase Current Source', 1, 6, 'BusCTList', 1),
+    -- CT/VT setup (CTVTView; Domain IConversionHelpers / IPhaseConnectionApp keys)
+    ('CTVTView_______:uiPhaseCT1Ratio', 2, 'ThreePhaseBus1.CtPrimary', '500000002', 'Ratio', 'Phase CT Ratio', 1, 6, '', 1),
+    ('CTVTView_______:uiGroundCT1Ratio', 2, 'System_Configure.GroundCT', '500000003', 'Ratio', 'Ground CT Ratio', 1, 6, '', 1),
+    ('CTVTView_______:uiPhaseVTRatio', 2, 'ThreePhaseBus1.PtPrimary', '500000004', 'Ratio', 'Phase VT Ratio', 1, 6, '', 1),
+    ('CTVTView_______:uiAuxVTRatio', 2, 'ThreePhaseBus2.PtPrimary', '500000104', 'Ratio', 'Aux VT Ratio', 1, 6, '', 1),
+    ('CTVTView_______:uiPhaseVTConnection', 2, 'ThreePhaseBus1.PtConnection', '500000001', 'List', 'Phase VT Connection', 1, 6, 'PhaseVTConnectionList', 1),
+    ('CTVTView_______:uiAuxVTConnection', 2, 'ThreePhaseBus2.PtConnection', '500000101', 'List', 'Aux VT Connection', 1, 6, 'AuxVTConnectionList', 1),
+    ('CTVTView_______:ui27_59Mode', 2, 'System_Configure.Mode27_59', '500200007', 'List', '27/59 Mode', 1, 6, 'PPPNList', 1),
+    ('CTVTView_______:ui27RMode', 2, 'System_Configure.Mode27R', '500200008', 'List', '27R Mode', 1, 6, 'PPPNList', 1),
+    -- 50BF (_50BFView, _50BFController)
+    ('_50BFView______1:Mode', 2, '_50BF.Mode', '1500000', 'List', '50BF Mode', 1, 6, 'OnOffList', 1),
+    ('_50BFView______1:uiPhasePickup', 2, '_50BF.PhasePickup', '1500002', 'Pickup', 'Phase Pickup', 1, 6, '', 1),
+    ('_50BFView______1:uiGroundPickup', 2, '_50BF.NeutralPickup', '1500003', 'Pickup', 'Neutral Pickup', 1, 6, '', 1),
+    ('_50BFView______1:uiDelayTimer', 2, '_50BF.DelayTimer', '1500004', 'Time', 'Delay Timer', 1, 6, '', 1),
+    ('_50BFView______1:uiControlTimer', 2, '_50BF.ControlTimer', '1500005', 'Time', 'Control Timer', 1, 6, '', 1),
+    -- 24 volts/hertz (017 _24View, _24Controller; group settings, key G FF III PP, FF 01)
+    ('_24View________:uiMode', 3, '_24.Mode#', '10100000,20100000,30100000,40100000', 'List', '24 Mode', 1, 6, 'OnOffList', 1),
+    ('_24View________:uiITPickup', 3, '_24.ITPickup#', '10100001,20100001,30100001,40100001', 'VoltsPerHertz', 'Inverse Time Pickup', 1, 6, '', 1),
+    ('_24View________:uiDTPickup1', 3, '_24.DTPickup1#', '10100002,20100002,30100002,40100002', 'VoltsPerHertz', 'Definite Time Pickup 1', 1, 6, '', 1),
+    ('_24View________:uiDTPickup2', 3, '_24.DTPickup2#', '10100003,20100003,30100003,40100003', 'VoltsPerHertz', 'Definite Time Pickup 2', 1, 6, '', 1),
+    ('_24View________:uiAlarmThreshold', 3, '_24.AlarmThreshold#', '10100004,20100004,30100004,40100004', 'VoltsPerHertz', 'Alarm Threshold', 1, 6, '', 1),
+    -- 79 recloser (_79View, _79Controller)
+    ('_79View________:uiMode', 2, '_79.Mode', '1300000', 'List', '79 Mode', 1, 6, '_79ModeList', 1),
+    ('_79View________:uiRecloseTime1', 2, '_79.ReclosureTime1', '1300001', 'Time', 'Reclose Time 1', 1, 6, '', 1),
+    ('_79View________:uiRecloseTime2', 2, '_79.ReclosureTime2', '1300002', 'Time', 'Reclose Time 2', 1, 6, '', 1),
+    ('_79View________:uiRecloseTime3', 2, '_79.ReclosureTime3', '1300003', 'Time', 'Reclose Time 3', 1, 6, '', 1),
+    ('_79View________:uiRecloseTime4', 2, '_79.ReclosureTime4', '1300004', 'Time', 'Reclose Time 4', 1, 6, '', 1),
+    ('_79View________:uiResetTime', 2, '_79.ResetTime', '1300005', 'Time', 'Reset Time', 1, 6, '', 1),
+    ('_79View________:uiMaxTime', 2, '_79.MaxTime', '1300006', 'Time', 'Max Cycle Time', 1, 6, '', 1),
+    ('_79View________:uiFailTime', 2, '_79.FailTime', '1300007', 'Time', 'Fail Time', 1, 6, '', 1),
+    -- PF setpoint band (generated PviPfView, PviPfController; AppCommonKeys.PFSetpoint*)
+    ('PviPfView______:PfSpTargetSp', 2, 'PviPf.TargetSetpoint', '600701016', 'PF', 'PF Setpoint', 1, 6, '', 1),
+    ('PviPfView______:PfSpSetupMinSp', 2, 'PviPf.SetpointMinLimit', '600701132', 'PFLimit', 'PF Setpoint Min Limit', 1, 6, '', 1),
+    ('PviPfView______:PfSpSetupMaxSp', 2, 'PviPf.SetpointMaxLimit', '600701133', 'PFLimit', 'PF Setpoint Max Limit', 1, 6, '', 1),
+    -- Diagnostics mode password (AppCommonKeys.DiagnosticsPassword)
+    ('Access_Control.diagnostics_psw', 2, 'Access_Control.diagnostics_psw', '600070150', 'Password', 'Diagnostics Password', 7, 7, '', 0),
+    ('Access_Control.AccessControl', 4, 'Access_Control.AccessControl', '600070119', 'List', 'Access Control', 6, 6, '', 0),
+    -- Inverter log files (IPCS_250.ConfigKey, DatKey, DebugKey)
+    ('InverterLog.Config', 0, 'InverterLog.Config', '401200003', 'File', 'Inverter Log Configuration', 1, 0, '', 0),
+    ('InverterLog.Data', 0, 'InverterLog.Data', '401200004', 'File', 'Inverter Log Data', 1, 0, '', 0),
+    ('InverterLog.Debug', 0, 'InverterLog.Debug', '600704000', 'File', 'Inverter Debug Log', 1, 0, '', 0),
+    -- Command keys (010 CommonKeys; no setting of the file)
+    ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
+    ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
+    ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
+    ('PortConnection', 0, 'PortConnection', '2147483652', 'Command', 'Port Connection', 0, 1, '', 0),
+    ('Save', 0, 'Save', '2147549185', 'Command', 'Save', 0, 1, '', 0),
+    ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', 0, 1, '', 0),
+    ('Reboot', 0, 'Reboot', '600140003', 'Command', 'Reboot', 0, 1, '', 0),
+    ('LogicSettings', 0, 'LogicSettings', '600800000', 'File', 'Logic', 1, 6, '', 0),
+    ('LogicSettingsPic', 0, 'LogicSettingsPic', '600800001', 'File', 'Logic Picture', 1, 6, '', 0);
+
+-- Security (AppSecurity, AppCommonKeys): 26 users (name 600070000+3i, password +1, max access level +2),
+-- expiration days 600070120+i, unsecured/secured access levels per port 600070081+2i / +1.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 25)
+    SELECT 'Access_Control.UserName' || (i + 1), 4, 'Access_Control.UserName' || (i + 1), CAST(600070000 + 3 * i AS TEXT), 'Text', 'User Name ' || (i + 1), 6, 6, 0 FROM n
+    UNION ALL SELECT 'Access_Control.Password' || (i + 1), 4, 'Access_Control.Password' || (i + 1), CAST(600070001 + 3 * i AS TEXT), 'Password', 'Password ' || (i + 1), 6, 6, 0 FROM n
+    UNION ALL SELECT 'Access_Control.MaxAccessLevel' || (i + 1), 4, 'Access_Control.MaxAccessLevel' || (i + 1), CAST(600070002 + 3 * i AS TEXT), 'AccessLevel', 'Max Access Level ' || (i + 1), 6, 6, 0 FROM n
+    UNION ALL SELECT 'Access_Control.ExpirationDays' || (i + 1), 4, 'Access_Control.ExpirationDays' || (i + 1), CAST(600070120 + i AS TEXT), 'Days', 'Expiration Days ' || (i + 1), 6, 6, 0 FROM n
+    UNION ALL SELECT 'Access_Control.UnsecuredAccess' || (i + 1), 4, 'Access_Control.UnsecuredAccess' || (i + 1), CAST(600070081 + 2 * i AS TEXT), 'AccessLevel', 'Unsecured Access ' || (i + 1), 6, 6, 0 FROM n WHERE i < 15
+    UNION ALL SELECT 'Access_Control.SecuredAccess' || (i + 1), 4, 'Access_Control.SecuredAccess' || (i + 1), CAST(600070082 + 2 * i AS TEXT), 'AccessLevel', 'Secured Access ' || (i + 1), 6, 6, 0 FROM n WHERE i < 15;
+
+-- A new file's settings. The device stand-in (--dat) also starts its keys from these values.
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('AppVersionList', '1'), ('AppVersionInfo', '1.00.01.00.1'), ('AppBuildInfo', '2026-01-15'),
+    ('BootVersionInfo', '1.00.00.00.1'), ('AppPartNum', '9499900250'), ('ModelNum', 'PCS-250'), ('SerialNum', 'P0000001'),
+    ('CtrlAppVersionInfo', '1.00.01.00.1'), ('HMIAppVersionInfo', '1.00.01.00.1'),
+    ('StyleNum', 'PCS-250-U1511AN1E00'), ('StyleNumber.StyleNumber', 'PCS-250-U1511AN1E00'),
+    ('StyleNumber.Listing', '0'), ('StyleNumber.Transformer', '0'), ('StyleNumber.Input', '1'), ('StyleNumber.Ground', '0'),
+    ('StyleNumber.NumDcInputs', '0'), ('StyleNumber.Output', '0'), ('StyleNumber.HMI', '0'), ('StyleNumber.Communication', '1'),
+    ('StyleNumber.Language', '0'),
+    ('DeviceName', 'PCS-250'), ('UserProgrammableLabels.StationNameLabel', 'STATION'), ('UserProgrammableLabels.UserID', 'USER'),
+    ('UseDHCP', '0'), ('IPAddress', '192.168.0.250'), ('SubnetMask', '255.255.255.0'), ('Gateway', '192.168.0.1'),
+    ('System_Configure.NOM_FREQ_SEL', '0'), ('System_Configure.NOM_FREQ', '60'), ('ThreePhaseBus1.Vrated', '120'),
+    ('ThreePhaseBus1.Irated', '5'), ('ThreePhaseBus2.Vrated', '120'), ('System_Configure.PhaseRotation', '0'),
+    ('LineParameters.Z1Mag', '8'), ('LineParameters.Z1Angle', '80'), ('LineParameters.Z0Mag', '24'), ('LineParameters.Z0Angle', '80'),
+    ('LineParameters.Length', '100'), ('LineParameters.MTZ1Angle', '80'), ('LineParameters.MTZ2Angle', '80'), ('LineParameters.MTZ0Angle', '80'),
+    ('System_Configure.SystemUnits', '0'), ('Bus1.PhaseCurrSource', '0'),
+    ('ThreePhaseBus1.CtPrimary', '100'), ('System_Configure.GroundCT', '100'), ('ThreePhaseBus1.PtPrimary', '100'),
+    ('ThreePhaseBus2.PtPrimary', '100'), ('ThreePhaseBus1.PtConnection', '1'), ('ThreePhaseBus2.PtConnection', '3'),
+    ('System_Configure.Mode27_59', '0'), ('System_Configure.Mode27R', '0'),
+    ('_50BF.Mode', '0'), ('_50BF.PhasePickup', '0'), ('_50BF.NeutralPickup', '0'), ('_50BF.DelayTimer', '50'), ('_50BF.ControlTimer', '0'),
+    ('_24.Mode0', '0'), ('_24.Mode1', '0'), ('_24.Mode2', '0'), ('_24.Mode3', '0'),
+    ('_24.ITPickup0', '0'), ('_24.ITPickup1', '0'), ('_24.ITPickup2', '0'), ('_24.ITPickup3', '0'),
+    ('_24.DTPickup10', '0'), ('_24.DTPickup11', '0'), ('_24.DTPickup12', '0'), ('_24.DTPickup13', '0'),
+    ('_24.DTPickup20', '0'), ('_24.DTPickup21', '0'), ('_24.DTPickup22', '0'), ('_24.DTPickup23', '0'),
+    ('_24.AlarmThreshold0', '0'), ('_24.AlarmThreshold1', '0'), ('_24.AlarmThreshold2', '0'), ('_24.AlarmThreshold3', '0'),
+    ('_79.Mode', '0'), ('_79.ReclosureTime1', '0'), ('_79.ReclosureTime2', '0'), ('_79.ReclosureTime3', '0'), ('_79.ReclosureTime4', '0'),
+    ('_79.ResetTime', '10000'), ('_79.MaxTime', '60000'), ('_79.FailTime', '1000'),
+    ('PviPf.TargetSetpoint', '1'), ('PviPf.SetpointMinLimit', '0.8'), ('PviPf.SetpointMaxLimit', '-0.8'),
+    ('Access_Control.diagnostics_psw', 'DIAG'), ('Access_Control.AccessControl', '0');
+INSERT INTO DefaultSettings (SettingName, Data)
+    WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 25)
+    SELECT 'Access_Control.UserName' || (i + 1), CASE WHEN i = 0 THEN 'A' ELSE '' END FROM n
+    UNION ALL SELECT 'Access_Control.Password' || (i + 1), CASE WHEN i = 0 THEN 'A' ELSE '' END FROM n
+    UNION ALL SELECT 'Access_Control.MaxAccessLevel' || (i + 1), CASE WHEN i = 0 THEN '7' ELSE '0' END FROM n
+    UNION ALL SELECT 'Access_Control.ExpirationDays' || (i + 1), '0' FROM n
+    UNION ALL SELECT 'Access_Control.UnsecuredAccess' || (i + 1), '1' FROM n WHERE i < 15
+    UNION ALL SELECT 'Access_Control.SecuredAccess' || (i + 1), '7' FROM n WHERE i < 15;
+
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue) VALUES (0, '', 1);
+
+INSERT INTO ErrorCodes (Code, Name, Description) VALUES
+    (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
+    (2, 'OUT OF RANGE', 'The value is out of range.'),
+    (3, 'LOGIN FAILED', 'The password was not accepted.'),
+    (4, 'INVALID KEY', 'The device does not know this setting.'),
+    (5, 'SAVING IN PROGRESS', 'The device is saving settings.'),
+    (6, 'OPERATION NOT PERMITTED', 'The operation is not permitted.'),
+    (7, 'OTHER RESTRICTED USER ONLINE', 'Another user with restricted access is online.');
+
+-- ===================================================================================================
+-- Generated screens (009 AutoGen): each view, its controls, their settings and defaults
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_27View', 'protection', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_27View', '27View', 'GroupBox', 0, '27 Phase Undervoltage', -1, 'M'),
+    ('_27View', '27View.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_27View', '27View.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_27View', '27View.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_27View', '27View.InhibitLevel', 'NumericTextBox', 4, 'Inhibit Level', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27View________P1:Mode', 3, '_27P1.Mode#', '10200000,20200000,30200000,40200000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_27View________P2:Mode', 3, '_27P2.Mode#', '10200100,20200100,30200100,40200100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_27View________P3:Mode', 3, '_27P3.Mode#', '10200200,20200200,30200200,40200200', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_27View________P4:Mode', 3, '_27P4.Mode#', '10200300,20200300,30200300,40200300', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_27View________P5:Mode', 3, '_27P5.Mode#', '10200400,20200400,30200400,40200400', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_27View________P1:Pickup', 3, '_27P1.Pickup#', '10200002,20200002,30200002,40200002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P2:Pickup', 3, '_27P2.Pickup#', '10200102,20200102,30200102,40200102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P3:Pickup', 3, '_27P3.Pickup#', '10200202,20200202,30200202,40200202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P4:Pickup', 3, '_27P4.Pickup#', '10200302,20200302,30200302,40200302', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P5:Pickup', 3, '_27P5.Pickup#', '10200402,20200402,30200402,40200402', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P1:TimeDelay', 3, '_27P1.TimeDelay#', '10200003,20200003,30200003,40200003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27View________P2:TimeDelay', 3, '_27P2.TimeDelay#', '10200103,20200103,30200103,40200103', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27View________P3:TimeDelay', 3, '_27P3.TimeDelay#', '10200203,20200203,30200203,40200203', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27View________P4:TimeDelay', 3, '_27P4.TimeDelay#', '10200303,20200303,30200303,40200303', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27View________P5:TimeDelay', 3, '_27P5.TimeDelay#', '10200403,20200403,30200403,40200403', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27View________P1:InhibitLevel', 3, '_27P1.InhibitLevel#', '10200004,20200004,30200004,40200004', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27View________P2:InhibitLevel', 3, '_27P2.InhibitLevel#', '10200104,20200104,30200104,40200104', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27View________P3:InhibitLevel', 3, '_27P3.InhibitLevel#', '10200204,20200204,30200204,40200204', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27View________P4:InhibitLevel', 3, '_27P4.InhibitLevel#', '10200304,20200304,30200304,40200304', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27View________P5:InhibitLevel', 3, '_27P5.InhibitLevel#', '10200404,20200404,30200404,40200404', 'Voltage', 'Inhibit Level', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_27P1.Mode0', '0'), ('_27P1.Mode1', '0'), ('_27P1.Mode2', '0'), ('_27P1.Mode3', '0'), ('_27P2.Mode0', '0'), ('_27P2.Mode1', '0'), ('_27P2.Mode2', '0'), ('_27P2.Mode3', '0'), ('_27P3.Mode0', '0'), ('_27P3.Mode1', '0'), ('_27P3.Mode2', '0'), ('_27P3.Mode3', '0'), ('_27P4.Mode0', '0'), ('_27P4.Mode1', '0'), ('_27P4.Mode2', '0'), ('_27P4.Mode3', '0'), ('_27P5.Mode0', '0'), ('_27P5.Mode1', '0'), ('_27P5.Mode2', '0'), ('_27P5.Mode3', '0'), ('_27P1.Pickup0', '0'), ('_27P1.Pickup1', '0'), ('_27P1.Pickup2', '0'), ('_27P1.Pickup3', '0'), ('_27P2.Pickup0', '0'), ('_27P2.Pickup1', '0'), ('_27P2.Pickup2', '0'), ('_27P2.Pickup3', '0'), ('_27P3.Pickup0', '0'), ('_27P3.Pickup1', '0'), ('_27P3.Pickup2', '0'), ('_27P3.Pickup3', '0'), ('_27P4.Pickup0', '0'), ('_27P4.Pickup1', '0'), ('_27P4.Pickup2', '0'), ('_27P4.Pickup3', '0'), ('_27P5.Pickup0', '0'), ('_27P5.Pickup1', '0'), ('_27P5.Pickup2', '0'), ('_27P5.Pickup3', '0'), ('_27P1.TimeDelay0', '50'), ('_27P1.TimeDelay1', '50'), ('_27P1.TimeDelay2', '50'), ('_27P1.TimeDelay3', '50'), ('_27P2.TimeDelay0', '50'), ('_27P2.TimeDelay1', '50'), ('_27P2.TimeDelay2', '50'), ('_27P2.TimeDelay3', '50'), ('_27P3.TimeDelay0', '50'), ('_27P3.TimeDelay1', '50'), ('_27P3.TimeDelay2', '50'), ('_27P3.TimeDelay3', '50'), ('_27P4.TimeDelay0', '50'), ('_27P4.TimeDelay1', '50'), ('_27P4.TimeDelay2', '50'), ('_27P4.TimeDelay3', '50'), ('_27P5.TimeDelay0', '50'), ('_27P5.TimeDelay1', '50'), ('_27P5.TimeDelay2', '50'), ('_27P5.TimeDelay3', '50'), ('_27P1.InhibitLevel0', '0'), ('_27P1.InhibitLevel1', '0'), ('_27P1.InhibitLevel2', '0'), ('_27P1.InhibitLevel3', '0'), ('_27P2.InhibitLevel0', '0'), ('_27P2.InhibitLevel1', '0'), ('_27P2.InhibitLevel2', '0'), ('_27P2.InhibitLevel3', '0'), ('_27P3.InhibitLevel0', '0'), ('_27P3.InhibitLevel1', '0'), ('_27P3.InhibitLevel2', '0'), ('_27P3.InhibitLevel3', '0'), ('_27P4.InhibitLevel0', '0'), ('_27P4.InhibitLevel1', '0'), ('_27P4.InhibitLevel2', '0'), ('_27P4.InhibitLevel3', '0'), ('_27P5.InhibitLevel0', '0'), ('_27P5.InhibitLevel1', '0'), ('_27P5.InhibitLevel2', '0'), ('_27P5.InhibitLevel3', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_27XView', 'protection', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_27XView', '27XView', 'GroupBox', 0, '27X Auxiliary Undervoltage', -1, 'M'),
+    ('_27XView', '27XView.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_27XView', '27XView.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_27XView', '27XView.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_27XView', '27XView.InhibitLevel', 'NumericTextBox', 4, 'Inhibit Level', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27XView_______X1:Mode', 3, '_27XX1.Mode#', '10300000,20300000,30300000,40300000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_27XView_______X2:Mode', 3, '_27XX2.Mode#', '10300100,20300100,30300100,40300100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_27XView_______X3:Mode', 3, '_27XX3.Mode#', '10300200,20300200,30300200,40300200', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_27XView_______X4:Mode', 3, '_27XX4.Mode#', '10300300,20300300,30300300,40300300', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_27XView_______X1:Pickup', 3, '_27XX1.Pickup#', '10300002,20300002,30300002,40300002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______X2:Pickup', 3, '_27XX2.Pickup#', '10300102,20300102,30300102,40300102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______X3:Pickup', 3, '_27XX3.Pickup#', '10300202,20300202,30300202,40300202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______X4:Pickup', 3, '_27XX4.Pickup#', '10300302,20300302,30300302,40300302', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______X1:TimeDelay', 3, '_27XX1.TimeDelay#', '10300003,20300003,30300003,40300003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27XView_______X2:TimeDelay', 3, '_27XX2.TimeDelay#', '10300103,20300103,30300103,40300103', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27XView_______X3:TimeDelay', 3, '_27XX3.TimeDelay#', '10300203,20300203,30300203,40300203', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27XView_______X4:TimeDelay', 3, '_27XX4.TimeDelay#', '10300303,20300303,30300303,40300303', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27XView_______X1:InhibitLevel', 3, '_27XX1.InhibitLevel#', '10300004,20300004,30300004,40300004', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27XView_______X2:InhibitLevel', 3, '_27XX2.InhibitLevel#', '10300104,20300104,30300104,40300104', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27XView_______X3:InhibitLevel', 3, '_27XX3.InhibitLevel#', '10300204,20300204,30300204,40300204', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27XView_______X4:InhibitLevel', 3, '_27XX4.InhibitLevel#', '10300304,20300304,30300304,40300304', 'Voltage', 'Inhibit Level', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_27XX1.Mode0', '0'), ('_27XX1.Mode1', '0'), ('_27XX1.Mode2', '0'), ('_27XX1.Mode3', '0'), ('_27XX2.Mode0', '0'), ('_27XX2.Mode1', '0'), ('_27XX2.Mode2', '0'), ('_27XX2.Mode3', '0'), ('_27XX3.Mode0', '0'), ('_27XX3.Mode1', '0'), ('_27XX3.Mode2', '0'), ('_27XX3.Mode3', '0'), ('_27XX4.Mode0', '0'), ('_27XX4.Mode1', '0'), ('_27XX4.Mode2', '0'), ('_27XX4.Mode3', '0'), ('_27XX1.Pickup0', '0'), ('_27XX1.Pickup1', '0'), ('_27XX1.Pickup2', '0'), ('_27XX1.Pickup3', '0'), ('_27XX2.Pickup0', '0'), ('_27XX2.Pickup1', '0'), ('_27XX2.Pickup2', '0'), ('_27XX2.Pickup3', '0'), ('_27XX3.Pickup0', '0'), ('_27XX3.Pickup1', '0'), ('_27XX3.Pickup2', '0'), ('_27XX3.Pickup3', '0'), ('_27XX4.Pickup0', '0'), ('_27XX4.Pickup1', '0'), ('_27XX4.Pickup2', '0'), ('_27XX4.Pickup3', '0'), ('_27XX1.TimeDelay0', '50'), ('_27XX1.TimeDelay1', '50'), ('_27XX1.TimeDelay2', '50'), ('_27XX1.TimeDelay3', '50'), ('_27XX2.TimeDelay0', '50'), ('_27XX2.TimeDelay1', '50'), ('_27XX2.TimeDelay2', '50'), ('_27XX2.TimeDelay3', '50'), ('_27XX3.TimeDelay0', '50'), ('_27XX3.TimeDelay1', '50'), ('_27XX3.TimeDelay2', '50'), ('_27XX3.TimeDelay3', '50'), ('_27XX4.TimeDelay0', '50'), ('_27XX4.TimeDelay1', '50'), ('_27XX4.TimeDelay2', '50'), ('_27XX4.TimeDelay3', '50'), ('_27XX1.InhibitLevel0', '0'), ('_27XX1.InhibitLevel1', '0'), ('_27XX1.InhibitLevel2', '0'), ('_27XX1.InhibitLevel3', '0'), ('_27XX2.InhibitLevel0', '0'), ('_27XX2.InhibitLevel1', '0'), ('_27XX2.InhibitLevel2', '0'), ('_27XX2.InhibitLevel3', '0'), ('_27XX3.InhibitLevel0', '0'), ('_27XX3.InhibitLevel1', '0'), ('_27XX3.InhibitLevel2', '0'), ('_27XX3.InhibitLevel3', '0'), ('_27XX4.InhibitLevel0', '0'), ('_27XX4.InhibitLevel1', '0'), ('_27XX4.InhibitLevel2', '0'), ('_27XX4.InhibitLevel3', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_32View', 'protection', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_32View', '32View', 'GroupBox', 0, '32 Directional Power', -1, 'M'),
+    ('_32View', '32View.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_32View', '32View.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_32View', '32View.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_32View', '32View.OverUnder', 'ComboBox', 4, 'Over/Under', -1, 'M'),
+    ('_32View', '32View.Direction', 'ComboBox', 5, 'Direction', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_32View________1:Mode', 3, '_321.Mode#', '10400000,20400000,30400000,40400000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_32View________2:Mode', 3, '_322.Mode#', '10400100,20400100,30400100,40400100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_32View________1:Pickup', 3, '_321.Pickup#', '10400002,20400002,30400002,40400002', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_32View________2:Pickup', 3, '_322.Pickup#', '10400102,20400102,30400102,40400102', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_32View________1:TimeDelay', 3, '_321.TimeDelay#', '10400003,20400003,30400003,40400003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_32View________2:TimeDelay', 3, '_322.TimeDelay#', '10400103,20400103,30400103,40400103', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_32View________1:OverUnder', 3, '_321.OverUnder#', '10400005,20400005,30400005,40400005', 'List', 'Over/Under', 1, 6, 'OverUnderList', 1),
+    ('_32View________2:OverUnder', 3, '_322.OverUnder#', '10400105,20400105,30400105,40400105', 'List', 'Over/Under', 1, 6, 'OverUnderList', 1),
+    ('_32View________1:Direction', 3, '_321.Direction#', '10400006,20400006,30400006,40400006', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_32View________2:Direction', 3, '_322.Direction#', '10400106,20400106,30400106,40400106', 'List', 'Direction', 1, 6, 'DirectionList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_321.Mode0', '0'), ('_321.Mode1', '0'), ('_321.Mode2', '0'), ('_321.Mode3', '0'), ('_322.Mode0', '0'), ('_322.Mode1', '0'), ('_322.Mode2', '0'), ('_322.Mode3', '0'), ('_321.Pickup0', '0'), ('_321.Pickup1', '0'), ('_321.Pickup2', '0'), ('_321.Pickup3', '0'), ('_322.Pickup0', '0'), ('_322.Pickup1', '0'), ('_322.Pickup2', '0'), ('_322.Pickup3', '0'), ('_321.TimeDelay0', '50'), ('_321.TimeDelay1', '50'), ('_321.TimeDelay2', '50'), ('_321.TimeDelay3', '50'), ('_322.TimeDelay0', '50'), ('_322.TimeDelay1', '50'), ('_322.TimeDelay2', '50'), ('_322.TimeDelay3', '50'), ('_321.OverUnder0', '0'), ('_321.OverUnder1', '0'), ('_321.OverUnder2', '0'), ('_321.OverUnder3', '0'), ('_322.OverUnder0', '0'), ('_322.OverUnder1', '0'), ('_322.OverUnder2', '0'), ('_322.OverUnder3', '0'), ('_321.Direction0', '0'), ('_321.Direction1', '0'), ('_321.Direction2', '0'), ('_321.Direction3', '0'), ('_322.Direction0', '0'), ('_322.Direction1', '0'), ('_322.Direction2', '0'), ('_322.Direction3', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_50View', 'protection', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_50View', '50View', 'GroupBox', 0, '50 Instantaneous Overcurrent', -1, 'M'),
+    ('_50View', '50View.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_50View', '50View.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_50View', '50View.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_50View', '50View.Source', 'ComboBox', 4, 'Source', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_50View________1:Mode', 3, '_501.Mode#', '10700000,20700000,30700000,40700000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_50View________2:Mode', 3, '_502.Mode#', '10700100,20700100,30700100,40700100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_50View________3:Mode', 3, '_503.Mode#', '10700200,20700200,30700200,40700200', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_50View________4:Mode', 3, '_504.Mode#', '10700300,20700300,30700300,40700300', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_50View________5:Mode', 3, '_505.Mode#', '10700400,20700400,30700400,40700400', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_50View________6:Mode', 3, '_506.Mode#', '10700500,20700500,30700500,40700500', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_50View________1:Pickup', 3, '_501.Pickup#', '10700002,20700002,30700002,40700002', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________2:Pickup', 3, '_502.Pickup#', '10700102,20700102,30700102,40700102', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________3:Pickup', 3, '_503.Pickup#', '10700202,20700202,30700202,40700202', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________4:Pickup', 3, '_504.Pickup#', '10700302,20700302,30700302,40700302', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________5:Pickup', 3, '_505.Pickup#', '10700402,20700402,30700402,40700402', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________6:Pickup', 3, '_506.Pickup#', '10700502,20700502,30700502,40700502', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________1:TimeDelay', 3, '_501.TimeDelay#', '10700003,20700003,30700003,40700003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________2:TimeDelay', 3, '_502.TimeDelay#', '10700103,20700103,30700103,40700103', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________3:TimeDelay', 3, '_503.TimeDelay#', '10700203,20700203,30700203,40700203', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________4:TimeDelay', 3, '_504.TimeDelay#', '10700303,20700303,30700303,40700303', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________5:TimeDelay', 3, '_505.TimeDelay#', '10700403,20700403,30700403,40700403', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________6:TimeDelay', 3, '_506.TimeDelay#', '10700503,20700503,30700503,40700503', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________1:Source', 3, '_501.Source#', '10700005,20700005,30700005,40700005', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_50View________2:Source', 3, '_502.Source#', '10700105,20700105,30700105,40700105', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_50View________3:Source', 3, '_503.Source#', '10700205,20700205,30700205,40700205', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_50View________4:Source', 3, '_504.Source#', '10700305,20700305,30700305,40700305', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_50View________5:Source', 3, '_505.Source#', '10700405,20700405,30700405,40700405', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_50View________6:Source', 3, '_506.Source#', '10700505,20700505,30700505,40700505', 'List', 'Source', 1, 6, 'SourceList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_501.Mode0', '0'), ('_501.Mode1', '0'), ('_501.Mode2', '0'), ('_501.Mode3', '0'), ('_502.Mode0', '0'), ('_502.Mode1', '0'), ('_502.Mode2', '0'), ('_502.Mode3', '0'), ('_503.Mode0', '0'), ('_503.Mode1', '0'), ('_503.Mode2', '0'), ('_503.Mode3', '0'), ('_504.Mode0', '0'), ('_504.Mode1', '0'), ('_504.Mode2', '0'), ('_504.Mode3', '0'), ('_505.Mode0', '0'), ('_505.Mode1', '0'), ('_505.Mode2', '0'), ('_505.Mode3', '0'), ('_506.Mode0', '0'), ('_506.Mode1', '0'), ('_506.Mode2', '0'), ('_506.Mode3', '0'), ('_501.Pickup0', '0'), ('_501.Pickup1', '0'), ('_501.Pickup2', '0'), ('_501.Pickup3', '0'), ('_502.Pickup0', '0'), ('_502.Pickup1', '0'), ('_502.Pickup2', '0'), ('_502.Pickup3', '0'), ('_503.Pickup0', '0'), ('_503.Pickup1', '0'), ('_503.Pickup2', '0'), ('_503.Pickup3', '0'), ('_504.Pickup0', '0'), ('_504.Pickup1', '0'), ('_504.Pickup2', '0'), ('_504.Pickup3', '0'), ('_505.Pickup0', '0'), ('_505.Pickup1', '0'), ('_505.Pickup2', '0'), ('_505.Pickup3', '0'), ('_506.Pickup0', '0'), ('_506.Pickup1', '0'), ('_506.Pickup2', '0'), ('_506.Pickup3', '0'), ('_501.TimeDelay0', '50'), ('_501.TimeDelay1', '50'), ('_501.TimeDelay2', '50'), ('_501.TimeDelay3', '50'), ('_502.TimeDelay0', '50'), ('_502.TimeDelay1', '50'), ('_502.TimeDelay2', '50'), ('_502.TimeDelay3', '50'), ('_503.TimeDelay0', '50'), ('_503.TimeDelay1', '50'), ('_503.TimeDelay2', '50'), ('_503.TimeDelay3', '50'), ('_504.TimeDelay0', '50'), ('_504.TimeDelay1', '50'), ('_504.TimeDelay2', '50'), ('_504.TimeDelay3', '50'), ('_505.TimeDelay0', '50'), ('_505.TimeDelay1', '50'), ('_505.TimeDelay2', '50'), ('_505.TimeDelay3', '50'), ('_506.TimeDelay0', '50'), ('_506.TimeDelay1', '50'), ('_506.TimeDelay2', '50'), ('_506.TimeDelay3', '50'), ('_501.Source0', '0'), ('_501.Source1', '0'), ('_501.Source2', '0'), ('_501.Source3', '0'), ('_502.Source0', '0'), ('_502.Source1', '0'), ('_502.Source2', '0'), ('_502.Source3', '0'), ('_503.Source0', '0'), ('_503.Source1', '0'), ('_503.Source2', '0'), ('_503.Source3', '0'), ('_504.Source0', '0'), ('_504.Source1', '0'), ('_504.Source2', '0'), ('_504.Source3', '0'), ('_505.Source0', '0'), ('_505.Source1', '0'), ('_505.Source2', '0'), ('_505.Source3', '0'), ('_506.Source0', '0'), ('_506.Source1', '0'), ('_506.Source2', '0'), ('_506.Source3', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_51View', 'protection', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_51View', '51View', 'GroupBox', 0, '51 Inverse Time Overcurrent', -1, 'M'),
+    ('_51View', '51View.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_51View', '51View.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_51View', '51View.Curve', 'ComboBox', 3, 'Curve', -1, 'M'),
+    ('_51View', '51View.TimeDial', 'NumericTextBox', 4, 'Time Dial', -1, 'M'),
+    ('_51View', '51View.Source', 'ComboBox', 5, 'Source', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_51View________1:Mode', 3, '_511.Mode#', '10800000,20800000,30800000,40800000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_51View________2:Mode', 3, '_512.Mode#', '10800100,20800100,30800100,40800100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_51View________3:Mode', 3, '_513.Mode#', '10800200,20800200,30800200,40800200', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_51View________4:Mode', 3, '_514.Mode#', '10800300,20800300,30800300,40800300', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_51View________5:Mode', 3, '_515.Mode#', '10800400,20800400,30800400,40800400', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_51View________6:Mode', 3, '_516.Mode#', '10800500,20800500,30800500,40800500', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_51View________7:Mode', 3, '_517.Mode#', '10800600,20800600,30800600,40800600', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_51View________1:Pickup', 3, '_511.Pickup#', '10800002,20800002,30800002,40800002', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________2:Pickup', 3, '_512.Pickup#', '10800102,20800102,30800102,40800102', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________3:Pickup', 3, '_513.Pickup#', '10800202,20800202,30800202,40800202', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________4:Pickup', 3, '_514.Pickup#', '10800302,20800302,30800302,40800302', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________5:Pickup', 3, '_515.Pickup#', '10800402,20800402,30800402,40800402', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________6:Pickup', 3, '_516.Pickup#', '10800502,20800502,30800502,40800502', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________7:Pickup', 3, '_517.Pickup#', '10800602,20800602,30800602,40800602', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________1:Curve', 3, '_511.Curve#', '10800004,20800004,30800004,40800004', 'List', 'Curve', 1, 6, 'CurveList', 1),
+    ('_51View________2:Curve', 3, '_512.Curve#', '10800104,20800104,30800104,40800104', 'List', 'Curve', 1, 6, 'CurveList', 1),
+    ('_51View________3:Curve', 3, '_513.Curve#', '10800204,20800204,30800204,40800204', 'List', 'Curve', 1, 6, 'CurveList', 1),
+    ('_51View________4:Curve', 3, '_514.Curve#', '10800304,20800304,30800304,40800304', 'List', 'Curve', 1, 6, 'CurveList', 1),
+    ('_51View________5:Curve', 3, '_515.Curve#', '10800404,20800404,30800404,40800404', 'List', 'Curve', 1, 6, 'CurveList', 1),
+    ('_51View________6:Curve', 3, '_516.Curve#', '10800504,20800504,30800504,40800504', 'List', 'Curve', 1, 6, 'CurveList', 1),
+    ('_51View________7:Curve', 3, '_517.Curve#', '10800604,20800604,30800604,40800604', 'List', 'Curve', 1, 6, 'CurveList', 1),
+    ('_51View________1:TimeDial', 3, '_511.TimeDial#', '10800003,20800003,30800003,40800003', 'TimeDial', 'Time Dial', 1, 6, '', 1),
+    ('_51View________2:TimeDial', 3, '_512.TimeDial#', '10800103,20800103,30800103,40800103', 'TimeDial', 'Time Dial', 1, 6, '', 1),
+    ('_51View________3:TimeDial', 3, '_513.TimeDial#', '10800203,20800203,30800203,40800203', 'TimeDial', 'Time Dial', 1, 6, '', 1),
+    ('_51View________4:TimeDial', 3, '_514.TimeDial#', '10800303,20800303,30800303,40800303', 'TimeDial', 'Time Dial', 1, 6, '', 1),
+    ('_51View________5:TimeDial', 3, '_515.TimeDial#', '10800403,20800403,30800403,40800403', 'TimeDial', 'Time Dial', 1, 6, '', 1),
+    ('_51View________6:TimeDial', 3, '_516.TimeDial#', '10800503,20800503,30800503,40800503', 'TimeDial', 'Time Dial', 1, 6, '', 1),
+    ('_51View________7:TimeDial', 3, '_517.TimeDial#', '10800603,20800603,30800603,40800603', 'TimeDial', 'Time Dial', 1, 6, '', 1),
+    ('_51View________1:Source', 3, '_511.Source#', '10800005,20800005,30800005,40800005', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_51View________2:Source', 3, '_512.Source#', '10800105,20800105,30800105,40800105', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_51View________3:Source', 3, '_513.Source#', '10800205,20800205,30800205,40800205', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_51View________4:Source', 3, '_514.Source#', '10800305,20800305,30800305,40800305', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_51View________5:Source', 3, '_515.Source#', '10800405,20800405,30800405,40800405', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_51View________6:Source', 3, '_516.Source#', '10800505,20800505,30800505,40800505', 'List', 'Source', 1, 6, 'SourceList', 1),
+    ('_51View________7:Source', 3, '_517.Source#', '10800605,20800605,30800605,40800605', 'List', 'Source', 1, 6, 'SourceList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_511.Mode0', '0'), ('_511.Mode1', '0'), ('_511.Mode2', '0'), ('_511.Mode3', '0'), ('_512.Mode0', '0'), ('_512.Mode1', '0'), ('_512.Mode2', '0'), ('_512.Mode3', '0'), ('_513.Mode0', '0'), ('_513.Mode1', '0'), ('_513.Mode2', '0'), ('_513.Mode3', '0'), ('_514.Mode0', '0'), ('_514.Mode1', '0'), ('_514.Mode2', '0'), ('_514.Mode3', '0'), ('_515.Mode0', '0'), ('_515.Mode1', '0'), ('_515.Mode2', '0'), ('_515.Mode3', '0'), ('_516.Mode0', '0'), ('_516.Mode1', '0'), ('_516.Mode2', '0'), ('_516.Mode3', '0'), ('_517.Mode0', '0'), ('_517.Mode1', '0'), ('_517.Mode2', '0'), ('_517.Mode3', '0'), ('_511.Pickup0', '0'), ('_511.Pickup1', '0'), ('_511.Pickup2', '0'), ('_511.Pickup3', '0'), ('_512.Pickup0', '0'), ('_512.Pickup1', '0'), ('_512.Pickup2', '0'), ('_512.Pickup3', '0'), ('_513.Pickup0', '0'), ('_513.Pickup1', '0'), ('_513.Pickup2', '0'), ('_513.Pickup3', '0'), ('_514.Pickup0', '0'), ('_514.Pickup1', '0'), ('_514.Pickup2', '0'), ('_514.Pickup3', '0'), ('_515.Pickup0', '0'), ('_515.Pickup1', '0'), ('_515.Pickup2', '0'), ('_515.Pickup3', '0'), ('_516.Pickup0', '0'), ('_516.Pickup1', '0'), ('_516.Pickup2', '0'), ('_516.Pickup3', '0'), ('_517.Pickup0', '0'), ('_517.Pickup1', '0'), ('_517.Pickup2', '0'), ('_517.Pickup3', '0'), ('_511.Curve0', '0'), ('_511.Curve1', '0'), ('_511.Curve2', '0'), ('_511.Curve3', '0'), ('_512.Curve0', '0'), ('_512.Curve1', '0'), ('_512.Curve2', '0'), ('_512.Curve3', '0'), ('_513.Curve0', '0'), ('_513.Curve1', '0'), ('_513.Curve2', '0'), ('_513.Curve3', '0'), ('_514.Curve0', '0'), ('_514.Curve1', '0'), ('_514.Curve2', '0'), ('_514.Curve3', '0'), ('_515.Curve0', '0'), ('_515.Curve1', '0'), ('_515.Curve2', '0'), ('_515.Curve3', '0'), ('_516.Curve0', '0'), ('_516.Curve1', '0'), ('_516.Curve2', '0'), ('_516.Curve3', '0'), ('_517.Curve0', '0'), ('_517.Curve1', '0'), ('_517.Curve2', '0'), ('_517.Curve3', '0'), ('_511.TimeDial0', '1'), ('_511.TimeDial1', '1'), ('_511.TimeDial2', '1'), ('_511.TimeDial3', '1'), ('_512.TimeDial0', '1'), ('_512.TimeDial1', '1'), ('_512.TimeDial2', '1'), ('_512.TimeDial3', '1'), ('_513.TimeDial0', '1'), ('_513.TimeDial1', '1'), ('_513.TimeDial2', '1'), ('_513.TimeDial3', '1'), ('_514.TimeDial0', '1'), ('_514.TimeDial1', '1'), ('_514.TimeDial2', '1'), ('_514.TimeDial3', '1'), ('_515.TimeDial0', '1'), ('_515.TimeDial1', '1'), ('_515.TimeDial2', '1'), ('_515.TimeDial3', '1'), ('_516.TimeDial0', '1'), ('_516.TimeDial1', '1'), ('_516.TimeDial2', '1'), ('_516.TimeDial3', '1'), ('_517.TimeDial0', '1'), ('_517.TimeDial1', '1'), ('_517.TimeDial2', '1'), ('_517.TimeDial3', '1'), ('_511.Source0', '0'), ('_511.Source1', '0'), ('_511.Source2', '0'), ('_511.Source3', '0'), ('_512.Source0', '0'), ('_512.Source1', '0'), ('_512.Source2', '0'), ('_512.Source3', '0'), ('_513.Source0', '0'), ('_513.Source1', '0'), ('_513.Source2', '0'), ('_513.Source3', '0'), ('_514.Source0', '0'), ('_514.Source1', '0'), ('_514.Source2', '0'), ('_514.Source3', '0'), ('_515.Source0', '0'), ('_515.Source1', '0'), ('_515.Source2', '0'), ('_515.Source3', '0'), ('_516.Source0', '0'), ('_516.Source1', '0'), ('_516.Source2', '0'), ('_516.Source3', '0'), ('_517.Source0', '0'), ('_517.Source1', '0'), ('_517.Source2', '0'), ('_517.Source3', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59View', 'protection', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_59View', '59View', 'GroupBox', 0, '59 Phase Overvoltage', -1, 'M'),
+    ('_59View', '59View.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_59View', '59View.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_59View', '59View.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59View________P1:Mode', 3, '_59P1.Mode#', '10500000,20500000,30500000,40500000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_59View________P2:Mode', 3, '_59P2.Mode#', '10500100,20500100,30500100,40500100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_59View________P3:Mode', 3, '_59P3.Mode#', '10500200,20500200,30500200,40500200', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_59View________P4:Mode', 3, '_59P4.Mode#', '10500300,20500300,30500300,40500300', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_59View________P1:Pickup', 3, '_59P1.Pickup#', '10500002,20500002,30500002,40500002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________P2:Pickup', 3, '_59P2.Pickup#', '10500102,20500102,30500102,40500102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________P3:Pickup', 3, '_59P3.Pickup#', '10500202,20500202,30500202,40500202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________P4:Pickup', 3, '_59P4.Pickup#', '10500302,20500302,30500302,40500302', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________P1:TimeDelay', 3, '_59P1.TimeDelay#', '10500003,20500003,30500003,40500003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59View________P2:TimeDelay', 3, '_59P2.TimeDelay#', '10500103,20500103,30500103,40500103', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59View________P3:TimeDelay', 3, '_59P3.TimeDelay#', '10500203,20500203,30500203,40500203', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59View________P4:TimeDelay', 3, '_59P4.TimeDelay#', '10500303,20500303,30500303,40500303', 'Time', 'Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_59P1.Mode0', '0'), ('_59P1.Mode1', '0'), ('_59P1.Mode2', '0'), ('_59P1.Mode3', '0'), ('_59P2.Mode0', '0'), ('_59P2.Mode1', '0'), ('_59P2.Mode2', '0'), ('_59P2.Mode3', '0'), ('_59P3.Mode0', '0'), ('_59P3.Mode1', '0'), ('_59P3.Mode2', '0'), ('_59P3.Mode3', '0'), ('_59P4.Mode0', '0'), ('_59P4.Mode1', '0'), ('_59P4.Mode2', '0'), ('_59P4.Mode3', '0'), ('_59P1.Pickup0', '0'), ('_59P1.Pickup1', '0'), ('_59P1.Pickup2', '0'), ('_59P1.Pickup3', '0'), ('_59P2.Pickup0', '0'), ('_59P2.Pickup1', '0'), ('_59P2.Pickup2', '0'), ('_59P2.Pickup3', '0'), ('_59P3.Pickup0', '0'), ('_59P3.Pickup1', '0'), ('_59P3.Pickup2', '0'), ('_59P3.Pickup3', '0'), ('_59P4.Pickup0', '0'), ('_59P4.Pickup1', '0'), ('_59P4.Pickup2', '0'), ('_59P4.Pickup3', '0'), ('_59P1.TimeDelay0', '50'), ('_59P1.TimeDelay1', '50'), ('_59P1.TimeDelay2', '50'), ('_59P1.TimeDelay3', '50'), ('_59P2.TimeDelay0', '50'), ('_59P2.TimeDelay1', '50'), ('_59P2.TimeDelay2', '50'), ('_59P2.TimeDelay3', '50'), ('_59P3.TimeDelay0', '50'), ('_59P3.TimeDelay1', '50'), ('_59P3.TimeDelay2', '50'), ('_59P3.TimeDelay3', '50'), ('_59P4.TimeDelay0', '50'), ('_59P4.TimeDelay1', '50'), ('_59P4.TimeDelay2', '50'), ('_59P4.TimeDelay3', '50');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59XView', 'protection', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_59XView', '59XView', 'GroupBox', 0, '59X Auxiliary Overvoltage', -1, 'M'),
+    ('_59XView', '59XView.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_59XView', '59XView.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_59XView', '59XView.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59XView_______X1:Mode', 3, '_59XX1.Mode#', '10900000,20900000,30900000,40900000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_59XView_______X2:Mode', 3, '_59XX2.Mode#', '10900100,20900100,30900100,40900100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_59XView_______X3:Mode', 3, '_59XX3.Mode#', '10900200,20900200,30900200,40900200', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_59XView_______X4:Mode', 3, '_59XX4.Mode#', '10900300,20900300,30900300,40900300', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_59XView_______X1:Pickup', 3, '_59XX1.Pickup#', '10900002,20900002,30900002,40900002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59XView_______X2:Pickup', 3, '_59XX2.Pickup#', '10900102,20900102,30900102,40900102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59XView_______X3:Pickup', 3, '_59XX3.Pickup#', '10900202,20900202,30900202,40900202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59XView_______X4:Pickup', 3, '_59XX4.Pickup#', '10900302,20900302,30900302,40900302', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59XView_______X1:TimeDelay', 3, '_59XX1.TimeDelay#', '10900003,20900003,30900003,40900003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59XView_______X2:TimeDelay', 3, '_59XX2.TimeDelay#', '10900103,20900103,30900103,40900103', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59XView_______X3:TimeDelay', 3, '_59XX3.TimeDelay#', '10900203,20900203,30900203,40900203', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59XView_______X4:TimeDelay', 3, '_59XX4.TimeDelay#', '10900303,20900303,30900303,40900303', 'Time', 'Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_59XX1.Mode0', '0'), ('_59XX1.Mode1', '0'), ('_59XX1.Mode2', '0'), ('_59XX1.Mode3', '0'), ('_59XX2.Mode0', '0'), ('_59XX2.Mode1', '0'), ('_59XX2.Mode2', '0'), ('_59XX2.Mode3', '0'), ('_59XX3.Mode0', '0'), ('_59XX3.Mode1', '0'), ('_59XX3.Mode2', '0'), ('_59XX3.Mode3', '0'), ('_59XX4.Mode0', '0'), ('_59XX4.Mode1', '0'), ('_59XX4.Mode2', '0'), ('_59XX4.Mode3', '0'), ('_59XX1.Pickup0', '0'), ('_59XX1.Pickup1', '0'), ('_59XX1.Pickup2', '0'), ('_59XX1.Pickup3', '0'), ('_59XX2.Pickup0', '0'), ('_59XX2.Pickup1', '0'), ('_59XX2.Pickup2', '0'), ('_59XX2.Pickup3', '0'), ('_59XX3.Pickup0', '0'), ('_59XX3.Pickup1', '0'), ('_59XX3.Pickup2', '0'), ('_59XX3.Pickup3', '0'), ('_59XX4.Pickup0', '0'), ('_59XX4.Pickup1', '0'), ('_59XX4.Pickup2', '0'), ('_59XX4.Pickup3', '0'), ('_59XX1.TimeDelay0', '50'), ('_59XX1.TimeDelay1', '50'), ('_59XX1.TimeDelay2', '50'), ('_59XX1.TimeDelay3', '50'), ('_59XX2.TimeDelay0', '50'), ('_59XX2.TimeDelay1', '50'), ('_59XX2.TimeDelay2', '50'), ('_59XX2.TimeDelay3', '50'), ('_59XX3.TimeDelay0', '50'), ('_59XX3.TimeDelay1', '50'), ('_59XX3.TimeDelay2', '50'), ('_59XX3.TimeDelay3', '50'), ('_59XX4.TimeDelay0', '50'), ('_59XX4.TimeDelay1', '50'), ('_59XX4.TimeDelay2', '50'), ('_59XX4.TimeDelay3', '50');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_81View', 'protection', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_81View', '81View', 'GroupBox', 0, '81 Frequency', -1, 'M'),
+    ('_81View', '81View.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_81View', '81View.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_81View', '81View.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_81View', '81View.InhibitVoltage', 'NumericTextBox', 4, 'Inhibit Voltage', -1, 'M'),
+    ('_81View', '81View.Source', 'ComboBox', 5, 'Source', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_81View________1:Mode', 3, '_811.Mode#', '11000000,21000000,31000000,41000000', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________2:Mode', 3, '_812.Mode#', '11000100,21000100,31000100,41000100', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________3:Mode', 3, '_813.Mode#', '11000200,21000200,31000200,41000200', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________4:Mode', 3, '_814.Mode#', '11000300,21000300,31000300,41000300', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________5:Mode', 3, '_815.Mode#', '11000400,21000400,31000400,41000400', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________6:Mode', 3, '_816.Mode#', '11000500,21000500,31000500,41000500', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________7:Mode', 3, '_817.Mode#', '11000600,21000600,31000600,41000600', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________8:Mode', 3, '_818.Mode#', '11000700,21000700,31000700,41000700', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________1:Pickup', 3, '_811.Pickup#', '11000002,21000002,31000002,41000002', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________2:Pickup', 3, '_812.Pickup#', '11000102,21000102,31000102,41000102', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________3:Pickup', 3, '_813.Pickup#', '11000202,21000202,31000202,41000202', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________4:Pickup', 3, '_814.Pickup#', '11000302,21000302,31000302,41000302', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________5:Pickup', 3, '_815.Pickup#', '11000402,21000402,31000402,41000402', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________6:Pickup', 3, '_816.Pickup#', '11000502,21000502,31000502,41000502', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________7:Pickup', 3, '_817.Pickup#', '11000602,21000602,31000602,41000602', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________8:Pickup', 3, '_818.Pickup#', '11000702,21000702,31000702,41000702', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________1:TimeDelay', 3, '_811.TimeDelay#', '11000003,21000003,31000003,41000003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________2:TimeDelay', 3, '_812.TimeDelay#', '11000103,21000103,31000103,41000103', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________3:TimeDelay', 3, '_813.TimeDelay#', '11000203,21000203,31000203,41000203', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________4:TimeDelay', 3, '_814.TimeDelay#', '11000303,21000303,31000303,41000303', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________5:TimeDelay', 3, '_815.TimeDelay#', '11000403,21000403,31000403,41000403', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________6:TimeDelay', 3, '_816.TimeDelay#', '11000503,21000503,31000503,41000503', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________7:TimeDelay', 3, '_817.TimeDelay#', '11000603,21000603,31000603,41000603', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________8:TimeDelay', 3, '_818.TimeDelay#', '11000703,21000703,31000703,41000703', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________1:InhibitVoltage', 3, '_811.InhibitVoltage#', '11000004,21000004,31000004,41000004', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________2:InhibitVoltage', 3, '_812.InhibitVoltage#', '11000104,21000104,31000104,41000104', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________3:InhibitVoltage', 3, '_813.InhibitVoltage#', '11000204,21000204,31000204,41000204', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________4:InhibitVoltage', 3, '_814.InhibitVoltage#', '11000304,21000304,31000304,41000304', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________5:InhibitVoltage', 3, '_815.InhibitVoltage#', '11000404,21000404,31000404,41000404', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________6:InhibitVoltage', 3, '_816.InhibitVoltage#', '11000504,21000504,31000504,41000504', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________7:InhibitVoltage', 3, '_817.InhibitVoltage#', '11000604,21000604,31000604,41000604', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________8:InhibitVoltage', 3, '_818.InhibitVoltage#', '11000704,21000704,31000704,41000704', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________1:Source', 3, '_811.Source#', '11000005,21000005,31000005,41000005', 'List', 'Source', 1, 6, 'VSourceList', 1),
+    ('_81View________2:Source', 3, '_812.Source#', '11000105,21000105,31000105,41000105', 'List', 'Source', 1, 6, 'VSourceList', 1),
+    ('_81View________3:Source', 3, '_813.Source#', '11000205,21000205,31000205,41000205', 'List', 'Source', 1, 6, 'VSourceList', 1),
+    ('_81View________4:Source', 3, '_814.Source#', '11000305,21000305,31000305,41000305', 'List', 'Source', 1, 6, 'VSourceList', 1),
+    ('_81View________5:Source', 3, '_815.Source#', '11000405,21000405,31000405,41000405', 'List', 'Source', 1, 6, 'VSourceList', 1),
+    ('_81View________6:Source', 3, '_816.Source#', '11000505,21000505,31000505,41000505', 'List', 'Source', 1, 6, 'VSourceList', 1),
+    ('_81View________7:Source', 3, '_817.Source#', '11000605,21000605,31000605,41000605', 'List', 'Source', 1, 6, 'VSourceList', 1),
+    ('_81View________8:Source', 3, '_818.Source#', '11000705,21000705,31000705,41000705', 'List', 'Source', 1, 6, 'VSourceList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_811.Mode0', '0'), ('_811.Mode1', '0'), ('_811.Mode2', '0'), ('_811.Mode3', '0'), ('_812.Mode0', '0'), ('_812.Mode1', '0'), ('_812.Mode2', '0'), ('_812.Mode3', '0'), ('_813.Mode0', '0'), ('_813.Mode1', '0'), ('_813.Mode2', '0'), ('_813.Mode3', '0'), ('_814.Mode0', '0'), ('_814.Mode1', '0'), ('_814.Mode2', '0'), ('_814.Mode3', '0'), ('_815.Mode0', '0'), ('_815.Mode1', '0'), ('_815.Mode2', '0'), ('_815.Mode3', '0'), ('_816.Mode0', '0'), ('_816.Mode1', '0'), ('_816.Mode2', '0'), ('_816.Mode3', '0'), ('_817.Mode0', '0'), ('_817.Mode1', '0'), ('_817.Mode2', '0'), ('_817.Mode3', '0'), ('_818.Mode0', '0'), ('_818.Mode1', '0'), ('_818.Mode2', '0'), ('_818.Mode3', '0'), ('_811.Pickup0', '60'), ('_811.Pickup1', '60'), ('_811.Pickup2', '60'), ('_811.Pickup3', '60'), ('_812.Pickup0', '60'), ('_812.Pickup1', '60'), ('_812.Pickup2', '60'), ('_812.Pickup3', '60'), ('_813.Pickup0', '60'), ('_813.Pickup1', '60'), ('_813.Pickup2', '60'), ('_813.Pickup3', '60'), ('_814.Pickup0', '60'), ('_814.Pickup1', '60'), ('_814.Pickup2', '60'), ('_814.Pickup3', '60'), ('_815.Pickup0', '60'), ('_815.Pickup1', '60'), ('_815.Pickup2', '60'), ('_815.Pickup3', '60'), ('_816.Pickup0', '60'), ('_816.Pickup1', '60'), ('_816.Pickup2', '60'), ('_816.Pickup3', '60'), ('_817.Pickup0', '60'), ('_817.Pickup1', '60'), ('_817.Pickup2', '60'), ('_817.Pickup3', '60'), ('_818.Pickup0', '60'), ('_818.Pickup1', '60'), ('_818.Pickup2', '60'), ('_818.Pickup3', '60'), ('_811.TimeDelay0', '50'), ('_811.TimeDelay1', '50'), ('_811.TimeDelay2', '50'), ('_811.TimeDelay3', '50'), ('_812.TimeDelay0', '50'), ('_812.TimeDelay1', '50'), ('_812.TimeDelay2', '50'), ('_812.TimeDelay3', '50'), ('_813.TimeDelay0', '50'), ('_813.TimeDelay1', '50'), ('_813.TimeDelay2', '50'), ('_813.TimeDelay3', '50'), ('_814.TimeDelay0', '50'), ('_814.TimeDelay1', '50'), ('_814.TimeDelay2', '50'), ('_814.TimeDelay3', '50'), ('_815.TimeDelay0', '50'), ('_815.TimeDelay1', '50'), ('_815.TimeDelay2', '50'), ('_815.TimeDelay3', '50'), ('_816.TimeDelay0', '50'), ('_816.TimeDelay1', '50'), ('_816.TimeDelay2', '50'), ('_816.TimeDelay3', '50'), ('_817.TimeDelay0', '50'), ('_817.TimeDelay1', '50'), ('_817.TimeDelay2', '50'), ('_817.TimeDelay3', '50'), ('_818.TimeDelay0', '50'), ('_818.TimeDelay1', '50'), ('_818.TimeDelay2', '50'), ('_818.TimeDelay3', '50'), ('_811.InhibitVoltage0', '0'), ('_811.InhibitVoltage1', '0'), ('_811.InhibitVoltage2', '0'), ('_811.InhibitVoltage3', '0'), ('_812.InhibitVoltage0', '0'), ('_812.InhibitVoltage1', '0'), ('_812.InhibitVoltage2', '0'), ('_812.InhibitVoltage3', '0'), ('_813.InhibitVoltage0', '0'), ('_813.InhibitVoltage1', '0'), ('_813.InhibitVoltage2', '0'), ('_813.InhibitVoltage3', '0'), ('_814.InhibitVoltage0', '0'), ('_814.InhibitVoltage1', '0'), ('_814.InhibitVoltage2', '0'), ('_814.InhibitVoltage3', '0'), ('_815.InhibitVoltage0', '0'), ('_815.InhibitVoltage1', '0'), ('_815.InhibitVoltage2', '0'), ('_815.InhibitVoltage3', '0'), ('_816.InhibitVoltage0', '0'), ('_816.InhibitVoltage1', '0'), ('_816.InhibitVoltage2', '0'), ('_816.InhibitVoltage3', '0'), ('_817.InhibitVoltage0', '0'), ('_817.InhibitVoltage1', '0'), ('_817.InhibitVoltage2', '0'), ('_817.InhibitVoltage3', '0'), ('_818.InhibitVoltage0', '0'), ('_818.InhibitVoltage1', '0'), ('_818.InhibitVoltage2', '0'), ('_818.InhibitVoltage3', '0'), ('_811.Source0', '0'), ('_811.Source1', '0'), ('_811.Source2', '0'), ('_811.Source3', '0'), ('_812.Source0', '0'), ('_812.Source1', '0'), ('_812.Source2', '0'), ('_812.Source3', '0'), ('_813.Source0', '0'), ('_813.Source1', '0'), ('_813.Source2', '0'), ('_813.Source3', '0'), ('_814.Source0', '0'), ('_814.Source1', '0'), ('_814.Source2', '0'), ('_814.Source3', '0'), ('_815.Source0', '0'), ('_815.Source1', '0'), ('_815.Source2', '0'), ('_815.Source3', '0'), ('_816.Source0', '0'), ('_816.Source1', '0'), ('_816.Source2', '0'), ('_816.Source3', '0'), ('_817.Source0', '0'), ('_817.Source1', '0'), ('_817.Source2', '0'), ('_817.Source3', '0'), ('_818.Source0', '0'), ('_818.Source1', '0'), ('_818.Source2', '0'), ('_818.Source3', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_62View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_62View', 'Timers', 'GroupBox', 0, '62 Logic Timers', -1, 'M'),
+    ('_62View', 'Timers.62_1TimerMode', 'ComboBox', 1, '62-1 Mode', -1, 'M'),
+    ('_62View', 'Timers.62_1TimerTimer1', 'NumericTextBox', 2, '62-1 T1', -1, 'M'),
+    ('_62View', 'Timers.62_1TimerTimer2', 'NumericTextBox', 3, '62-1 T2', -1, 'M'),
+    ('_62View', 'Timers.62_2TimerMode', 'ComboBox', 4, '62-2 Mode', -1, 'M'),
+    ('_62View', 'Timers.62_2TimerTimer1', 'NumericTextBox', 5, '62-2 T1', -1, 'M'),
+    ('_62View', 'Timers.62_2TimerTimer2', 'NumericTextBox', 6, '62-2 T2', -1, 'M'),
+    ('_62View', 'Timers.62_3TimerMode', 'ComboBox', 7, '62-3 Mode', -1, 'M'),
+    ('_62View', 'Timers.62_3TimerTimer1', 'NumericTextBox', 8, '62-3 T1', -1, 'M'),
+    ('_62View', 'Timers.62_3TimerTimer2', 'NumericTextBox', 9, '62-3 T2', -1, 'M'),
+    ('_62View', 'Timers.62_4TimerMode', 'ComboBox', 10, '62-4 Mode', -1, 'M'),
+    ('_62View', 'Timers.62_4TimerTimer1', 'NumericTextBox', 11, '62-4 T1', -1, 'M'),
+    ('_62View', 'Timers.62_4TimerTimer2', 'NumericTextBox', 12, '62-4 T2', -1, 'M'),
+    ('_62View', 'Timers.62_5TimerMode', 'ComboBox', 13, '62-5 Mode', -1, 'M'),
+    ('_62View', 'Timers.62_5TimerTimer1', 'NumericTextBox', 14, '62-5 T1', -1, 'M'),
+    ('_62View', 'Timers.62_5TimerTimer2', 'NumericTextBox', 15, '62-5 T2', -1, 'M'),
+    ('_62View', 'Timers.62_6TimerMode', 'ComboBox', 16, '62-6 Mode', -1, 'M'),
+    ('_62View', 'Timers.62_6TimerTimer1', 'NumericTextBox', 17, '62-6 T1', -1, 'M'),
+    ('_62View', 'Timers.62_6TimerTimer2', 'NumericTextBox', 18, '62-6 T2', -1, 'M'),
+    ('_62View', 'Timers.62_7TimerMode', 'ComboBox', 19, '62-7 Mode', -1, 'M'),
+    ('_62View', 'Timers.62_7TimerTimer1', 'NumericTextBox', 20, '62-7 T1', -1, 'M'),
+    ('_62View', 'Timers.62_7TimerTimer2', 'NumericTextBox', 21, '62-7 T2', -1, 'M'),
+    ('_62View', 'Timers.62_8TimerMode', 'ComboBox', 22, '62-8 Mode', -1, 'M'),
+    ('_62View', 'Timers.62_8TimerTimer1', 'NumericTextBox', 23, '62-8 T1', -1, 'M'),
+    ('_62View', 'Timers.62_8TimerTimer2', 'NumericTextBox', 24, '62-8 T2', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_62View________:62_1TimerMode', 3, '_62_1.Mode#', '11100000,21100000,31100000,41100000', 'List', '62-1 Mode', 1, 6, 'TimerModeList', 1),
+    ('_62View________:62_1TimerTimer1', 3, '_62_1.T1#', '11100001,21100001,31100001,41100001', 'Time', '62-1 T1', 1, 6, '', 1),
+    ('_62View________:62_1TimerTimer2', 3, '_62_1.T2#', '11100002,21100002,31100002,41100002', 'Time', '62-1 T2', 1, 6, '', 1),
+    ('_62View________:62_2TimerMode', 3, '_62_2.Mode#', '11100100,21100100,31100100,41100100', 'List', '62-2 Mode', 1, 6, 'TimerModeList', 1),
+    ('_62View________:62_2TimerTimer1', 3, '_62_2.T1#', '11100101,21100101,31100101,41100101', 'Time', '62-2 T1', 1, 6, '', 1),
+    ('_62View________:62_2TimerTimer2', 3, '_62_2.T2#', '11100102,21100102,31100102,41100102', 'Time', '62-2 T2', 1, 6, '', 1),
+    ('_62View________:62_3TimerMode', 3, '_62_3.Mode#', '11100200,21100200,31100200,41100200', 'List', '62-3 Mode', 1, 6, 'TimerModeList', 1),
+    ('_62View________:62_3TimerTimer1', 3, '_62_3.T1#', '11100201,21100201,31100201,41100201', 'Time', '62-3 T1', 1, 6, '', 1),
+    ('_62View________:62_3TimerTimer2', 3, '_62_3.T2#', '11100202,21100202,31100202,41100202', 'Time', '62-3 T2', 1, 6, '', 1),
+    ('_62View________:62_4TimerMode', 3, '_62_4.Mode#', '11100300,21100300,31100300,41100300', 'List', '62-4 Mode', 1, 6, 'TimerModeList', 1),
+    ('_62View________:62_4TimerTimer1', 3, '_62_4.T1#', '11100301,21100301,31100301,41100301', 'Time', '62-4 T1', 1, 6, '', 1),
+    ('_62View________:62_4TimerTimer2', 3, '_62_4.T2#', '11100302,21100302,31100302,41100302', 'Time', '62-4 T2', 1, 6, '', 1),
+    ('_62View________:62_5TimerMode', 3, '_62_5.Mode#', '11100400,21100400,31100400,41100400', 'List', '62-5 Mode', 1, 6, 'TimerModeList', 1),
+    ('_62View________:62_5TimerTimer1', 3, '_62_5.T1#', '11100401,21100401,31100401,41100401', 'Time', '62-5 T1', 1, 6, '', 1),
+    ('_62View________:62_5TimerTimer2', 3, '_62_5.T2#', '11100402,21100402,31100402,41100402', 'Time', '62-5 T2', 1, 6, '', 1),
+    ('_62View________:62_6TimerMode', 3, '_62_6.Mode#', '11100500,21100500,31100500,41100500', 'List', '62-6 Mode', 1, 6, 'TimerModeList', 1),
+    ('_62View________:62_6TimerTimer1', 3, '_62_6.T1#', '11100501,21100501,31100501,41100501', 'Time', '62-6 T1', 1, 6, '', 1),
+    ('_62View________:62_6TimerTimer2', 3, '_62_6.T2#', '11100502,21100502,31100502,41100502', 'Time', '62-6 T2', 1, 6, '', 1),
+    ('_62View________:62_7TimerMode', 3, '_62_7.Mode#', '11100600,21100600,31100600,41100600', 'List', '62-7 Mode', 1, 6, 'TimerModeList', 1),
+    ('_62View________:62_7TimerTimer1', 3, '_62_7.T1#', '11100601,21100601,31100601,41100601', 'Time', '62-7 T1', 1, 6, '', 1),
+    ('_62View________:62_7TimerTimer2', 3, '_62_7.T2#', '11100602,21100602,31100602,41100602', 'Time', '62-7 T2', 1, 6, '', 1),
+    ('_62View________:62_8TimerMode', 3, '_62_8.Mode#', '11100700,21100700,31100700,41100700', 'List', '62-8 Mode', 1, 6, 'TimerModeList', 1),
+    ('_62View________:62_8TimerTimer1', 3, '_62_8.T1#', '11100701,21100701,31100701,41100701', 'Time', '62-8 T1', 1, 6, '', 1),
+    ('_62View________:62_8TimerTimer2', 3, '_62_8.T2#', '11100702,21100702,31100702,41100702', 'Time', '62-8 T2', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_62_1.Mode0', '0'), ('_62_1.Mode1', '0'), ('_62_1.Mode2', '0'), ('_62_1.Mode3', '0'), ('_62_1.T10', '0'), ('_62_1.T11', '0'), ('_62_1.T12', '0'), ('_62_1.T13', '0'), ('_62_1.T20', '0'), ('_62_1.T21', '0'), ('_62_1.T22', '0'), ('_62_1.T23', '0'), ('_62_2.Mode0', '0'), ('_62_2.Mode1', '0'), ('_62_2.Mode2', '0'), ('_62_2.Mode3', '0'), ('_62_2.T10', '0'), ('_62_2.T11', '0'), ('_62_2.T12', '0'), ('_62_2.T13', '0'), ('_62_2.T20', '0'), ('_62_2.T21', '0'), ('_62_2.T22', '0'), ('_62_2.T23', '0'), ('_62_3.Mode0', '0'), ('_62_3.Mode1', '0'), ('_62_3.Mode2', '0'), ('_62_3.Mode3', '0'), ('_62_3.T10', '0'), ('_62_3.T11', '0'), ('_62_3.T12', '0'), ('_62_3.T13', '0'), ('_62_3.T20', '0'), ('_62_3.T21', '0'), ('_62_3.T22', '0'), ('_62_3.T23', '0'), ('_62_4.Mode0', '0'), ('_62_4.Mode1', '0'), ('_62_4.Mode2', '0'), ('_62_4.Mode3', '0'), ('_62_4.T10', '0'), ('_62_4.T11', '0'), ('_62_4.T12', '0'), ('_62_4.T13', '0'), ('_62_4.T20', '0'), ('_62_4.T21', '0'), ('_62_4.T22', '0'), ('_62_4.T23', '0'), ('_62_5.Mode0', '0'), ('_62_5.Mode1', '0'), ('_62_5.Mode2', '0'), ('_62_5.Mode3', '0'), ('_62_5.T10', '0'), ('_62_5.T11', '0'), ('_62_5.T12', '0'), ('_62_5.T13', '0'), ('_62_5.T20', '0'), ('_62_5.T21', '0'), ('_62_5.T22', '0'), ('_62_5.T23', '0'), ('_62_6.Mode0', '0'), ('_62_6.Mode1', '0'), ('_62_6.Mode2', '0'), ('_62_6.Mode3', '0'), ('_62_6.T10', '0'), ('_62_6.T11', '0'), ('_62_6.T12', '0'), ('_62_6.T13', '0'), ('_62_6.T20', '0'), ('_62_6.T21', '0'), ('_62_6.T22', '0'), ('_62_6.T23', '0'), ('_62_7.Mode0', '0'), ('_62_7.Mode1', '0'), ('_62_7.Mode2', '0'), ('_62_7.Mode3', '0'), ('_62_7.T10', '0'), ('_62_7.T11', '0'), ('_62_7.T12', '0'), ('_62_7.T13', '0'), ('_62_7.T20', '0'), ('_62_7.T21', '0'), ('_62_7.T22', '0'), ('_62_7.T23', '0'), ('_62_8.Mode0', '0'), ('_62_8.Mode1', '0'), ('_62_8.Mode2', '0'), ('_62_8.Mode3', '0'), ('_62_8.T10', '0'), ('_62_8.T11', '0'), ('_62_8.T12', '0'), ('_62_8.T13', '0'), ('_62_8.T20', '0'), ('_62_8.T21', '0'), ('_62_8.T22', '0'), ('_62_8.T23', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_43SetupView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_43SetupView', 'Switches', 'GroupBox', 0, '43 Virtual Switches', -1, 'M'),
+    ('_43SetupView', 'Switches._43Mode', 'ComboBox', 1, '43 Mode', -1, 'M'),
+    ('_43SetupView', 'Switches._43NameLabel', 'TextBox', 2, '43 Name', -1, 'M'),
+    ('_43SetupView', 'Switches._43OnLabel', 'TextBox', 3, '43 On Label', -1, 'M'),
+    ('_43SetupView', 'Switches._43OffLabel', 'TextBox', 4, '43 Off Label', -1, 'M'),
+    ('_43SetupView', 'Switches._143Mode', 'ComboBox', 5, '143 Mode', -1, 'M'),
+    ('_43SetupView', 'Switches._143NameLabel', 'TextBox', 6, '143 Name', -1, 'M'),
+    ('_43SetupView', 'Switches._143OnLabel', 'TextBox', 7, '143 On Label', -1, 'M'),
+    ('_43SetupView', 'Switches._143OffLabel', 'TextBox', 8, '143 Off Label', -1, 'M'),
+    ('_43SetupView', 'Switches._243Mode', 'ComboBox', 9, '243 Mode', -1, 'M'),
+    ('_43SetupView', 'Switches._243NameLabel', 'TextBox', 10, '243 Name', -1, 'M'),
+    ('_43SetupView', 'Switches._243OnLabel', 'TextBox', 11, '243 On Label', -1, 'M'),
+    ('_43SetupView', 'Switches._243OffLabel', 'TextBox', 12, '243 Off Label', -1, 'M'),
+    ('_43SetupView', 'Switches._343Mode', 'ComboBox', 13, '343 Mode', -1, 'M'),
+    ('_43SetupView', 'Switches._343NameLabel', 'TextBox', 14, '343 Name', -1, 'M'),
+    ('_43SetupView', 'Switches._343OnLabel', 'TextBox', 15, '343 On Label', -1, 'M'),
+    ('_43SetupView', 'Switches._343OffLabel', 'TextBox', 16, '343 Off Label', -1, 'M'),
+    ('_43SetupView', 'Switches._443Mode', 'ComboBox', 17, '443 Mode', -1, 'M'),
+    ('_43SetupView', 'Switches._443NameLabel', 'TextBox', 18, '443 Name', -1, 'M'),
+    ('_43SetupView', 'Switches._443OnLabel', 'TextBox', 19, '443 On Label', -1, 'M'),
+    ('_43SetupView', 'Switches._443OffLabel', 'TextBox', 20, '443 Off Label', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_43SetupView___:_43Mode', 2, '_43.Mode', '1200000', 'List', '43 Mode', 1, 6, 'SwitchModeList', 1),
+    ('_43SetupView___:_43NameLabel', 2, '_43.NameLabel', '1200005', 'Text', '43 Name', 1, 6, '', 1),
+    ('_43SetupView___:_43OnLabel', 2, '_43.OnLabel', '1200006', 'Text', '43 On Label', 1, 6, '', 1),
+    ('_43SetupView___:_43OffLabel', 2, '_43.OffLabel', '1200007', 'Text', '43 Off Label', 1, 6, '', 1),
+    ('_43SetupView___:_143Mode', 2, '_143.Mode', '1200100', 'List', '143 Mode', 1, 6, 'SwitchModeList', 1),
+    ('_43SetupView___:_143NameLabel', 2, '_143.NameLabel', '1200105', 'Text', '143 Name', 1, 6, '', 1),
+    ('_43SetupView___:_143OnLabel', 2, '_143.OnLabel', '1200106', 'Text', '143 On Label', 1, 6, '', 1),
+    ('_43SetupView___:_143OffLabel', 2, '_143.OffLabel', '1200107', 'Text', '143 Off Label', 1, 6, '', 1),
+    ('_43SetupView___:_243Mode', 2, '_243.Mode', '1200200', 'List', '243 Mode', 1, 6, 'SwitchModeList', 1),
+    ('_43SetupView___:_243NameLabel', 2, '_243.NameLabel', '1200205', 'Text', '243 Name', 1, 6, '', 1),
+    ('_43SetupView___:_243OnLabel', 2, '_243.OnLabel', '1200206', 'Text', '243 On Label', 1, 6, '', 1),
+    ('_43SetupView___:_243OffLabel', 2, '_243.OffLabel', '1200207', 'Text', '243 Off Label', 1, 6, '', 1),
+    ('_43SetupView___:_343Mode', 2, '_343.Mode', '1200300', 'List', '343 Mode', 1, 6, 'SwitchModeList', 1),
+    ('_43SetupView___:_343NameLabel', 2, '_343.NameLabel', '1200305', 'Text', '343 Name', 1, 6, '', 1),
+    ('_43SetupView___:_343OnLabel', 2, '_343.OnLabel', '1200306', 'Text', '343 On Label', 1, 6, '', 1),
+    ('_43SetupView___:_343OffLabel', 2, '_343.OffLabel', '1200307', 'Text', '343 Off Label', 1, 6, '', 1),
+    ('_43SetupView___:_443Mode', 2, '_443.Mode', '1200400', 'List', '443 Mode', 1, 6, 'SwitchModeList', 1),
+    ('_43SetupView___:_443NameLabel', 2, '_443.NameLabel', '1200405', 'Text', '443 Name', 1, 6, '', 1),
+    ('_43SetupView___:_443OnLabel', 2, '_443.OnLabel', '1200406', 'Text', '443 On Label', 1, 6, '', 1),
+    ('_43SetupView___:_443OffLabel', 2, '_443.OffLabel', '1200407', 'Text', '443 Off Label', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_43.Mode', '0'), ('_43.NameLabel', 'SWITCH 0'), ('_43.OnLabel', 'ON'), ('_43.OffLabel', 'OFF'), ('_143.Mode', '0'), ('_143.NameLabel', 'SWITCH 1'), ('_143.OnLabel', 'ON'), ('_143.OffLabel', 'OFF'), ('_243.Mode', '0'), ('_243.NameLabel', 'SWITCH 2'), ('_243.OnLabel', 'ON'), ('_243.OffLabel', 'OFF'), ('_343.Mode', '0'), ('_343.NameLabel', 'SWITCH 3'), ('_343.OnLabel', 'ON'), ('_343.OffLabel', 'OFF'), ('_443.Mode', '0'), ('_443.NameLabel', 'SWITCH 4'), ('_443.OnLabel', 'ON'), ('_443.OffLabel', 'OFF');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DeviceInfoView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('DeviceInfoView', 'DeviceInfo', 'GroupBox', 0, 'Device Info', -1, 'M'),
+    ('DeviceInfoView', 'DeviceInfo.DeviceInfoAppVersionList', 'ComboBox', 1, 'Version', -1, 'M'),
+    ('DeviceInfoView', 'DeviceInfo.DeviceInfoAppVersion', 'ReadOnlyTextBox', 2, 'Application Version', -1, 'M'),
+    ('DeviceInfoView', 'DeviceInfo.DeviceInfoBuildDate', 'ReadOnlyTextBox', 3, 'Application Build', -1, 'M'),
+    ('DeviceInfoView', 'DeviceInfo.DeviceInfoBootCodeVersion', 'ReadOnlyTextBox', 4, 'Boot Code Version', -1, 'M'),
+    ('DeviceInfoView', 'DeviceInfo.DeviceInfoPartNum', 'ReadOnlyTextBox', 5, 'Part Number', -1, 'M'),
+    ('DeviceInfoView', 'DeviceInfo.DeviceInfoModelNum', 'ReadOnlyTextBox', 6, 'Model Number', -1, 'M'),
+    ('DeviceInfoView', 'DeviceInfo.DeviceInfoSerialNum', 'ReadOnlyTextBox', 7, 'Serial Number', -1, 'M'),
+    ('DeviceInfoView', 'DeviceInfo.DeviceInfoStyleNum', 'ReadOnlyTextBox', 8, 'Style Number', -1, 'M'),
+    ('DeviceInfoView', 'DeviceInfo.CtrlAppVersion', 'ReadOnlyTextBox', 9, 'Control Application Version', -1, 'M'),
+    ('DeviceInfoView', 'DeviceInfo.HmiAppVersion', 'ReadOnlyTextBox', 10, 'HMI Application Version', -1, 'M');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EthernetView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('EthernetView', 'Ethernet', 'GroupBox', 0, 'IP Settings', -1, 'M'),
+    ('EthernetView', 'Ethernet.UseDHCP', 'CheckBox', 1, 'Use DHCP', -1, 'M'),
+    ('EthernetView', 'Ethernet.IP', 'IpAddressControl', 2, 'IP Address', -1, 'M'),
+    ('EthernetView', 'Ethernet.Subnet', 'IpAddressControl', 3, 'Subnet Mask', -1, 'M'),
+    ('EthernetView', 'Ethernet.Gateway', 'IpAddressControl', 4, 'Default Gateway', -1, 'M');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('PviPfView', '', 1, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('PviPfView', 'PfControlSetup', 'GroupBox', 0, 'PF Control Setup', -1, 'M'),
+    ('PviPfView', 'PfControlSetup.PfControlMode', 'ComboBox', 1, 'PF Control', -1, 'M'),
+    ('PviPfView', 'PfSpSetup', 'GroupBox', 2, 'PF Setpoint Setup', -1, 'M'),
+    ('PviPfView', 'PfSpSetup.PfSpSetupMinSp', 'NumericTextBox', 3, 'Setpoint Min Limit', -1, 'M'),
+    ('PviPfView', 'PfSpSetup.PfSpSetupMaxSp', 'NumericTextBox', 4, 'Setpoint Max Limit', -1, 'M'),
+    ('PviPfView', 'PfSp', 'GroupBox', 5, 'PF Setpoint', -1, 'M'),
+    ('PviPfView', 'PfSp.PfSpTargetSp', 'NumericTextBox', 6, 'Target Setpoint', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('PviPfView______:PfControlMode', 2, 'PviPf.Mode', '600701015', 'List', 'PF Control', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PviPf.Mode', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('PviGridMonitorView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('PviGridMonitorView', 'GridMonitor', 'GroupBox', 0, 'Grid Monitor', -1, 'M'),
+    ('PviGridMonitorView', 'GridMonitor.OvervoltThresh', 'NumericTextBox', 1, 'Overvoltage Threshold', -1, 'M'),
+    ('PviGridMonitorView', 'GridMonitor.UndervoltThresh', 'NumericTextBox', 2, 'Undervoltage Threshold', -1, 'M'),
+    ('PviGridMonitorView', 'GridMonitor.FastOvervolt', 'NumericTextBox', 3, 'Fast Overvoltage Threshold', -1, 'M'),
+    ('PviGridMonitorView', 'GridMonitor.FastUndervolt', 'NumericTextBox', 4, 'Fast Undervoltage Threshold', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('PviGridMonitorV:OvervoltThresh', 2, 'PviGridMonitor.OvervoltThresh', '600702000', 'GridVoltage', 'Overvoltage Threshold', 1, 6, '', 1),
+    ('PviGridMonitorV:UndervoltThresh', 2, 'PviGridMonitor.UndervoltThresh', '600702001', 'GridVoltage', 'Undervoltage Threshold', 1, 6, '', 1),
+    ('PviGridMonitorV:FastOvervolt', 2, 'PviGridMonitor.FastOvervolt', '600702002', 'GridVoltage', 'Fast Overvoltage Threshold', 1, 6, '', 1),
+    ('PviGridMonitorV:FastUndervolt', 2, 'PviGridMonitor.FastUndervolt', '600702003', 'GridVoltage', 'Fast Undervoltage Threshold', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PviGridMonitor.OvervoltThresh', '110'), ('PviGridMonitor.UndervoltThresh', '88'), ('PviGridMonitor.FastOvervolt', '120'), ('PviGridMonitor.FastUndervolt', '50');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('PviAntiIslandView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('PviAntiIslandView', 'AntiIsland', 'GroupBox', 0, 'Anti-Islanding', -1, 'M'),
+    ('PviAntiIslandView', 'AntiIsland.AntiIslandMode', 'ComboBox', 1, 'Mode', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('PviAntiIslandVi:AntiIslandMode', 2, 'PVISettings.AntiIslanding_enable', '600703000', 'List', 'Mode', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PVISettings.AntiIslanding_enable', '1');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SettingsGroupView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('SettingsGroupView', 'SettingsGroup', 'GroupBox', 0, 'Setting Group Selection', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.Mode', 'ComboBox', 1, 'Automatic Selection', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.AlarmTimer', 'NumericTextBox', 2, 'Alarm Timer', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG1Monitor', 'ComboBox', 3, 'SG1 Monitor', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG1SwitchTime', 'NumericTextBox', 4, 'SG1 Switch Time', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG1SwitchThreshold', 'NumericTextBox', 5, 'SG1 Switch Threshold', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG1ReturnTime', 'NumericTextBox', 6, 'SG1 Return Time', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG1ReturnThreshold', 'NumericTextBox', 7, 'SG1 Return Threshold', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG2Monitor', 'ComboBox', 8, 'SG2 Monitor', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG2SwitchTime', 'NumericTextBox', 9, 'SG2 Switch Time', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG2SwitchThreshold', 'NumericTextBox', 10, 'SG2 Switch Threshold', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG2ReturnTime', 'NumericTextBox', 11, 'SG2 Return Time', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG2ReturnThreshold', 'NumericTextBox', 12, 'SG2 Return Threshold', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG3Monitor', 'ComboBox', 13, 'SG3 Monitor', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG3SwitchTime', 'NumericTextBox', 14, 'SG3 Switch Time', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG3SwitchThreshold', 'NumericTextBox', 15, 'SG3 Switch Threshold', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG3ReturnTime', 'NumericTextBox', 16, 'SG3 Return Time', -1, 'M'),
+    ('SettingsGroupView', 'SettingsGroup.SG3ReturnThreshold', 'NumericTextBox', 17, 'SG3 Return Threshold', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SettingsGroupVi:Mode', 2, 'SettingsGroup.Mode', '330000000', 'List', 'Automatic Selection', 1, 6, 'OnOffList', 1),
+    ('SettingsGroupVi:AlarmTimer', 2, 'SettingsGroup.AlarmTimer', '330000001', 'Time', 'Alarm Timer', 1, 6, '', 1),
+    ('SettingsGroupVi:SG1Monitor', 2, 'SettingsGroup.SG1Monitor', '330000006', 'List', 'SG1 Monitor', 1, 6, 'SGMonitorList', 1),
+    ('SettingsGroupVi:SG1SwitchTime', 2, 'SettingsGroup.SG1SwitchTime', '330000007', 'Time', 'SG1 Switch Time', 1, 6, '', 1),
+    ('SettingsGroupVi:SG1SwitchThreshold', 2, 'SettingsGroup.SG1SwitchThreshold', '330000008', 'Pickup', 'SG1 Switch Threshold', 1, 6, '', 1),
+    ('SettingsGroupVi:SG1ReturnTime', 2, 'SettingsGroup.SG1ReturnTime', '330000009', 'Time', 'SG1 Return Time', 1, 6, '', 1),
+    ('SettingsGroupVi:SG1ReturnThreshold', 2, 'SettingsGroup.SG1ReturnThreshold', '330000010', 'Pickup', 'SG1 Return Threshold', 1, 6, '', 1),
+    ('SettingsGroupVi:SG2Monitor', 2, 'SettingsGroup.SG2Monitor', '330000011', 'List', 'SG2 Monitor', 1, 6, 'SGMonitorList', 1),
+    ('SettingsGroupVi:SG2SwitchTime', 2, 'SettingsGroup.SG2SwitchTime', '330000012', 'Time', 'SG2 Switch Time', 1, 6, '', 1),
+    ('SettingsGroupVi:SG2SwitchThreshold', 2, 'SettingsGroup.SG2SwitchThreshold', '330000013', 'Pickup', 'SG2 Switch Threshold', 1, 6, '', 1),
+    ('SettingsGroupVi:SG2ReturnTime', 2, 'SettingsGroup.SG2ReturnTime', '330000014', 'Time', 'SG2 Return Time', 1, 6, '', 1),
+    ('SettingsGroupVi:SG2ReturnThreshold', 2, 'SettingsGroup.SG2ReturnThreshold', '330000015', 'Pickup', 'SG2 Return Threshold', 1, 6, '', 1),
+    ('SettingsGroupVi:SG3Monitor', 2, 'SettingsGroup.SG3Monitor', '330000016', 'List', 'SG3 Monitor', 1, 6, 'SGMonitorList', 1),
+    ('SettingsGroupVi:SG3SwitchTime', 2, 'SettingsGroup.SG3SwitchTime', '330000017', 'Time', 'SG3 Switch Time', 1, 6, '', 1),
+    ('SettingsGroupVi:SG3SwitchThreshold', 2, 'SettingsGroup.SG3SwitchThreshold', '330000018', 'Pickup', 'SG3 Switch Threshold', 1, 6, '', 1),
+    ('SettingsGroupVi:SG3ReturnTime', 2, 'SettingsGroup.SG3ReturnTime', '330000019', 'Time', 'SG3 Return Time', 1, 6, '', 1),
+    ('SettingsGroupVi:SG3ReturnThreshold', 2, 'SettingsGroup.SG3ReturnThreshold', '330000020', 'Pickup', 'SG3 Return Threshold', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SettingsGroup.Mode', '0'), ('SettingsGroup.AlarmTimer', '0'), ('SettingsGroup.SG1Monitor', '0'), ('SettingsGroup.SG1SwitchTime', '0'), ('SettingsGroup.SG1SwitchThreshold', '0'), ('SettingsGroup.SG1ReturnTime', '0'), ('SettingsGroup.SG1ReturnThreshold', '0'), ('SettingsGroup.SG2Monitor', '0'), ('SettingsGroup.SG2SwitchTime', '0'), ('SettingsGroup.SG2SwitchThreshold', '0'), ('SettingsGroup.SG2ReturnTime', '0'), ('SettingsGroup.SG2ReturnThreshold', '0'), ('SettingsGroup.SG3Monitor', '0'), ('SettingsGroup.SG3SwitchTime', '0'), ('SettingsGroup.SG3SwitchThreshold', '0'), ('SettingsGroup.SG3ReturnTime', '0'), ('SettingsGroup.SG3ReturnThreshold', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDeviceInfoView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView', 'GroupBox', 0, 'Device Info', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.StyleNumber', 'MeterValue', 1, 'Style Number', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.DeviceID', 'MeterValue', 2, 'Device ID', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.StationID', 'MeterValue', 3, 'Station ID', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.UserID', 'MeterValue', 4, 'User ID', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.AppVersion', 'MeterValue', 5, 'Application Version', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.BootCodeVersion', 'MeterValue', 6, 'Boot Code Version', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.ControlAppVersion', 'MeterValue', 7, 'Control Application Version', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.HMIAppVersion', 'MeterValue', 8, 'HMI Application Version', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterDeviceInfo:StyleNumber', 2, 'MeterDeviceInfoView.StyleNumber', '700000001', 'Text', 'Style Number', 1, 0, '', 0),
+    ('MeterDeviceInfo:DeviceID', 2, 'MeterDeviceInfoView.DeviceID', '700000002', 'Text', 'Device ID', 1, 0, '', 0),
+    ('MeterDeviceInfo:StationID', 2, 'MeterDeviceInfoView.StationID', '700000003', 'Text', 'Station ID', 1, 0, '', 0),
+    ('MeterDeviceInfo:UserID', 2, 'MeterDeviceInfoView.UserID', '700000004', 'Text', 'User ID', 1, 0, '', 0),
+    ('MeterDeviceInfo:AppVersion', 2, 'MeterDeviceInfoView.AppVersion', '700000005', 'Text', 'Application Version', 1, 0, '', 0),
+    ('MeterDeviceInfo:BootCodeVersion', 2, 'MeterDeviceInfoView.BootCodeVersion', '700000006', 'Text', 'Boot Code Version', 1, 0, '', 0),
+    ('MeterDeviceInfo:ControlAppVersion', 2, 'MeterDeviceInfoView.ControlAppVersion', '700000007', 'Text', 'Control Application Version', 1, 0, '', 0),
+    ('MeterDeviceInfo:HMIAppVersion', 2, 'MeterDeviceInfoView.HMIAppVersion', '700000008', 'Text', 'HMI Application Version', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDeviceInfoView.StyleNumber', '0'), ('MeterDeviceInfoView.DeviceID', '0'), ('MeterDeviceInfoView.StationID', '0'), ('MeterDeviceInfoView.UserID', '0'), ('MeterDeviceInfoView.AppVersion', '0'), ('MeterDeviceInfoView.BootCodeVersion', '0'), ('MeterDeviceInfoView.ControlAppVersion', '0'), ('MeterDeviceInfoView.HMIAppVersion', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandCurrentView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDemandCurrentView', 'MeterDemandCurrentView', 'GroupBox', 0, 'Demand Current', -1, 'M'),
+    ('MeterDemandCurrentView', 'MeterDemandCurrentView.Present', 'MeterValue', 1, 'Present (A)', -1, 'M'),
+    ('MeterDemandCurrentView', 'MeterDemandCurrentView.Peak', 'MeterValue', 2, 'Peak (A)', -1, 'M'),
+    ('MeterDemandCurrentView', 'MeterDemandCurrentView.EditButton', 'Button', 3, 'Edit', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterDemandCurr:Present', 2, 'MeterDemandCurrentView.Present', '700100001', 'Text', 'Present (A)', 1, 0, '', 0),
+    ('MeterDemandCurr:Peak', 2, 'MeterDemandCurrentView.Peak', '700100002', 'Text', 'Peak (A)', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandCurrentView.Present', '0'), ('MeterDemandCurrentView.Peak', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandWattView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDemandWattView', 'MeterDemandWattView', 'GroupBox', 0, 'Demand Real Power', -1, 'M'),
+    ('MeterDemandWattView', 'MeterDemandWattView.Present', 'MeterValue', 1, 'Present (W)', -1, 'M'),
+    ('MeterDemandWattView', 'MeterDemandWattView.Peak', 'MeterValue', 2, 'Peak (W)', -1, 'M'),
+    ('MeterDemandWattView', 'MeterDemandWattView.EditButton', 'Button', 3, 'Edit', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterDemandWatt:Present', 2, 'MeterDemandWattView.Present', '700101001', 'Text', 'Present (W)', 1, 0, '', 0),
+    ('MeterDemandWatt:Peak', 2, 'MeterDemandWattView.Peak', '700101002', 'Text', 'Peak (W)', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandWattView.Present', '0'), ('MeterDemandWattView.Peak', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandVarView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDemandVarView', 'MeterDemandVarView', 'GroupBox', 0, 'Demand Reactive Power', -1, 'M'),
+    ('MeterDemandVarView', 'MeterDemandVarView.Present', 'MeterValue', 1, 'Present (var)', -1, 'M'),
+    ('MeterDemandVarView', 'MeterDemandVarView.Peak', 'MeterValue', 2, 'Peak (var)', -1, 'M'),
+    ('MeterDemandVarView', 'MeterDemandVarView.EditButton', 'Button', 3, 'Edit', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterDemandVarV:Present', 2, 'MeterDemandVarView.Present', '700102001', 'Text', 'Present (var)', 1, 0, '', 0),
+    ('MeterDemandVarV:Peak', 2, 'MeterDemandVarView.Peak', '700102002', 'Text', 'Peak (var)', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandVarView.Present', '0'), ('MeterDemandVarView.Peak', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandVAView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDemandVAView', 'MeterDemandVAView', 'GroupBox', 0, 'Demand Apparent Power', -1, 'M'),
+    ('MeterDemandVAView', 'MeterDemandVAView.Present', 'MeterValue', 1, 'Present (VA)', -1, 'M'),
+    ('MeterDemandVAView', 'MeterDemandVAView.Peak', 'MeterValue', 2, 'Peak (VA)', -1, 'M'),
+    ('MeterDemandVAView', 'MeterDemandVAView.EditButton', 'Button', 3, 'Edit', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterDemandVAVi:Present', 2, 'MeterDemandVAView.Present', '700103001', 'Text', 'Present (VA)', 1, 0, '', 0),
+    ('MeterDemandVAVi:Peak', 2, 'MeterDemandVAView.Peak', '700103002', 'Text', 'Peak (VA)', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandVAView.Present', '0'), ('MeterDemandVAView.Peak', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterEnergyView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterEnergyView', 'MeterEnergyView', 'GroupBox', 0, 'Energy', -1, 'M'),
+    ('MeterEnergyView', 'MeterEnergyView.WattHours', 'MeterValue', 1, 'kWh', -1, 'M'),
+    ('MeterEnergyView', 'MeterEnergyView.VarHours', 'MeterValue', 2, 'kvarh', -1, 'M'),
+    ('MeterEnergyView', 'MeterEnergyView.VAHours', 'MeterValue', 3, 'kVAh', -1, 'M'),
+    ('MeterEnergyView', 'MeterEnergyView.EditButton', 'Button', 4, 'Edit', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterEnergyView:WattHours', 2, 'MeterEnergyView.WattHours', '700200001', 'Text', 'kWh', 1, 0, '', 0),
+    ('MeterEnergyView:VarHours', 2, 'MeterEnergyView.VarHours', '700200002', 'Text', 'kvarh', 1, 0, '', 0),
+    ('MeterEnergyView:VAHours', 2, 'MeterEnergyView.VAHours', '700200003', 'Text', 'kVAh', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterEnergyView.WattHours', '0'), ('MeterEnergyView.VarHours', '0'), ('MeterEnergyView.VAHours', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPQDipSwellView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterPQDipSwellView', 'MeterPQDipSwellView', 'GroupBox', 0, 'Power Quality', -1, 'M'),
+    ('MeterPQDipSwellView', 'MeterPQDipSwellView.DipCount', 'MeterValue', 1, 'Dip Count', -1, 'M'),
+    ('MeterPQDipSwellView', 'MeterPQDipSwellView.SwellCount', 'MeterValue', 2, 'Swell Count', -1, 'M'),
+    ('MeterPQDipSwellView', 'MeterPQDipSwellView.DipStatus', 'LED', 3, 'Dip', -1, 'M'),
+    ('MeterPQDipSwellView', 'MeterPQDipSwellView.SwellStatus', 'LED', 4, 'Swell', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterPQDipSwell:DipCount', 2, 'MeterPQDipSwellView.DipCount', '700300001', 'Text', 'Dip Count', 1, 0, '', 0),
+    ('MeterPQDipSwell:SwellCount', 2, 'MeterPQDipSwellView.SwellCount', '700300002', 'Text', 'Swell Count', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterPQDipSwellView.DipCount', '0'), ('MeterPQDipSwellView.SwellCount', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRecloserView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterRecloserView', 'MeterRecloserView', 'GroupBox', 0, 'Recloser', -1, 'M'),
+    ('MeterRecloserView', 'MeterRecloserView.ShotCount', 'MeterValue', 1, 'Shot Count', -1, 'M'),
+    ('MeterRecloserView', 'MeterRecloserView.State', 'MeterValue', 2, 'State', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterRecloserVi:ShotCount', 2, 'MeterRecloserView.ShotCount', '700400001', 'Text', 'Shot Count', 1, 0, '', 0),
+    ('MeterRecloserVi:State', 2, 'MeterRecloserView.State', '700400002', 'Text', 'State', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterRecloserView.ShotCount', '0'), ('MeterRecloserView.State', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterSyncView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterSyncView', 'MeterSyncView', 'GroupBox', 0, 'Sync', -1, 'M'),
+    ('MeterSyncView', 'MeterSyncView.SlipFreq', 'MeterValue', 1, 'Slip Frequency', -1, 'M'),
+    ('MeterSyncView', 'MeterSyncView.PhaseAngle', 'MeterValue', 2, 'Phase Angle', -1, 'M'),
+    ('MeterSyncView', 'MeterSyncView.VoltageDiff', 'MeterValue', 3, 'Voltage Difference', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterSyncView__:SlipFreq', 2, 'MeterSyncView.SlipFreq', '700500001', 'Text', 'Slip Frequency', 1, 0, '', 0),
+    ('MeterSyncView__:PhaseAngle', 2, 'MeterSyncView.PhaseAngle', '700500002', 'Text', 'Phase Angle', 1, 0, '', 0),
+    ('MeterSyncView__:VoltageDiff', 2, 'MeterSyncView.VoltageDiff', '700500003', 'Text', 'Voltage Difference', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterSyncView.SlipFreq', '0'), ('MeterSyncView.PhaseAngle', '0'), ('MeterSyncView.VoltageDiff', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPviOperationView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterPviOperationView', 'MeterPviOperationView', 'GroupBox', 0, 'Inverter Operation', -1, 'M'),
+    ('MeterPviOperationView', 'MeterPviOperationView.ActivePower', 'MeterValue', 1, 'Active Power', -1, 'M'),
+    ('MeterPviOperationView', 'MeterPviOperationView.ReactivePower', 'MeterValue', 2, 'Reactive Power', -1, 'M'),
+    ('MeterPviOperationView', 'MeterPviOperationView.PowerFactor', 'MeterValue', 3, 'Power Factor', -1, 'M'),
+    ('MeterPviOperationView', 'MeterPviOperationView.PfMode', 'LED', 4, 'PF Mode', -1, 'M'),
+    ('MeterPviOperationView', 'MeterPviOperationView.AutoTestMode', 'LED', 5, 'Auto Test Mode', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterPviOperati:ActivePower', 2, 'MeterPviOperationView.ActivePower', '700600001', 'Text', 'Active Power', 1, 0, '', 0),
+    ('MeterPviOperati:ReactivePower', 2, 'MeterPviOperationView.ReactivePower', '700600002', 'Text', 'Reactive Power', 1, 0, '', 0),
+    ('MeterPviOperati:PowerFactor', 2, 'MeterPviOperationView.PowerFactor', '700600003', 'Text', 'Power Factor', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterPviOperationView.ActivePower', '0'), ('MeterPviOperationView.ReactivePower', '0'), ('MeterPviOperationView.PowerFactor', '0');
+
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterBreakerStatusView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterBreakerStatusView', 'MeterBreakerStatusView', 'GroupBox', 0, 'Breaker Status', -1, 'M'),
+    ('MeterBreakerStatusView', 'MeterBreakerStatusView.BreakerState', 'MeterValue', 1, 'Breaker', -1, 'M'),
+    ('MeterBreakerStatusView', 'MeterBreakerStatusView.OperationCount', 'MeterValue', 2, 'Operations', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterBreakerSta:BreakerState', 2, 'MeterBreakerStatusView.BreakerState', '700700001', 'Text', 'Breaker', 1, 0, '', 0),
+    ('MeterBreakerSta:OperationCount', 2, 'MeterBreakerStatusView.OperationCount', '700700002', 'Text', 'Operations', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterBreakerStatusView.BreakerState', '0'), ('MeterBreakerStatusView.OperationCount', '0');
+
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('TimeDial', 'TimeDial', 'Single', '0', '9.9', '0.1', ''),
+    ('VoltsPerHertz', 'VoltsPerHertz', 'Single', '0', '6', '0.01', 'V/Hz'),
+    ('Frequency', 'Frequency', 'Single', '45', '65', '0.01', 'Hz'),
+    ('GridVoltage', 'GridVoltage', 'Single', '0', '150', '0.1', '%');
+INSERT INTO Strings (Name, English) VALUES ('%', '%'), ('V/Hz', 'V/Hz');
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Percent', '%', '%');
+
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('DirectionList', 0, '0', 'Forward'), ('DirectionList', 1, '1', 'Reverse'),
+    ('OverUnderList', 0, '0', 'Over'), ('OverUnderList', 1, '1', 'Under'),
+    ('SourceList', 0, '0', 'Phase'), ('SourceList', 1, '1', 'IG1'), ('SourceList', 2, '2', 'IG2'),
+    ('VSourceList', 0, '0', 'Phase VT'), ('VSourceList', 1, '1', 'Aux VT'),
+    ('CurveList', 0, '0', 'S1 Short Inverse'), ('CurveList', 1, '1', 'I1 Inverse'), ('CurveList', 2, '2', 'V1 Very Inverse'),
+    ('CurveList', 3, '3', 'E1 Extremely Inverse'), ('CurveList', 4, '4', 'P Programmable'),
+    ('_81ModeList', 0, '0', 'Disabled'), ('_81ModeList', 1, '1', 'Over'), ('_81ModeList', 2, '2', 'Under'), ('_81ModeList', 3, '3', 'ROC'),
+    ('SGMonitorList', 0, '0', 'Manual'), ('SGMonitorList', 1, '1', 'Phase Current'), ('SGMonitorList', 2, '2', 'Ground Current'),
+    ('SGMonitorList', 3, '3', 'Negative Sequence Current'), ('SGMonitorList', 4, '4', 'Voltage'), ('SGMonitorList', 5, '5', 'Cold Load Pickup'),
+    ('SwitchModeList', 0, '0', 'Disabled'), ('SwitchModeList', 1, '1', 'Switch'), ('SwitchModeList', 2, '2', 'Pulse'),
+    ('TimerModeList', 0, '0', 'Disabled'), ('TimerModeList', 1, '1', 'Pickup/Dropout'), ('TimerModeList', 2, '2', 'One Shot'),
+    ('ThresholdDisplayModeList', 0, '0', 'Secondary'), ('ThresholdDisplayModeList', 1, '1', 'Primary');
+
+-- Primary/secondary display of thresholds (the protection controllers' UseSpecialDisplayUnit), a program setting.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ThresholdDisplayMode', 1, 'ThresholdDisplayMode', '', 'List', 'Threshold Display', 1, 1, 'ThresholdDisplayModeList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ThresholdDisplayMode', '0');
+
+-- Real-time settings the metering screens read (IMeter names) and the live versions of the device info.
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('DeviceName', 'PCS-250'), ('UserProgrammableLabels.StationNameLabel', 'STATION'),
+    ('UserProgrammableLabels.UserID', 'USER'), ('StyleNumber.StyleNumber', 'PCS-250-U1511AN1E00');
+
+-- ===================================================================================================
+-- Settings explorer: a node for each screen (the plug-in's views and controllers, 017's, or generated)
+-- ===================================================================================================
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    -- 0.08: the logic screen MainMDIViewController docks on the right at start (AppRules.OPERATION_VIEW_TREE_ADDR)
+    ('0', 'Operation', '', '', '', 0),
+    ('0.08', 'Logic', 'LogicView', '', 'LogicController', 0),
+    ('1', 'General Settings', '', '', '', 0),
+    ('1.1', 'Device Info', 'DeviceInfoView', '', 'DeviceInfoController', 0),
+    ('1.2', 'Style Number', 'StyleNumber', '', 'StyleNumberController', 0),
+    ('1.3', 'IP Settings', 'EthernetView', '', 'EthernetController', 0),
+    ('1.4', 'Diagnostics Mode', 'DiagnosticsModeSetup', '', 'DiagnosticsModeSetupController', 0),
+    ('2', 'System Parameters', '', '', '', 0),
+    ('2.1', 'Power System', 'PowerSystemView', '', 'PowerSystemController', 0),
+    ('2.2', 'CT/VT Setup', 'CTVTView', '', 'PowerSystemController', 0),
+    ('2.3', 'Setting Groups', 'SettingsGroupView', '', 'SettingsGroupController', 0),
+    ('3', 'Protection', '', '', '', 0),
+    ('3.1', '24 Volts/Hertz', '_24View', '', '_24Controller', 1),
+    ('3.2', '27P Undervoltage', '', '', '', 0),
+    ('3.2.1', '27P-1', '_27View', 'P1', '_27Controller', 1),
+    ('3.2.2', '27P-2', '_27View', 'P2', '_27Controller', 1),
+    ('3.2.3', '27P-3', '_27View', 'P3', '_27Controller', 1),
+    ('3.2.4', '27P-4', '_27View', 'P4', '_27Controller', 1),
+    ('3.2.5', '27P-5', '_27View', 'P5', '_27Controller', 1),
+    ('3.3', '27X Auxiliary Undervoltage', '', '', '', 0),
+    ('3.3.1', '27X-1', '_27XView', 'X1', '_27XController', 1),
+    ('3.3.2', '27X-2', '_27XView', 'X2', '_27XController', 1),
+    ('3.3.3', '27X-3', '_27XView', 'X3', '_27XController', 1),
+    ('3.3.4', '27X-4', '_27XView', 'X4', '_27XController', 1),
+    ('3.4', '32 Directional Power', '', '', '', 0),
+    ('3.4.1', '32-1', '_32View', '1', '_32Controller', 1),
+    ('3.4.2', '32-2', '_32View', '2', '_32Controller', 1),
+    ('3.5', '50 Instantaneous Overcurrent', '', '', '', 0),
+    ('3.5.1', '50-1', '_50View', '1', '_50Controller', 1),
+    ('3.5.2', '50-2', '_50View', '2', '_50Controller', 1),
+    ('3.5.3', '50-3', '_50View', '3', '_50Controller', 1),
+    ('3.5.4', '50-4', '_50View', '4', '_50Controller', 1),
+    ('3.5.5', '50-5', '_50View', '5', '_50Controller', 1),
+    ('3.5.6', '50-6', '_50View', '6', '_50Controller', 1),
+    ('3.6', '50BF Breaker Failure', '_50BFView', '1', '_50BFController', 0),
+    ('3.7', '51 Inverse Time Overcurrent', '', '', '', 0),
+    ('3.7.1', '51-1', '_51View', '1', '_51Controller', 1),
+    ('3.7.2', '51-2', '_51View', '2', '_51Controller', 1),
+    ('3.7.3', '51-3', '_51View', '3', '_51Controller', 1),
+    ('3.7.4', '51-4', '_51View', '4', '_51Controller', 1),
+    ('3.7.5', '51-5', '_51View', '5', '_51Controller', 1),
+    ('3.7.6', '51-6', '_51View', '6', '_51Controller', 1),
+    ('3.7.7', '51-7', '_51View', '7', '_51Controller', 1),
+    ('3.8', '59P Overvoltage', '', '', '', 0),
+    ('3.8.1', '59P-1', '_59View', 'P1', '_59Controller', 1),
+    ('3.8.2', '59P-2', '_59View', 'P2', '_59Controller', 1),
+    ('3.8.3', '59P-3', '_59View', 'P3', '_59Controller', 1),
+    ('3.8.4', '59P-4', '_59View', 'P4', '_59Controller', 1),
+    ('3.9', '59X Auxiliary Overvoltage', '', '', '', 0),
+    ('3.9.1', '59X-1', '_59XView', 'X1', '_59XController', 1),
+    ('3.9.2', '59X-2', '_59XView', 'X2', '_59XController', 1),
+    ('3.9.3', '59X-3', '_59XView', 'X3', '_59XController', 1),
+    ('3.9.4', '59X-4', '_59XView', 'X4', '_59XController', 1),
+    ('3.10', '60FL Fuse Loss', '_60FLView', '', '_60FLController', 0),
+    ('3.11', '62 Logic Timers', '_62View', '', '_62Controller', 1),
+    ('3.12', '67N Ground Directional', '_67NView', '', '_67NController', 0),
+    ('3.13', '79 Recloser', '_79View', '', '_79Controller', 0),
+    ('3.14', '81 Frequency', '', '', '', 0),
+    ('3.14.1', '81-1', '_81View', '1', '_81Controller', 1),
+    ('3.14.2', '81-2', '_81View', '2', '_81Controller', 1),
+    ('3.14.3', '81-3', '_81View', '3', '_81Controller', 1),
+    ('3.14.4', '81-4', '_81View', '4', '_81Controller', 1),
+    ('3.14.5', '81-5', '_81View', '5', '_81Controller', 1),
+    ('3.14.6', '81-6', '_81View', '6', '_81Controller', 1),
+    ('3.14.7', '81-7', '_81View', '7', '_81Controller', 1),
+    ('3.14.8', '81-8', '_81View', '8', '_81Controller', 1),
+    ('4', 'Control', '', '', '', 0),
+    ('4.1', '43 Virtual Switches', '_43SetupView', '', '_43SetupController', 0),
+    ('5', 'Inverter', '', '', '', 0),
+    ('5.1', 'Power Factor', 'PviPfView', '', 'PviPfController', 0),
+    ('5.2', 'Grid Monitor', 'PviGridMonitorView', '', 'PviGridMonitorController', 0),
+    ('5.3', 'Anti-Islanding', 'PviAntiIslandView', '', 'PviAntiIslandController', 0),
+    ('6', 'Summaries', '', '', '', 0),
+    ('6.1', 'General Summary', 'GeneralSummary', '', 'GeneralSummaryController', 0),
+    ('6.2', 'System Summary', 'SystemSummary', '', 'SystemSummaryController', 0),
+    ('6.3', 'Protection Summary', 'ProtectionSummary', '', 'ProtectionSummaryController', 0),
+    ('6.4', 'Current Protection Summary', 'CurrentProtectionSummary', '', 'CurrentProtectionSummaryController', 0),
+    ('6.5', 'Voltage Protection Summary', 'VoltageProtectionSummary', '', 'VoltageProtectionSummaryController', 0),
+    ('6.6', 'Frequency Protection Summary', 'FrequencyProtectionSummary', '', 'FrequencyProtectionSummaryController', 0),
+    ('6.7', 'Power Protection Summary', 'PowerProtectionSummary', '', 'PowerProtectionSummaryController', 0),
+    ('6.8', 'Control Summary', 'ControlProtectionSummary', '', '', 0),
+    ('6.9', 'Alarm Summary', 'AlarmSummary', '', '', 0);
+
+-- Metering explorer
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1', 'Device Info', 'MeterDeviceInfoView', 'MeterDeviceInfoController'),
+    ('2', 'Demand', '', ''),
+    ('2.1', 'Current', 'MeterDemandCurrentView', 'MeterDemandCurrentController'),
+    ('2.2', 'Real Power', 'MeterDemandWattView', 'MeterDemandWattController'),
+    ('2.3', 'Reactive Power', 'MeterDemandVarView', 'MeterDemandVarController'),
+    ('2.4', 'Apparent Power', 'MeterDemandVAView', 'MeterDemandVAController'),
+    ('3', 'Energy', 'MeterEnergyView', 'MeterEnergyController'),
+    ('4', 'Power Quality', 'MeterPQDipSwellView', 'MeterPQDipSwellController'),
+    ('5', 'Recloser', 'MeterRecloserView', 'MeterRecloserController'),
+    ('6', 'Sync', 'MeterSyncView', 'MeterSyncController'),
+    ('7', 'Inverter Operation', 'MeterPviOperationView', 'MeterPviOperationController'),
+    ('8', 'Inverter Log', 'InverterLog', 'InverterLogController'),
+    ('9', 'Control', '', ''),
+    ('9.1', 'Output Override', 'OutputOverrideMeterView', 'OutputOverrideController'),
+    ('9.2', 'Breaker Control', '_101MeteringView', '_101Controller'),
+    ('9.3', 'Breaker Status', 'MeterBreakerStatusView', 'MeterBreakerStatusController'),
+    ('9.4', 'Virtual Switches', '_43View', '_43Controller');
