@@ -1,7 +1,7 @@
 Imports Basler.IXSATRO.Communications
 Imports Basler.IXSATRO.DataLibrary
 Imports Basler.IXSATRO.MainLibrary
-Imports Basler.DeviceLibrary.ISecurity
+Imports UserInformation = Basler.DeviceLibrary.ISecurity.UserInformation
 
 ''' <summary>
 ''' Access settings stay editable only for an administrator and only while no live connection is

@@ -95,7 +95,7 @@ Public Class AlarmSummaryController
     Public Shared Sub Set51TFLED(ByVal led As CustomControls.SummaryLEDAndLabel, ByVal app As IApplication)
         ' Lit only when Mode is set, BaseCurrent is above 0 and at least one of the three group
         ' thresholds is above 0.
-        SetLED(led, _51TFVIEWNAME, "", "Mode", {_51TFBASECURRENT}, {_51TFGROUP1THRESHOLD, _51TFGROUP2THRESHOLD, _51TFGROUP3THRESHOLD}, app, RequirementType.AnyRequired, RequirementType.AnyRequired, CheckingType.CheckGreaterThan0)
+        SetLED(led, _51TFVIEWNAME, "", "Mode", {_51TFBASECURRENT}, {_51TFGROUP1THRESHOLD, _51TFGROUP2THRESHOLD, _51TFGROUP3THRESHOLD}, app, RequirementType.Any, RequirementType.Any, CheckingType.CheckGreaterThan0)
     End Sub
 
     Public Shared Sub SetBkrAlarmLED(ByVal led As CustomControls.SummaryLEDAndLabel, ByVal typeSetName As String, ByVal thresholdSetName As String, ByVal viewNameSuffix As String, ByVal app As IApplication)
@@ -112,7 +112,7 @@ Public Class AlarmSummaryController
 
     Public Shared Sub SetBreakerDutyLED(ByVal led As CustomControls.SummaryLEDAndLabel, ByVal viewNameSuffix As String, ByVal app As IApplication)
         ' Breaker duty is lit only when the mode is set and both Exponent and MaxDuty are above 0.
-        SetLED(led, BKRMONVIEWNAME, viewNameSuffix, BKRMONMODE, {BKRMONSET1, BKRMONSET2}, app, RequirementType.AllRequired, CheckingType.CheckGreaterThan0)
+        SetLED(led, BKRMONVIEWNAME, viewNameSuffix, BKRMONMODE, {BKRMONSET1, BKRMONSET2}, app, RequirementType.All, CheckingType.CheckGreaterThan0)
     End Sub
 
     Public Shared Sub setDemandInterval(ByVal led As CustomControls.SummaryLEDAndLabel, ByVal intervalSetName As String, ByVal viewNameSuffix As String, ByVal app As IApplication)
@@ -122,6 +122,6 @@ Public Class AlarmSummaryController
 
 
     Public Shared Sub setDemandLED(ByVal led As CustomControls.SummaryLEDAndLabel, ByVal demandSetName As String, ByVal intervalSetName As String, ByVal viewNameSuffix As String, ByVal app As IApplication)
-        SetLED(led, DEMANDSVIEWNAME, viewNameSuffix, "", {demandSetName, intervalSetName}, app, RequirementType.AllRequired, CheckingType.CheckNotEqualTo0)
+        SetLED(led, DEMANDSVIEWNAME, viewNameSuffix, "", {demandSetName, intervalSetName}, app, RequirementType.All, CheckingType.CheckNotEqualTo0)
     End Sub
 End Class

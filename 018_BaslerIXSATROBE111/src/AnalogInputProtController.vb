@@ -83,7 +83,7 @@ Public Class AnalogInputProtController
             ' A list shorter than eight has already had one module's four inputs removed, so it is
             ' restored first; otherwise a second trim would remove the wrong items.
             If sourceComboControl.Items.Count < MIN_SOURCECOMBO_SIZE Then
-                Me.ResetComboBoxItems("Source")
+                Me.ResetComboBoxItems("Source", GetSelectedIndex("Source"))
             End If
 
             ' Only one module can be trimmed here, because both disabled sets the

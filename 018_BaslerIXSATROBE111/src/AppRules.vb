@@ -186,10 +186,10 @@ Public Class AppRules
                ' reads index 7, i = 1 reads index 8, and so on. The last name takes the two
                ' characters at indexes 19 and 20, which requires the normalized 21-character
                ' code.
-               For i = 0 To STYLE_NUMBER_NAMES.Length - 2
-                  App.SaveSetting(STYLE_NUMBER_NAMES(i), styleNumber.Substring(7 + i, 1))
+               For i = 0 To Domain.STYLE_NUMBER_NAMES.Length - 2
+                  App.SaveSetting(Domain.STYLE_NUMBER_NAMES(i), styleNumber.Substring(7 + i, 1))
                Next
-               App.SaveSetting(STYLE_NUMBER_NAMES(STYLE_NUMBER_NAMES.Length - 1), styleNumber.Substring(19, 2))
+               App.SaveSetting(Domain.STYLE_NUMBER_NAMES(Domain.STYLE_NUMBER_NAMES.Length - 1), styleNumber.Substring(19, 2))
                App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Active) = styleNumber
 
                Dim msg As String = MLString.ml_string(4254, "The style number was changed in the settings file to match the device.  Save the settings file again if you want a permanent record with this information included.")
@@ -226,7 +226,7 @@ Public Class AppRules
    ''' </summary>
    ''' <returns>Success Flag</returns>
    ''' <remarks></remarks>
-   Protected Overrides Function UpdateStyleNumber(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
+   Protected Overrides Function UpdateStyleNumber(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.SettingsData) As Boolean
       Dim success As Boolean = True
       Try
          Dim styleNumber As String = String.Empty
@@ -247,10 +247,10 @@ Public Class AppRules
             If dataType = Basler.IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Unchanged Then
                App.StyleNumber(Basler.IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Unchanged) = styleNumber
             Else
-               For i = 0 To STYLE_NUMBER_NAMES.Length - 2
-                  App.SaveSetting(STYLE_NUMBER_NAMES(i), styleNumber.Substring(7 + i, 1))
+               For i = 0 To Domain.STYLE_NUMBER_NAMES.Length - 2
+                  App.SaveSetting(Domain.STYLE_NUMBER_NAMES(i), styleNumber.Substring(7 + i, 1))
                Next
-               App.SaveSetting(STYLE_NUMBER_NAMES(STYLE_NUMBER_NAMES.Length - 1), styleNumber.Substring(19, 2))
+               App.SaveSetting(Domain.STYLE_NUMBER_NAMES(Domain.STYLE_NUMBER_NAMES.Length - 1), styleNumber.Substring(19, 2))
                App.StyleNumber(Basler.IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Active) = styleNumber
                App.StyleNumber(Basler.IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Unchanged) = styleNumber
 
@@ -360,7 +360,7 @@ Public Class AppRules
       Return result
    End Function
 
-   Public Overrides Function GetCompatibleLogicCCValue(activeCCVersion As Integer) As Integer
+   Public Overrides Function GetCompatibleLogicVersion(activeCCVersion As Integer) As Integer
       Return _versionRules.GetCompatibleLogicCCValue(activeCCVersion)
    End Function
 
@@ -525,7 +525,7 @@ Public Class AppRules
             ElseIf Not isSettingsCompare Then
                ' For a download, the device style code is copied into both the Active and
                ' Unchanged data. Device info is then saved for both.
-               success = UpdateStyleNumber()
+               success = UpdateStyleNumber(SettingsCollection.SettingCollectionTypeEnum.Active)
                success = success AndAlso App.ServiceManager.ReadDeviceInfo
                success = success AndAlso SaveDeviceInfo(SettingsCollection.SettingCollectionTypeEnum.Active)
                success = success AndAlso SaveDeviceInfo(SettingsCollection.SettingCollectionTypeEnum.Unchanged)
@@ -773,7 +773,7 @@ Public Class AppRules
       Dim success As Boolean = True
 
       Try
-         If fmArgs.File.FileType = BasePackageController2.PackageFileTypes.FirmwareFile OrElse fmArgs.File.FileType = BasePackageController2.PackageFileTypes.TccFile Then
+         If fmArgs.File.FileType = BasePackageController2.PackageFileTypes.Firmware OrElse fmArgs.File.FileType = BasePackageController2.PackageFileTypes.TccFile Then
             ' The model check applies only to firmware and TCC files with ProgramCC 3 or
             ' higher. If the style code cannot be read, the check is skipped and the upload
             ' proceeds.
@@ -940,7 +940,7 @@ Public Class AppRules
    ''' </summary>
    Private Function AccessAll51TableCurves(ByVal status As Utilities.WaitView, ByVal accessType As DeviceLibrary.ISecurity.AccessType, ByVal settings As DataLibrary.SettingsCollection) As Boolean
 
-      Return _51CurveRules.AccessAll51TableCurves(status, accessType, settings, ICustomCurveApp.TimeCurveTypeEnum._51Curve)
+      Return _51CurveRules.AccessAll51TableCurves(status, accessType, settings, ICustomCurveApp.TimeCurveTypeEnum.OverCurrent)
    End Function
 
    ''' <summary>
@@ -954,7 +954,7 @@ Public Class AppRules
    Public Function SendAndSave51Curve(ByVal tableNum As Integer, ByVal isResetCurve As Boolean, ByVal points As ZedGraph.PointPairList,
                              ByVal sendAndSaveDel As BaseDomain.SendAndSaveDelegate, ByVal totalPoints As Integer, ByVal invalidValue As String) As Boolean
 
-      Return _51CurveRules.SendAndSave51Curve(tableNum, isResetCurve, points, sendAndSaveDel, totalPoints, invalidValue, ICustomCurveApp.TimeCurveTypeEnum._51Curve)
+      Return _51CurveRules.SendAndSave51Curve(tableNum, isResetCurve, points, sendAndSaveDel, totalPoints, invalidValue, ICustomCurveApp.TimeCurveTypeEnum.OverCurrent)
    End Function
 
    ''' <summary>
@@ -963,7 +963,7 @@ Public Class AppRules
    ''' </summary>
    Public Function Load51CurveFromMemory(ByVal tableCurveNum As Integer, ByVal isResetCurve As Boolean, ByVal tagInfo As String) As ZedGraph.PointPairList
 
-      Return _51CurveRules.Load51CurveFromMemory(tableCurveNum, isResetCurve, tagInfo, ICustomCurveApp.TimeCurveTypeEnum._51Curve)
+      Return _51CurveRules.Load51CurveFromMemory(tableCurveNum, isResetCurve, tagInfo, ICustomCurveApp.TimeCurveTypeEnum.OverCurrent)
 
    End Function
 
@@ -976,7 +976,7 @@ Public Class AppRules
    ''' </summary>
    Private Function AccessAllOverVoltTableCurves(ByVal status As Utilities.WaitView, ByVal accessType As DeviceLibrary.ISecurity.AccessType, ByVal settings As DataLibrary.SettingsCollection) As Boolean
 
-      Return _OverVoltCurveRules.AccessAll51TableCurves(status, accessType, settings, ICustomCurveApp.TimeCurveTypeEnum.OverVoltageCurve)
+      Return _OverVoltCurveRules.AccessAll51TableCurves(status, accessType, settings, ICustomCurveApp.TimeCurveTypeEnum.OverVoltage)
    End Function
 
    ''' <summary>
@@ -990,7 +990,7 @@ Public Class AppRules
    Public Function SendAndSaveOverVoltCurve(ByVal tableNum As Integer, ByVal isResetCurve As Boolean, ByVal points As ZedGraph.PointPairList,
                              ByVal sendAndSaveDel As BaseDomain.SendAndSaveDelegate, ByVal totalPoints As Integer, ByVal invalidValue As String) As Boolean
 
-      Return _OverVoltCurveRules.SendAndSave51Curve(tableNum, isResetCurve, points, sendAndSaveDel, totalPoints, invalidValue, ICustomCurveApp.TimeCurveTypeEnum.OverVoltageCurve)
+      Return _OverVoltCurveRules.SendAndSave51Curve(tableNum, isResetCurve, points, sendAndSaveDel, totalPoints, invalidValue, ICustomCurveApp.TimeCurveTypeEnum.OverVoltage)
    End Function
 
    ''' <summary>
@@ -999,7 +999,7 @@ Public Class AppRules
    ''' </summary>
    Public Function LoadOverVoltCurveFromMemory(ByVal tableCurveNum As Integer, ByVal isResetCurve As Boolean, ByVal tagInfo As String) As ZedGraph.PointPairList
 
-      Return _OverVoltCurveRules.Load51CurveFromMemory(tableCurveNum, isResetCurve, tagInfo, ICustomCurveApp.TimeCurveTypeEnum.OverVoltageCurve)
+      Return _OverVoltCurveRules.Load51CurveFromMemory(tableCurveNum, isResetCurve, tagInfo, ICustomCurveApp.TimeCurveTypeEnum.OverVoltage)
 
    End Function
 
@@ -1013,7 +1013,7 @@ Public Class AppRules
    ''' </summary>
    Private Function AccessAllUnderVoltTableCurves(ByVal status As Utilities.WaitView, ByVal accessType As DeviceLibrary.ISecurity.AccessType, ByVal settings As DataLibrary.SettingsCollection) As Boolean
 
-      Return _UnderVoltCurveRules.AccessAll51TableCurves(status, accessType, settings, ICustomCurveApp.TimeCurveTypeEnum.UnderVoltageCurve)
+      Return _UnderVoltCurveRules.AccessAll51TableCurves(status, accessType, settings, ICustomCurveApp.TimeCurveTypeEnum.UnderVoltage)
    End Function
 
    ''' <summary>
@@ -1027,7 +1027,7 @@ Public Class AppRules
    Public Function SendAndSaveUnderVoltCurve(ByVal tableNum As Integer, ByVal isResetCurve As Boolean, ByVal points As ZedGraph.PointPairList,
                              ByVal sendAndSaveDel As BaseDomain.SendAndSaveDelegate, ByVal totalPoints As Integer, ByVal invalidValue As String) As Boolean
 
-      Return _UnderVoltCurveRules.SendAndSave51Curve(tableNum, isResetCurve, points, sendAndSaveDel, totalPoints, invalidValue, ICustomCurveApp.TimeCurveTypeEnum.UnderVoltageCurve)
+      Return _UnderVoltCurveRules.SendAndSave51Curve(tableNum, isResetCurve, points, sendAndSaveDel, totalPoints, invalidValue, ICustomCurveApp.TimeCurveTypeEnum.UnderVoltage)
    End Function
 
    ''' <summary>
@@ -1036,7 +1036,7 @@ Public Class AppRules
    ''' </summary>
    Public Function LoadUnderVoltCurveFromMemory(ByVal tableCurveNum As Integer, ByVal isResetCurve As Boolean, ByVal tagInfo As String) As ZedGraph.PointPairList
 
-      Return _UnderVoltCurveRules.Load51CurveFromMemory(tableCurveNum, isResetCurve, tagInfo, ICustomCurveApp.TimeCurveTypeEnum.UnderVoltageCurve)
+      Return _UnderVoltCurveRules.Load51CurveFromMemory(tableCurveNum, isResetCurve, tagInfo, ICustomCurveApp.TimeCurveTypeEnum.UnderVoltage)
 
    End Function
 

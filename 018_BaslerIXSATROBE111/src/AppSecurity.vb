@@ -1,4 +1,5 @@
-Imports Basler.DeviceLibrary.ISecurity
+Imports AccessLevels = Basler.DeviceLibrary.ISecurity.AccessLevels
+Imports AccessType = Basler.DeviceLibrary.ISecurity.AccessType
 
 ''' <summary>
 ''' Security rules for this device: name and password limits, allowed characters, access ports

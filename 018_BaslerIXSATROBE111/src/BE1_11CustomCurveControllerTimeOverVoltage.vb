@@ -166,12 +166,12 @@ Public Class CustomOverVoltageCurveControllerReset
 		Me._curveXAxisRange = CType(app, ICustomCurveApp).GetAxisRange( _
 			Me.TableType, _
 			Me.TableNumber, _
-			ICustomCurveApp.AxisEnum.X)
+			ICustomCurveApp.AxisEnum.XAxis)
 
 		Me._curveYAxisRange = CType(app, ICustomCurveApp).GetAxisRange( _
 			Me.TableType, _
 			Me.TableNumber, _
-			ICustomCurveApp.AxisEnum.Y)
+			ICustomCurveApp.AxisEnum.YAxis)
 
 		' Only the "OV" text is removed here, so "1OVR" reaches the base class as "1R".
 		MyBase.Initialize(app, viewNameSuffix.Replace("OV", ""), viewText)
@@ -336,12 +336,12 @@ Public Class CustomUnderVoltageCurveControllerPickup
 		Me._curveXAxisRange = CType(app, ICustomCurveApp).GetAxisRange( _
 			Me.TableType, _
 			Me.TableNumber, _
-			ICustomCurveApp.AxisEnum.X)
+			ICustomCurveApp.AxisEnum.XAxis)
 
 		Me._curveYAxisRange = CType(app, ICustomCurveApp).GetAxisRange( _
 			Me.TableType, _
 			Me.TableNumber, _
-			ICustomCurveApp.AxisEnum.Y)
+			ICustomCurveApp.AxisEnum.YAxis)
 
 		' Only "UV" is removed, so "2UVP" reaches the base class as "2P".
 		MyBase.Initialize(app, viewNameSuffix.Replace("UV", ""), viewText)
@@ -494,12 +494,12 @@ Public Class CustomUnderVoltageCurveControllerReset
 		Me._curveXAxisRange = CType(app, ICustomCurveApp).GetAxisRange( _
 			Me.TableType, _
 			Me.TableNumber, _
-			ICustomCurveApp.AxisEnum.X)
+			ICustomCurveApp.AxisEnum.XAxis)
 
 		Me._curveYAxisRange = CType(app, ICustomCurveApp).GetAxisRange( _
 			Me.TableType, _
 			Me.TableNumber, _
-			ICustomCurveApp.AxisEnum.Y)
+			ICustomCurveApp.AxisEnum.YAxis)
 
 		' Only "UV" is removed, so "3UVR" reaches the base class as "3R".
 		MyBase.Initialize(app, viewNameSuffix.Replace("UV", ""), viewText)

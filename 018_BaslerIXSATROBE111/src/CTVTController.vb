@@ -123,10 +123,10 @@ Public Class CTVTController
             ' same index, on screen and in the saved settings.
             Dim index As Integer = If(IsPhaseConnection_AN_BN_CN, 0, 1)
 
-            CType(Me.View.ControlTable(UI27_59MODE), AcceptButtonComboUserControl).SelectedIndex = index
+            CType(Me.View.ControlTable(UI27_59MODE), BaslerComboBoxAndLabel).SelectedIndex = index
             Me.App.SaveSetting("System_Configure.PHASE-TO_PHASE2759", index.ToString())
 
-            CType(Me.View.ControlTable(UI27RMODE), AcceptButtonComboUserControl).SelectedIndex = index
+            CType(Me.View.ControlTable(UI27RMODE), BaslerComboBoxAndLabel).SelectedIndex = index
             Me.App.SaveSetting("System_Configure.PHASE-TO_PHASE27R", index.ToString())
             ViewActive = True
         End If
@@ -179,10 +179,10 @@ Public Class CTVTController
             ViewActive = False
             Dim index As Integer = If(IsPhaseConnection_AN_BN_CN, 0, 1)
 
-            CType(Me.View.ControlTable(UI27_59MODE), AcceptButtonComboUserControl).SelectedIndex = index
+            CType(Me.View.ControlTable(UI27_59MODE), BaslerComboBoxAndLabel).SelectedIndex = index
             Me.App.SaveSetting("System_Configure.PHASE-TO_PHASE2759", index.ToString())
 
-            CType(Me.View.ControlTable(UI27RMODE), AcceptButtonComboUserControl).SelectedIndex = index
+            CType(Me.View.ControlTable(UI27RMODE), BaslerComboBoxAndLabel).SelectedIndex = index
             Me.App.SaveSetting("System_Configure.PHASE-TO_PHASE27R", index.ToString())
             ViewActive = True
         End If

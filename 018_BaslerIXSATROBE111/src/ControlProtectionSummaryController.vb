@@ -100,7 +100,7 @@ Public Class ControlProtectionSummaryController
 
         ' Lit when the timer mode is set and either delay is above 0.
         SetLED(led, _62VIEWNAME, viewNameSuffix, String.Format(_62TIMERMODE, id), {delay1Ctl, delay2Ctl}, _
-            app, RequirementType.AnyRequired, CheckingType.CheckGreaterThan0)
+            app, RequirementType.Any, CheckingType.CheckGreaterThan0)
     End Sub
 
     Public Shared Sub Set86(ByVal led As CustomControls.SummaryLEDAndLabel, ByVal viewNameSuffix As String, _

@@ -112,10 +112,10 @@ Public Class CustomOverVoltageCurveControllerPickup
         ' ICustomCurveApp.
         Dim appCurve As ICustomCurveApp = CType(app, ICustomCurveApp)
         ' _tableNumber must already be set, because TableNumber keys this lookup.
-        _curveXAxisRange = appCurve.GetAxisRange(TableType, TableNumber, ICustomCurveApp.AxisEnum.X)
+        _curveXAxisRange = appCurve.GetAxisRange(TableType, TableNumber, ICustomCurveApp.AxisEnum.XAxis)
         ' After the ranges are read, the base gets the suffix with every "OV" removed, so "7OVP"
         ' becomes "7P".
-        _curveYAxisRange = appCurve.GetAxisRange(TableType, TableNumber, ICustomCurveApp.AxisEnum.Y)
+        _curveYAxisRange = appCurve.GetAxisRange(TableType, TableNumber, ICustomCurveApp.AxisEnum.YAxis)
 
         'TCS-4810, All OVP graphs are pickup graphs so convert from the page name to the graph name by removing the OV suffix.
         Call MyBase.Initialize(app, viewNameSuffix.Replace("OV", ""), viewText)

@@ -1,6 +1,6 @@
 Imports Basler.IXSATRO.ScreenLibrary
-Imports Basler.IXSATRO.ScreenLibrary.IConversionHelpers
-Imports Basler.IXSATRO.ScreenLibrary.ICtApp
+Imports CTCircuit = Basler.IXSATRO.ScreenLibrary.IConversionHelpers.CTCircuit
+Imports VTCircuit = Basler.IXSATRO.ScreenLibrary.IConversionHelpers.VTCircuit
 
 Public Class DemandsController
     Inherits AppController

@@ -222,7 +222,7 @@ Public Class DiffReportController
 
             ' Force load of keys
             _ignoreKeyDisplay = False
-            _mySettings.LoadData()
+            _mySettings.LoadData(GetType(MySettings))
             ' From here on, GetValue, GetProgData and the other helpers that test this flag return
             ' values even in debug mode. Only GetMagAngPrimary and GetMagAngSecondary still show
             ' keys, because they test _displaykeysonreport alone.

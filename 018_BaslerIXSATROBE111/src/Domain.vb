@@ -320,7 +320,7 @@ Public Class Domain
         End Get
     End Property
 
-    ReadOnly Property Is27_59PhaseToPhase() As Boolean
+    ReadOnly Property Is27_59PhaseToPhase() As Boolean Implements IPhaseConnectionApp.Is27_59PhaseToPhase
         Get
             Dim retVal As Boolean = False
             Dim sysConfig As String = GetSettingValueByKey("500200007")
@@ -330,7 +330,7 @@ Public Class Domain
         End Get
     End Property
 
-    ReadOnly Property Is27RPhaseToPhase() As Boolean
+    ReadOnly Property Is27RPhaseToPhase() As Boolean Implements IPhaseConnectionApp.Is27RPhaseToPhase
         Get
             Dim retVal As Boolean = False
             Dim sysConfig As String = GetSettingValueByKey("500200008")
@@ -340,9 +340,9 @@ Public Class Domain
         End Get
     End Property
 
-    ReadOnly Property IsSinglePhaseConnection() As Boolean
+    ReadOnly Property IsSinglePhaseConnection() As Boolean Implements IPhaseConnectionApp.IsSinglePhaseConnection
         Get
-            Return (PhaseConnection <> IPhaseConnectionApp.PhaseConnectionMode.SingleLtoL) AndAlso (PhaseConnection <> IPhaseConnectionApp.PhaseConnectionMode.SingleLtoN)
+            Return (PhaseConnection <> IPhaseConnectionApp.PhaseConnectionMode._3WD) AndAlso (PhaseConnection <> IPhaseConnectionApp.PhaseConnectionMode._4WY)
         End Get
     End Property
 #End Region
@@ -410,7 +410,7 @@ Public Class Domain
     ''' more. With no argument it reads the Settings collection's CC. It is therefore called again
     ''' after file open and download so the columns match the newly loaded settings.
     ''' </summary>
-    Public Sub InitializeAlarmRules(Optional currentCCData As DeviceCCData = Nothing)
+    Public Sub InitializeAlarmRules(Optional currentCCData As DeviceCCData = Nothing) Implements IAlarmListApp.InitializeAlarmRules
         If currentCCData Is Nothing Then currentCCData = Me.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.Settings)
 
         Dim title As String = ml_string(4362, "Alarm Settings")
@@ -559,14 +559,14 @@ Public Class Domain
         ' 0.001 to 999.
         Select Case tableType
             Case ICustomCurveApp.TableCurveTypeEnum.Phase51Curve
-                If axisType = ICustomCurveApp.AxisEnum.X Then
+                If axisType = ICustomCurveApp.AxisEnum.XAxis Then
                     retValue = New ICustomCurveApp.Range With {.Minimum = 1.001, .Maximum = 40}
                 Else
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 999}
                 End If
 
             Case ICustomCurveApp.TableCurveTypeEnum.Ground51Curve
-                If axisType = ICustomCurveApp.AxisEnum.X Then
+                If axisType = ICustomCurveApp.AxisEnum.XAxis Then
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 0.999}
                 Else
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 999}
@@ -577,19 +577,19 @@ Public Class Domain
                 ' Only table 5 differs, with X from 0 to 250 and Y from 0.001 to 100. Tables 6 and
                 ' above throw.
                 If (tableNum < 4) Then
-                    If (axisType = ICustomCurveApp.AxisEnum.X) Then
+                    If (axisType = ICustomCurveApp.AxisEnum.XAxis) Then
                         retValue = New ICustomCurveApp.Range With {.Minimum = 1.001, .Maximum = 10}
                     Else 'Y-Axis
                         retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 999}
                     End If
                 ElseIf (tableNum = 4) Then
-                    If (axisType = ICustomCurveApp.AxisEnum.X) Then
+                    If (axisType = ICustomCurveApp.AxisEnum.XAxis) Then
                         retValue = New ICustomCurveApp.Range With {.Minimum = 1.001, .Maximum = 10}
                     Else 'Y-Axis
                         retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 999}
                     End If
                 ElseIf (tableNum = 5) Then
-                    If (axisType = ICustomCurveApp.AxisEnum.X) Then
+                    If (axisType = ICustomCurveApp.AxisEnum.XAxis) Then
                         retValue = New ICustomCurveApp.Range With {.Minimum = 0, .Maximum = 250}
                     Else 'Y-Axis
                         retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 100}
@@ -599,26 +599,26 @@ Public Class Domain
                 End If
 
             Case ICustomCurveApp.TableCurveTypeEnum.OverVoltagePhaseCurve
-                If axisType = ICustomCurveApp.AxisEnum.X Then
+                If axisType = ICustomCurveApp.AxisEnum.XAxis Then
                     retValue = New ICustomCurveApp.Range With {.Minimum = 1, .Maximum = 3}
                 Else
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 999}
                 End If
 
             Case ICustomCurveApp.TableCurveTypeEnum.OverVoltageAuxiliaryCurve
-                If axisType = ICustomCurveApp.AxisEnum.X Then
+                If axisType = ICustomCurveApp.AxisEnum.XAxis Then
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0, .Maximum = 1}
                 Else
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 999}
                 End If
             Case ICustomCurveApp.TableCurveTypeEnum.UnderVoltagePhaseCurve
-                If axisType = ICustomCurveApp.AxisEnum.X Then
+                If axisType = ICustomCurveApp.AxisEnum.XAxis Then
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0, .Maximum = 1}
                 Else
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 999}
                 End If
             Case ICustomCurveApp.TableCurveTypeEnum.UnderVoltageAuxiliaryCurve
-                If axisType = ICustomCurveApp.AxisEnum.X Then
+                If axisType = ICustomCurveApp.AxisEnum.XAxis Then
                     retValue = New ICustomCurveApp.Range With {.Minimum = 1, .Maximum = 3}
                 Else
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 999}
@@ -729,13 +729,13 @@ Public Class Domain
         End Get
     End Property
 
-    ReadOnly Property ModEnableByStyleNumber() As Boolean Implements IIoApp.ModEnableByStyleNumber
+    ReadOnly Property ModEnableByStyleNumber() As Boolean
         Get
             Return Me.ModEnableByStyleNumber(Me.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Settings))
         End Get
     End Property
 
-    ReadOnly Property ModEnableByStyleNumber(ByVal styleNumber As String) As Boolean Implements IIoApp.ModEnableByStyleNumber
+    ReadOnly Property ModEnableByStyleNumber(ByVal styleNumber As String) As Boolean Implements IModbusMappingApp.ModEnableByStyleNumber
         Get
             Dim retVal As Boolean = False
 
@@ -2181,9 +2181,9 @@ Public Class Domain
                     End If
                 Next
                 If command = MainLibrary.ShellCommands.Command.FileCreateRealTimeMeterReport Then
-                    repRules.CreateMeteringReport(MainLibrary.Report.Command.RealTimeMetering, addresses.ToArray)
+                    repRules.CreateMeteringReport(MainLibrary.Report.Command.Print, addresses.ToArray)
                 Else
-                    repRules.CreateMeteringReport(MainLibrary.Report.Command.BlankMetering, addresses.ToArray)
+                    repRules.CreateMeteringReport(MainLibrary.Report.Command.Print, addresses.ToArray)
                 End If
 
             Case Else
@@ -2265,11 +2265,11 @@ Public Class Domain
             Using dlg As SaveFileDialog = New SaveFileDialog
                 dlg.Filter = ml_string(4384, "CSV files (*.csv)|*.csv|All files (*.*)|*.*")
                 dlg.FilterIndex = 1
-                dlg.InitialDirectory = DeviceMRUList.GetMRUPath(ProgramData.DeviceName, DeviceMRUList.KeyTypes.ReportDirectory)
+                dlg.InitialDirectory = DeviceMRUList.GetMRUPath(ProgramData.DeviceName, DeviceMRUList.KeyTypes.Report)
                 dlg.Title = "Save Binary Point Data for Manual."
                 If dlg.ShowDialog = DialogResult.OK Then
                     ' Remember the file name and path.
-                    DeviceMRUList.UpdateMRUPath(ProgramData.DeviceName, DeviceMRUList.KeyTypes.ReportDirectory, System.IO.Path.GetDirectoryName(dlg.FileName))
+                    DeviceMRUList.UpdateMRUPath(ProgramData.DeviceName, DeviceMRUList.KeyTypes.Report, System.IO.Path.GetDirectoryName(dlg.FileName))
                     dir = System.IO.Path.GetDirectoryName(dlg.FileName)
                     defaultFName = System.IO.Path.GetFileNameWithoutExtension(dlg.FileName)
                 Else

@@ -1,6 +1,6 @@
 Imports Basler.IXSATRO.MainLibrary
 Imports Basler.IXSATRO.ScreenLibrary
-Imports Basler.IXSATRO.ScreenLibrary.ICtApp
+Imports CtMode = Basler.IXSATRO.ScreenLibrary.ICtApp.CtMode
 
 ''' <summary>
 ''' Maps a setting and its attribute group to one AppConfigOptions value, based on current CT modes,

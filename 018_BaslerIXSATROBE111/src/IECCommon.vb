@@ -1,3 +1,5 @@
+Imports Basler.IXSATRO.BE1_11.IECCommonTypes
+
 ''' <summary>
 ''' Holds the relay settings for each winding in IECData and converts between them and a
 ''' SelectedInfo through the fixed tables in DataMap.

@@ -2,7 +2,7 @@ Imports Basler.IXSATRO
 Imports System.ComponentModel
 Imports System.ComponentModel.Design
 Imports System.Drawing.Design
-Imports Basler.IXSATRO.IECCommonTypes
+Imports Basler.IXSATRO.BE1_11.IECCommonTypes
 
 Friend Class IECSetup
 

@@ -188,218 +188,218 @@ Public Class LogicRules
     End Sub
 
     Private Sub Update24FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V24, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("24", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V24, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("24", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update25FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V25, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("25", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V25, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("25", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update27FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         ' Only 27P-5 is checked and disabled here. Other 27P elements are not touched by this
         ' class.
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V27P, "27P-5", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("27P-5", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V27P, "27P-5", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("27P-5", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update27XFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         ' One check covers all four 27X elements, so they are always disabled together.
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V27X, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V27X, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
             'Disable 27X-1 if the function is disabled by the style number 
-            logicElements("27X-1", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+            logicElements("27X-1", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
             'Disable 27X-2 if the function is disabled by the style number 
-            logicElements("27X-2", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+            logicElements("27X-2", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
             'Disable 27X-3 if the function is disabled by the style number 
-            logicElements("27X-3", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+            logicElements("27X-3", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
             'Disable 27X-4 if the function is disabled by the style number 
-            logicElements("27X-4", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+            logicElements("27X-4", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update32FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         'Disable 32-1 if the function is disabled by the style number, unless the application option is "F".
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V32, "32-1", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V32, "32-1", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
             ' Option "F" passes False instead of skipping the call, so the FDByStyle status of
             ' 32-1 is set explicitly. When the style allows the element, neither branch runs and
             ' no status is set.
-            If (App.ApplicationOption(MainLibrary.IApplication.SettingCollectionEnum.Setting) = "F") Then
-                logicElements("32-1", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, False)
+            If (App.ApplicationOption(SettingsCollection.SettingCollectionTypeEnum.Settings) = "F") Then
+                logicElements("32-1", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, False)
             Else
-                logicElements("32-1", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+                logicElements("32-1", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
             End If
         End If
 
         'Disable 32-2 if the function is disabled by the style number, unless the application option is "F".
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V32, "32-2", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V32, "32-2", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
             ' The option is read again for 32-2, so each element follows the same rule on its own.
-            If (App.ApplicationOption(MainLibrary.IApplication.SettingCollectionEnum.Setting) = "F") Then
-                logicElements("32-2", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, False)
+            If (App.ApplicationOption(SettingsCollection.SettingCollectionTypeEnum.Settings) = "F") Then
+                logicElements("32-2", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, False)
             Else
-                logicElements("32-2", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+                logicElements("32-2", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
             End If
         End If
     End Sub
 
     Private Sub Update37FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V37, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("37", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V37, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("37", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update40QFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V40Q, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("40Q", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V40Q, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("40Q", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update40ZFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V40Z, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("40Z", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V40Z, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("40Z", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update48FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V48, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("48", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V48, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("48", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update49RTDFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         ' All six 49RTD elements share one check and are disabled together.
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V49RTD, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("49RTD-1", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("49RTD-2", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("49RTD-3", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("49RTD-4", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("49RTD-5", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("49RTD-6", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V49RTD, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("49RTD-1", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("49RTD-2", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("49RTD-3", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("49RTD-4", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("49RTD-5", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("49RTD-6", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update49TCFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V49TC, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("49TC", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V49TC, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("49TC", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update50BFFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V50BF, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("50BF", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V50BF, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("50BF", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update50FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         ' Only 50-6 is checked. Other 50 elements are not touched by this class.
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V50, "50-6", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("50-6", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V50, "50-6", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("50-6", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update51FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         ' 51-6 and 51-7 are checked separately, so one can be disabled while the other keeps its
         ' status.
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V51, "51-6", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("51-6", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V51, "51-6", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("51-6", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
 
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V51, "51-7", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("51-7", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V51, "51-7", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("51-7", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update51TFFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V51TF, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("51TF", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V51TF, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("51TF", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update59FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         ' 59P-3 and 59P-4 are checked separately, and other 59P elements are not touched by this
         ' class.
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V59P, "59P-3", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("59P-3", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V59P, "59P-3", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("59P-3", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
 
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V59P, "59P-4", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("59P-4", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V59P, "59P-4", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("59P-4", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update59XFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         ' 59X-3 and 59X-4 are checked separately, and other 59X elements are not touched by this
         ' class.
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V59X, "59X-3", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("59X-3", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V59X, "59X-3", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("59X-3", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
 
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V59X, "59X-4", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("59X-4", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V59X, "59X-4", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("59X-4", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update79FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V79, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("79", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V79, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("79", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update81FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         ' Each of 81-5 to 81-8 is checked on its own, and other 81 elements are not touched by
         ' this class.
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V81, "81-5", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("81-5", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V81, "81-5", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("81-5", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V81, "81-6", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("81-6", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V81, "81-6", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("81-6", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V81, "81-7", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("81-7", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V81, "81-7", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("81-7", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V81, "81-8", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("81-8", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V81, "81-8", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("81-8", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update87FunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         'Disable 87 if the function is disabled by the style number, unless the application option is "M".
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V87, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V87, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
             ' Option "M" passes False, so the FDByStyle status of 87 is set explicitly. When the
             ' style allows the function, no status is set at all.
-            If (App.ApplicationOption(MainLibrary.IApplication.SettingCollectionEnum.Setting) = "M") Then
-                logicElements("87", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, False)
+            If (App.ApplicationOption(SettingsCollection.SettingCollectionTypeEnum.Settings) = "M") Then
+                logicElements("87", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, False)
             Else
-                logicElements("87", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+                logicElements("87", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
             End If
         End If
     End Sub
 
     Private Sub Update87NDFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V87N, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("87N", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.V87N, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("87N", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub UpdateAnalogBlockFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
         ' All eight ANALOG elements share one check and are disabled together.
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.Analog, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicElements("ANALOG-1", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("ANALOG-2", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("ANALOG-3", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("ANALOG-4", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("ANALOG-5", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("ANALOG-6", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("ANALOG-7", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicElements("ANALOG-8", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.Analog, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicElements("ANALOG-1", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("ANALOG-2", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("ANALOG-3", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("ANALOG-4", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("ANALOG-5", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("ANALOG-6", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("ANALOG-7", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicElements("ANALOG-8", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub UpdateInputs(ByVal logicVariables As LogicLibrary.DeviceLogicVariableList)
-        Dim style As String = App.StyleNumber(MainLibrary.IApplication.SettingCollectionEnum.Setting)
+        Dim style As String = App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Settings)
 
         ' Zero-based index 13 is the fourteenth character of the style number. Only "J" keeps IN5
         ' to IN7, and the comparison is case-sensitive, so any other character, including "j",
@@ -408,26 +408,26 @@ Public Class LogicRules
             Case "J"
                 'Do nothing
             Case Else
-                logicVariables("IN5").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-                logicVariables("IN6").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-                logicVariables("IN7").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+                logicVariables("IN5").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+                logicVariables("IN6").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+                logicVariables("IN7").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End Select
 
         ' IN8 to IN10 are disabled for every style, whatever the character above.
-        logicVariables("IN8").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-        logicVariables("IN9").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-        logicVariables("IN10").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        logicVariables("IN8").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+        logicVariables("IN9").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+        logicVariables("IN10").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
     End Sub
 
     Private Sub UpdateMotorStartStopKeys(ByVal logicVariables As LogicLibrary.DeviceLogicVariableList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.MotorStartStop, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
-            logicVariables("MOTORSTARTKEY").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-            logicVariables("MOTORSTOPKEY").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.MotorStartStop, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
+            logicVariables("MOTORSTARTKEY").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+            logicVariables("MOTORSTOPKEY").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub UpdateOutputs(ByVal logicVariables As LogicLibrary.DeviceLogicVariableList)
-        Dim style As String = App.StyleNumber(MainLibrary.IApplication.SettingCollectionEnum.Setting)
+        Dim style As String = App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Settings)
 
         ' This reads the same style character as UpdateInputs. "J" keeps OUT6 to OUT8 and any
         ' other value disables them.
@@ -435,27 +435,27 @@ Public Class LogicRules
             Case "J"
                 'Do nothing
             Case Else
-                logicVariables("OUT6").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-                logicVariables("OUT7").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-                logicVariables("OUT8").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+                logicVariables("OUT6").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+                logicVariables("OUT7").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+                logicVariables("OUT8").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End Select
 
         ' OUT9 to OUT11 are disabled for every style.
-        logicVariables("OUT9").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-        logicVariables("OUT10").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
-        logicVariables("OUT11").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+        logicVariables("OUT9").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+        logicVariables("OUT10").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
+        logicVariables("OUT11").SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
     End Sub
 
     Private Sub UpdateRestartInhibitFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.RestartInhibit, "", MainLibrary.IApplication.SettingCollectionEnum.Setting) Then
+        If FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.RestartInhibit, "", SettingsCollection.SettingCollectionTypeEnum.Settings) Then
             ' The RestartInhibit function disables the element named MOTORSTATUS.
-            logicElements("MOTORSTATUS", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+            logicElements("MOTORSTATUS", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End If
     End Sub
 
     Private Sub Update61850Inputs(ByVal logicVariables As LogicLibrary.DeviceLogicVariableList)
 
-        Dim style As String = App.StyleNumber(MainLibrary.IApplication.SettingCollectionEnum.Setting)
+        Dim style As String = App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Settings)
         ' Zero-based index 12 is the thirteenth character of the style number, and only "5" keeps
         ' the CTLGGIO variables enabled. A style string shorter than 13 characters throws here,
         ' and nothing in this method catches it.
@@ -468,7 +468,7 @@ Public Class LogicRules
                         ' These names must match the form UpdateXMLPicFile writes, with the same 4
                         ' by 16 bounds, so the renamed file and this disable list cover the same
                         ' 64 variables, from CTLGGIO1_OPER01 to CTLGGIO4_OPER16.
-                        logicVariables(String.Format("CTLGGIO{0}_OPER{1:00}", rowCount, colCount)).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+                        logicVariables(String.Format("CTLGGIO{0}_OPER{1:00}", rowCount, colCount)).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
                     Next
                 Next
         End Select
@@ -476,7 +476,7 @@ Public Class LogicRules
 
     Private Sub Update61850Outputs(ByVal logicVariables As LogicLibrary.DeviceLogicVariableList)
 
-        Dim style As String = App.StyleNumber(MainLibrary.IApplication.SettingCollectionEnum.Setting)
+        Dim style As String = App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Settings)
         ' This reads the same style character as Update61850Inputs and
         ' Update61850PTRCFunctionBlock, so the INDGGIO indications, the CTLGGIO controls and the
         ' IEC61850PTRC element are kept or disabled together.
@@ -488,21 +488,21 @@ Public Class LogicRules
                     For colCount As Integer = 1 To 16
                         ' Uses the same 4 by 16 naming as the INDGGIO rename in UpdateXMLPicFile,
                         ' from INDGGIO1_IND01 to INDGGIO4_IND16.
-                        logicVariables(String.Format("INDGGIO{0}_IND{1:00}", rowCount, colCount)).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+                        logicVariables(String.Format("INDGGIO{0}_IND{1:00}", rowCount, colCount)).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
                     Next
                 Next
         End Select
     End Sub
 
     Private Sub Update61850PTRCFunctionBlock(ByVal logicElements As LogicLibrary.LogicElementList)
-        Dim style As String = App.StyleNumber(MainLibrary.IApplication.SettingCollectionEnum.Setting)
+        Dim style As String = App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Settings)
         Select Case style.Chars(12)
             Case "5"
                 'Do Nothing
             Case Else
                 ' This element follows the same style character as the CTLGGIO and INDGGIO
                 ' variables.
-                logicElements("IEC61850PTRC", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.FDByStyle, True)
+                logicElements("IEC61850PTRC", 1).SetEnabledStatus(LogicLibrary.LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber, True)
         End Select
     End Sub
 

@@ -123,7 +123,7 @@ Public Class MeterBestsrvrController
                     ' bit adds that mapping's description.
                     For Each mapping As ListMapping In objdata.ListMappings
                         If BinaryUtils.GetBitFromByteArray(data, CInt(mapping.EnumValue), _
-                                BinaryUtils.BitOrderingEnum.LSB_Left) Then
+                                BinaryUtils.BitOrderingEnum.Bit0LocationOnLeft) Then
                             ctl.Items.Add(mapping.Description)
                         End If
                     Next

@@ -15,7 +15,7 @@ Public Class MeterBestsrvrView
 
     Protected Overrides ReadOnly Property ViewType() As MainLibrary.BaseView.ViewTypeEnum
         Get
-            Return MainLibrary.BaseView.ViewTypeEnum.MeterView
+            Return MainLibrary.BaseView.ViewTypeEnum.Metering
         End Get
     End Property
 

@@ -6,9 +6,9 @@ Public Class MeterDiffMStyleController
         ' Live comms read the device's option; otherwise the offline settings are used, so the
         ' message matches the settings in use.
         If Me.App.ServiceManager.IsValidComms Then
-            appOption = Me.App.ApplicationOption(MainLibrary.IApplication.SettingCollectionEnum.Online)
+            appOption = Me.App.ApplicationOption(SettingsCollection.SettingCollectionTypeEnum.LiveData)
         Else
-            appOption = Me.App.ApplicationOption(MainLibrary.IApplication.SettingCollectionEnum.Offline)
+            appOption = Me.App.ApplicationOption(SettingsCollection.SettingCollectionTypeEnum.Offline)
         End If
 
         ' Only option "M" gets the style-number message; every other option keeps the base
@@ -23,7 +23,7 @@ Public Class MeterDiffMStyleController
     End Sub
 
     Protected Overrides Function FunctionDisabledCheck _
-        (ByVal dataType As MainLibrary.IApplication.SettingCollectionEnum) As Boolean
+        (ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As Boolean
         ' Checks DiffMetering, not Differential.
         Return Me.FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.DiffMetering, "", dataType)
     End Function

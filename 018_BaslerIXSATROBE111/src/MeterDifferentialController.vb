@@ -13,7 +13,7 @@ Public Class MeterDifferentialController
     ''' The Differential function's style setting decides whether this view is disabled, checked
     ''' against whichever settings collection is given.
     ''' </summary>
-    Protected Overrides Function FunctionDisabledCheck(ByVal dataType As MainLibrary.IApplication.SettingCollectionEnum) As Boolean
+    Protected Overrides Function FunctionDisabledCheck(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As Boolean
         Return Me.FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.Differential, "", dataType)
     End Function
 

@@ -10,7 +10,7 @@ Public Class MeterEnergyController
     Protected Overrides Function GetControlState(ByVal ctl As Control) As BaseMeterController.ControlStateEnum
         Dim state As BaseMeterController.ControlStateEnum
         If ctl.Name = "EditButton" AndAlso Me.App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.Device).CCValue = 1 Then
-            state = BaseMeterController.ControlStateEnum.Disabled
+            state = BaseMeterController.ControlStateEnum.Disable
         Else
             state = MyBase.GetControlState(ctl)
         End If

@@ -41,7 +41,7 @@ Public Class MeterInputsController
                 If ctl.Name.Contains("Input5") OrElse _
                 ctl.Name.Contains("Input6") OrElse _
                 ctl.Name.Contains("Input7") Then
-                    Return ControlStateEnum.Disabled
+                    Return ControlStateEnum.Disable
                 End If
             End If
 
@@ -50,7 +50,7 @@ Public Class MeterInputsController
                     If ctl.Name.Contains("Input8") OrElse _
                ctl.Name.Contains("Input9") OrElse _
                ctl.Name.Contains("Input10") Then
-                        Return ControlStateEnum.Disabled
+                        Return ControlStateEnum.Disable
                     End If
                 End If
             End If

@@ -32,7 +32,7 @@ Public Class MeterMotorController
         ' that, overriding the base rule.
         If Equals(ctl.Name, "ResetButton") Then
             If App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.CaseSens).CCValue >= 7 Then
-                Return ControlStateEnum.Disabled
+                Return ControlStateEnum.Disable
             Else
                 Return ControlStateEnum.Enabled
             End If

@@ -104,7 +104,7 @@ Public Class MeterPowerController
         Dim rtn As ControlStateEnum
         ' The VarPM control is always disabled, online and offline alike.
         If ctl.Name = VarPM Then
-            rtn = ControlStateEnum.Disabled
+            rtn = ControlStateEnum.Disable
         Else
             rtn = MyBase.GetControlState(ctl)
         End If
@@ -115,7 +115,7 @@ Public Class MeterPowerController
     Protected Overrides Function GetOfflineControlState(ByVal ctl As Control) As ControlStateEnum
         Dim rtn As ControlStateEnum
         If ctl.Name = VarPM Then
-            rtn = ControlStateEnum.Disabled
+            rtn = ControlStateEnum.Disable
         Else
             rtn = MyBase.GetOfflineControlState(ctl)
         End If

@@ -179,15 +179,15 @@ Public Class _43Controller
 #Region "43Keys"
 
     Private Sub SendOperateKey(ByVal button As _43Button, ByVal key As String)
-        ' Only Operate43_1 to Operate43_3 produce a value. Otherwise nothing is sent and
+        ' Only the operate keys (set 1, reset 2, pulse 3) produce a value. Otherwise nothing is sent and
         ' KeysToSend stays as it is.
         Dim value As String = "None"
         Select Case button.KeysToSend
-            Case _43Button.Keys.Operate43_1
+            Case _43Button.Keys.Opp_Set
                 value = "1"
-            Case _43Button.Keys.Operate43_2
+            Case _43Button.Keys.Opp_Reset
                 value = "2"
-            Case _43Button.Keys.Operate43_3
+            Case _43Button.Keys.Opp_Pulse
                 value = "3"
         End Select
         If value <> "None" Then
@@ -204,11 +204,11 @@ Public Class _43Controller
     Private Sub SendSelectKey(ByVal button As _43Button, ByVal key As String)
         Dim value As String = "None"
         Select Case button.KeysToSend
-            Case _43Button.Keys.Select43_1
+            Case _43Button.Keys.Sel_Set
                 value = "1"
-            Case _43Button.Keys.Select43_2
+            Case _43Button.Keys.Sel_Reset
                 value = "2"
-            Case _43Button.Keys.Select43_3
+            Case _43Button.Keys.Sel_Pulse
                 value = "3"
         End Select
         If value <> "None" Then
@@ -231,7 +231,7 @@ Public Class _43Controller
     Private Sub Update43BlockLED(ByVal switchButton As _43Button, ByVal blockButton As BaslerButton, ByVal led As BaslerLEDAndLabel)
         ' Any LED state other than Off counts as blocked, and the button then offers Reset instead
         ' of Set.
-        If led.LEDState = CommLEDState.Off Then
+        If led.LEDState = BaslerLEDAndLabel.LEDStateEnum.Off Then
             switchButton.IsBlocked = False
             ControlHelpers.SetControlText(blockButton, MLString.ml_string(4191, "Set"))
         Else
@@ -269,7 +269,7 @@ Public Class _43Controller
 
     Private Sub Update43InfoLED(ByVal switchButton As _43Button, ByVal infoButton As BaslerButton, ByVal led As BaslerLEDAndLabel)
         ' Same rule as the block LED: anything but Off marks the switch informational.
-        If led.LEDState = CommLEDState.Off Then
+        If led.LEDState = BaslerLEDAndLabel.LEDStateEnum.Off Then
             switchButton.IsInformational = False
             ControlHelpers.SetControlText(infoButton, MLString.ml_string(4191, "Set"))
         Else

@@ -10,7 +10,7 @@ Public Class MotorDataRecordingController
     ''' </summary>
     Protected Overrides ReadOnly Property FaultRecordType() As FaultRecordingController.FaultRecordTypes
         Get
-            Return FaultRecordingController.FaultRecordTypes.Motor
+            Return FaultRecordingController.FaultRecordTypes.MotorData
         End Get
     End Property
 

@@ -133,13 +133,13 @@ Partial Class MotorProtectionSummary
         '
         resources.ApplyResources(Me.uiLegend3, "uiLegend3")
         Me.uiLegend3.Name = "uiLegend3"
-        Me.uiLegend3.SummaryLEDState = Basler.IXSATRO.CustomControls.SummaryLEDState.SummaryLEDStates.[False]
+        Me.uiLegend3.SummaryLEDState = Basler.IXSATRO.CustomControls.SummaryLEDState.SummaryLEDStates.Disabled
         '
         'uiLegend2
         '
         resources.ApplyResources(Me.uiLegend2, "uiLegend2")
         Me.uiLegend2.Name = "uiLegend2"
-        Me.uiLegend2.SummaryLEDState = Basler.IXSATRO.CustomControls.SummaryLEDState.SummaryLEDStates.[True]
+        Me.uiLegend2.SummaryLEDState = Basler.IXSATRO.CustomControls.SummaryLEDState.SummaryLEDStates.Enabled
         '
         'MotorProtectionSummary
         '

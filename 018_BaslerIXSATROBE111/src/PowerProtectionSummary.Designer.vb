@@ -115,7 +115,7 @@ Partial Class PowerProtectionSummary
         '
         resources.ApplyResources(Me.uiLegend2, "uiLegend2")
         Me.uiLegend2.Name = "uiLegend2"
-        Me.uiLegend2.SummaryLEDState = Basler.IXSATRO.CustomControls.SummaryLEDState.SummaryLEDStates.[On]
+        Me.uiLegend2.SummaryLEDState = Basler.IXSATRO.CustomControls.SummaryLEDState.SummaryLEDStates.Enabled
         '
         'uiPowerGroup
         '

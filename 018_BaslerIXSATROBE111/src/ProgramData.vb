@@ -64,8 +64,8 @@ Public Class ProgramData
     ''' </summary>
     Public Const NUM_SETTING_GROUPS As Integer = 4
 
-    ' Need this const to default live mode to Load Profile mode
-    Public Const LIVE_MODE_OP As Basler.IXSATRO.MainLibrary.IApplication.LiveModeOperations = Basler.IXSATRO.MainLibrary.IApplication.LiveModeOperations.LoadProfileValues
+    ' Live mode only sends each setting (no automatic save or activate)
+    Public Const LIVE_MODE_OP As Basler.IXSATRO.MainLibrary.IApplication.LiveModeOperations = Basler.IXSATRO.MainLibrary.IApplication.LiveModeOperations.SendOnly
 
     ' Constant to enable WindowHVI Points Text Replace on Save.
     Public Const HAS_BINARY_POINTS As Boolean = True

@@ -4,7 +4,9 @@ Imports Basler.IXSATRO.DataLibrary.SettingsCollection
 Imports Basler.IXSATRO.MainLibrary
 Imports Basler.IXSATRO.ScreenLibrary
 Imports Basler.IXSATRO.ScreenLibrary.CurveUtils
-Imports Basler.IXSATRO.ScreenLibrary.ICustomCurveApp
+Imports AxisEnum = Basler.IXSATRO.ScreenLibrary.ICustomCurveApp.AxisEnum
+Imports Range = Basler.IXSATRO.ScreenLibrary.ICustomCurveApp.Range
+Imports TableCurveTypeEnum = Basler.IXSATRO.ScreenLibrary.ICustomCurveApp.TableCurveTypeEnum
 Imports ZedGraph
 Imports WeifenLuo.WinFormsUI.Docking
 Imports Basler.IXSATRO.Communications
@@ -149,8 +151,8 @@ Public Class RTDBiasCurveController
 		Else
 			' The device gives the X range in Celsius. The Fahrenheit range is derived from
 			' its ends, so a minimum of -40 stays -40.
-			_curveXAxisRangeMetric = CType(app, ICustomCurveApp).GetAxisRange(TableType, TableNumber, AxisEnum.X)
-			_curveYAxisRange = CType(app, ICustomCurveApp).GetAxisRange(TableType, TableNumber, AxisEnum.Y)
+			_curveXAxisRangeMetric = CType(app, ICustomCurveApp).GetAxisRange(TableType, TableNumber, AxisEnum.XAxis)
+			_curveYAxisRange = CType(app, ICustomCurveApp).GetAxisRange(TableType, TableNumber, AxisEnum.YAxis)
 			_curveXAxisRangeEnglish = New ICustomCurveApp.Range() With {
 				.Minimum = ConvertToEnglish(_curveXAxisRangeMetric.Minimum),
 				.Maximum = ConvertToEnglish(_curveXAxisRangeMetric.Maximum)

@@ -30,12 +30,12 @@ Public Class ReportController
             Case "SOE"
                 SetReportSettings(EVENT_LOG_NAME, "401000001", True, "401000006", True, True, False, _
                                   String.Empty, String.Empty, String.Empty, 0, Nothing, False, Basler.DeviceLibrary.ISecurity.AccessLevels.Diagnostics, 0, True, _
-                                  Report.ExportFileTypes.ReportComma, 2)
+                                  Report.ExportFileTypes.CSV, 2)
 
             Case "SL"
                 SetReportSettings(SECURITY_LOG_NAME, "600200000", True, "600200001", True, True, False, _
                                   String.Empty, String.Empty, String.Empty, 0, Nothing, True, Basler.DeviceLibrary.ISecurity.AccessLevels.Administrator, 3, True, _
-                                  Report.ExportFileTypes.ReportComma, -1)
+                                  Report.ExportFileTypes.CSV, -1)
 
         End Select
 

@@ -534,7 +534,7 @@ Public Class StyleNumberController
         ' create and becomes the first style-number value.
         App.CreateNewFile(value.ToString)
         ' Saved after CreateNewFile so the letter goes into the settings just created.
-        App.SaveSetting(Basler.IXSATRO.DataLibrary.Domain.STYLE_NUMBER_NAMES(0), value.ToString())
+        App.SaveSetting(Domain.STYLE_NUMBER_NAMES(0), value.ToString())
 
         ' Read back after the save so the style number includes the new application letter.
         Dim filename As Char() = App.GetSettingValue("StyleNumber.StyleNumber").ToCharArray()

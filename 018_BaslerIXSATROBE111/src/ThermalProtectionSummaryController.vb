@@ -54,9 +54,9 @@ Public Class ThermalProtectionSummaryController
         ' RTD items also show when the function is only partially disabled by settings.
         Dim enableRTD As Boolean = (fdTypeRTDInfo.IsPartiallyDisabledBySettings OrElse fdTypeRTDInfo.IsEnabled)
 
-        ' RTDs 7–14 and the second mode label need a CC value at or above the thermal cutoff. RTDs
+        ' RTDs 7–14 and the second mode label need a CC value of at least 10 (as on the protection summary). RTDs
         ' 1–6 depend only on enableRTD.
-        Dim moduleTwoEnabled As Boolean = (CInt(App.ActiveCCData.CCValue) >= App.StyleChart.CCStyleCutoffs.CCValGreaterThanThermal)
+        Dim moduleTwoEnabled As Boolean = (CInt(App.ActiveCCData.CCValue) >= 10)
         ' Thermocouple visibility follows the Thermal style function, not the RTD function.
         Dim enableTC As Boolean = FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.Thermal) = False
 

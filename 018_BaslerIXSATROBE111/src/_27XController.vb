@@ -1,7 +1,6 @@
 Imports Basler.Utilities.TimeCurve
 Imports Basler.IXSATRO.ScreenLibrary
-Imports Basler.IXSATRO.ScreenLibrary.ICtApp
-Imports Basler.IXSATRO.ScreenLibrary.IConversionHelpers
+Imports VTCircuit = Basler.IXSATRO.ScreenLibrary.IConversionHelpers.VTCircuit
 Imports Basler.IXSATRO.ScreenLibrary.SettingDisplayFunctions
 
 Public Class _27XController
@@ -103,7 +102,7 @@ Public Class _27XController
             curveType = ICustomCurveApp.TableCurveTypeEnum.Element27Reset
         End If
 
-        Return _customCurveApp.LoadCurveFromMemory(curveType, MyBase.GetSelectedIndex("CurveIndex"))
+        Return _customCurveApp.LoadCurveFromMemory(curveType, MyBase.GetSelectedIndex("CurveIndex"), Nothing)
     End Function
 
     Protected Overrides Sub SetTimingModeState()

@@ -164,9 +164,9 @@ Public Class _32Controller
                     modeCBAL.Items.RemoveAt(1)
                     modeCBAL.Tag = "0,4"
                     Select Case modeIndex
-                        Case _32Mode.Disabled
+                        Case _32Mode.Disable
                             modeCBAL.SelectedIndex = 0
-                        Case _32Mode._59or27
+                        Case _32Mode.Total
                             modeCBAL.SelectedIndex = 1
                         ' Any mode not offered under _3WD falls back to Disabled.
                         Case Else

@@ -465,7 +465,7 @@ Public Class _49TCCustomCurveController
 
     Protected Overrides Function FunctionDisabledCheck() As Boolean
 
-        Return FDApp.IsFunctionDisabledbyStyle(ProtectionFunctionListEnum.JAM, String.Empty, SettingsCollection.SettingCollectionTypeEnum.Active)
+        Return FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.JAM, String.Empty, SettingsCollection.SettingCollectionTypeEnum.Active)
 
     End Function
 

@@ -23,6 +23,7 @@ Public Class _49TCGraph
         Both
         Cold
         Hot
+        Neither
     End Enum
 
     Public Enum DisplayMode

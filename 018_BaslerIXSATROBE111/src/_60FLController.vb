@@ -60,11 +60,11 @@ Public Class _60FLController
         Dim labelStr As String = ml_string(4230, "Block Impedance Elements{0}")
         If appOption = "G" Then
             _view.uiBlockImpedance.Text = String.Format(labelStr, " (21, 40Z)")
-        ElseIf appOption = "I" AndAlso CStr(App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SE).Character(18)) = "A" Then
+        ElseIf appOption = "I" AndAlso CStr(App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SE).Chars(18)) = "A" Then
             _view.uiBlockImpedance.Text = String.Format(labelStr, " (40Z)")
-        ElseIf appOption = "T" AndAlso CStr(App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SE).Character(15)) = "B" Then
+        ElseIf appOption = "T" AndAlso CStr(App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SE).Chars(15)) = "B" Then
             _view.uiBlockImpedance.Text = String.Format(labelStr, " (21)")
-        ElseIf appOption = "F" AndAlso CStr(App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SE).Character(15)) = "A" Then
+        ElseIf appOption = "F" AndAlso CStr(App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SE).Chars(15)) = "A" Then
             _view.uiBlockImpedance.Text = String.Format(labelStr, " (21)")
         Else
             _view.uiBlockImpedance.Text = String.Format(labelStr, "")
@@ -75,7 +75,7 @@ Public Class _60FLController
             _view.uiBlockPhase.Text = String.Format(labelStr, " (27, 59)")
         ElseIf appOption = "T" Then
             ' Option T adds 25 only when style character 15 is "B".
-            If CStr(App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SE).Character(15)) = "B" Then
+            If CStr(App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SE).Chars(15)) = "B" Then
                 _view.uiBlockPhase.Text = String.Format(labelStr, " (25, 27, 59)")
             Else
                 _view.uiBlockPhase.Text = String.Format(labelStr, " (27, 59)")
