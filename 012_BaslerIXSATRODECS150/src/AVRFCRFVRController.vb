@@ -137,13 +137,13 @@ Public Class AVRFCRFVRController
     ''' </summary>
     Private Sub UpdateAllAVRSetpointsAndRanges()
         Me._app.UpdateSetpointRange(Me.View, Me.View.ControlTable("AVRSettingsSetpoint"),
-                                    ScreenLibrary.IRegulation.SetpointMode.AVRBasic)
+                                    ScreenLibrary.IRegulation.SetpointMode.AVR)
         Me._app.UpdateSetpointRange(Me.View, Me.View.ControlTable("AVRPreposition1Setpoint"),
-                                    ScreenLibrary.IRegulation.SetpointMode.AVRPreposition1)
+                                    ScreenLibrary.IRegulation.SetpointMode.AVR_PP1)
         Me._app.UpdateSetpointRange(Me.View, Me.View.ControlTable("AVRPreposition2Setpoint"),
-                                    ScreenLibrary.IRegulation.SetpointMode.AVRPreposition2)
+                                    ScreenLibrary.IRegulation.SetpointMode.AVR_PP2)
         Me._app.UpdateSetpointRange(Me.View, Me.View.ControlTable("AVRPreposition3Setpoint"),
-                                    ScreenLibrary.IRegulation.SetpointMode.AVRPreposition3)
+                                    ScreenLibrary.IRegulation.SetpointMode.AVR_PP3)
     End Sub
 #End Region
 
@@ -185,13 +185,13 @@ Public Class AVRFCRFVRController
     ''' </summary>
     Public Sub UpdateAllFCRSetpointsAndRanges()
         Me._app.UpdateSetpointRange(Me.View, Me.View.ControlTable("FCRSettingsSetpoint"),
-                                    ScreenLibrary.IRegulation.SetpointMode.FCRBasic)
+                                    ScreenLibrary.IRegulation.SetpointMode.FCR)
         Me._app.UpdateSetpointRange(Me.View, Me.View.ControlTable("FCRPreposition1Setpoint"),
-                                    ScreenLibrary.IRegulation.SetpointMode.FCRPreposition1)
+                                    ScreenLibrary.IRegulation.SetpointMode.FCR_PP1)
         Me._app.UpdateSetpointRange(Me.View, Me.View.ControlTable("FCRPreposition2Setpoint"),
-                                    ScreenLibrary.IRegulation.SetpointMode.FCRPreposition2)
+                                    ScreenLibrary.IRegulation.SetpointMode.FCR_PP2)
         Me._app.UpdateSetpointRange(Me.View, Me.View.ControlTable("FCRPreposition3Setpoint"),
-                                    ScreenLibrary.IRegulation.SetpointMode.FCRPreposition3)
+                                    ScreenLibrary.IRegulation.SetpointMode.FCR_PP3)
     End Sub
 
 #End Region

@@ -23,6 +23,10 @@ Public Class AppCommonKeys
         Public Const LanguageSelection As String = "600191303"
         Public Const InUsbMode As String = "600191302"
 
+        'Metering read with every registered-metering poll: generator frequency and machine speed
+        Public Const FREQ As String = "300000010"
+        Public Const ACTUAL_RATED_SPEED_RPM As String = "300000011"
+
         '  COMMUNICATON
         Public Const EventLogReadAll As String = "401000001"
         Public Const EventLogReset As String = "401000006"

@@ -105,10 +105,10 @@ Public Class VARPFController
                 ElseIf (e.OriginalValue = 1 And e.NewValue = 1) Or (e.OriginalValue = -1 And e.NewValue = -1) Then
                     If (CDbl(e.NumIncrement) > 0) Then
                         e.Cancel = True
-                        SetValue(CType(sender, Control).Name, -1, True, False)
+                        SetValue(CType(sender, Control).Name, "-1", True, False)
                     Else
                         e.Cancel = True
-                        SetValue(CType(sender, Control).Name, 1, True, False)
+                        SetValue(CType(sender, Control).Name, "1", True, False)
                     End If
                 Else
                     '*** SW-55942 allow the control to go through the normal increment checking.
@@ -253,24 +253,24 @@ Public Class VARPFController
     ''' </summary>
     Private Sub UpdateAllVARSetpointsAndRanges()
         _app.UpdateSetpointRange(View, View.ControlTable("VARSettingsSetpoint"),
-                         ScreenLibrary.IRegulation.SetpointMode.VAR_Setpoint)
+                         ScreenLibrary.IRegulation.SetpointMode.VAR)
         _app.UpdateSetpointRange(View, View.ControlTable("VARPreposition1Setpoint"),
-                         ScreenLibrary.IRegulation.SetpointMode.VAR_Preposition1)
+                         ScreenLibrary.IRegulation.SetpointMode.VAR_PP1)
         _app.UpdateSetpointRange(View, View.ControlTable("VARPreposition2Setpoint"),
-                         ScreenLibrary.IRegulation.SetpointMode.VAR_Preposition2)
+                         ScreenLibrary.IRegulation.SetpointMode.VAR_PP2)
         _app.UpdateSetpointRange(View, View.ControlTable("VARPreposition3Setpoint"),
-                         ScreenLibrary.IRegulation.SetpointMode.VAR_Preposition3)
+                         ScreenLibrary.IRegulation.SetpointMode.VAR_PP3)
     End Sub
 
     Private Sub UpdateAllPFSetpointsAndRanges()
         _app.UpdateSetpointRange(View, View.ControlTable("PFSettingsSetpoint"),
-                         ScreenLibrary.IRegulation.SetpointMode.PF_Setpoint)
+                         ScreenLibrary.IRegulation.SetpointMode.PF)
         _app.UpdateSetpointRange(View, View.ControlTable("PFPreposition1Setpoint"),
-                         ScreenLibrary.IRegulation.SetpointMode.PF_Preposition1)
+                         ScreenLibrary.IRegulation.SetpointMode.PF_PP1)
         _app.UpdateSetpointRange(View, View.ControlTable("PFPreposition2Setpoint"),
-                         ScreenLibrary.IRegulation.SetpointMode.PF_Preposition2)
+                         ScreenLibrary.IRegulation.SetpointMode.PF_PP2)
         _app.UpdateSetpointRange(View, View.ControlTable("PFPreposition3Setpoint"),
-                         ScreenLibrary.IRegulation.SetpointMode.PF_Preposition3)
+                         ScreenLibrary.IRegulation.SetpointMode.PF_PP3)
     End Sub
 
 End Class
@@ -325,7 +325,7 @@ Public Class _27Controller
     Private Function PerUnitVoltageConversion(ByVal controlName As String, e As SpecialConversionEventArgs) As Double
         ' Nominal rating is the per-unit base for both pickups; e.Undo chooses the conversion
         ' direction.
-        Dim ratedVoltage As Double = _app.GetRatedVoltage(ScreenLibrary.IRegulation.RatingType.Nominal)
+        Dim ratedVoltage As Double = _app.GetRatedVoltage(ScreenLibrary.IRegulation.RatingType.Generator)
         Return ScreenLibrary.SettingDisplayFunctions.PerUnitConversion_PrimaryBase(e.Value, ratedVoltage, e.Undo)
     End Function
 
@@ -368,7 +368,7 @@ Public Class _59Controller
     End Sub
 
     Private Function PerUnitVoltageConversion(ByVal controlName As String, e As SpecialConversionEventArgs) As Double
-        Dim ratedVoltage As Double = _app.GetRatedVoltage(ScreenLibrary.IRegulation.RatingType.Nominal)
+        Dim ratedVoltage As Double = _app.GetRatedVoltage(ScreenLibrary.IRegulation.RatingType.Generator)
         Return ScreenLibrary.SettingDisplayFunctions.PerUnitConversion_PrimaryBase(e.Value, ratedVoltage, e.Undo)
     End Function
 

@@ -222,7 +222,7 @@ Public Class AppRules : Inherits BaseRules
         ' field check below.
         If isSettingsCompare = False Then
             'first get the settings cc version in the app
-            success = MyBase.CheckCCField(accessType, status, CCField:=True)
+            success = MyBase.CheckCCField(accessType, status)
 
             success = success AndAlso MyBase.CheckPLCCodeCCValues(accessType, status)
         End If
@@ -310,7 +310,7 @@ Public Class AppRules : Inherits BaseRules
     ''' <param name="activeCCVersion">The app CC Version being used.</param>
     ''' <returns>Returns an interger value for the logic cc value (254, 10, etc).</returns>
     ''' <remarks></remarks>
-    Public Overrides Function GetCompatibleLogicCCValue(ByVal activeCCVersion As Integer) As Integer
+    Public Overrides Function GetCompatibleLogicVersion(ByVal activeCCVersion As Integer) As Integer
         Return _versionRules.GetCompatibleLogicCCValue(activeCCVersion)
     End Function
 
@@ -340,7 +340,7 @@ Public Class AppRules : Inherits BaseRules
     ''' <returns>True on Success. false on an error.</returns>
     ''' <remarks></remarks>
     Public Overrides Function InitializePackageFile(ByVal packageVersion As VersionUtils.BaslerVersion, ByRef file As BasePackageController2.PackageFile, _
-                                                    Optional ByRef coldFireGenIFirmwareType As IDeviceData.ColdFireGenIFirmwareTypes = IDeviceData.ColdFireGenIFirmwareTypes.GenIAppMultiprocessor) As Boolean
+                                                    Optional ByRef coldFireGenIFirmwareType As IDeviceData.ColdFireGenIFirmwareTypes = IDeviceData.ColdFireGenIFirmwareTypes.Enet) As Boolean
         ' Set the firmware type based on the firmware package version, Older class things have a Major version of 1. 
         If packageVersion.Major = 1 Then
             ' Package major version 1 selects GenIAppV01Y97, and any other major, such as 2,
@@ -394,7 +394,7 @@ Public Class AppRules : Inherits BaseRules
 
                 Case "UploadFirmware"
 
-                    Dim info As String = fmArgs.MetaData
+                    Dim info As BasePackageController2.PackageMetadata = fmArgs.MetaData
 
                     'Get the Application version, if the application can be accessed
                     Dim appVer As VersionUtils.BaslerVersion = Nothing
@@ -611,7 +611,7 @@ Public Class AppRules : Inherits BaseRules
     ''' <summary>Updates the Style Number in the Settings Collection and resets the features per the settings file's ccData.</summary>
     ''' <returns>True if successful, false on error.</returns>
     ''' <remarks></remarks>
-    Protected Overrides Function UpdateStyleNumber(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = Basler.IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum.DeviceData) As Boolean
+    Protected Overrides Function UpdateStyleNumber(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = Basler.IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum.SettingsData) As Boolean
         Dim success As Boolean = True
 
         Try

@@ -94,14 +94,14 @@ Public Class ControlViewController
   Protected Overrides Function GetControlState(ByVal ctl As System.Windows.Forms.Control) As ControlStateEnum
     Dim retVal As ControlStateEnum
 
-    ' Hidden controls return Skip so their enabled state is left alone.
+    ' Hidden controls return HandledOnController so their enabled state is left alone.
     If ctl.Visible Then
       Select Case ctl.Name
         ' The return button is enabled only in live mode and disabled otherwise, whatever the base
         ' rules would say.
         Case NameOf(_view.uiReturnBtn)
           If App.IsLiveMode Then
-            retVal = ControlStateEnum.Enabled_Value
+            retVal = ControlStateEnum.Enabled
           Else
             retVal = ControlStateEnum.Disable
           End If
@@ -109,7 +109,7 @@ Public Class ControlViewController
           retVal = MyBase.GetControlState(ctl)
       End Select
     Else
-      retVal = ControlStateEnum.Skip
+      retVal = ControlStateEnum.HandledOnController
     End If
 
     Return retVal
@@ -120,7 +120,7 @@ Public Class ControlViewController
     If ctl.Visible Then
       Return MyBase.GetOfflineControlState(ctl)
     Else
-      Return ControlStateEnum.Skip
+      Return ControlStateEnum.HandledOnController
     End If
   End Function
 
@@ -148,28 +148,28 @@ Public Class ControlViewController
       'Check to make sure Auto Tune was stopped on the device
       Dim tempSetlist As New ArrayList
       ' This is the key of the auto-tune self-tune mode setting. The device returns it as text, so
-      ' it is compared with None_0 in its decimal string form.
+      ' it is compared with InitializeParameters (0) in its decimal string form.
       tempSetlist.Add("432100112")
       Dim setting As String = App.ReadDataFromDevice(tempSetlist, String.Empty)(0).Value
 
-      ' If the first read already shows None_0, nothing is written.
-      If setting <> ScreenLibrary.AutoTune_SelfTuneMode.None_0.ToString("d") Then
+      ' If the first read already shows InitializeParameters (0), nothing is written.
+      If setting <> ScreenLibrary.AutoTune_SelfTuneMode.InitializeParameters.ToString("d") Then
         'Handle very, very, very rare case where the setting didn't get set in the device
         Dim tryCount As Integer = 0
 
-        Do While setting <> ScreenLibrary.AutoTune_SelfTuneMode.None_0.ToString("d")
+        Do While setting <> ScreenLibrary.AutoTune_SelfTuneMode.InitializeParameters.ToString("d")
           ' At most ten write-and-read rounds are made. If the device never clears the mode, that
           ' is 10 writes and 11 reads in all, followed by the error box.
           If tryCount >= 10 Then
             Exit Do
           End If
           tryCount += 1
-          SaveAndSendDataToDevice(ScreenLibrary.AutoTune_SelfTuneMode.None_0.ToString("d"), "432100112", True, True)
+          SaveAndSendDataToDevice(ScreenLibrary.AutoTune_SelfTuneMode.InitializeParameters.ToString("d"), "432100112", True, True)
           setting = App.ReadDataFromDevice(tempSetlist, String.Empty)(0).Value
         Loop
 
         'The setting never un-set itself so popup a Message Box so the user is aware that the Auto Tune didn't actually un-set.
-        If setting <> ScreenLibrary.AutoTune_SelfTuneMode.None_0.ToString("d") Then
+        If setting <> ScreenLibrary.AutoTune_SelfTuneMode.InitializeParameters.ToString("d") Then
           MessageBox.Show(MLString.ml_string(7985, "Failed to stop Auto Tuning, Please check equipment."), "Auto Tune Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
           Return
         End If

@@ -94,13 +94,13 @@ Public Class ControlViewPUController
   Protected Overrides Function GetControlState(ByVal ctl As System.Windows.Forms.Control) As ControlStateEnum
     Dim retVal As ControlStateEnum
 
-    ' Hidden controls get Skip so their state is not changed.
+    ' Hidden controls get HandledOnController so their state is not changed.
     If ctl.Visible Then
       Select Case ctl.Name
         Case NameOf(_view.uiReturnBtn)
           ' The return button is enabled only in live mode; offline it is disabled.
           If App.IsLiveMode Then
-            retVal = ControlStateEnum.Enabled_Value
+            retVal = ControlStateEnum.Enabled
           Else
             retVal = ControlStateEnum.Disable
           End If
@@ -108,7 +108,7 @@ Public Class ControlViewPUController
           retVal = MyBase.GetControlState(ctl)
       End Select
     Else
-      retVal = ControlStateEnum.Skip
+      retVal = ControlStateEnum.HandledOnController
     End If
 
     Return retVal
@@ -119,7 +119,7 @@ Public Class ControlViewPUController
     If ctl.Visible Then
       Return MyBase.GetOfflineControlState(ctl)
     Else
-      Return ControlStateEnum.Skip
+      Return ControlStateEnum.HandledOnController
     End If
   End Function
 
@@ -146,29 +146,29 @@ Public Class ControlViewPUController
     If sender Is _view.uiStopBtn Then
       'Check to make sure Auto Tune was stopped on the device
       Dim tempSetlist As New ArrayList
-      ' This is the self-tune mode setting key. Its value comes back as text, so None_0 is
+      ' This is the self-tune mode setting key. Its value comes back as text, so InitializeParameters (0) is
       ' compared in decimal string form.
       tempSetlist.Add("432100112")
       Dim setting As String = App.ReadDataFromDevice(tempSetlist, String.Empty)(0).Value
 
-      ' When the first read already shows None_0, no write is made.
-      If setting <> ScreenLibrary.AutoTune_SelfTuneMode.None_0.ToString("d") Then
+      ' When the first read already shows InitializeParameters (0), no write is made.
+      If setting <> ScreenLibrary.AutoTune_SelfTuneMode.InitializeParameters.ToString("d") Then
         'Handle very, very, very rare case where the setting didn't get set in the device
         Dim tryCount As Integer = 0
 
-        Do While setting <> ScreenLibrary.AutoTune_SelfTuneMode.None_0.ToString("d")
+        Do While setting <> ScreenLibrary.AutoTune_SelfTuneMode.InitializeParameters.ToString("d")
           ' The loop makes no more than ten write-and-read rounds. A device that never clears the
           ' mode gets 10 writes and 11 reads, then the error box is shown.
           If tryCount >= 10 Then
             Exit Do
           End If
           tryCount += 1
-          SaveAndSendDataToDevice(ScreenLibrary.AutoTune_SelfTuneMode.None_0.ToString("d"), "432100112", True, True)
+          SaveAndSendDataToDevice(ScreenLibrary.AutoTune_SelfTuneMode.InitializeParameters.ToString("d"), "432100112", True, True)
           setting = App.ReadDataFromDevice(tempSetlist, String.Empty)(0).Value
         Loop
 
         'The setting never un-set itself so popup a Message Box so the user is aware that the Auto Tune didn't actually un-set.
-        If setting <> ScreenLibrary.AutoTune_SelfTuneMode.None_0.ToString("d") Then
+        If setting <> ScreenLibrary.AutoTune_SelfTuneMode.InitializeParameters.ToString("d") Then
           MessageBox.Show(MLString.ml_string(7985, "Failed to stop Auto Tuning, Please check equipment."), MLString.ml_string(4999, "Auto Tune Error"), MessageBoxButtons.OK, MessageBoxIcon.Error)
           Return
         End If

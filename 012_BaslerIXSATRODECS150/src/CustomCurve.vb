@@ -189,7 +189,7 @@ Public Class CustomCurve
         End Get
     End Property
 
-    Protected ReadOnly Property MessageLabel As Label Implements ICustomCurveView.MessageLabel
+    Protected ReadOnly Property MessageLabel As System.Windows.Forms.Label Implements ICustomCurveView.MessageLabel
         Get
             Return uiMsgLabel
         End Get

@@ -7,7 +7,7 @@ Imports System.IO
 ''' <summary>
 ''' Hides BESTlogic elements and inputs for options the unit's style number does not include. Each
 ''' option is one character of the style number. When that character is not the option's value,
-''' every name tied to the option is set Hidden.
+''' every name tied to the option is set DisabledByDeviceStyleNumber.
 ''' </summary>
 Public Class DeviceLogicRules
     Inherits BaseDeviceLogicRules
@@ -93,8 +93,8 @@ Public Class DeviceLogicRules
         If style <> "A" Then
             Try
                 ' Both hides share one Try, so if the GENBRK lookup throws, GOVR stays visible.
-                logicElements("GENBRK", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicElements("GOVR", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
+                logicElements("GENBRK", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicElements("GOVR", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
             Catch ex As Exception
                 log.Error(ex)
             End Try
@@ -118,25 +118,25 @@ Public Class DeviceLogicRules
             ' PROTECTION25STATUS.
             If style <> "A" Then
                 'Sync Characteristics that needs to be removed from the Bestlogic 
-                logicVariables("BUS_DEAD").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
+                logicVariables("BUS_DEAD").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
                 ' One Try covers the whole list, so a name that throws leaves every later name in
                 ' the list visible.
-                logicVariables("BUS_FAILED").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("BUS_STABLE_COND").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("GEN_BREAKER_FAIL_TO_OPEN").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("GEN_BREAKER_FAIL_TO_CLOSE").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("GEN_BREAKER_SYNC_FAIL").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("GEN_DEAD").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("GEN_STABLE").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("GEN_FAILED").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("DEAD_BUS_CLOSE_REQUEST").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("SYNC_ACTIVE").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("DECS_AUTOSYNC_ENABLE").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("PLL_SYNC_SELECTED").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("ANTICIPATORY_SYNC_SELECT").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("CONTACT_TYPE_PROPORTIONAL").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
+                logicVariables("BUS_FAILED").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("BUS_STABLE_COND").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("GEN_BREAKER_FAIL_TO_OPEN").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("GEN_BREAKER_FAIL_TO_CLOSE").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("GEN_BREAKER_SYNC_FAIL").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("GEN_DEAD").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("GEN_STABLE").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("GEN_FAILED").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("DEAD_BUS_CLOSE_REQUEST").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("SYNC_ACTIVE").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("DECS_AUTOSYNC_ENABLE").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("PLL_SYNC_SELECTED").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("ANTICIPATORY_SYNC_SELECT").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("CONTACT_TYPE_PROPORTIONAL").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
             Else
-                logicVariables("PROTECTION25STATUS").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
+                logicVariables("PROTECTION25STATUS").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
             End If
         Catch ex As Exception
             log.Error(ex)
@@ -152,11 +152,11 @@ Public Class DeviceLogicRules
         ' Style number character 1 must be "P" to keep the PSS elements.
         Dim index As Integer = 1
         If App.GetSettingValue(Domain.STYLE_NUMBER_NAMES(index)) <> "P" Then
-            logicElements("PSS_SELECT_GROUP_2", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-            logicElements("PSS_CNTRL_OUT_DISABLE", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-            logicElements("PSS_MOTOR", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-            logicElements("PSS_SEQ_CNTRL_ENABLED", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-            logicElements("PSS_SEQ_CNTRL_SELECTION", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
+            logicElements("PSS_SELECT_GROUP_2", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+            logicElements("PSS_CNTRL_OUT_DISABLE", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+            logicElements("PSS_MOTOR", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+            logicElements("PSS_SEQ_CNTRL_ENABLED", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+            logicElements("PSS_SEQ_CNTRL_SELECTION", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
         End If
     End Sub
 
@@ -169,8 +169,8 @@ Public Class DeviceLogicRules
         ' Style number character 7 must be "2" to keep the external tracking elements.
         Dim index As Integer = 7
         If App.GetSettingValue(Domain.STYLE_NUMBER_NAMES(index)) <> "2" Then
-            logicElements("EXT_TRACKING_DISABLE", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-            logicElements("AUTOTRANSFER_ENABLE", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
+            logicElements("EXT_TRACKING_DISABLE", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+            logicElements("AUTOTRANSFER_ENABLE", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
         End If
 
     End Sub
@@ -184,9 +184,9 @@ Public Class DeviceLogicRules
         ' Style number character 5 must be "2" to keep the network load share elements.
         Dim index As Integer = 5
         If App.GetSettingValue(Domain.STYLE_NUMBER_NAMES(index)) <> "2" Then
-            logicElements("NETWORK_LOAD_SHARE_DISABLE", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-            logicElements("LOAD_SHARE_DISABLE", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-            logicElements("NLS_BROADCAST", 1).SetEnabledStatus(EnabledStatusEnum.Hidden, False)
+            logicElements("NETWORK_LOAD_SHARE_DISABLE", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+            logicElements("LOAD_SHARE_DISABLE", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+            logicElements("NLS_BROADCAST", 1).SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
         End If
 
     End Sub
@@ -201,14 +201,14 @@ Public Class DeviceLogicRules
         If App.GetSettingValue(Domain.STYLE_NUMBER_NAMES(index)) <> "P" Then
             ' A name that throws stops the remaining PSS inputs from being hidden.
             Try
-                logicVariables("PSSVOLTAGEUNBALANCED").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("PSSCURRENTUNBALANCED").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("PSSPOWERBELOWTHRESHOLD").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("PSSSPEEDFAILED").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("PSSVOLTAGELIMIT").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("PSS_ACTIVE").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("PSS_TEST_MODE").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("PSS_USING_SEC_SETTINGS").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
+                logicVariables("PSSVOLTAGEUNBALANCED").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("PSSCURRENTUNBALANCED").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("PSSPOWERBELOWTHRESHOLD").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("PSSSPEEDFAILED").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("PSSVOLTAGELIMIT").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("PSS_ACTIVE").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("PSS_TEST_MODE").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("PSS_USING_SEC_SETTINGS").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
             Catch ex As Exception
                 log.Error(ex)
             End Try
@@ -226,7 +226,7 @@ Public Class DeviceLogicRules
             Try
                 ' Uses the same character 7 test as UpdateTrackingElements, so elements and inputs
                 ' hide together.
-                logicVariables("EXT_TRACKING_ACTIVE").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
+                logicVariables("EXT_TRACKING_ACTIVE").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
             Catch ex As Exception
                 log.Error(ex)
             End Try
@@ -244,31 +244,31 @@ Public Class DeviceLogicRules
         ' 16 and NLS statuses 1 to 4.
         If App.GetSettingValue(Domain.STYLE_NUMBER_NAMES(index)) <> "2" Then
             Try
-                logicVariables("NLS_ACTIVE").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("NO_NETWORK_LOADSHARE_DATA").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("NLS_CONFIG_MISMATCH").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("NLS_ID_MISSING").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("UNKNOWN_LOAD_SHARE_VER").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_1").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_2").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_3").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_4").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_5").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_6").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_7").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_8").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_9").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_10").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_11").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_12").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_13").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_14").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_15").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("RCC_RECEIVING_ID_16").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("NLS_STATUS_1").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("NLS_STATUS_2").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("NLS_STATUS_3").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
-                logicVariables("NLS_STATUS_4").SetEnabledStatus(EnabledStatusEnum.Hidden, False)
+                logicVariables("NLS_ACTIVE").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("NO_NETWORK_LOADSHARE_DATA").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("NLS_CONFIG_MISMATCH").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("NLS_ID_MISSING").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("UNKNOWN_LOAD_SHARE_VER").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_1").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_2").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_3").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_4").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_5").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_6").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_7").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_8").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_9").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_10").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_11").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_12").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_13").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_14").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_15").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("RCC_RECEIVING_ID_16").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("NLS_STATUS_1").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("NLS_STATUS_2").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("NLS_STATUS_3").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
+                logicVariables("NLS_STATUS_4").SetEnabledStatus(EnabledStatusEnum.DisabledByDeviceStyleNumber, False)
 
             Catch ex As Exception
                 log.Error(ex)

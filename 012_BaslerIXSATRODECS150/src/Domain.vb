@@ -79,7 +79,7 @@ Public Class Domain
 
 #Region "IRegulation"
 
-    Protected ReadOnly Property AllBitsMapName() As String Implements IRegulation.AllBitsMapName
+    Protected ReadOnly Property AllBitsMapName() As String
         Get
             Return "AllBitsBitmap"
         End Get
@@ -366,51 +366,51 @@ Public Class Domain
     Public Sub UpdateSetpointRange(view As BaseView, ctrl As Control, mode As IRegulation.SetpointMode) Implements IRegulation.UpdateSetpointRange
         Select Case mode
 
-            Case IRegulation.SetpointMode.VarMVAR
+            Case IRegulation.SetpointMode.AVR
                 UpdateSetpointRange(view, ctrl, "200000008", "501000004",
                    "200000014", "200000015")
-            Case IRegulation.SetpointMode.VarSeconMVAR
+            Case IRegulation.SetpointMode.AVR_PP1
                 UpdateSetpointRange(view, ctrl, "200000011", "501000004",
                       "200000014", "200000015")
-            Case IRegulation.SetpointMode.VarTertiaryMVAR
+            Case IRegulation.SetpointMode.AVR_PP2
                 UpdateSetpointRange(view, ctrl, "200000013", "501000004",
                      "200000014", "200000015")
-            Case IRegulation.SetpointMode.VarTuningMVAR
+            Case IRegulation.SetpointMode.AVR_PP3
                 UpdateSetpointRange(view, ctrl, "200000053", "501000004",
                     "200000014", "200000015")
 
-            Case IRegulation.SetpointMode.KW
+            Case IRegulation.SetpointMode.FCR
                 UpdateSetpointRange(view, ctrl, "200000000", "507000001",
                                     "200000006", "200000007")
-            Case IRegulation.SetpointMode.SecondKW
+            Case IRegulation.SetpointMode.FCR_PP1
                 UpdateSetpointRange(view, ctrl, "200000003", "507000001",
                                     "200000006", "200000007")
-            Case IRegulation.SetpointMode.TertiaryKW
+            Case IRegulation.SetpointMode.FCR_PP2
                 UpdateSetpointRange(view, ctrl, "200000005", "507000001",
                                     "200000006", "200000007")
-            Case IRegulation.SetpointMode.TunerKW
+            Case IRegulation.SetpointMode.FCR_PP3
                 UpdateSetpointRange(view, ctrl, "200000051", "507000001",
                                     "200000006", "200000007")
-            Case IRegulation.SetpointMode.VQPri
+            Case IRegulation.SetpointMode.VAR
                 UpdateSetpointRange(view, ctrl, "200000016", "505000002",
                                     "200000022", "200000023")
-            Case IRegulation.SetpointMode.VQSec
+            Case IRegulation.SetpointMode.VAR_PP1
                 UpdateSetpointRange(view, ctrl, "200000019", "505000002",
                                    "200000022", "200000023")
-            Case IRegulation.SetpointMode.VQTert
+            Case IRegulation.SetpointMode.VAR_PP2
                 UpdateSetpointRange(view, ctrl, "200000021", "505000002",
                                   "200000022", "200000023")
-            Case IRegulation.SetpointMode.VQTune
+            Case IRegulation.SetpointMode.VAR_PP3
                 UpdateSetpointRange(view, ctrl, "200000055", "505000002",
                                     "200000022", "200000023")
 
             Case IRegulation.SetpointMode.PF
                 UpdatePFSetpointRange(view, ctrl, "200000024", "200000030", "200000031")
-            Case IRegulation.SetpointMode.SecondPF
+            Case IRegulation.SetpointMode.PF_PP1
                 UpdatePFSetpointRange(view, ctrl, "200000027", "200000030", "200000031")
-            Case IRegulation.SetpointMode.TertiaryPF
+            Case IRegulation.SetpointMode.PF_PP2
                 UpdatePFSetpointRange(view, ctrl, "200000029", "200000030", "200000031")
-            Case IRegulation.SetpointMode.PFTuner
+            Case IRegulation.SetpointMode.PF_PP3
                 UpdatePFSetpointRange(view, ctrl, "200000057", "200000030", "200000031")
 
         End Select
@@ -427,8 +427,8 @@ Public Class Domain
             If ctrlTypeName = "Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel" _
                 OrElse ctrlTypeName = "Basler.IXSATRO.CustomControls.NumericTextBox" Then
                 Dim settingRange As New IRegulation.Range
-                settingRange.Min = FormatUtils.Format(CDouble(GetSettingValueByKey(RatedKey)) * CDouble(GetSettingValueByKey(SetpointMinKey)) / 100, GetSettingFormat(SetpointKey), "0")
-                settingRange.Max = FormatUtils.Format(CDouble(GetSettingValueByKey(RatedKey)) * CDouble(GetSettingValueByKey(SetpointMaxKey)) / 100, GetSettingFormat(SetpointKey), "0")
+                settingRange.Min = FormatUtils.Format(CDbl(GetSettingValueByKey(RatedKey)) * CDbl(GetSettingValueByKey(SetpointMinKey)) / 100, GetSettingFormat(SetpointKey), "0")
+                settingRange.Max = FormatUtils.Format(CDbl(GetSettingValueByKey(RatedKey)) * CDbl(GetSettingValueByKey(SetpointMaxKey)) / 100, GetSettingFormat(SetpointKey), "0")
                 ' Update the screen object in memory
                 Dim ctrlObj As ScreenObjectCollection.ScreenObjectItem = GetScreenObject(view.Name, ctrl.Name, view.ViewNameSuffix)
                 UpdateObjDefMinMaxInMemory(ctrlObj, settingRange.Min, settingRange.Max)
@@ -455,13 +455,13 @@ Public Class Domain
           SetpointMaxKey As String) Implements IRegulation.UpdateSetpointRangeByKey
         Try
             Dim settingRange As New IRegulation.Range
-            settingRange.Min = FormatUtils.Format(CDouble(GetSettingValueByKey(RatedKey)) * CDouble(GetSettingValueByKey(SetpointMinKey)) / 100, GetSettingFormat(SetpointKey), "0")
-            settingRange.Max = FormatUtils.Format(CDouble(GetSettingValueByKey(RatedKey)) * CDouble(GetSettingValueByKey(SetpointMaxKey)) / 100, GetSettingFormat(SetpointKey), "0")
+            settingRange.Min = FormatUtils.Format(CDbl(GetSettingValueByKey(RatedKey)) * CDbl(GetSettingValueByKey(SetpointMinKey)) / 100, GetSettingFormat(SetpointKey), "0")
+            settingRange.Max = FormatUtils.Format(CDbl(GetSettingValueByKey(RatedKey)) * CDbl(GetSettingValueByKey(SetpointMaxKey)) / 100, GetSettingFormat(SetpointKey), "0")
             ' Update the screen object in memory
             Dim ctrlObj As ScreenObjectCollection.ScreenObjectItem = Dac.GetWorkObject(SetpointKey, ActiveCCData)
             UpdateObjDefMinMaxInMemory(ctrlObj, settingRange.Min, settingRange.Max)
             ' Check and update setting value if setting is out of new range
-            Dim settingValue As Double = FormatUtils.Format(CDouble(GetSettingValueByKey(SetpointKey)), GetSettingFormat(SetpointKey), "0")
+            Dim settingValue As Double = FormatUtils.Format(CDbl(GetSettingValueByKey(SetpointKey)), GetSettingFormat(SetpointKey), "0")
             If settingValue < settingRange.Min Then
                 SaveSettingByKey(SetpointKey, settingRange.Min.ToString)
             ElseIf settingValue > settingRange.Max Then
@@ -586,7 +586,7 @@ Public Class Domain
                 Return Convert.ToDouble(GetSettingValue("GenVoltConfig.Rated Primary LL"))
             Case IRegulation.RatingType.Bus
                 Return Convert.ToDouble(GetSettingValue("BusVoltConfig.Rated Primary LL"))
-            Case IRegulation.RatingType.FullLoadField
+            Case IRegulation.RatingType.Field
                 Return Convert.ToDouble(GetSettingValue("VFieldConfig.Rated Field Volt FullLoad"))
             Case Else
                 Return Convert.ToDouble(GetSettingValue("GenVoltConfig.Rated Primary LL"))
@@ -599,11 +599,11 @@ Public Class Domain
                 ' 505000002 × 1000 / (501000004 × √3). With 100 and 480 this gives 100000 / 831.4
                 ' ≈ 120.3. A zero in 501000004 gives Infinity rather than an exception, and
                 ' non-numeric text makes CDouble throw.
-                Return CDouble(GetSettingValueByKey("505000002")) * 1000 / (CDouble(GetSettingValueByKey("501000004")) * Math.Sqrt(3))
-            Case IRegulation.RatingType.FullLoadField
+                Return CDbl(GetSettingValueByKey("505000002")) * 1000 / (CDbl(GetSettingValueByKey("501000004")) * Math.Sqrt(3))
+            Case IRegulation.RatingType.Field
                 Return Convert.ToDouble(GetSettingValue("IFieldConfig.Rated Field Curr FullLoad"))
             Case Else
-                Return CDouble(GetSettingValueByKey("505000002")) * 1000 / (CDouble(GetSettingValueByKey("501000004")) * Math.Sqrt(3))
+                Return CDbl(GetSettingValueByKey("505000002")) * 1000 / (CDbl(GetSettingValueByKey("501000004")) * Math.Sqrt(3))
         End Select
     End Function
 
@@ -691,7 +691,7 @@ Public Class Domain
     ''' This changes only the in-memory element limits; nothing is sent or saved. A missing element
     ''' attribute makes it a no-op. A Nothing workObject throws.
     ''' </summary>
-    Public Sub UpdateObjDefMinMaxInMemory(workObject As ScreenObjectCollection.ScreenObjectItem, Min As Double, Max As Double) Implements IAutoTune.UpdateObjDefMinMaxInMemory, IRegulation.UpdateObjDefMinMaxInMemory
+    Public Sub UpdateObjDefMinMaxInMemory(workObject As ScreenObjectCollection.ScreenObjectItem, Min As Double, Max As Double)
         If Not workObject.ElementAttribute("") Is Nothing Then
             With workObject.ElementAttribute("")
                 .Minimum = Min
@@ -717,7 +717,7 @@ Public Class Domain
     ''' A quarter of one nominal cycle, with no sample-time factor: 60 Hz gives about 0.004167 s, 50
     ''' Hz gives 0.005 s.
     ''' </summary>
-    Public Function GetRTMSampleRate() As Single Implements IRTM.GetSampleRate
+    Public Function GetRTMSampleRate() As Single
         Dim nominalFreq As String = GetSettingValueByKey(AppCommonKeys.NominalFrequency)
         Return 1 / CSng(nominalFreq) / 4
     End Function
@@ -726,7 +726,7 @@ Public Class Domain
 
 #Region "IAutoTune - continue"
 
-    Public Function GetAutoTuneSampleRate() As Single Implements IAutoTune.GetAutoTuneSampleRate
+    Public Function GetAutoTuneSampleRate() As Single
         Return GetRTMSampleRate()
     End Function
 
@@ -734,14 +734,14 @@ Public Class Domain
 
 #Region "Labels"
 
-    Public ReadOnly Property InputLabels() As String()
+    Public ReadOnly Property InputLabels() As String() Implements IConfigInputOutputElement.InputLabels
         Get
             ' Build the input labels from the setting values on the screen            
             Return GetRTSettingValuesByKey(AppCommonKeys.InputLabels)
         End Get
     End Property
 
-    Public ReadOnly Property OutputLabels() As String()
+    Public ReadOnly Property OutputLabels() As String() Implements IConfigInputOutputElement.OutputLabels
         Get
             ' Build the output labels from the setting values on the screen            
             Return GetRTSettingValuesByKey(AppCommonKeys.OutputLabels)
@@ -752,13 +752,13 @@ Public Class Domain
     ''' The labels are rebuilt on every read. The count comes from the runtime setting values, not
     ''' from a fixed size.
     ''' </summary>
-    Public ReadOnly Property NumInputs As Integer
+    Public ReadOnly Property NumInputs As Integer Implements IConfigInputOutputElement.NumInputs
         Get
             Return InputLabels().Length
         End Get
     End Property
 
-    Public ReadOnly Property NumOutputs As Integer
+    Public ReadOnly Property NumOutputs As Integer Implements IConfigInputOutputElement.NumOutputs
         Get
             Return OutputLabels().Length
         End Get
@@ -948,7 +948,7 @@ Public Class Domain
 #Region "IRegisteredMetering"
 
     Private _enableRegisteredMetering As Boolean = True
-    Friend Property EnableRegisteredMetering As Boolean
+    Friend Property EnableRegisteredMetering As Boolean Implements IDECS_150.EnableRegisteredMetering
         Get
             Return _enableRegisteredMetering
         End Get
@@ -1157,7 +1157,7 @@ Public Class Domain
 
 #Region "RegisteredBinaryPoints"
 
-    Friend Property EnableRegisteredBinaryPoints As Boolean = True
+    Friend Property EnableRegisteredBinaryPoints As Boolean = True Implements IDECS_150.EnableRegisteredBinaryPoints
 
     ''' <summary>
     ''' Unlike the register and clear keys, this and ReadBinaryPointsKey are the same on every
@@ -1222,8 +1222,7 @@ Public Class Domain
     ''' Runtime reads labels from live device values. Every other type reads from the stored
     ''' settings.
     ''' </summary>
-    Public ReadOnly Property ConfigurableElementLabels(dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String() _
-                                       Implements IConfigElement.ConfigurableElementLabels
+    Public ReadOnly Property ConfigurableElementLabels(dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String() Implements IDECS_150.ConfigurableElementLabels
         Get
             If dataType = SettingsCollection.SettingCollectionTypeEnum.Runtime Then
                 Return GetRTSettingValuesByKey(AppCommonKeys.ConfigurableElementLabels)
@@ -1246,7 +1245,7 @@ Public Class Domain
     ''' Same split as ConfigurableElementLabels. The parameterless overload always uses runtime
     ''' values.
     ''' </summary>
-    Public ReadOnly Property ConfigurableProtectionLabels(dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String() Implements IConfigProtect.ConfigurableProtectionLabels
+    Public ReadOnly Property ConfigurableProtectionLabels(dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String()
         Get
             If dataType = SettingsCollection.SettingCollectionTypeEnum.Runtime Then
                 Return GetRTSettingValuesByKey(AppCommonKeys.ConfigProtectionLabels)
@@ -1512,7 +1511,7 @@ Public Class Domain
 
 
 #Region "I25"
-    Public ReadOnly Property _25EnableList As String() Implements I25App.EnableList
+    Public ReadOnly Property _25EnableList As String() Implements I25App._25EnableList
         Get
             Return {"MainGroupPhaseAngle", "SensingGroupAngleComp", "MainGroupSlipFreq", "MainGroupVoltageDiff", "MainGroupVs>Vd"}
         End Get

@@ -80,7 +80,7 @@ Public Class ElementAttributesHelper
     Private Function GetThresholdAttribute(ByVal setting As SettingNameCollection.SettingName) As String
         ' The prefix before the first dot names the element. For example, "A.Pickup" reads
         ' "A.ParamSelection". A name without a dot uses the whole name.
-        Dim groups As String() = setting.SettingName.Split(New Char() {"."c})
+        Dim groups As String() = setting.Name.Split(New Char() {"."c})
         Dim frequencySetting As String = String.Format("{0}.{1}", groups(0), "ParamSelection")
 
         Select Case CType(_app.GetSettingValue(frequencySetting), IDECS_150.ConfigProtectionParams)

@@ -113,7 +113,7 @@ Public Class FieldOCController
 
         ' The base is the 200 percent rated current. e.Value and e.Undo pass straight to the
         ' shared conversion.
-        Dim currentBase As Double = _app.GetRatedCurrent(IRegulation.RatingType.TwoHundredPercent)
+        Dim currentBase As Double = _app.GetRatedCurrent(IRegulation.RatingType.Field)
         Dim primaryValue As Double = SettingDisplayFunctions.PerUnitConversion_PrimaryBase(e.Value, _
                                                                                            currentBase, _
                                                                                            e.Undo)

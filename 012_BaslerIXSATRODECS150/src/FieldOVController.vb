@@ -39,7 +39,7 @@ Public Class FieldOVController
 
         ' The base is the 200 percent rated voltage. The direction comes from e.Undo, passed
         ' through unchanged.
-        Dim voltageBase As Double = _app.GetRatedVoltage(IRegulation.RatingType.TwoHundredPercent)
+        Dim voltageBase As Double = _app.GetRatedVoltage(IRegulation.RatingType.Field)
         Dim primaryValue As Double = SettingDisplayFunctions.PerUnitConversion_PrimaryBase(e.Value, _
                                                                                            voltageBase, _
                                                                                            e.Undo)

@@ -33,9 +33,9 @@ Public Class MeterAlarmsController
             Else
                 ' The header carries the alarm count. With three active alarms it gets 3, and
                 ' three group items follow.
-                printControlList.Add(New MainLibrary.Report.ControlItem(lb.Parent.Text, "Active Alarms", "True", Report.ControlType.GroupHeader, printDataArray.Length, 1))
+                printControlList.Add(New MainLibrary.Report.ControlItem(lb.Parent.Text, "Active Alarms", "True", Report.ControlType.ListColumns, printDataArray.Length, 1))
                 For Each item As String In printDataArray
-                    printControlList.Add(New MainLibrary.Report.ControlItem(String.Empty, item, "True", Report.ControlType.GroupItem, -1, -1))
+                    printControlList.Add(New MainLibrary.Report.ControlItem(String.Empty, item, "True", Report.ControlType.ListData, -1, -1))
                 Next
                 printControlItems = printControlList.ToArray()       
             End If

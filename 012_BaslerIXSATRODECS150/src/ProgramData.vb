@@ -63,10 +63,9 @@ Public Class ProgramData
   Public Const DEVICE_FONT_IS_ENABLED As Boolean = False
   Public Const NUM_SETTING_GROUPS As Integer = 0
   ''' <summary>
-  ''' Reported through LiveModeOperation. Status bits are cleared when live data communication
-  ''' ends.
+  ''' Reported through LiveModeOperation: a setting sent in live mode is only sent.
   ''' </summary>
-  Public Const LIVE_MODE_OP As IApplication.LiveModeOperations = IApplication.LiveModeOperations.Clear_Status_Bits
+  Public Const LIVE_MODE_OP As IApplication.LiveModeOperations = IApplication.LiveModeOperations.SendOnly
   Public Const HAS_BINARY_POINTS As Boolean = True
 
   ''' <summary>

@@ -282,7 +282,7 @@ Public Class RatedDataController
   ''' </summary>
   Private Sub ComputeAndUpdateRatedCurrent()
     Dim rCtl As INumericControl = CType(View.ControlTable("GenDataCurrent"), INumericControl)
-    Dim rCurrrent As String = FormatUtils.Format(_app.GetRatedCurrent(IRegulation.RatingType.PSS), rCtl.DeviceFormat, "0")
+    Dim rCurrrent As String = FormatUtils.Format(_app.GetRatedCurrent(IRegulation.RatingType.Generator), rCtl.DeviceFormat, "0")
     rCtl.Text = rCurrrent
   End Sub
 

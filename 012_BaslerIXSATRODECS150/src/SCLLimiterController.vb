@@ -43,7 +43,7 @@ Public Class SCLLimiterController
   ''' selects the direction.
   ''' </summary>
   Private Function PerUnitCurrentConversion(controlName As String, e As SpecialConversionEventArgs) As Double
-    Dim ratedcurrent As Double = _app.GetRatedCurrent(IRegulation.RatingType.PSS)
+    Dim ratedcurrent As Double = _app.GetRatedCurrent(IRegulation.RatingType.Generator)
     Return SettingDisplayFunctions.PerUnitConversion_PrimaryBase(e.Value, ratedcurrent, e.Undo)
   End Function
 

@@ -47,7 +47,7 @@ Public Class SummingPointController
   ''' e.Undo is passed through, so one function serves both directions.
   ''' </summary>
   Private Function PerUnitCurrentConversion(controlName As String, e As SpecialConversionEventArgs) As Double
-    Dim ratedcurrent As Double = _app.GetRatedCurrent(IRegulation.RatingType.OverExcitation)
+    Dim ratedcurrent As Double = _app.GetRatedCurrent(IRegulation.RatingType.Field)
     Return SettingDisplayFunctions.PerUnitConversion_PrimaryBase(e.Value, ratedcurrent, e.Undo)
   End Function
 

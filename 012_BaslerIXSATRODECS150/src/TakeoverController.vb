@@ -543,7 +543,7 @@ Public Class TakeoverController
     'Convert currents from the per unit display to secondary unit settings and back
     Private Function PerUnitCurrentConversion(ByVal controlName As String, ByVal e As SpecialConversionEventArgs) As Double
         ' Per-unit values are based on the rated secondary current.
-        Dim ratedCurrent As Double = _app.GetRatedCurrent(IRegulation.RatingType.SecondaryCurrent)
+        Dim ratedCurrent As Double = _app.GetRatedCurrent(IRegulation.RatingType.Field)
         Return SettingDisplayFunctions.PerUnitConversion_PrimaryBase(e.Value, ratedCurrent, e.Undo)
     End Function
 

@@ -50,7 +50,7 @@ Public Class AVRController
     End Sub
 
     Private Sub AutoTuneButtonHandler(sender As Object, e As System.EventArgs)
-        Dim shell As MainForm = View
+        Dim shell = View
 
         Dim tempController As AppAutoTuneController = New AppAutoTuneController
         tempController.Initialize(Me.App, "", "Auto Tuning", "AutoTuneView", "AppAutoTuneController")

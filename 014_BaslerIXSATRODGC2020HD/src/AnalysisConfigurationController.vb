@@ -338,7 +338,7 @@ Public Class AnalysisConfigurationController
   Private Sub GetSelectedParameters()
 
     ' Get array of parameter's enum values
-    Dim parm = App.GetRTSettingValuesByName(New String() {PARAMETER0_SETTING, PARAMETER1_SETTING, PARAMETER2_SETTING,
+    Dim parm = DirectCast(App, BaseDomain).GetRTSettingValuesByName(New String() {PARAMETER0_SETTING, PARAMETER1_SETTING, PARAMETER2_SETTING,
                                                           PARAMETER3_SETTING, PARAMETER4_SETTING, PARAMETER5_SETTING})
 
     ' Iterate the found parameterEnumValues, updating the items in the dictionary per the retrieved values

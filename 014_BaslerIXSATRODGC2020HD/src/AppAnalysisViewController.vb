@@ -55,7 +55,7 @@ Public Class AppAnalysisViewController
         keys.Add("401900001", RegisteredMeteringController.MeteringPriority.medium)
 
         ' Aux Analog Inputs 1-4 = 401900005-401900008
-        Dim ccValue As Integer = ActiveCCData.CCValue
+        Dim ccValue As Integer = App.ActiveCCData.CCValue
         ' Aux analog inputs are polled only when CCValue is above 2.
         If ccValue > 2 Then
             keys.Add("401900005", RegisteredMeteringController.MeteringPriority.medium)
@@ -86,7 +86,7 @@ Public Class AppAnalysisViewController
         Array.ForEach(AppCommonKeys.AEM4ThermoLabels, Sub(key As String) keys.Add(key, RegisteredMeteringController.MeteringPriority.low))
 
         ' VRM1 RTD readings are polled only when CCValue is above 5.
-        If ActiveCCData.CCValue > 5 Then
+        If App.ActiveCCData.CCValue > 5 Then
             Array.ForEach(AppCommonKeys.Vrm1RTDLabels, Sub(key As String) keys.Add(key, RegisteredMeteringController.MeteringPriority.low))
         End If
 

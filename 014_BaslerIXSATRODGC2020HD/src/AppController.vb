@@ -204,7 +204,7 @@ Public MustInherit Class AppController
         Dim controller As New PidCalcController
         controller.Params = _params
 
-        Dim currentView As ProtectionView = Me.View
+        Dim currentView = Me.View
 
         Dim viewText As String = MLString.ml_string(18265, "PID Calculator")
         controller.Initialize(App, "", viewText, False, "PidCalcView", "PidCalcController")

@@ -125,7 +125,7 @@ Public Class AppRules : Inherits BaseRules
         ' Both checks must pass. The breaker part is always evaluated against the file settings,
         ' never the live ones.
         Return MyBase.ApplicationOptionCheck(applicationStyle, applicationField) AndAlso
-               BreakerConfigurationAppOptionCheck(applicationField, SettingsCollection.SettingCollectionTypeEnum.FileSetting)
+               BreakerConfigurationAppOptionCheck(applicationField, DataLibrary.SettingsCollection.SettingCollectionTypeEnum.FileSetting)
     End Function
 
 #End Region
@@ -335,7 +335,7 @@ Public Class AppRules : Inherits BaseRules
     ''' <param name="dataType"></param>
     ''' <returns>Returns True if successful.</returns>
     ''' <remarks></remarks>
-    Public Overrides Function RequestExtraDeviceInfo(dataType As SettingsCollection.SettingCollectionTypeEnum) As Boolean
+    Public Overrides Function RequestExtraDeviceInfo(dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As Boolean
         Return True
     End Function
 
@@ -465,12 +465,12 @@ Public Class AppRules : Inherits BaseRules
                     If majorSigs.Count > 0 Then
                         success = False
                         Dim majorSigSB As New Text.StringBuilder
-                        For Each item In majorSigs
+                        For Each item As String In majorSigs
                             majorSigSB.Append(item & vbCrLf)
                         Next
                         If minorSigs.Count > 0 Then
                             Dim minorSigSB As New Text.StringBuilder
-                            For Each item In minorSigs
+                            For Each item As String In minorSigs
                                 minorSigSB.Append(item & vbCrLf)
                             Next
 
@@ -480,7 +480,7 @@ Public Class AppRules : Inherits BaseRules
                         End If
                     ElseIf minorSigs.Count > 0 Then
                         Dim minorSigSB As New Text.StringBuilder
-                        For Each item In minorSigs
+                        For Each item As String In minorSigs
                             minorSigSB.Append(item & vbCrLf)
                         Next
 
@@ -540,7 +540,7 @@ Public Class AppRules : Inherits BaseRules
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Protected Overrides Function UpdateStyleNumber(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.FileSetting) As Boolean
+    Protected Overrides Function UpdateStyleNumber(Optional ByVal dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum = DataLibrary.SettingsCollection.SettingCollectionTypeEnum.FileSetting) As Boolean
         Dim result As Boolean = True
         Try
             Dim deviceStyleNum As String = String.Empty
@@ -548,7 +548,7 @@ Public Class AppRules : Inherits BaseRules
             If ReadStyleNumber(deviceStyleNum) Then
                 ' For live data only the in-memory live style number is updated. No individual
                 ' settings are written.
-                If dataType = SettingsCollection.SettingCollectionTypeEnum.LiveSetting Then
+                If dataType = DataLibrary.SettingsCollection.SettingCollectionTypeEnum.LiveSetting Then
                     App.StyleNumber(dataType) = deviceStyleNum
                 Else
                     ' Save setting style number value
@@ -558,8 +558,8 @@ Public Class AppRules : Inherits BaseRules
                     Next
 
                     ' Both the file and the live style numbers end up as the device value.
-                    App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.FileSetting) = deviceStyleNum
-                    App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.LiveSetting) = deviceStyleNum
+                    App.StyleNumber(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.FileSetting) = deviceStyleNum
+                    App.StyleNumber(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.LiveSetting) = deviceStyleNum
                 End If
             Else
                 result = False
@@ -1026,7 +1026,7 @@ Public Class AppRules : Inherits BaseRules
 
 #Region "Breaker Configuration Option Check"
 
-    Friend Function BreakerConfigurationAppOptionCheck(applicationField As String, dataType As SettingsCollection.SettingCollectionTypeEnum) As Boolean
+    Friend Function BreakerConfigurationAppOptionCheck(applicationField As String, dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As Boolean
         If applicationField.StartsWith("Custom:", StringComparison.OrdinalIgnoreCase) Then
             _plugin = App 'Cast our member variable to the correct type for convenience
 

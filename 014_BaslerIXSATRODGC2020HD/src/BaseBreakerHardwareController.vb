@@ -11,7 +11,7 @@ Public Class BaseBreakerHardwareController
     ''' <summary>
     ''' The description label is optional and skipped when absent. The picture box is required.
     ''' </summary>
-    Protected Sub UpdateBreakerConfig()
+    Protected Sub UpdateBreakerConfig(Optional ByVal defaultSetting As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings)
         Dim bkrConfig As BaslerLabel = TryCast(View.ControlTable("BkrConfig"), BaslerLabel)
         If Not bkrConfig Is Nothing Then
             bkrConfig.Text = Plugin.SystemBreakerConfigurationDescription(defaultSetting)

@@ -1,6 +1,5 @@
 Imports Basler.IXSATRO.CustomControls
 Imports Basler.IXSATRO.DataLibrary.SettingsCollection
-Imports Basler.IXSATRO.DGC_2020HD.IDGC2020HD
 
 #Region "BiasVarController"
 

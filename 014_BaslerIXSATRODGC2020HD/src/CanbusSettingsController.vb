@@ -34,7 +34,7 @@ Public Class CanbusSettingsController
     ''' <remarks></remarks>
     Private Sub CheckBreakerConfig()
         ' When a tie breaker is configured, the whole Can1 area is disabled.
-        SetEnabled("Can1", Not App.TieBreakerConfigured)
+        SetEnabled("Can1", Not Plugin.TieBreakerConfigured)
     End Sub
 
     ''' <summary>

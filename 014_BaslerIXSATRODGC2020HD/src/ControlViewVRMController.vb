@@ -161,7 +161,7 @@ Public Class ControlViewVRMController
     Private Sub ControlViewController_BeginUpdateAllControls() Handles MyBase.BeginUpdateAllControls
         ' Taken once per update pass so all LEDs and the return button read the same bit data,
         ' even if the device changes mid-pass.
-        _cachedBinaryPoints = BinaryUtils.HexToByteArray(App.GetRTSettingValue(Protocol.Setting.AllBits), 0)
+        _cachedBinaryPoints = BinaryUtils.HexToByteArray(App.GetRTSettingValue("AllBitsBitmap"), 0)
     End Sub
 
     Private Sub SetPtReturnBtnClicked_Handler(sender As Object, e As EventArgs) Handles _view.SetPtReturnBtnClicked

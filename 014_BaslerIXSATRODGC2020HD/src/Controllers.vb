@@ -87,9 +87,9 @@ Public Class MeterRemoteOutputsController
         If (_cemApp(_cemModule, SettingsCollection.SettingCollectionTypeEnum.Meter)) Then
             If TypeOf ctl Is BaslerLEDAndLabel Then
                 Dim cemStyle As ICEMex.CEMOutputStyles = _cemApp.GetCemOutputStyle(_cemModule, SettingsCollection.SettingCollectionTypeEnum.Meter)
-                If (cemStyle = ICEMex.CEMOutputStyles.FourSixteen) Then
+                If (cemStyle = ICEMex.CEMOutputStyles._18) Then
                     ' Every LED control must be named StatusOutput followed by a number, or
-                    ' this conversion throws. In the FourSixteen style, outputs numbered above
+                    ' this conversion throws. In the _18 style, outputs numbered above
                     ' 18 are always disabled, whatever the base state says.
                     Dim cnt As Integer = CInt(ctl.Name.Replace("StatusOutput", ""))
                     If (cnt > 18) Then Return ControlStateEnum.Disabled

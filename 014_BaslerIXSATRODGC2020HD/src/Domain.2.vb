@@ -597,7 +597,7 @@ Partial Public Class Domain
 #End Region
 
 #Region " AppRules "
-    Friend ReadOnly Property Rules As AppRules
+    Friend ReadOnly Property Rules As AppRules Implements IDGC2020HD.Rules
         Get
             Return _rules
         End Get

@@ -13,6 +13,11 @@ Imports Basler.Utilities
 Imports System.ComponentModel
 Imports Basler.TracerX
 Imports System.Xml.Serialization
+Imports AutoSyncModes = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.AutoSyncModes
+Imports GenProtectionModes = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.GenProtectionModes
+Imports BusInputs = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.BusInputs
+Imports EthernetOptions = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.EthernetOptions
+Imports AemModules = Basler.IXSATRO.DGC_2020HD.IAEMex.AemModules
 
 
 Partial Public Class Domain
@@ -42,7 +47,7 @@ Partial Public Class Domain
 #End Region
 
 #Region "DGC-2020 Style Number key parsing"
-    Public Function GetNetworkSequencingMode(value As String) As String
+    Public Function GetNetworkSequencingMode(value As String) As String Implements IDGC2020HD.GetNetworkSequencingMode
 
         ' "---" is shown when offline, for non-numeric text, and for any code not listed, such
         ' as 0 or 58.
@@ -78,7 +83,7 @@ Partial Public Class Domain
         Return result
     End Function
 
-    Public Function GetNetworkStatusMode(value As String) As String
+    Public Function GetNetworkStatusMode(value As String) As String Implements IDGC2020HD.GetNetworkStatusMode
 
         ' Offline, non-numeric text or a code other than 0 to 2 gives "---".
         Dim result As String = "---"
@@ -99,7 +104,7 @@ Partial Public Class Domain
         Return result
     End Function
 
-    Public Function GetSpeedSourceText(ByVal value As String) As String
+    Public Function GetSpeedSourceText(ByVal value As String) As String Implements IDGC2020HD.GetSpeedSourceText
 
         ' Code 3 and any other unlisted code, as well as offline or non-numeric input, give
         ' "---".
@@ -133,7 +138,7 @@ Partial Public Class Domain
     End Function
 
 
-    Public Overloads ReadOnly Property DeviceDateFormat(ByVal dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String Implements ICommonApp.DeviceDateFormat
+    Public Overloads ReadOnly Property DeviceDateFormat(ByVal dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String Implements IDGC2020HD.DeviceDateFormat
         Get
             ' Used when the stored code is not 0, 1 or 2.
             Dim format As String = "MM/dd/yyyy"
@@ -162,7 +167,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Public Overloads Function FuelLevelFunction() As IDGC2020HD.FuelLevelFunctions
+    Public Overloads Function FuelLevelFunction() As IDGC2020HD.FuelLevelFunctions Implements IDGC2020HD.FuelLevelFunction
         ' Returns setting as type FuelLevelFunction
 
         Dim settingName As String = GetSettingName("1908804")
@@ -176,14 +181,14 @@ Partial Public Class Domain
 
 #Region "Distributed Logic Labels"
 
-    Public Overloads ReadOnly Property DistributedLogicPointsLabels() As String() Implements DataLibrary.IDataFormatApp.DistributedLogicPointsLabels
+    Public Overloads ReadOnly Property DistributedLogicPointsLabels() As String() Implements IDGC2020HD.DistributedLogicPointsLabels
         Get
             ' The parameterless label properties all default to the DA collection.
             Return DistributedLogicPointsLabels(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.DACollection)
         End Get
     End Property
 
-    Public Overloads ReadOnly Property DistributedLogicPointsLabels(ByVal dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String() Implements DataLibrary.IDataFormatApp.DistributedLogicPointsLabels
+    Public Overloads ReadOnly Property DistributedLogicPointsLabels(ByVal dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String() Implements IDGC2020HD.DistributedLogicPointsLabels
         Get
             If dataType = SettingsCollection.SettingCollectionTypeEnum.RTCollection Then
                 Return GetRTSettingValuesByKey(AppCommonKeys.DistributedLogicPointsLabels)
@@ -197,12 +202,12 @@ Partial Public Class Domain
 
 #Region "TouchScreen Style Number"
 
-    Public Function IsTouchscreenEnabled(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As Boolean
+    Public Function IsTouchscreenEnabled(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As Boolean Implements IDGC2020HD.IsTouchscreenEnabled
         ' Only the single character at the HMI position of the style number is compared.
         Return StyleNumber(dataType).Chars(StyleNumberPositions.HMI) = HMITouchScreenValues.EthernetTouchScreen
     End Function
 
-    Public Function IsHMIPresent(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As Boolean
+    Public Function IsHMIPresent(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As Boolean Implements IDGC2020HD.IsHMIPresent
         Dim position As Char = StyleNumber(dataType).Chars(StyleNumberPositions.HMI)
         ' Only NoHMI and RemoteHMI count as no local HMI. Every other HMI character counts as
         ' present.
@@ -226,13 +231,13 @@ Partial Public Class Domain
 
 #Region "IConfig Elements"
 
-    Public ReadOnly Property ConfigurableElementLabels As String() Implements IConfigLabels.ConfigurableElementLabels
+    Public ReadOnly Property ConfigurableElementLabels As String() Implements IConfigElement.ConfigurableElementLabels
         Get
             Return ConfigurableElementLabels(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.DACollection)
         End Get
     End Property
 
-    Public ReadOnly Property ConfigurableElementLabels(ByVal dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String() Implements IConfigLabels.ConfigurableElementLabels
+    Public ReadOnly Property ConfigurableElementLabels(ByVal dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String() Implements IDGC2020HD.ConfigurableElementLabels
         Get
             If dataType = SettingsCollection.SettingCollectionTypeEnum.RTCollection Then
                 Return GetRTSettingValuesByKey(AppCommonKeys.ConfigurableElementLabels)
@@ -244,13 +249,13 @@ Partial Public Class Domain
 #End Region
 
 #Region "IConfig Protection"
-    Public ReadOnly Property ConfigurableProtectionLabels As String() Implements ConfigProtection.IConfigLabels.ConfigurableProtectionLabels
+    Public ReadOnly Property ConfigurableProtectionLabels As String() Implements IConfigProtect.ConfigurableProtectionLabels
         Get
             Return ConfigurableProtectionLabels(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.DACollection)
         End Get
     End Property
 
-    Public ReadOnly Property ConfigurableProtectionLabels(ByVal dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String() Implements ConfigProtection.IConfigLabels.ConfigurableProtectionLabels
+    Public ReadOnly Property ConfigurableProtectionLabels(ByVal dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum) As String() Implements IDGC2020HD.ConfigurableProtectionLabels
         Get
             If dataType = SettingsCollection.SettingCollectionTypeEnum.RTCollection Then
                 Return GetRTSettingValuesByKey(AppCommonKeys.ConfigProtectionLabels)
@@ -285,7 +290,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property InputLabels(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As String() Implements IIoGenApp.InputLabels
+    Public ReadOnly Property InputLabels(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As String() Implements IDGC2020HD.InputLabels
         Get
             If dataType = SettingsCollection.SettingCollectionTypeEnum.RTCollection Then
                 Return GetRTSettingValuesByKey(AppCommonKeys.InputLabels)
@@ -301,7 +306,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property OutputLabels(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As String() Implements IIoGenApp.OutputLabels
+    Public ReadOnly Property OutputLabels(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As String() Implements IDGC2020HD.OutputLabels
         Get
             If dataType = SettingsCollection.SettingCollectionTypeEnum.RTCollection Then
                 Return GetRTSettingValuesByKey(AppCommonKeys.OutputLabels)
@@ -473,7 +478,7 @@ Partial Public Class Domain
 
 #End Region
 
-    Public ReadOnly Property DeviceNameWithApplication(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.DACollection) As String Implements Basler.IXSATRO.MainLibrary.ICommonApp.DeviceNameWithApplication
+    Public ReadOnly Property DeviceNameWithApplication(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.DACollection) As String Implements IFunctionDisabledApp.DeviceNameWithApplication
         Get
             ' This device always reports an empty application name.
             Return ""
@@ -504,6 +509,7 @@ Partial Public Class Domain
 
     Public Overrides ReadOnly Property DatabaseStrings As DataLibrary.IDatabaseStrings
         Get
+            _databaseStrings.DatabaseNamenPath = DatabaseFileNamenPath
             Return _databaseStrings
         End Get
     End Property

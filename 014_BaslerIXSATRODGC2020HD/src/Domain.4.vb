@@ -214,7 +214,7 @@ Partial Public Class Domain
     End Function
 
     '*********************** CEM **************************************
-    Friend ReadOnly Property CemEnabled(cem As ICEMex.CemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.CM_Settings) As Boolean
+    Friend ReadOnly Property CemEnabled(cem As ICEMex.CemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.CM_Settings) As Boolean Implements ICEMex.CemEnabled
         Get
             ' Only a stored "1" counts as enabled. "0", empty or any other text gives False. A
             ' module outside Cem1 to Cem4 leaves the key empty, and that empty key is still
@@ -283,7 +283,7 @@ Partial Public Class Domain
 
     End Function
 
-    Friend ReadOnly Property RemoteInputLabels(cem As ICEMex.CemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String()
+    Friend ReadOnly Property RemoteInputLabels(cem As ICEMex.CemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String() Implements ICEMex.RemoteInputLabels
         Get
             ' The default array takes its size from the CEM1 label keys, so every module is
             ' assumed to have the same number of inputs. An unmatched module returns that many
@@ -314,7 +314,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteOutputLabels(cem As ICEMex.CemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String()
+    Friend ReadOnly Property RemoteOutputLabels(cem As ICEMex.CemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String() Implements ICEMex.RemoteOutputLabels
         Get
             ' The default array is sized from CEM1's output keys, as for the inputs.
             Dim returnValue As String() = New String(AppCommonKeys.CEM1OutputLabels.Length - 1) {}
@@ -344,7 +344,7 @@ Partial Public Class Domain
     End Property
 
     '*********************** AEM **************************************
-    Friend ReadOnly Property AemEnabled(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.CM_Settings) As Boolean
+    Friend ReadOnly Property AemEnabled(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.CM_Settings) As Boolean Implements IAEMex.AemEnabled
         Get
             Dim key As String = String.Empty
             Dim value As String = String.Empty
@@ -377,7 +377,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property CanEnableAem(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.CM_Settings) As Boolean
+    Friend ReadOnly Property CanEnableAem(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.CM_Settings) As Boolean Implements IAEMex.CanEnableAem
         Get
             ' AEM1 and AEM2 can always be enabled.
             Dim returnValue As Boolean = False
@@ -408,7 +408,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteAnalogInputLabels(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String()
+    Friend ReadOnly Property RemoteAnalogInputLabels(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String() Implements IAEMex.RemoteAnalogInputLabels
         Get
             Dim returnValue As String() = New String(AppCommonKeys.AEM1InputLabels.Length - 1) {}
             Dim keys As String() = New String() {}
@@ -436,7 +436,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteAnalogInputTypes(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As IAEMex.AEMInputType()
+    Friend ReadOnly Property RemoteAnalogInputTypes(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As IAEMex.AEMInputType() Implements IAEMex.RemoteAnalogInputTypes
         Get
             ' The loop runs over the size of AEM1's type keys and indexes the chosen module's
             ' keys with it. Every module's key array must therefore have at least that many
@@ -475,7 +475,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteAnalogOutputLabels(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String()
+    Friend ReadOnly Property RemoteAnalogOutputLabels(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String() Implements IAEMex.RemoteAnalogOutputLabels
         Get
             ' Each output label is resolved from its key through GetComboProgramString, which
             ' decides between the real-time and configuration sources from isRt. An unmatched
@@ -507,7 +507,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteRTDInputLabels(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String()
+    Friend ReadOnly Property RemoteRTDInputLabels(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String() Implements IAEMex.RemoteRTDInputLabels
         Get
             ' The default array is sized from AEM1's RTD label keys; an unmatched module
             ' returns Nothing entries.
@@ -537,7 +537,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteRTDMeterCalibrations(aem As IAEMex.AemModules) As String()
+    Friend ReadOnly Property RemoteRTDMeterCalibrations(aem As IAEMex.AemModules) As String() Implements IAEMex.RemoteRTDMeterCalibrations
         Get
             ' The AppCommonKeys array itself is returned, so a caller that writes into it
             ' changes it for every later call. An unmatched module gives a single empty entry.
@@ -560,7 +560,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteRTDMeterInputs(aem As IAEMex.AemModules) As String()
+    Friend ReadOnly Property RemoteRTDMeterInputs(aem As IAEMex.AemModules) As String() Implements IAEMex.RemoteRTDMeterInputs
         Get
             ' As with the calibrations, the shared key array is returned as is.
             Dim returnValue As String() = {String.Empty}
@@ -582,14 +582,14 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteRTDThermoMultiplier(aem As IAEMex.AemModules) As Double
+    Friend ReadOnly Property RemoteRTDThermoMultiplier(aem As IAEMex.AemModules) As Double Implements IAEMex.RemoteRTDThermoMultiplier
         Get
             ' No thermocouples for AEM.
             Return 1
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteThermoInputLabels(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String()
+    Friend ReadOnly Property RemoteThermoInputLabels(aem As IAEMex.AemModules, Optional dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.RT_Settings) As String() Implements IAEMex.RemoteThermoInputLabels
         Get
             ' The default array is sized from AEM1's thermocouple label keys; an unmatched
             ' module returns Nothing entries.
@@ -619,7 +619,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteThermoMeterCalibrations(aem As IAEMex.AemModules) As String()
+    Friend ReadOnly Property RemoteThermoMeterCalibrations(aem As IAEMex.AemModules) As String() Implements IAEMex.RemoteThermoMeterCalibrations
         Get
             ' The shared key array is returned as is; an unmatched module gives one empty
             ' entry.
@@ -642,7 +642,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Friend ReadOnly Property RemoteThermoMeterInputs(aem As IAEMex.AemModules) As String()
+    Friend ReadOnly Property RemoteThermoMeterInputs(aem As IAEMex.AemModules) As String() Implements IAEMex.RemoteThermoMeterInputs
         Get
             ' The shared key array is returned as is; an unmatched module gives one empty
             ' entry.
@@ -668,7 +668,7 @@ Partial Public Class Domain
 
     '*********************** RegisteredMetering ******************************************
 
-    Friend Property EnableRegisteredMetering As Boolean Implements IRegisteredMetering.EnableRegisteredMetering
+    Friend Property EnableRegisteredMetering As Boolean Implements IDGC2020HD.EnableRegisteredMetering
         Get
             Return _enableRegisteredMetering
         End Get

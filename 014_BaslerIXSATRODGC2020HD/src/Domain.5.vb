@@ -35,7 +35,7 @@ Partial Public Class Domain
     ''' connection. When not connected, or for any other connection method, the result is
     ''' String.Empty, and callers must handle an empty key.
     ''' </summary>
-    Public ReadOnly Property AddFastMeteringKey() As String Implements IConfigProtect.AddFastMeteringKey
+    Public ReadOnly Property AddFastMeteringKey() As String Implements IRegisteredMetering.AddFastMeteringKey
         Get
             Dim result As String
             If Me.IsConnected Then
@@ -56,7 +56,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property AddFastMeteringHighKey() As String Implements IConfigProtect.AddFastMeteringHighKey
+    Public ReadOnly Property AddFastMeteringHighKey() As String Implements IRegisteredMetering.AddFastMeteringHighKey
         Get
             Dim result As String
             If Me.IsConnected Then
@@ -81,7 +81,7 @@ Partial Public Class Domain
     ''' The Low suffix is 11 and the Med suffix is 10, so the suffixes do not follow the
     ''' High/Med/Low naming order. Keep each property paired with its own suffix.
     ''' </summary>
-    Public ReadOnly Property AddFastMeteringLowKey() As String Implements IConfigProtect.AddFastMeteringLowKey
+    Public ReadOnly Property AddFastMeteringLowKey() As String Implements IRegisteredMetering.AddFastMeteringLowKey
         Get
             Dim result As String
             If Me.IsConnected Then
@@ -105,7 +105,7 @@ Partial Public Class Domain
     ''' <summary>
     ''' Med uses suffix 10, between High (09) and Low (11).
     ''' </summary>
-    Public ReadOnly Property AddFastMeteringMedKey() As String Implements IConfigProtect.AddFastMeteringMedKey
+    Public ReadOnly Property AddFastMeteringMedKey() As String Implements IRegisteredMetering.AddFastMeteringMedKey
         Get
             Dim result As String
             If Me.IsConnected Then
@@ -129,7 +129,7 @@ Partial Public Class Domain
     ''' <summary>
     ''' Suffix 04, same scheme as the other fast metering keys.
     ''' </summary>
-    Public ReadOnly Property ClearFastMeteringKey() As String Implements IConfigProtect.ClearFastMeteringKey
+    Public ReadOnly Property ClearFastMeteringKey() As String Implements IRegisteredMetering.ClearFastMeteringKey
         Get
             Dim result As String
             If Me.IsConnected Then
@@ -153,7 +153,7 @@ Partial Public Class Domain
     ''' <summary>
     ''' Suffix 12. The base remove key sits apart from the High/Med/Low removal suffixes 13 to 15.
     ''' </summary>
-    Public ReadOnly Property RemoveFastMeteringKey() As String Implements IConfigProtect.RemoveFastMeteringKey
+    Public ReadOnly Property RemoveFastMeteringKey() As String Implements IRegisteredMetering.RemoveFastMeteringKey
         Get
             Dim result As String
             If Me.IsConnected Then
@@ -174,7 +174,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property RemoveFastMeteringHighKey() As String Implements IConfigProtect.RemoveFastMeteringHighKey
+    Public ReadOnly Property RemoveFastMeteringHighKey() As String Implements IRegisteredMetering.RemoveFastMeteringHighKey
         Get
             Dim result As String
             If Me.IsConnected Then
@@ -198,7 +198,7 @@ Partial Public Class Domain
     ''' <summary>
     ''' For removal, Low is 15 and Med is 14, the same out-of-order pairing as the add keys.
     ''' </summary>
-    Public ReadOnly Property RemoveFastMeteringLowKey() As String Implements IConfigProtect.RemoveFastMeteringLowKey
+    Public ReadOnly Property RemoveFastMeteringLowKey() As String Implements IRegisteredMetering.RemoveFastMeteringLowKey
         Get
             Dim result As String
             If Me.IsConnected Then
@@ -222,7 +222,7 @@ Partial Public Class Domain
     ''' <summary>
     ''' Med removal uses suffix 14, between High (13) and Low (15).
     ''' </summary>
-    Public ReadOnly Property RemoveFastMeteringMedKey() As String Implements IConfigProtect.RemoveFastMeteringMedKey
+    Public ReadOnly Property RemoveFastMeteringMedKey() As String Implements IRegisteredMetering.RemoveFastMeteringMedKey
         Get
             Dim result As String
             If Me.IsConnected Then
@@ -246,7 +246,7 @@ Partial Public Class Domain
     ''' <summary>
     ''' Suffix 00, the lowest of the fast metering command keys.
     ''' </summary>
-    Public ReadOnly Property ResetFastMeteringKey() As String Implements IConfigProtect.ResetFastMeteringKey
+    Public ReadOnly Property ResetFastMeteringKey() As String Implements IRegisteredMetering.ResetFastMeteringKey
         Get
             Dim result As String
             If Me.IsConnected Then
@@ -435,7 +435,7 @@ Partial Public Class Domain
     ''' The flag is only reported through SupportsRegisteredBinaryPoints in this class. It is set
     ''' from elsewhere in the assembly.
     ''' </summary>
-    Friend Property EnableRegisteredBinaryPoints As Boolean
+    Friend Property EnableRegisteredBinaryPoints As Boolean Implements IDGC2020HD.EnableRegisteredBinaryPoints
 
     ''' <summary>
     ''' The key is fixed and does not depend on the connection method or on IsConnected, unlike the

@@ -106,7 +106,7 @@ Partial Public Class Domain
     ''' <summary>
     ''' Shadows hides the base member of the same name, and this one always returns False.
     ''' </summary>
-    Public Shadows Function ShowFVR() As Boolean Implements IDGC2020HD.ShowFVR
+    Public Shadows Function ShowFVR() As Boolean Implements IRTM.ShowFVR
         Return False
     End Function
 
@@ -406,7 +406,7 @@ Partial Public Class Domain
             Dim item As Basler.IXSATRO.MainLibrary.ScreenObjectCollection.ScreenObjectItem = Dac.GetWorkObject(SetpointKey, ActiveCCData(SettingCollectionTypeEnum.RemoteSetting))
 
             UpdateObjDefMinMaxInMemory(item, range.Min, range.Max)
-            Dim currentValue As Double = FormatUtils.Format(GetSettingValueByKey(SetpointKey), GetSettingFormat(SetpointKey), "0")
+            Dim currentValue As Double = FormatUtils.Format(CDbl(GetSettingValueByKey(SetpointKey)), GetSettingFormat(SetpointKey), "0")
             If currentValue < range.Min Then
                 SaveSettingByKey(SetpointKey, range.Min.ToString())
             ElseIf currentValue > range.Max Then

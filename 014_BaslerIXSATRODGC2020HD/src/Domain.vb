@@ -79,7 +79,7 @@ Partial Public Class Domain
     ''' This is here rather than the ED because the VRM style number needs to be saved as complete string and split
     ''' into its parts rather than removing the first four characters.
     ''' </remarks>
-    Public Property VRM_StyleNumber(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As String
+    Public Property VRM_StyleNumber(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As String Implements IVRMex.VRM_StyleNumber
         Get
             ' With no device connected there is nothing live to read, so an Active request is
             ' answered from Set. Set is the only collection the file can supply.
@@ -107,7 +107,7 @@ Partial Public Class Domain
 #Region "Vrm Enable Settings"
 
     'Internal indexer to determine whether a vrm is enabled
-    Friend ReadOnly Property VrmEnabled(ByVal vrm As IVRMex.VrmModules, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As Boolean
+    Friend ReadOnly Property VrmEnabled(ByVal vrm As IVRMex.VrmModules, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As Boolean Implements IVRMex.VrmEnabled
         Get
             'Check if Expansion I/O Module is present in the active applciation
             If ActiveCCData(dataType).CCValue < 6 Then
@@ -150,7 +150,7 @@ Partial Public Class Domain
 #Region "Vrm Rtd ON/OFF Label Settings"
 
     'Return the RTD ON/OFF Label Value
-    Friend ReadOnly Property Vrm1RTDInputLabels(ByVal vrm As IVRMex.VrmModules, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As String()
+    Friend ReadOnly Property Vrm1RTDInputLabels(ByVal vrm As IVRMex.VrmModules, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As String() Implements IVRMex.Vrm1RTDInputLabels
         Get
             ' The result always has one slot per label key. With no keys, an empty array is
             ' returned instead of Nothing.
@@ -274,7 +274,7 @@ Partial Public Class Domain
 
 #Region "Settings"
 
-    Friend ReadOnly Property ActiveSettingGroup(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As IDGC2020HD.SettingGroups
+    Friend ReadOnly Property ActiveSettingGroup(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As IDGC2020HD.SettingGroups Implements IDGC2020HD.ActiveSettingGroup
         Get
             If dataType = SettingsCollection.SettingCollectionTypeEnum.Active Then
                 ' CInt throws on non-numeric text. The enum cast does not check membership, so
@@ -286,7 +286,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Public Function IsTemperatureParameter(ByVal param As IDGC2020HD.ConfigProtectionParams) As Boolean
+    Public Function IsTemperatureParameter(ByVal param As IDGC2020HD.ConfigProtectionParams) As Boolean Implements IDGC2020HD.IsTemperatureParameter
         ' Inputs marked True are treated as temperatures. Throughout the expansion modules,
         ' RTD and thermocouple channels return True and generic In channels return False.
         Select Case param
@@ -469,7 +469,7 @@ Partial Public Class Domain
     ''' Gets analog input labels.
     ''' </summary>
     ''' <returns></returns>
-    Friend ReadOnly Property AnalogInputLabels(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As String()
+    Friend ReadOnly Property AnalogInputLabels(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As String() Implements IDGC2020HD.AnalogInputLabels
         Get
             If dataType = SettingsCollection.SettingCollectionTypeEnum.Active Then
                 Return GetRTSettingValuesByKey(AppCommonKeys.AnalogInputLabels)
@@ -503,7 +503,7 @@ Partial Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property NfpaLevel As Integer
+    Public ReadOnly Property NfpaLevel As Integer Implements IDGC2020HD.NfpaLevel
         Get
             Try
                 ' Any failure to read or convert the value is logged, and the level is
@@ -628,7 +628,7 @@ Partial Public Class Domain
 
 #Region "Generator Menu"
 
-    Public ReadOnly Property BatteryVoltage As IDGC2020HD.BatteryVoltages
+    Public ReadOnly Property BatteryVoltage As IDGC2020HD.BatteryVoltages Implements IDGC2020HD.BatteryVoltage
         Get
             Try
                 ' A missing or non-numeric value is logged and reported as Unknown instead of
@@ -652,7 +652,7 @@ Partial Public Class Domain
     ''' Get battery charger 1 canbus type.
     ''' <param name="dataType"></param>
     ''' </summary>
-    Public ReadOnly Property BatteryCharger1CanbusType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As IDGC2020HD.BatteryChargerCanbusTypes
+    Public ReadOnly Property BatteryCharger1CanbusType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As IDGC2020HD.BatteryChargerCanbusTypes Implements IDGC2020HD.BatteryCharger1CanbusType
         Get
             Try
                 Dim settingValue As String

@@ -1,4 +1,9 @@
-Imports Basler.IXSATRO.DGC_2020HD.IDGC2020HD
+Imports BusInputs = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.BusInputs
+Imports ConfigProtectionParams = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.ConfigProtectionParams
+Imports CtModes = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.CtModes
+Imports MetricPressureUnits = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.MetricPressureUnits
+Imports GenProtectionModes = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.GenProtectionModes
+Imports Senders = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.Senders
 Imports Basler.IXSATRO.DGC_2020HD.AppConfigOptions
 Imports Basler.IXSATRO.MainLibrary
 Imports Basler.IXSATRO.DataLibrary
@@ -135,13 +140,13 @@ Public Class ElementAttributesHelper
                 ' The selector shares the threshold's prefix before the first dot. For
                 ' example, "X.Threshold" reads "X.ParamSelection". The stored value is cast to
                 ' ConfigProtectionParams.
-                Dim selectedParamKey As String = $"{ setting.SettingName.Split("."c)(0) }.ParamSelection"
+                Dim selectedParamKey As String = $"{ setting.Name.Split("."c)(0) }.ParamSelection"
                 Dim selectedParameter As IDGC2020HD.ConfigProtectionParams = CType(_app.GetSettingValue(selectedParamKey), IDGC2020HD.ConfigProtectionParams)
 
                 Return GetThresholdAttribute(selectedParameter, SettingCollectionTypeEnum.Configuration)
 
             Case "MeterConfigProtectionThreshold"
-                Dim selectedParamKey As String = $"{ setting.SettingName.Split("."c)(0) }.ParamSelection"
+                Dim selectedParamKey As String = $"{ setting.Name.Split("."c)(0) }.ParamSelection"
                 ' The metering variant reads the selector through GetRTSettingValue and
                 ' resolves units from the metering collection.
                 Dim selectedParameter As IDGC2020HD.ConfigProtectionParams = CType(_app.GetRTSettingValue(selectedParamKey), IDGC2020HD.ConfigProtectionParams)
@@ -152,7 +157,7 @@ Public Class ElementAttributesHelper
 
                 ' Only the Voltage type gives the voltage label. Any other value, including
                 ' the 0 returned for unlisted names, gives the current label.
-                If GetMeteringAnalogInputRawAttribute(setting) = CInt(Basler.IXSATRO.DGC_2020HD.IDGC2020HD.AnalogInputTypeEnum.Voltage) Then
+                If GetMeteringAnalogInputRawAttribute(setting) = CInt(Basler.IXSATRO.DGC_2020HD.IDGC2020HD.AnalogInputMode.Voltage) Then
                     Return AnalogInputModeVoltage
                 Else
                     Return AnalogInputModeCurrent
@@ -162,7 +167,7 @@ Public Class ElementAttributesHelper
                 Return GetMeteringOilPressureAttribute(setting)
 
             Case "AnalogOutputScaledMeter"
-                Select Case setting.SettingName
+                Select Case setting.Name
                     Case "AVROutputMeter1.Scaled"
                         Return GetThresholdAttribute(_dgc2020HD.AVROutputParameter(SettingCollectionTypeEnum.Metering), SettingCollectionTypeEnum.Metering)
 
@@ -226,7 +231,7 @@ Public Class ElementAttributesHelper
     Public Function GetConfigurationMembershipForEditorTool(ByVal settingName As String, ByVal attributeGroup As String) As String
         Select Case attributeGroup
             Case "_81_dgc_Mode_ATTR"
-                If _dgc2020HD.GenProtection(SettingCollectionTypeEnum.Configuration) = GenProtectionTypes.Standard Then
+                If _dgc2020HD.GenProtection(SettingCollectionTypeEnum.Configuration) = GenProtectionModes.Standard Then
                     Return StandardProtection
                 Else
                     Return EnhancedProtection
@@ -238,7 +243,7 @@ Public Class ElementAttributesHelper
                     Return EnhancedSensing
                 End If
             Case "CoolantTempSenderSource_ATTR", "OilPressureSenderSource_ATTR"
-                If _dgc2020HD.SenderType(SettingCollectionTypeEnum.Configuration) = SenderTypes.Analog Then
+                If _dgc2020HD.SenderType(SettingCollectionTypeEnum.Configuration) = Senders.Analog Then
                     Return AnalogSenders
                 Else
                     Return ResistiveSenders
@@ -280,7 +285,7 @@ Public Class ElementAttributesHelper
     ''' k from 1 to 8. A name without a dot throws IndexOutOfRangeException at settingSplit(1).
     ''' </summary>
     Private Function GetAnalogInputRawMeterAttribute(setting As SettingNameCollection.SettingName) As IAEMex.AEMInputType
-        Dim settingSplit() As String = setting.SettingName.Split("."c)
+        Dim settingSplit() As String = setting.Name.Split("."c)
 
         Dim module_source As IAEMex.AemModules
         Select Case settingSplit(0)
@@ -325,7 +330,7 @@ Public Class ElementAttributesHelper
     ''' enum with CInt.
     ''' </summary>
     Private Function GetMeteringAnalogInputRawAttribute(setting As SettingNameCollection.SettingName) As Integer
-        Select Case setting.SettingName
+        Select Case setting.Name
             Case "AnalogInputMeter1.Raw"
                 Return _dgc2020HD.AnalogInputType(IDGC2020HD.AnalogInputs.AnalogInput1, SettingCollectionTypeEnum.Metering)
             Case "AnalogInputMeter2.Raw"

@@ -2,7 +2,11 @@ Imports Basler.Comm
 Imports Basler.IXSATRO.CustomControls
 Imports Basler.IXSATRO.DataLibrary.SettingsCollection
 Imports Basler.IXSATRO.LogicLibrary
-Imports Basler.IXSATRO.DGC_2020HD.IDGC2020HD
+Imports AnalogInputMode = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.AnalogInputMode
+Imports AnalogInputs = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.AnalogInputs
+Imports BatteryChargerCanbusTypes = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.BatteryChargerCanbusTypes
+Imports FuelLevelFunctions = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.FuelLevelFunctions
+Imports Senders = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.Senders
 Imports System.ComponentModel
 
 #Region "AppAutoTrackingController"

@@ -4,7 +4,7 @@ Imports Basler.IXSATRO.DataLibrary
 ''' <summary>
 ''' AemEnabled is the default property, so an implementer can be read as aemex(AemModules.Aem2).
 ''' CanEnableAem and AemEnabled turn an omitted dataType into the enum's zero value. The label
-''' and input type properties default to ActualSetting instead. The RTD and thermo meter,
+''' and input type properties default to RT_Settings instead. The RTD and thermo meter,
 ''' calibration and multiplier properties take no dataType, so callers cannot pick a settings
 ''' collection for them. RemoteRTDThermoMultiplier returns one Double per card, not one per
 ''' input. The label arrays and the input type array are separate properties, and nothing in
@@ -101,7 +101,7 @@ Friend Interface IAEMex
     ''' <returns>The labels assigned to analog inputs on AEM Cards.</returns>
     ''' <remarks></remarks>
     ReadOnly Property RemoteAnalogInputLabels(ByVal aem As AemModules,
-                                 Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.ActualSetting) As String()
+                                 Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT_Settings) As String()
 
     ''' <summary>
     ''' The input types (voltage or current) for the remote analog inputs from AEM's.
@@ -112,7 +112,7 @@ Friend Interface IAEMex
     ''' <returns>The input types for analog inputs on AEMs.</returns>
     ''' <remarks></remarks>
     ReadOnly Property RemoteAnalogInputTypes(ByVal aem As AemModules,
-                                 Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.ActualSetting) As AEMInputType()
+                                 Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT_Settings) As AEMInputType()
 
     ''' <summary>
     ''' The labels assigned to the remote RTD inputs from AEM's.
@@ -123,7 +123,7 @@ Friend Interface IAEMex
     ''' <returns>The labels assigned to RTD inputs on AEM Cards.</returns>
     ''' <remarks></remarks>
     ReadOnly Property RemoteRTDInputLabels(ByVal aem As AemModules,
-                                 Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.ActualSetting) As String()
+                                 Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT_Settings) As String()
 
     ''' <summary>
     ''' The calibration curves assigned to the remote RTD inputs from AEM's.
@@ -161,7 +161,7 @@ Friend Interface IAEMex
     ''' <returns>The labels assigned to Thermo inputs on AEM cards.</returns>
     ''' <remarks></remarks>
     ReadOnly Property RemoteThermoInputLabels(ByVal aem As AemModules,
-                                 Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.ActualSetting) As String()
+                                 Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT_Settings) As String()
 
     ''' <summary>
     ''' The calibration curves assigned to the remote RTD/thermocouple inputs from AEM's.
@@ -190,7 +190,7 @@ Friend Interface IAEMex
     ''' <returns>The labels assigned to analog outputs on AEMs.</returns>
     ''' <remarks></remarks>
     ReadOnly Property RemoteAnalogOutputLabels(ByVal aem As AemModules,
-                                          Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.ActualSetting) As String()
+                                          Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT_Settings) As String()
 
 #End Region
 

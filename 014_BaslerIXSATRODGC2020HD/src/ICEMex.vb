@@ -4,7 +4,7 @@ Imports Basler.IXSATRO.DataLibrary
 ''' <summary>
 ''' CemEnabled is the default property, so an implementer can be read as cemex(CemModules.Cem1).
 ''' An omitted dataType on GetCemOutputStyle and CemEnabled becomes the enum's zero value. The
-''' label properties default to ActualSetting instead.
+''' label properties default to RT_Settings instead.
 ''' </summary>
 Friend Interface ICEMex
 
@@ -89,7 +89,7 @@ Friend Interface ICEMex
     ''' <returns>The remote inputs assigned to the CEM card.</returns>
     ''' <remarks></remarks>
     ReadOnly Property RemoteInputLabels(ByVal cem As CemModules,
-                                 Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.ActualSetting) As String()
+                                 Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT_Settings) As String()
 
     ''' <summary>
     ''' The remote outputs assigned to a CEM card.
@@ -100,7 +100,7 @@ Friend Interface ICEMex
     ''' <returns>The remote outputs assigned to the CEM card.</returns>
     ''' <remarks></remarks>
     ReadOnly Property RemoteOutputLabels(ByVal cem As CemModules,
-                                  Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.ActualSetting) As String()
+                                  Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT_Settings) As String()
 
 #End Region
 #End Region

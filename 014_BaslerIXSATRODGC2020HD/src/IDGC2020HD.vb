@@ -587,49 +587,46 @@ Public Interface IDGC2020HD
 
     ReadOnly Property Rules() As AppRules
 
-    ''' <summary>
-    ''' This is the default property, so obj(collectionType) on an IDGC2020HD reads this member.
-    ''' </summary>
-    Default ReadOnly Property ActiveSettingGroup(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As SettingGroups
+    ReadOnly Property ActiveSettingGroup(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As SettingGroups
 
-    ReadOnly Property AutoSync(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As AutoSyncModes
+    ReadOnly Property AutoSync(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As AutoSyncModes
 
-    ReadOnly Property CT(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As CtModes
+    ReadOnly Property CT(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As CtModes
 
-    ReadOnly Property GenProtection(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As GenProtectionModes
-    ReadOnly Property SenderType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Senders
-    ReadOnly Property BusInputStyle(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As BusInputs
-    ReadOnly Property EthernetOption(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As EthernetOptions
+    ReadOnly Property GenProtection(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As GenProtectionModes
+    ReadOnly Property SenderType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As Senders
+    ReadOnly Property BusInputStyle(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As BusInputs
+    ReadOnly Property EthernetOption(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As EthernetOptions
 
     ''' <summary>
     ''' This returns GeneratorConnectionModes, so bus wiring uses the same 0, 2, 7, 8, 9 values
     ''' as the generator.
     ''' </summary>
-    ReadOnly Property BusVoltageConnection(ByVal bus As SourceConfiguration, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As GeneratorConnectionModes
+    ReadOnly Property BusVoltageConnection(ByVal bus As SourceConfiguration, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As GeneratorConnectionModes
 
-    ReadOnly Property GeneratorConnection(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As GeneratorConnectionModes
-    ReadOnly Property GenCTConnection(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As GenCTConnectionModes
+    ReadOnly Property GeneratorConnection(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As GeneratorConnectionModes
+    ReadOnly Property GenCTConnection(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As GenCTConnectionModes
 
-    ReadOnly Property RatedFrequency(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As RatedFrequencyModes
+    ReadOnly Property RatedFrequency(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As RatedFrequencyModes
 
-    ReadOnly Property SpeedSignalSource(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As SpeedSignalSourceModes
+    ReadOnly Property SpeedSignalSource(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As SpeedSignalSourceModes
 
-    ReadOnly Property AuxCTConnection(ByVal ct As AuxCT, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As AuxCTConnectionModes
-    ReadOnly Property EcuSupport(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
-    ReadOnly Property DtcSupport(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
+    ReadOnly Property AuxCTConnection(ByVal ct As AuxCT, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As AuxCTConnectionModes
+    ReadOnly Property EcuSupport(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
+    ReadOnly Property DtcSupport(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
 
     'ID Type settings
 #Region "ID settings"
-    ReadOnly Property IsLowLineEnabled(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
-    ReadOnly Property IdMissingEnabled(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
-    ReadOnly Property IdRepeatEnabled(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
+    ReadOnly Property IsLowLineEnabled(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
+    ReadOnly Property IdMissingEnabled(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
+    ReadOnly Property IdRepeatEnabled(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
 #End Region
 
 
 #Region "System Breaker Configuration"
-    ReadOnly Property ActiveSystemBreakerConfiguration(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As SystemBreakerConfigurationModes
-    ReadOnly Property GenBreakerConfigured(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
-    ReadOnly Property MainsBreakerConfigured(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
+    ReadOnly Property ActiveSystemBreakerConfiguration(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As SystemBreakerConfigurationModes
+    ReadOnly Property GenBreakerConfigured(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
+    ReadOnly Property MainsBreakerConfigured(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
     ''' <summary>
     ''' This overload, like the bkrConfig forms of GroupBreakerConfigured and
     ''' SystemBreakerConfigurationDescription, differs from its sibling only in the enum type of
@@ -637,42 +634,42 @@ Public Interface IDGC2020HD
     ''' from a collection.
     ''' </summary>
     ReadOnly Property MainsBreakerConfigured(ByVal bkrConfig As SystemBreakerConfigurationModes) As Boolean
-    ReadOnly Property GroupBreakerConfigured(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
+    ReadOnly Property GroupBreakerConfigured(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
     ReadOnly Property GroupBreakerConfigured(ByVal bkrConfig As SystemBreakerConfigurationModes) As Boolean
-    ReadOnly Property TieBreakerConfigured(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
-    ReadOnly Property TieBreaker2Configured(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
-    ReadOnly Property SystemBreakerConfiguration(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As SystemBreakerConfigurationModes
-    ReadOnly Property SystemBreakerConfigurationDescription(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As String
+    ReadOnly Property TieBreakerConfigured(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
+    ReadOnly Property TieBreaker2Configured(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
+    ReadOnly Property SystemBreakerConfiguration(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As SystemBreakerConfigurationModes
+    ReadOnly Property SystemBreakerConfigurationDescription(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As String
     ReadOnly Property SystemBreakerConfigurationDescription(ByVal bkrConfig As SystemBreakerConfigurationModes) As String
-    ReadOnly Property SystemBreakerConfigurationDiagram(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Image
+    ReadOnly Property SystemBreakerConfigurationDiagram(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Image
     ''' <summary>
     ''' Unlike the other overload, dataType is required here, and useBaseVersion defaults to
     ''' False.
     ''' </summary>
     ReadOnly Property SystemBreakerConfigurationDiagram(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum, ByVal bkrConfig As SystemBreakerConfigurationModes, Optional ByVal useBaseVersion As Boolean = False) As Image
-    ReadOnly Property SystemBreakerSwapBus1Bus2(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As Boolean
+    ReadOnly Property SystemBreakerSwapBus1Bus2(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
 
 #End Region
 
     ''' <summary>
-    ''' This defaults to Valid, not Active like most queries, so omitting the argument reads a
-    ''' different collection. The AVR, GOV and LS output queries below do the same.
+    ''' This defaults to Active, not Settings like most queries, so omitting the argument reads a
+    ''' different collection. The AVR, GOV and LS output queries below default to RT.
     ''' </summary>
-    ReadOnly Property AnalogInputLabels(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Valid) As String()
-    ReadOnly Property AnalogInputType(ByVal input As AnalogInputs, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As AnalogInputMode
+    ReadOnly Property AnalogInputLabels(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As String()
+    ReadOnly Property AnalogInputType(ByVal input As AnalogInputs, Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As AnalogInputMode
     Function IsRMEnabledAndActive(ByVal rm As AppRules.RemoteModules) As Boolean
     ''' <summary>
     ''' These two are the only writable members of the interface.
     ''' </summary>
     Property EnableRegisteredMetering As Boolean
     Property EnableRegisteredBinaryPoints As Boolean
-    ReadOnly Property AVROutputType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Valid) As AnalogOutputMode
-    ReadOnly Property GOVOutputType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Valid) As AnalogOutputMode
-    ReadOnly Property AVROutputLabel(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Valid) As String
-    ReadOnly Property GOVOutputLabel(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Valid) As String
-    ReadOnly Property LSOutputLabel(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Valid) As String
-    ReadOnly Property AVROutputParameter(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Valid) As ConfigProtectionParams
-    ReadOnly Property GOVOutputParameter(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Valid) As ConfigProtectionParams
+    ReadOnly Property AVROutputType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT) As AnalogOutputMode
+    ReadOnly Property GOVOutputType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT) As AnalogOutputMode
+    ReadOnly Property AVROutputLabel(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT) As String
+    ReadOnly Property GOVOutputLabel(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT) As String
+    ReadOnly Property LSOutputLabel(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT) As String
+    ReadOnly Property AVROutputParameter(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT) As ConfigProtectionParams
+    ReadOnly Property GOVOutputParameter(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.RT) As ConfigProtectionParams
 
     ''' <summary>
     ''' These queries require the collection type and have no default.
@@ -700,8 +697,8 @@ Public Interface IDGC2020HD
     ''' read. The same holds for NfpaLevel and the input queries below.
     ''' </summary>
     ReadOnly Property BatteryVoltage() As BatteryVoltages
-    ReadOnly Property BatteryCharger1CanbusType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As BatteryChargerCanbusTypes
-    ReadOnly Property BatteryCharger2CanbusType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As BatteryChargerCanbusTypes
+    ReadOnly Property BatteryCharger1CanbusType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Set) As BatteryChargerCanbusTypes
+    ReadOnly Property BatteryCharger2CanbusType(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As BatteryChargerCanbusTypes
     ReadOnly Property NfpaLevel() As Integer
     ReadOnly Property NotApplicableString() As String
 
@@ -709,7 +706,7 @@ Public Interface IDGC2020HD
     ''' The parameter is named settingType, not dataType, which matters to callers that pass
     ''' named arguments.
     ''' </summary>
-    ReadOnly Property PressureUnits(Optional ByVal settingType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Active) As MetricPressureUnits
+    ReadOnly Property PressureUnits(Optional ByVal settingType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As MetricPressureUnits
 
 
     ''' <summary>

@@ -1,7 +1,7 @@
 Imports Basler.IXSATRO.DataLibrary
 
 Friend Interface IVRMex
-    Default Property VRM_StyleNumber(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As String
+    Property VRM_StyleNumber(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As String
     ReadOnly Property VrmEnabled(vrm As VrmModules, Optional dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As Boolean
     ''' <summary>
     ''' Unlike the other members, this defaults to the Device collection rather than Settings.

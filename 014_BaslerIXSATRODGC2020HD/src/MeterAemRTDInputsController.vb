@@ -81,7 +81,7 @@ Public Class MeterAemRTDInputsController
     Private Sub MeterAemRTDInputsController_ControlsUpdated(ByVal initializedState As Boolean) Handles MyBase.ControlsUpdated
         ' Labels are re-read from the online settings after every update. labels(0) goes to
         ' Input1, labels(1) to Input2, and so on.
-        SetProgrammableLabels(_aemApp.GetRemoteRTDInputLabels(_aemModule, SettingCollectionTypeEnum.OnLine))
+        SetProgrammableLabels(_aemApp.RemoteRTDInputLabels(_aemModule, SettingCollectionTypeEnum.OnLine))
     End Sub
 
     Protected Overrides Sub DisplayFunctionDisabledMessage()

@@ -83,7 +83,7 @@ Public Class MeterBusController
             Case IDGC2020HD.GeneratorConnectionModes.Delta
                 Select Case ctl.Name
                     Case "VAAngle", "VAMagnitude", "VBAngle", "VBMagnitude", "VCAngle", "VCMagnitude"
-                        If Plugin.GroundedDeltaInput = IDGC2020HD.GroundedDeltas.No Then
+                        If Plugin.GroundedDeltaInput = IDGC2020HD.InputModes.None Then
                             Return BaseMeterController.ControlStateEnum.Disabled
                         End If
                 End Select

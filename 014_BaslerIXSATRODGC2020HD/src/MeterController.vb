@@ -76,7 +76,7 @@ Public Class MeterAnalogNumInputsController
     Protected Overrides Function GetControlState(ByVal ctl As System.Windows.Forms.Control) As BaseMeterController.ControlStateEnum
         ' While the module is not enabled, every control is Disabled, whatever the base would
         ' return.
-        If Not _AemApp.isEnabled(_AemModule) Then
+        If Not _AemApp.AemEnabled(_AemModule) Then
             Return BaseMeterController.ControlStateEnum.Disabled
         Else
             Return MyBase.GetControlState(ctl)
@@ -220,11 +220,11 @@ Public Class MeterAnalogOutputsController
     End Enum
 
     Public Overrides Function GetCustomPrintDescription(ByVal ctl As System.Windows.Forms.Control) As String
-        Dim Alarm As String = Basler.IXSATRO.MainLibrary.MLString.ml_string(2443, "Alarm")
-        Dim PreAlarm As String = Basler.IXSATRO.MainLibrary.MLString.ml_string(2712, "Pre-Alarm")
-        Dim Status As String = Basler.IXSATRO.MainLibrary.MLString.ml_string(440, "Status")
-        Dim Raw As String = Basler.IXSATRO.MainLibrary.MLString.ml_string(8578, "Raw")
-        Dim Scaled As String = Basler.IXSATRO.MainLibrary.MLString.ml_string(8579, "Scaled")
+        Dim Alarm As String = MLString.ml_string(2443, "Alarm")
+        Dim PreAlarm As String = MLString.ml_string(2712, "Pre-Alarm")
+        Dim Status As String = MLString.ml_string(440, "Status")
+        Dim Raw As String = MLString.ml_string(8578, "Raw")
+        Dim Scaled As String = MLString.ml_string(8579, "Scaled")
 
         ' Each description is the output label followed by a suffix. For example,
         ' "AVROutOfRangeAlarm" prints as the AVR output label plus " Alarm". Labels come from
@@ -345,7 +345,7 @@ Public Class MeterBiasControlController
     ''' Overload told apart by dataType, which picks the settings that the CC value and VRM enable
     ''' are read from.
     ''' </summary>
-    Private Function GetControlState(ByVal ctl As System.Windows.Forms.Control, ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As BaseMeterController.ControlStateEnum
+    Private Overloads Function GetControlState(ByVal ctl As System.Windows.Forms.Control, ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As BaseMeterController.ControlStateEnum
         Dim retVal As BaseMeterController.ControlStateEnum = ControlStateEnum.Invisible
 
         Try

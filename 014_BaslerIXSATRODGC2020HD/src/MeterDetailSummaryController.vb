@@ -303,7 +303,7 @@ Public Class MeterDetailSummaryController
                     Case "VA", "VB", "VC"
                         ' Line-to-line readings stay available on delta. Phase readings are
                         ' removed only when grounded delta input is disabled.
-                        If Plugin.GroundedDeltaInput = IDGC2020HD.GroundedDeltaInputModes.Disabled Then
+                        If Plugin.GroundedDeltaInput = IDGC2020HD.InputModes.None Then
                             '3-phase delta should not have phase voltages
                             returnValue = False
                         End If

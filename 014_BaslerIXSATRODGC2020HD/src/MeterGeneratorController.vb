@@ -54,7 +54,7 @@ Public Class MeterGeneratorController
                     Case "VAAngle", "VAMagnitude", "VBAngle", "VBMagnitude", "VCAngle", "VCMagnitude"
                         ' In delta, line-to-neutral values are disabled unless the grounded delta
                         ' input is enabled.
-                        If Plugin.GroundedDeltaInput = DGC_2020HD.GennCTInputModes.Disabled Then
+                        If Plugin.GroundedDeltaInput = IDGC2020HD.InputModes.None Then
                             Return BaseMeterController.ControlStateEnum.Disabled
                         End If
                 End Select

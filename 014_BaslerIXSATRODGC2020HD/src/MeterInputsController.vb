@@ -22,9 +22,9 @@ Public Class MeterInputsController
             SetActiveColorToRed("AlarmInput" & x + 1)
             SetActiveColorToRed("PreAlarmInput" & x + 1)
 
-            DirectCast(AutoGenView.ControlTable("StatusInput" & x + 1), CustomControls.BaslerLEDAndLabel).Bit = AppCommonBinaryPoints.InputBits.ToArray(x)
-            DirectCast(AutoGenView.ControlTable("AlarmInput" & x + 1), CustomControls.BaslerLEDAndLabel).Bit = AppCommonBinaryPoints.InputAlarmBits.ToArray(x)
-            DirectCast(AutoGenView.ControlTable("PreAlarmInput" & x + 1), CustomControls.BaslerLEDAndLabel).Bit = AppCommonBinaryPoints.InputPreAlarmBits.ToArray(x)
+            DirectCast(AutoGenView.ControlTable("StatusInput" & x + 1), CustomControls.BaslerLEDAndLabel).Bit = AppCommonBinaryPoints.InputBits.ToArray()(x)
+            DirectCast(AutoGenView.ControlTable("AlarmInput" & x + 1), CustomControls.BaslerLEDAndLabel).Bit = AppCommonBinaryPoints.InputAlarmBits.ToArray()(x)
+            DirectCast(AutoGenView.ControlTable("PreAlarmInput" & x + 1), CustomControls.BaslerLEDAndLabel).Bit = AppCommonBinaryPoints.InputPreAlarmBits.ToArray()(x)
         Next
     End Sub
 

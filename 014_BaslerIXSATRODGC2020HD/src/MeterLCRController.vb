@@ -8,7 +8,7 @@ Public Class MeterLCRController
 
     Private Sub MeterLCRController_AutoGenControlsAdded() Handles Me.AutoGenControlsAdded
         For x As Integer = 0 To AppCommonBinaryPoints.LCRBits.Count - 1
-            SetLEDBitNumber(String.Format("LED{0}", x), AppCommonBinaryPoints.LCRBits.ToArray(x))
+            SetLEDBitNumber(String.Format("LED{0}", x), AppCommonBinaryPoints.LCRBits.ToArray()(x))
         Next
     End Sub
 

@@ -16,7 +16,7 @@ Public Class MeterOutputsController
         ' Output x uses control StatusOutput(x + 1) and OutputBits index x, so OutputBits
         ' needs at least NumOutputs entries.
         For x As Integer = 0 To Me.IoGenApp.NumOutputs - 1
-            DirectCast(AutoGenView.ControlTable("StatusOutput" & (x + 1).ToString), CustomControls.BaslerLEDAndLabel).Bit = AppCommonBinaryPoints.OutputBits.ToArray(x)
+            DirectCast(AutoGenView.ControlTable("StatusOutput" & (x + 1).ToString), CustomControls.BaslerLEDAndLabel).Bit = AppCommonBinaryPoints.OutputBits.ToArray()(x)
         Next
         ' The prestart, run and start relays are bound by binary-point name, outside the
         ' numbered outputs loop.

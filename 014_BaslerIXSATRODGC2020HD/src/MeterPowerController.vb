@@ -136,7 +136,7 @@ Public Class MeterPowerController
         Dim allBitsLogic As String = App.GetRTSettingValue("AllBitsBitmap")
 
         Dim allBitsLogicBytes As Byte()
-        allBitsLogicBytes = Utilities.BinaryUtils.HexToByteArray(allBitsLogic)
+        allBitsLogicBytes = Utilities.BinaryUtils.HexToByteArray(allBitsLogic, 0)
 
         App.SaveRTSetting("POWERMETER1_PF_LAGGING", CStr(GetBpiValue(allBitsLogicBytes, App.Dac.BinaryPoints.GetBPI("POWERMETER1_PF_LAGGING"))))
         App.SaveRTSetting("POWERMETER2_PF_LAGGING", CStr(GetBpiValue(allBitsLogicBytes, App.Dac.BinaryPoints.GetBPI("POWERMETER2_PF_LAGGING"))))

@@ -133,7 +133,7 @@ Public Class MeterRemoteAnalogOutputsController
     End Sub
 
     Private Function IsEnabled() As Boolean
-        Return _aemApp.IsEnabled(_aemModule, SettingsCollection.SettingCollectionTypeEnum.Online)
+        Return _aemApp.AemEnabled(_aemModule, SettingsCollection.SettingCollectionTypeEnum.Online)
     End Function
 
 #Region " Protected Methods "

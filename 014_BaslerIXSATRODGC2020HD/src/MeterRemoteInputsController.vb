@@ -60,7 +60,7 @@ Public Class MeterRemoteInputsController
     ''' </summary>
     Protected Overrides Function GetControlState(ByVal ctl As Windows.Forms.Control) As BaseMeterController.ControlStateEnum
 
-        If Not _cemApp.IsEnabled(_cemModule, SettingsCollection.SettingCollectionTypeEnum.Online) Then
+        If Not _cemApp.CemEnabled(_cemModule, SettingsCollection.SettingCollectionTypeEnum.Online) Then
             Return BaseMeterController.ControlStateEnum.Hidden
         End If
 

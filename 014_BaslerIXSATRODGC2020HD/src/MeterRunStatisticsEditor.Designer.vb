@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class MeterRunStatisticsEditor
-    Inherits Basler.IXSATRO.MainShellLibrary.AppView
+    Inherits AppView
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -1,5 +1,5 @@
 Public Class MeterRunStatisticsEditor
-    Inherits MainShellLibrary.AppView
+    Inherits AppView
 
     '** Put local variables here **
     '******************************

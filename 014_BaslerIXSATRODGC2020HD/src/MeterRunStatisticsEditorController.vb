@@ -19,7 +19,7 @@ Public Class MeterRunStatisticsEditorController
 
 #Region "Constructor"
 
-    Public Sub Initialize(ByVal app As IApplication, ByVal runStats As RunStatistics)
+    Public Overloads Sub Initialize(ByVal app As IApplication, ByVal runStats As RunStatistics)
 
         ' Both fields are assigned before the base initialization call below, because the
         ' Initialize override reads _runStats and _plugin.

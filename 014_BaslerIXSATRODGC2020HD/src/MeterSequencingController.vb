@@ -25,7 +25,7 @@ Public Class MeterSequencingController
     ''' </summary>
     Protected Overrides Function FunctionDisabledCheck(dataType As SettingsCollection.SettingCollectionTypeEnum) As Boolean
 
-        Return App.IsFunctionDisabledbyStyle(FunctionListEnum.GeneratorSequencingLW, "", dataType)
+        Return FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.GeneratorSequencingLW, "", dataType)
 
     End Function
 

@@ -418,7 +418,7 @@ Public Class MeterStatusController
 				' The override lights below are disabled when their input is not assigned, and
 				' otherwise left to the base controller.
 				Case "StatBatlOvride"
-					If Plugin.BattleInput <> InputUsage.NotUsed Then
+					If Plugin.BattleInput <> IDGC2020HD.InputModes.None Then
 						Exit Select
 					End If
 
@@ -432,14 +432,14 @@ Public Class MeterStatusController
 					Return BaseMeterController.ControlStateEnum.Disabled
 
 				Case "StatGrndDeltaOvride", "TieBrkStatGrndDeltaOvride"
-					If Plugin.GroundedDeltaInput <> InputUsage.NotUsed Then
+					If Plugin.GroundedDeltaInput <> IDGC2020HD.InputModes.None Then
 						Exit Select
 					End If
 
 					Return BaseMeterController.ControlStateEnum.Disabled
 
 				Case "StatSnglPhseAcOvride", "TieBrkStatSnglPhseAcOvride"
-					If Plugin.SingleACInput <> InputUsage.NotUsed Then
+					If Plugin.SingleACInput <> IDGC2020HD.InputModes.None Then
 						Exit Select
 					End If
 
@@ -448,21 +448,21 @@ Public Class MeterStatusController
 				' Low coolant can come from the engine control unit or from a contact input, and
 				' either one keeps the light available.
 				Case "StatLoCoolLvl"
-					If Plugin.EcuSupport(dataType) = True OrElse Plugin.LowCoolantLevelInput <> InputUsage.NotUsed Then
+					If Plugin.EcuSupport(dataType) = True OrElse Plugin.LowCoolantLevelInput <> IDGC2020HD.InputModes.None Then
 						Exit Select
 					End If
 
 					Return BaseMeterController.ControlStateEnum.Disabled
 
 				Case "StatBattChargerFail", "TieBrkStatBattChargerFail"
-					If Plugin.BatteryChargerFailInput <> InputUsage.NotUsed Then
+					If Plugin.BatteryChargerFailInput <> IDGC2020HD.InputModes.None Then
 						Exit Select
 					End If
 
 					Return BaseMeterController.ControlStateEnum.Disabled
 
 				Case "StatFuelLeakDetect"
-					If Plugin.FuelLeakDetectInput <> InputUsage.NotUsed Then
+					If Plugin.FuelLeakDetectInput <> IDGC2020HD.InputModes.None Then
 						Exit Select
 					End If
 

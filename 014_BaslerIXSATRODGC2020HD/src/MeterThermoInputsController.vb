@@ -130,7 +130,7 @@ Public Class MeterThermoInputsController
   End Sub
 
   Private Function IsEnabled() As Boolean
-    Return Me._aemApp.Enabled(Me._aemModule, SettingCollectionTypeEnum.MeterAndAppSetting)
+    Return Me._aemApp.AemEnabled(Me._aemModule, SettingCollectionTypeEnum.MeterAndAppSetting)
   End Function
 
   Private Sub SetStatusBitNumber(ByVal inputName As String, ByVal startingBitNumber As Integer)

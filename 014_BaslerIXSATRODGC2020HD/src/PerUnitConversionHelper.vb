@@ -1,5 +1,8 @@
 Imports Basler.IXSATRO.CustomControls
-Imports Basler.IXSATRO.DGC_2020HD.IDGC2020HD
+Imports BatteryVoltages = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.BatteryVoltages
+Imports GeneratorConnectionModes = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.GeneratorConnectionModes
+Imports RatedFrequencyModes = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.RatedFrequencyModes
+Imports SourceConfiguration = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.SourceConfiguration
 Imports Basler.IXSATRO.MainLibrary
 
 ''' <summary>

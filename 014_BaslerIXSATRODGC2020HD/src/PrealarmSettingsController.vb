@@ -53,7 +53,7 @@ Public Class PrealarmSettingsController
         SetEnabled(New String() {"HiFuelLvl", "LoFuelLvl"}, _
                        Not (Plugin.TieBreakerConfigured) AndAlso Plugin.FuelLevelFunction = IDGC2020HD.FuelLevelFunctions.Fuel_Level)
         SetEnabled("LoCoolTemp", _
-                       Not (Plugin.TieBreakerConfigured) AndAlso Plugin.NfpaLevel = IDGC2020HD.NFPALevel.Off)
+                       Not (Plugin.TieBreakerConfigured) AndAlso Plugin.NfpaLevel = 0) ' NFPA level Off
         SetEnabled("ActiveDTC", _
                        Not (Plugin.TieBreakerConfigured) AndAlso Plugin.DtcSupport())
 
@@ -73,7 +73,7 @@ Public Class PrealarmSettingsController
     End Sub
 
     Private Sub CheckNFPALevl()
-        SetEnabled("LoCoolTemp", Plugin.NfpaLevel = IDGC2020HD.NFPALevel.Off)
+        SetEnabled("LoCoolTemp", Plugin.NfpaLevel = 0) ' NFPA level Off
     End Sub
 
     Private Sub CheckVRMSupport()

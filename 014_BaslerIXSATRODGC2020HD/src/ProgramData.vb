@@ -239,7 +239,7 @@ Friend NotInheritable Class ProgramData
     ''' <summary>
     ''' Returns the hyphenated name, not ROOT_NAME_SPACE.
     ''' </summary>
-    Public ReadOnly Property AppNamespace() As String Implements DeviceLibrary.IDeviceData.AppNamespace
+    Public ReadOnly Property AppNamespace() As String Implements IProgramData.AppNamespace
         Get
             Return APP_NAME_SPACE
         End Get
@@ -307,7 +307,7 @@ Friend NotInheritable Class ProgramData
     ''' <summary>
     ''' Enables/Disables device language
     ''' </summary>
-    Public ReadOnly Property DeviceLanguageIsEnabled() As Boolean Implements IDeviceData.DeviceLanguageIsEnabled
+    Public ReadOnly Property DeviceLanguageIsEnabled() As Boolean Implements IProgramData.DeviceLanguageIsEnabled
         Get
             Return DEVICE_LANGUAGE_IS_ENABLED
         End Get
@@ -316,25 +316,25 @@ Friend NotInheritable Class ProgramData
     ''' <summary>
     ''' Enables/Disables device font - obsolete
     ''' </summary>
-    Public ReadOnly Property DeviceFontIsEnabled() As Boolean Implements IDeviceData.DeviceFontIsEnabled
+    Public ReadOnly Property DeviceFontIsEnabled() As Boolean Implements IProgramData.DeviceFontIsEnabled
         Get
             Return DEVICE_FONT_IS_ENABLED
         End Get
     End Property
 
-    Public ReadOnly Property DeviceName() As String Implements IDeviceData.DeviceName
+    Public ReadOnly Property DeviceName() As String Implements IProgramData.DeviceName
         Get
             Return DEVICE_NAME
         End Get
     End Property
 
-    Public ReadOnly Property DeviceType() As DeviceLibrary.IDeviceData.ProductTypes Implements DeviceLibrary.IDeviceData.DeviceType
+    Public ReadOnly Property DeviceType() As DeviceLibrary.IDeviceData.ProductTypes Implements IProgramData.DeviceType
         Get
             Return DEVICE_TYPE
         End Get
     End Property
 
-    Public ReadOnly Property InBetaMode() As Boolean Implements IDeviceData.InBetaMode
+    Public ReadOnly Property InBetaMode() As Boolean Implements IProgramData.InBetaMode
         Get
             Return IN_BETA_MODE
         End Get
@@ -388,7 +388,7 @@ Friend NotInheritable Class ProgramData
     ''' <summary>
     ''' Enables/Disables viewing the logic library
     ''' </summary>
-    Public ReadOnly Property ViewLogicLibraryEnabled() As Boolean Implements IDeviceData.ViewLogicLibraryEnabled
+    Public ReadOnly Property ViewLogicLibraryEnabled() As Boolean Implements IProgramData.ViewLogicLibraryEnabled
         Get
             Return VIEW_LOGIC_LIBRARY_ENABLED
         End Get
@@ -458,7 +458,7 @@ Friend NotInheritable Class ProgramData
         End Get
     End Property
 
-    Public ReadOnly Property HasBinaryPoints As Boolean Implements IDeviceData.HasBinaryPoints
+    Public ReadOnly Property HasBinaryPoints As Boolean Implements IProgramData.HasBinaryPoints
         Get
             Return HAS_BINARY_POINTS
         End Get
@@ -473,7 +473,7 @@ Friend NotInheritable Class ProgramData
         End Get
     End Property
 
-    Public ReadOnly Property WindowWorkspaceFileVersion As String Implements DeviceLibrary.IDeviceData.WindowWorkspaceFileVersion
+    Public ReadOnly Property WindowWorkspaceFileVersion As String Implements IProgramData.WindowWorkspaceFileVersion
         Get
             Return WINDOWSWORKSPACEFILEVERSION
         End Get

@@ -1,6 +1,7 @@
 Imports Basler.IXSATRO.CustomControls
 Imports Basler.IXSATRO.DataLibrary.SettingsCollection
-Imports Basler.IXSATRO.DGC_2020HD.IDGC2020HD
+Imports BusInputs = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.BusInputs
+Imports SourceConfiguration = Basler.IXSATRO.DGC_2020HD.IDGC2020HD.SourceConfiguration
 Imports Basler.IXSATRO.MainLibrary
 Imports Basler.IXSATRO.ScreenLibrary
 

@@ -54,7 +54,7 @@ Public Class RemoteThermoInputsController
         If Not FunctionDisabledCheck() Then
             ' The arming delay is editable only while no tie breaker is configured. It is left
             ' alone while the input is disabled.
-            Me.SetEnabled("InputSetupArmingDelay", Not Domain.Plugin.TieBreakerConfigured())
+            Me.SetEnabled("InputSetupArmingDelay", Not Plugin.TieBreakerConfigured())
         End If
     End Sub
 

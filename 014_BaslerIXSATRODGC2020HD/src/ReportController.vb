@@ -1,5 +1,5 @@
 Imports Basler.IXSATRO.MainLibrary
-Imports Basler.DeviceLibrary.ISecurity
+Imports AccessLevels = Basler.DeviceLibrary.ISecurity.AccessLevels
 Imports Basler.IXSATRO.DataLibrary
 Imports Basler.IXSATRO.MainLibrary.Report
 

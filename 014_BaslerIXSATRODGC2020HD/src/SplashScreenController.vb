@@ -91,7 +91,7 @@ Public Class SplashScreenController
                                 If Me.App.IsConnected AndAlso Me.App.IsLiveMode Then
                                     Me.App.ServiceManager.PauseRealTimeService = True
                                 End If
-                                Domain.Plugin.SaveImageToSettings(DirectCast(bm, Bitmap), True)
+                                DirectCast(Me.App, Domain).SaveImageToSettings(DirectCast(bm, Bitmap), True)
                             Finally
                                 Me.App.ServiceManager.PauseRealTimeService = paused
                             End Try
@@ -105,7 +105,7 @@ Public Class SplashScreenController
     Private Sub LoadImageFromSettings()
         Using Me.Log.VerboseCall
             ' The settings stream is disposed once the view has loaded it.
-            Using img As Stream = Domain.Plugin.GetImageFromSettings
+            Using img As Stream = DirectCast(Me.App, Domain).GetImageFromSettings
                 _view.LoadImage(img)
             End Using
         End Using

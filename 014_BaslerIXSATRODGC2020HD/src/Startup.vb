@@ -1,7 +1,7 @@
 Imports Basler.IXSATRO.MainLibrary
 Imports Basler.IXSATRO.MainShellLibrary
 Imports Basler.IXSATRO.MainShellLibrary.Interfaces
-Imports Basler.IXSATRO.Communications.IConnection
+Imports ConnectionMethod = Basler.Communications.IConnection.ConnectionMethod
 
 ''' <summary>
 ''' This implements the Setup class that all Startup classes must have, it

@@ -168,9 +168,9 @@ Public Class SystemSettingsController
                 Dim newBreakerConfig As IDGC2020HD.SystemBreakerConfigurationModes = CType(CInt(tag(cmb.SelectedIndex)), IDGC2020HD.SystemBreakerConfigurationModes)
                 Dim showMessage As Boolean = False
 
-                If TieBreakerConfigured(SettingCollectionTypeEnum.ActiveGroup) AndAlso Not newBreakerConfig.Equals(IDGC2020HD.SystemBreakerConfigurationModes.TieBreakerControl) Then
+                If Plugin.TieBreakerConfigured(SettingCollectionTypeEnum.ActiveGroup) AndAlso Not newBreakerConfig.Equals(IDGC2020HD.SystemBreakerConfigurationModes.TieBreakerControl) Then
                     showMessage = True
-                ElseIf newBreakerConfig.Equals(IDGC2020HD.SystemBreakerConfigurationModes.TieBreakerControl) AndAlso Not TieBreakerConfigured(SettingCollectionTypeEnum.ActiveGroup) Then
+                ElseIf newBreakerConfig.Equals(IDGC2020HD.SystemBreakerConfigurationModes.TieBreakerControl) AndAlso Not Plugin.TieBreakerConfigured(SettingCollectionTypeEnum.ActiveGroup) Then
                     showMessage = True
                 End If
 
@@ -222,7 +222,7 @@ Public Class SystemSettingsController
     Protected Overrides Function IsListMappingAvailable(ctl As Control, mapping As ListMapping) As Boolean
         ' With Basic bus inputs the breaker modes listed below are left out of BkrControl. Every
         ' other list and mode falls through to the base rule.
-        If ctl.Name = "BkrControl" AndAlso BusInputStyle(SettingCollectionTypeEnum.ActiveGroup) = IDGC2020HD.BusInputs.Basic Then
+        If ctl.Name = "BkrControl" AndAlso Plugin.BusInputStyle(SettingCollectionTypeEnum.ActiveGroup) = IDGC2020HD.BusInputs.Basic Then
             Select Case CType(mapping.EnumValue, IDGC2020HD.SystemBreakerConfigurationModes)
                 Case IDGC2020HD.SystemBreakerConfigurationModes.GenAndMainsBreakerControlWithLoadBus,
                     IDGC2020HD.SystemBreakerConfigurationModes.GenAndGroupBreakerControlWithLoadBus,
@@ -242,7 +242,7 @@ Public Class SystemSettingsController
 #Region "Private Helpers"
     Private Sub CheckBus2Settings()
         ' Bus 2 label and bus swap apply only with Enhanced bus inputs.
-        Dim enabled As Boolean = BusInputStyle(SettingCollectionTypeEnum.ActiveGroup) = IDGC2020HD.BusInputs.Enhanced
+        Dim enabled As Boolean = Plugin.BusInputStyle(SettingCollectionTypeEnum.ActiveGroup) = IDGC2020HD.BusInputs.Enhanced
         SetEnabled(New String() {"Bus2Name", "BkrSwapBus1Bus2"}, enabled)
     End Sub
 
@@ -430,7 +430,7 @@ Public Class SystemSettingsController
     ''' changes.
     ''' </summary>
     Private Sub CheckLowLineInput()
-        SetEnabled("EpsScaleFactor", IsLowLineEnabled(SettingCollectionTypeEnum.ActiveGroup))
+        SetEnabled("EpsScaleFactor", Plugin.IsLowLineEnabled(SettingCollectionTypeEnum.ActiveGroup))
     End Sub
 
     Private Sub AddCheckedHandler(controlName As String, handler As EventHandler)
@@ -443,8 +443,8 @@ Public Class SystemSettingsController
     ''' _currentBreakerConfig.
     ''' </summary>
     Private Sub SetBreakerControlPicture()
-        If Not SystemBreakerConfiguration(SettingCollectionTypeEnum.ActiveGroup).Equals(_currentBreakerConfig) Then
-            CType(Me.View.ControlTable("BkrPicture"), PictureBox).Image = SystemBreakerConfigurationDiagram(SettingCollectionTypeEnum.ActiveGroup)
+        If Not Plugin.SystemBreakerConfiguration(SettingCollectionTypeEnum.ActiveGroup).Equals(_currentBreakerConfig) Then
+            CType(Me.View.ControlTable("BkrPicture"), PictureBox).Image = Plugin.SystemBreakerConfigurationDiagram(SettingCollectionTypeEnum.ActiveGroup)
             LayoutController.RunResizingRules()
         End If
     End Sub
@@ -454,7 +454,7 @@ Public Class SystemSettingsController
     ''' disabled, except Panel2SystemType, which stays enabled.
     ''' </summary>
     Private Sub DisableControlsForTieBreaker()
-        Dim enable As Boolean = Not TieBreakerConfigured(SettingCollectionTypeEnum.ActiveGroup)
+        Dim enable As Boolean = Not Plugin.TieBreakerConfigured(SettingCollectionTypeEnum.ActiveGroup)
         Dim ctls As New List(Of String)
 
         For Each ctl As Control In Me.View.ControlTable("Panel2").Controls

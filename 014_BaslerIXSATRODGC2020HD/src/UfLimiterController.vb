@@ -18,7 +18,7 @@ Public Class UfLimiterController
 #End Region
 
     Protected Overrides Sub DisplayFunctionDisabledMessage()
-        View.ShowFunctionDisabledMessage(DisabledByDeviceSettingsMessage, String.Empty, True)
+        View.ShowFunctionDisabledMessage(AppController.DisabledByDeviceSettingsMessage, String.Empty, True)
     End Sub
 
     Protected Overrides Function FunctionDisabledCheck() As Boolean

@@ -22,12 +22,12 @@ Public Class VRMStyleNumberController
     ''' <summary>
     ''' dataType is ignored. App must implement IVRMex or the cast throws.
     ''' </summary>
-    Protected Overrides Property StyleNumber(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.DEVICE) As String
+    Protected Overrides Property StyleNumber(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As String
         Get
-            Return CType(App, Basler.IXSATRO.MainLibrary.IVRMex).StyleNumber()
+            Return CType(App, IVRMex).VRM_StyleNumber()
         End Get
         Set(value As String)
-            CType(App, Basler.IXSATRO.MainLibrary.IVRMex).StyleNumber = value
+            CType(App, IVRMex).VRM_StyleNumber = value
         End Set
     End Property
 
@@ -44,7 +44,7 @@ Public Class VRMStyleNumberController
     End Property
 
     Protected Overrides Sub DisplayFunctionDisabledMessage()
-        View.ShowFunctionDisabledMessage(DisabledByDeviceSettingsMessage, String.Empty, True)
+        View.ShowFunctionDisabledMessage(AppController.DisabledByDeviceSettingsMessage, String.Empty, True)
     End Sub
 
     Protected Overrides Function FunctionDisabledCheck() As Boolean

@@ -44,8 +44,8 @@ Public Class _27Controller
         ' Scale factor needs low-line input enabled and a mode other than the first entry. This is
         ' the same test as in SetEnabledState1P/3P, repeated here because a reload does not run
         ' those rules.
-        Me.View.ControlTable("SinglePhaseScaleFactor").Enabled = (IsLowLineEnabled(SettingCollectionTypeEnum.ActiveGroup) And (GetSelectedIndex("SinglePhaseMode") > 0))
-        Me.View.ControlTable("ThreePhaseScaleFactor").Enabled = (IsLowLineEnabled(SettingCollectionTypeEnum.ActiveGroup) And (GetSelectedIndex("ThreePhaseMode") > 0))
+        Me.View.ControlTable("SinglePhaseScaleFactor").Enabled = (Plugin.IsLowLineEnabled(SettingCollectionTypeEnum.ActiveGroup) And (GetSelectedIndex("SinglePhaseMode") > 0))
+        Me.View.ControlTable("ThreePhaseScaleFactor").Enabled = (Plugin.IsLowLineEnabled(SettingCollectionTypeEnum.ActiveGroup) And (GetSelectedIndex("ThreePhaseMode") > 0))
 
         UpdateSourceControl(_sourceControls)
     End Sub
@@ -75,11 +75,11 @@ Public Class _27Controller
         ' 0.
         SetEnabledDependency("SinglePhaseMode", 0, Me.singlePhaseControls)
 
-        Me.View.ControlTable("SinglePhaseScaleFactor").Enabled = (IsLowLineEnabled(SettingCollectionTypeEnum.ActiveGroup) And (GetSelectedIndex("SinglePhaseMode") > 0))
+        Me.View.ControlTable("SinglePhaseScaleFactor").Enabled = (Plugin.IsLowLineEnabled(SettingCollectionTypeEnum.ActiveGroup) And (GetSelectedIndex("SinglePhaseMode") > 0))
     End Sub
     Private Sub SetEnabledState3P()
         SetEnabledDependency("ThreePhaseMode", 0, Me.threePhaseControls)
 
-        Me.View.ControlTable("ThreePhaseScaleFactor").Enabled = (IsLowLineEnabled(SettingCollectionTypeEnum.ActiveGroup) And (GetSelectedIndex("ThreePhaseMode") > 0))
+        Me.View.ControlTable("ThreePhaseScaleFactor").Enabled = (Plugin.IsLowLineEnabled(SettingCollectionTypeEnum.ActiveGroup) And (GetSelectedIndex("ThreePhaseMode") > 0))
     End Sub
 End Class

@@ -166,7 +166,7 @@ Public Class _32Controller
             ' gives 3. A non-digit there makes CInt throw.
             Dim devIdx = CInt(alarmString.Substring(alarmString.IndexOf("-") + 1, 1))
             ' Get settings group
-            Dim grp As IDGC2020HD.SettingGroups = CType(app, IDGC2020HD)(SettingsCollection.SettingCollectionTypeEnum.ActiveSetpoint)
+            Dim grp As IDGC2020HD.SettingGroups = CType(app, IDGC2020HD).ActiveSettingGroup(SettingsCollection.SettingCollectionTypeEnum.ActiveSetpoint)
             ' Stays Disabled when neither mode is enabled. Otherwise BPI 32 selects the phase:
             ' clear means three phase, set means single phase.
             Dim app32Phase As Phase = Phase.Disabled
@@ -247,7 +247,7 @@ Public Class _32Controller
     ''' </summary>
     Private Shared Function GetBpiValue(ByVal app As IApplication, ByVal bpi As Integer) As Integer
         Dim allBitsBitMapStr = app.GetRTSettingValue("AllBitsBitmap")
-        Dim bitMapValue = BinaryUtils.HexToByteArray(allBitsBitMapStr)
+        Dim bitMapValue = BinaryUtils.HexToByteArray(allBitsBitMapStr, 0)
         If BinaryUtils.GetBitFromByteArray(bitMapValue, bpi) Then
             Return 1
         End If

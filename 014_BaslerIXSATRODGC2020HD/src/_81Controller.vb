@@ -63,7 +63,7 @@ Public Class _81Controller
     Protected Overloads Overrides Function IsListMappingAvailable(ctl As Control, mapping As ListMapping) As Boolean
         If ctl.Name = MODE_CONTROL_NAME Then
             ' Without generator protection, the three ROC modes are left out of the Mode list.
-            If Plugin.GenProtection = YesNoEnum.Disabled Then
+            If Plugin.GenProtection = IDGC2020HD.GenProtectionModes.Standard Then
                 Select Case CType(mapping.EnumValue, _81Mode)
                     Case _81Mode.ROC, _81Mode.PositiveROC, _81Mode.NegativeROC
                         Return False
@@ -206,7 +206,7 @@ Public Class _81Controller
             '' No item is selected, so select 0th item (Disabled setting)
             CType((View.ControlTable(MODE_CONTROL_NAME)), IComboBox).SelectedIndex = 0
             ' Both the combo box and the stored value are set to index 0, so later reads agree.
-            SetValue(MODE_CONTROL_NAME, 0, True, False)
+            SetValue(MODE_CONTROL_NAME, "0", True, False)
         End If
 
         Return _81Mode.Disable
@@ -353,7 +353,7 @@ Public Class _81Controller
             'Look for "-" then get the id number
             Dim idx As Integer = CInt(alarmString.Substring(alarmString.IndexOf("-") + 1, 1))
             ' The mode is read from the active settings group in stored settings.
-            Select Case GetMode(app, idx, CInt(app.ActiveCCData))
+            Select Case GetMode(app, idx, CInt(CType(app, IDGC2020HD).ActiveSettingGroup(SettingsCollection.SettingCollectionTypeEnum.ActiveSetpoint)))
                 Case _81Controller._81Mode.Disable
                     If isAlarm Then
                         retAlarmString = String.Format(MLString.ml_string(16285, "81-{0} Alarm"), idx)

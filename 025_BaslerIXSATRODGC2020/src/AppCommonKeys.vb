@@ -14,6 +14,15 @@ Public Class AppCommonKeys
     Public Const NfpaLevel As String = "458791"
 
     ''' <summary>
+    ''' Generator protection style values: _1Function is the standard set (style S), in which
+    ''' 47, 51, 78 and 81 ROCOF are not available.
+    ''' </summary>
+    Public Enum GenProtection
+        _1Function = IDGC2020.GenProtectionModes.S
+        AllFunctions = IDGC2020.GenProtectionModes.E
+    End Enum
+
+    ''' <summary>
     ''' The numeric key code for the battery voltage meter.
     ''' </summary>
     Public Const BatteryVoltage As String = "458756"

@@ -22,6 +22,11 @@ Public MustInherit Class AppController
     ''' </summary>
     Private _puHelper As PerUnitConversionHelper
 
+    ''' <summary>
+    ''' Per-unit conversions registered by SetDisplayUnitDelegate, by control name.
+    ''' </summary>
+    Private ReadOnly _perUnitConversions As New Dictionary(Of String, PerUnitConversion)
+
 #End Region
 
 #Region " Constants "
@@ -125,6 +130,31 @@ Public MustInherit Class AppController
     Protected Sub SetupPerUnitControl(ctl As NumericTextBoxAndLabel, specialConversion As NumericDisplayUnitAttribute.SpecialConversionDelegate, displayFormat As String)
         ' The cast selects the single-control overload of AddSpecialDisplayUnit.
         AddSpecialDisplayUnit(DirectCast(ctl, INumericControl), PU_UNIT, specialConversion, displayFormat, True)
+    End Sub
+
+
+    ''' <summary>Registers a per-unit conversion as alternate display unit number displayUnitIndex of the named controls.</summary>
+    Protected Sub SetDisplayUnitDelegate(controlNames() As String, conversion As NumericDisplayUnitAttribute.SpecialConversionDelegate, displayUnitIndex As Integer)
+        For Each ctlName In controlNames
+            _perUnitConversions(ctlName) = New PerUnitConversion With {.Conversion = conversion, .DisplayFormat = PU_DEFAULT_DISPLAY_FORMAT, .DisplayUnitIndex = displayUnitIndex}
+        Next
+    End Sub
+
+    ''' <summary>Gives the named controls the alternate display unit registered under unitIndex; controls without one are left as they are.</summary>
+    Protected Sub InitAltDisplayUnit(controlNames() As String, unitIndex As Integer)
+        For Each ctlName In controlNames
+            Dim puConversion As PerUnitConversion = Nothing
+            If _perUnitConversions.TryGetValue(ctlName, puConversion) AndAlso puConversion.DisplayUnitIndex = unitIndex Then
+                AddSpecialDisplayUnit(ctlName, PU_UNIT, puConversion.Conversion, puConversion.DisplayFormat, True)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Gives each named numeric control the limits of its element attribute number rangeIndex.</summary>
+    Protected Overloads Sub InitRangeAttribute(controlNames() As String, rangeIndex As Integer)
+        For Each ctlName In controlNames
+            InitRangeAttribute(DirectCast(View.ControlTable(ctlName), INumericControl), rangeIndex)
+        Next
     End Sub
 
 #End Region

@@ -290,7 +290,7 @@ Public Class AppRules
     End Function
 #End Region
 
-    Public Overrides Function GetCompatibleLogicCCValue(activeCCVersion As Integer) As Integer
+    Public Overrides Function GetCompatibleLogicVersion(activeCCVersion As Integer) As Integer
         Return _versionRules.GetCompatibleLogicCCValue(activeCCVersion)
     End Function
 
@@ -316,7 +316,7 @@ Public Class AppRules
     End Function
 #End Region
 
-    Public Overrides Function InitializePackageFile(ByVal packageVersion As VersionUtils.BaslerVersion, ByRef file As BasePackageController2.PackageFile, Optional ByRef coldFireGenIFirmwareType As IDeviceData.ColdFireGenIFirmwareTypes = IDeviceData.ColdFireGenIFirmwareTypes.TypeNotSet) As Boolean
+    Public Overrides Function InitializePackageFile(ByVal packageVersion As VersionUtils.BaslerVersion, ByRef file As BasePackageController2.PackageFile, Optional ByRef coldFireGenIFirmwareType As IDeviceData.ColdFireGenIFirmwareTypes = IDeviceData.ColdFireGenIFirmwareTypes.Enet) As Boolean
         Dim result As Boolean = True
         Dim packageFileCC As Integer = packageVersion.ProgramCC
         ' Only cc 0 packages get fixed IDs. "Firmware1" is one of the IDs handled by
@@ -369,7 +369,7 @@ Public Class AppRules
                     Dim rsa As New BaseBEProtocol.RequestSaveArgs(False, False, True, False)
                     ' The edit key request is made only if the developer log-on succeeds.
                     result = args.ConnectMethods.Security.RequestLogOn("DEV", LogOnFields.Security.DeveloperPIN)
-                    result = result AndAlso _proto.RequestEditKey(args2, rsa, False, True, Nothing)
+                    result = result AndAlso Protocol.RequestEditKey(args2, rsa, False, True, Nothing)
                 End If
             End If
         Catch ex As Exception
@@ -389,7 +389,7 @@ Public Class AppRules
         Return New FirmwareColdFireGenI
     End Function
 
-    Public Overrides Function GetMetadatParser() As FirmwareMetaDataParser
+    Public Overrides Function GetMetadataParser() As FirmwareMetaDataParser
         Return New AppFirmwareMetaDataParser
     End Function
 
@@ -739,6 +739,57 @@ Public Class AppRules
         Catch ex As Exception
             Return False
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Reads one module's device information into the given settings. A module that is not
+    ''' enabled, or does not answer, gets the placeholder texts instead.
+    ''' </summary>
+    Private Sub DownloadDeviceInfo(infoSettings As RMDeviceInfoSettings, settingType As SettingsCollection.SettingCollectionTypeEnum)
+        Dim ccNumber As Integer = App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.DeviceSettings).CCValue
+        Dim keyVals As SendDataEventArgs.DeviceData() = Nothing
+        If IsRMEnabled(AddressOf App.ReadDataFromDevice, infoSettings, ccNumber) Then
+            With infoSettings
+                Dim keys As New ArrayList From {.AppVersionKey, .BootVersionKey, .AppBuildKey, .SerialNumKey, .AppPartNumKey, .ModelNumKey}
+                keyVals = App.ReadDataFromDevice(keys, .DeviceInfoDescription)
+            End With
+        End If
+        If keyVals Is Nothing Then
+            ResetDeviceInfo(infoSettings)
+            Return
+        End If
+        For Each keyVal As SendDataEventArgs.DeviceData In keyVals
+            App.SaveSettingByKey(keyVal.Key, keyVal.Value, settingType)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The module's application version as downloaded, or String.Empty when none was read (the
+    ''' placeholder text is no version).
+    ''' </summary>
+    Private Function ReadRMVersion(infoSettings As RMDeviceInfoSettings) As String
+        Dim version As String = App.GetSettingValueByKey(infoSettings.AppVersionKey)
+        If String.IsNullOrEmpty(version) OrElse Not VersionUtils.IsValidVersion(version, False) Then
+            Return String.Empty
+        End If
+        Return version
+    End Function
+
+    ''' <summary>
+    ''' True when a unit is connected and the module is enabled in it and communicating.
+    ''' </summary>
+    Public Function IsRMEnabledAndActive(rm As RemoteModules) As Boolean
+        If Not App.IsConnected Then Return False
+        Dim infoSettings As RMDeviceInfoSettings
+        Select Case rm
+            Case RemoteModules.LSM
+                infoSettings = _lsmInfoSettings
+            Case RemoteModules.CEM
+                infoSettings = _cemInfoSettings
+            Case Else
+                infoSettings = _aemInfoSettings
+        End Select
+        Return IsRMEnabled(AddressOf App.ReadDataFromDevice, infoSettings, App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.RealTimeSettings).CCValue)
     End Function
 
     Private Function IsRMEnabled(readDataDelegate As ReadDataFromDeviceDelegate, infoSettings As RMDeviceInfoSettings, ccNumber As Integer) As Boolean

@@ -345,7 +345,7 @@ Public Class DeviceLogicRules
   End Sub
 
   Private Sub UpdateModemDialoutFunction(ByVal logicElements As LogicElements)
-    If DirectCast(App, IModem).Modem = IModem.ModemModes.None Then
+    If DirectCast(App, IModem).Modem = IModem.ModemModes.N Then
       Try
         ' With no modem, the MODEM point is switched off only under CCRev1.
         logicElements("MODEM", 1).SetEnabledStatus(EnabledStatusEnum.CCRev1, False)

@@ -110,6 +110,15 @@ Public Class Domain
         End Get
     End Property
 
+    ''' <summary>
+    ''' The main memory version is the hardware version held in the given collection.
+    ''' </summary>
+    Public ReadOnly Property MainMemoryVersion(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As Integer Implements IDGC2020.MainMemoryVersion
+        Get
+            Return HardwareVersion(dataType)
+        End Get
+    End Property
+
     Public ReadOnly Property NfpaLevel() As Integer Implements IDGC2020.NfpaLevel
         Get
             Return CInt(GetSettingValueByKey("458791"))
@@ -817,7 +826,7 @@ Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property DeviceNameWithApplication(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As String
+    Public ReadOnly Property DeviceNameWithApplication(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Settings) As String Implements IFunctionDisabledApp.DeviceNameWithApplication
         Get
             Return ""
         End Get

@@ -128,7 +128,7 @@ Public Class ElementAttributesHelper
     Private Function GetAnalogInputRawMeterAttribute(ByVal setting As SettingNameCollection.SettingName) As IAEM.AEMInputType
         Dim InputNum As Integer
 
-        Select Case setting.SettingName
+        Select Case setting.Name
             Case "aem1ToDgcRealTimeGroup.aem1Input1"
                 InputNum = 1
             Case "aem1ToDgcRealTimeGroup.aem1Input2"

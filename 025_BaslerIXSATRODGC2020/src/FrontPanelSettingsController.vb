@@ -24,7 +24,7 @@ Public Class FrontPanelSettingsController
         ' While connected live, the language module details are re-read from the device rather
         ' than cleared.
         If App.ServiceManager.IsValidComms AndAlso App.IsLiveMode Then
-            App.CustomAppRules.RequestExtraDeviceInfo()
+            App.CustomAppRules.RequestExtraDeviceInfo(SettingsCollection.SettingCollectionTypeEnum.Settings)
         Else
             ' If any screen that sets the ml filename gets changed out of live mode we should reset Language info so IXSATRO behaves as expected when switching between devices.
             App.SaveSettingByKey(App.CommonKeys.LanguageModuleVersion, Dgc2020.NotApplicableString)
@@ -36,7 +36,7 @@ Public Class FrontPanelSettingsController
     Private Sub FrontPanelSettingsController_ControlsUpdated(ByVal initializedState As Boolean) Handles MyBase.ControlsUpdated
         ' The battery charger display stays editable only while the NFPA level is at or below
         ' Unsupported.
-        SetEnabled("PanelBatteryChargerDisplay", CType(App, IDGC2020).NfpaLevel <= DGC_2020.NFPALevels.Unsupported)
+        SetEnabled("PanelBatteryChargerDisplay", CType(App, IDGC2020).NfpaLevel <= IDGC2020.NfpaLevels.Unsupported)
     End Sub
 
 

@@ -3,6 +3,14 @@ Imports Basler.IXSATRO.MainLibrary
 Public Class GenSeqController
     Inherits AppController
 
+    ''' <summary>
+    ''' Indexes of the sequencing Mode list.
+    ''' </summary>
+    Private Enum SequenceModes
+        Disabled
+        Enabled
+    End Enum
+
 #Region "Private Methods"
 
     Private Sub SetEnabledState()

@@ -21,7 +21,7 @@ Public Class LogicRules
         Dim objectID As String = App.Dac.SettingNames(settingName).ObjectId
         Dim screenObj As ScreenObjectCollection.ScreenObjectItem
 
-        screenObj = App.Dac.ScreenObjects(objectID, App.ActiveCCNumber)
+        screenObj = App.Dac.ScreenObjects(objectID, App.ActiveCCData)
 
         Return screenObj.NumericAttribute(0).DeviceScalingFactor
     End Function
@@ -321,7 +321,7 @@ Public Class LogicRules
             End If
 
             'CEM is enabled and CEM1 output disabled
-            If CEMEnabled = "1" AndAlso cem1Outputs = "0" And App.ActiveCCNumber > 8 Then
+            If CEMEnabled = "1" AndAlso cem1Outputs = "0" And App.ActiveCCData.CCValue > 8 Then
                 Try
                     Dim status As LogicElementEnabledStatusEnum = LogicElementEnabledStatusEnum.Bus
                     logicVariables("OUT31").SetEnabledStatus(status, False)

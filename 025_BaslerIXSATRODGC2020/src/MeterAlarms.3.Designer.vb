@@ -3,7 +3,7 @@ Imports Basler.IXSATRO
 Imports Basler.IXSATRO.CustomControls
 
 Partial Class MeterAlarms
-  Inherits Basler.IXSATRO.AppMeterView
+  Inherits AppMeterView
 
   <DebuggerStepThrough()> Private Sub InitializeComponent()
     Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MeterAlarms))

@@ -59,7 +59,7 @@ Public Class MeterGeneratorController
                             ' Reads the real-time status LED bitmap for the active settings.
                             ' While bit 6 is set the base state applies; while it is clear the
                             ' meter is hidden.
-                            Dim workObject As ScreenObjectCollection.ScreenObjectItem = MyBase.App.Dac.GetWorkObject(Command.GetCommandStr(RealTimeCommandList.StatusBitmappedLEDsString, DACcommand.CommandTypeEnum.RealTimeCommandType), MyBase.App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.Edited))
+                            Dim workObject As ScreenObjectCollection.ScreenObjectItem = MyBase.App.Dac.GetWorkObject(AppCommonKeys.GroundedDeltaOverrideEnabled, MyBase.App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.Edited))
                             If GetBitmappedLEDstate(6, workObject) Then
                                 Return MyBase.GetControlState(ctl)
                             Else

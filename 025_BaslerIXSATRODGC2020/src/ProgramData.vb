@@ -75,7 +75,7 @@ Public Class ProgramData
     Public Const DEVICE_LANGUAGE_IS_ENABLED As Boolean = True
     Public Const DEVICE_FONT_IS_ENABLED As Boolean = True
     Public Const NUM_SETTING_GROUPS As Integer = 0
-    Public Const LIVE_MODE_OP As IApplication.LiveModeOperations = IApplication.LiveModeOperations.Disabled
+    Public Const LIVE_MODE_OP As IApplication.LiveModeOperations = IApplication.LiveModeOperations.SendOnly
     Public Const HAS_BINARY_POINTS As Boolean = False
 
     Private Const DOWNLOAD_AFTER_INIT_CONNECT As Boolean = True

@@ -1,7 +1,7 @@
 Imports Basler.IXSATRO.MainLibrary
 
 Public Class ProtectionFreqView
-    Inherits Basler.IXSATRO.CustomControls.AppView
+    Inherits AppView
 
     Private _controller As ProtectFreqViewController
 

@@ -34,7 +34,7 @@ Public Class StyleNumberController : Inherits BaseStyleNumberController
         ' Device options below BEPC2Q3 offer only No or Internal modem. From BEPC2Q3 on, the
         ' choices are Excludes or RS232. The test depends on the order of the DeviceOptionType
         ' values.
-        If (App(SettingsCollection.SettingCollectionTypeEnum.DeviceSettings) _
+        If (DirectCast(App, IDGC2020)(SettingsCollection.SettingCollectionTypeEnum.DeviceSettings) _
             < IDGC2020.DeviceOptionType.BEPC2Q3) Then
 
             _styleHelper.SetAvailableOptions(IDGC2020.StyleNumberPart.Modem,

@@ -2,13 +2,20 @@ Imports System.Windows.Forms
 Imports Basler.IXSATRO.CustomControls
 Imports Basler.IXSATRO.DataLibrary
 Imports Basler.IXSATRO.DataLibrary.SettingsCollection
-Imports Basler.IXSATRO.DGC_2020.IDGC2020
+Imports MetricPressureUnits = Basler.IXSATRO.DGC_2020.IDGC2020.MetricPressureUnits
 Imports Basler.IXSATRO.MainLibrary
-Imports Basler.IXSATRO.MainLibrary.IApplication
+Imports SystemUnitModes = Basler.IXSATRO.MainLibrary.IApplication.SystemUnitModes
 Imports Basler.Utilities
 
 Public Class SystemSettingsController
     Inherits AppController
+
+    ''' <summary>
+    ''' Index of the fuel level source list that selects no source.
+    ''' </summary>
+    Private Enum FuelLevelSource
+        Unused = 0
+    End Enum
 
     Private Const LITERSCALEFACTOR As Double = 3.7854
     Private Const KPASCALEFACTOR As Double = 0.145

@@ -91,13 +91,13 @@ Public Class AppSecurity
     ''' </summary>
     Public Overrides Function ConvertEnumToString(ByVal level As ISecurity.AccessLevels) As String
         Select Case level
-            Case ScreenLibrary.SecurityControllerGen1.SecurityLevels.AccessNone
+            Case ISecurity.AccessLevels.AccessNone
                 Return MLString.ml_string(2066, "None")
-            Case ScreenLibrary.SecurityControllerGen1.SecurityLevels.AccessRead
+            Case ISecurity.AccessLevels.AccessRead
                 Return MLString.ml_string(2065, "Read")
-            Case ScreenLibrary.SecurityControllerGen1.SecurityLevels.AccessOEM
+            Case ISecurity.AccessLevels.AccessOEM
                 Return MLString.ml_string(2064, "OEM")
-            Case ScreenLibrary.SecurityControllerGen1.SecurityLevels.AccessEngineer
+            Case ISecurity.AccessLevels.AccessEngineer
                 Return MLString.ml_string(2063, "Engineer")
             Case Else
                 Return String.Empty

@@ -89,7 +89,7 @@ Public Class Domain
 
     Public ReadOnly Property SaveKey() As String Implements IEthernetApp.SaveKey
         Get
-            Return MainLibrary.CommonKeys.Save
+            Return CommonKeys.Save
         End Get
     End Property
 

@@ -1,0 +1,45 @@
+''' <summary>
+''' The DGC-2020's jobs through the plug-in's own domain, rules and controllers as the shell starts them
+''' (Startup.Initialize / ShowChildForm = File > New), on the database the build made.
+''' </summary>
+Public Class JobTests
+
+    <Fact>
+    Public Sub FileNew_OpensMainWindowWithItsSettingsTree_AndEachScreen()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            Try
+                Dim tree As TreeView = SettingsTree(domain)
+                Assert.Equal({"General Settings", "Generator Protection", "Breaker Management"},
+                             tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
+                    tree.SelectedNode = leaf
+                    Pump(100)
+                    Assert.True(domain.SettingControllers.Controllers.Any(Function(c) c.View.TabText = leaf.Text), leaf.Text & ": " & String.Join(" | ", closer.Texts))
+                Next
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StyleNumber_SetOnTheFile_IsSplitIntoItsParts()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                domain.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Settings) = "DGC-2020-12BRBMEAH"
+                Assert.Equal(IDGC2020.CtModes._1A, domain.CT)
+                Assert.Equal(IDGC2020.GenFrequencyModes._400, domain.GenFrequency)
+                Assert.Equal(IDGC2020.RelayOutputsModes.B, domain.RelayOutputs)
+                Assert.Equal(IDGC2020.BatteryBackupModes.B, domain.BatteryBackup)
+                Assert.Equal(IModem.ModemModes.M, domain.Modem)
+                Assert.Equal(IDGC2020.GenProtectionModes.E, domain.GenProtection)
+                Assert.Equal(IDGC2020.AutoSyncModes.A, domain.AutoSync)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class
