@@ -385,9 +385,9 @@ Friend Class ConfigOptions
         uiSaveFileLocation.Enabled = enabled
         uiSaveSettingsFileFolderOption.Enabled = enabled
 
-        ' The save location follows the folder option and is disabled for UseDefaultPath.
+        ' The save location follows the folder option and is disabled for UseUploadFolder (save beside the uploaded file).
         Select Case DeviceSettings.SaveSettingsFileFolderOption
-            Case AppOptions.SettingsFileFolderOptions.UseDefaultPath
+            Case AppOptions.SettingsFileFolderOptions.UseUploadFolder
                 uiSaveFileLocation.Enabled = False
             Case Else
                 uiSaveFileLocation.Enabled = True
@@ -455,7 +455,7 @@ Friend Class ConfigOptions
         DeviceSettings.SaveSettingsFileFolderOption = option_value
 
         Select Case option_value
-            Case AppOptions.SettingsFileFolderOptions.UseDefaultPath
+            Case AppOptions.SettingsFileFolderOptions.UseUploadFolder
                 uiSaveFileLocation.Enabled = False
             Case Else
                 uiSaveFileLocation.Enabled = True
@@ -469,7 +469,7 @@ Friend Class ConfigOptions
         DeviceSettings.SettingsFileFolderOption = uiSettingsFileFolderOption.SelectedIndex
 
         Select Case option_value
-            Case AppOptions.SettingsFileFolderOptions.UseDefaultPath
+            Case AppOptions.SettingsFileFolderOptions.UseSavedFolder
                 uiSettingsFileLocation.Enabled = False
             Case Else
                 uiSettingsFileLocation.Enabled = True

@@ -412,7 +412,7 @@ Public Class MainForm
                         saveFileName = _app.GetSaveFileNameAndPath(dataItem)
 
                         ' Setup the save file
-                        app.Dac.SettingsFileData.SettingsFileInfo.SetupSaveFile(saveFileName)
+                        app.Dac.SettingsFileData.SettingsFileInfo.SetupSaveFile(saveFileName, False)
 
                         ' Save the settings file
                         ShellCommands.SaveSettingsFile(app.Dac.SettingsFileData, app.ProgramData.DataFileVersion)

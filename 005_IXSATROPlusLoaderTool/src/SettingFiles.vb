@@ -94,8 +94,8 @@ Friend Class SettingFiles
     Public Function Edit(ByVal app As Domain, ByVal info As SettingFiles.FileInformation) As Boolean
 
         ' The entry's own Guid is excluded, so saving an entry with its unchanged bar code is not
-        ' a conflict.
-        Dim conflicts = From fileInfo In _files Where (fileInfo.BarCode = info.BarCode) AndAlso (fileInfo.Guid <> info.Guid) Select fileInfo
+        ' a conflict. Compared as AddNew compares, so the next load's AddNew does not drop the entry.
+        Dim conflicts = From fileInfo In _files Where (fileInfo.BarCode.ToLower().Trim() = info.BarCode.ToLower().Trim()) AndAlso (fileInfo.Guid <> info.Guid) Select fileInfo
         If conflicts.Count() > 0 Then
 
             Dim message As String = MLString.ml_string(176, "The provided bar-code is currently assigned to another settings file.  Each file must have a unique, case-insensitive, bar-code.")

@@ -34,6 +34,15 @@ Public Interface IApplication
         ActivateOnly
         ''' <summary>Settings are only sent.</summary>
         SendOnly
+        ''' <summary>The plug-ins' other modes: like SendOnly, each sent setting is neither saved nor activated.</summary>
+        NoLiveMode
+        Emulation
+        Live
+        ScopeMode
+        Normal
+        ViewOnly
+        ByPassEditMode
+        uNoLiveMode = NoLiveMode
     End Enum
 
     ReadOnly Property ProgramData As IProgramData

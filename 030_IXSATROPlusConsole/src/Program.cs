@@ -67,8 +67,12 @@ namespace IXSATROPlusConsole
 
 			// Find all plugins
 
-			availablePlugins = ShellPlugins.FindPlugins(Path.GetDirectoryName(AppDomain.CurrentDomain.BaseDirectory), 1);
-			availablePlugins.GetDeviceStatus();
+			// A host in this process (the tests) may hand in the plug-in list with its in-memory items as it set them.
+			if (availablePlugins == null)
+			{
+				availablePlugins = ShellPlugins.FindPlugins(Path.GetDirectoryName(AppDomain.CurrentDomain.BaseDirectory), 1);
+				availablePlugins.GetDeviceStatus();
+			}
 
 			// Open the input file
 			DataFile dataFile = new DataFile();

@@ -34,6 +34,8 @@ namespace DevExpress.XtraTab
     public class XtraTabControl : TabControl, ISupportInitialize
     {
         XtraTabPage previous;
+        public void BeginUpdate() { SuspendLayout(); }
+        public void EndUpdate() { ResumeLayout(); }
         public XtraTabControl()
         {
             AppearanceObject.UseDefaultFont(this);
