@@ -66,6 +66,12 @@ Public Class AppCommonKeys
   Public Const SystemTableRead As String = "14745606"
   Public Const MetricPressureUnits As String = "458815"
 
+  'System settings screen controls shown, hidden or enabled by unit mode
+  Public Const PressureUnits As String = "PressureUnits"
+  Public Const NoLoadCoolTime As String = "NoLoadCoolTime"
+  Public Const NumFlyWheelTeeth As String = "NumFlyWheelTeeth"
+  Public Const NumFlyWheelTeethx10 As String = "NumFlyWheelTeethx10"
+
   'Sensor pressure units
   'This is only when it applies to the range displayed, not a string
   Public Shared OilPressureSendersPSI() As String = {"13500439", "13500441", "13500443", "13500445", "13500447", "13500449", "13500451", "13500453", "13500455", "13500457", "13500459"}

@@ -506,7 +506,7 @@ Partial Public Class AppRules
     ''' Both branches write the File style number. Only the Device branch also writes the Device
     ''' style number and pushes the individual style characters into the mode properties.
     ''' </summary>
-    Protected Overrides Function UpdateStyleNumber(Optional ByVal dataType As Basler.IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum = Basler.IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Device) As Boolean
+    Protected Overrides Function UpdateStyleNumber(Optional ByVal dataType As Basler.IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum = Basler.IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum.SettingsData) As Boolean
         Dim isSuccess As Boolean = True
 
         Try

@@ -114,7 +114,7 @@ Public Class DeviceLogicRules
     ''' </summary>
     Private Sub UpdateModemDialoutFunction(ByVal logicElements As DeviceData.LogicElements)
         'Modem dialout selected?
-        If DirectCast(App, ScreenLibrary.IModem).Modem = ScreenLibrary.IModem.ModemModes.None Then
+        If DirectCast(App, ScreenLibrary.IModem).Modem = ScreenLibrary.IModem.ModemModes.N Then
             Try
                 logicElements("MODEM", 1).SetEnabledStatus(LogicHelpers.EnabledStatusEnum.Disabled, False)
             Catch ex As Exception

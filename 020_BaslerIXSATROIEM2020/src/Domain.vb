@@ -151,28 +151,28 @@ Public Class Domain
 
 #Region " Setting Related Properties "
 
-    Public Property AnalogInputs() As AnalogInputsModes Implements IIEM2020.AnalogInputs
+    Public Property AnalogInputs() As IIEM2020.AnalogInputsModes Implements IIEM2020.AnalogInputs
         Get
             ' The stored value is converted implicitly to the enum. The setter stores the
             ' enum's numeric value, so mode 2 is saved as "2", and reading it back relies on
             ' that numeric form.
             Return GetSettingValue(STYLE_ANALOG_INPUTS_NAME)
         End Get
-        Set(ByVal value As AnalogInputsModes)
+        Set(ByVal value As IIEM2020.AnalogInputsModes)
             SaveSetting(STYLE_ANALOG_INPUTS_NAME, CType(value, Integer).ToString)
         End Set
     End Property
 
-    Public Property RelayOutputs() As RelayOutputsModes Implements IIEM2020.RelayOutputs
+    Public Property RelayOutputs() As IIEM2020.RelayOutputsModes Implements IIEM2020.RelayOutputs
         Get
             Return GetSettingValue(STYLE_RELAY_OUTPUTS_NAME)
         End Get
-        Set(ByVal value As RelayOutputsModes)
+        Set(ByVal value As IIEM2020.RelayOutputsModes)
             SaveSetting(STYLE_RELAY_OUTPUTS_NAME, CType(value, Integer).ToString)
         End Set
     End Property
 
-    Public ReadOnly Property BatteryVoltage() As BatteryVoltages Implements IIEM2020.BatteryVoltage
+    Public ReadOnly Property BatteryVoltage() As IIEM2020.BatteryVoltages Implements IIEM2020.BatteryVoltage
         Get
             ' The battery voltage is read from the saved settings. The input modes below come
             ' from real-time data through GetInputMode.
@@ -186,7 +186,7 @@ Public Class Domain
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property BattleInput() As InputModes Implements IIEM2020.BattleInput
+    Public ReadOnly Property BattleInput() As IIEM2020.InputModes Implements IIEM2020.BattleInput
         Get
             Return GetInputMode("393305")
         End Get
@@ -198,7 +198,7 @@ Public Class Domain
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property BatteryChargerFailInput() As InputModes Implements IIEM2020.BatteryChargerFailInput
+    Public ReadOnly Property BatteryChargerFailInput() As IIEM2020.InputModes Implements IIEM2020.BatteryChargerFailInput
         Get
             Return GetInputMode("393320")
         End Get
@@ -210,7 +210,7 @@ Public Class Domain
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property LowCoolantLevelInput() As InputModes Implements IIEM2020.LowCoolantLevelInput
+    Public ReadOnly Property LowCoolantLevelInput() As IIEM2020.InputModes Implements IIEM2020.LowCoolantLevelInput
         Get
             Return GetInputMode("393317")
         End Get
@@ -222,13 +222,13 @@ Public Class Domain
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property FuelLeakDetectInput() As InputModes Implements IIEM2020.FuelLeakDetectInput
+    Public ReadOnly Property FuelLeakDetectInput() As IIEM2020.InputModes Implements IIEM2020.FuelLeakDetectInput
         Get
             Return GetInputMode("393323")
         End Get
     End Property
 
-    Public ReadOnly Property EcuSupport(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = Nothing) As Boolean Implements MainLibrary.IFunctionDisabledApp.EcuSupport
+    Public ReadOnly Property EcuSupport(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = Nothing) As Boolean Implements IIEM2020.EcuSupport, IIEM2020.ECU_SUPPORT
         Get
             Dim value As String = String.Empty
 
@@ -247,7 +247,7 @@ Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property DtcSupport(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = Nothing) As Boolean Implements MainLibrary.IFunctionDisabledApp.DtcSupport
+    Public ReadOnly Property DtcSupport(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = Nothing) As Boolean Implements IIEM2020.DtcSupport
         Get
             Dim value As String = String.Empty
 
@@ -296,7 +296,7 @@ Public Class Domain
         End Set
     End Property
 
-    Public ReadOnly Property NotApplicableString() As String Implements MainLibrary.IApplication.NotApplicableString
+    Public ReadOnly Property NotApplicableString() As String Implements IIEM2020.NotApplicableString
         Get
             Return MLString.ml_string(2062, "NA")
         End Get
@@ -304,7 +304,7 @@ Public Class Domain
 #End Region
 
 #Region " Real-time data "
-    Public ReadOnly Property LoadSharingEnabled(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = Nothing) As Boolean Implements ScreenLibrary.IIoGenApp.LoadSharingEnabled
+    Public ReadOnly Property LoadSharingEnabled(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = Nothing) As Boolean Implements IIEM2020.LoadSharingEnabled
         Get
             Dim loadshare As Boolean
             Dim value As String = String.Empty
@@ -359,35 +359,35 @@ Public Class Domain
     ''' <value>Real-time metric pressure units.</value>
     ''' <remarks>If we are using a CC-2 the units are determined by a setting.
     '''  Otherwise, the real-time system units or kPa is used.</remarks>
-    Public ReadOnly Property PressureUnits() As MetricPressureUnits Implements IIEM2020.PressureUnits
+    Public ReadOnly Property PressureUnits() As IIEM2020.MetricPressureUnits Implements IIEM2020.PressureUnits
         Get
             ' Imperial system units always win and give PSI, whatever the hardware. Only CC-2
             ' and later read setting 458815: 0 gives Bar, and 1 or any other value falls back
             ' to kPa. CC-1 has no such setting and uses kPa for metric.
             If (ActiveCCData.CCValue >= 2) Then                       ' CC-2 or CC-3
                 If (Me.SystemUnits = MainLibrary.IApplication.SystemUnitModes.Imperial) Then
-                    Return MetricPressureUnits.PSI
+                    Return IIEM2020.MetricPressureUnits.PSI
                 End If
                 Dim appName As String = GetSettingName("458815")
                 Dim pressUnit As Integer = GetSettingValue(appName)
                 Select Case pressUnit
                     Case 0
-                        Return MetricPressureUnits.Bar
+                        Return IIEM2020.MetricPressureUnits.Bar
                     Case 1
-                        Return MetricPressureUnits.kPa
+                        Return IIEM2020.MetricPressureUnits.kPa
                     Case Else
-                        Return MetricPressureUnits.kPa
+                        Return IIEM2020.MetricPressureUnits.kPa
                 End Select
             Else                                                    ' CC-1 (no metric pressure selection option)
                 If (Me.SystemUnits = MainLibrary.IApplication.SystemUnitModes.Imperial) Then
-                    Return MetricPressureUnits.PSI
+                    Return IIEM2020.MetricPressureUnits.PSI
                 End If
-                Return MetricPressureUnits.kPa
+                Return IIEM2020.MetricPressureUnits.kPa
             End If
 
         End Get
     End Property
-    Public ReadOnly Property LsmInput() As LsmInputType Implements IIEM2020.LsmInput
+    Public ReadOnly Property LsmInput() As IIEM2020.LsmInputType Implements IIEM2020.LsmInput
         Get
             ' The real-time string is converted implicitly to LsmInputType.
             Return GetRTSettingValueByKey("8716288")
@@ -398,20 +398,20 @@ Public Class Domain
     ' Function: FuelLevelFunction
     ' Description: Get the fuel level function
     '-----------------------------------------------------------------------------
-    Public Function FuelLevelFunction() As FuelLevelFunctions Implements IIEM2020.FuelLevelFunction
+    Public Function FuelLevelFunction() As IIEM2020.FuelLevelFunctions Implements IIEM2020.FuelLevelFunction
         ' The key is resolved to a setting name first, and the value is then read by that name
         ' from the saved settings.
         Dim settingName As String = GetSettingName("458778")
         Return GetSettingValue(settingName)
     End Function
 
-    Public ReadOnly Property MeterRelayOutputs As RelayOutputsModes Implements IIEM2020.MeterRelayOutputs
+    Public ReadOnly Property MeterRelayOutputs As IIEM2020.RelayOutputsModes Implements IIEM2020.MeterRelayOutputs
         Get
             ' This takes the element at index 11 of the real-time style number and resolves it
             ' by name or number through Enum.Parse. A character that matches no
             ' RelayOutputsModes member makes Enum.Parse throw.
             Dim value As String = CStr(StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Real_Time)(11))
-            Return CInt([Enum].Parse(GetType(RelayOutputsModes), value))
+            Return CInt([Enum].Parse(GetType(IIEM2020.RelayOutputsModes), value))
         End Get
     End Property
 
@@ -557,19 +557,19 @@ Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property RemoteInputLabels As String() Implements ScreenLibrary.ICEM.CemInputLabels
+    Public ReadOnly Property RemoteInputLabels As String() Implements ScreenLibrary.ICEM.RemoteInputLabels
         Get
             Return GetRTSettingValuesByKey(AppCommonKeys.RemoteInputLabels)
         End Get
     End Property
 
-    Public ReadOnly Property RemoteOutputLabels As String() Implements ScreenLibrary.ICEM.CemOutputLabels
+    Public ReadOnly Property RemoteOutputLabels As String() Implements ScreenLibrary.ICEM.RemoteOutputLabels
         Get
             Return GetRTSettingValuesByKey(AppCommonKeys.RemoteOutputLabels)
         End Get
     End Property
 
-    Friend Function GetCemOutputStyle(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = Nothing) As CEMOutputStyles
+    Friend Function GetCemOutputStyle(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = Nothing) As ICEM.CEMOutputStyles
         Dim value As String = String.Empty
 
         If (dataType = SettingsCollection.SettingCollectionTypeEnum.Real_Time) Then
@@ -587,7 +587,7 @@ Public Class Domain
     ''' The interface member is routed through this private wrapper. GetCemOutputStyle can then
     ''' keep its Optional parameter and Friend access.
     ''' </summary>
-    Private Function GetCemOutputStyleICEM(ByVal dataType As SettingsCollection.SettingCollectionTypeEnum) As CEMOutputStyles Implements ICEM.GetCemOutputStyle
+    Private Function GetCemOutputStyleICEM(Optional ByVal dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Configuration) As ICEM.CEMOutputStyles Implements ICEM.GetCemOutputStyle
         Return GetCemOutputStyle(dataType)
     End Function
 
@@ -595,11 +595,11 @@ Public Class Domain
 #End Region 'CEM members
 #End Region
 #Region "IRS485App Members"
-    Public Property RS485Mode As RS485Modes Implements IRS485App.RS485Mode
+    Public Property RS485Mode As IRS485App.RS485Modes Implements IRS485App.RS485Mode
         Get
             Return GetSettingValue(STYLE_NUMER_RS485_NAME)
         End Get
-        Set(ByVal value As RS485Modes)
+        Set(ByVal value As IRS485App.RS485Modes)
             SaveSetting(STYLE_NUMER_RS485_NAME, CType(value, Integer).ToString)
         End Set
     End Property
@@ -641,13 +641,13 @@ Public Class Domain
 #End Region
 
 #Region "IModem Members"
-    Public Property Modem As ModemModes Implements IModem.Modem
+    Public Property Modem As IModem.ModemModes Implements IModem.Modem
         Get
             ' The stored string is converted to Integer first and then to ModemModes. A
             ' non-numeric value throws here.
             Return CType(GetSettingValue(STYLE_NUMER_MODEM_NAME), Integer)
         End Get
-        Set(ByVal value As ModemModes)
+        Set(ByVal value As IModem.ModemModes)
             SaveSetting(STYLE_NUMER_MODEM_NAME, CType(value, Integer).ToString)
         End Set
     End Property
@@ -686,7 +686,7 @@ Public Class Domain
     ''' <summary>
     ''' Get the IP address setting key.
     ''' </summary>
-    Public ReadOnly Property IPAddrKey As String Implements MainLibrary.ITcpIpSetting.IPAddrKey
+    Public ReadOnly Property IPAddrKey As String Implements MainLibrary.IEthernetApp.IPAddrKey
         Get
             Return "2147549200"
         End Get
@@ -695,7 +695,7 @@ Public Class Domain
     ''' <summary>
     ''' Get the DNS gateway setting key.
     ''' </summary>
-    Public ReadOnly Property GatewayKey As String Implements MainLibrary.ITcpIpSetting.GatewayKey
+    Public ReadOnly Property GatewayKey As String Implements MainLibrary.IEthernetApp.GatewayKey
         Get
             Return "2147549201"
         End Get
@@ -704,7 +704,7 @@ Public Class Domain
     ''' <summary>
     ''' Get the subnet mask setting key.
     ''' </summary>
-    Public ReadOnly Property SubnetKey As String Implements MainLibrary.ITcpIpSetting.SubnetKey
+    Public ReadOnly Property SubnetKey As String Implements MainLibrary.IEthernetApp.SubnetKey
         Get
             Return "2147549202"
         End Get
@@ -713,7 +713,7 @@ Public Class Domain
     ''' <summary>
     ''' Get the use DHCP setting key.
     ''' </summary>
-    Public ReadOnly Property UseDhcpKey As String Implements MainLibrary.ITcpIpSetting.UseDhcpKey
+    Public ReadOnly Property UseDhcpKey As String Implements MainLibrary.IEthernetApp.UseDhcpKey
         Get
             Return "2147549203"
         End Get
@@ -722,7 +722,7 @@ Public Class Domain
     ''' <summary>
     ''' Get the array of DNS gateway setting keys.
     ''' </summary>
-    Public ReadOnly Property GetDNSkeys As String()
+    Public ReadOnly Property GetDNSkeys As String() Implements MainLibrary.IEthernetApp.GetDNSkeys
         Get
             ' Callers receive Nothing here, not an empty array.
             Return Nothing
@@ -734,7 +734,7 @@ Public Class Domain
     ''' </summary>
     ''' <returns>SN of the 'Save' setting as a String</returns>
     ''' <remarks>This setting will be in the EN settings file.</remarks>
-    Public ReadOnly Property SaveKey As String Implements MainLibrary.ITcpIpSetting.SaveKey
+    Public ReadOnly Property SaveKey As String Implements MainLibrary.IEthernetApp.SaveKey
         Get
             Return "2147483648"
         End Get
@@ -743,7 +743,7 @@ Public Class Domain
     ''' <summary>
     ''' Get the 'Activate/Reboot' setting value
     ''' </summary>
-    Public ReadOnly Property Activate_RebootKey As String Implements MainLibrary.ITcpIpSetting.Activate_RebootKey
+    Public ReadOnly Property Activate_RebootKey As String Implements MainLibrary.IEthernetApp.Activate_RebootKey
         Get
             Return "2147549187"
         End Get
@@ -785,7 +785,7 @@ Public Class Domain
     ''' <summary>
     ''' Get the device name appended with any application ID information that does not already exist in the device name itself.
     ''' </summary>
-    Public ReadOnly Property DeviceNameWithApplication(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = Nothing) As String Implements MainLibrary.IApplication.DeviceNameWithApplication
+    Public ReadOnly Property DeviceNameWithApplication(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = Nothing) As String Implements MainLibrary.IFunctionDisabledApp.DeviceNameWithApplication
         Get
             'This is defined to do nothing
             Return ""
@@ -1047,7 +1047,7 @@ Public Class Domain
         CType(newTab, System.Windows.Forms.Control).Tag = String.Empty
     End Sub
 
-    Private Function GetInputMode(key As String) As InputModes
+    Private Function GetInputMode(key As String) As IIEM2020.InputModes
         ' All input-mode accessors read the real-time collection. The returned string is
         ' converted implicitly to InputModes.
         Return GetRTSettingValueByKey(key)

@@ -88,7 +88,7 @@ Public Class ElementAttributesHelper
     Private Function GetAnalogInputRawMeterAttribute(ByVal setting As SettingNameCollection.SettingName) As IAEM.AEMInputType
         'Determine which aem input the setting is for since they all point to the same telesetup.
 
-        Dim settingName As String = setting.SettingName
+        Dim settingName As String = setting.Name
         Dim modeNum As Int32
         Select Case settingName
             Case "aem1ToDgcRealTimeGroup.aem1Input1"

@@ -66,7 +66,7 @@ Public Class LogicRules
                 .Title = String.Format(MLString.ml_string(4698, "Open {0} Logic Library File..."), "IXSATROPlus")
                 .CheckFileExists = True
 
-                .InitialDirectory = Me.App.LastMRUPath(DeviceMRUList.keyTypes.UserSpecific)
+                .InitialDirectory = Me.GetLastMRUPath()
 
                 If Directory.Exists(String.Concat(LibPath, UserDirectoryId2)) Then
                     LibPath = String.Concat(LibPath, UserDirectoryId2)
@@ -154,7 +154,7 @@ Public Class LogicRules
     ''' exception and not thrown.
     ''' </summary>
     Private Sub UpdateModemDialoutFunction(ByVal logicElements As LogicElementList)
-        If CType(Me.App, ScreenLibrary.IModem).Modem = ScreenLibrary.IModem.ModemModes.None_ Then
+        If CType(Me.App, ScreenLibrary.IModem).Modem = ScreenLibrary.IModem.ModemModes.N Then
             Try
                 logicElements("MODEM", 1).SetEnabledStatus(LogicHelpers.LogicElementEnabledStatusEnum.Off, False)
             Catch ex As Exception

@@ -47,7 +47,7 @@ Public Class MeterRunStatisticsEditorController
     ''' The statistics must be stored before the base initialize call, because that call runs
     ''' the override below, which copies _runStats into the view.
     ''' </summary>
-    Public Sub Initialize(ByVal app As IApplication, ByVal runStats As RunStatistics)
+    Public Overloads Sub Initialize(ByVal app As IApplication, ByVal runStats As RunStatistics)
         Me._runStats = runStats
         Dim metRunEdit As New IEM_2020.MeterRunStatisticsEditor()
         ' The following call to the base initialze routine will call the initialize

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Gives SecurityControllerGen1 one fixed password for each of the four levels: OEM, engineer,
-''' settings and operator.
+''' Gives SecurityControllerGen1 the password setting key of each of the four levels: OEM,
+''' engineer, settings and operator.
 ''' </summary>
 Public Class SecurityController
     Inherits ScreenLibrary.SecurityControllerGen1
@@ -11,25 +11,25 @@ Public Class SecurityController
 
     Public Overrides ReadOnly Property OEMPassword() As String
         Get
-            Return "<OEM_PASSWORD>"
+            Return AppCommonKeys.OEMPassword
         End Get
     End Property
 
     Public Overrides ReadOnly Property EngineerPassword() As String
         Get
-            Return "<ENGINEER_PASSWORD>"
+            Return AppCommonKeys.EngineerPassword
         End Get
     End Property
 
     Public Overrides ReadOnly Property SettingsPassword() As String
         Get
-            Return "<SETTINGS_PASSWORD>"
+            Return AppCommonKeys.SettingsPassword
         End Get
     End Property
 
     Public Overrides ReadOnly Property OperatorPassword() As String
         Get
-            Return "<OPERATOR_PASSWORD>"
+            Return AppCommonKeys.OperatorPassword
         End Get
     End Property
 
