@@ -158,12 +158,11 @@ namespace Northwoods.Go
             myObjects.Insert(index, obj);
             obj.SetLayer(null, this, obj);
             GoDocument doc = Document;
-            if (doc != null)
-            {
-                GoDocument.ReattachLinks(obj);
-                GoDocument.AssignPartIDs(doc, obj);
-            }
+            if (doc != null) GoDocument.ReattachLinks(obj);
             RaiseChanged(InsertedObject, 0, obj, 0, null, GoObject.NullRect, index, this, obj.Bounds);
+            // the insertion is seen first (by the document and its Changed handlers), then any new
+            // part IDs arrive as ChangedPartID changes
+            if (doc != null) GoDocument.AssignPartIDs(doc, obj);
             InvalidateViews();
         }
 

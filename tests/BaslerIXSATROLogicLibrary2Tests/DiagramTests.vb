@@ -35,10 +35,8 @@ Public Class DiagramTests
 
             Assert.True(device.SavedCodeValid)
             ' Inputs at BPI 10 and 11 are buffered to 0 and 1 and ANDed, and the result is buffered
-            ' out to OUT1 at BPI 20 (through the output's hardware OR gate when it has one).
-            Dim code As String() = Lines(device.SavedCode)
-            Assert.Equal({";LOGICTEST Logic Code:1.0;", "BUF:10,11:0,1:;", "AND:0,1:0:;"}, code.Take(3))
-            Assert.Equal("BUF:0:20:;", code.Last())
+            ' out to OUT1 at BPI 20; an output with one connector has no hardware OR gate.
+            Assert.Equal({";LOGICTEST Logic Code:1.0;", "BUF:10,11:0,1:;", "AND:0,1:0:;", "BUF:0:20:;"}, Lines(device.SavedCode))
             ' The stored diagram carries the verification of this code, and it checks out.
             Assert.True(PLCCodeVerifier.VerifyPLCCode(device))
             Dim diagram As String = File.ReadAllText(device.XMLPicFile_FileName)
@@ -66,7 +64,7 @@ Public Class DiagramTests
 
             Dim equations As String = device.Controller.PLCDecoder.GenerateEquations(device.SavedCode)
 
-            Assert.Equal("OUT1 = ( ( IN1 * IN2 ) )", String.Join(" ", equations.Split({" "c, vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)))
+            Assert.Equal("OUT1 = ( IN1 * IN2 )", String.Join(" ", equations.Split({" "c, vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)))
         End Using
     End Sub
 
@@ -86,6 +84,22 @@ Public Class DiagramTests
             Assert.False(device.SavedCodeValid)
             Assert.Equal("", device.SavedCode)
             Assert.Contains("PLCVerification=""NA""", File.ReadAllText(device.XMLPicFile_FileName))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Diagram_SavedAndReopened_VerifiesAndIsAcceptedByTheUpdater()
+        Using device As New LogicTestDevice()
+            BuildTwoInputDiagram(device, New AndGate())
+            device.Controller.SaveLogicDiagram(Nothing, False)
+
+            ' Reopening reloads the stored diagram, compiles it and checks the code against its verification.
+            Assert.Equal(LogicDiagramController.VerifyResultType.Success, device.Controller.VerifyLogicDiagram(LogicDiagramController.VerifyLevelType.LoadandCompile))
+            Dim verificationError As Boolean
+            Dim updater As New DeviceLogicUpdater(device, device.DatabaseHandler, device)
+            Assert.True(updater.UpdateLogic(False, verificationError))
+            Assert.False(verificationError)
+            Assert.Equal(device.SavedCode, updater.PLCCode)
         End Using
     End Sub
 

@@ -43,6 +43,8 @@ Public Class LogicTestDevice
         _databaseHandler = New MainDatabaseFileHandler(dbFile, True)
         Controller = New LogicDiagramController(Me, _databaseHandler, Me)
         Controller.GraphDoc = XMLLogicFileRoutines.CreateBlankDocument(Controller)
+        ' As the designer sets the diagram up: its node, link and port counts follow each transaction.
+        Controller.GraphDoc.UndoManager = New BaslerGoUndoManager
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose, IDeviceLogicRules.Dispose
@@ -62,16 +64,23 @@ Public Class LogicTestDevice
 
     ''' <summary>Drops a copy of a palette object onto the first logic page at the given place, as the view does.</summary>
     Friend Function Place(Of T As GoObject)(paletteNode As T, x As Single, y As Single) As T
+        ' The palette shows each component with the status the device gives it.
+        Dim status = TryCast(paletteNode, Basler.IXSATRO.LogicLibrary2.IObjectEnabledStatus)
+        If status IsNot Nothing Then status.SetEnabledStatus(Controller.DeviceData.LogicComponents(status.GetKeyData().Split(","c)(0)).EnabledStatus, True)
         Dim coll As New GoCollection()
         coll.Add(paletteNode)
+        Doc.StartTransaction()
         Dim env As GoCopyDictionary = Doc.CopyFromCollection(coll, False, False, New SizeF(x - paletteNode.Left, y - paletteNode.Top), Nothing)
+        Doc.FinishTransaction("Drop")
         Return DirectCast(env(paletteNode), T)
     End Function
 
     ''' <summary>Adds a device input from the tree to the first logic page, as the view does.</summary>
     Friend Function PlaceInput(pointName As String, x As Single, y As Single) As PhysicalInput
         Dim input As New PhysicalInput(Controller.DeviceData.DeviceLogicVariables(pointName)) With {.Position = New PointF(x, y)}
+        Doc.StartTransaction()
         Doc.Add(input)
+        Doc.FinishTransaction("Insert from TreeView")
         Return input
     End Function
 
@@ -82,6 +91,7 @@ Public Class LogicTestDevice
     Friend Function PlaceOutput(pointName As String, x As Single, y As Single) As PhysicalOutput
         Dim variable = Controller.DeviceData.DeviceLogicVariables(pointName)
         Dim output As New PhysicalOutput(variable) With {.Position = New PointF(x, y)}
+        Doc.StartTransaction()
         Doc.Add(output)
         Dim nodeLayer As GoLayer = Doc.DefaultLayer, linksLayer As GoLayer = Doc.LinksLayer
         Doc.DefaultLayer = Doc.Layers.Find("Layer4")
@@ -89,14 +99,17 @@ Public Class LogicTestDevice
         Doc.HardwareOutputs.AddOutputConnector(Basler.IXSATRO.LogicLibrary2.DiagramData.HardwareOutputTracker.OutputType.Physical, Doc, output, variable)
         Doc.DefaultLayer = nodeLayer
         Doc.LinksLayer = linksLayer
+        Doc.FinishTransaction("Insert from TreeView")
         Return output
     End Function
 
     ''' <summary>Links an output port to an input port the way the linking tool does.</summary>
     Friend Sub Link(fromPort As GoPort, toPort As GoPort)
         Dim newLink As New GraphLink(GraphLink.GraphLinkType.Standard)
+        Doc.StartTransaction()
         Assert.True(newLink.SetupLink(Doc, fromPort.PartID, toPort.PartID), "link refused")
         Doc.Add(newLink)
+        Doc.FinishTransaction("New Link")
     End Sub
 
     Friend Shared Function OutPort(node As GoObject) As GoPort

@@ -789,7 +789,12 @@ Namespace LogicComponents
             ' Assumes the gate always has a child named "AutoLinkingPort".
             xmlWriter.WriteAttributeString("AutoPartID", Xml.XmlConvert.ToString(actPort.PartID))
 
-            xmlWriter.WriteAttributeString("X", Xml.XmlConvert.ToString(DiagramScaler.GetSaveValue(Me.Left)))
+            ' Loading sets Left to X and then adds the input ports to its left, as for any gate.
+            If Me.InputPorts.Count > 0 Then
+                xmlWriter.WriteAttributeString("X", Xml.XmlConvert.ToString(DiagramScaler.GetSaveValue(Me.Left + PortWidth)))
+            Else
+                xmlWriter.WriteAttributeString("X", Xml.XmlConvert.ToString(DiagramScaler.GetSaveValue(Me.Left)))
+            End If
             xmlWriter.WriteAttributeString("Y", Xml.XmlConvert.ToString(DiagramScaler.GetSaveValue(Me.Top)))
 
             ' Port data goes inside this Node element, after all of its attributes.
