@@ -114,7 +114,7 @@ Public Class ControlViewPUController
 			settingsKeyIDs.Add("432100112") 'AutoTune_Mode
 			' Stop does nothing unless AutoTune_Mode (key 432100112) reads other than Off. Off is
 			' compared as its numeric string from ToString("d").
-			If App.ReadDataFromDevice(settingsKeyIDs, String.Empty).Item(0).Value <> AutoTune_SelfTuneMode.Off.ToString("d") Then
+			If App.ReadDataFromDevice(settingsKeyIDs, String.Empty)(0).Value <> AutoTune_SelfTuneMode.Off.ToString("d") Then
 				Dim retries As Integer = 0
 				Dim stillTuning As Boolean = True
 				' Up to 10 attempts are made. Each one writes Off and reads the mode back, and the
@@ -122,7 +122,7 @@ Public Class ControlViewPUController
 				Do While (retries < 10) AndAlso (stillTuning = True)
 					'Send a 0 pick list value to stop tuning.
 					SaveAndSendDataToDevice(AutoTune_SelfTuneMode.Off.ToString("d"), "432100112", True, True)
-					stillTuning = (App.ReadDataFromDevice(settingsKeyIDs, String.Empty).Item(0).Value <> AutoTune_SelfTuneMode.Off.ToString("d"))
+					stillTuning = (App.ReadDataFromDevice(settingsKeyIDs, String.Empty)(0).Value <> AutoTune_SelfTuneMode.Off.ToString("d"))
 					retries += 1
 				Loop
 				' If all 10 read-backs still show tuning, the user gets a message box. No

@@ -386,7 +386,7 @@ Public Class Domain : Inherits Basler.IXSATRO.MainLibrary.BaseDomain
     ''' Returns five flags in a fixed order, indexes 0 to 4, labelled below. Callers index into the
     ''' list, so order and length must not change. At most two flags are set at once.
     ''' </summary>
-    Public Function GetDESCMode(bc As MainLibrary.BaseController) As List(Of Integer) Implements ScreenLibrary.ISynchronizerApp.GetDESCMode
+    Public Function GetDESCMode(bc As MainLibrary.BaseController) As List(Of Integer) Implements ScreenLibrary.IRegulation.GetDESCMode
         Dim retList As New List(Of Integer)
         retList.Add(0)          'manual control
         retList.Add(0)          'auto control
@@ -717,7 +717,7 @@ Public Class Domain : Inherits Basler.IXSATRO.MainLibrary.BaseDomain
         Return errorMessage.ToString
     End Function
 
-    Protected ReadOnly Property FieldSelection As Basler.IXSATRO.ScreenLibrary.IRegulation.FieldType
+    Protected ReadOnly Property FieldSelection As Basler.IXSATRO.ScreenLibrary.IRegulation.FieldType Implements ScreenLibrary.IRegulation.FieldSelection
         Get
             Return CType(GetSettingValue("DecsGains.FieldType"), ScreenLibrary.IRegulation.FieldType)
         End Get
@@ -738,27 +738,27 @@ Public Class Domain : Inherits Basler.IXSATRO.MainLibrary.BaseDomain
         Return (Value = 0)
     End Function
 
-    Function GetSelfTuneModeKey() As String Implements ScreenLibrary.IAutoTune.SelfTuneModeKey
+    Function GetSelfTuneModeKey() As String Implements ScreenLibrary.IAutoTune.GetSelfTuneModeKey
         Return GetSettingKey("SelfTuningParams.Self_Tune_Mode")
     End Function
 
-    Function GetVtDataKey() As String Implements ScreenLibrary.IAutoTune.VtDataKey
+    Function GetVtDataKey() As String Implements ScreenLibrary.IAutoTune.GetVtDataKey
         Return GetSettingKey("SelfTuningData.Vt_Data_Stream")
     End Function
 
-    Function GetVrDataKey() As String Implements ScreenLibrary.IAutoTune.VrDataKey
+    Function GetVrDataKey() As String Implements ScreenLibrary.IAutoTune.GetVrDataKey
         Return GetSettingKey("SelfTuningData.Vr_Data_Stream")
     End Function
 
     ''' <summary>
     ''' Same four-samples-per-cycle formula as the real-time monitor rate; keep the two in step.
     ''' </summary>
-    Function GetAutoTuneSampleRateInSec() As Single Implements ScreenLibrary.IAutoTune.GetSampleRateInSec
+    Function GetAutoTuneSampleRateInSec() As Single Implements ScreenLibrary.IAutoTune.GetAutoTuneSampleRateInSec
         Dim NominalFreq As String = GetSettingValueByKey(AppCommonKeys.NominalFrequency)
         Return 1 / CSng(NominalFreq) / 4
     End Function
 
-    Function GetAutoTunePollRateInMs() As Integer Implements ScreenLibrary.IAutoTune.GetPollRateInMs
+    Function GetAutoTunePollRateInMs() As Integer Implements ScreenLibrary.IAutoTune.GetAutoTunePollRateInMs
         Return 100
     End Function
 
@@ -954,7 +954,7 @@ Public Class Domain : Inherits Basler.IXSATRO.MainLibrary.BaseDomain
     ''' <param name="Function"></param>
     Public ReadOnly Property IsFunctionDisabledbyStyle([Function] As MainLibrary.FunctionListEnum, _
                                         Optional elementName As String = "", _
-                                        Optional dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum = DataLibrary.SettingsCollection.SettingCollectionTypeEnum.ActiveGroup) As Boolean Implements MainLibrary.IFunctionDisabledApp.IsFunctionDisabled
+                                        Optional dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum = DataLibrary.SettingsCollection.SettingCollectionTypeEnum.ActiveGroup) As Boolean Implements MainLibrary.IFunctionDisabledApp.IsFunctionDisabledbyStyle
         Get
             ' True means disabled. Functions not listed stay enabled. Parse errors on style text
             ' propagate to the caller.
@@ -967,14 +967,14 @@ Public Class Domain : Inherits Basler.IXSATRO.MainLibrary.BaseDomain
                     result = True
                 Case MainLibrary.FunctionListEnum.AutoSynchronizer
                     Mode = GetSettingValue(STYLE_NUMBER_NAMES(5))
-                    If CType([Enum].Parse(GetType(IDECS_250.AutoSyncModes), Mode), IDECS_250.AutoSyncModes) = IDECS_250.AutoSyncModes.NotInstalled Then
+                    If CType([Enum].Parse(GetType(IDECS_250.AutoSyncModes), Mode), IDECS_250.AutoSyncModes) = IDECS_250.AutoSyncModes.N Then
                         result = True
                     End If
                 ' This is the opposite test to AutoSynchronizer, so exactly one of
                 ' AutoSynchronizer and SCADA is disabled.
                 Case MainLibrary.FunctionListEnum.SCADA
                     Mode = GetSettingValue(STYLE_NUMBER_NAMES(5))
-                    If CType([Enum].Parse(GetType(IDECS_250.AutoSyncModes), Mode), IDECS_250.AutoSyncModes) <> IDECS_250.AutoSyncModes.NotInstalled Then
+                    If CType([Enum].Parse(GetType(IDECS_250.AutoSyncModes), Mode), IDECS_250.AutoSyncModes) <> IDECS_250.AutoSyncModes.N Then
                         result = True
                     End If
                 Case MainLibrary.FunctionListEnum.RemoteAnalogOutput
@@ -994,7 +994,7 @@ Public Class Domain : Inherits Basler.IXSATRO.MainLibrary.BaseDomain
                     End If
                 Case MainLibrary.FunctionListEnum.Protocol
                     Mode = GetSettingValue(STYLE_NUMBER_NAMES(7))
-                    If CType([Enum].Parse(GetType(IDECS_250.CommProtocol), Mode), IDECS_250.CommProtocol) <> IDECS_250.CommProtocol.Basler_232 Then
+                    If CType([Enum].Parse(GetType(IDECS_250.CommProtocol), Mode), IDECS_250.CommProtocol) <> IDECS_250.CommProtocol.N Then
                         result = True
                     End If
                 Case MainLibrary.FunctionListEnum.PSS
@@ -1003,7 +1003,7 @@ Public Class Domain : Inherits Basler.IXSATRO.MainLibrary.BaseDomain
                         result = True
                     Else
                         Mode = GetSettingValue(STYLE_NUMBER_NAMES(2))
-                        If CType([Enum].Parse(GetType(IDECS_250.PSSOptions), Mode), IDECS_250.PSSOptions) <> IDECS_250.PSSOptions.installed Then
+                        If CType([Enum].Parse(GetType(IDECS_250.PSSOptions), Mode), IDECS_250.PSSOptions) <> IDECS_250.PSSOptions.P Then
                             result = True
                         End If
                     End If
@@ -1026,7 +1026,7 @@ Public Class Domain : Inherits Basler.IXSATRO.MainLibrary.BaseDomain
     ''' <summary>
     ''' Displays the device name and the product application
     ''' </summary>
-    Public ReadOnly Property DeviceNameWithApplication(Optional dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum = DataLibrary.SettingsCollection.SettingCollectionTypeEnum.ActiveGroup) As String Implements ScreenLibrary.IRTM.DeviceNameWithApplication
+    Public ReadOnly Property DeviceNameWithApplication(Optional dataType As DataLibrary.SettingsCollection.SettingCollectionTypeEnum = DataLibrary.SettingsCollection.SettingCollectionTypeEnum.ActiveGroup) As String Implements MainLibrary.IFunctionDisabledApp.DeviceNameWithApplication
         Get
             'This application doesn't use a Name in DAC.  The operating group does that.
             Return ""

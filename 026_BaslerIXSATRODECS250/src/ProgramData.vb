@@ -1,9 +1,7 @@
 Imports Basler.IXSATRO.MainLibrary
 Imports Basler.DeviceLibrary
-Imports Basler.DeviceLibrary.IDeviceData
 Imports Basler.IXSATRO.DataLibrary
 Imports Basler.IXSATRO.Communications
-Imports Basler.IXSATRO.Communications.IConnection
 
 ''' <summary>
 ''' Fixed program constants that the shell reads through IProgramData. Most properties below
@@ -32,7 +30,7 @@ Public Class ProgramData
     ''' underscore form found in the Namespace declarations of these files.
     ''' </summary>
     Public Const DEVICE_NAME As String = "DECS-250"
-    Public Const DEVICE_TYPE As IDeviceData.ProductTypes = ProductTypes.DECS250
+    Public Const DEVICE_TYPE As IDeviceData.ProductTypes = IDeviceData.ProductTypes.DECS250
     Public Const DATABASE_FILENAME As String = "DECS-250.dat"
     Public Const IN_BETA_MODE As Boolean = False
     ''' <summary>
@@ -46,7 +44,7 @@ Public Class ProgramData
     ''' </summary>
     Public Const ROOT_NAME_SPACE As String = "Basler.IXSATRO.DECS_250"
     'connections settings
-    Public Const CONN_LIST As IConnection.ConnectionMethod = ConnectionMethod.ComDefaultComm
+    Public Const CONN_LIST As IConnection.ConnectionMethod = IConnection.ConnectionMethod.ComDefaultComm
     ''' <summary>
     ''' Firmware upload uses the same connection methods as a normal connection, so changing
     ''' CONN_LIST changes both.
@@ -176,12 +174,12 @@ Public Class ProgramData
             Return CONN_IPPORT
         End Get
     End Property
-    Public ReadOnly Property ConnList() As ConnectionMethod Implements IProgramData.ConnList
+    Public ReadOnly Property ConnList() As IConnection.ConnectionMethod Implements IProgramData.ConnList
         Get
             Return CONN_LIST
         End Get
     End Property
-    Public ReadOnly Property ConnListFirmwareUpload() As ConnectionMethod Implements IProgramData.ConnListFirmwareUpload
+    Public ReadOnly Property ConnListFirmwareUpload() As IConnection.ConnectionMethod Implements IProgramData.ConnListFirmwareUpload
         Get
             Return CONN_LIST_FIRMWARE_UPLOAD
         End Get
@@ -216,7 +214,7 @@ Public Class ProgramData
             Return DEVICE_NAME
         End Get
     End Property
-    Public ReadOnly Property DeviceType() As ProductTypes Implements IProgramData.DeviceType
+    Public ReadOnly Property DeviceType() As IDeviceData.ProductTypes Implements IProgramData.DeviceType
         Get
             Return DEVICE_TYPE
         End Get
@@ -301,6 +299,13 @@ Public Class ProgramData
             Return WINDOWSWORKSPACEFILEVERSION
         End Get
     End Property
+
+    ''' <summary>
+    ''' Prepares CommSettings for reading. This device's connection values are the constants
+    ''' above, which CommSettings reads directly, so there is nothing further to load.
+    ''' </summary>
+    Public Sub LoadCommSettings()
+    End Sub
 
     Public ReadOnly Property CommSettings As IXSATRO.Communications.CommSettings Implements IProgramData.CommSettings
         Get

@@ -75,10 +75,10 @@ Public Class RatedDataController
                         ' sign. A positive increment always lands on -1 and a negative one on
                         ' 1. For example, 1 stepped up becomes -1.
                         e.Cancel = True
-                        SetValue(CType(sender, Control).Name, -1, True)
+                        SetValue(CType(sender, Control).Name, "-1", True)
                     Else
                         e.Cancel = True
-                        SetValue(CType(sender, Control).Name, 1, True)
+                        SetValue(CType(sender, Control).Name, "1", True)
                     End If
                 Else
                     'we are changing through the in-between area
@@ -191,7 +191,7 @@ Public Class RatedDataController
 
     Private Sub CustomizeRatedData()
         ' Any mode other than Generator or Motor keeps the existing title.
-        Select Case ModIXSATROPlus.Decs250.OperatingGroup
+        Select Case Decs250.OperatingGroup
             Case DECS_250_Base.IDECS_250.OperatingGroupMode.Generator
 
                 AutoGenView.ControlTable.Item("GenData").Text = ml_string(6680, "Generator Rated Data")

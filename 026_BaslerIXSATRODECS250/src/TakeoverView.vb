@@ -1,0 +1,3 @@
+Partial Public Class TakeoverView
+    Inherits Basler.IXSATRO.MainLibrary.BaseSettingsView
+End Class
