@@ -113,7 +113,7 @@ Public Class DatabaseStrings
     ''' number and its English text to ml_string, and both must stay paired exactly as listed.
     ''' Public so that single IDs can be resolved without building a comma list.
     ''' </summary>
-    Function GetMLString(ByVal stringID As Integer) As String
+    Function GetMLString(ByVal stringID As Integer) As String Implements IDatabaseStrings.GetMLString
 
         Dim returnValue As String
         Dim databaseID As Integer = stringID

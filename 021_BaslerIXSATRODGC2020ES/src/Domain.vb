@@ -127,7 +127,7 @@ Public Class Domain
 
 #Region " IApplication Interface Implementation "
 
-    Public Sub UpdateStyleParts()
+    Public Sub UpdateStyleParts() Implements IDGC2020ES.UpdateStyleParts
         ' The CT, engine sensing and mains failure parts are each cut as a single character
         ' from the style number and stored under their own setting names.
         Dim styleNum As String = StyleNumber(SettingCollectionTypeEnum.File)
@@ -405,13 +405,13 @@ Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property NotApplicableString As String Implements ICEM.NotApplicableString
+    Public ReadOnly Property NotApplicableString As String Implements IDGC2020ES.NotApplicableString
         Get
             Return MLString.ml_string(2062, "NA")
         End Get
     End Property
 
-    Public Property Rules As AppRules Implements ICEM.Rules
+    Public Property Rules As AppRules Implements IDGC2020ES.Rules
         Get
             Return _rules
         End Get
@@ -507,7 +507,7 @@ Public Class Domain
         End Get
     End Property
 
-    Public Function FuelLevelFunction() As IDGC2020ES.FuelLevelFunctions
+    Public Function FuelLevelFunction() As IDGC2020ES.FuelLevelFunctions Implements IDGC2020ES.FuelLevelFunction
         Dim settingName As String = GetSettingName("458788")
 
         Return CType(CInt(GetSettingValue(settingName)), IDGC2020ES.FuelLevelFunctions)
@@ -669,7 +669,7 @@ Public Class Domain
         End Get
     End Property
 
-    Public ReadOnly Property DeviceNameWithApplication(Optional ByVal dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.File) As String Implements IApplication.DeviceNameWithApplication
+    Public ReadOnly Property DeviceNameWithApplication(Optional ByVal dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.File) As String Implements IFunctionDisabledApp.DeviceNameWithApplication
         Get
             ' Always empty, whatever dataType is passed.
             Return ""

@@ -46,7 +46,7 @@ Public Class MeterGeneratorController
     End Select
 
     ' Bus voltages matched here are enabled directly, and the base handler never sees them.
-    Select Case DGC2020ES(SettingsCollection.SettingCollectionTypeEnum.Actual)
+    Select Case DGC2020ES.BusConnection(SettingsCollection.SettingCollectionTypeEnum.Actual)
       Case IDGC2020ES.BusConnectionModes._1PhaseAB
         Select Case ctl.Name
           Case "VbusAB"

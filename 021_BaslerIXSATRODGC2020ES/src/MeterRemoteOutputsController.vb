@@ -19,7 +19,7 @@ Public Class MeterRemoteOutputsController
     'Here we need to handle remote cem outputs, which are a dynamic grouping of the
     'actual outputs. If the CEM is enabled, outputs beyond the remote output range
     'are disabled, otherwise all are disabled.
-    If DGC2020ES.CEM.CemEnabled(SettingsCollection.SettingCollectionTypeEnum.Actual) Then
+    If CEM.CemEnabled(SettingsCollection.SettingCollectionTypeEnum.Actual) Then
       ' Only LED controls go through the range check below. Other controls go straight to the
       ' base handler.
       Dim outputStyle = CEM.GetCemOutputStyle(SettingsCollection.SettingCollectionTypeEnum.Actual)

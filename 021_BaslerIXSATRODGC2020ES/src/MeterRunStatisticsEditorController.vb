@@ -129,7 +129,7 @@ Public Class MeterRunStatisticsEditorController
     ''' </summary>
     Public Sub NumericTextBox_Validating(ByVal sender As Object, ByVal e As CancelEventArgs)
         Dim numTxtBox As NumericTextBox = DirectCast(sender, NumericTextBox)
-        ShowErrorProvider(numTxtBox)
+        ShowErrorProvider(numTxtBox, String.Empty)
 
         If numTxtBox.Text = "" Then
             numTxtBox.Text = "0"
@@ -139,7 +139,7 @@ Public Class MeterRunStatisticsEditorController
 
     Public Sub NumericTextBoxAndLabel_Validating(ByVal sender As Object, ByVal e As CancelEventArgs)
         Dim numTxtBox As NumericTextBoxAndLabel = DirectCast(sender, NumericTextBoxAndLabel)
-        ShowErrorProvider(numTxtBox)
+        ShowErrorProvider(numTxtBox, String.Empty)
 
         If numTxtBox.Text = "" Then
             numTxtBox.Text = "0"

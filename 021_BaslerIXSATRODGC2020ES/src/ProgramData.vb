@@ -432,7 +432,7 @@ Public Class ProgramData
                                                         .IsUsbViaSerial = IS_USB_VIA_SERIAL,
                                                         .UseSpecialModemHandling = True,
                                                         .SerialPortParameters =
-                                                        {
+                                                        New List(Of SerialPortSettings) From {
                                                            New SerialPortSettings With
                                                               {
                                                                   .BaudRate = SerialPortSettings.BaudRates.Baud_115200,
@@ -451,7 +451,7 @@ Public Class ProgramData
                                                               }
                                                         },
                                                        .ModemParameters =
-                                                        {
+                                                        New List(Of SerialPortSettings) From {
                                                            New SerialPortSettings With
                                                                {
                                                                    .BaudRate = SerialPortSettings.BaudRates.Baud_9600,

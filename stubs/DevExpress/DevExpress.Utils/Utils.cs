@@ -58,11 +58,16 @@ namespace DevExpress.Utils
         public TextOptions TextOptions { get; } = new TextOptions();
         public LinearGradientMode GradientMode { get; set; }
         public Image Image { get; set; }
+        /// <summary>Font size and style added to the default font where no Font is set.</summary>
+        public int FontSizeDelta { get => fontSizeDelta; set { fontSizeDelta = value; OnChanged(); } }
+        public FontStyle FontStyleDelta { get => fontStyleDelta; set { fontStyleDelta = value; OnChanged(); } }
+        int fontSizeDelta; FontStyle fontStyleDelta;
+        Font DeltaFont() { var b = DefaultFont ?? SystemFonts.DefaultFont; return new Font(b.FontFamily, Math.Max(1, b.Size + fontSizeDelta), b.Style | fontStyleDelta); }
         public Color BackColor { get => backColor; set { backColor = value; Options.UseBackColor = true; OnChanged(); } }
         public Color BackColor2 { get => backColor2; set { backColor2 = value; OnChanged(); } }
         public Color BorderColor { get => borderColor; set { borderColor = value; Options.UseBorderColor = true; OnChanged(); } }
         public Color ForeColor { get => foreColor; set { foreColor = value; Options.UseForeColor = true; OnChanged(); } }
-        public Font Font { get => font; set { font = value; Options.UseFont = value != null; OnChanged(); } }
+        public Font Font { get => font ?? (fontSizeDelta == 0 && fontStyleDelta == FontStyle.Regular ? null : DeltaFont()); set { font = value; Options.UseFont = value != null; OnChanged(); } }
         protected void OnChanged() => Changed?.Invoke(this, EventArgs.Empty);
     }
 

@@ -1,0 +1,362 @@
+-- Device database of the DGC-2020ES plug-in (ProgramData.DATABASE_FILENAME = DGC-2020ES.dat).
+-- The build runs this text through sqlite3 into bin/Data/DGC-2020ES.dat (see the vbproj), which the
+-- plug-in reads through the SQL CE stand-in. Pattern, table by table: the 031 plug-in's data/LoadShareModule.sql.
+-- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
+
+-- ===================================================================================================
+-- Schema: the tables the shared libraries read at start, new file, open, download, upload (the same in
+-- every plug-in). A table may be empty, but it must exist: the readers do not check for it.
+-- ===================================================================================================
+
+-- 010 ScreenObjectCollection.LoadScreenObjects. ObjectID = view name cut or padded with "_" to 15
+-- characters + view name suffix + ":" + control name (010 ScreenUtils.GetObjectID); a setting no screen
+-- shows has its setting name as ObjectID. ObjectType: 0 HelpMessageOnly (a key only), 1 ProgramSetting (kept
+-- in the file, never sent), 2 GlobalDeviceSetting (downloaded and uploaded), 3 GroupDeviceSetting, 4
+-- SecuritySetting (passwords), 5 ProgramRTSetting. Access levels (028 ISecurity.AccessLevels): 0 none, 1 read,
+-- 6 OEM, 7 engineer; write access 0 = never written. Orders of 32767 = no order. CCField like "0+".
+-- A DescriptionID >= 0 takes the text from the plug-in's DatabaseStrings.GetMLString.
+CREATE TABLE ObjectDefinitions (
+    ObjectID TEXT NOT NULL PRIMARY KEY, ObjectType INTEGER NOT NULL, SettingName TEXT NOT NULL,
+    SettingKey TEXT NOT NULL, ElementAttribute TEXT NOT NULL,
+    HelpAreaShortDescription TEXT NOT NULL DEFAULT '', HelpAreaShortDescriptionID INTEGER NOT NULL DEFAULT -1,
+    HelpFileID INTEGER NOT NULL DEFAULT 0, ControlSpecificData TEXT NOT NULL DEFAULT '',
+    Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
+    FullDescription TEXT NOT NULL DEFAULT '', FullDescriptionID INTEGER NOT NULL DEFAULT -1,
+    ReadAccess INTEGER NOT NULL DEFAULT 1, WriteAccess INTEGER NOT NULL DEFAULT 0, CCField TEXT NOT NULL DEFAULT '0+',
+    DownloadOrder INTEGER NOT NULL DEFAULT 32767, UploadOrder INTEGER NOT NULL DEFAULT 32767,
+    PrintSetting bit NOT NULL DEFAULT 1, ListMapping TEXT NOT NULL DEFAULT '', SelectedListMapping TEXT NOT NULL DEFAULT '');
+-- 010 CompatibilityObjectCollection: an old control ID answered by another object ID.
+CREATE TABLE ObjectCompatibility (ControlID TEXT NOT NULL, ObjectID TEXT NOT NULL);
+-- Names (Units.Abbreviation) -> English text, or EnglishStringID >= 0 for DatabaseStrings.
+CREATE TABLE Strings (Name TEXT NOT NULL, English TEXT NOT NULL, EnglishStringID INTEGER NOT NULL DEFAULT -1);
+-- ElementAttributes.DataType names -> 027 DeviceDataType values (the wire format of a key's value).
+CREATE TABLE Types (Name TEXT NOT NULL, EnumValue INTEGER NOT NULL);
+CREATE TABLE ConfigOptions (Name TEXT NOT NULL);
+CREATE TABLE DisplayFormats (Name TEXT NOT NULL, Description TEXT NOT NULL, PlatformEncoding TEXT NOT NULL);
+CREATE TABLE ConversionFactors (Name TEXT NOT NULL, Description TEXT NOT NULL, ANumerator TEXT NOT NULL,
+    ADenominator TEXT NOT NULL, BNumerator TEXT NOT NULL, BDenominator TEXT NOT NULL);
+CREATE TABLE Units (Name TEXT NOT NULL, Abbreviation TEXT NOT NULL, UnitBase TEXT NOT NULL, Conversion TEXT NOT NULL DEFAULT '');
+CREATE TABLE DisplayRangeAttributes ("Group" TEXT NOT NULL, Name TEXT NOT NULL, MinimumValue TEXT NOT NULL,
+    MinimumInclusive bit NOT NULL, MaximumValue TEXT NOT NULL, MaximumInclusive bit NOT NULL, OutOfRange bit NOT NULL,
+    DisplayFormats TEXT NOT NULL, IxsatroEncoding TEXT NOT NULL, Unit TEXT NOT NULL DEFAULT '');
+-- A setting's type, range and unit: ObjectDefinitions.ElementAttribute names a Group (every group named
+-- there needs a row, or the screen shows "ElementAttribute could not be found").
+CREATE TABLE ElementAttributes ("Group" TEXT NOT NULL, Name TEXT NOT NULL, DataType TEXT NOT NULL,
+    ConfigurationMembership TEXT NOT NULL DEFAULT '', Minimum TEXT NOT NULL DEFAULT '', Maximum TEXT NOT NULL DEFAULT '',
+    Increment TEXT NOT NULL DEFAULT '', ZeroDisable bit NOT NULL DEFAULT 0, CCField TEXT NOT NULL DEFAULT '0+',
+    DisplayRangeAttribute TEXT NOT NULL DEFAULT '', Unit TEXT NOT NULL DEFAULT '');
+-- Combo lists: ObjectDefinitions.ListMapping names a list; EnumValue is the stored value, Description the text.
+CREATE TABLE ListMapping (Name TEXT NOT NULL, SortOrder INTEGER NOT NULL, Abbreviation TEXT NOT NULL DEFAULT '',
+    EnumValue TEXT NOT NULL, Description TEXT NOT NULL, DescriptionID INTEGER NOT NULL DEFAULT -1, CCField TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE UserSettingNames (SettingName TEXT NOT NULL, UserSettingName TEXT NOT NULL, UserSettingNameID INTEGER NOT NULL DEFAULT -1);
+-- 028 ErrorCodeCollection: the codes of a device's error replies.
+CREATE TABLE ErrorCodes (Code INTEGER NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL);
+-- 007 SettingsCollection: the settings of a new file (every setting a screen or rule reads) and their defaults.
+CREATE TABLE DefaultSettings (SettingName TEXT NOT NULL PRIMARY KEY, Data TEXT NOT NULL);
+CREATE TABLE DefaultRTSettings (SettingName TEXT NOT NULL PRIMARY KEY, Data TEXT NOT NULL,
+    CustomReadItem bit NOT NULL DEFAULT 0, CustomReadCCRange TEXT NOT NULL DEFAULT '');
+CREATE TABLE DefaultLogicData (GroupNumber INTEGER NOT NULL, PLCCode TEXT NOT NULL, PLCCodeCCValue INTEGER NOT NULL,
+    PLCCodeApplicationOption TEXT NOT NULL DEFAULT '', LogicPicFile BLOB);
+-- Settings-file upgrades: Operation ADD | REMOVE | RENAME | COMMACHECK, OldVersion the file version it applies from.
+CREATE TABLE DataFileUpdate (SettingName TEXT NOT NULL, Data TEXT NOT NULL DEFAULT '', Operation TEXT NOT NULL, OldVersion INTEGER NOT NULL);
+-- 009 AutoGen: generated screens (a tree ViewName found here opens a generated view). ControlName
+-- "Container.Control" places a control in a container; ControlTextID >= 0 takes DatabaseStrings text;
+-- ControlLength XS|S|M|L|XL; Properties "name=value, ...".
+CREATE TABLE AutoGenViews (ViewName TEXT NOT NULL PRIMARY KEY, ViewStyle TEXT NOT NULL DEFAULT '', X_Max INTEGER NOT NULL,
+    Y_Max INTEGER NOT NULL, IsHorizontalAlignment bit NOT NULL DEFAULT 0, Properties TEXT NOT NULL DEFAULT '');
+CREATE TABLE AutoGenControls (ViewName TEXT NOT NULL, ControlName TEXT NOT NULL, ControlType TEXT NOT NULL,
+    Taborder INTEGER NOT NULL, ControlText TEXT NOT NULL DEFAULT '', ControlTextID INTEGER NOT NULL DEFAULT -1,
+    ControlLength TEXT NOT NULL DEFAULT 'M', Properties TEXT NOT NULL DEFAULT '');
+CREATE TABLE ResizingRules (ViewName TEXT NOT NULL, RuleOrder INTEGER NOT NULL, RuleName TEXT NOT NULL,
+    ControlNames TEXT NOT NULL, DependentControlName TEXT NOT NULL DEFAULT '', GapSize INTEGER NOT NULL DEFAULT 0);
+CREATE TABLE AutoGenRules (ControllerName TEXT NOT NULL, RuleOrder INTEGER NOT NULL, TriggerName TEXT NOT NULL,
+    TriggerValues TEXT NOT NULL DEFAULT '', Action TEXT NOT NULL, ActionValues TEXT NOT NULL DEFAULT '', ActionNames TEXT NOT NULL DEFAULT '');
+CREATE TABLE AutoGenComposites (CompositeName TEXT NOT NULL, X_Max INTEGER NOT NULL, Y_Max INTEGER NOT NULL,
+    IsHorizontalAlignment bit NOT NULL DEFAULT 0, IsResizing bit NOT NULL DEFAULT 0, IsPanel bit NOT NULL DEFAULT 0);
+CREATE TABLE AutoGenCompositeControls (CompositeName TEXT NOT NULL, ControlName TEXT NOT NULL, ControlType TEXT NOT NULL,
+    TabOrder INTEGER NOT NULL, ControlText TEXT NOT NULL DEFAULT '', ControlTextID INTEGER NOT NULL DEFAULT -1,
+    ControlLength TEXT NOT NULL DEFAULT 'M', Properties TEXT NOT NULL DEFAULT '');
+CREATE TABLE AutoGenMeterGrids (MeterGridName TEXT NOT NULL, ColumnNames TEXT NOT NULL, ColumnNamesID INTEGER NOT NULL DEFAULT -1,
+    RowNames TEXT NOT NULL, RowNamesID INTEGER NOT NULL DEFAULT -1, ColumnLengths TEXT NOT NULL, ControlNameSuffix TEXT NOT NULL DEFAULT '');
+-- 010 TreeViewCollection: the settings explorer (MeteringTreeView, same columns, for devices with metering).
+-- TreeAddress is a dotted path ("1", "1.2"); a node without ViewName is a folder. TreeNodeNameID >= 0 takes
+-- DatabaseStrings text. ViewName/ControllerName: class names in the plug-in, else in 017 ScreenLibrary, or an
+-- AutoGenViews name; the controller is the plug-in's, else ScreenLibrary's, else a plain BaseSettingsController.
+CREATE TABLE SettingsTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
+    ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
+    IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
+
+
+-- The metering explorer (same columns as SettingsTreeView).
+CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
+    ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
+    IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
+-- 017 BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
+-- the ListMapping list of its options (Abbreviation = the option's character).
+CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
+    OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
+    AlwaysDisabled bit NOT NULL DEFAULT 0, Editable bit NOT NULL DEFAULT 1, SettingAndListMapping TEXT NOT NULL);
+
+
+
+-- ===================================================================================================
+-- Rows: the DGC-2020ES
+-- ===================================================================================================
+
+INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32', 4), ('Single', 6), ('String', 8),
+    ('FileStream', 9), ('IPAddress', 11);
+
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Volts', 'V', 'V'), ('Hertz', 'Hz', 'Hz'), ('Seconds', 's', 's'),
+    ('Percent', '%', '%'), ('Amps', 'A', 'A');
+INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('Hz', 'Hz'), ('s', 's'), ('%', '%'), ('A', 'A');
+
+-- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('Text', 'Text', 'String', '', '', '', ''),
+    ('Password', 'Password', 'String', '', '', '', ''),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', ''),
+    ('List', 'List', 'Byte', '0', '255', '1', ''),
+    ('Command', 'Command', 'Byte', '0', '255', '1', ''),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
+    ('File', 'File', 'FileStream', '', '', '', ''),
+    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', ''),
+    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'V'),
+    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', ''),
+    ('Power', 'Power', 'UINT32', '5', '9999', '1', ''),
+    ('PF', 'PF', 'Single', '0.5', '1', '0.01', ''),
+    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', ''),
+    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 's'),
+    ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'V'),
+    ('Percent', 'Percent', 'UINT16', '0', '100', '1', '%');
+-- The DGC-2020ES is 50/60 Hz only (ElementAttributesHelper: the frequency groups are always 50Hz_60Hz).
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
+    ('FreqPickup', 'FreqPickup5060', 'Single', '50Hz_60Hz', '45', '66', '0.1', 'Hz');
+
+-- The application versions this plug-in knows (CC value -> version), shown on Device Info; the test-mode list
+-- gives the full version.
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('AppVersionList', 0, '', '3', '1.03.00'),
+    ('AppVersionListTestMode', 0, '', '3', '1.03.00.00.3'),
+    ('OnOffList', 0, '', '0', 'Disabled'), ('OnOffList', 1, '', '1', 'Enabled'),
+    ('AlarmConfigList', 0, '', '0', 'None'), ('AlarmConfigList', 1, '', '1', 'Alarm'), ('AlarmConfigList', 2, '', '2', 'Pre-Alarm'),
+    ('SystemUnitsList', 0, '', '0', 'English'), ('SystemUnitsList', 1, '', '1', 'Metric'),
+    ('BatteryVoltageList', 0, '', '0', '12 V'), ('BatteryVoltageList', 1, '', '1', '24 V'),
+    ('RatedFrequencyList', 0, '', '0', '50 Hz'), ('RatedFrequencyList', 1, '', '1', '60 Hz'),
+    ('GenConnectionList', 0, '', '8', 'Wye'), ('GenConnectionList', 1, '', '7', 'Delta'),
+    ('GenConnectionList', 2, '', '0', '1 Phase AB'), ('GenConnectionList', 3, '', '2', '1 Phase AC'),
+    ('BusConnectionList', 0, '', '1', '3 Phase'), ('BusConnectionList', 1, '', '0', '1 Phase AB'), ('BusConnectionList', 2, '', '2', '1 Phase AC'),
+    ('SpeedSourceList', 0, '', '0', 'MPU'), ('SpeedSourceList', 1, '', '1', 'Gen Freq'), ('SpeedSourceList', 2, '', '2', 'MPU Gen Freq'),
+    ('NfpaLevelList', 0, '', '0', 'Off'), ('NfpaLevelList', 1, '', '1', 'Level 1'), ('NfpaLevelList', 2, '', '2', 'Level 2'),
+    ('PressureUnitsList', 0, '', '0', 'Bar'), ('PressureUnitsList', 1, '', '1', 'kPa'),
+    ('FuelLevelFunctionList', 0, '', '0', 'Disable'), ('FuelLevelFunctionList', 1, '', '1', 'Fuel Level'),
+    ('FuelLevelFunctionList', 2, '', '2', 'Natural Gas'), ('FuelLevelFunctionList', 3, '', '3', 'Liquid Propane'),
+    ('InputList', 0, '', '0', 'None'), ('InputList', 1, '', '1', 'Input 1'), ('InputList', 2, '', '2', 'Input 2'),
+    ('InputList', 3, '', '3', 'Input 3'), ('InputList', 4, '', '4', 'Input 4'), ('InputList', 5, '', '5', 'Input 5'),
+    ('InputList', 6, '', '6', 'Input 6'), ('InputList', 7, '', '7', 'Input 7'), ('InputList', 8, '', '8', 'Input 8'),
+    ('CemOutputsList', 0, '', '0', '18 Outputs'), ('CemOutputsList', 1, '', '1', '24 Outputs'),
+    -- Style-number options (StyleNumberControllerHelper.DeviceStyle; Abbreviation = the character in the style number,
+    -- EnumValue = what Domain.CT / EngineSensing / MainsFailure read back)
+    ('StyleNumber.CT', 0, '5', '5', '5A CTs'), ('StyleNumber.CT', 1, '1', '1', '1A CTs'),
+    ('StyleNumber.EngineSensing', 0, 'A', 'A', 'Engine Sensing A'), ('StyleNumber.EngineSensing', 1, 'C', 'C', 'Engine Sensing C'),
+    ('StyleNumber.EngineSensing', 2, 'B', 'B', 'Engine Sensing B'),
+    ('StyleNumber.MainsFailure', 0, '1', '1', 'Mains Failure 1'), ('StyleNumber.MainsFailure', 1, '2', '2', 'Mains Failure 2'),
+    ('StyleNumber.CustomerCode', 0, '001', '001', '001'), ('StyleNumber.CustomerCode', 1, '002', '002', '002');
+
+-- "DGC-2020ES-" + CT, engine sensing and mains failure characters + a three-character customer code
+-- (IDGC2020ES.StyleNumberPart: the index of each character; Domain.StyleNumberLengthWithCustomerCode = 17).
+INSERT INTO StyleChart (ID, OptionName, OptionText, StyleIndex, PartLength, SettingAndListMapping) VALUES
+    (1, 'CT', 'Current Sensing Input', 11, 1, 'StyleNumber.CT'),
+    (2, 'EngineSensing', 'Engine Sensing', 12, 1, 'StyleNumber.EngineSensing'),
+    (3, 'MainsFailure', 'Mains Failure', 13, 1, 'StyleNumber.MainsFailure'),
+    (4, 'CustomerCode', 'Customer Code', 14, 3, 'StyleNumber.CustomerCode');
+
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    -- Device Info (DeviceInfoController): read from the device, never written
+    ('DeviceInfoView_:MainAppVersion', 2, 'AppVersionInfo', '13369345', 'Text', 'Application Version', 1, 0, '', 1),
+    ('DeviceInfoView_:MainBootVersion', 2, 'BootVersionInfo', '13369346', 'Text', 'Boot Code Version', 1, 0, '', 1),
+    ('DeviceInfoView_:MainPartNum', 2, 'AppPartNum', '13369347', 'Text', 'Part Number', 1, 0, '', 1),
+    ('DeviceInfoView_:MainBuildDate', 2, 'AppBuildInfo', '13369348', 'Text', 'Application Build Date', 1, 0, '', 1),
+    ('DeviceInfoView_:MainSerialNum', 2, 'SerialNum', '13369349', 'Text', 'Serial Number', 1, 0, '', 1),
+    ('DeviceInfoView_:MainModelNum', 2, 'ModelNum', '13369350', 'Text', 'Model Number', 1, 0, '', 1),
+    ('DeviceInfoView_:MainLanguageVersion', 2, 'LanguageModuleVersion', '13369351', 'Text', 'Language Version', 1, 0, '', 1),
+    ('DeviceInfoView_:MainLanguagePartNum', 2, 'LanguageModulePartNum', '13369352', 'Text', 'Language Part Number', 1, 0, '', 1),
+    ('DeviceInfoView_:MainAppVersionList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 1, 1, 'AppVersionList', 1),
+    -- CEM device info (AppRules.InitializeCEMStructure)
+    ('cemGroup.appVersion', 2, 'cemGroup.appVersion', '13369361', 'Text', 'CEM Application Version', 1, 0, '', 1),
+    ('cemGroup.bootVersion', 2, 'cemGroup.bootVersion', '13369362', 'Text', 'CEM Boot Code Version', 1, 0, '', 1),
+    ('cemGroup.partNum', 2, 'cemGroup.partNum', '13369363', 'Text', 'CEM Part Number', 1, 0, '', 1),
+    ('cemGroup.buildDate', 2, 'cemGroup.buildDate', '13369364', 'Text', 'CEM Build Date', 1, 0, '', 1),
+    ('cemGroup.serialNum', 2, 'cemGroup.serialNum', '13369365', 'Text', 'CEM Serial Number', 1, 0, '', 1),
+    ('cemGroup.modelNum', 2, 'cemGroup.modelNum', '13369366', 'Text', 'CEM Model Number', 1, 0, '', 1),
+    ('StyleNum', 2, 'StyleNum', '13369382', 'Text', 'Style Number', 1, 0, '', 0),
+    -- Style number: the whole number and its parts (file, with the StyleChart lists; Domain.UpdateStyleParts)
+    ('StyleNumber.StyleNumber', 1, 'StyleNumber.StyleNumber', '', 'Text', 'Style Number', 1, 1, '', 1),
+    ('StyleNumber.CT', 1, 'StyleNumber.CT', '', 'List', 'Current Sensing Input', 1, 1, 'StyleNumber.CT', 0),
+    ('StyleNumber.EngineSensing', 1, 'StyleNumber.EngineSensing', '', 'List', 'Engine Sensing', 1, 1, 'StyleNumber.EngineSensing', 0),
+    ('StyleNumber.MainsFailure', 1, 'StyleNumber.MainsFailure', '', 'List', 'Mains Failure', 1, 1, 'StyleNumber.MainsFailure', 0),
+    ('StyleNumber.CustomerCode', 1, 'StyleNumber.CustomerCode', '', 'Text', 'Customer Code', 1, 1, 'StyleNumber.CustomerCode', 0),
+    -- The settings Domain reads by key or name
+    ('systemActionGroup.unitNameData', 2, 'systemActionGroup.unitNameData', '458880', 'Text', 'Device ID', 1, 6, '', 1),
+    ('SystemSettingsVi:SystemUnits', 2, 'systemGroup.systemUnits', '458755', 'List', 'System Units', 1, 6, 'SystemUnitsList', 1),
+    ('SystemSettingsVi:BattVolt', 2, 'systemGroup.batteryVoltage', '458756', 'List', 'Battery Voltage', 1, 6, 'BatteryVoltageList', 1),
+    ('SystemSettingsVi:PressureUnits', 2, 'systemGroup.pressureUnits', '458836', 'List', 'Metric Pressure Units', 1, 6, 'PressureUnitsList', 1),
+    ('SystemSettingsVi:NfpaLevel', 2, 'systemGroup.nfpaLevel', '458791', 'List', 'NFPA Level', 1, 6, 'NfpaLevelList', 1),
+    ('SystemSettingsVi:FuelLevelFunction', 2, 'systemGroup.fuelLevelFunction', '458788', 'List', 'Fuel Level Function', 1, 6, 'FuelLevelFunctionList', 1),
+    ('SystemSettingsVi:SpeedSource', 2, 'systemGroup.speedSignalSource', '458790', 'List', 'Speed Signal Source', 1, 6, 'SpeedSourceList', 1),
+    ('SystemSettingsVi:AutoConfigDetection', 2, 'systemGroup.autoConfigDetection', '458822', 'OnOff', 'Auto Config Detection', 1, 6, 'OnOffList', 1),
+    ('PrealarmSettings:EcuComsFail', 2, 'prealarmGroup.ecuComsFail', '720934', 'OnOff', 'ECU Coms Fail Pre-Alarm', 1, 6, 'OnOffList', 1),
+    ('ecuConfigGroup.J1939startStopConfig2', 2, 'ecuConfigGroup.J1939startStopConfig2', '917516', 'List', 'J1939 Start Stop', 1, 6, '', 1),
+    ('CanbusSettingsVi:EcuSupport', 2, 'ecuConfigGroup.ecuSupport', '589841', 'OnOff', 'ECU Support', 1, 6, 'OnOffList', 1),
+    ('CanbusSettingsVi:DtcSupport', 2, 'ecuConfigGroup.dtcSupport', '589842', 'OnOff', 'DTC Support', 1, 6, 'OnOffList', 1),
+    ('RatedDataView__:VoltsRated', 2, 'ratedGroup.ratedVolts', '458753', 'Voltage', 'Rated Volts', 1, 6, '', 1),
+    ('RatedDataView__:VtPrimary', 2, 'ratedGroup.genVtPrimary', '458771', 'Voltage', 'Gen VT Primary', 1, 6, '', 1),
+    ('RatedDataView__:VtSecondary', 2, 'ratedGroup.genVtSecondary', '458772', 'Voltage', 'Gen VT Secondary', 1, 6, '', 1),
+    ('RatedDataView__:CtPrimary', 2, 'ratedGroup.genCtPrimary', '458773', 'Ratio', 'Gen CT Primary', 1, 6, '', 1),
+    ('RatedDataView__:GenConnection', 2, 'ratedGroup.genConnection', '458782', 'List', 'Generator Connection', 1, 6, 'GenConnectionList', 1),
+    ('RatedDataView__:FreqRated', 2, 'ratedGroup.ratedFrequency', '458783', 'List', 'Rated Frequency', 1, 6, 'RatedFrequencyList', 1),
+    ('RatedDataView__:KwRated', 2, 'ratedGroup.ratedKw', '458784', 'Power', 'Rated kW', 1, 6, '', 1),
+    ('RatedDataView__:RpmRated', 2, 'ratedGroup.ratedRpm', '458785', 'Rpm', 'Rated RPM', 1, 6, '', 1),
+    ('RatedDataView__:PfRated', 2, 'ratedGroup.ratedPf', '458816', 'PF', 'Rated PF', 1, 6, '', 1),
+    ('RatedDataView__:BusConnection', 2, 'ratedGroup.busConnection', '458844', 'List', 'Bus Connection', 1, 6, 'BusConnectionList', 1),
+    ('modbusMetering2Group.genConnectionForMeteringData', 5, 'modbusMetering2Group.genConnectionForMeteringData', '721000', 'List', 'Generator Connection (Metering)', 1, 0, 'GenConnectionList', 0),
+    ('modbusMetering2Group.busConnectionForMeteringData', 5, 'modbusMetering2Group.busConnectionForMeteringData', '721001', 'List', 'Bus Connection (Metering)', 1, 0, 'BusConnectionList', 0),
+    ('BreakerHardware:GenBrkr', 2, 'breakerGroup.genBreakerConfigured', '65537', 'OnOff', 'Generator Breaker', 1, 6, 'OnOffList', 1),
+    ('BreakerHardware:MainsBrkr', 2, 'breakerGroup.mainsBreakerConfigured', '65543', 'OnOff', 'Mains Breaker', 1, 6, 'OnOffList', 1),
+    ('RemoteSetupView:CemEnabled', 2, 'remoteGroup.cemEnabled', '589854', 'OnOff', 'Contact Expansion Module', 1, 6, 'OnOffList', 1),
+    ('communicationConfigGroup.cem1OutputsData', 2, 'communicationConfigGroup.cem1OutputsData', '589855', 'List', 'CEM Outputs', 1, 6, 'CemOutputsList', 1),
+    ('cemGroup.meterAlarms', 5, 'cemGroup.meterAlarms', '983084', 'Count', 'CEM Alarms', 1, 0, '', 0),
+    -- Input functions (Domain input properties: the programmable input a function is assigned to)
+    ('InputFunctions_:ATS', 2, 'inputFunctionGroup.ats', '393297', 'List', 'ATS', 1, 6, 'InputList', 1),
+    ('InputFunctions_:SinglePhase', 2, 'inputFunctionGroup.singlePhase', '393299', 'List', 'Single Phase Override', 1, 6, 'InputList', 1),
+    ('InputFunctions_:SingleAC', 2, 'inputFunctionGroup.singleAC', '393301', 'List', 'Single Phase AC Override', 1, 6, 'InputList', 1),
+    ('InputFunctions_:LowLine', 2, 'inputFunctionGroup.lowLine', '393303', 'List', 'Low Line Override', 1, 6, 'InputList', 1),
+    ('InputFunctions_:Battle', 2, 'inputFunctionGroup.battle', '393305', 'List', 'Battle Override', 1, 6, 'InputList', 1),
+    ('InputFunctions_:GroundedDelta', 2, 'inputFunctionGroup.groundedDelta', '393307', 'List', 'Grounded Delta Override', 1, 6, 'InputList', 1),
+    ('InputFunctions_:LowCoolant', 2, 'inputFunctionGroup.lowCoolantLevel', '393317', 'List', 'Low Coolant Level', 1, 6, 'InputList', 1),
+    ('InputFunctions_:BattChargerFail', 2, 'inputFunctionGroup.batteryChargerFail', '393320', 'List', 'Battery Charger Fail', 1, 6, 'InputList', 1),
+    ('InputFunctions_:FuelLeak', 2, 'inputFunctionGroup.fuelLeakDetect', '393323', 'List', 'Fuel Leak Detect', 1, 6, 'InputList', 1),
+    ('InputFunctions_:LowFuel', 2, 'inputFunctionGroup.lowFuelLevel', '393355', 'List', 'Low Fuel Level', 1, 6, 'InputList', 1),
+    -- 81 frequency (ProtectionFreqView, ProtectFreqViewController)
+    ('ProtectionFreqV:uiPickup81U', 2, '_81Group.underPickup', '262400', 'FreqPickup', 'Underfrequency Pickup', 1, 6, '', 1),
+    ('ProtectionFreqV:uiTime81U', 2, '_81Group.underDelay', '262401', 'Delay', 'Underfrequency Time Delay', 1, 6, '', 1),
+    ('ProtectionFreqV:uiAlarmConfig81U', 2, '_81Group.underAlarmConfig', '262402', 'List', 'Underfrequency Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('ProtectionFreqV:uiHysteresis81U', 2, '_81Group.underHysteresis', '262403', 'Percent', 'Underfrequency Hysteresis', 1, 6, '', 1),
+    ('ProtectionFreqV:uiPickup81O', 2, '_81Group.overPickup', '262404', 'FreqPickup', 'Overfrequency Pickup', 1, 6, '', 1),
+    ('ProtectionFreqV:uiTime81O', 2, '_81Group.overDelay', '262405', 'Delay', 'Overfrequency Time Delay', 1, 6, '', 1),
+    ('ProtectionFreqV:uiAlarmConfig81O', 2, '_81Group.overAlarmConfig', '262406', 'List', 'Overfrequency Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('ProtectionFreqV:uiHysteresis81O', 2, '_81Group.overHysteresis', '262407', 'Percent', 'Overfrequency Hysteresis', 1, 6, '', 1),
+    ('ProtectionFreqV:uiInhibit81', 2, '_81Group.inhibitVolts', '262408', 'InhibitVolts', 'Inhibit Volts', 1, 6, '', 1),
+    ('ProtectionFreqV:uiAltFreqScaleFactor', 2, '_81Group.altFreqScaleFactor', '262409', 'Percent', 'Alternate Frequency Scale Factor', 1, 6, '', 1),
+    -- Run statistics commissioning date (AppCommonKeys.CommissionDate*)
+    ('runStatsGroup.commissionMonth', 2, 'runStatsGroup.commissionMonth', '786484', 'Count', 'Commission Month', 1, 6, '', 0),
+    ('runStatsGroup.commissionDay', 2, 'runStatsGroup.commissionDay', '786485', 'Count', 'Commission Day', 1, 6, '', 0),
+    ('runStatsGroup.commissionYear', 2, 'runStatsGroup.commissionYear', '786486', 'Count', 'Commission Year', 1, 6, '', 0),
+    -- Run statistics (MeterRunStatisticsEditorController uploads them; live values)
+    ('runStatsGroup.numberOfStarts', 5, 'runStatsGroup.numberOfStarts', '786494', 'Count', 'Number of Starts', 1, 6, '', 0),
+    ('runStatsGroup.hrsTilMaintenance', 5, 'runStatsGroup.hrsTilMaintenance', '786475', 'Count', 'Hours Until Maintenance', 1, 6, '', 0),
+    ('runStatsGroup.totalKwh', 5, 'runStatsGroup.totalKwh', '786482', 'Count', 'Total kWh', 1, 6, '', 0),
+    ('runStatsGroup.kwMinSum', 5, 'runStatsGroup.kwMinSum', '786483', 'Count', 'kW Minute Sum', 1, 6, '', 0),
+    ('runStatsGroup.totalMins', 5, 'runStatsGroup.totalMins', '786526', 'Count', 'Total Run Minutes', 1, 6, '', 0),
+    ('runStatsGroup.loadedMins', 5, 'runStatsGroup.loadedMins', '786527', 'Count', 'Loaded Run Minutes', 1, 6, '', 0),
+    ('runStatsGroup.unloadedMins', 5, 'runStatsGroup.unloadedMins', '786528', 'Count', 'Unloaded Run Minutes', 1, 6, '', 0),
+    -- Security (AppSecurity keys from AppCommonKeys)
+    ('EngineerPassword', 4, 'EngineerPassword', '39321602', 'Password', 'Engineer Password', 7, 7, '', 0),
+    ('OEMPassword', 4, 'OEMPassword', '39321603', 'Password', 'OEM Password', 6, 6, '', 0),
+    ('SettingsPassword', 4, 'SettingsPassword', '39321604', 'Password', 'Settings Password', 6, 6, '', 0),
+    ('OperatorPassword', 4, 'OperatorPassword', '39321605', 'Password', 'Operator Password', 6, 6, '', 0),
+    -- Logic (PLC code and picture as file keys)
+    ('LogicSettings', 2, 'LogicSettings', '34603009', 'File', 'Logic', 1, 6, '', 0),
+    ('LogicSettingsPic', 2, 'LogicSettingsPic', '34603010', 'File', 'Logic Picture', 1, 6, '', 0),
+    -- Command keys (010 CommonKeys; no setting of the file)
+    ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
+    ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
+    ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
+    ('PortConnection', 0, 'PortConnection', '2147483652', 'Command', 'Port Connection', 0, 1, '', 0),
+    ('Save', 0, 'Save', '2147549185', 'Command', 'Save', 0, 1, '', 0),
+    ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', 0, 1, '', 0);
+
+-- A new file's settings. The device stand-in (--dat) also starts its keys from these values.
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('AppVersionList', '3'),
+    ('AppVersionInfo', '1.03.00.00.3'), ('BootVersionInfo', '1.00.00.00.1'), ('AppPartNum', '9400200105'),
+    ('AppBuildInfo', '2026-01-15'), ('SerialNum', 'H00000001'), ('ModelNum', 'DGC-2020ES'),
+    ('LanguageModuleVersion', 'N/A'), ('LanguageModulePartNum', 'N/A'), ('StyleNum', 'DGC-2020ES-5A1001'),
+    ('cemGroup.appVersion', '-.--.--'), ('cemGroup.bootVersion', '-.--.--'), ('cemGroup.partNum', '----------'),
+    ('cemGroup.buildDate', 'YYYY-MM-DD'), ('cemGroup.serialNum', '---------'), ('cemGroup.modelNum', '-------'),
+    ('StyleNumber.StyleNumber', 'DGC-2020ES-5A1001'), ('StyleNumber.CT', '5'), ('StyleNumber.EngineSensing', 'A'),
+    ('StyleNumber.MainsFailure', '1'), ('StyleNumber.CustomerCode', '001'),
+    ('systemActionGroup.unitNameData', 'GENSET'), ('systemGroup.systemUnits', '0'), ('systemGroup.batteryVoltage', '1'),
+    ('systemGroup.pressureUnits', '1'), ('systemGroup.nfpaLevel', '0'), ('systemGroup.fuelLevelFunction', '1'),
+    ('systemGroup.speedSignalSource', '0'), ('systemGroup.autoConfigDetection', '0'), ('prealarmGroup.ecuComsFail', '0'), ('ecuConfigGroup.J1939startStopConfig2', '0'),
+    ('ecuConfigGroup.ecuSupport', '0'), ('ecuConfigGroup.dtcSupport', '0'),
+    ('ratedGroup.ratedVolts', '480'), ('ratedGroup.genVtPrimary', '480'), ('ratedGroup.genVtSecondary', '480'),
+    ('ratedGroup.genCtPrimary', '500'), ('ratedGroup.genConnection', '8'), ('ratedGroup.ratedFrequency', '1'),
+    ('ratedGroup.ratedKw', '400'), ('ratedGroup.ratedRpm', '1800'), ('ratedGroup.ratedPf', '0.8'), ('ratedGroup.busConnection', '1'),
+    ('breakerGroup.genBreakerConfigured', '1'), ('breakerGroup.mainsBreakerConfigured', '0'),
+    ('remoteGroup.cemEnabled', '0'), ('communicationConfigGroup.cem1OutputsData', '0'),
+    ('inputFunctionGroup.ats', '0'), ('inputFunctionGroup.singlePhase', '0'), ('inputFunctionGroup.singleAC', '0'),
+    ('inputFunctionGroup.lowLine', '0'), ('inputFunctionGroup.battle', '0'), ('inputFunctionGroup.groundedDelta', '0'),
+    ('inputFunctionGroup.lowCoolantLevel', '0'), ('inputFunctionGroup.batteryChargerFail', '0'), ('inputFunctionGroup.fuelLeakDetect', '0'),
+    ('inputFunctionGroup.lowFuelLevel', '0'),
+    ('_81Group.underPickup', '58'), ('_81Group.underDelay', '10'), ('_81Group.underAlarmConfig', '0'), ('_81Group.underHysteresis', '1'),
+    ('_81Group.overPickup', '62'), ('_81Group.overDelay', '10'), ('_81Group.overAlarmConfig', '0'), ('_81Group.overHysteresis', '1'),
+    ('_81Group.inhibitVolts', '70'), ('_81Group.altFreqScaleFactor', '100'),
+    ('runStatsGroup.commissionMonth', '1'), ('runStatsGroup.commissionDay', '1'), ('runStatsGroup.commissionYear', '2026'),
+    ('EngineerPassword', 'ENG'), ('OEMPassword', 'OEM'), ('SettingsPassword', 'SET'), ('OperatorPassword', 'OP'),
+    ('LogicSettings', ''), ('LogicSettingsPic', '');
+
+-- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
+-- Also the values Domain reads from the live collection (input functions, metering connections, CEM alarms).
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '3'),
+    ('StyleNumber.StyleNumber', 'DGC-2020ES-5A1001'), ('cemGroup.meterAlarms', '0'),
+    ('modbusMetering2Group.genConnectionForMeteringData', '8'), ('modbusMetering2Group.busConnectionForMeteringData', '1'),
+    ('inputFunctionGroup.ats', '0'), ('inputFunctionGroup.singlePhase', '0'), ('inputFunctionGroup.singleAC', '0'),
+    ('inputFunctionGroup.lowLine', '0'), ('inputFunctionGroup.battle', '0'), ('inputFunctionGroup.groundedDelta', '0'),
+    ('inputFunctionGroup.lowCoolantLevel', '0'), ('inputFunctionGroup.batteryChargerFail', '0'), ('inputFunctionGroup.fuelLeakDetect', '0'),
+    ('inputFunctionGroup.lowFuelLevel', '0'),
+    ('runStatsGroup.numberOfStarts', '0'), ('runStatsGroup.hrsTilMaintenance', '500'), ('runStatsGroup.totalKwh', '0'),
+    ('runStatsGroup.kwMinSum', '0'), ('runStatsGroup.totalMins', '0'), ('runStatsGroup.loadedMins', '0'), ('runStatsGroup.unloadedMins', '0');
+
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue) VALUES (0, '', 3);
+
+INSERT INTO ErrorCodes (Code, Name, Description) VALUES
+    (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
+    (2, 'OUT OF RANGE', 'The value is out of range.'),
+    (3, 'LOGIN FAILED', 'The password was not accepted.'),
+    (4, 'INVALID KEY', 'The device does not know this setting.'),
+    (5, 'SAVING IN PROGRESS', 'The device is saving settings.'),
+    (6, 'OPERATION NOT PERMITTED', 'The operation is not permitted.'),
+    (7, 'OTHER RESTRICTED USER ONLINE', 'Another user with restricted access is online.');
+
+-- Generated screens (DeviceInfoController works on the generated view's ControlTable)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('DeviceInfoView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('DeviceInfoView', 'Main', 'GroupBox', 0, 'Device Info', -1, 'M'),
+    ('DeviceInfoView', 'Main.MainAppVersionList', 'ComboBox', 1, 'Version', -1, 'M'),
+    ('DeviceInfoView', 'Main.MainAppVersion', 'ReadOnlyTextBox', 2, 'Application Version', -1, 'M'),
+    ('DeviceInfoView', 'Main.MainBuildDate', 'ReadOnlyTextBox', 3, 'Application Build', -1, 'M'),
+    ('DeviceInfoView', 'Main.MainBootVersion', 'ReadOnlyTextBox', 4, 'Boot Code Version', -1, 'M'),
+    ('DeviceInfoView', 'Main.MainPartNum', 'ReadOnlyTextBox', 5, 'Part Number', -1, 'M'),
+    ('DeviceInfoView', 'Main.MainModelNum', 'ReadOnlyTextBox', 6, 'Model Number', -1, 'M'),
+    ('DeviceInfoView', 'Main.MainSerialNum', 'ReadOnlyTextBox', 7, 'Serial Number', -1, 'M'),
+    ('DeviceInfoView', 'Main.MainLanguageVersion', 'ReadOnlyTextBox', 8, 'Language Version', -1, 'M'),
+    ('DeviceInfoView', 'Main.MainLanguagePartNum', 'ReadOnlyTextBox', 9, 'Language Part Number', -1, 'M');
+
+-- ===================================================================================================
+-- Settings explorer: a node for each screen with a view (the plug-in's own, or 017's)
+-- ===================================================================================================
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1', 'General Settings', '', ''),
+    ('1.1', 'Device Info', 'DeviceInfoView', 'DeviceInfoController'),
+    ('1.2', 'Style Number', 'StyleNumber', 'StyleNumberController'),
+    ('2', 'Generator Protection', '', ''),
+    ('2.1', 'Frequency (81O/U)', 'ProtectionFreqView', 'ProtectFreqViewController');
+
+-- Metering explorer (the plug-in's own meter views; MainMDIViewController opens "8" at start)
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('7', 'Run Statistics', 'MeterRunStatistics', 'MeterRunStatisticsController'),
+    ('8', 'Control', 'ControlView', 'ControlViewController');

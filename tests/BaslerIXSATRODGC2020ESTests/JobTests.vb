@@ -1,0 +1,57 @@
+''' <summary>
+''' The DGC-2020ES's jobs through the plug-in's own domain, rules and controllers as the shell starts them
+''' (Startup.Initialize / ShowChildForm = File > New), on the database the build made.
+''' </summary>
+Public Class JobTests
+
+    <Fact>
+    Public Sub FileNew_OpensMainWindowWithItsSettingsTree_AndEachScreen()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            Try
+                Dim tree As TreeView = SettingsTree(domain)
+                Assert.Equal({"General Settings", "Generator Protection"},
+                             tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
+                    tree.SelectedNode = leaf
+                    Pump(100)
+                    Assert.True(domain.SettingControllers.Controllers.Any(Function(c) c.View.TabText = leaf.Text), leaf.Text & ": " & String.Join(" | ", closer.Texts))
+                Next
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StyleNumber_SetOnTheFile_IsSplitIntoItsParts()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                domain.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Settings) = "DGC-2020ES-1C2001"
+                domain.UpdateStyleParts()
+                Assert.Equal(IDGC2020ES.CtModes._1A, domain.CT)
+                Assert.Equal(IDGC2020ES.EngineSensingModes.C, domain.EngineSensing)
+                Assert.Equal(IDGC2020ES.MainsFailureModes.None, domain.MainsFailure)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EcuChecks_AreDisabledByEngineSensingA_Only()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                For Each sensing As String In {"A", "B", "C"}
+                    domain.SaveSetting(Domain.STYLE_ENGINE_SENSING_NAME, sensing)
+                    Assert.Equal(sensing = "A", domain.IsFunctionDisabledbyStyle(FunctionListEnum.CheckEngineSensing))
+                Next
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class
