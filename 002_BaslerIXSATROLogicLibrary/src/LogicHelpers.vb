@@ -24,6 +24,11 @@ Public Class LogicHelpers
         DisabledByPLCCCValue
         DisabledByDeviceSettings
         Enabled
+        ' Names the plug-ins use for the members above.
+        AppLayer = DisabledByDeviceStyleNumber
+        Bus = DisabledByDeviceSettings
+        Off = Disabled
+        Invisible = DisabledByDeviceSettings
     End Enum
     Public Enum TreeMarkerIndexEnum
         None = 0

@@ -93,7 +93,7 @@ Public Class SettingGroupControlController
 
         ' The relay mode is read from the "Mode" setting of the settings group view, resolved
         ' against the active connection data.
-        Dim id = Basler.IXSATRO.MainLibrary.ScreenUtils.GetObjectID(_setupViewName, "Mode", addPagePrefix:=True, addTableName:=True)
+        Dim id = Basler.IXSATRO.MainLibrary.ScreenUtils.GetObjectID(_setupViewName, "Mode")
         Dim name = App.Dac.ScreenObjects(id, App.ActiveCCData).SettingName
         Dim relayMode As String = App.Dac.RTSettings(name).Data
 

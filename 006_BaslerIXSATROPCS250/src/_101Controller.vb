@@ -37,7 +37,7 @@ Public Class _101Controller
 
     End Sub
     Private Sub Update101ModesAndControlsStates()
-        Dim id = Basler.IXSATRO.MainLibrary.ScreenUtils.GetObjectID(_SetupViewName, "Mode", addPagePrefix:=True, addTableName:=True)
+        Dim id = Basler.IXSATRO.MainLibrary.ScreenUtils.GetObjectID(_SetupViewName, "Mode")
         Dim name = App.Dac.ScreenObjects(id, App.ActiveCCData).SettingName
         ' CInt throws if the setting data is not numeric.
         _mode = CInt(App.Dac.RTSettings(name).Data)

@@ -16,6 +16,11 @@ Public Class SettingsCollection
 #Region "Fields"
 
     ''' <summary>
+    ''' Element name for a style check that covers the function as a whole, not one element.
+    ''' </summary>
+    Public Const STYLE_NUMBER_ALL As String = ""
+
+    ''' <summary>
     ''' Enumeration type for Setting Collection
     ''' </summary>
     ''' <remarks>SettingsData = Real Data / RealTimeData = Real Time Data</remarks>

@@ -902,6 +902,13 @@ Partial Public MustInherit Class BaseController
     End Function
 
     ''' <summary>
+    ''' Same as the String form, for a value of another type (such as a number), sent as its text.
+    ''' </summary>
+    Protected Function SetValue(ByVal controlName As String, ByVal value As Object, ByVal updateView As Boolean, ByVal forceUpdate As Boolean) As Boolean
+        Return SetValue(controlName, Convert.ToString(value, Globalization.CultureInfo.InvariantCulture), updateView, forceUpdate)
+    End Function
+
+    ''' <summary>
     ''' Sends a value to the device and saves it.  It also updates the screen.
     ''' </summary>
     ''' <param name="viewName">The view name that this goes with.</param>
@@ -1057,7 +1064,7 @@ Partial Public MustInherit Class BaseController
     ''' <history>
     ''' 	4/6/2010	Created
     ''' </history>
-    Protected Sub SetToMaxWidth(ByVal controlNames() As String)
+    Protected Sub SetToMaxWidth(ByVal ParamArray controlNames() As String)
 
         ' An empty name list declares a bound of -1, which gives a zero-length array, so nothing
         ' is resized.

@@ -308,7 +308,7 @@ Public MustInherit Class BaseMainMDIViewController
         View.Initialize(Me)
         View.SetFormCaption(app.ProgramData.DeviceName, app.Dac.SettingsFileData.SettingsFileInfo.SettingsFileName, String.Empty, inBetaMode, showBetaString)
 
-        View.uiMeteringDockPanel.Extender.FloatWindowFactory = New FloatWindowFactory
+        View.uiMeteringDockPanel.Theme.Extender.FloatWindowFactory = New FloatWindowFactory
 
         InitializeBase(app)
 
@@ -871,8 +871,8 @@ Public MustInherit Class BaseMainMDIViewController
         _app = app
         _app.ApplyDPIFixes = True
         If _app.ApplyDPIFixes Then
-            _mainMDIView.uiMeteringDockPanel.Skin.DockPaneStripSkin.TextFont = FormUtils.GetNormalFont
-            _mainMDIView.uiSettingsDockPanel.Skin.DockPaneStripSkin.TextFont = FormUtils.GetNormalFont
+            _mainMDIView.uiMeteringDockPanel.Theme.Skin.DockPaneStripSkin.TextFont = FormUtils.GetNormalFont
+            _mainMDIView.uiSettingsDockPanel.Theme.Skin.DockPaneStripSkin.TextFont = FormUtils.GetNormalFont
         End If
 
         _metrics = New MetricsController(_app.ServiceManager, EnableMetricsTimerOnInit)

@@ -38,6 +38,7 @@ Public Class BaseMeterController
     Visible = [True]
     Online = [True]
     Disable = [False]
+    Disabled = [False]
     viewonly = [False]
     Offline = [False]
     DisabledWithoutColorChange = [False]

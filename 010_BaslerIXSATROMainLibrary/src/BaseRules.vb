@@ -72,8 +72,13 @@ Partial Public MustInherit Class BaseRules
     ''' <summary>Brings the style number of the given collection in line with the device options.</summary>
     Protected MustOverride Function UpdateStyleNumber(Optional ByVal dataType As SettingCollectionTypeEnum = SettingCollectionTypeEnum.SettingsData) As Boolean Implements ICustomAppRules.UpdateStyleNumber
 
-    ''' <summary>The logic version that goes with a CC version; by default the CC version itself.</summary>
+    ''' <summary>The logic version that goes with a CC version, as GetCompatibleLogicCCValue gives it.</summary>
     Public Overridable Function GetCompatibleLogicVersion(ByVal activeCCVersion As Integer) As Integer Implements ICustomAppRules.GetCompatibleLogicVersion
+        Return GetCompatibleLogicCCValue(activeCCVersion)
+    End Function
+
+    ''' <summary>The logic CC value compatible with a CC version; by default the CC version itself.</summary>
+    Public Overridable Function GetCompatibleLogicCCValue(ByVal activeCCVersion As Integer) As Integer
         Return activeCCVersion
     End Function
 

@@ -6,6 +6,9 @@ Public MustInherit Class BaseSummaryController
         ModeAndSetting = 0
         ModeOnly
         SettingOnly
+        ' Names plug-ins use: Enabled checks the mode alone, ModeAndValue the mode and its setting.
+        Enabled = ModeOnly
+        ModeAndValue = ModeAndSetting
     End Enum
 
     Public Enum RequirementType

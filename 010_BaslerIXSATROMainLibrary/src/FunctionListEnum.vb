@@ -352,4 +352,8 @@ Public Enum FunctionListEnum
     v_21
     v_40Z
     v_78OOS
+    ' Names plug-ins use for the functions above.
+    [_32] = F32
+    [_40Z] = F40Z
+    [_81] = F81
 End Enum

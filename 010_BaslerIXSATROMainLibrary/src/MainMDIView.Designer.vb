@@ -165,7 +165,7 @@ Partial Class MainMDIView
         DockPaneStripToolWindowGradient1.InactiveTabGradient = TabGradient7
         DockPaneStripSkin1.ToolWindowGradient = DockPaneStripToolWindowGradient1
         DockPanelSkin1.DockPaneStripSkin = DockPaneStripSkin1
-        ' DockPanelSuite 3 takes its skin from DockPanel.Theme (Skin is read-only there).
+        Me.uiMeteringDockPanel.Theme = New Basler.IXSATRO.LogicLibrary2.DockPanelSkinTheme(DockPanelSkin1)
         '
         'uiSplitter
         '
@@ -232,7 +232,7 @@ Partial Class MainMDIView
         DockPaneStripToolWindowGradient2.InactiveTabGradient = TabGradient14
         DockPaneStripSkin2.ToolWindowGradient = DockPaneStripToolWindowGradient2
         DockPanelSkin2.DockPaneStripSkin = DockPaneStripSkin2
-        ' DockPanelSuite 3 takes its skin from DockPanel.Theme (Skin is read-only there).
+        Me.uiSettingsDockPanel.Theme = New Basler.IXSATRO.LogicLibrary2.DockPanelSkinTheme(DockPanelSkin2)
         '
         'BarManager
         '

@@ -67,6 +67,7 @@ Public Class Report
 		XLS
 		XLSX
 		CSV_All = CSV
+		Text = RichTextFile
 	End Enum
 
 	'For ViewItem data we will include an enum to indicate what type of data is being stored

@@ -12,7 +12,7 @@ Public NotInheritable Class ScreenUtils
         Return GetObjectID(CType(thisView, Control).Name, thisObject.Name, thisView.ViewNameSuffix, limitViewNameLength, checkObjectMaxLength)
     End Function
 
-    Public Shared Function GetObjectID(thisViewName As String, thisObjectName As String, viewNameSuffix As String, Optional limitViewNameLength As Boolean = True, Optional checkObjectMaxLength As Boolean = True) As String
+    Public Shared Function GetObjectID(thisViewName As String, thisObjectName As String, Optional viewNameSuffix As String = "", Optional limitViewNameLength As Boolean = True, Optional checkObjectMaxLength As Boolean = True) As String
         'Warn about 100 char max; g.paramset max
         Dim thisID As New Text.StringBuilder
 

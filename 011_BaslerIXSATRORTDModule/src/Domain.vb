@@ -72,7 +72,7 @@ Public Class Domain
 
 #Region " IEthernetApp Implementations "
 
-  Public ReadOnly Property NotApplicableString As String Implements IEthernetApp.NotApplicableString
+  Public ReadOnly Property NotApplicableString As String
     Get
       Return "NA"
     End Get
@@ -141,7 +141,7 @@ Public Class Domain
 
 #End Region
 
-  Public ReadOnly Property DeviceNameWithApplication(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.uDefaultWorking) As String
+  Public ReadOnly Property DeviceNameWithApplication(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.uDefaultWorking) As String Implements IFunctionDisabledApp.DeviceNameWithApplication
     Get
       Return ""
     End Get

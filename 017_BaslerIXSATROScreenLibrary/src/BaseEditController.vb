@@ -27,14 +27,18 @@ Public Class BaseEditController
 
    Protected Overrides Sub Initialize(app As IApplication, viewNameSuffix As String, viewText As String)
       ' The name must stay "uiClose": UpdateScreenDimensions matches buttons by this literal text.
-      uiClose = New BaslerButton With {.Text = ML_String(186, "Close"), .Name = NameOf(uiClose), .Margin = New Padding(0, 10, 0, 10)}
+      ' A BaseEditForm brings its own buttons (its designer may place them); other views get new ones.
+      Dim editForm As BaseEditForm = TryCast(View, BaseEditForm)
+      uiClose = If(editForm IsNot Nothing, editForm.uiClose, New BaslerButton)
+      uiClose.Text = ML_String(186, "Close") : uiClose.Name = NameOf(uiClose) : uiClose.Margin = New Padding(0, 10, 0, 10)
       uiClose.ForceResize()
       View.Controls.Add(uiClose)
       AddHandler uiClose.Click, AddressOf ViewClose
 
       CType(View, Form).CancelButton = uiClose
 
-      uiUpload = New BaslerButton With {.Text = ML_String(206, "Upload Data to Device"), .Name = NameOf(uiUpload)}
+      uiUpload = If(editForm IsNot Nothing, editForm.uiUpload, New BaslerButton)
+      uiUpload.Text = ML_String(206, "Upload Data to Device") : uiUpload.Name = NameOf(uiUpload)
       uiUpload.ForceResize()
       View.Controls.Add(uiUpload)
       AddHandler uiUpload.Click, AddressOf Upload_Click

@@ -70,6 +70,24 @@ Public Interface IConversionHelpers
     IB = CTCircuit2
     Bus2 = CTCircuit2
   End Enum
+  ''' <summary>
+  ''' Range of a phase CT input, in the order of ICtApp.CtMode.
+  ''' </summary>
+  Enum PhaseCTMode
+    None
+    SEF
+    _1A
+    _5A
+  End Enum
+  ''' <summary>
+  ''' Range of a neutral (ground) CT input, in the order of ICtApp.CtMode.
+  ''' </summary>
+  Enum NeutralCTMode
+    None
+    SEF
+    _1A
+    _5A
+  End Enum
   Function GetVTRatio(vt As VTCircuit) As Double
   Function GetBusCTSelection() As BusCTCircuit
   Function GetCTRatio(ct As CTCircuit) As Double

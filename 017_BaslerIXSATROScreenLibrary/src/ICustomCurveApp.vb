@@ -34,6 +34,7 @@ Public Interface ICustomCurveApp
   Enum AxisEnum
     XAxis
     YAxis
+    X = XAxis
   End Enum
 
   ''' <summary>
@@ -50,6 +51,9 @@ Public Interface ICustomCurveApp
     OverVoltResetCurve
     UnderVoltPickupCurve
     UnderVoltResetCurve
+    ' Names plug-ins use for the 51 tables: the pickup curve, and the reset curve below pickup.
+    Curve51 = _51PickupCurve
+    MinCurve51 = _51ResetCurve
 
   End Enum
 
@@ -57,6 +61,7 @@ Public Interface ICustomCurveApp
     OverCurrent
     OverVoltage
     UnderVoltage
+    Curve51 = OverCurrent
   End Enum
 
 #End Region 'Enumerations

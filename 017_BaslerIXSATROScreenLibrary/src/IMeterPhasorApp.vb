@@ -49,6 +49,12 @@ Public Interface IMeterPhasorApp
     NominalTimesSqrt3
     NominalTimes3
     AuxNominal
+    ' Names plug-ins use: phase-to-neutral and sequence values, phase-to-phase values,
+    ' auxiliary values and power.
+    Phase = Nominal
+    Polar = NominalTimesSqrt3
+    Cartesian = AuxNominal
+    Power = NominalTimes3
   End Enum
 
 #End Region 'Enumerations

@@ -31,6 +31,9 @@ Public Interface IPhaseConnectionApp
     CN
     _3WD = &H7
     _4WY = &H8
+    ' Positions 0 and 1 of a VT connection list that holds only three-phase connections.
+    _1A_2W_ADELTA_BDELTA = 0
+    _1A_3W_ADELTA_BDELTA_CDELTA = 1
   End Enum
 
   ''' <summary>

@@ -20,6 +20,8 @@ Public Interface IRS485App
     N
     ''' <summary>Rain Tuner</summary>
     R
+    ''' <summary>Port in use as an ASCII serial port: its settings are editable.</summary>
+    ASCII_SERIAL_PORT = R
   End Enum
 
 #End Region 'Enumerations

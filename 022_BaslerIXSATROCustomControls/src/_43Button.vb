@@ -39,6 +39,13 @@ Public Class _43Button
         Sel_Set
         Sel_Reset
         Sel_Pulse
+        ' Key numbers devices use: 1 to 3 operate, 4 to 6 select.
+        Key_1 = Opp_Set
+        Key_2 = Opp_Reset
+        Key_3 = Opp_Pulse
+        Key_4 = Sel_Set
+        Key_5 = Sel_Reset
+        Key_6 = Sel_Pulse
     End Enum
 #End Region
 

@@ -492,6 +492,18 @@ Public Class LogicHelpers
         DisabledByPLCCodeCCValue
         DisabledByDeviceSettings
         Enabled
+        ' Leaves the status the PLC code CC range gave the item (see SetEnabledStatus).
+        CCValue_Required
+        ' Names the plug-ins use for the members above.
+        AllConfigurations = DisabledByDeviceSettings
+        CCRev1 = Disabled
+        CCRev2 = Enabled
+        FaultDisabled = DisabledByDeviceStyleNumber
+        NA = DisabledByDeviceSettings
+        BothPickupAndDropout = DisabledByDeviceSettings
+        Hidden = DisabledByDeviceStyleNumber
+        Visible_Disabled = DisabledByDeviceSettings
+        Enabled_NotToggleable = Enabled
     End Enum
 
 #End Region

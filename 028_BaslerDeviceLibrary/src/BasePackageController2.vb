@@ -146,11 +146,16 @@ Public Class BasePackageController2
 	Public Enum LanguageUploadMethods
 		Normal
 		UploadAsCustom
+		' Both send the language the normal way; only UploadAsCustom differs.
+		CodeReset
+		ProgramVersion
 	End Enum
 
 	Public Enum PackageModes
 		Firmware
 		StyleUpgrade
+		Normal = Firmware
+		Main = Firmware
 	End Enum
 
 	Public Enum PackageFileTypes
@@ -163,6 +168,15 @@ Public Class BasePackageController2
 		ParentChild
 		Font
 		LanguageCombined
+		' Manifest types sent through the firmware upload; an Archive holds sub-files like
+		' FirmwareCombined.
+		System
+		ModemString
+		MainNVA
+		EXE
+		Archive
+		TccFile
+		MainLanguage = Language
 	End Enum
 
 	Private _tempPath As String = String.Empty
@@ -429,9 +443,9 @@ Public Class BasePackageController2
 			' Metadata, StyleUpgrade, ParentChild and Unknown match no case and leave status
 			' at 0, the same value used for an unexpected exception.
 			Select Case package.FileType
-				Case PackageFileTypes.Firmware
+				Case PackageFileTypes.Firmware, PackageFileTypes.System, PackageFileTypes.ModemString, PackageFileTypes.MainNVA, PackageFileTypes.EXE, PackageFileTypes.TccFile
 					status = ProcessFirmwarePackageFile(package)
-				Case PackageFileTypes.FirmwareCombined
+				Case PackageFileTypes.FirmwareCombined, PackageFileTypes.Archive
 					status = ProcessFirmwareCombinedPackageFile(package)
 				Case PackageFileTypes.Language
 					status = ProcessLanguagePackageFile(package)
@@ -1309,6 +1323,7 @@ Public Class BasePackageController2
 			Case PackageFileTypes.Metadata : fileTypeStr = "Metadata"
 			Case PackageFileTypes.StyleUpgrade : fileTypeStr = "Style Upgrade"
 			Case PackageFileTypes.Font : fileTypeStr = "Font"
+			Case PackageFileTypes.System To PackageFileTypes.TccFile : fileTypeStr = fileType.ToString()
 			Case Else : fileTypeStr = "Unknown"
 		End Select
 

@@ -441,7 +441,7 @@ Public MustInherit Class PackageUploadManager
         ' The branch follows FMArgs.File.FileType, not the package argument. Any other type is
         ' treated as incompatible.
         Select Case FMArgs.File.FileType
-            Case BasePackageController2.PackageFileTypes.Firmware
+            Case BasePackageController2.PackageFileTypes.Firmware, BasePackageController2.PackageFileTypes.System To BasePackageController2.PackageFileTypes.TccFile
                 Return FMArgs.AppRules.VerifyFirmwareFileCompatibility(package, DeviceVersion)
             Case BasePackageController2.PackageFileTypes.Language
                 ' The device's language compatibility version is read at call time, together with

@@ -151,7 +151,7 @@ namespace DeviceSimulator
         }
 
         /// <summary>
-        /// Loads a plug-in's Data/&lt;Device&gt;.dat (pattern: /tmp/team/DB_PATTERN.md): every key of
+        /// Loads a plug-in's Data/&lt;Device&gt;.dat (README.md, "Device databases"): every key of
         /// ObjectDefinitions starts from its DefaultSettings value, encoded by its type (ElementAttributes
         /// -> Types); keys named Login, Logout, PortAccess, PortConnection, Save or Activate take that role,
         /// FileStream keys are file keys, and the ErrorCodes table gives the codes. Keys, roles and values

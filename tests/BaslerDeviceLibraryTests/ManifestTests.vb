@@ -57,4 +57,26 @@ Public Class ManifestTests
         Assert.False(Parse("<package><file><type>Firmware</type></file></package>", files, metadata))
     End Sub
 
+    ''' <summary>The package types the plug-ins name: System and MainNVA carry a firmware type, MainLanguage is a language file.</summary>
+    <Fact>
+    Public Sub PlugInFileTypesParseWithTheirFirmwareTypeAndLanguage()
+        Dim files As List(Of BasePackageController2.PackageFile) = Nothing
+        Dim metadata As BasePackageController2.PackageMetadata = Nothing
+        Dim ok As Boolean = Parse(String.Join(vbCrLf,
+            "<package>",
+            "  <file name=""sys.s19""><type>System</type><firmware_type>4</firmware_type><version>3.0.0</version></file>",
+            "  <file name=""lang.bin""><type>MainLanguage</type><language>de</language><version>3.0.0</version></file>",
+            "  <file name=""tcc.bin""><type>TccFile</type><version>3.0.0</version></file>",
+            "</package>"), files, metadata)
+
+        Assert.True(ok)
+        Assert.Equal(BasePackageController2.PackageFileTypes.System, files(0).FileType)
+        Assert.Equal(Basler.DeviceDataLibrary.IDeviceData.ProductTypes.BoardSystem, CType(files(0).FirmwareType, Basler.DeviceDataLibrary.IDeviceData.ProductTypes))
+        Assert.Equal(BasePackageController2.PackageFileTypes.Language, files(1).FileType)
+        Assert.Equal("de", files(1).Language)
+        Assert.Equal(BasePackageController2.PackageFileTypes.TccFile, files(2).FileType)
+        ' Only firmware-bearing types take a firmware type.
+        Assert.False(Parse("<package><file name=""t.bin""><type>TccFile</type><firmware_type>2</firmware_type></file></package>", files, metadata))
+    End Sub
+
 End Class

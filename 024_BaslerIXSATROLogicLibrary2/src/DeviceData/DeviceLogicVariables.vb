@@ -214,7 +214,7 @@ Namespace DeviceData
       End Sub
 
       Public Sub SetEnabledStatus(ByVal status As LogicHelpers.EnabledStatusEnum, Optional ByVal hideTreeViewItem As Boolean = False)
-        _enabledStatus = status
+        If status <> LogicHelpers.EnabledStatusEnum.CCValue_Required Then _enabledStatus = status
         _hideTreeViewItem = hideTreeViewItem
       End Sub
 

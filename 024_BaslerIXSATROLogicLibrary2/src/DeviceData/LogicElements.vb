@@ -454,10 +454,10 @@ Namespace DeviceData
 
             ''' <summary>
             ''' Both values are set together, so leaving out hideFunctionBlock clears any earlier
-            ''' hide.
+            ''' hide. CCValue_Required keeps the status EnableAllElements gave from the CC range.
             ''' </summary>
             Public Sub SetEnabledStatus(ByVal status As LogicHelpers.EnabledStatusEnum, Optional ByVal hideFunctionBlock As Boolean = False)
-                _enabledStatus = status
+                If status <> LogicHelpers.EnabledStatusEnum.CCValue_Required Then _enabledStatus = status
                 _hideFunctionBlock = hideFunctionBlock
             End Sub
 
