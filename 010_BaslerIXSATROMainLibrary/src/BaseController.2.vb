@@ -632,6 +632,13 @@ Partial Public MustInherit Class BaseController
     End Sub
 
     ''' <summary>
+    ''' The dependent controls, named by enum members, follow the master: index 0 (off) disables them.
+    ''' </summary>
+    Protected Sub SetEnabledDependency(ByVal masterCtlName As String, ByVal dependentControls() As [Enum])
+        SetEnabledDependency(masterCtlName, 0, dependentControls.Select(Function(c) c.ToString()).ToArray())
+    End Sub
+
+    ''' <summary>
     ''' Will disable/enable a control depending on the selected index of the controlName.
     ''' </summary>
     ''' <param name="masterCtlName">The master controls name.</param>

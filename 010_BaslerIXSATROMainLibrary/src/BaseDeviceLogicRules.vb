@@ -147,6 +147,7 @@ Public MustInherit Class BaseDeviceLogicRules
     Public Enum ChangeableDescriptionEnum
         CustomSettingName
         TranslatedString
+        LogicTimer = CustomSettingName
     End Enum
 
 #End Region

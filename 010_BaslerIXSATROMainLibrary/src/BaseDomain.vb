@@ -514,6 +514,14 @@ Public MustInherit Class BaseDomain
         End Get
     End Property
 
+    Public Sub AddExceptionToEventQueue(ex As Exception, addStackTrace As Boolean) Implements IApplication.AddExceptionToEventQueue
+        Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, addStackTrace)
+    End Sub
+
+    Public Sub AddEventToEventQueue(message As String) Implements IApplication.AddEventToEventQueue
+        Basler.Utilities.EventUtils.AddEventToEventLog(message)
+    End Sub
+
     Public Sub TriggerFactoryDefaultChange()
         RaiseEvent FactoryDefaultChange(SupportsLoadFactoryDefaults, UnitHasFactoryDefaults, IsConnected)
     End Sub

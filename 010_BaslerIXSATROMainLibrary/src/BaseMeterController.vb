@@ -34,6 +34,8 @@ Public Class BaseMeterController
     ' Names the screen library's meter controllers use.
     Enabled = [True]
     Normal = [True]
+    Show = [True]
+    Hide = Hidden
     ReadWrite = [True]
     Visible = [True]
     Online = [True]

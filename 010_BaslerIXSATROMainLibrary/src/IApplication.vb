@@ -121,6 +121,8 @@ Public Interface IApplication
     Function GetControls(viewName As String, ByVal isMetering As Boolean) As System.Collections.ArrayList
     Sub InitializeController(viewNameSuffix As String, viewText As String, viewName As String, controllerName As String, controller As BaseController, viewType As TreeViewCollection.TreeViewLoadType)
     Function CreateController(controllerName As String, viewType As TreeViewCollection.TreeViewLoadType) As BaseController
+    Sub AddExceptionToEventQueue(ex As Exception, addStackTrace As Boolean)
+    Sub AddEventToEventQueue(message As String)
     Function ReadDataFromDevice(keys As System.Collections.ArrayList, description As String) As Communications.SendDataEventArgs.DeviceData()
     Function SaveAndSendDataToDevice( ByVal value As String, ByVal key As String, ByVal owner As ContainerControl, ByVal description As String, ByVal showStatusView As Boolean, ByVal skipIfInvalidAccess As Boolean, ByVal saveToMemory As Boolean, ByVal sendWhileNotInLiveMode As Boolean, ByVal requestSave As Boolean, ByVal displayErrorMessage As Boolean) As Boolean
     Sub RegisterMeteringView(controller As BaseMeterController)

@@ -18,6 +18,12 @@ Public Interface ICEM
     ''' Outputs served in turn: the 18-output style (the last six outputs are not used).
     ''' </summary>
     RoundRobin = _18
+    OutputStyle0 = _18
+    RemoteOutputs = _18
+    Monitoring = _18
+    Type1 = _18
+    ''' <summary>No CEM output style (returned below CC 8).</summary>
+    None = -1
   End Enum
 
   Function GetCemOutputStyle(Optional dataType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.Configuration) As CEMOutputStyles

@@ -23,6 +23,8 @@ Public Interface IModem
     ''' Rain Tuner
     ''' </summary>
     R
+    URI
+    CDMA
   End Enum
 
   Property Modem() As ModemModes

@@ -22,6 +22,7 @@ Public Interface IRS485App
     R
     ''' <summary>Port in use as an ASCII serial port: its settings are editable.</summary>
     ASCII_SERIAL_PORT = R
+    Mode1 = R
   End Enum
 
 #End Region 'Enumerations

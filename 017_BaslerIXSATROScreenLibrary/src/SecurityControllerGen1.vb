@@ -93,11 +93,11 @@ Public MustInherit Class SecurityControllerGen1
 
 #Region "Security Control Events"
 
-  Friend Sub Close_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Public Sub Close_Click(ByVal sender As Object, ByVal e As System.EventArgs)
       _view.Close()
   End Sub
 
-  Friend Sub Users_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+  Public Sub Users_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
       'Exit if no users exist in the list
       If _view.uiPasswordLevels.SelectedItems.Count <= 0 Then
@@ -140,7 +140,7 @@ Public MustInherit Class SecurityControllerGen1
   ''' The level is taken from the access level text box, not from the row, and the edited copy
   ''' reaches _passwords only after the device accepts it.
   ''' </summary>
-  Friend Sub SaveUserInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Public Sub SaveUserInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
     'Confirm that the password matches a regular expression for passwords
     If Not Regex.IsMatch(_view.uiPassword.Text.ToString, PASSWORD_REG_EX) Then
        Dim application As IApplication = App
@@ -163,7 +163,7 @@ Public MustInherit Class SecurityControllerGen1
 
   End Sub
 
-  Friend Sub Users_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+  Public Sub Users_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
     'Sort List View on a selected column
     SortListView(e.Column)
   End Sub

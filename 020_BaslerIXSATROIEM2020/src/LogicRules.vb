@@ -113,9 +113,8 @@ Public Class LogicRules
             ' If it contains "_seconds", then we need to get the correct device scaling factor
 
             Dim PUPTC1ObjectId As String = Me.App.Dac.SettingNames(settingName).ObjectId
-            ' Screen objects are keyed by object id and by the active user-specific collection
-            ' number converted to a string.
-            Dim soi As ScreenObjectCollection.ScreenObjectItem = Me.App.Dac.ScreenObjects(PUPTC1ObjectId, CType(Me.App.ActiveCCNumber(IApplication.SettingCollectionEnum.UserSpecific), String))
+            ' Screen objects are keyed by object id and by the active CC data.
+            Dim soi As ScreenObjectCollection.ScreenObjectItem = Me.App.Dac.ScreenObjects(PUPTC1ObjectId, Me.App.ActiveCCData)
 
             Return soi.NumericAttribute(0).DeviceScalingFactor
 

@@ -84,7 +84,7 @@ Public Class CoolantTempCurveController
             ' we want any changes in what is being checked that will cause any part
             ' of the logic to change, so we'll only override the min-point with what
             ' is present in the auto-gen file, so that there is only one point of change
-            Return CommonUtilities.GetIntegerValue(Me.App.GetScreenObject("SenderCurveView", "senderCoolantValueIdx0", "CT").ElementAttribute(AutoGenConstants.min_attr))
+            Return CInt(Me.App.GetScreenObject("SenderCurveView", "senderCoolantValueIdx0", "CT").ElementAttribute().Minimum)
         End Get
     End Property
 

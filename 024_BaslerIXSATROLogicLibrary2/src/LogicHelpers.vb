@@ -504,6 +504,7 @@ Public Class LogicHelpers
         Hidden = DisabledByDeviceStyleNumber
         Visible_Disabled = DisabledByDeviceSettings
         Enabled_NotToggleable = Enabled
+        Never = DisabledByDeviceStyleNumber
     End Enum
 
 #End Region

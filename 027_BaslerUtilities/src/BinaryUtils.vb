@@ -34,6 +34,7 @@ Public Class BinaryUtils
 
         BitZeroRight = Bit0LocationOnRight
         ZeroIsMSB = Bit0LocationOnLeft
+        RightToLeft = Bit0LocationOnRight
     End Enum
 #End Region
 

@@ -12,7 +12,10 @@ Public Class CustomMessageBoxController
    ''' NOTE: Due to this static function being called on threads other than the main UI thread, NO MUTATION OF ARGUMENTS 
    ''' SHOULD OCCUR WITHIN THIS FUNCTION!
    ''' </remarks>
-   Public Shared Function ShowMessage(owner As ContainerControl, ByVal message As String, Optional ByVal messageDetails As String = "", Optional ByVal caption As String = DEFAULT_CAPTION, Optional ByVal buttons As MessageBoxButtons = MessageBoxButtons.OK, Optional ByVal icon As MessageBoxIcon = MessageBoxIcon.Information, Optional ByVal wrapMessageDetails As Boolean = False, Optional ByVal sizeToFitDetails As Boolean = True) As DialogResult
+   Public Shared Function ShowMessage(owner As ContainerControl, ByVal message As String, Optional ByVal messageDetails As String = "", Optional ByVal caption As String = DEFAULT_CAPTION, Optional ByVal buttons As MessageBoxButtons = MessageBoxButtons.OK, Optional ByVal icon As MessageBoxIcon = MessageBoxIcon.Information, Optional ByVal wrapMessageDetails As Boolean = False, Optional ByVal sizeToFitDetails As Boolean = True, Optional ByVal DontShowThisDialog As Boolean = False, Optional ByVal Log As Boolean = False) As DialogResult
+      ' Log writes the message to the event log; DontShowThisDialog then skips the dialog.
+      If Log Then EventUtils.AddEventToEventLog(message)
+      If DontShowThisDialog Then Return DialogResult.None
       ' With no owner the dialog is shown on the calling thread with no parent window, and no
       ' thread switch is attempted.
       If owner IsNot Nothing Then

@@ -40,6 +40,7 @@ Public Class TimeCurve
         ' Under-voltage curves whose shape the user selects are plotted to 3.0 multiples of pickup.
         Selectable_Voltage_Curve_Shape = 32
         UndervoltageU1 = PickupUnder
+        ProgrammableNotInvertedTime = PickupOver
     End Enum
 
     Private Shared log As TracerX.Logger = TracerX.Logger.GetLogger("Basler.Utilities.TimeCurve")
