@@ -14,16 +14,15 @@ Public Class TreeViewCollection
     Public Enum TreeViewLoadType
         Settings
         Metering
-        ''' <summary>A plug-in's own control tree, docked beside the explorers.</summary>
-        Custom
-        ' Names the plug-ins give their own tree.
-        Base = Custom
-        Defined = Custom
-        Edit = Custom
-        FunctionBlockLogic = Custom
-        LiveMode = Custom
-        Protection = Custom
-        UserTree = Custom
+        ' Names the plug-ins give the settings tree when they open their control view from it
+        ' (OpenNewView(CONTROL_VIEW_TREE_ADDR, ..., DockRight)) and when they load it (InitTreeView).
+        Base = Settings
+        Defined = Settings
+        Edit = Settings
+        FunctionBlockLogic = Settings
+        LiveMode = Settings
+        Protection = Settings
+        UserTree = Settings
     End Enum
 
     ''' <summary>One screen of the tree.</summary>
@@ -47,6 +46,17 @@ Public Class TreeViewCollection
         Public Property UsesSettingGroups As Boolean
         ''' <summary>Added to a view's workspace name to tell apart views opened from this node.</summary>
         Public Property WorkspaceNameAdder As String = String.Empty
+
+        ''' <summary>
+        ''' Gives the node newName when its stored name is oldName (a plug-in's wording for its
+        ''' operating mode); UpdateTreeNodeNames then rebuilds the shown names and paths.
+        ''' </summary>
+        Public Sub ReplaceTreeNodeName(ByVal oldName As String, ByVal newName As String)
+            If TreeNodeNameTemplate = oldName Then
+                TreeNodeNameTemplate = newName
+                TreeNodeName = newName
+            End If
+        End Sub
     End Class
 
     Private Shared ReadOnly NameToken As New Regex("\{(?<name>[^{}]+)\}")

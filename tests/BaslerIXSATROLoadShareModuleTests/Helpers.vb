@@ -50,7 +50,7 @@ End Module
 ''' <summary>
 ''' Answers every message box that opens while it is active (Yes where it asks, else OK), and keeps its texts, so a job that
 ''' shows a message can be run to its end; a log-in prompt gets Password typed in and Log On pressed, as a user
-''' would. Other dialogs (wait views) are left to close themselves.
+''' would (Cancel when no Password is set). Other dialogs (wait views) are left to close themselves.
 ''' </summary>
 Friend NotInheritable Class DialogCloser
     Implements IDisposable
@@ -75,6 +75,9 @@ Friend NotInheritable Class DialogCloser
                     box.Text = Password
                     logOn.PerformClick()
                 End If
+            ElseIf f.Modal AndAlso f.GetType().Name = "LogonView" Then
+                Texts.Add(f.Text)
+                Flatten(f).OfType(Of Button)().First(Function(b) b.Name = "uiCancel").PerformClick()
             ElseIf f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
                 Dim all As List(Of Control) = Flatten(f).ToList()
                 Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)))

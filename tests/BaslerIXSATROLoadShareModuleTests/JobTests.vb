@@ -43,7 +43,7 @@ Public Class JobTests
         Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
     End Function
 
-    <Fact(Skip:="010 BaseMainMDIViewController.Initialize throws NullReferenceException building MainMDIView (see the 031 report)")>
+    <Fact>
     Public Sub FileNew_OpensMainWindowWithItsSettingsTree()
         Using New DialogCloser()
             Dim startup As Startup = Nothing
@@ -162,17 +162,26 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact(Skip:="010 Report needs an installed Arial font; none is installed here (see the 031 report)")>
+    <Fact>
     Public Sub Settings_PrintPreviewOpens()
         Using New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
-            Dim report As New TreeReportBuilder(domain)
-            report.CreateSettingsReport()
-            Pump(500)
-            Dim preview As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name.Contains("Preview"))
-            Assert.NotNull(preview)
-            preview.Close()
+            ' The preview is modal: a timer closes it once it shows.
+            Dim shown As Boolean
+            Using closer As New Timer With {.Interval = 200}
+                AddHandler closer.Tick, Sub()
+                                            Dim preview = Application.OpenForms.OfType(Of SettingsPrintPreview)().FirstOrDefault()
+                                            If preview Is Nothing OrElse Not preview.Visible Then Return
+                                            closer.Stop()
+                                            shown = True
+                                            preview.Close()
+                                        End Sub
+                closer.Start()
+                Dim report As New TreeReportBuilder(domain)
+                report.CreateSettingsReport()
+            End Using
+            Assert.True(shown)
         End Using
     End Sub
 
