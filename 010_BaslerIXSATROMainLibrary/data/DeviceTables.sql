@@ -40,7 +40,8 @@ CREATE TABLE DisplayRangeAttributes ("Group" TEXT NOT NULL, Name TEXT NOT NULL, 
 CREATE TABLE ElementAttributes ("Group" TEXT NOT NULL, Name TEXT NOT NULL, DataType TEXT NOT NULL,
     ConfigurationMembership TEXT NOT NULL DEFAULT '', Minimum TEXT NOT NULL DEFAULT '', Maximum TEXT NOT NULL DEFAULT '',
     Increment TEXT NOT NULL DEFAULT '', ZeroDisable bit NOT NULL DEFAULT 0, CCField TEXT NOT NULL DEFAULT '0+',
-    DisplayRangeAttribute TEXT NOT NULL DEFAULT '', Unit TEXT NOT NULL DEFAULT '');
+    DisplayRangeAttribute TEXT NOT NULL DEFAULT '', Unit TEXT NOT NULL DEFAULT '',
+    DeviceScalingFactor INTEGER NOT NULL DEFAULT 1);
 -- Combo lists: ObjectDefinitions.ListMapping names a list; EnumValue is the stored value, Description the text.
 CREATE TABLE ListMapping (Name TEXT NOT NULL, SortOrder INTEGER NOT NULL, Abbreviation TEXT NOT NULL DEFAULT '',
     EnumValue TEXT NOT NULL, Description TEXT NOT NULL, DescriptionID INTEGER NOT NULL DEFAULT -1, CCField TEXT NOT NULL DEFAULT '0+');
@@ -52,7 +53,7 @@ CREATE TABLE DefaultSettings (SettingName TEXT NOT NULL PRIMARY KEY, Data TEXT N
 CREATE TABLE DefaultRTSettings (SettingName TEXT NOT NULL PRIMARY KEY, Data TEXT NOT NULL,
     CustomReadItem bit NOT NULL DEFAULT 0, CustomReadCCRange TEXT NOT NULL DEFAULT '');
 CREATE TABLE DefaultLogicData (GroupNumber INTEGER NOT NULL, PLCCode TEXT NOT NULL, PLCCodeCCValue INTEGER NOT NULL,
-    PLCCodeApplicationOption TEXT NOT NULL DEFAULT '', LogicPicFile BLOB);
+    PLCCodeApplicationOption TEXT NOT NULL DEFAULT '', LogicPicFile BLOB NOT NULL DEFAULT X'');
 -- Settings-file upgrades: Operation ADD | REMOVE | RENAME | COMMACHECK, OldVersion the file version it applies from.
 CREATE TABLE DataFileUpdate (SettingName TEXT NOT NULL, Data TEXT NOT NULL DEFAULT '', Operation TEXT NOT NULL, OldVersion INTEGER NOT NULL);
 -- 009 AutoGen: generated screens (a tree ViewName found here opens a generated view). ControlName

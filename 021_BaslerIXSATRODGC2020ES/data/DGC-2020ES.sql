@@ -229,7 +229,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
 -- Also the values Domain reads from the live collection (input functions, metering connections, CEM alarms).
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '3'),
-    ('StyleNumber.StyleNumber', 'DGC-2020ES-5A1001'), ('cemGroup.meterAlarms', '0'),
+    ('StyleNumber.StyleNumber', 'DGC-2020ES-5A1001'), ('cemGroup.meterAlarms', '0'), ('breakerGroup.genBreakerConfigured', '1'), ('breakerGroup.mainsBreakerConfigured', '0'),
     ('modbusMetering2Group.genConnectionForMeteringData', '8'), ('modbusMetering2Group.busConnectionForMeteringData', '1'),
     ('inputFunctionGroup.ats', '0'), ('inputFunctionGroup.singlePhase', '0'), ('inputFunctionGroup.singleAC', '0'),
     ('inputFunctionGroup.lowLine', '0'), ('inputFunctionGroup.battle', '0'), ('inputFunctionGroup.groundedDelta', '0'),

@@ -13,9 +13,12 @@ Public Class JobTests
                 Assert.Equal({"General Settings", "Generator Protection"},
                              tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
+                    ' The tree opens a screen on Enter or a click, as the user picks it.
                     tree.SelectedNode = leaf
-                    Pump(100)
-                    Assert.True(domain.SettingControllers.Controllers.Any(Function(c) c.View.TabText = leaf.Text), leaf.Text & ": " & String.Join(" | ", closer.Texts))
+                    GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                        Invoke(tree, {New KeyEventArgs(Keys.Enter)})
+                    Pump(300)
+                    Assert.True(domain.SettingControllers.Controllers.Any(Function(c) c.View.Text = leaf.Text), leaf.Text & ": " & String.Join(" | ", closer.Texts))
                 Next
             Finally
                 domain.MainView.Close()
