@@ -99,12 +99,13 @@ Public Class JobTests
 
     <Fact>
     Public Sub Security_PasswordsReadFromTheDevice_AndANewOneSaved()
-        Using sim = StartDevice("--value", AppCommonKeys.OEMPassword & "=" & Ascii("DEVOEM"), "--value", AppCommonKeys.EngineerPassword & "=" & Ascii("DEVENG")),
+        ' Writing security takes full manufacture access (8).
+        Using sim = StartDevice("--value", AppCommonKeys.OEMPassword & "=" & Ascii("DEVOEM"), "--value", AppCommonKeys.EngineerPassword & "=" & Ascii("DEVENG"), "--access", "8"),
               closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
             Assert.True(Connect(domain, sim))
-            ' Connected at engineer level: both passwords are read from the device into the list and the file.
+            ' Connected at full manufacture level: both passwords are read from the device into the list and the file.
             Dim controller = OpenScreen(domain, "Device Security Setup")
             Dim list As ListView = Find(Of ListView)(controller, "uiPasswordLevels")
             Assert.Equal({"Engineer=DEVENG", "OEM=DEVOEM"}, list.Items.Cast(Of ListViewItem)().
@@ -117,6 +118,10 @@ Public Class JobTests
             Find(Of Button)(controller, "uiSavePassword").PerformClick()
             Pump()
             Assert.Equal("NEWOEM1", domain.GetSettingValue("OEMPassword"))
+            ' Comm > Upload Security writes the passwords to the device.
+            domain.ProcessShellCommand(ShellCommands.Command.CommUploadSecurity)
+            Pump()
+            Assert.Equal("NEWOEM1", System.Text.Encoding.ASCII.GetString(sim.Device.GetValue(UInteger.Parse(AppCommonKeys.OEMPassword))).TrimEnd(ChrW(0)))
             DirectCast(controller.View, Form).Close()
             domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
         End Using
