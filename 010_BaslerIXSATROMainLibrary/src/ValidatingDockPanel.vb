@@ -59,4 +59,20 @@ Public Class ValidatingDockPanel
         MyBase.OnActiveDocumentChanged(e)
     End Sub
 
+    ''' <summary>
+    ''' The panel learns that another document got the focus from a Windows message hook, which Mono lacks: there a
+    ''' second document shown or its tab clicked never became ActiveDocument. So the panel re-reads it (its focus
+    ''' tracking resumed) whenever one of its documents is brought to the front.
+    ''' </summary>
+    Protected Overrides Sub OnContentAdded(ByVal e As DockContentEventArgs)
+        MyBase.OnContentAdded(e)
+        AddHandler e.Content.DockHandler.Form.VisibleChanged, AddressOf ContentShown
+    End Sub
+
+    Private Sub ContentShown(ByVal sender As Object, ByVal e As EventArgs)
+        If Not DirectCast(sender, Form).Visible Then Return
+        SuspendLayout(True)
+        ResumeLayout(True, True)
+    End Sub
+
 End Class

@@ -17,7 +17,9 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
     ('Text', 'Text', 'String', '', '', ''),
     ('DeviceID', 'DeviceID', 'String', '0', '32', ''),
     ('Password', 'Password', 'String', '', '', ''),
-    ('IPAddress', 'IPAddress', 'IPAddress', '', '', ''),
+    -- An address is held as IpAddressControl.DeviceData gives and takes it: the number whose bytes (high first)
+    -- are the address's parts, on the wire a UINT32.
+    ('IPAddress', 'IPAddress', 'UINT32', '', '', ''),
     ('OnOff', 'OnOff', 'Byte', '0', '1', '1'),
     ('Command', 'Command', 'Byte', '0', '255', '1'),
     ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1');
@@ -76,9 +78,9 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('StyleNum', ''),
     ('UnitNameData', 'RTD Module'),
     ('UseDHCP', '0'),
-    ('IPAddress', '192.168.0.251'),
-    ('SubnetMask', '255.255.255.0'),
-    ('Gateway', '192.168.0.1'),
+    ('IPAddress', '3232235771'),   -- 192.168.0.251
+    ('SubnetMask', '4294967040'),  -- 255.255.255.0
+    ('Gateway', '3232235521'),     -- 192.168.0.1
     ('OEMPassword', 'OEM'),
     ('EngineerPassword', 'ENG');
 

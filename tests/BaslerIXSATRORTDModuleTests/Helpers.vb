@@ -1,6 +1,9 @@
 Imports System.IO
 Imports Basler.IXSATRO.Communications
 
+' The jobs share one Windows Forms thread and the plug-in's static state: one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts the plug-in as the shell's File > New does (Startup.Initialize / ShowChildForm) on the device database the
 ''' build made (bin/Data/RTDModule.dat), and the device stand-in on 127.0.0.1 with that database. The plug-in's own
@@ -54,6 +57,16 @@ Friend Module Rtd
         Dim ok As Boolean = DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
         Pump()
         Return ok
+    End Function
+
+    ''' <summary>An address as the settings and IpAddressControl.DeviceData hold it (the number whose bytes, high first, are its parts).</summary>
+    Friend Function Ip(address As String) As String
+        Return BitConverter.ToUInt32(Net.IPAddress.Parse(address).GetAddressBytes().Reverse().ToArray(), 0).ToString()
+    End Function
+
+    ''' <summary>A UINT32 key's value on the device stand-in (it is sent high byte first).</summary>
+    Friend Function DeviceNumber(sim As DeviceSimulator.Simulator, key As UInteger) As String
+        Return BitConverter.ToUInt32(sim.Device.GetValue(key).Reverse().ToArray(), 0).ToString()
     End Function
 
     ''' <summary>The control of that name on a form or view (designer fields are Friend).</summary>

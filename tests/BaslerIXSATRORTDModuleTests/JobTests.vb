@@ -9,7 +9,7 @@ Imports Basler.IXSATRO.CustomControls
 ''' </summary>
 Public Class JobTests
 
-    <Fact(Skip:="IP Settings (generated EthernetView) does not open yet: 017 EthernetController.CheckDhcp finds no UseDHCP control (NullReferenceException)")>
+    <Fact>
     Public Sub FileNew_OpensMainWindowWithItsSettingsTree_AndEachScreen()
         Using New DialogCloser()
             Dim domain As Domain = OpenNew()
@@ -26,12 +26,12 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact(Skip:="IP Settings (generated EthernetView) does not open yet: 017 EthernetController.CheckDhcp finds no UseDHCP control (NullReferenceException)")>
+    <Fact>
     Public Sub Screens_EditSettingsUnderTheirRules()
         Using New DialogCloser()
             Dim domain As Domain = OpenNew()
             Try
-                ' Device Info: the device ID is limited to the length the database gives it; the versions are read-only.
+                ' Device Info: the device ID is limited to the length the database gives it.
                 Dim info As BaseView = OpenScreen(domain, "Device Info").View
                 Dim deviceId As TextBox = Find(Of TextBox)(info, "uiDeviceID")
                 Assert.Equal("RTD Module", deviceId.Text)
@@ -40,10 +40,12 @@ Public Class JobTests
                 Assert.True(Find(Of Control)(info, "uiAppVerListTestMode").Visible)
                 Assert.False(Find(Of Control)(info, "uiAppVerList").Visible)
 
-                ' IP Settings: DHCP turns the address fields off (EthernetController.CheckDhcp).
+                ' IP Settings: DHCP turns the address fields off (EthernetController.CheckDhcp); test mode keeps every
+                ' control enabled (BaseController.SetEnabled), so it is left here.
+                domain.ProgramData.InTestMode = False
                 Dim ip As BaseView = OpenScreen(domain, "IP Settings").View
                 Dim dhcp As CheckBox = DirectCast(ip.Controls.Find("UseDHCP", True).Single(), CheckBox)
-                Assert.Equal("192.168.0.251", domain.GetSettingValue("IPAddress"))
+                Assert.Equal("192.168.0.251", DirectCast(ip.Controls.Find("IP", True).Single(), IpAddressControl).IPAddressText)
                 dhcp.Checked = True
                 Pump()
                 Assert.False(ip.Controls.Find("IP", True).Single().Enabled)
@@ -54,8 +56,8 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact(Skip:="Print preview stops at the Arial font check on this machine")>
-    Public Sub Settings_SavedReopenedExportedAndPreviewed()
+    <Fact>
+    Public Sub Settings_SavedExportedAndReopened()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "rtd-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim file As String = Path.Combine(folder, "rtd.bstx")
@@ -70,14 +72,7 @@ Public Class JobTests
                 Dim csv As String = Path.Combine(folder, "rtd.csv")
                 Assert.True(domain.ExportToFileCommand(csv, True))
                 Assert.Contains("UnitNameData,Boiler RTDs", System.IO.File.ReadAllLines(csv))
-
-                domain.ProcessShellCommand(ShellCommands.Command.Print)
-                Pump(500)
-                Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(f) f.GetType().Name.Contains("Preview"))
             Finally
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name.Contains("Preview")).ToList()
-                    f.Close()
-                Next
                 domain.MainView.Close()
             End Try
 
@@ -88,6 +83,26 @@ Public Class JobTests
                 Assert.Equal("Boiler RTDs", domain2.GetSettingValue("UnitNameData"))
             Finally
                 domain2.MainView.Close()
+            End Try
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub Settings_PrintPreviewShows()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Dim shown As Boolean
+            ' The preview is modal: the closer closes it once it shows.
+            closer.Handle("SettingsPrintPreview", Sub(f)
+                                                       shown = True
+                                                       f.Close()
+                                                   End Sub)
+            Try
+                domain.ProcessShellCommand(ShellCommands.Command.Print)
+                Assert.True(shown)
+            Finally
+                domain.MainView.Close()
             End Try
         End Using
     End Sub
@@ -104,10 +119,10 @@ Public Class JobTests
                     Assert.Equal("1.00.00.00.1", domain.GetSettingValue("AppVersionInfo"))
                     Assert.Equal("R0000001", domain.GetSettingValue("SerialNum"))
 
-                    domain.SaveSetting("Gateway", "127.0.0.9")
+                    domain.SaveSetting("Gateway", Ip("127.0.0.9"))
                     domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
                     Pump(1500)
-                    Assert.Equal(New Byte() {127, 0, 0, 9}, sim.Device.GetValue(2147549201UI))
+                    Assert.Equal(Ip("127.0.0.9"), DeviceNumber(sim, 2147549201UI))
                     Assert.True(sim.Device.SaveCount > 0)
                 Finally
                     domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
@@ -137,9 +152,10 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact(Skip:="The passwords are read and listed; the changed one is not sent yet (SecurityViewGen1 save)")>
-    Public Sub Passwords_ReadFromTheDevice_AndOneChanged()
-        Using sim As DeviceSimulator.Simulator = StartDevice("--login", "ENG=7")
+    <Fact>
+    Public Sub Passwords_ReadFromTheDevice_ChangedOnTheirScreen_AndUploaded()
+        ' A factory-level (FullManufacture) session: Comm > Upload Security asks for it (BEProtocol.AccessAllSecuritySettings).
+        Using sim As DeviceSimulator.Simulator = StartDevice("--access", "8")
             Using closer As New DialogCloser()
                 Dim domain As Domain = OpenNew()
                 Try
@@ -153,9 +169,16 @@ Public Class JobTests
                     Pump()
                     Find(Of TextBox)(view, "uiPassword").Text = "OEM2"
                     Find(Of Button)(view, "uiSavePassword").PerformClick()
-                    Pump(1500)
+                    Pump()
                     Assert.DoesNotContain(closer.Texts, Function(t) t.Contains("could not be saved"))
+                    ' The module has no live mode (ProgramData.LIVE_MODE_OP): the screen keeps the new password in the
+                    ' settings, and Comm > Upload Security sends both.
+                    Assert.Equal("OEM2", domain.GetSettingValue("OEMPassword"))
+                    Assert.Equal("OEM", Text.Encoding.ASCII.GetString(sim.Device.GetValue(2147483656UI)))
+                    domain.ProcessShellCommand(ShellCommands.Command.CommUploadSecurity)
+                    Pump(1000)
                     Assert.Equal("OEM2", Text.Encoding.ASCII.GetString(sim.Device.GetValue(2147483656UI)))
+                    Assert.Equal("ENG", Text.Encoding.ASCII.GetString(sim.Device.GetValue(2147483655UI)))
                 Finally
                     domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                     domain.MainView.Close()
@@ -164,24 +187,31 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact(Skip:="Comm > Configure Ethernet does not show its EthernetView yet under the test")>
+    <Fact>
     Public Sub EthernetSettings_ReadFromTheDevice_AndSentWithSaveAndReboot()
         Using sim As DeviceSimulator.Simulator = StartDevice()
             Using closer As New DialogCloser()
                 Dim domain As Domain = OpenNew()
                 Dim shown As String = Nothing
                 closer.Handle("EthernetView", Sub(f)
-                                                  shown = Find(Of IpAddressControl)(f, "uiIpAddr").DeviceData
-                                                  Find(Of IpAddressControl)(f, "uiGateway").DeviceData = "127.0.0.7"
-                                                  Find(Of Button)(f, "uiSend").PerformClick()
-                                                  f.Close()
+                                                  shown = Find(Of IpAddressControl)(f, "uiIpAddr").IPAddressText
+                                                  Find(Of IpAddressControl)(f, "uiGateway").DeviceData = Ip("127.0.0.7")
+                                                  ' Sent once this tick is over, so the closer can answer the questions the send asks.
+                                                  f.BeginInvoke(New Action(Sub()
+                                                                               Find(Of Button)(f, "uiSend").PerformClick()
+                                                                               f.Close()
+                                                                           End Sub))
                                               End Sub)
                 Try
                     Assert.True(Connect(domain, sim))
                     domain.ProcessShellCommand(ShellCommands.Command.CommConfigureEthernet)
                     Pump()
                     Assert.Equal("192.168.0.251", shown)
-                    Assert.Equal(New Byte() {127, 0, 0, 7}, sim.Device.GetValue(2147549201UI))
+                    Assert.Equal(Ip("127.0.0.7"), DeviceNumber(sim, 2147549201UI))
+                    ' Saved, then the reboot key written (ProgramData.DeviceRebootRequired), after the user was told so.
+                    Assert.True(sim.Device.SaveCount > 0)
+                    Assert.Equal(New Byte() {1}, sim.Device.GetValue(UInteger.Parse(AppCommonKeys.Reboot)))
+                    Assert.Contains(closer.Texts, Function(t) t.Contains("reboot"))
                 Finally
                     domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                     domain.MainView.Close()
