@@ -35,6 +35,10 @@ Public Class BinaryUtils
         BitZeroRight = Bit0LocationOnRight
         ZeroIsMSB = Bit0LocationOnLeft
         RightToLeft = Bit0LocationOnRight
+        BigEndian = Bit0LocationOnLeft
+        LsbFirst = Bit0LocationOnRight
+        Descending = Bit0LocationOnRight
+        MsbFirst = Bit0LocationOnLeft
     End Enum
 #End Region
 
@@ -687,7 +691,7 @@ Public Class BinaryUtils
                     Dim int16Value As Int16 = BinaryUtils.ByteArrayToInt16(convertedByteArray)
                     asciiValue = int16Value.ToString
 
-                Case DeviceDataType.UINT32
+                Case DeviceDataType.UINT32, DeviceDataType.IPAddress
 
                     convertedByteArray = BinaryUtils.HexToByteArray(hexValue, 0)
 
@@ -786,7 +790,7 @@ Public Class BinaryUtils
 
                     ReturnString = ByteArrayToInt16(Databytes).ToString
 
-                Case DeviceDataType.UINT32
+                Case DeviceDataType.UINT32, DeviceDataType.IPAddress
                     ReturnString = ByteArrayToUInt32(Databytes).ToString
 
                 Case DeviceDataType.UINT16

@@ -25,7 +25,9 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
 -- gives the full version.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('AppVersionList', 0, '1', '1.00.03'),
-    ('AppVersionListTestMode', 0, '1', '1.00.03.00.01');
+    ('AppVersionListTestMode', 0, '1', '1.00.03.00.01'),
+    ('OnOff', 0, '0', 'Off'),
+    ('OnOff', 1, '1', 'On');
 
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, DescriptionID,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -41,7 +43,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('DeviceInfoView_:uiAppVerList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 6, 1, 1, 'AppVersionList', 1),
     ('DeviceInfoView_:uiAppVerListTestMode', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 6, 1, 1, 'AppVersionListTestMode', 0),
     -- IP settings (generated view EthernetView, 017 EthernetController; also Comm > Configure Ethernet)
-    ('EthernetView___:UseDHCP', 2, 'UseDHCP', '2147549203', 'OnOff', 'Use DHCP', 13, 1, 6, '', 1),
+    ('EthernetView___:UseDHCP', 2, 'UseDHCP', '2147549203', 'OnOff', 'Use DHCP', 13, 1, 6, 'OnOff', 1),
     ('EthernetView___:IP', 2, 'IPAddress', '2147549200', 'IPAddress', 'IP Address', 11, 1, 6, '', 1),
     ('EthernetView___:Subnet', 2, 'SubnetMask', '2147549202', 'IPAddress', 'Subnet Mask', 12, 1, 6, '', 1),
     ('EthernetView___:Gateway', 2, 'Gateway', '2147549201', 'IPAddress', 'Default Gateway', 10, 1, 6, '', 1),
@@ -68,9 +70,10 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('SerialNum', 'L0000001'),
     ('StyleNum', ''),
     ('UseDHCP', '0'),
-    ('IPAddress', '192.168.0.250'),
-    ('SubnetMask', '255.255.255.0'),
-    ('Gateway', '192.168.0.1'),
+    -- An address is kept as IpAddressControl.DeviceData holds it: the number whose bytes, high first, are its parts.
+    ('IPAddress', '3232235770'),   -- 192.168.0.250
+    ('SubnetMask', '4294967040'),  -- 255.255.255.0
+    ('Gateway', '3232235521'),     -- 192.168.0.1
     ('OEMPassword', 'OEM'),
     ('EngineerPassword', 'ENG');
 

@@ -127,12 +127,15 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact(Skip:="010 BaseSettingsController leaves AutoGenView Nothing for 017 BlankView (not a 009 IView), so 017 EthernetController.CheckDhcp throws (see the 031 report)")>
+    <Fact>
     Public Sub IpSettings_EditedOnTheirScreen_AndDhcpDisablesTheAddresses()
         Using New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
+            ' Test mode keeps every control enabled.
+            domain.ProgramData.InTestMode = False
             Dim controller = OpenScreen(domain, "IP Settings")
+            controller.ViewActivated()
             Dim dhcp As CheckBox = Find(Of CheckBox)(controller, "UseDHCP")
             Assert.True(Find(Of Control)(controller, "IP").Enabled)
             dhcp.Checked = True
@@ -151,19 +154,19 @@ Public Class JobTests
         Using New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
-            domain.SaveSetting("Gateway", "10.1.2.3")
+            domain.SaveSetting("Gateway", "167838211") ' 10.1.2.3
             domain.Dac.SettingsFileData.SettingsFileInfo.SetupSaveFile(file, False)
             Assert.True(ShellCommands.SaveSettingsFile(domain.Dac.SettingsFileData, domain.ProgramData.DataFileVersion))
 
             Dim csv As String = Path.Combine(folder, "lsm.csv")
             Assert.True(domain.ExportToFileCommand(csv, True))
-            Assert.Contains("Gateway,10.1.2.3", System.IO.File.ReadAllLines(csv))
+            Assert.Contains("Gateway,167838211", System.IO.File.ReadAllLines(csv))
 
             Dim reopened As New DataFile()
             Assert.True(reopened.OpenDataFile(file, DataFileInfo.DataFileDataType.Settings, "Load Share Module"), reopened.ErrorMessage)
             Dim again As Domain = NewDomain()
             again.BaseStartup(reopened)
-            Assert.Equal("10.1.2.3", again.GetSettingValue("Gateway"))
+            Assert.Equal("167838211", again.GetSettingValue("Gateway"))
         End Using
     End Sub
 
@@ -198,8 +201,9 @@ Public Class JobTests
             ' Connecting reads the device info and downloads all settings.
             Assert.True(Connect(domain, sim))
             Assert.Equal("L0000042", domain.GetSettingValue("SerialNum"))
+            Assert.Equal("3232235770", domain.GetSettingValue("IPAddress")) ' 192.168.0.250
 
-            domain.SaveSetting("IPAddress", "127.0.0.2")
+            domain.SaveSetting("IPAddress", "2130706434") ' 127.0.0.2
             domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
             Pump()
             Assert.Equal(New Byte() {127, 0, 0, 2}, sim.Device.GetValue(UInteger.Parse(AppCommonKeys.IpAddress)))
