@@ -26,6 +26,20 @@ CREATE TABLE TargetSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NO
     DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
     CCField TEXT NOT NULL DEFAULT '0+');
 
+-- 007 ModbusCollection and Dnp: the Modbus and DNP point lists (010 ModbusMappingRules, DnpRules read them at
+-- start). The default style has neither protocol (Domain.ModEnableByStyleNumber / DnpEnableByStyleNumber), so
+-- they are empty here.
+CREATE TABLE ModbusMappingItems (ID INTEGER NOT NULL, RegID INTEGER NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
+    DescriptionID INTEGER NOT NULL DEFAULT -1, RegSize INTEGER NOT NULL, SizeInBytes INTEGER NOT NULL, Type TEXT NOT NULL,
+    Category TEXT NOT NULL DEFAULT '', CategoryDesc TEXT NOT NULL DEFAULT '', CategoryDescID INTEGER NOT NULL DEFAULT -1,
+    CCField TEXT NOT NULL DEFAULT '0+', SubItems TEXT NOT NULL DEFAULT '');
+CREATE TABLE DnpBinaryInList (Number INTEGER NOT NULL, "Group" TEXT NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
+    DescriptionID INTEGER NOT NULL DEFAULT -1, BPI INTEGER NOT NULL, CCField TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE DnpAnalogInList (Number INTEGER NOT NULL, "Group" TEXT NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
+    DescriptionID INTEGER NOT NULL DEFAULT -1, Scale REAL NOT NULL DEFAULT 1, Units TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE DnpAnalogOutList (Number INTEGER NOT NULL, "Group" TEXT NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
+    DescriptionID INTEGER NOT NULL DEFAULT -1, Scale REAL NOT NULL DEFAULT 1, Units TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+');
+
 -- ===================================================================================================
 -- Rows: the PCS-250
 -- ===================================================================================================
@@ -33,38 +47,39 @@ CREATE TABLE TargetSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NO
 INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32', 4), ('Single', 6), ('String', 8),
     ('FileStream', 9), ('IPAddress', 11);
 
-INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Volts', 'V', 'V'), ('Amps', 'A', 'A'), ('Hertz', 'Hz', 'Hz'),
-    ('Degrees', 'deg', 'deg'), ('Milliseconds', 'ms', 's'), ('Ohms', 'Ohms', 'Ohms'), ('Miles', 'mi', 'mi');
+-- Units by the name ElementAttributes.Unit gives them (every numeric setting has one; NoUnit for plain numbers).
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('V', 'V', 'V'), ('A', 'A', 'A'), ('Hz', 'Hz', 'Hz'),
+    ('deg', 'deg', 'deg'), ('ms', 'ms', 's'), ('Ohms', 'Ohms', 'Ohms'), ('mi', 'mi', 'mi'), ('NoUnit', '', '');
 INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('A', 'A'), ('Hz', 'Hz'), ('deg', 'deg'), ('ms', 'ms'),
     ('Ohms', 'Ohms'), ('mi', 'mi');
 
 -- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute).
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('Text', 'Text', 'String', '', '', '', ''),
-    ('Password', 'Password', 'String', '', '', '', ''),
-    ('IPAddress', 'IPAddress', 'IPAddress', '', '', '', ''),
-    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', ''),
-    ('List', 'List', 'Byte', '0', '255', '1', ''),
-    ('Command', 'Command', 'Byte', '0', '255', '1', ''),
-    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
-    ('Days', 'Days', 'UINT16', '0', '999', '1', ''),
-    ('File', 'File', 'FileStream', '', '', '', ''),
-    ('Ratio', 'Ratio', 'Single', '1', '10000', '0.01', ''),
-    ('Voltage', 'Voltage', 'Single', '1', '600', '0.1', 'V'),
-    ('Current', 'Current', 'Single', '0.5', '10', '0.01', 'A'),
-    ('Angle', 'Angle', 'Single', '0', '90', '0.1', 'deg'),
-    ('Impedance', 'Impedance', 'Single', '0.05', '200', '0.01', 'Ohms'),
-    ('Length', 'Length', 'Single', '0.01', '600', '0.01', 'mi'),
-    ('Pickup', 'Pickup', 'Single', '0', '150', '0.01', 'A'),
-    ('Time', 'Time', 'UINT32', '0', '600000', '1', 'ms'),
-    ('PF', 'PF', 'Single', '-1', '1', '0.01', ''),
-    ('PFLimit', 'PFLimit', 'Single', '-1', '1', '0.01', '');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Text', 'Text', 'String', '', '', '', '', ''),
+    ('Password', 'Password', 'String', '', '', '', '', ''),
+    ('IPAddress', 'IPAddress', 'IPAddress', '', '', '', '', ''),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', '', ''),
+    ('List', 'List', 'Byte', '0', '255', '1', '', ''),
+    ('Command', 'Command', 'Byte', '0', '255', '1', '', ''),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', '', ''),
+    ('Days', 'Days', 'UINT16', '0', '999', '1', 'NoUnit', 'NoUnit'),
+    ('File', 'File', 'FileStream', '', '', '', '', ''),
+    ('Ratio', 'Ratio', 'Single', '1', '10000', '0.01', 'NoUnit', 'NoUnit'),
+    ('Voltage', 'Voltage', 'Single', '1', '600', '0.1', 'V', 'V'),
+    ('Current', 'Current', 'Single', '0.5', '10', '0.01', 'A', 'A'),
+    ('Angle', 'Angle', 'Single', '0', '90', '0.1', 'deg', 'deg'),
+    ('Impedance', 'Impedance', 'Single', '0.05', '200', '0.01', 'Ohms', 'Ohms'),
+    ('Length', 'Length', 'Single', '0.01', '600', '0.01', 'mi', 'mi'),
+    ('Pickup', 'Pickup', 'Single', '0', '150', '0.01', 'A', 'A'),
+    ('Time', 'Time', 'UINT32', '0', '600000', '1', 'ms', 'ms'),
+    ('PF', 'PF', 'Single', '-1', '1', '0.01', 'NoUnit', 'NoUnit'),
+    ('PFLimit', 'PFLimit', 'Single', '-1', '1', '0.01', 'NoUnit', 'NoUnit');
 
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('AppVersionList', 0, '', '1', '1.00.01'),
     ('AppVersionListTestMode', 0, '', '1', '1.00.01.00.01'),
     ('OnOffList', 0, '', '0', 'Disabled'), ('OnOffList', 1, '', '1', 'Enabled'),
-    ('NomFrequencyList', 0, '', '0', '60 Hz'), ('NomFrequencyList', 1, '', '1', '50 Hz'),
+    ('NomFrequencyList', 0, '', '60', '60 Hz'), ('NomFrequencyList', 1, '', '50', '50 Hz'),
     ('PhaseRotationList', 0, '', '0', 'ABC'), ('PhaseRotationList', 1, '', '1', 'ACB'),
     ('PhaseVTConnectionList', 0, '', '0', '3W Delta'), ('PhaseVTConnectionList', 1, '', '1', '4W Wye'),
     ('PhaseVTConnectionList', 2, '', '2', 'AB'), ('PhaseVTConnectionList', 3, '', '3', 'BC'),
@@ -108,7 +123,15 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('DeviceInfoView_:DeviceInfoSerialNum', 2, 'SerialNum', '2147549225', 'Text', 'Serial Number', 1, 0, '', 1),
     ('DeviceInfoView_:CtrlAppVersion', 2, 'CtrlAppVersionInfo', '600704005', 'Text', 'Control Application Version', 1, 0, '', 1),
     ('DeviceInfoView_:HmiAppVersion', 2, 'HMIAppVersionInfo', '600704010', 'Text', 'HMI Application Version', 1, 0, '', 1),
+    -- Control and HMI board part numbers and build dates (AppRules.DownloadCtrlDeviceInfo / DownloadHmiDeviceInfo)
+    ('CtrlAppPartNum', 2, 'CtrlAppPartNum', '600704003', 'Text', 'Control Application Part Number', 1, 0, '', 0),
+    ('CtrlAppBuildInfo', 2, 'CtrlAppBuildInfo', '600704004', 'Text', 'Control Application Build Date', 1, 0, '', 0),
+    ('HMIAppPartNum', 2, 'HMIAppPartNum', '600704008', 'Text', 'HMI Application Part Number', 1, 0, '', 0),
+    ('HMIAppBuildInfo', 2, 'HMIAppBuildInfo', '600704009', 'Text', 'HMI Application Build Date', 1, 0, '', 0),
     ('StyleNum', 2, 'StyleNum', '2147549226', 'Text', 'Style Number', 1, 0, '', 0),
+    -- Language module (010 BaseRules.RequestExtraDeviceInfo reads both on every download)
+    ('LanguageModuleVersion', 2, 'LanguageModuleVersion', '2147549227', 'Text', 'Language Version', 1, 0, '', 0),
+    ('LanguageModulePartNum', 2, 'LanguageModulePartNum', '2147549228', 'Text', 'Language Part Number', 1, 0, '', 0),
     ('DeviceInfoView_:DeviceInfoAppVersionList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 1, 1, 'AppVersionList', 1),
     -- Style number: the whole number (device) and its parts (file, with the StyleChart lists)
     ('StyleNumber.StyleNumber', 2, 'StyleNumber.StyleNumber', '600000100', 'Text', 'Style Number', 1, 7, '', 1),
@@ -126,7 +149,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('UserProgrammableLabels.StationNameLabel', 2, 'UserProgrammableLabels.StationNameLabel', '600000002', 'Text', 'Station ID', 1, 6, '', 1),
     ('UserProgrammableLabels.UserID', 2, 'UserProgrammableLabels.UserID', '600000003', 'Text', 'User ID', 1, 6, '', 1),
     -- IP settings (Domain IEthernetApp keys; generated EthernetView, 017 EthernetController)
-    ('EthernetView___:UseDHCP', 2, 'UseDHCP', '600110003', 'OnOff', 'Use DHCP', 1, 6, '', 1),
+    ('EthernetView___:UseDHCP', 2, 'UseDHCP', '600110003', 'OnOff', 'Use DHCP', 1, 6, 'OnOffList', 1),
     ('EthernetView___:IP', 2, 'IPAddress', '600110000', 'IPAddress', 'IP Address', 1, 6, '', 1),
     ('EthernetView___:Subnet', 2, 'SubnetMask', '600110002', 'IPAddress', 'Subnet Mask', 1, 6, '', 1),
     ('EthernetView___:Gateway', 2, 'Gateway', '600110001', 'IPAddress', 'Default Gateway', 1, 6, '', 1),
@@ -215,13 +238,15 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('AppVersionList', '1'), ('AppVersionInfo', '1.00.01.00.1'), ('AppBuildInfo', '2026-01-15'),
     ('BootVersionInfo', '1.00.00.00.1'), ('AppPartNum', '9499900250'), ('ModelNum', 'PCS-250'), ('SerialNum', 'P0000001'),
     ('CtrlAppVersionInfo', '1.00.01.00.1'), ('HMIAppVersionInfo', '1.00.01.00.1'),
+    ('CtrlAppPartNum', '9499900251'), ('CtrlAppBuildInfo', '2026-01-15'), ('HMIAppPartNum', '9499900252'), ('HMIAppBuildInfo', '2026-01-15'),
     ('StyleNum', 'PCS-250-U1511AN1E00'), ('StyleNumber.StyleNumber', 'PCS-250-U1511AN1E00'),
+    ('LanguageModuleVersion', 'N/A'), ('LanguageModulePartNum', 'N/A'),
     ('StyleNumber.Listing', '0'), ('StyleNumber.Transformer', '0'), ('StyleNumber.Input', '1'), ('StyleNumber.Ground', '0'),
     ('StyleNumber.NumDcInputs', '0'), ('StyleNumber.Output', '0'), ('StyleNumber.HMI', '0'), ('StyleNumber.Communication', '1'),
     ('StyleNumber.Language', '0'),
     ('DeviceName', 'PCS-250'), ('UserProgrammableLabels.StationNameLabel', 'STATION'), ('UserProgrammableLabels.UserID', 'USER'),
     ('UseDHCP', '0'), ('IPAddress', '192.168.0.250'), ('SubnetMask', '255.255.255.0'), ('Gateway', '192.168.0.1'),
-    ('System_Configure.NOM_FREQ_SEL', '0'), ('System_Configure.NOM_FREQ', '60'), ('ThreePhaseBus1.Vrated', '120'),
+    ('System_Configure.NOM_FREQ_SEL', '60'), ('System_Configure.NOM_FREQ', '60'), ('ThreePhaseBus1.Vrated', '120'),
     ('ThreePhaseBus1.Irated', '5'), ('ThreePhaseBus2.Vrated', '120'), ('System_Configure.PhaseRotation', '0'),
     ('LineParameters.Z1Mag', '8'), ('LineParameters.Z1Angle', '80'), ('LineParameters.Z0Mag', '24'), ('LineParameters.Z0Angle', '80'),
     ('LineParameters.Length', '100'), ('LineParameters.MTZ1Angle', '80'), ('LineParameters.MTZ2Angle', '80'), ('LineParameters.MTZ0Angle', '80'),
@@ -248,7 +273,7 @@ INSERT INTO DefaultSettings (SettingName, Data)
     UNION ALL SELECT 'Access_Control.UnsecuredAccess' || (i + 1), '1' FROM n WHERE i < 15
     UNION ALL SELECT 'Access_Control.SecuredAccess' || (i + 1), '7' FROM n WHERE i < 15;
 
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue) VALUES (0, '', 1);
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 1, X'');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -846,13 +871,20 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterBreakerSta:OperationCount', 2, 'MeterBreakerStatusView.OperationCount', '700700002', 'Text', 'Operations', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterBreakerStatusView.BreakerState', '0'), ('MeterBreakerStatusView.OperationCount', '0');
 
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('TimeDial', 'TimeDial', 'Single', '0', '9.9', '0.1', ''),
-    ('VoltsPerHertz', 'VoltsPerHertz', 'Single', '0', '6', '0.01', 'V/Hz'),
-    ('Frequency', 'Frequency', 'Single', '45', '65', '0.01', 'Hz'),
-    ('GridVoltage', 'GridVoltage', 'Single', '0', '150', '0.1', '%');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('TimeDial', 'TimeDial', 'Single', '0', '9.9', '0.1', 'NoUnit', 'NoUnit'),
+    ('VoltsPerHertz', 'VoltsPerHertz', 'Single', '0', '6', '0.01', 'V/Hz', 'V/Hz'),
+    ('Frequency', 'Frequency', 'Single', '45', '65', '0.01', 'Hz', 'Hz'),
+    ('GridVoltage', 'GridVoltage', 'Single', '0', '150', '0.1', '%', '%');
 INSERT INTO Strings (Name, English) VALUES ('%', '%'), ('V/Hz', 'V/Hz');
-INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Percent', '%', '%');
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('%', '%', '%'), ('V/Hz', 'V/Hz', 'V/Hz');
+
+-- Display of the numeric settings: up to 7 significant digits (FormatUtils "R7"), one display range a unit
+-- (Group = the unit's name).
+INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('R7', 'Up to 7 significant digits', 'R7');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit)
+    SELECT Name, Name, '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', Name FROM Units;
 
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('DirectionList', 0, '0', 'Forward'), ('DirectionList', 1, '1', 'Reverse'),
@@ -877,13 +909,151 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ThresholdDisplayMode', 
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('DeviceName', 'PCS-250'), ('UserProgrammableLabels.StationNameLabel', 'STATION'),
     ('UserProgrammableLabels.UserID', 'USER'), ('StyleNumber.StyleNumber', 'PCS-250-U1511AN1E00');
 
+-- The timing curve of the 27/59 screens (017 _27Controller, _27XController: TimingMode, TMS, ZedGraph; the side
+-- descriptions also name InhibitLevel), and the 27R threshold 006 _51Controller shows in primary volts.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('TMS', 'TMS', 'Single', '0', '9.9', '0.01', 'NoUnit', 'NoUnit');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('TimingModeList', 0, '0', 'Definite'), ('TimingModeList', 1, '1', 'Inverse');
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT v.ViewName, substr(v.ViewName, 2) || '.' || c.Name, c.Type, c.Tab, c.Text, -1, 'M', '' FROM
+    (SELECT '_27View' AS ViewName UNION ALL SELECT '_27XView' UNION ALL SELECT '_59View' UNION ALL SELECT '_59XView') v,
+    (SELECT 'TimingMode' AS Name, 'ComboBox' AS Type, 5 AS Tab, 'Timing Mode' AS Text
+     UNION ALL SELECT 'TMS', 'NumericTextBox', 6, 'Time Multiplier') c;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_59View', '59View.InhibitLevel', 'NumericTextBox', 4, 'Inhibit Level', -1, 'M', ''),
+    ('_59XView', '59XView.InhibitLevel', 'NumericTextBox', 4, 'Inhibit Level', -1, 'M', ''),
+    ('_27View', 'ZedGraph', 'ZedGraph', 7, '', -1, 'M', 'Width=420, Height=320'),
+    ('_27XView', 'ZedGraph', 'ZedGraph', 7, '', -1, 'M', 'Width=420, Height=320'),
+    ('_59View', 'ZedGraph', 'ZedGraph', 7, '', -1, 'M', 'Width=420, Height=320'),
+    ('_59XView', 'ZedGraph', 'ZedGraph', 7, '', -1, 'M', 'Width=420, Height=320'),
+    ('_51View', '_27RGroup_27RThreshold', 'NumericTextBox', 6, '27R Threshold', -1, 'M', '');
+-- Their settings, keyed beside each element's Mode key (xx00 -> xx04 inhibit, xx06 timing mode, xx07 TMS, xx08 27R).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT replace(ObjectID, ':Mode', ':' || c.Name), 3, replace(SettingName, '.Mode#', '.' || c.Name || '#'),
+           rtrim(replace(SettingKey || ',', '00,', c.KeyEnd || ','), ','), c.Attr, c.Text, 1, 6, c.List, 1
+    FROM ObjectDefinitions o,
+    (SELECT 'TimingMode' AS Name, '06' AS KeyEnd, 'List' AS Attr, 'Timing Mode' AS Text, 'TimingModeList' AS List, '*' AS Views
+     UNION ALL SELECT 'TMS', '07', 'TMS', 'Time Multiplier', '', '*'
+     UNION ALL SELECT 'InhibitLevel', '04', 'Voltage', 'Inhibit Level', '', '_59View_*'
+     UNION ALL SELECT 'InhibitLevel', '04', 'Voltage', 'Inhibit Level', '', '_59XView_*'
+     UNION ALL SELECT '_27RGroup_27RThreshold', '08', 'Voltage', '27R Threshold', '', '_51View_*') c
+    WHERE (o.ObjectID GLOB '_[25][79]View_*:Mode' OR o.ObjectID GLOB '_[25][79]XView_*:Mode') AND c.Views = '*'
+       OR o.ObjectID GLOB '_51View_*:Mode' AND c.Views = '_51View_*' OR o.ObjectID GLOB '_59View_*:Mode' AND c.Views = '_59View_*'
+       OR o.ObjectID GLOB '_59XView_*:Mode' AND c.Views = '_59XView_*';
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT replace(d.SettingName, '.Mode', '.' || c.Name), c.Data FROM DefaultSettings d,
+    (SELECT 'TimingMode' AS Name, '0' AS Data, '*' AS Names UNION ALL SELECT 'TMS', '1', '*'
+     UNION ALL SELECT 'InhibitLevel', '0', '_59P*' UNION ALL SELECT 'InhibitLevel', '0', '_59XX*' UNION ALL SELECT '_27RGroup_27RThreshold', '0', '_51*') c
+    WHERE (d.SettingName GLOB '_27P[0-9].Mode[0-9]' OR d.SettingName GLOB '_27XX[0-9].Mode[0-9]' OR d.SettingName GLOB '_59P[0-9].Mode[0-9]'
+           OR d.SettingName GLOB '_59XX[0-9].Mode[0-9]') AND c.Names = '*'
+       OR d.SettingName GLOB '_59P[0-9].Mode[0-9]' AND c.Names = '_59P*'
+       OR d.SettingName GLOB '_59XX[0-9].Mode[0-9]' AND c.Names = '_59XX*'
+       OR d.SettingName GLOB '_51[0-9].Mode[0-9]' AND c.Names = '_51*';
+
+-- 007 BinaryPointCollection: the binary points the plug-in names (AppCommonBinaryPoints), numbered in name order.
+CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NULL, Description TEXT NOT NULL,
+    DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
+    IMApplicationField TEXT NOT NULL DEFAULT '');
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
+    (1, 'LOCAL_CONTACTS_CONTACTOUTPUT1REMOTECONTROL', 'Local Contacts Contactoutput1Remotecontrol', 'LOCAL'),
+    (2, 'LOCAL_CONTACTS_CONTACTOUTPUT2REMOTECONTROL', 'Local Contacts Contactoutput2Remotecontrol', 'LOCAL'),
+    (3, 'LOCAL_CONTACTS_CONTACTOUTPUT3REMOTECONTROL', 'Local Contacts Contactoutput3Remotecontrol', 'LOCAL'),
+    (4, 'LOCAL_CONTACTS_CONTACTOUTPUT4REMOTECONTROL', 'Local Contacts Contactoutput4Remotecontrol', 'LOCAL'),
+    (5, 'LOCAL_CONTACTS_CONTACTOUTPUT5REMOTECONTROL', 'Local Contacts Contactoutput5Remotecontrol', 'LOCAL'),
+    (6, 'LOCAL_CONTACTS_CONTACTOUTPUTAREMOTECONTROL', 'Local Contacts Contactoutputaremotecontrol', 'LOCAL'),
+    (7, 'LOCAL_CONTACTS_IN1', 'Local Contacts In1', 'LOCAL'),
+    (8, 'LOCAL_CONTACTS_IN2', 'Local Contacts In2', 'LOCAL'),
+    (9, 'LOCAL_CONTACTS_IN3', 'Local Contacts In3', 'LOCAL'),
+    (10, 'LOCAL_CONTACTS_IN4', 'Local Contacts In4', 'LOCAL'),
+    (11, 'LOCAL_CONTACTS_OUT1', 'Local Contacts Out1', 'LOCAL'),
+    (12, 'LOCAL_CONTACTS_OUT2', 'Local Contacts Out2', 'LOCAL'),
+    (13, 'LOCAL_CONTACTS_OUT3', 'Local Contacts Out3', 'LOCAL'),
+    (14, 'LOCAL_CONTACTS_OUT4', 'Local Contacts Out4', 'LOCAL'),
+    (15, 'LOCAL_CONTACTS_OUT5', 'Local Contacts Out5', 'LOCAL'),
+    (16, 'LOCAL_CONTACTS_OUTA', 'Local Contacts Outa', 'LOCAL'),
+    (17, 'LOCAL_CONTACTS_OVERRIDECONTROLCONTACTOUTPUT1', 'Local Contacts Overridecontrolcontactoutput1', 'LOCAL'),
+    (18, 'LOCAL_CONTACTS_OVERRIDECONTROLCONTACTOUTPUT2', 'Local Contacts Overridecontrolcontactoutput2', 'LOCAL'),
+    (19, 'LOCAL_CONTACTS_OVERRIDECONTROLCONTACTOUTPUT3', 'Local Contacts Overridecontrolcontactoutput3', 'LOCAL'),
+    (20, 'LOCAL_CONTACTS_OVERRIDECONTROLCONTACTOUTPUT4', 'Local Contacts Overridecontrolcontactoutput4', 'LOCAL'),
+    (21, 'LOCAL_CONTACTS_OVERRIDECONTROLCONTACTOUTPUT5', 'Local Contacts Overridecontrolcontactoutput5', 'LOCAL'),
+    (22, 'LOCAL_CONTACTS_OVERRIDECONTROLCONTACTOUTPUTA', 'Local Contacts Overridecontrolcontactoutputa', 'LOCAL'),
+    (23, '_101_1_101CSC', '101 1 101Csc', '101'),
+    (24, '_101_1_101TSC', '101 1 101Tsc', '101'),
+    (25, '_101_1_TAGB_STATUS', '101 1 Tagb Status', '101'),
+    (26, '_101_1_TAGI_STATUS', '101 1 Tagi Status', '101'),
+    (27, '_43_1_TAGB_STATUS', '43 1 Tagb Status', '43'),
+    (28, '_43_1_TAGI_STATUS', '43 1 Tagi Status', '43'),
+    (29, '_43_2_TAGB_STATUS', '43 2 Tagb Status', '43'),
+    (30, '_43_2_TAGI_STATUS', '43 2 Tagi Status', '43'),
+    (31, '_43_3_TAGB_STATUS', '43 3 Tagb Status', '43'),
+    (32, '_43_3_TAGI_STATUS', '43 3 Tagi Status', '43'),
+    (33, '_43_4_TAGB_STATUS', '43 4 Tagb Status', '43'),
+    (34, '_43_4_TAGI_STATUS', '43 4 Tagi Status', '43'),
+    (35, '_43_5_TAGB_STATUS', '43 5 Tagb Status', '43'),
+    (36, '_43_5_TAGI_STATUS', '43 5 Tagi Status', '43');
+
+-- What a download reads besides the settings (AppRules.PreAccessSettingsRules): the alarm and target grids
+-- (Domain.InitializeAlarmRules / InitializeTargetRules: one row a binary point, its states queued through the
+-- grid keys), the 51 table curves (AppRules: _51CurveRules keys 810000-810005) and the program's custom data
+-- file (010 CustomDataRules, file key 10: deflated "DEFAULT" = never written); the logic files a device holds before
+-- any logic is sent (no PLC code; picture "DEFAULT" = the DefaultLogicData one).
+INSERT INTO AlarmSettings (NodeAddress, Name, BinaryPoint) SELECT '1', Name, BPI FROM AllBinaryPoints WHERE Name = 'LOCAL_CONTACTS_IN1';
+INSERT INTO TargetSettings (NodeAddress, Name, BinaryPoint) SELECT '1', Name, BPI FROM AllBinaryPoints WHERE Name = 'LOCAL_CONTACTS_IN1';
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('BPI', 'BPI', 'UINT16', '0', '65535', '1', 'NoUnit', 'NoUnit'),
+    ('CurvePoint', 'CurvePoint', 'Single', '0', '1000', '0.001', 'NoUnit', 'NoUnit');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MinorAlarm.Bpi', 0, 'MinorAlarm.Bpi', '600300000', 'BPI', 'Minor Alarm BPI', 1, 6, '', 0),
+    ('MinorAlarm.State', 0, 'MinorAlarm.State', '600300002', 'List', 'Minor Alarm State', 1, 6, '', 0),
+    ('MinorAlarm.QueueBpi', 0, 'MinorAlarm.QueueBpi', '600300005', 'BPI', 'Minor Alarm Queue BPI', 1, 6, '', 0),
+    ('MinorAlarm.QueueState', 0, 'MinorAlarm.QueueState', '600300006', 'List', 'Minor Alarm Queue State', 1, 6, '', 0),
+    ('MajorAlarm.Bpi', 0, 'MajorAlarm.Bpi', '600290000', 'BPI', 'Major Alarm BPI', 1, 6, '', 0),
+    ('MajorAlarm.State', 0, 'MajorAlarm.State', '600290002', 'List', 'Major Alarm State', 1, 6, '', 0),
+    ('MajorAlarm.QueueBpi', 0, 'MajorAlarm.QueueBpi', '600290005', 'BPI', 'Major Alarm Queue BPI', 1, 6, '', 0),
+    ('MajorAlarm.QueueState', 0, 'MajorAlarm.QueueState', '600290006', 'List', 'Major Alarm Queue State', 1, 6, '', 0),
+    ('Target.Bpi', 0, 'Target.Bpi', '600310000', 'BPI', 'Target BPI', 1, 6, '', 0),
+    ('Target.State', 0, 'Target.State', '600310002', 'List', 'Target State', 1, 6, '', 0),
+    ('Target.QueueBpi', 0, 'Target.QueueBpi', '600310005', 'BPI', 'Target Queue BPI', 1, 6, '', 0),
+    ('Target.QueueState', 0, 'Target.QueueState', '600310006', 'List', 'Target Queue State', 1, 6, '', 0),
+    ('DynamicAlarms.LOCAL_CONTACTS_IN1', 1, 'DynamicAlarms.LOCAL_CONTACTS_IN1', '', 'Text', 'Alarm LOCAL_CONTACTS_IN1', 1, 6, '', 0),
+    ('DynamicTargets.LOCAL_CONTACTS_IN1', 1, 'DynamicTargets.LOCAL_CONTACTS_IN1', '', 'Text', 'Target LOCAL_CONTACTS_IN1', 1, 6, '', 0),
+    ('TableCurve.InputCurve', 0, 'TableCurve.InputCurve', '810004', 'List', 'Table Curve In', 1, 6, '', 0),
+    ('TableCurve.OutputCurve', 0, 'TableCurve.OutputCurve', '810005', 'List', 'Table Curve Out', 1, 6, '', 0),
+    ('TableCurve.TripMop', 0, 'TableCurve.TripMop', '810000', 'CurvePoint', 'Trip Multiple of Pickup', 1, 6, '', 0),
+    ('TableCurve.TripTime', 0, 'TableCurve.TripTime', '810001', 'CurvePoint', 'Trip Time', 1, 6, '', 0),
+    ('TableCurve.ResetMop', 0, 'TableCurve.ResetMop', '810002', 'CurvePoint', 'Reset Multiple of Pickup', 1, 6, '', 0),
+    ('TableCurve.ResetTime', 0, 'TableCurve.ResetTime', '810003', 'CurvePoint', 'Reset Time', 1, 6, '', 0),
+    ('CustomData', 0, 'CustomData', '10', 'File', 'Custom Data', 1, 6, '', 0),
+    -- DNP response port (device, "0" = the request's port) and its program mirror (AppRules.PostAccessSettingsRules)
+    ('DNP.dst_port_other_resp', 2, 'DNP.dst_port_other_resp', '600120010', 'UINT16Port', 'DNP Response Port', 1, 6, '', 1),
+    ('UdpPortForResponse', 1, 'UdpPortForResponse', '', 'OnOff', 'UDP Port For Response', 1, 1, 'OnOffList', 0);
+-- The four 51 table curves of a settings file (_51CurveRules: TableCurve<n>.Pickup|Reset.X|Y, 40 points each).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 4)
+    SELECT 'TableCurve' || i || '.' || c.Part, 1, 'TableCurve' || i || '.' || c.Part, '', 'Text', 'Table Curve ' || i || ' ' || c.Part, 1, 6, 0
+    FROM n, (SELECT 'Pickup.X' AS Part UNION ALL SELECT 'Pickup.Y' UNION ALL SELECT 'Reset.X' UNION ALL SELECT 'Reset.Y') c;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' FROM ObjectDefinitions WHERE SettingName GLOB 'TableCurve[0-9].*';
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('UINT16Port', 'UINT16Port', 'UINT16', '0', '65535', '1', 'NoUnit', 'NoUnit');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('MinorAlarm.Bpi', '0'), ('MinorAlarm.State', '0'), ('MinorAlarm.QueueBpi', '0'), ('MinorAlarm.QueueState', '0'),
+    ('MajorAlarm.Bpi', '0'), ('MajorAlarm.State', '0'), ('MajorAlarm.QueueBpi', '0'), ('MajorAlarm.QueueState', '0'),
+    ('Target.Bpi', '0'), ('Target.State', '0'), ('Target.QueueBpi', '0'), ('Target.QueueState', '0'),
+    ('DynamicAlarms.LOCAL_CONTACTS_IN1', '0,0'), ('DynamicTargets.LOCAL_CONTACTS_IN1', '0'),
+    ('TableCurve.InputCurve', '1'), ('TableCurve.OutputCurve', '1'), ('TableCurve.TripMop', '0'), ('TableCurve.TripTime', '0'),
+    ('TableCurve.ResetMop', '0'), ('TableCurve.ResetTime', '0'), ('DNP.dst_port_other_resp', '0'), ('UdpPortForResponse', '0'), ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54'), ('CustomData', '78DA737175730CF509010007CE0206');
+
 -- ===================================================================================================
 -- Settings explorer: a node for each screen (the plug-in's views and controllers, 017's, or generated)
 -- ===================================================================================================
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
-    -- 0.08: the logic screen MainMDIViewController docks on the right at start (AppRules.OPERATION_VIEW_TREE_ADDR)
+    -- No node at AppRules.OPERATION_VIEW_TREE_ADDR (0.08): MainMDIViewController docks that one on the right at
+    -- start, which a settings view (DockAreas Document) cannot take, so the logic screen is an ordinary document:
+    -- 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (the plug-in's LogicController, a
+    -- LogicControllerBase, needs App.LogicRules, which the Domain leaves Nothing).
     ('0', 'Operation', '', '', '', 0),
-    ('0.08', 'Logic', 'LogicView', '', 'LogicController', 0),
+    ('0.1', 'Logic', 'LogicView2', '', 'LogicController2', 0),
     ('1', 'General Settings', '', '', '', 0),
     ('1.1', 'Device Info', 'DeviceInfoView', '', 'DeviceInfoController', 0),
     ('1.2', 'Style Number', 'StyleNumber', '', 'StyleNumberController', 0),
@@ -891,7 +1061,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('1.4', 'Diagnostics Mode', 'DiagnosticsModeSetup', '', 'DiagnosticsModeSetupController', 0),
     ('2', 'System Parameters', '', '', '', 0),
     ('2.1', 'Power System', 'PowerSystemView', '', 'PowerSystemController', 0),
-    ('2.2', 'CT/VT Setup', 'CTVTView', '', 'PowerSystemController', 0),
+    ('2.2', 'CT/VT Setup', 'CTVTView', '', '', 0),
     ('2.3', 'Setting Groups', 'SettingsGroupView', '', 'SettingsGroupController', 0),
     ('3', 'Protection', '', '', '', 0),
     ('3.1', '24 Volts/Hertz', '_24View', '', '_24Controller', 1),

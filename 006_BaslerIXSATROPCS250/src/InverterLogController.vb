@@ -34,6 +34,11 @@ Public Class InverterLogController
 
     Protected Overrides Sub Initialize(ByVal app As IApplication, ByVal viewNameSuffix As String, ByVal viewText As String)
         _pcs250 = DirectCast(app, IPCS_250)
+        ' The screen starts on the daily line chart (the designer checks no graph mode or type).
+        If LogView IsNot Nothing Then
+            LogView.uiDaily.Checked = True
+            LogView.uiLine.Checked = True
+        End If
         MyBase.Initialize(app, viewNameSuffix, viewText)
         Refresh()
     End Sub

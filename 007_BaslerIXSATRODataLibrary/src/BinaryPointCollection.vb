@@ -304,4 +304,12 @@ Public Class BinaryPointCollection
         End Sub
     End Class
 
+    ''' <summary>
+    ''' Binary point names (the AllBinaryPoints table's names) a device plug-in reads through GetBPI.
+    ''' </summary>
+    Public NotInheritable Class SettingKeys
+        Public Const GensetController_EngineRunning As String = "GensetController.EngineRunning"
+        Public Const VrmControllerSettings_StopRegulator As String = "VrmControllerSettings.StopRegulator"
+    End Class
+
 End Class

@@ -312,6 +312,8 @@ Public Class Dnp
         Analog
         BinaryInputMapping = Binary
         AnalogInputMapping = Analog
+        ' 018's name for its binary point mapping.
+        BinaryOutputStatus = Binary
     End Enum
 
     ''' <summary>
@@ -322,6 +324,9 @@ Public Class Dnp
     Public Enum DnpScalingTypes
         AnalogInput
         AnalogOutput
+        ' 018's names for its two scaling lists.
+        MethodLegacy = AnalogInput
+        MethodIndexed = AnalogOutput
     End Enum
 
     ''' <summary>

@@ -17,6 +17,8 @@ Public Class ElementAttribute
     Public Property Increment As Double?
     Public Property ZeroDisable As Boolean
     Public Property CCField As String
+    ''' <summary>The device value divided by this gives the shown value (ElementAttributes.DeviceScalingFactor; 1 when the table lacks it).</summary>
+    Public Property DeviceScalingFactor As Integer = 1
 
     Public ReadOnly Property NumFormat As String
         Get

@@ -21,6 +21,11 @@ Public Class SettingsCollection
     Public Const STYLE_NUMBER_ALL As String = ""
 
     ''' <summary>
+    ''' Setting name of the real-time monitor's sample time.
+    ''' </summary>
+    Public Const RtmSampleTime As String = "RealTimeMonitor.RealTimeMonitorSampleTime"
+
+    ''' <summary>
     ''' Enumeration type for Setting Collection
     ''' </summary>
     ''' <remarks>SettingsData = Real Data / RealTimeData = Real Time Data</remarks>

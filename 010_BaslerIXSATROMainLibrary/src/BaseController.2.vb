@@ -714,7 +714,7 @@ Partial Public MustInherit Class BaseController
     ''' <history>
     ''' 	4/24/2012	Created
     ''' </history>
-    Protected Sub SetEnabledDependency(ByVal disableAllCtls As Boolean, ByVal masterCtlName As String, ByVal disabledValue As Integer, ByVal dependentControlNames() As String)
+    Protected Sub SetEnabledDependency(ByVal disableAllCtls As Boolean, ByVal masterCtlName As String, ByVal disabledValue As Integer, ByVal ParamArray dependentControlNames() As String)
 
         ' Even this forced disable goes through SetEnabled, so in test mode the dependent controls
         ' still end up enabled.

@@ -541,6 +541,7 @@ Public Delegate Sub BeginUpdateAllControlsEventHandler()
 Public Enum ControlState As Integer
 Ok = 0
 [Error] = 1
+Disabled = 2
 End Enum
 
 Public Delegate Sub ControlsUpdatedEventHandler(ByVal initializedState As Boolean)

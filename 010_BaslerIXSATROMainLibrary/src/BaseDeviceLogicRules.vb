@@ -148,6 +148,9 @@ Public MustInherit Class BaseDeviceLogicRules
         CustomSettingName
         TranslatedString
         LogicTimer = CustomSettingName
+        LogicTimers = CustomSettingName
+        ' 026's name for its fixed threshold names, given as translated strings.
+        ThresholdEnum = TranslatedString
     End Enum
 
 #End Region

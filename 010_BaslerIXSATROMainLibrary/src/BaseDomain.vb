@@ -26,6 +26,13 @@ Public MustInherit Class BaseDomain
     Public Event StyleNumberChanged(dataType As SettingsCollection.SettingCollectionTypeEnum) Implements IApplication.StyleNumberChanged
     Public Event SettingControlHasFocus(info As SettingInfoController.SettingInfo) Implements IApplication.SettingControlHasFocus
 
+    ''' <summary>
+    ''' CAN bus baud-rate list indexes as a device plug-in compares them: _0 is the first (lowest) rate.
+    ''' </summary>
+    Public Enum CanBusBaudRates
+        _0 = 0
+    End Enum
+
     Public Event ConnectionStateChanged(connectionIsOpen As Boolean)
     Public Event LogicEnabledStateChanged(state As Boolean)
     Public Event UpdateMRUList(filename As String)
@@ -522,7 +529,7 @@ Public MustInherit Class BaseDomain
         Basler.Utilities.EventUtils.AddEventToEventLog(message)
     End Sub
 
-    Public Sub TriggerFactoryDefaultChange()
+    Public Sub TriggerFactoryDefaultChange() Implements IApplication.TriggerFactoryDefaultChange
         RaiseEvent FactoryDefaultChange(SupportsLoadFactoryDefaults, UnitHasFactoryDefaults, IsConnected)
     End Sub
 

@@ -45,6 +45,26 @@ Public Class BaseMeterController
     Offline = [False]
     DisabledWithoutColorChange = [False]
     Invisible = Hidden
+    ' Names the 026 control screens use.
+    EnabledByType = [True]
+    Connected = [True]
+    DisabledAndClear = [False]
+    Disconnected = [False]
+    ' Names the device plug-ins use. Unknown (and Default) means "no rule here": the caller then asks the base.
+    Unknown = 4
+    [Default] = Unknown
+    GreyBkG = [False]
+    NonEditable = [False]
+    Unavailable = [False]
+    [Off] = [False]
+    DisabledEnabledButGrey = [False]
+    Custom3 = [False]
+    NotPresent = Hidden
+    NotUsed = Hidden
+    ' Names 018 uses: points without access are hidden, outputs the style lacks are shown blank and disabled.
+    NoAccess = Hidden
+    BlankTextbox = [False]
+    BlankDropDown = [False]
   End Enum
 
   ''' <summary>

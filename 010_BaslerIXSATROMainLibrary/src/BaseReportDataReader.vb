@@ -251,6 +251,7 @@ Public Class BaseReportDataReader
         [Default]
         FromMemory
         FromDevice
+        All = [Default]
     End Enum
 
 

@@ -9,11 +9,25 @@ Public MustInherit Class BaseSummaryController
         ' Names plug-ins use: Enabled checks the mode alone, ModeAndValue the mode and its setting.
         Enabled = ModeOnly
         ModeAndValue = ModeAndSetting
+        ' Names 018 uses. With a mode and a setting they check both; with no setting control
+        ' (NoCheck, SettingValueMatchChecking, StyleNumberDisabled) the mode alone; with no mode
+        ' control (CheckNotEqualTo0) the setting alone.
+        Normal = ModeAndSetting
+        CheckGreaterThan0 = ModeAndSetting
+        CheckOR = ModeAndSetting
+        AnyCheck = ModeAndSetting
+        EnabledCheckingAndSettingValueNonMatch = ModeAndSetting
+        NoCheck = ModeOnly
+        SettingValueMatchChecking = ModeOnly
+        StyleNumberDisabled = ModeOnly
+        CheckNotEqualTo0 = SettingOnly
     End Enum
 
     Public Enum RequirementType
         Any = 0
         All
+        ' 018: enabled when at least one setting is.
+        One = Any
     End Enum
 
     Public Delegate Function GetShortDescriptionFunction(settingValue As String) As String

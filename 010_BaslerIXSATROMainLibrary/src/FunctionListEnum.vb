@@ -352,6 +352,10 @@ Public Enum FunctionListEnum
     v_21
     v_40Z
     v_78OOS
+    ' 018's CT source choices.
+    POWERTRANSDISBLECTSRCPWRPHSUN
+    BRK1FAILCTSRCPWRPHUSL
+    IMPEDANCECTSRCPWRPHIMPEDANC
     ' Names plug-ins use for the functions above.
     [_32] = F32
     [_40Z] = F40Z

@@ -173,4 +173,5 @@ Public Interface IApplication
     Function CreateMeterView(viewName As String) As BaseMeterView
     Function GetRTThreadTimeoutMsec(connMethod As Communications.IConnection.ConnectionMethod) As Integer
     Function EnableAllMeteringControls() As Boolean
+    Sub TriggerFactoryDefaultChange()
 End Interface

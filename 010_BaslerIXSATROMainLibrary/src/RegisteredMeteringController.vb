@@ -37,6 +37,19 @@ Partial Public Class RegisteredMeteringController
         Medium
         Low
         Custom
+        ' Names the device plug-ins use. Never registers nothing: MeterKeys.Add has no case for it.
+        Never = 4
+        Critical = High
+        Immediate = High
+        AlwaysQueried = High
+        MedHi = High
+        Normal = Medium
+        [Default] = Medium
+        Med = Medium
+        Screen = Medium
+        Controller = Medium
+        Identification = Low
+        UserDefinedKey = Custom
     End Enum
 
     ''' <summary>
@@ -49,7 +62,7 @@ Partial Public Class RegisteredMeteringController
         Friend LowKeys As New Dictionary(Of String, Integer)
         Friend CustomKeys As New Dictionary(Of String, Integer)
 
-        Public Sub Add(ByVal key As String, ByVal priority As MeteringPriority)
+        Public Sub Add(ByVal key As String, Optional ByVal priority As MeteringPriority = MeteringPriority.High)
             ' The key must be a numeric string, or CInt throws. Zero and negative keys are
             ' dropped, and repeated keys collapse because the dictionaries serve as sets.
             If CInt(key) > 0 Then

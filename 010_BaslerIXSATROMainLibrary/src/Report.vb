@@ -53,6 +53,8 @@ Public Class Report
 		[Default] = Setting
 		ListBox = ListColumns
 		RowHeaderIndex = ListData
+		' 018's alarm and target lists: one row item per entry after the ListBox header.
+		ListBoxItem = ListData
 	End Enum
 
 	Public Enum Command
@@ -68,6 +70,8 @@ Public Class Report
 		XLSX
 		CSV_All = CSV
 		Text = RichTextFile
+		' Has no filter entry: the save dialog opens on its first filter.
+		MicrosoftHTML
 	End Enum
 
 	'For ViewItem data we will include an enum to indicate what type of data is being stored

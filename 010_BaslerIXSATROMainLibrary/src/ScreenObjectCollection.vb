@@ -454,6 +454,9 @@ Public Class ScreenObjectCollection
                         attributeItem.Increment = ConvertStringToNullableDouble(dataReader("Increment").ToString)
                         attributeItem.ZeroDisable = CBool(dataReader("ZeroDisable").ToString)
                         attributeItem.CCField = dataReader("CCField").ToString
+                        For column As Integer = 0 To dataReader.FieldCount - 1
+                            If dataReader.GetName(column) = "DeviceScalingFactor" AndAlso dataReader(column).ToString <> String.Empty Then attributeItem.DeviceScalingFactor = CInt(dataReader(column))
+                        Next
                         ' ToArray runs the query now, while the reader is still on this row. A
                         ' deferred query would read the DisplayRangeAttribute column only
                         ' later, after the reader has moved on or closed. Every range whose
@@ -717,6 +720,9 @@ Public Class ScreenObjectCollection
         GroupDeviceSetting
         SecuritySetting
         ProgramRTSetting
+        ' Names a device plug-in uses for the device settings its list and number controls edit.
+        ListControl = GlobalDeviceSetting
+        IntegerControl = GroupDeviceSetting
     End Enum
 
     ''' <summary>
@@ -898,6 +904,20 @@ Public Class ScreenObjectCollection
                     log.Verbose("ElementAttribute could not be found for the supplied ConfigurationMembership")
                     Return Nothing
                 End If
+            End Get
+        End Property
+
+        ''' <summary>The element attribute at an index (soi(0): the first attribute's range).</summary>
+        Default Public ReadOnly Property Item(index As Integer) As ElementAttribute
+            Get
+                Return ElementAttributes(index)
+            End Get
+        End Property
+
+        ''' <summary>The element attribute at an index (a numeric setting's range and scaling).</summary>
+        Public ReadOnly Property NumericAttribute(index As Integer) As ElementAttribute
+            Get
+                Return ElementAttributes(index)
             End Get
         End Property
 

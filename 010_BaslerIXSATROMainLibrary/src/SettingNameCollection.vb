@@ -87,6 +87,26 @@ Option Strict On
     Public Function ContainsKey(ByVal key As String) As Boolean
         Return Dictionary.Contains(key)
     End Function
+
+    ''' <summary>
+    ''' Keys of the DGC-2020HD generator and 87G connection settings its tap calculation reads.
+    ''' </summary>
+    Public NotInheritable Class ControlConfig
+        Public Const GeneratorPTConnection_KVLineToLine_VT As String = "501000005"
+        Public Const GeneratorCTConnection_GenCTConnectionMode_CT As String = "502000014"
+        Public Const GeneratorCTConnection_GenCTConnectionMode_Diff As String = "502000013"
+        Public Const Diff_PTConnection_KV_VT As String = "500000018"
+        Public Const Diff_CTConnect_Connection_CT As String = "502000314"
+        Public Const Diff_CTConnect_Diff As String = "502000313"
+    End Class
+
+    ''' <summary>
+    ''' Keys of the DGC-2020HD tap settings its tap calculation writes.
+    ''' </summary>
+    Public NotInheritable Class OverCurrent
+        Public Const PhaseOC_NV_TapGen As String = "502000010"
+        Public Const PhaseOC_NV_Tap87G As String = "502000310"
+    End Class
 End Class
 
 
@@ -128,6 +148,16 @@ End Class
             End Get
             Set(ByVal value As Integer)
                 _GroupNumber = value
+            End Set
+        End Property
+
+        ''' <summary>The name under the name 026's element-attribute helper reads.</summary>
+        Public Property SettingName() As String
+            Get
+                Return _SettingName
+            End Get
+            Set(ByVal value As String)
+                _SettingName = value
             End Set
         End Property
 

@@ -58,6 +58,9 @@ Public Class ShellCommands
         FileCreateRealTimeMeterReport
         FileCreateDefaultMeterReport
 
+        ' Name a device plug-in uses for the Comm menu's Ethernet command.
+        ConfigureEthernet = CommConfigureEthernet
+
     End Enum
 
     ''' <summary>

@@ -26,6 +26,11 @@ CREATE TABLE TargetSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NO
     DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
     CCField TEXT NOT NULL DEFAULT '0+');
 
+-- 007 BinaryPointCollection (BaseDac at start; AppCommonBinaryPoints, alarms): the device's binary points by name.
+CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NULL, Description TEXT NOT NULL,
+    DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
+    IMApplicationField TEXT NOT NULL DEFAULT '');
+
 -- ===================================================================================================
 -- Rows: the DECS-150
 -- ===================================================================================================
@@ -34,16 +39,23 @@ INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32'
     ('FileStream', 9), ('IPAddress', 11);
 
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Volts', 'V', 'V'), ('Amps', 'A', 'A'), ('Hertz', 'Hz', 'Hz'),
-    ('KiloVA', 'kVA', 'kVA'), ('KiloWatts', 'kW', 'kW'), ('KiloVar', 'kvar', 'kvar'), ('Percent', '%', '%');
+    ('KiloVA', 'kVA', 'kVA'), ('KiloWatts', 'kW', 'kW'), ('KiloVar', 'kvar', 'kvar'), ('Percent', '%', '%'), ('None', '', '');
 INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('A', 'A'), ('Hz', 'Hz'), ('kVA', 'kVA'), ('kW', 'kW'),
     ('kvar', 'kvar'), ('%', '%');
 
--- Display of the numeric settings: a range group per numeric type (ElementAttributes.DisplayRangeAttribute),
--- shown with up to 7 significant digits (FormatUtils "R7").
+-- Display of the numeric settings: a range group per unit (ElementAttributes.DisplayRangeAttribute), shown in
+-- that unit with up to 7 significant digits (FormatUtils "R7"). Every numeric attribute and range names a Units
+-- row (022 NumericTextBoxAndLabel reads the unit's multiplier and abbreviation); 'None' is the unitless one.
 INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('R7', 'Up to 7 significant digits', 'R7');
 INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
                                     DisplayFormats, IxsatroEncoding, Unit) VALUES
-    ('R7', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', '');
+    ('Volts', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Volts'),
+    ('Amps', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Amps'),
+    ('KiloVA', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'KiloVA'),
+    ('KiloWatts', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'KiloWatts'),
+    ('KiloVar', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'KiloVar'),
+    ('Percent', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Percent'),
+    ('None', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'None');
 
 -- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
@@ -55,22 +67,22 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
     ('Command', 'Command', 'Byte', '0', '255', '1', '', ''),
     ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', '', ''),
     ('File', 'File', 'FileStream', '', '', '', '', ''),
-    ('GenVoltage', 'GenVoltage', 'Single', '1', '15000', '1', 'V', 'R7'),
-    ('FieldVoltage', 'FieldVoltage', 'Single', '1', '75', '0.1', 'V', 'R7'),
-    ('FieldCurrent', 'FieldCurrent', 'Single', '0.1', '15', '0.01', 'A', 'R7'),
-    ('GenCurrent', 'GenCurrent', 'Single', '0', '60000', '0.1', 'A', 'R7'),
-    ('Rating', 'Rating', 'Single', '1', '99999', '1', 'kVA', 'R7'),
-    ('Power', 'Power', 'Single', '0', '99999', '0.1', 'kW', 'R7'),
-    ('ReactivePower', 'ReactivePower', 'Single', '0', '99999', '0.1', 'kvar', 'R7'),
-    ('PF', 'PF', 'Single', '-1', '1', '0.001', '', 'R7'),
-    ('Percent', 'Percent', 'Single', '0', '200', '0.1', '%', 'R7'),
-    ('SetpointVoltage', 'SetpointVoltage', 'Single', '0', '18000', '0.1', 'V', 'R7'),
-    ('SetpointCurrent', 'SetpointCurrent', 'Single', '0', '30', '0.01', 'A', 'R7'),
-    ('SetpointVar', 'SetpointVar', 'Single', '-99999', '99999', '0.1', 'kvar', 'R7'),
-    ('SampleTime', 'SampleTime', 'Byte', '1', '10', '1', '', ''),
-    ('TakeoverLevel', 'TakeoverLevel', 'Single', '0', '30', '0.01', 'A', 'R7'),
-    ('TimeDial', 'TimeDial', 'Single', '0.1', '20', '0.1', '', 'R7'),
-    ('ResetCoeff', 'ResetCoeff', 'Single', '0.01', '100', '0.01', '', 'R7');
+    ('GenVoltage', 'GenVoltage', 'Single', '1', '15000', '1', 'Volts', 'Volts'),
+    ('FieldVoltage', 'FieldVoltage', 'Single', '1', '75', '0.1', 'Volts', 'Volts'),
+    ('FieldCurrent', 'FieldCurrent', 'Single', '0.1', '15', '0.01', 'Amps', 'Amps'),
+    ('GenCurrent', 'GenCurrent', 'Single', '0', '60000', '0.1', 'Amps', 'Amps'),
+    ('Rating', 'Rating', 'Single', '1', '99999', '1', 'KiloVA', 'KiloVA'),
+    ('Power', 'Power', 'Single', '0', '99999', '0.1', 'KiloWatts', 'KiloWatts'),
+    ('ReactivePower', 'ReactivePower', 'Single', '0', '99999', '0.1', 'KiloVar', 'KiloVar'),
+    ('PF', 'PF', 'Single', '-1', '1', '0.001', 'None', 'None'),
+    ('Percent', 'Percent', 'Single', '0', '200', '0.1', 'Percent', 'Percent'),
+    ('SetpointVoltage', 'SetpointVoltage', 'Single', '0', '18000', '0.1', 'Volts', 'Volts'),
+    ('SetpointCurrent', 'SetpointCurrent', 'Single', '0', '30', '0.01', 'Amps', 'Amps'),
+    ('SetpointVar', 'SetpointVar', 'Single', '-99999', '99999', '0.1', 'KiloVar', 'KiloVar'),
+    ('SampleTime', 'SampleTime', 'Byte', '1', '10', '1', 'None', ''),
+    ('TakeoverLevel', 'TakeoverLevel', 'Single', '0', '30', '0.01', 'Amps', 'Amps'),
+    ('TimeDial', 'TimeDial', 'Single', '0.1', '20', '0.1', 'None', 'None'),
+    ('ResetCoeff', 'ResetCoeff', 'Single', '0.01', '100', '0.01', 'None', 'None');
 
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('AppVersionList', 0, '', '1', '1.00.01'), ('AppVersionList', 1, '', '2', '1.01.00'), ('AppVersionList', 2, '', '3', '1.02.00'),
@@ -145,19 +157,19 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('RatedDataView__:FieldDataCurrentNoLoad', 2, 'IFieldConfig.Rated Field Curr NoLoad', '507000000', 'FieldCurrent', 'Field Current No Load', 1, 6, '', 1),
     ('BusVoltConfig.Rated Primary LL', 2, 'BusVoltConfig.Rated Primary LL', '502000004', 'GenVoltage', 'Bus Rated Voltage', 1, 6, '', 1),
     ('GenCurrConfig.Ratio Secondary', 2, 'GenCurrConfig.Ratio Secondary', '503000003', 'Char', 'CT Secondary', 1, 6, '', 1),
-    -- Regulation setpoints and their limits (AVRFCRFVRController, VARPFController; AppCommonKeys)
-    ('AVR.Setpoint', 2, 'AVR.Setpoint', '200000008', 'SetpointVoltage', 'AVR Setpoint', 1, 6, '', 1),
-    ('AVR.Preposition1', 2, 'AVR.Preposition1', '200000011', 'SetpointVoltage', 'AVR Preposition 1', 1, 6, '', 1),
-    ('AVR.Preposition2', 2, 'AVR.Preposition2', '200000013', 'SetpointVoltage', 'AVR Preposition 2', 1, 6, '', 1),
-    ('AVR.Preposition3', 2, 'AVR.Preposition3', '200000053', 'SetpointVoltage', 'AVR Preposition 3', 1, 6, '', 1),
-    ('AVR.Min', 2, 'AVR.Min', '200000014', 'Percent', 'AVR Minimum', 1, 6, '', 1),
-    ('AVR.Max', 2, 'AVR.Max', '200000015', 'Percent', 'AVR Maximum', 1, 6, '', 1),
-    ('FCR.Setpoint', 2, 'FCR.Setpoint', '200000000', 'SetpointCurrent', 'FCR Setpoint', 1, 6, '', 1),
-    ('FCR.Preposition1', 2, 'FCR.Preposition1', '200000003', 'SetpointCurrent', 'FCR Preposition 1', 1, 6, '', 1),
-    ('FCR.Preposition2', 2, 'FCR.Preposition2', '200000005', 'SetpointCurrent', 'FCR Preposition 2', 1, 6, '', 1),
-    ('FCR.Preposition3', 2, 'FCR.Preposition3', '200000051', 'SetpointCurrent', 'FCR Preposition 3', 1, 6, '', 1),
-    ('FCR.Min', 2, 'FCR.Min', '200000006', 'Percent', 'FCR Minimum', 1, 6, '', 1),
-    ('FCR.Max', 2, 'FCR.Max', '200000007', 'Percent', 'FCR Maximum', 1, 6, '', 1),
+    -- Regulation setpoints and their limits (generated AVRFCRFVRView, AVRFCRFVRController; VARPFController; AppCommonKeys)
+    ('AVRFCRFVRView__:AVRSettingsSetpoint', 2, 'AVR.Setpoint', '200000008', 'SetpointVoltage', 'AVR Setpoint', 1, 6, '', 1),
+    ('AVRFCRFVRView__:AVRPreposition1Setpoint', 2, 'AVR.Preposition1', '200000011', 'SetpointVoltage', 'AVR Preposition 1', 1, 6, '', 1),
+    ('AVRFCRFVRView__:AVRPreposition2Setpoint', 2, 'AVR.Preposition2', '200000013', 'SetpointVoltage', 'AVR Preposition 2', 1, 6, '', 1),
+    ('AVRFCRFVRView__:AVRPreposition3Setpoint', 2, 'AVR.Preposition3', '200000053', 'SetpointVoltage', 'AVR Preposition 3', 1, 6, '', 1),
+    ('AVRFCRFVRView__:AVRSettingsMin', 2, 'AVR.Min', '200000014', 'Percent', 'AVR Minimum', 1, 6, '', 1),
+    ('AVRFCRFVRView__:AVRSettingsMax', 2, 'AVR.Max', '200000015', 'Percent', 'AVR Maximum', 1, 6, '', 1),
+    ('AVRFCRFVRView__:FCRSettingsSetpoint', 2, 'FCR.Setpoint', '200000000', 'SetpointCurrent', 'FCR Setpoint', 1, 6, '', 1),
+    ('AVRFCRFVRView__:FCRPreposition1Setpoint', 2, 'FCR.Preposition1', '200000003', 'SetpointCurrent', 'FCR Preposition 1', 1, 6, '', 1),
+    ('AVRFCRFVRView__:FCRPreposition2Setpoint', 2, 'FCR.Preposition2', '200000005', 'SetpointCurrent', 'FCR Preposition 2', 1, 6, '', 1),
+    ('AVRFCRFVRView__:FCRPreposition3Setpoint', 2, 'FCR.Preposition3', '200000051', 'SetpointCurrent', 'FCR Preposition 3', 1, 6, '', 1),
+    ('AVRFCRFVRView__:FCRSettingsMin', 2, 'FCR.Min', '200000006', 'Percent', 'FCR Minimum', 1, 6, '', 1),
+    ('AVRFCRFVRView__:FCRSettingsMax', 2, 'FCR.Max', '200000007', 'Percent', 'FCR Maximum', 1, 6, '', 1),
     ('VAR.Setpoint', 2, 'VAR.Setpoint', '200000016', 'SetpointVar', 'Var Setpoint', 1, 6, '', 1),
     ('VAR.Min', 2, 'VAR.Min', '200000022', 'Percent', 'Var Minimum', 1, 6, '', 1),
     ('VAR.Max', 2, 'VAR.Max', '200000023', 'Percent', 'Var Maximum', 1, 6, '', 1),
@@ -173,12 +185,16 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
     ('PortConnection', 0, 'PortConnection', '2147483652', 'Command', 'Port Connection', 0, 1, '', 0),
     ('Save', 0, 'Save', '2147549185', 'Command', 'Save', 0, 1, '', 0),
-    ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', 0, 1, '', 0);
+    ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', 0, 1, '', 0),
+    -- The device's logic (PLC code text) and its picture, file keys (010 BEProtocol.AccessLogicItem); a new device's
+    -- picture key holds "DEFAULT" (hex in DefaultSettings, as file keys are): the picture of DefaultLogicData.
+    ('LogicSettings', 0, 'LogicSettings', '600800000', 'File', 'Logic', 1, 6, '', 0),
+    ('LogicSettingsPic', 0, 'LogicSettingsPic', '600800001', 'File', 'Logic Picture', 1, 6, '', 0);
 
 -- Live settings (program RT settings: the real-time monitor sample time the graphs read).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
     ('RealTimeMonitor.RealTimeMonitorSampleTime_GG', 2, 'RealTimeMonitor.RealTimeMonitorSampleTime_GG', '432100200', 'SampleTime', 'RTM Sample Time', 1, 6, 0),
-    ('Metering.Frequency', 2, 'Metering.Frequency', '300000010', 'Percent', 'Generator Frequency', 1, 0, 0),
+    ('MeterGenerator_:GenFrequency', 2, 'Metering.Frequency', '300000010', 'MeterFrequency', 'Generator Frequency', 1, 0, 0),
     ('Metering.Speed', 2, 'Metering.Speed', '300000011', 'Percent', 'Machine Speed', 1, 0, 0);
 
 -- A new file's settings. The device stand-in (--dat) also starts its keys from these values.
@@ -202,7 +218,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('FCR.Min', '0'), ('FCR.Max', '120'),
     ('VAR.Setpoint', '0'), ('VAR.Min', '-100'), ('VAR.Max', '100'),
     ('PF.Setpoint', '1'), ('PF.Lag', '-0.6'), ('PF.Lead', '0.6'),
-    ('OEMPassword', 'OEM'), ('EngineerPassword', 'ENG'),
+    ('OEMPassword', 'OEM'), ('EngineerPassword', 'ENG'), ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54'),
     ('RealTimeMonitor.RealTimeMonitorSampleTime_GG', '1'), ('Metering.Frequency', '60'), ('Metering.Speed', '100');
 
 
@@ -231,11 +247,281 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('TakeoverView___:uiSecOnResetMethod', 2, 'Takeover.SecOnResetMethod', '200020051', 'List', 'SecOn ResetMethod', 1, 6, 'TakeoverResetList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Takeover.PriOffLowLevel', '3'), ('Takeover.PriOffHighLevel', '6'), ('Takeover.PriOffTimeDial', '1'), ('Takeover.PriOffResetCoeff', '1'), ('Takeover.PriOffResetMethod', '0'), ('Takeover.PriOnLowLevel', '3'), ('Takeover.PriOnHighLevel', '6'), ('Takeover.PriOnTimeDial', '1'), ('Takeover.PriOnResetCoeff', '1'), ('Takeover.PriOnResetMethod', '0'), ('Takeover.SecOffLowLevel', '3'), ('Takeover.SecOffHighLevel', '6'), ('Takeover.SecOffTimeDial', '1'), ('Takeover.SecOffResetCoeff', '1'), ('Takeover.SecOffResetMethod', '0'), ('Takeover.SecOnLowLevel', '3'), ('Takeover.SecOnHighLevel', '6'), ('Takeover.SecOnTimeDial', '1'), ('Takeover.SecOnResetCoeff', '1'), ('Takeover.SecOnResetMethod', '0');
 
+-- Thresholds shown in primary units or per unit (AppController.UseSpecialDisplayUnit, UELCustomCurveController).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('ThresholdDisplayModeList', 0, '0', 'Primary'), ('ThresholdDisplayModeList', 1, '1', 'Per Unit');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ThresholdDisplayMode', 1, 'ThresholdDisplayMode', '', 'List', 'Threshold Display', 1, 1, 'ThresholdDisplayModeList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ThresholdDisplayMode', '0');
+
+-- UEL custom curve (CustomCurve view, UELCustomCurveController): five points of kW (X) and absorbed kvar (Y) for
+-- the primary and secondary curves; point 2 at 0,0 selects the internal curve, whose kvar is Y1 (shown in uiKVar). The selection
+-- itself is kept in the file as CustomCurve<suffix>.uiCurveSelection.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DecsLimiters.UelPriCurveX1', 2, 'DecsLimiters.UelPriCurveX1', '200040001', 'ReactivePower', 'UEL Pri Curve X1', 1, 6, '', 1),
+    ('DecsLimiters.UelPriCurveX2', 2, 'DecsLimiters.UelPriCurveX2', '200040002', 'ReactivePower', 'UEL Pri Curve X2', 1, 6, '', 1),
+    ('DecsLimiters.UelPriCurveX3', 2, 'DecsLimiters.UelPriCurveX3', '200040003', 'ReactivePower', 'UEL Pri Curve X3', 1, 6, '', 1),
+    ('DecsLimiters.UelPriCurveX4', 2, 'DecsLimiters.UelPriCurveX4', '200040004', 'ReactivePower', 'UEL Pri Curve X4', 1, 6, '', 1),
+    ('DecsLimiters.UelPriCurveX5', 2, 'DecsLimiters.UelPriCurveX5', '200040005', 'ReactivePower', 'UEL Pri Curve X5', 1, 6, '', 1),
+    ('CustomCurve____:uiKVar', 2, 'DecsLimiters.UelPriCurveY1', '200040006', 'ReactivePower', 'UEL Pri Curve Y1', 1, 6, '', 1),
+    ('DecsLimiters.UelPriCurveY2', 2, 'DecsLimiters.UelPriCurveY2', '200040007', 'ReactivePower', 'UEL Pri Curve Y2', 1, 6, '', 1),
+    ('DecsLimiters.UelPriCurveY3', 2, 'DecsLimiters.UelPriCurveY3', '200040008', 'ReactivePower', 'UEL Pri Curve Y3', 1, 6, '', 1),
+    ('DecsLimiters.UelPriCurveY4', 2, 'DecsLimiters.UelPriCurveY4', '200040009', 'ReactivePower', 'UEL Pri Curve Y4', 1, 6, '', 1),
+    ('DecsLimiters.UelPriCurveY5', 2, 'DecsLimiters.UelPriCurveY5', '200040010', 'ReactivePower', 'UEL Pri Curve Y5', 1, 6, '', 1),
+    ('DecsLimiters.UelSecCurveX1', 2, 'DecsLimiters.UelSecCurveX1', '200040011', 'ReactivePower', 'UEL Sec Curve X1', 1, 6, '', 1),
+    ('DecsLimiters.UelSecCurveX2', 2, 'DecsLimiters.UelSecCurveX2', '200040012', 'ReactivePower', 'UEL Sec Curve X2', 1, 6, '', 1),
+    ('DecsLimiters.UelSecCurveX3', 2, 'DecsLimiters.UelSecCurveX3', '200040013', 'ReactivePower', 'UEL Sec Curve X3', 1, 6, '', 1),
+    ('DecsLimiters.UelSecCurveX4', 2, 'DecsLimiters.UelSecCurveX4', '200040014', 'ReactivePower', 'UEL Sec Curve X4', 1, 6, '', 1),
+    ('DecsLimiters.UelSecCurveX5', 2, 'DecsLimiters.UelSecCurveX5', '200040015', 'ReactivePower', 'UEL Sec Curve X5', 1, 6, '', 1),
+    ('CustomCurve____2:uiKVar', 2, 'DecsLimiters.UelSecCurveY1', '200040016', 'ReactivePower', 'UEL Sec Curve Y1', 1, 6, '', 1),
+    ('DecsLimiters.UelSecCurveY2', 2, 'DecsLimiters.UelSecCurveY2', '200040017', 'ReactivePower', 'UEL Sec Curve Y2', 1, 6, '', 1),
+    ('DecsLimiters.UelSecCurveY3', 2, 'DecsLimiters.UelSecCurveY3', '200040018', 'ReactivePower', 'UEL Sec Curve Y3', 1, 6, '', 1),
+    ('DecsLimiters.UelSecCurveY4', 2, 'DecsLimiters.UelSecCurveY4', '200040019', 'ReactivePower', 'UEL Sec Curve Y4', 1, 6, '', 1),
+    ('DecsLimiters.UelSecCurveY5', 2, 'DecsLimiters.UelSecCurveY5', '200040020', 'ReactivePower', 'UEL Sec Curve Y5', 1, 6, '', 1),
+    ('CustomCurve____:uiCurveSelection', 1, 'CustomCurve.uiCurveSelection', '', 'Text', 'UEL Curve Selection', 1, 1, 'UELCurveTypeList', 0),
+    ('CustomCurve____2:uiCurveSelection', 1, 'CustomCurve2.uiCurveSelection', '', 'Text', 'UEL Curve Selection', 1, 1, 'UELCurveTypeList', 0);
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('UELCurveTypeList', 0, 'Custom', 'Custom'), ('UELCurveTypeList', 1, 'Internal', 'Internal');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DecsLimiters.UelPriCurveX1', '0'), ('DecsLimiters.UelPriCurveX2', '0'), ('DecsLimiters.UelPriCurveX3', '0'), ('DecsLimiters.UelPriCurveX4', '0'), ('DecsLimiters.UelPriCurveX5', '0'), ('DecsLimiters.UelPriCurveY1', '50'), ('DecsLimiters.UelPriCurveY2', '0'), ('DecsLimiters.UelPriCurveY3', '0'), ('DecsLimiters.UelPriCurveY4', '0'), ('DecsLimiters.UelPriCurveY5', '0'), ('DecsLimiters.UelSecCurveX1', '0'), ('DecsLimiters.UelSecCurveX2', '25'), ('DecsLimiters.UelSecCurveX3', '50'), ('DecsLimiters.UelSecCurveX4', '75'), ('DecsLimiters.UelSecCurveX5', '100'), ('DecsLimiters.UelSecCurveY1', '40'), ('DecsLimiters.UelSecCurveY2', '38'), ('DecsLimiters.UelSecCurveY3', '33'), ('DecsLimiters.UelSecCurveY4', '25'), ('DecsLimiters.UelSecCurveY5', '15'),
+    ('CustomCurve.uiCurveSelection', 'Internal'), ('CustomCurve2.uiCurveSelection', 'Custom');
+
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
+    (1, 'ALARMREPORT_ALARMOUTPUT', 'Alarmreport Alarmoutput', 'ALARMREPORT'),
+    (2, 'CONFIGPROT1_CONFPROTTHRESH1TRIP', 'Configprot1 Confprotthresh1trip', 'CONFIGPROT1'),
+    (3, 'CONFIGPROT2_CONFPROTTHRESH1TRIP', 'Configprot2 Confprotthresh1trip', 'CONFIGPROT2'),
+    (4, 'CONFIGPROT3_CONFPROTTHRESH1TRIP', 'Configprot3 Confprotthresh1trip', 'CONFIGPROT3'),
+    (5, 'CONFIGPROT4_CONFPROTTHRESH1TRIP', 'Configprot4 Confprotthresh1trip', 'CONFIGPROT4'),
+    (6, 'CONFIGPROT5_CONFPROTTHRESH1TRIP', 'Configprot5 Confprotthresh1trip', 'CONFIGPROT5'),
+    (7, 'CONFIGPROT6_CONFPROTTHRESH1TRIP', 'Configprot6 Confprotthresh1trip', 'CONFIGPROT6'),
+    (8, 'CONFIGPROT7_CONFPROTTHRESH1TRIP', 'Configprot7 Confprotthresh1trip', 'CONFIGPROT7'),
+    (9, 'CONFIGPROT8_CONFPROTTHRESH1TRIP', 'Configprot8 Confprotthresh1trip', 'CONFIGPROT8'),
+    (10, 'CONTACTINPUTS_INPUT1', 'Contactinputs Input1', 'CONTACTINPUTS'),
+    (11, 'CONTACTINPUTS_INPUT2', 'Contactinputs Input2', 'CONTACTINPUTS'),
+    (12, 'CONTACTINPUTS_INPUT3', 'Contactinputs Input3', 'CONTACTINPUTS'),
+    (13, 'CONTACTINPUTS_INPUT4', 'Contactinputs Input4', 'CONTACTINPUTS'),
+    (14, 'CONTACTINPUTS_INPUT5', 'Contactinputs Input5', 'CONTACTINPUTS'),
+    (15, 'CONTACTINPUTS_INPUT6', 'Contactinputs Input6', 'CONTACTINPUTS'),
+    (16, 'CONTACTINPUTS_INPUT7', 'Contactinputs Input7', 'CONTACTINPUTS'),
+    (17, 'CONTACTINPUTS_INPUT8', 'Contactinputs Input8', 'CONTACTINPUTS'),
+    (18, 'CONTACTOUTPUTS_BREAKERSHUNTTRIPOUTPUT', 'Contactoutputs Breakershunttripoutput', 'CONTACTOUTPUTS'),
+    (19, 'CONTACTOUTPUTS_OUTPUT1', 'Contactoutputs Output1', 'CONTACTOUTPUTS'),
+    (20, 'CONTACTOUTPUTS_OUTPUT2', 'Contactoutputs Output2', 'CONTACTOUTPUTS'),
+    (21, 'CONTACTOUTPUTS_WATCHDOGOUTPUT', 'Contactoutputs Watchdogoutput', 'CONTACTOUTPUTS'),
+    (22, 'DECSCONTROL_DECS_AUTO_MODE_ENABLE', 'Decscontrol Decs Auto Mode Enable', 'DECSCONTROL'),
+    (23, 'DECSCONTROL_DECS_FCR_CONTROLLER_ACTIVE', 'Decscontrol Decs Fcr Controller Active', 'DECSCONTROL'),
+    (24, 'DECSCONTROL_DECS_FVR_CONTROLLER_ACTIVE', 'Decscontrol Decs Fvr Controller Active', 'DECSCONTROL'),
+    (25, 'DECSCONTROL_DECS_MANUAL_AUTO', 'Decscontrol Decs Manual Auto', 'DECSCONTROL'),
+    (26, 'DECSCONTROL_DECS_MANUAL_MODE_ENABLE', 'Decscontrol Decs Manual Mode Enable', 'DECSCONTROL'),
+    (27, 'DECSCONTROL_DECS_NULL_BALANCE', 'Decscontrol Decs Null Balance', 'DECSCONTROL'),
+    (28, 'DECSCONTROL_DECS_PF_CONTROLLER_ACTIVE', 'Decscontrol Decs Pf Controller Active', 'DECSCONTROL'),
+    (29, 'DECSCONTROL_DECS_PREPOSITION_1_ACTIVE', 'Decscontrol Decs Preposition 1 Active', 'DECSCONTROL'),
+    (30, 'DECSCONTROL_DECS_PREPOSITION_2_ACTIVE', 'Decscontrol Decs Preposition 2 Active', 'DECSCONTROL'),
+    (31, 'DECSCONTROL_DECS_PREPOSITION_3_ACTIVE', 'Decscontrol Decs Preposition 3 Active', 'DECSCONTROL'),
+    (32, 'DECSCONTROL_DECS_START_STOP', 'Decscontrol Decs Start Stop', 'DECSCONTROL'),
+    (33, 'DECSCONTROL_DECS_VAR_CONTROLLER_ACTIVE', 'Decscontrol Decs Var Controller Active', 'DECSCONTROL'),
+    (34, 'DECSPSSMETER_DECS_PSS_ACTIVE', 'Decspssmeter Decs Pss Active', 'DECSPSSMETER'),
+    (35, 'DECSREGULATORMETER_DECS_EXTERNAL_TRACKING_ACTIVE', 'Decsregulatormeter Decs External Tracking Active', 'DECSREGULATORMETER'),
+    (36, 'DECSREGULATORMETER_DECS_INTERNAL_TRACKING_ACTIVE', 'Decsregulatormeter Decs Internal Tracking Active', 'DECSREGULATORMETER'),
+    (37, 'DECSREGULATORMETER_SETPOINT_AT_LOWER_LIMIT', 'Decsregulatormeter Setpoint At Lower Limit', 'DECSREGULATORMETER'),
+    (38, 'DECSREGULATORMETER_SETPOINT_AT_UPPER_LIMIT', 'Decsregulatormeter Setpoint At Upper Limit', 'DECSREGULATORMETER'),
+    (39, 'VIRTUALSWITCH_VIRTUALSWITCH1', 'Virtualswitch Virtualswitch1', 'VIRTUALSWITCH'),
+    (40, 'VIRTUALSWITCH_VIRTUALSWITCH2', 'Virtualswitch Virtualswitch2', 'VIRTUALSWITCH'),
+    (41, 'VIRTUALSWITCH_VIRTUALSWITCH3', 'Virtualswitch Virtualswitch3', 'VIRTUALSWITCH'),
+    (42, 'VIRTUALSWITCH_VIRTUALSWITCH4', 'Virtualswitch Virtualswitch4', 'VIRTUALSWITCH'),
+    (43, 'VIRTUALSWITCH_VIRTUALSWITCH5', 'Virtualswitch Virtualswitch5', 'VIRTUALSWITCH'),
+    (44, 'VIRTUALSWITCH_VIRTUALSWITCH6', 'Virtualswitch Virtualswitch6', 'VIRTUALSWITCH');
+
+-- Alarm list (Domain.InitializeAlarmRules, 010 GridSettingsRules): one row a binary point, its Report column kept in
+-- the file as DynamicAlarms.<Name> and exchanged with the device through the queue keys (BPI, then state).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('BPI', 'BPI', 'UINT16', '0', '65535', '1', 'None', '');
+INSERT INTO AlarmSettings (NodeAddress, Name, BinaryPoint) VALUES
+    ('1', 'ConfigProt1Trip', 2), ('2', 'ConfigProt2Trip', 3), ('3', 'Watchdog', 21);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DynamicAlarms.Bpi', 0, 'DynamicAlarms.Bpi', '600290002', 'BPI', 'Alarm Binary Point', 1, 6, '', 0),
+    ('DynamicAlarms.State', 0, 'DynamicAlarms.State', '600290000', 'OnOff', 'Alarm Report', 1, 6, '', 0),
+    ('DynamicAlarms.QueueBpi', 0, 'DynamicAlarms.QueueBpi', '600290005', 'BPI', 'Alarm Queue Binary Point', 1, 6, '', 0),
+    ('DynamicAlarms.QueueState', 0, 'DynamicAlarms.QueueState', '600290006', 'OnOff', 'Alarm Queue Report', 1, 6, '', 0),
+    ('DynamicAlarms.ConfigProt1Trip', 1, 'DynamicAlarms.ConfigProt1Trip', '', 'Text', 'Configurable Protection 1 Alarm', 1, 6, '', 1),
+    ('DynamicAlarms.ConfigProt2Trip', 1, 'DynamicAlarms.ConfigProt2Trip', '', 'Text', 'Configurable Protection 2 Alarm', 1, 6, '', 1),
+    ('DynamicAlarms.Watchdog', 1, 'DynamicAlarms.Watchdog', '', 'Text', 'Watchdog Alarm', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DynamicAlarms.Bpi', '0'), ('DynamicAlarms.State', '0'),
+    ('DynamicAlarms.QueueBpi', '0'), ('DynamicAlarms.QueueState', '0'),
+    ('DynamicAlarms.ConfigProt1Trip', '1'), ('DynamicAlarms.ConfigProt2Trip', '0'), ('DynamicAlarms.Watchdog', '1');
+
+-- Live metering (generated MeterGenerator and MeterGeneratorPU views, MeterGenerator(PU)Controller): values read
+-- from the device through the metering punts, never written. AppMeterController also registers StyleNum,
+-- SystemConfig.SystemUnits and DeviceName, so the live collection holds them too.
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('PerUnit', 'pu', 'pu');
+INSERT INTO Strings (Name, English) VALUES ('pu', 'pu');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('Hertz', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Hertz'),
+    ('PerUnit', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'PerUnit');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterVoltage', 'MeterVoltage', 'Single', '', '', '', 'Volts', 'Volts'),
+    ('MeterCurrent', 'MeterCurrent', 'Single', '', '', '', 'Amps', 'Amps'),
+    ('MeterFrequency', 'MeterFrequency', 'Single', '', '', '', 'Hertz', 'Hertz'),
+    ('MeterPU', 'MeterPU', 'Single', '', '', '', 'PerUnit', 'PerUnit');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterGenerator_:GenVab', 2, 'GenMetering.Vab', '300000000', 'MeterVoltage', 'Vab', 1, 0, 1),
+    ('MeterGenerator_:GenIa', 2, 'GenMetering.Ia', '300000003', 'MeterCurrent', 'Ia', 1, 0, 1),
+    ('MeterGeneratorP:GenVabPU', 2, 'GenMetering.VabPU', '300000100', 'MeterPU', 'Vab', 1, 0, 1),
+    ('MeterGeneratorP:GenIaPU', 2, 'GenMetering.IaPU', '300000103', 'MeterPU', 'Ia', 1, 0, 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('GenMetering.Vab', '0'), ('GenMetering.Ia', '0'),
+    ('GenMetering.VabPU', '0'), ('GenMetering.IaPU', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('GenMetering.Vab', '0'), ('GenMetering.Ia', '0'),
+    ('GenMetering.VabPU', '0'), ('GenMetering.IaPU', '0'), ('Metering.Frequency', '0'),
+    ('StyleNum', 'DECS-150-5PAUA2B2S'), ('SystemConfig.SystemUnits', '0'), ('DeviceName', 'DECS-150');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterGenerator', '', 3, 1, 1), ('MeterGeneratorPU', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterGenerator', 'Generator Voltage', 'GroupBox', 0, 'Generator Voltage', -1, 'M'),
+    ('MeterGenerator', 'Generator Voltage.GenVab', 'MeterValue', 1, 'Vab', -1, 'M'),
+    ('MeterGenerator', 'Generator Line Current', 'GroupBox', 2, 'Generator Line Current', -1, 'M'),
+    ('MeterGenerator', 'Generator Line Current.GenIa', 'MeterValue', 3, 'Ia', -1, 'M'),
+    ('MeterGenerator', 'Generator Frequency', 'GroupBox', 4, 'Generator Frequency', -1, 'M'),
+    ('MeterGenerator', 'Generator Frequency.GenFrequency', 'MeterValue', 5, 'Frequency', -1, 'M'),
+    ('MeterGeneratorPU', 'Generator Voltage', 'GroupBox', 0, 'Generator Voltage', -1, 'M'),
+    ('MeterGeneratorPU', 'Generator Voltage.GenVabPU', 'MeterValue', 1, 'Vab', -1, 'M'),
+    ('MeterGeneratorPU', 'Generator Line Current', 'GroupBox', 2, 'Generator Line Current', -1, 'M'),
+    ('MeterGeneratorPU', 'Generator Line Current.GenIaPU', 'MeterValue', 3, 'Ia', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1', 'Generator', '', ''),
+    ('1.1', 'Generator Primary', 'MeterGenerator', 'MeterGeneratorController'),
+    ('1.2', 'Generator Per Unit', 'MeterGeneratorPU', 'MeterGeneratorPUController');
+
+-- Field overcurrent (generated FieldOCView, FieldOCController): two groups, each definite-time or inverse, and
+-- the trip curve of the group the radio buttons pick.
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Seconds', 's', 's');
+INSERT INTO Strings (Name, English) VALUES ('s', 's');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('Seconds', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Seconds');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Delay', 'Delay', 'Single', '0', '300', '0.1', 'Seconds', 'Seconds');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('EnableList', 0, '0', 'Disabled'), ('EnableList', 1, '1', 'Enabled'),
+    ('TimingModeList', 0, '0', 'Definite'), ('TimingModeList', 1, '1', 'Inverse');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('FieldOCView____:PrimaryMode', 2, 'FieldOC.PrimaryMode', '200060000', 'List', 'Primary Mode', 1, 6, 'EnableList', 1),
+    ('FieldOCView____:PrimaryPickup', 2, 'FieldOC.PrimaryPickup', '200060001', 'FieldCurrent', 'Primary Pickup', 1, 6, '', 1),
+    ('FieldOCView____:PrimaryTimingMode', 2, 'FieldOC.PrimaryTimingMode', '200060002', 'List', 'Primary Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('FieldOCView____:PrimaryActDelay', 2, 'FieldOC.PrimaryActDelay', '200060003', 'Delay', 'Primary Delay', 1, 6, '', 1),
+    ('FieldOCView____:PrimaryTimeDial', 2, 'FieldOC.PrimaryTimeDial', '200060004', 'TimeDial', 'Primary Time Dial', 1, 6, '', 1),
+    ('FieldOCView____:SecondaryMode', 2, 'FieldOC.SecondaryMode', '200060010', 'List', 'Secondary Mode', 1, 6, 'EnableList', 1),
+    ('FieldOCView____:SecondaryPickup', 2, 'FieldOC.SecondaryPickup', '200060011', 'FieldCurrent', 'Secondary Pickup', 1, 6, '', 1),
+    ('FieldOCView____:SecondaryTimingMode', 2, 'FieldOC.SecondaryTimingMode', '200060012', 'List', 'Secondary Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('FieldOCView____:SecondaryActDelay', 2, 'FieldOC.SecondaryActDelay', '200060013', 'Delay', 'Secondary Delay', 1, 6, '', 1),
+    ('FieldOCView____:SecondaryTimeDial', 2, 'FieldOC.SecondaryTimeDial', '200060014', 'TimeDial', 'Secondary Time Dial', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('FieldOC.PrimaryMode', '1'), ('FieldOC.PrimaryPickup', '4'), ('FieldOC.PrimaryTimingMode', '1'),
+    ('FieldOC.PrimaryActDelay', '10'), ('FieldOC.PrimaryTimeDial', '1'),
+    ('FieldOC.SecondaryMode', '1'), ('FieldOC.SecondaryPickup', '4'), ('FieldOC.SecondaryTimingMode', '0'),
+    ('FieldOC.SecondaryActDelay', '10'), ('FieldOC.SecondaryTimeDial', '1');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FieldOCView', '', 2, 2, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('FieldOCView', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
+    ('FieldOCView', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('FieldOCView', 'Primary.PrimaryPickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('FieldOCView', 'Primary.PrimaryTimingMode', 'ComboBox', 3, 'Timing Mode', -1, 'M'),
+    ('FieldOCView', 'Primary.PrimaryActDelay', 'NumericTextBox', 4, 'Time Delay', -1, 'M'),
+    ('FieldOCView', 'Primary.PrimaryTimeDial', 'NumericTextBox', 5, 'Time Dial', -1, 'M'),
+    ('FieldOCView', 'Secondary', 'GroupBox', 6, 'Secondary', -1, 'M'),
+    ('FieldOCView', 'Secondary.SecondaryMode', 'ComboBox', 7, 'Mode', -1, 'M'),
+    ('FieldOCView', 'Secondary.SecondaryPickup', 'NumericTextBox', 8, 'Pickup', -1, 'M'),
+    ('FieldOCView', 'Secondary.SecondaryTimingMode', 'ComboBox', 9, 'Timing Mode', -1, 'M'),
+    ('FieldOCView', 'Secondary.SecondaryActDelay', 'NumericTextBox', 10, 'Time Delay', -1, 'M'),
+    ('FieldOCView', 'Secondary.SecondaryTimeDial', 'NumericTextBox', 11, 'Time Dial', -1, 'M'),
+    ('FieldOCView', 'CurveDisplay', 'GroupBox', 12, 'Curve Display', -1, 'M'),
+    ('FieldOCView', 'CurveDisplay.CurveDisplayPrimary', 'RadioControl', 13, 'Primary', -1, 'M'),
+    ('FieldOCView', 'CurveDisplay.CurveDisplaySecondary', 'RadioControl', 14, 'Secondary', -1, 'M'),
+    ('FieldOCView', 'CurveZedgraph', 'ZedGraph', 15, '', -1, 'L');
+
+-- AF gains (generated AFGainView, AFGainController): the AVR PID gains of the primary and secondary groups, a
+-- gain option choosing one of the controller's 20 presets or Custom (the last item, which unlocks the gains), and
+-- the recommended Ka = no-load field voltage / (1.35 x power input voltage).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Gain', 'Gain', 'Single', '0', '1000', '0.001', 'None', 'None'),
+    ('InputVoltage', 'InputVoltage', 'Single', '1', '300', '1', 'Volts', 'Volts');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('PIDGainList', 0, '0', 'Gain 1'), ('PIDGainList', 1, '1', 'Gain 2'), ('PIDGainList', 2, '2', 'Gain 3'), ('PIDGainList', 3, '3', 'Gain 4'), ('PIDGainList', 4, '4', 'Gain 5'), ('PIDGainList', 5, '5', 'Gain 6'), ('PIDGainList', 6, '6', 'Gain 7'), ('PIDGainList', 7, '7', 'Gain 8'), ('PIDGainList', 8, '8', 'Gain 9'), ('PIDGainList', 9, '9', 'Gain 10'), ('PIDGainList', 10, '10', 'Gain 11'), ('PIDGainList', 11, '11', 'Gain 12'), ('PIDGainList', 12, '12', 'Gain 13'), ('PIDGainList', 13, '13', 'Gain 14'), ('PIDGainList', 14, '14', 'Gain 15'), ('PIDGainList', 15, '15', 'Gain 16'), ('PIDGainList', 16, '16', 'Gain 17'), ('PIDGainList', 17, '17', 'Gain 18'), ('PIDGainList', 18, '18', 'Gain 19'), ('PIDGainList', 19, '19', 'Gain 20'), ('PIDGainList', 20, '20', 'Custom');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AFGainView_____:PIDPriGain', 2, 'DecsGains.AvrGainOptionPri', '200070000', 'List', 'Primary Gain Option', 1, 6, 'PIDGainList', 1),
+    ('AFGainView_____:AVRPriKp', 2, 'DecsGains.AvrKpPri', '200070001', 'Gain', 'AVR Primary Kp', 1, 6, '', 1),
+    ('AFGainView_____:AVRPriKi', 2, 'DecsGains.AvrKiPri', '200070002', 'Gain', 'AVR Primary Ki', 1, 6, '', 1),
+    ('AFGainView_____:AVRPriKd', 2, 'DecsGains.AvrKdPri', '200070003', 'Gain', 'AVR Primary Kd', 1, 6, '', 1),
+    ('AFGainView_____:AVRPriTd', 2, 'DecsGains.AvrTdPri', '200070004', 'Gain', 'AVR Primary Td', 1, 6, '', 1),
+    ('AFGainView_____:AVRPriKa', 2, 'DecsGains.AvrKaPri', '200070005', 'Gain', 'AVR Primary Ka', 1, 6, '', 1),
+    ('AFGainView_____:AVRPriRecommendedKa', 1, 'DecsGains.AvrRecommendedKaPri', '', 'Gain', 'AVR Primary Recommended Ka', 1, 0, '', 0),
+    ('AFGainView_____:PIDSecGain', 2, 'DecsGains.AvrGainOptionSec', '200070006', 'List', 'Secondary Gain Option', 1, 6, 'PIDGainList', 1),
+    ('AFGainView_____:AVRSecKp', 2, 'DecsGains.AvrKpSec', '200070007', 'Gain', 'AVR Secondary Kp', 1, 6, '', 1),
+    ('AFGainView_____:AVRSecKi', 2, 'DecsGains.AvrKiSec', '200070008', 'Gain', 'AVR Secondary Ki', 1, 6, '', 1),
+    ('AFGainView_____:AVRSecKd', 2, 'DecsGains.AvrKdSec', '200070009', 'Gain', 'AVR Secondary Kd', 1, 6, '', 1),
+    ('AFGainView_____:AVRSecTd', 2, 'DecsGains.AvrTdSec', '200070010', 'Gain', 'AVR Secondary Td', 1, 6, '', 1),
+    ('AFGainView_____:AVRSecKa', 2, 'DecsGains.AvrKaSec', '200070011', 'Gain', 'AVR Secondary Ka', 1, 6, '', 1),
+    ('AFGainView_____:AVRSecRecommendedKa', 1, 'DecsGains.AvrRecommendedKaSec', '', 'Gain', 'AVR Secondary Recommended Ka', 1, 0, '', 0),
+    ('SystemConfig.PowerInputVoltage', 2, 'SystemConfig.PowerInputVoltage', '500000023', 'InputVoltage', 'Power Input Voltage', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DecsGains.AvrGainOptionPri', '20'), ('DecsGains.AvrKpPri', '80'), ('DecsGains.AvrKiPri', '20'), ('DecsGains.AvrKdPri', '10'), ('DecsGains.AvrTdPri', '0.01'), ('DecsGains.AvrKaPri', '1'), ('DecsGains.AvrRecommendedKaPri', '0'), ('DecsGains.AvrGainOptionSec', '20'), ('DecsGains.AvrKpSec', '80'), ('DecsGains.AvrKiSec', '20'), ('DecsGains.AvrKdSec', '10'), ('DecsGains.AvrTdSec', '0.01'), ('DecsGains.AvrKaSec', '1'), ('DecsGains.AvrRecommendedKaSec', '0'),
+    ('SystemConfig.PowerInputVoltage', '20');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AFGainView', '', 2, 2, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('AFGainView', 'PIDPri', 'GroupBox', 0, 'Primary Gains', -1, 'M'),
+    ('AFGainView', 'PIDPri.PIDPriGain', 'ComboBox', 1, 'Gain Option', -1, 'M'),
+    ('AFGainView', 'PIDPri.PIDPriCalcButton', 'Button', 2, 'Primary PID Calculator', -1, 'M'),
+    ('AFGainView', 'PIDPri.AutoTune', 'Button', 3, 'Auto Tune', -1, 'M'),
+    ('AFGainView', 'PIDSec', 'GroupBox', 4, 'Secondary Gains', -1, 'M'),
+    ('AFGainView', 'PIDSec.PIDSecGain', 'ComboBox', 5, 'Gain Option', -1, 'M'),
+    ('AFGainView', 'PIDSec.PIDSecCalcButton', 'Button', 6, 'Secondary PID Calculator', -1, 'M'),
+    ('AFGainView', 'AVRPri', 'GroupBox', 7, 'AVR Primary', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriKp', 'NumericTextBox', 8, 'Kp', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriKi', 'NumericTextBox', 9, 'Ki', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriKd', 'NumericTextBox', 10, 'Kd', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriTd', 'NumericTextBox', 11, 'Td', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriKa', 'NumericTextBox', 12, 'Ka', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriRecommendedKa', 'NumericTextBox', 13, 'Recommended Ka', -1, 'M'),
+    ('AFGainView', 'AVRSec', 'GroupBox', 14, 'AVR Secondary', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecKp', 'NumericTextBox', 15, 'Kp', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecKi', 'NumericTextBox', 16, 'Ki', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecKd', 'NumericTextBox', 17, 'Kd', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecTd', 'NumericTextBox', 18, 'Td', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecKa', 'NumericTextBox', 19, 'Ka', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecRecommendedKa', 'NumericTextBox', 20, 'Recommended Ka', -1, 'M');
+
+-- Transient boost (generated TransientBoostView, TransientBoostController): its six settings are editable only
+-- while it is enabled (a check box's off/on values are the first two of its ListMapping).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('TransientBoostV:TransientEnable', 2, 'TransientBoost.Enable', '200080000', 'OnOff', 'Transient Boost Enable', 1, 6, 'EnableList', 1),
+    ('TransientBoostV:TransientBoostClearVoltDly', 2, 'TransientBoost.ClearVoltDly', '200080001', 'Delay', 'Clear Voltage Delay', 1, 6, '', 1),
+    ('TransientBoostV:TransientBoostClearVoltThld', 2, 'TransientBoost.ClearVoltThld', '200080002', 'Percent', 'Clear Voltage Threshold', 1, 6, '', 1),
+    ('TransientBoostV:TransientBoostFaultCurrent', 2, 'TransientBoost.FaultCurrent', '200080003', 'Percent', 'Fault Current', 1, 6, '', 1),
+    ('TransientBoostV:TransientBoostFaultVoltage', 2, 'TransientBoost.FaultVoltage', '200080004', 'Percent', 'Fault Voltage', 1, 6, '', 1),
+    ('TransientBoostV:TransientBoostMinDuration', 2, 'TransientBoost.MinDuration', '200080005', 'Delay', 'Minimum Duration', 1, 6, '', 1),
+    ('TransientBoostV:TransientBoostVoltSetLevel', 2, 'TransientBoost.VoltSetLevel', '200080006', 'Percent', 'Voltage Setpoint Level', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('TransientBoost.Enable', '0'), ('TransientBoost.ClearVoltDly', '0.5'), ('TransientBoost.ClearVoltThld', '95'), ('TransientBoost.FaultCurrent', '150'), ('TransientBoost.FaultVoltage', '80'), ('TransientBoost.MinDuration', '0.2'), ('TransientBoost.VoltSetLevel', '110');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('TransientBoostView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('TransientBoostView', 'TransientBoost', 'GroupBox', 0, 'Transient Boost', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientEnable', 'CheckBox', 1, 'Enable', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostClearVoltDly', 'NumericTextBox', 2, 'Clear Voltage Delay', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostClearVoltThld', 'NumericTextBox', 3, 'Clear Voltage Threshold', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostFaultCurrent', 'NumericTextBox', 4, 'Fault Current', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostFaultVoltage', 'NumericTextBox', 5, 'Fault Voltage', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostMinDuration', 'NumericTextBox', 6, 'Minimum Duration', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostVoltSetLevel', 'NumericTextBox', 7, 'Voltage Setpoint Level', -1, 'M');
+
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
-INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '3'),
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '3'), ('StyleNumber.StyleNumber', 'DECS-150-5PAUA2B2S'),
+    ('AppVersionInfo', ''), ('AppBuildInfo', ''), ('BootVersionInfo', ''), ('AppPartNum', ''), ('ModelNum', ''), ('SerialNum', ''),
     ('RealTimeMonitor.RealTimeMonitorSampleTime_GG', '1'), ('InUsbMode', '0');
 
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue) VALUES (0, '', 3);
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 3, X'');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -248,7 +534,7 @@ INSERT INTO ErrorCodes (Code, Name, Description) VALUES
 
 -- Generated screens
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
-    ('DeviceInfoView', '', 1, 1, 0), ('RatedDataView', '', 1, 2, 0);
+    ('DeviceInfoView', '', 1, 1, 0), ('RatedDataView', '', 1, 2, 0), ('AVRFCRFVRView', '', 1, 2, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('DeviceInfoView', 'Main', 'GroupBox', 0, 'Device Info', -1, 'M'),
     ('DeviceInfoView', 'Main.MainAppVersionList', 'ComboBox', 1, 'Version', -1, 'M'),
@@ -270,7 +556,21 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('RatedDataView', 'FieldData.FieldDataVoltageFullLoad', 'NumericTextBox', 8, 'Full Load Voltage', -1, 'M'),
     ('RatedDataView', 'FieldData.FieldDataVoltageNoLoad', 'NumericTextBox', 9, 'No Load Voltage', -1, 'M'),
     ('RatedDataView', 'FieldData.FieldDataCurrentFullLoad', 'NumericTextBox', 10, 'Full Load Current', -1, 'M'),
-    ('RatedDataView', 'FieldData.FieldDataCurrentNoLoad', 'NumericTextBox', 11, 'No Load Current', -1, 'M');
+    ('RatedDataView', 'FieldData.FieldDataCurrentNoLoad', 'NumericTextBox', 11, 'No Load Current', -1, 'M'),
+    ('AVRFCRFVRView', 'AVRGroup', 'GroupBox', 0, 'AVR', -1, 'M'),
+    ('AVRFCRFVRView', 'AVRGroup.AVRSettingsSetpoint', 'NumericTextBox', 1, 'Setpoint', -1, 'M'),
+    ('AVRFCRFVRView', 'AVRGroup.AVRPreposition1Setpoint', 'NumericTextBox', 2, 'Preposition 1', -1, 'M'),
+    ('AVRFCRFVRView', 'AVRGroup.AVRPreposition2Setpoint', 'NumericTextBox', 3, 'Preposition 2', -1, 'M'),
+    ('AVRFCRFVRView', 'AVRGroup.AVRPreposition3Setpoint', 'NumericTextBox', 4, 'Preposition 3', -1, 'M'),
+    ('AVRFCRFVRView', 'AVRGroup.AVRSettingsMin', 'NumericTextBox', 5, 'Minimum', -1, 'M'),
+    ('AVRFCRFVRView', 'AVRGroup.AVRSettingsMax', 'NumericTextBox', 6, 'Maximum', -1, 'M'),
+    ('AVRFCRFVRView', 'FCRGroup', 'GroupBox', 7, 'FCR', -1, 'M'),
+    ('AVRFCRFVRView', 'FCRGroup.FCRSettingsSetpoint', 'NumericTextBox', 8, 'Setpoint', -1, 'M'),
+    ('AVRFCRFVRView', 'FCRGroup.FCRPreposition1Setpoint', 'NumericTextBox', 9, 'Preposition 1', -1, 'M'),
+    ('AVRFCRFVRView', 'FCRGroup.FCRPreposition2Setpoint', 'NumericTextBox', 10, 'Preposition 2', -1, 'M'),
+    ('AVRFCRFVRView', 'FCRGroup.FCRPreposition3Setpoint', 'NumericTextBox', 11, 'Preposition 3', -1, 'M'),
+    ('AVRFCRFVRView', 'FCRGroup.FCRSettingsMin', 'NumericTextBox', 12, 'Minimum', -1, 'M'),
+    ('AVRFCRFVRView', 'FCRGroup.FCRSettingsMax', 'NumericTextBox', 13, 'Maximum', -1, 'M');
 
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1', 'General Settings', '', '', '', 0),
@@ -279,5 +579,11 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2', 'System Parameters', '', '', '', 0),
     ('2.1', 'Rated Data', 'RatedDataView', '', 'RatedDataController', 0),
     ('3', 'Operating Settings', '', '', '', 0),
-    ('3.1', 'Takeover', 'TakeoverView', '', 'TakeoverController', 0),
-    ('3.2', 'UEL Custom Curve', 'CustomCurve', '', 'UELCustomCurveController', 0);
+    ('3.1', 'AVR/FCR/FVR', 'AVRFCRFVRView', '', 'AVRFCRFVRController', 0),
+    ('3.2', 'Takeover', 'TakeoverView', '', 'TakeoverController', 0),
+    ('3.3', 'UEL Custom Curve', 'CustomCurve', '', 'UELCustomCurveController', 0),
+    ('3.4', 'UEL Custom Curve 2', 'CustomCurve', '2', 'UELCustomCurveController', 0),
+    ('3.5', 'AF Gains', 'AFGainView', '', 'AFGainController', 0),
+    ('3.6', 'Transient Boost', 'TransientBoostView', '', 'TransientBoostController', 0),
+    ('4', 'Protection', '', '', '', 0),
+    ('4.1', 'Field Overcurrent', 'FieldOCView', '', 'FieldOCController', 0);

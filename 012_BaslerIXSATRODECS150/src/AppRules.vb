@@ -87,6 +87,7 @@ Public Class AppRules : Inherits BaseRules
         MyBase.Initialize(app)
         ' CType throws if app does not implement IDECS_150.
         _plugin = CType(app, IDECS_150)
+        _app = CType(app, Domain)
         _versionRules = New AppVersionRules(app)
     End Sub
 
@@ -662,7 +663,6 @@ Public Class AppRules : Inherits BaseRules
 
     Public Overrides Function ApplicationOptionCheck(applicationStyle As String, ByVal applicationField As String) As Boolean
 
-        ' Set here and read later by PreAccessSettingsRules and PreFirmwareUploadRules.
         _app = CType(MyBase.App, Domain)
         ' Fields without "*" are always allowed.
         If applicationField.Contains("*") Then

@@ -176,6 +176,24 @@ Public Class UELCustomCurveController
     MyBase.New()
   End Sub
 
+  ''' <summary>
+  ''' The fields the handlers below read are set before the base initialization, which already updates the
+  ''' controls. View name suffix "2" is the secondary curve, any other the primary one.
+  ''' </summary>
+  Protected Overrides Sub Initialize(ByVal app As IApplication, ByVal viewNameSuffix As String, ByVal viewText As String)
+    _app = CType(app, IRegulation)
+    _curveView = CType(View, CustomCurve)
+    _curveGroup = If(viewNameSuffix = "2", CurveGroup.Secondary, CurveGroup.Primary)
+    _graphLabel = viewText
+    _gridTextColor = _curveView.uiDataGrid.ForeColor
+    _viewName = String.Format("CustomCurve{0}.uiCurveSelection", viewNameSuffix)
+    _ratedKVA = _app.GetRatedKVA
+    MyBase.Initialize(app, viewNameSuffix, viewText)
+    ' The first update drew the curve before the stored points were read: read them and draw again.
+    InitializeCurveDataFromMemory()
+    LoadCurveFromMemory()
+  End Sub
+
 #Region " Window events "
 
   Private Sub CurveSelectionChange() Handles _curveView.CurveSelectionChange

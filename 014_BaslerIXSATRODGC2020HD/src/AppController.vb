@@ -26,6 +26,14 @@ Public MustInherit Class AppController
     Protected Const PU_VOLT_DISPLAY_FORMAT As String = "#0.000000"
     Protected Const PU_DEFAULT_DISPLAY_FORMAT As String = "#0.000000"
 
+    ''' <summary>
+    ''' Selected-index values of a master control for SetEnabledDependency: the dependent controls
+    ''' are enabled while the master is checked, so its unchecked index 0 disables them.
+    ''' </summary>
+    Protected Enum DependentControls
+        Enabled = 0
+    End Enum
+
 #Region "Constructor"
 
     ''' <summary>

@@ -26,6 +26,11 @@ Public MustInherit Class AppMeterController
     Private _bkrConfig As IDGC2020HD.SystemBreakerConfigurationModes = IDGC2020HD.SystemBreakerConfigurationModes.None
     Private _swapBus1WithBus2 As Boolean
 
+    ''' <summary>
+    ''' Polling priority of slowly changing system values such as input labels.
+    ''' </summary>
+    Protected Const SystemMetering As RegisteredMeteringController.MeteringPriority = RegisteredMeteringController.MeteringPriority.Low
+
 #Region "Constructor"
 
     ''' <summary>

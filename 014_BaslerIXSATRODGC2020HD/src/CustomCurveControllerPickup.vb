@@ -21,6 +21,14 @@ Public Class CustomCurveControllerPickup
     End Function
 
     ''' <summary>
+    ''' The style functions this curve class checks; Item1 (the curve shape) carries the
+    ''' curve-controller function, the one the reset curve screen checks too.
+    ''' </summary>
+    Private Shared Function GetClassSpecificFunctionDisabledObjects() As Tuple(Of Tuple(Of String, FunctionListEnum))
+        Return Tuple.Create(Tuple.Create("CurveShape", FunctionListEnum.CurveControllerFunction))
+    End Function
+
+    ''' <summary>
     ''' Get the disabled by style message
     ''' </summary>
     ''' <returns>The string to set</returns>

@@ -134,6 +134,14 @@ Public Interface IDGC2020HD
     End Enum
 
     ''' <summary>
+    ''' The logic rules' name for the style's synchronizer option: Ext (external) is the style
+    ''' without the automatic synchronizer.
+    ''' </summary>
+    Enum AutoSyncOption
+        Ext = AutoSyncModes.NoAutoSync
+    End Enum
+
+    ''' <summary>
     ''' Enhanced takes 1 and Differential takes 2.
     ''' </summary>
     Enum GenProtectionModes
@@ -141,6 +149,9 @@ Public Interface IDGC2020HD
         Standard = 0
         Enhanced
         Differential
+        ' The logic rules' mode with every generator protection element on. No style letter
+        ' gives it (GenProtection returns Standard, Enhanced, Differential or Unknown).
+        Measured
     End Enum
 
     ''' <summary>

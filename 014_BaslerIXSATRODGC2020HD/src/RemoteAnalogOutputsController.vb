@@ -97,7 +97,7 @@ Public Class RemoteAnalogOutputsController
         ' Get the current FlexAnlog selection
         Dim _parameterValue As String = GetSettingValueFromMemory(_parameterControl)
         ' Check the selection against the current list of available selections per the logic
-        Dim _screenObject As Screen = FDApp.GetScreenObject(View.Name, _
+        Dim _screenObject As ScreenObjectCollection.ScreenObjectItem = App.GetScreenObject(View.Name, _
                                                                     _parameterControl, _
                                                                     View.ViewNameSuffix)
         ' This is a substring test on a comma-prefixed value. A selection of 1 also counts as

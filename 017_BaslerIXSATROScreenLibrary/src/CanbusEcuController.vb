@@ -14,6 +14,9 @@ Public Class CanbusEcuController
         Module302
         Module303
         Module304
+        ' Module types the DGC-2020HD list adds after Module304.
+        ADEC_IP
+        ADEC_Generic
     End Enum
 
 
@@ -46,6 +49,11 @@ Public Class CanbusEcuController
         Isuzu
         Daimler_CPC4
         Yanmar
+        ' ECU types the DGC-2020HD list adds after Yanmar.
+        Scania_Ins
+        Deutz_OLD
+        Deutz_EMR2
+        Cummins_ECM_1587
     End Enum
 
 

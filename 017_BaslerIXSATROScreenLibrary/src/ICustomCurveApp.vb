@@ -51,9 +51,34 @@ Public Interface ICustomCurveApp
     OverVoltResetCurve
     UnderVoltPickupCurve
     UnderVoltResetCurve
+    ' 018's ground 51 and auxiliary (59X/27X) voltage tables, and its names for the tables above.
+    Ground51Curve
+    OverVoltageAuxiliaryCurve
+    UnderVoltageAuxiliaryCurve
+    Phase51Curve = _51PickupCurve
+    Table_Overcurrent = _51PickupCurve
+    ThermalOverload1Pickup = ThermalCurve
+    Quadratic = ThermalCurve
+    OverVoltagePhaseCurve = OverVoltPickupCurve
+    OverVoltage = OverVoltPickupCurve
+    PickupCurve = OverVoltPickupCurve
+    ResetCurve = OverVoltResetCurve
+    Custom_Type_V5 = OverVoltResetCurve
+    TailAndTimeCurve_PickupTime59x = OverVoltageAuxiliaryCurve
+    TailAndTimeCurve_ResetTime59x = OverVoltResetCurve
+    UnderVoltagePhaseCurve = UnderVoltPickupCurve
+    Element27Pickup = UnderVoltPickupCurve
+    Custom_Type_V6 = UnderVoltPickupCurve
+    Element27Reset = UnderVoltResetCurve
+    Custom_Type_V7 = UnderVoltResetCurve
     ' Names plug-ins use for the 51 tables: the pickup curve, and the reset curve below pickup.
     Curve51 = _51PickupCurve
     MinCurve51 = _51ResetCurve
+    ' Names the 014 domain and 51 screen use: protection (pickup) and TDC (reset) tables.
+    Pickup = _51PickupCurve
+    ProtectionCurves = _51PickupCurve
+    Reset = _51ResetCurve
+    TDCCurves = _51ResetCurve
 
   End Enum
 
@@ -62,6 +87,7 @@ Public Interface ICustomCurveApp
     OverVoltage
     UnderVoltage
     Curve51 = OverCurrent
+    Ph51 = OverCurrent
   End Enum
 
 #End Region 'Enumerations

@@ -55,6 +55,10 @@ Public Interface IMeterPhasorApp
     Polar = NominalTimesSqrt3
     Cartesian = AuxNominal
     Power = NominalTimes3
+    ' 018's names: phase-to-neutral and sequence voltages, phase-to-phase voltages, auxiliary voltages.
+    Voltage = Nominal
+    LargeVoltage = NominalTimesSqrt3
+    SmallVoltage = AuxNominal
   End Enum
 
 #End Region 'Enumerations

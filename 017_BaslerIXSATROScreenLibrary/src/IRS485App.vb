@@ -23,6 +23,9 @@ Public Interface IRS485App
     ''' <summary>Port in use as an ASCII serial port: its settings are editable.</summary>
     ASCII_SERIAL_PORT = R
     Mode1 = R
+    SerialPort = ASCII_SERIAL_PORT
+    ' 018: its port is always a plain serial port.
+    OneWire = R
   End Enum
 
 #End Region 'Enumerations

@@ -94,6 +94,9 @@ Public Interface IRegulation
     Shunt = ExciterField
     Internal = ExciterField
     GenField = MainField
+    dc = ExciterField
+    ' The 026 gain screen's name for the main field (no derivative gain).
+    SerIEEEtfdv = MainField
   End Enum
 
   ''' <summary>
@@ -104,6 +107,11 @@ Public Interface IRegulation
     Generator
     Bus
     Field
+    ' Names the 026 screens use: the generator's base, primary and source ratings, the field's continuous rating.
+    BaseVoltage = Generator
+    Primary = Generator
+    Source = Generator
+    Continuous = Field
   End Enum
 
   ''' <summary>
@@ -135,6 +143,62 @@ Public Interface IRegulation
     PF_PP1
     PF_PP2
     PF_PP3
+    ' Names the 026 screens and domain use: setpoint, then prepositions 1 to 3 (the domain's
+    ' AutoCA, ManualCA and Secondary setpoints).
+    AVRMode = AVR
+    AVRSetpoint = AVR
+    AutoCAAVRMode = AVR_PP1
+    AVRPreposition1Setpoint = AVR_PP1
+    ManualCAAVRMode = AVR_PP2
+    AVRPreposition2Setpoint = AVR_PP2
+    SecondaryAVRMode = AVR_PP3
+    AVRPreposition3Setpoint = AVR_PP3
+    FCRMode = FCR
+    FCRSetpoint = FCR
+    AutoCAFCRMode = FCR_PP1
+    FCRPreposition1Setpoint = FCR_PP1
+    ManualCAFCRMode = FCR_PP2
+    FCRPreposition2Setpoint = FCR_PP2
+    SecondaryFCRMode = FCR_PP3
+    FCRPreposition3Setpoint = FCR_PP3
+    FVRMode = FVR
+    FVRSetpoint = FVR
+    AutoCAFVRMode = FVR_PP1
+    FVRPreposition1Setpoint = FVR_PP1
+    ManualCAFVRMode = FVR_PP2
+    FVRPreposition2Setpoint = FVR_PP2
+    SecondaryFVRMode = FVR_PP3
+    FVRPreposition3Setpoint = FVR_PP3
+    VARMode = VAR
+    MODE_VAR_SETPOINT_VAR = VAR
+    AutoCAVARMode = VAR_PP1
+    MODE_VAR_SETPOINT_VAR1 = VAR_PP1
+    ManualCAVARMode = VAR_PP2
+    MODE_VAR_SETPOINT_VAR2 = VAR_PP2
+    SecondaryVARMode = VAR_PP3
+    MODE_VAR_SETPOINT_VAR3 = VAR_PP3
+    PFMode = PF
+    MODE_VAR_SETPOINT_PF = PF
+    AutoCAPFMode = PF_PP1
+    MODE_VAR_SETPOINT_PF1 = PF_PP1
+    ManualCAPFMode = PF_PP2
+    MODE_VAR_SETPOINT_PF2 = PF_PP2
+    SecondaryPFMode = PF_PP3
+    MODE_VAR_SETPOINT_PF3 = PF_PP3
+    ' Names the 014 domain uses: manual mode, then the five auto-mode control points. Its PF
+    ' modes have five control points, so the last two take new values after PF_PP3.
+    Voltage_Manual_Mode = AVR
+    Voltage_Auto_Mode_Control_Point_1 = AVR_PP1
+    Voltage_Auto_Mode_Control_Point_2 = AVR_PP2
+    Voltage_Auto_Mode_Control_Point_3 = AVR_PP3
+    Voltage_Auto_Mode_Control_Point_4 = AVR_PP4
+    Voltage_Auto_Mode_Control_Point_5 = AVR_PP5
+    PF_Manual_Mode = PF
+    PF_Auto_Mode_Control_Point_1 = PF_PP1
+    PF_Auto_Mode_Control_Point_2 = PF_PP2
+    PF_Auto_Mode_Control_Point_3 = PF_PP3
+    PF_Auto_Mode_Control_Point_4 = PF_PP3 + 1
+    PF_Auto_Mode_Control_Point_5 = PF_PP3 + 2
   End Enum
 
 #End Region

@@ -346,6 +346,7 @@ Public Class TapCalculator
     Public Enum CTConnectionType
         WYE = 0
         DELTA = 1
+        Y = WYE
     End Enum
     Public Enum DiffCircuitType
         Primary = 0

@@ -17,6 +17,12 @@ Public Class _81Controller
         FrequencyTracking
         FrequencyDecay
         Latching
+        ' 018's mode list: Disabled, Over, Under and the three rate-of-change modes.
+        Over_Frequency1 = 1
+        Under_Frequency1 = 2
+        DF_DT_Rate_Of_Change_of_Frequency_3 = 3
+        DF_DT_Rate_Of_Change_of_Frequency_4 = 4
+        DF_DT_Rate_Of_Change_of_Frequency_5 = 5
     End Enum
 #End Region
 

@@ -19,6 +19,14 @@ CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NU
     OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
     AlwaysDisabled bit NOT NULL DEFAULT 0, Editable bit NOT NULL DEFAULT 1, SettingAndListMapping TEXT NOT NULL DEFAULT '',
     CCField TEXT NOT NULL DEFAULT '0+');
+-- 010 GridSettingsCollection (Domain.InitializeAlarmRules / InitializeTargetRules): the alarm and target lists,
+-- one row a binary point (NodeAddress dotted, parents first; Description empty takes the binary point's name).
+CREATE TABLE AlarmSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NOT NULL, BinaryPoint INTEGER NOT NULL DEFAULT 0,
+    DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
+    CCField TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE TargetSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NOT NULL, BinaryPoint INTEGER NOT NULL DEFAULT 0,
+    DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
+    CCField TEXT NOT NULL DEFAULT '0+');
 CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
     ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
@@ -31,14 +39,36 @@ CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeNa
 INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32', 4), ('Single', 6), ('String', 8),
     ('FileStream', 9), ('IPAddress', 11);
 
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment) VALUES
-    ('Text', 'Text', 'String', '', '', ''),
-    ('Password', 'Password', 'String', '', '', ''),
-    ('Command', 'Command', 'Byte', '0', '255', '1'),
-    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1'),
-    ('StyleChar', 'StyleChar', 'String', '', '', ''),
-    ('PtConnection', 'PtConnection', 'Byte', '0', '8', '1'),
-    ('OnOff', 'OnOff', 'Byte', '0', '1', '1');
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('None', '', ''), ('Volts', 'V', 'V'), ('Amps', 'A', 'A'),
+    ('Degrees', 'deg', 'deg'), ('Milliseconds', 'ms', 's'), ('Ohms', 'Ohms', 'Ohms'), ('Miles', 'mi', 'mi'),
+    ('Minutes', 'min', 'min'), ('Watts', 'W', 'W');
+INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('A', 'A'), ('deg', 'deg'), ('ms', 'ms'), ('Ohms', 'Ohms'), ('mi', 'mi'), ('min', 'min'), ('W', 'W');
+
+-- Types, ranges and units of the settings (Group = ObjectDefinitions.ElementAttribute; a number needs a Units row).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('Text', 'Text', 'String', '', '', '', ''),
+    ('Password', 'Password', 'String', '', '', '', ''),
+    ('Command', 'Command', 'Byte', '0', '255', '1', ''),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
+    ('StyleChar', 'StyleChar', 'String', '', '', '', ''),
+    ('PtConnection', 'PtConnection', 'Byte', '0', '8', '1', ''),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', ''),
+    ('List', 'List', 'Byte', '0', '255', '1', ''),
+    ('Ratio', 'Ratio', 'Single', '1', '50000', '0.01', 'None'),
+    ('Tap', 'Tap', 'Single', '0.5', '20', '0.01', 'Amps'),
+    ('Voltage', 'Voltage', 'Single', '1', '600', '0.1', 'Volts'),
+    ('Current', 'Current', 'Single', '0.5', '10', '0.01', 'Amps'),
+    ('Pickup', 'Pickup', 'Single', '0', '150', '0.01', 'Amps'),
+    ('Angle', 'Angle', 'Single', '-360', '360', '0.1', 'Degrees'),
+    ('Impedance', 'Impedance', 'Single', '0', '200', '0.01', 'Ohms'),
+    ('Length', 'Length', 'Single', '0.01', '600', '0.01', 'Miles'),
+    ('PF', 'PF', 'Single', '0', '1', '0.01', 'None'),
+    ('Time', 'Time', 'UINT32', '0', '600000', '1', 'Milliseconds'),
+    ('VoltsPerHertz', 'VoltsPerHertz', 'Single', '0.5', '6', '0.01', 'None'),
+    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'None'),
+    ('Number', 'Number', 'Single', '0', '100000', '0.01', 'None'),
+    ('Minutes', 'Minutes', 'UINT16', '0', '60', '1', 'Minutes'),
+    ('Power', 'Power', 'Single', '0', '100000', '1', 'Watts');
 
 -- The application versions this plug-in knows (CC value -> version).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -46,7 +76,260 @@ INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('AppVersionListTestMode', 0, '14', '1.14.00.00.14'),
     ('PtConnection', 0, '0', 'AB'), ('PtConnection', 1, '1', 'BC'), ('PtConnection', 2, '2', 'CA'),
     ('PtConnection', 3, '3', 'AN'), ('PtConnection', 4, '4', 'BN'), ('PtConnection', 5, '5', 'CN'),
-    ('PtConnection', 6, '7', '3W-D'), ('PtConnection', 7, '8', '4W-Y');
+    ('PtConnection', 6, '7', '3W-D'), ('PtConnection', 7, '8', '4W-Y'),
+    ('OnOffList', 0, '0', 'Disabled'), ('OnOffList', 1, '1', 'Enabled'),
+    ('NomFrequencyList', 0, '60', '60 Hz'), ('NomFrequencyList', 1, '50', '50 Hz'),
+    ('PhaseRotationList', 0, '0', 'ABC'), ('PhaseRotationList', 1, '1', 'ACB'),
+    ('PowerPolarityList', 0, '0', 'Forward'), ('PowerPolarityList', 1, '1', 'Reverse'),
+    ('PPPNList', 0, '0', 'PN'), ('PPPNList', 1, '1', 'PP'),
+    ('BusCTList', 0, '0', 'CT Circuit 1'), ('BusCTList', 1, '1', 'CT Circuit 2'),
+    ('CTConnectionList', 0, '0', 'WYE'), ('CTConnectionList', 1, '1', 'DAB'), ('CTConnectionList', 2, '2', 'DAC'),
+    ('ZeroSequenceModeList', 0, '0', 'V0IN'), ('ZeroSequenceModeList', 1, '1', 'V0IG'), ('ZeroSequenceModeList', 2, '2', 'VXIN'),
+    ('ZeroSequenceModeList', 3, '3', 'VXIG'),
+    ('VoltsPerHertzCurveList', 0, '0', '(t=TD/(M-1)^0.5)'), ('VoltsPerHertzCurveList', 1, '1', '(t=TD/(M-1)^1)'),
+    ('VoltsPerHertzCurveList', 2, '2', '(t=TD/(M-1)^2)'),
+    ('_79ModeList', 0, '0', 'Disabled'), ('_79ModeList', 1, '1', 'Power Up to Lockout'), ('_79ModeList', 2, '2', 'Power Up to Close'),
+    ('BkrMonModeList', 0, '0', 'Disabled'), ('BkrMonModeList', 1, '1', 'I'), ('BkrMonModeList', 2, '2', 'I^2'),
+    ('BkrAlarmTypeList', 0, '0', 'Disabled'), ('BkrAlarmTypeList', 1, '1', 'Duty'), ('BkrAlarmTypeList', 2, '2', 'Operations'),
+    ('BkrAlarmTypeList', 3, '3', 'Clearing Time');
+
+-- Generated screens (009 AutoGen): DeviceInfoView (DeviceInfoController) and CTVTView (CTVTController); a control's
+-- name is the part after the dot.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DeviceInfoView', '', 1, 1, 0),
+    ('CTVTView', '', 2, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('DeviceInfoView', 'DIGroup', 'GroupBox', 0, 'Device Info', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupAppVerList', 'ComboBox', 1, 'Version', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupAppVersion', 'ReadOnlyTextBox', 2, 'Application Version', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupAppBuild', 'ReadOnlyTextBox', 3, 'Application Build', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupBootVersion', 'ReadOnlyTextBox', 4, 'Boot Code Version', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupAppPartNo', 'ReadOnlyTextBox', 5, 'Part Number', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupModelNo', 'ReadOnlyTextBox', 6, 'Model Number', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupSerialNo', 'ReadOnlyTextBox', 7, 'Serial Number', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupStyleNumber', 'ReadOnlyTextBox', 8, 'Style Number', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupLangVersion', 'ReadOnlyTextBox', 9, 'Language Version', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupLangPartNo', 'ReadOnlyTextBox', 10, 'Language Part Number', -1, 'M'),
+    ('CTVTView', 'CT1', 'GroupBox', 0, 'CT Circuit 1', -1, 'M'),
+    ('CTVTView', 'CT1.CT1Ratio', 'NumericTextBox', 1, 'Phase CT Ratio', -1, 'M'),
+    ('CTVTView', 'CT1.CT1GroundRatio', 'NumericTextBox', 2, 'Ground CT Ratio', -1, 'M'),
+    ('CTVTView', 'CT1.CT1Tap', 'NumericTextBox', 3, 'Tap', -1, 'M'),
+    ('CTVTView', 'CT1.CT1Connection', 'ComboBox', 4, 'Connection', -1, 'M'),
+    ('CTVTView', 'CT2', 'GroupBox', 5, 'CT Circuit 2', -1, 'M'),
+    ('CTVTView', 'CT2.CT2Ratio', 'NumericTextBox', 6, 'Phase CT Ratio', -1, 'M'),
+    ('CTVTView', 'CT2.CT2GroundRatio', 'NumericTextBox', 7, 'Ground CT Ratio', -1, 'M'),
+    ('CTVTView', 'CT2.CT2Tap', 'NumericTextBox', 8, 'Tap', -1, 'M'),
+    ('CTVTView', 'CT2.CT2Connection', 'ComboBox', 9, 'Connection', -1, 'M'),
+    ('CTVTView', 'Bus', 'GroupBox', 10, 'Bus CT', -1, 'M'),
+    ('CTVTView', 'Bus.BusCTSource', 'ComboBox', 11, 'CT Source', -1, 'M'),
+    ('CTVTView', 'PhaseVT', 'GroupBox', 12, 'Phase VT', -1, 'M'),
+    ('CTVTView', 'PhaseVT.PhaseVTConnection', 'ComboBox', 13, 'Connection', -1, 'M'),
+    ('CTVTView', 'PhaseVT.PhaseVTRatio', 'NumericTextBox', 14, 'Ratio', -1, 'M'),
+    ('CTVTView', 'PhaseVT.PhaseVT27_59Mode', 'ComboBox', 15, '27/59 Mode', -1, 'M'),
+    ('CTVTView', 'PhaseVT.PhaseVT27RMode', 'ComboBox', 16, '27R Mode', -1, 'M'),
+    ('CTVTView', 'AuxVT', 'GroupBox', 17, 'Aux VT', -1, 'M'),
+    ('CTVTView', 'AuxVT.AuxVTConnection', 'ComboBox', 18, 'Connection', -1, 'M'),
+    ('CTVTView', 'AuxVT.AuxVTRatio', 'NumericTextBox', 19, 'Ratio', -1, 'M');
+
+-- Breaker monitoring and demands (generated; BreakerMonitoringController, DemandsController, AlarmSummaryController).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BreakerMonitoringView', '', 1, 1, 0),
+    ('DemandsView', '', 2, 2, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('BreakerMonitoringView', 'BM', 'GroupBox', 0, 'Breaker Monitoring', -1, 'M'),
+    ('BreakerMonitoringView', 'BM.BMMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('BreakerMonitoringView', 'BM.BMSource', 'ComboBox', 2, 'CT Source', -1, 'M'),
+    ('BreakerMonitoringView', 'BM.Exponent', 'NumericTextBox', 3, 'Exponent', -1, 'M'),
+    ('BreakerMonitoringView', 'BM.MaxDuty', 'NumericTextBox', 4, 'Maximum Duty', -1, 'M'),
+    ('BreakerMonitoringView', 'BM.Alarm1Type', 'ComboBox', 5, 'Alarm 1 Type', -1, 'M'),
+    ('BreakerMonitoringView', 'BM.Alarm1Threshold', 'NumericTextBox', 6, 'Alarm 1 Threshold', -1, 'M'),
+    ('BreakerMonitoringView', 'BM.Alarm2Type', 'ComboBox', 7, 'Alarm 2 Type', -1, 'M'),
+    ('BreakerMonitoringView', 'BM.Alarm2Threshold', 'NumericTextBox', 8, 'Alarm 2 Threshold', -1, 'M'),
+    ('BreakerMonitoringView', 'BM.Alarm3Type', 'ComboBox', 9, 'Alarm 3 Type', -1, 'M'),
+    ('BreakerMonitoringView', 'BM.Alarm3Threshold', 'NumericTextBox', 10, 'Alarm 3 Threshold', -1, 'M'),
+    ('DemandsView', 'Intervals', 'GroupBox', 0, 'Demand Intervals', -1, 'M'),
+    ('DemandsView', 'Intervals.IntervalPhase', 'NumericTextBox', 1, 'Phase Interval', -1, 'M'),
+    ('DemandsView', 'Intervals.IntervalNeutral', 'NumericTextBox', 2, 'Neutral Interval', -1, 'M'),
+    ('DemandsView', 'Intervals.IntervalNegSeq', 'NumericTextBox', 3, 'Negative-Sequence Interval', -1, 'M'),
+    ('DemandsView', 'Current1', 'GroupBox', 4, 'CT Circuit 1 Thresholds', -1, 'M'),
+    ('DemandsView', 'Current1.CurrentPhase', 'NumericTextBox', 5, 'Phase Current', -1, 'M'),
+    ('DemandsView', 'Current1.CurrentNeutral', 'NumericTextBox', 6, 'Neutral Current', -1, 'M'),
+    ('DemandsView', 'Current1.CurrentNegSeq', 'NumericTextBox', 7, 'Negative-Sequence Current', -1, 'M'),
+    ('DemandsView', 'Current2', 'GroupBox', 8, 'CT Circuit 2 Thresholds', -1, 'M'),
+    ('DemandsView', 'Current2.Current2Phase', 'NumericTextBox', 9, 'Phase Current', -1, 'M'),
+    ('DemandsView', 'Current2.Current2Neutral', 'NumericTextBox', 10, 'Neutral Current', -1, 'M'),
+    ('DemandsView', 'Current2.Current2NegSeq', 'NumericTextBox', 11, 'Negative-Sequence Current', -1, 'M'),
+    ('DemandsView', 'Power', 'GroupBox', 12, 'Power Thresholds', -1, 'M'),
+    ('DemandsView', 'Power.RealPowerForward', 'NumericTextBox', 13, 'Forward Watts', -1, 'M'),
+    ('DemandsView', 'Power.RealPowerReverse', 'NumericTextBox', 14, 'Reverse Watts', -1, 'M'),
+    ('DemandsView', 'Power.ReactivePowerForward', 'NumericTextBox', 15, 'Forward Vars', -1, 'M'),
+    ('DemandsView', 'Power.ReactivePowerReverse', 'NumericTextBox', 16, 'Reverse Vars', -1, 'M'),
+    ('DemandsView', 'Power.ApparentPowerSPos', 'NumericTextBox', 17, 'Apparent Power', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('BreakerMonitori:BMMode', 2, 'BreakerMonitor.Mode', '600400000', 'List', 'Mode', 1, 6, 'BkrMonModeList', 1),
+    ('BreakerMonitori:BMSource', 2, 'BreakerMonitor.Source', '600400001', 'List', 'CT Source', 1, 6, 'BusCTList', 1),
+    ('BreakerMonitori:Exponent', 2, 'BreakerMonitor.Exponent', '600400002', 'Number', 'Exponent', 1, 6, '', 1),
+    ('BreakerMonitori:MaxDuty', 2, 'BreakerMonitor.MaxDuty', '600400003', 'Number', 'Maximum Duty', 1, 6, '', 1),
+    ('BreakerMonitori:Alarm1Type', 2, 'BreakerAlarm1.Type', '600400012', 'List', 'Alarm 1 Type', 1, 6, 'BkrAlarmTypeList', 1),
+    ('BreakerMonitori:Alarm1Threshold', 2, 'BreakerAlarm1.Threshold', '600400013', 'Number', 'Alarm 1 Threshold', 1, 6, '', 1),
+    ('BreakerMonitori:Alarm2Type', 2, 'BreakerAlarm2.Type', '600400014', 'List', 'Alarm 2 Type', 1, 6, 'BkrAlarmTypeList', 1),
+    ('BreakerMonitori:Alarm2Threshold', 2, 'BreakerAlarm2.Threshold', '600400015', 'Number', 'Alarm 2 Threshold', 1, 6, '', 1),
+    ('BreakerMonitori:Alarm3Type', 2, 'BreakerAlarm3.Type', '600400016', 'List', 'Alarm 3 Type', 1, 6, 'BkrAlarmTypeList', 1),
+    ('BreakerMonitori:Alarm3Threshold', 2, 'BreakerAlarm3.Threshold', '600400017', 'Number', 'Alarm 3 Threshold', 1, 6, '', 1),
+    ('DemandsView____:IntervalPhase', 2, 'Demand.IntervalPhase', '600410000', 'Minutes', 'Phase Interval', 1, 6, '', 1),
+    ('DemandsView____:IntervalNeutral', 2, 'Demand.IntervalNeutral', '600410001', 'Minutes', 'Neutral Interval', 1, 6, '', 1),
+    ('DemandsView____:IntervalNegSeq', 2, 'Demand.IntervalNegSeq', '600410002', 'Minutes', 'Negative-Sequence Interval', 1, 6, '', 1),
+    ('DemandsView____:CurrentPhase', 2, 'Demand.CurrentPhase', '600410010', 'Pickup', 'Phase Current', 1, 6, '', 1),
+    ('DemandsView____:CurrentNeutral', 2, 'Demand.CurrentNeutral', '600410011', 'Pickup', 'Neutral Current', 1, 6, '', 1),
+    ('DemandsView____:CurrentNegSeq', 2, 'Demand.CurrentNegSeq', '600410012', 'Pickup', 'Negative-Sequence Current', 1, 6, '', 1),
+    ('DemandsView____:Current2Phase', 2, 'Demand.Current2Phase', '600410020', 'Pickup', 'Phase Current', 1, 6, '', 1),
+    ('DemandsView____:Current2Neutral', 2, 'Demand.Current2Neutral', '600410021', 'Pickup', 'Neutral Current', 1, 6, '', 1),
+    ('DemandsView____:Current2NegSeq', 2, 'Demand.Current2NegSeq', '600410022', 'Pickup', 'Negative-Sequence Current', 1, 6, '', 1),
+    ('DemandsView____:RealPowerForward', 2, 'Demand.RealPowerForward', '600410030', 'Power', 'Forward Watts', 1, 6, '', 1),
+    ('DemandsView____:RealPowerReverse', 2, 'Demand.RealPowerReverse', '600410031', 'Power', 'Reverse Watts', 1, 6, '', 1),
+    ('DemandsView____:ReactivePowerForward', 2, 'Demand.ReactivePowerForward', '600410032', 'Power', 'Forward Vars', 1, 6, '', 1),
+    ('DemandsView____:ReactivePowerReverse', 2, 'Demand.ReactivePowerReverse', '600410033', 'Power', 'Reverse Vars', 1, 6, '', 1),
+    ('DemandsView____:ApparentPowerSPos', 2, 'Demand.ApparentPowerSPos', '600410034', 'Power', 'Apparent Power', 1, 6, '', 1),
+    ('RemoteModules.RTDModule1Enabled', 2, 'RemoteModules.RTDModule1Enabled', '600600000', 'OnOff', 'RTD Module 1', 1, 6, 'OnOffList', 1),
+    ('RemoteModules.RTDModule2Enabled', 2, 'RemoteModules.RTDModule2Enabled', '600601000', 'OnOff', 'RTD Module 2', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('BreakerMonitor.Mode', '0'), ('BreakerMonitor.Source', '0'), ('BreakerMonitor.Exponent', '2'), ('BreakerMonitor.MaxDuty', '0'), ('BreakerAlarm1.Type', '0'), ('BreakerAlarm1.Threshold', '0'),
+    ('BreakerAlarm2.Type', '0'), ('BreakerAlarm2.Threshold', '0'), ('BreakerAlarm3.Type', '0'), ('BreakerAlarm3.Threshold', '0'), ('Demand.IntervalPhase', '15'), ('Demand.IntervalNeutral', '15'),
+    ('Demand.IntervalNegSeq', '15'), ('Demand.CurrentPhase', '0'), ('Demand.CurrentNeutral', '0'), ('Demand.CurrentNegSeq', '0'), ('Demand.Current2Phase', '0'), ('Demand.Current2Neutral', '0'),
+    ('Demand.Current2NegSeq', '0'), ('Demand.RealPowerForward', '0'), ('Demand.RealPowerReverse', '0'), ('Demand.ReactivePowerForward', '0'), ('Demand.ReactivePowerReverse', '0'), ('Demand.ApparentPowerSPos', '0'),
+    ('RemoteModules.RTDModule1Enabled', '0'), ('RemoteModules.RTDModule2Enabled', '0');
+
+-- 24 volts/hertz (017 _24View, _24Controller; group settings, key G + 0100xxx).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_24View________:uiMode', 3, '_24.Mode#', '10100000,20100000,30100000,40100000', 'List', '24 Mode', 1, 6, 'OnOffList', 1),
+    ('_24View________:uiITPickup', 3, '_24.ITPickup#', '10100001,20100001,30100001,40100001', 'VoltsPerHertz', 'Inverse Time Pickup', 1, 6, '', 1),
+    ('_24View________:uiDTPickup1', 3, '_24.DTPickup1#', '10100002,20100002,30100002,40100002', 'VoltsPerHertz', 'Definite Time Pickup 1', 1, 6, '', 1),
+    ('_24View________:uiDTPickup2', 3, '_24.DTPickup2#', '10100003,20100003,30100003,40100003', 'VoltsPerHertz', 'Definite Time Pickup 2', 1, 6, '', 1),
+    ('_24View________:uiAlarmThreshold', 3, '_24.AlarmThreshold#', '10100004,20100004,30100004,40100004', 'VoltsPerHertz', 'Alarm Threshold', 1, 6, '', 1),
+    ('_24View________:uiITTimeDial', 3, '_24.ITTimeDial#', '10100005,20100005,30100005,40100005', 'Number', 'Inverse Time Dial', 1, 6, '', 1),
+    ('_24View________:uiITCurve', 3, '_24.ITCurve#', '10100006,20100006,30100006,40100006', 'List', 'Inverse Time Curve', 1, 6, 'VoltsPerHertzCurveList', 1),
+    ('_24View________:uiITResetDial', 3, '_24.ITResetDial#', '10100007,20100007,30100007,40100007', 'Number', 'Inverse Time Reset Dial', 1, 6, '', 1),
+    ('_24View________:uiDTTime1', 3, '_24.DTTime1#', '10100008,20100008,30100008,40100008', 'Time', 'Definite Time 1', 1, 6, '', 1),
+    ('_24View________:uiDTTime2', 3, '_24.DTTime2#', '10100009,20100009,30100009,40100009', 'Time', 'Definite Time 2', 1, 6, '', 1),
+    ('_24View________:uiAlarmTime', 3, '_24.AlarmTime#', '10100010,20100010,30100010,40100010', 'Time', 'Alarm Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_24.Mode0', '0'), ('_24.Mode1', '0'), ('_24.Mode2', '0'), ('_24.Mode3', '0'),
+    ('_24.ITPickup0', '1.1'), ('_24.ITPickup1', '1.1'), ('_24.ITPickup2', '1.1'), ('_24.ITPickup3', '1.1'),
+    ('_24.DTPickup10', '1.2'), ('_24.DTPickup11', '1.2'), ('_24.DTPickup12', '1.2'), ('_24.DTPickup13', '1.2'),
+    ('_24.DTPickup20', '1.3'), ('_24.DTPickup21', '1.3'), ('_24.DTPickup22', '1.3'), ('_24.DTPickup23', '1.3'),
+    ('_24.AlarmThreshold0', '1.05'), ('_24.AlarmThreshold1', '1.05'), ('_24.AlarmThreshold2', '1.05'), ('_24.AlarmThreshold3', '1.05'),
+    ('_24.ITTimeDial0', '1'), ('_24.ITTimeDial1', '1'), ('_24.ITTimeDial2', '1'), ('_24.ITTimeDial3', '1'),
+    ('_24.ITCurve0', '0'), ('_24.ITCurve1', '0'), ('_24.ITCurve2', '0'), ('_24.ITCurve3', '0'),
+    ('_24.ITResetDial0', '1'), ('_24.ITResetDial1', '1'), ('_24.ITResetDial2', '1'), ('_24.ITResetDial3', '1'),
+    ('_24.DTTime10', '50'), ('_24.DTTime11', '50'), ('_24.DTTime12', '50'), ('_24.DTTime13', '50'),
+    ('_24.DTTime20', '50'), ('_24.DTTime21', '50'), ('_24.DTTime22', '50'), ('_24.DTTime23', '50'),
+    ('_24.AlarmTime0', '50'), ('_24.AlarmTime1', '50'), ('_24.AlarmTime2', '50'), ('_24.AlarmTime3', '50');
+
+-- The settings the tree's screens show (ObjectID = view name padded to 15 with '_' + suffix + ':' + control).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('PowerSystemView:uiNomFrequency', 2, 'System_Configure.NOM_FREQ', '500200000', 'List', 'Nominal Frequency', 1, 6, 'NomFrequencyList', 1),
+    ('PowerSystemView:uiNomPhaseVoltage', 2, 'RatedValues.NP_V', '500000010', 'Voltage', 'Nominal Phase Voltage', 1, 6, '', 1),
+    ('PowerSystemView:uiNomPhaseCurrent1', 2, 'RatedValues.NP_I', '500000011', 'Current', 'Nominal Phase Current', 1, 6, '', 1),
+    ('PowerSystemView:uiNomPhaseCurrent2', 2, 'RatedValues.NP_I2', '500000012', 'Current', 'Nominal Phase Current 2', 1, 6, '', 1),
+    ('PowerSystemView:uiNomAuxVoltage', 2, 'RatedValues.NVA', '500000110', 'Voltage', 'Nominal Aux Voltage', 1, 6, '', 1),
+    ('PowerSystemView:uiPhaseRotation', 2, 'System_Configure.PhaseRotation', '500200001', 'List', 'Phase Rotation', 1, 6, 'PhaseRotationList', 1),
+    ('PowerSystemView:uiPowerPolarity', 2, 'System_Configure.PowerPolarity', '500200002', 'List', 'Power Direction', 1, 6, 'PowerPolarityList', 1),
+    ('PowerSystemView:uiZ1Magnitude', 2, 'LineParameters.Z1Mag', '500300000', 'Impedance', 'Z1 Magnitude', 1, 6, '', 1),
+    ('PowerSystemView:uiZ1Angle', 2, 'LineParameters.Z1Angle', '500300001', 'Angle', 'Z1 Angle', 1, 6, '', 1),
+    ('PowerSystemView:uiZ0Magnitude', 2, 'LineParameters.Z0Mag', '500300002', 'Impedance', 'Z0 Magnitude', 1, 6, '', 1),
+    ('PowerSystemView:uiZ0Angle', 2, 'LineParameters.Z0Angle', '500300003', 'Angle', 'Z0 Angle', 1, 6, '', 1),
+    ('PowerSystemView:uiLineLength', 2, 'LineParameters.Length', '500300004', 'Length', 'Line Length', 1, 6, '', 1),
+    ('PowerSystemView:uiMTZ1Angle', 2, 'LineParameters.MTZ1Angle', '500300005', 'Angle', 'Max Torque Z1 Angle', 1, 6, '', 1),
+    ('PowerSystemView:uiMTZ2Angle', 2, 'LineParameters.MTZ2Angle', '500300006', 'Angle', 'Max Torque Z2 Angle', 1, 6, '', 1),
+    ('PowerSystemView:uiMTZ0Angle', 2, 'LineParameters.MTZ0Angle', '500300007', 'Angle', 'Max Torque Z0 Angle', 1, 6, '', 1),
+    ('PowerSystemView:uiMTZ1Angle2', 2, 'LineParameters.MTZ1Angle2', '500300008', 'Angle', 'Max Torque Z1 Angle 2', 1, 6, '', 1),
+    ('PowerSystemView:uiMTZ2Angle2', 2, 'LineParameters.MTZ2Angle2', '500300009', 'Angle', 'Max Torque Z2 Angle 2', 1, 6, '', 1),
+    ('PowerSystemView:uiMTZ0Angle2', 2, 'LineParameters.MTZ0Angle2', '500300010', 'Angle', 'Max Torque Z0 Angle 2', 1, 6, '', 1),
+    ('CTVTView_______:CT1Ratio', 2, 'ThreePhaseBus1.CtPrimary', '500000002', 'Ratio', 'Phase CT Ratio', 1, 6, '', 1),
+    ('CTVTView_______:CT1GroundRatio', 2, 'System_Configure.GroundCT', '500000003', 'Ratio', 'Ground CT Ratio', 1, 6, '', 1),
+    ('CTVTView_______:CT1Tap', 2, 'PhaseCurrConfig1.Tap', '500000005', 'Tap', 'CT 1 Tap', 1, 6, '', 1),
+    ('CTVTView_______:CT1Connection', 2, 'PhaseCurrConfig1.Connection', '500000006', 'List', 'CT 1 Connection', 1, 6, 'CTConnectionList', 1),
+    ('CTVTView_______:CT2Ratio', 2, 'PhaseCurrConfig2.Ratio', '500000102', 'Ratio', 'Phase CT 2 Ratio', 1, 6, '', 1),
+    ('CTVTView_______:CT2GroundRatio', 2, 'AuxCurrConfig2.Ratio', '500000103', 'Ratio', 'Ground CT 2 Ratio', 1, 6, '', 1),
+    ('CTVTView_______:CT2Tap', 2, 'PhaseCurrConfig2.Tap', '500000105', 'Tap', 'CT 2 Tap', 1, 6, '', 1),
+    ('CTVTView_______:CT2Connection', 2, 'PhaseCurrConfig2.Connection', '500000106', 'List', 'CT 2 Connection', 1, 6, 'CTConnectionList', 1),
+    ('CTVTView_______:BusCTSource', 2, 'Bus1.PhaseCurrSource', '500000120', 'List', 'Bus Phase Current Source', 1, 6, 'BusCTList', 1),
+    ('CTVTView_______:PhaseVTConnection', 2, 'ThreePhaseBus1.PtConnection', '500000001', 'List', 'Phase VT Connection', 1, 6, 'PtConnection', 1),
+    ('CTVTView_______:PhaseVTRatio', 2, 'ThreePhaseBus1.PtPrimary', '500000004', 'Ratio', 'Phase VT Ratio', 1, 6, '', 1),
+    ('CTVTView_______:PhaseVT27_59Mode', 2, 'System_Configure.PHASE-TO_PHASE2759', '500200007', 'List', '27/59 Mode', 1, 6, 'PPPNList', 1),
+    ('CTVTView_______:PhaseVT27RMode', 2, 'System_Configure.PHASE-TO_PHASE27R', '500200008', 'List', '27R Mode', 1, 6, 'PPPNList', 1),
+    ('CTVTView_______:AuxVTConnection', 2, 'ThreePhaseBus2.PtConnection', '500000101', 'List', 'Aux VT Connection', 1, 6, 'PtConnection', 1),
+    ('CTVTView_______:AuxVTRatio', 2, 'ThreePhaseBus2.PtPrimary', '500000104', 'Ratio', 'Aux VT Ratio', 1, 6, '', 1),
+    ('_55View________:uiMode', 3, '_55.Mode#', '12300000,22300000,32300000,42300000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_55View________:uiLead', 3, '_55.Lead#', '12300001,22300001,32300001,42300001', 'PF', 'Leading Power Factor', 1, 6, '', 1),
+    ('_55View________:uiLag', 3, '_55.Lag#', '12300002,22300002,32300002,42300002', 'PF', 'Lagging Power Factor', 1, 6, '', 1),
+    ('_55View________:uiTimeDelay', 3, '_55.TimeDelay#', '12300003,22300003,32300003,42300003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_60FLView______:uiBlockVoltageControl', 2, '_60FL.BlockVoltageControl', '2600000', 'OnOff', 'BlockVoltageControl', 1, 6, 'OnOffList', 1),
+    ('_60FLView______:uiBlockPhase', 2, '_60FL.BlockPhase', '2600001', 'OnOff', 'BlockPhase', 1, 6, 'OnOffList', 1),
+    ('_60FLView______:uiBlock3V0', 2, '_60FL.Block3V0', '2600002', 'OnOff', 'Block3V0', 1, 6, 'OnOffList', 1),
+    ('_60FLView______:uiBlockV2', 2, '_60FL.BlockV2', '2600003', 'OnOff', 'BlockV2', 1, 6, 'OnOffList', 1),
+    ('_60FLView______:uiBlockImpedance', 2, '_60FL.BlockImpedance', '2600004', 'OnOff', 'BlockImpedance', 1, 6, 'OnOffList', 1),
+    ('_60FLView______:uiBlockPowerPF', 2, '_60FL.BlockPowerPF', '2600005', 'OnOff', 'BlockPowerPF', 1, 6, 'OnOffList', 1),
+    ('_60FLView______:uiIgnoreBreakerStatus', 2, '_60FL.IgnoreBreakerStatus', '2600006', 'OnOff', 'IgnoreBreakerStatus', 1, 6, 'OnOffList', 1),
+    ('_67NView_______:uiMode', 3, '_67N.Mode#', '12100000,22100000,32100000,42100000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_67NView_______:ui67N_ZeroSequenceModes', 3, '_67N.ZeroSequenceMode#', '12100002,22100002,32100002,42100002', 'List', 'Zero Sequence Mode', 1, 6, 'ZeroSequenceModeList', 1),
+    ('_67NView_______:uiSource', 3, '_67N.Source#', '12100001,22100001,32100001,42100001', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_67NView_______:uiMinFwdLoadZ', 3, '_67N.MinFwdLoadZ#', '12100003,22100003,32100003,42100003', 'Impedance', 'Minimum Forward Load Impedance', 1, 6, '', 1),
+    ('_67NView_______:uiPosFwdAngle', 3, '_67N.PosFwdAngle#', '12100004,22100004,32100004,42100004', 'Angle', 'Positive Forward Angle', 1, 6, '', 1),
+    ('_67NView_______:uiNegFwdAngle', 3, '_67N.NegFwdAngle#', '12100005,22100005,32100005,42100005', 'Angle', 'Negative Forward Angle', 1, 6, '', 1),
+    ('_67NView_______:uiMinRevLoadZ', 3, '_67N.MinRevLoadZ#', '12100006,22100006,32100006,42100006', 'Impedance', 'Minimum Reverse Load Impedance', 1, 6, '', 1),
+    ('_67NView_______:uiPosRevAngle', 3, '_67N.PosRevAngle#', '12100007,22100007,32100007,42100007', 'Angle', 'Positive Reverse Angle', 1, 6, '', 1),
+    ('_67NView_______:uiNegRevAngle', 3, '_67N.NegRevAngle#', '12100008,22100008,32100008,42100008', 'Angle', 'Negative Reverse Angle', 1, 6, '', 1),
+    ('_79View________:uiMode', 2, '_79.Mode', '1300000', 'List', '79 Mode', 1, 6, '_79ModeList', 1),
+    ('_79View________:uiRecloseTime1', 2, '_79.RecloseTime1', '1300001', 'Time', 'Reclose Time 1', 1, 6, '', 1),
+    ('_79View________:uiRecloseTime2', 2, '_79.RecloseTime2', '1300002', 'Time', 'Reclose Time 2', 1, 6, '', 1),
+    ('_79View________:uiRecloseTime3', 2, '_79.RecloseTime3', '1300003', 'Time', 'Reclose Time 3', 1, 6, '', 1),
+    ('_79View________:uiRecloseTime4', 2, '_79.RecloseTime4', '1300004', 'Time', 'Reclose Time 4', 1, 6, '', 1),
+    ('_79View________:uiResetTime', 2, '_79.ResetTime', '1300005', 'Time', 'Reset Time', 1, 6, '', 1),
+    ('_79View________:uiMaxTime', 2, '_79.MaxTime', '1300006', 'Time', 'Max Cycle Time', 1, 6, '', 1),
+    ('_79View________:uiFailTime', 2, '_79.FailTime', '1300007', 'Time', 'Fail Time', 1, 6, '', 1),
+    ('_79View________:uiTrip1', 2, '_79.Trip1', '1300011', 'OnOff', 'Trip 1', 1, 6, 'OnOffList', 1),
+    ('_79View________:uiTrip2', 2, '_79.Trip2', '1300012', 'OnOff', 'Trip 2', 1, 6, 'OnOffList', 1),
+    ('_79View________:uiTrip3', 2, '_79.Trip3', '1300013', 'OnOff', 'Trip 3', 1, 6, 'OnOffList', 1),
+    ('_79View________:uiTrip4', 2, '_79.Trip4', '1300014', 'OnOff', 'Trip 4', 1, 6, 'OnOffList', 1),
+    ('_79View________:uiTrip5', 2, '_79.Trip5', '1300015', 'OnOff', 'Trip 5', 1, 6, 'OnOffList', 1),
+    ('_50BFView______:Mode', 3, '_50BF.Mode#', '12500000,22500000,32500000,42500000', 'List', '50BF Mode', 1, 6, 'OnOffList', 1),
+    ('_50BFView______:uiSource', 3, '_50BF.Source#', '12500001,22500001,32500001,42500001', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50BFView______:uiPhasePickup', 3, '_50BF.PhasePickup#', '12500002,22500002,32500002,42500002', 'Pickup', 'Phase Pickup', 1, 6, '', 1),
+    ('_50BFView______:uiGroundPickup', 3, '_50BF.NeutralPickup#', '12500003,22500003,32500003,42500003', 'Pickup', 'Neutral Pickup', 1, 6, '', 1),
+    ('_50BFView______:uiDelayTimer', 3, '_50BF.DelayTimer#', '12500004,22500004,32500004,42500004', 'Time', 'Delay Timer', 1, 6, '', 1),
+    ('_50BFView______:uiControlTimer', 3, '_50BF.ControlTimer#', '12500005,22500005,32500005,42500005', 'Time', 'Control Timer', 1, 6, '', 1),
+    ('DeviceInfoView_:DIGroupAppVerList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 1, 1, 'AppVersionList', 1),
+    ('DeviceInfoView_:DIGroupAppVersion', 2, 'AppVersionInfo', '2147549220', 'Text', 'Application Version', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupAppBuild', 2, 'AppBuildInfo', '2147549221', 'Text', 'Application Build Date', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupBootVersion', 2, 'BootVersionInfo', '2147549222', 'Text', 'Boot Code Version', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupAppPartNo', 2, 'AppPartNum', '2147549223', 'Text', 'Part Number', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupModelNo', 2, 'ModelNum', '2147549224', 'Text', 'Model Number', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupSerialNo', 2, 'SerialNum', '2147549225', 'Text', 'Serial Number', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupLangVersion', 2, 'LanguageModuleVersion', '2147549227', 'Text', 'Language Version', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupLangPartNo', 2, 'LanguageModulePartNum', '2147549228', 'Text', 'Language Part Number', 1, 0, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('System_Configure.NOM_FREQ', '60'), ('RatedValues.NP_V', '120'), ('RatedValues.NP_I', '5'), ('RatedValues.NP_I2', '5'), ('RatedValues.NVA', '120'), ('System_Configure.PhaseRotation', '0'),
+    ('System_Configure.PowerPolarity', '0'), ('LineParameters.Z1Mag', '8'), ('LineParameters.Z1Angle', '80'), ('LineParameters.Z0Mag', '24'), ('LineParameters.Z0Angle', '80'), ('LineParameters.Length', '100'),
+    ('LineParameters.MTZ1Angle', '80'), ('LineParameters.MTZ2Angle', '80'), ('LineParameters.MTZ0Angle', '80'), ('LineParameters.MTZ1Angle2', '80'), ('LineParameters.MTZ2Angle2', '80'), ('LineParameters.MTZ0Angle2', '80'),
+    ('ThreePhaseBus1.CtPrimary', '1'), ('System_Configure.GroundCT', '1'), ('PhaseCurrConfig1.Tap', '5'), ('PhaseCurrConfig1.Connection', '0'), ('PhaseCurrConfig2.Ratio', '1'), ('AuxCurrConfig2.Ratio', '1'),
+    ('PhaseCurrConfig2.Tap', '5'), ('PhaseCurrConfig2.Connection', '0'), ('Bus1.PhaseCurrSource', '0'), ('ThreePhaseBus1.PtConnection', '8'), ('ThreePhaseBus1.PtPrimary', '1'), ('System_Configure.PHASE-TO_PHASE2759', '0'),
+    ('System_Configure.PHASE-TO_PHASE27R', '0'), ('ThreePhaseBus2.PtConnection', '3'), ('ThreePhaseBus2.PtPrimary', '1'), ('_55.Mode0', '0'), ('_55.Mode1', '0'), ('_55.Mode2', '0'),
+    ('_55.Mode3', '0'), ('_55.Lead0', '0'), ('_55.Lead1', '0'), ('_55.Lead2', '0'), ('_55.Lead3', '0'), ('_55.Lag0', '0'),
+    ('_55.Lag1', '0'), ('_55.Lag2', '0'), ('_55.Lag3', '0'), ('_55.TimeDelay0', '50'), ('_55.TimeDelay1', '50'), ('_55.TimeDelay2', '50'),
+    ('_55.TimeDelay3', '50'), ('_60FL.BlockVoltageControl', '0'), ('_60FL.BlockPhase', '0'), ('_60FL.Block3V0', '0'), ('_60FL.BlockV2', '0'), ('_60FL.BlockImpedance', '0'),
+    ('_60FL.BlockPowerPF', '0'), ('_60FL.IgnoreBreakerStatus', '0'), ('_67N.ZeroSequenceMode0', '0'), ('_67N.ZeroSequenceMode1', '0'), ('_67N.ZeroSequenceMode2', '0'), ('_67N.ZeroSequenceMode3', '0'),
+    ('_67N.Mode0', '0'), ('_67N.Mode1', '0'), ('_67N.Mode2', '0'), ('_67N.Mode3', '0'),
+    ('_67N.Source0', '0'), ('_67N.Source1', '0'), ('_67N.Source2', '0'), ('_67N.Source3', '0'), ('_67N.MinFwdLoadZ0', '10'), ('_67N.MinFwdLoadZ1', '10'),
+    ('_67N.MinFwdLoadZ2', '10'), ('_67N.MinFwdLoadZ3', '10'), ('_67N.PosFwdAngle0', '30'), ('_67N.PosFwdAngle1', '30'), ('_67N.PosFwdAngle2', '30'), ('_67N.PosFwdAngle3', '30'),
+    ('_67N.NegFwdAngle0', '-30'), ('_67N.NegFwdAngle1', '-30'), ('_67N.NegFwdAngle2', '-30'), ('_67N.NegFwdAngle3', '-30'), ('_67N.MinRevLoadZ0', '10'), ('_67N.MinRevLoadZ1', '10'),
+    ('_67N.MinRevLoadZ2', '10'), ('_67N.MinRevLoadZ3', '10'), ('_67N.PosRevAngle0', '150'), ('_67N.PosRevAngle1', '150'), ('_67N.PosRevAngle2', '150'), ('_67N.PosRevAngle3', '150'),
+    ('_67N.NegRevAngle0', '210'), ('_67N.NegRevAngle1', '210'), ('_67N.NegRevAngle2', '210'), ('_67N.NegRevAngle3', '210'), ('_79.Mode', '0'), ('_79.RecloseTime1', '500'),
+    ('_79.RecloseTime2', '1000'), ('_79.RecloseTime3', '2000'), ('_79.RecloseTime4', '5000'), ('_79.ResetTime', '10000'), ('_79.MaxTime', '60000'), ('_79.FailTime', '1000'),
+    ('_79.Trip1', '0'), ('_79.Trip2', '0'), ('_79.Trip3', '0'), ('_79.Trip4', '0'), ('_79.Trip5', '0'), ('_50BF.Mode0', '0'),
+    ('_50BF.Mode1', '0'), ('_50BF.Mode2', '0'), ('_50BF.Mode3', '0'), ('_50BF.Source0', '0'), ('_50BF.Source1', '0'), ('_50BF.Source2', '0'),
+    ('_50BF.Source3', '0'), ('_50BF.PhasePickup0', '0'), ('_50BF.PhasePickup1', '0'), ('_50BF.PhasePickup2', '0'), ('_50BF.PhasePickup3', '0'), ('_50BF.NeutralPickup0', '0'),
+    ('_50BF.NeutralPickup1', '0'), ('_50BF.NeutralPickup2', '0'), ('_50BF.NeutralPickup3', '0'), ('_50BF.DelayTimer0', '50'), ('_50BF.DelayTimer1', '50'), ('_50BF.DelayTimer2', '50'),
+    ('_50BF.DelayTimer3', '50'), ('_50BF.ControlTimer0', '50'), ('_50BF.ControlTimer1', '50'), ('_50BF.ControlTimer2', '50'), ('_50BF.ControlTimer3', '50');
+
 
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -73,9 +356,6 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('StyleNumber.Option2', 1, 'StyleNumber.Option2', '', 'StyleChar', 'Option2', 1, 1, '', 0),
     ('StyleNumber.Firmware', 1, 'StyleNumber.Firmware', '', 'StyleChar', 'Firmware', 1, 1, '', 0),
     ('CTVTView_______:PtConnection', 2, 'ThreePhaseBus1.PtConnection', '500000001', 'PtConnection', 'Phase VT Connection', 1, 6, 'PtConnection', 1),
-    ('AuxConnection', 2, 'ThreePhaseBus1.AuxConnection', '500000101', 'PtConnection', 'Aux VT Connection', 1, 6, 'PtConnection', 1),
-    ('PhaseToPhase2759', 2, 'System_Configure.PHASE-TO_PHASE2759', '500200007', 'OnOff', '27/59 Phase to Phase', 1, 6, '', 1),
-    ('PhaseToPhase27R', 2, 'System_Configure.PHASE-TO_PHASE27R', '500200008', 'OnOff', '27R Phase to Phase', 1, 6, '', 1),
     ('AppVersionList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 1, 1, 'AppVersionList', 1),
     ('OEMPassword', 4, 'OEMPassword', '2147483656', 'Password', 'OEM Password', 6, 6, '', 0),
     ('EngineerPassword', 4, 'EngineerPassword', '2147483655', 'Password', 'Engineer Password', 7, 7, '', 0),
@@ -85,23 +365,34 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('PortConnection', 0, 'PortConnection', '2147483652', 'Command', 'Port Connection', 0, 1, '', 0),
     ('Save', 0, 'Save', '2147549185', 'Command', 'Save', 0, 1, '', 0),
     ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', 0, 1, '', 0),
-    ('Reboot', 0, 'Reboot', '2147549187', 'Command', 'Reboot', 0, 1, '', 0);
+    ('Reboot', 0, 'Reboot', '2147549187', 'Command', 'Reboot', 0, 1, '', 0),
+    -- The device's build configuration (AppRules.CheckDeviceBuildConfigKey) and the file's motor-overlay flag.
+    ('BuildConfig', 2, 'BuildConfig', '600230011', 'Count', 'Build Configuration', 1, 0, '', 0),
+    ('BuildConfig.MOverlayStyle', 1, 'BuildConfig.MOverlayStyle', '', 'OnOff', 'Motor Overlay Style', 1, 1, '', 0);
 
--- A new file's settings (a feeder, style F1E...). The device stand-in (--dat) also starts its keys from these.
+-- A new file's settings (a feeder: the application letter is the eighth character, StyleParser reads the parts
+-- from there on). The device stand-in (--dat) also starts its keys from these.
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('AppVersionList', '14'), ('AppVersionInfo', '1.14.00.00.14'), ('AppBuildInfo', '2026-01-15'),
     ('BootVersionInfo', '1.00.00.00.1'), ('AppPartNum', '9424200996'), ('ModelNum', 'BE1-11'),
-    ('SerialNum', 'B0000001'), ('StyleNum', 'BE1-11F1E1N1E0N0N0N00'), ('DeviceName', 'BE1-11'),
-    ('StyleNumber.StyleNumber', 'BE1-11F1E1N1E0N0N0N00'),
+    ('SerialNum', 'B0000001'), ('StyleNum', 'BE1-11fF1E1N1P0A0N000'), ('DeviceName', 'BE1-11'),
+    ('StyleNumber.StyleNumber', 'BE1-11fF1E1N1P0A0N000'),
     ('StyleNumber.Application', 'F'), ('StyleNumber.PhaseCurrent', '1'), ('StyleNumber.GroundCurrent', 'E'),
-    ('StyleNumber.PowerSupply', '1'), ('StyleNumber.RS485', 'N'), ('StyleNumber.Ethernet', '1'), ('StyleNumber.Case', 'E'),
-    ('StyleNumber.AlarmContact', '0'), ('StyleNumber.Option1', 'N'), ('StyleNumber.NetworkConnection', '0'),
+    ('StyleNumber.PowerSupply', '1'), ('StyleNumber.RS485', 'N'), ('StyleNumber.Ethernet', '1'), ('StyleNumber.Case', 'P'),
+    ('StyleNumber.AlarmContact', '0'), ('StyleNumber.Option1', 'A'), ('StyleNumber.NetworkConnection', '0'),
     ('StyleNumber.Option3', 'N'), ('StyleNumber.Option2', '0'), ('StyleNumber.Firmware', '00'),
-    ('ThreePhaseBus1.PtConnection', '8'), ('ThreePhaseBus1.AuxConnection', '3'),
-    ('System_Configure.PHASE-TO_PHASE2759', '0'), ('System_Configure.PHASE-TO_PHASE27R', '0'),
+    ('BuildConfig', '0'), ('BuildConfig.MOverlayStyle', '0'), ('LanguageModuleVersion', '1.00.00.00.1'), ('LanguageModulePartNum', '9424200997'),
     ('OEMPassword', 'OEM'), ('EngineerPassword', 'ENG');
 
-INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '14');
+-- The live collection: the device info read on connect (BaseRules.SaveDeviceInfo writes it here too).
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '14'), ('StyleNumber.StyleNumber', 'BE1-11fF1E1N1P0A0N000'),
+    ('AppVersionInfo', ''), ('AppBuildInfo', ''), ('BootVersionInfo', ''), ('AppPartNum', ''), ('ModelNum', ''), ('SerialNum', ''),
+    ('StyleNum', ''), ('LanguageModuleVersion', ''), ('LanguageModulePartNum', '');
+
+-- Default logic of a new file (007 LogicDataCollection: DefaultLogicData_<application>_V<logic version>, else
+-- DefaultLogicData): no PLC code yet, at logic version 1.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue) VALUES (0, '', 1);
+INSERT INTO DefaultLogicData_M_V1 (GroupNumber, PLCCode, PLCCodeCCValue) VALUES (0, '', 1);
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -172,12 +463,15 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('1.1', 'Device Info', 'DeviceInfoView', 'DeviceInfoController', 0),
     ('1.2', 'Power System', 'PowerSystemView', '', 0),
     ('1.3', 'CT/VT Setup', 'CTVTView', 'CTVTController', 0),
+    ('1.4', 'Breaker Monitoring', 'BreakerMonitoringView', 'BreakerMonitoringController', 0),
+    ('1.5', 'Demands', 'DemandsView', 'DemandsController', 0),
     ('2', 'Protection', '', '', 0),
     ('2.1', 'Power Factor (55)', '_55View', '_55Controller', 1),
     ('2.2', 'Fuse Loss (60FL)', '_60FLView', '_60FLController', 0),
     ('2.3', 'Directional Ground (67-1)', '_67NView', '_67NController', 1),
     ('2.4', 'Reclosing (79)', '_79View', '_79Controller', 0),
     ('2.5', 'Breaker Failure (50BF)', '_50BFView', '_50BFController', 1),
+    ('2.6', 'Volts per Hertz (24)', '_24View', '_24Controller', 1),
     ('3', 'Summaries', '', '', 0),
     ('3.1', 'General Summary', 'GeneralSummary', '', 0),
     ('3.2', 'Protection Summary', 'ProtectionSummary', 'ProtectionSummaryController', 0),
@@ -190,7 +484,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('3.9', 'Motor Protection Summary', 'MotorProtectionSummary', 'MotorProtectionSummaryController', 0),
     ('3.10', 'Control Protection Summary', 'ControlProtectionSummary', 'ControlProtectionSummaryController', 0),
     ('3.11', 'Alarm Summary', 'AlarmSummary', 'AlarmSummaryController', 0),
-    ('3.12', 'System Summary', 'SystemSummary', '', 0);
+    ('3.12', 'System Summary', 'SystemSummary', '', 0),
+    ('3.13', 'Remote Analog Inputs Summary', 'RemAnalogInputsSummary', 'RemAnalogInputsSummaryController', 0);
 
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1', 'Metering', '', ''),

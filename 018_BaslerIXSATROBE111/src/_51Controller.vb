@@ -60,7 +60,7 @@ Public Class _51Controller
     Protected Overloads Overrides Sub SetEnabledStates()
         MyBase.SetEnabledStates()
 
-        If BE1_11StyleChartRules.Is61850Enabled(App.StyleNumber()) AndAlso _elementNumber = "51-6" Or _elementNumber = "51-7" AndAlso StyleParser.IsAnyStyleSelected(App.StyleNumber(), BE1_11Style.Application_F_Feeder, BE1_11Style.Application_I_Interie, BE1_11Style.Application_G_Generator) Then
+        If BE1_11StyleChartRules.Is61850Enabled(App.StyleNumber()) AndAlso ElementNumber = "51-6" Or ElementNumber = "51-7" AndAlso StyleParser.IsAnyStyleSelected(App.StyleNumber(), BE1_11Style.Application_F_Feeder, BE1_11Style.Application_I_Interie, BE1_11Style.Application_G_Generator) Then
             SetEnabled("_27RGroup_27RThreshold", GetSelectedIndex("Mode") <> Modes.Disabled)
         End If
     End Sub

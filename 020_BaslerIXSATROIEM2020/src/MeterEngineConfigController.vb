@@ -34,7 +34,7 @@ Public Class MeterEngineConfigController
         ' This cast cannot fail, because the view was created as MeterEngineConfig just above.
         _view = CType(MyBase.View, MeterEngineConfig)
 
-        UpdateViewControls()
+        MyBase.Initialize(app, viewNameSuffix, viewText)
     End Sub
 
 #End Region

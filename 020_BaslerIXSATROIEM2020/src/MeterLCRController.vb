@@ -38,7 +38,7 @@ Public Class MeterLCRController
         ' This cast cannot fail, because the view was created as MeterLCR just above.
         _view = CType(MyBase.View, MeterLCR)
 
-        UpdateViewControls()
+        MyBase.Initialize(app, viewNameSuffix, viewText)
 
     End Sub
 

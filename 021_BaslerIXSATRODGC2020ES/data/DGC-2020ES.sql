@@ -17,6 +17,29 @@ CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NU
     OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
     AlwaysDisabled bit NOT NULL DEFAULT 0, Editable bit NOT NULL DEFAULT 1, SettingAndListMapping TEXT NOT NULL);
 
+-- 007 BinaryPointCollection: the device's binary points (logic, alarms, metering LEDs; AppCommonBinaryPoints).
+CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NULL, Description TEXT NOT NULL,
+    DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
+    IMApplicationField TEXT NOT NULL DEFAULT '');
+
+-- 024 LogicIOData / DeviceBPIData / DeviceLogicVariables: the logic designer's inputs and outputs (none listed here).
+CREATE TABLE LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
+    PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
+    GoObjectName TEXT NOT NULL DEFAULT 'NA', HasGoPort TEXT NOT NULL DEFAULT 'False', BinaryPointIndex INTEGER NOT NULL DEFAULT -1,
+    IsLogicVariable TEXT NOT NULL DEFAULT 'False', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '');
+
+-- The rest of the logic designer's tables (024 DeviceData readers, with the columns they order by), empty: no logic
+-- elements are listed here.
+CREATE TABLE LogicHardwareOutputs (OutputName TEXT NOT NULL, OutputType TEXT NOT NULL DEFAULT '', OutputContacts TEXT NOT NULL DEFAULT '');
+CREATE TABLE LogicComponents (ID INTEGER NOT NULL DEFAULT 0, Component TEXT NOT NULL, ClassName TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicElementDefinitions (ID INTEGER NOT NULL PRIMARY KEY, ElementName TEXT NOT NULL, Version INTEGER NOT NULL DEFAULT 1, PointName TEXT NOT NULL DEFAULT '', PointDisplayName TEXT NOT NULL DEFAULT '', PointDisplayNameID INTEGER NOT NULL DEFAULT -1, PointPosition INTEGER NOT NULL DEFAULT 0, PointType INTEGER NOT NULL DEFAULT 0, EmbeddedPointName TEXT NOT NULL DEFAULT '', BinaryPointIndex INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, HasGoPort TEXT NOT NULL DEFAULT 'False', AutoLogic0 TEXT NOT NULL DEFAULT '');
+CREATE TABLE LogicElements (ElementName TEXT NOT NULL, PalettePosition INTEGER NOT NULL DEFAULT 0, Version INTEGER NOT NULL DEFAULT 1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, ViewIDField TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicElementsTreeList (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '', TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ElementName TEXT NOT NULL DEFAULT '', Version INTEGER NOT NULL DEFAULT 1);
+CREATE TABLE LogicSetupData (ID INTEGER NOT NULL DEFAULT 0, PropertyName TEXT NOT NULL, PropertyData TEXT NOT NULL DEFAULT '', logicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicUserSettings (UserSettingName TEXT NOT NULL, LogicStringID INTEGER NOT NULL DEFAULT -1, IsComboBoxString TEXT NOT NULL DEFAULT 'False');
+CREATE TABLE LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName TEXT NOT NULL DEFAULT '', ViewNameID INTEGER NOT NULL DEFAULT -1, ViewDescription TEXT NOT NULL DEFAULT '', ViewDescriptionID INTEGER NOT NULL DEFAULT -1, ViewType TEXT NOT NULL DEFAULT '', UserChangeableName TEXT NOT NULL DEFAULT 'False', DisplayOrderID INTEGER NOT NULL DEFAULT 0);
+
 
 
 -- ===================================================================================================
@@ -143,7 +166,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('modbusMetering2Group.busConnectionForMeteringData', 5, 'modbusMetering2Group.busConnectionForMeteringData', '721001', 'List', 'Bus Connection (Metering)', 1, 0, 'BusConnectionList', 0),
     ('BreakerHardware:GenBrkr', 2, 'breakerGroup.genBreakerConfigured', '65537', 'OnOff', 'Generator Breaker', 1, 6, 'OnOffList', 1),
     ('BreakerHardware:MainsBrkr', 2, 'breakerGroup.mainsBreakerConfigured', '65543', 'OnOff', 'Mains Breaker', 1, 6, 'OnOffList', 1),
-    ('RemoteSetupView:CemEnabled', 2, 'remoteGroup.cemEnabled', '589854', 'OnOff', 'Contact Expansion Module', 1, 6, 'OnOffList', 1),
+    ('RemoteSetupView:CemEnabled', 2, 'CEMEnabled', '589854', 'OnOff', 'Contact Expansion Module', 1, 6, 'OnOffList', 1),
     ('communicationConfigGroup.cem1OutputsData', 2, 'communicationConfigGroup.cem1OutputsData', '589855', 'List', 'CEM Outputs', 1, 6, 'CemOutputsList', 1),
     ('cemGroup.meterAlarms', 5, 'cemGroup.meterAlarms', '983084', 'Count', 'CEM Alarms', 1, 0, '', 0),
     -- Input functions (Domain input properties: the programmable input a function is assigned to)
@@ -214,7 +237,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('ratedGroup.genCtPrimary', '500'), ('ratedGroup.genConnection', '8'), ('ratedGroup.ratedFrequency', '1'),
     ('ratedGroup.ratedKw', '400'), ('ratedGroup.ratedRpm', '1800'), ('ratedGroup.ratedPf', '0.8'), ('ratedGroup.busConnection', '1'),
     ('breakerGroup.genBreakerConfigured', '1'), ('breakerGroup.mainsBreakerConfigured', '0'),
-    ('remoteGroup.cemEnabled', '0'), ('communicationConfigGroup.cem1OutputsData', '0'),
+    ('CEMEnabled', '0'), ('communicationConfigGroup.cem1OutputsData', '0'),
     ('inputFunctionGroup.ats', '0'), ('inputFunctionGroup.singlePhase', '0'), ('inputFunctionGroup.singleAC', '0'),
     ('inputFunctionGroup.lowLine', '0'), ('inputFunctionGroup.battle', '0'), ('inputFunctionGroup.groundedDelta', '0'),
     ('inputFunctionGroup.lowCoolantLevel', '0'), ('inputFunctionGroup.batteryChargerFail', '0'), ('inputFunctionGroup.fuelLeakDetect', '0'),
@@ -224,7 +247,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_81Group.inhibitVolts', '70'), ('_81Group.altFreqScaleFactor', '100'),
     ('runStatsGroup.commissionMonth', '1'), ('runStatsGroup.commissionDay', '1'), ('runStatsGroup.commissionYear', '2026'),
     ('EngineerPassword', 'ENG'), ('OEMPassword', 'OEM'), ('SettingsPassword', 'SET'), ('OperatorPassword', 'OP'),
-    ('LogicSettings', ''), ('LogicSettingsPic', '');
+    ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54');
 
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
 -- Also the values Domain reads from the live collection (input functions, metering connections, CEM alarms).
@@ -238,7 +261,11 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '3')
     ('runStatsGroup.numberOfStarts', '0'), ('runStatsGroup.hrsTilMaintenance', '500'), ('runStatsGroup.totalKwh', '0'),
     ('runStatsGroup.kwMinSum', '0'), ('runStatsGroup.totalMins', '0'), ('runStatsGroup.loadedMins', '0'), ('runStatsGroup.unloadedMins', '0');
 
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue) VALUES (0, '', 3);
+-- A new file's logic: an empty diagram, as the logic designer stores it and LogicDataCollection.GetPicFiles reads it
+-- (zlib-compressed XML: <LogicGraph Device="DGC-2020ES Logic" Version="VER=02" PLCVerification="NA" LastPartID="-1"
+-- LastOutputID="0" />).
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 3,
+    X'789C25C9410A80201040D1AB0CB397CC7506A111815414B417B19A4D8559E72F6CF9DF2FCCB1926B823D37D0FE21E725EA4631C105AF27481761F6E1A2639738D7A3E4026130EA335AC8D998465721187BC5C186D86A892CFFBBBFE37927E10859F902A319223F');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -263,6 +290,98 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('DeviceInfoView', 'Main.MainSerialNum', 'ReadOnlyTextBox', 7, 'Serial Number', -1, 'M'),
     ('DeviceInfoView', 'Main.MainLanguageVersion', 'ReadOnlyTextBox', 8, 'Language Version', -1, 'M'),
     ('DeviceInfoView', 'Main.MainLanguagePartNum', 'ReadOnlyTextBox', 9, 'Language Part Number', -1, 'M');
+
+-- Logic: the elements and variables DeviceLogicRules sets to Never by relay function, breaker, speed-demand switch
+-- and CEM (inputs 8-17 and outputs 5-28 are the CEM's).
+INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
+    (0, 'Main Logic', 'Main Logic View', '0', 'True', 1), (1, 'Physical Output Logic', 'Physical Output Logic', '1', 'False', 2);
+-- The compiler's limits (024 LogicConstraints).
+INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
+    (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '8'),
+    (4, 'LogicTimersAvailable', '10'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
+    (7, 'MaxGatesAllowedPerPLLevel', '50'), (8, 'MaxPointsAllowedPerPLLevel', '100'), (9, 'MaxPLLevelAllowed', '8'),
+    (10, 'MultiPortGateMaxInputLimit', '4'), (11, 'OffPageIOEnabled', 'True'), (12, 'OverallNodeCountLimit', '200'),
+    (13, 'ToggleLatchesAvailable', '0');
+INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
+    (1, 'AND Gate', 'AndGate'), (2, 'OR Gate', 'OrGate'), (3, 'NOT Gate', 'NotGate'), (4, 'XOR Gate', 'XOrGate'),
+    (5, 'NAND Gate', 'NAndGate'), (6, 'NOR Gate', 'NOrGate'), (7, 'XNOR Gate', 'XNorGate'),
+    (8, 'Set Priority Latch', 'SetPriorityLatch'), (9, 'Reset Priority Latch', 'ResetPriorityLatch'),
+    (10, 'Rising Edge', 'RisingEdge'), (11, 'Falling Edge', 'FallingEdge'), (12, 'Pick Up Timer', 'PickUpTimer'),
+    (13, 'Drop Out Timer', 'DropOutTimer');
+INSERT INTO LogicElements (ElementName, PalettePosition, Version, Description) VALUES
+    ('PRESTARTOUT', 1, 1, 'Pre-Start Output'), ('STARTOUTPUT', 2, 1, 'Start Output'), ('RUNOUTPUT', 3, 1, 'Run Output'),
+    ('GENBRK', 4, 1, 'Generator Breaker'), ('MAINSBRK', 5, 1, 'Mains Breaker'), ('MTUSPDDMDSW', 6, 1, 'Speed Demand Switch');
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, IsLogicVariable) VALUES
+    ('9.1', 'Gen Breaker Status', 'Gen Breaker Status', 'GENBRKSTA', 'True'),
+    ('9.2', 'Mains Breaker Status', 'Mains Breaker Status', 'MAINSBRKSTA', 'True'),
+    ('9.3', 'Input 1', 'Input 1', 'IN1', 'True'),
+    ('9.4', 'Input 2', 'Input 2', 'IN2', 'True'),
+    ('9.5', 'Input 3', 'Input 3', 'IN3', 'True'),
+    ('9.6', 'Input 4', 'Input 4', 'IN4', 'True'),
+    ('9.7', 'Input 5', 'Input 5', 'IN5', 'True'),
+    ('9.8', 'Input 6', 'Input 6', 'IN6', 'True'),
+    ('9.9', 'Input 7', 'Input 7', 'IN7', 'True'),
+    ('9.10', 'Input 8', 'Input 8', 'IN8', 'True'),
+    ('9.11', 'Input 9', 'Input 9', 'IN9', 'True'),
+    ('9.12', 'Input 10', 'Input 10', 'IN10', 'True'),
+    ('9.13', 'Input 11', 'Input 11', 'IN11', 'True'),
+    ('9.14', 'Input 12', 'Input 12', 'IN12', 'True'),
+    ('9.15', 'Input 13', 'Input 13', 'IN13', 'True'),
+    ('9.16', 'Input 14', 'Input 14', 'IN14', 'True'),
+    ('9.17', 'Input 15', 'Input 15', 'IN15', 'True'),
+    ('9.18', 'Input 16', 'Input 16', 'IN16', 'True'),
+    ('9.19', 'Input 17', 'Input 17', 'IN17', 'True'),
+    ('9.20', 'Output 1', 'Output 1', 'OUT1', 'True'),
+    ('9.21', 'Output 2', 'Output 2', 'OUT2', 'True'),
+    ('9.22', 'Output 3', 'Output 3', 'OUT3', 'True'),
+    ('9.23', 'Output 4', 'Output 4', 'OUT4', 'True'),
+    ('9.24', 'Output 5', 'Output 5', 'OUT5', 'True'),
+    ('9.25', 'Output 6', 'Output 6', 'OUT6', 'True'),
+    ('9.26', 'Output 7', 'Output 7', 'OUT7', 'True'),
+    ('9.27', 'Output 8', 'Output 8', 'OUT8', 'True'),
+    ('9.28', 'Output 9', 'Output 9', 'OUT9', 'True'),
+    ('9.29', 'Output 10', 'Output 10', 'OUT10', 'True'),
+    ('9.30', 'Output 11', 'Output 11', 'OUT11', 'True'),
+    ('9.31', 'Output 12', 'Output 12', 'OUT12', 'True'),
+    ('9.32', 'Output 13', 'Output 13', 'OUT13', 'True'),
+    ('9.33', 'Output 14', 'Output 14', 'OUT14', 'True'),
+    ('9.34', 'Output 15', 'Output 15', 'OUT15', 'True'),
+    ('9.35', 'Output 16', 'Output 16', 'OUT16', 'True'),
+    ('9.36', 'Output 17', 'Output 17', 'OUT17', 'True'),
+    ('9.37', 'Output 18', 'Output 18', 'OUT18', 'True'),
+    ('9.38', 'Output 19', 'Output 19', 'OUT19', 'True'),
+    ('9.39', 'Output 20', 'Output 20', 'OUT20', 'True'),
+    ('9.40', 'Output 21', 'Output 21', 'OUT21', 'True'),
+    ('9.41', 'Output 22', 'Output 22', 'OUT22', 'True'),
+    ('9.42', 'Output 23', 'Output 23', 'OUT23', 'True'),
+    ('9.43', 'Output 24', 'Output 24', 'OUT24', 'True'),
+    ('9.44', 'Output 25', 'Output 25', 'OUT25', 'True'),
+    ('9.45', 'Output 26', 'Output 26', 'OUT26', 'True'),
+    ('9.46', 'Output 27', 'Output 27', 'OUT27', 'True'),
+    ('9.47', 'Output 28', 'Output 28', 'OUT28', 'True');
+-- The relay functions of the pre-start, start and run outputs (0 = no function: DeviceLogicRules disables the element).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('systemConfigGroup.prestartRelayControlData', 2, 'systemConfigGroup.prestartRelayControlData', '458850', 'List', 'Pre-Start Relay Control', 1, 6, '', 1),
+    ('systemConfigGroup.startRelayControlData', 2, 'systemConfigGroup.startRelayControlData', '458851', 'List', 'Start Relay Control', 1, 6, '', 1),
+    ('systemConfigGroup.runRelayControlData', 2, 'systemConfigGroup.runRelayControlData', '458852', 'List', 'Run Relay Control', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('systemConfigGroup.prestartRelayControlData', '1'),
+    ('systemConfigGroup.startRelayControlData', '1'), ('systemConfigGroup.runRelayControlData', '1');
+
+-- Live metering on the Run Statistics screen: the session's kWh (a metering punt value; BaslerMeterValue needs a
+-- display range).
+INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('R7', 'Up to 7 significant digits', 'R7');
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('KilowattHours', 'kWh', 'kWh');
+INSERT INTO Strings (Name, English) VALUES ('kWh', 'kWh');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('MeterKwh', 'R7', '0', 1, '4294967295', 1, 0, 'R7', 'R7', 'KilowattHours');
+INSERT INTO ElementAttributes ("Group", Name, DataType, DisplayRangeAttribute, Unit) VALUES
+    ('MeterKwh', 'MeterKwh', 'Single', 'MeterKwh', 'KilowattHours');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterRunStatist:uiSessionKwHrs', 5, 'runStatsGroup.sessionKwh', '786530', 'MeterKwh', 'Session kWh', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('runStatsGroup.sessionKwh', '0');
 
 -- ===================================================================================================
 -- Settings explorer: a node for each screen with a view (the plug-in's own, or 017's)

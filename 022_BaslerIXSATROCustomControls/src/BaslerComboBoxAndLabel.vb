@@ -353,6 +353,16 @@ Public Class BaslerComboBoxAndLabel
     End Property
 
     ''' <summary>
+    ''' The combo box text (the selected entry's display text), as the 014 51 screen reads it.
+    ''' </summary>
+    <Browsable(False)> _
+    Public ReadOnly Property Text1() As String
+        Get
+            Return uiComboBox.Text
+        End Get
+    End Property
+
+    ''' <summary>
     ''' This shadows the base property. Through this type or IComboBox it reads and writes only the
     ''' combo box color, leaving the label untouched. Through a plain Control reference the base
     ''' property is used instead.

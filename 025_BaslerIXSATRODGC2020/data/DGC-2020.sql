@@ -26,37 +26,66 @@ INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32'
     ('FileStream', 9), ('IPAddress', 11);
 
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Volts', 'V', 'V'), ('Hertz', 'Hz', 'Hz'), ('Seconds', 's', 's'),
-    ('Percent', '%', '%'), ('Degrees', 'deg', 'deg'), ('Amps', 'A', 'A');
+    ('Percent', '%', '%'), ('Degrees', 'deg', 'deg'), ('Amps', 'A', 'A'), ('None', '', '');
 INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('Hz', 'Hz'), ('s', 's'), ('%', '%'), ('deg', 'deg'), ('A', 'A');
 
 -- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('Text', 'Text', 'String', '', '', '', ''),
-    ('Password', 'Password', 'String', '', '', '', ''),
-    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', ''),
-    ('List', 'List', 'Byte', '0', '255', '1', ''),
-    ('Command', 'Command', 'Byte', '0', '255', '1', ''),
-    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
-    ('File', 'File', 'FileStream', '', '', '', ''),
-    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', ''),
-    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'V'),
-    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', ''),
-    ('Power', 'Power', 'UINT32', '5', '9999', '1', ''),
-    ('PF', 'PF', 'Single', '0.5', '1', '0.01', ''),
-    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', ''),
-    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 's'),
-    ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'V'),
-    ('Percent', 'Percent', 'UINT16', '0', '100', '1', '%'),
-    ('Angle', 'Angle', 'Single', '3', '20', '0.1', 'deg'),
-    ('SlipFreq', 'SlipFreq', 'Single', '0.01', '0.5', '0.01', 'Hz'),
-    ('Gain', 'Gain', 'Single', '0.001', '1000', '0.001', ''),
-    ('Pickup51', 'Pickup51', 'Single', '0.18', '1.18', '0.01', 'A'),
-    ('TimeDial', 'TimeDial', 'Single', '0', '30', '0.1', ''),
-    ('CurveConst', 'CurveConst', 'Single', '0', '600', '0.0001', '');
--- The 81 pickups have one range per generator frequency style, in ProtectFreqViewController.OverFreqRanges order.
+    ('Text', 'Text', 'String', '', '', '', 'None'),
+    ('Password', 'Password', 'String', '', '', '', 'None'),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', 'None'),
+    ('List', 'List', 'Byte', '0', '255', '1', 'None'),
+    ('Command', 'Command', 'Byte', '0', '255', '1', 'None'),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', 'None'),
+    ('File', 'File', 'FileStream', '', '', '', 'None'),
+    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'None'),
+    ('Bitmap', 'Bitmap', 'Byte', '0', '255', '1', 'None'),
+    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'Volts'),
+    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', 'None'),
+    ('Power', 'Power', 'UINT32', '5', '9999', '1', 'None'),
+    ('PF', 'PF', 'Single', '0.5', '1', '0.01', 'None'),
+    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', 'None'),
+    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 'Seconds'),
+    ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'Volts'),
+    ('Percent', 'Percent', 'UINT16', '0', '100', '1', 'Percent'),
+    ('Angle', 'Angle', 'Single', '3', '20', '0.1', 'Degrees'),
+    ('SlipFreq', 'SlipFreq', 'Single', '0.01', '0.5', '0.01', 'Hertz'),
+    ('Gain', 'Gain', 'Single', '0.001', '1000', '0.001', 'None'),
+    ('Pickup51', 'Pickup51', 'Single', '0.18', '1.18', '0.01', 'Amps'),
+    ('TimeDial', 'TimeDial', 'Single', '0', '30', '0.1', 'None'),
+    ('CurveConst', 'CurveConst', 'Single', '0', '600', '0.0001', 'None'),
+    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', 'None'),
+    ('Pickup59', 'Pickup59', 'UINT16', '70', '576', '1', 'Volts'),
+    -- A power factor as the device holds it: 200 is 1.00, 180 is 0.80 lagging, 220 is 0.80 leading (AvrBiasController.DoPFConversion).
+    ('PfBias', 'PfBias', 'UINT16', '160', '240', '1', 'None'),
+    ('Address', 'Address', 'Byte', '0', '253', '1', 'None'),
+    ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'Seconds'),
+    ('Rings', 'Rings', 'Byte', '1', '9', '1', 'None');
+-- Metered values: shown in their unit with up to 7 significant digits (BaslerMeterValue needs a display range).
+INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('R7', 'Up to 7 significant digits', 'R7');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('MeterVolts', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Volts'),
+    ('MeterHertz', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Hertz'),
+    ('MeterSeconds', 'R7', '0', 1, '4294967295', 1, 0, 'R7', 'R7', 'Seconds');
+INSERT INTO ElementAttributes ("Group", Name, DataType, DisplayRangeAttribute, Unit) VALUES
+    ('MeterVolts', 'MeterVolts', 'Single', 'MeterVolts', 'Volts'),
+    ('MeterHertz', 'MeterHertz', 'Single', 'MeterHertz', 'Hertz'),
+    ('MeterSeconds', 'MeterSeconds', 'UINT32', 'MeterSeconds', 'Seconds');
+
+-- Attributes with one range per option (ConfigurationMembership = an AppConfigOptions value, as ElementAttributesHelper
+-- picks it): the 81 pickups per generator frequency style, in ProtectFreqViewController.OverFreqRanges order; the 51
+-- pickup per CT style; the 51 time dial for curve F (fixed) and the others.
 INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
-    ('FreqPickup', 'FreqPickup400', 'Single', '400Hz', '360', '440', '0.1', 'Hz'),
-    ('FreqPickup', 'FreqPickup5060', 'Single', '50Hz_60Hz', '45', '66', '0.1', 'Hz');
+    ('FrequencyPU', 'FrequencyPU400', 'Single', '400Hz', '360', '440', '0.1', 'Hertz'),
+    ('FrequencyPU', 'FrequencyPU5060', 'Single', '50Hz:60Hz', '45', '66', '0.1', 'Hertz'),
+    ('51_Pickup', '51_Pickup1A', 'Single', '1A', '0.18', '1.18', '0.01', 'Amps'),
+    ('51_Pickup', '51_Pickup5A', 'Single', '5A', '0.9', '7.75', '0.01', 'Amps'),
+    ('51_TimeDial', '51_TimeDialF', 'Single', 'F', '0', '1', '0.1', 'None'),
+    ('51_TimeDial', '51_TimeDialNF', 'Single', 'NF', '0', '30', '0.1', 'None'),
+    ('CrankSettingsDisconnectPres', 'CrankDiscPresBar', 'Single', 'ConfigProtectBar', '0.1', '10', '0.1', 'None'),
+    ('CrankSettingsDisconnectPres', 'CrankDiscPreskPa', 'Single', 'ConfigProtectkPa', '10', '1000', '1', 'None'),
+    ('CrankSettingsDisconnectPres', 'CrankDiscPresPSI', 'Single', 'ConfigProtectPSI', '1', '150', '1', 'None');
 
 -- The application versions this plug-in knows (CC value -> version), shown on Device Info; the test-mode list
 -- gives the full version.
@@ -76,13 +105,25 @@ INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) 
     ('PressureUnitsList', 0, '', '0', 'Bar'), ('PressureUnitsList', 1, '', '1', 'kPa'),
     ('InputList', 0, '', '0', 'None'), ('InputList', 1, '', '1', 'Input 1'), ('InputList', 2, '', '2', 'Input 2'),
     ('InputList', 3, '', '3', 'Input 3'), ('InputList', 4, '', '4', 'Input 4'),
-    ('CurveList', 0, '', '0', 'S1'), ('CurveList', 1, '', '1', 'S2'), ('CurveList', 2, '', '2', 'L1'), ('CurveList', 3, '', '3', 'L2'),
-    ('CurveList', 4, '', '4', 'D'), ('CurveList', 5, '', '5', 'M'), ('CurveList', 6, '', '6', 'I1'), ('CurveList', 7, '', '7', 'I2'),
-    ('CurveList', 8, '', '8', 'V1'), ('CurveList', 9, '', '9', 'V2'), ('CurveList', 10, '', '10', 'E1'), ('CurveList', 11, '', '11', 'E2'),
-    ('CurveList', 12, '', '12', 'A'), ('CurveList', 13, '', '13', 'B'), ('CurveList', 14, '', '14', 'C'), ('CurveList', 15, '', '15', 'G'),
-    ('CurveList', 16, '', '16', 'F'), ('CurveList', 17, '', '17', '46'), ('CurveList', 18, '', '18', 'P'),
+    ('CurveList', 0, '', '0', 'S1'), ('CurveList', 1, '', '1', 'S2'), ('CurveList', 2, '', '2', 'L1'), ('CurveList', 3, '', '3', 'L2'), ('CurveList', 4, '', '4', 'D'), ('CurveList', 5, '', '5', 'M'),
+    ('CurveList', 6, '', '6', 'I1'), ('CurveList', 7, '', '7', 'I2'), ('CurveList', 8, '', '8', 'V1'), ('CurveList', 9, '', '9', 'V2'), ('CurveList', 10, '', '10', 'E1'), ('CurveList', 11, '', '11', 'E2'),
+    ('CurveList', 12, '', '12', 'A'), ('CurveList', 13, '', '13', 'B'), ('CurveList', 14, '', '14', 'C'), ('CurveList', 15, '', '15', 'G'), ('CurveList', 16, '', '16', 'F'), ('CurveList', 17, '', '17', 'P'),
     ('ResetTypeList', 0, '', '0', 'Instantaneous'), ('ResetTypeList', 1, '', '1', 'Integrating'),
     ('SyncTypeList', 0, '', '0', 'Anticipatory'), ('SyncTypeList', 1, '', '1', 'Phase Lock Loop'),
+    ('DisplayPhaseList', 0, '', '0', 'Single Phase'), ('DisplayPhaseList', 1, '', '1', '3 Phase'),
+    ('BiasOutputTypeList', 0, '', '0', 'Contact'), ('BiasOutputTypeList', 1, '', '1', 'Analog'),
+    ('BiasContactTypeList', 0, '', '0', 'Continuous'), ('BiasContactTypeList', 1, '', '1', 'Proportional'),
+    ('TrimSourceList', 0, '', '0', 'Rated'), ('TrimSourceList', 1, '', '1', 'Voltage Input'),
+    ('BiasSourceList', 0, '', '0', 'None'), ('BiasSourceList', 1, '', '1', 'LSM'), ('BiasSourceList', 2, '', '2', 'AEM'),
+    ('BreakerContactList', 0, '', '0', 'Pulse'), ('BreakerContactList', 1, '', '1', 'Continuous'),
+    ('SpnFormatList', 0, '', '0', 'Version 1'), ('SpnFormatList', 1, '', '1', 'Version 2'),
+    ('SourceList', 0, '', '0', 'Sender'), ('SourceList', 1, '', '1', 'ECU'),
+    ('BatteryChargerTypeList', 0, '', '0', 'None'), ('BatteryChargerTypeList', 1, '', '1', 'Standard'), ('BatteryChargerTypeList', 2, '', '2', 'SENS'),
+    ('CemOutputsList', 0, '', '0', '24 Outputs'), ('CemOutputsList', 1, '', '1', '18 Outputs'),
+    ('CrankStyleList', 0, '', '0', 'Cycle'), ('CrankStyleList', 1, '', '1', 'Continuous'),
+    ('TransferTypeList', 0, '', '0', 'Open Transition'), ('TransferTypeList', 1, '', '1', 'Closed Transition'),
+    ('BaudRateList', 0, '', '0', '1200'), ('BaudRateList', 1, '', '1', '2400'), ('BaudRateList', 2, '', '2', '4800'), ('BaudRateList', 3, '', '3', '9600'),
+    ('ParityList', 0, '', '0', 'None'), ('ParityList', 1, '', '1', 'Odd'), ('ParityList', 2, '', '2', 'Even'),
     -- Style-number options (the list of each StyleChart part; Abbreviation = the character in the style number)
     ('StyleNumber.CT', 0, '5', '5', '5A CTs'), ('StyleNumber.CT', 1, '1', '1', '1A CTs'),
     ('StyleNumber.GenFrequency', 0, '1', '1', '50/60 Hz'), ('StyleNumber.GenFrequency', 1, '2', '2', '400 Hz'),
@@ -110,17 +151,30 @@ INSERT INTO StyleChart (ID, OptionName, OptionText, StyleIndex, PartLength, Sett
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     -- Device Info (DeviceInfoController): read from the device, never written
-    ('DeviceInfoView_:MainAppVersion', 2, 'AppVersionInfo', '13369345', 'Text', 'Application Version', 1, 0, '', 1),
-    ('DeviceInfoView_:MainBootVersion', 2, 'BootVersionInfo', '13369346', 'Text', 'Boot Code Version', 1, 0, '', 1),
-    ('DeviceInfoView_:MainPartNum', 2, 'AppPartNum', '13369347', 'Text', 'Part Number', 1, 0, '', 1),
-    ('DeviceInfoView_:MainBuildDate', 2, 'AppBuildInfo', '13369348', 'Text', 'Application Build Date', 1, 0, '', 1),
-    ('DeviceInfoView_:MainSerialNum', 2, 'SerialNum', '13369349', 'Text', 'Serial Number', 1, 0, '', 1),
-    ('DeviceInfoView_:MainModelNum', 2, 'ModelNum', '13369350', 'Text', 'Model Number', 1, 0, '', 1),
-    ('DeviceInfoView_:MainLanguageVersion', 2, 'LanguageModuleVersion', '13369351', 'Text', 'Language Version', 1, 0, '', 1),
-    ('DeviceInfoView_:MainLanguagePartNum', 2, 'LanguageModulePartNum', '13369352', 'Text', 'Language Part Number', 1, 0, '', 1),
     ('StyleNum', 2, 'StyleNum', '13369382', 'Text', 'Style Number', 1, 0, '', 0),
-    ('DeviceInfoView_:MainAppVersionList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 1, 1, 'AppVersionList', 1),
-    ('DeviceInfoView_:MainHardwareVersionList', 1, 'HardwareVersionList', '', 'List', 'Hardware Version', 1, 1, 'HardwareVersionList', 1),
+    -- Remote modules (AppRules.InitializeLSM/CEM/AEMStructure): the rest of each module's device info, and the
+    -- shared alarms bitmap whose bits 0, 1, 2 are set while the LSM, CEM, AEM communicate (CC 9 on)
+    ('lsmInfo.AppBuild', 2, 'lsmInfo.AppBuild', '2147549218', 'Text', 'LSM AppBuild', 1, 0, '', 0),
+    ('lsmInfo.SerialNum', 2, 'lsmInfo.SerialNum', '2147549222', 'Text', 'LSM SerialNum', 1, 0, '', 0),
+    ('lsmInfo.AppPartNum', 2, 'lsmInfo.AppPartNum', '2147549219', 'Text', 'LSM AppPartNum', 1, 0, '', 0),
+    ('lsmInfo.ModelNum', 2, 'lsmInfo.ModelNum', '2147549216', 'Text', 'LSM ModelNum', 1, 0, '', 0),
+    ('cemInfo.AppBuild', 2, 'cemInfo.AppBuild', '13369364', 'Text', 'CEM AppBuild', 1, 0, '', 0),
+    ('cemInfo.SerialNum', 2, 'cemInfo.SerialNum', '13369365', 'Text', 'CEM SerialNum', 1, 0, '', 0),
+    ('cemInfo.AppPartNum', 2, 'cemInfo.AppPartNum', '13369363', 'Text', 'CEM AppPartNum', 1, 0, '', 0),
+    ('cemInfo.ModelNum', 2, 'cemInfo.ModelNum', '13369366', 'Text', 'CEM ModelNum', 1, 0, '', 0),
+    ('aemInfo.AppBuild', 2, 'aemInfo.AppBuild', '13369372', 'Text', 'AEM AppBuild', 1, 0, '', 0),
+    ('aemInfo.SerialNum', 2, 'aemInfo.SerialNum', '13369373', 'Text', 'AEM SerialNum', 1, 0, '', 0),
+    ('aemInfo.AppPartNum', 2, 'aemInfo.AppPartNum', '13369371', 'Text', 'AEM AppPartNum', 1, 0, '', 0),
+    ('aemInfo.ModelNum', 2, 'aemInfo.ModelNum', '13369374', 'Text', 'AEM ModelNum', 1, 0, '', 0),
+    ('RMConnected', 5, 'RMConnected', '983084', 'Bitmap', 'Remote Module Communication', 1, 0, '', 0),
+    -- Language module keys of a firmware upload (010 FirmwareManagerKeys, CC above 1: Domain.UseLanguageInfo)
+    ('ActiveGraphicsModule', 0, 'ActiveGraphicsModule', '13369355', 'List', 'Active Graphics Module', 1, 6, '', 0),
+    ('Language1', 0, 'Language1', '13369356', 'List', 'Language 1', 1, 6, '', 0),
+    ('DefaultGraphicsModuleLoad', 0, 'DefaultGraphicsModuleLoad', '13369357', 'Command', 'Default Graphics Module Load', 0, 6, '', 0),
+    ('LanguageCompatibilityVer', 0, 'LanguageCompatibilityVer', '13369358', 'Text', 'Language Compatibility Version', 1, 0, '', 0),
+    -- Font module (read with the device info from CC 25 on, Domain.UseFontInfo)
+    ('FontModuleVersion', 2, 'FontModuleVersion', '13369353', 'Text', 'Font Version', 1, 0, '', 0),
+    ('FontModulePartNum', 2, 'FontModulePartNum', '13369354', 'Text', 'Font Part Number', 1, 0, '', 0),
     -- Style number: the whole number and its parts (file, with the StyleChart lists; Domain.UpdateStyleParts)
     ('StyleNumber.StyleNumber', 1, 'StyleNumber.StyleNumber', '', 'Text', 'Style Number', 1, 1, '', 1),
     ('StyleNumber.CT', 1, 'StyleNumber.CT', '', 'List', 'Current Sensing Input', 1, 1, 'StyleNumber.CT', 0),
@@ -142,10 +196,6 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('SystemSettingsVi:SpeedSource', 2, 'systemGroup.speedSignalSource', '458790', 'List', 'Speed Signal Source', 1, 6, 'SpeedSourceList', 1),
     ('SystemSettingsVi:LoadShedding', 2, 'systemGroup.loadShedding', '458822', 'OnOff', 'Load Shedding', 1, 6, 'OnOffList', 1),
     ('ecuConfigGroup.J1939startStopConfig2', 2, 'ecuConfigGroup.J1939startStopConfig2', '917516', 'List', 'J1939 Start Stop', 1, 6, '', 1),
-    ('CanbusSettingsVi:EcuSupport', 2, 'ecuConfigGroup.ecuSupport', '589841', 'OnOff', 'ECU Support', 1, 6, 'OnOffList', 1),
-    ('CanbusSettingsVi:DtcSupport', 2, 'ecuConfigGroup.dtcSupport', '589842', 'OnOff', 'DTC Support', 1, 6, 'OnOffList', 1),
-    ('CanbusSettingsVi:BattCharger1', 2, 'canGroup.batteryCharger1Type', '917549', 'List', 'Battery Charger 1', 1, 6, '', 1),
-    ('CanbusSettingsVi:BattCharger2', 2, 'canGroup.batteryCharger2Type', '917550', 'List', 'Battery Charger 2', 1, 6, '', 1),
     -- Rated data (RatedDataController, PerUnitConversionHelper)
     ('RatedDataView__:VoltsRated', 2, 'ratedGroup.ratedVolts', '458753', 'Voltage', 'Rated Volts', 1, 6, '', 1),
     ('RatedDataView__:VtPrimary', 2, 'ratedGroup.genVtPrimary', '458771', 'Voltage', 'Gen VT Primary', 1, 6, '', 1),
@@ -160,62 +210,26 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('RatedDataView__:PfRated', 2, 'ratedGroup.ratedPf', '458816', 'PF', 'Rated PF', 1, 6, '', 1),
     ('RatedDataView__:BusConnection', 2, 'ratedGroup.busConnection', '458844', 'List', 'Bus Connection', 1, 6, '', 1),
     -- Breakers, modules (Domain.GenBreakerConfigured, MainsBreakerConfigured, LoadSharingEnabled, CemEnabled, AemEnabled, LsmInput)
-    ('BreakerHardware:GenBrkr', 2, 'breakerGroup.genBreakerConfigured', '65537', 'OnOff', 'Generator Breaker', 1, 6, 'OnOffList', 1),
-    ('BreakerHardware:MainsBrkr', 2, 'breakerGroup.mainsBreakerConfigured', '65543', 'OnOff', 'Mains Breaker', 1, 6, 'OnOffList', 1),
-    ('RemoteSetupView:LsmEnabled', 2, 'remoteGroup.lsmEnabled', '589849', 'OnOff', 'Load Share Module', 1, 6, 'OnOffList', 1),
-    ('RemoteSetupView:CemEnabled', 2, 'remoteGroup.cemEnabled', '589854', 'OnOff', 'Contact Expansion Module', 1, 6, 'OnOffList', 1),
-    ('RemoteSetupView:AemEnabled', 2, 'remoteGroup.aemEnabled', '589856', 'OnOff', 'Analog Expansion Module', 1, 6, 'OnOffList', 1),
     ('lsmGroup.lsmInputType', 2, 'lsmGroup.lsmInputType', '8716288', 'List', 'LSM Input Type', 1, 6, '', 1),
     -- Input functions (Domain input properties: the programmable input a function is assigned to)
-    ('InputFunctions_:ATS', 2, 'inputFunctionGroup.ats', '393297', 'List', 'ATS', 1, 6, 'InputList', 1),
-    ('InputFunctions_:SinglePhase', 2, 'inputFunctionGroup.singlePhase', '393299', 'List', 'Single Phase Override', 1, 6, 'InputList', 1),
-    ('InputFunctions_:SingleAC', 2, 'inputFunctionGroup.singleAC', '393301', 'List', 'Single Phase AC Override', 1, 6, 'InputList', 1),
-    ('InputFunctions_:LowLine', 2, 'inputFunctionGroup.lowLine', '393303', 'List', 'Low Line Override', 1, 6, 'InputList', 1),
-    ('InputFunctions_:Battle', 2, 'inputFunctionGroup.battle', '393305', 'List', 'Battle Override', 1, 6, 'InputList', 1),
-    ('InputFunctions_:GroundedDelta', 2, 'inputFunctionGroup.groundedDelta', '393307', 'List', 'Grounded Delta Override', 1, 6, 'InputList', 1),
-    ('InputFunctions_:LowCoolant', 2, 'inputFunctionGroup.lowCoolantLevel', '393317', 'List', 'Low Coolant Level', 1, 6, 'InputList', 1),
-    ('InputFunctions_:BattChargerFail', 2, 'inputFunctionGroup.batteryChargerFail', '393320', 'List', 'Battery Charger Fail', 1, 6, 'InputList', 1),
-    ('InputFunctions_:FuelLeak', 2, 'inputFunctionGroup.fuelLeakDetect', '393323', 'List', 'Fuel Leak Detect', 1, 6, 'InputList', 1),
     -- 81 frequency (ProtectionFreqView, ProtectFreqViewController)
-    ('ProtectionFreqV:uiPickup81U', 2, '_81Group.underPickup', '262400', 'FreqPickup', 'Underfrequency Pickup', 1, 6, '', 1),
+    ('ProtectionFreqV:uiPickup81U', 2, '_81Group.underPickup', '262400', 'FrequencyPU', 'Underfrequency Pickup', 1, 6, '', 1),
     ('ProtectionFreqV:uiTime81U', 2, '_81Group.underDelay', '262401', 'Delay', 'Underfrequency Time Delay', 1, 6, '', 1),
     ('ProtectionFreqV:uiAlarmConfig81U', 2, '_81Group.underAlarmConfig', '262402', 'List', 'Underfrequency Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
     ('ProtectionFreqV:uiHysteresis81U', 2, '_81Group.underHysteresis', '262403', 'Percent', 'Underfrequency Hysteresis', 1, 6, '', 1),
-    ('ProtectionFreqV:uiPickup81O', 2, '_81Group.overPickup', '262404', 'FreqPickup', 'Overfrequency Pickup', 1, 6, '', 1),
+    ('ProtectionFreqV:uiPickup81O', 2, '_81Group.overPickup', '262404', 'FrequencyPU', 'Overfrequency Pickup', 1, 6, '', 1),
     ('ProtectionFreqV:uiTime81O', 2, '_81Group.overDelay', '262405', 'Delay', 'Overfrequency Time Delay', 1, 6, '', 1),
     ('ProtectionFreqV:uiAlarmConfig81O', 2, '_81Group.overAlarmConfig', '262406', 'List', 'Overfrequency Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
     ('ProtectionFreqV:uiHysteresis81O', 2, '_81Group.overHysteresis', '262407', 'Percent', 'Overfrequency Hysteresis', 1, 6, '', 1),
     ('ProtectionFreqV:uiInhibit81', 2, '_81Group.inhibitVolts', '262408', 'InhibitVolts', 'Inhibit Volts', 1, 6, '', 1),
     ('ProtectionFreqV:uiAltFreqScaleFactor', 2, '_81Group.altFreqScaleFactor', '262409', 'Percent', 'Alternate Frequency Scale Factor', 1, 6, '', 1),
     -- 51 time overcurrent (_51View, _51Controller: the 18-curve table and the programmable curve P)
-    ('_51View________:uiPickup3P', 2, '_51Group.pickup3P', '262656', 'Pickup51', '51 Pickup (3 Phase)', 1, 6, '', 1),
-    ('_51View________:uiTimeDial3P', 2, '_51Group.timeDial3P', '262657', 'TimeDial', '51 Time Dial (3 Phase)', 1, 6, '', 1),
-    ('_51View________:uiCurveIndex3P', 2, '_51Group.curve3P', '262658', 'List', '51 Curve (3 Phase)', 1, 6, 'CurveList', 1),
-    ('_51View________:uiResetType3P', 2, '_51Group.resetType3P', '262659', 'List', '51 Reset (3 Phase)', 1, 6, 'ResetTypeList', 1),
-    ('_51View________:uiAlmConfig3P', 2, '_51Group.alarmConfig3P', '262660', 'List', '51 Alarm Configuration (3 Phase)', 1, 6, 'AlarmConfigList', 1),
-    ('_51View________:uiPickup1P', 2, '_51Group.pickup1P', '262661', 'Pickup51', '51 Pickup (1 Phase)', 1, 6, '', 1),
-    ('_51View________:uiTimeDial1P', 2, '_51Group.timeDial1P', '262662', 'TimeDial', '51 Time Dial (1 Phase)', 1, 6, '', 1),
-    ('_51View________:uiCurveIndex1P', 2, '_51Group.curve1P', '262663', 'List', '51 Curve (1 Phase)', 1, 6, 'CurveList', 1),
-    ('_51View________:uiResetType1P', 2, '_51Group.resetType1P', '262664', 'List', '51 Reset (1 Phase)', 1, 6, 'ResetTypeList', 1),
-    ('_51View________:uiAlmConfig1P', 2, '_51Group.alarmConfig1P', '262665', 'List', '51 Alarm Configuration (1 Phase)', 1, 6, 'AlarmConfigList', 1),
-    ('_51View________:uiScaleFactor', 2, '_51Group.scaleFactor', '262666', 'Percent', '51 Scale Factor', 1, 6, '', 1),
-    ('_51View________:uiAConstant', 2, '_51Group.constA', '262667', 'CurveConst', 'Curve Constant A', 1, 6, '', 1),
-    ('_51View________:uiBConstant', 2, '_51Group.constB', '262668', 'CurveConst', 'Curve Constant B', 1, 6, '', 1),
-    ('_51View________:uiCConstant', 2, '_51Group.constC', '262669', 'CurveConst', 'Curve Constant C', 1, 6, '', 1),
-    ('_51View________:uiNConstant', 2, '_51Group.constN', '262670', 'CurveConst', 'Curve Constant N', 1, 6, '', 1),
-    ('_51View________:uiRConstant', 2, '_51Group.constR', '262671', 'CurveConst', 'Curve Constant R', 1, 6, '', 1),
-    ('_51View________:uiQConstant', 2, '_51Group.constQ', '262672', 'CurveConst', 'Curve Constant K', 1, 6, '', 1),
     -- Synchronizer (SyncSettingsView, SyncSettingsController)
-    ('SyncSettingsVie:uiSyncTypeSelect', 2, 'syncGroup.syncType', '262912', 'List', 'Sync Type', 1, 6, 'SyncTypeList', 1),
-    ('SyncSettingsVie:uiSyncSlipFreq', 2, 'syncGroup.slipFrequency', '262913', 'SlipFreq', 'Slip Frequency', 1, 6, '', 1),
-    ('SyncSettingsVie:uiSyncBrkrCloseAngl', 2, 'syncGroup.breakerClosingAngle', '262914', 'Angle', 'Breaker Closing Angle', 1, 6, '', 1),
-    ('SyncSettingsVie:uiSyncRegOffset', 2, 'syncGroup.regulationOffset', '262915', 'Percent', 'Regulation Offset', 1, 6, '', 1),
-    ('SyncSettingsVie:uiSyncDly', 2, 'syncGroup.activationDelay', '262916', 'Delay', 'Sync Activation Delay', 1, 6, '', 1),
-    ('SyncSettingsVie:uiSyncFailDly', 2, 'syncGroup.failDelay', '262917', 'Delay', 'Sync Fail Activation Delay', 1, 6, '', 1),
-    ('SyncSettingsVie:uiSyncVoltageGain', 2, 'syncGroup.voltageGain', '262918', 'Gain', 'Voltage Gain', 1, 6, '', 1),
-    ('SyncSettingsVie:uiSyncSpeedGain', 2, 'syncGroup.speedGain', '262919', 'Gain', 'Speed Gain', 1, 6, '', 1),
-    ('SyncSettingsVie:uiSyncSlipFreqMin', 2, 'syncGroup.slipFrequencyMin', '262920', 'SlipFreq', 'Minimum Slip Frequency', 1, 6, '', 1),
-    ('SyncSettingsVie:uiSyncSlipFreqMax', 2, 'syncGroup.slipFrequencyMax', '262921', 'SlipFreq', 'Maximum Slip Frequency', 1, 6, '', 1),
+    -- Generator metering (MeterGenerator; live values from the metering punts)
+    ('MeterGenerator_:uiVab', 5, 'genMeterGroup.vab', '786433', 'MeterVolts', 'Gen VAB', 1, 0, '', 0),
+    ('MeterGenerator_:uiVbc', 5, 'genMeterGroup.vbc', '786434', 'MeterVolts', 'Gen VBC', 1, 0, '', 0),
+    ('MeterGenerator_:uiVca', 5, 'genMeterGroup.vca', '786435', 'MeterVolts', 'Gen VCA', 1, 0, '', 0),
+    ('MeterGenerator_:uiGenFreq', 5, 'genMeterGroup.frequency', '786436', 'MeterHertz', 'Gen Frequency', 1, 0, '', 0),
     -- Status bitmap (MeterStatus uiGrndDeltaOvride bit 6; MeterGeneratorController)
     ('MeterStatus____:uiGrndDeltaOvride', 5, 'statusGroup.statusLeds', '786474', 'Count', 'Status', 1, 0, '', 0),
     -- Security (AppSecurity keys from AppCommonKeys)
@@ -224,8 +238,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('SettingsPassword', 4, 'SettingsPassword', '39321604', 'Password', 'Settings Password', 6, 6, '', 0),
     ('OperatorPassword', 4, 'OperatorPassword', '39321605', 'Password', 'Operator Password', 6, 6, '', 0),
     -- Logic (PLC code and picture as file keys)
-    ('LogicSettings', 2, 'LogicSettings', '34603009', 'File', 'Logic', 1, 6, '', 0),
-    ('LogicSettingsPic', 2, 'LogicSettingsPic', '34603010', 'File', 'Logic Picture', 1, 6, '', 0),
+    ('LogicSettings', 0, 'LogicSettings', '34603009', 'File', 'Logic', 1, 6, '', 0),
+    ('LogicSettingsPic', 0, 'LogicSettingsPic', '34603010', 'File', 'Logic Picture', 1, 6, '', 0),
     -- Command keys (010 CommonKeys; no setting of the file)
     ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
     ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
@@ -236,51 +250,36 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 
 -- A new file's settings. The device stand-in (--dat) also starts its keys from these values.
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('AppVersionList', '27'), ('HardwareVersionList', '3'),
-    ('AppVersionInfo', '3.12.00.00.27'), ('BootVersionInfo', '1.00.00.00.1'), ('AppPartNum', '9400200105'),
-    ('AppBuildInfo', '2026-01-15'), ('SerialNum', 'H00000001'), ('ModelNum', 'DGC-2020'),
-    ('LanguageModuleVersion', 'N/A'), ('LanguageModulePartNum', 'N/A'), ('StyleNum', 'DGC-2020-51ANNNSNN'),
-    ('StyleNumber.StyleNumber', 'DGC-2020-51ANNNSNN'), ('StyleNumber.CT', '5'), ('StyleNumber.GenFrequency', '1'),
+    ('StyleNum', 'DGC-2020-51ANNNEAN'), ('FontModuleVersion', 'N/A'), ('FontModulePartNum', 'N/A'),
+    ('lsmInfo.AppBuild', 'YYYY-MM-DD'), ('lsmInfo.SerialNum', '---------'), ('lsmInfo.AppPartNum', '----------'), ('lsmInfo.ModelNum', '-------'), ('cemInfo.AppBuild', 'YYYY-MM-DD'), ('cemInfo.SerialNum', '---------'), ('cemInfo.AppPartNum', '----------'), ('cemInfo.ModelNum', '-------'), ('aemInfo.AppBuild', 'YYYY-MM-DD'), ('aemInfo.SerialNum', '---------'), ('aemInfo.AppPartNum', '----------'), ('aemInfo.ModelNum', '-------'), ('RMConnected', '0'),
+    ('StyleNumber.StyleNumber', 'DGC-2020-51ANNNEAN'), ('StyleNumber.CT', '5'), ('StyleNumber.GenFrequency', '1'),
     ('StyleNumber.RelayOutputs', '0'), ('StyleNumber.RS485', '0'), ('StyleNumber.BatteryBackup', '0'), ('StyleNumber.Modem', '0'),
-    ('StyleNumber.GenProtection', '0'), ('StyleNumber.AutoSync', '0'), ('StyleNumber.LcdHeater', '0'),
+    ('StyleNumber.GenProtection', '1'), ('StyleNumber.AutoSync', '1'), ('StyleNumber.LcdHeater', '0'),
     ('systemActionGroup.unitNameData', 'GENSET'), ('systemGroup.systemUnits', '0'), ('systemGroup.batteryVoltage', '1'),
     ('systemGroup.pressureUnits', '1'), ('systemGroup.nfpaLevel', '0'), ('systemGroup.fuelLevelFunction', '1'),
     ('systemGroup.speedSignalSource', '0'), ('systemGroup.loadShedding', '0'), ('ecuConfigGroup.J1939startStopConfig2', '0'),
-    ('ecuConfigGroup.ecuSupport', '0'), ('ecuConfigGroup.dtcSupport', '0'), ('canGroup.batteryCharger1Type', '0'),
-    ('canGroup.batteryCharger2Type', '0'),
     ('ratedGroup.ratedVolts', '480'), ('ratedGroup.genVtPrimary', '480'), ('ratedGroup.genVtSecondary', '480'),
     ('ratedGroup.genCtPrimary', '500'), ('ratedGroup.busVtPrimary', '480'), ('ratedGroup.busVtSecondary', '480'),
     ('ratedGroup.genConnection', '8'), ('ratedGroup.ratedFrequency', '1'), ('ratedGroup.ratedKw', '400'),
     ('ratedGroup.ratedRpm', '1800'), ('ratedGroup.ratedPf', '0.8'), ('ratedGroup.busConnection', '1'),
-    ('breakerGroup.genBreakerConfigured', '1'), ('breakerGroup.mainsBreakerConfigured', '0'),
-    ('remoteGroup.lsmEnabled', '0'), ('remoteGroup.cemEnabled', '0'), ('remoteGroup.aemEnabled', '0'), ('lsmGroup.lsmInputType', '0'),
-    ('inputFunctionGroup.ats', '0'), ('inputFunctionGroup.singlePhase', '0'), ('inputFunctionGroup.singleAC', '0'),
-    ('inputFunctionGroup.lowLine', '0'), ('inputFunctionGroup.battle', '0'), ('inputFunctionGroup.groundedDelta', '0'),
-    ('inputFunctionGroup.lowCoolantLevel', '0'), ('inputFunctionGroup.batteryChargerFail', '0'), ('inputFunctionGroup.fuelLeakDetect', '0'),
+    ('lsmGroup.lsmInputType', '0'),
     ('_81Group.underPickup', '58'), ('_81Group.underDelay', '10'), ('_81Group.underAlarmConfig', '0'), ('_81Group.underHysteresis', '1'),
     ('_81Group.overPickup', '62'), ('_81Group.overDelay', '10'), ('_81Group.overAlarmConfig', '0'), ('_81Group.overHysteresis', '1'),
     ('_81Group.inhibitVolts', '70'), ('_81Group.altFreqScaleFactor', '100'),
-    ('_51Group.pickup3P', '0.9'), ('_51Group.timeDial3P', '1'), ('_51Group.curve3P', '0'), ('_51Group.resetType3P', '0'),
-    ('_51Group.alarmConfig3P', '0'), ('_51Group.pickup1P', '0.9'), ('_51Group.timeDial1P', '1'), ('_51Group.curve1P', '0'),
-    ('_51Group.resetType1P', '0'), ('_51Group.alarmConfig1P', '0'), ('_51Group.scaleFactor', '100'),
-    ('_51Group.constA', '0.2663'), ('_51Group.constB', '0.03393'), ('_51Group.constC', '1'), ('_51Group.constN', '1.2969'),
-    ('_51Group.constR', '0.5'), ('_51Group.constQ', '0.028'),
-    ('syncGroup.syncType', '0'), ('syncGroup.slipFrequency', '0.1'), ('syncGroup.breakerClosingAngle', '10'),
-    ('syncGroup.regulationOffset', '0'), ('syncGroup.activationDelay', '0.5'), ('syncGroup.failDelay', '30'),
-    ('syncGroup.voltageGain', '1'), ('syncGroup.speedGain', '1'), ('syncGroup.slipFrequencyMin', '0.05'),
-    ('syncGroup.slipFrequencyMax', '0.3'), ('statusGroup.statusLeds', '0'),
-    ('EngineerPassword', 'ENG'), ('OEMPassword', 'OEM'), ('SettingsPassword', 'SET'), ('OperatorPassword', 'OP'),
-    ('LogicSettings', ''), ('LogicSettingsPic', '');
+    ('statusGroup.statusLeds', '0'),
+    ('EngineerPassword', 'ENG'), ('OEMPassword', 'OEM'), ('SettingsPassword', 'SET'), ('OperatorPassword', 'OP');
 
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
 -- Also the values Domain reads from the live collection (style number, input functions, status bitmap).
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '27'), ('HardwareVersionList', '3'),
-    ('StyleNumber.StyleNumber', 'DGC-2020-51ANNNSNN'), ('statusGroup.statusLeds', '0'),
+    ('genMeterGroup.vab', '0'), ('genMeterGroup.vbc', '0'), ('genMeterGroup.vca', '0'), ('genMeterGroup.frequency', '0'),
+    ('StyleNumber.StyleNumber', 'DGC-2020-51ANNNEAN'), ('statusGroup.statusLeds', '0'),
     ('inputFunctionGroup.ats', '0'), ('inputFunctionGroup.singlePhase', '0'), ('inputFunctionGroup.singleAC', '0'),
     ('inputFunctionGroup.lowLine', '0'), ('inputFunctionGroup.battle', '0'), ('inputFunctionGroup.groundedDelta', '0'),
     ('inputFunctionGroup.lowCoolantLevel', '0'), ('inputFunctionGroup.batteryChargerFail', '0'), ('inputFunctionGroup.fuelLeakDetect', '0');
 
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue) VALUES (0, '', 27);
+-- An empty logic picture (not NULL): a saved file's logic row is read back with GetBytes.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 27, X'');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -292,17 +291,654 @@ INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (7, 'OTHER RESTRICTED USER ONLINE', 'Another user with restricted access is online.');
 
 -- ===================================================================================================
+-- Generated screens (009 AutoGen): each view, its controls (the names its controller uses), their settings and defaults
+-- ===================================================================================================
+-- DeviceInfoView (DeviceInfoController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DeviceInfoView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('DeviceInfoView', 'Main', 'GroupBox', 0, 'DGC-2020', -1, 'M', ''),
+    ('DeviceInfoView', 'Main.MainAppVersion', 'ReadOnlyTextBox', 1, 'Application Version', -1, 'M', ''),
+    ('DeviceInfoView', 'Main.MainBootVersion', 'ReadOnlyTextBox', 2, 'Boot Code Version', -1, 'M', ''),
+    ('DeviceInfoView', 'Main.MainPartNum', 'ReadOnlyTextBox', 3, 'Part Number', -1, 'M', ''),
+    ('DeviceInfoView', 'Main.MainBuildDate', 'ReadOnlyTextBox', 4, 'Application Build Date', -1, 'M', ''),
+    ('DeviceInfoView', 'Main.MainSerialNum', 'ReadOnlyTextBox', 5, 'Serial Number', -1, 'M', ''),
+    ('DeviceInfoView', 'Main.MainModelNum', 'ReadOnlyTextBox', 6, 'Model Number', -1, 'M', ''),
+    ('DeviceInfoView', 'Main.MainLanguageVersion', 'ReadOnlyTextBox', 7, 'Language Version', -1, 'M', ''),
+    ('DeviceInfoView', 'Main.MainLanguagePartNum', 'ReadOnlyTextBox', 8, 'Language Part Number', -1, 'M', ''),
+    ('DeviceInfoView', 'Main.MainAppVersionList', 'ComboBox', 9, 'Version Number Info', -1, 'M', ''),
+    ('DeviceInfoView', 'Main.MainHardwareVersionList', 'ComboBox', 10, 'Hardware Version', -1, 'M', ''),
+    ('DeviceInfoView', 'Modules', 'GroupBox', 11, 'Remote Modules', -1, 'M', ''),
+    ('DeviceInfoView', 'Modules.LsmAppVersion', 'ReadOnlyTextBox', 12, 'LSM Application Version', -1, 'M', ''),
+    ('DeviceInfoView', 'Modules.LsmBootVersion', 'ReadOnlyTextBox', 13, 'LSM Boot Code Version', -1, 'M', ''),
+    ('DeviceInfoView', 'Modules.CemAppVersion', 'ReadOnlyTextBox', 14, 'CEM Application Version', -1, 'M', ''),
+    ('DeviceInfoView', 'Modules.CemBootVersion', 'ReadOnlyTextBox', 15, 'CEM Boot Code Version', -1, 'M', ''),
+    ('DeviceInfoView', 'Modules.AemAppVersion', 'ReadOnlyTextBox', 16, 'AEM Application Version', -1, 'M', ''),
+    ('DeviceInfoView', 'Modules.AemBootVersion', 'ReadOnlyTextBox', 17, 'AEM Boot Code Version', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DeviceInfoView_:MainAppVersion', 2, 'AppVersionInfo', '13369345', 'Text', 'Application Version', 1, 0, '', 1),
+    ('DeviceInfoView_:MainBootVersion', 2, 'BootVersionInfo', '13369346', 'Text', 'Boot Code Version', 1, 0, '', 1),
+    ('DeviceInfoView_:MainPartNum', 2, 'AppPartNum', '13369347', 'Text', 'Part Number', 1, 0, '', 1),
+    ('DeviceInfoView_:MainBuildDate', 2, 'AppBuildInfo', '13369348', 'Text', 'Application Build Date', 1, 0, '', 1),
+    ('DeviceInfoView_:MainSerialNum', 2, 'SerialNum', '13369349', 'Text', 'Serial Number', 1, 0, '', 1),
+    ('DeviceInfoView_:MainModelNum', 2, 'ModelNum', '13369350', 'Text', 'Model Number', 1, 0, '', 1),
+    ('DeviceInfoView_:MainLanguageVersion', 2, 'LanguageModuleVersion', '13369351', 'Text', 'Language Version', 1, 0, '', 1),
+    ('DeviceInfoView_:MainLanguagePartNum', 2, 'LanguageModulePartNum', '13369352', 'Text', 'Language Part Number', 1, 0, '', 1),
+    ('DeviceInfoView_:MainAppVersionList', 1, 'AppVersionList', '', 'List', 'Version Number Info', 1, 6, 'AppVersionList', 1),
+    ('DeviceInfoView_:MainHardwareVersionList', 1, 'HardwareVersionList', '', 'List', 'Hardware Version', 1, 6, 'HardwareVersionList', 1),
+    ('DeviceInfoView_:LsmAppVersion', 2, 'deviceInfoGroup.LsmAppVersion', '2147549220', 'Text', 'LSM Application Version', 1, 0, '', 1),
+    ('DeviceInfoView_:LsmBootVersion', 2, 'deviceInfoGroup.LsmBootVersion', '2147549221', 'Text', 'LSM Boot Code Version', 1, 0, '', 1),
+    ('DeviceInfoView_:CemAppVersion', 2, 'deviceInfoGroup.CemAppVersion', '13369361', 'Text', 'CEM Application Version', 1, 0, '', 1),
+    ('DeviceInfoView_:CemBootVersion', 2, 'deviceInfoGroup.CemBootVersion', '13369362', 'Text', 'CEM Boot Code Version', 1, 0, '', 1),
+    ('DeviceInfoView_:AemAppVersion', 2, 'deviceInfoGroup.AemAppVersion', '13369369', 'Text', 'AEM Application Version', 1, 0, '', 1),
+    ('DeviceInfoView_:AemBootVersion', 2, 'deviceInfoGroup.AemBootVersion', '13369370', 'Text', 'AEM Boot Code Version', 1, 0, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('AppVersionInfo', '3.12.00.00.27'), ('BootVersionInfo', '1.00.00.00.1'), ('AppPartNum', '9400200105'), ('AppBuildInfo', '2026-01-15'), ('SerialNum', 'H00000001'), ('ModelNum', 'DGC-2020'), ('LanguageModuleVersion', 'N/A'), ('LanguageModulePartNum', 'N/A'), ('AppVersionList', '27'), ('HardwareVersionList', '3'), ('deviceInfoGroup.LsmAppVersion', '-.--.--'), ('deviceInfoGroup.LsmBootVersion', '-.--.--'), ('deviceInfoGroup.CemAppVersion', '-.--.--'), ('deviceInfoGroup.CemBootVersion', '-.--.--'), ('deviceInfoGroup.AemAppVersion', '-.--.--'), ('deviceInfoGroup.AemBootVersion', '-.--.--');
+
+-- _51View (_51Controller)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_51View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_51View', 'ThreePhase', 'GroupBox', 0, '3 Phase', -1, 'M', ''),
+    ('_51View', 'ThreePhase.3PPickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_51View', 'ThreePhase.3PTimeDial', 'NumericTextBox', 2, 'Time Dial', -1, 'M', ''),
+    ('_51View', 'ThreePhase.3PCurve', 'ComboBox', 3, 'Curve', -1, 'M', ''),
+    ('_51View', 'ThreePhase.3PAlarmConfig', 'ComboBox', 4, 'Alarm Configuration', -1, 'M', ''),
+    ('_51View', 'SinglePhase', 'GroupBox', 5, 'Single Phase', -1, 'M', ''),
+    ('_51View', 'SinglePhase.1PPickup', 'NumericTextBox', 6, 'Pickup', -1, 'M', ''),
+    ('_51View', 'SinglePhase.1PTimeDial', 'NumericTextBox', 7, 'Time Dial', -1, 'M', ''),
+    ('_51View', 'SinglePhase.1PCurve', 'ComboBox', 8, 'Curve', -1, 'M', ''),
+    ('_51View', 'SinglePhase.1PAlarmConfig', 'ComboBox', 9, 'Alarm Configuration', -1, 'M', ''),
+    ('_51View', 'ScaleFactor', 'NumericTextBox', 10, 'Low Line Scale Factor', -1, 'M', ''),
+    ('_51View', 'PCurveGroup', 'GroupBox', 11, 'Programmable Curve Constants', -1, 'M', ''),
+    ('_51View', 'PCurveGroup.PCurveGroupAConstant', 'NumericTextBox', 12, 'A', -1, 'M', ''),
+    ('_51View', 'PCurveGroup.PCurveGroupBConstant', 'NumericTextBox', 13, 'B', -1, 'M', ''),
+    ('_51View', 'PCurveGroup.PCurveGroupCConstant', 'NumericTextBox', 14, 'C', -1, 'M', ''),
+    ('_51View', 'PCurveGroup.PCurveGroupNConstant', 'NumericTextBox', 15, 'N', -1, 'M', ''),
+    ('_51View', 'PCurveGroup.PCurveGroupRConstant', 'NumericTextBox', 16, 'R', -1, 'M', ''),
+    ('_51View', 'PCurveGroup.PCurveGroupQConstant', 'NumericTextBox', 17, 'Q', -1, 'M', ''),
+    ('_51View', 'Display', 'GroupBox', 18, 'Curve Display', -1, 'M', ''),
+    ('_51View', 'Display.DisplayDisable', 'RadioControl', 19, 'Single Phase', -1, 'M', 'Index=0'),
+    ('_51View', 'Display.DisplayEnable', 'RadioControl', 20, '3 Phase', -1, 'M', 'Index=1'),
+    ('_51View', 'ZedGraph', 'ZedGraph', 21, '', -1, 'M', 'Width=420, Height=320');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_51View________1:3PPickup', 2, '_51Group.3PPickup', '655370', '51_Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________1:3PTimeDial', 2, '_51Group.3PTimeDial', '655362', '51_TimeDial', 'Time Dial', 1, 6, '', 1),
+    ('_51View________1:3PCurve', 2, '_51Group.3PCurve', '655371', 'List', 'Curve', 1, 6, 'CurveList', 1),
+    ('_51View________1:3PAlarmConfig', 2, '_51Group.3PAlarmConfig', '655372', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_51View________1:1PPickup', 2, '_51Group.1PPickup', '655373', '51_Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________1:1PTimeDial', 2, '_51Group.1PTimeDial', '655366', '51_TimeDial', 'Time Dial', 1, 6, '', 1),
+    ('_51View________1:1PCurve', 2, '_51Group.1PCurve', '655374', 'List', 'Curve', 1, 6, 'CurveList', 1),
+    ('_51View________1:1PAlarmConfig', 2, '_51Group.1PAlarmConfig', '655375', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_51View________1:ScaleFactor', 2, '_51Group.ScaleFactor', '655376', 'ScaleFactor', 'Low Line Scale Factor', 1, 6, '', 1),
+    ('_51View________1:PCurveGroupAConstant', 2, '_51Group.PCurveGroupAConstant', '655377', 'CurveConst', 'A', 1, 6, '', 1),
+    ('_51View________1:PCurveGroupBConstant', 2, '_51Group.PCurveGroupBConstant', '655378', 'CurveConst', 'B', 1, 6, '', 1),
+    ('_51View________1:PCurveGroupCConstant', 2, '_51Group.PCurveGroupCConstant', '655379', 'CurveConst', 'C', 1, 6, '', 1),
+    ('_51View________1:PCurveGroupNConstant', 2, '_51Group.PCurveGroupNConstant', '655380', 'CurveConst', 'N', 1, 6, '', 1),
+    ('_51View________1:PCurveGroupRConstant', 2, '_51Group.PCurveGroupRConstant', '655381', 'CurveConst', 'R', 1, 6, '', 1),
+    ('_51View________1:PCurveGroupQConstant', 2, '_51Group.PCurveGroupQConstant', '655382', 'CurveConst', 'Q', 1, 6, '', 1),
+    ('_51View________1:Display', 1, '_51Group.Display', '', 'List', 'Curve Display', 1, 6, 'DisplayPhaseList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_51Group.3PPickup', '0.9'), ('_51Group.3PTimeDial', '1'), ('_51Group.3PCurve', '0'), ('_51Group.3PAlarmConfig', '0'), ('_51Group.1PPickup', '0.9'), ('_51Group.1PTimeDial', '1'), ('_51Group.1PCurve', '0'), ('_51Group.1PAlarmConfig', '0'), ('_51Group.ScaleFactor', '1'), ('_51Group.PCurveGroupAConstant', '0.2663'), ('_51Group.PCurveGroupBConstant', '0.03393'), ('_51Group.PCurveGroupCConstant', '1'), ('_51Group.PCurveGroupNConstant', '1.2969'), ('_51Group.PCurveGroupRConstant', '0.5'), ('_51Group.PCurveGroupQConstant', '1'), ('_51Group.Display', '1');
+
+-- _59View (_59Controller)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_59View', 'ThreePhase', 'GroupBox', 0, '3 Phase', -1, 'M', ''),
+    ('_59View', 'ThreePhase.ThreePhasePickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_59View', 'ThreePhase.ThreePhaseDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
+    ('_59View', 'ThreePhase.ThreePhaseAlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', ''),
+    ('_59View', 'SinglePhase', 'GroupBox', 4, 'Single Phase', -1, 'M', ''),
+    ('_59View', 'SinglePhase.SinglePhasePickup', 'NumericTextBox', 5, 'Pickup', -1, 'M', ''),
+    ('_59View', 'SinglePhase.SinglePhaseDelay', 'NumericTextBox', 6, 'Time Delay', -1, 'M', ''),
+    ('_59View', 'SinglePhase.SinglePhaseAlarmConfig', 'ComboBox', 7, 'Alarm Configuration', -1, 'M', ''),
+    ('_59View', 'ScaleFactorScaleFactor', 'NumericTextBox', 8, 'Low Line Scale Factor', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59View________:ThreePhasePickup', 2, '_59Group.ThreePhasePickup', '262656', 'Pickup59', 'Pickup', 1, 6, '', 1),
+    ('_59View________:ThreePhaseDelay', 2, '_59Group.ThreePhaseDelay', '262657', 'Delay', 'Time Delay', 1, 6, '', 1),
+    ('_59View________:ThreePhaseAlarmConfig', 2, '_59Group.ThreePhaseAlarmConfig', '262658', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_59View________:SinglePhasePickup', 2, '_59Group.SinglePhasePickup', '262659', 'Pickup59', 'Pickup', 1, 6, '', 1),
+    ('_59View________:SinglePhaseDelay', 2, '_59Group.SinglePhaseDelay', '262660', 'Delay', 'Time Delay', 1, 6, '', 1),
+    ('_59View________:SinglePhaseAlarmConfig', 2, '_59Group.SinglePhaseAlarmConfig', '262661', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_59View________:ScaleFactorScaleFactor', 2, '_59Group.ScaleFactorScaleFactor', '262662', 'ScaleFactor', 'Low Line Scale Factor', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_59Group.ThreePhasePickup', '528'), ('_59Group.ThreePhaseDelay', '2'), ('_59Group.ThreePhaseAlarmConfig', '0'), ('_59Group.SinglePhasePickup', '528'), ('_59Group.SinglePhaseDelay', '2'), ('_59Group.SinglePhaseAlarmConfig', '0'), ('_59Group.ScaleFactorScaleFactor', '1');
+
+-- SyncView (SyncSettingsController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SyncView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('SyncView', 'Sync', 'GroupBox', 0, 'Synchronizer', -1, 'M', ''),
+    ('SyncView', 'Sync.SyncType', 'ComboBox', 1, 'Sync Type', -1, 'M', ''),
+    ('SyncView', 'Sync.SlipFreq', 'NumericTextBox', 2, 'Slip Frequency', -1, 'M', ''),
+    ('SyncView', 'Sync.MinSlip', 'NumericTextBox', 3, 'Minimum Slip Frequency', -1, 'M', ''),
+    ('SyncView', 'Sync.MaxSlip', 'NumericTextBox', 4, 'Maximum Slip Frequency', -1, 'M', ''),
+    ('SyncView', 'Sync.ClosingAngle', 'NumericTextBox', 5, 'Breaker Closing Angle', -1, 'M', ''),
+    ('SyncView', 'Sync.RegOffset', 'NumericTextBox', 6, 'Regulation Offset', -1, 'M', ''),
+    ('SyncView', 'Sync.ActivationDelay', 'NumericTextBox', 7, 'Sync Activation Delay', -1, 'M', ''),
+    ('SyncView', 'Sync.FailDelay', 'NumericTextBox', 8, 'Sync Fail Activation Delay', -1, 'M', ''),
+    ('SyncView', 'Sync.VoltageGain', 'NumericTextBox', 9, 'Voltage Gain', -1, 'M', ''),
+    ('SyncView', 'Sync.SpeedGain', 'NumericTextBox', 10, 'Speed Gain', -1, 'M', ''),
+    ('SyncView', 'Sync.FgenGrtrFbus', 'CheckBox', 11, 'Fgen > Fbus', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SyncView_______:SyncType', 2, 'syncGroup.SyncType', '262912', 'List', 'Sync Type', 1, 6, 'SyncTypeList', 1),
+    ('SyncView_______:SlipFreq', 2, 'syncGroup.SlipFreq', '262913', 'SlipFreq', 'Slip Frequency', 1, 6, '', 1),
+    ('SyncView_______:MinSlip', 2, 'syncGroup.MinSlip', '262914', 'SlipFreq', 'Minimum Slip Frequency', 1, 6, '', 1),
+    ('SyncView_______:MaxSlip', 2, 'syncGroup.MaxSlip', '262915', 'SlipFreq', 'Maximum Slip Frequency', 1, 6, '', 1),
+    ('SyncView_______:ClosingAngle', 2, 'syncGroup.ClosingAngle', '262916', 'Angle', 'Breaker Closing Angle', 1, 6, '', 1),
+    ('SyncView_______:RegOffset', 2, 'syncGroup.RegOffset', '262917', 'Percent', 'Regulation Offset', 1, 6, '', 1),
+    ('SyncView_______:ActivationDelay', 2, 'syncGroup.ActivationDelay', '262918', 'Delay', 'Sync Activation Delay', 1, 6, '', 1),
+    ('SyncView_______:FailDelay', 2, 'syncGroup.FailDelay', '262919', 'Delay', 'Sync Fail Activation Delay', 1, 6, '', 1),
+    ('SyncView_______:VoltageGain', 2, 'syncGroup.VoltageGain', '262920', 'Gain', 'Voltage Gain', 1, 6, '', 1),
+    ('SyncView_______:SpeedGain', 2, 'syncGroup.SpeedGain', '262921', 'Gain', 'Speed Gain', 1, 6, '', 1),
+    ('SyncView_______:FgenGrtrFbus', 2, 'syncGroup.FgenGrtrFbus', '262922', 'OnOff', 'Fgen > Fbus', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('syncGroup.SyncType', '0'), ('syncGroup.SlipFreq', '0.1'), ('syncGroup.MinSlip', '0.05'), ('syncGroup.MaxSlip', '0.3'), ('syncGroup.ClosingAngle', '10'), ('syncGroup.RegOffset', '0'), ('syncGroup.ActivationDelay', '0.5'), ('syncGroup.FailDelay', '30'), ('syncGroup.VoltageGain', '1'), ('syncGroup.SpeedGain', '1'), ('syncGroup.FgenGrtrFbus', '1');
+
+-- AvrBiasView (AvrBiasController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AvrBiasView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('AvrBiasView', 'Panel', 'GroupBox', 0, 'AVR Bias Control', -1, 'M', ''),
+    ('AvrBiasView', 'Panel.PanelOutputType', 'ComboBox', 1, 'Output Type', -1, 'M', ''),
+    ('AvrBiasView', 'Panel.PanelContactType', 'ComboBox', 2, 'Contact Type', -1, 'M', ''),
+    ('AvrBiasView', 'Panel.PanelPulseInterval', 'NumericTextBox', 3, 'Pulse Interval', -1, 'M', ''),
+    ('AvrBiasView', 'Panel.PanelPulseWidth', 'NumericTextBox', 4, 'Pulse Width', -1, 'M', ''),
+    ('AvrBiasView', 'Loop', 'GroupBox', 5, 'Voltage Control', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTrimEnable', 'CheckBox', 6, 'Voltage Trim', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTrimDeadband', 'NumericTextBox', 7, 'Trim Deadband', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopKi', 'NumericTextBox', 8, 'Ki', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopKd', 'NumericTextBox', 9, 'Kd', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTd', 'NumericTextBox', 10, 'Td', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopLoopGain', 'NumericTextBox', 11, 'Loop Gain', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTrimSPSource', 'ComboBox', 12, 'Trim Setpoint Source', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTrimSPTrimVoltage', 'NumericTextBox', 13, 'Trim Voltage', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTrimSPAltVoltage1', 'NumericTextBox', 14, 'Alternate Voltage 1', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTrimSPAltVoltage2', 'NumericTextBox', 15, 'Alternate Voltage 2', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTrimSPAltVoltage3', 'NumericTextBox', 16, 'Alternate Voltage 3', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTrimSPAltVoltage4', 'NumericTextBox', 17, 'Alternate Voltage 4', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTrimBiasSource', 'ComboBox', 18, 'Bias Source', -1, 'M', ''),
+    ('AvrBiasView', 'Loop.LoopTrimBiasPercent', 'NumericTextBox', 19, 'Bias Percent', -1, 'M', ''),
+    ('AvrBiasView', 'VarkVar', 'GroupBox', 20, 'Var Control', -1, 'M', ''),
+    ('AvrBiasView', 'VarkVar.VarkVarKi', 'NumericTextBox', 21, 'Ki', -1, 'M', ''),
+    ('AvrBiasView', 'VarkVar.VarkVarKd', 'NumericTextBox', 22, 'Kd', -1, 'M', ''),
+    ('AvrBiasView', 'VarkVar.VarkVarTd', 'NumericTextBox', 23, 'Td', -1, 'M', ''),
+    ('AvrBiasView', 'VarkVar.VarkVarKg', 'NumericTextBox', 24, 'Kg', -1, 'M', ''),
+    ('AvrBiasView', 'VarkVar.VarkVarParMainsGain', 'NumericTextBox', 25, 'Parallel to Mains Gain', -1, 'M', ''),
+    ('AvrBiasView', 'Varpf', 'GroupBox', 26, 'Power Factor', -1, 'M', ''),
+    ('AvrBiasView', 'Varpf.VarpfSetpoint', 'NumericTextBox', 27, 'PF Setpoint', -1, 'M', ''),
+    ('AvrBiasView', 'Varpf.VarpfAnalogMax', 'NumericTextBox', 28, 'PF at Analog Max', -1, 'M', ''),
+    ('AvrBiasView', 'Varpf.VarpfAnalogMin', 'NumericTextBox', 29, 'PF at Analog Min', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AvrBiasView____:PanelOutputType', 2, 'avrBiasGroup.PanelOutputType', '263168', 'List', 'Output Type', 1, 6, 'BiasOutputTypeList', 1),
+    ('AvrBiasView____:PanelContactType', 2, 'avrBiasGroup.PanelContactType', '263169', 'List', 'Contact Type', 1, 6, 'BiasContactTypeList', 1),
+    ('AvrBiasView____:PanelPulseInterval', 2, 'avrBiasGroup.PanelPulseInterval', '263170', 'Delay', 'Pulse Interval', 1, 6, '', 1),
+    ('AvrBiasView____:PanelPulseWidth', 2, 'avrBiasGroup.PanelPulseWidth', '263171', 'Delay', 'Pulse Width', 1, 6, '', 1),
+    ('AvrBiasView____:LoopTrimEnable', 2, 'avrBiasGroup.LoopTrimEnable', '263172', 'OnOff', 'Voltage Trim', 1, 6, 'OnOffList', 1),
+    ('AvrBiasView____:LoopTrimDeadband', 2, 'avrBiasGroup.LoopTrimDeadband', '263173', 'Percent', 'Trim Deadband', 1, 6, '', 1),
+    ('AvrBiasView____:LoopKi', 2, 'avrBiasGroup.LoopKi', '263174', 'Gain', 'Ki', 1, 6, '', 1),
+    ('AvrBiasView____:LoopKd', 2, 'avrBiasGroup.LoopKd', '263175', 'Gain', 'Kd', 1, 6, '', 1),
+    ('AvrBiasView____:LoopTd', 2, 'avrBiasGroup.LoopTd', '263176', 'Gain', 'Td', 1, 6, '', 1),
+    ('AvrBiasView____:LoopLoopGain', 2, 'avrBiasGroup.LoopLoopGain', '263177', 'Gain', 'Loop Gain', 1, 6, '', 1),
+    ('AvrBiasView____:LoopTrimSPSource', 2, 'avrBiasGroup.LoopTrimSPSource', '263178', 'List', 'Trim Setpoint Source', 1, 6, 'TrimSourceList', 1),
+    ('AvrBiasView____:LoopTrimSPTrimVoltage', 2, 'avrBiasGroup.LoopTrimSPTrimVoltage', '263179', 'Voltage', 'Trim Voltage', 1, 6, '', 1),
+    ('AvrBiasView____:LoopTrimSPAltVoltage1', 2, 'avrBiasGroup.LoopTrimSPAltVoltage1', '263180', 'Voltage', 'Alternate Voltage 1', 1, 6, '', 1),
+    ('AvrBiasView____:LoopTrimSPAltVoltage2', 2, 'avrBiasGroup.LoopTrimSPAltVoltage2', '263181', 'Voltage', 'Alternate Voltage 2', 1, 6, '', 1),
+    ('AvrBiasView____:LoopTrimSPAltVoltage3', 2, 'avrBiasGroup.LoopTrimSPAltVoltage3', '263182', 'Voltage', 'Alternate Voltage 3', 1, 6, '', 1),
+    ('AvrBiasView____:LoopTrimSPAltVoltage4', 2, 'avrBiasGroup.LoopTrimSPAltVoltage4', '263183', 'Voltage', 'Alternate Voltage 4', 1, 6, '', 1),
+    ('AvrBiasView____:LoopTrimBiasSource', 2, 'avrBiasGroup.LoopTrimBiasSource', '263184', 'List', 'Bias Source', 1, 6, 'BiasSourceList', 1),
+    ('AvrBiasView____:LoopTrimBiasPercent', 2, 'avrBiasGroup.LoopTrimBiasPercent', '263185', 'Percent', 'Bias Percent', 1, 6, '', 1),
+    ('AvrBiasView____:VarkVarKi', 2, 'avrBiasGroup.VarkVarKi', '263186', 'Gain', 'Ki', 1, 6, '', 1),
+    ('AvrBiasView____:VarkVarKd', 2, 'avrBiasGroup.VarkVarKd', '263187', 'Gain', 'Kd', 1, 6, '', 1),
+    ('AvrBiasView____:VarkVarTd', 2, 'avrBiasGroup.VarkVarTd', '263188', 'Gain', 'Td', 1, 6, '', 1),
+    ('AvrBiasView____:VarkVarKg', 2, 'avrBiasGroup.VarkVarKg', '263189', 'Gain', 'Kg', 1, 6, '', 1),
+    ('AvrBiasView____:VarkVarParMainsGain', 2, 'avrBiasGroup.VarkVarParMainsGain', '263190', 'Gain', 'Parallel to Mains Gain', 1, 6, '', 1),
+    ('AvrBiasView____:VarpfSetpoint', 2, 'avrBiasGroup.VarpfSetpoint', '263191', 'PfBias', 'PF Setpoint', 1, 6, '', 1),
+    ('AvrBiasView____:VarpfAnalogMax', 2, 'avrBiasGroup.VarpfAnalogMax', '263192', 'PfBias', 'PF at Analog Max', 1, 6, '', 1),
+    ('AvrBiasView____:VarpfAnalogMin', 2, 'avrBiasGroup.VarpfAnalogMin', '263193', 'PfBias', 'PF at Analog Min', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('avrBiasGroup.PanelOutputType', '0'), ('avrBiasGroup.PanelContactType', '0'), ('avrBiasGroup.PanelPulseInterval', '1'), ('avrBiasGroup.PanelPulseWidth', '0.5'), ('avrBiasGroup.LoopTrimEnable', '0'), ('avrBiasGroup.LoopTrimDeadband', '1'), ('avrBiasGroup.LoopKi', '1'), ('avrBiasGroup.LoopKd', '1'), ('avrBiasGroup.LoopTd', '1'), ('avrBiasGroup.LoopLoopGain', '1'), ('avrBiasGroup.LoopTrimSPSource', '0'), ('avrBiasGroup.LoopTrimSPTrimVoltage', '480'), ('avrBiasGroup.LoopTrimSPAltVoltage1', '480'), ('avrBiasGroup.LoopTrimSPAltVoltage2', '480'), ('avrBiasGroup.LoopTrimSPAltVoltage3', '480'), ('avrBiasGroup.LoopTrimSPAltVoltage4', '480'), ('avrBiasGroup.LoopTrimBiasSource', '0'), ('avrBiasGroup.LoopTrimBiasPercent', '100'), ('avrBiasGroup.VarkVarKi', '1'), ('avrBiasGroup.VarkVarKd', '1'), ('avrBiasGroup.VarkVarTd', '1'), ('avrBiasGroup.VarkVarKg', '1'), ('avrBiasGroup.VarkVarParMainsGain', '1'), ('avrBiasGroup.VarpfSetpoint', '180'), ('avrBiasGroup.VarpfAnalogMax', '160'), ('avrBiasGroup.VarpfAnalogMin', '240');
+
+-- GovBiasView (GovernorBiasController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('GovBiasView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('GovBiasView', 'Gov', 'GroupBox', 0, 'Governor Bias Control', -1, 'M', ''),
+    ('GovBiasView', 'Gov.OutputType', 'ComboBox', 1, 'Output Type', -1, 'M', ''),
+    ('GovBiasView', 'Gov.ContactType', 'ComboBox', 2, 'Contact Type', -1, 'M', ''),
+    ('GovBiasView', 'Gov.PulseInterval', 'NumericTextBox', 3, 'Pulse Interval', -1, 'M', ''),
+    ('GovBiasView', 'Gov.PulseWidth', 'NumericTextBox', 4, 'Pulse Width', -1, 'M', ''),
+    ('GovBiasView', 'Speed', 'GroupBox', 5, 'Speed Control', -1, 'M', ''),
+    ('GovBiasView', 'Speed.SpeedTrim', 'CheckBox', 6, 'Speed Trim', -1, 'M', ''),
+    ('GovBiasView', 'Speed.SpeedTrimSetPt', 'NumericTextBox', 7, 'Speed Trim Setpoint', -1, 'M', ''),
+    ('GovBiasView', 'Speed.TrimDeadband', 'NumericTextBox', 8, 'Trim Deadband', -1, 'M', ''),
+    ('GovBiasView', 'Speed.LoopKi', 'NumericTextBox', 9, 'Ki', -1, 'M', ''),
+    ('GovBiasView', 'Speed.LoopKd', 'NumericTextBox', 10, 'Kd', -1, 'M', ''),
+    ('GovBiasView', 'Speed.LoopTd', 'NumericTextBox', 11, 'Td', -1, 'M', ''),
+    ('GovBiasView', 'Speed.LoopGain', 'NumericTextBox', 12, 'Loop Gain', -1, 'M', ''),
+    ('GovBiasView', 'Speed.RemoteSpdBias', 'ComboBox', 13, 'Remote Speed Bias', -1, 'M', ''),
+    ('GovBiasView', 'Speed.RemoteSpdBiasPercent', 'NumericTextBox', 14, 'Remote Speed Bias Percent', -1, 'M', ''),
+    ('GovBiasView', 'kW', 'GroupBox', 15, 'kW Control', -1, 'M', ''),
+    ('GovBiasView', 'kW.kWKi', 'NumericTextBox', 16, 'Ki', -1, 'M', ''),
+    ('GovBiasView', 'kW.kWKd', 'NumericTextBox', 17, 'Kd', -1, 'M', ''),
+    ('GovBiasView', 'kW.kWTd', 'NumericTextBox', 18, 'Td', -1, 'M', ''),
+    ('GovBiasView', 'kW.kWLoopGain', 'NumericTextBox', 19, 'Loop Gain', -1, 'M', ''),
+    ('GovBiasView', 'kW.kWParMainsGain', 'NumericTextBox', 20, 'Parallel to Mains Gain', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('GovBiasView____:OutputType', 2, 'govBiasGroup.OutputType', '263424', 'List', 'Output Type', 1, 6, 'BiasOutputTypeList', 1),
+    ('GovBiasView____:ContactType', 2, 'govBiasGroup.ContactType', '263425', 'List', 'Contact Type', 1, 6, 'BiasContactTypeList', 1),
+    ('GovBiasView____:PulseInterval', 2, 'govBiasGroup.PulseInterval', '263426', 'Delay', 'Pulse Interval', 1, 6, '', 1),
+    ('GovBiasView____:PulseWidth', 2, 'govBiasGroup.PulseWidth', '263427', 'Delay', 'Pulse Width', 1, 6, '', 1),
+    ('GovBiasView____:SpeedTrim', 2, 'govBiasGroup.SpeedTrim', '263428', 'OnOff', 'Speed Trim', 1, 6, 'OnOffList', 1),
+    ('GovBiasView____:SpeedTrimSetPt', 2, 'govBiasGroup.SpeedTrimSetPt', '263429', 'Rpm', 'Speed Trim Setpoint', 1, 6, '', 1),
+    ('GovBiasView____:TrimDeadband', 2, 'govBiasGroup.TrimDeadband', '263430', 'Percent', 'Trim Deadband', 1, 6, '', 1),
+    ('GovBiasView____:LoopKi', 2, 'govBiasGroup.LoopKi', '263431', 'Gain', 'Ki', 1, 6, '', 1),
+    ('GovBiasView____:LoopKd', 2, 'govBiasGroup.LoopKd', '263432', 'Gain', 'Kd', 1, 6, '', 1),
+    ('GovBiasView____:LoopTd', 2, 'govBiasGroup.LoopTd', '263433', 'Gain', 'Td', 1, 6, '', 1),
+    ('GovBiasView____:LoopGain', 2, 'govBiasGroup.LoopGain', '263434', 'Gain', 'Loop Gain', 1, 6, '', 1),
+    ('GovBiasView____:RemoteSpdBias', 2, 'govBiasGroup.RemoteSpdBias', '263435', 'List', 'Remote Speed Bias', 1, 6, 'BiasSourceList', 1),
+    ('GovBiasView____:RemoteSpdBiasPercent', 2, 'govBiasGroup.RemoteSpdBiasPercent', '263436', 'Percent', 'Remote Speed Bias Percent', 1, 6, '', 1),
+    ('GovBiasView____:kWKi', 2, 'govBiasGroup.kWKi', '263437', 'Gain', 'Ki', 1, 6, '', 1),
+    ('GovBiasView____:kWKd', 2, 'govBiasGroup.kWKd', '263438', 'Gain', 'Kd', 1, 6, '', 1),
+    ('GovBiasView____:kWTd', 2, 'govBiasGroup.kWTd', '263439', 'Gain', 'Td', 1, 6, '', 1),
+    ('GovBiasView____:kWLoopGain', 2, 'govBiasGroup.kWLoopGain', '263440', 'Gain', 'Loop Gain', 1, 6, '', 1),
+    ('GovBiasView____:kWParMainsGain', 2, 'govBiasGroup.kWParMainsGain', '263441', 'Gain', 'Parallel to Mains Gain', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('govBiasGroup.OutputType', '0'), ('govBiasGroup.ContactType', '0'), ('govBiasGroup.PulseInterval', '1'), ('govBiasGroup.PulseWidth', '0.5'), ('govBiasGroup.SpeedTrim', '0'), ('govBiasGroup.SpeedTrimSetPt', '1800'), ('govBiasGroup.TrimDeadband', '1'), ('govBiasGroup.LoopKi', '1'), ('govBiasGroup.LoopKd', '1'), ('govBiasGroup.LoopTd', '1'), ('govBiasGroup.LoopGain', '1'), ('govBiasGroup.RemoteSpdBias', '0'), ('govBiasGroup.RemoteSpdBiasPercent', '100'), ('govBiasGroup.kWKi', '1'), ('govBiasGroup.kWKd', '1'), ('govBiasGroup.kWTd', '1'), ('govBiasGroup.kWLoopGain', '1'), ('govBiasGroup.kWParMainsGain', '1');
+
+-- DemandStartStopView (DemandStartStopController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DemandStartStopView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('DemandStartStopView', 'Demand', 'GroupBox', 0, 'Demand Start/Stop', -1, 'M', ''),
+    ('DemandStartStopView', 'Demand.Enable', 'ComboBox', 1, 'Demand Start/Stop', -1, 'M', ''),
+    ('DemandStartStopView', 'Demand.Start1', 'NumericTextBox', 2, 'Start 1 Level', -1, 'M', ''),
+    ('DemandStartStopView', 'Demand.Start2', 'NumericTextBox', 3, 'Start 2 Level', -1, 'M', ''),
+    ('DemandStartStopView', 'Demand.Stop', 'NumericTextBox', 4, 'Stop Level', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DemandStartStop:Enable', 2, 'demandGroup.Enable', '263680', 'List', 'Demand Start/Stop', 1, 6, 'OnOffList', 1),
+    ('DemandStartStop:Start1', 2, 'demandGroup.Start1', '263681', 'Percent', 'Start 1 Level', 1, 6, '', 1),
+    ('DemandStartStop:Start2', 2, 'demandGroup.Start2', '263682', 'Percent', 'Start 2 Level', 1, 6, '', 1),
+    ('DemandStartStop:Stop', 2, 'demandGroup.Stop', '263683', 'Percent', 'Stop Level', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('demandGroup.Enable', '0'), ('demandGroup.Start1', '80'), ('demandGroup.Start2', '90'), ('demandGroup.Stop', '30');
+
+-- GenSeqView (GenSeqController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('GenSeqView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('GenSeqView', 'Seq', 'GroupBox', 0, 'Generator Sequencing', -1, 'M', ''),
+    ('GenSeqView', 'Seq.Mode', 'ComboBox', 1, 'Sequencing Mode', -1, 'M', ''),
+    ('GenSeqView', 'Seq.SeqID', 'NumericTextBox', 2, 'Sequence ID', -1, 'M', ''),
+    ('GenSeqView', 'Seq.MaxGenStartTime', 'NumericTextBox', 3, 'Maximum Generator Start Time', -1, 'M', ''),
+    ('GenSeqView', 'Seq.MaxGenStopTime', 'NumericTextBox', 4, 'Maximum Generator Stop Time', -1, 'M', ''),
+    ('GenSeqView', 'Seq.LastUnitShutdown', 'ComboBox', 5, 'Last Unit Shutdown', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('GenSeqView_____:Mode', 2, 'genSeqGroup.Mode', '263936', 'List', 'Sequencing Mode', 1, 6, 'OnOffList', 1),
+    ('GenSeqView_____:SeqID', 2, 'genSeqGroup.SeqID', '263937', 'Address', 'Sequence ID', 1, 6, '', 1),
+    ('GenSeqView_____:MaxGenStartTime', 2, 'genSeqGroup.MaxGenStartTime', '263938', 'LongDelay', 'Maximum Generator Start Time', 1, 6, '', 1),
+    ('GenSeqView_____:MaxGenStopTime', 2, 'genSeqGroup.MaxGenStopTime', '263939', 'LongDelay', 'Maximum Generator Stop Time', 1, 6, '', 1),
+    ('GenSeqView_____:LastUnitShutdown', 2, 'genSeqGroup.LastUnitShutdown', '263940', 'List', 'Last Unit Shutdown', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('genSeqGroup.Mode', '0'), ('genSeqGroup.SeqID', '1'), ('genSeqGroup.MaxGenStartTime', '60'), ('genSeqGroup.MaxGenStopTime', '60'), ('genSeqGroup.LastUnitShutdown', '0');
+
+-- BreakerHardwareView (BreakerHardwareController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BreakerHardwareView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('BreakerHardwareView', 'GenBreaker', 'GroupBox', 0, 'Generator Breaker', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBreaker.GenBkrConfigured', 'GroupBox', 1, 'Configured', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBkrConfigured.GenBkrConfiguredDisable', 'RadioControl', 2, 'Not Configured', -1, 'M', 'Index=0'),
+    ('BreakerHardwareView', 'GenBkrConfigured.GenBkrConfiguredEnable', 'RadioControl', 3, 'Configured', -1, 'M', 'Index=1'),
+    ('BreakerHardwareView', 'GenBreaker.GenBkr', 'GroupBox', 4, 'Generator Breaker Settings', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBkr.GenBkrContactType', 'GroupBox', 5, 'Contact Type', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBkrContactType.GenBkrContactTypePulse', 'RadioControl', 6, 'Pulse', -1, 'M', 'Index=0'),
+    ('BreakerHardwareView', 'GenBkrContactType.GenBkrContactTypeContinuous', 'RadioControl', 7, 'Continuous', -1, 'M', 'Index=1'),
+    ('BreakerHardwareView', 'GenBkr.GenBkrOpenPulseTime', 'NumericTextBox', 8, 'Open Pulse Time', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBkr.GenBkrClosePulseTime', 'NumericTextBox', 9, 'Close Pulse Time', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBkr.GenBkrDeadBusClose', 'CheckBox', 10, 'Dead Bus Close Enable', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBkr.GenBkrDeadGen', 'CheckBox', 11, 'Dead Generator Close Enable', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBreaker', 'GroupBox', 12, 'Mains Breaker', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBreaker.MainsBkrConfigured', 'GroupBox', 13, 'Configured', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBkrConfigured.MainsBkrConfiguredDisable', 'RadioControl', 14, 'Not Configured', -1, 'M', 'Index=0'),
+    ('BreakerHardwareView', 'MainsBkrConfigured.MainsBkrConfiguredEnable', 'RadioControl', 15, 'Configured', -1, 'M', 'Index=1'),
+    ('BreakerHardwareView', 'MainsBreaker.MainsBkr', 'GroupBox', 16, 'Mains Breaker Settings', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBkr.MainsBkrContactType', 'GroupBox', 17, 'Contact Type', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBkrContactType.MainsBkrContactTypePulse', 'RadioControl', 18, 'Pulse', -1, 'M', 'Index=0'),
+    ('BreakerHardwareView', 'MainsBkrContactType.MainsBkrContactTypeContinuous', 'RadioControl', 19, 'Continuous', -1, 'M', 'Index=1'),
+    ('BreakerHardwareView', 'MainsBkr.MainsBkrOpenPulseTime', 'NumericTextBox', 20, 'Open Pulse Time', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBkr.MainsBkrClosePulseTime', 'NumericTextBox', 21, 'Close Pulse Time', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('BreakerHardware:GenBkrConfigured', 2, 'breakerGroup.GenBkrConfigured', '65537', 'List', 'Configured', 1, 6, 'OnOffList', 1),
+    ('BreakerHardware:GenBkrContactType', 2, 'breakerGroup.GenBkrContactType', '65550', 'List', 'Contact Type', 1, 6, 'BreakerContactList', 1),
+    ('BreakerHardware:GenBkrOpenPulseTime', 2, 'breakerGroup.GenBkrOpenPulseTime', '65551', 'Delay', 'Open Pulse Time', 1, 6, '', 1),
+    ('BreakerHardware:GenBkrClosePulseTime', 2, 'breakerGroup.GenBkrClosePulseTime', '65552', 'Delay', 'Close Pulse Time', 1, 6, '', 1),
+    ('BreakerHardware:GenBkrDeadBusClose', 2, 'breakerGroup.GenBkrDeadBusClose', '65553', 'OnOff', 'Dead Bus Close Enable', 1, 6, 'OnOffList', 1),
+    ('BreakerHardware:GenBkrDeadGen', 2, 'breakerGroup.GenBkrDeadGen', '65554', 'OnOff', 'Dead Generator Close Enable', 1, 6, 'OnOffList', 1),
+    ('BreakerHardware:MainsBkrConfigured', 2, 'breakerGroup.MainsBkrConfigured', '65543', 'List', 'Configured', 1, 6, 'OnOffList', 1),
+    ('BreakerHardware:MainsBkrContactType', 2, 'breakerGroup.MainsBkrContactType', '65555', 'List', 'Contact Type', 1, 6, 'BreakerContactList', 1),
+    ('BreakerHardware:MainsBkrOpenPulseTime', 2, 'breakerGroup.MainsBkrOpenPulseTime', '65556', 'Delay', 'Open Pulse Time', 1, 6, '', 1),
+    ('BreakerHardware:MainsBkrClosePulseTime', 2, 'breakerGroup.MainsBkrClosePulseTime', '65557', 'Delay', 'Close Pulse Time', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('breakerGroup.GenBkrConfigured', '1'), ('breakerGroup.GenBkrContactType', '0'), ('breakerGroup.GenBkrOpenPulseTime', '0.1'), ('breakerGroup.GenBkrClosePulseTime', '0.1'), ('breakerGroup.GenBkrDeadBusClose', '1'), ('breakerGroup.GenBkrDeadGen', '0'), ('breakerGroup.MainsBkrConfigured', '0'), ('breakerGroup.MainsBkrContactType', '0'), ('breakerGroup.MainsBkrOpenPulseTime', '0.1'), ('breakerGroup.MainsBkrClosePulseTime', '0.1');
+
+-- CanbusSettingsView (CanbusSettingsController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('CanbusSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('CanbusSettingsView', 'Can1', 'GroupBox', 0, 'CANbus Interface', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1IfaceEnableECU', 'CheckBox', 1, 'ECU Support', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1IfaceEnableDTC', 'CheckBox', 2, 'DTC Support', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1IfaceAddress', 'NumericTextBox', 3, 'DGC-2020 Address', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1IfaceEngineECUAddress', 'NumericTextBox', 4, 'Engine ECU Address', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1IfaceSPN', 'ComboBox', 5, 'SPN Conversion Method', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1EcuContactOutputSelect', 'ComboBox', 6, 'ECU Contact Output', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1EcuContactPulsing', 'CheckBox', 7, 'ECU Pulsing', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1EcuTime', 'NumericTextBox', 8, 'ECU Pulse Cycle Time', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1OilPressureSource', 'ComboBox', 9, 'Oil Pressure Source', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1CoolantTempSource', 'ComboBox', 10, 'Coolant Temperature Source', -1, 'M', ''),
+    ('CanbusSettingsView', 'Chargers', 'GroupBox', 11, 'Battery Chargers', -1, 'M', ''),
+    ('CanbusSettingsView', 'Chargers.BattCharger1', 'ComboBox', 12, 'Battery Charger 1', -1, 'M', ''),
+    ('CanbusSettingsView', 'Chargers.BattCharger2', 'ComboBox', 13, 'Battery Charger 2', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('CanbusSettingsV:Can1IfaceEnableECU', 2, 'ecuConfigGroup.Can1IfaceEnableECU', '589841', 'OnOff', 'ECU Support', 1, 6, 'OnOffList', 1),
+    ('CanbusSettingsV:Can1IfaceEnableDTC', 2, 'ecuConfigGroup.Can1IfaceEnableDTC', '589842', 'OnOff', 'DTC Support', 1, 6, 'OnOffList', 1),
+    ('CanbusSettingsV:Can1IfaceAddress', 2, 'ecuConfigGroup.Can1IfaceAddress', '589870', 'Address', 'DGC-2020 Address', 1, 6, '', 1),
+    ('CanbusSettingsV:Can1IfaceEngineECUAddress', 2, 'ecuConfigGroup.Can1IfaceEngineECUAddress', '589871', 'Address', 'Engine ECU Address', 1, 6, '', 1),
+    ('CanbusSettingsV:Can1IfaceSPN', 2, 'ecuConfigGroup.Can1IfaceSPN', '589872', 'List', 'SPN Conversion Method', 1, 6, 'SpnFormatList', 1),
+    ('CanbusSettingsV:Can1EcuContactOutputSelect', 2, 'ecuConfigGroup.Can1EcuContactOutputSelect', '589873', 'List', 'ECU Contact Output', 1, 6, 'OnOffList', 1),
+    ('CanbusSettingsV:Can1EcuContactPulsing', 2, 'ecuConfigGroup.Can1EcuContactPulsing', '589874', 'OnOff', 'ECU Pulsing', 1, 6, 'OnOffList', 1),
+    ('CanbusSettingsV:Can1EcuTime', 2, 'ecuConfigGroup.Can1EcuTime', '589875', 'LongDelay', 'ECU Pulse Cycle Time', 1, 6, '', 1),
+    ('CanbusSettingsV:Can1OilPressureSource', 2, 'ecuConfigGroup.Can1OilPressureSource', '589876', 'List', 'Oil Pressure Source', 1, 6, 'SourceList', 1),
+    ('CanbusSettingsV:Can1CoolantTempSource', 2, 'ecuConfigGroup.Can1CoolantTempSource', '589877', 'List', 'Coolant Temperature Source', 1, 6, 'SourceList', 1),
+    ('CanbusSettingsV:BattCharger1', 2, 'ecuConfigGroup.BattCharger1', '917549', 'List', 'Battery Charger 1', 1, 6, 'BatteryChargerTypeList', 1),
+    ('CanbusSettingsV:BattCharger2', 2, 'ecuConfigGroup.BattCharger2', '917550', 'List', 'Battery Charger 2', 1, 6, 'BatteryChargerTypeList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ecuConfigGroup.Can1IfaceEnableECU', '0'), ('ecuConfigGroup.Can1IfaceEnableDTC', '0'), ('ecuConfigGroup.Can1IfaceAddress', '234'), ('ecuConfigGroup.Can1IfaceEngineECUAddress', '0'), ('ecuConfigGroup.Can1IfaceSPN', '0'), ('ecuConfigGroup.Can1EcuContactOutputSelect', '0'), ('ecuConfigGroup.Can1EcuContactPulsing', '0'), ('ecuConfigGroup.Can1EcuTime', '60'), ('ecuConfigGroup.Can1OilPressureSource', '0'), ('ecuConfigGroup.Can1CoolantTempSource', '0'), ('ecuConfigGroup.BattCharger1', '0'), ('ecuConfigGroup.BattCharger2', '0');
+
+-- BatteryChargerPrealarmView (BatteryChargerPrealarmController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BatteryChargerPrealarmView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('BatteryChargerPrealarmView', 'Charger1', 'GroupBox', 0, 'Battery Charger 1', -1, 'M', ''),
+    ('BatteryChargerPrealarmView', 'Charger1.PreAlarm1AcDisconnected', 'CheckBox', 1, 'AC Disconnected', -1, 'M', ''),
+    ('BatteryChargerPrealarmView', 'Charger1.PreAlarm1BatteryFailure', 'CheckBox', 2, 'Battery Failure', -1, 'M', ''),
+    ('BatteryChargerPrealarmView', 'Charger1.PreAlarm1ChargerFail', 'CheckBox', 3, 'Charger Fail', -1, 'M', ''),
+    ('BatteryChargerPrealarmView', 'Charger1.PreAlarm1CommsFail', 'CheckBox', 4, 'Communications Fail', -1, 'M', ''),
+    ('BatteryChargerPrealarmView', 'Charger2', 'GroupBox', 5, 'Battery Charger 2', -1, 'M', ''),
+    ('BatteryChargerPrealarmView', 'Charger2.PreAlarm2AcDisconnected', 'CheckBox', 6, 'AC Disconnected', -1, 'M', ''),
+    ('BatteryChargerPrealarmView', 'Charger2.PreAlarm2BatteryFailure', 'CheckBox', 7, 'Battery Failure', -1, 'M', ''),
+    ('BatteryChargerPrealarmView', 'Charger2.PreAlarm2ChargerFail', 'CheckBox', 8, 'Charger Fail', -1, 'M', ''),
+    ('BatteryChargerPrealarmView', 'Charger2.PreAlarm2CommsFail', 'CheckBox', 9, 'Communications Fail', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('BatteryChargerP:PreAlarm1AcDisconnected', 2, 'chargerPrealarmGroup.PreAlarm1AcDisconnected', '917560', 'OnOff', 'AC Disconnected', 1, 6, 'OnOffList', 1),
+    ('BatteryChargerP:PreAlarm1BatteryFailure', 2, 'chargerPrealarmGroup.PreAlarm1BatteryFailure', '917561', 'OnOff', 'Battery Failure', 1, 6, 'OnOffList', 1),
+    ('BatteryChargerP:PreAlarm1ChargerFail', 2, 'chargerPrealarmGroup.PreAlarm1ChargerFail', '917562', 'OnOff', 'Charger Fail', 1, 6, 'OnOffList', 1),
+    ('BatteryChargerP:PreAlarm1CommsFail', 2, 'chargerPrealarmGroup.PreAlarm1CommsFail', '917563', 'OnOff', 'Communications Fail', 1, 6, 'OnOffList', 1),
+    ('BatteryChargerP:PreAlarm2AcDisconnected', 2, 'chargerPrealarmGroup.PreAlarm2AcDisconnected', '917564', 'OnOff', 'AC Disconnected', 1, 6, 'OnOffList', 1),
+    ('BatteryChargerP:PreAlarm2BatteryFailure', 2, 'chargerPrealarmGroup.PreAlarm2BatteryFailure', '917565', 'OnOff', 'Battery Failure', 1, 6, 'OnOffList', 1),
+    ('BatteryChargerP:PreAlarm2ChargerFail', 2, 'chargerPrealarmGroup.PreAlarm2ChargerFail', '917566', 'OnOff', 'Charger Fail', 1, 6, 'OnOffList', 1),
+    ('BatteryChargerP:PreAlarm2CommsFail', 2, 'chargerPrealarmGroup.PreAlarm2CommsFail', '917567', 'OnOff', 'Communications Fail', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('chargerPrealarmGroup.PreAlarm1AcDisconnected', '0'), ('chargerPrealarmGroup.PreAlarm1BatteryFailure', '0'), ('chargerPrealarmGroup.PreAlarm1ChargerFail', '0'), ('chargerPrealarmGroup.PreAlarm1CommsFail', '0'), ('chargerPrealarmGroup.PreAlarm2AcDisconnected', '0'), ('chargerPrealarmGroup.PreAlarm2BatteryFailure', '0'), ('chargerPrealarmGroup.PreAlarm2ChargerFail', '0'), ('chargerPrealarmGroup.PreAlarm2CommsFail', '0');
+
+-- RemoteSetupView (RemoteSetupController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemoteSetupView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RemoteSetupView', 'LsmGroup', 'GroupBox', 0, 'Load Share Module', -1, 'M', ''),
+    ('RemoteSetupView', 'LsmGroup.Lsm', 'ComboBox', 1, 'LSM', -1, 'M', ''),
+    ('RemoteSetupView', 'LsmGroup.LsmJ1939Addr', 'NumericTextBox', 2, 'J1939 Address', -1, 'M', ''),
+    ('RemoteSetupView', 'LsmGroup.LsmAuxInSrc', 'ComboBox', 3, 'Aux Input Source', -1, 'M', ''),
+    ('RemoteSetupView', 'CemGroup', 'GroupBox', 4, 'Contact Expansion Module', -1, 'M', ''),
+    ('RemoteSetupView', 'CemGroup.Cem', 'ComboBox', 5, 'CEM', -1, 'M', ''),
+    ('RemoteSetupView', 'CemGroup.CemJ1939Addr', 'NumericTextBox', 6, 'J1939 Address', -1, 'M', ''),
+    ('RemoteSetupView', 'CemGroup.CemOutputs', 'ComboBox', 7, 'Outputs', -1, 'M', ''),
+    ('RemoteSetupView', 'AemGroup', 'GroupBox', 8, 'Analog Expansion Module', -1, 'M', ''),
+    ('RemoteSetupView', 'AemGroup.Aem', 'ComboBox', 9, 'AEM', -1, 'M', ''),
+    ('RemoteSetupView', 'AemGroup.AemJ1939Addr', 'NumericTextBox', 10, 'J1939 Address', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RemoteSetupView:Lsm', 2, 'remoteGroup.Lsm', '589849', 'List', 'LSM', 1, 6, 'OnOffList', 1),
+    ('RemoteSetupView:LsmJ1939Addr', 2, 'remoteGroup.LsmJ1939Addr', '589880', 'Address', 'J1939 Address', 1, 6, '', 1),
+    ('RemoteSetupView:LsmAuxInSrc', 2, 'remoteGroup.LsmAuxInSrc', '589881', 'List', 'Aux Input Source', 1, 6, 'OnOffList', 1),
+    ('RemoteSetupView:Cem', 2, 'remoteGroup.Cem', '589854', 'List', 'CEM', 1, 6, 'OnOffList', 1),
+    ('RemoteSetupView:CemJ1939Addr', 2, 'remoteGroup.CemJ1939Addr', '589882', 'Address', 'J1939 Address', 1, 6, '', 1),
+    ('RemoteSetupView:CemOutputs', 2, 'communicationConfigGroup.cem1OutputsData', '589883', 'List', 'Outputs', 1, 6, 'CemOutputsList', 1),
+    ('RemoteSetupView:Aem', 2, 'remoteGroup.Aem', '589856', 'List', 'AEM', 1, 6, 'OnOffList', 1),
+    ('RemoteSetupView:AemJ1939Addr', 2, 'remoteGroup.AemJ1939Addr', '589884', 'Address', 'J1939 Address', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('remoteGroup.Lsm', '0'), ('remoteGroup.LsmJ1939Addr', '236'), ('remoteGroup.LsmAuxInSrc', '0'), ('remoteGroup.Cem', '0'), ('remoteGroup.CemJ1939Addr', '235'), ('communicationConfigGroup.cem1OutputsData', '0'), ('remoteGroup.Aem', '0'), ('remoteGroup.AemJ1939Addr', '237');
+
+-- _27View ()
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_27View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_27View', 'Element', 'GroupBox', 0, '27 Undervoltage', -1, 'M', ''),
+    ('_27View', 'Element.Pickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_27View', 'Element.TimeDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
+    ('_27View', 'Element.AlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', ''),
+    ('_27View', 'Element.InhibitVolts', 'NumericTextBox', 4, 'Inhibit Volts', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27View________:Pickup', 2, '_27Group.Pickup', '264192', 'Pickup59', 'Pickup', 1, 6, '', 1),
+    ('_27View________:TimeDelay', 2, '_27Group.TimeDelay', '264193', 'Delay', 'Time Delay', 1, 6, '', 1),
+    ('_27View________:AlarmConfig', 2, '_27Group.AlarmConfig', '264194', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_27View________:InhibitVolts', 2, '_27Group.InhibitVolts', '264195', 'InhibitVolts', 'Inhibit Volts', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_27Group.Pickup', '432'), ('_27Group.TimeDelay', '5'), ('_27Group.AlarmConfig', '0'), ('_27Group.InhibitVolts', '70');
+
+-- _32View ()
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_32View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_32View', 'Element', 'GroupBox', 0, '32 Reverse Power', -1, 'M', ''),
+    ('_32View', 'Element.Pickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_32View', 'Element.TimeDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
+    ('_32View', 'Element.AlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_32View________:Pickup', 2, '_32Group.Pickup', '264448', 'Percent', 'Pickup', 1, 6, '', 1),
+    ('_32View________:TimeDelay', 2, '_32Group.TimeDelay', '264449', 'Delay', 'Time Delay', 1, 6, '', 1),
+    ('_32View________:AlarmConfig', 2, '_32Group.AlarmConfig', '264450', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_32Group.Pickup', '10'), ('_32Group.TimeDelay', '5'), ('_32Group.AlarmConfig', '0');
+
+-- _40View ()
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_40View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_40View', 'Element', 'GroupBox', 0, '40Q Loss of Excitation', -1, 'M', ''),
+    ('_40View', 'Element.Pickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_40View', 'Element.TimeDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
+    ('_40View', 'Element.AlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_40View________:Pickup', 2, '_40Group.Pickup', '264704', 'Percent', 'Pickup', 1, 6, '', 1),
+    ('_40View________:TimeDelay', 2, '_40Group.TimeDelay', '264705', 'Delay', 'Time Delay', 1, 6, '', 1),
+    ('_40View________:AlarmConfig', 2, '_40Group.AlarmConfig', '264706', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_40Group.Pickup', '50'), ('_40Group.TimeDelay', '5'), ('_40Group.AlarmConfig', '0');
+
+-- _47View ()
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_47View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_47View', 'Element', 'GroupBox', 0, '47 Phase Imbalance', -1, 'M', ''),
+    ('_47View', 'Element.Pickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_47View', 'Element.TimeDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
+    ('_47View', 'Element.AlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_47View________:Pickup', 2, '_47Group.Pickup', '264960', 'Percent', 'Pickup', 1, 6, '', 1),
+    ('_47View________:TimeDelay', 2, '_47Group.TimeDelay', '264961', 'Delay', 'Time Delay', 1, 6, '', 1),
+    ('_47View________:AlarmConfig', 2, '_47Group.AlarmConfig', '264962', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_47Group.Pickup', '20'), ('_47Group.TimeDelay', '5'), ('_47Group.AlarmConfig', '0');
+
+-- _78View ()
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_78View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_78View', 'Element', 'GroupBox', 0, '78 Vector Shift', -1, 'M', ''),
+    ('_78View', 'Element.Pickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_78View', 'Element.TimeDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
+    ('_78View', 'Element.AlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_78View________:Pickup', 2, '_78Group.Pickup', '265216', 'Angle', 'Pickup', 1, 6, '', 1),
+    ('_78View________:TimeDelay', 2, '_78Group.TimeDelay', '265217', 'Delay', 'Time Delay', 1, 6, '', 1),
+    ('_78View________:AlarmConfig', 2, '_78Group.AlarmConfig', '265218', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_78Group.Pickup', '10'), ('_78Group.TimeDelay', '5'), ('_78Group.AlarmConfig', '0');
+
+-- MainsFailView (MainsFailController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MainsFailView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('MainsFailView', 'Transfer', 'GroupBox', 0, 'Mains Fail Transfer', -1, 'M', ''),
+    ('MainsFailView', 'Transfer.TransferType', 'GroupBox', 1, 'Transfer Type', -1, 'M', ''),
+    ('MainsFailView', 'TransferType.TransferTypeDisable', 'RadioControl', 2, 'Open Transition', -1, 'M', 'Index=0'),
+    ('MainsFailView', 'TransferType.TransferTypeEnable', 'RadioControl', 3, 'Closed Transition', -1, 'M', 'Index=1'),
+    ('MainsFailView', 'Transfer.ParallelTime', 'NumericTextBox', 4, 'Maximum Parallel Time', -1, 'M', ''),
+    ('MainsFailView', 'Transfer.PhaseMonitor', 'CheckBox', 5, 'Phase Monitor', -1, 'M', ''),
+    ('MainsFailView', 'Transfer.TransferDelay', 'NumericTextBox', 6, 'Transfer Delay', -1, 'M', ''),
+    ('MainsFailView', 'Transfer.ReturnDelay', 'NumericTextBox', 7, 'Return Delay', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MainsFailView__:TransferType', 2, 'mainsFailGroup.TransferType', '265472', 'List', 'Transfer Type', 1, 6, 'TransferTypeList', 1),
+    ('MainsFailView__:ParallelTime', 2, 'mainsFailGroup.ParallelTime', '265473', 'Delay', 'Maximum Parallel Time', 1, 6, '', 1),
+    ('MainsFailView__:PhaseMonitor', 2, 'mainsFailGroup.PhaseMonitor', '265474', 'OnOff', 'Phase Monitor', 1, 6, 'OnOffList', 1),
+    ('MainsFailView__:TransferDelay', 2, 'mainsFailGroup.TransferDelay', '265475', 'LongDelay', 'Transfer Delay', 1, 6, '', 1),
+    ('MainsFailView__:ReturnDelay', 2, 'mainsFailGroup.ReturnDelay', '265476', 'LongDelay', 'Return Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('mainsFailGroup.TransferType', '0'), ('mainsFailGroup.ParallelTime', '1'), ('mainsFailGroup.PhaseMonitor', '0'), ('mainsFailGroup.TransferDelay', '3'), ('mainsFailGroup.ReturnDelay', '60');
+
+-- InputFunctionsView (ProgrammableFunctionsController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('InputFunctionsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('InputFunctionsView', 'ATS', 'GroupBox', 0, 'Auto Transfer Switch', -1, 'M', ''),
+    ('InputFunctionsView', 'ATS.ATSInput', 'ComboBox', 1, 'Input', -1, 'M', ''),
+    ('InputFunctionsView', 'GDO', 'GroupBox', 2, 'Grounded Delta Override', -1, 'M', ''),
+    ('InputFunctionsView', 'GDO.GDOInput', 'ComboBox', 3, 'Input', -1, 'M', ''),
+    ('InputFunctionsView', 'BO', 'GroupBox', 4, 'Battle Override', -1, 'M', ''),
+    ('InputFunctionsView', 'BO.BOInput', 'ComboBox', 5, 'Input', -1, 'M', ''),
+    ('InputFunctionsView', 'SPO', 'GroupBox', 6, 'Single Phase Override', -1, 'M', ''),
+    ('InputFunctionsView', 'SPO.SPOInput', 'ComboBox', 7, 'Input', -1, 'M', ''),
+    ('InputFunctionsView', 'LLO', 'GroupBox', 8, 'Low Line Override', -1, 'M', ''),
+    ('InputFunctionsView', 'LLO.LLOInput', 'ComboBox', 9, 'Input', -1, 'M', ''),
+    ('InputFunctionsView', 'SPACO', 'GroupBox', 10, 'Single Phase AC Override', -1, 'M', ''),
+    ('InputFunctionsView', 'SPACO.SPACOInput', 'ComboBox', 11, 'Input', -1, 'M', ''),
+    ('InputFunctionsView', 'BattCharge', 'GroupBox', 12, 'Battery Charger Fail', -1, 'M', ''),
+    ('InputFunctionsView', 'BattCharge.BattChargeInput', 'ComboBox', 13, 'Input', -1, 'M', ''),
+    ('InputFunctionsView', 'LoCool', 'GroupBox', 14, 'Low Coolant Level', -1, 'M', ''),
+    ('InputFunctionsView', 'LoCool.LoCoolInput', 'ComboBox', 15, 'Input', -1, 'M', ''),
+    ('InputFunctionsView', 'FuelLeak', 'GroupBox', 16, 'Fuel Leak Detect', -1, 'M', ''),
+    ('InputFunctionsView', 'FuelLeak.FuelLeakInput', 'ComboBox', 17, 'Input', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('InputFunctionsV:ATSInput', 2, 'inputFunctionGroup.ats', '393297', 'List', 'Input', 1, 6, 'InputList', 1),
+    ('InputFunctionsV:GDOInput', 2, 'inputFunctionGroup.groundedDelta', '393307', 'List', 'Input', 1, 6, 'InputList', 1),
+    ('InputFunctionsV:BOInput', 2, 'inputFunctionGroup.battle', '393305', 'List', 'Input', 1, 6, 'InputList', 1),
+    ('InputFunctionsV:SPOInput', 2, 'inputFunctionGroup.singlePhase', '393299', 'List', 'Input', 1, 6, 'InputList', 1),
+    ('InputFunctionsV:LLOInput', 2, 'inputFunctionGroup.lowLine', '393303', 'List', 'Input', 1, 6, 'InputList', 1),
+    ('InputFunctionsV:SPACOInput', 2, 'inputFunctionGroup.singleAC', '393301', 'List', 'Input', 1, 6, 'InputList', 1),
+    ('InputFunctionsV:BattChargeInput', 2, 'inputFunctionGroup.batteryChargerFail', '393320', 'List', 'Input', 1, 6, 'InputList', 1),
+    ('InputFunctionsV:LoCoolInput', 2, 'inputFunctionGroup.lowCoolantLevel', '393317', 'List', 'Input', 1, 6, 'InputList', 1),
+    ('InputFunctionsV:FuelLeakInput', 2, 'inputFunctionGroup.fuelLeakDetect', '393323', 'List', 'Input', 1, 6, 'InputList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('inputFunctionGroup.ats', '0'), ('inputFunctionGroup.groundedDelta', '0'), ('inputFunctionGroup.battle', '0'), ('inputFunctionGroup.singlePhase', '0'), ('inputFunctionGroup.lowLine', '0'), ('inputFunctionGroup.singleAC', '0'), ('inputFunctionGroup.batteryChargerFail', '0'), ('inputFunctionGroup.lowCoolantLevel', '0'), ('inputFunctionGroup.fuelLeakDetect', '0');
+
+-- RS232View (RS232Controller)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RS232View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RS232View', 'Port', 'GroupBox', 0, 'RS-232 Port', -1, 'M', ''),
+    ('RS232View', 'Port.BaudRate', 'ComboBox', 1, 'Baud Rate', -1, 'M', ''),
+    ('RS232View', 'Port.Parity', 'ComboBox', 2, 'Parity', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RS232View______:BaudRate', 2, 'rs232Group.BaudRate', '265728', 'List', 'Baud Rate', 1, 6, 'BaudRateList', 1),
+    ('RS232View______:Parity', 2, 'rs232Group.Parity', '265729', 'List', 'Parity', 1, 6, 'ParityList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('rs232Group.BaudRate', '3'), ('rs232Group.Parity', '0');
+
+-- LoadShareView (LoadShareController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('LoadShareView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('LoadShareView', 'LoadShare', 'GroupBox', 0, 'Load Share', -1, 'M', ''),
+    ('LoadShareView', 'LoadShare.LoadShareGain', 'NumericTextBox', 1, 'Load Share Gain', -1, 'M', ''),
+    ('LoadShareView', 'LoadShare.RampRate', 'NumericTextBox', 2, 'Ramp Rate', -1, 'M', ''),
+    ('LoadShareView', 'LoadShare.Droop', 'NumericTextBox', 3, 'Droop', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('LoadShareView__:LoadShareGain', 2, 'loadShareGroup.LoadShareGain', '266000', 'Gain', 'Load Share Gain', 1, 6, '', 1),
+    ('LoadShareView__:RampRate', 2, 'loadShareGroup.RampRate', '266001', 'Percent', 'Ramp Rate', 1, 6, '', 1),
+    ('LoadShareView__:Droop', 2, 'loadShareGroup.Droop', '266002', 'Percent', 'Droop', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('loadShareGroup.LoadShareGain', '1'), ('loadShareGroup.RampRate', '20'), ('loadShareGroup.Droop', '5');
+
+-- CrankSettingsView (CrankSettingsController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('CrankSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('CrankSettingsView', 'Crank', 'GroupBox', 0, 'Crank Settings', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.CrankStyle', 'GroupBox', 1, 'Cranking Style', -1, 'M', ''),
+    ('CrankSettingsView', 'CrankStyle.CrankStyleCycle', 'RadioControl', 2, 'Cycle', -1, 'M', 'Index=0'),
+    ('CrankSettingsView', 'CrankStyle.CrankStyleContinuous', 'RadioControl', 3, 'Continuous', -1, 'M', 'Index=1'),
+    ('CrankSettingsView', 'Crank.Cycle', 'GroupBox', 4, 'Cycle Cranking', -1, 'M', ''),
+    ('CrankSettingsView', 'Cycle.CycleCrankTime', 'NumericTextBox', 5, 'Crank Time', -1, 'M', ''),
+    ('CrankSettingsView', 'Cycle.CycleRestTime', 'NumericTextBox', 6, 'Rest Time', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.Continuous', 'GroupBox', 7, 'Continuous Cranking', -1, 'M', ''),
+    ('CrankSettingsView', 'Continuous.ContinuousCrankTime', 'NumericTextBox', 8, 'Crank Time', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.OilPresCrankDisc', 'GroupBox', 9, 'Oil Pressure Crank Disconnect', -1, 'M', ''),
+    ('CrankSettingsView', 'OilPresCrankDisc.OilPresCrankDiscDisable', 'RadioControl', 10, 'Disabled', -1, 'M', 'Index=0'),
+    ('CrankSettingsView', 'OilPresCrankDisc.OilPresCrankDiscEnable', 'RadioControl', 11, 'Enabled', -1, 'M', 'Index=1'),
+    ('CrankSettingsView', 'Crank.OilPresCrankDiscPressure', 'NumericTextBox', 12, 'Disconnect Pressure', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.CoolDownOffModeCoolEnable', 'CheckBox', 13, 'Cool Down in Off Mode', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('CrankSettingsVi:CrankStyle', 2, 'crankGroup.CrankStyle', '266256', 'List', 'Cranking Style', 1, 6, 'CrankStyleList', 1),
+    ('CrankSettingsVi:CycleCrankTime', 2, 'crankGroup.CycleCrankTime', '266257', 'Delay', 'Crank Time', 1, 6, '', 1),
+    ('CrankSettingsVi:CycleRestTime', 2, 'crankGroup.CycleRestTime', '266258', 'Delay', 'Rest Time', 1, 6, '', 1),
+    ('CrankSettingsVi:ContinuousCrankTime', 2, 'crankGroup.ContinuousCrankTime', '266259', 'LongDelay', 'Crank Time', 1, 6, '', 1),
+    ('CrankSettingsVi:OilPresCrankDisc', 2, 'crankGroup.OilPresCrankDisc', '266260', 'List', 'Oil Pressure Crank Disconnect', 1, 6, 'OnOffList', 1),
+    ('CrankSettingsVi:OilPresCrankDiscPressure', 2, 'crankGroup.OilPresCrankDiscPressure', '266261', 'CrankSettingsDisconnectPres', 'Disconnect Pressure', 1, 6, '', 1),
+    ('CrankSettingsVi:CoolDownOffModeCoolEnable', 2, 'crankGroup.CoolDownOffModeCoolEnable', '266262', 'OnOff', 'Cool Down in Off Mode', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('crankGroup.CrankStyle', '0'), ('crankGroup.CycleCrankTime', '10'), ('crankGroup.CycleRestTime', '10'), ('crankGroup.ContinuousCrankTime', '60'), ('crankGroup.OilPresCrankDisc', '0'), ('crankGroup.OilPresCrankDiscPressure', '1'), ('crankGroup.CoolDownOffModeCoolEnable', '0');
+
+
+-- Timer exercise (generated meter screen; TimerExerciseController shows the session times as h:mm:ss)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('TimerExerciseView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('TimerExerciseView', 'Exercise', 'GroupBox', 0, 'Generator Exerciser', -1, 'M'),
+    ('TimerExerciseView', 'Exercise.ExerciseSessionDuration', 'MeterValue', 1, 'Session Duration', -1, 'M'),
+    ('TimerExerciseView', 'Exercise.ExerciseSessionElapsed', 'MeterValue', 2, 'Session Elapsed', -1, 'M'),
+    ('TimerExerciseView', 'Exercise.ExerciseSessionNextStart', 'MeterValue', 3, 'Time to Next Start', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('TimerExerciseVi:ExerciseSessionDuration', 5, 'modbusMetering4Group.genExerciserSessionDurationData', '786700', 'MeterSeconds', 'Session Duration', 1, 0, '', 0),
+    ('TimerExerciseVi:ExerciseSessionElapsed', 5, 'modbusMetering4Group.genExerciserSessionElapsedSecondsData', '786701', 'MeterSeconds', 'Session Elapsed', 1, 0, '', 0),
+    ('TimerExerciseVi:ExerciseSessionNextStart', 5, 'modbusMetering4Group.genExerciserSecondsToNextStartData', '786702', 'MeterSeconds', 'Time to Next Start', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('modbusMetering4Group.genExerciserSessionDurationData', '0'),
+    ('modbusMetering4Group.genExerciserSessionElapsedSecondsData', '0'), ('modbusMetering4Group.genExerciserSecondsToNextStartData', '0');
+
+-- Dial-out modem (017 ModemSettingsView and BaseModemSettingsController; the dial-out conditions are four 32-bit masks,
+-- each bit named by its list: EnumValue = bit number; keys as AppCommonKeys.ModemDialoutConditions)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ModemSettingsVi:uiRingsToAnswer', 2, 'modemGroup.ringsToAnswer', '589839', 'Rings', 'Rings to Answer', 1, 6, '', 1),
+    ('ModemSettingsVi:uiModemOfflnDly', 2, 'modemGroup.offlineDelay', '589840', 'LongDelay', 'Modem Offline Delay', 1, 6, '', 1),
+    ('ModemSettingsVi:uiDialoutTmDly', 2, 'modemGroup.dialoutDelay', '589843', 'List', 'Dial-Out Time Delay', 1, 6, 'DialoutDelayList', 1),
+    ('ModemSettingsVi:uiPagerBfrLmt', 2, 'modemGroup.pagerBufferLimit', '589844', 'List', 'Pager Buffer Limit', 1, 6, 'PagerBufferList', 1),
+    ('ModemSettingsVi:uiPagerComDataFmt', 2, 'modemGroup.pagerDataFormat', '589845', 'List', 'Pager Data Format', 1, 6, 'PagerFormatList', 1),
+    ('ModemSettingsVi:uiPhoneNum1', 2, 'modemGroup.phoneNumber1', '589861', 'Text', 'Phone Number 1', 1, 6, '', 1),
+    ('ModemSettingsVi:uiPagerId1', 2, 'modemGroup.pagerId1', '589865', 'Text', 'Pager ID 1', 1, 6, '', 1),
+    ('ModemSettingsVi:uiPhoneNum2', 2, 'modemGroup.phoneNumber2', '589862', 'Text', 'Phone Number 2', 1, 6, '', 1),
+    ('ModemSettingsVi:uiPagerId2', 2, 'modemGroup.pagerId2', '589866', 'Text', 'Pager ID 2', 1, 6, '', 1),
+    ('ModemSettingsVi:uiPhoneNum3', 2, 'modemGroup.phoneNumber3', '589863', 'Text', 'Phone Number 3', 1, 6, '', 1),
+    ('ModemSettingsVi:uiPagerId3', 2, 'modemGroup.pagerId3', '589867', 'Text', 'Pager ID 3', 1, 6, '', 1),
+    ('ModemSettingsVi:uiPhoneNum4', 2, 'modemGroup.phoneNumber4', '589864', 'Text', 'Phone Number 4', 1, 6, '', 1),
+    ('ModemSettingsVi:uiPagerId4', 2, 'modemGroup.pagerId4', '589868', 'Text', 'Pager ID 4', 1, 6, '', 1),
+    ('ModemSettingsVi:modemDialoutConditions1', 2, 'modemGroup.dialoutConditions1', '589837', 'Count', 'Dial-Out Conditions 1', 1, 6, 'DialoutConditions1', 1),
+    ('ModemSettingsVi:modemDialoutConditions2', 2, 'modemGroup.dialoutConditions2', '589838', 'Count', 'Dial-Out Conditions 2', 1, 6, 'DialoutConditions2', 1),
+    ('ModemSettingsVi:modemDialoutConditions3', 2, 'modemGroup.dialoutConditions3', '589848', 'Count', 'Dial-Out Conditions 3', 1, 6, 'DialoutConditions3', 1),
+    ('ModemSettingsVi:modemDialoutConditions4', 2, 'modemGroup.dialoutConditions4', '589858', 'Count', 'Dial-Out Conditions 4', 1, 6, 'DialoutConditions4', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('modemGroup.ringsToAnswer', '1'), ('modemGroup.offlineDelay', '5'),
+    ('modemGroup.dialoutDelay', '0'), ('modemGroup.pagerBufferLimit', '0'), ('modemGroup.pagerDataFormat', '0'),
+    ('modemGroup.phoneNumber1', '0'), ('modemGroup.pagerId1', '0'), ('modemGroup.phoneNumber2', '0'), ('modemGroup.pagerId2', '0'), ('modemGroup.phoneNumber3', '0'), ('modemGroup.pagerId3', '0'), ('modemGroup.phoneNumber4', '0'), ('modemGroup.pagerId4', '0'), ('modemGroup.dialoutConditions1', '0'), ('modemGroup.dialoutConditions2', '0'), ('modemGroup.dialoutConditions3', '0'), ('modemGroup.dialoutConditions4', '0');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('DialoutDelayList', 0, '', '0', '5 s'), ('DialoutDelayList', 1, '', '1', '30 s'), ('DialoutDelayList', 2, '', '2', '60 s'),
+    ('PagerBufferList', 0, '', '0', '80 Characters'), ('PagerBufferList', 1, '', '1', '160 Characters'),
+    ('PagerFormatList', 0, '', '0', '7 Data Bits, Even Parity'), ('PagerFormatList', 1, '', '1', '8 Data Bits, No Parity'),
+    ('DialoutConditions1', 0, '', '0', 'Emergency Stop'), ('DialoutConditions1', 1, '', '1', 'Low Oil Pressure'),
+    ('DialoutConditions1', 2, '', '2', 'High Coolant Temperature'), ('DialoutConditions1', 3, '', '3', 'Overspeed'),
+    ('DialoutConditions2', 0, '', '0', 'Low Fuel'), ('DialoutConditions2', 1, '', '1', 'Battery Charger Fail'),
+    ('DialoutConditions3', 0, '', '0', 'Generator Running'), ('DialoutConditions3', 1, '', '1', 'Mains Fail'),
+    ('DialoutConditions4', 0, '', '0', 'LSM Communication Fail'), ('DialoutConditions4', 1, '', '1', 'CEM Communication Fail');
+
+-- ===================================================================================================
 -- Settings explorer: a node for each screen (the plug-in's views and controllers, 017's, or generated)
 -- ===================================================================================================
-INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
-    ('1', 'General Settings', '', ''),
-    ('1.1', 'Device Info', 'DeviceInfoView', 'DeviceInfoController'),
-    ('1.2', 'Style Number', 'StyleNumber', 'StyleNumberController'),
-    ('2', 'Generator Protection', '', ''),
-    ('2.1', 'Frequency (81O/U)', 'ProtectionFreqView', 'ProtectFreqViewController'),
-    ('2.2', 'Overcurrent (51)', '_51View', '_51Controller'),
-    ('3', 'Breaker Management', '', ''),
-    ('3.1', 'Synchronizer', 'SyncSettingsView', 'SyncSettingsController');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1', 'General Settings', '', '', ''),
+    ('1.1', 'Device Info', 'DeviceInfoView', '', 'DeviceInfoController'),
+    ('1.2', 'Style Number', 'StyleNumber', '', 'StyleNumberController'),
+    ('1.3', 'Remote Module Setup', 'RemoteSetupView', '', 'RemoteSetupController'),
+    ('1.4', 'CANbus Setup', 'CanbusSettingsView', '', 'CanbusSettingsController'),
+    ('1.5', 'Battery Charger Pre-Alarms', 'BatteryChargerPrealarmView', '', 'BatteryChargerPrealarmController'),
+    ('1.6', 'RS-232 Port', 'RS232View', '', 'RS232Controller'),
+    ('1.7', 'Dial-Out Modem', 'ModemSettingsView', '', 'ModemSettingsController'),
+    ('2', 'Generator Protection', '', '', ''),
+    ('2.1', 'Frequency (81O/U)', 'ProtectionFreqView', '', 'ProtectFreqViewController'),
+    ('2.2', 'Overcurrent (51)', '_51View', '1', '_51Controller'),
+    ('2.3', 'Overvoltage (59)', '_59View', '', '_59Controller'),
+    ('2.4', 'Undervoltage (27)', '_27View', '', ''),
+    ('2.5', 'Reverse Power (32)', '_32View', '', ''),
+    ('2.6', 'Loss of Excitation (40Q)', '_40View', '', ''),
+    ('2.7', 'Phase Imbalance (47)', '_47View', '', ''),
+    ('2.8', 'Vector Shift (78)', '_78View', '', ''),
+    ('3', 'Breaker Management', '', '', ''),
+    ('3.1', 'Breaker Hardware', 'BreakerHardwareView', '', 'BreakerHardwareController'),
+    ('3.2', 'Synchronizer', 'SyncView', '', 'SyncSettingsController'),
+    ('3.3', 'Mains Fail Transfer', 'MainsFailView', '', 'MainsFailController'),
+    ('3.4', 'Programmable Functions', 'InputFunctionsView', '', 'ProgrammableFunctionsController'),
+    ('4', 'Bias Control Settings', '', '', ''),
+    ('4.1', 'AVR Bias Control', 'AvrBiasView', '', 'AvrBiasController'),
+    ('4.2', 'Governor Bias Control', 'GovBiasView', '', 'GovernorBiasController'),
+    ('5', 'Multigen Management', '', '', ''),
+    ('5.1', 'Demand Start/Stop', 'DemandStartStopView', '', 'DemandStartStopController'),
+    ('5.2', 'Generator Sequencing', 'GenSeqView', '', 'GenSeqController'),
+    ('5.3', 'Load Share', 'LoadShareView', '', 'LoadShareController'),
+    ('7', 'Engine', '', '', ''),
+    ('7.1', 'Crank Settings', 'CrankSettingsView', '', 'CrankSettingsController');
 
 -- Metering explorer (the plug-in's own meter views)
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
@@ -313,4 +949,68 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('5', 'Status', 'MeterStatus', 'MeterStatusController'),
     ('6', 'Alarms', 'MeterAlarms', 'MeterAlarmsController'),
     ('7', 'Run Statistics', 'MeterRunStatistics', 'MeterRunStatisticsController'),
-    ('8', 'Control', 'ControlView', 'ControlViewController');
+    ('8', 'Control', 'ControlView', 'ControlViewController'),
+    ('9', 'Timer Exercise', 'TimerExerciseView', 'TimerExerciseController');
+
+-- ===================================================================================================
+-- Programmable logic: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic designer)
+-- ===================================================================================================
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('8', 'Programmable Logic', 'LogicView2', '', 'LogicController2');
+
+-- The logic designer's tables (024 DeviceData readers; columns as they read them).
+CREATE TABLE IF NOT EXISTS LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
+    PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
+    GoObjectName TEXT NOT NULL DEFAULT 'NA', HasGoPort TEXT NOT NULL DEFAULT 'False', BinaryPointIndex INTEGER NOT NULL DEFAULT -1,
+    IsLogicVariable TEXT NOT NULL DEFAULT 'False', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS LogicHardwareOutputs (OutputName TEXT NOT NULL, OutputType TEXT NOT NULL DEFAULT '', OutputContacts TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS LogicComponents (ID INTEGER NOT NULL DEFAULT 0, Component TEXT NOT NULL, ClassName TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE IF NOT EXISTS LogicElementDefinitions (ID INTEGER NOT NULL PRIMARY KEY, ElementName TEXT NOT NULL, Version INTEGER NOT NULL DEFAULT 1, PointName TEXT NOT NULL DEFAULT '', PointDisplayName TEXT NOT NULL DEFAULT '', PointDisplayNameID INTEGER NOT NULL DEFAULT -1, PointPosition INTEGER NOT NULL DEFAULT 0, PointType INTEGER NOT NULL DEFAULT 0, EmbeddedPointName TEXT NOT NULL DEFAULT '', BinaryPointIndex INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, HasGoPort TEXT NOT NULL DEFAULT 'False', AutoLogic0 TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS LogicElements (ElementName TEXT NOT NULL, PalettePosition INTEGER NOT NULL DEFAULT 0, Version INTEGER NOT NULL DEFAULT 1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, ViewIDField TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE IF NOT EXISTS LogicElementsTreeList (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '', TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ElementName TEXT NOT NULL DEFAULT '', Version INTEGER NOT NULL DEFAULT 1);
+CREATE TABLE IF NOT EXISTS LogicSetupData (ID INTEGER NOT NULL DEFAULT 0, PropertyName TEXT NOT NULL, PropertyData TEXT NOT NULL DEFAULT '', logicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE IF NOT EXISTS LogicUserSettings (UserSettingName TEXT NOT NULL, LogicStringID INTEGER NOT NULL DEFAULT -1, IsComboBoxString TEXT NOT NULL DEFAULT 'False');
+CREATE TABLE IF NOT EXISTS LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName TEXT NOT NULL DEFAULT '', ViewNameID INTEGER NOT NULL DEFAULT -1, ViewDescription TEXT NOT NULL DEFAULT '', ViewDescriptionID INTEGER NOT NULL DEFAULT -1, ViewType TEXT NOT NULL DEFAULT '', UserChangeableName TEXT NOT NULL DEFAULT 'False', DisplayOrderID INTEGER NOT NULL DEFAULT 0);
+
+INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewNameID, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
+    (0, 'Main Logic', 768, 'Main Logic View', '0', 'True', 1),
+    (1, 'Physical Output Logic', 771, 'Physical Output Logic', '1', 'False', 2);
+INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
+    (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '8'),
+    (4, 'LogicTimersAvailable', '10'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
+    (7, 'MaxGatesAllowedPerPLLevel', '50'), (8, 'MaxPointsAllowedPerPLLevel', '100'), (9, 'MaxPLLevelAllowed', '8'),
+    (10, 'MultiPortGateMaxInputLimit', '4'), (11, 'OffPageIOEnabled', 'True'), (12, 'OverallNodeCountLimit', '200'),
+    (13, 'ToggleLatchesAvailable', '0');
+INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
+    (1, 'AND Gate', 'AndGate'), (2, 'OR Gate', 'OrGate'), (3, 'NOT Gate', 'NotGate'), (4, 'XOR Gate', 'XOrGate'),
+    (5, 'NAND Gate', 'NAndGate'), (6, 'NOR Gate', 'NOrGate'), (7, 'XNOR Gate', 'XNorGate'),
+    (8, 'Set Priority Latch', 'SetPriorityLatch'), (9, 'Reset Priority Latch', 'ResetPriorityLatch'),
+    (10, 'Rising Edge', 'RisingEdge'), (11, 'Falling Edge', 'FallingEdge'), (12, 'Pick Up Timer', 'PickUpTimer'),
+    (13, 'Drop Out Timer', 'DropOutTimer');
+-- Inputs, outputs and the status points DeviceLogicRules switches by style and settings.
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
+    ('01', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
+    ('0101', 'IN1', 'Input 1', 'IN1', 'IN1', 'PhysicalInput', 1, 'True'),
+    ('0102', 'IN2', 'Input 2', 'IN2', 'IN2', 'PhysicalInput', 2, 'True'),
+    ('0103', 'IN3', 'Input 3', 'IN3', 'IN3', 'PhysicalInput', 3, 'True'),
+    ('0104', 'IN4', 'Input 4', 'IN4', 'IN4', 'PhysicalInput', 4, 'True'),
+    ('02', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
+    ('0201', 'OUT1', 'Output 1', 'OUT1', 'OUT1', 'PhysicalOutput', 101, 'True'),
+    ('0202', 'OUT2', 'Output 2', 'OUT2', 'OUT2', 'PhysicalOutput', 102, 'True'),
+    ('0203', 'OUT3', 'Output 3', 'OUT3', 'OUT3', 'PhysicalOutput', 103, 'True'),
+    ('0204', 'OUT4', 'Output 4', 'OUT4', 'OUT4', 'PhysicalOutput', 104, 'True'),
+    ('03', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False'),
+    ('0301', 'Gen Breaker Status', 'Gen Breaker Status', 'GENBRKSTA', 'GENBRKSTA', 'PhysicalInput', 201, 'True'),
+    ('0302', 'Mains Breaker Status', 'Mains Breaker Status', 'MAINSBRKSTA', 'MAINSBRKSTA', 'PhysicalInput', 202, 'True'),
+    ('0303', 'Low DPF Temp Add Load', 'Low DPF Temperature Add Load', 'LOWDPFTEMPADDLOAD', 'LOWDPFTEMPADDLOAD', 'PhysicalInput', 203, 'True');
+INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES
+    ('OUT1', '0', '1'), ('OUT2', '0', '1'), ('OUT3', '0', '1'), ('OUT4', '0', '1');
+-- The protection trip elements (version 1 from CC 26 on), which DeviceLogicRules always sets.
+INSERT INTO LogicElements (ElementName, PalettePosition, Version, Description, ViewIDField) VALUES
+    ('27-1TRIP', 1, 1, '27-1 Undervoltage', '0'), ('27-2TRIP', 2, 1, '27-2 Undervoltage', '0'),
+    ('32RTRIP', 3, 1, '32 Reverse Power', '0'), ('40TRIP', 4, 1, '40 Loss of Excitation', '0'),
+    ('47TRIP', 5, 1, '47 Phase Imbalance', '0'), ('51-1TRIP', 6, 1, '51-1 Overcurrent', '0'),
+    ('51-2TRIP', 7, 1, '51-2 Overcurrent', '0'), ('51-3TRIP', 8, 1, '51-3 Overcurrent', '0'),
+    ('59-1TRIP', 9, 1, '59-1 Overvoltage', '0'), ('59-2TRIP', 10, 1, '59-2 Overvoltage', '0'),
+    ('78TRIP', 11, 1, '78 Vector Shift', '0'), ('81ROCOFTRIP', 12, 1, '81 ROCOF', '0'), ('81TRIP', 13, 1, '81 Frequency', '0');

@@ -4,7 +4,8 @@ Partial Public Class DatabaseStrings
     ''' English text of each string ID this plug-in's database and combo lists name; the text is
     ''' passed to MLString.ml_string as the fallback of its translation.
     ''' </summary>
-    Private Shared ReadOnly _mlStrings As New Dictionary(Of Integer, String)
+    Private Shared ReadOnly _mlStrings As New Dictionary(Of Integer, String) From {
+        {5995, "Generator"}, {7409, "Generator Per Unit"}, {7410, "Generator Primary"}}
 
     ''' <summary>
     ''' Text for stringID, or "**ERROR**" (the marker GetComboProgramDataString uses) when the ID has none.

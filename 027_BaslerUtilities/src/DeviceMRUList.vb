@@ -18,6 +18,7 @@ Public Class DeviceMRUList
         ' Curve files and exported reports share the miscellaneous files path.
         CurveFilePath = MiscellaneousFiles
         Report = MiscellaneousFiles
+        Reports = MiscellaneousFiles
     End Enum
 #End Region
 

@@ -41,6 +41,17 @@ Public Class TimeCurve
         Selectable_Voltage_Curve_Shape = 32
         UndervoltageU1 = PickupUnder
         ProgrammableNotInvertedTime = PickupOver
+        ' Names the 014 51 screen uses for the 46, 51 pickup and 51 reset curves.
+        [_46Pickup] = Pickup Or [_46]
+        [_51Pickup] = PickupOver
+        [_51Reset] = ResetOver
+        ' Names 018's 27X, 59 and 59X screens use.
+        Element27_Pickup = PickupUnder
+        Element27_Reset = ResetUnder
+        PUCurve = PickupOver
+        DOCurve = ResetOver
+        Curve_PickupTime59x = PickupOver
+        Curve_ResetTime59x = ResetOver
     End Enum
 
     Private Shared log As TracerX.Logger = TracerX.Logger.GetLogger("Basler.Utilities.TimeCurve")

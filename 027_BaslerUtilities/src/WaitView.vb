@@ -363,7 +363,7 @@ Public Class WaitView
 
     Public Sub SetProgressValue(ByVal value As Integer) Implements IStatusView.SetProgressValue
 
-        If Me.InvokeRequired Then
+        If Me.InvokeRequired AndAlso Me.IsHandleCreated Then
             Me.Invoke(New ProgressDelegate(AddressOf SetProgressValue), value)
         Else
 
@@ -402,6 +402,15 @@ Public Class WaitView
             Me.Refresh()
         End If
 
+    End Sub
+
+    ' Names a device plug-in uses for the two message lines.
+    Public Sub UpdateMessLine1(ByVal message As String)
+        UpdateMessage1(message)
+    End Sub
+
+    Public Sub UpdateMessLine2(ByVal message As String)
+        UpdateMessage2(message)
     End Sub
 
     Public Sub ResetProgressIndication() Implements IStatusView.ResetProgressIndication

@@ -1,6 +1,9 @@
 Imports System.IO
 Imports Basler.IXSATRO.Communications
 
+' The jobs share one Windows Forms thread and the plug-in's static state: one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts the plug-in as the shell's File > New does (Startup.Initialize / ShowChildForm) on the device database the
 ''' build made (bin/Data/DECS-150.dat), and the device stand-in on 127.0.0.1 with that database. The plug-in's own
@@ -32,14 +35,14 @@ Friend Module Decs
 
     ''' <summary>
     ''' File > New up to the new file's settings (BaseDomain.BaseStartup: database, security, rules, settings
-    ''' file), without the main window, for the rules the screens rest on.
+    ''' file, or the given one), without the main window, for the rules the screens rest on.
     ''' </summary>
-    Friend Function StartDomain() As Domain
+    Friend Function StartDomain(Optional file As DataFile = Nothing) As Domain
         Dim startup As New Startup
         startup.Initialize(Nothing, "DECS", "DECS-150")
         Dim domain As Domain = DirectCast(startup.Domain, Domain)
         domain.DefaultDatabasePath = DataFolder
-        domain.BaseStartup()
+        If file Is Nothing Then domain.BaseStartup() Else domain.BaseStartup(file)
         Return domain
     End Function
 
@@ -58,8 +61,39 @@ Friend Module Decs
         Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
         controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
         DirectCast(controller.View, Form).Show()
+        ' The main window activates a screen it shows; edits on it are saved only while it is active.
+        controller.ViewActivated()
         Pump()
         Return controller
+    End Function
+
+    ''' <summary>Opens a screen of the metering tree as the main window's metering explorer does.</summary>
+    Friend Function OpenMeter(domain As Domain, text As String) As BaseMeterController
+        Dim item As TreeViewCollection.TreeViewItem = domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = text)
+        Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering), BaseMeterController)
+        controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.ViewName, item.ControllerName)
+        DirectCast(controller.View, Form).Show()
+        Pump()
+        Return controller
+    End Function
+
+    Friend Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
+        While Not condition() AndAlso DateTime.Now < until
+            Pump(50)
+        End While
+        Return condition()
+    End Function
+
+    ''' <summary>Clicks a control as a user would (its OnClick; a check box toggles).</summary>
+    Friend Sub Click(control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(control, {EventArgs.Empty})
+        Pump()
+    End Sub
+
+    Friend Function Find(Of T As Control)(controller As BaseController, name As String) As T
+        Return DirectCast(DirectCast(controller.View, Control).Controls.Find(name, True).First(), T)
     End Function
 
     ''' <summary>The device stand-in as model "DECS-150", its keys and defaults from the database.</summary>
@@ -75,6 +109,18 @@ Friend Module Decs
                                          .IPPort = sim.Server.Port.ToString(), .DefaultConnectMethod = IConnection.ConnectionMethod.Tcp}
     End Function
 
+    ''' <summary>Connects as Comm > New Connection does to the given address (BaseDomain.CreateConnection).</summary>
+    Friend Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
+        Dim device As DeviceDirectory = DeviceAt(sim)
+        domain.SetDeviceDirectory(device)
+        Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
+    End Function
+
+    ''' <summary>A text as the hex of its ASCII bytes (the stand-in's --value form for a text key).</summary>
+    Friend Function Ascii(value As String) As String
+        Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
+    End Function
+
     ''' <summary>Runs the Windows Forms message loop for a while (views update through it).</summary>
     Friend Sub Pump(Optional ms As Integer = 200)
         Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
@@ -87,8 +133,8 @@ Friend Module Decs
 End Module
 
 ''' <summary>
-''' Answers every message box that opens while it is active (OK), keeping its texts, so a job that shows a
-''' message runs to its end.
+''' Answers every message box that opens while it is active (Yes where it asks, else OK), keeping its texts, so a
+''' job that shows a message runs to its end.
 ''' </summary>
 Friend NotInheritable Class DialogCloser
     Implements IDisposable
@@ -104,12 +150,23 @@ Friend NotInheritable Class DialogCloser
     Private Sub Tick(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
-                Texts.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
-                f.DialogResult = DialogResult.OK
-                f.Close()
+                Dim all As List(Of Control) = Flatten(f).ToList()
+                Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)))
+                Dim answer As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                If answer Is Nothing Then answer = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
+                If answer IsNot Nothing Then
+                    answer.PerformClick()
+                Else
+                    f.DialogResult = DialogResult.OK
+                End If
+                If f.Visible Then f.Close()
             End If
         Next
     End Sub
+
+    Private Shared Function Flatten(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         _timer.Stop()

@@ -1,8 +1,13 @@
 Imports System.IO
+Imports Basler.IXSATRO.Communications
+
+' The jobs share one Windows Forms thread and the plug-in's static state: one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Starts the plug-in as the shell's File > New does (Startup.Initialize / ShowChildForm) on the device database the
-''' build made (bin/Data/DGC-2020.dat). The plug-in's own Startup is used, not the shell's plug-in list, so no
+''' build made (bin/Data/DGC-2020.dat), opens its tree screens as the main window's tree does, and starts the device
+''' stand-in on 127.0.0.1 from that database. The plug-in's own Startup is used, not the shell's plug-in list, so no
 ''' activation is involved.
 ''' </summary>
 Friend Module Dgc
@@ -15,26 +20,62 @@ Friend Module Dgc
 
     Friend Function OpenNew() As Domain
         Dim startup As New Startup
-        Using closer As New DialogCloser()
-            startup.Initialize(Nothing, "DGC", "DGC-2020")
-            Dim domain As Domain = DirectCast(startup.Domain, Domain)
-            domain.DefaultDatabasePath = DataFolder
-            startup.ShowChildForm(Nothing)
-            Pump()
-            For Each text As String In closer.Texts
-                Console.WriteLine("start-up message: " & text)
-            Next
-            Return domain
-        End Using
+        startup.Initialize(Nothing, "DGC", "DGC-2020")
+        Dim domain As Domain = DirectCast(startup.Domain, Domain)
+        domain.DefaultDatabasePath = DataFolder
+        startup.ShowChildForm(Nothing)
+        Pump()
+        Return domain
     End Function
 
-    ''' <summary>Every node of a tree, parents first.</summary>
-    Friend Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    ''' <summary>A new domain as the shell's File > New makes it (Startup.CreateDomain), started on the built database.</summary>
+    Friend Function NewDomain() As Domain
+        Dim domain As Domain = DirectCast((New Startup).CreateDomain(), Domain)
+        domain.DefaultDatabasePath = DataFolder
+        domain.BaseStartup()
+        Return domain
     End Function
 
-    Friend Function SettingsTree(domain As Domain) As TreeView
-        Return domain.MainView.uiSettingsExplorer.uiTreeView
+    ''' <summary>Opens a screen of the settings tree as the main window's tree does (BaseMainMDIViewController.OpenNewView).</summary>
+    Friend Function OpenScreen(domain As Domain, item As TreeViewCollection.TreeViewItem) As BaseSettingsController
+        Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
+        controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
+        DirectCast(controller.View, Form).Show()
+        ' The main window activates a screen it shows; edits on it are saved only while it is active.
+        controller.ViewActivated()
+        Pump(50)
+        Return controller
+    End Function
+
+    Friend Function OpenScreen(domain As Domain, treeNodeName As String) As BaseSettingsController
+        Return OpenScreen(domain, domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName))
+    End Function
+
+    Friend Function Find(Of T As Control)(controller As BaseController, name As String) As T
+        Return DirectCast(DirectCast(controller.View, Control).Controls.Find(name, True).First(), T)
+    End Function
+
+    ''' <summary>
+    ''' The device stand-in as model "DGC-2020", its keys and defaults from the database; its logic file holds a logic
+    ''' text and its logic picture file an empty compressed picture, as a read of all settings and logic expects.
+    ''' </summary>
+    Friend Function StartDevice(ParamArray extra() As String) As DeviceSimulator.Simulator
+        Dim args As New List(Of String) From {"--quiet", "--model", "DGC-2020", "--port", "0", "--discovery-port", "-1",
+                                              "--dat", Path.Combine(DataFolder, "DGC-2020.dat"), "--access", "7",
+                                              "--value", "34603009=" & Ascii("LOGIC"), "--value", "34603010=78DA030000000001"}
+        args.AddRange(extra)
+        Return DeviceSimulator.Simulator.Start(args.ToArray())
+    End Function
+
+    Friend Function Ascii(value As String) As String
+        Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
+    End Function
+
+    Friend Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
+        Dim device As New DeviceDirectory With {.Model = "DGC-2020", .IPAddress = "127.0.0.1",
+                                                .IPPort = sim.Server.Port.ToString(), .DefaultConnectMethod = IConnection.ConnectionMethod.Tcp}
+        domain.SetDeviceDirectory(device)
+        Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
     End Function
 
     ''' <summary>Runs the Windows Forms message loop for a while (views update through it).</summary>
@@ -49,8 +90,8 @@ Friend Module Dgc
 End Module
 
 ''' <summary>
-''' Answers every message box that opens while it is active (OK), keeping its texts, so a job that shows a
-''' message runs to its end.
+''' Answers every message box that opens while it is active (Yes where it asks, else OK), and keeps its texts, so a job
+''' that shows a message can be run to its end.
 ''' </summary>
 Friend NotInheritable Class DialogCloser
     Implements IDisposable
@@ -66,12 +107,23 @@ Friend NotInheritable Class DialogCloser
     Private Sub Tick(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
-                Texts.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
-                f.DialogResult = DialogResult.OK
-                f.Close()
+                Dim all As List(Of Control) = Flatten(f).ToList()
+                Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)))
+                Dim answer As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                If answer Is Nothing Then answer = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
+                If answer IsNot Nothing Then
+                    answer.PerformClick()
+                Else
+                    f.DialogResult = DialogResult.OK
+                End If
+                If f.Visible Then f.Close()
             End If
         Next
     End Sub
+
+    Private Shared Function Flatten(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         _timer.Stop()

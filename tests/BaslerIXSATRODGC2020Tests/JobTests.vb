@@ -1,22 +1,49 @@
+Imports System.IO
+Imports Basler.IXSATRO.CustomControls
+Imports ZedGraph
+
 ''' <summary>
 ''' The DGC-2020's jobs through the plug-in's own domain, rules and controllers as the shell starts them
-''' (Startup.Initialize / ShowChildForm = File > New), on the database the build made.
+''' (Startup.Initialize / ShowChildForm = File > New) and as its settings tree opens its screens, on the database the
+''' build made. Screens are opened with test mode off, so the controllers' enable rules show.
 ''' </summary>
 Public Class JobTests
 
+    ''' <summary>A started domain with test mode off and the given settings saved before any screen opens.</summary>
+    Private Shared Function Started(ParamArray settings() As String) As Domain
+        Dim domain As Domain = NewDomain()
+        domain.ProgramData.InTestMode = False
+        For i As Integer = 0 To settings.Length - 1 Step 2
+            domain.SaveSetting(settings(i), settings(i + 1))
+        Next
+        Return domain
+    End Function
+
+    Private Shared Function Enabled(controller As BaseController, ParamArray names() As String) As Boolean()
+        Return names.Select(Function(n) Find(Of Control)(controller, n).Enabled).ToArray()
+    End Function
+
+    Private Shared Sub Close(controller As BaseController)
+        DirectCast(controller.View, Form).Close()
+    End Sub
+
     <Fact>
     Public Sub FileNew_OpensMainWindowWithItsSettingsTree_AndEachScreen()
-        Dim domain As Domain = OpenNew()
         Using closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
             Try
-                Dim tree As TreeView = SettingsTree(domain)
-                Assert.Equal({"General Settings", "Generator Protection", "Breaker Management"},
+                Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
+                Assert.Equal({"General Settings", "Generator Protection", "Breaker Management", "Bias Control Settings", "Multigen Management", "Engine"},
                              tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
-                For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
-                    tree.SelectedNode = leaf
-                    Pump(100)
-                    Assert.True(domain.SettingControllers.Controllers.Any(Function(c) c.View.TabText = leaf.Text), leaf.Text & ": " & String.Join(" | ", closer.Texts))
+                Dim failed As New List(Of String)
+                For Each item In domain.Dac.SettingsTreeView.Values.Where(Function(t) t.ViewName <> "")
+                    Try
+                        Close(OpenScreen(domain, item))
+                    Catch ex As Exception
+                        failed.Add(item.TreeNodeName & ": " & ex.ToString())
+                    End Try
                 Next
+                Assert.True(failed.Count = 0, String.Join(Environment.NewLine, failed.Concat(closer.Texts)))
             Finally
                 domain.MainView.Close()
             End Try
@@ -38,6 +65,490 @@ Public Class JobTests
                 Assert.Equal(IDGC2020.AutoSyncModes.A, domain.AutoSync)
             Finally
                 domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Overcurrent51_DrawsTheChosenCurveOnLogLogAxes_AndTheProgrammableCurveFromItsConstants()
+        Using New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim controller = OpenScreen(domain, "Overcurrent (51)")
+            Dim pane As GraphPane = Find(Of ZedGraphControl)(controller, "ZedGraph").GraphPane
+            Assert.Equal(AxisType.Log, pane.XAxis.Type)
+            Assert.Equal(AxisType.Log, pane.YAxis.Type)
+            Dim s1 As PointPairList = DirectCast(pane.CurveList(0).Points, PointPairList).Clone()
+            Assert.True(s1.Count > 10)
+            Assert.Contains("Curve S1 at Time Dial=1", pane.Title.Text)
+            Assert.False(Find(Of Control)(controller, "PCurveGroup").Enabled)
+            Close(controller)
+
+            ' Curve P with the constants of S1 draws S1 again; choosing P enables its constants.
+            domain.SaveSetting("_51Group.3PCurve", "17")
+            controller = OpenScreen(domain, "Overcurrent (51)")
+            pane = Find(Of ZedGraphControl)(controller, "ZedGraph").GraphPane
+            Assert.True(Find(Of Control)(controller, "PCurveGroup").Enabled)
+            Assert.Equal(s1.Select(Function(p) Math.Round(p.Y, 6)), DirectCast(pane.CurveList(0).Points, PointPairList).Select(Function(p) Math.Round(p.Y, 6)))
+            Close(controller)
+
+            ' Another table curve gives other times.
+            domain.SaveSetting("_51Group.3PCurve", "2")
+            controller = OpenScreen(domain, "Overcurrent (51)")
+            pane = Find(Of ZedGraphControl)(controller, "ZedGraph").GraphPane
+            Assert.Contains("Curve L1", pane.Title.Text)
+            Assert.NotEqual(s1(0).Y, DirectCast(pane.CurveList(0).Points, PointPairList)(0).Y)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Frequency81_PickupRangeFollowsTheGeneratorFrequencyStyle()
+        Using New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim controller = OpenScreen(domain, "Frequency (81O/U)")
+            Dim pickup As NumericTextBoxAndLabel = Find(Of NumericTextBoxAndLabel)(controller, "uiPickup81U")
+            Assert.Equal({"45", "66"}, {pickup.DeviceNumMin, pickup.DeviceNumMax})
+            Close(controller)
+            ' A 400 Hz unit, its pickups set within the 400 Hz range.
+            domain.SaveSetting(Domain.STYLE_NUMER_GEN_FREQ_NAME, CStr(CInt(IDGC2020.GenFrequencyModes._400)))
+            domain.SaveSetting("_81Group.underPickup", "380")
+            domain.SaveSetting("_81Group.overPickup", "420")
+            controller = OpenScreen(domain, "Frequency (81O/U)")
+            pickup = Find(Of NumericTextBoxAndLabel)(controller, "uiPickup81U")
+            Assert.Equal({"360", "440"}, {pickup.DeviceNumMin, pickup.DeviceNumMax})
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Synchronizer_PhaseLockLoopEnablesSlipAndAngle_AndNoAutoSyncStyleDisablesTheScreen()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim controller = OpenScreen(domain, "Synchronizer")
+            Assert.Equal({False, False, False, True}, Enabled(controller, "MinSlip", "MaxSlip", "ClosingAngle", "FgenGrtrFbus"))
+            Close(controller)
+            domain.SaveSetting("syncGroup.SyncType", "1")
+            controller = OpenScreen(domain, "Synchronizer")
+            Assert.Equal({True, True, True, False}, Enabled(controller, "MinSlip", "MaxSlip", "ClosingAngle", "FgenGrtrFbus"))
+            Close(controller)
+
+            ' Picked on the screen: saved to the file and the screen follows at once.
+            controller = OpenScreen(domain, "Synchronizer")
+            Find(Of BaslerComboBoxAndLabel)(controller, "SyncType").SelectedIndex = 0
+            Pump()
+            Assert.Equal("0", domain.GetSettingValue("syncGroup.SyncType"))
+            Assert.Equal({False, True}, Enabled(controller, "MinSlip", "FgenGrtrFbus"))
+            Close(controller)
+
+            domain.SaveSetting(Domain.STYLE_NUMER_AUTO_SYNC_NAME, "0")
+            controller = OpenScreen(domain, "Synchronizer")
+            Assert.False(Find(Of Control)(controller, "SyncType").Enabled)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AvrBias_ShowsItsPFSetpointsAsPowerFactor_AndAnalogOutputEnablesTheLoop()
+        Using New DialogCloser()
+            Dim domain As Domain = Started("avrBiasGroup.VarpfSetpoint", "180", "avrBiasGroup.VarpfAnalogMax", "220")
+            Dim controller = OpenScreen(domain, "AVR Bias Control")
+            Assert.Equal("0.80", Find(Of NumericTextBoxAndLabel)(controller, "VarpfSetpoint").Text)
+            Assert.Equal("-0.80", Find(Of NumericTextBoxAndLabel)(controller, "VarpfAnalogMax").Text)
+            Assert.Equal({True, False, False}, Enabled(controller, "PanelContactType", "LoopKi", "VarkVarKg"))
+            Close(controller)
+
+            domain.SaveSetting("avrBiasGroup.PanelOutputType", "1")
+            controller = OpenScreen(domain, "AVR Bias Control")
+            Assert.Equal({False, True, True}, Enabled(controller, "PanelContactType", "LoopKi", "VarkVarKg"))
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GovernorBias_ContactOutputUsesPulses_AnalogOutputTheSpeedAndKwLoops()
+        Using New DialogCloser()
+            Dim domain As Domain = Started("govBiasGroup.ContactType", "1")
+            Dim controller = OpenScreen(domain, "Governor Bias Control")
+            Assert.Equal({True, True, False, False}, Enabled(controller, "ContactType", "PulseWidth", "SpeedTrim", "kWKi"))
+            Close(controller)
+            domain.SaveSetting("govBiasGroup.OutputType", "1")
+            controller = OpenScreen(domain, "Governor Bias Control")
+            Assert.Equal({False, False, True, True}, Enabled(controller, "ContactType", "PulseWidth", "SpeedTrim", "kWKi"))
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoadShareModule_EnablesLoadShareDemandStartStopAndSequencing()
+        Using New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim demand = OpenScreen(domain, "Demand Start/Stop")
+            Assert.Equal({False, False}, Enabled(demand, "Enable", "Start1"))
+            Close(demand)
+            Dim seq = OpenScreen(domain, "Generator Sequencing")
+            Assert.Equal({False, False}, Enabled(seq, "Mode", "SeqID"))
+            Close(seq)
+            Dim share = OpenScreen(domain, "Load Share")
+            Assert.False(Find(Of Control)(share, "LoadShareGain").Enabled)
+            Close(share)
+
+            domain.SaveSetting("remoteGroup.Lsm", "1")
+            Dim remote = OpenScreen(domain, "Remote Module Setup")
+            Assert.Equal({True, False}, Enabled(remote, "LsmJ1939Addr", "CemJ1939Addr"))
+            Close(remote)
+            demand = OpenScreen(domain, "Demand Start/Stop")
+            ' Enabled, but its start and stop levels follow the Enable choice (Disabled).
+            Assert.Equal({True, False}, Enabled(demand, "Enable", "Start1"))
+            Close(demand)
+            seq = OpenScreen(domain, "Generator Sequencing")
+            Assert.Equal({True, True, False}, Enabled(seq, "Mode", "SeqID", "MaxGenStartTime"))
+            Close(seq)
+            share = OpenScreen(domain, "Load Share")
+            Assert.True(Find(Of Control)(share, "LoadShareGain").Enabled)
+            Close(share)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Breakers_AnUnconfiguredBreakerDisablesItsSettings_PulseTimesOnlyForContinuousContacts()
+        Using New DialogCloser()
+            Dim domain As Domain = Started("breakerGroup.GenBkrContactType", "1")
+            Dim controller = OpenScreen(domain, "Breaker Hardware")
+            Assert.Equal({True, True, True}, Enabled(controller, "GenBkrContactType", "GenBkrOpenPulseTime", "GenBkrDeadBusClose"))
+            Assert.Equal({False, False}, Enabled(controller, "MainsBkrContactType", "MainsBkrOpenPulseTime"))
+            Close(controller)
+            domain.SaveSetting("breakerGroup.GenBkrContactType", "0")
+            controller = OpenScreen(domain, "Breaker Hardware")
+            Assert.Equal({True, False}, Enabled(controller, "GenBkrContactType", "GenBkrOpenPulseTime"))
+            Close(controller)
+            Assert.True(domain.GenBreakerConfigured)
+            domain.SaveSetting("breakerGroup.GenBkrConfigured", "0")
+            Assert.False(domain.GenBreakerConfigured)
+            controller = OpenScreen(domain, "Breaker Hardware")
+            Assert.Equal({False, False}, Enabled(controller, "GenBkrContactType", "GenBkrDeadBusClose"))
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CanBus_EcuSupportEnablesItsSettings_AndAChargerTypeEnablesItsPreAlarms()
+        Using New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim controller = OpenScreen(domain, "CANbus Setup")
+            Assert.Equal({False, False}, Enabled(controller, "Can1IfaceEnableDTC", "Can1IfaceEngineECUAddress"))
+            Close(controller)
+            domain.SaveSetting("ecuConfigGroup.Can1IfaceEnableECU", "1")
+            Assert.True(domain.EcuSupport)
+            controller = OpenScreen(domain, "CANbus Setup")
+            Assert.Equal({True, True, False}, Enabled(controller, "Can1IfaceEnableDTC", "Can1IfaceEngineECUAddress", "Can1IfaceSPN"))
+            Close(controller)
+
+            domain.SaveSetting("ecuConfigGroup.BattCharger2", "2")
+            Assert.Equal(IDGC2020.BatteryChargerCanbusTypes.Sens, domain.BatteryCharger2CanbusType)
+            controller = OpenScreen(domain, "Battery Charger Pre-Alarms")
+            Assert.Equal({False, True}, Enabled(controller, "PreAlarm1ChargerFail", "PreAlarm2ChargerFail"))
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MainsFail_TransferTypeChoosesParallelTimeOrPhaseMonitor_And400HzStyleDisablesTheTransfer()
+        Using New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim controller = OpenScreen(domain, "Mains Fail Transfer")
+            Assert.Equal({True, True, False}, Enabled(controller, "Transfer", "ParallelTime", "PhaseMonitor"))
+            Close(controller)
+            domain.SaveSetting("mainsFailGroup.TransferType", "1")
+            controller = OpenScreen(domain, "Mains Fail Transfer")
+            Assert.Equal({False, True}, Enabled(controller, "ParallelTime", "PhaseMonitor"))
+            Close(controller)
+            domain.SaveSetting(Domain.STYLE_NUMER_GEN_FREQ_NAME, CStr(CInt(IDGC2020.GenFrequencyModes._400)))
+            controller = OpenScreen(domain, "Mains Fail Transfer")
+            Assert.False(Find(Of Control)(controller, "Transfer").Enabled)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProgrammableFunctions_AtsOnAnInput_AndSinglePhaseOverrideEnablesItsAcOverride()
+        Using New DialogCloser()
+            Dim domain As Domain = Started("inputFunctionGroup.ats", "3")
+            Dim controller = OpenScreen(domain, "Programmable Functions")
+            Assert.Equal("Input 3", Find(Of BaslerComboBoxAndLabel)(controller, "ATSInput").Text)
+            Assert.False(Find(Of Control)(controller, "SPACO").Enabled)
+            Close(controller)
+            domain.SaveSetting("inputFunctionGroup.singlePhase", "2")
+            controller = OpenScreen(domain, "Programmable Functions")
+            Assert.True(Find(Of Control)(controller, "SPACO").Enabled)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Rs232Port_IsThereOnlyOnHardwareVersion3()
+        Using New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim controller = OpenScreen(domain, "RS-232 Port")
+            Assert.True(Find(Of Control)(controller, "BaudRate").Enabled)
+            Close(controller)
+            domain.SaveSetting("HardwareVersionList", "2")
+            controller = OpenScreen(domain, "RS-232 Port")
+            Assert.False(Find(Of Control)(controller, "BaudRate").Enabled)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Modem_IsOnlyForAModemStyle_AndADialOutConditionTickedSetsItsBit()
+        Using New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim controller = OpenScreen(domain, "Dial-Out Modem")
+            Assert.False(Find(Of Control)(controller, "uiPhoneNum1").Enabled)
+            Close(controller)
+
+            domain.SaveSetting(Domain.STYLE_NUMER_MODEM_NAME, CStr(CInt(IModem.ModemModes.M)))
+            controller = OpenScreen(domain, "Dial-Out Modem")
+            Assert.True(Find(Of Control)(controller, "uiPhoneNum1").Enabled)
+            Dim list As CheckedListBox = Find(Of CheckedListBox)(controller, "uiDialoutList")
+            ' Four masks at this CC: 4 + 2 + 2 + 2 named conditions.
+            Assert.Equal(10, list.Items.Count)
+            Dim overspeed As Integer = list.Items.IndexOf("Overspeed")
+            list.SelectedIndex = overspeed
+            list.SetItemChecked(overspeed, True)
+            Pump()
+            Assert.NotEqual("0", domain.GetSettingValue("modemGroup.dialoutConditions1"))
+            Assert.Equal("0", domain.GetSettingValue("modemGroup.dialoutConditions2"))
+            Close(controller)
+            ' Reopened, the list shows the one condition ticked.
+            controller = OpenScreen(domain, "Dial-Out Modem")
+            list = Find(Of CheckedListBox)(controller, "uiDialoutList")
+            Assert.Equal({"Overspeed"}, list.CheckedItems.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray())
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CrankSettings_CrankingStyleChoosesItsTimes_AndAnNfpaLevelLocksThem()
+        Using New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim controller = OpenScreen(domain, "Crank Settings")
+            Assert.Equal({True, False, True}, Enabled(controller, "Cycle", "Continuous", "CoolDownOffModeCoolEnable"))
+            Assert.False(Find(Of Control)(controller, "OilPresCrankDiscPressure").Enabled)
+            Close(controller)
+            domain.SaveSetting("crankGroup.CrankStyle", "1")
+            domain.SaveSetting("crankGroup.OilPresCrankDisc", "1")
+            controller = OpenScreen(domain, "Crank Settings")
+            Assert.Equal({False, True}, Enabled(controller, "Cycle", "Continuous"))
+            Assert.True(Find(Of Control)(controller, "OilPresCrankDiscPressure").Enabled)
+            Close(controller)
+            domain.SaveSetting("systemGroup.nfpaLevel", "1")
+            controller = OpenScreen(domain, "Crank Settings")
+            Assert.Equal({False, False, False}, Enabled(controller, "Cycle", "Continuous", "CoolDownOffModeCoolEnable"))
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Settings_SavedExportedToCsvAndReopened()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "dgc-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim file As String = Path.Combine(folder, "dgc.bstx")
+        Using New DialogCloser()
+            Dim domain As Domain = Started("syncGroup.SlipFreq", "0.25")
+            domain.Dac.SettingsFileData.SettingsFileInfo.SetupSaveFile(file, False)
+            Assert.True(ShellCommands.SaveSettingsFile(domain.Dac.SettingsFileData, domain.ProgramData.DataFileVersion))
+
+            Dim csv As String = Path.Combine(folder, "dgc.csv")
+            Assert.True(domain.ExportToFileCommand(csv, True))
+            Assert.Contains("syncGroup.SlipFreq,0.25", System.IO.File.ReadAllLines(csv))
+
+            Dim reopened As New DataFile()
+            Assert.True(reopened.OpenDataFile(file, DataFileInfo.DataFileDataType.Settings, "DGC-2020"), reopened.ErrorMessage)
+            Dim again As Domain = DirectCast((New Startup).CreateDomain(), Domain)
+            again.DefaultDatabasePath = DataFolder
+            again.BaseStartup(reopened)
+            Assert.Equal("0.25", again.GetSettingValue("syncGroup.SlipFreq"))
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub Settings_PrintPreviewOpens()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            ' The preview is modal: a timer closes it once it shows.
+            Dim shown As Boolean
+            Using closer As New Timer With {.Interval = 200}
+                AddHandler closer.Tick, Sub()
+                                            Dim preview = Application.OpenForms.OfType(Of SettingsPrintPreview)().FirstOrDefault()
+                                            If preview Is Nothing OrElse Not preview.Visible Then Return
+                                            closer.Stop()
+                                            shown = True
+                                            preview.Close()
+                                        End Sub
+                closer.Start()
+                Dim report As New TreeReportBuilder(domain)
+                report.CreateSettingsReport()
+            End Using
+            Assert.True(shown)
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>The jobs against the device stand-in, started as model "DGC-2020" on 127.0.0.1 from the built database.</summary>
+Public Class DeviceJobTests
+
+    ''' <summary>Runs the message loop until the condition holds or the time is up.</summary>
+    Private Shared Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
+        While Not condition() AndAlso DateTime.Now < until
+            Pump(50)
+        End While
+        Return condition()
+    End Function
+
+    <Fact>
+    Public Sub Device_InfoReadOnConnect_SettingsAndLogicDownloaded_SettingsUploaded()
+        Using sim = StartDevice("--value", "13369349=" & Ascii("H00000042"), "--value", "263427=" & "3F4CCCCD"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                ' Connecting reads the device info and all settings and logic.
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.True(WaitFor(Function() domain.GetSettingValue("SerialNum") = "H00000042"))
+                Assert.Equal("0.8", domain.GetSettingValue("govBiasGroup.PulseWidth"))
+                Assert.Equal("LOGIC", domain.Dac.SettingsFileData.LogicData(0).PLCCode)
+
+                Dim key As UInteger = UInteger.Parse(domain.Dac.SettingNames("breakerGroup.GenBkrOpenPulseTime").SettingKey)
+                domain.SaveSetting("breakerGroup.GenBkrOpenPulseTime", "0.3")
+                domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
+                Assert.True(WaitFor(Function() sim.Device.SaveCount > 0), String.Join(" | ", closer.Texts))
+                Assert.Equal(BitConverter.GetBytes(0.3F).Reverse().ToArray(), sim.Device.GetValue(key))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiveMetering_GeneratorValuesFromThePuntsAreShownOnTheGeneratorScreen()
+        Using sim = StartDevice("--meter-key", "786433", "--meter-key", "786436"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.True(WaitFor(Function() Val(domain.GetRTSettingValue("genMeterGroup.vab")) > 0), "no live value")
+                ' The metering explorer opens the screen in the main window (BaseMainMDIViewController.OpenNewView).
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("2", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim meter = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterGeneratorController)
+                Dim vab As BaslerMeterValue = Find(Of BaslerMeterValue)(meter, "uiVab")
+                Assert.True(WaitFor(Function() Val(vab.Value) > 0), "shown: " & vab.Value)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TimerExercise_ShowsTheLiveSessionTimesAsHoursMinutesSeconds()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                domain.SaveSetting("modbusMetering4Group.genExerciserSessionDurationData", "5400", SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("9", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim meter = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is TimerExerciseController)
+                Dim duration As BaslerMeterValue = Find(Of BaslerMeterValue)(meter, "ExerciseSessionDuration")
+                Assert.True(WaitFor(Function() duration.Value = "01:30:00"), "shown: " & duration.Value)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Connects to a stand-in whose LSM is enabled and communicating with the given LSM firmware version.</summary>
+    Private Shared Function ConnectWithLsm(version As String) As List(Of String)
+        Using sim = StartDevice("--value", "589849=01", "--value", "983084=01", "--value", "2147549220=" & Ascii(version)),
+              closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.True(WaitFor(Function() domain.GetSettingValueByKey("2147549220") = version))
+                Pump()
+                Return closer.Texts.ToList()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ModuleVersionCheck_WarnsWhenTheLsmFirmwareIsNotTheOneTheMainVersionExpects()
+        ' Main application 3.12: the LSM is expected at x.02.
+        Assert.Contains(ConnectWithLsm("1.01.00"), Function(t) t.StartsWith("LSM Firmware Conflict"))
+        Assert.DoesNotContain(ConnectWithLsm("1.02.00"), Function(t) t.Contains("Firmware Conflict"))
+    End Sub
+
+End Class
+
+''' <summary>The firmware-version rules of a firmware upload (AppRules.PreFirmwareUploadRules), as the upload job runs them.</summary>
+Public Class FirmwareRuleTests
+
+    Private Shared Function Args(domain As Domain, fileVersion As String, packageVersion As String) As FirmwareManagerEventArgs2
+        Dim fm As New FirmwareManagerEventArgs2(domain)
+        fm.ConnectMethods = domain.SimpleConnectMethods
+        fm.Initialize(New BasePackageController2.PackageMetadata With {.Version = New VersionUtils.BaslerVersion(packageVersion)},
+                      New BasePackageController2.PackageFile With {.ID = "Firmware1", .Version = New VersionUtils.BaslerVersion(fileVersion)})
+        Return fm
+    End Function
+
+    <Fact>
+    Public Sub UnreadableDevice_AsksForTheHardwareVersion_AndUploadsForTheOneChosen()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            Dim fm = Args(domain, "3.12.00.00.27", "3.12.00.00.27")
+            ' No device answers: the prompt asks which hardware version the unit is; the third entry is chosen.
+            Dim asked As Boolean
+            Using picker As New Timer With {.Interval = 100}
+                AddHandler picker.Tick, Sub()
+                                            Dim prompt = Application.OpenForms.OfType(Of FirmwareUploadVersionPrompt)().FirstOrDefault()
+                                            If prompt Is Nothing OrElse Not prompt.Visible Then Return
+                                            picker.Stop()
+                                            asked = True
+                                            prompt.uiVersionNumber.SelectedIndex = 2
+                                            prompt.OK_Button.PerformClick()
+                                        End Sub
+                picker.Start()
+                Assert.True(domain.Rules.PreFirmwareUploadRules(fm, Nothing))
+            End Using
+            Assert.True(asked)
+            Assert.Equal(3, fm.InitialDeviceVersion.Major)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConnectedDevice_RefusesAnOldPackageForOtherHardware_AndTakesOneForItsOwn()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Try
+                ' The device runs 3.12 (hardware version 3).
+                Assert.False(domain.Rules.PreFirmwareUploadRules(Args(domain, "2.05.00.00.2", "2.05.00.00.2"), Nothing))
+                Assert.Contains(closer.Texts, Function(t) t.StartsWith("DGC-2020 Firmware Error"))
+                closer.Texts.Clear()
+                Assert.True(domain.Rules.PreFirmwareUploadRules(Args(domain, "3.13.00.00.2", "3.13.00.00.2"), Nothing))
+                Assert.DoesNotContain(closer.Texts, Function(t) t.Contains("Firmware Error"))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
             End Try
         End Using
     End Sub

@@ -1,6 +1,8 @@
+Imports Basler.IXSATRO.CustomControls
+
 ''' <summary>
 ''' Rules the jobs rest on: the style-number parts (character positions and their letter or digit values) and the
-''' main memory version the style number screen and the firmware checks compare.
+''' per-unit base values the protection screens convert with (rated data, connection, CT and VT ratios).
 ''' </summary>
 Public Class RulesTests
 
@@ -16,11 +18,26 @@ Public Class RulesTests
     End Sub
 
     <Fact>
-    Public Sub LogicRuleNames_ForStandardProtectionAndNoSync_AreTheSameValues()
-        ' DeviceLogicRules names the standard protection Config and no synchronizer None; LogicRules says S and N.
-        Assert.Equal(IDGC2020.GenProtectionModes.S, IDGC2020.GenProtectionModes.Config)
-        Assert.Equal(IDGC2020.AutoSyncModes.N, IDGC2020.AutoSyncModes.None)
-        Assert.Equal(CInt(IDGC2020.GenProtectionModes.S), CInt(AppCommonKeys.GenProtection._1Function))
+    Public Sub PerUnit_SecondaryAmpsFollowTheConnectionAndTheCtStyle_SecondaryVoltsTheVtRatio()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            Dim pu As New PerUnitConversionHelper(domain)
+            ' 400 kW at PF 0.8 = 500 kVA at 480 V, wye: 601.4 A; CT 500:5.
+            Assert.Equal(6.014, pu.RatedSecondaryPhaseAmps, 3)
+            Assert.Equal(6.014 * 0.9, pu.RatedSecondaryPhaseAmpsConversion("3PPickup", New SpecialConversionEventArgs(0.9, False, SpecialConversionType.Output)), 3)
+            Assert.Equal(0.9, pu.RatedSecondaryPhaseAmpsConversion("3PPickup", New SpecialConversionEventArgs(6.014 * 0.9, True, SpecialConversionType.Output)), 3)
+
+            ' Single phase: no root 3; a 1 A CT style: the ratio is 500:1.
+            domain.SaveSetting("ratedGroup.genConnection", CStr(CInt(IDGC2020.GeneratorConnectionModes._1PhaseAB)))
+            Assert.Equal(10.417, pu.RatedSecondaryPhaseAmps, 3)
+            domain.SaveSetting(Domain.STYLE_CT_NAME, "1")
+            Assert.Equal(2.083, pu.RatedSecondaryPhaseAmps, 3)
+
+            domain.SaveSetting("ratedGroup.ratedVolts", "4160")
+            domain.SaveSetting("ratedGroup.genVtPrimary", "4160")
+            domain.SaveSetting("ratedGroup.genVtSecondary", "120")
+            Assert.Equal(120.0, pu.RatedSecondaryVolts, 6)
+        End Using
     End Sub
 
 End Class

@@ -39,11 +39,19 @@ Friend Module Pcs
         Return domain.MainView.uiSettingsExplorer.uiTreeView
     End Function
 
+    ''' <summary>
+    ''' Opens a node of the settings tree as a user does: the node selected and Enter pressed (MainMDITreeView raises
+    ''' TreeItemSelected 100 ms later, and the main window's controller opens the node's screen).
+    ''' </summary>
     Friend Function OpenScreen(domain As Domain, text As String) As BaseController
         Dim tree As TreeView = SettingsTree(domain)
-        tree.SelectedNode = AllNodes(tree.Nodes).First(Function(n) n.Text = text)
-        Pump()
-        Return domain.SettingControllers.Controllers.First(Function(c) c.View.TabText = text)
+        Dim node As TreeNode = AllNodes(tree.Nodes).First(Function(n) n.Text = text)
+        tree.SelectedNode = node
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(tree, {New KeyEventArgs(Keys.Enter)})
+        Pump(300)
+        ' A view opened from the tree is tagged with the node's tree address.
+        Return domain.SettingControllers.Controllers.FirstOrDefault(Function(c) c.View IsNot Nothing AndAlso Equals(c.View.Tag, node.Tag))
     End Function
 
     ''' <summary>The device stand-in as model "PCS-250", its keys and defaults from the database.</summary>
@@ -71,8 +79,8 @@ Friend Module Pcs
 End Module
 
 ''' <summary>
-''' Answers every message box that opens while it is active (OK), keeping its texts, so a job that shows a
-''' message runs to its end.
+''' Answers every message box that opens while it is active (Yes where it asks, else OK), keeping its texts, so a
+''' job that shows a message runs to its end as a user who agrees would run it.
 ''' </summary>
 Friend NotInheritable Class DialogCloser
     Implements IDisposable
@@ -88,12 +96,23 @@ Friend NotInheritable Class DialogCloser
     Private Sub Tick(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
-                Texts.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
-                f.DialogResult = DialogResult.OK
-                f.Close()
+                Dim all As List(Of Control) = Flatten(f).ToList()
+                Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)))
+                Dim answer As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                If answer Is Nothing Then answer = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
+                If answer IsNot Nothing Then
+                    answer.PerformClick()
+                Else
+                    f.DialogResult = DialogResult.OK
+                End If
+                If f.Visible Then f.Close()
             End If
         Next
     End Sub
+
+    Private Shared Function Flatten(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         _timer.Stop()

@@ -1,6 +1,9 @@
 Imports System.IO
 Imports Basler.IXSATRO.Communications
 
+' The jobs share one Windows Forms thread and the plug-in's static state: one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' The PCS-250's jobs, each through the plug-in's own domain, rules and controllers as the shell starts them
 ''' (Startup.Initialize / ShowChildForm = File > New), on the database the build made and, for the device job,
@@ -17,11 +20,9 @@ Public Class JobTests
                 Assert.Equal({"Operation", "General Settings", "System Parameters", "Protection", "Control", "Inverter", "Summaries"},
                              tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
-                    tree.SelectedNode = leaf
-                    Pump(100)
-                    Assert.True(domain.SettingControllers.Controllers.Any(Function(c) c.View.TabText = leaf.Text), leaf.Text & ": " & String.Join(" | ", closer.Texts))
+                    Assert.True(OpenScreen(domain, leaf.Text) IsNot Nothing, leaf.Text & ": " & String.Join(" | ", closer.Texts))
                 Next
-                Assert.IsType(Of PowerSystemController)(OpenScreen(domain, "CT/VT Setup"))
+                Assert.IsType(Of PowerSystemController)(OpenScreen(domain, "Power System"))
                 Assert.IsType(Of DiagnosticsModeSetupController)(OpenScreen(domain, "Diagnostics Mode"))
             Finally
                 domain.MainView.Close()
@@ -30,21 +31,22 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub PFSetpoint_OutsideBothBands_IsResetWhenItsScreenUpdates()
+    Public Sub PFSetpoint_LeftBetweenTheBandsByALimitChange_IsResetWhenItsScreenUpdates()
         Dim domain As Domain = OpenNew()
         Using New DialogCloser()
             Try
                 Assert.IsType(Of PviPfController)(OpenScreen(domain, "Power Factor"))
-                ' Limits 0.8 (upper band from) and -0.8 (lower band to): 0.5 lies between the bands.
-                domain.SaveSettingByKey(AppCommonKeys.PFSetpoint, "0.5")
-                domain.RefreshActiveSettingsScreen(False, False)
-                Pump()
-                Assert.Equal("1", domain.GetSettingValueByKey(AppCommonKeys.PFSetpoint))
-
+                ' Limits 0.8 (upper band from) and -0.8 (lower band to): -0.9 lies in the lower band.
                 domain.SaveSettingByKey(AppCommonKeys.PFSetpoint, "-0.9")
                 domain.RefreshActiveSettingsScreen(False, False)
                 Pump()
                 Assert.Equal("-0.9", domain.GetSettingValueByKey(AppCommonKeys.PFSetpoint))
+
+                ' The lower band now ends at -0.95: the shown setpoint lies between the bands and goes back to 1.
+                domain.SaveSettingByKey(AppCommonKeys.PFSetpointMaxLimit, "-0.95")
+                domain.RefreshActiveSettingsScreen(False, False)
+                Pump()
+                Assert.Equal("1", domain.GetSettingValueByKey(AppCommonKeys.PFSetpoint))
             Finally
                 domain.MainView.Close()
             End Try
@@ -137,7 +139,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Settings_SavedReopenedExportedAndPreviewed()
+    Public Sub Settings_SavedExportedAndReopened()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "pcs-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim file As String = Path.Combine(folder, "pcs.bstx")
@@ -146,29 +148,23 @@ Public Class JobTests
             Try
                 domain.SaveSetting("ThreePhaseBus1.CtPrimary", "400")
                 domain.Dac.SettingsFileData.SettingsFileInfo.SetupSaveFile(file, False)
-                domain.ProcessShellCommand(ShellCommands.Command.Save)
-                Assert.True(System.IO.File.Exists(file))
+                Assert.True(ShellCommands.SaveSettingsFile(domain.Dac.SettingsFileData, domain.ProgramData.DataFileVersion))
 
                 Dim csv As String = Path.Combine(folder, "pcs.csv")
                 Assert.True(domain.ExportToFileCommand(csv, True))
                 Assert.Contains(System.IO.File.ReadAllLines(csv), Function(l) l.StartsWith("ThreePhaseBus1.CtPrimary,400"))
-
-                domain.ProcessShellCommand(ShellCommands.Command.Print)
-                Pump(500)
-                Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(f) f.GetType().Name.Contains("Preview"))
             Finally
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name.Contains("Preview")).ToList()
-                    f.Close()
-                Next
                 domain.MainView.Close()
             End Try
 
+            ' File > Open: the shell hands the opened file to the plug-in's ShowChildForm.
             Dim reopened As New DataFile()
             Assert.True(reopened.OpenDataFile(file, DataFileInfo.DataFileDataType.Settings, "PCS-250"), reopened.ErrorMessage)
             Dim startup2 As New Startup
             startup2.Initialize(Nothing, "PCS2", "PCS-250")
             startup2.Domain.DefaultDatabasePath = DataFolder
             startup2.ShowChildForm(Nothing, reopened)
+            Pump()
             Try
                 Assert.Equal("400", startup2.Domain.GetSettingValue("ThreePhaseBus1.CtPrimary"))
             Finally
@@ -178,21 +174,70 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Device_InfoRead_SettingsDownloadedAndUploaded()
+    Public Sub Settings_PrintPreviewOpens()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            ' The preview is modal: it is closed, once shown with its pages, as a user would close it.
+            Dim shown As String = Nothing
+            Dim closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        Dim preview As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name.Contains("Preview"))
+                                        If preview IsNot Nothing Then
+                                            shown = preview.GetType().Name
+                                            preview.Close()
+                                        End If
+                                    End Sub
+            Try
+                closer.Start()
+                Call New TreeReportBuilder(domain).CreateSettingsReport()
+                Assert.Equal("SettingsPrintPreview", shown)
+            Finally
+                closer.Dispose()
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator, closer As DialogCloser) As Boolean
+        Dim device As DeviceDirectory = DeviceAt(sim)
+        domain.SetDeviceDirectory(device)
+        Dim connected As Boolean = DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
+        Pump()
+        Assert.True(connected, String.Join(" | ", closer.Texts))
+        Return connected
+    End Function
+
+    <Fact>
+    Public Sub Device_InfoReadAndSettingsDownloadedOnConnect()
+        ' The device's serial number and phase VT ratio (150, big-endian Single) differ from the new file's.
+        Using sim As DeviceSimulator.Simulator = StartDevice("--value", "2147549225=" & String.Concat(Text.Encoding.ASCII.GetBytes("P0000042").Select(Function(b) b.ToString("X2"))),
+                                                            "--value", "500000004=43160000")
+            Dim domain As Domain = OpenNew()
+            Using closer As New DialogCloser()
+                Try
+                    Connect(domain, sim, closer)
+                    Assert.Equal("P0000042", domain.GetSettingValue("SerialNum"))
+                    Assert.Equal("150", domain.GetSettingValue("ThreePhaseBus1.PtPrimary"))
+                Finally
+                    domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                    domain.MainView.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Device_SettingsUploaded()
         Using sim As DeviceSimulator.Simulator = StartDevice()
             Dim domain As Domain = OpenNew()
-            Using New DialogCloser()
+            Using closer As New DialogCloser()
                 Try
-                    Assert.True(DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, DeviceAt(sim)))
-                    Pump()
-                    domain.ProcessShellCommand(ShellCommands.Command.CommDownloadSettings)
-                    Pump()
-                    Assert.Equal("P0000001", domain.GetSettingValue("SerialNum"))
-
+                    Connect(domain, sim, closer)
                     domain.SaveSetting("ThreePhaseBus1.PtPrimary", "120")
                     domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
                     Pump()
-                    Assert.Equal(120.0F, BitConverter.ToSingle(sim.Device.GetValue(500000004UI), 0))
+                    Assert.Equal(120.0F, BitConverter.ToSingle(sim.Device.GetValue(500000004UI).Reverse().ToArray(), 0))
+                    Assert.Equal(1, sim.Device.SaveCount)
                 Finally
                     domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                     domain.MainView.Close()

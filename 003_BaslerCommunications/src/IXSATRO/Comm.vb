@@ -709,12 +709,21 @@ Namespace Global.Basler.IXSATRO.Communications
             End If
 
             If request.Command = CommandPacket.Commands.Edit OrElse request.KVPairs Is Nothing Then Return
+            ' A key asked for once gets all its answers joined (a value sent in pieces); a key asked for several times
+            ' in one request (the points of a table) gets its n-th answer in its n-th item.
+            Dim taken As New Dictionary(Of UInteger, Integer)
             For Each data As SendDataEventArgs.DeviceData In request.KVPairs
                 Dim key As UInteger = Convert.ToUInt32(data.Key)
                 Dim bytes As New List(Of Byte)
-                For Each pair As Global.Basler.Communications.CommandPacket.KeyValuePair In request.RxKeyValuePairs
-                    If pair.Key = key Then bytes.AddRange(pair.Value)
-                Next
+                Dim answers = request.RxKeyValuePairs.Where(Function(p) p.Key = key).ToList()
+                If request.KVPairs.Count(Function(d) Convert.ToUInt32(d.Key) = key) = 1 Then
+                    answers.ForEach(Sub(pair) bytes.AddRange(pair.Value))
+                Else
+                    Dim n As Integer = 0
+                    taken.TryGetValue(key, n)
+                    taken(key) = n + 1
+                    If n < answers.Count Then bytes.AddRange(answers(n).Value)
+                End If
                 If bytes.Count = 0 AndAlso Not request.RxKeyValuePairs.Exists(Function(p) p.Key = key) Then Continue For
                 data.Buffer = bytes.ToArray()
                 Try

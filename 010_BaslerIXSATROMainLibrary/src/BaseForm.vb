@@ -1,0 +1,6 @@
+''' <summary>
+''' The plain dialog form that plug-in dialogs (018 _49TCCopyCurveToView) inherit from.
+''' </summary>
+Public Class BaseForm
+    Inherits System.Windows.Forms.Form
+End Class

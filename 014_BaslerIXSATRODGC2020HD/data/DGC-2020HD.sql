@@ -1,0 +1,415 @@
+-- Device database of the DGC-2020HD plug-in (ProgramData.DATABASE_FILENAME = DGC-2020HD.dat).
+-- The build runs 010_BaslerIXSATROMainLibrary/data/DeviceTables.sql and then this text through sqlite3 into
+-- bin/Data/DGC-2020HD.dat (Directory.Build.targets, MakeDeviceDatabase), which the plug-in reads through the
+-- SQL CE stand-in. Pattern, table by table: the 031 plug-in's data/LoadShareModule.sql.
+-- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
+
+-- The metering explorer (same columns as SettingsTreeView).
+CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
+    ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
+    IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
+
+-- ===================================================================================================
+-- Rows: the DGC-2020HD
+-- ===================================================================================================
+
+INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32', 4), ('Single', 6), ('String', 8),
+    ('FileStream', 9), ('IPAddress', 11);
+
+-- ElementAttributes.Unit names a Units row by Name: a numeric control reads its multiplier, so every number
+-- has one ('Number' is a plain number).
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('V', 'V', 'V'), ('Hz', 'Hz', 'Hz'), ('s', 's', 's'),
+    ('%', '%', '%'), ('A', 'A', 'A'), ('kV', 'kV', 'kV'), ('Number', '', '');
+INSERT INTO Strings (Name, English) VALUES ('', ''), ('V', 'V'), ('Hz', 'Hz'), ('s', 's'), ('%', '%'), ('A', 'A'), ('kV', 'kV');
+
+-- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('Text', 'Text', 'String', '', '', '', ''),
+    ('Password', 'Password', 'String', '', '', '', ''),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', ''),
+    ('List', 'List', 'Byte', '0', '255', '1', ''),
+    ('Command', 'Command', 'Byte', '0', '255', '1', ''),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
+    ('File', 'File', 'FileStream', '', '', '', ''),
+    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'Number'),
+    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'V'),
+    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', 'Number'),
+    ('KiloVolts', 'KiloVolts', 'Single', '0.1', '100', '0.01', 'kV'),
+    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 's'),
+    ('CurvePoint', 'CurvePoint', 'Single', '0', '999', '0.001', 'Number'),
+    ('Power', 'Power', 'UINT32', '5', '9999', '1', 'Number'),
+    ('PF', 'PF', 'Single', '0.5', '1', '0.01', 'Number'),
+    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', 'Number'),
+    ('Tap', 'Tap', 'Single', '0', '40', '0.01', 'Number'),
+    ('VoltPickup', 'VoltPickup', 'Single', '70', '576', '1', 'V'),
+    ('Hysteresis', 'Hysteresis', 'Single', '0.1', '5', '0.1', '%'),
+    ('InhibitFreq', 'InhibitFreq', 'Single', '20', '400', '0.1', 'Hz'),
+    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', 'Number');
+-- The 87 tap range by CT secondary (Domain.CalculateTaps reads Minimum and Maximum of the 1A or 5A row).
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
+    ('PhaseCurrConfig_Tap_ATTR', 'PhaseCurrConfig_Tap_1A', 'Single', '1A', '0.4', '4', '0.01', 'Number'),
+    ('PhaseCurrConfig_Tap_ATTR', 'PhaseCurrConfig_Tap_5A', 'Single', '5A', '2', '20', '0.01', 'Number');
+
+-- The application versions this plug-in knows (CC value -> version), shown on Device Info; the test-mode list
+-- gives the full version.
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('AppVersionList', 0, '', '8', '2.00.00'),
+    ('AppVersionListTestMode', 0, '', '8', '2.00.00.00.8'),
+    ('OnOffList', 0, '', '0', 'Disabled'), ('OnOffList', 1, '', '1', 'Enabled'),
+    ('SystemUnitsList', 0, '', '0', 'English'), ('SystemUnitsList', 1, '', '1', 'Metric'),
+    ('BatteryVoltageList', 0, '', '0', '12 V'), ('BatteryVoltageList', 1, '', '1', '24 V'),
+    ('RatedFrequencyList', 0, '', '50', '50 Hz'), ('RatedFrequencyList', 1, '', '60', '60 Hz'),
+    ('GenConnectionList', 0, '', '8', 'Wye'), ('GenConnectionList', 1, '', '7', 'Delta'),
+    ('GenConnectionList', 2, '', '0', '1 Phase AB'), ('GenConnectionList', 3, '', '2', '1 Phase AC'),
+    ('CtConnectionList', 0, '', '0', 'Wye'), ('CtConnectionList', 1, '', '1', 'Delta'),
+    ('DiffCircuitList', 0, '', '0', 'Primary'), ('DiffCircuitList', 1, '', '1', 'Secondary'), ('DiffCircuitList', 2, '', '2', 'None'),
+    ('ModeList', 0, '', '0', 'Disabled'), ('ModeList', 1, '', '1', 'Enabled'),
+    ('AlarmConfigList', 0, '', '0', 'None'), ('AlarmConfigList', 1, '', '1', 'Alarm'), ('AlarmConfigList', 2, '', '2', 'Pre-Alarm'),
+    ('SourceList', 0, '', '0', 'Generator'), ('SourceList', 1, '', '1', 'Bus 1'), ('SourceList', 2, '', '2', 'Bus 2'),
+    -- Style-number options (StyleChart; Abbreviation = the character in the style number)
+    ('StyleNumber.CT', 0, '5', '5', '5A CTs'), ('StyleNumber.CT', 1, '1', '1', '1A CTs'),
+    ('StyleNumber.LCD', 0, 'N', 'N', 'Standard LCD'), ('StyleNumber.LCD', 1, 'T', 'T', 'Touch Screen'),
+    ('StyleNumber.LCD', 2, 'R', 'R', 'DIN Rail, no Screen'), ('StyleNumber.LCD', 3, 'P', 'P', 'Rear Mount Screen'),
+    ('StyleNumber.GenProtection', 0, 'S', 'S', 'Standard'), ('StyleNumber.GenProtection', 1, 'E', 'E', 'Enhanced'),
+    ('StyleNumber.GenProtection', 2, 'D', 'D', 'Enhanced and Differential'),
+    ('StyleNumber.AutoSync', 0, '1', '1', 'None'), ('StyleNumber.AutoSync', 1, '2', '2', 'Auto Synchronizer'),
+    ('StyleNumber.EthernetType', 0, 'F', 'F', 'Fiber'), ('StyleNumber.EthernetType', 1, 'D', 'D', 'Dual Copper'),
+    ('StyleNumber.LoadAnticipation', 0, 'N', 'N', 'None'), ('StyleNumber.LoadAnticipation', 1, 'L', 'L', 'Load Anticipation'),
+    ('StyleNumber.TerminalType', 0, 'S', 'S', 'Spring'),
+    ('StyleNumber.BusInputs', 0, 'B', 'B', 'Basic'), ('StyleNumber.BusInputs', 1, 'E', 'E', 'Enhanced'),
+    ('StyleNumber.Senders', 0, 'A', 'A', 'Analog'), ('StyleNumber.Senders', 1, 'R', 'R', 'Resistive'),
+    ('StyleNumber.AVR', 0, 'N', 'N', 'None');
+
+-- 017 BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
+-- the ListMapping list of its options. "DGC-2020HD-" + the parts at IDGC2020HD.StyleNumberPart's indexes.
+CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
+    OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
+    AlwaysDisabled bit NOT NULL DEFAULT 0, Editable bit NOT NULL DEFAULT 1, SettingAndListMapping TEXT NOT NULL);
+INSERT INTO StyleChart (ID, OptionName, OptionText, StyleIndex, PartLength, SettingAndListMapping) VALUES
+    (1, 'CT', 'Current Sensing Input', 11, 1, 'StyleNumber.CT'),
+    (2, 'LCD', 'Front Panel', 12, 1, 'StyleNumber.LCD'),
+    (3, 'GenProtection', 'Generator Protection', 13, 1, 'StyleNumber.GenProtection'),
+    (4, 'AutoSync', 'Synchronizer', 14, 1, 'StyleNumber.AutoSync'),
+    (5, 'EthernetType', 'Ethernet', 15, 1, 'StyleNumber.EthernetType'),
+    (6, 'LoadAnticipation', 'Load Anticipation', 16, 1, 'StyleNumber.LoadAnticipation'),
+    (7, 'TerminalType', 'Terminals', 17, 1, 'StyleNumber.TerminalType'),
+    (8, 'BusInputs', 'Bus Inputs', 18, 1, 'StyleNumber.BusInputs'),
+    (9, 'Senders', 'Senders', 19, 1, 'StyleNumber.Senders'),
+    (10, 'AVR', 'Voltage Regulator', 20, 1, 'StyleNumber.AVR');
+
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    -- Device Info (DeviceInfoController): read from the device, never written
+    ('DeviceInfoView_:DIGroupAppVersion', 2, 'AppVersionInfo', '600000000', 'Text', 'Application Version', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupBootVersion', 2, 'BootVersionInfo', '600000001', 'Text', 'Boot Code Version', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupPartNum', 2, 'AppPartNum', '600000002', 'Text', 'Part Number', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupBuildDate', 2, 'AppBuildInfo', '600000003', 'Text', 'Application Build Date', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupSerialNum', 2, 'SerialNum', '600000004', 'Text', 'Serial Number', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupModelNum', 2, 'ModelNum', '600000005', 'Text', 'Model Number', 1, 0, '', 1),
+    ('DeviceInfoView_:DIGroupAppVerList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 1, 1, 'AppVersionList', 1),
+    ('DeviceInfoView_:DIGroupStyleNumber', 1, 'StyleNumber.StyleNumber', '', 'Text', 'Style Number', 1, 1, '', 1),
+    ('StyleNum', 2, 'StyleNum', '600230000', 'Text', 'Style Number', 1, 0, '', 0),
+    ('DeviceName', 2, 'DeviceName', '600390000', 'Text', 'Device ID', 1, 6, '', 1),
+    -- Style number parts (file settings with the StyleChart lists)
+    ('StyleNumber.CT', 1, 'StyleNumber.CT', '', 'List', 'Current Sensing Input', 1, 1, 'StyleNumber.CT', 0),
+    ('StyleNumber.LCD', 1, 'StyleNumber.LCD', '', 'List', 'Front Panel', 1, 1, 'StyleNumber.LCD', 0),
+    ('StyleNumber.GenProtection', 1, 'StyleNumber.GenProtection', '', 'List', 'Generator Protection', 1, 1, 'StyleNumber.GenProtection', 0),
+    ('StyleNumber.AutoSync', 1, 'StyleNumber.AutoSync', '', 'List', 'Synchronizer', 1, 1, 'StyleNumber.AutoSync', 0),
+    ('StyleNumber.EthernetType', 1, 'StyleNumber.EthernetType', '', 'List', 'Ethernet', 1, 1, 'StyleNumber.EthernetType', 0),
+    ('StyleNumber.LoadAnticipation', 1, 'StyleNumber.LoadAnticipation', '', 'List', 'Load Anticipation', 1, 1, 'StyleNumber.LoadAnticipation', 0),
+    ('StyleNumber.TerminalType', 1, 'StyleNumber.TerminalType', '', 'List', 'Terminals', 1, 1, 'StyleNumber.TerminalType', 0),
+    ('StyleNumber.BusInputs', 1, 'StyleNumber.BusInputs', '', 'List', 'Bus Inputs', 1, 1, 'StyleNumber.BusInputs', 0),
+    ('StyleNumber.Senders', 1, 'StyleNumber.Senders', '', 'List', 'Senders', 1, 1, 'StyleNumber.Senders', 0),
+    ('StyleNumber.AVR', 1, 'StyleNumber.AVR', '', 'List', 'Voltage Regulator', 1, 1, 'StyleNumber.AVR', 0),
+    -- System and rated data (PerUnitConversionHelper, Domain, the tap calculation: AppCommonKeys)
+    ('SystemSettings_:BatteryVoltage', 2, 'SystemSettings.BatteryVoltage', '500000013', 'List', 'Battery Voltage', 1, 6, 'BatteryVoltageList', 1),
+    ('SystemSettings_:SystemUnits', 2, 'SystemSettings.SystemUnits', '500000001', 'List', 'System Units', 1, 6, 'SystemUnitsList', 1),
+    ('RatedData.RatedFrequency', 2, 'RatedData.RatedFrequency', '500000000', 'List', 'Rated Frequency', 1, 6, 'RatedFrequencyList', 1),
+    ('RatedData.RatedRpm', 2, 'RatedData.RatedRpm', '500000009', 'Rpm', 'Rated RPM', 1, 6, '', 1),
+    ('GenPT.Connection', 2, 'GenPT.Connection', '501000000', 'List', 'Generator Connection', 1, 6, 'GenConnectionList', 1),
+    ('GenPT.Primary', 2, 'GenPT.Primary', '501000002', 'Voltage', 'Generator VT Primary', 1, 6, '', 1),
+    ('GenPT.Secondary', 2, 'GenPT.Secondary', '501000003', 'Voltage', 'Generator VT Secondary', 1, 6, '', 1),
+    ('GenPT.RatedVolts', 2, 'GenPT.RatedVolts', '501000004', 'Voltage', 'Generator Rated Volts', 1, 6, '', 1),
+    ('GenPT.KVLineToLine', 2, 'GenPT.KVLineToLine', '501000005', 'KiloVolts', 'Generator kV Line to Line', 1, 6, '', 1),
+    ('GenCT.Primary', 2, 'GenCT.Primary', '502000002', 'Ratio', 'Generator CT Primary', 1, 6, '', 1),
+    ('GenCT.Tap', 2, 'GenCT.Tap', '502000010', 'Tap', 'Generator Tap', 1, 6, '', 1),
+    ('GenCT.DiffCircuit', 2, 'GenCT.DiffCircuit', '502000013', 'List', 'Generator Differential Circuit', 1, 6, 'DiffCircuitList', 1),
+    ('GenCT.Connection', 2, 'GenCT.Connection', '502000014', 'List', 'Generator CT Connection', 1, 6, 'CtConnectionList', 1),
+    ('GenRated.Pf', 2, 'GenRated.Pf', '503000003', 'PF', 'Generator Rated PF', 1, 6, '', 1),
+    ('GenRated.Kw', 2, 'GenRated.Kw', '503000004', 'Power', 'Generator Rated kW', 1, 6, '', 1),
+    ('Diff87G.KV', 2, 'Diff87G.KV', '500000018', 'KiloVolts', '87G kV', 1, 6, '', 1),
+    ('Diff87G.CTPrimary', 2, 'Diff87G.CTPrimary', '502000302', 'Ratio', '87G CT Primary', 1, 6, '', 1),
+    ('Diff87G.Tap', 2, 'Diff87G.Tap', '502000310', 'Tap', '87G Tap', 1, 6, '', 1),
+    ('Diff87G.DiffCircuit', 2, 'Diff87G.DiffCircuit', '502000313', 'List', '87G Differential Circuit', 1, 6, 'DiffCircuitList', 1),
+    ('Diff87G.Connection', 2, 'Diff87G.Connection', '502000314', 'List', '87G CT Connection', 1, 6, 'CtConnectionList', 1),
+    ('GroundCT.Primary', 2, 'GroundCT.Primary', '507000102', 'Ratio', 'Ground CT Primary', 1, 6, '', 1),
+    -- 59 overvoltage (generated view _59View, _59Controller)
+    ('_59View________:SinglePhaseMode', 2, '_59.SinglePhaseMode', '420000000', 'List', '1 Phase Mode', 1, 6, 'ModeList', 1),
+    ('_59View________:SinglePhasePickup', 2, '_59.SinglePhasePickup', '420000001', 'VoltPickup', '1 Phase Pickup', 1, 6, '', 1),
+    ('_59View________:SinglePhaseActDelay', 2, '_59.SinglePhaseActDelay', '420000002', 'Delay', '1 Phase Time Delay', 1, 6, '', 1),
+    ('_59View________:SinglePhaseAlmConfig', 2, '_59.SinglePhaseAlmConfig', '420000003', 'List', '1 Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_59View________:SinglePhaseSource', 2, '_59.SinglePhaseSource', '420000004', 'List', '1 Phase Source', 1, 6, 'SourceList', 1),
+    ('_59View________:SinglePhaseHysteresis', 2, '_59.SinglePhaseHysteresis', '420000005', 'Hysteresis', '1 Phase Hysteresis', 1, 6, '', 1),
+    ('_59View________:SinglePhaseScaleFactor', 2, '_59.SinglePhaseScaleFactor', '420000006', 'ScaleFactor', '1 Phase Scale Factor', 1, 6, '', 1),
+    ('_59View________:ThreePhaseMode', 2, '_59.ThreePhaseMode', '420000010', 'List', '3 Phase Mode', 1, 6, 'ModeList', 1),
+    ('_59View________:ThreePhasePickup', 2, '_59.ThreePhasePickup', '420000011', 'VoltPickup', '3 Phase Pickup', 1, 6, '', 1),
+    ('_59View________:ThreePhaseActDelay', 2, '_59.ThreePhaseActDelay', '420000012', 'Delay', '3 Phase Time Delay', 1, 6, '', 1),
+    ('_59View________:ThreePhaseAlmConfig', 2, '_59.ThreePhaseAlmConfig', '420000013', 'List', '3 Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_59View________:ThreePhaseSource', 2, '_59.ThreePhaseSource', '420000014', 'List', '3 Phase Source', 1, 6, 'SourceList', 1),
+    ('_59View________:ThreePhaseHysteresis', 2, '_59.ThreePhaseHysteresis', '420000015', 'Hysteresis', '3 Phase Hysteresis', 1, 6, '', 1),
+    ('_59View________:ThreePhaseScaleFactor', 2, '_59.ThreePhaseScaleFactor', '420000016', 'ScaleFactor', '3 Phase Scale Factor', 1, 6, '', 1),
+    -- 27 undervoltage (generated view _27View, _27Controller)
+    ('_27View________:SinglePhaseMode', 2, '_27.SinglePhaseMode', '421000000', 'List', '1 Phase Mode', 1, 6, 'ModeList', 1),
+    ('_27View________:SinglePhasePickup', 2, '_27.SinglePhasePickup', '421000001', 'VoltPickup', '1 Phase Pickup', 1, 6, '', 1),
+    ('_27View________:SinglePhaseActDelay', 2, '_27.SinglePhaseActDelay', '421000002', 'Delay', '1 Phase Time Delay', 1, 6, '', 1),
+    ('_27View________:SinglePhaseAlmConfig', 2, '_27.SinglePhaseAlmConfig', '421000003', 'List', '1 Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_27View________:SinglePhaseSource', 2, '_27.SinglePhaseSource', '421000004', 'List', '1 Phase Source', 1, 6, 'SourceList', 1),
+    ('_27View________:SinglePhaseHysteresis', 2, '_27.SinglePhaseHysteresis', '421000005', 'Hysteresis', '1 Phase Hysteresis', 1, 6, '', 1),
+    ('_27View________:SinglePhaseScaleFactor', 2, '_27.SinglePhaseScaleFactor', '421000006', 'ScaleFactor', '1 Phase Scale Factor', 1, 6, '', 1),
+    ('_27View________:ThreePhaseMode', 2, '_27.ThreePhaseMode', '421000010', 'List', '3 Phase Mode', 1, 6, 'ModeList', 1),
+    ('_27View________:ThreePhasePickup', 2, '_27.ThreePhasePickup', '421000011', 'VoltPickup', '3 Phase Pickup', 1, 6, '', 1),
+    ('_27View________:ThreePhaseActDelay', 2, '_27.ThreePhaseActDelay', '421000012', 'Delay', '3 Phase Time Delay', 1, 6, '', 1),
+    ('_27View________:ThreePhaseAlmConfig', 2, '_27.ThreePhaseAlmConfig', '421000013', 'List', '3 Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_27View________:ThreePhaseSource', 2, '_27.ThreePhaseSource', '421000014', 'List', '3 Phase Source', 1, 6, 'SourceList', 1),
+    ('_27View________:ThreePhaseHysteresis', 2, '_27.ThreePhaseHysteresis', '421000015', 'Hysteresis', '3 Phase Hysteresis', 1, 6, '', 1),
+    ('_27View________:ThreePhaseScaleFactor', 2, '_27.ThreePhaseScaleFactor', '421000016', 'ScaleFactor', '3 Phase Scale Factor', 1, 6, '', 1),
+    ('_27View________:SinglePhaseInhibitFreq', 2, '_27.SinglePhaseInhibitFreq', '421000007', 'InhibitFreq', '1 Phase Inhibit Frequency', 1, 6, '', 1),
+    ('_27View________:ThreePhaseInhibitFreq', 2, '_27.ThreePhaseInhibitFreq', '421000017', 'InhibitFreq', '3 Phase Inhibit Frequency', 1, 6, '', 1),
+    -- Breaker configuration and redundant Ethernet, read on connect (AppRules.ReadSystemBreakerConfiguration, Domain)
+    ('SystemSettings_:SystemBreakerConfig', 2, 'SystemSettings.SystemBreakerConfig', '600870309', 'Count', 'System Breaker Configuration', 1, 6, '', 1),
+    ('SystemSettings_:SwapBus1Bus2', 2, 'SystemSettings.SwapBus1Bus2', '600870310', 'OnOff', 'Swap Bus 1 and Bus 2', 1, 6, 'OnOffList', 1),
+    ('SystemSettings.ActiveSysBreakerConfig', 5, 'SystemSettings.ActiveSysBreakerConfig', '600870314', 'List', 'Active Breaker Configuration', 1, 0, '', 0),
+    ('SystemSettings_:GenName', 2, 'SystemSettings.GenName', '600330000', 'Text', 'Generator Name', 1, 6, '', 1),
+    ('SystemSettings_:Bus1Name', 2, 'SystemSettings.Bus1Name', '600330001', 'Text', 'Bus 1 Name', 1, 6, '', 1),
+    ('SystemSettings_:Bus2Name', 2, 'SystemSettings.Bus2Name', '600330002', 'Text', 'Bus 2 Name', 1, 6, '', 1),
+    ('Ethernet.RedundantEthernet', 2, 'Ethernet.RedundantEthernet', '500000015', 'OnOff', 'Redundant Ethernet', 1, 6, 'OnOffList', 1),
+    -- Registered (fast) metering commands per port (Domain IRegisteredMetering keys; no setting of the file)
+    ('FastMetering.EthernetReset', 0, 'FastMetering.EthernetReset', '600240100', 'Command', 'Ethernet fast metering Reset', 0, 1, '', 0),
+    ('FastMetering.EthernetClear', 0, 'FastMetering.EthernetClear', '600240104', 'Command', 'Ethernet fast metering Clear', 0, 1, '', 0),
+    ('FastMetering.EthernetAdd', 0, 'FastMetering.EthernetAdd', '600240108', 'Text', 'Ethernet fast metering Add', 0, 1, '', 0),
+    ('FastMetering.EthernetAddHigh', 0, 'FastMetering.EthernetAddHigh', '600240109', 'Text', 'Ethernet fast metering AddHigh', 0, 1, '', 0),
+    ('FastMetering.EthernetAddMed', 0, 'FastMetering.EthernetAddMed', '600240110', 'Text', 'Ethernet fast metering AddMed', 0, 1, '', 0),
+    ('FastMetering.EthernetAddLow', 0, 'FastMetering.EthernetAddLow', '600240111', 'Text', 'Ethernet fast metering AddLow', 0, 1, '', 0),
+    ('FastMetering.EthernetRemove', 0, 'FastMetering.EthernetRemove', '600240112', 'Text', 'Ethernet fast metering Remove', 0, 1, '', 0),
+    ('FastMetering.EthernetRemoveHigh', 0, 'FastMetering.EthernetRemoveHigh', '600240113', 'Text', 'Ethernet fast metering RemoveHigh', 0, 1, '', 0),
+    ('FastMetering.EthernetRemoveMed', 0, 'FastMetering.EthernetRemoveMed', '600240114', 'Text', 'Ethernet fast metering RemoveMed', 0, 1, '', 0),
+    ('FastMetering.EthernetRemoveLow', 0, 'FastMetering.EthernetRemoveLow', '600240115', 'Text', 'Ethernet fast metering RemoveLow', 0, 1, '', 0),
+    ('FastMetering.EthernetSetBinaryPointMap', 0, 'FastMetering.EthernetSetBinaryPointMap', '600240116', 'Text', 'Ethernet fast metering SetBinaryPointMap', 0, 1, '', 0),
+    ('FastMetering.EthernetClearBinaryPointMap', 0, 'FastMetering.EthernetClearBinaryPointMap', '600240117', 'Command', 'Ethernet fast metering ClearBinaryPointMap', 0, 1, '', 0),
+    ('FastMetering.SerialReset', 0, 'FastMetering.SerialReset', '600240200', 'Command', 'Serial fast metering Reset', 0, 1, '', 0),
+    ('FastMetering.SerialClear', 0, 'FastMetering.SerialClear', '600240204', 'Command', 'Serial fast metering Clear', 0, 1, '', 0),
+    ('FastMetering.SerialAdd', 0, 'FastMetering.SerialAdd', '600240208', 'Text', 'Serial fast metering Add', 0, 1, '', 0),
+    ('FastMetering.SerialAddHigh', 0, 'FastMetering.SerialAddHigh', '600240209', 'Text', 'Serial fast metering AddHigh', 0, 1, '', 0),
+    ('FastMetering.SerialAddMed', 0, 'FastMetering.SerialAddMed', '600240210', 'Text', 'Serial fast metering AddMed', 0, 1, '', 0),
+    ('FastMetering.SerialAddLow', 0, 'FastMetering.SerialAddLow', '600240211', 'Text', 'Serial fast metering AddLow', 0, 1, '', 0),
+    ('FastMetering.SerialRemove', 0, 'FastMetering.SerialRemove', '600240212', 'Text', 'Serial fast metering Remove', 0, 1, '', 0),
+    ('FastMetering.SerialRemoveHigh', 0, 'FastMetering.SerialRemoveHigh', '600240213', 'Text', 'Serial fast metering RemoveHigh', 0, 1, '', 0),
+    ('FastMetering.SerialRemoveMed', 0, 'FastMetering.SerialRemoveMed', '600240214', 'Text', 'Serial fast metering RemoveMed', 0, 1, '', 0),
+    ('FastMetering.SerialRemoveLow', 0, 'FastMetering.SerialRemoveLow', '600240215', 'Text', 'Serial fast metering RemoveLow', 0, 1, '', 0),
+    ('FastMetering.SerialSetBinaryPointMap', 0, 'FastMetering.SerialSetBinaryPointMap', '600240216', 'Text', 'Serial fast metering SetBinaryPointMap', 0, 1, '', 0),
+    ('FastMetering.SerialClearBinaryPointMap', 0, 'FastMetering.SerialClearBinaryPointMap', '600240217', 'Command', 'Serial fast metering ClearBinaryPointMap', 0, 1, '', 0),
+    ('FastMetering.UsbReset', 0, 'FastMetering.UsbReset', '600240300', 'Command', 'Usb fast metering Reset', 0, 1, '', 0),
+    ('FastMetering.UsbClear', 0, 'FastMetering.UsbClear', '600240304', 'Command', 'Usb fast metering Clear', 0, 1, '', 0),
+    ('FastMetering.UsbAdd', 0, 'FastMetering.UsbAdd', '600240308', 'Text', 'Usb fast metering Add', 0, 1, '', 0),
+    ('FastMetering.UsbAddHigh', 0, 'FastMetering.UsbAddHigh', '600240309', 'Text', 'Usb fast metering AddHigh', 0, 1, '', 0),
+    ('FastMetering.UsbAddMed', 0, 'FastMetering.UsbAddMed', '600240310', 'Text', 'Usb fast metering AddMed', 0, 1, '', 0),
+    ('FastMetering.UsbAddLow', 0, 'FastMetering.UsbAddLow', '600240311', 'Text', 'Usb fast metering AddLow', 0, 1, '', 0),
+    ('FastMetering.UsbRemove', 0, 'FastMetering.UsbRemove', '600240312', 'Text', 'Usb fast metering Remove', 0, 1, '', 0),
+    ('FastMetering.UsbRemoveHigh', 0, 'FastMetering.UsbRemoveHigh', '600240313', 'Text', 'Usb fast metering RemoveHigh', 0, 1, '', 0),
+    ('FastMetering.UsbRemoveMed', 0, 'FastMetering.UsbRemoveMed', '600240314', 'Text', 'Usb fast metering RemoveMed', 0, 1, '', 0),
+    ('FastMetering.UsbRemoveLow', 0, 'FastMetering.UsbRemoveLow', '600240315', 'Text', 'Usb fast metering RemoveLow', 0, 1, '', 0),
+    ('FastMetering.UsbSetBinaryPointMap', 0, 'FastMetering.UsbSetBinaryPointMap', '600240316', 'Text', 'Usb fast metering SetBinaryPointMap', 0, 1, '', 0),
+    ('FastMetering.UsbClearBinaryPointMap', 0, 'FastMetering.UsbClearBinaryPointMap', '600240317', 'Command', 'Usb fast metering ClearBinaryPointMap', 0, 1, '', 0),
+    -- 51 table curves (AppRules 51 curve rules: start-transmission keys, then 40 point pairs per curve),
+    ('TableCurve.StartInput', 0, 'TableCurve.StartInput', '1300604', 'Command', 'Start Curve Input', 0, 1, '', 0),
+    ('TableCurve.StartOutput', 0, 'TableCurve.StartOutput', '1300605', 'Command', 'Start Curve Output', 0, 1, '', 0),
+    ('TableCurve.TripMop', 0, 'TableCurve.TripMop', '1300600', 'CurvePoint', 'Pickup Curve Multiple of Pickup', 1, 6, '', 0),
+    ('TableCurve.TripTime', 0, 'TableCurve.TripTime', '1300601', 'CurvePoint', 'Pickup Curve Time', 1, 6, '', 0),
+    ('TableCurve.ResetMop', 0, 'TableCurve.ResetMop', '1300602', 'CurvePoint', 'Reset Curve Multiple of Pickup', 1, 6, '', 0),
+    ('TableCurve.ResetTime', 0, 'TableCurve.ResetTime', '1300603', 'CurvePoint', 'Reset Curve Time', 1, 6, '', 0),
+    ('TableCurve1.Pickup.X', 1, 'TableCurve1.Pickup.X', '', 'Text', 'Table Curve 1 Pickup X', 1, 1, '', 0),
+    ('TableCurve1.Pickup.Y', 1, 'TableCurve1.Pickup.Y', '', 'Text', 'Table Curve 1 Pickup Y', 1, 1, '', 0),
+    ('TableCurve1.Reset.X', 1, 'TableCurve1.Reset.X', '', 'Text', 'Table Curve 1 Reset X', 1, 1, '', 0),
+    ('TableCurve1.Reset.Y', 1, 'TableCurve1.Reset.Y', '', 'Text', 'Table Curve 1 Reset Y', 1, 1, '', 0),
+    ('TableCurve2.Pickup.X', 1, 'TableCurve2.Pickup.X', '', 'Text', 'Table Curve 2 Pickup X', 1, 1, '', 0),
+    ('TableCurve2.Pickup.Y', 1, 'TableCurve2.Pickup.Y', '', 'Text', 'Table Curve 2 Pickup Y', 1, 1, '', 0),
+    ('TableCurve2.Reset.X', 1, 'TableCurve2.Reset.X', '', 'Text', 'Table Curve 2 Reset X', 1, 1, '', 0),
+    ('TableCurve2.Reset.Y', 1, 'TableCurve2.Reset.Y', '', 'Text', 'Table Curve 2 Reset Y', 1, 1, '', 0),
+    ('TableCurve3.Pickup.X', 1, 'TableCurve3.Pickup.X', '', 'Text', 'Table Curve 3 Pickup X', 1, 1, '', 0),
+    ('TableCurve3.Pickup.Y', 1, 'TableCurve3.Pickup.Y', '', 'Text', 'Table Curve 3 Pickup Y', 1, 1, '', 0),
+    ('TableCurve3.Reset.X', 1, 'TableCurve3.Reset.X', '', 'Text', 'Table Curve 3 Reset X', 1, 1, '', 0),
+    ('TableCurve3.Reset.Y', 1, 'TableCurve3.Reset.Y', '', 'Text', 'Table Curve 3 Reset Y', 1, 1, '', 0),
+    ('TableCurve4.Pickup.X', 1, 'TableCurve4.Pickup.X', '', 'Text', 'Table Curve 4 Pickup X', 1, 1, '', 0),
+    ('TableCurve4.Pickup.Y', 1, 'TableCurve4.Pickup.Y', '', 'Text', 'Table Curve 4 Pickup Y', 1, 1, '', 0),
+    ('TableCurve4.Reset.X', 1, 'TableCurve4.Reset.X', '', 'Text', 'Table Curve 4 Reset X', 1, 1, '', 0),
+    ('TableCurve4.Reset.Y', 1, 'TableCurve4.Reset.Y', '', 'Text', 'Table Curve 4 Reset Y', 1, 1, '', 0),
+    -- Logic (PLC code and picture as file keys)
+    ('LogicSettings', 2, 'LogicSettings', '34603009', 'File', 'Logic', 1, 6, '', 0),
+    ('LogicSettingsPic', 2, 'LogicSettingsPic', '34603010', 'File', 'Logic Picture', 1, 6, '', 0),
+    -- Command keys (010 CommonKeys; no setting of the file)
+    ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
+    ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
+    ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
+    ('PortConnection', 0, 'PortConnection', '2147483652', 'Command', 'Port Connection', 0, 1, '', 0),
+    ('Save', 0, 'Save', '2147549185', 'Command', 'Save', 0, 1, '', 0),
+    ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', 0, 1, '', 0);
+
+-- A new file's settings. The device stand-in (--dat) also starts its keys from these values.
+-- Style number: "DGC-2020HD-" + CT, LCD, generator protection, auto-sync, Ethernet, load anticipation,
+-- terminals, bus inputs, senders (IDGC2020HD.StyleNumberPart 11..19).
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('AppVersionList', '8'),
+    ('AppVersionInfo', '2.00.00.00.8'), ('BootVersionInfo', '1.00.00.00.1'), ('AppPartNum', '9469200108'),
+    ('AppBuildInfo', '2026-01-15'), ('SerialNum', 'H00000001'), ('ModelNum', 'DGC-2020HD'),
+    ('StyleNum', 'DGC-2020HD-5NE2DLSEA'), ('StyleNumber.StyleNumber', 'DGC-2020HD-5NE2DLSEA'),
+    ('DeviceName', 'GENSET'),
+    ('TableCurve.StartInput', '0'), ('TableCurve.StartOutput', '0'), ('TableCurve.TripMop', '0'), ('TableCurve.TripTime', '0'),
+    ('TableCurve.ResetMop', '0'), ('TableCurve.ResetTime', '0'),
+    ('TableCurve1.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve1.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve1.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve1.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve2.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve2.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve2.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve2.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve3.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve3.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve3.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve3.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve4.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve4.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve4.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve4.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('SystemSettings.SystemBreakerConfig', '0'), ('SystemSettings.SwapBus1Bus2', '0'), ('Ethernet.RedundantEthernet', '0'),
+    ('SystemSettings.GenName', 'Gen'), ('SystemSettings.Bus1Name', 'Bus 1'), ('SystemSettings.Bus2Name', 'Bus 2'),
+    ('StyleNumber.CT', '5'), ('StyleNumber.LCD', 'N'), ('StyleNumber.GenProtection', 'E'), ('StyleNumber.AutoSync', '2'),
+    ('StyleNumber.EthernetType', 'D'), ('StyleNumber.LoadAnticipation', 'L'), ('StyleNumber.TerminalType', 'S'),
+    ('StyleNumber.BusInputs', 'E'), ('StyleNumber.Senders', 'A'), ('StyleNumber.AVR', 'N'),
+    ('SystemSettings.BatteryVoltage', '1'), ('SystemSettings.SystemUnits', '0'),
+    ('RatedData.RatedFrequency', '60'), ('RatedData.RatedRpm', '1800'),
+    ('GenPT.Connection', '8'), ('GenPT.Primary', '480'), ('GenPT.Secondary', '120'), ('GenPT.RatedVolts', '480'),
+    ('GenPT.KVLineToLine', '0.48'), ('GenCT.Primary', '500'), ('GenCT.Tap', '2'), ('GenCT.DiffCircuit', '0'), ('GenCT.Connection', '0'),
+    ('GenRated.Pf', '0.8'), ('GenRated.Kw', '400'),
+    ('Diff87G.KV', '0.48'), ('Diff87G.CTPrimary', '1000'), ('Diff87G.Tap', '2'), ('Diff87G.DiffCircuit', '0'), ('Diff87G.Connection', '0'),
+    ('GroundCT.Primary', '100'),
+    ('_59.SinglePhaseMode', '0'), ('_59.SinglePhasePickup', '132'), ('_59.SinglePhaseActDelay', '2'), ('_59.SinglePhaseAlmConfig', '0'),
+    ('_59.SinglePhaseSource', '0'), ('_59.SinglePhaseHysteresis', '1'), ('_59.SinglePhaseScaleFactor', '1'),
+    ('_59.ThreePhaseMode', '1'), ('_59.ThreePhasePickup', '132'), ('_59.ThreePhaseActDelay', '2'), ('_59.ThreePhaseAlmConfig', '0'),
+    ('_59.ThreePhaseSource', '0'), ('_59.ThreePhaseHysteresis', '1'), ('_59.ThreePhaseScaleFactor', '1'),
+    ('_27.SinglePhaseMode', '0'), ('_27.SinglePhasePickup', '96'), ('_27.SinglePhaseActDelay', '2'), ('_27.SinglePhaseAlmConfig', '0'),
+    ('_27.SinglePhaseSource', '0'), ('_27.SinglePhaseHysteresis', '1'), ('_27.SinglePhaseScaleFactor', '1'),
+    ('_27.ThreePhaseMode', '1'), ('_27.ThreePhasePickup', '96'), ('_27.ThreePhaseActDelay', '2'), ('_27.ThreePhaseAlmConfig', '0'),
+    ('_27.ThreePhaseSource', '0'), ('_27.ThreePhaseHysteresis', '1'), ('_27.ThreePhaseScaleFactor', '1'), ('_27.SinglePhaseInhibitFreq', '40'), ('_27.ThreePhaseInhibitFreq', '40'),
+    -- The device's logic picture until one is uploaded: the text DEFAULT (as the device stand-in's file key holds it).
+    ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54');
+
+-- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '8'),
+    ('StyleNumber.StyleNumber', 'DGC-2020HD-5NE2DLSEA'), ('SystemSettings.ActiveSysBreakerConfig', '0'),
+    ('SystemSettings.SystemBreakerConfig', '0'), ('SystemSettings.SwapBus1Bus2', '0');
+
+-- An empty picture, not NULL: a settings file's logic picture is read back with GetBytes.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 8, X'');
+
+INSERT INTO ErrorCodes (Code, Name, Description) VALUES
+    (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
+    (2, 'OUT OF RANGE', 'The value is out of range.'),
+    (3, 'LOGIN FAILED', 'The password was not accepted.'),
+    (4, 'INVALID KEY', 'The device does not know this setting.'),
+    (5, 'SAVING IN PROGRESS', 'The device is saving settings.'),
+    (6, 'OPERATION NOT PERMITTED', 'The operation is not permitted.'),
+    (7, 'OTHER RESTRICTED USER ONLINE', 'Another user with restricted access is online.');
+
+-- Generated screens (DeviceInfoController works on the generated view's ControlTable)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('DeviceInfoView', '', 1, 1, 0),
+    ('_59View', '', 2, 1, 1),
+    ('_27View', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('DeviceInfoView', 'DIGroup', 'GroupBox', 0, 'Device Info', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupAppVerList', 'ComboBox', 1, 'Version', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupAppVersion', 'ReadOnlyTextBox', 2, 'Application Version', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupBuildDate', 'ReadOnlyTextBox', 3, 'Application Build', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupBootVersion', 'ReadOnlyTextBox', 4, 'Boot Code Version', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupPartNum', 'ReadOnlyTextBox', 5, 'Part Number', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupModelNum', 'ReadOnlyTextBox', 6, 'Model Number', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupSerialNum', 'ReadOnlyTextBox', 7, 'Serial Number', -1, 'M'),
+    ('DeviceInfoView', 'DIGroup.DIGroupStyleNumber', 'ReadOnlyTextBox', 8, 'Style Number', -1, 'M'),
+    ('_59View', 'ThreePhase', 'GroupBox', 0, '59 Three Phase Overvoltage', -1, 'M'),
+    ('_59View', 'ThreePhase.ThreePhaseMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_59View', 'ThreePhase.ThreePhaseSource', 'ComboBox', 2, 'Source', -1, 'M'),
+    ('_59View', 'ThreePhase.ThreePhasePickup', 'NumericTextBox', 3, 'Pickup', -1, 'M'),
+    ('_59View', 'ThreePhase.ThreePhaseActDelay', 'NumericTextBox', 4, 'Time Delay', -1, 'M'),
+    ('_59View', 'ThreePhase.ThreePhaseHysteresis', 'NumericTextBox', 5, 'Hysteresis', -1, 'M'),
+    ('_59View', 'ThreePhase.ThreePhaseScaleFactor', 'NumericTextBox', 6, 'Scale Factor', -1, 'M'),
+    ('_59View', 'ThreePhase.ThreePhaseAlmConfig', 'ComboBox', 7, 'Alarm Configuration', -1, 'M'),
+    ('_59View', 'SinglePhase', 'GroupBox', 10, '59 Single Phase Overvoltage', -1, 'M'),
+    ('_59View', 'SinglePhase.SinglePhaseMode', 'ComboBox', 11, 'Mode', -1, 'M'),
+    ('_59View', 'SinglePhase.SinglePhaseSource', 'ComboBox', 12, 'Source', -1, 'M'),
+    ('_59View', 'SinglePhase.SinglePhasePickup', 'NumericTextBox', 13, 'Pickup', -1, 'M'),
+    ('_59View', 'SinglePhase.SinglePhaseActDelay', 'NumericTextBox', 14, 'Time Delay', -1, 'M'),
+    ('_59View', 'SinglePhase.SinglePhaseHysteresis', 'NumericTextBox', 15, 'Hysteresis', -1, 'M'),
+    ('_59View', 'SinglePhase.SinglePhaseScaleFactor', 'NumericTextBox', 16, 'Scale Factor', -1, 'M'),
+    ('_59View', 'SinglePhase.SinglePhaseAlmConfig', 'ComboBox', 17, 'Alarm Configuration', -1, 'M'),
+    ('_27View', 'ThreePhase', 'GroupBox', 0, '27 Three Phase Undervoltage', -1, 'M'),
+    ('_27View', 'ThreePhase.ThreePhaseMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_27View', 'ThreePhase.ThreePhaseSource', 'ComboBox', 2, 'Source', -1, 'M'),
+    ('_27View', 'ThreePhase.ThreePhasePickup', 'NumericTextBox', 3, 'Pickup', -1, 'M'),
+    ('_27View', 'ThreePhase.ThreePhaseActDelay', 'NumericTextBox', 4, 'Time Delay', -1, 'M'),
+    ('_27View', 'ThreePhase.ThreePhaseHysteresis', 'NumericTextBox', 5, 'Hysteresis', -1, 'M'),
+    ('_27View', 'ThreePhase.ThreePhaseScaleFactor', 'NumericTextBox', 6, 'Scale Factor', -1, 'M'),
+    ('_27View', 'ThreePhase.ThreePhaseAlmConfig', 'ComboBox', 7, 'Alarm Configuration', -1, 'M'),
+    ('_27View', 'SinglePhase', 'GroupBox', 10, '27 Single Phase Undervoltage', -1, 'M'),
+    ('_27View', 'SinglePhase.SinglePhaseMode', 'ComboBox', 11, 'Mode', -1, 'M'),
+    ('_27View', 'SinglePhase.SinglePhaseSource', 'ComboBox', 12, 'Source', -1, 'M'),
+    ('_27View', 'SinglePhase.SinglePhasePickup', 'NumericTextBox', 13, 'Pickup', -1, 'M'),
+    ('_27View', 'SinglePhase.SinglePhaseActDelay', 'NumericTextBox', 14, 'Time Delay', -1, 'M'),
+    ('_27View', 'SinglePhase.SinglePhaseHysteresis', 'NumericTextBox', 15, 'Hysteresis', -1, 'M'),
+    ('_27View', 'SinglePhase.SinglePhaseScaleFactor', 'NumericTextBox', 16, 'Scale Factor', -1, 'M'),
+    ('_27View', 'SinglePhase.SinglePhaseAlmConfig', 'ComboBox', 17, 'Alarm Configuration', -1, 'M'),
+    ('_27View', 'ThreePhase.ThreePhaseInhibitFreq', 'NumericTextBox', 8, 'Inhibit Frequency', -1, 'M'),
+    ('_27View', 'SinglePhase.SinglePhaseInhibitFreq', 'NumericTextBox', 18, 'Inhibit Frequency', -1, 'M');
+
+-- ===================================================================================================
+-- Settings explorer: a node for each screen
+-- ===================================================================================================
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1', 'General Settings', '', ''),
+    ('1.1', 'Device Info', 'DeviceInfoView', 'DeviceInfoController'),
+    ('1.2', 'Style Number', 'StyleNumber', 'StyleNumberController'),
+    ('2', 'Generator Protection', '', ''),
+    ('2.1', 'Undervoltage (27)', '_27View', '_27Controller'),
+    ('2.2', 'Overvoltage (59)', '_59View', '_59Controller');
+
+-- ===================================================================================================
+-- Live metering. Registered metering (Domain.InitializeRegisteredMetering) registers the control task rate
+-- and the expansion modules' device info by name, so those keys are here as live (RT program) settings; the
+-- generated MeterGenerator view (MeterGeneratorController) shows generator voltages from the punts, and its
+-- rules read the live generator connection (key 408103066; 8 = Wye).
+-- ===================================================================================================
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Volts', 'V', 'V');
+INSERT INTO Strings (Name, English) VALUES ('Volts', 'V');
+INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('R7', 'Up to 7 significant digits', 'R7');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('Volts', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Volts');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterVoltage', 'MeterVoltage', 'Single', '', '', '', 'Volts', 'Volts');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterGenerator_:VABMagnitude', 2, 'GenMetering.VAB', '408100000', 'MeterVoltage', 'Vab', 1, 0, '', 1),
+    ('MeterGenerator_:VBCMagnitude', 2, 'GenMetering.VBC', '408100001', 'MeterVoltage', 'Vbc', 1, 0, '', 1),
+    ('MeterGenerator_:VCAMagnitude', 2, 'GenMetering.VCA', '408100002', 'MeterVoltage', 'Vca', 1, 0, '', 1),
+    ('GenMetering.Connection', 5, 'GenMetering.Connection', '408103066', 'Count', 'Live Generator Connection', 1, 0, '', 0),
+    ('SystemData.ControlTaskRate', 5, 'SystemData.ControlTaskRate', '600870400', 'Count', 'Control Task Rate', 1, 0, '', 0);
+-- The expansion modules' device info (AEM 1-4, CEM 1-4: 61m0n000x; VRM 1: 6121000xx).
+WITH m(Name, Base) AS (VALUES ('AEM1', 610100000), ('AEM2', 610200000), ('AEM3', 610300000), ('AEM4', 610400000),
+                               ('CEM1', 611100000), ('CEM2', 611200000), ('CEM3', 611300000), ('CEM4', 611400000),
+                               ('VRM1', 612100000)),
+     f(Field, Offset) AS (VALUES ('AppBuildDate', 0), ('AppPartNum', 1), ('AppVersionNum', 2), ('BootVersionNum', 3),
+                                 ('ModelNum', 4), ('SerialNum', 5), ('StyleNumber', 6))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT m.Name || '_DeviceInfo.' || f.Field, 5, m.Name || '_DeviceInfo.' || f.Field, CAST(m.Base + f.Offset AS TEXT),
+           'Text', m.Name || ' ' || f.Field, 1, 0, '', 0
+    FROM m, f WHERE f.Field <> 'StyleNumber' OR m.Name = 'VRM1';
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('GenMetering.VAB', '0'), ('GenMetering.VBC', '0'), ('GenMetering.VCA', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('GenMetering.VAB', '0'), ('GenMetering.VBC', '0'), ('GenMetering.VCA', '0'),
+    ('GenMetering.Connection', '8'), ('SystemData.ControlTaskRate', '0'),
+    ('StyleNum', 'DGC-2020HD-5NE2DLSEA'), ('SystemSettings.GenName', 'Gen');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterGenerator', '', 1, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterGenerator', 'Generator Voltage', 'GroupBox', 0, 'Generator Voltage', -1, 'M'),
+    ('MeterGenerator', 'Generator Voltage.Name', 'Label', 1, 'Gen', -1, 'M'),
+    ('MeterGenerator', 'Generator Voltage.VABMagnitude', 'MeterValue', 2, 'Vab', -1, 'M'),
+    ('MeterGenerator', 'Generator Voltage.VBCMagnitude', 'MeterValue', 3, 'Vbc', -1, 'M'),
+    ('MeterGenerator', 'Generator Voltage.VCAMagnitude', 'MeterValue', 4, 'Vca', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1', 'Generator', 'MeterGenerator', 'MeterGeneratorController');

@@ -1,0 +1,205 @@
+Imports System.IO
+Imports Basler.IXSATRO.CustomControls
+
+''' <summary>
+''' The BE1-11's jobs, each through the plug-in's own domain, rules and controllers as the shell starts them
+''' (Startup.Initialize / ShowChildForm = File > New), on the database the build made (bin/Data/BE1-11.dat). No
+''' plug-in activation is involved: these use the plug-in's own domain, not the shell's plug-in list.
+''' </summary>
+Public Class JobTests
+
+    Private Shared Function OpenNew(ByRef startup As Startup) As Domain
+        startup = New Startup
+        startup.Initialize(Nothing, "BE1-11", "BE1-11")
+        Dim domain As Domain = DirectCast(startup.Domain, Domain)
+        domain.DefaultDatabasePath = DataFolder
+        startup.ShowChildForm(Nothing)
+        Pump()
+        Return domain
+    End Function
+
+    ''' <summary>Opens a screen of the settings tree as the main window's tree does (BaseMainMDIViewController.OpenNewView).</summary>
+    Friend Shared Function OpenScreen(domain As Domain, item As TreeViewCollection.TreeViewItem) As BaseSettingsController
+        Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
+        controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
+        DirectCast(controller.View, Form).Show()
+        Pump()
+        Return controller
+    End Function
+
+    Friend Shared Function OpenScreen(domain As Domain, treeNodeName As String) As BaseSettingsController
+        Return OpenScreen(domain, domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName))
+    End Function
+
+    Friend Shared Function Find(Of T As Control)(controller As BaseController, name As String) As T
+        Return DirectCast(DirectCast(controller.View, Control).Controls.Find(name, True).First(), T)
+    End Function
+
+    Private Shared Function Flatten(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
+
+    <Fact>
+    Public Sub FileNew_OpensMainWindowWithItsSettingsTree()
+        Using New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
+                Assert.Equal({"General Settings", "Protection", "Summaries"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                Assert.Contains("CT/VT Setup", tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EachTreeScreen_Opens()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim failures As New List(Of String)
+            For Each item In domain.Dac.SettingsTreeView.Values.Where(Function(t) t.ViewName <> "")
+                Try
+                    Dim controller = OpenScreen(domain, item)
+                    ' A setting the screen could not show is marked with the error colour.
+                    Dim marked = Flatten(DirectCast(controller.View, Control)).Where(Function(c) c.BackColor = Color.OrangeRed).Select(Function(c) c.Name).ToList()
+                    If marked.Count > 0 Then failures.Add(item.TreeNodeName & ": " & String.Join(", ", marked))
+                    DirectCast(controller.View, Form).Close()
+                Catch ex As Exception
+                    failures.Add(item.TreeNodeName & ": " & ex.ToString())
+                End Try
+            Next
+            Assert.True(failures.Count = 0, String.Join(Environment.NewLine, failures.Concat(closer.Texts)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CtVt_ANonFourWireVtConnection_SetsBoth27ModesToItsOwnKind()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "CT/VT Setup")
+            ' The main window marks the screen it shows as the active one; only then are edits saved.
+            controller.ViewActive = True
+            ' 4W-Y (the default): both 27 modes are the user's choice.
+            Assert.True(Find(Of Control)(controller, "PhaseVT27RMode").Enabled)
+            ' AN (a phase-to-neutral VT): both modes follow it, on screen and in the file.
+            Find(Of BaslerComboBoxAndLabel)(controller, "PhaseVTConnection").SelectedIndex = 3
+            Pump()
+            Assert.Equal("3", domain.GetSettingValue("ThreePhaseBus1.PtConnection"))
+            Assert.False(Find(Of Control)(controller, "PhaseVT27RMode").Enabled)
+            Assert.Equal("0", domain.GetSettingValue("System_Configure.PHASE-TO_PHASE2759"))
+            Assert.Equal("0", domain.GetSettingValue("System_Configure.PHASE-TO_PHASE27R"))
+            ' AB (phase to phase): both modes become phase-to-phase.
+            Find(Of BaslerComboBoxAndLabel)(controller, "PhaseVTConnection").SelectedIndex = 0
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("System_Configure.PHASE-TO_PHASE27R"))
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Recloser_ShotsUnlockInTurn_AndTheMaxTimeMustCoverTheirSum()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            domain.SaveSetting("_79.Mode", "1")
+            domain.SaveSetting("_79.RecloseTime3", "0")
+            domain.SaveSetting("_79.MaxTime", "1000")
+            Dim controller = OpenScreen(domain, "Reclosing (79)")
+            ' Shots 1 and 2 set: shot 3's time and trip 3 open, shot 4 and trips 4 and 5 stay shut.
+            Assert.True(Find(Of Control)(controller, "uiRecloseTime3").Enabled)
+            Assert.True(Find(Of Control)(controller, "uiTrip3").Enabled)
+            Assert.False(Find(Of Control)(controller, "uiRecloseTime4").Enabled)
+            Assert.False(Find(Of Control)(controller, "uiTrip4").Enabled)
+            ' 500 + 1000 + 0 + 5000 ms of shots against a 1000 ms maximum cycle: the warning shows.
+            Assert.True(Find(Of Control)(controller, "uiMaxTimeMessage").Visible)
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSetting("_79.MaxTime", "6500")
+            controller = OpenScreen(domain, "Reclosing (79)")
+            Assert.False(Find(Of Control)(controller, "uiMaxTimeMessage").Visible)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Settings_SavedExportedAndReopened()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "be111-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim file As String = Path.Combine(folder, "be111.bstx")
+        Try
+            Using New DialogCloser()
+                Dim domain As Domain = NewDomain()
+                domain.BaseStartup()
+                domain.SaveSetting("LineParameters.Z1Mag", "12.5")
+                domain.Dac.SettingsFileData.SettingsFileInfo.SetupSaveFile(file, False)
+                Assert.True(ShellCommands.SaveSettingsFile(domain.Dac.SettingsFileData, domain.ProgramData.DataFileVersion))
+
+                Dim csv As String = Path.Combine(folder, "be111.csv")
+                Assert.True(domain.ExportToFileCommand(csv, True))
+                Assert.Contains("LineParameters.Z1Mag,12.5", System.IO.File.ReadAllLines(csv))
+
+                Dim reopened As New DataFile()
+                Assert.True(reopened.OpenDataFile(file, DataFileInfo.DataFileDataType.Settings, "BE1-11"), reopened.ErrorMessage)
+                Dim again As Domain = NewDomain()
+                again.BaseStartup(reopened)
+                Assert.Equal("12.5", again.GetSettingValue("LineParameters.Z1Mag"))
+            End Using
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Settings_PrintPreviewOpens()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            ' The preview is modal: a timer closes it once it shows.
+            Dim shown As Boolean
+            Using closer As New Timer With {.Interval = 200}
+                AddHandler closer.Tick, Sub()
+                                            Dim preview = Application.OpenForms.OfType(Of SettingsPrintPreview)().FirstOrDefault()
+                                            If preview Is Nothing OrElse Not preview.Visible Then Return
+                                            closer.Stop()
+                                            shown = True
+                                            preview.Close()
+                                        End Sub
+                closer.Start()
+                Dim report As New TreeReportBuilder(domain)
+                report.CreateSettingsReport()
+            End Using
+            Assert.True(shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PowerFactor55_TheZonesDrawnFollowTheLeadAndLagSettings()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim controller = OpenScreen(domain, "Power Factor (55)")
+            Dim graph As ZedGraph.ZedGraphControl = Find(Of ZedGraph.ZedGraphControl)(controller, "uiGraph")
+            Dim zones = Function() graph.GraphPane.CurveList.OfType(Of ZedGraph.PieItem)().Count(Function(p) p.Fill.Color <> Color.White)
+            ' Both limits 0: no zone is drawn.
+            Assert.Equal(0, zones())
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSetting("_55.Lead0", "0.8")
+            domain.SaveSetting("_55.Lag0", "0.9")
+            controller = OpenScreen(domain, "Power Factor (55)")
+            graph = Find(Of ZedGraph.ZedGraphControl)(controller, "uiGraph")
+            ' Both set: a leading and a lagging zone (grey, the element being disabled).
+            Assert.Contains("Leading and Lagging", graph.GraphPane.Title.Text)
+            Assert.True(zones() >= 2)
+            Assert.True(graph.GraphPane.CurveList.OfType(Of ZedGraph.PieItem)().Any(Function(p) p.Fill.Color = Color.Gray))
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+End Class

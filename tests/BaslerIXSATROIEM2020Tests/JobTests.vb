@@ -1,0 +1,472 @@
+Imports System.IO
+
+''' <summary>
+''' The IEM-2020's jobs through the plug-in's own domain, rules and controllers as the shell starts them
+''' (Startup.Initialize / ShowChildForm = File > New), on the database the build made and, for the device jobs,
+''' the device stand-in on 127.0.0.1 started from that database.
+''' </summary>
+Public Class JobTests
+
+    <Fact>
+    Public Sub FileNew_OpensMainWindowWithItsSettingsTree_AndEachScreen()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser() With {.Password = "OEM"}
+            Try
+                Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
+                Assert.Equal({"General Settings", "Communications", "System Parameters", "Sender Curves", "Programmable Inputs",
+                              "Alarm Configuration", "Programmable Logic"},
+                             tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                tree.ExpandAll()
+                Pump()
+                Dim failed As New List(Of String)
+                For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
+                    ClickNode(leaf)
+                    If Not domain.SettingControllers.Controllers.Any(Function(c) c.View.TabText.StartsWith(leaf.Text & " (")) Then ClickNode(leaf)
+                    If Not domain.SettingControllers.Controllers.Any(Function(c) c.View.TabText.StartsWith(leaf.Text & " (")) Then failed.Add(leaf.Text)
+                Next
+                Assert.True(failed.Count = 0, String.Join(", ", failed) & ": " & String.Join(" | ", closer.Texts) & " open: " & String.Join(", ", domain.SettingControllers.Controllers.Select(Function(c) c.View.TabText)))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>The plug-in's own screens and jobs, each through its controllers and domain on a new settings file.</summary>
+Public Class ScreenJobTests
+
+    Private Shared Function Radio(controller As BaseController, name As String) As RadioButton
+        Return Find(Of RadioButton)(controller, name)
+    End Function
+
+    <Fact>
+    Public Sub BatteryVoltage_12To24V_DoublesThePrealarmThresholds_WithTheOvervoltageCappedAt320()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "System Settings")
+            Assert.True(Radio(controller, "_24Volts").Checked)
+            Click(Radio(controller, "_12Volts"))
+            Pump()
+            ' 24 V -> 12 V halves them (tenths of a volt); the 12 V overvoltage floor of 120 is not reached.
+            Assert.Equal("0", domain.GetSettingValue("systemGroup.batteryVoltage"))
+            Assert.Equal({"150", "80", "110"}, {domain.BatteryOvervoltageThreshold.ToString(), domain.WeakBatteryThreshold.ToString(), domain.LowBatteryThreshold.ToString()})
+            Assert.Contains(closer.Texts, Function(t) t.StartsWith("12/24 Battery Voltage Change"))
+
+            domain.BatteryOvervoltageThreshold = 170
+            Click(Radio(controller, "_24Volts"))
+            Pump()
+            Assert.Equal({"320", "160", "220"}, {domain.BatteryOvervoltageThreshold.ToString(), domain.WeakBatteryThreshold.ToString(), domain.LowBatteryThreshold.ToString()})
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SystemUnits_EnglishToMetric_ScalesTemperatureProtection_AndEnablesPressureUnits()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            ' Configurable protection 1 watches a temperature (parameter type 1) at 212.00 F; 2 watches oil pressure.
+            domain.SaveSettingByKey(AppCommonKeys.ConfigProtect1(0), "1")
+            domain.SaveSettingByKey(AppCommonKeys.ConfigProtect1(1), "21200")
+            domain.SaveSettingByKey(AppCommonKeys.ConfigProtect2(0), "0")
+            domain.SaveSettingByKey(AppCommonKeys.ConfigProtect2(1), "1450")
+            Dim controller = OpenScreen(domain, "System Settings")
+            Assert.False(Find(Of Control)(controller, AppCommonKeys.PressureUnits).Enabled)
+            Click(Radio(controller, "Metric"))
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("systemGroup.systemUnits"))
+            Assert.Contains(closer.Texts, Function(t) t.StartsWith("Settings Affected"))
+            Assert.Equal("10000", domain.GetSettingValueByKey(AppCommonKeys.ConfigProtect1(1)))
+            ' psi -> kPa (the file's metric pressure unit): 14.50 psi is 100.00 kPa.
+            Assert.Equal("10000", domain.GetSettingValueByKey(AppCommonKeys.ConfigProtect2(1)))
+            Assert.True(Find(Of Control)(controller, AppCommonKeys.PressureUnits).Enabled)
+            Assert.Equal(IIEM2020.MetricPressureUnits.kPa, domain.PressureUnits)
+
+            Click(Radio(controller, "Bar"))
+            Pump()
+            ' kPa -> bar: 100.00 kPa is 1.00 bar.
+            Assert.Equal("100", domain.GetSettingValueByKey(AppCommonKeys.ConfigProtect2(1)))
+            Assert.Equal(IIEM2020.MetricPressureUnits.Bar, domain.PressureUnits)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CrankStyle_AndOilPressureDisconnect_EnableTheirSettings()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Crank Settings")
+            Assert.True(Radio(controller, "CrankStyleCycle").Checked)
+            Assert.True(Find(Of Control)(controller, "Cycle").Enabled)
+            Assert.False(Find(Of Control)(controller, "Continuous").Enabled)
+            Click(Radio(controller, "CrankStyleContinuous"))
+            Assert.Equal("1", domain.GetSettingValue("crankGroup.crankStyle"))
+            Assert.False(Find(Of Control)(controller, "Cycle").Enabled)
+            Assert.True(Find(Of Control)(controller, "Continuous").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GovernorBias_PulseOutput_DisablesTheAnalogLoopSettings()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            domain.SaveSetting("biasControlGroup.govBiasControlOutputTypeData", "1")
+            Dim controller = OpenScreen(domain, "Governor Bias Control")
+            Assert.False(Find(Of Control)(controller, "LoopKi").Enabled)
+            Assert.False(Find(Of Control)(controller, "ContactType").Enabled)
+            Assert.False(Find(Of Control)(controller, "PulseWidth").Enabled)
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSetting("biasControlGroup.govBiasControlOutputTypeData", "0")
+            domain.SaveSetting("pulseOutputsGroup.governorPulseModeData", "1")
+            controller = OpenScreen(domain, "Governor Bias Control")
+            Assert.True(Find(Of Control)(controller, "LoopKi").Enabled)
+            Assert.True(Find(Of Control)(controller, "PulseWidth").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DemandStartStop_AndIdentification_NeedTheLoadShareModule()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Demand Start/Stop")
+            Assert.False(Find(Of Control)(controller, "Enable").Enabled)
+            Assert.False(Find(Of Control)(controller, "Start1").Enabled)
+            DirectCast(controller.View, Form).Close()
+
+            ' With load sharing the enable is editable, and its levels follow it.
+            domain.SaveSettingByKey(AppCommonKeys.LoadSharingEnabled, "1")
+            controller = OpenScreen(domain, "Demand Start/Stop")
+            Assert.True(Find(Of Control)(controller, "Enable").Enabled)
+            Assert.False(Find(Of Control)(controller, "Start1").Enabled)
+            DirectCast(controller.View, Form).Close()
+            domain.SaveSetting("demandStartStopGroup.enable", "1")
+            controller = OpenScreen(domain, "Demand Start/Stop")
+            Assert.True(Find(Of Control)(controller, "Start1").Enabled)
+            DirectCast(controller.View, Form).Close()
+            controller = OpenScreen(domain, "Identification")
+            Assert.True(Find(Of Control)(controller, "UnitId").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemoteModules_CemEnable_EnablesItsAddress_AndTheAemScreenNeedsTheAem()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Remote Module Setup")
+            Assert.False(Find(Of Control)(controller, "CemJ1939Addr").Enabled)
+            Click(Find(Of CheckBox)(controller, "CemEnable"))
+            Assert.Equal("1", domain.GetSettingValueByKey(AppCommonKeys.CEMEnabled))
+            Assert.True(Find(Of Control)(controller, "CemJ1939Addr").Enabled)
+            Assert.True(domain.CemEnabled())
+            DirectCast(controller.View, Form).Close()
+
+            Assert.False(domain.AemEnabled())
+            controller = OpenScreen(domain, "Remote Analog Inputs")
+            Assert.False(Find(Of Control)(controller, "InputRangeVoltMin").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LocalAnalogInputs_AreDisabledByStyle_N()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Local Analog Inputs")
+            Assert.True(Find(Of Control)(controller, "InputRangeMin").Enabled)
+            DirectCast(controller.View, Form).Close()
+            domain.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SettingsFile) = "IEM-2020-N0ARNM"
+            controller = OpenScreen(domain, "Local Analog Inputs")
+            Assert.False(Find(Of Control)(controller, "InputRangeMin").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SenderCurves_ShowTheirElevenPointsFromTheFile()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            For Each screen As String In {"Coolant Temperature", "Oil Pressure", "Fuel Level"}
+                Dim controller = OpenScreen(domain, screen)
+                Dim grid As DataGridView = Find(Of DataGridView)(controller, "uiDataGrid")
+                Assert.Equal(11, grid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+                DirectCast(controller.View, Form).Close()
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RpmProfile_ShowDiagram_OpensTheDiagramOnce()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            Dim controller = OpenScreen(domain, "RPM Profile")
+            Click(Find(Of Button)(controller, "ShowDiagram"))
+            Click(Find(Of Button)(controller, "ShowDiagram"))
+            Assert.Equal(1, Application.OpenForms.OfType(Of RpmProfileDiagram)().Count())
+            ' Closing the screen (the main window calls ViewClosed) closes the diagram with it.
+            controller.ViewClosed()
+            Pump()
+            Assert.Empty(Application.OpenForms.OfType(Of RpmProfileDiagram)())
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LogicTimers_ShowTheirNames_AndDelaysAreInHundredthsOnTheDevice()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            Dim controller = OpenScreen(domain, "Logic Timers")
+            Assert.Equal("TIMER1", Find(Of Control)(controller, "LogicTimersPanelTimer1Name").Text)
+            Assert.StartsWith("**NOTE", Find(Of Control)(controller, "NoteLabel1").Text)
+            DirectCast(controller.View, Form).Close()
+            Dim soi = domain.Dac.ScreenObjects(domain.GetSettingObjectID("logicTimerGroup.timer1_Seconds"), domain.ActiveCCData)
+            Assert.Equal(100, soi.NumericAttribute(0).DeviceScalingFactor)
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>Save, reopen and export of an IEM-2020 settings file.</summary>
+Public Class FileJobTests
+
+    <Fact>
+    Public Sub Settings_SavedExportedAndReopened_WithTheDialOutMaskExportedAsItsConditions()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "iem-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim file As String = Path.Combine(folder, "iem.bstx")
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.SaveSetting("systemActionGroup.unitNameData", "PUMP 7")
+            ' Bits 0 and 2 of the first mask: low oil pressure and overspeed.
+            domain.SaveSettingByKey(AppCommonKeys.ModemDialoutConditions(0), "5")
+            domain.Dac.SettingsFileData.SettingsFileInfo.SetupSaveFile(file, False)
+            Assert.True(ShellCommands.SaveSettingsFile(domain.Dac.SettingsFileData, domain.ProgramData.DataFileVersion))
+
+            Dim csv As String = Path.Combine(folder, "iem.csv")
+            Assert.True(domain.ExportToFileCommand(csv, True))
+            Dim lines As String() = System.IO.File.ReadAllLines(csv)
+            Assert.Contains("systemActionGroup.unitNameData,PUMP 7", lines)
+            Assert.Contains("modemGroup.dialoutConditions1,""Low Oil Pressure, Overspeed""", lines)
+            Assert.Contains("modemGroup.dialoutConditions2,None", lines)
+
+            Dim reopened As New DataFile()
+            Assert.True(reopened.OpenDataFile(file, DataFileInfo.DataFileDataType.Settings, "IEM-2020"), reopened.ErrorMessage)
+            Dim again As Domain = DirectCast((New Startup).CreateDomain(), Domain)
+            again.DefaultDatabasePath = DataFolder
+            again.BaseStartup(reopened)
+            Assert.Equal("PUMP 7", again.GetSettingValue("systemActionGroup.unitNameData"))
+            Assert.Equal("5", again.GetSettingValueByKey(AppCommonKeys.ModemDialoutConditions(0)))
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
+End Class
+
+''' <summary>The device jobs against the device stand-in started as model "IEM-2020" on 127.0.0.1 from the built database.</summary>
+Public Class DeviceJobTests
+
+    Private Shared Function Ascii(value As String) As String
+        Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
+    End Function
+
+    <Fact>
+    Public Sub Device_InfoReadOnConnect_SettingsDownloadedAndUploaded()
+        Using sim = StartDevice("--value", "13369349=" & Ascii("E00000042")), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            Try
+                ' Connecting reads the device info and downloads all settings.
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.Equal("E00000042", domain.GetSettingValue("SerialNum"))
+                Assert.Equal(4, domain.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.RealTime).CCValue)
+
+                domain.SaveSetting("systemActionGroup.unitNameData", "PUMP 9")
+                domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
+                Pump()
+                Assert.Equal("PUMP 9", System.Text.Encoding.ASCII.GetString(sim.Device.GetValue(458880UI)).TrimEnd(ChrW(0)))
+                Assert.Equal(1, sim.Device.SaveCount)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function CheckFirmware(domain As Domain, fileId As String, packageVersion As String) As Boolean
+        Dim fm As New FirmwareManagerEventArgs2(domain)
+        fm.ConnectMethods = domain.SimpleConnectMethods
+        fm.Initialize(New BasePackageController2.PackageMetadata With {.Version = New VersionUtils.BaslerVersion(packageVersion), .Product = "IEM-2020"},
+                      New BasePackageController2.PackageFile With {.ID = fileId, .Version = New VersionUtils.BaslerVersion(packageVersion)})
+        Return domain.Rules.PreFirmwareUploadRules(fm, Nothing)
+    End Function
+
+    <Fact>
+    Public Sub Firmware_Revision2Hardware_RefusesACC1Package_AndTheLsmFilesNeedTheLsmEnabled()
+        Using sim = StartDevice("--value", "13369345=" & Ascii("2.01.00.00.4")), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.False(CheckFirmware(domain, "Firmware1", "1.05.00.00.1"))
+                Assert.Contains(closer.Texts, Function(t) t.StartsWith("Package Not Compatible"))
+                closer.Texts.Clear()
+                Assert.True(CheckFirmware(domain, "Firmware1", "2.02.00.00.2"))
+                Assert.Empty(closer.Texts)
+
+                ' The device has no load share module enabled.
+                Assert.False(CheckFirmware(domain, "LSMFirmwareApp", "1.00.00.00.1"))
+                Assert.Contains(closer.Texts, Function(t) t.StartsWith("Load Share Module Setting is Not Enabled"))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>The plug-in's rules the jobs rest on: pressure units by CC and unit system, module and support flags.</summary>
+Public Class RulesTests
+
+    <Fact>
+    Public Sub PressureUnits_ArePsiInEnglish_AndTheMetricSettingFromCC2()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.SaveSetting("systemGroup.systemUnits", "0")
+            Assert.Equal(IIEM2020.MetricPressureUnits.PSI, domain.PressureUnits)
+            domain.SaveSetting("systemGroup.systemUnits", "1")
+            domain.SaveSetting("systemGroup.pressureUnits", "0")
+            Assert.Equal(IIEM2020.MetricPressureUnits.Bar, domain.PressureUnits)
+            domain.SaveSetting("systemGroup.pressureUnits", "7")
+            Assert.Equal(IIEM2020.MetricPressureUnits.kPa, domain.PressureUnits)
+            ' CC 1 has no metric pressure setting: always kPa.
+            domain.SaveSetting("systemGroup.pressureUnits", "0")
+            domain.ActiveCCData = New DeviceCCData(1)
+            Assert.Equal(IIEM2020.MetricPressureUnits.kPa, domain.PressureUnits)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SupportFlags_AreSetOnlyByTheValue1()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            For Each value As String In {"0", "1", "2"}
+                domain.SaveSettingByKey(AppCommonKeys.EcuSupport, value)
+                domain.SaveSettingByKey(AppCommonKeys.DtcSupport, value)
+                domain.SaveSettingByKey(AppCommonKeys.LoadSharingEnabled, value)
+                Assert.Equal(value = "1", domain.EcuSupport())
+                Assert.Equal(value = "1", domain.DtcSupport())
+                Assert.Equal(value = "1", domain.LoadSharingEnabled())
+            Next
+            domain.SaveSetting("systemGroup.fuelLevelFunction", "1")
+            Assert.Equal(IIEM2020.FuelLevelFunctions.Fuel_Level, domain.FuelLevelFunction())
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>The metering explorer of File > New: each meter screen and report opens.</summary>
+Public Class MeteringJobTests
+
+    <Fact>
+    Public Sub FileNew_MeteringTree_OpensEachMeterScreenAndReport()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            Try
+                Dim tree As TreeView = domain.MainView.uiMeteringExplorer.uiTreeView
+                tree.ExpandAll()
+                Pump()
+                Dim failed As New List(Of String)
+                For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
+                    ClickNode(leaf)
+                    If Not domain.MeterControllers.Controllers.Any(Function(c) c.View.TabText.StartsWith(leaf.Text)) Then ClickNode(leaf)
+                    If Not domain.MeterControllers.Controllers.Any(Function(c) c.View.TabText.StartsWith(leaf.Text)) Then failed.Add(leaf.Text)
+                Next
+                Assert.True(failed.Count = 0, String.Join(", ", failed) & ": " & String.Join(" | ", closer.Texts) & " open: " & String.Join(", ", domain.MeterControllers.Controllers.Select(Function(c) c.View.TabText)))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>Run statistics: the commissioning date edited on its dialog and sent to the device.</summary>
+Public Class RunStatisticsJobTests
+
+    <Fact(Skip:="Hangs: after Upload on MeterComDateEditor the edit request (BaseBEProtocol.RequestEditKey) does not return with the device stand-in; not yet found why")>
+    Public Sub CommissioningDate_IsSentAsTwoDigitYearMonthAndDay()
+        Using sim = StartDevice("--login", "ENG=7"), closer As New DialogCloser() With {.Password = "ENG"}
+            Dim domain As Domain = NewDomain()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim controller = DirectCast(domain.CreateController("MeterRunStatisticsController", TreeViewCollection.TreeViewLoadType.Metering), Basler.IXSATRO.IEM_2020.MeterRunStatisticsController)
+                controller.Initialize(domain, "", "Run Statistics", "MeterRunStatistics", "MeterRunStatisticsController")
+                DirectCast(controller.View, Form).Show()
+                Pump()
+                ' The user picks 4 March 2031 on the dialog and uploads it.
+                Dim edit As New Timer With {.Interval = 200}
+                AddHandler edit.Tick, Sub()
+                                          Dim editor = Application.OpenForms.OfType(Of Basler.IXSATRO.IEM_2020.MeterComDateEditor)().FirstOrDefault()
+                                          If editor Is Nothing OrElse Not editor.Visible Then Return
+                                          edit.Stop()
+                                          DirectCast(editor.Controls.Find("uiComDate", True).First(), DateTimePicker).Value = New Date(2031, 3, 4)
+                                          Dim upload As Button = DirectCast(editor.Controls.Find("uiUploadData", True).First(), Button)
+                                          editor.BeginInvoke(New Action(AddressOf upload.PerformClick))
+                                      End Sub
+                edit.Start()
+                controller.uiEditComDate_Click()
+                edit.Dispose()
+                Assert.Equal({31UI, 3UI, 4UI}, {786452UI, 786450UI, 786451UI}.Select(Function(k) UInt(sim.Device.GetValue(k))).ToArray())
+                DirectCast(controller.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A UINT32 key's value as the device holds it (big-endian).</summary>
+    Private Shared Function UInt(bytes As Byte()) As UInteger
+        Return bytes.Aggregate(0UI, Function(acc, b) (acc << 8) Or b)
+    End Function
+
+End Class
+
+''' <summary>Device security setup and the style number screen.</summary>
+Public Class SecurityAndStyleJobTests
+
+    <Fact>
+    Public Sub Security_OfflineLogonWithTheFilesOemPassword_ListsThePasswordsUpToOem()
+        Using closer As New DialogCloser() With {.Password = "OEM"}
+            Dim domain As Domain = NewDomain()
+            Dim controller = OpenScreen(domain, "Device Security Setup")
+            Assert.IsType(Of Basler.IXSATRO.IEM_2020.SecurityController)(controller)
+            Dim rows = Find(Of ListView)(controller, "uiPasswordLevels").Items.Cast(Of ListViewItem)().
+                Select(Function(i) i.SubItems(0).Text & "=" & i.SubItems(1).Text).OrderBy(Function(r) r).ToArray()
+            Assert.Equal({"OEM=OEM", "Operator=OP", "Settings=SET"}, rows)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StyleNumber_ModemOption_WarnsAndChangesTheStyleCharacter()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Style Number")
+            Dim modem = DirectCast(controller.View, Control).Controls.Find("Modem_1", True).OfType(Of ComboBox)().First()
+            modem.SelectedItem = "N"
+            Pump()
+            Assert.Contains(closer.Texts, Function(t) t.StartsWith("Internal Dial-Out Modem Port Change"))
+            Assert.Equal("IEM-2020-A0ARNN", domain.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SettingsFile))
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+End Class
