@@ -247,7 +247,7 @@ Public Class JobTests
 
 End Class
 
-''' <summary>The rules the regulation and limiter screens rest on (Domain IRegulation, style gates).</summary>
+''' <summary>The rules the regulation and limiter screens rest on (Domain IRegulation, style gates, USB-power-only mode).</summary>
 Public Class RuleTests
 
     <Fact>
