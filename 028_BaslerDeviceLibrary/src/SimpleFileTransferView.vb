@@ -277,15 +277,16 @@ Public Class SimpleFileTransferView
     End Sub
 
     ''' <summary>
-    ''' Activated can fire many times. Once RunCode has set the flag, later activations start no new
-    ''' thread.
+    ''' Activated can fire many times (and, where no window manager activates the dialog, only Shown
+    ''' fires); the first of them sets the flag, so later ones start no new thread.
     ''' </summary>
-    Private Sub View_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub View_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
         If _delegate IsNot Nothing Then
             Dim delegateRan As Boolean
 
             SyncLock (_lock)
                 delegateRan = _delegateHasRun
+                _delegateHasRun = True
             End SyncLock
 
             If Not delegateRan Then

@@ -27,6 +27,9 @@ namespace DeviceSimulator
         public string BootVersion = "1.00.00";
         public string StyleNumber = "";
 
+        /// <summary>The last configure request taken (right password), as it came in.</summary>
+        public byte[] LastConfiguration;
+
         public Discovery(Device device, IPAddress address, int port, int tcpPort)
         {
             _device = device;
@@ -108,6 +111,7 @@ namespace DeviceSimulator
             {
                 int rest = passwordStart + 1 + passwordLength;
                 reply.Write(request, rest, request.Length - rest);
+                LastConfiguration = request;
             }
             else
             {

@@ -47,4 +47,30 @@ Public Class FileTransferTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A file sent with the transfer window runs in the window's worker, shows the bytes sent and
+    ''' closes the window by itself; the file arrives whole.
+    ''' </summary>
+    <Fact>
+    Public Sub FileSentThroughTheTransferWindowArrivesWhole()
+        Dim image(2999) As Byte
+        Dim random As New Random(2103)
+        random.NextBytes(image)
+        Using sim As Simulator = StartSimulator()
+            Dim proto As TestProtocol = Nothing
+            Dim comm As BaseCommunications = OpenLink(sim, proto)
+            Assert.True(proto.RequestEditKey(Args("Logon", Pair(LOGIN_KEY, LOGIN, DeviceDataType.String)), New BaseBEProtocol.RequestSaveArgs()))
+
+            Using view As New SimpleFileTransferView()
+                view.Initialize()
+                Assert.True(proto.SendFile(Args("File"), FILE_KEY, image, view:=view))
+                Assert.False(view.Visible)
+                Assert.Equal(IStatusView.StatusMessages.Success, view.Status)
+                Assert.Equal(image.Length, view.uiProgress.Maximum)
+            End Using
+            Assert.Equal(image, sim.Device.GetValue(CUInt(FILE_KEY)))
+            comm.Disconnect()
+        End Using
+    End Sub
+
 End Class

@@ -100,10 +100,10 @@ Friend Class TestProtocol
 
 End Class
 
-''' <summary>A connection handler as the main library's TempConnector makes one, for Connector.</summary>
+''' <summary>A connection handler as the main library's TempConnector makes one, for Connector and the package uploader.</summary>
 Friend Class TestConnector
     Inherits BaseConnectionHandler
-    Implements IConnector
+    Implements IConnector, ISimpleConnectMethods
 
     Private ReadOnly _proto As BaseBEProtocol
 
@@ -114,23 +114,41 @@ Friend Class TestConnector
         MyBase.New(comm, proto, New Connector.ConnectionParameters With {.Method = IConnection.ConnectionMethod.Ethernet, .Model = MODEL, .Description = "Stand-in"},
                    IConnection.ConnectionMethod.Ethernet, owner, 7500)
         _proto = proto
+        _security = New TestSecurity(proto)
     End Sub
 
-    Public ReadOnly Property BaseProtocol As BaseBEProtocol Implements IConnector.BaseProtocol
+    Private ReadOnly _security As ISecurity
+
+    Public Function RequestReadKey(ByVal key As String, ByRef value As String, ByVal type As DeviceDataType, Optional ByVal waitTimeMs As Integer = 5000) As Boolean Implements ISimpleConnectMethods.RequestReadKey
+        Dim e As RequestEventArgs = Args("Read", Pair(key, value, type))
+        If Not _proto.RequestReadKey(e, , True) Then Return False
+        value = e.Request.GetKVP(0).Value
+        Return True
+    End Function
+
+    Public Function RequestEditKey(ByVal key As String, ByVal value As String, ByVal type As DeviceDataType, Optional ByVal saveArgs As BaseBEProtocol.RequestSaveArgs = Nothing, Optional ByVal waitTimeMs As Integer = 5000) As Boolean Implements ISimpleConnectMethods.RequestEditKey
+        Return _proto.RequestEditKey(Args("Edit", Pair(key, value, type)), If(saveArgs, New BaseBEProtocol.RequestSaveArgs(False, False, False, False)))
+    End Function
+
+    Public Function SendFile(ByVal key As String, ByVal value() As Byte, Optional ByVal view As IStatusView = Nothing, Optional ByVal statusMessage As String = "*EMPTY*", Optional ByVal sendSave As Boolean = False, Optional ByVal sendActivate As Boolean = False) As Boolean Implements ISimpleConnectMethods.SendFile
+        Return _proto.SendFile(New RequestEventArgs(Nothing, False), key, value, False, 5000, statusMessage, statusMessage, view, Nothing, False, False)
+    End Function
+
+    Public ReadOnly Property BaseProtocol As BaseBEProtocol Implements IConnector.BaseProtocol, ISimpleConnectMethods.BaseProtocol
         Get
             Return _proto
         End Get
     End Property
 
-    Public ReadOnly Property IsConnected As Boolean Implements IConnector.IsConnected
+    Public ReadOnly Property IsConnected As Boolean Implements IConnector.IsConnected, ISimpleConnectMethods.IsConnected
         Get
             Return IsValidComms(Comm)
         End Get
     End Property
 
-    Public ReadOnly Property Security As ISecurity Implements IConnector.Security
+    Public ReadOnly Property Security As ISecurity Implements IConnector.Security, ISimpleConnectMethods.Security
         Get
-            Return Nothing
+            Return _security
         End Get
     End Property
 
