@@ -71,9 +71,9 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
     ('Delay', 'Delay', 'Single', '0', '30', '0.1', 's'),
     ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'V'),
     ('Percent', 'Percent', 'UINT16', '0', '100', '1', '%');
--- The DGC-2020ES is 50/60 Hz only (ElementAttributesHelper: the frequency groups are always 50Hz_60Hz).
+-- The DGC-2020ES is 50/60 Hz only (ElementAttributesHelper: the frequency groups are always 50Hz:60Hz).
 INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
-    ('FreqPickup', 'FreqPickup5060', 'Single', '50Hz_60Hz', '45', '66', '0.1', 'Hz');
+    ('FrequencyPU', 'FrequencyPU5060', 'Single', '50Hz:60Hz', '45', '66', '0.1', 'Hertz');
 
 -- The application versions this plug-in knows (CC value -> version), shown on Device Info; the test-mode list
 -- gives the full version.
@@ -181,11 +181,11 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('InputFunctions_:FuelLeak', 2, 'inputFunctionGroup.fuelLeakDetect', '393323', 'List', 'Fuel Leak Detect', 1, 6, 'InputList', 1),
     ('InputFunctions_:LowFuel', 2, 'inputFunctionGroup.lowFuelLevel', '393355', 'List', 'Low Fuel Level', 1, 6, 'InputList', 1),
     -- 81 frequency (ProtectionFreqView, ProtectFreqViewController)
-    ('ProtectionFreqV:uiPickup81U', 2, '_81Group.underPickup', '262400', 'FreqPickup', 'Underfrequency Pickup', 1, 6, '', 1),
+    ('ProtectionFreqV:uiPickup81U', 2, '_81Group.underPickup', '262400', 'FrequencyPU', 'Underfrequency Pickup', 1, 6, '', 1),
     ('ProtectionFreqV:uiTime81U', 2, '_81Group.underDelay', '262401', 'Delay', 'Underfrequency Time Delay', 1, 6, '', 1),
     ('ProtectionFreqV:uiAlarmConfig81U', 2, '_81Group.underAlarmConfig', '262402', 'List', 'Underfrequency Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
     ('ProtectionFreqV:uiHysteresis81U', 2, '_81Group.underHysteresis', '262403', 'Percent', 'Underfrequency Hysteresis', 1, 6, '', 1),
-    ('ProtectionFreqV:uiPickup81O', 2, '_81Group.overPickup', '262404', 'FreqPickup', 'Overfrequency Pickup', 1, 6, '', 1),
+    ('ProtectionFreqV:uiPickup81O', 2, '_81Group.overPickup', '262404', 'FrequencyPU', 'Overfrequency Pickup', 1, 6, '', 1),
     ('ProtectionFreqV:uiTime81O', 2, '_81Group.overDelay', '262405', 'Delay', 'Overfrequency Time Delay', 1, 6, '', 1),
     ('ProtectionFreqV:uiAlarmConfig81O', 2, '_81Group.overAlarmConfig', '262406', 'List', 'Overfrequency Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
     ('ProtectionFreqV:uiHysteresis81O', 2, '_81Group.overHysteresis', '262407', 'Percent', 'Overfrequency Hysteresis', 1, 6, '', 1),
@@ -196,13 +196,13 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('runStatsGroup.commissionDay', 2, 'runStatsGroup.commissionDay', '786485', 'Count', 'Commission Day', 1, 6, '', 0),
     ('runStatsGroup.commissionYear', 2, 'runStatsGroup.commissionYear', '786486', 'Count', 'Commission Year', 1, 6, '', 0),
     -- Run statistics (MeterRunStatisticsEditorController uploads them; live values)
-    ('runStatsGroup.numberOfStarts', 5, 'runStatsGroup.numberOfStarts', '786494', 'Count', 'Number of Starts', 1, 6, '', 0),
-    ('runStatsGroup.hrsTilMaintenance', 5, 'runStatsGroup.hrsTilMaintenance', '786475', 'Count', 'Hours Until Maintenance', 1, 6, '', 0),
-    ('runStatsGroup.totalKwh', 5, 'runStatsGroup.totalKwh', '786482', 'Count', 'Total kWh', 1, 6, '', 0),
-    ('runStatsGroup.kwMinSum', 5, 'runStatsGroup.kwMinSum', '786483', 'Count', 'kW Minute Sum', 1, 6, '', 0),
-    ('runStatsGroup.totalMins', 5, 'runStatsGroup.totalMins', '786526', 'Count', 'Total Run Minutes', 1, 6, '', 0),
-    ('runStatsGroup.loadedMins', 5, 'runStatsGroup.loadedMins', '786527', 'Count', 'Loaded Run Minutes', 1, 6, '', 0),
-    ('runStatsGroup.unloadedMins', 5, 'runStatsGroup.unloadedMins', '786528', 'Count', 'Unloaded Run Minutes', 1, 6, '', 0),
+    ('runStatsGroup.numberOfStarts', 5, 'runStatsGroup.numberOfStarts', '786494', 'RunCount', 'Number of Starts', 1, 6, '', 0),
+    ('runStatsGroup.hrsTilMaintenance', 5, 'runStatsGroup.hrsTilMaintenance', '786475', 'RunCount', 'Hours Until Maintenance', 1, 6, '', 0),
+    ('runStatsGroup.totalKwh', 5, 'runStatsGroup.totalKwh', '786482', 'RunCount', 'Total kWh', 1, 6, '', 0),
+    ('runStatsGroup.kwMinSum', 5, 'runStatsGroup.kwMinSum', '786483', 'RunCount', 'kW Minute Sum', 1, 6, '', 0),
+    ('runStatsGroup.totalMins', 5, 'runStatsGroup.totalMins', '786526', 'RunMinutes', 'Total Run Minutes', 1, 6, '', 0),
+    ('runStatsGroup.loadedMins', 5, 'runStatsGroup.loadedMins', '786527', 'RunMinutes', 'Loaded Run Minutes', 1, 6, '', 0),
+    ('runStatsGroup.unloadedMins', 5, 'runStatsGroup.unloadedMins', '786528', 'RunMinutes', 'Unloaded Run Minutes', 1, 6, '', 0),
     -- Security (AppSecurity keys from AppCommonKeys)
     ('EngineerPassword', 4, 'EngineerPassword', '39321602', 'Password', 'Engineer Password', 7, 7, '', 0),
     ('OEMPassword', 4, 'OEMPassword', '39321603', 'Password', 'OEM Password', 6, 6, '', 0),
@@ -378,6 +378,14 @@ INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusiv
     ('MeterKwh', 'R7', '0', 1, '4294967295', 1, 0, 'R7', 'R7', 'KilowattHours');
 INSERT INTO ElementAttributes ("Group", Name, DataType, DisplayRangeAttribute, Unit) VALUES
     ('MeterKwh', 'MeterKwh', 'Single', 'MeterKwh', 'KilowattHours');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('RunCount', 'R7', '0', 1, '999999', 1, 0, 'R7', 'R7', ''),
+    ('RunMinutes', 'R7', '0', 1, '5999940', 1, 0, 'R7', 'R7', '');
+-- Run statistics: counts, and run times in minutes (the editor's hour boxes take Maximum \ 60).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, DisplayRangeAttribute) VALUES
+    ('RunCount', 'RunCount', 'UINT32', '0', '999999', '1', 'RunCount'),
+    ('RunMinutes', 'RunMinutes', 'UINT32', '0', '5999940', '1', 'RunMinutes');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('MeterRunStatist:uiSessionKwHrs', 5, 'runStatsGroup.sessionKwh', '786530', 'MeterKwh', 'Session kWh', 1, 0, '', 0);
@@ -391,7 +399,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('1.1', 'Device Info', 'DeviceInfoView', 'DeviceInfoController'),
     ('1.2', 'Style Number', 'StyleNumber', 'StyleNumberController'),
     ('2', 'Generator Protection', '', ''),
-    ('2.1', 'Frequency (81O/U)', 'ProtectionFreqView', 'ProtectFreqViewController');
+    ('2.1', 'Frequency (81O/U)', 'ProtectionFreqView', 'ProtectFreqViewController'),
+    ('3', 'Programmable Logic', 'LogicView2', 'LogicController2');
 
 -- Metering explorer (the plug-in's own meter views; MainMDIViewController opens "8" at start)
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES

@@ -38,6 +38,17 @@ Public Class MeterRunStatisticsEditorController
 
         MyBase.Initialize(app, viewNameSuffix, viewText)
 
+        ' Each key selects the device setting whose display range bounds the control. The upload
+        ' below sends to the same keys.
+        SetupControl(_view.uiNumberOfStarts, "786494")
+        SetupControl(_view.uiHrsTilMntnce, "786475")
+        SetupControl(_view.uiTotalKwh, "786482")
+        ' The hour and minute boxes share one key because the device holds a single total in
+        ' minutes.
+        SetupTimeControls(_view.uiTotalTimeHr, _view.uiTotalTimeMin, "786526")
+        SetupTimeControls(_view.uiLoadedTimeHr, _view.uiLoadedTimeMin, "786527")
+        SetupTimeControls(_view.uiUnloadedTimeHr, _view.uiUnloadedTimeMin, "786528")
+        ' Filled after the setup above, which sets every box to 0.
         With _runStats
             _view.uiNumberOfStarts.Text = .NumberofStarts
             _view.uiHrsTilMntnce.Text = .HoursTilMaintainence
@@ -56,17 +67,6 @@ Public Class MeterRunStatisticsEditorController
             _view.uiUnloadedTimeHr.text = .UnloadedRunHr
             _view.uiUnloadedTimeMin.text = .UnloadedRunMin
         End With
-
-        ' Each key selects the device setting whose display range bounds the control. The upload
-        ' below sends to the same keys.
-        SetupControl(_view.uiNumberOfStarts, "786494")
-        SetupControl(_view.uiHrsTilMntnce, "786475")
-        SetupControl(_view.uiTotalKwh, "786482")
-        ' The hour and minute boxes share one key because the device holds a single total in
-        ' minutes.
-        SetupTimeControls(_view.uiTotalTimeHr, _view.uiTotalTimeMin, "786526")
-        SetupTimeControls(_view.uiLoadedTimeHr, _view.uiLoadedTimeMin, "786527")
-        SetupTimeControls(_view.uiUnloadedTimeHr, _view.uiUnloadedTimeMin, "786528")
 
     End Sub
 

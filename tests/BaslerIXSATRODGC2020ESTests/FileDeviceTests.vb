@@ -93,8 +93,8 @@ Public Class FileDeviceTests
                 ' The metering explorer opens the screen in the main window (BaseMainMDIViewController.OpenNewView).
                 Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
                 main.OpenNewView("7", TreeViewCollection.TreeViewLoadType.Metering)
-                Dim meter = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterRunStatisticsController)
-                Dim kwh As CustomControls.BaslerMeterValue = Find(Of CustomControls.BaslerMeterValue)(DirectCast(meter.View, Control), "uiSessionKwHrs")
+                Dim meter = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020ES.MeterRunStatisticsController)
+                Dim kwh As Basler.IXSATRO.CustomControls.BaslerMeterValue = Find(Of Basler.IXSATRO.CustomControls.BaslerMeterValue)(DirectCast(meter.View, Control), "uiSessionKwHrs")
                 Assert.True(WaitFor(Function() Val(kwh.Value) > 0), "shown: " & kwh.Value)
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
@@ -111,8 +111,8 @@ Public Class FileDeviceTests
             Try
                 Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
                 ' As the Run Statistics screen's Edit button opens it, with the values shown there.
-                Dim editor As New MeterRunStatisticsEditorController
-                editor.Initialize(domain, New MeterRunStatisticsEditorController.RunStatistics("3", "200", "1500", "12", "30", "10", "0", "2", "60"))
+                Dim editor As New Basler.IXSATRO.DGC_2020ES.MeterRunStatisticsEditorController
+                editor.Initialize(domain, New Basler.IXSATRO.DGC_2020ES.MeterRunStatisticsEditorController.RunStatistics("3", "200", "1500", "12", "30", "10", "0", "2", "60"))
                 Dim view As Control = DirectCast(editor.View, Control)
                 Assert.Equal("12", Find(Of Control)(view, "uiTotalTimeHr").Text)
                 Find(Of Control)(view, "uiTotalTimeMin").Text = "45"
@@ -125,6 +125,29 @@ Public Class FileDeviceTests
                 Assert.Equal(3UI, DeviceNumber(sim, 786494UI))
                 Assert.Equal(200UI, DeviceNumber(sim, 786475UI))
                 DirectCast(editor.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Logic_CompiledAndUploadedWithTheSettings()
+        Using sim As DeviceSimulator.Simulator = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                closer.Texts.Clear()
+                ' Settings and logic: the file's diagram is loaded and compiled before anything is sent.
+                domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettingsAndLogic)
+                Pump()
+                Assert.DoesNotContain(closer.Texts, Function(t) t.Contains("Failed") OrElse t.Contains("invalid"))
+                Dim picture As Byte() = sim.Device.GetValue(UInteger.Parse(domain.Dac.SettingNames("LogicSettingsPic").SettingKey))
+                Assert.StartsWith("<LogicGraph Device=""DGC-2020ES Logic"" Version=""VER=02""",
+                                  Text.Encoding.UTF8.GetString(ZipTools.DecompressByteArray(picture)).TrimStart(ChrW(&HFEFF)))
+                Assert.True(domain.Dac.SettingsFileData.LogicData(0).PLCCodeValid)
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()

@@ -10,7 +10,7 @@ Public Class JobTests
         Using closer As New DialogCloser()
             Try
                 Dim tree As TreeView = SettingsTree(domain)
-                Assert.Equal({"General Settings", "Generator Protection"},
+                Assert.Equal({"General Settings", "Generator Protection", "Programmable Logic"},
                              tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
                     ' The tree opens a screen on Enter or a click, as the user picks it.
@@ -51,6 +51,53 @@ Public Class JobTests
                     domain.SaveSetting(Domain.STYLE_ENGINE_SENSING_NAME, sensing)
                     Assert.Equal(sensing = "A", domain.IsFunctionDisabledbyStyle(FunctionListEnum.CheckEngineSensing))
                 Next
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Types a value into a numeric box and tabs out of it, as a user does (Validating, then Validated).</summary>
+    Private Shared Sub TypeInto(box As Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel, text As String)
+        Dim inner As TextBox = Find(Of TextBox)(box, "uiTextBox")
+        inner.Text = text
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim e As New ComponentModel.CancelEventArgs()
+        GetType(Control).GetMethod("OnValidating", f).Invoke(inner, {e})
+        If Not e.Cancel Then GetType(Control).GetMethod("OnValidated", f).Invoke(inner, {EventArgs.Empty})
+        Pump()
+    End Sub
+
+    <Fact>
+    Public Sub Frequency81_PickupEditedOnItsScreen_WithinItsRange()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                Dim view As Control = DirectCast(OpenScreen(domain, "Frequency (81O/U)").View, Control)
+                Dim pickup = Find(Of Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel)(view, "uiPickup81U")
+                ' 50/60 Hz units only (ElementAttributesHelper): 45 Hz to 66 Hz.
+                Assert.Equal({"45", "66"}, {pickup.DeviceNumMin, pickup.DeviceNumMax})
+                Assert.Equal("58", domain.GetSettingValue("_81Group.underPickup"))
+                TypeInto(pickup, "57.5")
+                Assert.Equal("57.5", domain.GetSettingValue("_81Group.underPickup"))
+                ' Out of range: refused, the setting keeps its value.
+                TypeInto(pickup, "70")
+                Assert.Equal("57.5", domain.GetSettingValue("_81Group.underPickup"))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Logic_OpensInTheLogicDesigner_WithTheFilesDiagram()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            Try
+                Dim controller = OpenScreen(domain, "Programmable Logic")
+                Assert.IsType(Of LogicController2)(controller)
+                Assert.Same(controller, domain.LogicController)
+                Assert.Empty(closer.Texts)
             Finally
                 domain.MainView.Close()
             End Try
