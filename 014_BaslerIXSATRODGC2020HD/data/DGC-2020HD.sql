@@ -413,3 +413,300 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterGenerator', 'Generator Voltage.VCAMagnitude', 'MeterValue', 4, 'Vca', -1, 'M');
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1', 'Generator', 'MeterGenerator', 'MeterGeneratorController');
+
+-- ===================================================================================================
+-- Breakers and synchronizer (generated views). GenBreakerView (GenBreakerHardwareController): open only with a
+-- generator breaker in the system breaker configuration; pulse times only for a pulse contact; the diagram of the
+-- configuration (My/Images). SyncView (SyncSettingsController): slip and closing angle only for the anticipatory
+-- type, the Fgen > Fbus choice only for phase lock loop.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('PulseTime', 'PulseTime', 'Single', '0.01', '0.8', '0.01', 's'),
+    ('Slip', 'Slip', 'Single', '-2', '2', '0.01', 'Hz'),
+    ('Angle', 'Angle', 'Single', '3', '20', '0.1', 'Number'),
+    ('Gain', 'Gain', 'Single', '0', '1000', '0.001', 'Number');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('ContactTypeList', 0, '', '0', 'Pulse'), ('ContactTypeList', 1, '', '1', 'Continuous'),
+    ('SyncTypeList', 0, '', '0', 'Phase Lock Loop'), ('SyncTypeList', 1, '', '1', 'Anticipatory');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('GenBreakerView_:GenBkrContactType', 2, 'GenBreaker.ContactType', '600880000', 'List', 'Generator Breaker Contact Type', 1, 6, 'ContactTypeList', 1),
+    ('GenBreakerView_:GenBkrOpenPulseTime', 2, 'GenBreaker.OpenPulseTime', '600880001', 'PulseTime', 'Generator Breaker Open Pulse Time', 1, 6, '', 1),
+    ('GenBreakerView_:GenBkrClosePulseTime', 2, 'GenBreaker.ClosePulseTime', '600880002', 'PulseTime', 'Generator Breaker Close Pulse Time', 1, 6, '', 1),
+    ('SyncView_______:ActiveSyncSyncType', 2, 'Sync.ActiveSyncType', '600890000', 'List', 'Sync Type', 1, 6, 'SyncTypeList', 1),
+    ('SyncView_______:ActiveSyncMinSlip', 2, 'Sync.ActiveMinSlip', '600890001', 'Slip', 'Minimum Slip Frequency', 1, 6, '', 1),
+    ('SyncView_______:ActiveSyncMaxSlip', 2, 'Sync.ActiveMaxSlip', '600890002', 'Slip', 'Maximum Slip Frequency', 1, 6, '', 1),
+    ('SyncView_______:ActiveSyncClosingAngle', 2, 'Sync.ActiveClosingAngle', '600890003', 'Angle', 'Breaker Closing Angle', 1, 6, '', 1),
+    ('SyncView_______:ActiveSyncFgenGrtrFbus', 2, 'Sync.ActiveFgenGrtrFbus', '600890004', 'List', 'Fgen > Fbus', 1, 6, 'OnOffList', 1),
+    ('SyncView_______:ActiveSyncGroupSpeedGain', 2, 'Sync.SpeedGain', '600890005', 'Gain', 'Speed Gain', 1, 6, '', 1),
+    ('SyncView_______:ActiveSyncGroupVoltageGain', 2, 'Sync.VoltageGain', '600890006', 'Gain', 'Voltage Gain', 1, 6, '', 1),
+    ('SyncView_______:SyncCheckSyncType', 2, 'SyncCheck.SyncType', '600890010', 'List', 'Sync Check Type', 1, 6, 'SyncTypeList', 1),
+    ('SyncView_______:SyncCheckClosingAngle', 2, 'SyncCheck.ClosingAngle', '600890011', 'Angle', 'Sync Check Closing Angle', 1, 6, '', 1),
+    ('SyncView_______:SyncCheckFgenGrtrFbus', 2, 'SyncCheck.FgenGrtrFbus', '600890012', 'List', 'Sync Check Fgen > Fbus', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('GenBreaker.ContactType', '0'), ('GenBreaker.OpenPulseTime', '0.1'), ('GenBreaker.ClosePulseTime', '0.1'),
+    ('Sync.ActiveSyncType', '1'), ('Sync.ActiveMinSlip', '-0.1'), ('Sync.ActiveMaxSlip', '0.3'), ('Sync.ActiveClosingAngle', '10'),
+    ('Sync.ActiveFgenGrtrFbus', '1'), ('Sync.SpeedGain', '2'), ('Sync.VoltageGain', '4'),
+    ('SyncCheck.SyncType', '0'), ('SyncCheck.ClosingAngle', '10'), ('SyncCheck.FgenGrtrFbus', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('GenBreakerView', '', 2, 1, 1), ('SyncView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('GenBreakerView', 'GenBkr', 'GroupBox', 0, 'Generator Breaker', -1, 'M'),
+    ('GenBreakerView', 'GenBkr.GenBkrContactType', 'ComboBox', 1, 'Contact Type', -1, 'M'),
+    ('GenBreakerView', 'GenBkr.GenBkrOpenPulseTime', 'NumericTextBox', 2, 'Open Pulse Time', -1, 'M'),
+    ('GenBreakerView', 'GenBkr.GenBkrClosePulseTime', 'NumericTextBox', 3, 'Close Pulse Time', -1, 'M'),
+    ('GenBreakerView', 'Bkr', 'GroupBox', 10, 'Breaker Configuration', -1, 'M'),
+    ('GenBreakerView', 'Bkr.BkrConfig', 'Label', 11, '', -1, 'M'),
+    ('GenBreakerView', 'Bkr.BkrPicture', 'PictureBox', 12, '', -1, 'M'),
+    ('SyncView', 'ActiveSync', 'GroupBox', 0, 'Synchronizer', -1, 'M'),
+    ('SyncView', 'ActiveSync.ActiveSyncSyncType', 'ComboBox', 1, 'Sync Type', -1, 'M'),
+    ('SyncView', 'ActiveSync.ActiveSyncMinSlip', 'NumericTextBox', 2, 'Minimum Slip', -1, 'M'),
+    ('SyncView', 'ActiveSync.ActiveSyncMaxSlip', 'NumericTextBox', 3, 'Maximum Slip', -1, 'M'),
+    ('SyncView', 'ActiveSync.ActiveSyncClosingAngle', 'NumericTextBox', 4, 'Closing Angle', -1, 'M'),
+    ('SyncView', 'ActiveSync.ActiveSyncFgenGrtrFbus', 'ComboBox', 5, 'Fgen > Fbus', -1, 'M'),
+    ('SyncView', 'ActiveSync.ActiveSyncGroupSpeedGain', 'NumericTextBox', 6, 'Speed Gain', -1, 'M'),
+    ('SyncView', 'ActiveSync.ActiveSyncGroupVoltageGain', 'NumericTextBox', 7, 'Voltage Gain', -1, 'M'),
+    ('SyncView', 'SyncCheck', 'GroupBox', 10, 'Sync Check', -1, 'M'),
+    ('SyncView', 'SyncCheck.SyncCheckSyncType', 'ComboBox', 11, 'Sync Type', -1, 'M'),
+    ('SyncView', 'SyncCheck.SyncCheckClosingAngle', 'NumericTextBox', 12, 'Closing Angle', -1, 'M'),
+    ('SyncView', 'SyncCheck.SyncCheckFgenGrtrFbus', 'ComboBox', 13, 'Fgen > Fbus', -1, 'M');
+
+-- ===================================================================================================
+-- 87 phase differential (generated _87View, _87Controller): the restrained settings only with the mode on and a
+-- minimum pickup; the unrestrained pickup only with its mode on; the pickup characteristic (PhaseDiffLineCalulator)
+-- drawn beside the alarm group. ShowUnrestrainedGraph is the chart's own file setting.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('DiffPickup', 'DiffPickup', 'Single', '0', '1', '0.01', 'Number'),
+    ('DiffSecondPickup', 'DiffSecondPickup', 'Single', '1', '4', '0.01', 'Number'),
+    ('DiffUnrestrained', 'DiffUnrestrained', 'Single', '1', '20', '0.1', 'Number'),
+    ('DiffSlope', 'DiffSlope', 'Single', '15', '100', '1', '%');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('DiffModeList', 0, '', '0', 'Disabled'), ('DiffModeList', 1, '', '1', 'Phase Differential'),
+    ('SlopeModeList', 0, '', '0', 'Maximum Restraint'), ('SlopeModeList', 1, '', '1', 'Average Restraint');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_87View________:_87GroupMode', 2, '_87.Mode', '430000000', 'List', '87 Mode', 1, 6, 'DiffModeList', 1),
+    ('_87View________:_87GroupMinRestrainedPickup', 2, '_87.MinRestrainedPickup', '430000001', 'DiffPickup', 'Minimum Restrained Pickup', 1, 6, '', 1),
+    ('_87View________:_87GroupSlope1', 2, '_87.Slope1', '430000002', 'DiffSlope', 'Slope 1', 1, 6, '', 1),
+    ('_87View________:_87Group_2ndRestrainedPickup', 2, '_87.SecondRestrainedPickup', '430000003', 'DiffSecondPickup', 'Second Slope Restraint', 1, 6, '', 1),
+    ('_87View________:_87GroupSlope2', 2, '_87.Slope2', '430000004', 'DiffSlope', 'Slope 2', 1, 6, '', 1),
+    ('_87View________:_87GroupSlopeMode', 2, '_87.SlopeMode', '430000005', 'List', 'Slope Mode', 1, 6, 'SlopeModeList', 1),
+    ('_87View________:_87GroupTimeDelay', 2, '_87.TimeDelay', '430000006', 'Delay', 'Time Delay', 1, 6, '', 1),
+    ('_87View________:_87GroupAlmConfig', 2, '_87.AlmConfig', '430000007', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_87View________:_87GroupScaleFactor', 2, '_87.ScaleFactor', '430000008', 'ScaleFactor', 'Scale Factor', 1, 6, '', 1),
+    ('_87View________:AlarmGroupAlarmSlope', 2, '_87.AlarmSlope', '430000009', 'DiffSlope', 'Alarm Slope', 1, 6, '', 1),
+    ('_87View________:UTripGroupMode', 2, '_87.UTripMode', '430000010', 'List', 'Unrestrained Mode', 1, 6, 'ModeList', 1),
+    ('_87View________:UTripGroupPickupValue', 2, '_87.UTripPickup', '430000011', 'DiffUnrestrained', 'Unrestrained Pickup', 1, 6, '', 1),
+    ('ShowUnrestrainedGraph', 1, 'ShowUnrestrainedGraph', '', 'OnOff', 'Show Unrestrained Graph', 1, 1, 'OnOffList', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_87.Mode', '1'), ('_87.MinRestrainedPickup', '0.3'), ('_87.Slope1', '30'), ('_87.SecondRestrainedPickup', '2'),
+    ('_87.Slope2', '60'), ('_87.SlopeMode', '0'), ('_87.TimeDelay', '0'), ('_87.AlmConfig', '0'), ('_87.ScaleFactor', '1'),
+    ('_87.AlarmSlope', '20'), ('_87.UTripMode', '0'), ('_87.UTripPickup', '8'), ('ShowUnrestrainedGraph', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_87View', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_87View', '_87Group', 'GroupBox', 0, '87 Phase Differential', -1, 'M'),
+    ('_87View', '_87Group._87GroupMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_87View', '_87Group._87GroupMinRestrainedPickup', 'NumericTextBox', 2, 'Minimum Restrained Pickup', -1, 'M'),
+    ('_87View', '_87Group._87GroupSlope1', 'NumericTextBox', 3, 'Slope 1', -1, 'M'),
+    ('_87View', '_87Group._87Group_2ndRestrainedPickup', 'NumericTextBox', 4, 'Second Slope Restraint', -1, 'M'),
+    ('_87View', '_87Group._87GroupSlope2', 'NumericTextBox', 5, 'Slope 2', -1, 'M'),
+    ('_87View', '_87Group._87GroupSlopeMode', 'ComboBox', 6, 'Slope Mode', -1, 'M'),
+    ('_87View', '_87Group._87GroupTimeDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M'),
+    ('_87View', '_87Group._87GroupAlmConfig', 'ComboBox', 8, 'Alarm Configuration', -1, 'M'),
+    ('_87View', '_87Group._87GroupScaleFactor', 'NumericTextBox', 9, 'Scale Factor', -1, 'M'),
+    ('_87View', 'UTripGroup', 'GroupBox', 10, 'Unrestrained Trip', -1, 'M'),
+    ('_87View', 'UTripGroup.UTripGroupMode', 'ComboBox', 11, 'Mode', -1, 'M'),
+    ('_87View', 'UTripGroup.UTripGroupPickupValue', 'NumericTextBox', 12, 'Pickup', -1, 'M'),
+    ('_87View', 'AlarmGroup', 'GroupBox', 20, 'Alarm', -1, 'M'),
+    ('_87View', 'AlarmGroup.AlarmGroupAlarmSlope', 'NumericTextBox', 21, 'Alarm Slope', -1, 'M'),
+    ('_87View', 'HarmonicGroup', 'GroupBox', 30, 'Harmonic Restraint', -1, 'M'),
+    ('_87View', 'TransientGroup', 'GroupBox', 40, 'Transient Monitor', -1, 'M');
+
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('2.3', 'Phase Differential (87)', '_87View', '_87Controller'),
+    ('3', 'Breakers and Synchronizer', '', ''),
+    ('3.1', 'Generator Breaker', 'GenBreakerView', 'GenBreakerHardwareController'),
+    ('3.2', 'Synchronizer', 'SyncView', 'SyncSettingsController');
+
+-- ===================================================================================================
+-- 51 time overcurrent (designer _51View, _51Controller): three-phase and single-phase elements, each with its
+-- mode, source, pickup, time dial, curve (CurveIndices order: S1 ... T4), reset type, voltage restraint, alarm
+-- configuration, scale factor and the programmable curve's constants; the curve of the element the display
+-- buttons pick is drawn (017 TimeCurve; T1-T4 from the TableCurve settings).
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('Pickup51', 'Pickup51', 'Single', '0', '16', '0.01', 'A'),
+    ('TimeDial51', 'TimeDial51', 'Single', '0', '30', '0.1', 'Number'),
+    ('Constant51', 'Constant51', 'Single', '0', '600', '0.0001', 'Number'),
+    ('RestraintSetpoint', 'RestraintSetpoint', 'Single', '0', '576', '1', 'V');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('CurveList51', 0, 'S1', '0', 'S1 - Short Inverse'),
+    ('CurveList51', 1, 'S2', '1', 'S2 - Short Inverse'),
+    ('CurveList51', 2, 'L1', '2', 'L1 - Long Inverse'),
+    ('CurveList51', 3, 'L2', '3', 'L2 - Long Inverse'),
+    ('CurveList51', 4, 'D', '4', 'D - Definite'),
+    ('CurveList51', 5, 'M', '5', 'M - Moderately Inverse'),
+    ('CurveList51', 6, 'I1', '6', 'I1 - Inverse'),
+    ('CurveList51', 7, 'I2', '7', 'I2 - Inverse'),
+    ('CurveList51', 8, 'V1', '8', 'V1 - Very Inverse'),
+    ('CurveList51', 9, 'V2', '9', 'V2 - Very Inverse'),
+    ('CurveList51', 10, 'E1', '10', 'E1 - Extremely Inverse'),
+    ('CurveList51', 11, 'E2', '11', 'E2 - Extremely Inverse'),
+    ('CurveList51', 12, 'A', '12', 'A - Standard Inverse'),
+    ('CurveList51', 13, 'B', '13', 'B - Very Inverse'),
+    ('CurveList51', 14, 'C', '14', 'C - Extremely Inverse'),
+    ('CurveList51', 15, 'G', '15', 'G - Long Time Inverse'),
+    ('CurveList51', 16, 'F', '16', 'F - Fixed Time'),
+    ('CurveList51', 17, '46', '17', '46 - Negative Sequence'),
+    ('CurveList51', 18, 'P', '18', 'P - Programmable'),
+    ('CurveList51', 19, 'T1', '19', 'T1 - Table Curve 1'),
+    ('CurveList51', 20, 'T2', '20', 'T2 - Table Curve 2'),
+    ('CurveList51', 21, 'T3', '21', 'T3 - Table Curve 3'),
+    ('CurveList51', 22, 'T4', '22', 'T4 - Table Curve 4'),
+    ('ModeList51', 0, '', '0', 'Disabled'),
+    ('ModeList51', 1, '', '1', 'IA'),
+    ('ModeList51', 2, '', '2', 'IB'),
+    ('ModeList51', 3, '', '3', 'IC'),
+    ('ModeList51', 4, '', '4', '3 Phase'),
+    ('ModeList51', 5, '', '5', '3I0'),
+    ('ModeList51', 6, '', '6', 'I2'),
+    ('ModeList51', 7, '', '7', 'IG'),
+    ('ModeList51', 8, '', '8', 'I1'),
+    ('ModeList51', 9, '', '9', 'Unbalanced'),
+    ('ResetTypeList', 0, '', '0', 'Integrating'), ('ResetTypeList', 1, '', '1', 'Instantaneous');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_51View________:uiMode3P', 2, '_51.Mode3P', '440000000', 'List', '51 3P Mode', 1, 6, 'ModeList51', 1),
+    ('_51View________:uiSource3P', 2, '_51.Source3P', '440000001', 'List', '51 3P Source', 1, 6, 'SourceList', 1),
+    ('_51View________:uiPickup3P', 2, '_51.Pickup3P', '440000002', 'Pickup51', '51 3P Pickup', 1, 6, '', 1),
+    ('_51View________:uiTimeDial3P', 2, '_51.TimeDial3P', '440000003', 'TimeDial51', '51 3P TimeDial', 1, 6, '', 1),
+    ('_51View________:uiCurveIndex3P', 2, '_51.CurveIndex3P', '440000004', 'List', '51 3P CurveIndex', 1, 6, 'CurveList51', 1),
+    ('_51View________:uiResetType3P', 2, '_51.ResetType3P', '440000005', 'List', '51 3P ResetType', 1, 6, 'ResetTypeList', 1),
+    ('_51View________:uiVoltRestraintMode3P', 2, '_51.VoltRestraintMode3P', '440000006', 'List', '51 3P VoltRestraintMode', 1, 6, 'ModeList', 1),
+    ('_51View________:uiVoltRestraintSource3P', 2, '_51.VoltRestraintSource3P', '440000007', 'List', '51 3P VoltRestraintSource', 1, 6, 'SourceList', 1),
+    ('_51View________:uiVoltRestraintSetpoint3P', 2, '_51.VoltRestraintSetpoint3P', '440000008', 'RestraintSetpoint', '51 3P VoltRestraintSetpoint', 1, 6, '', 1),
+    ('_51View________:uiAlmConfig3P', 2, '_51.AlmConfig3P', '440000009', 'List', '51 3P AlmConfig', 1, 6, 'AlarmConfigList', 1),
+    ('_51View________:uiScaleFactor3P', 2, '_51.ScaleFactor3P', '440000010', 'ScaleFactor', '51 3P ScaleFactor', 1, 6, '', 1),
+    ('_51View________:uiAConstant3P', 2, '_51.AConstant3P', '440000011', 'Constant51', '51 3P AConstant', 1, 6, '', 1),
+    ('_51View________:uiBConstant3P', 2, '_51.BConstant3P', '440000012', 'Constant51', '51 3P BConstant', 1, 6, '', 1),
+    ('_51View________:uiCConstant3P', 2, '_51.CConstant3P', '440000013', 'Constant51', '51 3P CConstant', 1, 6, '', 1),
+    ('_51View________:uiNConstant3P', 2, '_51.NConstant3P', '440000014', 'Constant51', '51 3P NConstant', 1, 6, '', 1),
+    ('_51View________:uiRConstant3P', 2, '_51.RConstant3P', '440000015', 'Constant51', '51 3P RConstant', 1, 6, '', 1),
+    ('_51View________:uiQConstant3P', 2, '_51.QConstant3P', '440000016', 'Constant51', '51 3P QConstant', 1, 6, '', 1),
+    ('_51View________:uiMode1P', 2, '_51.Mode1P', '440000100', 'List', '51 1P Mode', 1, 6, 'ModeList51', 1),
+    ('_51View________:uiSource1P', 2, '_51.Source1P', '440000101', 'List', '51 1P Source', 1, 6, 'SourceList', 1),
+    ('_51View________:uiPickup1P', 2, '_51.Pickup1P', '440000102', 'Pickup51', '51 1P Pickup', 1, 6, '', 1),
+    ('_51View________:uiTimeDial1P', 2, '_51.TimeDial1P', '440000103', 'TimeDial51', '51 1P TimeDial', 1, 6, '', 1),
+    ('_51View________:uiCurveIndex1P', 2, '_51.CurveIndex1P', '440000104', 'List', '51 1P CurveIndex', 1, 6, 'CurveList51', 1),
+    ('_51View________:uiResetType1P', 2, '_51.ResetType1P', '440000105', 'List', '51 1P ResetType', 1, 6, 'ResetTypeList', 1),
+    ('_51View________:uiVoltRestraintMode1P', 2, '_51.VoltRestraintMode1P', '440000106', 'List', '51 1P VoltRestraintMode', 1, 6, 'ModeList', 1),
+    ('_51View________:uiVoltRestraintSource1P', 2, '_51.VoltRestraintSource1P', '440000107', 'List', '51 1P VoltRestraintSource', 1, 6, 'SourceList', 1),
+    ('_51View________:uiVoltRestraintSetpoint1P', 2, '_51.VoltRestraintSetpoint1P', '440000108', 'RestraintSetpoint', '51 1P VoltRestraintSetpoint', 1, 6, '', 1),
+    ('_51View________:uiAlmConfig1P', 2, '_51.AlmConfig1P', '440000109', 'List', '51 1P AlmConfig', 1, 6, 'AlarmConfigList', 1),
+    ('_51View________:uiScaleFactor1P', 2, '_51.ScaleFactor1P', '440000110', 'ScaleFactor', '51 1P ScaleFactor', 1, 6, '', 1),
+    ('_51View________:uiAConstant1P', 2, '_51.AConstant1P', '440000111', 'Constant51', '51 1P AConstant', 1, 6, '', 1),
+    ('_51View________:uiBConstant1P', 2, '_51.BConstant1P', '440000112', 'Constant51', '51 1P BConstant', 1, 6, '', 1),
+    ('_51View________:uiCConstant1P', 2, '_51.CConstant1P', '440000113', 'Constant51', '51 1P CConstant', 1, 6, '', 1),
+    ('_51View________:uiNConstant1P', 2, '_51.NConstant1P', '440000114', 'Constant51', '51 1P NConstant', 1, 6, '', 1),
+    ('_51View________:uiRConstant1P', 2, '_51.RConstant1P', '440000115', 'Constant51', '51 1P RConstant', 1, 6, '', 1),
+    ('_51View________:uiQConstant1P', 2, '_51.QConstant1P', '440000116', 'Constant51', '51 1P QConstant', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_51.Mode3P', '4'), ('_51.Source3P', '0'), ('_51.Pickup3P', '5'), ('_51.TimeDial3P', '1'), ('_51.CurveIndex3P', '0'), ('_51.ResetType3P', '0'),
+    ('_51.VoltRestraintMode3P', '0'), ('_51.VoltRestraintSource3P', '0'), ('_51.VoltRestraintSetpoint3P', '120'), ('_51.AlmConfig3P', '0'), ('_51.ScaleFactor3P', '1'), ('_51.AConstant3P', '0.2663'),
+    ('_51.BConstant3P', '0.03393'), ('_51.CConstant3P', '1'), ('_51.NConstant3P', '1.2969'), ('_51.RConstant3P', '0.5'), ('_51.QConstant3P', '0.028'), ('_51.Mode1P', '0'),
+    ('_51.Source1P', '0'), ('_51.Pickup1P', '5'), ('_51.TimeDial1P', '1'), ('_51.CurveIndex1P', '0'), ('_51.ResetType1P', '0'), ('_51.VoltRestraintMode1P', '0'),
+    ('_51.VoltRestraintSource1P', '0'), ('_51.VoltRestraintSetpoint1P', '120'), ('_51.AlmConfig1P', '0'), ('_51.ScaleFactor1P', '1'), ('_51.AConstant1P', '0.2663'), ('_51.BConstant1P', '0.03393'),
+    ('_51.CConstant1P', '1'), ('_51.NConstant1P', '1.2969'), ('_51.RConstant1P', '0.5'), ('_51.QConstant1P', '0.028');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('2.4', 'Time Overcurrent (51)', '_51View', '_51Controller');
+
+-- ===================================================================================================
+-- Programmable logic data for 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic
+-- designer). DeviceLogicRules switches the elements and variables below by style and settings; it names each one.
+-- No tree node yet: on this data the designer stays at "Initializing..." after DeviceLogicRules has run.
+-- ===================================================================================================
+-- The logic designer's tables (024 DeviceData readers; columns as they read them).
+CREATE TABLE IF NOT EXISTS LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
+    PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
+    GoObjectName TEXT NOT NULL DEFAULT 'NA', HasGoPort TEXT NOT NULL DEFAULT 'False', BinaryPointIndex INTEGER NOT NULL DEFAULT -1,
+    IsLogicVariable TEXT NOT NULL DEFAULT 'False', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS LogicHardwareOutputs (OutputName TEXT NOT NULL, OutputType TEXT NOT NULL DEFAULT '', OutputContacts TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS LogicComponents (ID INTEGER NOT NULL DEFAULT 0, Component TEXT NOT NULL, ClassName TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE IF NOT EXISTS LogicElementDefinitions (ID INTEGER NOT NULL PRIMARY KEY, ElementName TEXT NOT NULL, Version INTEGER NOT NULL DEFAULT 1, PointName TEXT NOT NULL DEFAULT '', PointDisplayName TEXT NOT NULL DEFAULT '', PointDisplayNameID INTEGER NOT NULL DEFAULT -1, PointPosition INTEGER NOT NULL DEFAULT 0, PointType INTEGER NOT NULL DEFAULT 0, EmbeddedPointName TEXT NOT NULL DEFAULT '', BinaryPointIndex INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, HasGoPort TEXT NOT NULL DEFAULT 'False', AutoLogic0 TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS LogicElements (ElementName TEXT NOT NULL, PalettePosition INTEGER NOT NULL DEFAULT 0, Version INTEGER NOT NULL DEFAULT 1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, ViewIDField TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE IF NOT EXISTS LogicElementsTreeList (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '', TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ElementName TEXT NOT NULL DEFAULT '', Version INTEGER NOT NULL DEFAULT 1);
+CREATE TABLE IF NOT EXISTS LogicSetupData (ID INTEGER NOT NULL DEFAULT 0, PropertyName TEXT NOT NULL, PropertyData TEXT NOT NULL DEFAULT '', logicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE IF NOT EXISTS LogicUserSettings (UserSettingName TEXT NOT NULL, LogicStringID INTEGER NOT NULL DEFAULT -1, IsComboBoxString TEXT NOT NULL DEFAULT 'False');
+CREATE TABLE IF NOT EXISTS LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName TEXT NOT NULL DEFAULT '', ViewNameID INTEGER NOT NULL DEFAULT -1, ViewDescription TEXT NOT NULL DEFAULT '', ViewDescriptionID INTEGER NOT NULL DEFAULT -1, ViewType TEXT NOT NULL DEFAULT '', UserChangeableName TEXT NOT NULL DEFAULT 'False', DisplayOrderID INTEGER NOT NULL DEFAULT 0);
+INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewNameID, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
+    (0, 'Main Logic', 768, 'Main Logic View', '0', 'True', 1),
+    (1, 'Physical Output Logic', 771, 'Physical Output Logic', '1', 'False', 2);
+INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
+    (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '8'),
+    (4, 'LogicTimersAvailable', '10'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
+    (7, 'MaxGatesAllowedPerPLLevel', '50'), (8, 'MaxPointsAllowedPerPLLevel', '100'), (9, 'MaxPLLevelAllowed', '8'),
+    (10, 'MultiPortGateMaxInputLimit', '4'), (11, 'OffPageIOEnabled', 'True'), (12, 'OverallNodeCountLimit', '200'),
+    (13, 'ToggleLatchesAvailable', '0');
+INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
+    (1, 'AND Gate', 'AndGate'), (2, 'OR Gate', 'OrGate'), (3, 'NOT Gate', 'NotGate'), (4, 'XOR Gate', 'XOrGate'),
+    (5, 'NAND Gate', 'NAndGate'), (6, 'NOR Gate', 'NOrGate'), (7, 'XNOR Gate', 'XNorGate'),
+    (8, 'Set Priority Latch', 'SetPriorityLatch'), (9, 'Reset Priority Latch', 'ResetPriorityLatch'),
+    (10, 'Rising Edge', 'RisingEdge'), (11, 'Falling Edge', 'FallingEdge'), (12, 'Pick Up Timer', 'PickUpTimer'),
+    (13, 'Drop Out Timer', 'DropOutTimer');
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
+    ('01', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
+    ('0101', 'IN1', 'Input 1', 'IN1', 'IN1', 'PhysicalInput', 1, 'True'),
+    ('0102', 'IN2', 'Input 2', 'IN2', 'IN2', 'PhysicalInput', 2, 'True'),
+    ('02', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
+    ('0201', 'OUT1', 'Output 1', 'OUT1', 'OUT1', 'PhysicalOutput', 101, 'True'),
+    ('0202', 'OUT2', 'Output 2', 'OUT2', 'OUT2', 'PhysicalOutput', 102, 'True'),
+    ('03', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False'),
+    ('0301', 'Predefined Pre-Start', 'Predefined Pre-Start', 'PREDEFINEDPRESTART', 'PREDEFINEDPRESTART', 'PhysicalInput', 201, 'True'),
+    ('0302', 'Predefined Start', 'Predefined Start', 'PREDEFINEDSTART', 'PREDEFINEDSTART', 'PhysicalInput', 202, 'True'),
+    ('0303', 'Predefined Run', 'Predefined Run', 'PREDEFINEDRUN', 'PREDEFINEDRUN', 'PhysicalInput', 203, 'True');
+INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES ('OUT1', '0', '1'), ('OUT2', '0', '1');
+WITH e(Name, Description) AS (VALUES
+    ('46-1_1p', '46-1 1 Phase'), ('46-1_3p', '46-1 3 Phase'), ('46-2_1p', '46-2 1 Phase'), ('46-2_3p', '46-2 3 Phase'),
+    ('46-3_1p', '46-3 1 Phase'), ('46-3_3p', '46-3 3 Phase'), ('46-4_1p', '46-4 1 Phase'), ('46-4_3p', '46-4 3 Phase'),
+    ('46-5_1p', '46-5 1 Phase'), ('46-5_3p', '46-5 3 Phase'), ('46-6_1p', '46-6 1 Phase'), ('46-6_3p', '46-6 3 Phase'),
+    ('47-1', '47-1 Phase Imbalance'), ('47-2', '47-2'), ('47-3', '47-3'), ('47-4', '47-4'), ('47-5', '47-5'), ('47-6', '47-6'),
+    ('51-1', '51-1 Overcurrent'), ('51-2', '51-2'), ('51-3', '51-3'), ('51-4', '51-4'), ('51-5', '51-5'), ('51-6', '51-6'),
+    ('78-1', '78-1 Vector Shift'), ('78-2', '78-2'), ('87-1', '87 Phase Differential'), ('87N-1', '87N Neutral Differential'),
+    ('AVR', 'AVR'), ('GOVR', 'Governor'), ('DIFFRPTTRIGGER', 'Differential Report Trigger'), ('MTUSPDDMDSW', 'MTU Speed Demand Switch'),
+    ('PRESTARTOUT', 'Pre-Start Output'), ('STARTOUTPUT', 'Start Output'), ('RUNOUTPUT', 'Run Output'),
+    ('RDPPROGALM1', 'Remote Display Alarm 1'), ('RDPPROGALM2', 'Remote Display Alarm 2'),
+    ('RDPPROGPREALM1', 'Remote Display Pre-Alarm 1'), ('RDPPROGPREALM2', 'Remote Display Pre-Alarm 2'),
+    ('RESETBUS2', 'Reset Bus 2'), ('SYNCMODE', 'Sync Mode')),
+     n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 128)
+INSERT INTO LogicElements (ElementName, PalettePosition, Version, Description, ViewIDField)
+    SELECT Name, row_number() OVER (), 1, Description, '0'
+    FROM (SELECT Name, Description FROM e UNION ALL SELECT 'BCASTLOGIC' || i, 'Broadcast Logic ' || i FROM n);
+-- The settings DeviceLogicRules reads to switch elements and variables (modules off, no battery chargers,
+-- HDDA logic hidden, the logic-controlled contacts and remote display alarms off).
+WITH s(Name, SettingKey) AS (VALUES
+    ('SystemSettings.BreakerDependentAppOption', '600990036'), ('SystemSettings.ShowHddaLogic', '1913200'),
+    ('BatteryCharger1.CanbusType', '600942000'), ('BatteryCharger2.CanbusType', '600942100'),
+    ('CEM1.Enabled', '600740000'), ('CEM2.Enabled', '601740000'), ('CEM3.Enabled', '602740000'), ('CEM4.Enabled', '603740000'),
+    ('CEM1.OutputStyle', '600740002'), ('CEM2.OutputStyle', '601740002'), ('CEM3.OutputStyle', '602740002'), ('CEM4.OutputStyle', '603740002'),
+    ('AEM1.Enabled', '600680000'), ('AEM2.Enabled', '601680000'), ('AEM3.Enabled', '602680000'), ('AEM4.Enabled', '603680000'),
+    ('HighCurrentContacts.EngineStartDelayLogicControl', '600991000'), ('HighCurrentContacts.MasterStartOutputLogicControl', '600991001'),
+    ('HighCurrentContacts.FuelSolenoidLogicControl', '600991002'),
+    ('RemoteDisplayPanel.EnableProgPreAlm1', '600992000'), ('RemoteDisplayPanel.EnableProgPreAlm2', '600992001'),
+    ('RemoteDisplayPanel.EnableProgAlm1', '600992002'), ('RemoteDisplayPanel.EnableProgAlm2', '600992003'),
+    ('EcuConfig.J1939startStopConfig', '600993000'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT Name, 2, Name, SettingKey, 'List', Name, 1, 6, '', 0 FROM s;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('SystemSettings.BreakerDependentAppOption', '0'), ('SystemSettings.ShowHddaLogic', '0'),
+    ('BatteryCharger1.CanbusType', '0'), ('BatteryCharger2.CanbusType', '0'),
+    ('CEM1.Enabled', '0'), ('CEM2.Enabled', '0'), ('CEM3.Enabled', '0'), ('CEM4.Enabled', '0'),
+    ('CEM1.OutputStyle', '0'), ('CEM2.OutputStyle', '0'), ('CEM3.OutputStyle', '0'), ('CEM4.OutputStyle', '0'),
+    ('AEM1.Enabled', '0'), ('AEM2.Enabled', '0'), ('AEM3.Enabled', '0'), ('AEM4.Enabled', '0'),
+    ('HighCurrentContacts.EngineStartDelayLogicControl', '0'), ('HighCurrentContacts.MasterStartOutputLogicControl', '0'),
+    ('HighCurrentContacts.FuelSolenoidLogicControl', '0'),
+    ('RemoteDisplayPanel.EnableProgPreAlm1', '0'), ('RemoteDisplayPanel.EnableProgPreAlm2', '0'),
+    ('RemoteDisplayPanel.EnableProgAlm1', '0'), ('RemoteDisplayPanel.EnableProgAlm2', '0'),
+    ('EcuConfig.J1939startStopConfig', '0');

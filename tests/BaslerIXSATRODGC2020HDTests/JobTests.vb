@@ -24,6 +24,8 @@ Public Class JobTests
         Dim item As TreeViewCollection.TreeViewItem = domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName)
         Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
         controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
+        ' As the main window (BaseMainMDIViewController.OpenNewView), it is marked initialized once made.
+        controller.Initialized = True
         DirectCast(controller.View, Form).Show()
         ' The main window marks the screen it shows as the active one; only then are edits saved.
         controller.ViewActive = True
@@ -42,7 +44,7 @@ Public Class JobTests
             Dim domain As Domain = OpenNew(startup)
             Try
                 Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
-                Assert.Equal({"General Settings", "Generator Protection"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                Assert.Equal({"General Settings", "Generator Protection", "Breakers and Synchronizer"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 Assert.Equal({"Device Info", "Style Number"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 Assert.Empty(closer.Texts)
             Finally
@@ -218,6 +220,114 @@ Public Class JobTests
             DirectCast(meter.View, Form).Close()
             Assert.Equal(1, closer.Texts.Count) ' the read-all prompt only
             domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PhaseDifferential87_DrawsItsCharacteristic_AndTheModesEnableTheirSettings()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Phase Differential (87)")
+            Dim chart = Find(Of PhaseDiffOpChartUC)(controller, "PhaseDiffGph")
+            ' Mode on, minimum pickup 0.3: the restrained trip line and the alarm line are drawn.
+            Assert.Equal(2, chart.uiGph.GraphPane.CurveList.Count)
+            Assert.True(Find(Of Control)(controller, "_87GroupSlope1").Enabled)
+            Assert.False(Find(Of Control)(controller, "UTripGroupPickupValue").Enabled)
+            Find(Of BaslerComboBoxAndLabel)(controller, "UTripGroupMode").SelectedIndex = 1
+            Pump()
+            Assert.True(Find(Of Control)(controller, "UTripGroupPickupValue").Enabled)
+            ' Mode off: its settings and the chart are cleared.
+            Find(Of BaslerComboBoxAndLabel)(controller, "_87GroupMode").SelectedIndex = 0
+            Pump()
+            Assert.Equal("0", domain.GetSettingValue("_87.Mode"))
+            Assert.False(Find(Of Control)(controller, "_87GroupSlope1").Enabled)
+            Assert.False(Find(Of Control)(controller, "_87GroupMinRestrainedPickup").Enabled)
+            Assert.Empty(chart.uiGph.GraphPane.CurveList)
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GeneratorBreaker_OpensWithItsDiagram_OnlyWhenTheConfigurationHasAGeneratorBreaker()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            domain.SaveSetting("SystemSettings.SystemBreakerConfig", "1")
+            Dim controller = OpenScreen(domain, "Generator Breaker")
+            Assert.NotNull(Find(Of PictureBox)(controller, "BkrPicture").Image)
+            ' A pulse contact has pulse times; a continuous one has none.
+            Assert.True(Find(Of Control)(controller, "GenBkrOpenPulseTime").Enabled)
+            Find(Of BaslerComboBoxAndLabel)(controller, "GenBkrContactType").SelectedIndex = 1
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("GenBreaker.ContactType"))
+            Assert.False(Find(Of Control)(controller, "GenBkrOpenPulseTime").Enabled)
+            Assert.False(Find(Of Control)(controller, "GenBkrClosePulseTime").Enabled)
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+
+            ' No breaker control: the screen is disabled by the device settings.
+            domain.SaveSetting("SystemSettings.SystemBreakerConfig", "0")
+            controller = OpenScreen(domain, "Generator Breaker")
+            Assert.False(Find(Of Control)(controller, "GenBkrContactType").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Synchronizer_TypeChoosesItsSettings()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Synchronizer")
+            ' Anticipatory: slip and closing angle; phase lock loop: Fgen > Fbus.
+            Assert.True(Find(Of Control)(controller, "ActiveSyncMaxSlip").Enabled)
+            Assert.False(Find(Of Control)(controller, "ActiveSyncFgenGrtrFbus").Enabled)
+            Assert.False(Find(Of Control)(controller, "SyncCheckClosingAngle").Enabled)
+            Assert.True(Find(Of Control)(controller, "SyncCheckFgenGrtrFbus").Enabled)
+            Find(Of BaslerComboBoxAndLabel)(controller, "ActiveSyncSyncType").SelectedIndex = 0
+            Pump()
+            Assert.Equal("0", domain.GetSettingValue("Sync.ActiveSyncType"))
+            Assert.False(Find(Of Control)(controller, "ActiveSyncMaxSlip").Enabled)
+            Assert.True(Find(Of Control)(controller, "ActiveSyncFgenGrtrFbus").Enabled)
+            ' The gains are for paralleled generators: not with a tie breaker.
+            Assert.True(Find(Of Control)(controller, "ActiveSyncGroupSpeedGain").Enabled)
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TimeOvercurrent51_DrawsTheChosenCurve_AndTheCurveChoosesItsSettings()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Time Overcurrent (51)")
+            Dim graph = Find(Of BaslerZedGraphControl)(controller, "uiZedGraphControl")
+            ' Three-phase element on, curve S1 at time dial 1: an inverse curve, trip time falling with the multiple of pickup.
+            Dim points = graph.GraphPane.CurveList(0).Points
+            Assert.True(points.Count > 2, "points: " & points.Count)
+            Assert.True(points(0).Y > points(points.Count - 1).Y)
+            Assert.True(Find(Of Control)(controller, "uiTimeDial3P").Enabled)
+            Assert.False(Find(Of Control)(controller, "uiAConstant3P").Enabled)
+            ' The single-phase element is off: its settings too.
+            Assert.False(Find(Of Control)(controller, "uiPickup1P").Enabled)
+            ' The programmable curve takes its constants; a table curve has no time dial.
+            Dim curve = Find(Of BaslerComboBoxAndLabel)(controller, "uiCurveIndex3P")
+            curve.SelectedIndex = 18
+            Pump()
+            Assert.Equal("18", domain.GetSettingValue("_51.CurveIndex3P"))
+            Assert.True(Find(Of Control)(controller, "uiAConstant3P").Enabled)
+            curve.SelectedIndex = 19
+            Pump()
+            Assert.False(Find(Of Control)(controller, "uiTimeDial3P").Enabled)
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
         End Using
     End Sub
 
