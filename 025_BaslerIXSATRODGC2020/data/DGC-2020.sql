@@ -198,11 +198,11 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('ecuConfigGroup.J1939startStopConfig2', 2, 'ecuConfigGroup.J1939startStopConfig2', '917516', 'List', 'J1939 Start Stop', 1, 6, '', 1),
     -- Rated data (RatedDataController, PerUnitConversionHelper)
     ('RatedDataView__:VoltsRated', 2, 'ratedGroup.ratedVolts', '458753', 'Voltage', 'Rated Volts', 1, 6, '', 1),
-    ('RatedDataView__:VtPrimary', 2, 'ratedGroup.genVtPrimary', '458771', 'Voltage', 'Gen VT Primary', 1, 6, '', 1),
-    ('RatedDataView__:VtSecondary', 2, 'ratedGroup.genVtSecondary', '458772', 'Voltage', 'Gen VT Secondary', 1, 6, '', 1),
-    ('RatedDataView__:CtPrimary', 2, 'ratedGroup.genCtPrimary', '458773', 'Ratio', 'Gen CT Primary', 1, 6, '', 1),
-    ('RatedDataView__:BusVtPrimary', 2, 'ratedGroup.busVtPrimary', '458774', 'Voltage', 'Bus VT Primary', 1, 6, '', 1),
-    ('RatedDataView__:BusVtSecondary', 2, 'ratedGroup.busVtSecondary', '458775', 'Voltage', 'Bus VT Secondary', 1, 6, '', 1),
+    ('SensingTransfor:VtPrimary', 2, 'ratedGroup.genVtPrimary', '458771', 'Voltage', 'Gen VT Primary', 1, 6, '', 1),
+    ('SensingTransfor:VtSecondary', 2, 'ratedGroup.genVtSecondary', '458772', 'Voltage', 'Gen VT Secondary', 1, 6, '', 1),
+    ('SensingTransfor:CtPrimary', 2, 'ratedGroup.genCtPrimary', '458773', 'Ratio', 'Gen CT Primary', 1, 6, '', 1),
+    ('SensingTransfor:BusVtPrimary', 2, 'ratedGroup.busVtPrimary', '458774', 'Voltage', 'Bus VT Primary', 1, 6, '', 1),
+    ('SensingTransfor:BusVtSecondary', 2, 'ratedGroup.busVtSecondary', '458775', 'Voltage', 'Bus VT Secondary', 1, 6, '', 1),
     ('RatedDataView__:GenConnection', 2, 'ratedGroup.genConnection', '458782', 'List', 'Generator Connection', 1, 6, 'GenConnectionList', 1),
     ('RatedDataView__:FreqRated', 2, 'ratedGroup.ratedFrequency', '458783', 'List', 'Rated Frequency', 1, 6, 'RatedFrequencyList', 1),
     ('RatedDataView__:KwRated', 2, 'ratedGroup.ratedKw', '458784', 'Power', 'Rated kW', 1, 6, '', 1),
@@ -278,8 +278,10 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '27'
     ('inputFunctionGroup.lowLine', '0'), ('inputFunctionGroup.battle', '0'), ('inputFunctionGroup.groundedDelta', '0'),
     ('inputFunctionGroup.lowCoolantLevel', '0'), ('inputFunctionGroup.batteryChargerFail', '0'), ('inputFunctionGroup.fuelLeakDetect', '0');
 
--- An empty logic picture (not NULL): a saved file's logic row is read back with GetBytes.
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 27, X'');
+-- A new file's logic: an empty diagram as the logic designer stores it (zlib-compressed XML: <LogicGraph
+-- Device="DGC-2020 Logic" Version="VER=08" PLCVerification="NA" LastPartID="-1" LastOutputID="0" />).
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 27,
+    X'78DAB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555727177D6353230325000CB292984A5161567E6E7D92A85B906D91A58282904F83803C532D33293134BC0127E8E4A0A3E89C525018945259E2EB64ABA8610BE7F6949412958C4404941DF0E00623021AD');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -1006,11 +1008,201 @@ INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointNam
     ('0303', 'Low DPF Temp Add Load', 'Low DPF Temperature Add Load', 'LOWDPFTEMPADDLOAD', 'LOWDPFTEMPADDLOAD', 'PhysicalInput', 203, 'True');
 INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES
     ('OUT1', '0', '1'), ('OUT2', '0', '1'), ('OUT3', '0', '1'), ('OUT4', '0', '1');
--- The protection trip elements (version 1 from CC 26 on), which DeviceLogicRules always sets.
+-- The protection trip elements (version 1 from CC 26 on) and the pre-start, start and run outputs (logic CC 6 on),
+-- which DeviceLogicRules always sets.
 INSERT INTO LogicElements (ElementName, PalettePosition, Version, Description, ViewIDField) VALUES
+    ('PRESTARTOUT', 14, 1, 'Pre-Start Output', '0'), ('STARTOUTPUT', 15, 1, 'Start Output', '0'), ('RUNOUTPUT', 16, 1, 'Run Output', '0'),
     ('27-1TRIP', 1, 1, '27-1 Undervoltage', '0'), ('27-2TRIP', 2, 1, '27-2 Undervoltage', '0'),
     ('32RTRIP', 3, 1, '32 Reverse Power', '0'), ('40TRIP', 4, 1, '40 Loss of Excitation', '0'),
     ('47TRIP', 5, 1, '47 Phase Imbalance', '0'), ('51-1TRIP', 6, 1, '51-1 Overcurrent', '0'),
     ('51-2TRIP', 7, 1, '51-2 Overcurrent', '0'), ('51-3TRIP', 8, 1, '51-3 Overcurrent', '0'),
     ('59-1TRIP', 9, 1, '59-1 Overvoltage', '0'), ('59-2TRIP', 10, 1, '59-2 Overvoltage', '0'),
     ('78TRIP', 11, 1, '78 Vector Shift', '0'), ('81ROCOFTRIP', 12, 1, '81 ROCOF', '0'), ('81TRIP', 13, 1, '81 Frequency', '0');
+
+-- ===================================================================================================
+-- More tree screens (generated views the plug-in's controllers drive)
+-- ===================================================================================================
+-- SensingTransformersView (SensingTransformersController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SensingTransformersView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('SensingTransformersView', 'GenPT', 'GroupBox', 0, 'Generator PT', -1, 'M', ''),
+    ('SensingTransformersView', 'GenPT.VtPrimary', 'NumericTextBox', 1, 'Primary', -1, 'M', ''),
+    ('SensingTransformersView', 'GenPT.VtSecondary', 'NumericTextBox', 2, 'Secondary', -1, 'M', ''),
+    ('SensingTransformersView', 'BusPT', 'GroupBox', 3, 'Bus PT', -1, 'M', ''),
+    ('SensingTransformersView', 'BusPT.BusVtPrimary', 'NumericTextBox', 4, 'Primary', -1, 'M', ''),
+    ('SensingTransformersView', 'BusPT.BusVtSecondary', 'NumericTextBox', 5, 'Secondary', -1, 'M', ''),
+    ('SensingTransformersView', 'GenCT', 'GroupBox', 6, 'Generator CT', -1, 'M', ''),
+    ('SensingTransformersView', 'GenCT.CtPrimary', 'NumericTextBox', 7, 'Primary', -1, 'M', ''),
+    ('SensingTransformersView', 'RatedData', 'Button', 8, 'Rated Data', -1, 'M', '');
+
+-- AlarmSettingsView (AlarmSettingsController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AlarmSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('AlarmSettingsView', 'HighCoolTemp', 'GroupBox', 0, 'High Coolant Temperature', -1, 'M', ''),
+    ('AlarmSettingsView', 'HighCoolTemp.HighCoolTempEnable', 'ComboBox', 1, 'Enable', -1, 'M', ''),
+    ('AlarmSettingsView', 'HighCoolTemp.HighCoolTempThreshold', 'NumericTextBox', 2, 'Threshold', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowOilPress', 'GroupBox', 3, 'Low Oil Pressure', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowOilPress.LowOilPressEnable', 'ComboBox', 4, 'Enable', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowOilPress.LowOilPressThreshold', 'NumericTextBox', 5, 'Threshold', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowFuelLvl', 'GroupBox', 6, 'Low Fuel Level', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowFuelLvl.LowFuelLvlEnable', 'ComboBox', 7, 'Enable', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowFuelLvl.LowFuelLvlThreshold', 'NumericTextBox', 8, 'Threshold', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowCoolLvl', 'GroupBox', 9, 'Low Coolant Level', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowCoolLvl.LowCoolLvlEnable', 'ComboBox', 10, 'Enable', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowCoolLvl.LowCoolLvlThreshold', 'NumericTextBox', 11, 'Threshold', -1, 'M', ''),
+    ('AlarmSettingsView', 'CANBusLowCoolLvl', 'GroupBox', 12, 'CAN Bus Low Coolant Level', -1, 'M', ''),
+    ('AlarmSettingsView', 'CANBusLowCoolLvl.CANBusLowCoolLvlEnable', 'ComboBox', 13, 'Enable', -1, 'M', ''),
+    ('AlarmSettingsView', 'CANBusLowCoolLvl.CANBusLowCoolLvlThreshold', 'NumericTextBox', 14, 'Threshold', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AlarmSettingsVi:HighCoolTempEnable', 2, 'alarmGroup.HighCoolTempEnable', '720950', 'OnOff', 'High Coolant Temperature Enable', 1, 6, 'OnOffList', 1),
+    ('AlarmSettingsVi:HighCoolTempThreshold', 2, 'alarmGroup.HighCoolTempThreshold', '720951', 'TempF', 'High Coolant Temperature Threshold', 1, 6, '', 1),
+    ('AlarmSettingsVi:LowOilPressEnable', 2, 'alarmGroup.LowOilPressEnable', '720952', 'OnOff', 'Low Oil Pressure Enable', 1, 6, 'OnOffList', 1),
+    ('AlarmSettingsVi:LowOilPressThreshold', 2, 'alarmGroup.LowOilPressThreshold', '720953', 'Percent', 'Low Oil Pressure Threshold', 1, 6, '', 1),
+    ('AlarmSettingsVi:LowFuelLvlEnable', 2, 'alarmGroup.LowFuelLvlEnable', '720954', 'OnOff', 'Low Fuel Level Enable', 1, 6, 'OnOffList', 1),
+    ('AlarmSettingsVi:LowFuelLvlThreshold', 2, 'alarmGroup.LowFuelLvlThreshold', '720955', 'Percent', 'Low Fuel Level Threshold', 1, 6, '', 1),
+    ('AlarmSettingsVi:LowCoolLvlEnable', 2, 'alarmGroup.LowCoolLvlEnable', '720956', 'OnOff', 'Low Coolant Level Enable', 1, 6, 'OnOffList', 1),
+    ('AlarmSettingsVi:LowCoolLvlThreshold', 2, 'alarmGroup.LowCoolLvlThreshold', '720957', 'Percent', 'Low Coolant Level Threshold', 1, 6, '', 1),
+    ('AlarmSettingsVi:CANBusLowCoolLvlEnable', 2, 'alarmGroup.CANBusLowCoolLvlEnable', '720958', 'OnOff', 'CAN Bus Low Coolant Level Enable', 1, 6, 'OnOffList', 1),
+    ('AlarmSettingsVi:CANBusLowCoolLvlThreshold', 2, 'alarmGroup.CANBusLowCoolLvlThreshold', '720959', 'Percent', 'CAN Bus Low Coolant Level Threshold', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('alarmGroup.HighCoolTempEnable', '1'), ('alarmGroup.HighCoolTempThreshold', '250'), ('alarmGroup.LowOilPressEnable', '1'), ('alarmGroup.LowOilPressThreshold', '10'), ('alarmGroup.LowFuelLvlEnable', '1'), ('alarmGroup.LowFuelLvlThreshold', '10'), ('alarmGroup.LowCoolLvlEnable', '1'), ('alarmGroup.LowCoolLvlThreshold', '10'), ('alarmGroup.CANBusLowCoolLvlEnable', '1'), ('alarmGroup.CANBusLowCoolLvlThreshold', '10');
+
+-- BusStatusDetectionView (BusStatusDetectionSettingsController)
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BusStatusDetectionView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('BusStatusDetectionView', 'GenCondition', 'GroupBox', 0, 'Generator Condition Settings', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenCondition.GenConditionDeadThreshold', 'NumericTextBox', 1, 'Dead Threshold', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable', 'GroupBox', 2, 'Generator Stable', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableOverVoltPickup', 'NumericTextBox', 3, 'OverVoltPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableOverVoltDropout', 'NumericTextBox', 4, 'OverVoltDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableUnderVoltPickup', 'NumericTextBox', 5, 'UnderVoltPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableUnderVoltDropout', 'NumericTextBox', 6, 'UnderVoltDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableOverFreqPickup', 'NumericTextBox', 7, 'OverFreqPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableOverFreqDropout', 'NumericTextBox', 8, 'OverFreqDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableUnderFreqPickup', 'NumericTextBox', 9, 'UnderFreqPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableUnderFreqDropout', 'NumericTextBox', 10, 'UnderFreqDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableScaleFreqPanel', 'Panel', 11, '', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStableScaleFreqPanel.GenStableScaleFreqPanelScaleFactor', 'NumericTextBox', 12, 'Low Line Scale Factor', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusCondition', 'GroupBox', 13, 'Bus Condition Settings', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusCondition.BusConditionDeadThreshold', 'NumericTextBox', 14, 'Dead Threshold', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable', 'GroupBox', 15, 'Bus Stable', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableOverVoltPickup', 'NumericTextBox', 16, 'OverVoltPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableOverVoltDropout', 'NumericTextBox', 17, 'OverVoltDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableUnderVoltPickup', 'NumericTextBox', 18, 'UnderVoltPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableUnderVoltDropout', 'NumericTextBox', 19, 'UnderVoltDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableOverFreqPickup', 'NumericTextBox', 20, 'OverFreqPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableOverFreqDropout', 'NumericTextBox', 21, 'OverFreqDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableUnderFreqPickup', 'NumericTextBox', 22, 'UnderFreqPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableUnderFreqDropout', 'NumericTextBox', 23, 'UnderFreqDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableScaleFreqPanel', 'Panel', 24, '', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStableScaleFreqPanel.BusStableScaleFreqPanelScaleFactor', 'NumericTextBox', 25, 'Low Line Scale Factor', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('BusStatusDetect:GenConditionDeadThreshold', 2, 'busStatusGroup.GenConditionDeadThreshold', '458900', 'Voltage', 'Gen Dead Threshold', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableOverVoltPickup', 2, 'busStatusGroup.GenStableOverVoltPickup', '458901', 'Voltage', 'GenStableOverVoltPickup', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableOverVoltDropout', 2, 'busStatusGroup.GenStableOverVoltDropout', '458902', 'Voltage', 'GenStableOverVoltDropout', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableUnderVoltPickup', 2, 'busStatusGroup.GenStableUnderVoltPickup', '458903', 'Voltage', 'GenStableUnderVoltPickup', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableUnderVoltDropout', 2, 'busStatusGroup.GenStableUnderVoltDropout', '458904', 'Voltage', 'GenStableUnderVoltDropout', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableOverFreqPickup', 2, 'busStatusGroup.GenStableOverFreqPickup', '458905', 'FreqHz', 'GenStableOverFreqPickup', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableOverFreqDropout', 2, 'busStatusGroup.GenStableOverFreqDropout', '458906', 'FreqHz', 'GenStableOverFreqDropout', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableUnderFreqPickup', 2, 'busStatusGroup.GenStableUnderFreqPickup', '458907', 'FreqHz', 'GenStableUnderFreqPickup', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableUnderFreqDropout', 2, 'busStatusGroup.GenStableUnderFreqDropout', '458908', 'FreqHz', 'GenStableUnderFreqDropout', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableScaleFreqPanelScaleFactor', 2, 'busStatusGroup.GenStableScaleFactor', '458909', 'ScaleFactor', 'Low Line Scale Factor', 1, 6, '', 1),
+    ('BusStatusDetect:BusConditionDeadThreshold', 2, 'busStatusGroup.BusConditionDeadThreshold', '458910', 'Voltage', 'Bus Dead Threshold', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableOverVoltPickup', 2, 'busStatusGroup.BusStableOverVoltPickup', '458911', 'Voltage', 'BusStableOverVoltPickup', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableOverVoltDropout', 2, 'busStatusGroup.BusStableOverVoltDropout', '458912', 'Voltage', 'BusStableOverVoltDropout', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableUnderVoltPickup', 2, 'busStatusGroup.BusStableUnderVoltPickup', '458913', 'Voltage', 'BusStableUnderVoltPickup', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableUnderVoltDropout', 2, 'busStatusGroup.BusStableUnderVoltDropout', '458914', 'Voltage', 'BusStableUnderVoltDropout', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableOverFreqPickup', 2, 'busStatusGroup.BusStableOverFreqPickup', '458915', 'FreqHz', 'BusStableOverFreqPickup', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableOverFreqDropout', 2, 'busStatusGroup.BusStableOverFreqDropout', '458916', 'FreqHz', 'BusStableOverFreqDropout', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableUnderFreqPickup', 2, 'busStatusGroup.BusStableUnderFreqPickup', '458917', 'FreqHz', 'BusStableUnderFreqPickup', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableUnderFreqDropout', 2, 'busStatusGroup.BusStableUnderFreqDropout', '458918', 'FreqHz', 'BusStableUnderFreqDropout', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableScaleFreqPanelScaleFactor', 2, 'busStatusGroup.BusStableScaleFactor', '458919', 'ScaleFactor', 'Low Line Scale Factor', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('busStatusGroup.GenConditionDeadThreshold', '50'), ('busStatusGroup.GenStableOverVoltPickup', '500'), ('busStatusGroup.GenStableOverVoltDropout', '490'), ('busStatusGroup.GenStableUnderVoltPickup', '400'), ('busStatusGroup.GenStableUnderVoltDropout', '410'), ('busStatusGroup.GenStableOverFreqPickup', '62'), ('busStatusGroup.GenStableOverFreqDropout', '61.5'), ('busStatusGroup.GenStableUnderFreqPickup', '58'), ('busStatusGroup.GenStableUnderFreqDropout', '58.5'), ('busStatusGroup.GenStableScaleFactor', '1'), ('busStatusGroup.BusConditionDeadThreshold', '50'), ('busStatusGroup.BusStableOverVoltPickup', '500'), ('busStatusGroup.BusStableOverVoltDropout', '490'), ('busStatusGroup.BusStableUnderVoltPickup', '400'), ('busStatusGroup.BusStableUnderVoltDropout', '410'), ('busStatusGroup.BusStableOverFreqPickup', '62'), ('busStatusGroup.BusStableOverFreqDropout', '61.5'), ('busStatusGroup.BusStableUnderFreqPickup', '58'), ('busStatusGroup.BusStableUnderFreqDropout', '58.5'), ('busStatusGroup.BusStableScaleFactor', '1');
+
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('TempF', 'TempF', 'UINT16', '100', '280', '1', 'None'), ('FreqHz', 'FreqHz', 'Single', '45', '480', '0.05', 'Hertz');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.8', 'Sensing Transformers', 'SensingTransformersView', '', 'SensingTransformersController'),
+    ('1.9', 'Alarm Settings', 'AlarmSettingsView', '', 'AlarmSettingsController'),
+    ('3.8', 'Bus Status Detection', 'BusStatusDetectionView', '', 'BusStatusDetectionSettingsController');
+
+-- ===================================================================================================
+-- Sender curves (017 SenderCurveView; CoolantTempCurveController): eleven points, X and Y keys interleaved
+-- (AppCommonKeys.CoolantTempSendersDegrees/Ohms); the first point's screen object gives the lowest temperature.
+-- ===================================================================================================
+CREATE TABLE IF NOT EXISTS DefaultSenderCurves (CurveType TEXT NOT NULL, CurveName TEXT NOT NULL, XValues TEXT NOT NULL,
+    YValues TEXT NOT NULL, IsSlopePositive bit NOT NULL DEFAULT 0);
+INSERT INTO DefaultSenderCurves (CurveType, CurveName, XValues, YValues, IsSlopePositive) VALUES
+    ('Coolant', 'Default', '300,280,260,240,220,200,180,160,140,120,100', '40,50,60,75,95,120,160,210,290,400,560', 0);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('SenderDegrees', 'SenderDegrees', 'UINT16', '32', '400', '1', 'None'), ('SenderOhms', 'SenderOhms', 'UINT16', '10', '2750', '1', 'None');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT CASE WHEN i = 0 THEN 'SenderCurveViewCT:senderCoolantValueIdx0' ELSE 'senderGroup.coolantDegrees' || (i + 1) END, 2,
+           'senderGroup.coolantDegrees' || (i + 1), CAST(13500417 + 2 * i AS TEXT), 'SenderDegrees', 'Coolant Point ' || (i + 1) || ' Temperature', 1, 6, 1 FROM n
+    UNION ALL SELECT 'senderGroup.coolantOhms' || (i + 1), 2, 'senderGroup.coolantOhms' || (i + 1), CAST(13500418 + 2 * i AS TEXT), 'SenderOhms', 'Coolant Point ' || (i + 1) || ' Resistance', 1, 6, 1 FROM n;
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'senderGroup.coolantDegrees' || (i + 1), CAST(300 - 20 * i AS TEXT) FROM n
+    UNION ALL SELECT 'senderGroup.coolantOhms' || (i + 1), CAST(40 + i * i * 5 + i * 5 AS TEXT) FROM n;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('7.2', 'Coolant Temperature Sender', 'SenderCurveView', '', 'CoolantTempCurveController');
+
+-- ===================================================================================================
+-- Rated data (RatedDataController, a 010 BaseRelationController): the generator's ratings, its CT and frequency
+-- style (the style-number settings, answered through ObjectCompatibility) and the values worked out from them.
+-- ===================================================================================================
+-- 010 BaseRelationController: settings another control's value sets (columns in the reader's order; none listed).
+CREATE TABLE IF NOT EXISTS ControlRelations (ControlRelationName TEXT NOT NULL PRIMARY KEY, ControlDependencies TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS ControlSettingRelations (ControlSettingRelationID INTEGER NOT NULL PRIMARY KEY, ControlRelationName TEXT NOT NULL,
+    AffectedSetting TEXT NOT NULL DEFAULT '', SettingDependency TEXT NOT NULL DEFAULT '', SettingDependencyValues TEXT NOT NULL DEFAULT '');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RatedDataView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RatedDataView', 'MainPanel', 'Panel', 0, '', -1, 'M', ''),
+    ('RatedDataView', 'MainPanel.Gen', 'GroupBox', 1, 'Generator', -1, 'M', ''),
+    ('RatedDataView', 'Gen.VoltsRated', 'NumericTextBox', 2, 'Rated Volts', -1, 'M', ''),
+    ('RatedDataView', 'Gen.GenConnection', 'ComboBox', 3, 'Generator Connection', -1, 'M', ''),
+    ('RatedDataView', 'Gen.KwRated', 'NumericTextBox', 4, 'Rated kW', -1, 'M', ''),
+    ('RatedDataView', 'Gen.PfRated', 'NumericTextBox', 5, 'Rated Power Factor', -1, 'M', ''),
+    ('RatedDataView', 'Gen.RpmRated', 'NumericTextBox', 6, 'Rated Engine RPM', -1, 'M', ''),
+    ('RatedDataView', 'Gen.STGenCtType', 'ComboBox', 7, 'CT Secondary', -1, 'M', ''),
+    ('RatedDataView', 'MainPanel.Freq', 'GroupBox', 8, 'Frequency', -1, 'M', ''),
+    ('RatedDataView', 'Freq.FreqGenenerator', 'ComboBox', 9, 'Generator Frequency', -1, 'M', ''),
+    ('RatedDataView', 'Freq.FreqRated', 'ComboBox', 10, 'Rated Frequency', -1, 'M', ''),
+    ('RatedDataView', 'MainPanel.Calc', 'GroupBox', 11, 'Calculated', -1, 'M', ''),
+    ('RatedDataView', 'Calc.RatedPhaseAmps', 'NumericTextBox', 12, 'Rated Phase Amps', -1, 'M', ''),
+    ('RatedDataView', 'Calc.RatedKva', 'NumericTextBox', 13, 'Rated kVA', -1, 'M', ''),
+    ('RatedDataView', 'Calc.RatedKvar', 'NumericTextBox', 14, 'Rated kvar', -1, 'M', ''),
+    ('RatedDataView', 'Calc.RatedSecondaryPhaseAmps', 'NumericTextBox', 15, 'Rated Secondary Phase Amps', -1, 'M', ''),
+    ('RatedDataView', 'Calc.RatedSecondaryVolts', 'NumericTextBox', 16, 'Rated Secondary Volts', -1, 'M', '');
+INSERT INTO ObjectCompatibility (ControlID, ObjectID) VALUES
+    ('RatedDataView__:STGenCtType', 'StyleNumber.CT'), ('RatedDataView__:FreqGenenerator', 'StyleNumber.GenFrequency');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.91', 'Rated Data', 'RatedDataView', '', 'RatedDataController');
+
+-- Logic timers (LogicTimersView, LogicTimersController): ten names (file only) and ten delays in seconds, the device
+-- counting hundredths (AppCommonKeys.LogicTimers).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DeviceScalingFactor) VALUES
+    ('LogicTimerSeconds', 'LogicTimerSeconds', 'UINT32', '0', '250', '0.01', 'Seconds', 100);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('LogicTimersView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('LogicTimersView', 'LogicTimersPanel', 'GroupBox', 0, 'Logic Timers'),
+    ('LogicTimersView', 'NoteLabel1', 'Label', 21, ''),
+    ('LogicTimersView', 'NoteLabel2', 'Label', 22, '');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'LogicTimersView', 'LogicTimersPanel.LogicTimersPanelTimer' || i || 'Name', 'TextBox', 2 * i - 1, 'Timer ' || i || ' Name' FROM n
+    UNION ALL SELECT 'LogicTimersView', 'LogicTimersPanel.LogicTimersPanelTimer' || i || 'Time', 'NumericTextBox', 2 * i, 'Timer ' || i || ' Delay' FROM n;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess)
+    SELECT 'LogicTimersView:LogicTimersPanelTimer' || i || 'Name', 1, 'logicTimerGroup.timer' || i || 'Name', '', 'Text', 'Timer ' || i || ' Name', 1, 1 FROM n
+    UNION ALL
+    SELECT 'LogicTimersView:LogicTimersPanelTimer' || i || 'Time', 2, 'logicTimerGroup.timer' || i || '_Seconds', CAST(19660800 + i AS TEXT), 'LogicTimerSeconds', 'Timer ' || i || ' Delay', 1, 6 FROM n;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'logicTimerGroup.timer' || i || 'Name', 'TIMER' || i FROM n
+    UNION ALL SELECT 'logicTimerGroup.timer' || i || '_Seconds', '0' FROM n;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.92', 'Logic Timers', 'LogicTimersView', '', 'LogicTimersController');
+-- Clock setup (017 ClockView; the plug-in's ClockController picks its parts: one UTC offset, no NTP).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.93', 'Clock Setup', 'ClockView', '', 'ClockController');

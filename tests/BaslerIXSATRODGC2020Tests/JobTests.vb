@@ -33,7 +33,7 @@ Public Class JobTests
             Dim domain As Domain = OpenNew()
             Try
                 Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
-                Assert.Equal({"General Settings", "Generator Protection", "Breaker Management", "Bias Control Settings", "Multigen Management", "Engine"},
+                Assert.Equal({"General Settings", "Generator Protection", "Breaker Management", "Bias Control Settings", "Multigen Management", "Engine", "Programmable Logic"},
                              tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 Dim failed As New List(Of String)
                 For Each item In domain.Dac.SettingsTreeView.Values.Where(Function(t) t.ViewName <> "")
@@ -247,6 +247,57 @@ Public Class JobTests
             Assert.Equal(IDGC2020.BatteryChargerCanbusTypes.Sens, domain.BatteryCharger2CanbusType)
             controller = OpenScreen(domain, "Battery Charger Pre-Alarms")
             Assert.Equal({False, True}, Enabled(controller, "PreAlarm1ChargerFail", "PreAlarm2ChargerFail"))
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AlarmSettings_LowFuelNeedsTheFuelLevelFunction_AndCoolantLevelNeedsEcuSupport()
+        Using New DialogCloser()
+            Dim domain As Domain = Started("systemGroup.fuelLevelFunction", "0")
+            Dim controller = OpenScreen(domain, "Alarm Settings")
+            Assert.Equal({False, False, False, True}, Enabled(controller, "LowFuelLvl", "LowCoolLvl", "CANBusLowCoolLvl", "HighCoolTemp"))
+            Close(controller)
+            domain.SaveSetting("systemGroup.fuelLevelFunction", "1")
+            domain.SaveSetting("ecuConfigGroup.Can1IfaceEnableECU", "1")
+            controller = OpenScreen(domain, "Alarm Settings")
+            Assert.Equal({True, True, True}, Enabled(controller, "LowFuelLvl", "LowCoolLvl", "CANBusLowCoolLvl"))
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CoolantSender_ShowsTheFilesElevenPointsAsOhmsAndDegrees()
+        Using New DialogCloser()
+            Dim domain As Domain = Started("senderGroup.coolantOhms1", "45")
+            Dim controller = OpenScreen(domain, "Coolant Temperature Sender")
+            Dim grid As DataGridView = Find(Of DataGridView)(controller, "uiDataGrid")
+            Dim rows = grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).ToList()
+            Assert.Equal(11, rows.Count)
+            Assert.Equal({"1", "45", "300"}, rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)).ToArray())
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SensingTransformers_RatedDataButton_OpensTheRatedDataDialogWithTheWorkedOutRatings()
+        Using New DialogCloser()
+            Dim domain As Domain = Started("ratedGroup.ratedKw", "400", "ratedGroup.ratedPf", "0.8", "ratedGroup.ratedVolts", "480")
+            Dim controller = OpenScreen(domain, "Sensing Transformers")
+            Dim shown As String() = Nothing
+            Using picker As New Timer With {.Interval = 100}
+                AddHandler picker.Tick, Sub()
+                                            Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Controls.Find("RatedKva", True).Any())
+                                            If dialog Is Nothing Then Return
+                                            picker.Stop()
+                                            shown = {"RatedKva", "RatedKvar", "RatedPhaseAmps"}.Select(Function(n) dialog.Controls.Find(n, True).First().Text).ToArray()
+                                            dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                                        End Sub
+                picker.Start()
+                Find(Of Button)(controller, "RatedData").PerformClick()
+            End Using
+            ' 400 kW at 0.8 PF: 500 kVA, 300 kvar, and 500 kVA / (1.732 x 480 V) = 601 A.
+            Assert.Equal({"500", "300", "601"}, shown)
             Close(controller)
         End Using
     End Sub
