@@ -46,7 +46,7 @@ Public MustInherit Class BaseMeterDataLogController
             ' Fields are separated by two or more spaces, so a value with single spaces inside
             ' stays one field. Fewer than five fields fill every column with "N/A", and fields
             ' past the fifth are dropped.
-            Dim strArray As String() = record.Split(delims, StringSplitOptions.RemoveEmptyEntries)
+            Dim strArray As String() = Regex.Split(record.Trim(), "\s{2,}")
 
             If strArray.Length >= 5 Then
                 Log = (strArray(0))

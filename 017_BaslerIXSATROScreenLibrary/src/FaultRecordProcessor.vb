@@ -42,9 +42,9 @@ Public Class FaultRecordProcessor
                     Me.Osc = "N/A"
                 End If
             ElseIf parseMode = ParseMode.Space Then
-                ' When AM or PM appears, the time takes two tokens and the event text starts
+                ' When AM or PM stands as a word, the time takes two tokens and the event text starts
                 ' one token later.
-                Dim hasAMPM As Boolean = record.ToUpper.Contains("AM") Or record.ToUpper.Contains("PM")
+                Dim hasAMPM As Boolean = Array.Exists(record.ToUpper.Split(" "c), Function(t) t = "AM" OrElse t = "PM")
                 Dim elements As String() = record.Split(" ".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 ' Five tokens is the minimum: number, date, time, one event word and the osc
                 ' count.
