@@ -492,3 +492,402 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('1.1', 'Status', '', ''),
     ('1.1.1', 'Digital Points', '', 'MeterDigitalPointsController'),
     ('1.2', 'Differential Report', 'DiffReport', 'DiffReportController');
+
+-- Alarm and target lists (Domain.InitializeAlarmRules / InitializeTargetRules, 010 GridSettingsRules): a row per binary
+-- point, its columns' values kept in the file as "<table>.<Name>" = one comma-separated value a column. The grid keys
+-- (row BPI, state, queue BPI, queue state) of each column: Minor 60030000x, Major 60029000x, Logic 60033000x (CC 10+),
+-- target Mode 60031000x.
+INSERT INTO AlarmSettings (NodeAddress, Name, BinaryPoint) VALUES ('1', 'IN1', 21), ('2', 'IN2', 22);
+INSERT INTO TargetSettings (NodeAddress, Name, BinaryPoint) VALUES ('1', 'OUT1', 25);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AlarmMinor.BPI', 0, 'AlarmMinor.BPI', '600300002', 'Count', 'Minor Alarm Point', 1, 6, '', 0),
+    ('AlarmMinor.State', 0, 'AlarmMinor.State', '600300000', 'Count', 'Minor Alarm State', 1, 6, '', 0),
+    ('AlarmMinor.QueueBPI', 0, 'AlarmMinor.QueueBPI', '600300005', 'Count', 'Minor Alarm Queue Point', 1, 6, '', 0),
+    ('AlarmMinor.QueueState', 0, 'AlarmMinor.QueueState', '600300006', 'Count', 'Minor Alarm Queue State', 1, 6, '', 0),
+    ('AlarmMajor.BPI', 0, 'AlarmMajor.BPI', '600290002', 'Count', 'Major Alarm Point', 1, 6, '', 0),
+    ('AlarmMajor.State', 0, 'AlarmMajor.State', '600290000', 'Count', 'Major Alarm State', 1, 6, '', 0),
+    ('AlarmMajor.QueueBPI', 0, 'AlarmMajor.QueueBPI', '600290005', 'Count', 'Major Alarm Queue Point', 1, 6, '', 0),
+    ('AlarmMajor.QueueState', 0, 'AlarmMajor.QueueState', '600290006', 'Count', 'Major Alarm Queue State', 1, 6, '', 0),
+    ('AlarmLogic.BPI', 0, 'AlarmLogic.BPI', '600330002', 'Count', 'Logic Alarm Point', 1, 6, '', 0),
+    ('AlarmLogic.State', 0, 'AlarmLogic.State', '600330000', 'Count', 'Logic Alarm State', 1, 6, '', 0),
+    ('AlarmLogic.QueueBPI', 0, 'AlarmLogic.QueueBPI', '600330005', 'Count', 'Logic Alarm Queue Point', 1, 6, '', 0),
+    ('AlarmLogic.QueueState', 0, 'AlarmLogic.QueueState', '600330006', 'Count', 'Logic Alarm Queue State', 1, 6, '', 0),
+    ('Target.BPI', 0, 'Target.BPI', '600310002', 'Count', 'Target Point', 1, 6, '', 0),
+    ('Target.State', 0, 'Target.State', '600310000', 'Count', 'Target State', 1, 6, '', 0),
+    ('Target.QueueBPI', 0, 'Target.QueueBPI', '600310005', 'Count', 'Target Queue Point', 1, 6, '', 0),
+    ('Target.QueueState', 0, 'Target.QueueState', '600310006', 'Count', 'Target Queue State', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DynamicAlarms.IN1', '0,0,0'), ('DynamicAlarms.IN2', '0,0,0'),
+    ('DynamicTargets.OUT1', '0'), ('AlarmMinor.QueueState', '0'), ('AlarmMajor.QueueState', '0'), ('AlarmLogic.QueueState', '0'),
+    ('Target.QueueState', '0');
+
+-- 51 table curves and thermal curves (AppRules: 017 _51CurveRules / ThermalCurveRules): start-transmission keys, then
+-- 40 point pairs a curve read from / written to one key each; the file keeps each axis as 40 comma-separated values.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('CurvePoint', 'CurvePoint', 'Single', '0', '100000', '0.001', 'None');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('TableCurve.StartInput', 0, 'TableCurve.StartInput', '810004', 'Count', 'Start Curve Input', 0, 1, '', 0),
+    ('TableCurve.StartOutput', 0, 'TableCurve.StartOutput', '810005', 'Count', 'Start Curve Output', 0, 1, '', 0),
+    ('TableCurve.TripMop', 0, 'TableCurve.TripMop', '810000', 'CurvePoint', 'Pickup Curve Multiple of Pickup', 1, 6, '', 0),
+    ('TableCurve.TripTime', 0, 'TableCurve.TripTime', '810001', 'CurvePoint', 'Pickup Curve Time', 1, 6, '', 0),
+    ('TableCurve.ResetMop', 0, 'TableCurve.ResetMop', '810002', 'CurvePoint', 'Reset Curve Multiple of Pickup', 1, 6, '', 0),
+    ('TableCurve.ResetTime', 0, 'TableCurve.ResetTime', '810003', 'CurvePoint', 'Reset Curve Time', 1, 6, '', 0),
+    ('ThermalCurve.StartInput', 0, 'ThermalCurve.StartInput', '3400002', 'Count', 'Start Thermal Curve Input', 0, 1, '', 0),
+    ('ThermalCurve.StartOutput', 0, 'ThermalCurve.StartOutput', '3400003', 'Count', 'Start Thermal Curve Output', 0, 1, '', 0),
+    ('ThermalCurve.XPoint', 0, 'ThermalCurve.XPoint', '3400000', 'CurvePoint', 'Thermal Curve X', 1, 6, '', 0),
+    ('ThermalCurve.YPoint', 0, 'ThermalCurve.YPoint', '3400001', 'CurvePoint', 'Thermal Curve Y', 1, 6, '', 0),
+    ('TableCurve1.Pickup.X', 1, 'TableCurve1.Pickup.X', '', 'Text', 'TableCurve1 Pickup X', 1, 1, '', 0),
+    ('TableCurve1.Pickup.Y', 1, 'TableCurve1.Pickup.Y', '', 'Text', 'TableCurve1 Pickup Y', 1, 1, '', 0),
+    ('TableCurve1.Reset.X', 1, 'TableCurve1.Reset.X', '', 'Text', 'TableCurve1 Reset X', 1, 1, '', 0),
+    ('TableCurve1.Reset.Y', 1, 'TableCurve1.Reset.Y', '', 'Text', 'TableCurve1 Reset Y', 1, 1, '', 0),
+    ('TableCurve2.Pickup.X', 1, 'TableCurve2.Pickup.X', '', 'Text', 'TableCurve2 Pickup X', 1, 1, '', 0),
+    ('TableCurve2.Pickup.Y', 1, 'TableCurve2.Pickup.Y', '', 'Text', 'TableCurve2 Pickup Y', 1, 1, '', 0),
+    ('TableCurve2.Reset.X', 1, 'TableCurve2.Reset.X', '', 'Text', 'TableCurve2 Reset X', 1, 1, '', 0),
+    ('TableCurve2.Reset.Y', 1, 'TableCurve2.Reset.Y', '', 'Text', 'TableCurve2 Reset Y', 1, 1, '', 0),
+    ('TableCurve3.Pickup.X', 1, 'TableCurve3.Pickup.X', '', 'Text', 'TableCurve3 Pickup X', 1, 1, '', 0),
+    ('TableCurve3.Pickup.Y', 1, 'TableCurve3.Pickup.Y', '', 'Text', 'TableCurve3 Pickup Y', 1, 1, '', 0),
+    ('TableCurve3.Reset.X', 1, 'TableCurve3.Reset.X', '', 'Text', 'TableCurve3 Reset X', 1, 1, '', 0),
+    ('TableCurve3.Reset.Y', 1, 'TableCurve3.Reset.Y', '', 'Text', 'TableCurve3 Reset Y', 1, 1, '', 0),
+    ('TableCurve4.Pickup.X', 1, 'TableCurve4.Pickup.X', '', 'Text', 'TableCurve4 Pickup X', 1, 1, '', 0),
+    ('TableCurve4.Pickup.Y', 1, 'TableCurve4.Pickup.Y', '', 'Text', 'TableCurve4 Pickup Y', 1, 1, '', 0),
+    ('TableCurve4.Reset.X', 1, 'TableCurve4.Reset.X', '', 'Text', 'TableCurve4 Reset X', 1, 1, '', 0),
+    ('TableCurve4.Reset.Y', 1, 'TableCurve4.Reset.Y', '', 'Text', 'TableCurve4 Reset Y', 1, 1, '', 0),
+    ('ThermalCurve.CurveA.X', 1, 'ThermalCurve.CurveA.X', '', 'Text', 'ThermalCurve CurveA X', 1, 1, '', 0),
+    ('ThermalCurve.CurveA.Y', 1, 'ThermalCurve.CurveA.Y', '', 'Text', 'ThermalCurve CurveA Y', 1, 1, '', 0),
+    ('ThermalCurve.CurveB.X', 1, 'ThermalCurve.CurveB.X', '', 'Text', 'ThermalCurve CurveB X', 1, 1, '', 0),
+    ('ThermalCurve.CurveB.Y', 1, 'ThermalCurve.CurveB.Y', '', 'Text', 'ThermalCurve CurveB Y', 1, 1, '', 0),
+    ('ThermalCurve.CurveC.X', 1, 'ThermalCurve.CurveC.X', '', 'Text', 'ThermalCurve CurveC X', 1, 1, '', 0),
+    ('ThermalCurve.CurveC.Y', 1, 'ThermalCurve.CurveC.Y', '', 'Text', 'ThermalCurve CurveC Y', 1, 1, '', 0),
+    ('ThermalCurve.Rotor.X', 1, 'ThermalCurve.Rotor.X', '', 'Text', 'ThermalCurve Rotor X', 1, 1, '', 0),
+    ('ThermalCurve.Rotor.Y', 1, 'ThermalCurve.Rotor.Y', '', 'Text', 'ThermalCurve Rotor Y', 1, 1, '', 0),
+    ('ThermalCurve.RTDBias.X', 1, 'ThermalCurve.RTDBias.X', '', 'Text', 'ThermalCurve RTDBias X', 1, 1, '', 0),
+    ('ThermalCurve.RTDBias.Y', 1, 'ThermalCurve.RTDBias.Y', '', 'Text', 'ThermalCurve RTDBias Y', 1, 1, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('TableCurve1.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve1.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve1.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve1.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve2.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve2.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve2.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve2.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve3.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve3.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve3.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve3.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve4.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve4.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve4.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('TableCurve4.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('ThermalCurve.CurveA.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('ThermalCurve.CurveA.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('ThermalCurve.CurveB.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('ThermalCurve.CurveB.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('ThermalCurve.CurveC.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('ThermalCurve.CurveC.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('ThermalCurve.Rotor.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('ThermalCurve.Rotor.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('ThermalCurve.RTDBias.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('ThermalCurve.RTDBias.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0');
+-- The device's point keys start at 0 (the stand-in starts a key from its default).
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('TableCurve.TripMop', '0'), ('TableCurve.TripTime', '0'), ('TableCurve.ResetMop', '0'),
+    ('TableCurve.ResetTime', '0'), ('ThermalCurve.XPoint', '0'), ('ThermalCurve.YPoint', '0');
+
+-- Logic (010 CommonKeys.LogicSettings / LogicSettingsPic): the PLC code and its picture as file keys.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('File', 'File', 'FileStream', '', '', '', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('LogicSettings', 0, 'LogicSettings', '600800000', 'File', 'Logic', 1, 6, '', 0),
+    ('LogicSettingsPic', 0, 'LogicSettingsPic', '600800001', 'File', 'Logic Picture', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54');
+
+-- Whether the unit holds factory defaults (AppRules.ReadUnitDefaultedSetting from CC 10; AppCommonKeys.UnitDefaultedSetting).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('System_Configure.UnitDefaulted', 0, 'System_Configure.UnitDefaulted', '500200018', 'OnOff', 'Unit Defaulted', 1, 6, 'OnOffList', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('System_Configure.UnitDefaulted', '0');
+
+-- DNP response port and the file's UDP-response flag that AppRules.PostAccessSettingsRules sets from it on a download.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('Port', 'Port', 'UINT16', '0', '65535', '1', 'None');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('dst port other resp', 2, 'dst port other resp', '600120010', 'Port', 'DNP Response Port', 1, 6, '', 1),
+    ('UdpPortForResponse', 1, 'UdpPortForResponse', '', 'OnOff', 'UDP Port For Response', 1, 1, 'OnOffList', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('dst port other resp', '0'), ('UdpPortForResponse', '0');
+
+-- Time-source priorities (010 CommonKeys.Clock*Priority; AppRules.VerifyTimePrioritySettings keeps them 1-4 with the RTC last).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('Priority', 'Priority', 'Byte', '0', '5', '1', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ClockNtpPriority', 2, 'ClockNtpPriority', '600150000', 'Priority', 'NTP Priority', 1, 6, '', 1),
+    ('ClockIrigBPriority', 2, 'ClockIrigBPriority', '600150001', 'Priority', 'IRIG-B Priority', 1, 6, '', 1),
+    ('ClockDnpPriority', 2, 'ClockDnpPriority', '600150002', 'Priority', 'DNP Priority', 1, 6, '', 1),
+    ('ClockRtcPriority', 2, 'ClockRtcPriority', '600150003', 'Priority', 'RTC Priority', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ClockNtpPriority', '1'), ('ClockIrigBPriority', '2'), ('ClockDnpPriority', '3'),
+    ('ClockRtcPriority', '4');
+
+-- Transformer tap calculation method (AppCommonKeys.TapCalcMethodKey; 1 = taps calculated by the device on upload).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('System_Configure.TapCalcMethod', 2, 'System_Configure.TapCalcMethod', '500200016', 'OnOff', 'Tap Calculation Method', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('System_Configure.TapCalcMethod', '0');
+
+-- Live metering: the generated MeterCurrent view (MeterCurrentController; its "Group" and "AuxGroup" boxes) shows the
+-- phase and neutral currents of CT circuit 1 from the metering punts, kept in the live collection.
+INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('R7', 'Up to 7 significant digits', 'R7');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('MeterAmps', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Amps');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterCurrent', 'MeterCurrent', 'Single', '', '', '', 'Amps', 'MeterAmps');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterCurrent___:IAMagnitude', 2, 'CurrentMetering.IA', '400100000', 'MeterCurrent', 'Ia', 1, 0, '', 1),
+    ('MeterCurrent___:IBMagnitude', 2, 'CurrentMetering.IB', '400100001', 'MeterCurrent', 'Ib', 1, 0, '', 1),
+    ('MeterCurrent___:ICMagnitude', 2, 'CurrentMetering.IC', '400100002', 'MeterCurrent', 'Ic', 1, 0, '', 1),
+    ('MeterCurrent___:INMagnitude', 2, 'CurrentMetering.IN', '400100003', 'MeterCurrent', 'In', 1, 0, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('CurrentMetering.IA', '0'), ('CurrentMetering.IB', '0'), ('CurrentMetering.IC', '0'),
+    ('CurrentMetering.IN', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('CurrentMetering.IA', '0'), ('CurrentMetering.IB', '0'), ('CurrentMetering.IC', '0'),
+    ('CurrentMetering.IN', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterCurrent', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterCurrent', 'Group', 'GroupBox', 0, 'Phase Currents', -1, 'M'),
+    ('MeterCurrent', 'Group.IAMagnitude', 'MeterValue', 1, 'Ia', -1, 'M'),
+    ('MeterCurrent', 'Group.IBMagnitude', 'MeterValue', 2, 'Ib', -1, 'M'),
+    ('MeterCurrent', 'Group.ICMagnitude', 'MeterValue', 3, 'Ic', -1, 'M'),
+    ('MeterCurrent', 'AuxGroup', 'GroupBox', 4, 'Neutral Current', -1, 'M'),
+    ('MeterCurrent', 'AuxGroup.INMagnitude', 'MeterValue', 5, 'In', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.3', 'Currents', 'MeterCurrent', 'MeterCurrentController');
+
+-- Loss of excitation 40Z (018 _40ZController on 017's: two offset mho circles, a blinder and voltage supervision;
+-- group settings, key G + 0400xxx). The view names its parts as the controller and 017 _40ZRules read them.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('_40ZModeList', 0, '0', 'Disabled'),
+    ('_40ZModeList', 1, '1', 'Enabled'), ('_40ZModeList', 2, '2', 'Voltage Controlled');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_40ZView', '', 2, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_40ZView', 'Title', 'Label', 0, '', -1, 'M', ''),
+    ('_40ZView', 'GroupBox', 'GroupBox', 1, '', -1, 'M', ''),
+    ('_40ZView', 'GroupBox.Mode', 'ComboBox', 2, 'Mode', -1, 'M', ''),
+    ('_40ZView', 'GroupBox.Blinder', 'NumericTextBox', 3, 'Blinder Angle', -1, 'M', ''),
+    ('_40ZView', 'Circle1', 'GroupBox', 4, 'Circle 1', -1, 'M', ''),
+    ('_40ZView', 'Circle1.Circle1Diameter', 'NumericTextBox', 5, 'Circle 1 Diameter', -1, 'M', ''),
+    ('_40ZView', 'Circle1.Circle1Offset', 'NumericTextBox', 6, 'Circle 1 Offset', -1, 'M', ''),
+    ('_40ZView', 'Circle1.Circle1TimeDelay', 'NumericTextBox', 7, 'Circle 1 Time Delay', -1, 'M', ''),
+    ('_40ZView', 'Circle1.Circle1VoltPickup', 'NumericTextBox', 8, 'Circle 1 Voltage Pickup', -1, 'M', ''),
+    ('_40ZView', 'Circle1.Circle1VoltTimeDelay', 'NumericTextBox', 9, 'Circle 1 Voltage Time Delay', -1, 'M', ''),
+    ('_40ZView', 'Circle2', 'GroupBox', 10, 'Circle 2', -1, 'M', ''),
+    ('_40ZView', 'Circle2.Circle2Diameter', 'NumericTextBox', 11, 'Circle 2 Diameter', -1, 'M', ''),
+    ('_40ZView', 'Circle2.Circle2Offset', 'NumericTextBox', 12, 'Circle 2 Offset', -1, 'M', ''),
+    ('_40ZView', 'Circle2.Circle2TimeDelay', 'NumericTextBox', 13, 'Circle 2 Time Delay', -1, 'M', ''),
+    ('_40ZView', 'Circle2.Circle2VoltPickup', 'NumericTextBox', 14, 'Circle 2 Voltage Pickup', -1, 'M', ''),
+    ('_40ZView', 'Circle2.Circle2VoltTimeDelay', 'NumericTextBox', 15, 'Circle 2 Voltage Time Delay', -1, 'M', ''),
+    ('_40ZView', 'Units', 'GroupBox', 16, 'Graph Units', -1, 'M', ''),
+    ('_40ZView', 'Units.Secondary', 'RadioControl', 17, 'Secondary', -1, 'M', ''),
+    ('_40ZView', 'Units.Primary', 'RadioControl', 18, 'Primary', -1, 'M', ''),
+    ('_40ZView', 'ZedGraph', 'ZedGraph', 19, '', -1, 'M', 'Width=420, Height=320');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_40ZView_______:Mode', 3, '_40Z.Mode#', '10400000,20400000,30400000,40400000', 'List', 'Mode', 1, 6, '_40ZModeList', 1),
+    ('_40ZView_______:Blinder', 3, '_40Z.Blinder#', '10400001,20400001,30400001,40400001', 'Angle', 'Blinder Angle', 1, 6, '', 1),
+    ('_40ZView_______:Circle1Diameter', 3, '_40Z.Circle1Diameter#', '10400002,20400002,30400002,40400002', 'Impedance', 'Circle 1 Diameter', 1, 6, '', 1),
+    ('_40ZView_______:Circle1Offset', 3, '_40Z.Circle1Offset#', '10400003,20400003,30400003,40400003', 'Impedance', 'Circle 1 Offset', 1, 6, '', 1),
+    ('_40ZView_______:Circle1TimeDelay', 3, '_40Z.Circle1TimeDelay#', '10400004,20400004,30400004,40400004', 'Time', 'Circle 1 Time Delay', 1, 6, '', 1),
+    ('_40ZView_______:Circle1VoltPickup', 3, '_40Z.Circle1VoltPickup#', '10400005,20400005,30400005,40400005', 'Voltage', 'Circle 1 Voltage Pickup', 1, 6, '', 1),
+    ('_40ZView_______:Circle1VoltTimeDelay', 3, '_40Z.Circle1VoltTimeDelay#', '10400006,20400006,30400006,40400006', 'Time', 'Circle 1 Voltage Time Delay', 1, 6, '', 1),
+    ('_40ZView_______:Circle2Diameter', 3, '_40Z.Circle2Diameter#', '10400007,20400007,30400007,40400007', 'Impedance', 'Circle 2 Diameter', 1, 6, '', 1),
+    ('_40ZView_______:Circle2Offset', 3, '_40Z.Circle2Offset#', '10400008,20400008,30400008,40400008', 'Impedance', 'Circle 2 Offset', 1, 6, '', 1),
+    ('_40ZView_______:Circle2TimeDelay', 3, '_40Z.Circle2TimeDelay#', '10400009,20400009,30400009,40400009', 'Time', 'Circle 2 Time Delay', 1, 6, '', 1),
+    ('_40ZView_______:Circle2VoltPickup', 3, '_40Z.Circle2VoltPickup#', '10400010,20400010,30400010,40400010', 'Voltage', 'Circle 2 Voltage Pickup', 1, 6, '', 1),
+    ('_40ZView_______:Circle2VoltTimeDelay', 3, '_40Z.Circle2VoltTimeDelay#', '10400011,20400011,30400011,40400011', 'Time', 'Circle 2 Voltage Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_40Z.Mode0', '0'),
+    ('_40Z.Mode1', '0'),
+    ('_40Z.Mode2', '0'),
+    ('_40Z.Mode3', '0'),
+    ('_40Z.Blinder0', '-13'),
+    ('_40Z.Blinder1', '-13'),
+    ('_40Z.Blinder2', '-13'),
+    ('_40Z.Blinder3', '-13'),
+    ('_40Z.Circle1Diameter0', '20'),
+    ('_40Z.Circle1Diameter1', '20'),
+    ('_40Z.Circle1Diameter2', '20'),
+    ('_40Z.Circle1Diameter3', '20'),
+    ('_40Z.Circle1Offset0', '2'),
+    ('_40Z.Circle1Offset1', '2'),
+    ('_40Z.Circle1Offset2', '2'),
+    ('_40Z.Circle1Offset3', '2'),
+    ('_40Z.Circle1TimeDelay0', '100'),
+    ('_40Z.Circle1TimeDelay1', '100'),
+    ('_40Z.Circle1TimeDelay2', '100'),
+    ('_40Z.Circle1TimeDelay3', '100'),
+    ('_40Z.Circle1VoltPickup0', '60'),
+    ('_40Z.Circle1VoltPickup1', '60'),
+    ('_40Z.Circle1VoltPickup2', '60'),
+    ('_40Z.Circle1VoltPickup3', '60'),
+    ('_40Z.Circle1VoltTimeDelay0', '100'),
+    ('_40Z.Circle1VoltTimeDelay1', '100'),
+    ('_40Z.Circle1VoltTimeDelay2', '100'),
+    ('_40Z.Circle1VoltTimeDelay3', '100'),
+    ('_40Z.Circle2Diameter0', '10'),
+    ('_40Z.Circle2Diameter1', '10'),
+    ('_40Z.Circle2Diameter2', '10'),
+    ('_40Z.Circle2Diameter3', '10'),
+    ('_40Z.Circle2Offset0', '2'),
+    ('_40Z.Circle2Offset1', '2'),
+    ('_40Z.Circle2Offset2', '2'),
+    ('_40Z.Circle2Offset3', '2'),
+    ('_40Z.Circle2TimeDelay0', '100'),
+    ('_40Z.Circle2TimeDelay1', '100'),
+    ('_40Z.Circle2TimeDelay2', '100'),
+    ('_40Z.Circle2TimeDelay3', '100'),
+    ('_40Z.Circle2VoltPickup0', '60'),
+    ('_40Z.Circle2VoltPickup1', '60'),
+    ('_40Z.Circle2VoltPickup2', '60'),
+    ('_40Z.Circle2VoltPickup3', '60'),
+    ('_40Z.Circle2VoltTimeDelay0', '100'),
+    ('_40Z.Circle2VoltTimeDelay1', '100'),
+    ('_40Z.Circle2VoltTimeDelay2', '100'),
+    ('_40Z.Circle2VoltTimeDelay3', '100');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
+    ('2.7', 'Loss of Excitation (40Z)', '_40ZView', '_40ZController', 1);
+
+-- Out of step 78OOS (018 _78OOSController: a mho circle with two blinders drawn beside the element's group; group
+-- settings, key G + 0410xxx).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_78OOSView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_78OOSView', '_78OOSGroup', 'GroupBox', 0, 'Out of Step', -1, 'M', ''),
+    ('_78OOSView', '_78OOSGroup._78OOSGroupMode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_78OOSView', '_78OOSGroup._78OOSGroupSource', 'ComboBox', 2, 'Source', -1, 'M', ''),
+    ('_78OOSView', '_78OOSGroup._78OOSGroupMinI1', 'NumericTextBox', 3, 'Minimum Positive-Sequence Current', -1, 'M', ''),
+    ('_78OOSView', '_78OOSGroup._78OOSGroupBlinderAngle', 'NumericTextBox', 4, 'Blinder Angle', -1, 'M', ''),
+    ('_78OOSView', '_78OOSGroup._78OOSGroupBlinderAOffset', 'NumericTextBox', 5, 'Blinder A Offset', -1, 'M', ''),
+    ('_78OOSView', '_78OOSGroup._78OOSGroupBlinderBOffset', 'NumericTextBox', 6, 'Blinder B Offset', -1, 'M', ''),
+    ('_78OOSView', '_78OOSGroup._78OOSGroupBlinderTraverseTimeDelay', 'NumericTextBox', 7, 'Blinder Traverse Time Delay', -1, 'M', ''),
+    ('_78OOSView', '_78OOSGroup._78OOSGroupForwardReach', 'NumericTextBox', 8, 'Forward Reach', -1, 'M', ''),
+    ('_78OOSView', '_78OOSGroup._78OOSGroupReverseReach', 'NumericTextBox', 9, 'Reverse Reach', -1, 'M', ''),
+    ('_78OOSView', '_78OOSGroup._78OOSGroupTripDelay', 'NumericTextBox', 10, 'Trip Delay', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_78OOSView_____:_78OOSGroupMode', 3, '_78OOS.Mode#', '10410000,20410000,30410000,40410000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_78OOSView_____:_78OOSGroupSource', 3, '_78OOS.Source#', '10410001,20410001,30410001,40410001', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_78OOSView_____:_78OOSGroupMinI1', 3, '_78OOS.MinI1#', '10410002,20410002,30410002,40410002', 'Current', 'Minimum Positive-Sequence Current', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupBlinderAngle', 3, '_78OOS.BlinderAngle#', '10410003,20410003,30410003,40410003', 'Angle', 'Blinder Angle', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupBlinderAOffset', 3, '_78OOS.BlinderAOffset#', '10410004,20410004,30410004,40410004', 'Impedance', 'Blinder A Offset', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupBlinderBOffset', 3, '_78OOS.BlinderBOffset#', '10410005,20410005,30410005,40410005', 'Impedance', 'Blinder B Offset', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupBlinderTraverseTimeDelay', 3, '_78OOS.BlinderTraverseTimeDelay#', '10410006,20410006,30410006,40410006', 'Time', 'Blinder Traverse Time Delay', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupForwardReach', 3, '_78OOS.ForwardReach#', '10410007,20410007,30410007,40410007', 'Impedance', 'Forward Reach', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupReverseReach', 3, '_78OOS.ReverseReach#', '10410008,20410008,30410008,40410008', 'Impedance', 'Reverse Reach', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupTripDelay', 3, '_78OOS.TripDelay#', '10410009,20410009,30410009,40410009', 'Time', 'Trip Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_78OOS.Mode0', '0'),
+    ('_78OOS.Mode1', '0'),
+    ('_78OOS.Mode2', '0'),
+    ('_78OOS.Mode3', '0'),
+    ('_78OOS.Source0', '0'),
+    ('_78OOS.Source1', '0'),
+    ('_78OOS.Source2', '0'),
+    ('_78OOS.Source3', '0'),
+    ('_78OOS.MinI10', '1'),
+    ('_78OOS.MinI11', '1'),
+    ('_78OOS.MinI12', '1'),
+    ('_78OOS.MinI13', '1'),
+    ('_78OOS.BlinderAngle0', '80'),
+    ('_78OOS.BlinderAngle1', '80'),
+    ('_78OOS.BlinderAngle2', '80'),
+    ('_78OOS.BlinderAngle3', '80'),
+    ('_78OOS.BlinderAOffset0', '5'),
+    ('_78OOS.BlinderAOffset1', '5'),
+    ('_78OOS.BlinderAOffset2', '5'),
+    ('_78OOS.BlinderAOffset3', '5'),
+    ('_78OOS.BlinderBOffset0', '5'),
+    ('_78OOS.BlinderBOffset1', '5'),
+    ('_78OOS.BlinderBOffset2', '5'),
+    ('_78OOS.BlinderBOffset3', '5'),
+    ('_78OOS.BlinderTraverseTimeDelay0', '50'),
+    ('_78OOS.BlinderTraverseTimeDelay1', '50'),
+    ('_78OOS.BlinderTraverseTimeDelay2', '50'),
+    ('_78OOS.BlinderTraverseTimeDelay3', '50'),
+    ('_78OOS.ForwardReach0', '20'),
+    ('_78OOS.ForwardReach1', '20'),
+    ('_78OOS.ForwardReach2', '20'),
+    ('_78OOS.ForwardReach3', '20'),
+    ('_78OOS.ReverseReach0', '5'),
+    ('_78OOS.ReverseReach1', '5'),
+    ('_78OOS.ReverseReach2', '5'),
+    ('_78OOS.ReverseReach3', '5'),
+    ('_78OOS.TripDelay0', '100'),
+    ('_78OOS.TripDelay1', '100'),
+    ('_78OOS.TripDelay2', '100'),
+    ('_78OOS.TripDelay3', '100');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
+    ('2.8', 'Out of Step (78OOS)', '_78OOSView', '_78OOSController', 1);
+
+-- Distance 21 (018 _21Controller: two mho zones drawn beside their groups; the delta compensation group opens while a
+-- zone is enabled in any settings group; group settings, key G + 0420xxx).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_21View', '', 1, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_21View', '_21Group1', 'GroupBox', 0, 'Zone 1', -1, 'M', ''), ('_21View', '_21Group2', 'GroupBox', 20, 'Zone 2', -1, 'M', ''),
+    ('_21View', 'DeltaCompGroup', 'GroupBox', 40, 'Delta Compensation', -1, 'M', ''),
+    ('_21View', '_21Group1._21Group1Mode', 'ComboBox', 1, 'Zone 1 Mode', -1, 'M', ''),
+    ('_21View', '_21Group1._21Group1Diameter', 'NumericTextBox', 2, 'Zone 1 Diameter', -1, 'M', ''),
+    ('_21View', '_21Group1._21Group1Offset', 'NumericTextBox', 3, 'Zone 1 Offset', -1, 'M', ''),
+    ('_21View', '_21Group1._21Group1TorqueAngle', 'NumericTextBox', 4, 'Zone 1 Maximum Torque Angle', -1, 'M', ''),
+    ('_21View', '_21Group1._21Group1TimeDelay', 'NumericTextBox', 5, 'Zone 1 Time Delay', -1, 'M', ''),
+    ('_21View', '_21Group2._21Group2Mode', 'ComboBox', 26, 'Zone 2 Mode', -1, 'M', ''),
+    ('_21View', '_21Group2._21Group2Diameter', 'NumericTextBox', 27, 'Zone 2 Diameter', -1, 'M', ''),
+    ('_21View', '_21Group2._21Group2Offset', 'NumericTextBox', 28, 'Zone 2 Offset', -1, 'M', ''),
+    ('_21View', '_21Group2._21Group2TorqueAngle', 'NumericTextBox', 29, 'Zone 2 Maximum Torque Angle', -1, 'M', ''),
+    ('_21View', '_21Group2._21Group2TimeDelay', 'NumericTextBox', 30, 'Zone 2 Time Delay', -1, 'M', ''),
+    ('_21View', 'DeltaCompGroup.DeltaCompGroupAngle', 'NumericTextBox', 51, 'Delta Compensation Angle', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_21View________:_21Group1Mode', 3, '_21_1.Mode.Group#', '10420000,20420000,30420000,40420000', 'List', 'Zone 1 Mode', 1, 6, 'OnOffList', 1),
+    ('_21View________:_21Group1Diameter', 3, '_21_1.Diameter#', '10420001,20420001,30420001,40420001', 'Impedance', 'Zone 1 Diameter', 1, 6, '', 1),
+    ('_21View________:_21Group1Offset', 3, '_21_1.Offset#', '10420002,20420002,30420002,40420002', 'Impedance', 'Zone 1 Offset', 1, 6, '', 1),
+    ('_21View________:_21Group1TorqueAngle', 3, '_21_1.TorqueAngle#', '10420003,20420003,30420003,40420003', 'Angle', 'Zone 1 Maximum Torque Angle', 1, 6, '', 1),
+    ('_21View________:_21Group1TimeDelay', 3, '_21_1.TimeDelay#', '10420004,20420004,30420004,40420004', 'Time', 'Zone 1 Time Delay', 1, 6, '', 1),
+    ('_21View________:_21Group2Mode', 3, '_21_2.Mode.Group#', '10420005,20420005,30420005,40420005', 'List', 'Zone 2 Mode', 1, 6, 'OnOffList', 1),
+    ('_21View________:_21Group2Diameter', 3, '_21_2.Diameter#', '10420006,20420006,30420006,40420006', 'Impedance', 'Zone 2 Diameter', 1, 6, '', 1),
+    ('_21View________:_21Group2Offset', 3, '_21_2.Offset#', '10420007,20420007,30420007,40420007', 'Impedance', 'Zone 2 Offset', 1, 6, '', 1),
+    ('_21View________:_21Group2TorqueAngle', 3, '_21_2.TorqueAngle#', '10420008,20420008,30420008,40420008', 'Angle', 'Zone 2 Maximum Torque Angle', 1, 6, '', 1),
+    ('_21View________:_21Group2TimeDelay', 3, '_21_2.TimeDelay#', '10420009,20420009,30420009,40420009', 'Time', 'Zone 2 Time Delay', 1, 6, '', 1),
+    ('_21View________:DeltaCompGroupAngle', 3, '_21.DeltaCompAngle#', '10420010,20420010,30420010,40420010', 'Angle', 'Delta Compensation Angle', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_21_1.Mode.Group0', '0'),
+    ('_21_1.Mode.Group1', '0'),
+    ('_21_1.Mode.Group2', '0'),
+    ('_21_1.Mode.Group3', '0'),
+    ('_21_1.Diameter0', '10'),
+    ('_21_1.Diameter1', '10'),
+    ('_21_1.Diameter2', '10'),
+    ('_21_1.Diameter3', '10'),
+    ('_21_1.Offset0', '1'),
+    ('_21_1.Offset1', '1'),
+    ('_21_1.Offset2', '1'),
+    ('_21_1.Offset3', '1'),
+    ('_21_1.TorqueAngle0', '80'),
+    ('_21_1.TorqueAngle1', '80'),
+    ('_21_1.TorqueAngle2', '80'),
+    ('_21_1.TorqueAngle3', '80'),
+    ('_21_1.TimeDelay0', '0'),
+    ('_21_1.TimeDelay1', '0'),
+    ('_21_1.TimeDelay2', '0'),
+    ('_21_1.TimeDelay3', '0'),
+    ('_21_2.Mode.Group0', '0'),
+    ('_21_2.Mode.Group1', '0'),
+    ('_21_2.Mode.Group2', '0'),
+    ('_21_2.Mode.Group3', '0'),
+    ('_21_2.Diameter0', '10'),
+    ('_21_2.Diameter1', '10'),
+    ('_21_2.Diameter2', '10'),
+    ('_21_2.Diameter3', '10'),
+    ('_21_2.Offset0', '1'),
+    ('_21_2.Offset1', '1'),
+    ('_21_2.Offset2', '1'),
+    ('_21_2.Offset3', '1'),
+    ('_21_2.TorqueAngle0', '80'),
+    ('_21_2.TorqueAngle1', '80'),
+    ('_21_2.TorqueAngle2', '80'),
+    ('_21_2.TorqueAngle3', '80'),
+    ('_21_2.TimeDelay0', '0'),
+    ('_21_2.TimeDelay1', '0'),
+    ('_21_2.TimeDelay2', '0'),
+    ('_21_2.TimeDelay3', '0'),
+    ('_21.DeltaCompAngle0', '0'),
+    ('_21.DeltaCompAngle1', '0'),
+    ('_21.DeltaCompAngle2', '0'),
+    ('_21.DeltaCompAngle3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
+    ('2.9', 'Distance (21)', '_21View', '_21Controller', 1);

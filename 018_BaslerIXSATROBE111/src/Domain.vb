@@ -565,7 +565,7 @@ Public Class Domain
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 999}
                 End If
 
-            Case ICustomCurveApp.TableCurveTypeEnum.Ground51Curve
+            Case ICustomCurveApp.TableCurveTypeEnum.Ground51Curve, ICustomCurveApp.TableCurveTypeEnum._51ResetCurve
                 If axisType = ICustomCurveApp.AxisEnum.XAxis Then
                     retValue = New ICustomCurveApp.Range With {.Minimum = 0.001, .Maximum = 0.999}
                 Else

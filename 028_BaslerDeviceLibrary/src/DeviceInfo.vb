@@ -53,6 +53,7 @@ Public Class DeviceInfo
                 Case keys.LanguageModulePartNum : _LangModulePartNum = value
                 Case keys.FontModuleVersion : _FontModuleFullVersionStr = value
                 Case keys.FontModulePartNum : _FontModulePartNum = value
+                Case keys.UnitDefaultedSetting : UnitHasDefaultsLoaded = (value = "1")
                 Case Else : found -= 1
             End Select
         Next

@@ -45,6 +45,15 @@ Friend Module Be111
         End While
     End Sub
 
+    ''' <summary>Pumps the message loop until the condition holds or the time is up.</summary>
+    Friend Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
+        While Not condition() AndAlso DateTime.Now < until
+            Pump(50)
+        End While
+        Return condition()
+    End Function
+
 End Module
 
 ''' <summary>

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports Basler.IXSATRO.Communications
 Imports Basler.IXSATRO.CustomControls
 
 ''' <summary>
@@ -37,6 +38,16 @@ Public Class JobTests
 
     Private Shared Function Flatten(parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
+
+    Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
+        Dim device As DeviceDirectory = DeviceAt(sim)
+        domain.SetDeviceDirectory(device)
+        Return DirectCast(domain, IDeviceConnection).CreateConnection(Basler.IXSATRO.Communications.IConnection.ConnectionMethod.Tcp, device)
+    End Function
+
+    Private Shared Function Ascii(value As String) As String
+        Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
     End Function
 
     <Fact>
@@ -198,6 +209,125 @@ Public Class JobTests
             Assert.Contains("Leading and Lagging", graph.GraphPane.Title.Text)
             Assert.True(zones() >= 2)
             Assert.True(graph.GraphPane.CurveList.OfType(Of ZedGraph.PieItem)().Any(Function(p) p.Fill.Color = Color.Gray))
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Device_InfoReadOnConnect_SettingsDownloadedAndUploaded()
+        Using sim = StartDevice("--value", "2147549225=" & Ascii("B0000042")), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            ' Connecting reads the device info and downloads all settings, the alarm and target lists included.
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Assert.Equal("B0000042", domain.GetSettingValue("SerialNum"))
+
+            domain.SaveSetting("Demand.IntervalPhase", "30")
+            domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
+            Pump()
+            Assert.Equal(DeviceSimulator.Device.Encode("30", 2), sim.Device.GetValue(600410000UI))
+            Assert.Equal(1, sim.Device.SaveCount)
+            domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Device_LiveMeteringOnConnect_ShownOnTheCurrentsScreen()
+        ' Phase A current of CT circuit 1 in the metering punts (the stand-in's changing readings).
+        Using sim = StartDevice("--meter-key", "400100000"), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Assert.True(WaitFor(Function() Val(domain.GetRTSettingValue("CurrentMetering.IA")) > 0), "no live value")
+            Dim item = domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = "Currents")
+            Dim meter = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering), BaseMeterController)
+            meter.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.ViewName, item.ControllerName)
+            DirectCast(meter.View, Form).Show()
+            Dim shown As BaslerMeterValue = Find(Of BaslerMeterValue)(meter, "IAMagnitude")
+            Assert.True(WaitFor(Function() Val(shown.Value) > 0), "shown: " & shown.Value)
+            ' The controller names the circuit the screen shows.
+            Assert.Equal("Phase Currents (CT1)", Find(Of GroupBox)(meter, "Group").Text)
+            DirectCast(meter.View, Form).Close()
+            domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LossOfExcitation40Z_TheModeEnablesTheCirclesAndTheirGraph_AndVoltageControlItsPickups()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Loss of Excitation (40Z)")
+            ' Disabled (the default): the circles and the graph are shut.
+            Assert.Equal("40Z Element", Find(Of Control)(controller, "GroupBox").Text)
+            Assert.False(Find(Of Control)(controller, "Circle1").Enabled)
+            Assert.False(Find(Of Control)(controller, "ZedGraph").Enabled)
+            DirectCast(controller.View, Form).Close()
+
+            ' Enabled: circles and graph open, drawn from the diameters and offsets; the voltage pickups stay shut.
+            domain.SaveSetting("_40Z.Mode0", "1")
+            controller = OpenScreen(domain, "Loss of Excitation (40Z)")
+            Dim graph As ZedGraph.ZedGraphControl = Find(Of ZedGraph.ZedGraphControl)(controller, "ZedGraph")
+            Assert.True(Find(Of Control)(controller, "Circle1").Enabled)
+            Assert.True(graph.Enabled)
+            Assert.True(graph.GraphPane.CurveList.Count > 0)
+            Assert.False(Find(Of Control)(controller, "Circle1VoltPickup").Enabled)
+            DirectCast(controller.View, Form).Close()
+
+            ' Voltage controlled: the pickups open too.
+            domain.SaveSetting("_40Z.Mode0", "2")
+            controller = OpenScreen(domain, "Loss of Excitation (40Z)")
+            Assert.True(Find(Of Control)(controller, "Circle1VoltPickup").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OutOfStep78_TheModeEnablesTheElementAndDrawsItsCircleAndBlinders()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Out of Step (78OOS)")
+            Dim graph As ZedGraph.ZedGraphControl = Find(Of ZedGraph.ZedGraphControl)(controller, "uiGph")
+            ' Disabled (the default): the element's settings are shut; circle and blinders are drawn in grey.
+            Assert.False(Find(Of Control)(controller, "_78OOSGroupForwardReach").Enabled)
+            Assert.Equal(3, graph.GraphPane.CurveList.Count)
+            Assert.True(graph.GraphPane.CurveList.All(Function(c) c.Color = Color.Gray))
+            DirectCast(controller.View, Form).Close()
+
+            ' Enabled on a four-wire VT connection: settings open, the circle (black) and blinders in colour.
+            domain.SaveSetting("_78OOS.Mode0", "1")
+            controller = OpenScreen(domain, "Out of Step (78OOS)")
+            graph = Find(Of ZedGraph.ZedGraphControl)(controller, "uiGph")
+            Assert.True(Find(Of Control)(controller, "_78OOSGroupForwardReach").Enabled)
+            Assert.Equal(Color.Black, graph.GraphPane.CurveList(0).Color)
+            Assert.False(graph.GraphPane.CurveList.Any(Function(c) c.Color = Color.Gray))
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Distance21_EachZoneOpensWithItsMode_AndDeltaCompensationWhileAnyZoneIsOn()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Distance (21)")
+            ' Both zones disabled (the default): their settings and the delta compensation are shut.
+            Assert.False(Find(Of Control)(controller, "_21Group1Diameter").Enabled)
+            Assert.False(Find(Of Control)(controller, "DeltaCompGroupAngle").Enabled)
+            DirectCast(controller.View, Form).Close()
+
+            ' Zone 1 on in settings group 1: its settings open and its circle is drawn in its colour; zone 2 stays shut.
+            domain.SaveSetting("_21_1.Mode.Group0", "1")
+            controller = OpenScreen(domain, "Distance (21)")
+            Assert.True(Find(Of Control)(controller, "_21Group1Diameter").Enabled)
+            Assert.False(Find(Of Control)(controller, "_21Group2Diameter").Enabled)
+            Assert.True(Find(Of Control)(controller, "DeltaCompGroupAngle").Enabled)
+            Dim graph As ZedGraph.ZedGraphControl = Find(Of ZedGraph.ZedGraphControl)(controller, "uiGph")
+            Assert.Equal(Color.Green, graph.GraphPane.CurveList.Single(Function(c) c.Label.Text = "21-1C").Color)
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub
