@@ -25,30 +25,38 @@ INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32'
     ('FileStream', 9), ('IPAddress', 11);
 
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Volts', 'V', 'V'), ('Seconds', 's', 's'), ('Percent', '%', '%'),
-    ('Rpm', 'RPM', 'RPM'), ('Hours', 'h', 'h'), ('Minutes', 'min', 'min');
+    ('Rpm', 'RPM', 'RPM'), ('Hours', 'h', 'h'), ('Minutes', 'min', 'min'), ('None', '', '');
 INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('s', 's'), ('%', '%'), ('RPM', 'RPM'), ('h', 'h'), ('min', 'min');
+
+-- Display of the numeric settings: a range group per unit (ElementAttributes.DisplayRangeAttribute), shown in
+-- that unit with up to 7 significant digits (FormatUtils "R7"). Every numeric attribute and range names a Units
+-- row (022 NumericTextBoxAndLabel reads the unit's multiplier and abbreviation); 'None' is the unitless one.
+INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('R7', 'Up to 7 significant digits', 'R7');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit)
+    SELECT Name, 'R7', '-10000000000', 1, '10000000000', 1, 0, 'R7', 'R7', Name FROM Units;
 
 -- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute). Battery thresholds are in
 -- tenths of a volt (BatteryVoltageClicked: 12 V overvoltage at least 120, 24 V at most 320).
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('Text', 'Text', 'String', '', '', '', ''),
-    ('Password', 'Password', 'String', '', '', '', ''),
-    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', ''),
-    ('List', 'List', 'Byte', '0', '255', '1', ''),
-    ('Command', 'Command', 'Byte', '0', '255', '1', ''),
-    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
-    ('File', 'File', 'FileStream', '', '', '', ''),
-    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', ''),
-    ('Word', 'Word', 'UINT16', '0', '65535', '1', ''),
-    ('BattVolts', 'BattVolts', 'UINT16', '60', '320', '1', 'V'),
-    ('Seconds', 'Seconds', 'UINT16', '0', '3600', '1', 's'),
-    ('Percent', 'Percent', 'UINT16', '0', '100', '1', '%'),
-    ('Rpm', 'Rpm', 'UINT16', '0', '4000', '1', 'RPM'),
-    ('Teeth', 'Teeth', 'UINT16', '1', '500', '1', ''),
-    ('ConfigProtectValue', 'ConfigProtectValue', 'UINT32', '0', '99999', '1', '');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Text', 'Text', 'String', '', '', '', '', ''),
+    ('Password', 'Password', 'String', '', '', '', '', ''),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', '', ''),
+    ('List', 'List', 'Byte', '0', '255', '1', '', ''),
+    ('Command', 'Command', 'Byte', '0', '255', '1', '', ''),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', '', ''),
+    ('File', 'File', 'FileStream', '', '', '', '', ''),
+    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'None', 'None'),
+    ('Word', 'Word', 'UINT16', '0', '65535', '1', 'None', 'None'),
+    ('BattVolts', 'BattVolts', 'UINT16', '60', '320', '1', 'Volts', 'Volts'),
+    ('Seconds', 'Seconds', 'UINT16', '0', '3600', '1', 'Seconds', 'Seconds'),
+    ('Percent', 'Percent', 'UINT16', '0', '100', '1', 'Percent', 'Percent'),
+    ('Rpm', 'Rpm', 'UINT16', '0', '4000', '1', 'Rpm', 'Rpm'),
+    ('Teeth', 'Teeth', 'UINT16', '1', '500', '1', 'None', 'None'),
+    ('ConfigProtectValue', 'ConfigProtectValue', 'UINT32', '0', '99999', '1', 'None', 'None');
 -- The logic timers: the device counts in hundredths of a second (LogicRules.LogicTimerSecondsScaleFactor).
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DeviceScalingFactor) VALUES
-    ('LogicTimerSeconds', 'LogicTimerSeconds', 'UINT32', '0', '250', '0.01', 's', 100);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute, DeviceScalingFactor) VALUES
+    ('LogicTimerSeconds', 'LogicTimerSeconds', 'UINT32', '0', '250', '0.01', 'Seconds', 'Seconds', 100);
 
 -- The application versions this plug-in knows (CC value -> version), shown on Device Info; the test-mode list
 -- gives the full version. Lists of the combo boxes, radio groups and style parts.

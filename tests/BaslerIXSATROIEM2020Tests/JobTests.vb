@@ -222,6 +222,18 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub CrankSettings_CycleTime_ShowsItsFileValueInItsUnitsFormat()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.SaveSetting("crankGroup.cycleCrankTime", "12")
+            Dim controller = OpenScreen(domain, "Crank Settings")
+            Dim cycle = Find(Of Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel)(controller, "Cycle")
+            Assert.Equal({"R7", "12", "s"}, {cycle.DeviceFormat, cycle.Text, cycle.Unit})
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LogicTimers_ShowTheirNames_AndDelaysAreInHundredthsOnTheDevice()
         Using New DialogCloser()
             Dim domain As Domain = NewDomain()

@@ -78,6 +78,22 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub PowerSystem_NominalVoltage_ShowsItsFileValueInItsUnitsFormat()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                domain.SaveSetting("ThreePhaseBus1.Vrated", "240")
+                Dim controller = OpenScreen(domain, "Power System")
+                Dim box = DirectCast(DirectCast(controller.View, Control).Controls.Find("uiNomPhaseVoltage", True).First(), Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel)
+                ' The file's 240 V, with the decimals of its 0.1 V increment.
+                Assert.Equal({"R7", "240.0", "V"}, {box.DeviceFormat, box.Text, box.Unit})
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StyleNumber_GatesModbusDnpAndTheULScreens()
         Dim domain As Domain = OpenNew()
         Using New DialogCloser()
