@@ -361,7 +361,11 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterGeneratorP:GenIaPU', 2, 'GenMetering.IaPU', '300000103', 'MeterPU', 'Ia', 1, 0, 1),
     ('MeterGeneratorP:GenFrequencyPU', 2, 'GenMetering.FrequencyPU', '300000110', 'MeterPU', 'Frequency', 1, 0, 1);
 
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 8, X'');
+-- The default logic picture: the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated
+-- as 027 ZipTools.CompressByteArray stores it: <LogicGraph Device="DECS-250 Logic" Version="VER=03" />
+-- Its logic version is the one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (8 -> 5).
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 5,
+    X'78DAB3F1C94FCF4C762F4A2CC85070492DCB4C4EB5557271750ED63532355000CB292984A5161567E6E7D92A85B906D91A182B29E8DB0100EFE110A0');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -880,3 +884,216 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('3.3', 'AVR/FCR/FVR', -1, 'AVRFCRFVRView', 'AVRFCRFVRController'),
     ('3.4', 'Var/Power Factor', -1, 'VARPFView', 'VARPFController');
+
+-- Load share washout filter: AppRules.ClearLSWashoutFilterSettings zeroes both before each upload (AppVersionRules).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('LoadShare.WashoutFilterTimeConst', 2, 'LoadShare.WashoutFilterTimeConst', '300050003', 'Delay', 'Load Share Washout Filter Time Constant', 1, 6, 1),
+    ('LoadShare.WashoutFilterGain', 2, 'LoadShare.WashoutFilterGain', '300050004', 'Gain', 'Load Share Washout Filter Gain', 1, 6, 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('LoadShare.WashoutFilterTimeConst', '0'), ('LoadShare.WashoutFilterGain', '0');
+
+-- Programmable logic: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic designer), its
+-- pages, the compiler's limits (024 LogicConstraints), its gates, and a physical input and output to wire.
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('5', 'Programmable Logic', -1, 'LogicView2', 'LogicController2');
+INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
+    (0, 'Main Logic', 'Main Logic View', '0', 'True', 1), (1, 'Physical Output Logic', 'Physical Output Logic', '1', 'False', 2);
+INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
+    (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '8'),
+    (4, 'LogicTimersAvailable', '10'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
+    (7, 'MaxGatesAllowedPerPLLevel', '50'), (8, 'MaxPointsAllowedPerPLLevel', '100'), (9, 'MaxPLLevelAllowed', '8'),
+    (10, 'MultiPortGateMaxInputLimit', '4'), (11, 'OffPageIOEnabled', 'True'), (12, 'OverallNodeCountLimit', '200'),
+    (13, 'ToggleLatchesAvailable', '0');
+INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
+    (1, 'AND Gate', 'AndGate'), (2, 'OR Gate', 'OrGate'), (3, 'NOT Gate', 'NotGate'), (4, 'XOR Gate', 'XOrGate'),
+    (5, 'NAND Gate', 'NAndGate'), (6, 'NOR Gate', 'NOrGate'), (7, 'XNOR Gate', 'XNorGate'),
+    (8, 'Set Priority Latch', 'SetPriorityLatch'), (9, 'Reset Priority Latch', 'ResetPriorityLatch'),
+    (10, 'Rising Edge', 'RisingEdge'), (11, 'Falling Edge', 'FallingEdge'), (12, 'Pick Up Timer', 'PickUpTimer'),
+    (13, 'Drop Out Timer', 'DropOutTimer');
+-- The designer's tree adds each point under its parent address: folders for the inputs, outputs and the variables (9.x).
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
+    ('1', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
+    ('1.1', 'INPUT1', 'Input 1', 'INPUT1', 'INPUT1', 'PhysicalInput', 1, 'True'),
+    ('2', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
+    ('2.1', 'OUTPUT1', 'Output 1', 'OUTPUT1', 'OUTPUT1', 'PhysicalOutput', 101, 'True'),
+    ('9', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False');
+INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES ('OUTPUT1', '0', '1');
+
+-- Stator current limiter (generated SCLLimiterView, SCLLimiterController): its levels shown in per unit of the
+-- generator rated current when ThresholdDisplayMode is Per Unit.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SCLLimiterView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('SCLLimiterView', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
+    ('SCLLimiterView', 'Primary.PanelPrimaryHighLevel', 'NumericTextBox', 1, 'High Level', -1, 'M'),
+    ('SCLLimiterView', 'Primary.PanelPrimaryLowLevel', 'NumericTextBox', 2, 'Low Level', -1, 'M'),
+    ('SCLLimiterView', 'Secondary', 'GroupBox', 3, 'Secondary', -1, 'M'),
+    ('SCLLimiterView', 'Secondary.PanelSecondaryHighLevel', 'NumericTextBox', 4, 'High Level', -1, 'M'),
+    ('SCLLimiterView', 'Secondary.PanelSecondaryLowLevel', 'NumericTextBox', 5, 'Low Level', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('SCLLimiterView_:PanelPrimaryHighLevel', 2, 'SCL.PrimaryHighLevel', '200030000', 'GenCurrent', 'SCL Primary High Level', 1, 6, 1),
+    ('SCLLimiterView_:PanelPrimaryLowLevel', 2, 'SCL.PrimaryLowLevel', '200030001', 'GenCurrent', 'SCL Primary Low Level', 1, 6, 1),
+    ('SCLLimiterView_:PanelSecondaryHighLevel', 2, 'SCL.SecondaryHighLevel', '200030002', 'GenCurrent', 'SCL Secondary High Level', 1, 6, 1),
+    ('SCLLimiterView_:PanelSecondaryLowLevel', 2, 'SCL.SecondaryLowLevel', '200030003', 'GenCurrent', 'SCL Secondary Low Level', 1, 6, 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SCL.PrimaryHighLevel', '900'), ('SCL.PrimaryLowLevel', '660'),
+    ('SCL.SecondaryHighLevel', '900'), ('SCL.SecondaryLowLevel', '660');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('3.5', 'Stator Current Limiter (SCL)', -1, 'SCLLimiterView', 'SCLLimiterController');
+
+-- Limiter scaling (generated LimiterScalingView, LimiterScalingController): a scaling signal above "Voltage" is a
+-- temperature, its points shown in degrees (F or C by the system units).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('ScaleSignal', 'ScaleSignal', 'Single', '-10', '10', '0.01', 'V', 'V');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('ScaleSignalList', 0, '0', 'Disabled'), ('ScaleSignalList', 1, '1', 'Voltage'), ('ScaleSignalList', 2, '2', 'Temperature');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('LimiterScalingView', '', 3, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('LimiterScalingView', 'SummingPointScale', 'GroupBox', 0, 'OEL Summing Point Scaling', -1, 'M'),
+    ('LimiterScalingView', 'SummingPointScale.OELScaleEnable', 'ComboBox', 1, 'Scaling Signal', -1, 'M'),
+    ('LimiterScalingView', 'SummingPointScale.SummingPointScalePoint1Signal', 'NumericTextBox', 2, 'Point 1 Signal', -1, 'M'),
+    ('LimiterScalingView', 'SummingPointScale.SummingPointScalePoint2Signal', 'NumericTextBox', 3, 'Point 2 Signal', -1, 'M'),
+    ('LimiterScalingView', 'SummingPointScale.SummingPointScalePoint3Signal', 'NumericTextBox', 4, 'Point 3 Signal', -1, 'M'),
+    ('LimiterScalingView', 'TakeoverScale', 'GroupBox', 5, 'OEL Takeover Scaling', -1, 'M'),
+    ('LimiterScalingView', 'TakeoverScale.TakeoverScalePoint1Signal', 'NumericTextBox', 6, 'Point 1 Signal', -1, 'M'),
+    ('LimiterScalingView', 'TakeoverScale.TakeoverScalePoint2Signal', 'NumericTextBox', 7, 'Point 2 Signal', -1, 'M'),
+    ('LimiterScalingView', 'TakeoverScale.TakeoverScalePoint3Signal', 'NumericTextBox', 8, 'Point 3 Signal', -1, 'M'),
+    ('LimiterScalingView', 'SCLScale', 'GroupBox', 9, 'SCL Scaling', -1, 'M'),
+    ('LimiterScalingView', 'SCLScale.SCLScaleEnable', 'ComboBox', 10, 'Scaling Signal', -1, 'M'),
+    ('LimiterScalingView', 'SCLScale.SCLScalePoint1Signal', 'NumericTextBox', 11, 'Point 1 Signal', -1, 'M'),
+    ('LimiterScalingView', 'SCLScale.SCLScalePoint2Signal', 'NumericTextBox', 12, 'Point 2 Signal', -1, 'M'),
+    ('LimiterScalingView', 'SCLScale.SCLScalePoint3Signal', 'NumericTextBox', 13, 'Point 3 Signal', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('LimiterScalingV:OELScaleEnable', 2, 'LimiterScaling.OELSignal', '200040000', 'List', 'OEL Scaling Signal', 1, 6, 'ScaleSignalList', 1),
+    ('LimiterScalingV:SummingPointScalePoint1Signal', 2, 'LimiterScaling.SummingPoint1Signal', '200040001', 'ScaleSignal', 'OEL Summing Point Scaling Point 1 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:SummingPointScalePoint2Signal', 2, 'LimiterScaling.SummingPoint2Signal', '200040002', 'ScaleSignal', 'OEL Summing Point Scaling Point 2 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:SummingPointScalePoint3Signal', 2, 'LimiterScaling.SummingPoint3Signal', '200040003', 'ScaleSignal', 'OEL Summing Point Scaling Point 3 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:TakeoverScalePoint1Signal', 2, 'LimiterScaling.Takeover1Signal', '200040004', 'ScaleSignal', 'OEL Takeover Scaling Point 1 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:TakeoverScalePoint2Signal', 2, 'LimiterScaling.Takeover2Signal', '200040005', 'ScaleSignal', 'OEL Takeover Scaling Point 2 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:TakeoverScalePoint3Signal', 2, 'LimiterScaling.Takeover3Signal', '200040006', 'ScaleSignal', 'OEL Takeover Scaling Point 3 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:SCLScaleEnable', 2, 'LimiterScaling.SCLSignal', '200040010', 'List', 'SCL Scaling Signal', 1, 6, 'ScaleSignalList', 1),
+    ('LimiterScalingV:SCLScalePoint1Signal', 2, 'LimiterScaling.SCL1Signal', '200040011', 'ScaleSignal', 'SCL Scaling Point 1 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:SCLScalePoint2Signal', 2, 'LimiterScaling.SCL2Signal', '200040012', 'ScaleSignal', 'SCL Scaling Point 2 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:SCLScalePoint3Signal', 2, 'LimiterScaling.SCL3Signal', '200040013', 'ScaleSignal', 'SCL Scaling Point 3 Signal', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('LimiterScaling.OELSignal', '0'), ('LimiterScaling.SummingPoint1Signal', '0'),
+    ('LimiterScaling.SummingPoint2Signal', '5'), ('LimiterScaling.SummingPoint3Signal', '10'), ('LimiterScaling.Takeover1Signal', '0'),
+    ('LimiterScaling.Takeover2Signal', '5'), ('LimiterScaling.Takeover3Signal', '10'), ('LimiterScaling.SCLSignal', '0'),
+    ('LimiterScaling.SCL1Signal', '0'), ('LimiterScaling.SCL2Signal', '5'), ('LimiterScaling.SCL3Signal', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('3.6', 'Limiter Scaling', -1, 'LimiterScalingView', 'LimiterScalingController');
+
+-- Frequency protection (generated _81View, the plug-in's _81Controller): primary and secondary settings, a Mode of
+-- Disabled disabling the other settings of its group.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Frequency81', 'Frequency81', 'Single', '30', '70', '0.01', 'Hz', 'Hz');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('Mode81List', 0, '0', 'Disabled'), ('Mode81List', 1, '1', 'Over'), ('Mode81List', 2, '2', 'Under');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_81View', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_81View', 'Primary', 'GroupBox', 0, 'Primary Settings', -1, 'M'),
+    ('_81View', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_81View', 'Primary.PrimaryPickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_81View', 'Primary.PrimaryDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_81View', 'Secondary', 'GroupBox', 4, 'Secondary Settings', -1, 'M'),
+    ('_81View', 'Secondary.SecondaryMode', 'ComboBox', 5, 'Mode', -1, 'M'),
+    ('_81View', 'Secondary.SecondaryPickup', 'NumericTextBox', 6, 'Pickup', -1, 'M'),
+    ('_81View', 'Secondary.SecondaryDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_81View________:PrimaryMode', 2, 'Prot81.PrimaryMode', '201810000', 'List', '81 Primary Mode', 1, 6, 'Mode81List', 1),
+    ('_81View________:PrimaryPickup', 2, 'Prot81.PrimaryPickup', '201810001', 'Frequency81', '81 Primary Pickup', 1, 6, '', 1),
+    ('_81View________:PrimaryDelay', 2, 'Prot81.PrimaryDelay', '201810002', 'Delay', '81 Primary Time Delay', 1, 6, '', 1),
+    ('_81View________:SecondaryMode', 2, 'Prot81.SecondaryMode', '201810010', 'List', '81 Secondary Mode', 1, 6, 'Mode81List', 1),
+    ('_81View________:SecondaryPickup', 2, 'Prot81.SecondaryPickup', '201810011', 'Frequency81', '81 Secondary Pickup', 1, 6, '', 1),
+    ('_81View________:SecondaryDelay', 2, 'Prot81.SecondaryDelay', '201810012', 'Delay', '81 Secondary Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Prot81.PrimaryMode', '0'), ('Prot81.PrimaryPickup', '61.5'),
+    ('Prot81.PrimaryDelay', '10'), ('Prot81.SecondaryMode', '0'), ('Prot81.SecondaryPickup', '61.5'), ('Prot81.SecondaryDelay', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('4.3', 'Frequency (81)', -1, '_81View', '_81Controller');
+
+-- Style number screen (017 StyleNumber view, the plug-in's StyleNumberController): the style chart's parts, their
+-- options the ListMapping lists named in SettingAndListMapping (Abbreviation = the option's characters).
+CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
+    OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
+    AlwaysDisabled TEXT NOT NULL DEFAULT 'False', Editable TEXT NOT NULL DEFAULT 'True', SettingAndListMapping TEXT NOT NULL);
+INSERT INTO StyleChart (ID, OptionName, OptionText, StyleIndex, PartLength, SettingAndListMapping) VALUES
+    (1, 'DeviceType', 'Device Type', 5, 3, 'StyleNumber.DeviceType'),
+    (2, 'PowerSupply', 'Power Supply', 9, 1, 'StyleNumber.PowerSupply'),
+    (3, 'PSS', 'Power System Stabilizer', 10, 1, 'StyleNumber.PSS'),
+    (4, 'Autotracking', 'Autotracking', 11, 1, 'StyleNumber.Autotracking'),
+    (5, 'PowerInputFreq', 'Power Input', 11, 1, 'StyleNumber.PowerInputFreq'),
+    (6, 'Terminals', 'Terminals', 12, 1, 'StyleNumber.Terminals'),
+    (7, 'AutoSync', 'Auto Synchronizer', 13, 1, 'StyleNumber.AutoSync'),
+    (8, 'Ethernet', 'Ethernet', 14, 1, 'StyleNumber.Ethernet'),
+    (9, 'CommProtocol', 'Communication Protocol', 15, 1, 'StyleNumber.CommProtocol'),
+    (10, 'ExcitationCurrent', 'Excitation Current', 16, 1, 'StyleNumber.ExcitationCurrent');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('StyleNumber.PowerSupply', 0, 'L', 'L', '24 Vdc'), ('StyleNumber.PowerSupply', 1, 'C', 'C', '125 Vdc'),
+    ('StyleNumber.Autotracking', 0, '1', '1', 'Internal only'), ('StyleNumber.Autotracking', 1, '2', '2', 'Internal and external'),
+    ('StyleNumber.PowerInputFreq', 0, '1', '1', 'Low'), ('StyleNumber.PowerInputFreq', 1, '2', '2', 'High'),
+    ('StyleNumber.PowerInputFreq', 2, '3', '3', 'High voltage'),
+    ('StyleNumber.Terminals', 0, 'S', 'S', 'Spring'), ('StyleNumber.Terminals', 1, 'C', 'C', 'Compression'),
+    ('StyleNumber.Ethernet', 0, '1', '1', 'Copper'), ('StyleNumber.Ethernet', 1, '2', '2', 'Fiber'),
+    ('StyleNumber.ExcitationCurrent', 0, 'A', 'A', '50 Adc'), ('StyleNumber.ExcitationCurrent', 1, 'B', 'B', '100 Adc'),
+    ('StyleNumber.ExcitationCurrent', 2, 'C', 'C', '200 Adc');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('1.2', 'Style Number', -1, 'StyleNumber', 'StyleNumberController');
+
+-- Reverse power (32) and loss of excitation (40Q) (generated _32View and _40QView, the plug-in's _32Controller and
+-- _40QController): primary and secondary settings, a Mode of Disabled disabling the other settings of its group.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('PowerPickup', 'PowerPickup', 'Single', '0', '150', '0.1', '%', '%');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_32View', '', 2, 1, 1), ('_40QView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_32View', 'Primary', 'GroupBox', 0, 'Primary Settings', -1, 'M'),
+    ('_32View', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_32View', 'Primary.PrimaryPickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_32View', 'Primary.PrimaryDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_32View', 'Secondary', 'GroupBox', 4, 'Secondary Settings', -1, 'M'),
+    ('_32View', 'Secondary.SecondaryMode', 'ComboBox', 5, 'Mode', -1, 'M'),
+    ('_32View', 'Secondary.SecondaryPickup', 'NumericTextBox', 6, 'Pickup', -1, 'M'),
+    ('_32View', 'Secondary.SecondaryDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M'),
+    ('_40QView', 'Primary', 'GroupBox', 0, 'Primary Settings', -1, 'M'),
+    ('_40QView', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_40QView', 'Primary.PrimaryPickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_40QView', 'Primary.PrimaryDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_40QView', 'Secondary', 'GroupBox', 4, 'Secondary Settings', -1, 'M'),
+    ('_40QView', 'Secondary.SecondaryMode', 'ComboBox', 5, 'Mode', -1, 'M'),
+    ('_40QView', 'Secondary.SecondaryPickup', 'NumericTextBox', 6, 'Pickup', -1, 'M'),
+    ('_40QView', 'Secondary.SecondaryDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_32View________:PrimaryMode', 2, 'Prot32.PrimaryMode', '201320000', 'List', '32 Primary Mode', 1, 6, 'EnableList', 1),
+    ('_32View________:PrimaryPickup', 2, 'Prot32.PrimaryPickup', '201320001', 'PowerPickup', '32 Primary Pickup', 1, 6, '', 1),
+    ('_32View________:PrimaryDelay', 2, 'Prot32.PrimaryDelay', '201320002', 'Delay', '32 Primary Time Delay', 1, 6, '', 1),
+    ('_32View________:SecondaryMode', 2, 'Prot32.SecondaryMode', '201320010', 'List', '32 Secondary Mode', 1, 6, 'EnableList', 1),
+    ('_32View________:SecondaryPickup', 2, 'Prot32.SecondaryPickup', '201320011', 'PowerPickup', '32 Secondary Pickup', 1, 6, '', 1),
+    ('_32View________:SecondaryDelay', 2, 'Prot32.SecondaryDelay', '201320012', 'Delay', '32 Secondary Time Delay', 1, 6, '', 1),
+    ('_40QView_______:PrimaryMode', 2, 'Prot40Q.PrimaryMode', '201400000', 'List', '40Q Primary Mode', 1, 6, 'EnableList', 1),
+    ('_40QView_______:PrimaryPickup', 2, 'Prot40Q.PrimaryPickup', '201400001', 'PowerPickup', '40Q Primary Pickup', 1, 6, '', 1),
+    ('_40QView_______:PrimaryDelay', 2, 'Prot40Q.PrimaryDelay', '201400002', 'Delay', '40Q Primary Time Delay', 1, 6, '', 1),
+    ('_40QView_______:SecondaryMode', 2, 'Prot40Q.SecondaryMode', '201400010', 'List', '40Q Secondary Mode', 1, 6, 'EnableList', 1),
+    ('_40QView_______:SecondaryPickup', 2, 'Prot40Q.SecondaryPickup', '201400011', 'PowerPickup', '40Q Secondary Pickup', 1, 6, '', 1),
+    ('_40QView_______:SecondaryDelay', 2, 'Prot40Q.SecondaryDelay', '201400012', 'Delay', '40Q Secondary Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Prot32.PrimaryMode', '0'), ('Prot32.PrimaryPickup', '10'),
+    ('Prot32.PrimaryDelay', '5'), ('Prot32.SecondaryMode', '0'), ('Prot32.SecondaryPickup', '10'), ('Prot32.SecondaryDelay', '5'),
+    ('Prot40Q.PrimaryMode', '0'), ('Prot40Q.PrimaryPickup', '60'), ('Prot40Q.PrimaryDelay', '5'), ('Prot40Q.SecondaryMode', '0'),
+    ('Prot40Q.SecondaryPickup', '60'), ('Prot40Q.SecondaryDelay', '5');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('4.4', 'Reverse Power (32)', -1, '_32View', '_32Controller'),
+    ('4.5', 'Loss of Excitation (40Q)', -1, '_40QView', '_40QController');
+
+-- Sync check (25) (generated _25View, the plug-in's _25Controller): Mode Disabled disables the element's other
+-- settings; the frequency condition is worded for the generator or the motor.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_25View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_25View', 'Sync', 'GroupBox', 0, 'Sync Check (25)', -1, 'M'),
+    ('_25View', 'Sync.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_25View', 'Sync.SlipFrequency', 'NumericTextBox', 2, 'Slip Frequency', -1, 'M'),
+    ('_25View', 'Sync.GenF>BusF', 'CheckBox', 3, 'Gen Freq > Bus Freq', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_25View________:Mode', 2, 'Prot25.Mode', '201250000', 'List', '25 Mode', 1, 6, 'EnableList', 1),
+    ('_25View________:SlipFrequency', 2, 'Prot25.SlipFrequency', '201250001', 'SlipFreq', '25 Slip Frequency', 1, 6, '', 1),
+    ('_25View________:GenF>BusF', 2, 'Prot25.GenFreqAboveBus', '201250002', 'OnOff', '25 Frequency Above Bus', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Prot25.Mode', '0'), ('Prot25.SlipFrequency', '0.2'), ('Prot25.GenFreqAboveBus', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('4.6', 'Sync Check (25)', -1, '_25View', '_25Controller');

@@ -16,7 +16,7 @@ Public Class JobTests
         Using closer As New DialogCloser()
             Try
                 Dim tree As TreeView = SettingsTree(domain)
-                Assert.Equal({"General Settings", "System Parameters", "Operating Settings", "Protection"},
+                Assert.Equal({"General Settings", "System Parameters", "Operating Settings", "Protection", "Programmable Logic"},
                              tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
                     Dim controller = OpenScreen(domain, leaf.Text)
@@ -129,6 +129,31 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Device_SettingsUploaded_AfterTheDefaultLogicChecksOut()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                closer.Texts.Clear()
+                domain.SaveSetting("Takeover.PriOffTimeDial", "3.5")
+                ' Settings and logic: the file's logic (the database's default diagram, read back for the device's
+                ' "DEFAULT" picture) is loaded and compiled before anything is sent.
+                domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettingsAndLogic)
+                Pump()
+                Assert.DoesNotContain(closer.Texts, Function(t) t.Contains("Failed"))
+                Assert.Equal(BitConverter.GetBytes(3.5F).Reverse().ToArray(), sim.Device.GetValue(200020040UI))
+                Dim picture As Byte() = sim.Device.GetValue(UInteger.Parse(domain.Dac.SettingNames("LogicSettingsPic").SettingKey))
+                Assert.StartsWith("<LogicGraph Device=""DECS-250 Logic"" Version=""VER=03""",
+                                  Text.Encoding.UTF8.GetString(ZipTools.DecompressByteArray(picture)).TrimStart(ChrW(&HFEFF)))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MotorMode_RenamesTheTree_GeneratorModeRenamesItBack()
         Using sim = StartDevice("--value", "500000030=01"), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
@@ -166,6 +191,65 @@ Public Class JobTests
             domain.SaveSetting("VAR.Preposition1", "-900")
             controller = OpenScreen(domain, "Var/Power Factor")
             Assert.Equal(-500.0, CDbl(domain.GetSettingValue("VAR.Preposition1")))
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SclLimiter_LevelsShownInPerUnitOfTheRatedCurrent_WhenThresholdsArePerUnit()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            ' 500 kVA at 480 V: 601.4 A rated, so 1202.8 A is 2 per unit.
+            domain.SaveSetting("SCL.PrimaryHighLevel", "1202.8")
+            domain.SaveSetting("ThresholdDisplayMode", "1")
+            Dim controller = OpenScreen(domain, "Stator Current Limiter (SCL)")
+            Assert.Equal(2.0, CDbl(Find(Of Control)(controller, "PanelPrimaryHighLevel").Text), 2)
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSetting("ThresholdDisplayMode", "0")
+            controller = OpenScreen(domain, "Stator Current Limiter (SCL)")
+            Assert.Equal(1202.8, CDbl(Find(Of Control)(controller, "PanelPrimaryHighLevel").Text), 1)
+            Assert.Equal("1202.8", domain.GetSettingValue("SCL.PrimaryHighLevel"))
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LimiterScaling_TemperatureSignalPointsShownInDegreesOfTheSystemUnits()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            ' OEL scaled by temperature, SCL by voltage: 0 V of the -10..10 V span is mid-range, 100 C or 212 F.
+            domain.SaveSetting("LimiterScaling.OELSignal", "2")
+            domain.SaveSetting("LimiterScaling.SCLSignal", "1")
+            domain.SaveSetting("SystemConfig.SystemUnits", "1")
+            Dim controller = OpenScreen(domain, "Limiter Scaling")
+            Assert.Equal(100.0, CDbl(Find(Of Control)(controller, "SummingPointScalePoint1Signal").Text), 2)
+            Assert.Equal(100.0, CDbl(Find(Of Control)(controller, "TakeoverScalePoint1Signal").Text), 2)
+            Assert.Equal(0.0, CDbl(Find(Of Control)(controller, "SCLScalePoint1Signal").Text), 2)
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSetting("SystemConfig.SystemUnits", "0")
+            controller = OpenScreen(domain, "Limiter Scaling")
+            Assert.Equal(212.0, CDbl(Find(Of Control)(controller, "SummingPointScalePoint1Signal").Text), 2)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StyleNumber_ShowsTheOptionsOfTheModel()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            ' The DECS-250 has autotracking where the 250N has a power input option instead.
+            Dim controller = OpenScreen(domain, "Style Number")
+            Assert.True(Find(Of Control)(controller, "Autotracking_1").Visible)
+            Assert.False(Find(Of Control)(controller, "PowerInputFreq_1").Visible)
+            Assert.False(Find(Of Control)(controller, "ExcitationCurrent_1").Visible)
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSetting("StyleNumber.DeviceType", "250N")
+            controller = OpenScreen(domain, "Style Number")
+            Assert.False(Find(Of Control)(controller, "Autotracking_1").Visible)
+            Assert.True(Find(Of Control)(controller, "PowerInputFreq_1").Visible)
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub
@@ -269,6 +353,39 @@ Public Class JobTests
             Pump()
             ' The voltage matching band may not be narrower than the sync voltage window (5 %).
             Assert.Equal(5.0, CDbl(domain.GetSettingValue("DecsControl.SysOptionVolMatchBand")))
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Frequency81_DisabledModeDisablesTheSettingsOfItsGroup()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            ' Out of test mode, where every control is left enabled.
+            domain.ProgramData.InTestMode = False
+            domain.SaveSetting("Prot81.SecondaryMode", "2")
+            Dim controller = OpenScreen(domain, "Frequency (81)")
+            Assert.False(Find(Of Control)(controller, "PrimaryPickup").Enabled)
+            Assert.False(Find(Of Control)(controller, "PrimaryDelay").Enabled)
+            Assert.True(Find(Of Control)(controller, "PrimaryMode").Enabled)
+            Assert.True(Find(Of Control)(controller, "SecondaryPickup").Enabled)
+            Assert.True(Find(Of Control)(controller, "SecondaryDelay").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SyncCheck25_FrequencyConditionWordedForTheOperatingMode()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            domain.SaveSetting("SystemConfig.OperatingMode", "1")
+            Dim controller = OpenScreen(domain, "Sync Check (25)")
+            Assert.Equal("Motor Freq > Bus Freq", Find(Of Control)(controller, "GenF>BusF").Text)
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSetting("SystemConfig.OperatingMode", "0")
+            controller = OpenScreen(domain, "Sync Check (25)")
+            Assert.Equal("Gen Freq > Bus Freq", Find(Of Control)(controller, "GenF>BusF").Text)
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub
