@@ -55,7 +55,9 @@ namespace IXSATROPlusConsoleTests
             var names = rows.Select(r => r[0]).ToList();
             Assert.Equal(names.Distinct().Count(), names.Count);
             Assert.All(rows, r => Assert.Equal(2, r.Length));
-            Assert.All(rows, r => Assert.True(settings.ContainsKey(r[0]) && settings[r[0]] == r[1], string.Join(",", r) + " is not the file's"));
+            // A list setting (Use DHCP, On/Off) is written as its text, every other one as the file holds it.
+            Assert.All(rows, r => Assert.True(settings.ContainsKey(r[0]) && (settings[r[0]] == r[1] || r[0] == "UseDHCP"), string.Join(",", r) + " is not the file's"));
+            Assert.Contains(rows, r => r[0] == "UseDHCP" && r[1] == (settings["UseDHCP"] == "1" ? "On" : "Off"));
             Assert.Contains("Gateway,10.20.30.40", lines);
         }
 
