@@ -34,8 +34,8 @@ Public Class ConnectionSelectorTests
 
         Using watch As New Timer With {.Interval = 200}
             AddHandler watch.Tick, Sub()
-                                       Dim view As ConnectionView = Application.OpenForms.OfType(Of ConnectionView)().FirstOrDefault()
-                                       If view Is Nothing OrElse Not view.Visible Then Return
+                                       Dim view As ConnectionView = Application.OpenForms.OfType(Of ConnectionView)().FirstOrDefault(Function(f) f.Visible)
+                                       If view Is Nothing Then Return
                                        watch.Stop()
                                        shown = New DeviceDirectoryFormConfigSettings()
                                        view.GetViewUserValues(shown)
