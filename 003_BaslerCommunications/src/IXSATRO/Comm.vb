@@ -712,11 +712,13 @@ Namespace Global.Basler.IXSATRO.Communications
             ' A key asked for once gets all its answers joined (a value sent in pieces); a key asked for several times
             ' in one request (the points of a table) gets its n-th answer in its n-th item.
             Dim taken As New Dictionary(Of UInteger, Integer)
+            Dim asks = request.KVPairs.GroupBy(Function(d) Convert.ToUInt32(d.Key)).ToDictionary(Function(g) g.Key, Function(g) g.Count())
+            Dim answersByKey = request.RxKeyValuePairs.ToLookup(Function(p) p.Key)
             For Each data As SendDataEventArgs.DeviceData In request.KVPairs
                 Dim key As UInteger = Convert.ToUInt32(data.Key)
                 Dim bytes As New List(Of Byte)
-                Dim answers = request.RxKeyValuePairs.Where(Function(p) p.Key = key).ToList()
-                If request.KVPairs.Count(Function(d) Convert.ToUInt32(d.Key) = key) = 1 Then
+                Dim answers = answersByKey(key).ToList()
+                If asks(key) = 1 Then
                     answers.ForEach(Sub(pair) bytes.AddRange(pair.Value))
                 Else
                     Dim n As Integer = 0
@@ -724,7 +726,7 @@ Namespace Global.Basler.IXSATRO.Communications
                     taken(key) = n + 1
                     If n < answers.Count Then bytes.AddRange(answers(n).Value)
                 End If
-                If bytes.Count = 0 AndAlso Not request.RxKeyValuePairs.Exists(Function(p) p.Key = key) Then Continue For
+                If bytes.Count = 0 AndAlso Not answersByKey.Contains(key) Then Continue For
                 data.Buffer = bytes.ToArray()
                 Try
                     data.Value = BinaryUtils.ConvertHexToAscii(BinaryUtils.ByteArrayToHex(data.Buffer, False), data.Type, True)
