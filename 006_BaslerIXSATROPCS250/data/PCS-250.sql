@@ -273,7 +273,11 @@ INSERT INTO DefaultSettings (SettingName, Data)
     UNION ALL SELECT 'Access_Control.UnsecuredAccess' || (i + 1), '1' FROM n WHERE i < 15
     UNION ALL SELECT 'Access_Control.SecuredAccess' || (i + 1), '7' FROM n WHERE i < 15;
 
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 1, X'');
+-- The default logic picture: the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated
+-- as 027 ZipTools.CompressByteArray stores it: <LogicGraph Device="PCS-250 Logic" Version="VER=01" />
+-- (ProgramData.LOGIC_XML_FILE_VERSION); logic CC 1 is the one AppVersionRules.GetCompatibleLogicCCValue gives.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 1,
+    X'78DAB3F1C94FCF4C762F4A2CC85070492DCB4C4EB5550A700ED635323550004B292984A5161567E6E7D92A85B906D91A182A29E8DB0100E1151065');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -856,9 +860,9 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterPviOperationView', 'MeterPviOperationView.PfMode', 'LED', 4, 'PF Mode', -1, 'M'),
     ('MeterPviOperationView', 'MeterPviOperationView.AutoTestMode', 'LED', 5, 'Auto Test Mode', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterPviOperati:ActivePower', 2, 'MeterPviOperationView.ActivePower', '700600001', 'Text', 'Active Power', 1, 0, '', 0),
-    ('MeterPviOperati:ReactivePower', 2, 'MeterPviOperationView.ReactivePower', '700600002', 'Text', 'Reactive Power', 1, 0, '', 0),
-    ('MeterPviOperati:PowerFactor', 2, 'MeterPviOperationView.PowerFactor', '700600003', 'Text', 'Power Factor', 1, 0, '', 0);
+    ('MeterPviOperati:ActivePower', 2, 'MeterPviOperationView.ActivePower', '700600001', 'MeterValue', 'Active Power', 1, 0, '', 0),
+    ('MeterPviOperati:ReactivePower', 2, 'MeterPviOperationView.ReactivePower', '700600002', 'MeterValue', 'Reactive Power', 1, 0, '', 0),
+    ('MeterPviOperati:PowerFactor', 2, 'MeterPviOperationView.PowerFactor', '700600003', 'MeterValue', 'Power Factor', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterPviOperationView.ActivePower', '0'), ('MeterPviOperationView.ReactivePower', '0'), ('MeterPviOperationView.PowerFactor', '0');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterBreakerStatusView', 'meter', 1, 1, 0);
@@ -1048,12 +1052,12 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 -- Settings explorer: a node for each screen (the plug-in's views and controllers, 017's, or generated)
 -- ===================================================================================================
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
-    -- No node at AppRules.OPERATION_VIEW_TREE_ADDR (0.08): MainMDIViewController docks that one on the right at
-    -- start, which a settings view (DockAreas Document) cannot take, so the logic screen is an ordinary document:
-    -- 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (the plug-in's LogicController, a
-    -- LogicControllerBase, needs App.LogicRules, which the Domain leaves Nothing).
+    -- The operation view at AppRules.OPERATION_VIEW_TREE_ADDR (0.08), which MainMDIViewController opens at start
+    -- (docked right where the view allows it, else as a document): the logic, 017's LogicView2/LogicController2
+    -- over Domain.GetDeviceLogicRules (the plug-in's LogicController, a LogicControllerBase, needs App.LogicRules,
+    -- which the Domain leaves Nothing).
     ('0', 'Operation', '', '', '', 0),
-    ('0.1', 'Logic', 'LogicView2', '', 'LogicController2', 0),
+    ('0.08', 'Logic', 'LogicView2', '', 'LogicController2', 0),
     ('1', 'General Settings', '', '', '', 0),
     ('1.1', 'Device Info', 'DeviceInfoView', '', 'DeviceInfoController', 0),
     ('1.2', 'Style Number', 'StyleNumber', '', 'StyleNumberController', 0),
@@ -1132,8 +1136,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('6.5', 'Voltage Protection Summary', 'VoltageProtectionSummary', '', 'VoltageProtectionSummaryController', 0),
     ('6.6', 'Frequency Protection Summary', 'FrequencyProtectionSummary', '', 'FrequencyProtectionSummaryController', 0),
     ('6.7', 'Power Protection Summary', 'PowerProtectionSummary', '', 'PowerProtectionSummaryController', 0),
-    ('6.8', 'Control Summary', 'ControlProtectionSummary', '', '', 0),
-    ('6.9', 'Alarm Summary', 'AlarmSummary', '', '', 0);
+    ('6.8', 'Control Summary', 'ControlProtectionSummary', '', 'ControlProtectionSummaryController', 0),
+    ('6.9', 'Alarm Summary', 'AlarmSummary', '', 'AlarmSummaryController', 0);
 
 -- Metering explorer
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
@@ -1154,3 +1158,119 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('9.2', 'Breaker Control', '_101MeteringView', '_101Controller'),
     ('9.3', 'Breaker Status', 'MeterBreakerStatusView', 'MeterBreakerStatusController'),
     ('9.4', 'Virtual Switches', '_43View', '_43Controller');
+
+-- ===================================================================================================
+-- Programmable logic (tree node 0.08: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules, the 024
+-- logic designer): the designer's tables (024 DeviceData readers, with the columns they order by), its pages, the
+-- compiler's limits (024 LogicConstraints), its gates, and a physical input and output to wire (the contact
+-- input IN1 and output OUT1 of AllBinaryPoints).
+-- ===================================================================================================
+CREATE TABLE LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
+    PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
+    GoObjectName TEXT NOT NULL DEFAULT 'NA', HasGoPort TEXT NOT NULL DEFAULT 'False', BinaryPointIndex INTEGER NOT NULL DEFAULT -1,
+    IsLogicVariable TEXT NOT NULL DEFAULT 'False', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '');
+CREATE TABLE LogicHardwareOutputs (OutputName TEXT NOT NULL, OutputType TEXT NOT NULL DEFAULT '', OutputContacts TEXT NOT NULL DEFAULT '');
+CREATE TABLE LogicComponents (ID INTEGER NOT NULL DEFAULT 0, Component TEXT NOT NULL, ClassName TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicElementDefinitions (ID INTEGER NOT NULL PRIMARY KEY, ElementName TEXT NOT NULL, Version INTEGER NOT NULL DEFAULT 1, PointName TEXT NOT NULL DEFAULT '', PointDisplayName TEXT NOT NULL DEFAULT '', PointDisplayNameID INTEGER NOT NULL DEFAULT -1, PointPosition INTEGER NOT NULL DEFAULT 0, PointType INTEGER NOT NULL DEFAULT 0, EmbeddedPointName TEXT NOT NULL DEFAULT '', BinaryPointIndex INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, HasGoPort TEXT NOT NULL DEFAULT 'False', AutoLogic0 TEXT NOT NULL DEFAULT '');
+CREATE TABLE LogicElements (ElementName TEXT NOT NULL, PalettePosition INTEGER NOT NULL DEFAULT 0, Version INTEGER NOT NULL DEFAULT 1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, ViewIDField TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicElementsTreeList (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '', TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ElementName TEXT NOT NULL DEFAULT '', Version INTEGER NOT NULL DEFAULT 1);
+CREATE TABLE LogicSetupData (ID INTEGER NOT NULL DEFAULT 0, PropertyName TEXT NOT NULL, PropertyData TEXT NOT NULL DEFAULT '', logicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicUserSettings (UserSettingName TEXT NOT NULL, LogicStringID INTEGER NOT NULL DEFAULT -1, IsComboBoxString TEXT NOT NULL DEFAULT 'False');
+CREATE TABLE LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName TEXT NOT NULL DEFAULT '', ViewNameID INTEGER NOT NULL DEFAULT -1, ViewDescription TEXT NOT NULL DEFAULT '', ViewDescriptionID INTEGER NOT NULL DEFAULT -1, ViewType TEXT NOT NULL DEFAULT '', UserChangeableName TEXT NOT NULL DEFAULT 'False', DisplayOrderID INTEGER NOT NULL DEFAULT 0);
+INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
+    (0, 'Main Logic', 'Main Logic View', '0', 'True', 1), (1, 'Physical Output Logic', 'Physical Output Logic', '1', 'False', 2);
+INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
+    (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '8'),
+    (4, 'LogicTimersAvailable', '10'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
+    (7, 'MaxGatesAllowedPerPLLevel', '50'), (8, 'MaxPointsAllowedPerPLLevel', '100'), (9, 'MaxPLLevelAllowed', '8'),
+    (10, 'MultiPortGateMaxInputLimit', '4'), (11, 'OffPageIOEnabled', 'True'), (12, 'OverallNodeCountLimit', '200'),
+    (13, 'ToggleLatchesAvailable', '0');
+INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
+    (1, 'AND Gate', 'AndGate'), (2, 'OR Gate', 'OrGate'), (3, 'NOT Gate', 'NotGate'), (4, 'XOR Gate', 'XOrGate'),
+    (5, 'NAND Gate', 'NAndGate'), (6, 'NOR Gate', 'NOrGate'), (7, 'XNOR Gate', 'XNorGate'),
+    (8, 'Set Priority Latch', 'SetPriorityLatch'), (9, 'Reset Priority Latch', 'ResetPriorityLatch'),
+    (10, 'Rising Edge', 'RisingEdge'), (11, 'Falling Edge', 'FallingEdge'), (12, 'Pick Up Timer', 'PickUpTimer'),
+    (13, 'Drop Out Timer', 'DropOutTimer');
+-- The designer's tree adds each point under its parent address: folders for the inputs, outputs and the variables (9.x).
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable)
+    SELECT '1', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'
+    UNION ALL SELECT '1.1', 'IN1', Description, Name, Name, 'PhysicalInput', BPI, 'True' FROM AllBinaryPoints WHERE Name = 'LOCAL_CONTACTS_IN1'
+    UNION ALL SELECT '2', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'
+    UNION ALL SELECT '2.1', 'OUT1', Description, Name, Name, 'PhysicalOutput', BPI, 'True' FROM AllBinaryPoints WHERE Name = 'LOCAL_CONTACTS_OUT1'
+    UNION ALL SELECT '9', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False';
+INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES ('LOCAL_CONTACTS_OUT1', '0', '1');
+
+-- ===================================================================================================
+-- Settings the summary screens read beside the tree's screens (their controllers' view and control names):
+-- 25 sync check and 24 (VoltageProtectionSummaryController), 86 lockouts and 101 breaker control
+-- (ControlProtectionSummaryController), breaker monitoring and demands (AlarmSummaryController).
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('BkrExponent', 'BkrExponent', 'Single', '1', '3', '0.1', 'NoUnit', 'NoUnit'),
+    ('BkrDuty', 'BkrDuty', 'Single', '0', '42000000', '1', 'NoUnit', 'NoUnit'),
+    ('DemandInterval', 'DemandInterval', 'UINT16', '0', '60', '1', 'NoUnit', 'NoUnit'),
+    ('DemandPower', 'DemandPower', 'Single', '0', '99999', '0.1', 'NoUnit', 'NoUnit');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('BkrAlarmTypeList', 0, '0', 'Disabled'), ('BkrAlarmTypeList', 1, '1', 'Duty'), ('BkrAlarmTypeList', 2, '2', 'Operations'),
+    ('BkrAlarmTypeList', 3, '3', 'Clearing Time');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_25View________:MainGroupMode', 2, '_25.Mode', '1600000', 'List', '25 Mode', 1, 6, 'OnOffList', 1),
+    ('_25View________:MainGroupVoltageDiff', 2, '_25.VoltageDiff', '1600001', 'Voltage', '25 Voltage Difference', 1, 6, '', 1),
+    ('_86View________:86_1GroupMode', 2, '_86_1.Mode', '1700000', 'List', '86-1 Mode', 1, 6, 'OnOffList', 1),
+    ('_86View________:86_2GroupMode', 2, '_86_2.Mode', '1700100', 'List', '86-2 Mode', 1, 6, 'OnOffList', 1),
+    ('_101View_______:Mode', 2, '_101.Mode', '1800000', 'List', '101 Mode', 1, 6, 'OnOffList', 1),
+    ('BreakerMonitori:BMMode', 2, 'BreakerMonitoring.Mode', '1900000', 'List', 'Breaker Duty Mode', 1, 6, 'OnOffList', 1),
+    ('BreakerMonitori:Exponent', 2, 'BreakerMonitoring.Exponent', '1900001', 'BkrExponent', 'Breaker Duty Exponent', 1, 6, '', 1),
+    ('BreakerMonitori:MaxDuty', 2, 'BreakerMonitoring.MaxDuty', '1900002', 'BkrDuty', 'Breaker Maximum Duty', 1, 6, '', 1),
+    ('BreakerMonitori:Alarm1Type', 2, 'BreakerMonitoring.Alarm1Type', '1900010', 'List', 'Breaker Alarm 1 Type', 1, 6, 'BkrAlarmTypeList', 1),
+    ('BreakerMonitori:Alarm1Threshold', 2, 'BreakerMonitoring.Alarm1Threshold', '1900011', 'BkrDuty', 'Breaker Alarm 1 Threshold', 1, 6, '', 1),
+    ('BreakerMonitori:Alarm2Type', 2, 'BreakerMonitoring.Alarm2Type', '1900020', 'List', 'Breaker Alarm 2 Type', 1, 6, 'BkrAlarmTypeList', 1),
+    ('BreakerMonitori:Alarm2Threshold', 2, 'BreakerMonitoring.Alarm2Threshold', '1900021', 'BkrDuty', 'Breaker Alarm 2 Threshold', 1, 6, '', 1),
+    ('BreakerMonitori:Alarm3Type', 2, 'BreakerMonitoring.Alarm3Type', '1900030', 'List', 'Breaker Alarm 3 Type', 1, 6, 'BkrAlarmTypeList', 1),
+    ('BreakerMonitori:Alarm3Threshold', 2, 'BreakerMonitoring.Alarm3Threshold', '1900031', 'BkrDuty', 'Breaker Alarm 3 Threshold', 1, 6, '', 1),
+    ('DemandsView____:IntervalPhase', 2, 'Demands.IntervalPhase', '2000000', 'DemandInterval', 'Phase Demand Interval', 1, 6, '', 1),
+    ('DemandsView____:IntervalNeutral', 2, 'Demands.IntervalNeutral', '2000001', 'DemandInterval', 'Neutral Demand Interval', 1, 6, '', 1),
+    ('DemandsView____:IntervalNegSeq', 2, 'Demands.IntervalNegSeq', '2000002', 'DemandInterval', 'Negative Sequence Demand Interval', 1, 6, '', 1),
+    ('DemandsView____:CurrentPhase', 2, 'Demands.CurrentPhase', '2000010', 'Pickup', 'Phase Current Demand Alarm', 1, 6, '', 1),
+    ('DemandsView____:CurrentNeutral', 2, 'Demands.CurrentNeutral', '2000011', 'Pickup', 'Neutral Current Demand Alarm', 1, 6, '', 1),
+    ('DemandsView____:CurrentNegSeq', 2, 'Demands.CurrentNegSeq', '2000012', 'Pickup', 'Negative Sequence Current Demand Alarm', 1, 6, '', 1),
+    ('DemandsView____:RealPowerForward', 2, 'Demands.RealPowerForward', '2000020', 'DemandPower', 'Forward Watts Demand Alarm', 1, 6, '', 1),
+    ('DemandsView____:RealPowerReverse', 2, 'Demands.RealPowerReverse', '2000021', 'DemandPower', 'Reverse Watts Demand Alarm', 1, 6, '', 1),
+    ('DemandsView____:ReactivePowerForward', 2, 'Demands.ReactivePowerForward', '2000022', 'DemandPower', 'Forward Vars Demand Alarm', 1, 6, '', 1),
+    ('DemandsView____:ReactivePowerReverse', 2, 'Demands.ReactivePowerReverse', '2000023', 'DemandPower', 'Reverse Vars Demand Alarm', 1, 6, '', 1),
+    ('DemandsView____:ApparentPowerSPos', 2, 'Demands.ApparentPowerSPos', '2000024', 'DemandPower', 'Apparent Power Demand Alarm', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_25.Mode', '0'), ('_25.VoltageDiff', '0'), ('_86_1.Mode', '0'), ('_86_2.Mode', '0'), ('_101.Mode', '0'),
+    ('BreakerMonitoring.Mode', '0'), ('BreakerMonitoring.Exponent', '2'), ('BreakerMonitoring.MaxDuty', '0'),
+    ('BreakerMonitoring.Alarm1Type', '0'), ('BreakerMonitoring.Alarm1Threshold', '0'), ('BreakerMonitoring.Alarm2Type', '0'),
+    ('BreakerMonitoring.Alarm2Threshold', '0'), ('BreakerMonitoring.Alarm3Type', '0'), ('BreakerMonitoring.Alarm3Threshold', '0'),
+    ('Demands.IntervalPhase', '15'), ('Demands.IntervalNeutral', '15'), ('Demands.IntervalNegSeq', '15'),
+    ('Demands.CurrentPhase', '0'), ('Demands.CurrentNeutral', '0'), ('Demands.CurrentNegSeq', '0'),
+    ('Demands.RealPowerForward', '0'), ('Demands.RealPowerReverse', '0'), ('Demands.ReactivePowerForward', '0'),
+    ('Demands.ReactivePowerReverse', '0'), ('Demands.ApparentPowerSPos', '0');
+-- 101 breaker control's metering screen (_101Controller) reads its mode from the live settings.
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('_101.Mode', '0');
+
+-- 24 volts/hertz: the rest of 017 _24View's boxes (inverse-time curve, time and reset dials, definite and alarm
+-- times), group settings keyed after its pickups (key G FF III PP: FF 01, PP 05-10).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_24CurveList', 0, '0', '(M-1)^0.5'), ('_24CurveList', 1, '1', '(M-1)^1'), ('_24CurveList', 2, '2', '(M-1)^2');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT '_24View________:' || c.Ctl, 3, '_24.' || c.Name || '#',
+           '101000' || c.PP || ',201000' || c.PP || ',301000' || c.PP || ',401000' || c.PP, c.Attr, c.Text, 1, 6, c.List, 1 FROM
+    (SELECT 'uiITTimeDial' AS Ctl, 'ITTimeDial' AS Name, '05' AS PP, 'TimeDial' AS Attr, 'Inverse Time Dial' AS Text, '' AS List
+     UNION ALL SELECT 'uiITCurve', 'ITCurve', '06', 'List', 'Inverse Time Curve', '_24CurveList'
+     UNION ALL SELECT 'uiITResetDial', 'ITResetDial', '07', 'TimeDial', 'Inverse Time Reset Dial', ''
+     UNION ALL SELECT 'uiDTTime1', 'DTTime1', '08', 'Time', 'Definite Time 1', ''
+     UNION ALL SELECT 'uiDTTime2', 'DTTime2', '09', 'Time', 'Definite Time 2', ''
+     UNION ALL SELECT 'uiAlarmTime', 'AlarmTime', '10', 'Time', 'Alarm Time', '') c;
+INSERT INTO DefaultSettings (SettingName, Data)
+    WITH RECURSIVE g(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM g WHERE i < 3)
+    SELECT replace(o.SettingName, '#', g.i), CASE WHEN o.SettingName GLOB '*Dial#' THEN '1' WHEN o.SettingName GLOB '*Time[12]#' OR o.SettingName = '_24.AlarmTime#' THEN '50' ELSE '0' END
+    FROM ObjectDefinitions o, g WHERE o.ObjectID IN ('_24View________:uiITTimeDial', '_24View________:uiITCurve', '_24View________:uiITResetDial',
+                                                     '_24View________:uiDTTime1', '_24View________:uiDTTime2', '_24View________:uiAlarmTime');
+
+-- Live readings of the inverter operation screen: Single values in the metering punts (R7 display).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterValue', 'MeterValue', 'Single', '', '', '', 'NoUnit', 'NoUnit');

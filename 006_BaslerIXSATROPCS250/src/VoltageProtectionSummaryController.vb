@@ -27,6 +27,7 @@ Public Class VoltageProtectionSummaryController
   Public Const _27VIEWNAME As String = "_27View"
   Public Const _27XVIEWNAME As String = "_27XView"
   Public Const _59VIEWNAME As String = "_59View"
+  Public Const _59XVIEWNAME As String = "_59XView"
 #End Region
 
 
@@ -196,8 +197,8 @@ Public Class VoltageProtectionSummaryController
     SetModeLabel(modeLabel, toolTipControl, _59VIEWNAME, viewNamesuffix, "Mode", app, AddressOf Get59PModeShortDesciption)
   End Sub
   Public Shared Sub Set59X(led As SummaryLEDAndLabel, modeLabel As BaslerResizingLabel, toolTipControl As ToolTip, viewNamesuffix As String, app As IApplication)
-    SetLED(led, _59VIEWNAME, viewNamesuffix, "Mode", "Pickup", app)
-    SetModeLabel(modeLabel, toolTipControl, _59VIEWNAME, viewNamesuffix, "Mode", app, AddressOf Get59XModeShortDesciption)
+    SetLED(led, _59XVIEWNAME, viewNamesuffix, "Mode", "Pickup", app)
+    SetModeLabel(modeLabel, toolTipControl, _59XVIEWNAME, viewNamesuffix, "Mode", app, AddressOf Get59XModeShortDesciption)
   End Sub
   ''' <summary>
   ''' Maps a mode setting index to the short text on the summary label. "0" shows "~". Any value

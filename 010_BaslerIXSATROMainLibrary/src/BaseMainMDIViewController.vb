@@ -657,6 +657,7 @@ Public MustInherit Class BaseMainMDIViewController
             treeView.WorkspaceNameAdder = treeItem.WorkspaceNameAdder
 
             _settingControllers.Add(settingsController)
+            If Not treeView.IsDockStateValid(state) Then state = DockState.Document
             treeView.Show(_mainMDIView.uiSettingsDockPanel, state)
             ' Same grandparent tagging as the metering branch, and it also must follow Show.
             treeView.Parent.Parent.Tag = "SettingDock"

@@ -16,13 +16,13 @@ Public Class TreeViewCollection
         Metering
         ' Names the plug-ins give the settings tree when they open their control view from it
         ' (OpenNewView(CONTROL_VIEW_TREE_ADDR, ..., DockRight)) and when they load it (InitTreeView).
-        Base = Settings
+        Base = Metering ' 020 opens its control view (a metering screen) from the metering tree at start
         Defined = Settings
         Edit = Settings
         FunctionBlockLogic = Settings
         LiveMode = Settings
         Protection = Settings
-        UserTree = Settings
+        UserTree = Metering ' 025 opens its control view (a metering screen) from the metering tree at start
     End Enum
 
     ''' <summary>One screen of the tree.</summary>

@@ -31,6 +31,24 @@ CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NU
     DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
     IMApplicationField TEXT NOT NULL DEFAULT '');
 
+-- 024 LogicIOData / DeviceBPIData / DeviceLogicVariables: the logic designer's inputs and outputs.
+CREATE TABLE LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
+    PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
+    GoObjectName TEXT NOT NULL DEFAULT 'NA', HasGoPort TEXT NOT NULL DEFAULT 'False', BinaryPointIndex INTEGER NOT NULL DEFAULT -1,
+    IsLogicVariable TEXT NOT NULL DEFAULT 'False', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '');
+
+-- The rest of the logic designer's tables (024 DeviceData readers, with the columns they order by); no logic
+-- elements are listed here.
+CREATE TABLE LogicHardwareOutputs (OutputName TEXT NOT NULL, OutputType TEXT NOT NULL DEFAULT '', OutputContacts TEXT NOT NULL DEFAULT '');
+CREATE TABLE LogicComponents (ID INTEGER NOT NULL DEFAULT 0, Component TEXT NOT NULL, ClassName TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicElementDefinitions (ID INTEGER NOT NULL PRIMARY KEY, ElementName TEXT NOT NULL, Version INTEGER NOT NULL DEFAULT 1, PointName TEXT NOT NULL DEFAULT '', PointDisplayName TEXT NOT NULL DEFAULT '', PointDisplayNameID INTEGER NOT NULL DEFAULT -1, PointPosition INTEGER NOT NULL DEFAULT 0, PointType INTEGER NOT NULL DEFAULT 0, EmbeddedPointName TEXT NOT NULL DEFAULT '', BinaryPointIndex INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, HasGoPort TEXT NOT NULL DEFAULT 'False', AutoLogic0 TEXT NOT NULL DEFAULT '');
+CREATE TABLE LogicElements (ElementName TEXT NOT NULL, PalettePosition INTEGER NOT NULL DEFAULT 0, Version INTEGER NOT NULL DEFAULT 1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, ViewIDField TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicElementsTreeList (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '', TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ElementName TEXT NOT NULL DEFAULT '', Version INTEGER NOT NULL DEFAULT 1);
+CREATE TABLE LogicSetupData (ID INTEGER NOT NULL DEFAULT 0, PropertyName TEXT NOT NULL, PropertyData TEXT NOT NULL DEFAULT '', logicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicUserSettings (UserSettingName TEXT NOT NULL, LogicStringID INTEGER NOT NULL DEFAULT -1, IsComboBoxString TEXT NOT NULL DEFAULT 'False');
+CREATE TABLE LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName TEXT NOT NULL DEFAULT '', ViewNameID INTEGER NOT NULL DEFAULT -1, ViewDescription TEXT NOT NULL DEFAULT '', ViewDescriptionID INTEGER NOT NULL DEFAULT -1, ViewType TEXT NOT NULL DEFAULT '', UserChangeableName TEXT NOT NULL DEFAULT 'False', DisplayOrderID INTEGER NOT NULL DEFAULT 0);
+
 -- ===================================================================================================
 -- Rows: the DECS-150
 -- ===================================================================================================
@@ -170,12 +188,12 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('AVRFCRFVRView__:FCRPreposition3Setpoint', 2, 'FCR.Preposition3', '200000051', 'SetpointCurrent', 'FCR Preposition 3', 1, 6, '', 1),
     ('AVRFCRFVRView__:FCRSettingsMin', 2, 'FCR.Min', '200000006', 'Percent', 'FCR Minimum', 1, 6, '', 1),
     ('AVRFCRFVRView__:FCRSettingsMax', 2, 'FCR.Max', '200000007', 'Percent', 'FCR Maximum', 1, 6, '', 1),
-    ('VAR.Setpoint', 2, 'VAR.Setpoint', '200000016', 'SetpointVar', 'Var Setpoint', 1, 6, '', 1),
-    ('VAR.Min', 2, 'VAR.Min', '200000022', 'Percent', 'Var Minimum', 1, 6, '', 1),
-    ('VAR.Max', 2, 'VAR.Max', '200000023', 'Percent', 'Var Maximum', 1, 6, '', 1),
-    ('PF.Setpoint', 2, 'PF.Setpoint', '200000024', 'PF', 'PF Setpoint', 1, 6, '', 1),
-    ('PF.Lag', 2, 'PF.Lag', '200000030', 'PF', 'PF Lagging Limit', 1, 6, '', 1),
-    ('PF.Lead', 2, 'PF.Lead', '200000031', 'PF', 'PF Leading Limit', 1, 6, '', 1),
+    ('VARPFView______:VARSettingsSetpoint', 2, 'VAR.Setpoint', '200000016', 'SetpointVar', 'Var Setpoint', 1, 6, '', 1),
+    ('VARPFView______:VARSettingsMin', 2, 'VAR.Min', '200000022', 'SignedPercent', 'Var Minimum', 1, 6, '', 1),
+    ('VARPFView______:VARSettingsMax', 2, 'VAR.Max', '200000023', 'SignedPercent', 'Var Maximum', 1, 6, '', 1),
+    ('VARPFView______:PFSettingsSetpoint', 2, 'PF.Setpoint', '200000024', 'PF', 'PF Setpoint', 1, 6, '', 1),
+    ('VARPFView______:PFSettingsPFLag', 2, 'PF.Lag', '200000030', 'PF', 'PF Lagging Limit', 1, 6, '', 1),
+    ('VARPFView______:PFSettingsPFLead', 2, 'PF.Lead', '200000031', 'PF', 'PF Leading Limit', 1, 6, '', 1),
     -- Security passwords (AppSecurity)
     ('OEMPassword', 4, 'OEMPassword', '600070001', 'Password', 'OEM Password', 6, 6, '', 0),
     ('EngineerPassword', 4, 'EngineerPassword', '600070004', 'Password', 'Engineer Password', 7, 7, '', 0),
@@ -521,7 +539,11 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '3')
     ('AppVersionInfo', ''), ('AppBuildInfo', ''), ('BootVersionInfo', ''), ('AppPartNum', ''), ('ModelNum', ''), ('SerialNum', ''),
     ('RealTimeMonitor.RealTimeMonitorSampleTime_GG', '1'), ('InUsbMode', '0');
 
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 3, X'');
+-- The default logic picture: the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated
+-- as 027 ZipTools.CompressByteArray stores it: <LogicGraph Device="DECS-150 Logic" Version="VER=01" />
+-- Its logic version is the one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (3 -> 3).
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 3,
+    X'789CB3F1C94FCF4C762F4A2CC85070492DCB4C4EB5557271750ED63534355000CB292984A5161567E6E7D92A85B906D91A182A29E8DB0100EFB9109D');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -587,3 +609,304 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('3.6', 'Transient Boost', 'TransientBoostView', '', 'TransientBoostController', 0),
     ('4', 'Protection', '', '', '', 0),
     ('4.1', 'Field Overcurrent', 'FieldOCView', '', 'FieldOCController', 0);
+
+-- Programmable logic: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic designer), its
+-- pages, the compiler's limits (024 LogicConstraints), its gates, and a contact input and output to wire
+-- (binary points CONTACTINPUTS_INPUT1 and CONTACTOUTPUTS_OUTPUT1).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('5', 'Programmable Logic', 'LogicView2', '', 'LogicController2', 0);
+INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
+    (0, 'Main Logic', 'Main Logic View', '0', 'True', 1), (1, 'Physical Output Logic', 'Physical Output Logic', '1', 'False', 2);
+INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
+    (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '4'),
+    (4, 'LogicTimersAvailable', '8'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
+    (7, 'MaxGatesAllowedPerPLLevel', '50'), (8, 'MaxPointsAllowedPerPLLevel', '100'), (9, 'MaxPLLevelAllowed', '8'),
+    (10, 'MultiPortGateMaxInputLimit', '4'), (11, 'OffPageIOEnabled', 'True'), (12, 'OverallNodeCountLimit', '200'),
+    (13, 'ToggleLatchesAvailable', '0');
+INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
+    (1, 'AND Gate', 'AndGate'), (2, 'OR Gate', 'OrGate'), (3, 'NOT Gate', 'NotGate'), (4, 'XOR Gate', 'XOrGate'),
+    (5, 'NAND Gate', 'NAndGate'), (6, 'NOR Gate', 'NOrGate'), (7, 'XNOR Gate', 'XNorGate'),
+    (8, 'Set Priority Latch', 'SetPriorityLatch'), (9, 'Reset Priority Latch', 'ResetPriorityLatch'),
+    (10, 'Rising Edge', 'RisingEdge'), (11, 'Falling Edge', 'FallingEdge'), (12, 'Pick Up Timer', 'PickUpTimer'),
+    (13, 'Drop Out Timer', 'DropOutTimer');
+-- The designer's tree adds each point under its parent address: folders for the inputs, outputs and the variables (9.x).
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
+    ('1', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
+    ('1.1', 'INPUT1', 'Input 1', 'INPUT1', 'INPUT1', 'PhysicalInput', 10, 'True'),
+    ('2', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
+    ('2.1', 'OUTPUT1', 'Output 1', 'OUTPUT1', 'OUTPUT1', 'PhysicalOutput', 19, 'True'),
+    ('9', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False');
+INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES ('OUTPUT1', '0', '1');
+
+-- Ranges the regulation and limiter screens below add.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('SignedPercent', 'SignedPercent', 'Single', '-200', '200', '0.1', 'Percent', 'Percent'),
+    ('Frequency', 'Frequency', 'Single', '15', '90', '0.1', 'Hertz', 'Hertz'),
+    ('Slope', 'Slope', 'Single', '0', '3', '0.01', 'None', 'None'),
+    ('ScaleSignal', 'ScaleSignal', 'Single', '-10', '10', '0.01', 'Volts', 'Volts'),
+    ('UnitID', 'UnitID', 'Byte', '1', '16', '1', 'None', 'None');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('UFModeList', 0, '0', 'Underfrequency'), ('UFModeList', 1, '1', 'Volts per Hertz'),
+    ('ScaleSignalList', 0, '0', 'Disabled'), ('ScaleSignalList', 1, '1', 'Voltage'), ('ScaleSignalList', 2, '2', 'Temperature');
+
+-- Var/PF (generated VARPFView, VARPFController): the var setpoints span VAR.Min..VAR.Max percent of the rated kVA,
+-- the PF setpoints the bands the lead and lag limits leave (Domain IRegulation); setpoint, minimum, maximum and
+-- the PF setpoint and limits are declared with the regulation settings above.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('VARPFView', '', 2, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('VARPFView', 'VARGroup', 'GroupBox', 0, 'Var', -1, 'M'),
+    ('VARPFView', 'VARGroup.VARSettingsSetpoint', 'NumericTextBox', 1, 'Setpoint', -1, 'M'),
+    ('VARPFView', 'VARGroup.VARPreposition1Setpoint', 'NumericTextBox', 2, 'Preposition 1', -1, 'M'),
+    ('VARPFView', 'VARGroup.VARPreposition2Setpoint', 'NumericTextBox', 3, 'Preposition 2', -1, 'M'),
+    ('VARPFView', 'VARGroup.VARPreposition3Setpoint', 'NumericTextBox', 4, 'Preposition 3', -1, 'M'),
+    ('VARPFView', 'VARGroup.VARSettingsMin', 'NumericTextBox', 5, 'Minimum', -1, 'M'),
+    ('VARPFView', 'VARGroup.VARSettingsMax', 'NumericTextBox', 6, 'Maximum', -1, 'M'),
+    ('VARPFView', 'PFGroup', 'GroupBox', 7, 'Power Factor', -1, 'M'),
+    ('VARPFView', 'PFGroup.PFSettingsSetpoint', 'NumericTextBox', 8, 'Setpoint', -1, 'M'),
+    ('VARPFView', 'PFGroup.PFPreposition1Setpoint', 'NumericTextBox', 9, 'Preposition 1', -1, 'M'),
+    ('VARPFView', 'PFGroup.PFPreposition2Setpoint', 'NumericTextBox', 10, 'Preposition 2', -1, 'M'),
+    ('VARPFView', 'PFGroup.PFPreposition3Setpoint', 'NumericTextBox', 11, 'Preposition 3', -1, 'M'),
+    ('VARPFView', 'PFGroup.PFSettingsPFLag', 'NumericTextBox', 12, 'Lagging Limit', -1, 'M'),
+    ('VARPFView', 'PFGroup.PFSettingsPFLead', 'NumericTextBox', 13, 'Leading Limit', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('VARPFView______:VARPreposition1Setpoint', 2, 'VAR.Preposition1', '200000019', 'SetpointVar', 'Var Preposition 1', 1, 6, '', 1),
+    ('VARPFView______:VARPreposition2Setpoint', 2, 'VAR.Preposition2', '200000021', 'SetpointVar', 'Var Preposition 2', 1, 6, '', 1),
+    ('VARPFView______:VARPreposition3Setpoint', 2, 'VAR.Preposition3', '200000055', 'SetpointVar', 'Var Preposition 3', 1, 6, '', 1),
+    ('VARPFView______:PFPreposition1Setpoint', 2, 'PF.Preposition1', '200000027', 'PF', 'PF Preposition 1', 1, 6, '', 1),
+    ('VARPFView______:PFPreposition2Setpoint', 2, 'PF.Preposition2', '200000029', 'PF', 'PF Preposition 2', 1, 6, '', 1),
+    ('VARPFView______:PFPreposition3Setpoint', 2, 'PF.Preposition3', '200000057', 'PF', 'PF Preposition 3', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('VAR.Preposition1', '0'), ('VAR.Preposition2', '0'), ('VAR.Preposition3', '0'),
+    ('PF.Preposition1', '1'), ('PF.Preposition2', '1'), ('PF.Preposition3', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES ('3.7', 'Var/PF', 'VARPFView', '', 'VARPFController', 0);
+
+-- Auto tracking (generated AutoTrackingView, AutoTrackingController): each tracking's delay and traverse rate
+-- are editable only while it is enabled; external tracking follows the style.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AutoTrackingView', '', 2, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('AutoTrackingView', 'InternalTrackingGroup', 'GroupBox', 0, 'Internal Tracking', -1, 'M'),
+    ('AutoTrackingView', 'InternalTrackingGroup.InternalTrackingGroupEnable', 'CheckBox', 1, 'Enable', -1, 'M'),
+    ('AutoTrackingView', 'InternalTrackingGroup.InternalTrackingGroupDelay', 'NumericTextBox', 2, 'Delay', -1, 'M'),
+    ('AutoTrackingView', 'InternalTrackingGroup.InternalTrackingGroupTraverseRate', 'NumericTextBox', 3, 'Traverse Rate', -1, 'M'),
+    ('AutoTrackingView', 'ExternalTrackingGroup', 'GroupBox', 4, 'External Tracking', -1, 'M'),
+    ('AutoTrackingView', 'ExternalTrackingGroup.ExternalTrackingGroupEnable', 'CheckBox', 5, 'Enable', -1, 'M'),
+    ('AutoTrackingView', 'ExternalTrackingGroup.ExternalTrackingGroupDelay', 'NumericTextBox', 6, 'Delay', -1, 'M'),
+    ('AutoTrackingView', 'ExternalTrackingGroup.ExternalTrackingGroupTraverseRate', 'NumericTextBox', 7, 'Traverse Rate', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AutoTrackingVie:InternalTrackingGroupEnable', 2, 'AutoTracking.InternalEnable', '200110000', 'OnOff', 'Internal Tracking Enable', 1, 6, 'EnableList', 1),
+    ('AutoTrackingVie:InternalTrackingGroupDelay', 2, 'AutoTracking.InternalDelay', '200110001', 'Delay', 'Internal Tracking Delay', 1, 6, '', 1),
+    ('AutoTrackingVie:InternalTrackingGroupTraverseRate', 2, 'AutoTracking.InternalTraverseRate', '200110002', 'Delay', 'Internal Tracking Traverse Rate', 1, 6, '', 1),
+    ('AutoTrackingVie:ExternalTrackingGroupEnable', 2, 'AutoTracking.ExternalEnable', '200110003', 'OnOff', 'External Tracking Enable', 1, 6, 'EnableList', 1),
+    ('AutoTrackingVie:ExternalTrackingGroupDelay', 2, 'AutoTracking.ExternalDelay', '200110004', 'Delay', 'External Tracking Delay', 1, 6, '', 1),
+    ('AutoTrackingVie:ExternalTrackingGroupTraverseRate', 2, 'AutoTracking.ExternalTraverseRate', '200110005', 'Delay', 'External Tracking Traverse Rate', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('AutoTracking.InternalEnable', '0'), ('AutoTracking.InternalDelay', '0.1'), ('AutoTracking.InternalTraverseRate', '20'), ('AutoTracking.ExternalEnable', '0'), ('AutoTracking.ExternalDelay', '0.1'), ('AutoTracking.ExternalTraverseRate', '20');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES ('3.8', 'Auto Tracking', 'AutoTrackingView', '', 'AutoTrackingController', 0);
+
+-- Droop, line drop and load sharing (generated LineDropView, LineDropController): droop and line drop exclude each
+-- other; the load-share fields follow its Enable.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('LineDropView', '', 2, 2, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('LineDropView', 'DroopGroup', 'GroupBox', 0, 'Droop', -1, 'M'),
+    ('LineDropView', 'DroopGroup.DroopEnable', 'CheckBox', 1, 'Droop Enable', -1, 'M'),
+    ('LineDropView', 'DroopGroup.DroopValue', 'NumericTextBox', 2, 'Droop', -1, 'M'),
+    ('LineDropView', 'LineDropGroup', 'GroupBox', 3, 'Line Drop', -1, 'M'),
+    ('LineDropView', 'LineDropGroup.LineDropEnable', 'CheckBox', 4, 'Line Drop Enable', -1, 'M'),
+    ('LineDropView', 'LineDropGroup.LineDropValue', 'NumericTextBox', 5, 'Line Drop', -1, 'M'),
+    ('LineDropView', 'CrossCurrentGroup', 'GroupBox', 6, 'Cross Current', -1, 'M'),
+    ('LineDropView', 'CrossCurrentGroup.CrossCurrentValue', 'NumericTextBox', 7, 'Cross Current Gain', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup', 'GroupBox', 8, 'Load Share', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Enable', 'CheckBox', 9, 'Enable', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.DroopPercent', 'NumericTextBox', 10, 'Droop Percent', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Gain', 'NumericTextBox', 11, 'Gain', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.ID', 'NumericTextBox', 12, 'ID', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.MismatchDelay', 'NumericTextBox', 13, 'Mismatch Delay', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit1', 'CheckBox', 14, 'Unit 1', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit2', 'CheckBox', 15, 'Unit 2', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit3', 'CheckBox', 16, 'Unit 3', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit4', 'CheckBox', 17, 'Unit 4', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit5', 'CheckBox', 18, 'Unit 5', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit6', 'CheckBox', 19, 'Unit 6', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit7', 'CheckBox', 20, 'Unit 7', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit8', 'CheckBox', 21, 'Unit 8', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit9', 'CheckBox', 22, 'Unit 9', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit10', 'CheckBox', 23, 'Unit 10', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit11', 'CheckBox', 24, 'Unit 11', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit12', 'CheckBox', 25, 'Unit 12', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit13', 'CheckBox', 26, 'Unit 13', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit14', 'CheckBox', 27, 'Unit 14', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit15', 'CheckBox', 28, 'Unit 15', -1, 'M'),
+    ('LineDropView', 'LoadShareGroup.Unit16', 'CheckBox', 29, 'Unit 16', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('LineDropView___:DroopEnable', 2, 'Droop.Enable', '200120000', 'OnOff', 'Droop Enable', 1, 6, 'EnableList', 1),
+    ('LineDropView___:DroopValue', 2, 'Droop.Value', '200120001', 'Percent', 'Droop', 1, 6, '', 1),
+    ('LineDropView___:LineDropEnable', 2, 'LineDrop.Enable', '200120002', 'OnOff', 'Line Drop Enable', 1, 6, 'EnableList', 1),
+    ('LineDropView___:LineDropValue', 2, 'LineDrop.Value', '200120003', 'Percent', 'Line Drop', 1, 6, '', 1),
+    ('LineDropView___:CrossCurrentValue', 2, 'CrossCurrent.Value', '200120004', 'Percent', 'Cross Current Gain', 1, 6, '', 1),
+    ('LineDropView___:Enable', 2, 'LoadShare.Enable', '200120005', 'OnOff', 'Load Share Enable', 1, 6, 'EnableList', 1),
+    ('LineDropView___:DroopPercent', 2, 'LoadShare.DroopPercent', '200120006', 'Percent', 'Load Share Droop', 1, 6, '', 1),
+    ('LineDropView___:Gain', 2, 'LoadShare.Gain', '200120007', 'Gain', 'Load Share Gain', 1, 6, '', 1),
+    ('LineDropView___:ID', 2, 'LoadShare.ID', '200120008', 'UnitID', 'Load Share ID', 1, 6, '', 1),
+    ('LineDropView___:MismatchDelay', 2, 'LoadShare.MismatchDelay', '200120009', 'Delay', 'Load Share Mismatch Delay', 1, 6, '', 1),
+    ('LineDropView___:Unit1', 2, 'LoadShare.Unit1', '200120011', 'OnOff', 'Load Share Unit 1', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit2', 2, 'LoadShare.Unit2', '200120012', 'OnOff', 'Load Share Unit 2', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit3', 2, 'LoadShare.Unit3', '200120013', 'OnOff', 'Load Share Unit 3', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit4', 2, 'LoadShare.Unit4', '200120014', 'OnOff', 'Load Share Unit 4', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit5', 2, 'LoadShare.Unit5', '200120015', 'OnOff', 'Load Share Unit 5', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit6', 2, 'LoadShare.Unit6', '200120016', 'OnOff', 'Load Share Unit 6', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit7', 2, 'LoadShare.Unit7', '200120017', 'OnOff', 'Load Share Unit 7', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit8', 2, 'LoadShare.Unit8', '200120018', 'OnOff', 'Load Share Unit 8', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit9', 2, 'LoadShare.Unit9', '200120019', 'OnOff', 'Load Share Unit 9', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit10', 2, 'LoadShare.Unit10', '200120020', 'OnOff', 'Load Share Unit 10', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit11', 2, 'LoadShare.Unit11', '200120021', 'OnOff', 'Load Share Unit 11', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit12', 2, 'LoadShare.Unit12', '200120022', 'OnOff', 'Load Share Unit 12', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit13', 2, 'LoadShare.Unit13', '200120023', 'OnOff', 'Load Share Unit 13', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit14', 2, 'LoadShare.Unit14', '200120024', 'OnOff', 'Load Share Unit 14', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit15', 2, 'LoadShare.Unit15', '200120025', 'OnOff', 'Load Share Unit 15', 1, 6, 'EnableList', 1),
+    ('LineDropView___:Unit16', 2, 'LoadShare.Unit16', '200120026', 'OnOff', 'Load Share Unit 16', 1, 6, 'EnableList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Droop.Enable', '0'), ('Droop.Value', '4'), ('LineDrop.Enable', '0'), ('LineDrop.Value', '5'), ('CrossCurrent.Value', '0'), ('LoadShare.Enable', '0'), ('LoadShare.DroopPercent', '5'), ('LoadShare.Gain', '1'), ('LoadShare.ID', '1'), ('LoadShare.MismatchDelay', '10'), ('LoadShare.Unit1', '0'), ('LoadShare.Unit2', '0'), ('LoadShare.Unit3', '0'), ('LoadShare.Unit4', '0'), ('LoadShare.Unit5', '0'), ('LoadShare.Unit6', '0'), ('LoadShare.Unit7', '0'), ('LoadShare.Unit8', '0'), ('LoadShare.Unit9', '0'), ('LoadShare.Unit10', '0'), ('LoadShare.Unit11', '0'), ('LoadShare.Unit12', '0'), ('LoadShare.Unit13', '0'), ('LoadShare.Unit14', '0'), ('LoadShare.Unit15', '0'), ('LoadShare.Unit16', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES ('3.9', 'Line Drop', 'LineDropView', '', 'LineDropController', 0);
+
+-- Over-excitation limiter (generated OELView, OELController): offline and online levels and times of the field current.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('OELView', '', 2, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('OELView', 'Offline', 'GroupBox', 0, 'Offline', -1, 'M'),
+    ('OELView', 'Offline.OELPriOffHighLevel', 'NumericTextBox', 1, 'High Level', -1, 'M'),
+    ('OELView', 'Offline.OELPriOffHighTime', 'NumericTextBox', 2, 'High Time', -1, 'M'),
+    ('OELView', 'Offline.OELPriOffLowLevel', 'NumericTextBox', 3, 'Low Level', -1, 'M'),
+    ('OELView', 'Online', 'GroupBox', 4, 'Online', -1, 'M'),
+    ('OELView', 'Online.OELPriOnHighLevel', 'NumericTextBox', 5, 'High Level', -1, 'M'),
+    ('OELView', 'Online.OELPriOnHighTime', 'NumericTextBox', 6, 'High Time', -1, 'M'),
+    ('OELView', 'Online.OELPriOnLowLevel', 'NumericTextBox', 7, 'Low Level', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('OELView________:OELPriOffHighLevel', 2, 'OEL.PriOffHighLevel', '200010000', 'FieldCurrent', 'OEL Offline High Level', 1, 6, '', 1),
+    ('OELView________:OELPriOffHighTime', 2, 'OEL.PriOffHighTime', '200010001', 'Delay', 'OEL Offline High Time', 1, 6, '', 1),
+    ('OELView________:OELPriOffLowLevel', 2, 'OEL.PriOffLowLevel', '200010002', 'FieldCurrent', 'OEL Offline Low Level', 1, 6, '', 1),
+    ('OELView________:OELPriOnHighLevel', 2, 'OEL.PriOnHighLevel', '200010003', 'FieldCurrent', 'OEL Online High Level', 1, 6, '', 1),
+    ('OELView________:OELPriOnHighTime', 2, 'OEL.PriOnHighTime', '200010004', 'Delay', 'OEL Online High Time', 1, 6, '', 1),
+    ('OELView________:OELPriOnLowLevel', 2, 'OEL.PriOnLowLevel', '200010005', 'FieldCurrent', 'OEL Online Low Level', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('OEL.PriOffHighLevel', '4.5'), ('OEL.PriOffHighTime', '10'), ('OEL.PriOffLowLevel', '3.3'), ('OEL.PriOnHighLevel', '4.5'), ('OEL.PriOnHighTime', '10'), ('OEL.PriOnLowLevel', '3.3');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES ('3.10', 'OEL', 'OELView', '', 'OELController', 0);
+
+-- Stator current limiter (generated SCLLimiterView, SCLLimiterController): its levels shown in per unit of the
+-- generator rated current when ThresholdDisplayMode is Per Unit.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SCLLimiterView', '', 2, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('SCLLimiterView', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
+    ('SCLLimiterView', 'Primary.PanelPrimaryHighLevel', 'NumericTextBox', 1, 'High Level', -1, 'M'),
+    ('SCLLimiterView', 'Primary.PanelPrimaryLowLevel', 'NumericTextBox', 2, 'Low Level', -1, 'M'),
+    ('SCLLimiterView', 'Secondary', 'GroupBox', 3, 'Secondary', -1, 'M'),
+    ('SCLLimiterView', 'Secondary.PanelSecondaryHighLevel', 'NumericTextBox', 4, 'High Level', -1, 'M'),
+    ('SCLLimiterView', 'Secondary.PanelSecondaryLowLevel', 'NumericTextBox', 5, 'Low Level', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SCLLimiterView_:PanelPrimaryHighLevel', 2, 'SCL.PrimaryHighLevel', '200030000', 'GenCurrent', 'SCL Primary High Level', 1, 6, '', 1),
+    ('SCLLimiterView_:PanelPrimaryLowLevel', 2, 'SCL.PrimaryLowLevel', '200030001', 'GenCurrent', 'SCL Primary Low Level', 1, 6, '', 1),
+    ('SCLLimiterView_:PanelSecondaryHighLevel', 2, 'SCL.SecondaryHighLevel', '200030002', 'GenCurrent', 'SCL Secondary High Level', 1, 6, '', 1),
+    ('SCLLimiterView_:PanelSecondaryLowLevel', 2, 'SCL.SecondaryLowLevel', '200030003', 'GenCurrent', 'SCL Secondary Low Level', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SCL.PrimaryHighLevel', '180'), ('SCL.PrimaryLowLevel', '132'), ('SCL.SecondaryHighLevel', '180'), ('SCL.SecondaryLowLevel', '132');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES ('3.11', 'SCL', 'SCLLimiterView', '', 'SCLLimiterController', 0);
+
+-- Underfrequency limiter (generated UFLimiterView, this plug-in's UfLimiterController over 017's): the second corner
+-- frequency may not exceed the first, the V/Hz high limit not go below the low one; the mode picks the group.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('UFLimiterView', '', 3, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('UFLimiterView', 'ModeGroup', 'GroupBox', 0, 'Mode', -1, 'M'),
+    ('UFLimiterView', 'ModeGroup.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('UFLimiterView', 'UFGroup', 'GroupBox', 2, 'Underfrequency', -1, 'M'),
+    ('UFLimiterView', 'UFGroup.Corner', 'NumericTextBox', 3, 'Corner Frequency', -1, 'M'),
+    ('UFLimiterView', 'UFGroup.Corner2', 'NumericTextBox', 4, 'Corner Frequency 2', -1, 'M'),
+    ('UFLimiterView', 'UFGroup.Slope', 'NumericTextBox', 5, 'Slope', -1, 'M'),
+    ('UFLimiterView', 'V2HGroup', 'GroupBox', 6, 'Volts per Hertz', -1, 'M'),
+    ('UFLimiterView', 'V2HGroup.LowLimiter', 'NumericTextBox', 7, 'Low Limiter', -1, 'M'),
+    ('UFLimiterView', 'V2HGroup.HighLimiter', 'NumericTextBox', 8, 'High Limiter', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('UFLimiterView__:Mode', 2, 'UFLimiter.Mode', '200050000', 'List', 'UF Limiter Mode', 1, 6, 'UFModeList', 1),
+    ('UFLimiterView__:Corner', 2, 'UFLimiter.Corner', '200050001', 'Frequency', 'UF Corner Frequency', 1, 6, '', 1),
+    ('UFLimiterView__:Corner2', 2, 'UFLimiter.Corner2', '200050002', 'Frequency', 'UF Corner Frequency 2', 1, 6, '', 1),
+    ('UFLimiterView__:Slope', 2, 'UFLimiter.Slope', '200050003', 'Slope', 'UF Slope', 1, 6, '', 1),
+    ('UFLimiterView__:LowLimiter', 2, 'UFLimiter.LowLimiter', '200050030', 'Slope', 'V/Hz Low Limiter', 1, 6, '', 1),
+    ('UFLimiterView__:HighLimiter', 2, 'UFLimiter.HighLimiter', '200050031', 'Slope', 'V/Hz High Limiter', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('UFLimiter.Mode', '0'), ('UFLimiter.Corner', '57'), ('UFLimiter.Corner2', '55'), ('UFLimiter.Slope', '1'), ('UFLimiter.LowLimiter', '1'), ('UFLimiter.HighLimiter', '1.1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES ('3.12', 'Underfrequency', 'UFLimiterView', '', 'UfLimiterController', 0);
+
+-- Limiter scaling (generated LimiterScalingView, LimiterScalingController): a scaling signal above "Voltage" is a
+-- temperature, its points shown in degrees (F or C by the system units).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('LimiterScalingView', '', 3, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('LimiterScalingView', 'SummingPointScale', 'GroupBox', 0, 'OEL Summing Point Scaling', -1, 'M'),
+    ('LimiterScalingView', 'SummingPointScale.OELScaleEnable', 'ComboBox', 1, 'Scaling Signal', -1, 'M'),
+    ('LimiterScalingView', 'SummingPointScale.SummingPointScalePoint1Signal', 'NumericTextBox', 2, 'Point 1 Signal', -1, 'M'),
+    ('LimiterScalingView', 'SummingPointScale.SummingPointScalePoint2Signal', 'NumericTextBox', 3, 'Point 2 Signal', -1, 'M'),
+    ('LimiterScalingView', 'SummingPointScale.SummingPointScalePoint3Signal', 'NumericTextBox', 4, 'Point 3 Signal', -1, 'M'),
+    ('LimiterScalingView', 'TakeoverScale', 'GroupBox', 5, 'OEL Takeover Scaling', -1, 'M'),
+    ('LimiterScalingView', 'TakeoverScale.TakeoverScalePoint1Signal', 'NumericTextBox', 6, 'Point 1 Signal', -1, 'M'),
+    ('LimiterScalingView', 'TakeoverScale.TakeoverScalePoint2Signal', 'NumericTextBox', 7, 'Point 2 Signal', -1, 'M'),
+    ('LimiterScalingView', 'TakeoverScale.TakeoverScalePoint3Signal', 'NumericTextBox', 8, 'Point 3 Signal', -1, 'M'),
+    ('LimiterScalingView', 'SCLScale', 'GroupBox', 9, 'SCL Scaling', -1, 'M'),
+    ('LimiterScalingView', 'SCLScale.SCLScaleEnable', 'ComboBox', 10, 'Scaling Signal', -1, 'M'),
+    ('LimiterScalingView', 'SCLScale.SCLScalePoint1Signal', 'NumericTextBox', 11, 'Point 1 Signal', -1, 'M'),
+    ('LimiterScalingView', 'SCLScale.SCLScalePoint2Signal', 'NumericTextBox', 12, 'Point 2 Signal', -1, 'M'),
+    ('LimiterScalingView', 'SCLScale.SCLScalePoint3Signal', 'NumericTextBox', 13, 'Point 3 Signal', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('LimiterScalingV:OELScaleEnable', 2, 'LimiterScaling.OELSignal', '200090000', 'List', 'OEL Scaling Signal', 1, 6, 'ScaleSignalList', 1),
+    ('LimiterScalingV:SummingPointScalePoint1Signal', 2, 'LimiterScaling.SummingPoint1Signal', '200090001', 'ScaleSignal', 'OEL Summing Point Scaling Point 1 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:SummingPointScalePoint2Signal', 2, 'LimiterScaling.SummingPoint2Signal', '200090002', 'ScaleSignal', 'OEL Summing Point Scaling Point 2 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:SummingPointScalePoint3Signal', 2, 'LimiterScaling.SummingPoint3Signal', '200090003', 'ScaleSignal', 'OEL Summing Point Scaling Point 3 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:TakeoverScalePoint1Signal', 2, 'LimiterScaling.Takeover1Signal', '200090004', 'ScaleSignal', 'OEL Takeover Scaling Point 1 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:TakeoverScalePoint2Signal', 2, 'LimiterScaling.Takeover2Signal', '200090005', 'ScaleSignal', 'OEL Takeover Scaling Point 2 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:TakeoverScalePoint3Signal', 2, 'LimiterScaling.Takeover3Signal', '200090006', 'ScaleSignal', 'OEL Takeover Scaling Point 3 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:SCLScaleEnable', 2, 'LimiterScaling.SCLSignal', '200090010', 'List', 'SCL Scaling Signal', 1, 6, 'ScaleSignalList', 1),
+    ('LimiterScalingV:SCLScalePoint1Signal', 2, 'LimiterScaling.SCL1Signal', '200090011', 'ScaleSignal', 'SCL Scaling Point 1 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:SCLScalePoint2Signal', 2, 'LimiterScaling.SCL2Signal', '200090012', 'ScaleSignal', 'SCL Scaling Point 2 Signal', 1, 6, '', 1),
+    ('LimiterScalingV:SCLScalePoint3Signal', 2, 'LimiterScaling.SCL3Signal', '200090013', 'ScaleSignal', 'SCL Scaling Point 3 Signal', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('LimiterScaling.OELSignal', '0'), ('LimiterScaling.SummingPoint1Signal', '0'), ('LimiterScaling.SummingPoint2Signal', '5'), ('LimiterScaling.SummingPoint3Signal', '10'), ('LimiterScaling.Takeover1Signal', '0'), ('LimiterScaling.Takeover2Signal', '5'), ('LimiterScaling.Takeover3Signal', '10'), ('LimiterScaling.SCLSignal', '0'), ('LimiterScaling.SCL1Signal', '0'), ('LimiterScaling.SCL2Signal', '5'), ('LimiterScaling.SCL3Signal', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES ('3.13', 'Limiter Scaling', 'LimiterScalingView', '', 'LimiterScalingController', 0);
+
+-- OEL summing point (generated SummingPointView, SummingPointController): its levels shown in per unit of the
+-- rated field current when ThresholdDisplayMode is Per Unit.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SummingPointView', '', 2, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('SummingPointView', 'Offline', 'GroupBox', 0, 'Offline', -1, 'M'),
+    ('SummingPointView', 'Offline.PriOffLineHighLevel', 'NumericTextBox', 1, 'High Level', -1, 'M'),
+    ('SummingPointView', 'Offline.PriOffLineLowLevel', 'NumericTextBox', 2, 'Low Level', -1, 'M'),
+    ('SummingPointView', 'Offline.SecOffLineHighLevel', 'NumericTextBox', 3, 'High Level', -1, 'M'),
+    ('SummingPointView', 'Offline.SecOffLineLowLevel', 'NumericTextBox', 4, 'Low Level', -1, 'M'),
+    ('SummingPointView', 'Online', 'GroupBox', 5, 'Online', -1, 'M'),
+    ('SummingPointView', 'Online.PriOnLineHighLevel', 'NumericTextBox', 6, 'High Level', -1, 'M'),
+    ('SummingPointView', 'Online.PriOnLineMediumLevel', 'NumericTextBox', 7, 'Medium Level', -1, 'M'),
+    ('SummingPointView', 'Online.PriOnLineLowLevel', 'NumericTextBox', 8, 'Low Level', -1, 'M'),
+    ('SummingPointView', 'Online.SecOnLineHighLevel', 'NumericTextBox', 9, 'High Level', -1, 'M'),
+    ('SummingPointView', 'Online.SecOnLineMediumLevel', 'NumericTextBox', 10, 'Medium Level', -1, 'M'),
+    ('SummingPointView', 'Online.SecOnLineLowLevel', 'NumericTextBox', 11, 'Low Level', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SummingPointVie:PriOffLineHighLevel', 2, 'SummingPoint.PriOffLineHighLevel', '200100000', 'FieldCurrent', 'Summing Point Primary Offline High Level', 1, 6, '', 1),
+    ('SummingPointVie:PriOffLineLowLevel', 2, 'SummingPoint.PriOffLineLowLevel', '200100001', 'FieldCurrent', 'Summing Point Primary Offline Low Level', 1, 6, '', 1),
+    ('SummingPointVie:SecOffLineHighLevel', 2, 'SummingPoint.SecOffLineHighLevel', '200100002', 'FieldCurrent', 'Summing Point Secondary Offline High Level', 1, 6, '', 1),
+    ('SummingPointVie:SecOffLineLowLevel', 2, 'SummingPoint.SecOffLineLowLevel', '200100003', 'FieldCurrent', 'Summing Point Secondary Offline Low Level', 1, 6, '', 1),
+    ('SummingPointVie:PriOnLineHighLevel', 2, 'SummingPoint.PriOnLineHighLevel', '200100004', 'FieldCurrent', 'Summing Point Primary Online High Level', 1, 6, '', 1),
+    ('SummingPointVie:PriOnLineMediumLevel', 2, 'SummingPoint.PriOnLineMediumLevel', '200100005', 'FieldCurrent', 'Summing Point Primary Online Medium Level', 1, 6, '', 1),
+    ('SummingPointVie:PriOnLineLowLevel', 2, 'SummingPoint.PriOnLineLowLevel', '200100006', 'FieldCurrent', 'Summing Point Primary Online Low Level', 1, 6, '', 1),
+    ('SummingPointVie:SecOnLineHighLevel', 2, 'SummingPoint.SecOnLineHighLevel', '200100007', 'FieldCurrent', 'Summing Point Secondary Online High Level', 1, 6, '', 1),
+    ('SummingPointVie:SecOnLineMediumLevel', 2, 'SummingPoint.SecOnLineMediumLevel', '200100008', 'FieldCurrent', 'Summing Point Secondary Online Medium Level', 1, 6, '', 1),
+    ('SummingPointVie:SecOnLineLowLevel', 2, 'SummingPoint.SecOnLineLowLevel', '200100009', 'FieldCurrent', 'Summing Point Secondary Online Low Level', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SummingPoint.PriOffLineHighLevel', '6'), ('SummingPoint.PriOffLineLowLevel', '3.3'), ('SummingPoint.SecOffLineHighLevel', '6'), ('SummingPoint.SecOffLineLowLevel', '3.3'), ('SummingPoint.PriOnLineHighLevel', '6'), ('SummingPoint.PriOnLineMediumLevel', '4.5'), ('SummingPoint.PriOnLineLowLevel', '3.3'), ('SummingPoint.SecOnLineHighLevel', '6'), ('SummingPoint.SecOnLineMediumLevel', '4.5'), ('SummingPoint.SecOnLineLowLevel', '3.3');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES ('3.14', 'Summing Point', 'SummingPointView', '', 'SummingPointController', 0);
+
+-- Control panel (ControlView / ControlViewPU, opened from the metering explorer): its lights follow the device's
+-- binary points, read live as one bit field (AllBitsBitmap, hex, bit n = binary point n; BaseController.GetBpiValue).
+INSERT INTO Types (Name, EnumValue) VALUES ('ByteArray', 10);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Bitmap', 'Bitmap', 'ByteArray', '', '', '', '', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('AllBitsBitmap', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'All Binary Points', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES
+    ('AllBitsBitmap', '0000000000000000000000000000000000000000000000000000000000000000', 1, '0+');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('2', 'Control Panel', 'ControlView', 'ControlViewController'),
+    ('3', 'Control Panel (Per Unit)', 'ControlViewPU', 'ControlViewPUController');

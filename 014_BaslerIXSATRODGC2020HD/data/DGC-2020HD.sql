@@ -624,8 +624,9 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- ===================================================================================================
 -- Programmable logic data for 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic
 -- designer). DeviceLogicRules switches the elements and variables below by style and settings; it names each one.
--- No tree node yet: on this data the designer stays at "Initializing..." after DeviceLogicRules has run.
 -- ===================================================================================================
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('4', 'Programmable Logic', 'LogicView2', 'LogicController2');
 -- The logic designer's tables (024 DeviceData readers; columns as they read them).
 CREATE TABLE IF NOT EXISTS LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
@@ -667,6 +668,15 @@ INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointNam
     ('0302', 'Predefined Start', 'Predefined Start', 'PREDEFINEDSTART', 'PREDEFINEDSTART', 'PhysicalInput', 202, 'True'),
     ('0303', 'Predefined Run', 'Predefined Run', 'PREDEFINEDRUN', 'PREDEFINEDRUN', 'PhysicalInput', 203, 'True');
 INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES ('OUT1', '0', '1'), ('OUT2', '0', '1');
+-- The system breaker and bus status variables DeviceLogicRules greys when the breaker-dependent option is off.
+WITH v(i, Name) AS (VALUES (1, 'SYSGENBKRCLOSED'), (2, 'SYSGROUPBREAKERSTATUS'), (3, 'SYSGROUPBREAKEROKTOCLOSE'),
+    (4, 'SYSGROUPBKRFAILTOCLOSE'), (5, 'SYSGROUPBKRFAILTOOPEN'), (6, 'SYSGROUPBUSDEAD'), (7, 'SYSGROUPBUSFAILED'),
+    (8, 'SYSGROUPBUSFWROTATION'), (9, 'SYSGROUPBUSREVROTATION'), (10, 'SYSGROUPBUSSTABLE'), (11, 'SYSMAINSBREAKERSTATUS'),
+    (12, 'SYSMAINSBREAKEROKTOCLOSE'), (13, 'SYSMAINSBKRFAILTOCLOSE'), (14, 'SYSMAINSBKRFAILTOOPEN'), (15, 'SYSMAINSBUSDEAD'),
+    (16, 'SYSMAINSBUSFAILED'), (17, 'SYSMAINSBUSFWROTATION'), (18, 'SYSMAINSBUSREVROTATION'), (19, 'SYSMAINSBUSSTABLE'),
+    (20, 'SYSLOADBUSDEAD'), (21, 'SYSLOADBUSFAILED'), (22, 'SYSLOADBUSFWROTATION'), (23, 'SYSLOADBUSREVROTATION'), (24, 'SYSLOADBUSSTABLE'))
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable)
+    SELECT printf('03%02d', 3 + i), Name, Name, Name, Name, 'PhysicalInput', 203 + i, 'True' FROM v;
 WITH e(Name, Description) AS (VALUES
     ('46-1_1p', '46-1 1 Phase'), ('46-1_3p', '46-1 3 Phase'), ('46-2_1p', '46-2 1 Phase'), ('46-2_3p', '46-2 3 Phase'),
     ('46-3_1p', '46-3 1 Phase'), ('46-3_3p', '46-3 3 Phase'), ('46-4_1p', '46-4 1 Phase'), ('46-4_3p', '46-4 3 Phase'),
@@ -710,3 +720,191 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('RemoteDisplayPanel.EnableProgPreAlm1', '0'), ('RemoteDisplayPanel.EnableProgPreAlm2', '0'),
     ('RemoteDisplayPanel.EnableProgAlm1', '0'), ('RemoteDisplayPanel.EnableProgAlm2', '0'),
     ('EcuConfig.J1939startStopConfig', '0');
+
+-- ===================================================================================================
+-- Crank settings (generated CrankSettingsView, CrankSettingsController over 017's BaseCrankSettingsController):
+-- the cranking style chooses its times, the oil pressure disconnect its pressure; an NFPA level (600810030)
+-- locks the style and cool-down in Off mode. The disconnect pressure shows in the pressure units (500000002).
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('CrankTime', 'CrankTime', 'Single', '1', '15', '1', 'None'),
+    ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'None'),
+    ('CrankDiscPressure', 'CrankDiscPressure', 'Single', '0', '1000', '0.1', 'None');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('CrankStyleList', 0, '', '0', 'Cycle'), ('CrankStyleList', 1, '', '1', 'Continuous'),
+    ('NfpaLevelList', 0, '', '0', 'None'), ('NfpaLevelList', 1, '', '1', 'Level 1'), ('NfpaLevelList', 2, '', '2', 'Level 2'),
+    ('PressureUnitsList', 0, '', '0', 'PSI'), ('PressureUnitsList', 1, '', '1', 'kPa'), ('PressureUnitsList', 2, '', '2', 'Bar');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('CrankSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('CrankSettingsView', 'Crank', 'GroupBox', 0, 'Crank Settings', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.CrankStyle', 'GroupBox', 1, 'Cranking Style', -1, 'M', ''),
+    ('CrankSettingsView', 'CrankStyle.CrankStyleCycle', 'RadioControl', 2, 'Cycle', -1, 'M', 'Index=0'),
+    ('CrankSettingsView', 'CrankStyle.CrankStyleContinuous', 'RadioControl', 3, 'Continuous', -1, 'M', 'Index=1'),
+    ('CrankSettingsView', 'Crank.Cycle', 'GroupBox', 4, 'Cycle Cranking', -1, 'M', ''),
+    ('CrankSettingsView', 'Cycle.CycleCrankTime', 'NumericTextBox', 5, 'Crank Time', -1, 'M', ''),
+    ('CrankSettingsView', 'Cycle.CycleRestTime', 'NumericTextBox', 6, 'Rest Time', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.Continuous', 'GroupBox', 7, 'Continuous Cranking', -1, 'M', ''),
+    ('CrankSettingsView', 'Continuous.ContinuousCrankTime', 'NumericTextBox', 8, 'Crank Time', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.OilPresCrankDisc', 'GroupBox', 9, 'Oil Pressure Crank Disconnect', -1, 'M', ''),
+    ('CrankSettingsView', 'OilPresCrankDisc.OilPresCrankDiscDisable', 'RadioControl', 10, 'Disabled', -1, 'M', 'Index=0'),
+    ('CrankSettingsView', 'OilPresCrankDisc.OilPresCrankDiscEnable', 'RadioControl', 11, 'Enabled', -1, 'M', 'Index=1'),
+    ('CrankSettingsView', 'Crank.OilPresCrankDiscPressure', 'NumericTextBox', 12, 'Disconnect Pressure', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.CoolDownOffModeCoolEnable', 'CheckBox', 13, 'Cool Down in Off Mode', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('CrankSettingsVi:CrankStyle', 2, 'Crank.CrankStyle', '600810000', 'List', 'Cranking Style', 1, 6, 'CrankStyleList', 1),
+    ('CrankSettingsVi:CycleCrankTime', 2, 'Crank.CycleCrankTime', '600810001', 'CrankTime', 'Crank Time', 1, 6, '', 1),
+    ('CrankSettingsVi:CycleRestTime', 2, 'Crank.CycleRestTime', '600810002', 'CrankTime', 'Rest Time', 1, 6, '', 1),
+    ('CrankSettingsVi:ContinuousCrankTime', 2, 'Crank.ContinuousCrankTime', '600810003', 'LongDelay', 'Crank Time', 1, 6, '', 1),
+    ('CrankSettingsVi:OilPresCrankDisc', 2, 'Crank.OilPresCrankDisc', '600810004', 'List', 'Oil Pressure Crank Disconnect', 1, 6, 'OnOffList', 1),
+    ('CrankSettingsVi:OilPresCrankDiscPressure', 2, 'Crank.OilPresCrankDiscPressure', '600810005', 'CrankDiscPressure', 'Disconnect Pressure', 1, 6, '', 1),
+    ('CrankSettingsVi:CoolDownOffModeCoolEnable', 2, 'Crank.CoolDownOffModeCoolEnable', '600810006', 'OnOff', 'Cool Down in Off Mode', 1, 6, 'OnOffList', 1),
+    ('SystemSettings.NfpaLevel', 2, 'SystemSettings.NfpaLevel', '600810030', 'List', 'NFPA Level', 1, 6, 'NfpaLevelList', 1),
+    ('SystemSettings.PressureUnits', 2, 'SystemSettings.PressureUnits', '500000002', 'List', 'Pressure Units', 1, 6, 'PressureUnitsList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('Crank.CrankStyle', '0'), ('Crank.CycleCrankTime', '10'), ('Crank.CycleRestTime', '10'), ('Crank.ContinuousCrankTime', '30'),
+    ('Crank.OilPresCrankDisc', '0'), ('Crank.OilPresCrankDiscPressure', '10'), ('Crank.CoolDownOffModeCoolEnable', '1'),
+    ('SystemSettings.NfpaLevel', '0'), ('SystemSettings.PressureUnits', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('5', 'Engine', '', ''),
+    ('5.1', 'Crank Settings', 'CrankSettingsView', 'CrankSettingsController');
+
+-- ===================================================================================================
+-- Coolant temperature sender (017 SenderCurveView, CoolantTempCurveController): eleven points, X and Y keys
+-- interleaved (AppCommonKeys.CoolantTempSendersDegrees/Ohms). The sender source (1908805) picks the Y units:
+-- 0 is the resistive sender (Ohms); other sources come from CustomComboData 'SenderSource' and SenderSourceLookup.
+-- ===================================================================================================
+CREATE TABLE IF NOT EXISTS DefaultSenderCurves (CurveType TEXT NOT NULL, CurveName TEXT NOT NULL, XValues TEXT NOT NULL,
+    YValues TEXT NOT NULL, IsSlopePositive bit NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS CustomComboData (ID INTEGER NOT NULL DEFAULT 0, ComboKey TEXT NOT NULL, Name TEXT NOT NULL DEFAULT '',
+    Value INTEGER NOT NULL DEFAULT 0, CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
+    Properties TEXT NOT NULL DEFAULT '', Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
+    SortOrder INTEGER NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS SenderSourceLookup (ID INTEGER NOT NULL DEFAULT 0, SourceName TEXT NOT NULL DEFAULT '',
+    UnitsSetting TEXT NOT NULL DEFAULT '', Value INTEGER NOT NULL DEFAULT 0, MinValueSetting TEXT NOT NULL DEFAULT '',
+    MaxValueSetting TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
+    Properties TEXT NOT NULL DEFAULT '');
+INSERT INTO DefaultSenderCurves (CurveType, CurveName, XValues, YValues, IsSlopePositive) VALUES
+    ('Coolant', 'Default', '300,280,260,240,220,200,180,160,140,120,100', '40,50,60,75,95,120,160,210,290,400,560', 0);
+INSERT INTO CustomComboData (ID, ComboKey, Name, Value, Description, SortOrder) VALUES
+    (1, 'SenderSource', 'Resistive Sender', 0, 'Resistive Sender', 0);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('SenderDegrees', 'SenderDegrees', 'UINT16', '32', '400', '1', 'None'), ('SenderOhms', 'SenderOhms', 'UINT16', '10', '2750', '1', 'None');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'Sender.CoolantDegrees' || (i + 1), 2, 'Sender.CoolantDegrees' || (i + 1), CAST(1904500 + 2 * i AS TEXT), 'SenderDegrees', 'Coolant Point ' || (i + 1) || ' Temperature', 1, 6, '', 1 FROM n
+    UNION ALL SELECT 'Sender.CoolantOhms' || (i + 1), 2, 'Sender.CoolantOhms' || (i + 1), CAST(1904501 + 2 * i AS TEXT), 'SenderOhms', 'Coolant Point ' || (i + 1) || ' Resistance', 1, 6, '', 1 FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('Sender.CoolantSource', 2, 'Sender.CoolantSource', '1908805', 'Count', 'Coolant Temperature Sender Source', 1, 6, '', 1);
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'Sender.CoolantDegrees' || (i + 1), CAST(300 - 20 * i AS TEXT) FROM n
+    UNION ALL SELECT 'Sender.CoolantOhms' || (i + 1), CAST(40 + i * i * 5 + i * 5 AS TEXT) FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Sender.CoolantSource', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('5.2', 'Coolant Temperature Sender', 'SenderCurveView', 'CoolantTempCurveController');
+
+-- ===================================================================================================
+-- Load shedding (generated LoadShedView, LoadShedController): Enable switches the screen's other settings.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('LoadShedPercent', 'LoadShedPercent', 'UINT16', '0', '150', '1', 'None');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('LoadShedView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('LoadShedView', 'Enable', 'CheckBox', 0, 'Enable Load Shedding', -1, 'M', ''),
+    ('LoadShedView', 'LoadShed', 'GroupBox', 1, 'Load Shedding', -1, 'M', ''),
+    ('LoadShedView', 'LoadShed.GenOverloadPercent', 'NumericTextBox', 2, 'Generator Overload Threshold', -1, 'M', ''),
+    ('LoadShedView', 'LoadShed.GenOverloadDelay', 'NumericTextBox', 3, 'Generator Overload Time Delay', -1, 'M', ''),
+    ('LoadShedView', 'LoadShed.UnderFrequencyDelay', 'NumericTextBox', 4, 'Underfrequency Time Delay', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('LoadShedView___:Enable', 2, 'LoadShed.Enable', '600850000', 'OnOff', 'Load Shedding Enable', 1, 6, 'OnOffList', 1),
+    ('LoadShedView___:GenOverloadPercent', 2, 'LoadShed.GenOverloadPercent', '600850001', 'LoadShedPercent', 'Generator Overload Threshold', 1, 6, '', 1),
+    ('LoadShedView___:GenOverloadDelay', 2, 'LoadShed.GenOverloadDelay', '600850002', 'Delay', 'Generator Overload Time Delay', 1, 6, '', 1),
+    ('LoadShedView___:UnderFrequencyDelay', 2, 'LoadShed.UnderFrequencyDelay', '600850003', 'Delay', 'Underfrequency Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('LoadShed.Enable', '0'), ('LoadShed.GenOverloadPercent', '100'), ('LoadShed.GenOverloadDelay', '10'), ('LoadShed.UnderFrequencyDelay', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('3.3', 'Load Shedding', 'LoadShedView', 'LoadShedController');
+
+-- ===================================================================================================
+-- Run statistics (MeterRunStatisticsEditorController uploads them by key): the commissioning date as
+-- device settings; starts, hours to maintenance, kWh and run minutes as live values.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('RunCount', 'RunCount', 'UINT32', '0', '999999999', '1', 'None'),
+    ('RunMinutes', 'RunMinutes', 'UINT32', '0', '60000000', '1', 'None');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RunStats.CommissionDay', 2, 'RunStats.CommissionDay', '600900000', 'Count', 'Commission Day', 1, 6, '', 0),
+    ('RunStats.CommissionMonth', 2, 'RunStats.CommissionMonth', '600900001', 'Count', 'Commission Month', 1, 6, '', 0),
+    ('RunStats.CommissionYear', 2, 'RunStats.CommissionYear', '600900002', 'Count', 'Commission Year', 1, 6, '', 0),
+    ('RunStats.HrsTilMaintenance', 5, 'RunStats.HrsTilMaintenance', '600900005', 'RunCount', 'Hours Until Maintenance', 1, 6, '', 0),
+    ('RunStats.NumberOfStarts', 5, 'RunStats.NumberOfStarts', '600900008', 'RunCount', 'Number of Starts', 1, 6, '', 0),
+    ('RunStats.TotalKwh', 5, 'RunStats.TotalKwh', '404101003', 'RunCount', 'Total kWh', 1, 6, '', 0),
+    ('RunStats.TotalMins', 5, 'RunStats.TotalMins', '600900010', 'RunMinutes', 'Total Run Minutes', 1, 6, '', 0),
+    ('RunStats.LoadedMins', 5, 'RunStats.LoadedMins', '600900011', 'RunMinutes', 'Loaded Run Minutes', 1, 6, '', 0),
+    ('RunStats.UnloadedMins', 5, 'RunStats.UnloadedMins', '600900012', 'RunMinutes', 'Unloaded Run Minutes', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('RunStats.CommissionDay', '1'), ('RunStats.CommissionMonth', '1'), ('RunStats.CommissionYear', '2020');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
+    ('RunStats.HrsTilMaintenance', '0'), ('RunStats.NumberOfStarts', '0'), ('RunStats.TotalKwh', '0'),
+    ('RunStats.TotalMins', '0'), ('RunStats.LoadedMins', '0'), ('RunStats.UnloadedMins', '0');
+-- The device's date format (Domain.DeviceDateFormat: 0 yyyy-MM-dd, 1 MM-dd-yyyy, 2 dd-MM-yyyy).
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('DateFormatList', 0, '', '0', 'yyyy-mm-dd'), ('DateFormatList', 1, '', '1', 'mm-dd-yyyy'), ('DateFormatList', 2, '', '2', 'dd-mm-yyyy');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SystemSettings.DateFormat', 2, 'SystemSettings.DateFormat', '600060028', 'List', 'Date Format', 1, 6, 'DateFormatList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SystemSettings.DateFormat', '1');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('SystemSettings.DateFormat', '1');
+
+-- ===================================================================================================
+-- Sender failure alarms (generated SenderFailView, SenderFailSettingsController): the fuel level group only
+-- while the fuel level function (1908804, IDGC2020HD.FuelLevelFunctions) is Fuel Level.
+-- ===================================================================================================
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('FuelLevelFunctionList', 0, '', '0', 'Disable'), ('FuelLevelFunctionList', 1, '', '1', 'Fuel Level'),
+    ('FuelLevelFunctionList', 2, '', '2', 'Natural Gas'), ('FuelLevelFunctionList', 3, '', '3', 'Liquid Propane');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SenderFailView', '', 1, 1, 0);
+WITH s(name, text, ord) AS (VALUES ('Coolant', 'Coolant Temperature Sender', 0), ('OilPressure', 'Oil Pressure Sender', 1),
+        ('FuelLevel', 'Fuel Level Sender', 2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT 'SenderFailView', name, 'GroupBox', 3 * ord, text, -1, 'M', '' FROM s
+    UNION ALL SELECT 'SenderFailView', name || '.' || name || 'AlarmConfig', 'ComboBox', 3 * ord + 1, 'Alarm Configuration', -1, 'M', '' FROM s
+    UNION ALL SELECT 'SenderFailView', name || '.' || name || 'Delay', 'NumericTextBox', 3 * ord + 2, 'Activation Delay', -1, 'M', '' FROM s;
+WITH s(name, text, ord) AS (VALUES ('Coolant', 'Coolant Temperature Sender', 0), ('OilPressure', 'Oil Pressure Sender', 1),
+        ('FuelLevel', 'Fuel Level Sender', 2))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'SenderFailView_:' || name || 'AlarmConfig', 2, 'SenderFail.' || name || 'AlarmConfig', CAST(600880000 + 2 * ord AS TEXT), 'List', text || ' Fail Alarm Configuration', 1, 6, 'AlarmConfigList', 1 FROM s
+    UNION ALL SELECT 'SenderFailView_:' || name || 'Delay', 2, 'SenderFail.' || name || 'Delay', CAST(600880001 + 2 * ord AS TEXT), 'Delay', text || ' Fail Activation Delay', 1, 6, '', 1 FROM s;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('Sender.FuelLevelFunction', 2, 'Sender.FuelLevelFunction', '1908804', 'List', 'Fuel Level Function', 1, 6, 'FuelLevelFunctionList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SenderFail.CoolantAlarmConfig', '1'), ('SenderFail.CoolantDelay', '10'),
+    ('SenderFail.OilPressureAlarmConfig', '1'), ('SenderFail.OilPressureDelay', '10'),
+    ('SenderFail.FuelLevelAlarmConfig', '1'), ('SenderFail.FuelLevelDelay', '10'), ('Sender.FuelLevelFunction', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('5.3', 'Sender Fail', 'SenderFailView', 'SenderFailSettingsController');
+
+-- ===================================================================================================
+-- Oil pressure sender (017 SenderCurveView, OilPressureController): eleven points stored in PSI against Ohms
+-- (AppCommonKeys.OilPressureSendersPSI/Ohms), shown in the pressure units of metric files (500000002);
+-- sender source 1908806 (0 = resistive).
+-- ===================================================================================================
+INSERT INTO DefaultSenderCurves (CurveType, CurveName, XValues, YValues, IsSlopePositive) VALUES
+    ('Oil Pressure', 'Default', '0,10,20,30,40,50,60,70,80,90,100', '240,210,180,155,130,110,90,70,55,40,33', 0);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('SenderPsi', 'SenderPsi', 'UINT16', '0', '145', '1', 'None');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'Sender.OilPsi' || (i + 1), 2, 'Sender.OilPsi' || (i + 1), CAST(1904600 + 2 * i AS TEXT), 'SenderPsi', 'Oil Pressure Point ' || (i + 1) || ' Pressure', 1, 6, '', 1 FROM n
+    UNION ALL SELECT 'Sender.OilOhms' || (i + 1), 2, 'Sender.OilOhms' || (i + 1), CAST(1904601 + 2 * i AS TEXT), 'SenderOhms', 'Oil Pressure Point ' || (i + 1) || ' Resistance', 1, 6, '', 1 FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('Sender.OilSource', 2, 'Sender.OilSource', '1908806', 'Count', 'Oil Pressure Sender Source', 1, 6, '', 1);
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'Sender.OilPsi' || (i + 1), CAST(100 - 10 * i AS TEXT) FROM n
+    UNION ALL SELECT 'Sender.OilOhms' || (i + 1), CAST(33 + 20 * i AS TEXT) FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Sender.OilSource', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('5.4', 'Oil Pressure Sender', 'SenderCurveView', 'OilPressureController');

@@ -208,6 +208,10 @@ Friend Class AnalysisView
 #Region ""
     Private Sub AnalysisView_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
+        ' A bar item has no tip until one is given (as AnalysisViewController does for uiStart).
+        For Each item As DevExpress.XtraBars.BarItem In {uiOpen, uiSave, uiPrint, uiClear}
+            If item.SuperTip Is Nothing Then item.SuperTip = New DevExpress.Utils.SuperToolTip
+        Next
         ' Clearing first makes each tip hold exactly one localized line, even if Shown runs again.
         uiOpen.SuperTip.Items.Clear()
         uiOpen.SuperTip.Items.Add(ml_string(2123, "Open File"))

@@ -51,10 +51,10 @@ Public Interface ICustomCurveApp
     OverVoltResetCurve
     UnderVoltPickupCurve
     UnderVoltResetCurve
-    ' 018's ground 51 and auxiliary (59X/27X) voltage tables, and its names for the tables above.
+    ' 018's ground 51 table, and its names for the tables above (its auxiliary voltage curves are the reset tables).
     Ground51Curve
-    OverVoltageAuxiliaryCurve
-    UnderVoltageAuxiliaryCurve
+    OverVoltageAuxiliaryCurve = OverVoltResetCurve
+    UnderVoltageAuxiliaryCurve = UnderVoltResetCurve
     Phase51Curve = _51PickupCurve
     Table_Overcurrent = _51PickupCurve
     ThermalOverload1Pickup = ThermalCurve
@@ -64,7 +64,7 @@ Public Interface ICustomCurveApp
     PickupCurve = OverVoltPickupCurve
     ResetCurve = OverVoltResetCurve
     Custom_Type_V5 = OverVoltResetCurve
-    TailAndTimeCurve_PickupTime59x = OverVoltageAuxiliaryCurve
+    TailAndTimeCurve_PickupTime59x = OverVoltPickupCurve
     TailAndTimeCurve_ResetTime59x = OverVoltResetCurve
     UnderVoltagePhaseCurve = UnderVoltPickupCurve
     Element27Pickup = UnderVoltPickupCurve

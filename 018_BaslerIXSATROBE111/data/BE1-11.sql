@@ -243,11 +243,11 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('PowerSystemView:uiMTZ1Angle2', 2, 'LineParameters.MTZ1Angle2', '500300008', 'Angle', 'Max Torque Z1 Angle 2', 1, 6, '', 1),
     ('PowerSystemView:uiMTZ2Angle2', 2, 'LineParameters.MTZ2Angle2', '500300009', 'Angle', 'Max Torque Z2 Angle 2', 1, 6, '', 1),
     ('PowerSystemView:uiMTZ0Angle2', 2, 'LineParameters.MTZ0Angle2', '500300010', 'Angle', 'Max Torque Z0 Angle 2', 1, 6, '', 1),
-    ('CTVTView_______:CT1Ratio', 2, 'ThreePhaseBus1.CtPrimary', '500000002', 'Ratio', 'Phase CT Ratio', 1, 6, '', 1),
+    ('CTVTView_______:CT1Ratio', 2, 'ThreePhaseBus1.CtPrimary', '500000005', 'Ratio', 'Phase CT Ratio', 1, 6, '', 1),
     ('CTVTView_______:CT1GroundRatio', 2, 'System_Configure.GroundCT', '500000003', 'Ratio', 'Ground CT Ratio', 1, 6, '', 1),
-    ('CTVTView_______:CT1Tap', 2, 'PhaseCurrConfig1.Tap', '500000005', 'Tap', 'CT 1 Tap', 1, 6, '', 1),
+    ('CTVTView_______:CT1Tap', 2, 'PhaseCurrConfig1.Tap', '500000002', 'Tap', 'CT 1 Tap', 1, 6, '', 1),
     ('CTVTView_______:CT1Connection', 2, 'PhaseCurrConfig1.Connection', '500000006', 'List', 'CT 1 Connection', 1, 6, 'CTConnectionList', 1),
-    ('CTVTView_______:CT2Ratio', 2, 'PhaseCurrConfig2.Ratio', '500000102', 'Ratio', 'Phase CT 2 Ratio', 1, 6, '', 1),
+    ('CTVTView_______:CT2Ratio', 2, 'PhaseCurrConfig2.Ratio', '503010001', 'Ratio', 'Phase CT 2 Ratio', 1, 6, '', 1),
     ('CTVTView_______:CT2GroundRatio', 2, 'AuxCurrConfig2.Ratio', '500000103', 'Ratio', 'Ground CT 2 Ratio', 1, 6, '', 1),
     ('CTVTView_______:CT2Tap', 2, 'PhaseCurrConfig2.Tap', '500000105', 'Tap', 'CT 2 Tap', 1, 6, '', 1),
     ('CTVTView_______:CT2Connection', 2, 'PhaseCurrConfig2.Connection', '500000106', 'List', 'CT 2 Connection', 1, 6, 'CTConnectionList', 1),
@@ -390,9 +390,14 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '14'
     ('StyleNum', ''), ('LanguageModuleVersion', ''), ('LanguageModulePartNum', '');
 
 -- Default logic of a new file (007 LogicDataCollection: DefaultLogicData_<application>_V<logic version>, else
--- DefaultLogicData): no PLC code yet, at logic version 1.
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue) VALUES (0, '', 1);
-INSERT INTO DefaultLogicData_M_V1 (GroupNumber, PLCCode, PLCCodeCCValue) VALUES (0, '', 1);
+-- DefaultLogicData): no PLC code yet.
+-- Its picture is the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated as 027
+-- ZipTools.CompressByteArray stores it: <LogicGraph Device="BE1-11 Logic" Version="VER=05" />; its logic version is the
+-- one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (14 -> 8).
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 8,
+    X'789CB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555727235D435345400CB282984A5161567E6E7D92A85B906D91A982A29E8DB0100CD4A1006');
+INSERT INTO DefaultLogicData_M_V1 (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 1,
+    X'789CB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555727235D435345400CB282984A5161567E6E7D92A85B906D91A982A29E8DB0100CD4A1006');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -891,3 +896,778 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_21.DeltaCompAngle3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.9', 'Distance (21)', '_21View', '_21Controller', 1);
+
+-- Instantaneous overcurrent 50 (018 _50Controller on 017's: Source and Direction Source follow the CT sets the style gives; the ground mode names Source IG1/IG2; group settings, key G + 0700xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_50ModeList', 0, '0', 'Disabled'),
+    ('_50ModeList', 1, '1', '3 Phase'),
+    ('_50ModeList', 2, '2', '1 of 3'),
+    ('_50ModeList', 3, '3', '2 of 3'),
+    ('_50ModeList', 4, '4', '3 of 3'),
+    ('_50ModeList', 5, '5', 'Neutral (3I0)'),
+    ('_50ModeList', 6, '6', 'Negative Sequence (I2)'),
+    ('_50ModeList', 7, '7', 'Ground (IG)'),
+    ('DirectionList', 0, '0', 'Forward'),
+    ('DirectionList', 1, '1', 'Reverse'),
+    ('DirectionList', 2, '2', 'Non-Directional'),
+    ('_67SourceList', 0, '0', '67-1'),
+    ('_67SourceList', 1, '1', '67-2');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_50View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_50View', 'GroupBox', 'GroupBox', 0, '50 Element', -1, 'M', ''),
+    ('_50View', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_50View', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M', ''),
+    ('_50View', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', ''),
+    ('_50View', 'GroupBox.Source', 'ComboBox', 4, 'Source', -1, 'M', ''),
+    ('_50View', 'GroupBox.Direction', 'ComboBox', 5, 'Direction', -1, 'M', ''),
+    ('_50View', 'GroupBox.DirectionSource', 'ComboBox', 6, 'Direction Source', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_50View________1:Mode', 3, '_501.Mode#', '10700000,20700000,30700000,40700000', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________1:Pickup', 3, '_501.Pickup#', '10700001,20700001,30700001,40700001', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________1:TimeDelay', 3, '_501.TimeDelay#', '10700002,20700002,30700002,40700002', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________1:Source', 3, '_501.Source#', '10700003,20700003,30700003,40700003', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50View________1:Direction', 3, '_501.Direction#', '10700004,20700004,30700004,40700004', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_50View________1:DirectionSource', 3, '_501.DirectionSource#', '10700005,20700005,30700005,40700005', 'List', 'Direction Source', 1, 6, '_67SourceList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_501.Mode0', '0'), ('_501.Mode1', '0'), ('_501.Mode2', '0'), ('_501.Mode3', '0'),
+    ('_501.Pickup0', '0'), ('_501.Pickup1', '0'), ('_501.Pickup2', '0'), ('_501.Pickup3', '0'),
+    ('_501.TimeDelay0', '0'), ('_501.TimeDelay1', '0'), ('_501.TimeDelay2', '0'), ('_501.TimeDelay3', '0'),
+    ('_501.Source0', '0'), ('_501.Source1', '0'), ('_501.Source2', '0'), ('_501.Source3', '0'),
+    ('_501.Direction0', '2'), ('_501.Direction1', '2'), ('_501.Direction2', '2'), ('_501.Direction3', '2'),
+    ('_501.DirectionSource0', '0'), ('_501.DirectionSource1', '0'), ('_501.DirectionSource2', '0'), ('_501.DirectionSource3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.10', 'Instantaneous Overcurrent (50-1)', '_50View', '1', '_50Controller', 1);
+-- Directional power 32 (018 _32Controller: a 3W-D phase VT leaves the modes Disabled and Total; Over/Under opens while enabled without 61850; group settings, key G + 0450xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_32ModeList', 0, '0', 'Disabled'),
+    ('_32ModeList', 1, '1', '1 of 3'),
+    ('_32ModeList', 2, '2', '2 of 3'),
+    ('_32ModeList', 3, '3', '3 of 3'),
+    ('_32ModeList', 4, '4', 'Total'),
+    ('OverUnderList', 0, '0', 'Over'),
+    ('OverUnderList', 1, '1', 'Under');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_32View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_32View', 'GroupBox', 'GroupBox', 0, '32 Element', -1, 'M', ''),
+    ('_32View', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_32View', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M', ''),
+    ('_32View', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', ''),
+    ('_32View', 'GroupBox.OverUnder', 'ComboBox', 4, 'Over/Under', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_32View________1:Mode', 3, '_321.Mode#', '10450000,20450000,30450000,40450000', 'List', 'Mode', 1, 6, '_32ModeList', 1),
+    ('_32View________1:Pickup', 3, '_321.Pickup#', '10450001,20450001,30450001,40450001', 'Power', 'Pickup', 1, 6, '', 1),
+    ('_32View________1:TimeDelay', 3, '_321.TimeDelay#', '10450002,20450002,30450002,40450002', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_32View________1:OverUnder', 3, '_321.OverUnder#', '10450003,20450003,30450003,40450003', 'List', 'Over/Under', 1, 6, 'OverUnderList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_321.Mode0', '0'), ('_321.Mode1', '0'), ('_321.Mode2', '0'), ('_321.Mode3', '0'),
+    ('_321.Pickup0', '0'), ('_321.Pickup1', '0'), ('_321.Pickup2', '0'), ('_321.Pickup3', '0'),
+    ('_321.TimeDelay0', '0'), ('_321.TimeDelay1', '0'), ('_321.TimeDelay2', '0'), ('_321.TimeDelay3', '0'),
+    ('_321.OverUnder0', '0'), ('_321.OverUnder1', '0'), ('_321.OverUnder2', '0'), ('_321.OverUnder3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.11', 'Directional Power (32-1)', '_32View', '1', '_32Controller', 1);
+-- Sync check 25 (018 _25Controller on 017's: the settings of the domain's 25 enable list open with the mode; group settings, key G + 0200xxx).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_25View', '', 2, 2, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_25View', 'MainGroup', 'GroupBox', 0, 'Sync Check', -1, 'M', ''),
+    ('_25View', 'MainGroup.MainGroupMode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_25View', 'MainGroup.MainGroupPhaseAngle', 'NumericTextBox', 2, 'Phase Angle', -1, 'M', ''),
+    ('_25View', 'MainGroup.MainGroupSlipFreq', 'NumericTextBox', 3, 'Slip Frequency', -1, 'M', ''),
+    ('_25View', 'MainGroup.MainGroupVoltageDiff', 'NumericTextBox', 4, 'Voltage Difference', -1, 'M', ''),
+    ('_25View', 'MainGroup.MainGroupVs>Vd', 'CheckBox', 5, 'Phase Voltage > Aux Voltage', -1, 'M', ''),
+    ('_25View', 'SensingGroup', 'GroupBox', 6, 'Sensing', -1, 'M', ''),
+    ('_25View', 'SensingGroup.SensingGroupAngleComp', 'NumericTextBox', 7, 'Angle Compensation', -1, 'M', ''),
+    ('_25View', 'VoltMonGroup', 'GroupBox', 8, 'Voltage Monitor', -1, 'M', ''),
+    ('_25View', 'VoltMonGroup.VoltMonGroupLiveVolt', 'NumericTextBox', 9, 'Live Voltage', -1, 'M', ''),
+    ('_25View', 'VoltMonGroup.VoltMonGroupDeadVolt', 'NumericTextBox', 10, 'Dead Voltage', -1, 'M', ''),
+    ('_25View', 'VoltMonGroup.VoltMonGroupDropoutDelay', 'NumericTextBox', 11, 'Dropout Delay', -1, 'M', ''),
+    ('_25View', 'VoltMonLogicGroup', 'GroupBox', 12, 'Voltage Monitor Logic', -1, 'M', ''),
+    ('_25View', 'VoltMonLogicGroup.VoltMonLogicGroupDPhase_DAux', 'CheckBox', 13, 'Dead Phase / Dead Aux', -1, 'M', ''),
+    ('_25View', 'VoltMonLogicGroup.VoltMonLogicGroupDPhase_LAux', 'CheckBox', 14, 'Dead Phase / Live Aux', -1, 'M', ''),
+    ('_25View', 'VoltMonLogicGroup.VoltMonLogicGroupLPhase_DAux', 'CheckBox', 15, 'Live Phase / Dead Aux', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_25View________:MainGroupMode', 3, '_25.MainGroupMode#', '10200000,20200000,30200000,40200000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_25View________:MainGroupPhaseAngle', 3, '_25.MainGroupPhaseAngle#', '10200001,20200001,30200001,40200001', 'Angle', 'Phase Angle', 1, 6, '', 1),
+    ('_25View________:MainGroupSlipFreq', 3, '_25.MainGroupSlipFreq#', '10200002,20200002,30200002,40200002', 'Number', 'Slip Frequency', 1, 6, '', 1),
+    ('_25View________:MainGroupVoltageDiff', 3, '_25.MainGroupVoltageDiff#', '10200003,20200003,30200003,40200003', 'Number', 'Voltage Difference', 1, 6, '', 1),
+    ('_25View________:MainGroupVs>Vd', 3, '_25.MainGroupVs>Vd#', '10200004,20200004,30200004,40200004', 'OnOff', 'Phase Voltage > Aux Voltage', 1, 6, 'OnOffList', 1),
+    ('_25View________:SensingGroupAngleComp', 3, '_25.SensingGroupAngleComp#', '10200005,20200005,30200005,40200005', 'Angle', 'Angle Compensation', 1, 6, '', 1),
+    ('_25View________:VoltMonGroupLiveVolt', 3, '_25.VoltMonGroupLiveVolt#', '10200006,20200006,30200006,40200006', 'Voltage', 'Live Voltage', 1, 6, '', 1),
+    ('_25View________:VoltMonGroupDeadVolt', 3, '_25.VoltMonGroupDeadVolt#', '10200007,20200007,30200007,40200007', 'Voltage', 'Dead Voltage', 1, 6, '', 1),
+    ('_25View________:VoltMonGroupDropoutDelay', 3, '_25.VoltMonGroupDropoutDelay#', '10200008,20200008,30200008,40200008', 'Time', 'Dropout Delay', 1, 6, '', 1),
+    ('_25View________:VoltMonLogicGroupDPhase_DAux', 3, '_25.VoltMonLogicGroupDPhase_DAux#', '10200009,20200009,30200009,40200009', 'OnOff', 'Dead Phase / Dead Aux', 1, 6, 'OnOffList', 1),
+    ('_25View________:VoltMonLogicGroupDPhase_LAux', 3, '_25.VoltMonLogicGroupDPhase_LAux#', '10200010,20200010,30200010,40200010', 'OnOff', 'Dead Phase / Live Aux', 1, 6, 'OnOffList', 1),
+    ('_25View________:VoltMonLogicGroupLPhase_DAux', 3, '_25.VoltMonLogicGroupLPhase_DAux#', '10200011,20200011,30200011,40200011', 'OnOff', 'Live Phase / Dead Aux', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_25.MainGroupMode0', '0'), ('_25.MainGroupMode1', '0'), ('_25.MainGroupMode2', '0'), ('_25.MainGroupMode3', '0'),
+    ('_25.MainGroupPhaseAngle0', '10'), ('_25.MainGroupPhaseAngle1', '10'), ('_25.MainGroupPhaseAngle2', '10'), ('_25.MainGroupPhaseAngle3', '10'),
+    ('_25.MainGroupSlipFreq0', '0.1'), ('_25.MainGroupSlipFreq1', '0.1'), ('_25.MainGroupSlipFreq2', '0.1'), ('_25.MainGroupSlipFreq3', '0.1'),
+    ('_25.MainGroupVoltageDiff0', '10'), ('_25.MainGroupVoltageDiff1', '10'), ('_25.MainGroupVoltageDiff2', '10'), ('_25.MainGroupVoltageDiff3', '10'),
+    ('_25.MainGroupVs>Vd0', '0'), ('_25.MainGroupVs>Vd1', '0'), ('_25.MainGroupVs>Vd2', '0'), ('_25.MainGroupVs>Vd3', '0'),
+    ('_25.SensingGroupAngleComp0', '0'), ('_25.SensingGroupAngleComp1', '0'), ('_25.SensingGroupAngleComp2', '0'), ('_25.SensingGroupAngleComp3', '0'),
+    ('_25.VoltMonGroupLiveVolt0', '60'), ('_25.VoltMonGroupLiveVolt1', '60'), ('_25.VoltMonGroupLiveVolt2', '60'), ('_25.VoltMonGroupLiveVolt3', '60'),
+    ('_25.VoltMonGroupDeadVolt0', '20'), ('_25.VoltMonGroupDeadVolt1', '20'), ('_25.VoltMonGroupDeadVolt2', '20'), ('_25.VoltMonGroupDeadVolt3', '20'),
+    ('_25.VoltMonGroupDropoutDelay0', '50'), ('_25.VoltMonGroupDropoutDelay1', '50'), ('_25.VoltMonGroupDropoutDelay2', '50'), ('_25.VoltMonGroupDropoutDelay3', '50'),
+    ('_25.VoltMonLogicGroupDPhase_DAux0', '0'), ('_25.VoltMonLogicGroupDPhase_DAux1', '0'), ('_25.VoltMonLogicGroupDPhase_DAux2', '0'), ('_25.VoltMonLogicGroupDPhase_DAux3', '0'),
+    ('_25.VoltMonLogicGroupDPhase_LAux0', '0'), ('_25.VoltMonLogicGroupDPhase_LAux1', '0'), ('_25.VoltMonLogicGroupDPhase_LAux2', '0'), ('_25.VoltMonLogicGroupDPhase_LAux3', '0'),
+    ('_25.VoltMonLogicGroupLPhase_DAux0', '0'), ('_25.VoltMonLogicGroupLPhase_DAux1', '0'), ('_25.VoltMonLogicGroupLPhase_DAux2', '0'), ('_25.VoltMonLogicGroupLPhase_DAux3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.12', 'Sync Check (25)', '_25View', '', '_25Controller', 1);
+-- Auxiliary undervoltage 27X (018 _27XController on 017's: definite or inverse timing, the programmable curve and its graph; the pickup reads Vpp for a Vx mode on a phase-to-phase aux VT; group settings, key G + 0300xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_27XModeList', 0, '0', 'Disabled'),
+    ('_27XModeList', 1, '1', '3V0'),
+    ('_27XModeList', 2, '2', 'V1'),
+    ('_27XModeList', 3, '3', 'V2'),
+    ('_27XModeList', 4, '4', 'Vx Fundamental'),
+    ('_27XModeList', 5, '5', 'Vx Third Harmonic'),
+    ('TimingModeList', 0, '0', 'Definite'),
+    ('TimingModeList', 1, '1', 'Inverse'),
+    ('VoltageCurveList', 0, '0', 'Standard'),
+    ('VoltageCurveList', 1, '1', 'Table Curve 1'),
+    ('VoltageCurveList', 2, '2', 'Table Curve 2'),
+    ('VoltageCurveList', 3, '3', 'Table Curve 3'),
+    ('VoltageCurveList', 4, '4', 'Table Curve 4');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_27XView', '', 2, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_27XView', 'GroupBox', 'GroupBox', 0, '27X Element', -1, 'M', ''),
+    ('_27XView', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_27XView', 'GroupBox.TimingMode', 'ComboBox', 2, 'Timing Mode', -1, 'M', ''),
+    ('_27XView', 'GroupBox.Pickup', 'NumericTextBox', 3, 'Pickup', -1, 'M', ''),
+    ('_27XView', 'GroupBox.InhibitLevel', 'NumericTextBox', 4, 'Inhibit Level', -1, 'M', ''),
+    ('_27XView', 'GroupBox.TimeDelay', 'NumericTextBox', 5, 'Time Delay', -1, 'M', ''),
+    ('_27XView', 'GroupBox.CurveIndex', 'ComboBox', 6, 'Curve', -1, 'M', ''),
+    ('_27XView', 'GroupBox.UseInstReset', 'ComboBox', 7, 'Instantaneous Reset', -1, 'M', ''),
+    ('_27XView', 'GroupBox.TMS', 'NumericTextBox', 8, 'Time Dial', -1, 'M', ''),
+    ('_27XView', 'PCurveGroup', 'GroupBox', 9, 'Programmable Curve', -1, 'M', ''),
+    ('_27XView', 'PCurveGroup.PCurveGroupAConstant', 'NumericTextBox', 10, 'A', -1, 'M', ''),
+    ('_27XView', 'PCurveGroup.PCurveGroupBConstant', 'NumericTextBox', 11, 'B', -1, 'M', ''),
+    ('_27XView', 'PCurveGroup.PCurveGroupCConstant', 'NumericTextBox', 12, 'C', -1, 'M', ''),
+    ('_27XView', 'PCurveGroup.PCurveGroupNConstant', 'NumericTextBox', 13, 'N', -1, 'M', ''),
+    ('_27XView', 'PCurveGroup.PCurveGroupRConstant', 'NumericTextBox', 14, 'R', -1, 'M', ''),
+    ('_27XView', 'Display', 'GroupBox', 15, 'Curve Display', -1, 'M', ''),
+    ('_27XView', 'Display.DisplayPickup', 'RadioControl', 16, 'Pickup', -1, 'M', 'Checked=True'),
+    ('_27XView', 'Display.DisplayReset', 'RadioControl', 17, 'Reset', -1, 'M', ''),
+    ('_27XView', 'ZedGraph', 'ZedGraph', 18, '', -1, 'M', 'Width=420, Height=320');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27XView_______1:Mode', 3, '_27X1.Mode#', '10300000,20300000,30300000,40300000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______1:TimingMode', 3, '_27X1.TimingMode#', '10300001,20300001,30300001,40300001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_27XView_______1:Pickup', 3, '_27X1.Pickup#', '10300002,20300002,30300002,40300002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______1:InhibitLevel', 3, '_27X1.InhibitLevel#', '10300003,20300003,30300003,40300003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27XView_______1:TimeDelay', 3, '_27X1.TimeDelay#', '10300004,20300004,30300004,40300004', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27XView_______1:CurveIndex', 3, '_27X1.CurveIndex#', '10300005,20300005,30300005,40300005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_27XView_______1:UseInstReset', 3, '_27X1.UseInstReset#', '10300006,20300006,30300006,40300006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_27XView_______1:TMS', 3, '_27X1.TMS#', '10300007,20300007,30300007,40300007', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_27XView_______1:PCurveGroupAConstant', 3, '_27X1.PCurveGroupAConstant#', '10300008,20300008,30300008,40300008', 'Number', 'A', 1, 6, '', 1),
+    ('_27XView_______1:PCurveGroupBConstant', 3, '_27X1.PCurveGroupBConstant#', '10300009,20300009,30300009,40300009', 'Number', 'B', 1, 6, '', 1),
+    ('_27XView_______1:PCurveGroupCConstant', 3, '_27X1.PCurveGroupCConstant#', '10300010,20300010,30300010,40300010', 'Number', 'C', 1, 6, '', 1),
+    ('_27XView_______1:PCurveGroupNConstant', 3, '_27X1.PCurveGroupNConstant#', '10300011,20300011,30300011,40300011', 'Number', 'N', 1, 6, '', 1),
+    ('_27XView_______1:PCurveGroupRConstant', 3, '_27X1.PCurveGroupRConstant#', '10300012,20300012,30300012,40300012', 'Number', 'R', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_27X1.Mode0', '0'), ('_27X1.Mode1', '0'), ('_27X1.Mode2', '0'), ('_27X1.Mode3', '0'),
+    ('_27X1.TimingMode0', '0'), ('_27X1.TimingMode1', '0'), ('_27X1.TimingMode2', '0'), ('_27X1.TimingMode3', '0'),
+    ('_27X1.Pickup0', '100'), ('_27X1.Pickup1', '100'), ('_27X1.Pickup2', '100'), ('_27X1.Pickup3', '100'),
+    ('_27X1.InhibitLevel0', '40'), ('_27X1.InhibitLevel1', '40'), ('_27X1.InhibitLevel2', '40'), ('_27X1.InhibitLevel3', '40'),
+    ('_27X1.TimeDelay0', '50'), ('_27X1.TimeDelay1', '50'), ('_27X1.TimeDelay2', '50'), ('_27X1.TimeDelay3', '50'),
+    ('_27X1.CurveIndex0', '0'), ('_27X1.CurveIndex1', '0'), ('_27X1.CurveIndex2', '0'), ('_27X1.CurveIndex3', '0'),
+    ('_27X1.UseInstReset0', '0'), ('_27X1.UseInstReset1', '0'), ('_27X1.UseInstReset2', '0'), ('_27X1.UseInstReset3', '0'),
+    ('_27X1.TMS0', '1'), ('_27X1.TMS1', '1'), ('_27X1.TMS2', '1'), ('_27X1.TMS3', '1'),
+    ('_27X1.PCurveGroupAConstant0', '1'), ('_27X1.PCurveGroupAConstant1', '1'), ('_27X1.PCurveGroupAConstant2', '1'), ('_27X1.PCurveGroupAConstant3', '1'),
+    ('_27X1.PCurveGroupBConstant0', '0'), ('_27X1.PCurveGroupBConstant1', '0'), ('_27X1.PCurveGroupBConstant2', '0'), ('_27X1.PCurveGroupBConstant3', '0'),
+    ('_27X1.PCurveGroupCConstant0', '1'), ('_27X1.PCurveGroupCConstant1', '1'), ('_27X1.PCurveGroupCConstant2', '1'), ('_27X1.PCurveGroupCConstant3', '1'),
+    ('_27X1.PCurveGroupNConstant0', '1'), ('_27X1.PCurveGroupNConstant1', '1'), ('_27X1.PCurveGroupNConstant2', '1'), ('_27X1.PCurveGroupNConstant3', '1'),
+    ('_27X1.PCurveGroupRConstant0', '0'), ('_27X1.PCurveGroupRConstant1', '0'), ('_27X1.PCurveGroupRConstant2', '0'), ('_27X1.PCurveGroupRConstant3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.13', 'Auxiliary Undervoltage (27X-1)', '_27XView', '1', '_27XController', 1);
+
+-- Time overcurrent 51 (018 _51Controller on 017's: as the 50 screen, with its direction shut in the motor application; group settings, key G + 0800xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_51CurveList', 0, '0', 'S1'),
+    ('_51CurveList', 1, '1', 'S2'),
+    ('_51CurveList', 2, '2', 'L1'),
+    ('_51CurveList', 3, '3', 'L2'),
+    ('_51CurveList', 4, '4', 'D'),
+    ('_51CurveList', 5, '5', 'M'),
+    ('_51CurveList', 6, '6', 'I1'),
+    ('_51CurveList', 7, '7', 'I2'),
+    ('_51CurveList', 8, '8', 'V1'),
+    ('_51CurveList', 9, '9', 'V2'),
+    ('_51CurveList', 10, '10', 'E1'),
+    ('_51CurveList', 11, '11', 'E2'),
+    ('_51CurveList', 12, '12', 'A'),
+    ('_51CurveList', 13, '13', 'B'),
+    ('_51CurveList', 14, '14', 'C'),
+    ('_51CurveList', 15, '15', 'G'),
+    ('_51CurveList', 16, '16', 'F');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_51View', '', 2, 2, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_51View', 'GroupBox', 'GroupBox', 0, '51 Element', -1, 'M', ''),
+    ('_51View', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_51View', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M', ''),
+    ('_51View', 'GroupBox.Curve', 'ComboBox', 3, 'Curve', -1, 'M', ''),
+    ('_51View', 'GroupBox.TimeDial', 'NumericTextBox', 4, 'Time Dial', -1, 'M', ''),
+    ('_51View', 'GroupBox.Source', 'ComboBox', 5, 'Source', -1, 'M', ''),
+    ('_51View', 'GroupBox.DirectionalControl', 'ComboBox', 6, 'Direction', -1, 'M', ''),
+    ('_51View', 'GroupBox.DirectionalSource', 'ComboBox', 7, 'Direction Source', -1, 'M', ''),
+    ('_51View', '_27RGroup', 'GroupBox', 8, 'Voltage Restraint', -1, 'M', ''),
+    ('_51View', '_27RGroup._27RGroup_27RThreshold', 'NumericTextBox', 9, '27R Threshold', -1, 'M', ''),
+    ('_51View', 'ZedGraph', 'ZedGraph', 10, '', -1, 'M', 'Width=420, Height=320');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_51View________1:Mode', 3, '_511.Mode#', '10800000,20800000,30800000,40800000', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________1:Pickup', 3, '_511.Pickup#', '10800001,20800001,30800001,40800001', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________1:Curve', 3, '_511.Curve#', '10800002,20800002,30800002,40800002', 'List', 'Curve', 1, 6, '_51CurveList', 1),
+    ('_51View________1:TimeDial', 3, '_511.TimeDial#', '10800003,20800003,30800003,40800003', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_51View________1:Source', 3, '_511.Source#', '10800004,20800004,30800004,40800004', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51View________1:DirectionalControl', 3, '_511.DirectionalControl#', '10800005,20800005,30800005,40800005', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_51View________1:DirectionalSource', 3, '_511.DirectionalSource#', '10800006,20800006,30800006,40800006', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_51View________1:_27RGroup_27RThreshold', 3, '_511._27RGroup_27RThreshold#', '10800007,20800007,30800007,40800007', 'Voltage', '27R Threshold', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_511.Mode0', '0'), ('_511.Mode1', '0'), ('_511.Mode2', '0'), ('_511.Mode3', '0'),
+    ('_511.Pickup0', '1'), ('_511.Pickup1', '1'), ('_511.Pickup2', '1'), ('_511.Pickup3', '1'),
+    ('_511.Curve0', '0'), ('_511.Curve1', '0'), ('_511.Curve2', '0'), ('_511.Curve3', '0'),
+    ('_511.TimeDial0', '1'), ('_511.TimeDial1', '1'), ('_511.TimeDial2', '1'), ('_511.TimeDial3', '1'),
+    ('_511.Source0', '0'), ('_511.Source1', '0'), ('_511.Source2', '0'), ('_511.Source3', '0'),
+    ('_511.DirectionalControl0', '2'), ('_511.DirectionalControl1', '2'), ('_511.DirectionalControl2', '2'), ('_511.DirectionalControl3', '2'),
+    ('_511.DirectionalSource0', '0'), ('_511.DirectionalSource1', '0'), ('_511.DirectionalSource2', '0'), ('_511.DirectionalSource3', '0'),
+    ('_511._27RGroup_27RThreshold0', '60'), ('_511._27RGroup_27RThreshold1', '60'), ('_511._27RGroup_27RThreshold2', '60'), ('_511._27RGroup_27RThreshold3', '60');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.14', 'Time Overcurrent (51-1)', '_51View', '1', '_51Controller', 1);
+-- Phase overvoltage 59 (018 _59Controller on 017's 27 screen: the 27X screen's timing, programmable curve and graph, an over curve; group settings, key G + 0500xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_59ModeList', 0, '0', 'Disabled'),
+    ('_59ModeList', 1, '1', '1 of 3'),
+    ('_59ModeList', 2, '2', '2 of 3'),
+    ('_59ModeList', 3, '3', '3 of 3');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59View', '', 2, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_59View', 'GroupBox', 'GroupBox', 0, '59 Element', -1, 'M', ''),
+    ('_59View', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_59View', 'GroupBox.TimingMode', 'ComboBox', 2, 'Timing Mode', -1, 'M', ''),
+    ('_59View', 'GroupBox.Pickup', 'NumericTextBox', 3, 'Pickup', -1, 'M', ''),
+    ('_59View', 'GroupBox.InhibitLevel', 'NumericTextBox', 4, 'Inhibit Level', -1, 'M', ''),
+    ('_59View', 'GroupBox.TimeDelay', 'NumericTextBox', 5, 'Time Delay', -1, 'M', ''),
+    ('_59View', 'GroupBox.CurveIndex', 'ComboBox', 6, 'Curve', -1, 'M', ''),
+    ('_59View', 'GroupBox.UseInstReset', 'ComboBox', 7, 'Instantaneous Reset', -1, 'M', ''),
+    ('_59View', 'GroupBox.TMS', 'NumericTextBox', 8, 'Time Dial', -1, 'M', ''),
+    ('_59View', 'PCurveGroup', 'GroupBox', 9, 'Programmable Curve', -1, 'M', ''),
+    ('_59View', 'PCurveGroup.PCurveGroupAConstant', 'NumericTextBox', 10, 'A', -1, 'M', ''),
+    ('_59View', 'PCurveGroup.PCurveGroupBConstant', 'NumericTextBox', 11, 'B', -1, 'M', ''),
+    ('_59View', 'PCurveGroup.PCurveGroupCConstant', 'NumericTextBox', 12, 'C', -1, 'M', ''),
+    ('_59View', 'PCurveGroup.PCurveGroupNConstant', 'NumericTextBox', 13, 'N', -1, 'M', ''),
+    ('_59View', 'PCurveGroup.PCurveGroupRConstant', 'NumericTextBox', 14, 'R', -1, 'M', ''),
+    ('_59View', 'Display', 'GroupBox', 15, 'Curve Display', -1, 'M', ''),
+    ('_59View', 'Display.DisplayPickup', 'RadioControl', 16, 'Pickup', -1, 'M', 'Checked=True'),
+    ('_59View', 'Display.DisplayReset', 'RadioControl', 17, 'Reset', -1, 'M', ''),
+    ('_59View', 'ZedGraph', 'ZedGraph', 18, '', -1, 'M', 'Width=420, Height=320');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59View________1:Mode', 3, '_591.Mode#', '10500000,20500000,30500000,40500000', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________1:TimingMode', 3, '_591.TimingMode#', '10500001,20500001,30500001,40500001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59View________1:Pickup', 3, '_591.Pickup#', '10500002,20500002,30500002,40500002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________1:InhibitLevel', 3, '_591.InhibitLevel#', '10500003,20500003,30500003,40500003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59View________1:TimeDelay', 3, '_591.TimeDelay#', '10500004,20500004,30500004,40500004', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59View________1:CurveIndex', 3, '_591.CurveIndex#', '10500005,20500005,30500005,40500005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59View________1:UseInstReset', 3, '_591.UseInstReset#', '10500006,20500006,30500006,40500006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59View________1:TMS', 3, '_591.TMS#', '10500007,20500007,30500007,40500007', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupAConstant', 3, '_591.PCurveGroupAConstant#', '10500008,20500008,30500008,40500008', 'Number', 'A', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupBConstant', 3, '_591.PCurveGroupBConstant#', '10500009,20500009,30500009,40500009', 'Number', 'B', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupCConstant', 3, '_591.PCurveGroupCConstant#', '10500010,20500010,30500010,40500010', 'Number', 'C', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupNConstant', 3, '_591.PCurveGroupNConstant#', '10500011,20500011,30500011,40500011', 'Number', 'N', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupRConstant', 3, '_591.PCurveGroupRConstant#', '10500012,20500012,30500012,40500012', 'Number', 'R', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_591.Mode0', '0'), ('_591.Mode1', '0'), ('_591.Mode2', '0'), ('_591.Mode3', '0'),
+    ('_591.TimingMode0', '0'), ('_591.TimingMode1', '0'), ('_591.TimingMode2', '0'), ('_591.TimingMode3', '0'),
+    ('_591.Pickup0', '100'), ('_591.Pickup1', '100'), ('_591.Pickup2', '100'), ('_591.Pickup3', '100'),
+    ('_591.InhibitLevel0', '40'), ('_591.InhibitLevel1', '40'), ('_591.InhibitLevel2', '40'), ('_591.InhibitLevel3', '40'),
+    ('_591.TimeDelay0', '50'), ('_591.TimeDelay1', '50'), ('_591.TimeDelay2', '50'), ('_591.TimeDelay3', '50'),
+    ('_591.CurveIndex0', '0'), ('_591.CurveIndex1', '0'), ('_591.CurveIndex2', '0'), ('_591.CurveIndex3', '0'),
+    ('_591.UseInstReset0', '0'), ('_591.UseInstReset1', '0'), ('_591.UseInstReset2', '0'), ('_591.UseInstReset3', '0'),
+    ('_591.TMS0', '1'), ('_591.TMS1', '1'), ('_591.TMS2', '1'), ('_591.TMS3', '1'),
+    ('_591.PCurveGroupAConstant0', '1'), ('_591.PCurveGroupAConstant1', '1'), ('_591.PCurveGroupAConstant2', '1'), ('_591.PCurveGroupAConstant3', '1'),
+    ('_591.PCurveGroupBConstant0', '0'), ('_591.PCurveGroupBConstant1', '0'), ('_591.PCurveGroupBConstant2', '0'), ('_591.PCurveGroupBConstant3', '0'),
+    ('_591.PCurveGroupCConstant0', '1'), ('_591.PCurveGroupCConstant1', '1'), ('_591.PCurveGroupCConstant2', '1'), ('_591.PCurveGroupCConstant3', '1'),
+    ('_591.PCurveGroupNConstant0', '1'), ('_591.PCurveGroupNConstant1', '1'), ('_591.PCurveGroupNConstant2', '1'), ('_591.PCurveGroupNConstant3', '1'),
+    ('_591.PCurveGroupRConstant0', '0'), ('_591.PCurveGroupRConstant1', '0'), ('_591.PCurveGroupRConstant2', '0'), ('_591.PCurveGroupRConstant3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.15', 'Overvoltage (59-1)', '_59View', '1', '_59Controller', 1);
+-- Auxiliary overvoltage 59X (018 _59XController on 017's 27X screen; group settings, key G + 0900xxx).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59XView', '', 2, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_59XView', 'GroupBox', 'GroupBox', 0, '59X Element', -1, 'M', ''),
+    ('_59XView', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_59XView', 'GroupBox.TimingMode', 'ComboBox', 2, 'Timing Mode', -1, 'M', ''),
+    ('_59XView', 'GroupBox.Pickup', 'NumericTextBox', 3, 'Pickup', -1, 'M', ''),
+    ('_59XView', 'GroupBox.InhibitLevel', 'NumericTextBox', 4, 'Inhibit Level', -1, 'M', ''),
+    ('_59XView', 'GroupBox.TimeDelay', 'NumericTextBox', 5, 'Time Delay', -1, 'M', ''),
+    ('_59XView', 'GroupBox.CurveIndex', 'ComboBox', 6, 'Curve', -1, 'M', ''),
+    ('_59XView', 'GroupBox.UseInstReset', 'ComboBox', 7, 'Instantaneous Reset', -1, 'M', ''),
+    ('_59XView', 'GroupBox.TMS', 'NumericTextBox', 8, 'Time Dial', -1, 'M', ''),
+    ('_59XView', 'PCurveGroup', 'GroupBox', 9, 'Programmable Curve', -1, 'M', ''),
+    ('_59XView', 'PCurveGroup.PCurveGroupAConstant', 'NumericTextBox', 10, 'A', -1, 'M', ''),
+    ('_59XView', 'PCurveGroup.PCurveGroupBConstant', 'NumericTextBox', 11, 'B', -1, 'M', ''),
+    ('_59XView', 'PCurveGroup.PCurveGroupCConstant', 'NumericTextBox', 12, 'C', -1, 'M', ''),
+    ('_59XView', 'PCurveGroup.PCurveGroupNConstant', 'NumericTextBox', 13, 'N', -1, 'M', ''),
+    ('_59XView', 'PCurveGroup.PCurveGroupRConstant', 'NumericTextBox', 14, 'R', -1, 'M', ''),
+    ('_59XView', 'Display', 'GroupBox', 15, 'Curve Display', -1, 'M', ''),
+    ('_59XView', 'Display.DisplayPickup', 'RadioControl', 16, 'Pickup', -1, 'M', 'Checked=True'),
+    ('_59XView', 'Display.DisplayReset', 'RadioControl', 17, 'Reset', -1, 'M', ''),
+    ('_59XView', 'ZedGraph', 'ZedGraph', 18, '', -1, 'M', 'Width=420, Height=320');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59XView_______1:Mode', 3, '_59X1.Mode#', '10900000,20900000,30900000,40900000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59XView_______1:TimingMode', 3, '_59X1.TimingMode#', '10900001,20900001,30900001,40900001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59XView_______1:Pickup', 3, '_59X1.Pickup#', '10900002,20900002,30900002,40900002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59XView_______1:InhibitLevel', 3, '_59X1.InhibitLevel#', '10900003,20900003,30900003,40900003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59XView_______1:TimeDelay', 3, '_59X1.TimeDelay#', '10900004,20900004,30900004,40900004', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59XView_______1:CurveIndex', 3, '_59X1.CurveIndex#', '10900005,20900005,30900005,40900005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59XView_______1:UseInstReset', 3, '_59X1.UseInstReset#', '10900006,20900006,30900006,40900006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59XView_______1:TMS', 3, '_59X1.TMS#', '10900007,20900007,30900007,40900007', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59XView_______1:PCurveGroupAConstant', 3, '_59X1.PCurveGroupAConstant#', '10900008,20900008,30900008,40900008', 'Number', 'A', 1, 6, '', 1),
+    ('_59XView_______1:PCurveGroupBConstant', 3, '_59X1.PCurveGroupBConstant#', '10900009,20900009,30900009,40900009', 'Number', 'B', 1, 6, '', 1),
+    ('_59XView_______1:PCurveGroupCConstant', 3, '_59X1.PCurveGroupCConstant#', '10900010,20900010,30900010,40900010', 'Number', 'C', 1, 6, '', 1),
+    ('_59XView_______1:PCurveGroupNConstant', 3, '_59X1.PCurveGroupNConstant#', '10900011,20900011,30900011,40900011', 'Number', 'N', 1, 6, '', 1),
+    ('_59XView_______1:PCurveGroupRConstant', 3, '_59X1.PCurveGroupRConstant#', '10900012,20900012,30900012,40900012', 'Number', 'R', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_59X1.Mode0', '0'), ('_59X1.Mode1', '0'), ('_59X1.Mode2', '0'), ('_59X1.Mode3', '0'),
+    ('_59X1.TimingMode0', '0'), ('_59X1.TimingMode1', '0'), ('_59X1.TimingMode2', '0'), ('_59X1.TimingMode3', '0'),
+    ('_59X1.Pickup0', '100'), ('_59X1.Pickup1', '100'), ('_59X1.Pickup2', '100'), ('_59X1.Pickup3', '100'),
+    ('_59X1.InhibitLevel0', '40'), ('_59X1.InhibitLevel1', '40'), ('_59X1.InhibitLevel2', '40'), ('_59X1.InhibitLevel3', '40'),
+    ('_59X1.TimeDelay0', '50'), ('_59X1.TimeDelay1', '50'), ('_59X1.TimeDelay2', '50'), ('_59X1.TimeDelay3', '50'),
+    ('_59X1.CurveIndex0', '0'), ('_59X1.CurveIndex1', '0'), ('_59X1.CurveIndex2', '0'), ('_59X1.CurveIndex3', '0'),
+    ('_59X1.UseInstReset0', '0'), ('_59X1.UseInstReset1', '0'), ('_59X1.UseInstReset2', '0'), ('_59X1.UseInstReset3', '0'),
+    ('_59X1.TMS0', '1'), ('_59X1.TMS1', '1'), ('_59X1.TMS2', '1'), ('_59X1.TMS3', '1'),
+    ('_59X1.PCurveGroupAConstant0', '1'), ('_59X1.PCurveGroupAConstant1', '1'), ('_59X1.PCurveGroupAConstant2', '1'), ('_59X1.PCurveGroupAConstant3', '1'),
+    ('_59X1.PCurveGroupBConstant0', '0'), ('_59X1.PCurveGroupBConstant1', '0'), ('_59X1.PCurveGroupBConstant2', '0'), ('_59X1.PCurveGroupBConstant3', '0'),
+    ('_59X1.PCurveGroupCConstant0', '1'), ('_59X1.PCurveGroupCConstant1', '1'), ('_59X1.PCurveGroupCConstant2', '1'), ('_59X1.PCurveGroupCConstant3', '1'),
+    ('_59X1.PCurveGroupNConstant0', '1'), ('_59X1.PCurveGroupNConstant1', '1'), ('_59X1.PCurveGroupNConstant2', '1'), ('_59X1.PCurveGroupNConstant3', '1'),
+    ('_59X1.PCurveGroupRConstant0', '0'), ('_59X1.PCurveGroupRConstant1', '0'), ('_59X1.PCurveGroupRConstant2', '0'), ('_59X1.PCurveGroupRConstant3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.16', 'Auxiliary Overvoltage (59X-1)', '_59XView', '1', '_59XController', 1);
+-- Frequency 81 (017 _81Controller: the element's settings open with its mode; group settings, key G + 1000xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_81ModeList', 0, '0', 'Disabled'),
+    ('_81ModeList', 1, '1', 'Over'),
+    ('_81ModeList', 2, '2', 'Under'),
+    ('_81ModeList', 3, '3', 'df/dt Rate of Change'),
+    ('_81ModeList', 4, '4', 'df/dt Positive Rate'),
+    ('_81ModeList', 5, '5', 'df/dt Negative Rate');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_81View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_81View', 'GroupBox', 'GroupBox', 0, '81 Element', -1, 'M', ''),
+    ('_81View', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_81View', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M', ''),
+    ('_81View', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', ''),
+    ('_81View', 'GroupBox.InhibitVoltage', 'NumericTextBox', 4, 'Inhibit Voltage', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_81View________1:Mode', 3, '_811.Mode#', '11000000,21000000,31000000,41000000', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________1:Pickup', 3, '_811.Pickup#', '11000001,21000001,31000001,41000001', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________1:TimeDelay', 3, '_811.TimeDelay#', '11000002,21000002,31000002,41000002', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________1:InhibitVoltage', 3, '_811.InhibitVoltage#', '11000003,21000003,31000003,41000003', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_811.Mode0', '0'), ('_811.Mode1', '0'), ('_811.Mode2', '0'), ('_811.Mode3', '0'),
+    ('_811.Pickup0', '60'), ('_811.Pickup1', '60'), ('_811.Pickup2', '60'), ('_811.Pickup3', '60'),
+    ('_811.TimeDelay0', '50'), ('_811.TimeDelay1', '50'), ('_811.TimeDelay2', '50'), ('_811.TimeDelay3', '50'),
+    ('_811.InhibitVoltage0', '40'), ('_811.InhibitVoltage1', '40'), ('_811.InhibitVoltage2', '40'), ('_811.InhibitVoltage3', '40');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.17', 'Frequency (81-1)', '_81View', '1', '_81Controller', 1);
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Hertz', 'Hz', 'Hz');
+INSERT INTO Strings (Name, English) VALUES ('Hz', 'Hz');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('Frequency', 'Frequency', 'Single', '15', '70', '0.01', 'Hertz');
+
+-- 59/59X and 27/27X table curves (017 _51CurveRules with the OverVoltTableCurve / UnderVoltTableCurve headers, read by the
+-- voltage screens' graphs): each axis as 40 comma-separated values, as the 51 table curves; five points of a new file's
+-- curve inside the domain's axis ranges, the unused points 0.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('OverVoltTableCurve1.Pickup.X', 1, 'OverVoltTableCurve1.Pickup.X', '', 'Text', 'OverVoltTableCurve 1 Pickup X', 1, 1, '', 0),
+    ('OverVoltTableCurve1.Pickup.Y', 1, 'OverVoltTableCurve1.Pickup.Y', '', 'Text', 'OverVoltTableCurve 1 Pickup Y', 1, 1, '', 0),
+    ('OverVoltTableCurve1.Reset.X', 1, 'OverVoltTableCurve1.Reset.X', '', 'Text', 'OverVoltTableCurve 1 Reset X', 1, 1, '', 0),
+    ('OverVoltTableCurve1.Reset.Y', 1, 'OverVoltTableCurve1.Reset.Y', '', 'Text', 'OverVoltTableCurve 1 Reset Y', 1, 1, '', 0),
+    ('OverVoltTableCurve2.Pickup.X', 1, 'OverVoltTableCurve2.Pickup.X', '', 'Text', 'OverVoltTableCurve 2 Pickup X', 1, 1, '', 0),
+    ('OverVoltTableCurve2.Pickup.Y', 1, 'OverVoltTableCurve2.Pickup.Y', '', 'Text', 'OverVoltTableCurve 2 Pickup Y', 1, 1, '', 0),
+    ('OverVoltTableCurve2.Reset.X', 1, 'OverVoltTableCurve2.Reset.X', '', 'Text', 'OverVoltTableCurve 2 Reset X', 1, 1, '', 0),
+    ('OverVoltTableCurve2.Reset.Y', 1, 'OverVoltTableCurve2.Reset.Y', '', 'Text', 'OverVoltTableCurve 2 Reset Y', 1, 1, '', 0),
+    ('OverVoltTableCurve3.Pickup.X', 1, 'OverVoltTableCurve3.Pickup.X', '', 'Text', 'OverVoltTableCurve 3 Pickup X', 1, 1, '', 0),
+    ('OverVoltTableCurve3.Pickup.Y', 1, 'OverVoltTableCurve3.Pickup.Y', '', 'Text', 'OverVoltTableCurve 3 Pickup Y', 1, 1, '', 0),
+    ('OverVoltTableCurve3.Reset.X', 1, 'OverVoltTableCurve3.Reset.X', '', 'Text', 'OverVoltTableCurve 3 Reset X', 1, 1, '', 0),
+    ('OverVoltTableCurve3.Reset.Y', 1, 'OverVoltTableCurve3.Reset.Y', '', 'Text', 'OverVoltTableCurve 3 Reset Y', 1, 1, '', 0),
+    ('OverVoltTableCurve4.Pickup.X', 1, 'OverVoltTableCurve4.Pickup.X', '', 'Text', 'OverVoltTableCurve 4 Pickup X', 1, 1, '', 0),
+    ('OverVoltTableCurve4.Pickup.Y', 1, 'OverVoltTableCurve4.Pickup.Y', '', 'Text', 'OverVoltTableCurve 4 Pickup Y', 1, 1, '', 0),
+    ('OverVoltTableCurve4.Reset.X', 1, 'OverVoltTableCurve4.Reset.X', '', 'Text', 'OverVoltTableCurve 4 Reset X', 1, 1, '', 0),
+    ('OverVoltTableCurve4.Reset.Y', 1, 'OverVoltTableCurve4.Reset.Y', '', 'Text', 'OverVoltTableCurve 4 Reset Y', 1, 1, '', 0),
+    ('UnderVoltTableCurve1.Pickup.X', 1, 'UnderVoltTableCurve1.Pickup.X', '', 'Text', 'UnderVoltTableCurve 1 Pickup X', 1, 1, '', 0),
+    ('UnderVoltTableCurve1.Pickup.Y', 1, 'UnderVoltTableCurve1.Pickup.Y', '', 'Text', 'UnderVoltTableCurve 1 Pickup Y', 1, 1, '', 0),
+    ('UnderVoltTableCurve1.Reset.X', 1, 'UnderVoltTableCurve1.Reset.X', '', 'Text', 'UnderVoltTableCurve 1 Reset X', 1, 1, '', 0),
+    ('UnderVoltTableCurve1.Reset.Y', 1, 'UnderVoltTableCurve1.Reset.Y', '', 'Text', 'UnderVoltTableCurve 1 Reset Y', 1, 1, '', 0),
+    ('UnderVoltTableCurve2.Pickup.X', 1, 'UnderVoltTableCurve2.Pickup.X', '', 'Text', 'UnderVoltTableCurve 2 Pickup X', 1, 1, '', 0),
+    ('UnderVoltTableCurve2.Pickup.Y', 1, 'UnderVoltTableCurve2.Pickup.Y', '', 'Text', 'UnderVoltTableCurve 2 Pickup Y', 1, 1, '', 0),
+    ('UnderVoltTableCurve2.Reset.X', 1, 'UnderVoltTableCurve2.Reset.X', '', 'Text', 'UnderVoltTableCurve 2 Reset X', 1, 1, '', 0),
+    ('UnderVoltTableCurve2.Reset.Y', 1, 'UnderVoltTableCurve2.Reset.Y', '', 'Text', 'UnderVoltTableCurve 2 Reset Y', 1, 1, '', 0),
+    ('UnderVoltTableCurve3.Pickup.X', 1, 'UnderVoltTableCurve3.Pickup.X', '', 'Text', 'UnderVoltTableCurve 3 Pickup X', 1, 1, '', 0),
+    ('UnderVoltTableCurve3.Pickup.Y', 1, 'UnderVoltTableCurve3.Pickup.Y', '', 'Text', 'UnderVoltTableCurve 3 Pickup Y', 1, 1, '', 0),
+    ('UnderVoltTableCurve3.Reset.X', 1, 'UnderVoltTableCurve3.Reset.X', '', 'Text', 'UnderVoltTableCurve 3 Reset X', 1, 1, '', 0),
+    ('UnderVoltTableCurve3.Reset.Y', 1, 'UnderVoltTableCurve3.Reset.Y', '', 'Text', 'UnderVoltTableCurve 3 Reset Y', 1, 1, '', 0),
+    ('UnderVoltTableCurve4.Pickup.X', 1, 'UnderVoltTableCurve4.Pickup.X', '', 'Text', 'UnderVoltTableCurve 4 Pickup X', 1, 1, '', 0),
+    ('UnderVoltTableCurve4.Pickup.Y', 1, 'UnderVoltTableCurve4.Pickup.Y', '', 'Text', 'UnderVoltTableCurve 4 Pickup Y', 1, 1, '', 0),
+    ('UnderVoltTableCurve4.Reset.X', 1, 'UnderVoltTableCurve4.Reset.X', '', 'Text', 'UnderVoltTableCurve 4 Reset X', 1, 1, '', 0),
+    ('UnderVoltTableCurve4.Reset.Y', 1, 'UnderVoltTableCurve4.Reset.Y', '', 'Text', 'UnderVoltTableCurve 4 Reset Y', 1, 1, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('OverVoltTableCurve1.Pickup.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve1.Pickup.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve1.Reset.X', '0.1,0.3,0.5,0.7,0.9,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve1.Reset.Y', '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve2.Pickup.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve2.Pickup.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve2.Reset.X', '0.1,0.3,0.5,0.7,0.9,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve2.Reset.Y', '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve3.Pickup.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve3.Pickup.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve3.Reset.X', '0.1,0.3,0.5,0.7,0.9,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve3.Reset.Y', '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve4.Pickup.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve4.Pickup.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve4.Reset.X', '0.1,0.3,0.5,0.7,0.9,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('OverVoltTableCurve4.Reset.Y', '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve1.Pickup.X', '0.1,0.3,0.5,0.7,0.9,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve1.Pickup.Y', '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve1.Reset.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve1.Reset.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve2.Pickup.X', '0.1,0.3,0.5,0.7,0.9,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve2.Pickup.Y', '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve2.Reset.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve2.Reset.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve3.Pickup.X', '0.1,0.3,0.5,0.7,0.9,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve3.Pickup.Y', '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve3.Reset.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve3.Reset.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve4.Pickup.X', '0.1,0.3,0.5,0.7,0.9,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve4.Pickup.Y', '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve4.Reset.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
+    ('UnderVoltTableCurve4.Reset.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0');
+
+-- Transformer setup (018 TransSetupController: winding connections with their IEC vector group, taps entered or
+-- calculated by Domain.CalculateTaps from the rating, the circuits' kV, CT ratios and connections; AppCommonKeys
+-- names the keys: circuit 1 in 50300xxxx, circuit 2 in 50301xxxx, the rating and calculation mode in 5002000xx; the CT ratios
+-- 500000005 and 503010001 are the CT/VT screen's phase CT ratios).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('TransConnList', 0, '0', 'WYE'),
+    ('TransConnList', 1, '1', 'DAB'),
+    ('TransConnList', 2, '2', 'DAC'),
+    ('TransConnList', 3, '3', 'ZAB'),
+    ('TransConnList', 4, '4', 'ZAC'),
+    ('PhaseRelList', 0, '0', 'A'),
+    ('PhaseRelList', 1, '1', 'B'),
+    ('PhaseRelList', 2, '2', 'C'),
+    ('PolarityList', 0, '0', 'Normal'),
+    ('PolarityList', 1, '1', 'Reverse'),
+    ('DiffCircuitList', 0, '0', 'Primary'),
+    ('DiffCircuitList', 1, '1', 'Secondary'),
+    ('DiffCircuitList', 2, '2', 'None'),
+    ('TapCalcModeList', 0, '0', 'Manual'),
+    ('TapCalcModeList', 1, '1', 'Automatic'),
+    ('TransCTConnList', 0, '0', 'DELTA'),
+    ('TransCTConnList', 1, '1', 'WYE');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('TransSetupView', '', 2, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('TransSetupView', 'TSG', 'GroupBox', 0, 'Transformer Connections', -1, 'M', ''),
+    ('TransSetupView', 'TSG.TSGCkt1TransConn', 'ComboBox', 1, 'Circuit 1 Transformer Connection', -1, 'M', ''),
+    ('TransSetupView', 'TSG.TSGCkt1PhaseRel', 'ComboBox', 2, 'Circuit 1 Phase Relationship', -1, 'M', ''),
+    ('TransSetupView', 'TSG.TSGCkt1Polarity', 'ComboBox', 3, 'Circuit 1 Polarity', -1, 'M', ''),
+    ('TransSetupView', 'TSG.TSGCkt1DiffCircuit', 'ComboBox', 4, 'Circuit 1 Differential Circuit', -1, 'M', ''),
+    ('TransSetupView', 'TSG.TSGCkt2TransConn', 'ComboBox', 5, 'Circuit 2 Transformer Connection', -1, 'M', ''),
+    ('TransSetupView', 'TSG.TSGCkt2PhaseRel', 'ComboBox', 6, 'Circuit 2 Phase Relationship', -1, 'M', ''),
+    ('TransSetupView', 'TSG.TSGCkt2Polarity', 'ComboBox', 7, 'Circuit 2 Polarity', -1, 'M', ''),
+    ('TransSetupView', 'TSG.TSGCkt2DiffCircuit', 'ComboBox', 8, 'Circuit 2 Differential Circuit', -1, 'M', ''),
+    ('TransSetupView', 'TSGIECG', 'GroupBox', 9, 'IEC Vector Group', -1, 'M', ''),
+    ('TransSetupView', 'TSGIECG.TSGIECGIECText', 'Label', 10, '', -1, 'M', ''),
+    ('TransSetupView', 'TSGIECG.TSGIECGIECSetup', 'Button', 11, 'IEC Setup...', -1, 'M', ''),
+    ('TransSetupView', 'TTGTTH', 'GroupBox', 12, 'Tap Calculation', -1, 'M', ''),
+    ('TransSetupView', 'TTGTTH.TTGTTHTapCalcMode', 'ComboBox', 13, 'Tap Calculation Mode', -1, 'M', ''),
+    ('TransSetupView', 'TTGTTH.TTGTTHMVARating', 'NumericTextBox', 14, 'Transformer Rating (MVA)', -1, 'M', ''),
+    ('TransSetupView', 'TTGTTH.TTGTTHCalcTaps', 'Button', 15, 'Calculate Taps', -1, 'M', ''),
+    ('TransSetupView', 'TTGTTG', 'GroupBox', 16, 'Circuit Ratings and Taps', -1, 'M', ''),
+    ('TransSetupView', 'TTGTTG.TTGTTGCkt1KVRating', 'NumericTextBox', 17, 'Circuit 1 Rating (kV)', -1, 'M', ''),
+    ('TransSetupView', 'TTGTTG.TTGTTGCkt1Tap', 'NumericTextBox', 18, 'Circuit 1 Tap', -1, 'M', ''),
+    ('TransSetupView', 'TTGTTG.TTGTTGCkt2KVRating', 'NumericTextBox', 19, 'Circuit 2 Rating (kV)', -1, 'M', ''),
+    ('TransSetupView', 'TTGTTG.TTGTTGCkt2Tap', 'NumericTextBox', 20, 'Circuit 2 Tap', -1, 'M', ''),
+    ('TransSetupView', 'TTGCTGCkt1', 'GroupBox', 21, 'CT Circuit 1', -1, 'M', ''),
+    ('TransSetupView', 'TTGCTGCkt1.TTGCTGCkt1Ratio', 'NumericTextBox', 22, 'CT Ratio', -1, 'M', ''),
+    ('TransSetupView', 'TTGCTGCkt1.TTGCTGCkt1Conn', 'ComboBox', 23, 'CT Connection', -1, 'M', ''),
+    ('TransSetupView', 'TTGCTGCkt2', 'GroupBox', 24, 'CT Circuit 2', -1, 'M', ''),
+    ('TransSetupView', 'TTGCTGCkt2.TTGCTGCkt2Ratio', 'NumericTextBox', 25, 'CT Ratio', -1, 'M', ''),
+    ('TransSetupView', 'TTGCTGCkt2.TTGCTGCkt2Conn', 'ComboBox', 26, 'CT Connection', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('TransSetupView_:TSGCkt1TransConn', 2, 'TransDiff1.TransConnection', '503000002', 'List', 'Circuit 1 Transformer Connection', 1, 6, 'TransConnList', 1),
+    ('TransSetupView_:TSGCkt1PhaseRel', 2, 'TransDiff1.PhaseRelationship', '503000003', 'List', 'Circuit 1 Phase Relationship', 1, 6, 'PhaseRelList', 1),
+    ('TransSetupView_:TSGCkt1Polarity', 2, 'TransDiff1.Polarity', '503000004', 'List', 'Circuit 1 Polarity', 1, 6, 'PolarityList', 1),
+    ('TransSetupView_:TSGCkt1DiffCircuit', 2, 'TransDiff1.DiffCircuit', '503000013', 'List', 'Circuit 1 Differential Circuit', 1, 6, 'DiffCircuitList', 1),
+    ('TransSetupView_:IECString1', 2, 'TransDiff1.IECString', '503000014', 'Text', 'Circuit 1 IEC String', 1, 6, '', 1),
+    ('TransSetupView_:TSGCkt2TransConn', 2, 'TransDiff2.TransConnection', '503010002', 'List', 'Circuit 2 Transformer Connection', 1, 6, 'TransConnList', 1),
+    ('TransSetupView_:TSGCkt2PhaseRel', 2, 'TransDiff2.PhaseRelationship', '503010003', 'List', 'Circuit 2 Phase Relationship', 1, 6, 'PhaseRelList', 1),
+    ('TransSetupView_:TSGCkt2Polarity', 2, 'TransDiff2.Polarity', '503010004', 'List', 'Circuit 2 Polarity', 1, 6, 'PolarityList', 1),
+    ('TransSetupView_:TSGCkt2DiffCircuit', 2, 'TransDiff2.DiffCircuit', '503010013', 'List', 'Circuit 2 Differential Circuit', 1, 6, 'DiffCircuitList', 1),
+    ('TransSetupView_:IECString2', 2, 'TransDiff2.IECString', '503010014', 'Text', 'Circuit 2 IEC String', 1, 6, '', 1),
+    ('TransSetupView_:TTGTTHTapCalcMode', 2, 'System_Configure.TapCalcMethod', '500200016', 'OnOff', 'Tap Calculation Mode', 1, 6, 'TapCalcModeList', 1),
+    ('TransSetupView_:TTGTTHMVARating', 2, 'System_Configure.MVARating', '500200015', 'Number', 'Transformer Rating (MVA)', 1, 6, '', 1),
+    ('TransSetupView_:TTGTTGCkt1KVRating', 2, 'TransDiff1.KVRating', '503000012', 'Number', 'Circuit 1 Rating (kV)', 1, 6, '', 1),
+    ('TransSetupView_:TTGTTGCkt1Tap', 2, 'TransDiff1.Tap', '503000008', 'Tap', 'Circuit 1 Tap', 1, 6, '', 1),
+    ('TransSetupView_:TTGTTGCkt2KVRating', 2, 'TransDiff2.KVRating', '503010012', 'Number', 'Circuit 2 Rating (kV)', 1, 6, '', 1),
+    ('TransSetupView_:TTGTTGCkt2Tap', 2, 'TransDiff2.Tap', '503010008', 'Tap', 'Circuit 2 Tap', 1, 6, '', 1),
+    ('TransSetupView_:TTGCTGCkt1Ratio', 2, 'ThreePhaseBus1.CtPrimary', '500000005', 'Ratio', 'Circuit 1 CT Ratio', 1, 6, '', 1),
+    ('TransSetupView_:TTGCTGCkt1Conn', 2, 'TransDiff1.CTConnection', '503000000', 'List', 'Circuit 1 CT Connection', 1, 6, 'TransCTConnList', 1),
+    ('TransSetupView_:TTGCTGCkt2Ratio', 2, 'PhaseCurrConfig2.Ratio', '503010001', 'Ratio', 'Circuit 2 CT Ratio', 1, 6, '', 1),
+    ('TransSetupView_:TTGCTGCkt2Conn', 2, 'TransDiff2.CTConnection', '503010000', 'List', 'Circuit 2 CT Connection', 1, 6, 'TransCTConnList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('TransDiff1.TransConnection', '0'),
+    ('TransDiff1.PhaseRelationship', '0'),
+    ('TransDiff1.Polarity', '0'),
+    ('TransDiff1.DiffCircuit', '0'),
+    ('TransDiff1.IECString', '0'),
+    ('TransDiff2.TransConnection', '0'),
+    ('TransDiff2.PhaseRelationship', '0'),
+    ('TransDiff2.Polarity', '0'),
+    ('TransDiff2.DiffCircuit', '1'),
+    ('TransDiff2.IECString', '0'),
+    ('System_Configure.MVARating', '10'),
+    ('TransDiff1.KVRating', '13.8'),
+    ('TransDiff1.Tap', '5'),
+    ('TransDiff2.KVRating', '69'),
+    ('TransDiff2.Tap', '5'),
+    ('TransDiff1.CTConnection', '1'),
+    ('TransDiff2.CTConnection', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
+    ('1.6', 'Transformer Setup', 'TransSetupView', 'TransSetupController', 0);
+
+-- The logic designer's tables (024 DeviceData readers, with the columns they order by; as 021/025/026).
+CREATE TABLE LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
+    PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
+    GoObjectName TEXT NOT NULL DEFAULT 'NA', HasGoPort TEXT NOT NULL DEFAULT 'False', BinaryPointIndex INTEGER NOT NULL DEFAULT -1,
+    IsLogicVariable TEXT NOT NULL DEFAULT 'False', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '');
+CREATE TABLE LogicHardwareOutputs (OutputName TEXT NOT NULL, OutputType TEXT NOT NULL DEFAULT '', OutputContacts TEXT NOT NULL DEFAULT '');
+CREATE TABLE LogicComponents (ID INTEGER NOT NULL DEFAULT 0, Component TEXT NOT NULL, ClassName TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicElementDefinitions (ID INTEGER NOT NULL PRIMARY KEY, ElementName TEXT NOT NULL, Version INTEGER NOT NULL DEFAULT 1, PointName TEXT NOT NULL DEFAULT '', PointDisplayName TEXT NOT NULL DEFAULT '', PointDisplayNameID INTEGER NOT NULL DEFAULT -1, PointPosition INTEGER NOT NULL DEFAULT 0, PointType INTEGER NOT NULL DEFAULT 0, EmbeddedPointName TEXT NOT NULL DEFAULT '', BinaryPointIndex INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, HasGoPort TEXT NOT NULL DEFAULT 'False', AutoLogic0 TEXT NOT NULL DEFAULT '');
+CREATE TABLE LogicElements (ElementName TEXT NOT NULL, PalettePosition INTEGER NOT NULL DEFAULT 0, Version INTEGER NOT NULL DEFAULT 1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, ViewIDField TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicElementsTreeList (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '', TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ElementName TEXT NOT NULL DEFAULT '', Version INTEGER NOT NULL DEFAULT 1);
+CREATE TABLE LogicSetupData (ID INTEGER NOT NULL DEFAULT 0, PropertyName TEXT NOT NULL, PropertyData TEXT NOT NULL DEFAULT '', logicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE LogicUserSettings (UserSettingName TEXT NOT NULL, LogicStringID INTEGER NOT NULL DEFAULT -1, IsComboBoxString TEXT NOT NULL DEFAULT 'False');
+CREATE TABLE LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName TEXT NOT NULL DEFAULT '', ViewNameID INTEGER NOT NULL DEFAULT -1, ViewDescription TEXT NOT NULL DEFAULT '', ViewDescriptionID INTEGER NOT NULL DEFAULT -1, ViewType TEXT NOT NULL DEFAULT '', UserChangeableName TEXT NOT NULL DEFAULT 'False', DisplayOrderID INTEGER NOT NULL DEFAULT 0);
+-- Programmable logic: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic designer), its
+-- pages, the compiler's limits (024 LogicConstraints), its gates, and a physical input and output to wire (the local
+-- contact points IN1 and OUT1 of AllBinaryPoints).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('4', 'Programmable Logic', -1, 'LogicView2', 'LogicController2');
+INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
+    (0, 'Main Logic', 'Main Logic View', '0', 'True', 1), (1, 'Physical Output Logic', 'Physical Output Logic', '1', 'False', 2);
+INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
+    (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '8'),
+    (4, 'LogicTimersAvailable', '10'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
+    (7, 'MaxGatesAllowedPerPLLevel', '50'), (8, 'MaxPointsAllowedPerPLLevel', '100'), (9, 'MaxPLLevelAllowed', '8'),
+    (10, 'MultiPortGateMaxInputLimit', '4'), (11, 'OffPageIOEnabled', 'True'), (12, 'OverallNodeCountLimit', '200'),
+    (13, 'ToggleLatchesAvailable', '0');
+INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
+    (1, 'AND Gate', 'AndGate'), (2, 'OR Gate', 'OrGate'), (3, 'NOT Gate', 'NotGate'), (4, 'XOR Gate', 'XOrGate'),
+    (5, 'NAND Gate', 'NAndGate'), (6, 'NOR Gate', 'NOrGate'), (7, 'XNOR Gate', 'XNorGate'),
+    (8, 'Set Priority Latch', 'SetPriorityLatch'), (9, 'Reset Priority Latch', 'ResetPriorityLatch'),
+    (10, 'Rising Edge', 'RisingEdge'), (11, 'Falling Edge', 'FallingEdge'), (12, 'Pick Up Timer', 'PickUpTimer'),
+    (13, 'Drop Out Timer', 'DropOutTimer');
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
+    ('1', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
+    ('1.1', 'IN1', 'Input 1', 'IN1', 'IN1', 'PhysicalInput', 21, 'True'),
+    ('2', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
+    ('2.1', 'OUT1', 'Output 1', 'OUT1', 'OUT1', 'PhysicalOutput', 25, 'True'),
+    ('9', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False');
+INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES ('OUT1', '0', '1');
+
+-- Phase differential 87 (018 _87Controller: the mode opens the slopes or the flux balance settings, the harmonic, unrestrained-trip and transient groups follow the application, the pickup characteristic is drawn beside; the circuit taps are the transformer setup's; group settings, key G + 0600xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_87ModeList', 0, '0', 'Disabled'),
+    ('_87ModeList', 1, '1', 'Phase Differential'),
+    ('_87ModeList', 2, '2', 'Flux Balance'),
+    ('_87SlopeModeList', 0, '0', 'Average'),
+    ('_87SlopeModeList', 1, '1', 'Maximum');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_87View', '', 2, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_87View', '_87Group', 'GroupBox', 0, '87 Phase Differential', -1, 'M', ''),
+    ('_87View', '_87Group._87GroupMode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_87View', '_87Group._87GroupMinRestrainedPickup', 'NumericTextBox', 2, 'Minimum Restrained Pickup', -1, 'M', ''),
+    ('_87View', '_87Group._87GroupSlope1', 'NumericTextBox', 3, 'Slope 1', -1, 'M', ''),
+    ('_87View', '_87Group._87Group_2ndRestrainedPickup', 'NumericTextBox', 4, 'Slope 2 Restraint', -1, 'M', ''),
+    ('_87View', '_87Group._87GroupSlope2', 'NumericTextBox', 5, 'Slope 2', -1, 'M', ''),
+    ('_87View', '_87Group._87GroupSlopeMode', 'ComboBox', 6, 'Slope Mode', -1, 'M', ''),
+    ('_87View', '_87Group._87GroupTimeDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M', ''),
+    ('_87View', '_87Group._87GroupFluxPickup', 'NumericTextBox', 8, 'Flux Balance Pickup', -1, 'M', ''),
+    ('_87View', '_87Group._87GroupFluxSource', 'ComboBox', 9, 'Flux Balance Source', -1, 'M', ''),
+    ('_87View', '_87Group._87GroupCT1Tap', 'NumericTextBox', 10, 'CT Circuit 1 Tap', -1, 'M', ''),
+    ('_87View', '_87Group._87GroupCT2Tap', 'NumericTextBox', 11, 'CT Circuit 2 Tap', -1, 'M', ''),
+    ('_87View', 'AlarmGroup', 'GroupBox', 12, 'Alarm', -1, 'M', ''),
+    ('_87View', 'AlarmGroup.AlarmGroupAlarmSlope', 'NumericTextBox', 13, 'Alarm Slope', -1, 'M', ''),
+    ('_87View', 'AlarmGroup.AlarmGroupAlarmFluxPickup', 'NumericTextBox', 14, 'Alarm Flux Pickup', -1, 'M', ''),
+    ('_87View', 'UTripGroup', 'GroupBox', 15, 'Unrestrained Trip', -1, 'M', ''),
+    ('_87View', 'UTripGroup.UTripGroupMode', 'ComboBox', 16, 'Mode', -1, 'M', ''),
+    ('_87View', 'UTripGroup.UTripGroupPickupValue', 'NumericTextBox', 17, 'Pickup', -1, 'M', ''),
+    ('_87View', 'HarmonicGroup', 'GroupBox', 18, 'Harmonic Restraint', -1, 'M', ''),
+    ('_87View', 'HarmonicGroup.HarmonicGroupShared', 'ComboBox', 19, 'Sharing', -1, 'M', ''),
+    ('_87View', 'HarmonicGroup.HarmonicGroup_2nd', 'NumericTextBox', 20, '2nd Harmonic', -1, 'M', ''),
+    ('_87View', 'HarmonicGroup.HarmonicGroup_5th', 'NumericTextBox', 21, '5th Harmonic', -1, 'M', ''),
+    ('_87View', 'TransientGroup', 'GroupBox', 22, 'Transient', -1, 'M', ''),
+    ('_87View', 'TransientGroup.TransientGroupDelay', 'NumericTextBox', 23, 'Delay', -1, 'M', ''),
+    ('_87View', 'TransientGroup.TransientGroupOperate', 'NumericTextBox', 24, 'Operate', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_87View________:_87GroupMode', 3, '_87._87GroupMode#', '10600000,20600000,30600000,40600000', 'List', 'Mode', 1, 6, '_87ModeList', 1),
+    ('_87View________:_87GroupMinRestrainedPickup', 3, '_87._87GroupMinRestrainedPickup#', '10600001,20600001,30600001,40600001', 'Number', 'Minimum Restrained Pickup', 1, 6, '', 1),
+    ('_87View________:_87GroupSlope1', 3, '_87._87GroupSlope1#', '10600002,20600002,30600002,40600002', 'Number', 'Slope 1', 1, 6, '', 1),
+    ('_87View________:_87Group_2ndRestrainedPickup', 3, '_87._87Group_2ndRestrainedPickup#', '10600003,20600003,30600003,40600003', 'Number', 'Slope 2 Restraint', 1, 6, '', 1),
+    ('_87View________:_87GroupSlope2', 3, '_87._87GroupSlope2#', '10600004,20600004,30600004,40600004', 'Number', 'Slope 2', 1, 6, '', 1),
+    ('_87View________:_87GroupSlopeMode', 3, '_87._87GroupSlopeMode#', '10600005,20600005,30600005,40600005', 'List', 'Slope Mode', 1, 6, '_87SlopeModeList', 1),
+    ('_87View________:_87GroupTimeDelay', 3, '_87._87GroupTimeDelay#', '10600006,20600006,30600006,40600006', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_87View________:_87GroupFluxPickup', 3, '_87._87GroupFluxPickup#', '10600007,20600007,30600007,40600007', 'Pickup', 'Flux Balance Pickup', 1, 6, '', 1),
+    ('_87View________:_87GroupFluxSource', 3, '_87._87GroupFluxSource#', '10600008,20600008,30600008,40600008', 'List', 'Flux Balance Source', 1, 6, 'BusCTList', 1),
+    ('_87View________:AlarmGroupAlarmSlope', 3, '_87.AlarmGroupAlarmSlope#', '10600009,20600009,30600009,40600009', 'Number', 'Alarm Slope', 1, 6, '', 1),
+    ('_87View________:AlarmGroupAlarmFluxPickup', 3, '_87.AlarmGroupAlarmFluxPickup#', '10600010,20600010,30600010,40600010', 'Pickup', 'Alarm Flux Pickup', 1, 6, '', 1),
+    ('_87View________:UTripGroupMode', 3, '_87.UTripGroupMode#', '10600011,20600011,30600011,40600011', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_87View________:UTripGroupPickupValue', 3, '_87.UTripGroupPickupValue#', '10600012,20600012,30600012,40600012', 'Number', 'Pickup', 1, 6, '', 1),
+    ('_87View________:HarmonicGroupShared', 3, '_87.HarmonicGroupShared#', '10600013,20600013,30600013,40600013', 'List', 'Sharing', 1, 6, 'OnOffList', 1),
+    ('_87View________:HarmonicGroup_2nd', 3, '_87.HarmonicGroup_2nd#', '10600014,20600014,30600014,40600014', 'Number', '2nd Harmonic', 1, 6, '', 1),
+    ('_87View________:HarmonicGroup_5th', 3, '_87.HarmonicGroup_5th#', '10600015,20600015,30600015,40600015', 'Number', '5th Harmonic', 1, 6, '', 1),
+    ('_87View________:TransientGroupDelay', 3, '_87.TransientGroupDelay#', '10600016,20600016,30600016,40600016', 'Time', 'Delay', 1, 6, '', 1),
+    ('_87View________:TransientGroupOperate', 3, '_87.TransientGroupOperate#', '10600017,20600017,30600017,40600017', 'Number', 'Operate', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_87._87GroupMode0', '0'), ('_87._87GroupMode1', '0'), ('_87._87GroupMode2', '0'), ('_87._87GroupMode3', '0'),
+    ('_87._87GroupMinRestrainedPickup0', '0.35'), ('_87._87GroupMinRestrainedPickup1', '0.35'), ('_87._87GroupMinRestrainedPickup2', '0.35'), ('_87._87GroupMinRestrainedPickup3', '0.35'),
+    ('_87._87GroupSlope10', '25'), ('_87._87GroupSlope11', '25'), ('_87._87GroupSlope12', '25'), ('_87._87GroupSlope13', '25'),
+    ('_87._87Group_2ndRestrainedPickup0', '2'), ('_87._87Group_2ndRestrainedPickup1', '2'), ('_87._87Group_2ndRestrainedPickup2', '2'), ('_87._87Group_2ndRestrainedPickup3', '2'),
+    ('_87._87GroupSlope20', '50'), ('_87._87GroupSlope21', '50'), ('_87._87GroupSlope22', '50'), ('_87._87GroupSlope23', '50'),
+    ('_87._87GroupSlopeMode0', '0'), ('_87._87GroupSlopeMode1', '0'), ('_87._87GroupSlopeMode2', '0'), ('_87._87GroupSlopeMode3', '0'),
+    ('_87._87GroupTimeDelay0', '0'), ('_87._87GroupTimeDelay1', '0'), ('_87._87GroupTimeDelay2', '0'), ('_87._87GroupTimeDelay3', '0'),
+    ('_87._87GroupFluxPickup0', '0.5'), ('_87._87GroupFluxPickup1', '0.5'), ('_87._87GroupFluxPickup2', '0.5'), ('_87._87GroupFluxPickup3', '0.5'),
+    ('_87._87GroupFluxSource0', '0'), ('_87._87GroupFluxSource1', '0'), ('_87._87GroupFluxSource2', '0'), ('_87._87GroupFluxSource3', '0'),
+    ('_87.AlarmGroupAlarmSlope0', '50'), ('_87.AlarmGroupAlarmSlope1', '50'), ('_87.AlarmGroupAlarmSlope2', '50'), ('_87.AlarmGroupAlarmSlope3', '50'),
+    ('_87.AlarmGroupAlarmFluxPickup0', '0.5'), ('_87.AlarmGroupAlarmFluxPickup1', '0.5'), ('_87.AlarmGroupAlarmFluxPickup2', '0.5'), ('_87.AlarmGroupAlarmFluxPickup3', '0.5'),
+    ('_87.UTripGroupMode0', '0'), ('_87.UTripGroupMode1', '0'), ('_87.UTripGroupMode2', '0'), ('_87.UTripGroupMode3', '0'),
+    ('_87.UTripGroupPickupValue0', '6'), ('_87.UTripGroupPickupValue1', '6'), ('_87.UTripGroupPickupValue2', '6'), ('_87.UTripGroupPickupValue3', '6'),
+    ('_87.HarmonicGroupShared0', '0'), ('_87.HarmonicGroupShared1', '0'), ('_87.HarmonicGroupShared2', '0'), ('_87.HarmonicGroupShared3', '0'),
+    ('_87.HarmonicGroup_2nd0', '15'), ('_87.HarmonicGroup_2nd1', '15'), ('_87.HarmonicGroup_2nd2', '15'), ('_87.HarmonicGroup_2nd3', '15'),
+    ('_87.HarmonicGroup_5th0', '35'), ('_87.HarmonicGroup_5th1', '35'), ('_87.HarmonicGroup_5th2', '35'), ('_87.HarmonicGroup_5th3', '35'),
+    ('_87.TransientGroupDelay0', '0'), ('_87.TransientGroupDelay1', '0'), ('_87.TransientGroupDelay2', '0'), ('_87.TransientGroupDelay3', '0'),
+    ('_87.TransientGroupOperate0', '0'), ('_87.TransientGroupOperate1', '0'), ('_87.TransientGroupOperate2', '0'), ('_87.TransientGroupOperate3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.18', 'Phase Differential (87)', '_87View', '', '_87Controller', 1);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_87View________:_87GroupCT1Tap', 2, 'TransDiff1.Tap', '503000008', 'Tap', 'Circuit 1 Tap', 1, 6, '', 1),
+    ('_87View________:_87GroupCT2Tap', 2, 'TransDiff2.Tap', '503010008', 'Tap', 'Circuit 2 Tap', 1, 6, '', 1),
+    ('ShowUnrestrainedGraph', 1, 'ShowUnrestrainedGraph', '', 'OnOff', 'Show Unrestrained Graph', 1, 1, 'OnOffList', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ShowUnrestrainedGraph', '0');
+-- Undercurrent 37 (018 _37Controller on 017's: the element's settings open with its mode, the CT source with the style's second CT set; group settings, key G + 1200xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_37ModeList', 0, '0', 'Disabled'),
+    ('_37ModeList', 1, '1', '1 of 3'),
+    ('_37ModeList', 2, '2', '2 of 3'),
+    ('_37ModeList', 3, '3', '3 of 3');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_37View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_37View', 'GroupBox', 'GroupBox', 0, '37 Element', -1, 'M', ''),
+    ('_37View', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_37View', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M', ''),
+    ('_37View', 'GroupBox.InhibitLevel', 'NumericTextBox', 3, 'Inhibit Level', -1, 'M', ''),
+    ('_37View', 'GroupBox.TimeDelay', 'NumericTextBox', 4, 'Time Delay', -1, 'M', ''),
+    ('_37View', 'GroupBox.Source', 'ComboBox', 5, 'Source', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_37View________1:Mode', 3, '_371.Mode#', '11200000,21200000,31200000,41200000', 'List', 'Mode', 1, 6, '_37ModeList', 1),
+    ('_37View________1:Pickup', 3, '_371.Pickup#', '11200001,21200001,31200001,41200001', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_37View________1:InhibitLevel', 3, '_371.InhibitLevel#', '11200002,21200002,31200002,41200002', 'Pickup', 'Inhibit Level', 1, 6, '', 1),
+    ('_37View________1:TimeDelay', 3, '_371.TimeDelay#', '11200003,21200003,31200003,41200003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_37View________1:Source', 3, '_371.Source#', '11200004,21200004,31200004,41200004', 'List', 'Source', 1, 6, 'BusCTList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_371.Mode0', '0'), ('_371.Mode1', '0'), ('_371.Mode2', '0'), ('_371.Mode3', '0'),
+    ('_371.Pickup0', '0.5'), ('_371.Pickup1', '0.5'), ('_371.Pickup2', '0.5'), ('_371.Pickup3', '0.5'),
+    ('_371.InhibitLevel0', '0.1'), ('_371.InhibitLevel1', '0.1'), ('_371.InhibitLevel2', '0.1'), ('_371.InhibitLevel3', '0.1'),
+    ('_371.TimeDelay0', '50'), ('_371.TimeDelay1', '50'), ('_371.TimeDelay2', '50'), ('_371.TimeDelay3', '50'),
+    ('_371.Source0', '0'), ('_371.Source1', '0'), ('_371.Source2', '0'), ('_371.Source3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.19', 'Undercurrent (37-1)', '_37View', '1', '_37Controller', 1);
+
+-- Logic timers 62 (018 _62Controller: a timer's T1 opens with any mode, its T2 with any but Latched; keys 6005nn00x).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_62ModeList', 0, '0', 'Disabled'),
+    ('_62ModeList', 1, '1', 'Pickup/Dropout'),
+    ('_62ModeList', 2, '2', 'One Shot Nonretriggerable'),
+    ('_62ModeList', 3, '3', 'One Shot Retriggerable'),
+    ('_62ModeList', 4, '4', 'Oscillator'),
+    ('_62ModeList', 5, '5', 'Integrating'),
+    ('_62ModeList', 6, '6', 'Latched');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_62View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_62View', 'Timers', 'GroupBox', 0, '62 Logic Timers', -1, 'M', ''),
+    ('_62View', 'Timers.62_1TimerMode', 'ComboBox', 1, '62-1 Mode', -1, 'M', ''),
+    ('_62View', 'Timers.62_1TimerTimer1', 'NumericTextBox', 2, '62-1 T1 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_1TimerTimer2', 'NumericTextBox', 3, '62-1 T2 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_2TimerMode', 'ComboBox', 4, '62-2 Mode', -1, 'M', ''),
+    ('_62View', 'Timers.62_2TimerTimer1', 'NumericTextBox', 5, '62-2 T1 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_2TimerTimer2', 'NumericTextBox', 6, '62-2 T2 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_3TimerMode', 'ComboBox', 7, '62-3 Mode', -1, 'M', ''),
+    ('_62View', 'Timers.62_3TimerTimer1', 'NumericTextBox', 8, '62-3 T1 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_3TimerTimer2', 'NumericTextBox', 9, '62-3 T2 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_4TimerMode', 'ComboBox', 10, '62-4 Mode', -1, 'M', ''),
+    ('_62View', 'Timers.62_4TimerTimer1', 'NumericTextBox', 11, '62-4 T1 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_4TimerTimer2', 'NumericTextBox', 12, '62-4 T2 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_5TimerMode', 'ComboBox', 13, '62-5 Mode', -1, 'M', ''),
+    ('_62View', 'Timers.62_5TimerTimer1', 'NumericTextBox', 14, '62-5 T1 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_5TimerTimer2', 'NumericTextBox', 15, '62-5 T2 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_6TimerMode', 'ComboBox', 16, '62-6 Mode', -1, 'M', ''),
+    ('_62View', 'Timers.62_6TimerTimer1', 'NumericTextBox', 17, '62-6 T1 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_6TimerTimer2', 'NumericTextBox', 18, '62-6 T2 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_7TimerMode', 'ComboBox', 19, '62-7 Mode', -1, 'M', ''),
+    ('_62View', 'Timers.62_7TimerTimer1', 'NumericTextBox', 20, '62-7 T1 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_7TimerTimer2', 'NumericTextBox', 21, '62-7 T2 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_8TimerMode', 'ComboBox', 22, '62-8 Mode', -1, 'M', ''),
+    ('_62View', 'Timers.62_8TimerTimer1', 'NumericTextBox', 23, '62-8 T1 Time', -1, 'M', ''),
+    ('_62View', 'Timers.62_8TimerTimer2', 'NumericTextBox', 24, '62-8 T2 Time', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_62View________:62_1TimerMode', 2, '_62_1.Mode', '600501000', 'List', '62-1 Mode', 1, 6, '_62ModeList', 1),
+    ('_62View________:62_1TimerTimer1', 2, '_62_1.Timer1', '600501001', 'Time', '62-1 T1 Time', 1, 6, '', 1),
+    ('_62View________:62_1TimerTimer2', 2, '_62_1.Timer2', '600501002', 'Time', '62-1 T2 Time', 1, 6, '', 1),
+    ('_62View________:62_2TimerMode', 2, '_62_2.Mode', '600502000', 'List', '62-2 Mode', 1, 6, '_62ModeList', 1),
+    ('_62View________:62_2TimerTimer1', 2, '_62_2.Timer1', '600502001', 'Time', '62-2 T1 Time', 1, 6, '', 1),
+    ('_62View________:62_2TimerTimer2', 2, '_62_2.Timer2', '600502002', 'Time', '62-2 T2 Time', 1, 6, '', 1),
+    ('_62View________:62_3TimerMode', 2, '_62_3.Mode', '600503000', 'List', '62-3 Mode', 1, 6, '_62ModeList', 1),
+    ('_62View________:62_3TimerTimer1', 2, '_62_3.Timer1', '600503001', 'Time', '62-3 T1 Time', 1, 6, '', 1),
+    ('_62View________:62_3TimerTimer2', 2, '_62_3.Timer2', '600503002', 'Time', '62-3 T2 Time', 1, 6, '', 1),
+    ('_62View________:62_4TimerMode', 2, '_62_4.Mode', '600504000', 'List', '62-4 Mode', 1, 6, '_62ModeList', 1),
+    ('_62View________:62_4TimerTimer1', 2, '_62_4.Timer1', '600504001', 'Time', '62-4 T1 Time', 1, 6, '', 1),
+    ('_62View________:62_4TimerTimer2', 2, '_62_4.Timer2', '600504002', 'Time', '62-4 T2 Time', 1, 6, '', 1),
+    ('_62View________:62_5TimerMode', 2, '_62_5.Mode', '600505000', 'List', '62-5 Mode', 1, 6, '_62ModeList', 1),
+    ('_62View________:62_5TimerTimer1', 2, '_62_5.Timer1', '600505001', 'Time', '62-5 T1 Time', 1, 6, '', 1),
+    ('_62View________:62_5TimerTimer2', 2, '_62_5.Timer2', '600505002', 'Time', '62-5 T2 Time', 1, 6, '', 1),
+    ('_62View________:62_6TimerMode', 2, '_62_6.Mode', '600506000', 'List', '62-6 Mode', 1, 6, '_62ModeList', 1),
+    ('_62View________:62_6TimerTimer1', 2, '_62_6.Timer1', '600506001', 'Time', '62-6 T1 Time', 1, 6, '', 1),
+    ('_62View________:62_6TimerTimer2', 2, '_62_6.Timer2', '600506002', 'Time', '62-6 T2 Time', 1, 6, '', 1),
+    ('_62View________:62_7TimerMode', 2, '_62_7.Mode', '600507000', 'List', '62-7 Mode', 1, 6, '_62ModeList', 1),
+    ('_62View________:62_7TimerTimer1', 2, '_62_7.Timer1', '600507001', 'Time', '62-7 T1 Time', 1, 6, '', 1),
+    ('_62View________:62_7TimerTimer2', 2, '_62_7.Timer2', '600507002', 'Time', '62-7 T2 Time', 1, 6, '', 1),
+    ('_62View________:62_8TimerMode', 2, '_62_8.Mode', '600508000', 'List', '62-8 Mode', 1, 6, '_62ModeList', 1),
+    ('_62View________:62_8TimerTimer1', 2, '_62_8.Timer1', '600508001', 'Time', '62-8 T1 Time', 1, 6, '', 1),
+    ('_62View________:62_8TimerTimer2', 2, '_62_8.Timer2', '600508002', 'Time', '62-8 T2 Time', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_62_1.Mode', '0'),
+    ('_62_1.Timer1', '0'),
+    ('_62_1.Timer2', '0'),
+    ('_62_2.Mode', '0'),
+    ('_62_2.Timer1', '0'),
+    ('_62_2.Timer2', '0'),
+    ('_62_3.Mode', '0'),
+    ('_62_3.Timer1', '0'),
+    ('_62_3.Timer2', '0'),
+    ('_62_4.Mode', '0'),
+    ('_62_4.Timer1', '0'),
+    ('_62_4.Timer2', '0'),
+    ('_62_5.Mode', '0'),
+    ('_62_5.Timer1', '0'),
+    ('_62_5.Timer2', '0'),
+    ('_62_6.Mode', '0'),
+    ('_62_6.Timer1', '0'),
+    ('_62_6.Timer2', '0'),
+    ('_62_7.Mode', '0'),
+    ('_62_7.Timer1', '0'),
+    ('_62_7.Timer2', '0'),
+    ('_62_8.Mode', '0'),
+    ('_62_8.Timer1', '0'),
+    ('_62_8.Timer2', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
+    ('2.20', 'Logic Timers (62)', '_62View', '_62Controller', 0);

@@ -191,7 +191,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('ecuConfigGroup.ecuConfigMode', 2, 'ecuConfigGroup.ecuConfigMode', '917515', 'List', 'ECU Configuration', 1, 6, '', 1),
     ('RemoteSetupView:LsmEnable', 2, 'remoteGroup.lsmEnabled', '589849', 'OnOff', 'Load Share Module', 1, 6, '', 1),
     ('RemoteSetupView:LsmJ1939Addr', 2, 'remoteGroup.lsmJ1939Address', '589850', 'Word', 'LSM J1939 Address', 1, 6, '', 1),
-    ('RemoteSetupView:CemEnable', 2, 'remoteGroup.cemEnabled', '589854', 'OnOff', 'Contact Expansion Module', 1, 6, '', 1),
+    ('RemoteSetupView:CemEnable', 2, 'CEMEnabled', '589854', 'OnOff', 'Contact Expansion Module', 1, 6, '', 1),
     ('RemoteSetupView:CemJ1939Addr', 2, 'remoteGroup.cemJ1939Address', '589855', 'Word', 'CEM J1939 Address', 1, 6, '', 1),
     ('RemoteSetupView:CemOutputs', 2, 'communicationConfigGroup.cem1OutputsData', '589857', 'List', 'CEM Outputs', 1, 6, 'CemOutputsList', 1),
     ('RemoteSetupView:AemEnable', 2, 'remoteGroup.aemEnabled', '589856', 'OnOff', 'Analog Expansion Module', 1, 6, '', 1),
@@ -354,6 +354,87 @@ INSERT INTO DefaultSettings (SettingName, Data)
     UNION ALL SELECT 'senderGroup.oilOhms' || (i + 1), CAST(184 - 17 * i AS TEXT) FROM n
     UNION ALL SELECT 'senderGroup.fuelPercent' || (i + 1), CAST(f AS TEXT) FROM n
     UNION ALL SELECT 'senderGroup.fuelOhms' || (i + 1), CAST(180 - 18 * i AS TEXT) FROM n;
+-- Dial-out modem (017 ModemSettingsView), RS485 port (017 RS485) and sender failure alarms (017
+-- SenderFailSettingsView; the fuel level group only for the fuel level function, no voltage sensing): their boxes.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'Seconds', 'Seconds'),
+    ('Rings', 'Rings', 'Byte', '1', '9', '1', 'None', 'None'),
+    ('Rs485Address', 'Rs485Address', 'Byte', '1', '247', '1', 'None', 'None');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('DialoutDelayList', 0, '', '0', '5 s'), ('DialoutDelayList', 1, '', '1', '30 s'), ('DialoutDelayList', 2, '', '2', '60 s'),
+    ('PagerBufferList', 0, '', '0', '80 Characters'), ('PagerBufferList', 1, '', '1', '160 Characters'),
+    ('PagerFormatList', 0, '', '0', '7 Data Bits, Even Parity'), ('PagerFormatList', 1, '', '1', '8 Data Bits, No Parity'),
+    ('BaudRateList', 0, '', '0', '1200'), ('BaudRateList', 1, '', '1', '2400'), ('BaudRateList', 2, '', '2', '4800'), ('BaudRateList', 3, '', '3', '9600'),
+    ('ParityList', 0, '', '0', 'None'), ('ParityList', 1, '', '1', 'Odd'), ('ParityList', 2, '', '2', 'Even'),
+    ('AlarmConfigList', 0, '', '0', 'None'), ('AlarmConfigList', 1, '', '1', 'Alarm'), ('AlarmConfigList', 2, '', '2', 'Pre-Alarm');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ModemSettingsVi:uiRingsToAnswer', 2, 'modemGroup.ringsToAnswer', '589839', 'Rings', 'Rings to Answer', 1, 6, '', 1),
+    ('ModemSettingsVi:uiModemOfflnDly', 2, 'modemGroup.offlineDelay', '589840', 'LongDelay', 'Modem Offline Delay', 1, 6, '', 1),
+    ('ModemSettingsVi:uiDialoutTmDly', 2, 'modemGroup.dialoutDelay', '589843', 'List', 'Dial-Out Time Delay', 1, 6, 'DialoutDelayList', 1),
+    ('ModemSettingsVi:uiPagerBfrLmt', 2, 'modemGroup.pagerBufferLimit', '589844', 'List', 'Pager Buffer Limit', 1, 6, 'PagerBufferList', 1),
+    ('ModemSettingsVi:uiPagerComDataFmt', 2, 'modemGroup.pagerDataFormat', '589845', 'List', 'Pager Data Format', 1, 6, 'PagerFormatList', 1),
+    ('RS485__________:uiBaud', 2, 'rs485Group.baudRate', '589872', 'List', 'RS485 Baud Rate', 1, 6, 'BaudRateList', 1),
+    ('RS485__________:uiParity', 2, 'rs485Group.parity', '589873', 'List', 'RS485 Parity', 1, 6, 'ParityList', 1),
+    ('RS485__________:uiAddress', 2, 'rs485Group.address', '589874', 'Rs485Address', 'RS485 Modbus Address', 1, 6, '', 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 4)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'ModemSettingsVi:uiPhoneNum' || i, 2, 'modemGroup.phoneNumber' || i, CAST(589860 + i AS TEXT), 'Text', 'Phone Number ' || i, 1, 6, '', 1 FROM n
+    UNION ALL SELECT 'ModemSettingsVi:uiPagerId' || i, 2, 'modemGroup.pagerId' || i, CAST(589864 + i AS TEXT), 'Text', 'Pager ID ' || i, 1, 6, '', 1 FROM n;
+WITH s(name, text, ord) AS (VALUES ('CoolTemp', 'Coolant Temperature Sender', 0), ('OilPres', 'Oil Pressure Sender', 1),
+        ('FuelLvl', 'Fuel Level Sender', 2), ('Speed', 'Speed Sender', 3))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'SenderFailSetti:ui' || name || 'AlmConfig', 2, 'senderFailGroup.' || name || 'AlarmConfig', CAST(721100 + 2 * ord AS TEXT), 'List', text || ' Fail Alarm Configuration', 1, 6, 'AlarmConfigList', 1 FROM s WHERE name <> 'Speed'
+    UNION ALL SELECT 'SenderFailSetti:ui' || name || 'SndrFailAlmActDly', 2, 'senderFailGroup.' || name || 'Delay', CAST(721101 + 2 * ord AS TEXT), 'Seconds', text || ' Fail Activation Delay', 1, 6, '', 1 FROM s;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('modemGroup.ringsToAnswer', '1'), ('modemGroup.offlineDelay', '5'),
+    ('rs485Group.baudRate', '3'), ('rs485Group.address', '1'), ('senderFailGroup.CoolTempAlarmConfig', '1'),
+    ('senderFailGroup.OilPresAlarmConfig', '1'), ('senderFailGroup.FuelLvlAlarmConfig', '1'),
+    ('senderFailGroup.CoolTempDelay', '10'), ('senderFailGroup.OilPresDelay', '10'), ('senderFailGroup.FuelLvlDelay', '10'), ('senderFailGroup.SpeedDelay', '10');
+
+-- Clock setup (017 ClockView; the plug-in's ClockController shows one UTC offset box, the DST setup and clock-not-set):
+-- the UTC offset in minutes (signed), the DST rule (None, Floating, Fixed) with its start and end and its bias.
+INSERT INTO Types (Name, EnumValue) VALUES ('INT16', 3);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('UtcOffset', 'UtcOffset', 'INT16', '-720', '840', '1', 'Minutes', 'Minutes'),
+    ('ClockHour', 'ClockHour', 'Byte', '0', '23', '1', 'Hours', 'Hours'),
+    ('ClockMinute', 'ClockMinute', 'Byte', '0', '59', '1', 'Minutes', 'Minutes');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 30)
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description)
+    SELECT 'DstConfigList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'Disabled' WHEN 1 THEN 'Floating Dates' ELSE 'Fixed Dates' END FROM n WHERE i < 3
+    UNION ALL SELECT 'MonthList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'January' WHEN 1 THEN 'February' WHEN 2 THEN 'March' WHEN 3 THEN 'April'
+        WHEN 4 THEN 'May' WHEN 5 THEN 'June' WHEN 6 THEN 'July' WHEN 7 THEN 'August' WHEN 8 THEN 'September' WHEN 9 THEN 'October'
+        WHEN 10 THEN 'November' ELSE 'December' END FROM n WHERE i < 12
+    UNION ALL SELECT 'WeekList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'First' WHEN 1 THEN 'Second' WHEN 2 THEN 'Third' WHEN 3 THEN 'Fourth' ELSE 'Last' END FROM n WHERE i < 5
+    UNION ALL SELECT 'WeekdayList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'Sunday' WHEN 1 THEN 'Monday' WHEN 2 THEN 'Tuesday' WHEN 3 THEN 'Wednesday'
+        WHEN 4 THEN 'Thursday' WHEN 5 THEN 'Friday' ELSE 'Saturday' END FROM n WHERE i < 7
+    UNION ALL SELECT 'DayOfMonthList', i, '', CAST(i AS TEXT), CAST(i + 1 AS TEXT) FROM n;
+WITH c(name, attr, list, text, ord) AS (VALUES ('uiUtcOffsetTotalMinute', 'UtcOffset', '', 'UTC Offset', 0),
+        ('uiDstConfig', 'List', 'DstConfigList', 'DST Configuration', 1),
+        ('uiStartMonth', 'List', 'MonthList', 'DST Start Month', 2), ('uiFloatStartWeek', 'List', 'WeekList', 'DST Start Week', 3),
+        ('uiFloatStartDay', 'List', 'WeekdayList', 'DST Start Weekday', 4), ('uiFixedStartDay', 'List', 'DayOfMonthList', 'DST Start Day', 5),
+        ('uiStartHour', 'ClockHour', '', 'DST Start Hour', 6), ('uiStartMin', 'ClockMinute', '', 'DST Start Minute', 7),
+        ('uiFinishMonth', 'List', 'MonthList', 'DST End Month', 8), ('uiFloatFinishWeek', 'List', 'WeekList', 'DST End Week', 9),
+        ('uiFloatFinishDay', 'List', 'WeekdayList', 'DST End Weekday', 10), ('uiFixedFinishDay', 'List', 'DayOfMonthList', 'DST End Day', 11),
+        ('uiFinishHour', 'ClockHour', '', 'DST End Hour', 12), ('uiFinishMin', 'ClockMinute', '', 'DST End Minute', 13),
+        ('uiBiasHour', 'ClockHour', '', 'DST Bias Hours', 14), ('uiBiasMinute', 'ClockMinute', '', 'DST Bias Minutes', 15))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'ClockView______:' || name, 2, 'clockGroup.' || substr(name, 3), CAST(589880 + ord AS TEXT), attr, text, 1, 6, list, 1 FROM c;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('clockGroup.StartMonth', '2'), ('clockGroup.FinishMonth', '10'), ('clockGroup.BiasHour', '1');
+
+-- The relay functions of the pre-start, start and run outputs (0 = none: the logic rules set their elements to NA).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('systemConfigGroup.prestartRelayControlData', 2, 'systemConfigGroup.prestartRelayControlData', '589896', 'List', 'Pre-Start Relay Function', 1, 6, '', 1),
+    ('systemConfigGroup.startRelayControlData', 2, 'systemConfigGroup.startRelayControlData', '589897', 'List', 'Start Relay Function', 1, 6, '', 1),
+    ('systemConfigGroup.runRelayControlData', 2, 'systemConfigGroup.runRelayControlData', '589898', 'List', 'Run Relay Function', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('systemConfigGroup.prestartRelayControlData', '1'),
+    ('systemConfigGroup.startRelayControlData', '1'), ('systemConfigGroup.runRelayControlData', '1');
+
+-- Live metering on the Engine screen: battery volts and engine speed, metering punt values (Single) shown by their
+-- BaslerMeterValue boxes.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Unit, DisplayRangeAttribute) VALUES
+    ('MeterVolts', 'MeterVolts', 'Single', 'Volts', 'Volts'), ('MeterRpm', 'MeterRpm', 'Single', 'Rpm', 'Rpm');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterEngine____:uiBatteryVolts', 5, 'engineMeterGroup.batteryVolts', '983100', 'MeterVolts', 'Battery Volts', 1, 0, 0),
+    ('MeterEngine____:uiEngSpeed', 5, 'engineMeterGroup.engineSpeed', '983101', 'MeterRpm', 'Engine Speed', 1, 0, 0);
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
 INSERT INTO DefaultSettings (SettingName, Data) SELECT 'logicTimerGroup.timer' || i || 'Name', 'TIMER' || i FROM n;
 -- The live values (ObjectType 5) are here too: the device stand-in starts every key it answers from this table.
@@ -369,9 +450,56 @@ INSERT OR IGNORE INTO DefaultRTSettings (SettingName, Data)
     SELECT SettingName, CASE WHEN ElementAttribute IN ('Text', 'Password', 'File') THEN '' ELSE '0' END
     FROM ObjectDefinitions WHERE ObjectType IN (2, 5);
 
--- The default logic: empty PLC code and a one-byte placeholder picture. A device answers its logic picture key
--- with "DEFAULT" when it holds this default (BEProtocol.SaveLogicValue); the stand-in starts from it (file keys in hex).
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 4, X'00');
+-- The default logic: empty PLC code and an empty diagram as the logic designer stores it (zlib-compressed XML:
+-- <LogicGraph Device="IEM-2020 Logic" Version="VER=01" PLCVerification="NA" LastPartID="-1" LastOutputID="0" />).
+-- A device answers its logic picture key with "DEFAULT" when it holds this default (BEProtocol.SaveLogicValue).
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 4,
+    X'78DAB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555F274F5D5353230325000CB292984A5161567E6E7D92A85B906D91A182A2904F83803C532D33293134BC0127E8E4A0A3E89C525018945259E2EB64ABA8610BE7F6949412958C4404941DF0E00650621B3');
+
+-- The logic designer's tables (024 DeviceData readers; columns as they read them).
+CREATE TABLE IF NOT EXISTS LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
+    PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
+    GoObjectName TEXT NOT NULL DEFAULT 'NA', HasGoPort TEXT NOT NULL DEFAULT 'False', BinaryPointIndex INTEGER NOT NULL DEFAULT -1,
+    IsLogicVariable TEXT NOT NULL DEFAULT 'False', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS LogicHardwareOutputs (OutputName TEXT NOT NULL, OutputType TEXT NOT NULL DEFAULT '', OutputContacts TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS LogicComponents (ID INTEGER NOT NULL DEFAULT 0, Component TEXT NOT NULL, ClassName TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE IF NOT EXISTS LogicElementDefinitions (ID INTEGER NOT NULL PRIMARY KEY, ElementName TEXT NOT NULL, Version INTEGER NOT NULL DEFAULT 1, PointName TEXT NOT NULL DEFAULT '', PointDisplayName TEXT NOT NULL DEFAULT '', PointDisplayNameID INTEGER NOT NULL DEFAULT -1, PointPosition INTEGER NOT NULL DEFAULT 0, PointType INTEGER NOT NULL DEFAULT 0, EmbeddedPointName TEXT NOT NULL DEFAULT '', BinaryPointIndex INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, HasGoPort TEXT NOT NULL DEFAULT 'False', AutoLogic0 TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS LogicElements (ElementName TEXT NOT NULL, PalettePosition INTEGER NOT NULL DEFAULT 0, Version INTEGER NOT NULL DEFAULT 1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, ViewIDField TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE IF NOT EXISTS LogicElementsTreeList (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '', TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ElementName TEXT NOT NULL DEFAULT '', Version INTEGER NOT NULL DEFAULT 1);
+CREATE TABLE IF NOT EXISTS LogicSetupData (ID INTEGER NOT NULL DEFAULT 0, PropertyName TEXT NOT NULL, PropertyData TEXT NOT NULL DEFAULT '', logicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE IF NOT EXISTS LogicUserSettings (UserSettingName TEXT NOT NULL, LogicStringID INTEGER NOT NULL DEFAULT -1, IsComboBoxString TEXT NOT NULL DEFAULT 'False');
+CREATE TABLE IF NOT EXISTS LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName TEXT NOT NULL DEFAULT '', ViewNameID INTEGER NOT NULL DEFAULT -1, ViewDescription TEXT NOT NULL DEFAULT '', ViewDescriptionID INTEGER NOT NULL DEFAULT -1, ViewType TEXT NOT NULL DEFAULT '', UserChangeableName TEXT NOT NULL DEFAULT 'False', DisplayOrderID INTEGER NOT NULL DEFAULT 0);
+
+INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
+    (0, 'Main Logic', 'Main Logic View', '0', 'True', 1), (1, 'Physical Output Logic', 'Physical Output Logic', '1', 'False', 2);
+-- The compiler's limits (024 LogicConstraints).
+INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
+    (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '8'),
+    (4, 'LogicTimersAvailable', '10'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
+    (7, 'MaxGatesAllowedPerPLLevel', '50'), (8, 'MaxPointsAllowedPerPLLevel', '100'), (9, 'MaxPLLevelAllowed', '8'),
+    (10, 'MultiPortGateMaxInputLimit', '4'), (11, 'OffPageIOEnabled', 'True'), (12, 'OverallNodeCountLimit', '200'),
+    (13, 'ToggleLatchesAvailable', '0');
+INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
+    (1, 'AND Gate', 'AndGate'), (2, 'OR Gate', 'OrGate'), (3, 'NOT Gate', 'NotGate'), (4, 'XOR Gate', 'XOrGate'),
+    (5, 'NAND Gate', 'NAndGate'), (6, 'NOR Gate', 'NOrGate'), (7, 'XNOR Gate', 'XNorGate'),
+    (8, 'Set Priority Latch', 'SetPriorityLatch'), (9, 'Reset Priority Latch', 'ResetPriorityLatch'),
+    (10, 'Rising Edge', 'RisingEdge'), (11, 'Falling Edge', 'FallingEdge'), (12, 'Pick Up Timer', 'PickUpTimer'),
+    (13, 'Drop Out Timer', 'DropOutTimer');
+-- Inputs and outputs (DeviceLogicRules marks OUT5-OUT12 by relay outputs and the CEM's IN17-IN26, OUT13-OUT36 by CEMEnabled).
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
+    ('01', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
+    ('02', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 36)
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable)
+    SELECT printf('01%02d', i), 'IN' || i, 'Input ' || i, 'IN' || i, 'IN' || i, 'PhysicalInput', i, 'True' FROM n WHERE i <= 26
+    UNION ALL SELECT printf('02%02d', i), 'OUT' || i, 'Output ' || i, 'OUT' || i, 'OUT' || i, 'PhysicalOutput', 100 + i, 'True' FROM n;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 36)
+INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) SELECT 'OUT' || i, '0', '1' FROM n;
+-- The modem and the pre-start, start and run outputs DeviceLogicRules sets by the modem and relay settings.
+INSERT INTO LogicElements (ElementName, PalettePosition, Version, Description, ViewIDField) VALUES
+    ('PRESTARTOUT', 1, 1, 'Pre-Start Output', '0'), ('STARTOUTPUT', 2, 1, 'Start Output', '0'), ('RUNOUTPUT', 3, 1, 'Run Output', '0'),
+    ('MODEM', 4, 1, 'Modem Dial-Out', '0');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -579,13 +707,15 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('6.2', 'Alarms', 'AlarmSettings', '', 'AlarmSettingsController'),
     ('6.3', 'Configurable Protection', '', '', ''),
     ('7', 'Programmable Logic', '', '', ''),
-    ('7.1', 'Logic Timers', 'LogicTimersView', '', 'LogicTimersController');
+    ('7.1', 'Logic Timers', 'LogicTimersView', '', 'LogicTimersController'),
+    ('7.2', 'Logic Diagram', 'LogicView2', '', 'LogicController2');
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName)
     SELECT '6.3.' || i, 'Configurable Protection #' || i, 'ConfigProtectionView', CAST(i AS TEXT), 'ConfigProtectionController' FROM n;
 
 -- ===================================================================================================
--- Metering explorer: the plug-in's meter views and the device reports (017 ReportView, ReportController by suffix)
+-- Metering explorer: the plug-in's meter views and the device reports (017 ReportView, ReportController by suffix);
+-- the Control screen at 00.12, which MainMDIViewController.AppSpecificLayout opens docked right at start
 -- ===================================================================================================
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1', 'Summary', 'MeterSummary', '', 'MeterSummaryController'),
@@ -595,7 +725,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('5', 'Status', 'MeterStatus', '', 'MeterStatusController'),
     ('6', 'Run Statistics', 'MeterRunStatistics', '', 'MeterRunStatisticsController'),
     ('7', 'Engine Configuration', 'MeterEngineConfig', '', 'MeterEngineConfigController'),
-    ('8', 'Control', 'ControlView', '', 'ControlViewController'),
+    ('00.12', 'Control', 'ControlView', '', 'ControlViewController'),
     ('85', 'LCR Status', 'MeterLCR', '', 'MeterLCRController'),
     ('9', 'Reports', '', '', ''),
     ('9.1', 'Active DTC', 'ReportView', 'DTA', 'ReportController'),

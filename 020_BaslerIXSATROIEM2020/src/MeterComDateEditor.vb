@@ -91,6 +91,8 @@ Public Class MeterComDateEditor
                 If Not CType(_app.ServiceManager.Protocol, BaseBEProtocol).RequestEditKey(reqArgs, reqSaveArgs) Then
                     MessageBox.Show(MLString.ml_string(1202, "An error occur while trying to upload settings"), MLString.ml_string(1203, "Upload Failed"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
+                    ' A disabled form ignores Close under Mono: enable it first.
+                    Me.Enabled = True
                     Me.Close()
                 End If
             Else

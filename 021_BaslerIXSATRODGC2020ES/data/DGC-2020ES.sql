@@ -148,7 +148,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('SystemSettingsVi:FuelLevelFunction', 2, 'systemGroup.fuelLevelFunction', '458788', 'List', 'Fuel Level Function', 1, 6, 'FuelLevelFunctionList', 1),
     ('SystemSettingsVi:SpeedSource', 2, 'systemGroup.speedSignalSource', '458790', 'List', 'Speed Signal Source', 1, 6, 'SpeedSourceList', 1),
     ('SystemSettingsVi:AutoConfigDetection', 2, 'systemGroup.autoConfigDetection', '458822', 'OnOff', 'Auto Config Detection', 1, 6, 'OnOffList', 1),
-    ('PrealarmSettings:EcuComsFail', 2, 'prealarmGroup.ecuComsFail', '720934', 'OnOff', 'ECU Coms Fail Pre-Alarm', 1, 6, 'OnOffList', 1),
+    ('PrealarmSetting:EcuComsFail', 2, 'prealarmGroup.ecuComsFail', '720934', 'OnOff', 'ECU Coms Fail Pre-Alarm', 1, 6, 'OnOffList', 1),
     ('ecuConfigGroup.J1939startStopConfig2', 2, 'ecuConfigGroup.J1939startStopConfig2', '917516', 'List', 'J1939 Start Stop', 1, 6, '', 1),
     ('CanbusSettingsVi:EcuSupport', 2, 'ecuConfigGroup.ecuSupport', '589841', 'OnOff', 'ECU Support', 1, 6, 'OnOffList', 1),
     ('CanbusSettingsVi:DtcSupport', 2, 'ecuConfigGroup.dtcSupport', '589842', 'OnOff', 'DTC Support', 1, 6, 'OnOffList', 1),
@@ -164,10 +164,10 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('RatedDataView__:BusConnection', 2, 'ratedGroup.busConnection', '458844', 'List', 'Bus Connection', 1, 6, 'BusConnectionList', 1),
     ('modbusMetering2Group.genConnectionForMeteringData', 5, 'modbusMetering2Group.genConnectionForMeteringData', '721000', 'List', 'Generator Connection (Metering)', 1, 0, 'GenConnectionList', 0),
     ('modbusMetering2Group.busConnectionForMeteringData', 5, 'modbusMetering2Group.busConnectionForMeteringData', '721001', 'List', 'Bus Connection (Metering)', 1, 0, 'BusConnectionList', 0),
-    ('BreakerHardware:GenBrkr', 2, 'breakerGroup.genBreakerConfigured', '65537', 'OnOff', 'Generator Breaker', 1, 6, 'OnOffList', 1),
-    ('BreakerHardware:MainsBrkr', 2, 'breakerGroup.mainsBreakerConfigured', '65543', 'OnOff', 'Mains Breaker', 1, 6, 'OnOffList', 1),
-    ('RemoteSetupView:CemEnabled', 2, 'CEMEnabled', '589854', 'OnOff', 'Contact Expansion Module', 1, 6, 'OnOffList', 1),
-    ('communicationConfigGroup.cem1OutputsData', 2, 'communicationConfigGroup.cem1OutputsData', '589855', 'List', 'CEM Outputs', 1, 6, 'CemOutputsList', 1),
+    ('BreakerHardware:GenBkrConfigured', 2, 'breakerGroup.genBreakerConfigured', '65537', 'OnOff', 'Generator Breaker', 1, 6, 'OnOffList', 1),
+    ('BreakerHardware:MainsBkrConfigured', 2, 'breakerGroup.mainsBreakerConfigured', '65543', 'OnOff', 'Mains Breaker', 1, 6, 'OnOffList', 1),
+    ('RemoteSetupView:CemEnable', 2, 'CEMEnabled', '589854', 'OnOff', 'Contact Expansion Module', 1, 6, 'OnOffList', 1),
+    ('RemoteSetupView:CemOutputs', 2, 'communicationConfigGroup.cem1OutputsData', '589855', 'List', 'CEM Outputs', 1, 6, 'CemOutputsList', 1),
     ('cemGroup.meterAlarms', 5, 'cemGroup.meterAlarms', '983084', 'Count', 'CEM Alarms', 1, 0, '', 0),
     -- Input functions (Domain input properties: the programmable input a function is assigned to)
     ('InputFunctions_:ATS', 2, 'inputFunctionGroup.ats', '393297', 'List', 'ATS', 1, 6, 'InputList', 1),
@@ -400,9 +400,494 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('1.2', 'Style Number', 'StyleNumber', 'StyleNumberController'),
     ('2', 'Generator Protection', '', ''),
     ('2.1', 'Frequency (81O/U)', 'ProtectionFreqView', 'ProtectFreqViewController'),
-    ('3', 'Programmable Logic', 'LogicView2', 'LogicController2');
+    ('9', 'Programmable Logic', 'LogicView2', 'LogicController2');
 
 -- Metering explorer (the plug-in's own meter views; MainMDIViewController opens "8" at start)
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('7', 'Run Statistics', 'MeterRunStatistics', 'MeterRunStatisticsController'),
     ('8', 'Control', 'ControlView', 'ControlViewController');
+
+-- ===================================================================================================
+-- Generator protection 27, 47, 50, 59 (generated views; _27/_47/_50/_59Controller show the pickups in per unit of
+-- the rated data and enable the low-line scale factor only when low line is on: Domain.IsLowLineEnabled)
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('PickupVolts', 'PickupVolts', 'UINT16', '70', '576', '1', 'Volts'),
+    ('PickupPhaseImbalance', 'PickupPhaseImbalance', 'UINT16', '5', '100', '1', 'Volts'),
+    ('PickupAmps', 'PickupAmps', 'Single', '0.18', '7.75', '0.01', 'Amps'),
+    ('InhibitFreq', 'InhibitFreq', 'UINT16', '20', '400', '1', 'Hertz'),
+    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', '');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('_27View', '', 1, 1, 0), ('_47View', '', 1, 1, 0), ('_50View', '', 1, 1, 0), ('_59View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_27View', 'ThreePhase', 'GroupBox', 0, '3 Phase', -1, 'M', ''),
+    ('_27View', 'ThreePhase.ThreePhasePickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_27View', 'ThreePhase.ThreePhaseDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
+    ('_27View', 'ThreePhase.ThreePhaseInhibitFreq', 'NumericTextBox', 3, 'Inhibit Frequency', -1, 'M', ''),
+    ('_27View', 'ThreePhase.ThreePhaseAlarmConfig', 'ComboBox', 4, 'Alarm Configuration', -1, 'M', ''),
+    ('_27View', 'SinglePhase', 'GroupBox', 5, 'Single Phase', -1, 'M', ''),
+    ('_27View', 'SinglePhase.SinglePhasePickup', 'NumericTextBox', 6, 'Pickup', -1, 'M', ''),
+    ('_27View', 'SinglePhase.SinglePhaseDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M', ''),
+    ('_27View', 'SinglePhase.SinglePhaseInhibitFreq', 'NumericTextBox', 8, 'Inhibit Frequency', -1, 'M', ''),
+    ('_27View', 'SinglePhase.SinglePhaseAlarmConfig', 'ComboBox', 9, 'Alarm Configuration', -1, 'M', ''),
+    ('_27View', 'ScaleFactorScaleFactor', 'NumericTextBox', 10, 'Low Line Scale Factor', -1, 'M', ''),
+    ('_47View', 'Pickup', 'NumericTextBox', 0, 'Pickup', -1, 'M', ''),
+    ('_47View', 'Delay', 'NumericTextBox', 1, 'Time Delay', -1, 'M', ''),
+    ('_47View', 'AlarmConfig', 'ComboBox', 2, 'Alarm Configuration', -1, 'M', ''),
+    ('_47View', 'ScaleFactor', 'NumericTextBox', 3, 'Low Line Scale Factor', -1, 'M', ''),
+    ('_50View', 'ThreePhase', 'GroupBox', 0, '3 Phase', -1, 'M', ''),
+    ('_50View', 'ThreePhase.ThreePhasePickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_50View', 'ThreePhase.ThreePhaseDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
+    ('_50View', 'ThreePhase.ThreePhaseAlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', ''),
+    ('_50View', 'SinglePhase', 'GroupBox', 4, 'Single Phase', -1, 'M', ''),
+    ('_50View', 'SinglePhase.SinglePhasePickup', 'NumericTextBox', 5, 'Pickup', -1, 'M', ''),
+    ('_50View', 'SinglePhase.SinglePhaseDelay', 'NumericTextBox', 6, 'Time Delay', -1, 'M', ''),
+    ('_50View', 'SinglePhase.SinglePhaseAlarmConfig', 'ComboBox', 7, 'Alarm Configuration', -1, 'M', ''),
+    ('_50View', 'ScaleFactor', 'NumericTextBox', 8, 'Low Line Scale Factor', -1, 'M', ''),
+    ('_59View', 'ThreePhase', 'GroupBox', 0, '3 Phase', -1, 'M', ''),
+    ('_59View', 'ThreePhase.ThreePhasePickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_59View', 'ThreePhase.ThreePhaseDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
+    ('_59View', 'ThreePhase.ThreePhaseAlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', ''),
+    ('_59View', 'SinglePhase', 'GroupBox', 4, 'Single Phase', -1, 'M', ''),
+    ('_59View', 'SinglePhase.SinglePhasePickup', 'NumericTextBox', 5, 'Pickup', -1, 'M', ''),
+    ('_59View', 'SinglePhase.SinglePhaseDelay', 'NumericTextBox', 6, 'Time Delay', -1, 'M', ''),
+    ('_59View', 'SinglePhase.SinglePhaseAlarmConfig', 'ComboBox', 7, 'Alarm Configuration', -1, 'M', ''),
+    ('_59View', 'ScaleFactorScaleFactor', 'NumericTextBox', 8, 'Low Line Scale Factor', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27View________:ThreePhasePickup', 2, '_27Group.ThreePhasePickup', '262912', 'PickupVolts', '27 3 Phase Pickup', 1, 6, '', 1),
+    ('_27View________:ThreePhaseDelay', 2, '_27Group.ThreePhaseDelay', '262913', 'Delay', '27 3 Phase Time Delay', 1, 6, '', 1),
+    ('_27View________:ThreePhaseInhibitFreq', 2, '_27Group.ThreePhaseInhibitFreq', '262914', 'InhibitFreq', '27 3 Phase Inhibit Frequency', 1, 6, '', 1),
+    ('_27View________:ThreePhaseAlarmConfig', 2, '_27Group.ThreePhaseAlarmConfig', '262915', 'List', '27 3 Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_27View________:SinglePhasePickup', 2, '_27Group.SinglePhasePickup', '262916', 'PickupVolts', '27 Single Phase Pickup', 1, 6, '', 1),
+    ('_27View________:SinglePhaseDelay', 2, '_27Group.SinglePhaseDelay', '262917', 'Delay', '27 Single Phase Time Delay', 1, 6, '', 1),
+    ('_27View________:SinglePhaseInhibitFreq', 2, '_27Group.SinglePhaseInhibitFreq', '262918', 'InhibitFreq', '27 Single Phase Inhibit Frequency', 1, 6, '', 1),
+    ('_27View________:SinglePhaseAlarmConfig', 2, '_27Group.SinglePhaseAlarmConfig', '262919', 'List', '27 Single Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_27View________:ScaleFactorScaleFactor', 2, '_27Group.ScaleFactor', '262920', 'ScaleFactor', '27 Low Line Scale Factor', 1, 6, '', 1),
+    ('_47View________:Pickup', 2, '_47Group.Pickup', '263168', 'PickupPhaseImbalance', '47 Pickup', 1, 6, '', 1),
+    ('_47View________:Delay', 2, '_47Group.Delay', '263169', 'Delay', '47 Time Delay', 1, 6, '', 1),
+    ('_47View________:AlarmConfig', 2, '_47Group.AlarmConfig', '263170', 'List', '47 Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_47View________:ScaleFactor', 2, '_47Group.ScaleFactor', '263171', 'ScaleFactor', '47 Low Line Scale Factor', 1, 6, '', 1),
+    ('_50View________:ThreePhasePickup', 2, '_50Group.ThreePhasePickup', '263424', 'PickupAmps', '50 3 Phase Pickup', 1, 6, '', 1),
+    ('_50View________:ThreePhaseDelay', 2, '_50Group.ThreePhaseDelay', '263425', 'Delay', '50 3 Phase Time Delay', 1, 6, '', 1),
+    ('_50View________:ThreePhaseAlarmConfig', 2, '_50Group.ThreePhaseAlarmConfig', '263426', 'List', '50 3 Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_50View________:SinglePhasePickup', 2, '_50Group.SinglePhasePickup', '263427', 'PickupAmps', '50 Single Phase Pickup', 1, 6, '', 1),
+    ('_50View________:SinglePhaseDelay', 2, '_50Group.SinglePhaseDelay', '263428', 'Delay', '50 Single Phase Time Delay', 1, 6, '', 1),
+    ('_50View________:SinglePhaseAlarmConfig', 2, '_50Group.SinglePhaseAlarmConfig', '263429', 'List', '50 Single Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_50View________:ScaleFactor', 2, '_50Group.ScaleFactor', '263430', 'ScaleFactor', '50 Low Line Scale Factor', 1, 6, '', 1),
+    ('_59View________:ThreePhasePickup', 2, '_59Group.ThreePhasePickup', '262656', 'PickupVolts', '59 3 Phase Pickup', 1, 6, '', 1),
+    ('_59View________:ThreePhaseDelay', 2, '_59Group.ThreePhaseDelay', '262657', 'Delay', '59 3 Phase Time Delay', 1, 6, '', 1),
+    ('_59View________:ThreePhaseAlarmConfig', 2, '_59Group.ThreePhaseAlarmConfig', '262658', 'List', '59 3 Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_59View________:SinglePhasePickup', 2, '_59Group.SinglePhasePickup', '262659', 'PickupVolts', '59 Single Phase Pickup', 1, 6, '', 1),
+    ('_59View________:SinglePhaseDelay', 2, '_59Group.SinglePhaseDelay', '262660', 'Delay', '59 Single Phase Time Delay', 1, 6, '', 1),
+    ('_59View________:SinglePhaseAlarmConfig', 2, '_59Group.SinglePhaseAlarmConfig', '262661', 'List', '59 Single Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_59View________:ScaleFactorScaleFactor', 2, '_59Group.ScaleFactor', '262662', 'ScaleFactor', '59 Low Line Scale Factor', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_27Group.ThreePhasePickup', '408'), ('_27Group.ThreePhaseDelay', '10'), ('_27Group.ThreePhaseInhibitFreq', '20'),
+    ('_27Group.ThreePhaseAlarmConfig', '0'), ('_27Group.SinglePhasePickup', '408'), ('_27Group.SinglePhaseDelay', '10'),
+    ('_27Group.SinglePhaseInhibitFreq', '20'), ('_27Group.SinglePhaseAlarmConfig', '0'), ('_27Group.ScaleFactor', '1'),
+    ('_47Group.Pickup', '24'), ('_47Group.Delay', '10'), ('_47Group.AlarmConfig', '0'), ('_47Group.ScaleFactor', '1'),
+    ('_50Group.ThreePhasePickup', '7.5'), ('_50Group.ThreePhaseDelay', '1'), ('_50Group.ThreePhaseAlarmConfig', '0'),
+    ('_50Group.SinglePhasePickup', '7.5'), ('_50Group.SinglePhaseDelay', '1'), ('_50Group.SinglePhaseAlarmConfig', '0'),
+    ('_50Group.ScaleFactor', '1'),
+    ('_59Group.ThreePhasePickup', '528'), ('_59Group.ThreePhaseDelay', '2'), ('_59Group.ThreePhaseAlarmConfig', '0'),
+    ('_59Group.SinglePhasePickup', '528'), ('_59Group.SinglePhaseDelay', '2'), ('_59Group.SinglePhaseAlarmConfig', '0'),
+    ('_59Group.ScaleFactor', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('2.2', 'Undervoltage (27)', '_27View', '_27Controller'),
+    ('2.3', 'Phase Imbalance (47)', '_47View', '_47Controller'),
+    ('2.4', 'Overcurrent (50)', '_50View', '_50Controller'),
+    ('2.5', 'Overvoltage (59)', '_59View', '_59Controller');
+
+-- ===================================================================================================
+-- Rated data (RatedDataController, a 010 BaseRelationController): the generator's ratings, its transformers and
+-- CT style (StyleNumber.CT, answered through ObjectCompatibility), and the values worked out from them.
+-- ===================================================================================================
+CREATE TABLE ControlRelations (ControlRelationName TEXT NOT NULL PRIMARY KEY, ControlDependencies TEXT NOT NULL DEFAULT '');
+CREATE TABLE ControlSettingRelations (ControlSettingRelationID INTEGER NOT NULL PRIMARY KEY, ControlRelationName TEXT NOT NULL,
+    AffectedSetting TEXT NOT NULL DEFAULT '', SettingDependency TEXT NOT NULL DEFAULT '', SettingDependencyValues TEXT NOT NULL DEFAULT '');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RatedDataView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RatedDataView', 'MainPanel', 'Panel', 0, '', -1, 'M', ''),
+    ('RatedDataView', 'MainPanel.Gen', 'GroupBox', 1, 'Generator', -1, 'M', ''),
+    ('RatedDataView', 'Gen.VoltsRated', 'NumericTextBox', 2, 'Rated Volts', -1, 'M', ''),
+    ('RatedDataView', 'Gen.GenConnection', 'ComboBox', 3, 'Generator Connection', -1, 'M', ''),
+    ('RatedDataView', 'Gen.KwRated', 'NumericTextBox', 4, 'Rated kW', -1, 'M', ''),
+    ('RatedDataView', 'Gen.PfRated', 'NumericTextBox', 5, 'Rated Power Factor', -1, 'M', ''),
+    ('RatedDataView', 'Gen.RpmRated', 'NumericTextBox', 6, 'Rated Engine RPM', -1, 'M', ''),
+    ('RatedDataView', 'Gen.FreqRated', 'ComboBox', 7, 'Rated Frequency', -1, 'M', ''),
+    ('RatedDataView', 'Gen.BusConnection', 'ComboBox', 8, 'Bus Connection', -1, 'M', ''),
+    ('RatedDataView', 'MainPanel.Sensing', 'GroupBox', 9, 'Sensing Transformers', -1, 'M', ''),
+    ('RatedDataView', 'Sensing.VtPrimary', 'NumericTextBox', 10, 'Gen VT Primary', -1, 'M', ''),
+    ('RatedDataView', 'Sensing.VtSecondary', 'NumericTextBox', 11, 'Gen VT Secondary', -1, 'M', ''),
+    ('RatedDataView', 'Sensing.CtPrimary', 'NumericTextBox', 12, 'Gen CT Primary', -1, 'M', ''),
+    ('RatedDataView', 'Sensing.STGenCtType', 'ComboBox', 13, 'CT Secondary', -1, 'M', ''),
+    ('RatedDataView', 'MainPanel.Calc', 'GroupBox', 14, 'Calculated', -1, 'M', ''),
+    ('RatedDataView', 'Calc.RatedPhaseAmps', 'NumericTextBox', 15, 'Rated Phase Amps', -1, 'M', ''),
+    ('RatedDataView', 'Calc.RatedKva', 'NumericTextBox', 16, 'Rated kVA', -1, 'M', ''),
+    ('RatedDataView', 'Calc.RatedKvar', 'NumericTextBox', 17, 'Rated kvar', -1, 'M', ''),
+    ('RatedDataView', 'Calc.RatedSecondaryPhaseAmps', 'NumericTextBox', 18, 'Rated Secondary Phase Amps', -1, 'M', ''),
+    ('RatedDataView', 'Calc.RatedSecondaryVolts', 'NumericTextBox', 19, 'Rated Secondary Volts', -1, 'M', '');
+INSERT INTO ObjectCompatibility (ControlID, ObjectID) VALUES ('RatedDataView__:STGenCtType', 'StyleNumber.CT');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.3', 'Rated Data', 'RatedDataView', 'RatedDataController');
+
+-- ===================================================================================================
+-- Generator, mains, power and engine metering (generated views; values from the metering punts, live program
+-- settings). MeterGeneratorController / MeterPowerController disable the phases a single-phase connection lacks,
+-- MeterEngineController the ECU values without ECU support, MeterMainsController shows the screen only with the
+-- mains fail transfer on (key 65561).
+-- ===================================================================================================
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Kilowatts', 'kW', 'kW'), ('KilovoltAmps', 'kVA', 'kVA'),
+    ('Kilovars', 'kvar', 'kvar'), ('Rpm', 'rpm', 'rpm'), ('None', '', '');
+INSERT INTO Strings (Name, English) VALUES ('kW', 'kW'), ('kVA', 'kVA'), ('kvar', 'kvar'), ('rpm', 'rpm');
+WITH g(Name, Unit) AS (VALUES ('MeterVolts', 'Volts'), ('MeterAmps', 'Amps'), ('MeterHz', 'Hertz'), ('MeterKw', 'Kilowatts'),
+                              ('MeterKva', 'KilovoltAmps'), ('MeterKvar', 'Kilovars'), ('MeterPercent', 'Percent'),
+                              ('MeterRpm', 'Rpm'), ('MeterNumber', 'None'))
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit)
+    SELECT Name, 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', Unit FROM g;
+INSERT INTO ElementAttributes ("Group", Name, DataType, DisplayRangeAttribute, Unit)
+    SELECT "Group", "Group", 'Single', "Group", Unit FROM DisplayRangeAttributes WHERE "Group" LIKE 'Meter%' AND "Group" <> 'MeterKwh';
+CREATE TEMP TABLE m (ViewName TEXT, Container TEXT, Control TEXT, Caption TEXT, Setting TEXT, Attr TEXT, Ord INTEGER);
+INSERT INTO m (ViewName, Container, Control, Caption, Setting, Attr, Ord) VALUES
+    ('MeterGenerator', 'GenVolts', 'Vab', 'Vab', 'genMeterGroup.vab', 'MeterVolts', 1),
+    ('MeterGenerator', 'GenVolts', 'Vbc', 'Vbc', 'genMeterGroup.vbc', 'MeterVolts', 2),
+    ('MeterGenerator', 'GenVolts', 'Vca', 'Vca', 'genMeterGroup.vca', 'MeterVolts', 3),
+    ('MeterGenerator', 'GenVolts', 'Va', 'Va', 'genMeterGroup.va', 'MeterVolts', 4),
+    ('MeterGenerator', 'GenVolts', 'Vb', 'Vb', 'genMeterGroup.vb', 'MeterVolts', 5),
+    ('MeterGenerator', 'GenVolts', 'Vc', 'Vc', 'genMeterGroup.vc', 'MeterVolts', 6),
+    ('MeterGenerator', 'GenCurrent', 'Ia', 'Ia', 'genMeterGroup.ia', 'MeterAmps', 8),
+    ('MeterGenerator', 'GenCurrent', 'Ib', 'Ib', 'genMeterGroup.ib', 'MeterAmps', 9),
+    ('MeterGenerator', 'GenCurrent', 'Ic', 'Ic', 'genMeterGroup.ic', 'MeterAmps', 10),
+    ('MeterGenerator', 'GenCurrent', 'GenFreq', 'Frequency', 'genMeterGroup.frequency', 'MeterHz', 11),
+    ('MeterGenerator', 'BusVolts', 'VbusAB', 'Bus Vab', 'genMeterGroup.busVab', 'MeterVolts', 13),
+    ('MeterGenerator', 'BusVolts', 'VbusBC', 'Bus Vbc', 'genMeterGroup.busVbc', 'MeterVolts', 14),
+    ('MeterGenerator', 'BusVolts', 'VbusCA', 'Bus Vca', 'genMeterGroup.busVca', 'MeterVolts', 15),
+    ('MeterMains', 'Mains', 'MainsVab', 'Mains Vab', 'mainsMeterGroup.vab', 'MeterVolts', 1),
+    ('MeterMains', 'Mains', 'MainsVbc', 'Mains Vbc', 'mainsMeterGroup.vbc', 'MeterVolts', 2),
+    ('MeterMains', 'Mains', 'MainsVca', 'Mains Vca', 'mainsMeterGroup.vca', 'MeterVolts', 3),
+    ('MeterMains', 'Mains', 'MainsFreq', 'Mains Frequency', 'mainsMeterGroup.frequency', 'MeterHz', 4),
+    ('MeterPower', 'Kw', 'GenKwA', 'kW A', 'powerMeterGroup.kwA', 'MeterKw', 1),
+    ('MeterPower', 'Kw', 'GenKwB', 'kW B', 'powerMeterGroup.kwB', 'MeterKw', 2),
+    ('MeterPower', 'Kw', 'GenKwC', 'kW C', 'powerMeterGroup.kwC', 'MeterKw', 3),
+    ('MeterPower', 'Kw', 'GenKwTotal', 'kW Total', 'powerMeterGroup.kwTotal', 'MeterKw', 4),
+    ('MeterPower', 'Kva', 'GenKvaA', 'kVA A', 'powerMeterGroup.kvaA', 'MeterKva', 6),
+    ('MeterPower', 'Kva', 'GenKvaB', 'kVA B', 'powerMeterGroup.kvaB', 'MeterKva', 7),
+    ('MeterPower', 'Kva', 'GenKvaC', 'kVA C', 'powerMeterGroup.kvaC', 'MeterKva', 8),
+    ('MeterPower', 'Kvar', 'GenkVarA', 'kvar A', 'powerMeterGroup.kvarA', 'MeterKvar', 10),
+    ('MeterPower', 'Kvar', 'GenkVarB', 'kvar B', 'powerMeterGroup.kvarB', 'MeterKvar', 11),
+    ('MeterPower', 'Kvar', 'GenkVarC', 'kvar C', 'powerMeterGroup.kvarC', 'MeterKvar', 12),
+    ('MeterEngine', 'Engine', 'EngOilPressure', 'Oil Pressure', 'engineMeterGroup.oilPressure', 'MeterNumber', 1),
+    ('MeterEngine', 'Engine', 'EngCoolantTemp', 'Coolant Temperature', 'engineMeterGroup.coolantTemp', 'MeterNumber', 2),
+    ('MeterEngine', 'Engine', 'EngRpm', 'Engine Speed', 'engineMeterGroup.rpm', 'MeterRpm', 3),
+    ('MeterEngine', 'Engine', 'EngBattVolts', 'Battery Voltage', 'engineMeterGroup.batteryVolts', 'MeterVolts', 4),
+    ('MeterEngine', 'Engine', 'EngFuelLevel', 'Fuel Level', 'engineMeterGroup.fuelLevel', 'MeterPercent', 5),
+    ('MeterEngine', 'Ecu', 'EcuCoolantLevel', 'Coolant Level', 'engineMeterGroup.ecuCoolantLevel', 'MeterPercent', 7),
+    ('MeterEngine', 'Ecu', 'DefTank1Level', 'DEF Tank 1 Level', 'engineMeterGroup.defTank1Level', 'MeterPercent', 8),
+    ('MeterEngine', 'Ecu', 'DefTank2Level', 'DEF Tank 2 Level', 'engineMeterGroup.defTank2Level', 'MeterPercent', 9);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterGenerator', '', 1, 1, 0), ('MeterMains', '', 1, 1, 0), ('MeterPower', '', 1, 1, 0), ('MeterEngine', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT ViewName, Container, 'GroupBox', MIN(Ord) - 1, Container FROM m GROUP BY ViewName, Container
+    UNION ALL SELECT ViewName, Container || '.' || Control, 'MeterValue', Ord, Caption FROM m;
+UPDATE AutoGenControls SET ControlText = CASE ControlText WHEN 'GenVolts' THEN 'Generator Voltage' WHEN 'GenCurrent' THEN 'Generator Current'
+    WHEN 'BusVolts' THEN 'Bus Voltage' WHEN 'Kw' THEN 'Real Power' WHEN 'Kva' THEN 'Apparent Power' WHEN 'Kvar' THEN 'Reactive Power'
+    WHEN 'Ecu' THEN 'ECU' ELSE ControlText END WHERE ControlType = 'GroupBox' AND ViewName LIKE 'Meter%';
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT substr(ViewName || '_______________', 1, 15) || ':' || Control, 5, Setting, CAST(851968 + ROWID AS TEXT), Attr, Caption, 1, 0, 0 FROM m;
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT Setting, '0' FROM m;
+DROP TABLE m;
+-- The mains fail transfer (AppCommonKeys.MainsFailTransfer) and the ECU support the engine screen reads live.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('mainsFailGroup.mainsFailTransfer', 5, 'mainsFailGroup.mainsFailTransfer', '65561', 'OnOff', 'Mains Fail Transfer', 1, 0, 'OnOffList', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('mainsFailGroup.mainsFailTransfer', '0'), ('ecuConfigGroup.ecuSupport', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('2', 'Generator', 'MeterGenerator', 'MeterGeneratorController'),
+    ('3', 'Power', 'MeterPower', 'MeterPowerController'),
+    ('4', 'Engine', 'MeterEngine', 'MeterEngineController'),
+    ('5', 'Mains', 'MeterMains', 'MeterMainsController');
+
+-- Control view breaker lights: each breaker group (a 022 BaslerLedAndLabelContainer) reads its status bits from a
+-- live binary value (hex text; the generator breaker's LED is bit 8, the mains breaker's bit 7). ControlViewController
+-- keeps the light of a breaker that is not configured in its disabled state.
+INSERT INTO Types (Name, EnumValue) VALUES ('ByteArray', 10);
+INSERT INTO ElementAttributes ("Group", Name, DataType) VALUES ('BreakerStatus', 'BreakerStatus', 'ByteArray');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('ControlView____:uiGenBrkrGroup', 5, 'controlGroup.genBreakerStatus', '852100', 'BreakerStatus', 'Generator Breaker Status', 1, 0, 0),
+    ('ControlView____:uiMainsBrkrGroup', 5, 'controlGroup.mainsBreakerStatus', '852101', 'BreakerStatus', 'Mains Breaker Status', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genBreakerStatus', '0000'), ('controlGroup.mainsBreakerStatus', '0000');
+
+-- ===================================================================================================
+-- Bus status detection (BusStatusDetectionSettingsController: thresholds in per unit of the rated volts and frequency,
+-- the scale factors only with low line on)
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('FreqHz', 'FreqHz', 'Single', '40', '70', '0.05', 'Hertz');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BusStatusDetectionView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('BusStatusDetectionView', 'GenCondition', 'GroupBox', 0, 'Generator Condition Settings', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenCondition.GenConditionDeadThreshold', 'NumericTextBox', 1, 'Dead Threshold', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable', 'GroupBox', 2, 'Generator Stable', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableOverVoltPickup', 'NumericTextBox', 3, 'OverVoltPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableOverVoltDropout', 'NumericTextBox', 4, 'OverVoltDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableUnderVoltPickup', 'NumericTextBox', 5, 'UnderVoltPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableUnderVoltDropout', 'NumericTextBox', 6, 'UnderVoltDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableOverFreqPickup', 'NumericTextBox', 7, 'OverFreqPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableOverFreqDropout', 'NumericTextBox', 8, 'OverFreqDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableUnderFreqPickup', 'NumericTextBox', 9, 'UnderFreqPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableUnderFreqDropout', 'NumericTextBox', 10, 'UnderFreqDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStable.GenStableScaleFreqPanel', 'Panel', 11, '', -1, 'M', ''),
+    ('BusStatusDetectionView', 'GenStableScaleFreqPanel.GenStableScaleFreqPanelScaleFactor', 'NumericTextBox', 12, 'Low Line Scale Factor', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusCondition', 'GroupBox', 13, 'Bus Condition Settings', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusCondition.BusConditionDeadThreshold', 'NumericTextBox', 14, 'Dead Threshold', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable', 'GroupBox', 15, 'Bus Stable', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableOverVoltPickup', 'NumericTextBox', 16, 'OverVoltPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableOverVoltDropout', 'NumericTextBox', 17, 'OverVoltDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableUnderVoltPickup', 'NumericTextBox', 18, 'UnderVoltPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableUnderVoltDropout', 'NumericTextBox', 19, 'UnderVoltDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableOverFreqPickup', 'NumericTextBox', 20, 'OverFreqPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableOverFreqDropout', 'NumericTextBox', 21, 'OverFreqDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableUnderFreqPickup', 'NumericTextBox', 22, 'UnderFreqPickup', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableUnderFreqDropout', 'NumericTextBox', 23, 'UnderFreqDropout', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStable.BusStableScaleFreqPanel', 'Panel', 24, '', -1, 'M', ''),
+    ('BusStatusDetectionView', 'BusStableScaleFreqPanel.BusStableScaleFreqPanelScaleFactor', 'NumericTextBox', 25, 'Low Line Scale Factor', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('BusStatusDetect:GenConditionDeadThreshold', 2, 'busStatusGroup.GenConditionDeadThreshold', '458900', 'Voltage', 'Gen Dead Threshold', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableOverVoltPickup', 2, 'busStatusGroup.GenStableOverVoltPickup', '458901', 'Voltage', 'GenStableOverVoltPickup', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableOverVoltDropout', 2, 'busStatusGroup.GenStableOverVoltDropout', '458902', 'Voltage', 'GenStableOverVoltDropout', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableUnderVoltPickup', 2, 'busStatusGroup.GenStableUnderVoltPickup', '458903', 'Voltage', 'GenStableUnderVoltPickup', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableUnderVoltDropout', 2, 'busStatusGroup.GenStableUnderVoltDropout', '458904', 'Voltage', 'GenStableUnderVoltDropout', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableOverFreqPickup', 2, 'busStatusGroup.GenStableOverFreqPickup', '458905', 'FreqHz', 'GenStableOverFreqPickup', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableOverFreqDropout', 2, 'busStatusGroup.GenStableOverFreqDropout', '458906', 'FreqHz', 'GenStableOverFreqDropout', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableUnderFreqPickup', 2, 'busStatusGroup.GenStableUnderFreqPickup', '458907', 'FreqHz', 'GenStableUnderFreqPickup', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableUnderFreqDropout', 2, 'busStatusGroup.GenStableUnderFreqDropout', '458908', 'FreqHz', 'GenStableUnderFreqDropout', 1, 6, '', 1),
+    ('BusStatusDetect:GenStableScaleFreqPanelScaleFactor', 2, 'busStatusGroup.GenStableScaleFactor', '458909', 'ScaleFactor', 'Low Line Scale Factor', 1, 6, '', 1),
+    ('BusStatusDetect:BusConditionDeadThreshold', 2, 'busStatusGroup.BusConditionDeadThreshold', '458910', 'Voltage', 'Bus Dead Threshold', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableOverVoltPickup', 2, 'busStatusGroup.BusStableOverVoltPickup', '458911', 'Voltage', 'BusStableOverVoltPickup', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableOverVoltDropout', 2, 'busStatusGroup.BusStableOverVoltDropout', '458912', 'Voltage', 'BusStableOverVoltDropout', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableUnderVoltPickup', 2, 'busStatusGroup.BusStableUnderVoltPickup', '458913', 'Voltage', 'BusStableUnderVoltPickup', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableUnderVoltDropout', 2, 'busStatusGroup.BusStableUnderVoltDropout', '458914', 'Voltage', 'BusStableUnderVoltDropout', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableOverFreqPickup', 2, 'busStatusGroup.BusStableOverFreqPickup', '458915', 'FreqHz', 'BusStableOverFreqPickup', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableOverFreqDropout', 2, 'busStatusGroup.BusStableOverFreqDropout', '458916', 'FreqHz', 'BusStableOverFreqDropout', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableUnderFreqPickup', 2, 'busStatusGroup.BusStableUnderFreqPickup', '458917', 'FreqHz', 'BusStableUnderFreqPickup', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableUnderFreqDropout', 2, 'busStatusGroup.BusStableUnderFreqDropout', '458918', 'FreqHz', 'BusStableUnderFreqDropout', 1, 6, '', 1),
+    ('BusStatusDetect:BusStableScaleFreqPanelScaleFactor', 2, 'busStatusGroup.BusStableScaleFactor', '458919', 'ScaleFactor', 'Low Line Scale Factor', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('busStatusGroup.GenConditionDeadThreshold', '50'), ('busStatusGroup.GenStableOverVoltPickup', '500'), ('busStatusGroup.GenStableOverVoltDropout', '490'), ('busStatusGroup.GenStableUnderVoltPickup', '400'), ('busStatusGroup.GenStableUnderVoltDropout', '410'), ('busStatusGroup.GenStableOverFreqPickup', '62'), ('busStatusGroup.GenStableOverFreqDropout', '61.5'), ('busStatusGroup.GenStableUnderFreqPickup', '58'), ('busStatusGroup.GenStableUnderFreqDropout', '58.5'), ('busStatusGroup.GenStableScaleFactor', '1'), ('busStatusGroup.BusConditionDeadThreshold', '50'), ('busStatusGroup.BusStableOverVoltPickup', '500'), ('busStatusGroup.BusStableOverVoltDropout', '490'), ('busStatusGroup.BusStableUnderVoltPickup', '400'), ('busStatusGroup.BusStableUnderVoltDropout', '410'), ('busStatusGroup.BusStableOverFreqPickup', '62'), ('busStatusGroup.BusStableOverFreqDropout', '61.5'), ('busStatusGroup.BusStableUnderFreqPickup', '58'), ('busStatusGroup.BusStableUnderFreqDropout', '58.5'), ('busStatusGroup.BusStableScaleFactor', '1');
+
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('3.2', 'Bus Status Detection', 'BusStatusDetectionView', 'BusStatusDetectionSettingsController');
+
+-- ===================================================================================================
+-- Breaker management (BrkrMngmtConfigSettingsController): a breaker's settings only when it is configured, its pulse
+-- times only for a continuous contact; the mains fail settings only with the mains failure style "Detect".
+-- ===================================================================================================
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('BreakerContactList', 0, '0', 'Pulse'), ('BreakerContactList', 1, '1', 'Continuous');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('PulseTime', 'PulseTime', 'Single', '0.01', '0.8', '0.01', 'Seconds'),
+    ('TransferDelay', 'TransferDelay', 'Single', '0', '300', '0.1', 'Seconds');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BreakerHardwareView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('BreakerHardwareView', 'GenBreaker', 'GroupBox', 0, 'Generator Breaker', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBreaker.GenBkrConfigured', 'GroupBox', 1, 'Configured', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBkrConfigured.GenBkrConfiguredNotConfigured', 'RadioControl', 2, 'Not Configured', -1, 'M', 'Index=0'),
+    ('BreakerHardwareView', 'GenBkrConfigured.GenBkrConfiguredConfigured', 'RadioControl', 3, 'Configured', -1, 'M', 'Index=1'),
+    ('BreakerHardwareView', 'GenBreaker.GenBkrContactType', 'GroupBox', 4, 'Contact Type', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBkrContactType.GenBkrContactTypePulse', 'RadioControl', 5, 'Pulse', -1, 'M', 'Index=0'),
+    ('BreakerHardwareView', 'GenBkrContactType.GenBkrContactTypeContinuous', 'RadioControl', 6, 'Continuous', -1, 'M', 'Index=1'),
+    ('BreakerHardwareView', 'GenBreaker.GenBkrPanel', 'Panel', 7, '', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBkrPanel.GenBkrPanelOpenPulseTime', 'NumericTextBox', 8, 'Open Pulse Time', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBkrPanel.GenBkrPanelClosePulseTime', 'NumericTextBox', 9, 'Close Pulse Time', -1, 'M', ''),
+    ('BreakerHardwareView', 'GenBreaker.GenBkrDeadGen', 'CheckBox', 10, 'Dead Generator Close Enable', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBreaker', 'GroupBox', 11, 'Mains Breaker', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBreaker.MainsBkrConfigured', 'GroupBox', 12, 'Configured', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBkrConfigured.MainsBkrConfiguredNotConfigured', 'RadioControl', 13, 'Not Configured', -1, 'M', 'Index=0'),
+    ('BreakerHardwareView', 'MainsBkrConfigured.MainsBkrConfiguredConfigured', 'RadioControl', 14, 'Configured', -1, 'M', 'Index=1'),
+    ('BreakerHardwareView', 'MainsBreaker.MainsBkrContactType', 'GroupBox', 15, 'Contact Type', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBkrContactType.MainsBkrContactTypePulse', 'RadioControl', 16, 'Pulse', -1, 'M', 'Index=0'),
+    ('BreakerHardwareView', 'MainsBkrContactType.MainsBkrContactTypeContinuous', 'RadioControl', 17, 'Continuous', -1, 'M', 'Index=1'),
+    ('BreakerHardwareView', 'MainsBreaker.MainsBkrPanel', 'Panel', 18, '', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBkrPanel.MainsBkrPanelOpenPulseTime', 'NumericTextBox', 19, 'Open Pulse Time', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsBkrPanel.MainsBkrPanelClosePulseTime', 'NumericTextBox', 20, 'Close Pulse Time', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsFail', 'GroupBox', 21, 'Mains Fail', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsFail.MainsFailTransferDelay', 'NumericTextBox', 22, 'Transfer Delay', -1, 'M', ''),
+    ('BreakerHardwareView', 'MainsFail.MainsFailReturnDelay', 'NumericTextBox', 23, 'Return Delay', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('BreakerHardware:GenBkrContactType', 2, 'breakerGroup.genBreakerContactType', '65538', 'List', 'Generator Breaker Contact Type', 1, 6, 'BreakerContactList', 1),
+    ('BreakerHardware:GenBkrPanelOpenPulseTime', 2, 'breakerGroup.genBreakerOpenPulseTime', '65539', 'PulseTime', 'Generator Breaker Open Pulse Time', 1, 6, '', 1),
+    ('BreakerHardware:GenBkrPanelClosePulseTime', 2, 'breakerGroup.genBreakerClosePulseTime', '65540', 'PulseTime', 'Generator Breaker Close Pulse Time', 1, 6, '', 1),
+    ('BreakerHardware:GenBkrDeadGen', 2, 'breakerGroup.genBreakerDeadGenClose', '65541', 'OnOff', 'Dead Generator Close Enable', 1, 6, 'OnOffList', 1),
+    ('BreakerHardware:MainsBkrContactType', 2, 'breakerGroup.mainsBreakerContactType', '65544', 'List', 'Mains Breaker Contact Type', 1, 6, 'BreakerContactList', 1),
+    ('BreakerHardware:MainsBkrPanelOpenPulseTime', 2, 'breakerGroup.mainsBreakerOpenPulseTime', '65545', 'PulseTime', 'Mains Breaker Open Pulse Time', 1, 6, '', 1),
+    ('BreakerHardware:MainsBkrPanelClosePulseTime', 2, 'breakerGroup.mainsBreakerClosePulseTime', '65546', 'PulseTime', 'Mains Breaker Close Pulse Time', 1, 6, '', 1),
+    ('BreakerHardware:MainsFailTransferDelay', 2, 'mainsFailGroup.transferDelay', '65562', 'TransferDelay', 'Mains Fail Transfer Delay', 1, 6, '', 1),
+    ('BreakerHardware:MainsFailReturnDelay', 2, 'mainsFailGroup.returnDelay', '65563', 'TransferDelay', 'Mains Fail Return Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('breakerGroup.genBreakerContactType', '0'),
+    ('breakerGroup.genBreakerOpenPulseTime', '0.1'), ('breakerGroup.genBreakerClosePulseTime', '0.1'), ('breakerGroup.genBreakerDeadGenClose', '0'),
+    ('breakerGroup.mainsBreakerContactType', '0'), ('breakerGroup.mainsBreakerOpenPulseTime', '0.1'), ('breakerGroup.mainsBreakerClosePulseTime', '0.1'),
+    ('mainsFailGroup.transferDelay', '3'), ('mainsFailGroup.returnDelay', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('3', 'Breaker Management', '', ''),
+    ('3.1', 'Breaker Hardware', 'BreakerHardwareView', 'BrkrMngmtConfigSettingsController');
+
+-- ===================================================================================================
+-- CEM (RemoteSetupController: its J1939 address and outputs only while the CEM is enabled) and crank settings
+-- (CrankSettingsController on 017's BaseCrankSettingsController: an NFPA level locks the cranking style's times)
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('Address', 'Address', 'Byte', '1', '253', '1', ''),
+    ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'Seconds');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemoteSetupView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RemoteSetupView', 'CemGroup', 'GroupBox', 0, 'Contact Expansion Module', -1, 'M', ''),
+    ('RemoteSetupView', 'CemGroup.CemEnable', 'CheckBox', 1, 'CEM Enabled', -1, 'M', ''),
+    ('RemoteSetupView', 'CemGroup.CemJ1939Addr', 'NumericTextBox', 2, 'J1939 Address', -1, 'M', ''),
+    ('RemoteSetupView', 'CemGroup.CemOutputs', 'ComboBox', 3, 'Outputs', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RemoteSetupView:CemJ1939Addr', 2, 'communicationConfigGroup.cem1J1939Address', '589856', 'Address', 'CEM J1939 Address', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('communicationConfigGroup.cem1J1939Address', '236');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('CrankSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('CrankSettingsView', 'Crank', 'GroupBox', 0, 'Crank Settings', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.CrankStyle', 'GroupBox', 1, 'Cranking Style', -1, 'M', ''),
+    ('CrankSettingsView', 'CrankStyle.CrankStyleCycle', 'RadioControl', 2, 'Cycle', -1, 'M', 'Index=0'),
+    ('CrankSettingsView', 'CrankStyle.CrankStyleContinuous', 'RadioControl', 3, 'Continuous', -1, 'M', 'Index=1'),
+    ('CrankSettingsView', 'Crank.Cycle', 'GroupBox', 4, 'Cycle Cranking', -1, 'M', ''),
+    ('CrankSettingsView', 'Cycle.CycleCrankTime', 'NumericTextBox', 5, 'Crank Time', -1, 'M', ''),
+    ('CrankSettingsView', 'Cycle.CycleRestTime', 'NumericTextBox', 6, 'Rest Time', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.Continuous', 'GroupBox', 7, 'Continuous Cranking', -1, 'M', ''),
+    ('CrankSettingsView', 'Continuous.ContinuousCrankTime', 'NumericTextBox', 8, 'Crank Time', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.OilPresCrankDisc', 'GroupBox', 9, 'Oil Pressure Crank Disconnect', -1, 'M', ''),
+    ('CrankSettingsView', 'OilPresCrankDisc.OilPresCrankDiscDisable', 'RadioControl', 10, 'Disabled', -1, 'M', 'Index=0'),
+    ('CrankSettingsView', 'OilPresCrankDisc.OilPresCrankDiscEnable', 'RadioControl', 11, 'Enabled', -1, 'M', 'Index=1'),
+    ('CrankSettingsView', 'Crank.OilPresCrankDiscPressure', 'NumericTextBox', 12, 'Disconnect Pressure', -1, 'M', ''),
+    ('CrankSettingsView', 'Crank.CoolDownOffModeCoolEnable', 'CheckBox', 13, 'Cool Down in Off Mode', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('CrankSettingsVi:CrankStyle', 2, 'crankGroup.CrankStyle', '266256', 'List', 'Cranking Style', 1, 6, 'CrankStyleList', 1),
+    ('CrankSettingsVi:CycleCrankTime', 2, 'crankGroup.CycleCrankTime', '266257', 'Delay', 'Crank Time', 1, 6, '', 1),
+    ('CrankSettingsVi:CycleRestTime', 2, 'crankGroup.CycleRestTime', '266258', 'Delay', 'Rest Time', 1, 6, '', 1),
+    ('CrankSettingsVi:ContinuousCrankTime', 2, 'crankGroup.ContinuousCrankTime', '266259', 'LongDelay', 'Crank Time', 1, 6, '', 1),
+    ('CrankSettingsVi:OilPresCrankDisc', 2, 'crankGroup.OilPresCrankDisc', '266260', 'List', 'Oil Pressure Crank Disconnect', 1, 6, 'OnOffList', 1),
+    ('CrankSettingsVi:OilPresCrankDiscPressure', 2, 'crankGroup.OilPresCrankDiscPressure', '266261', 'CrankSettingsDisconnectPres', 'Disconnect Pressure', 1, 6, '', 1),
+    ('CrankSettingsVi:CoolDownOffModeCoolEnable', 2, 'crankGroup.CoolDownOffModeCoolEnable', '266262', 'OnOff', 'Cool Down in Off Mode', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('crankGroup.CrankStyle', '0'), ('crankGroup.CycleCrankTime', '10'), ('crankGroup.CycleRestTime', '10'), ('crankGroup.ContinuousCrankTime', '60'), ('crankGroup.OilPresCrankDisc', '0'), ('crankGroup.OilPresCrankDiscPressure', '1'), ('crankGroup.CoolDownOffModeCoolEnable', '0');
+
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES ('CrankSettingsDisconnectPres', 'CrankDiscPresBar', 'Single', 'ConfigProtectBar', '0.1', '10', '0.1', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES ('CrankSettingsDisconnectPres', 'CrankDiscPreskPa', 'Single', 'ConfigProtectkPa', '10', '1000', '1', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES ('CrankSettingsDisconnectPres', 'CrankDiscPresPSI', 'Single', 'ConfigProtectPSI', '1', '150', '1', 'None');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('CrankStyleList', 0, '0', 'Cycle'), ('CrankStyleList', 1, '1', 'Continuous');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.4', 'Remote Module Setup', 'RemoteSetupView', 'RemoteSetupController'),
+    ('5', 'Engine', '', ''),
+    ('5.1', 'Crank Settings', 'CrankSettingsView', 'CrankSettingsController');
+
+-- ===================================================================================================
+-- Coolant temperature sender curve (017 SenderCurveView; CoolantTempCurveController): eleven points, X and Y keys
+-- interleaved (AppCommonKeys.CoolantTempSendersDegrees/Ohms); the first point's screen object gives the lowest
+-- temperature. Sender failure alarms (017 SenderFailSettingsView; AppSenderFailSettingsController: the coolant and
+-- oil pressure senders only with engine sensing A or B, the fuel level sender only for the fuel level function).
+-- ===================================================================================================
+CREATE TABLE DefaultSenderCurves (CurveType TEXT NOT NULL, CurveName TEXT NOT NULL, XValues TEXT NOT NULL,
+    YValues TEXT NOT NULL, IsSlopePositive bit NOT NULL DEFAULT 0);
+INSERT INTO DefaultSenderCurves (CurveType, CurveName, XValues, YValues, IsSlopePositive) VALUES
+    ('Coolant', 'Default', '300,280,260,240,220,200,180,160,140,120,100', '40,50,60,75,95,120,160,210,290,400,560', 0);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('SenderDegrees', 'SenderDegrees', 'UINT16', '32', '400', '1', 'None'), ('SenderOhms', 'SenderOhms', 'UINT16', '10', '2750', '1', 'None');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT CASE WHEN i = 0 THEN 'SenderCurveViewCT:senderCoolantValueIdx0' ELSE 'senderGroup.coolantDegrees' || (i + 1) END, 2,
+           'senderGroup.coolantDegrees' || (i + 1), CAST(13500417 + 2 * i AS TEXT), 'SenderDegrees', 'Coolant Point ' || (i + 1) || ' Temperature', 1, 6, 1 FROM n
+    UNION ALL SELECT 'senderGroup.coolantOhms' || (i + 1), 2, 'senderGroup.coolantOhms' || (i + 1), CAST(13500418 + 2 * i AS TEXT), 'SenderOhms', 'Coolant Point ' || (i + 1) || ' Resistance', 1, 6, 1 FROM n;
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'senderGroup.coolantDegrees' || (i + 1), CAST(300 - 20 * i AS TEXT) FROM n
+    UNION ALL SELECT 'senderGroup.coolantOhms' || (i + 1), CAST(40 + i * i * 5 + i * 5 AS TEXT) FROM n;
+WITH s(name, text, ord) AS (VALUES ('CoolTemp', 'Coolant Temperature Sender', 0), ('OilPres', 'Oil Pressure Sender', 1),
+        ('FuelLvl', 'Fuel Level Sender', 2), ('Speed', 'Speed Sender', 3))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'SenderFailSetti:ui' || name || 'AlmConfig', 2, 'senderFailGroup.' || name || 'AlarmConfig', CAST(721100 + 2 * ord AS TEXT), 'List', text || ' Fail Alarm Configuration', 1, 6, 'AlarmConfigList', 1 FROM s WHERE name <> 'Speed'
+    UNION ALL SELECT 'SenderFailSetti:ui' || name || 'SndrFailAlmActDly', 2, 'senderFailGroup.' || name || 'Delay', CAST(721101 + 2 * ord AS TEXT), 'Delay', text || ' Fail Activation Delay', 1, 6, '', 1 FROM s;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SenderFailSetti:uiVoltSenseAlmConfig', 2, 'senderFailGroup.VoltSenseAlarmConfig', '721108', 'List', 'Voltage Sensing Fail Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('SenderFailSetti:uiVoltSenseFailAlmActDly', 2, 'senderFailGroup.VoltSenseDelay', '721109', 'Delay', 'Voltage Sensing Fail Activation Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('senderFailGroup.CoolTempAlarmConfig', '1'),
+    ('senderFailGroup.OilPresAlarmConfig', '1'), ('senderFailGroup.FuelLvlAlarmConfig', '1'), ('senderFailGroup.VoltSenseAlarmConfig', '1'),
+    ('senderFailGroup.CoolTempDelay', '10'), ('senderFailGroup.OilPresDelay', '10'), ('senderFailGroup.FuelLvlDelay', '10'),
+    ('senderFailGroup.VoltSenseDelay', '10'), ('senderFailGroup.SpeedDelay', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('5.2', 'Coolant Temperature Sender', 'SenderCurveView', 'CoolantTempCurveController'),
+    ('5.3', 'Sender Fail', 'SenderFailSettingsView', 'AppSenderFailSettingsController');
+
+-- ===================================================================================================
+-- CEM contacts (RemoteContactInputsController, RemoteContactOutputsController): the CEM's inputs 8-17 and outputs
+-- 5-28 by their labels (AppCommonKeys.RemoteInputLabels/RemoteOutputLabels), editable only with the CEM enabled;
+-- an 18-output CEM has no outputs 23-28.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('RemoteContactInputsView', '', 1, 1, 0), ('RemoteContactOutputsView', '', 2, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 8 UNION ALL SELECT i + 1 FROM n WHERE i < 17)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'RemoteContactInputsView', 'Input' || i, 'TextBox', i, 'Input ' || i || ' Label' FROM n;
+WITH RECURSIVE n(i) AS (SELECT 5 UNION ALL SELECT i + 1 FROM n WHERE i < 28)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'RemoteContactOutputsView', 'Output' || i, 'TextBox', i, 'Output ' || i || ' Label' FROM n;
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 9)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'RemoteContactIn:Input' || (i + 8), 2, 'remoteInputGroup.input' || (i + 8) || 'Label', CAST(13631493 + 5 * i AS TEXT), 'Text', 'Input ' || (i + 8) || ' Label', 1, 6, 1 FROM n;
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 23)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'RemoteContactOu:Output' || (i + 5), 2, 'remoteOutputGroup.output' || (i + 5) || 'Label', CAST(13697025 + i AS TEXT), 'Text', 'Output ' || (i + 5) || ' Label', 1, 6, 1 FROM n;
+WITH RECURSIVE n(i) AS (SELECT 8 UNION ALL SELECT i + 1 FROM n WHERE i < 17)
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'remoteInputGroup.input' || i || 'Label', 'INPUT ' || i FROM n;
+WITH RECURSIVE n(i) AS (SELECT 5 UNION ALL SELECT i + 1 FROM n WHERE i < 28)
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'remoteOutputGroup.output' || i || 'Label', 'OUTPUT ' || i FROM n;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.5', 'CEM Contact Inputs', 'RemoteContactInputsView', 'RemoteContactInputsController'),
+    ('1.6', 'CEM Contact Outputs', 'RemoteContactOutputsView', 'RemoteContactOutputsController');
+
+-- ===================================================================================================
+-- Pre-alarms (PrealarmSettingsController): battery thresholds per unit of the battery voltage; the ECU pre-alarms
+-- only with ECU support, active DTC with DTC support, fuel levels for the fuel level function, low coolant
+-- temperature without an NFPA level, CEM coms fail with the CEM; breaker fail times only when enabled.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('BattVolts', 'BattVolts', 'Single', '6', '32', '0.1', 'Volts'),
+    ('CoolTemp', 'CoolTemp', 'UINT16', '35', '150', '1', '');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('PrealarmSettingsView', '', 1, 1, 0);
+WITH p(name, text, ord, attr) AS (VALUES
+        ('LoBattVoltThreshold', 'Low Battery Voltage', 0, 'BattVolts'), ('WeakBattVoltThreshold', 'Weak Battery Voltage', 1, 'BattVolts'),
+        ('BattOverVoltThreshold', 'Battery Overvoltage', 2, 'BattVolts'), ('LoCoolTemp', 'Low Coolant Temperature', 3, 'CoolTemp'),
+        ('HiFuelLvl', 'High Fuel Level', 4, 'Percent'), ('LoFuelLvl', 'Low Fuel Level', 5, 'Percent'),
+        ('LoCoolLvl', 'Low Coolant Level', 6, 'OnOff'), ('ActiveDTC', 'Active DTC', 7, 'OnOff'), ('CemComsFail', 'CEM Coms Fail', 8, 'OnOff'),
+        ('BreakerCloseFail', 'Breaker Close Fail', 9, 'OnOff'), ('BreakerCloseFailMonitor', 'Breaker Close Fail Time', 10, 'Delay'),
+        ('BreakerOpenFail', 'Breaker Open Fail', 11, 'OnOff'), ('BreakerOpenFailMonitor', 'Breaker Open Fail Time', 12, 'Delay'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'PrealarmSetting:' || name, 2, 'prealarmGroup.' || name, CAST(720940 + ord AS TEXT), attr, text, 1, 6,
+           CASE WHEN attr = 'OnOff' THEN 'OnOffList' ELSE '' END, 1 FROM p;
+WITH p(name, def) AS (VALUES ('LoBattVoltThreshold', '22'), ('WeakBattVoltThreshold', '20'), ('BattOverVoltThreshold', '30'), ('LoCoolTemp', '50'),
+        ('HiFuelLvl', '95'), ('LoFuelLvl', '25'), ('LoCoolLvl', '0'), ('ActiveDTC', '0'), ('CemComsFail', '0'),
+        ('BreakerCloseFail', '0'), ('BreakerCloseFailMonitor', '1'), ('BreakerOpenFail', '0'), ('BreakerOpenFailMonitor', '1'))
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'prealarmGroup.' || name, def FROM p;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('PrealarmSettingsView', 'Battery', 'GroupBox', 0, 'Battery', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Battery.LoBattVoltThreshold', 'NumericTextBox', 1, 'Low Battery Voltage', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Battery.WeakBattVoltThreshold', 'NumericTextBox', 2, 'Weak Battery Voltage', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Battery.BattOverVoltThreshold', 'NumericTextBox', 3, 'Battery Overvoltage', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine', 'GroupBox', 4, 'Engine', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.LoCoolTemp', 'NumericTextBox', 5, 'Low Coolant Temperature', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.HiFuelLvl', 'NumericTextBox', 6, 'High Fuel Level', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.LoFuelLvl', 'NumericTextBox', 7, 'Low Fuel Level', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.EcuComsFail', 'CheckBox', 8, 'ECU Coms Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.LoCoolLvl', 'CheckBox', 9, 'Low Coolant Level', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.ActiveDTC', 'CheckBox', 10, 'Active DTC', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.CemComsFail', 'CheckBox', 11, 'CEM Coms Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'BreakerCloseFail', 'GroupBox', 12, 'Breaker Close Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'BreakerCloseFail.BreakerCloseFailDisable', 'RadioControl', 13, 'Disabled', -1, 'M', 'Index=0'),
+    ('PrealarmSettingsView', 'BreakerCloseFail.BreakerCloseFailEnable', 'RadioControl', 14, 'Enabled', -1, 'M', 'Index=1'),
+    ('PrealarmSettingsView', 'BreakerCloseFail.BreakerCloseFailMonitor', 'NumericTextBox', 15, 'Time', -1, 'M', ''),
+    ('PrealarmSettingsView', 'BreakerOpenFail', 'GroupBox', 16, 'Breaker Open Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'BreakerOpenFail.BreakerOpenFailDisable', 'RadioControl', 17, 'Disabled', -1, 'M', 'Index=0'),
+    ('PrealarmSettingsView', 'BreakerOpenFail.BreakerOpenFailEnable', 'RadioControl', 18, 'Enabled', -1, 'M', 'Index=1'),
+    ('PrealarmSettingsView', 'BreakerOpenFail.BreakerOpenFailMonitor', 'NumericTextBox', 19, 'Time', -1, 'M', '');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('5.4', 'Pre-Alarms', 'PrealarmSettingsView', 'PrealarmSettingsController');

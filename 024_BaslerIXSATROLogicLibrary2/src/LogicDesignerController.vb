@@ -68,11 +68,11 @@ Public Class LogicDesignerController
     End Property
 
     ''' <summary>
-    ''' False before the first activation has created the diagram controller.
+    ''' False before the first activation has created the diagram controller and loaded its document.
     ''' </summary>
     Public ReadOnly Property IsLogicDiagramModified As Boolean
         Get
-            Return (_diagramController IsNot Nothing) AndAlso _diagramController.GraphDoc.IsModified
+            Return (_diagramController IsNot Nothing) AndAlso _diagramController.GraphDoc IsNot Nothing AndAlso _diagramController.GraphDoc.IsModified
         End Get
     End Property
 

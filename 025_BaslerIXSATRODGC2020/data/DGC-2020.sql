@@ -188,13 +188,13 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('StyleNumber.LcdHeater', 1, 'StyleNumber.LcdHeater', '', 'List', 'LCD Heater', 1, 1, 'StyleNumber.LcdHeater', 0),
     -- Labels and units (Domain.DeviceIDSettingName, SystemUnits, IsDraleriaSpeedCommandSwitchEnabled)
     ('systemActionGroup.unitNameData', 2, 'systemActionGroup.unitNameData', '458880', 'Text', 'Device ID', 1, 6, '', 1),
-    ('SystemSettingsVi:SystemUnits', 2, 'systemGroup.systemUnits', '458755', 'List', 'System Units', 1, 6, 'SystemUnitsList', 1),
-    ('SystemSettingsVi:BattVolt', 2, 'systemGroup.batteryVoltage', '458756', 'List', 'Battery Voltage', 1, 6, 'BatteryVoltageList', 1),
-    ('SystemSettingsVi:PressureUnits', 2, 'systemGroup.pressureUnits', '458836', 'List', 'Metric Pressure Units', 1, 6, 'PressureUnitsList', 1),
-    ('SystemSettingsVi:NfpaLevel', 2, 'systemGroup.nfpaLevel', '458791', 'List', 'NFPA Level', 1, 6, 'NfpaLevelList', 1),
-    ('SystemSettingsVi:FuelLevelFunction', 2, 'systemGroup.fuelLevelFunction', '458788', 'List', 'Fuel Level Function', 1, 6, 'OnOffList', 1),
-    ('SystemSettingsVi:SpeedSource', 2, 'systemGroup.speedSignalSource', '458790', 'List', 'Speed Signal Source', 1, 6, 'SpeedSourceList', 1),
-    ('SystemSettingsVi:LoadShedding', 2, 'systemGroup.loadShedding', '458822', 'OnOff', 'Load Shedding', 1, 6, 'OnOffList', 1),
+    ('SystemSettingsV:SystemUnits', 2, 'systemGroup.systemUnits', '458755', 'List', 'System Units', 1, 6, 'SystemUnitsList', 1),
+    ('SystemSettingsV:BattVolt', 2, 'systemGroup.batteryVoltage', '458756', 'List', 'Battery Voltage', 1, 6, 'BatteryVoltageList', 1),
+    ('SystemSettingsV:PressureUnits', 2, 'systemGroup.pressureUnits', '458836', 'List', 'Metric Pressure Units', 1, 6, 'PressureUnitsList', 1),
+    ('SystemSettingsV:NfpaLevel', 2, 'systemGroup.nfpaLevel', '458791', 'List', 'NFPA Level', 1, 6, 'NfpaLevelList', 1),
+    ('SystemSettingsV:FuelLevelFunction', 2, 'systemGroup.fuelLevelFunction', '458788', 'List', 'Fuel Level Function', 1, 6, 'OnOffList', 1),
+    ('SystemSettingsV:SpeedSource', 2, 'systemGroup.speedSignalSource', '458790', 'List', 'Speed Signal Source', 1, 6, 'SpeedSourceList', 1),
+    ('SystemSettingsV:AutoConfigMode', 2, 'systemGroup.loadShedding', '458822', 'OnOff', 'Auto Config Detection', 1, 6, 'OnOffList', 1),
     ('ecuConfigGroup.J1939startStopConfig2', 2, 'ecuConfigGroup.J1939startStopConfig2', '917516', 'List', 'J1939 Start Stop', 1, 6, '', 1),
     -- Rated data (RatedDataController, PerUnitConversionHelper)
     ('RatedDataView__:VoltsRated', 2, 'ratedGroup.ratedVolts', '458753', 'Voltage', 'Rated Volts', 1, 6, '', 1),
@@ -1206,3 +1206,315 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- Clock setup (017 ClockView; the plug-in's ClockController picks its parts: one UTC offset, no NTP).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.93', 'Clock Setup', 'ClockView', '', 'ClockController');
+
+-- ===================================================================================================
+-- System settings (SystemSettingsView, SystemSettingsController): units, battery, NFPA level, fuel level source and
+-- the low-line scale factor; the radio groups hold their setting (a button's Index = its list position). Panel2's
+-- panels are moved by the controller (the flywheel-teeth x10 panel from CC 11 on). The system units, battery,
+-- pressure units, NFPA, fuel level function, speed source and auto config rows are above (SystemSettingsV:...).
+-- ===================================================================================================
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('FuelLevelSourceList', 0, '', '0', 'Unused'), ('FuelLevelSourceList', 1, '', '1', 'AEM Analog Input 1'),
+    ('FuelLevelSourceList', 2, '', '2', 'AEM Analog Input 2');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('Teeth', 'Teeth', 'UINT16', '1', '500', '1', 'None');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SystemSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('SystemSettingsView', 'System', 'GroupBox', 0, 'System Settings', -1, 'M', ''),
+    ('SystemSettingsView', 'System.SystemUnits', 'GroupBox', 1, 'System Units', -1, 'M', ''),
+    ('SystemSettingsView', 'SystemUnits.English', 'RadioControl', 2, 'English', -1, 'M', 'Index=0'),
+    ('SystemSettingsView', 'SystemUnits.Metric', 'RadioControl', 3, 'Metric', -1, 'M', 'Index=1'),
+    ('SystemSettingsView', 'System.PressureUnits', 'GroupBox', 4, 'Metric Pressure Units', -1, 'M', ''),
+    ('SystemSettingsView', 'PressureUnits.Bar', 'RadioControl', 5, 'Bar', -1, 'M', 'Index=0'),
+    ('SystemSettingsView', 'PressureUnits.kPa', 'RadioControl', 6, 'kPa', -1, 'M', 'Index=1'),
+    ('SystemSettingsView', 'System.NfpaLevel', 'GroupBox', 7, 'NFPA Level', -1, 'M', ''),
+    ('SystemSettingsView', 'NfpaLevel.Nfpa0', 'RadioControl', 8, 'None', -1, 'M', 'Index=0'),
+    ('SystemSettingsView', 'NfpaLevel.Nfpa1', 'RadioControl', 9, 'Level 1', -1, 'M', 'Index=1'),
+    ('SystemSettingsView', 'NfpaLevel.Nfpa2', 'RadioControl', 10, 'Level 2', -1, 'M', 'Index=2'),
+    ('SystemSettingsView', 'System.BattVolt', 'ComboBox', 11, 'Battery Voltage', -1, 'M', ''),
+    ('SystemSettingsView', 'System.FuelLevelFunction', 'ComboBox', 12, 'Fuel Level Function', -1, 'M', ''),
+    ('SystemSettingsView', 'System.FuelLevelSource', 'ComboBox', 13, 'Fuel Level Source', -1, 'M', ''),
+    ('SystemSettingsView', 'System.FuelMax', 'NumericTextBox', 14, 'Fuel Level Maximum', -1, 'M', ''),
+    ('SystemSettingsView', 'System.FuelMin', 'NumericTextBox', 15, 'Fuel Level Minimum', -1, 'M', ''),
+    ('SystemSettingsView', 'System.AutoConfigMode', 'ComboBox', 16, 'Auto Config Detection', -1, 'M', ''),
+    ('SystemSettingsView', 'System.EpsScaleFactor', 'NumericTextBox', 17, 'Low Line Scale Factor', -1, 'M', ''),
+    ('SystemSettingsView', 'System.Panel2', 'Panel', 18, '', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2.Panel2NumFlyWheelTeeth', 'Panel', 19, '', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2NumFlyWheelTeeth.NumFlyWheelTeeth', 'NumericTextBox', 20, 'Flywheel Teeth', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2.Panel2NumFlyWheelTeethx10', 'Panel', 21, '', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2NumFlyWheelTeethx10.NumFlyWheelTeethx10', 'NumericTextBox', 22, 'Flywheel Teeth (x10)', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2.Panel2SpeedSignalSource', 'Panel', 23, '', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2SpeedSignalSource.SpeedSource', 'ComboBox', 24, 'Speed Signal Source', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2.Panel2PowerUpDelay', 'Panel', 25, '', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2PowerUpDelay.PowerUpDelay', 'NumericTextBox', 26, 'Power Up Delay', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SystemSettingsV:FuelLevelSource', 2, 'systemGroup.fuelLevelSource', '458860', 'List', 'Fuel Level Source', 1, 6, 'FuelLevelSourceList', 1),
+    ('SystemSettingsV:FuelMax', 2, 'systemGroup.fuelMax', '458861', 'Percent', 'Fuel Level Maximum', 1, 6, '', 1),
+    ('SystemSettingsV:FuelMin', 2, 'systemGroup.fuelMin', '458862', 'Percent', 'Fuel Level Minimum', 1, 6, '', 1),
+    ('SystemSettingsV:EpsScaleFactor', 2, 'systemGroup.epsScaleFactor', '458863', 'ScaleFactor', 'Low Line Scale Factor', 1, 6, '', 1),
+    ('SystemSettingsV:NumFlyWheelTeeth', 2, 'systemGroup.numFlyWheelTeeth', '458864', 'Teeth', 'Flywheel Teeth', 1, 6, '', 1),
+    ('SystemSettingsV:NumFlyWheelTeethx10', 2, 'systemGroup.numFlyWheelTeethx10', '458865', 'Teeth', 'Flywheel Teeth (x10)', 1, 6, '', 1),
+    ('SystemSettingsV:PowerUpDelay', 2, 'systemGroup.powerUpDelay', '458866', 'Delay', 'Power Up Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('systemGroup.fuelLevelSource', '0'), ('systemGroup.fuelMax', '100'),
+    ('systemGroup.fuelMin', '0'), ('systemGroup.epsScaleFactor', '1'), ('systemGroup.numFlyWheelTeeth', '118'),
+    ('systemGroup.numFlyWheelTeethx10', '118'), ('systemGroup.powerUpDelay', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.0', 'System Settings', 'SystemSettingsView', '', 'SystemSettingsController');
+
+-- ===================================================================================================
+-- Configurable protection (ConfigProtectionView, ConfigProtectionController), eight elements, the view suffix the
+-- element number: its setup parameter (the list index is the parameter, ConfigProtectionController.CheckPressureUnits)
+-- and two thresholds of under/over values, keys 13 apart per element (AppCommonKeys.ConfigProtect1..8: the type key, then
+-- +5 threshold 1 under, +6 threshold 2 under, +7 threshold 1 over, +8 threshold 2 over). Thresholds are held x100
+-- (SystemSettingsController scales them when the units change).
+-- ===================================================================================================
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 82)
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description)
+    SELECT 'ConfigProtectParamList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'Oil Pressure' WHEN 1 THEN 'Coolant Temperature'
+        WHEN 2 THEN 'Battery Voltage' WHEN 3 THEN 'Engine RPM' WHEN 11 THEN 'Generator Frequency' WHEN 15 THEN 'Gen Current A'
+        WHEN 16 THEN 'Gen Current B' WHEN 17 THEN 'Gen Current C' WHEN 18 THEN 'kW A' WHEN 50 THEN 'Fuel Level'
+        WHEN 55 THEN 'Fuel Rate' ELSE 'Parameter ' || i END FROM n;
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('ConfigThreshold', 'ConfigThreshold', 'Single', '-100000', '100000', '1', 'None');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('ConfigProtectionView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('ConfigProtectionView', 'Element', 'GroupBox', 0, 'Configurable Protection', -1, 'M', ''),
+    ('ConfigProtectionView', 'Element.ElementSetupParameter', 'ComboBox', 1, 'Setup Parameter', -1, 'M', ''),
+    ('ConfigProtectionView', 'Element.ElementThreshold1', 'GroupBox', 2, 'Threshold 1', -1, 'M', ''),
+    ('ConfigProtectionView', 'ElementThreshold1.ElementThreshold1UnderThreshold', 'NumericTextBox', 3, 'Threshold', -1, 'M', ''),
+    ('ConfigProtectionView', 'ElementThreshold1.ElementThreshold1OverThreshold', 'NumericTextBox', 4, 'Threshold', -1, 'M', ''),
+    ('ConfigProtectionView', 'Element.ElementThreshold2', 'GroupBox', 5, 'Threshold 2', -1, 'M', ''),
+    ('ConfigProtectionView', 'ElementThreshold2.ElementThreshold2UnderThreshold', 'NumericTextBox', 6, 'Threshold', -1, 'M', ''),
+    ('ConfigProtectionView', 'ElementThreshold2.ElementThreshold2OverThreshold', 'NumericTextBox', 7, 'Threshold', -1, 'M', '');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+    c(name, offset, text) AS (VALUES ('SetupParameter', 0, 'Setup Parameter'), ('Threshold1UnderThreshold', 5, 'Threshold 1 Under'),
+        ('Threshold2UnderThreshold', 6, 'Threshold 2 Under'), ('Threshold1OverThreshold', 7, 'Threshold 1 Over'),
+        ('Threshold2OverThreshold', 8, 'Threshold 2 Over'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'ConfigProtectio' || i || ':Element' || name, 2, 'configProtect' || i || '.' || name, CAST(9633792 + 13 * (i - 1) + offset AS TEXT),
+           CASE offset WHEN 0 THEN 'List' ELSE 'ConfigThreshold' END, 'Element ' || i || ' ' || text, 1, 6,
+           CASE offset WHEN 0 THEN 'ConfigProtectParamList' ELSE '' END, 1 FROM n, c;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'configProtect' || i || '.' || name, '0' FROM n, (SELECT 'SetupParameter' AS name UNION ALL SELECT 'Threshold1UnderThreshold'
+        UNION ALL SELECT 'Threshold2UnderThreshold' UNION ALL SELECT 'Threshold1OverThreshold' UNION ALL SELECT 'Threshold2OverThreshold');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName)
+    SELECT '2.9', 'Configurable Protection', '', '', '' UNION ALL
+    SELECT '2.9.' || i, 'Configurable Element ' || i, 'ConfigProtectionView', CAST(i AS TEXT), 'ConfigProtectionController' FROM n;
+
+-- ===================================================================================================
+-- Oil pressure and fuel level sender curves (017 SenderCurveView; OilPressureController, PercentFuelController):
+-- eleven points each, X and Y keys interleaved (AppCommonKeys.OilPressureSendersPSI/Ohms, PercentFuelSendersPercent/Ohms).
+-- ===================================================================================================
+INSERT INTO DefaultSenderCurves (CurveType, CurveName, XValues, YValues, IsSlopePositive) VALUES
+    ('Oil Pressure', 'Default', '100,90,80,70,60,50,40,30,20,10,0', '33,40,50,63,78,95,115,140,170,200,240', 0),
+    ('Percent Fuel Level', 'Default', '100,90,80,70,60,50,40,30,20,10,0', '33,40,50,63,78,95,115,140,170,200,240', 0);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('SenderPsi', 'SenderPsi', 'UINT16', '0', '150', '1', 'None'), ('SenderPercent', 'SenderPercent', 'UINT16', '0', '100', '1', 'None');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10),
+    s(name, xname, base, xattr, text) AS (VALUES ('oil', 'Psi', 13500439, 'SenderPsi', 'Oil Pressure'), ('fuel', 'Percent', 13500461, 'SenderPercent', 'Fuel Level'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'senderGroup.' || name || xname || (i + 1), 2, 'senderGroup.' || name || xname || (i + 1), CAST(base + 2 * i AS TEXT), xattr,
+           text || ' Point ' || (i + 1) || ' ' || xname, 1, 6, 1 FROM n, s
+    UNION ALL SELECT 'senderGroup.' || name || 'Ohms' || (i + 1), 2, 'senderGroup.' || name || 'Ohms' || (i + 1), CAST(base + 1 + 2 * i AS TEXT),
+           'SenderOhms', text || ' Point ' || (i + 1) || ' Resistance', 1, 6, 1 FROM n, s;
+-- The default curve's points (point i + 1: 100 - 10 i psi or percent).
+WITH n(i, ohms) AS (VALUES (0, 33), (1, 40), (2, 50), (3, 63), (4, 78), (5, 95), (6, 115), (7, 140), (8, 170), (9, 200), (10, 240))
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'senderGroup.' || name || (i + 1), CAST(100 - 10 * i AS TEXT) FROM n, (SELECT 'oilPsi' AS name UNION ALL SELECT 'fuelPercent')
+    UNION ALL SELECT 'senderGroup.' || name || (i + 1), CAST(ohms AS TEXT) FROM n, (SELECT 'oilOhms' AS name UNION ALL SELECT 'fuelOhms');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('7.3', 'Oil Pressure Sender', 'SenderCurveView', '', 'OilPressureController'),
+    ('7.4', 'Fuel Level Sender', 'SenderCurveView', '', 'PercentFuelController');
+
+-- ===================================================================================================
+-- Sender failure alarms (SenderFailView, SenderFailSettingsController: the fuel level group only for the fuel level
+-- function) and pre-alarms (PrealarmSettingsView, PrealarmSettingsController: each pre-alarm follows the function,
+-- module or support it needs; battery thresholds in volts, per unit of the battery voltage).
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('BattVolts', 'BattVolts', 'Single', '6', '32', '0.1', 'Volts');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SenderFailView', '', 1, 1, 0), ('PrealarmSettingsView', '', 1, 1, 0);
+WITH s(name, text, ord) AS (VALUES ('Coolant', 'Coolant Temperature Sender', 0), ('OilPressure', 'Oil Pressure Sender', 1),
+        ('FuelLevel', 'Fuel Level Sender', 2), ('VoltSense', 'Voltage Sensing', 3), ('Speed', 'Speed Sender', 4))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT 'SenderFailView', name, 'GroupBox', 3 * ord, text, -1, 'M', '' FROM s
+    UNION ALL SELECT 'SenderFailView', name || '.' || name || 'AlarmConfig', 'ComboBox', 3 * ord + 1, 'Alarm Configuration', -1, 'M', '' FROM s WHERE name <> 'Speed'
+    UNION ALL SELECT 'SenderFailView', name || '.' || name || 'Delay', 'NumericTextBox', 3 * ord + 2, 'Activation Delay', -1, 'M', '' FROM s;
+WITH s(name, text, ord) AS (VALUES ('Coolant', 'Coolant Temperature Sender', 0), ('OilPressure', 'Oil Pressure Sender', 1),
+        ('FuelLevel', 'Fuel Level Sender', 2), ('VoltSense', 'Voltage Sensing', 3), ('Speed', 'Speed Sender', 4))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'SenderFailView_:' || name || 'AlarmConfig', 2, 'senderFailGroup.' || name || 'AlarmConfig', CAST(721100 + 2 * ord AS TEXT), 'List', text || ' Fail Alarm Configuration', 1, 6, 'AlarmConfigList', 1 FROM s WHERE name <> 'Speed'
+    UNION ALL SELECT 'SenderFailView_:' || name || 'Delay', 2, 'senderFailGroup.' || name || 'Delay', CAST(721101 + 2 * ord AS TEXT), 'Delay', text || ' Fail Activation Delay', 1, 6, '', 1 FROM s;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('senderFailGroup.CoolantAlarmConfig', '1'), ('senderFailGroup.CoolantDelay', '10'),
+    ('senderFailGroup.OilPressureAlarmConfig', '1'), ('senderFailGroup.OilPressureDelay', '10'), ('senderFailGroup.FuelLevelAlarmConfig', '1'),
+    ('senderFailGroup.FuelLevelDelay', '10'), ('senderFailGroup.VoltSenseAlarmConfig', '1'), ('senderFailGroup.VoltSenseDelay', '10'), ('senderFailGroup.SpeedDelay', '10');
+-- Pre-alarms: (control, text, key offset, attribute); OnOff rows are check boxes, List rows radio groups, the rest numbers.
+WITH p(name, text, ord, attr) AS (VALUES
+        ('LoBattVoltThreshold', 'Low Battery Voltage', 0, 'BattVolts'),
+        ('WeakBattVoltThreshold', 'Weak Battery Voltage', 1, 'BattVolts'),
+        ('HiBattVoltThreshold', 'Battery Overvoltage', 2, 'BattVolts'),
+        ('LoCoolTemp', 'Low Coolant Temperature', 3, 'TempF'),
+        ('HiFuelLvl', 'High Fuel Level', 4, 'Percent'),
+        ('LoFuelLvl', 'Low Fuel Level', 5, 'Percent'),
+        ('KwOverLoad1ScaleFactor', 'kW Overload 1 Low Line Scale Factor', 6, 'ScaleFactor'),
+        ('KwOverLoad2ScaleFactor', 'kW Overload 2 Low Line Scale Factor', 7, 'ScaleFactor'),
+        ('KwOverLoad3ScaleFactor', 'kW Overload 3 Low Line Scale Factor', 8, 'ScaleFactor'),
+        ('EcuComsFail', 'ECU Coms Fail', 9, 'OnOff'),
+        ('LoCoolLvl', 'Low Coolant Level', 10, 'OnOff'),
+        ('ActiveDTC', 'Active DTC', 11, 'OnOff'),
+        ('LsmComsFail', 'LSM Coms Fail', 12, 'OnOff'),
+        ('IntergensetComsFail', 'Intergenset Coms Fail', 13, 'OnOff'),
+        ('IdMissing', 'ID Missing', 14, 'OnOff'),
+        ('IdRepeat', 'ID Repeat', 15, 'OnOff'),
+        ('AvrOutputLimit', 'AVR Bias Output Limit', 16, 'OnOff'),
+        ('GovOutputLimit', 'Governor Bias Output Limit', 17, 'OnOff'),
+        ('CemComsFail', 'CEM Coms Fail', 18, 'OnOff'),
+        ('AemComsFail', 'AEM Coms Fail', 19, 'OnOff'),
+        ('BreakerCloseFail', 'Breaker Close Fail', 20, 'List'),
+        ('BreakerCloseFailMonitor', 'Breaker Close Fail Time', 21, 'Delay'),
+        ('BreakerOpenFail', 'Breaker Open Fail', 22, 'List'),
+        ('BreakerOpenFailMonitor', 'Breaker Open Fail Time', 23, 'Delay'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'PrealarmSetting:' || name, 2, 'prealarmGroup.' || name, CAST(721000 + ord AS TEXT), attr, text, 1, 6,
+           CASE WHEN attr IN ('OnOff', 'List') THEN 'OnOffList' ELSE '' END, 1 FROM p;
+WITH p(name, def) AS (VALUES ('LoBattVoltThreshold', '22'), ('WeakBattVoltThreshold', '20'), ('HiBattVoltThreshold', '30'), ('LoCoolTemp', '100'),
+        ('HiFuelLvl', '95'), ('LoFuelLvl', '25'), ('KwOverLoad1ScaleFactor', '1'), ('KwOverLoad2ScaleFactor', '1'), ('KwOverLoad3ScaleFactor', '1'),
+        ('EcuComsFail', '0'), ('LoCoolLvl', '0'), ('ActiveDTC', '0'), ('LsmComsFail', '0'), ('IntergensetComsFail', '0'), ('IdMissing', '0'),
+        ('IdRepeat', '0'), ('AvrOutputLimit', '0'), ('GovOutputLimit', '0'), ('CemComsFail', '0'), ('AemComsFail', '0'),
+        ('BreakerCloseFail', '0'), ('BreakerCloseFailMonitor', '1'), ('BreakerOpenFail', '0'), ('BreakerOpenFailMonitor', '1'))
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'prealarmGroup.' || name, def FROM p;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('PrealarmSettingsView', 'Battery', 'GroupBox', 0, 'Battery', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Battery.LoBattVoltThreshold', 'NumericTextBox', 1, 'Low Battery Voltage', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Battery.WeakBattVoltThreshold', 'NumericTextBox', 2, 'Weak Battery Voltage', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Battery.HiBattVoltThreshold', 'NumericTextBox', 3, 'Battery Overvoltage', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine', 'GroupBox', 4, 'Engine', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.LoCoolTemp', 'NumericTextBox', 5, 'Low Coolant Temperature', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.HiFuelLvl', 'NumericTextBox', 6, 'High Fuel Level', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.LoFuelLvl', 'NumericTextBox', 7, 'Low Fuel Level', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.EcuComsFail', 'CheckBox', 8, 'ECU Coms Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.LoCoolLvl', 'CheckBox', 9, 'Low Coolant Level', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Engine.ActiveDTC', 'CheckBox', 10, 'Active DTC', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Power', 'GroupBox', 11, 'kW Overload', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Power.KwOverLoad1ScaleFactor', 'NumericTextBox', 12, 'kW Overload 1 Low Line Scale Factor', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Power.KwOverLoad2ScaleFactor', 'NumericTextBox', 13, 'kW Overload 2 Low Line Scale Factor', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Power.KwOverLoad3ScaleFactor', 'NumericTextBox', 14, 'kW Overload 3 Low Line Scale Factor', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Modules', 'GroupBox', 15, 'Load Share and Modules', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Modules.LsmComsFail', 'CheckBox', 16, 'LSM Coms Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Modules.IntergensetComsFail', 'CheckBox', 17, 'Intergenset Coms Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Modules.IdMissing', 'CheckBox', 18, 'ID Missing', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Modules.IdRepeat', 'CheckBox', 19, 'ID Repeat', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Modules.AvrOutputLimit', 'CheckBox', 20, 'AVR Bias Output Limit', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Modules.GovOutputLimit', 'CheckBox', 21, 'Governor Bias Output Limit', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Modules.CemComsFail', 'CheckBox', 22, 'CEM Coms Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'Modules.AemComsFail', 'CheckBox', 23, 'AEM Coms Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'BreakerCloseFail', 'GroupBox', 24, 'Breaker Close Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'BreakerCloseFail.BreakerCloseFailDisable', 'RadioControl', 25, 'Disabled', -1, 'M', 'Index=0'),
+    ('PrealarmSettingsView', 'BreakerCloseFail.BreakerCloseFailEnable', 'RadioControl', 26, 'Enabled', -1, 'M', 'Index=1'),
+    ('PrealarmSettingsView', 'BreakerCloseFail.BreakerCloseFailMonitor', 'NumericTextBox', 27, 'Time', -1, 'M', ''),
+    ('PrealarmSettingsView', 'BreakerOpenFail', 'GroupBox', 28, 'Breaker Open Fail', -1, 'M', ''),
+    ('PrealarmSettingsView', 'BreakerOpenFail.BreakerOpenFailDisable', 'RadioControl', 29, 'Disabled', -1, 'M', 'Index=0'),
+    ('PrealarmSettingsView', 'BreakerOpenFail.BreakerOpenFailEnable', 'RadioControl', 30, 'Enabled', -1, 'M', 'Index=1'),
+    ('PrealarmSettingsView', 'BreakerOpenFail.BreakerOpenFailMonitor', 'NumericTextBox', 31, 'Time', -1, 'M', '');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('7.5', 'Sender Fail', 'SenderFailView', '', 'SenderFailSettingsController'),
+    ('7.6', 'Pre-Alarms', 'PrealarmSettingsView', '', 'PrealarmSettingsController');
+
+-- ===================================================================================================
+-- Breaker management configuration (BrkrMngmtConfigSettingsView, BrkrMngmtConfigSettingsController): the generator
+-- and mains breakers and the mains fail transfer on one screen; its controls show the Breaker Hardware and Mains Fail
+-- Transfer screens' settings (a second object of the same setting: the setting's key and name stay with the first).
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BrkrMngmtConfigSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('BrkrMngmtConfigSettingsView', 'GenBkr', 'GroupBox', 0, 'Generator Breaker', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'GenBkr.GenBkrConfigured', 'GroupBox', 1, 'Configured', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'GenBkrConfigured.GenBkrConfiguredNotConfigured', 'RadioControl', 2, 'Not Configured', -1, 'M', 'Index=0'),
+    ('BrkrMngmtConfigSettingsView', 'GenBkrConfigured.GenBkrConfiguredConfigured', 'RadioControl', 3, 'Configured', -1, 'M', 'Index=1'),
+    ('BrkrMngmtConfigSettingsView', 'GenBkr.GenBkrContactType', 'GroupBox', 4, 'Contact Type', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'GenBkrContactType.GenBkrContactTypePulse', 'RadioControl', 5, 'Pulse', -1, 'M', 'Index=0'),
+    ('BrkrMngmtConfigSettingsView', 'GenBkrContactType.GenBkrContactTypeContinuous', 'RadioControl', 6, 'Continuous', -1, 'M', 'Index=1'),
+    ('BrkrMngmtConfigSettingsView', 'GenBkr.GenBkrPanel', 'Panel', 7, '', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'GenBkrPanel.GenBkrPanelOpenPulseTime', 'NumericTextBox', 8, 'Open Pulse Time', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'GenBkrPanel.GenBkrPanelClosePulseTime', 'NumericTextBox', 9, 'Close Pulse Time', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsBkr', 'GroupBox', 10, 'Mains Breaker', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsBkr.MainsBkrConfigured', 'GroupBox', 11, 'Configured', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsBkrConfigured.MainsBkrConfiguredNotConfigured', 'RadioControl', 12, 'Not Configured', -1, 'M', 'Index=0'),
+    ('BrkrMngmtConfigSettingsView', 'MainsBkrConfigured.MainsBkrConfiguredConfigured', 'RadioControl', 13, 'Configured', -1, 'M', 'Index=1'),
+    ('BrkrMngmtConfigSettingsView', 'MainsBkr.MainsBkrContactType', 'GroupBox', 14, 'Contact Type', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsBkrContactType.MainsBkrContactTypePulse', 'RadioControl', 15, 'Pulse', -1, 'M', 'Index=0'),
+    ('BrkrMngmtConfigSettingsView', 'MainsBkrContactType.MainsBkrContactTypeContinuous', 'RadioControl', 16, 'Continuous', -1, 'M', 'Index=1'),
+    ('BrkrMngmtConfigSettingsView', 'MainsBkr.MainsBkrPanel', 'Panel', 17, '', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsBkrPanel.MainsBkrPanelOpenPulseTime', 'NumericTextBox', 18, 'Open Pulse Time', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsBkrPanel.MainsBkrPanelClosePulseTime', 'NumericTextBox', 19, 'Close Pulse Time', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsFailTransfer', 'GroupBox', 20, 'Mains Fail Transfer', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsFailTransfer.MainsFailTransferType', 'GroupBox', 21, 'Transfer Type', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsFailTransferType.MainsFailTransferTypeDisable', 'RadioControl', 22, 'Open Transition', -1, 'M', 'Index=0'),
+    ('BrkrMngmtConfigSettingsView', 'MainsFailTransferType.MainsFailTransferTypeEnable', 'RadioControl', 23, 'Closed Transition', -1, 'M', 'Index=1'),
+    ('BrkrMngmtConfigSettingsView', 'MainsFailTransfer.MainsFailTransferPanel', 'Panel', 24, '', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsFailTransferPanel.MainsFailTransferPanelParallelTime', 'NumericTextBox', 25, 'Maximum Parallel Time', -1, 'M', ''),
+    ('BrkrMngmtConfigSettingsView', 'MainsFailTransferPanel.MainsFailTransferPanelPhaseMonitor', 'CheckBox', 26, 'Phase Monitor', -1, 'M', '');
+WITH m(control, source) AS (VALUES
+    ('BrkrMngmtConfig:GenBkrConfigured', 'BreakerHardware:GenBkrConfigured'),
+    ('BrkrMngmtConfig:GenBkrContactType', 'BreakerHardware:GenBkrContactType'),
+    ('BrkrMngmtConfig:GenBkrPanelOpenPulseTime', 'BreakerHardware:GenBkrOpenPulseTime'),
+    ('BrkrMngmtConfig:GenBkrPanelClosePulseTime', 'BreakerHardware:GenBkrClosePulseTime'),
+    ('BrkrMngmtConfig:MainsBkrConfigured', 'BreakerHardware:MainsBkrConfigured'),
+    ('BrkrMngmtConfig:MainsBkrContactType', 'BreakerHardware:MainsBkrContactType'),
+    ('BrkrMngmtConfig:MainsBkrPanelOpenPulseTime', 'BreakerHardware:MainsBkrOpenPulseTime'),
+    ('BrkrMngmtConfig:MainsBkrPanelClosePulseTime', 'BreakerHardware:MainsBkrClosePulseTime'),
+    ('BrkrMngmtConfig:MainsFailTransferType', 'MainsFailView__:TransferType'),
+    ('BrkrMngmtConfig:MainsFailTransferPanelParallelTime', 'MainsFailView__:ParallelTime'),
+    ('BrkrMngmtConfig:MainsFailTransferPanelPhaseMonitor', 'MainsFailView__:PhaseMonitor'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT m.control, o.ObjectType, o.SettingName, o.SettingKey, o.ElementAttribute, o.Description, o.ReadAccess, o.WriteAccess, o.ListMapping, 0
+    FROM m JOIN ObjectDefinitions o ON o.ObjectID = m.source;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('3.5', 'Breaker Management Configuration', 'BrkrMngmtConfigSettingsView', '', 'BrkrMngmtConfigSettingsController');
+
+-- The control view the main window docks at its right at start (MainMDIViewController.CONTROL_VIEW_TREE_ADDR, the user
+-- tree = the metering tree); no '00' parent, so the metering explorer does not list it (its Control node is '8').
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('00.17', 'Control', 'ControlView', 'ControlViewController');
+-- Device security (017 SecurityViewGen1; SecurityController names the four password keys). Not in the settings
+-- report: the screen asks for a log-on and its passwords are not printed (PrintSetting 0).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, PrintScreen) VALUES
+    ('1.94', 'Device Security Setup', 'SecurityViewGen1', '', 'SecurityController', 0);
+
+-- ===================================================================================================
+-- Generator and power metering (MeterGenerator, MeterPower; live values from the metering punts): phase voltages,
+-- currents, power per phase and total, power factor, energy, bus and synchronizer values. A value shown on both
+-- screens is one setting with an object per screen (its key and name stay with the first).
+-- ===================================================================================================
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Kilowatts', 'kW', 'kW'), ('KiloVoltAmps', 'kVA', 'kVA'), ('KilowattHours', 'kWh', 'kWh');
+INSERT INTO Strings (Name, English) VALUES ('kW', 'kW'), ('kVA', 'kVA'), ('kWh', 'kWh');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('MeterAmps', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Amps'),
+    ('MeterKw', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Kilowatts'),
+    ('MeterKva', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'KiloVoltAmps'),
+    ('MeterKwh', 'R7', '0', 1, '4294967295', 1, 0, 'R7', 'R7', 'KilowattHours'),
+    ('MeterPf', 'R7', '-1', 1, '1', 1, 0, 'R7', 'R7', 'None'),
+    ('MeterDegrees', 'R7', '-360', 1, '360', 1, 0, 'R7', 'R7', 'Degrees');
+INSERT INTO ElementAttributes ("Group", Name, DataType, DisplayRangeAttribute, Unit) VALUES
+    ('MeterAmps', 'MeterAmps', 'Single', 'MeterAmps', 'Amps'), ('MeterKw', 'MeterKw', 'Single', 'MeterKw', 'Kilowatts'),
+    ('MeterKva', 'MeterKva', 'Single', 'MeterKva', 'KiloVoltAmps'), ('MeterKwh', 'MeterKwh', 'UINT32', 'MeterKwh', 'KilowattHours'),
+    ('MeterPf', 'MeterPf', 'Single', 'MeterPf', 'None'), ('MeterDegrees', 'MeterDegrees', 'Single', 'MeterDegrees', 'Degrees');
+WITH m(control, name, key, attr, text) AS (VALUES
+        ('uiVa', 'va', 786437, 'MeterVolts', 'Gen VA'), ('uiVb', 'vb', 786438, 'MeterVolts', 'Gen VB'), ('uiVc', 'vc', 786439, 'MeterVolts', 'Gen VC'),
+        ('uiIa', 'ia', 786440, 'MeterAmps', 'Gen IA'), ('uiIb', 'ib', 786441, 'MeterAmps', 'Gen IB'), ('uiIc', 'ic', 786442, 'MeterAmps', 'Gen IC'),
+        ('uiGenKwA', 'kwA', 786443, 'MeterKw', 'Gen kW A'), ('uiGenKwB', 'kwB', 786444, 'MeterKw', 'Gen kW B'),
+        ('uiGenKwC', 'kwC', 786445, 'MeterKw', 'Gen kW C'), ('uiGenKwTotal', 'kwTotal', 786446, 'MeterKw', 'Gen kW Total'),
+        ('uiGenKvaA', 'kvaA', 786447, 'MeterKva', 'Gen kVA A'), ('uiGenKvaB', 'kvaB', 786448, 'MeterKva', 'Gen kVA B'),
+        ('uiGenKvaC', 'kvaC', 786449, 'MeterKva', 'Gen kVA C'), ('uiGenKvaTotal', 'kvaTotal', 786450, 'MeterKva', 'Gen kVA Total'),
+        ('uiGenPf', 'pf', 786451, 'MeterPf', 'Gen PF'), ('uiGenKwHours', 'kwHours', 786452, 'MeterKwh', 'Gen kWh'),
+        ('uiVbus', 'vbus', 786453, 'MeterVolts', 'Bus Voltage'), ('uiBusFreq', 'busFrequency', 786454, 'MeterHertz', 'Bus Frequency'),
+        ('uiVoltDiff', 'voltDiff', 786455, 'MeterVolts', 'Voltage Difference'), ('uiSlipAngle', 'slipAngle', 786456, 'MeterDegrees', 'Slip Angle'),
+        ('uiSlipFreq', 'slipFrequency', 786457, 'MeterHertz', 'Slip Frequency')),
+    v(prefix, firstKey, lastKey) AS (VALUES ('MeterGenerator_:', 786437, 786457), ('MeterPower_____:', 786443, 786452))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT v.prefix || m.control, 5, 'genMeterGroup.' || m.name, CAST(m.key AS TEXT), m.attr, m.text, 1, 0, '', 0
+    FROM v JOIN m ON m.key BETWEEN v.firstKey AND v.lastKey ORDER BY v.firstKey, m.key;
+INSERT INTO DefaultRTSettings (SettingName, Data)
+    SELECT DISTINCT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey BETWEEN '786437' AND '786457' AND LENGTH(SettingKey) = 6;

@@ -202,15 +202,11 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('VARPFView______:PFPreposition3Setpoint', 2, 'PF.Preposition3', '200000057', 'PF', 'PF Preposition 3', 1, 6, '', 1),
     ('VARPFView______:PFSettingsPFLag', 2, 'PF.Lag', '200000030', 'PF', 'PF Lagging Limit', 1, 6, '', 1),
     ('VARPFView______:PFSettingsPFLead', 2, 'PF.Lead', '200000031', 'PF', 'PF Leading Limit', 1, 6, '', 1),
-    -- PID derivative gains the rated-data field type clears (RatedDataController)
-    ('DecsGains.AVRPriKd', 2, 'DecsGains.AVRPriKd', '200010004', 'Gain', 'AVR Primary Kd', 1, 6, '', 1),
-    ('DecsGains.AVRPriTd', 2, 'DecsGains.AVRPriTd', '200010005', 'Gain', 'AVR Primary Td', 1, 6, '', 1),
+    -- PID derivative gains the rated-data field type clears (RatedDataController; the AVR ones are on the AF gain screen)
     ('DecsGains.FCRKd', 2, 'DecsGains.FCRKd', '200010009', 'Gain', 'FCR Kd', 1, 6, '', 1),
     ('DecsGains.FCRTd', 2, 'DecsGains.FCRTd', '200010010', 'Gain', 'FCR Td', 1, 6, '', 1),
     ('DecsGains.FVRKd', 2, 'DecsGains.FVRKd', '200010014', 'Gain', 'FVR Kd', 1, 6, '', 1),
     ('DecsGains.FVRTd', 2, 'DecsGains.FVRTd', '200010015', 'Gain', 'FVR Td', 1, 6, '', 1),
-    ('DecsGains.AVRSecKd', 2, 'DecsGains.AVRSecKd', '200010039', 'Gain', 'AVR Secondary Kd', 1, 6, '', 1),
-    ('DecsGains.AVRSecTd', 2, 'DecsGains.AVRSecTd', '200010040', 'Gain', 'AVR Secondary Td', 1, 6, '', 1),
     -- Synchronizer (SyncSettingsView, SyncSettingsController; Domain ISynchronizerApp)
     ('SyncSettingsVie:uiSyncEnable', 2, 'Synchronizer.SysOptionInputAutoSyncEnabled', '300010010', 'OnOff', 'Synchronizer Enable', 1, 6, 'EnableList', 1),
     ('SyncSettingsVie:uiSyncTypeSelect', 2, 'Synchronizer.SyncType', '300010000', 'List', 'Sync Type', 1, 6, 'SyncTypeList', 1),
@@ -266,9 +262,9 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('TakeoverView___:uiSecOnResetCoeff', 2, 'Takeover.SecOnResetCoeff', '200020050', 'ResetCoeff', 'SecOn ResetCoeff', 1, 6, '', 1),
     ('TakeoverView___:uiSecOnResetMethod', 2, 'Takeover.SecOnResetMethod', '200020051', 'List', 'SecOn ResetMethod', 1, 6, 'TakeoverResetList', 1),
     -- Remote modules (Domain.AemEnabled / CemEnabled)
-    ('AEMConfig.Enable', 2, 'AEMConfig.Enable', '600680000', 'OnOff', 'AEM Enable', 1, 6, '', 1),
-    ('CEM.Enable', 2, 'CEM.Enable', '600740000', 'OnOff', 'CEM Enable', 1, 6, '', 1),
-    ('CEM.CEMOutputConfig', 2, 'CEM.CEMOutputConfig', '600740001', 'List', 'CEM Outputs', 1, 6, '', 1),
+    ('RemoteSetupView:AemEnable', 2, 'AEMConfig.Enable', '600680000', 'OnOff', 'AEM Enable', 1, 6, 'EnableList', 1),
+    ('RemoteSetupView:CemEnable', 2, 'CEM.Enable', '600740000', 'OnOff', 'CEM Enable', 1, 6, 'EnableList', 1),
+    ('RemoteSetupView:CemOutputs', 2, 'CEM.CEMOutputConfig', '600740001', 'List', 'CEM Outputs', 1, 6, 'CemOutputsList', 1),
     -- Security passwords (AppSecurity)
     ('OEMPassword', 4, 'OEMPassword', '600070001', 'Password', 'OEM Password', 6, 6, '', 0),
     ('EngineerPassword', 4, 'EngineerPassword', '600070004', 'Password', 'Engineer Password', 7, 7, '', 0),
@@ -309,8 +305,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('VAR.Min', '-100'), ('VAR.Max', '100'),
     ('PF.Setpoint', '1'), ('PF.Preposition1', '1'), ('PF.Preposition2', '1'), ('PF.Preposition3', '1'),
     ('PF.Lag', '0.6'), ('PF.Lead', '-0.6'),
-    ('DecsGains.AVRPriKd', '10'), ('DecsGains.AVRPriTd', '0.01'), ('DecsGains.FCRKd', '5'), ('DecsGains.FCRTd', '0.01'),
-    ('DecsGains.FVRKd', '5'), ('DecsGains.FVRTd', '0.01'), ('DecsGains.AVRSecKd', '10'), ('DecsGains.AVRSecTd', '0.01'),
+    ('DecsGains.FCRKd', '5'), ('DecsGains.FCRTd', '0.01'), ('DecsGains.FVRKd', '5'), ('DecsGains.FVRTd', '0.01'),
     ('Synchronizer.SysOptionInputAutoSyncEnabled', '1'), ('Synchronizer.SyncType', '0'), ('Synchronizer.SlipFrequency', '0.2'),
     ('Synchronizer.SlipFrequencyMin', '0.05'), ('Synchronizer.SlipFrequencyMax', '0.3'),
     ('Synchronizer.BreakerClosingAngle', '10'), ('Synchronizer.VoltageWindow', '5'), ('Synchronizer.GenToBusPTMatch', '100'),
@@ -1097,3 +1092,381 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Prot25.Mode', '0'), ('Prot25.SlipFrequency', '0.2'), ('Prot25.GenFreqAboveBus', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('4.6', 'Sync Check (25)', -1, '_25View', '_25Controller');
+
+-- Undervoltage (27) and overvoltage (59) (generated _27View and _59View, the plug-in's _27Controller and
+-- _59Controller): titled for the generator or motor, a Mode of Disabled disabling its group's settings, pickups
+-- shown in per unit of the rated voltage when ThresholdDisplayMode is Per Unit. Volts per hertz (24, generated
+-- _24View, the plug-in's _24Controller): one element, Mode Disabled disabling its settings.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('VoltsPerHertz', 'VoltsPerHertz', 'Single', '0.5', '6', '0.01', 'NoUnit', 'NoUnit');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('_27View', '', 2, 2, 1), ('_59View', '', 2, 2, 1), ('_24View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_27View', 'Title', 'Title', 0, 'Generator Undervoltage', -1, 'M'),
+    ('_27View', 'Primary', 'GroupBox', 1, 'Primary Settings', -1, 'M'),
+    ('_27View', 'Primary.PrimaryMode', 'ComboBox', 2, 'Mode', -1, 'M'),
+    ('_27View', 'Primary.PrimaryPickup', 'NumericTextBox', 3, 'Pickup', -1, 'M'),
+    ('_27View', 'Primary.PrimaryDelay', 'NumericTextBox', 4, 'Time Delay', -1, 'M'),
+    ('_27View', 'Secondary', 'GroupBox', 5, 'Secondary Settings', -1, 'M'),
+    ('_27View', 'Secondary.SecondaryMode', 'ComboBox', 6, 'Mode', -1, 'M'),
+    ('_27View', 'Secondary.SecondaryPickup', 'NumericTextBox', 7, 'Pickup', -1, 'M'),
+    ('_27View', 'Secondary.SecondaryDelay', 'NumericTextBox', 8, 'Time Delay', -1, 'M'),
+    ('_59View', 'Title', 'Title', 0, 'Generator Overvoltage', -1, 'M'),
+    ('_59View', 'Primary', 'GroupBox', 1, 'Primary Settings', -1, 'M'),
+    ('_59View', 'Primary.PrimaryMode', 'ComboBox', 2, 'Mode', -1, 'M'),
+    ('_59View', 'Primary.PrimaryPickup', 'NumericTextBox', 3, 'Pickup', -1, 'M'),
+    ('_59View', 'Primary.PrimaryDelay', 'NumericTextBox', 4, 'Time Delay', -1, 'M'),
+    ('_59View', 'Secondary', 'GroupBox', 5, 'Secondary Settings', -1, 'M'),
+    ('_59View', 'Secondary.SecondaryMode', 'ComboBox', 6, 'Mode', -1, 'M'),
+    ('_59View', 'Secondary.SecondaryPickup', 'NumericTextBox', 7, 'Pickup', -1, 'M'),
+    ('_59View', 'Secondary.SecondaryDelay', 'NumericTextBox', 8, 'Time Delay', -1, 'M'),
+    ('_24View', 'VoltsHz', 'GroupBox', 0, 'Volts per Hertz (24)', -1, 'M'),
+    ('_24View', 'VoltsHz.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_24View', 'VoltsHz.Pickup', 'NumericTextBox', 2, 'Pickup (PU)', -1, 'M'),
+    ('_24View', 'VoltsHz.TimeDial', 'NumericTextBox', 3, 'Time Dial', -1, 'M'),
+    ('_24View', 'VoltsHz.ResetDial', 'NumericTextBox', 4, 'Reset Dial', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27View________:PrimaryMode', 2, 'Prot27.PrimaryMode', '201270000', 'List', '27 Primary Mode', 1, 6, 'EnableList', 1),
+    ('_27View________:PrimaryPickup', 2, 'Prot27.PrimaryPickup', '201270001', 'GenVoltage', '27 Primary Pickup', 1, 6, '', 1),
+    ('_27View________:PrimaryDelay', 2, 'Prot27.PrimaryDelay', '201270002', 'Delay', '27 Primary Time Delay', 1, 6, '', 1),
+    ('_27View________:SecondaryMode', 2, 'Prot27.SecondaryMode', '201270010', 'List', '27 Secondary Mode', 1, 6, 'EnableList', 1),
+    ('_27View________:SecondaryPickup', 2, 'Prot27.SecondaryPickup', '201270011', 'GenVoltage', '27 Secondary Pickup', 1, 6, '', 1),
+    ('_27View________:SecondaryDelay', 2, 'Prot27.SecondaryDelay', '201270012', 'Delay', '27 Secondary Time Delay', 1, 6, '', 1),
+    ('_59View________:PrimaryMode', 2, 'Prot59.PrimaryMode', '201590000', 'List', '59 Primary Mode', 1, 6, 'EnableList', 1),
+    ('_59View________:PrimaryPickup', 2, 'Prot59.PrimaryPickup', '201590001', 'GenVoltage', '59 Primary Pickup', 1, 6, '', 1),
+    ('_59View________:PrimaryDelay', 2, 'Prot59.PrimaryDelay', '201590002', 'Delay', '59 Primary Time Delay', 1, 6, '', 1),
+    ('_59View________:SecondaryMode', 2, 'Prot59.SecondaryMode', '201590010', 'List', '59 Secondary Mode', 1, 6, 'EnableList', 1),
+    ('_59View________:SecondaryPickup', 2, 'Prot59.SecondaryPickup', '201590011', 'GenVoltage', '59 Secondary Pickup', 1, 6, '', 1),
+    ('_59View________:SecondaryDelay', 2, 'Prot59.SecondaryDelay', '201590012', 'Delay', '59 Secondary Time Delay', 1, 6, '', 1),
+    ('_24View________:Mode', 2, 'Prot24.Mode', '201240000', 'List', '24 Mode', 1, 6, 'EnableList', 1),
+    ('_24View________:Pickup', 2, 'Prot24.Pickup', '201240001', 'VoltsPerHertz', '24 Pickup', 1, 6, '', 1),
+    ('_24View________:TimeDial', 2, 'Prot24.TimeDial', '201240002', 'TimeDial', '24 Time Dial', 1, 6, '', 1),
+    ('_24View________:ResetDial', 2, 'Prot24.ResetDial', '201240003', 'TimeDial', '24 Reset Dial', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Prot27.PrimaryMode', '0'), ('Prot27.PrimaryPickup', '384'),
+    ('Prot27.PrimaryDelay', '10'), ('Prot27.SecondaryMode', '0'), ('Prot27.SecondaryPickup', '384'), ('Prot27.SecondaryDelay', '10'),
+    ('Prot59.PrimaryMode', '0'), ('Prot59.PrimaryPickup', '576'), ('Prot59.PrimaryDelay', '10'), ('Prot59.SecondaryMode', '0'),
+    ('Prot59.SecondaryPickup', '576'), ('Prot59.SecondaryDelay', '10'),
+    ('Prot24.Mode', '0'), ('Prot24.Pickup', '1.1'), ('Prot24.TimeDial', '1'), ('Prot24.ResetDial', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('4.7', 'Generator Undervoltage (27)', 5016, '_27View', '_27Controller'),
+    ('4.8', 'Generator Overvoltage (59)', 5015, '_59View', '_59Controller'),
+    ('4.9', 'Volts per Hertz (24)', -1, '_24View', '_24Controller');
+
+-- AVR gains (generated AFGainView, the plug-in's AFGainController): a gain option other than Custom (the last) takes
+-- Kp, Ki (and, for the exciter field, Kd) from the controller's gain tables and locks them; the recommended Ka is the
+-- no-load field voltage over 1.35 x the operating power input voltage. The options' lists are chosen by field type
+-- (Domain.UpdateCustomWorkObject: GainOption for the exciter field, MainFieldGainOption for the main field).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('GainOption', 0, '0', 'Option 1'),
+    ('GainOption', 1, '1', 'Option 2'),
+    ('GainOption', 2, '2', 'Option 3'),
+    ('GainOption', 3, '3', 'Option 4'),
+    ('GainOption', 4, '4', 'Option 5'),
+    ('GainOption', 5, '5', 'Option 6'),
+    ('GainOption', 6, '6', 'Option 7'),
+    ('GainOption', 7, '7', 'Option 8'),
+    ('GainOption', 8, '8', 'Option 9'),
+    ('GainOption', 9, '9', 'Option 10'),
+    ('GainOption', 10, '10', 'Option 11'),
+    ('GainOption', 11, '11', 'Option 12'),
+    ('GainOption', 12, '12', 'Option 13'),
+    ('GainOption', 13, '13', 'Option 14'),
+    ('GainOption', 14, '14', 'Option 15'),
+    ('GainOption', 15, '15', 'Option 16'),
+    ('GainOption', 16, '16', 'Option 17'),
+    ('GainOption', 17, '17', 'Option 18'),
+    ('GainOption', 18, '18', 'Option 19'),
+    ('GainOption', 19, '19', 'Option 20'),
+    ('GainOption', 20, '20', 'Custom'),
+    ('MainFieldGainOption', 0, '0', 'Option 1'),
+    ('MainFieldGainOption', 1, '1', 'Option 2'),
+    ('MainFieldGainOption', 2, '2', 'Option 3'),
+    ('MainFieldGainOption', 3, '3', 'Option 4'),
+    ('MainFieldGainOption', 4, '4', 'Option 5'),
+    ('MainFieldGainOption', 5, '5', 'Option 6'),
+    ('MainFieldGainOption', 6, '6', 'Option 7'),
+    ('MainFieldGainOption', 7, '7', 'Option 8'),
+    ('MainFieldGainOption', 8, '8', 'Option 9'),
+    ('MainFieldGainOption', 9, '9', 'Option 10'),
+    ('MainFieldGainOption', 10, '10', 'Option 11'),
+    ('MainFieldGainOption', 11, '11', 'Option 12'),
+    ('MainFieldGainOption', 12, '12', 'Option 13'),
+    ('MainFieldGainOption', 13, '13', 'Option 14'),
+    ('MainFieldGainOption', 14, '14', 'Option 15'),
+    ('MainFieldGainOption', 15, '15', 'Option 16'),
+    ('MainFieldGainOption', 16, '16', 'Option 17'),
+    ('MainFieldGainOption', 17, '17', 'Option 18'),
+    ('MainFieldGainOption', 18, '18', 'Option 19'),
+    ('MainFieldGainOption', 19, '19', 'Option 20'),
+    ('MainFieldGainOption', 20, '20', 'Custom');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AFGainView', '', 2, 2, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('AFGainView', 'PIDPri', 'GroupBox', 0, 'Primary PID', -1, 'M'),
+    ('AFGainView', 'PIDPri.PIDPriGain', 'ComboBox', 1, 'Gain Option', -1, 'M'),
+    ('AFGainView', 'PIDPri.PIDPriCalcButton', 'Button', 2, 'Primary PID Calculator', -1, 'M'),
+    ('AFGainView', 'PIDPri.AutoTune', 'Button', 3, 'Auto Tune', -1, 'M'),
+    ('AFGainView', 'AVRPri', 'GroupBox', 4, 'AVR Primary Gains', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriKp', 'NumericTextBox', 5, 'Kp - Proportional Gain', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriKi', 'NumericTextBox', 6, 'Ki - Integral Gain', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriKd', 'NumericTextBox', 7, 'Kd - Derivative Gain', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriTd', 'NumericTextBox', 8, 'Td - Derivative Time Constant', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriKa', 'NumericTextBox', 9, 'Ka - Loop Gain', -1, 'M'),
+    ('AFGainView', 'AVRPri.AVRPriRecommendedKa', 'NumericTextBox', 10, 'Recommended Ka', -1, 'M'),
+    ('AFGainView', 'PIDSec', 'GroupBox', 11, 'Secondary PID', -1, 'M'),
+    ('AFGainView', 'PIDSec.PIDSecGain', 'ComboBox', 12, 'Gain Option', -1, 'M'),
+    ('AFGainView', 'PIDSec.PIDSecCalcButton', 'Button', 13, 'Secondary PID Calculator', -1, 'M'),
+    ('AFGainView', 'AVRSec', 'GroupBox', 14, 'AVR Secondary Gains', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecKp', 'NumericTextBox', 15, 'Kp - Proportional Gain', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecKi', 'NumericTextBox', 16, 'Ki - Integral Gain', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecKd', 'NumericTextBox', 17, 'Kd - Derivative Gain', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecTd', 'NumericTextBox', 18, 'Td - Derivative Time Constant', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecKa', 'NumericTextBox', 19, 'Ka - Loop Gain', -1, 'M'),
+    ('AFGainView', 'AVRSec.AVRSecRecommendedKa', 'NumericTextBox', 20, 'Recommended Ka', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AFGainView_____:PIDPriGain', 2, 'DecsGains.GainOptionPri', '200010000', 'List', 'AVR Primary Gain Option', 1, 6, 'GainOption', 1),
+    ('AFGainView_____:AVRPriKp', 2, 'DecsGains.AvrKpPri', '200010001', 'Gain', 'AVR Primary Kp', 1, 6, '', 1),
+    ('AFGainView_____:AVRPriKi', 2, 'DecsGains.AvrKiPri', '200010002', 'Gain', 'AVR Primary Ki', 1, 6, '', 1),
+    ('AFGainView_____:AVRPriKa', 2, 'DecsGains.AvrKaPri', '200010003', 'Gain', 'AVR Primary Ka', 1, 6, '', 1),
+    ('AFGainView_____:AVRPriKd', 2, 'DecsGains.AvrKdPri', '200010004', 'Gain', 'AVR Primary Kd', 1, 6, '', 1),
+    ('AFGainView_____:AVRPriTd', 2, 'DecsGains.AvrTdPri', '200010005', 'Gain', 'AVR Primary Td', 1, 6, '', 1),
+    ('AFGainView_____:AVRPriRecommendedKa', 1, 'DecsGains.RecommendedKaPri', '', 'Gain', 'AVR Primary Recommended Ka', 1, 0, '', 0),
+    ('AFGainView_____:PIDSecGain', 2, 'DecsGains.GainOptionSec', '200010035', 'List', 'AVR Secondary Gain Option', 1, 6, 'GainOption', 1),
+    ('AFGainView_____:AVRSecKp', 2, 'DecsGains.AvrKpSec', '200010036', 'Gain', 'AVR Secondary Kp', 1, 6, '', 1),
+    ('AFGainView_____:AVRSecKi', 2, 'DecsGains.AvrKiSec', '200010037', 'Gain', 'AVR Secondary Ki', 1, 6, '', 1),
+    ('AFGainView_____:AVRSecKd', 2, 'DecsGains.AvrKdSec', '200010039', 'Gain', 'AVR Secondary Kd', 1, 6, '', 1),
+    ('AFGainView_____:AVRSecTd', 2, 'DecsGains.AvrTdSec', '200010040', 'Gain', 'AVR Secondary Td', 1, 6, '', 1),
+    ('AFGainView_____:AVRSecKa', 2, 'DecsGains.AvrKgSec', '200010041', 'Gain', 'AVR Secondary Ka', 1, 6, '', 1),
+    ('AFGainView_____:AVRSecRecommendedKa', 1, 'DecsGains.RecommendedKaSec', '', 'Gain', 'AVR Secondary Recommended Ka', 1, 0, '', 0),
+    ('DecsGains.AvrKaSec', 2, 'DecsGains.AvrKaSec', '200010045', 'Gain', 'AVR Secondary Ka (main)', 1, 6, '', 1),
+    ('SystemConfig.OperatingPowerInput', 2, 'SystemConfig.OperatingPowerInput', '500000023', 'GenVoltage', 'Operating Power Input Voltage', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DecsGains.GainOptionPri', '20'), ('DecsGains.AvrKpPri', '80'),
+    ('DecsGains.AvrKiPri', '20'), ('DecsGains.AvrKaPri', '10'), ('DecsGains.AvrKdPri', '10'), ('DecsGains.AvrTdPri', '0.01'),
+    ('DecsGains.RecommendedKaPri', '0'), ('DecsGains.GainOptionSec', '20'), ('DecsGains.AvrKpSec', '80'), ('DecsGains.AvrKiSec', '20'),
+    ('DecsGains.AvrKdSec', '10'), ('DecsGains.AvrTdSec', '0.01'), ('DecsGains.AvrKgSec', '10'), ('DecsGains.RecommendedKaSec', '0'),
+    ('DecsGains.AvrKaSec', '10'), ('SystemConfig.OperatingPowerInput', '120');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('3.7', 'AVR Gains', -1, 'AFGainView', 'AFGainController');
+
+-- Overexcitation, underexcitation and var limiters (generated OELView, UELView, VarLimiterView, the plug-in's
+-- OELController, UELimiterController, VarLimiterController): each a group of levels and times.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('LimiterTime', 'LimiterTime', 'Single', '0', '60', '0.1', 's', 's'),
+    ('UELPower', 'UELPower', 'Single', '0', '100', '0.1', '%', '%'),
+    ('VarLimit', 'VarLimit', 'Single', '0', '200', '0.1', '%', '%');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('OELView', '', 2, 1, 1), ('UELView', '', 1, 1, 0), ('VarLimiterView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('OELView', 'Online', 'GroupBox', 0, 'Online', -1, 'M'),
+    ('OELView', 'Online.OnlineHighLevel', 'NumericTextBox', 1, 'High Level', -1, 'M'),
+    ('OELView', 'Online.OnlineHighTime', 'NumericTextBox', 2, 'High Time', -1, 'M'),
+    ('OELView', 'Online.OnlineLowLevel', 'NumericTextBox', 3, 'Low Level', -1, 'M'),
+    ('OELView', 'Offline', 'GroupBox', 4, 'Offline', -1, 'M'),
+    ('OELView', 'Offline.OfflineHighLevel', 'NumericTextBox', 5, 'High Level', -1, 'M'),
+    ('OELView', 'Offline.OfflineHighTime', 'NumericTextBox', 6, 'High Time', -1, 'M'),
+    ('OELView', 'Offline.OfflineLowLevel', 'NumericTextBox', 7, 'Low Level', -1, 'M'),
+    ('UELView', 'UEL', 'GroupBox', 0, 'Underexcitation Limiter', -1, 'M'),
+    ('UELView', 'UEL.Enable', 'ComboBox', 1, 'Enable', -1, 'M'),
+    ('UELView', 'UEL.RealPowerFilter', 'NumericTextBox', 2, 'Real Power Filter Time Constant', -1, 'M'),
+    ('UELView', 'UEL.VoltageDependency', 'NumericTextBox', 3, 'Voltage Dependency Exponent', -1, 'M'),
+    ('VarLimiterView', 'VarLimiter', 'GroupBox', 0, 'Var Limiter', -1, 'M'),
+    ('VarLimiterView', 'VarLimiter.Enable', 'ComboBox', 1, 'Enable', -1, 'M'),
+    ('VarLimiterView', 'VarLimiter.Delay', 'NumericTextBox', 2, 'Delay', -1, 'M'),
+    ('VarLimiterView', 'VarLimiter.Setpoint', 'NumericTextBox', 3, 'Setpoint', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('OELView________:OnlineHighLevel', 2, 'OEL.OnlineHighLevel', '200070000', 'TakeoverLevel', 'OEL Online High Level', 1, 6, '', 1),
+    ('OELView________:OnlineHighTime', 2, 'OEL.OnlineHighTime', '200070001', 'LimiterTime', 'OEL Online High Time', 1, 6, '', 1),
+    ('OELView________:OnlineLowLevel', 2, 'OEL.OnlineLowLevel', '200070002', 'TakeoverLevel', 'OEL Online Low Level', 1, 6, '', 1),
+    ('OELView________:OfflineHighLevel', 2, 'OEL.OfflineHighLevel', '200070010', 'TakeoverLevel', 'OEL Offline High Level', 1, 6, '', 1),
+    ('OELView________:OfflineHighTime', 2, 'OEL.OfflineHighTime', '200070011', 'LimiterTime', 'OEL Offline High Time', 1, 6, '', 1),
+    ('OELView________:OfflineLowLevel', 2, 'OEL.OfflineLowLevel', '200070012', 'TakeoverLevel', 'OEL Offline Low Level', 1, 6, '', 1),
+    ('UELView________:Enable', 2, 'UEL.Enable', '200080000', 'List', 'UEL Enable', 1, 6, 'EnableList', 1),
+    ('UELView________:RealPowerFilter', 2, 'UEL.RealPowerFilter', '200080001', 'LimiterTime', 'UEL Real Power Filter', 1, 6, '', 1),
+    ('UELView________:VoltageDependency', 2, 'UEL.VoltageDependency', '200080002', 'UELPower', 'UEL Voltage Dependency', 1, 6, '', 1),
+    ('VarLimiterView_:Enable', 2, 'VarLimiter.Enable', '200090000', 'List', 'Var Limiter Enable', 1, 6, 'EnableList', 1),
+    ('VarLimiterView_:Delay', 2, 'VarLimiter.Delay', '200090001', 'LimiterTime', 'Var Limiter Delay', 1, 6, '', 1),
+    ('VarLimiterView_:Setpoint', 2, 'VarLimiter.Setpoint', '200090002', 'VarLimit', 'Var Limiter Setpoint', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('OEL.OnlineHighLevel', '10'), ('OEL.OnlineHighTime', '10'),
+    ('OEL.OnlineLowLevel', '3'), ('OEL.OfflineHighLevel', '8'), ('OEL.OfflineHighTime', '10'), ('OEL.OfflineLowLevel', '3'),
+    ('UEL.Enable', '0'), ('UEL.RealPowerFilter', '5'), ('UEL.VoltageDependency', '2'),
+    ('VarLimiter.Enable', '0'), ('VarLimiter.Delay', '10'), ('VarLimiter.Setpoint', '100');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('3.8', 'Overexcitation Limiter (OEL)', -1, 'OELView', 'OELController'),
+    ('3.9', 'Underexcitation Limiter (UEL)', -1, 'UELView', 'UELimiterController'),
+    ('3.10', 'Var Limiter', -1, 'VarLimiterView', 'VarLimiterController');
+
+-- Power system stabilizer (generated PSSConfigView and PSSParaView, the plug-in's PSSConfigController and
+-- PSSParaController): locked when the style number has no PSS; the power level settings follow the Enable box.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('PSSConfigView', '', 1, 1, 0), ('PSSParaView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('PSSConfigView', 'PowerLevelGroup', 'GroupBox', 0, 'Power Level', -1, 'M'),
+    ('PSSConfigView', 'PowerLevelGroup.Enable', 'CheckBox', 1, 'Enable', -1, 'M'),
+    ('PSSConfigView', 'PowerLevelGroup.PowerLevelGroupThreshold', 'NumericTextBox', 2, 'Threshold', -1, 'M'),
+    ('PSSConfigView', 'PowerLevelGroup.PowerLevelGroupHysteresis', 'NumericTextBox', 3, 'Hysteresis', -1, 'M'),
+    ('PSSParaView', 'Filters', 'GroupBox', 0, 'Phase Compensation', -1, 'M'),
+    ('PSSParaView', 'Filters.LeadTime1', 'NumericTextBox', 1, 'Lead Time Constant 1', -1, 'M'),
+    ('PSSParaView', 'Filters.LagTime1', 'NumericTextBox', 2, 'Lag Time Constant 1', -1, 'M'),
+    ('PSSParaView', 'Filters.StabilizerGain', 'NumericTextBox', 3, 'Stabilizer Gain', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('PSSConfigView__:Enable', 2, 'PSS.PowerLevelEnable', '400000000', 'OnOff', 'PSS Power Level Enable', 1, 6, 'EnableList', 1),
+    ('PSSConfigView__:PowerLevelGroupThreshold', 2, 'PSS.PowerLevelThreshold', '400000001', 'Percent', 'PSS Power Level Threshold', 1, 6, '', 1),
+    ('PSSConfigView__:PowerLevelGroupHysteresis', 2, 'PSS.PowerLevelHysteresis', '400000002', 'Percent', 'PSS Power Level Hysteresis', 1, 6, '', 1),
+    ('PSSParaView____:LeadTime1', 2, 'PSS.LeadTime1', '400000010', 'LimiterTime', 'PSS Lead Time Constant 1', 1, 6, '', 1),
+    ('PSSParaView____:LagTime1', 2, 'PSS.LagTime1', '400000011', 'LimiterTime', 'PSS Lag Time Constant 1', 1, 6, '', 1),
+    ('PSSParaView____:StabilizerGain', 2, 'PSS.StabilizerGain', '400000012', 'Gain', 'PSS Stabilizer Gain', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PSS.PowerLevelEnable', '0'), ('PSS.PowerLevelThreshold', '50'),
+    ('PSS.PowerLevelHysteresis', '5'), ('PSS.LeadTime1', '1'), ('PSS.LagTime1', '0.1'), ('PSS.StabilizerGain', '5');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('3.11', 'PSS Configuration', -1, 'PSSConfigView', 'PSSConfigController'),
+    ('3.12', 'PSS Parameters', -1, 'PSSParaView', 'PSSParaController');
+
+-- Data log setup (generated DataLogConfigView, the plug-in's DataLogConfigController): pre-trigger points of the
+-- 1200 a record holds, the sample interval a multiple of the 60 Hz (4.166 ms) or 50 Hz (5 ms) base (CUSTOMCOMBODATA),
+-- the post-trigger points and the durations worked out from them; Disabled disables the rest.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('TrigPoints', 'TrigPoints', 'UINT16', '0', '1200', '1', 'NoUnit', 'NoUnit'),
+    ('SampleMultiple', 'SampleMultiple', 'UINT16', '1', '2500', '1', 'NoUnit', 'NoUnit');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('DataLogParamList', 0, '0', 'Generator Vab'), ('DataLogParamList', 1, '1', 'Generator Ia'),
+    ('DataLogParamList', 2, '2', 'Field Voltage'), ('DataLogParamList', 3, '3', 'Field Current');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DataLogConfigView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('DataLogConfigView', 'DataLogConfig', 'GroupBox', 0, 'Data Log Setup', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.DataLogEnabled', 'ComboBox', 1, 'Data Logger', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.PreTrigPoints', 'NumericTextBox', 2, 'Pre-Trigger Points', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.PostTrigPoints', 'ReadOnlyTextBox', 3, 'Post-Trigger Points', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.SampleInterval', 'ComboBox', 4, 'Sample Interval (ms)', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.PreTrigDuration', 'ReadOnlyTextBox', 5, 'Pre-Trigger Duration (s)', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.PostTrigDuration', 'ReadOnlyTextBox', 6, 'Post-Trigger Duration (s)', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.TotalDuration', 'ReadOnlyTextBox', 7, 'Total Duration (s)', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfigParams', 'GroupBox', 8, 'Logged Parameters', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfigParams.DataLogConfigParamsParam1', 'ComboBox', 9, 'Parameter 1', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, ControlSpecificData, PrintSetting) VALUES
+    ('DataLogConfigVi:DataLogEnabled', 2, 'DataLogSettings.logEnable', '600400000', 'List', 'Data Logger Enable', 1, 6, 'EnableList', '', 1),
+    ('DataLogConfigVi:PreTrigPoints', 2, 'DataLogSettings.logselectPreTrigPts', '600400001', 'TrigPoints', 'Pre-Trigger Points', 1, 6, '', '', 1),
+    ('DataLogConfigVi:SampleInterval', 2, 'DataLogSettings.logselectSampTime', '600400002', 'SampleMultiple', 'Sample Interval', 1, 6, '', 'CUSTOMCOMBODATA-2500', 1),
+    ('DataLogConfigVi:PostTrigPoints', 1, 'DataLogSettings.PostTrigPoints', '', 'Text', 'Post-Trigger Points', 1, 0, '', '', 0),
+    ('DataLogConfigVi:PreTrigDuration', 1, 'DataLogSettings.PreTrigDuration', '', 'Text', 'Pre-Trigger Duration', 1, 0, '', '', 0),
+    ('DataLogConfigVi:PostTrigDuration', 1, 'DataLogSettings.PostTrigDuration', '', 'Text', 'Post-Trigger Duration', 1, 0, '', '', 0),
+    ('DataLogConfigVi:TotalDuration', 1, 'DataLogSettings.TotalDuration', '', 'Text', 'Total Duration', 1, 0, '', '', 0),
+    ('DataLogConfigVi:DataLogConfigParamsParam1', 2, 'DataLogSettings.Param1', '600400010', 'List', 'Data Log Parameter 1', 1, 6, 'DataLogParamList', '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DataLogSettings.logEnable', '0'), ('DataLogSettings.logselectPreTrigPts', '200'),
+    ('DataLogSettings.logselectSampTime', '1'), ('DataLogSettings.PostTrigPoints', ''), ('DataLogSettings.PreTrigDuration', ''),
+    ('DataLogSettings.PostTrigDuration', ''), ('DataLogSettings.TotalDuration', ''), ('DataLogSettings.Param1', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('1.3', 'Data Log', -1, 'DataLogConfigView', 'DataLogConfigController');
+
+-- Real-time monitor (017 AnalysisView and AnalysisViewController on the Domain's IRTM, from the metering explorer):
+-- its time-per-division list (uiTimePerDivValue); six graphs, each plotting the parameter its uiParameterN selects (RTMParameterList, the ID the device streams);
+-- power factor (17) is plotted on the folded axis (Domain.SpecialPointsProcessing / GetSpecialScaleLabel).
+CREATE TABLE RTMParameterMappingItems (ParameterDeviceData INTEGER NOT NULL PRIMARY KEY, Parameter TEXT NOT NULL,
+    YAxisMax TEXT NOT NULL DEFAULT '', YAxisMin TEXT NOT NULL DEFAULT '');
+INSERT INTO RTMParameterMappingItems (ParameterDeviceData, Parameter, YAxisMax, YAxisMin) VALUES
+    (0, 'None', '', ''),
+    (1, 'Gen Vab', '', ''),
+    (2, 'Gen Vbc', '', ''),
+    (3, 'Gen Vca', '', ''),
+    (4, 'Gen Ia', '', ''),
+    (5, 'Gen Ib', '', ''),
+    (6, 'Gen Ic', '', ''),
+    (7, 'Field Voltage', '', ''),
+    (8, 'Field Current', '', ''),
+    (9, 'Bus Voltage', '', ''),
+    (10, 'Frequency', '', ''),
+    (11, 'kW', '', ''),
+    (12, 'kvar', '', ''),
+    (13, 'kVA', '', ''),
+    (14, 'Aux Input', '', ''),
+    (15, 'AVR Setpoint', '', ''),
+    (16, 'Control Output', '', ''),
+    (17, 'Power Factor', '1', '-1');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('RTMParameterList', 0, '0', 'None'),
+    ('RTMParameterList', 1, '1', 'Gen Vab'),
+    ('RTMParameterList', 2, '2', 'Gen Vbc'),
+    ('RTMParameterList', 3, '3', 'Gen Vca'),
+    ('RTMParameterList', 4, '4', 'Gen Ia'),
+    ('RTMParameterList', 5, '5', 'Gen Ib'),
+    ('RTMParameterList', 6, '6', 'Gen Ic'),
+    ('RTMParameterList', 7, '7', 'Field Voltage'),
+    ('RTMParameterList', 8, '8', 'Field Current'),
+    ('RTMParameterList', 9, '9', 'Bus Voltage'),
+    ('RTMParameterList', 10, '10', 'Frequency'),
+    ('RTMParameterList', 11, '11', 'kW'),
+    ('RTMParameterList', 12, '12', 'kvar'),
+    ('RTMParameterList', 13, '13', 'kVA'),
+    ('RTMParameterList', 14, '14', 'Aux Input'),
+    ('RTMParameterList', 15, '15', 'AVR Setpoint'),
+    ('RTMParameterList', 16, '16', 'Control Output'),
+    ('RTMParameterList', 17, '17', 'Power Factor');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('RTMBuffer', 'RTMBuffer', 'FileStream', '', '', '', '', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AnalysisView___:uiParameter0', 2, 'RealTimeMonitor.ParameterSelection0', '432100300', 'List', 'RTM Graph 1 Parameter', 1, 6, 'RTMParameterList', 0),
+    ('AnalysisView___:uiParameter1', 2, 'RealTimeMonitor.ParameterSelection1', '432100301', 'List', 'RTM Graph 2 Parameter', 1, 6, 'RTMParameterList', 0),
+    ('AnalysisView___:uiParameter2', 2, 'RealTimeMonitor.ParameterSelection2', '432100302', 'List', 'RTM Graph 3 Parameter', 1, 6, 'RTMParameterList', 0),
+    ('AnalysisView___:uiParameter3', 2, 'RealTimeMonitor.ParameterSelection3', '432100303', 'List', 'RTM Graph 4 Parameter', 1, 6, 'RTMParameterList', 0),
+    ('AnalysisView___:uiParameter4', 2, 'RealTimeMonitor.ParameterSelection4', '432100304', 'List', 'RTM Graph 5 Parameter', 1, 6, 'RTMParameterList', 0),
+    ('AnalysisView___:uiParameter5', 2, 'RealTimeMonitor.ParameterSelection5', '432100305', 'List', 'RTM Graph 6 Parameter', 1, 6, 'RTMParameterList', 0),
+    ('RealTimeMonitor.ReadBuffer', 0, 'RealTimeMonitor.ReadBuffer', '432100310', 'RTMBuffer', 'RTM Data Points', 1, 6, '', 0),
+    ('AnalysisView___:uiTimePerDivValue', 2, 'RealTimeMonitor.TimeDiv', '432100311', 'List', 'RTM Time Division', 1, 6, 'RTMTimeDivList', 0);
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('RTMTimeDivList', 0, '1', '1 s'), ('RTMTimeDivList', 1, '2', '2 s'),
+    ('RTMTimeDivList', 2, '5', '5 s'), ('RTMTimeDivList', 3, '10', '10 s'), ('RTMTimeDivList', 4, '30', '30 s'), ('RTMTimeDivList', 5, '60', '60 s');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RealTimeMonitor.ParameterSelection0', '1'), ('RealTimeMonitor.ParameterSelection1', '4'), ('RealTimeMonitor.ParameterSelection2', '7'), ('RealTimeMonitor.ParameterSelection3', '8'), ('RealTimeMonitor.ParameterSelection4', '10'), ('RealTimeMonitor.ParameterSelection5', '17'), ('RealTimeMonitor.TimeDiv', '1');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('4', 'Real Time Monitor', -1, 'AnalysisView', 'AnalysisViewController');
+
+-- Sequence of events (017 SOEConfigView, the plug-in's SOEConfigController over 017 BaseSOEConfigController): the
+-- points it may record, headers and their binary points (SOEFilterList), checked by the bits of the record mask
+-- (one bit a binary point index, the most significant bit first).
+CREATE TABLE SOEFilterList (ID INTEGER NOT NULL PRIMARY KEY, ParentID INTEGER NOT NULL DEFAULT 0, Name TEXT NOT NULL,
+    CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '',
+    Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1);
+INSERT INTO SOEFilterList (ID, ParentID, Name, Description) VALUES
+    (1, 0, 'header', 'Alarms'), (2, 1, 'FIELDOC_ALARM', ''), (3, 1, 'EDM_OPENDIODE_ALARM', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('SOEConfigView__:uiSOEPoints', 2, 'SOE.RecordMask', '600300000', 'File', 'Sequence of Events Record Mask', 1, 6, 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SOE.RecordMask', '0000000000000000000000000000000000000000000000000080');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('1.4', 'Sequence of Events', -1, 'SOEConfigView', 'SOEConfigController');
+
+-- Expansion module setup (generated RemoteSetupView, the plug-in's RemoteSetupController): a module's address and
+-- outputs editable only while it is enabled (its Enable rows are with the module info above).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('J1939Address', 'J1939Address', 'Byte', '1', '253', '1', 'NoUnit', 'NoUnit');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('CemOutputsList', 0, '0', '18 Outputs'), ('CemOutputsList', 1, '1', '24 Outputs');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemoteSetupView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('RemoteSetupView', 'Cem', 'GroupBox', 0, 'Contact Expansion Module (CEM)', -1, 'M'),
+    ('RemoteSetupView', 'Cem.CemEnable', 'CheckBox', 1, 'Enable', -1, 'M'),
+    ('RemoteSetupView', 'Cem.CemJ1939Addr', 'NumericTextBox', 2, 'J1939 Address', -1, 'M'),
+    ('RemoteSetupView', 'Cem.CemOutputs', 'ComboBox', 3, 'Outputs', -1, 'M'),
+    ('RemoteSetupView', 'Aem', 'GroupBox', 4, 'Analog Expansion Module (AEM)', -1, 'M'),
+    ('RemoteSetupView', 'Aem.AemEnable', 'CheckBox', 5, 'Enable', -1, 'M'),
+    ('RemoteSetupView', 'Aem.AemJ1939Addr', 'NumericTextBox', 6, 'J1939 Address', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RemoteSetupView:CemJ1939Addr', 2, 'CEM.J1939Address', '600740003', 'J1939Address', 'CEM J1939 Address', 1, 6, '', 1),
+    ('RemoteSetupView:AemJ1939Addr', 2, 'AEMConfig.J1939Address', '600680001', 'J1939Address', 'AEM J1939 Address', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('CEM.J1939Address', '234'), ('AEMConfig.J1939Address', '235');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('1.5', 'Expansion Modules', -1, 'RemoteSetupView', 'RemoteSetupController');
+
+-- Trending (generated MeterTrendingView, the plug-in's MeterTrendingController): Download reads the device's trend
+-- log (file key 402000010) into a .log file, once trending is enabled.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterTrendingView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterTrendingView', 'Trending', 'GroupBox', 0, 'Trending', -1, 'M'),
+    ('MeterTrendingView', 'Trending.Download', 'Button', 1, 'Download', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DataLogSettings.trendSelectTrendEnable', 2, 'DataLogSettings.trendSelectTrendEnable', '600400020', 'List', 'Trending Enable', 1, 6, 'EnableList', 1),
+    ('TrendLog', 0, 'TrendLog', '402000010', 'File', 'Trend Log', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DataLogSettings.trendSelectTrendEnable', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('5', 'Trending', -1, 'MeterTrendingView', 'MeterTrendingController');

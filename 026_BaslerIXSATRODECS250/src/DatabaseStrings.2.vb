@@ -5,7 +5,8 @@ Partial Public Class DatabaseStrings
     ''' passed to MLString.ml_string as the fallback of its translation.
     ''' </summary>
     Private Shared ReadOnly _mlStrings As New Dictionary(Of Integer, String) From {
-        {5995, "Generator"}, {7409, "Generator Per Unit"}, {7410, "Generator Primary"}}
+        {5995, "Generator"}, {7409, "Generator Per Unit"}, {7410, "Generator Primary"},
+        {5015, "Generator Overvoltage (59)"}, {5016, "Generator Undervoltage (27)"}}
 
     ''' <summary>
     ''' Text for stringID, or "**ERROR**" (the marker GetComboProgramDataString uses) when the ID has none.

@@ -997,7 +997,7 @@ Public Class Domain : Inherits Basler.IXSATRO.MainLibrary.BaseDomain
                     If CType([Enum].Parse(GetType(IDECS_250.CommProtocol), Mode), IDECS_250.CommProtocol) <> IDECS_250.CommProtocol.N Then
                         result = True
                     End If
-                Case MainLibrary.FunctionListEnum.PSS
+                Case MainLibrary.FunctionListEnum.PSS, MainLibrary.FunctionListEnum.Fn38_PSS_Enable
                     ' The 250E disables PSS without reading the PSS option.
                     If Model = IDECS_250.ModelType._250E Then
                         result = True

@@ -73,6 +73,10 @@ Public Class _24Controller
         MyBase.New()
     End Sub
 
+    Private Sub _24Controller_AutoGenControlsAdded() Handles MyBase.AutoGenControlsAdded
+        AddRule("Mode", AddressOf ModeChanged)
+    End Sub
+
 End Class
 
 ''' <Click for summary="Overview">

@@ -57,7 +57,7 @@ Public Class JobTests
             Dim domain As Domain = OpenNew(startup)
             Try
                 Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
-                Assert.Equal({"General Settings", "Protection", "Summaries"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                Assert.Equal({"General Settings", "Protection", "Summaries", "Programmable Logic"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 Assert.Contains("CT/VT Setup", tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
             Finally
                 domain.MainView.Close()

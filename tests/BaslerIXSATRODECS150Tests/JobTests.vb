@@ -14,7 +14,7 @@ Public Class JobTests
         Using closer As New DialogCloser()
             Try
                 Dim tree As TreeView = SettingsTree(domain)
-                Assert.Equal({"General Settings", "System Parameters", "Operating Settings", "Protection"},
+                Assert.Equal({"General Settings", "System Parameters", "Operating Settings", "Protection", "Programmable Logic"},
                              tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
                     Dim controller = OpenScreen(domain, leaf.Text)

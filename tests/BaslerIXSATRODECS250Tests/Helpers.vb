@@ -61,6 +61,8 @@ Friend Module Decs
         Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
         controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
         DirectCast(controller.View, Form).Show()
+        ' The main window activates a screen it shows; edits on it are saved only while it is active.
+        controller.ViewActivated()
         Pump()
         Return controller
     End Function
@@ -87,6 +89,13 @@ Friend Module Decs
         Pump()
         Return controller
     End Function
+
+    ''' <summary>Clicks a control as the user does (its Click event, a check box toggling).</summary>
+    Friend Sub Click(control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(control, {EventArgs.Empty})
+        Pump()
+    End Sub
 
     Friend Function Find(Of T As Control)(controller As BaseController, name As String) As T
         Return DirectCast(DirectCast(controller.View, Control).Controls.Find(name, True).First(), T)

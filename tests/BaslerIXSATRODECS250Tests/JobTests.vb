@@ -23,7 +23,7 @@ Public Class JobTests
                     DirectCast(controller.View, Form).Close()
                 Next
                 Dim meters As TreeView = domain.MainView.uiMeteringExplorer.uiTreeView
-                Assert.Equal({"Generator", "Generator Primary", "Generator Per Unit", "Control Panel", "Control Panel (Per Unit)"},
+                Assert.Equal({"Generator", "Generator Primary", "Generator Per Unit", "Control Panel", "Control Panel (Per Unit)", "Real Time Monitor", "Trending"},
                              AllNodes(meters.Nodes).Select(Function(n) n.Text).ToArray())
                 For Each leaf As TreeNode In AllNodes(meters.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
                     DirectCast(OpenMeter(domain, leaf.Text).View, Form).Close()
@@ -167,7 +167,7 @@ Public Class JobTests
                 sim.Device.SetValue(500000030UI, {0})
                 domain.UpdateTreeViews()
                 Pump()
-                Assert.Equal({"Generator", "Generator Primary", "Generator Per Unit", "Control Panel", "Control Panel (Per Unit)"},
+                Assert.Equal({"Generator", "Generator Primary", "Generator Per Unit", "Control Panel", "Control Panel (Per Unit)", "Real Time Monitor", "Trending"},
                              AllNodes(meters.Nodes).Select(Function(n) n.Text).ToArray())
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
             Finally

@@ -10,7 +10,7 @@ Public Class JobTests
         Using closer As New DialogCloser()
             Try
                 Dim tree As TreeView = SettingsTree(domain)
-                Assert.Equal({"General Settings", "Generator Protection", "Programmable Logic"},
+                Assert.Equal({"General Settings", "Generator Protection", "Breaker Management", "Engine", "Programmable Logic"},
                              tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
                     ' The tree opens a screen on Enter or a click, as the user picks it.

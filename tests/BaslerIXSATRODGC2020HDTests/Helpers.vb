@@ -85,7 +85,8 @@ Friend NotInheritable Class DialogCloser
                 End If
             ElseIf f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
                 Dim all As List(Of Control) = Flatten(f).ToList()
-                Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)))
+                Dim message = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)) & If(message Is Nothing, "", " " & CStr(message.GetValue(f))))
                 Dim answer As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
                 If answer Is Nothing Then answer = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
                 If answer IsNot Nothing Then

@@ -44,7 +44,7 @@ Public Class JobTests
             Dim domain As Domain = OpenNew(startup)
             Try
                 Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
-                Assert.Equal({"General Settings", "Generator Protection", "Breakers and Synchronizer"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                Assert.Equal({"General Settings", "Generator Protection", "Breakers and Synchronizer", "Programmable Logic", "Engine"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 Assert.Equal({"Device Info", "Style Number"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 Assert.Empty(closer.Texts)
             Finally
@@ -183,14 +183,8 @@ Public Class JobTests
             Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
             Assert.Equal("H00000042", domain.GetSettingValue("SerialNum"))
 
-            ' The stand-in answers a curve read (40 reads of one key) with no points, so the 51 table curves are
-            ' given their 40 points here, as the curve screen would, before the upload sends them.
-            Dim zeros As String = String.Join(",", Enumerable.Repeat("0", 40))
-            For n As Integer = 1 To 4
-                For Each part In {"Pickup.X", "Pickup.Y", "Reset.X", "Reset.Y"}
-                    domain.SaveSetting($"TableCurve{n}.{part}", zeros)
-                Next
-            Next
+            ' The download gave the 51 table curves their 40 points each (40 reads of one key), which the upload sends back.
+            Assert.Equal(40, domain.GetSettingValue("TableCurve1.Pickup.X").Split(","c).Length)
             domain.SaveSetting("GenRated.Kw", "640")
             domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
             Pump()
@@ -326,6 +320,199 @@ Public Class JobTests
             curve.SelectedIndex = 19
             Pump()
             Assert.False(Find(Of Control)(controller, "uiTimeDial3P").Enabled)
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    ''' <summary>A diagram drawn earlier and not yet compiled: input IN1 wired to output OUT1.</summary>
+    Private Const In1ToOut1 As String =
+        "<LogicGraph Device=""DGC-2020HD Logic"" Version=""VER=02"" Protected=""false"" Password="""" PLCVerification=""NA"" LastPartID=""12"" LastOutputID=""0"">" &
+        "<Layer LayerNumber=""0"" LayerName=""Main Logic"" LinksLayer=""False"" UserName=""**DEFAULT**"">" &
+        "<Node Type=""29"" PointName=""IN1"" PartID=""0"" Locked=""false"" BPI=""1"" X=""10"" Y=""10""><Port PartID=""1"" /></Node>" &
+        "<Node Type=""37"" PointName=""OUT1"" PartID=""2"" Locked=""false"" OutputID=""0"" X=""200"" Y=""10""><Port PartID=""3"" /><Port PartID=""4"" /></Node></Layer>" &
+        "<Layer LayerNumber=""1"" LayerName=""Main Logic Links"" LinksLayer=""True"">" &
+        "<Link Type=""0"" PartID=""12"" Locked=""false"" From=""1"" To=""3"" Points=""2"" X0=""80.5"" Y0=""35"" X1=""204.5"" Y1=""35"" /></Layer>" &
+        "<Layer LayerNumber=""2"" LayerName=""Physical Output Logic"" LinksLayer=""False"">" &
+        "<Node Type=""40"" PointName=""OUT1"" PartID=""5"" Locked=""false"" OutputID=""0"" X=""10"" Y=""10""><Port PartID=""6"" /><Port PartID=""7"" /></Node>" &
+        "<Node Type=""41"" PointName=""OUT1"" PartID=""9"" Locked=""false"" BPI=""101"" X=""350"" Y=""10""><Port PartID=""10"" /></Node></Layer>" &
+        "<Layer LayerNumber=""3"" LayerName=""Physical Output Logic Links"" LinksLayer=""True"">" &
+        "<Link Type=""2"" PartID=""8"" Locked=""false"" From=""4"" To=""7"" Points=""2"" X0=""301.5"" Y0=""35"" X1=""14.5"" Y1=""20"" />" &
+        "<Link Type=""1"" PartID=""11"" Locked=""false"" From=""6"" To=""10"" Points=""2"" X0=""103.5"" Y0=""20"" X1=""354.5"" Y1=""45"" /></Layer></LogicGraph>"
+
+    <Fact>
+    Public Sub Logic_OpensInTheDesigner_IsCompiledOnSave_AndUploaded()
+        ' The device's logic file holds a logic text and its picture an empty compressed picture.
+        Using sim = StartDevice("--value", "34603009=" & Ascii("LOGIC"), "--value", "34603010=78DA030000000001"), closer As New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                domain.EnableRegisteredMetering = False
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                closer.Texts.Clear()
+                domain.Dac.SettingsFileData.LogicData(0).LogicPicFile = ZipTools.CompressByteArray(Text.Encoding.UTF8.GetBytes(In1ToOut1))
+                ' The tree's Programmable Logic node opens the designer on the file's diagram.
+                Dim controller = OpenScreen(domain, "Programmable Logic")
+                controller.ViewActivated()
+                Dim dock = Find(Of Control)(controller, "uiDockPanel")
+                Assert.True(WaitFor(Function() dock.Visible, 10000), Find(Of Control)(controller, "uiBusyLabel").Text)
+                Assert.Empty(closer.Texts)
+
+                ' Saving compiles the diagram into the file's PLC code: IN1 (BPI 1) drives OUT1 (BPI 101).
+                controller.Save()
+                Dim code As String = domain.Dac.SettingsFileData.LogicData(0).PLCCode
+                Assert.True(domain.Dac.SettingsFileData.LogicData(0).PLCCodeValid, code)
+                Assert.Contains("BUF:0:101:", code)
+
+                Dim key As UInteger = UInteger.Parse(domain.Dac.SettingNames("LogicSettings").SettingKey)
+                domain.ProcessShellCommand(ShellCommands.Command.CommUploadLogic)
+                Assert.True(WaitFor(Function() Text.Encoding.ASCII.GetString(sim.Device.GetValue(key)).Contains("BUF:0:101:")),
+                            Text.Encoding.ASCII.GetString(sim.Device.GetValue(key)) & " | " & String.Join(" | ", closer.Texts))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CrankSettings_CrankingStyleChoosesItsTimes_AndAnNfpaLevelLocksThem()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim enabled = Function(c As BaseController, names As String()) names.Select(Function(n) Find(Of Control)(c, n).Enabled).ToArray()
+            Dim controller = OpenScreen(domain, "Crank Settings")
+            ' Cycle cranking, oil pressure disconnect off, no NFPA level.
+            Assert.Equal({True, False, True}, enabled(controller, {"Cycle", "Continuous", "CoolDownOffModeCoolEnable"}))
+            Assert.False(Find(Of Control)(controller, "OilPresCrankDiscPressure").Enabled)
+            DirectCast(controller.View, Form).Close()
+            domain.SaveSetting("Crank.CrankStyle", "1")
+            domain.SaveSetting("Crank.OilPresCrankDisc", "1")
+            controller = OpenScreen(domain, "Crank Settings")
+            Assert.Equal({False, True}, enabled(controller, {"Cycle", "Continuous"}))
+            Assert.True(Find(Of Control)(controller, "OilPresCrankDiscPressure").Enabled)
+            DirectCast(controller.View, Form).Close()
+            domain.SaveSetting("SystemSettings.NfpaLevel", "1")
+            controller = OpenScreen(domain, "Crank Settings")
+            Assert.Equal({False, False, False}, enabled(controller, {"Cycle", "Continuous", "CoolDownOffModeCoolEnable"}))
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CoolantSender_ShowsTheFilesElevenPointsAsOhmsAndDegrees()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.SaveSetting("Sender.CoolantOhms1", "45")
+            Dim controller = OpenScreen(domain, "Coolant Temperature Sender")
+            Dim grid As DataGridView = Find(Of DataGridView)(controller, "uiDataGrid")
+            Dim rows = grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).ToList()
+            Assert.Equal(11, rows.Count)
+            ' The resistive sender source: the points are shown as resistance against temperature.
+            Assert.Equal({"1", "45", "300"}, rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)).ToArray())
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoadShedding_EnableSwitchesItsSettings()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Load Shedding")
+            Dim enable As CheckBox = Find(Of CheckBox)(controller, "Enable")
+            ' Off in a new file: only Enable itself can be changed.
+            Assert.True(enable.Enabled)
+            Assert.False(Find(Of Control)(controller, "GenOverloadPercent").Enabled)
+            ' A user's click (CheckBox.OnClick) turns it on.
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(enable, {EventArgs.Empty})
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("LoadShed.Enable"))
+            Assert.True(Find(Of Control)(controller, "GenOverloadPercent").Enabled)
+            Assert.True(Find(Of Control)(controller, "UnderFrequencyDelay").Enabled)
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RunStatisticsEditor_SendsEachHoursAndMinutesPairAsTotalMinutes()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.EnableRegisteredMetering = False
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                ' As the Run Statistics screen's Edit button opens it, with the values shown there.
+                Dim editor As New Basler.IXSATRO.DGC_2020HD.MeterRunStatisticsEditorController
+                editor.Initialize(domain, New Basler.IXSATRO.DGC_2020HD.MeterRunStatisticsEditorController.RunStatistics("01-15-2020", "3", "200", "1500", "12", "30", "10", "0", "2", "59"))
+                Dim view As Control = DirectCast(editor.View, Control)
+                Assert.Equal("12", view.Controls.Find("uiTotalTimeHr", True).First().Text)
+                view.Controls.Find("uiTotalTimeMin", True).First().Text = "45"
+                editor.uiUploadData_Click()
+                Pump()
+                Assert.Equal(DeviceSimulator.Device.Encode(CStr(12 * 60 + 45), 4), sim.Device.GetValue(600900010UI))
+                Assert.Equal(DeviceSimulator.Device.Encode("600", 4), sim.Device.GetValue(600900011UI))
+                Assert.Equal(DeviceSimulator.Device.Encode("179", 4), sim.Device.GetValue(600900012UI))
+                ' kWh go to the device in watt-hours.
+                Assert.Equal(DeviceSimulator.Device.Encode("1500000", 4), sim.Device.GetValue(404101003UI))
+                Assert.Equal(DeviceSimulator.Device.Encode("3", 4), sim.Device.GetValue(600900008UI))
+                ' The commissioning date, read in the device's date format (month first), goes as year, month and day.
+                Assert.Equal(DeviceSimulator.Device.Encode("2020", 4), sim.Device.GetValue(600900002UI))
+                Assert.Equal(DeviceSimulator.Device.Encode("15", 4), sim.Device.GetValue(600900000UI))
+                DirectCast(editor.View, Form).Close()
+                Assert.Equal(1, closer.Texts.Count) ' the read-all prompt only
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SenderFail_FuelLevelAlarmOnlyForTheFuelLevelFunction()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Sender Fail")
+            Assert.True(Find(Of Control)(controller, "FuelLevel").Enabled)
+            Assert.True(Find(Of Control)(controller, "Coolant").Enabled)
+            DirectCast(controller.View, Form).Close()
+            ' Natural gas: no fuel level sender to fail.
+            domain.SaveSetting("Sender.FuelLevelFunction", "2")
+            controller = OpenScreen(domain, "Sender Fail")
+            Assert.False(Find(Of Control)(controller, "FuelLevel").Enabled)
+            Assert.True(Find(Of Control)(controller, "OilPressure").Enabled)
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OilPressureSender_ShowsThePsiPointsInTheMetricPressureUnits()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim firstRow = Function(c As BaseController) Find(Of DataGridView)(c, "uiDataGrid").Rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(cell) CStr(cell.Value)).ToArray()
+            ' English units: the stored PSI.
+            Dim controller = OpenScreen(domain, "Oil Pressure Sender")
+            Assert.Equal({"1", "33", "100"}, firstRow(controller))
+            DirectCast(controller.View, Form).Close()
+            ' Metric in bar: 100 PSI is 6.9 bar; in kPa, 690 kPa.
+            domain.SaveSetting("SystemSettings.SystemUnits", "1")
+            domain.SaveSetting("SystemSettings.PressureUnits", "2")
+            controller = OpenScreen(domain, "Oil Pressure Sender")
+            Assert.Equal({"1", "33", "6.9"}, firstRow(controller))
+            DirectCast(controller.View, Form).Close()
+            domain.SaveSetting("SystemSettings.PressureUnits", "1")
+            controller = OpenScreen(domain, "Oil Pressure Sender")
+            Assert.Equal({"1", "33", "690"}, firstRow(controller))
             DirectCast(controller.View, Form).Close()
             Assert.Empty(closer.Texts)
         End Using

@@ -91,13 +91,14 @@ End Module
 
 ''' <summary>
 ''' Answers every message box that opens while it is active (Yes where it asks, else OK), and keeps its texts, so a job
-''' that shows a message can be run to its end.
+''' that shows a message can be run to its end; a log-in prompt gets Password typed in and Log On pressed.
 ''' </summary>
 Friend NotInheritable Class DialogCloser
     Implements IDisposable
 
     Private ReadOnly _timer As New Timer With {.Interval = 100}
     Public ReadOnly Texts As New List(Of String)
+    Public Property Password As String
 
     Public Sub New()
         AddHandler _timer.Tick, AddressOf Tick
@@ -106,7 +107,16 @@ Friend NotInheritable Class DialogCloser
 
     Private Sub Tick(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
+            If f.Modal AndAlso f.GetType().Name = "LogonView" AndAlso Password IsNot Nothing Then
+                Dim all As List(Of Control) = Flatten(f).ToList()
+                Dim box As TextBox = all.OfType(Of TextBox)().FirstOrDefault(Function(t) t.Name = "uiPassword")
+                Dim logOn As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Name = "uiLogOn")
+                If box IsNot Nothing AndAlso logOn IsNot Nothing Then
+                    Texts.Add(f.Text)
+                    box.Text = Password
+                    logOn.PerformClick()
+                End If
+            ElseIf f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
                 Dim all As List(Of Control) = Flatten(f).ToList()
                 Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)))
                 Dim answer As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")

@@ -29,7 +29,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub FileNew_OpensMainWindowWithItsSettingsTree_AndEachScreen()
-        Using closer As New DialogCloser()
+        Using closer As New DialogCloser() With {.Password = "OEM"}
             Dim domain As Domain = OpenNew()
             Try
                 Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
@@ -445,6 +445,146 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SystemSettings_OpensWithItsSettings_AndMetricUnitsRescaleATemperatureConfigurableElement()
+        Using closer As New DialogCloser()
+            ' Element 1 watches the coolant temperature, its first threshold 212 F (held x100).
+            Dim domain As Domain = Started("configProtect1.SetupParameter", "1", "configProtect1.Threshold1UnderThreshold", "21200")
+            Dim controller = OpenScreen(domain, "System Settings")
+            Assert.True(Find(Of RadioButton)(controller, "English").Checked)
+            ' Pressure units only for metric; the fuel level source only with an AEM; the scale factor only with low line.
+            Assert.Equal({False, False, False, False}, Enabled(controller, "PressureUnits", "FuelLevelSource", "FuelMax", "EpsScaleFactor"))
+            ' CC 27: the flywheel teeth are given x10.
+            Assert.Equal({False, True}, {Find(Of Control)(controller, "Panel2NumFlyWheelTeeth").Visible, Find(Of Control)(controller, "Panel2NumFlyWheelTeethx10").Visible})
+
+            Find(Of RadioButton)(controller, "Metric").PerformClick()
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("systemGroup.systemUnits"))
+            Assert.True(Find(Of Control)(controller, "PressureUnits").Enabled)
+            ' Asked whether to rescale (answered Yes): (212 - 32) / 1.8 = 100 C.
+            Assert.Contains(closer.Texts, Function(t) t.StartsWith("Settings Affected"))
+            Assert.Equal("10000", domain.GetSettingValue("configProtect1.Threshold1UnderThreshold"))
+
+            Find(Of BaslerComboBoxAndLabel)(controller, "AutoConfigMode").SelectedIndex = 1
+            Pump()
+            Assert.True(Find(Of Control)(controller, "EpsScaleFactor").Enabled)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurableProtection_ThresholdsTakeTheUnitOfTheChosenParameter()
+        Using New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim controller = OpenScreen(domain, "Configurable Element 3")
+            Find(Of BaslerComboBoxAndLabel)(controller, "ElementSetupParameter").SelectedIndex = 1
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("configProtect3.SetupParameter"))
+            Assert.Equal("Threshold (°F)", Find(Of NumericTextBoxAndLabel)(controller, "ElementThreshold2OverThreshold").Description)
+            Find(Of BaslerComboBoxAndLabel)(controller, "ElementSetupParameter").SelectedIndex = 0
+            Pump()
+            Assert.Equal("Threshold (psi)", Find(Of NumericTextBoxAndLabel)(controller, "ElementThreshold1UnderThreshold").Description)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OilAndFuelSenders_ShowTheFilesElevenPoints()
+        Using New DialogCloser()
+            Dim domain As Domain = Started("senderGroup.oilOhms1", "35", "senderGroup.fuelPercent11", "5")
+            For Each screen In {"Oil Pressure Sender", "Fuel Level Sender"}
+                Dim controller = OpenScreen(domain, screen)
+                Dim rows = Find(Of DataGridView)(controller, "uiDataGrid").Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).ToList()
+                Assert.Equal(11, rows.Count)
+                Dim cells = Function(r As DataGridViewRow) r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)).ToArray()
+                If screen.StartsWith("Oil") Then
+                    Assert.Equal({"1", "35", "100"}, cells(rows(0)))
+                Else
+                    Assert.Equal({"11", "240", "5"}, cells(rows(10)))
+                End If
+                Close(controller)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SenderFailAndPreAlarms_FollowTheFuelLevelFunctionModulesAndBreakerMonitoring()
+        Using New DialogCloser()
+            Dim domain As Domain = Started("systemGroup.fuelLevelFunction", "0")
+            Dim fail = OpenScreen(domain, "Sender Fail")
+            Assert.Equal({False, True}, Enabled(fail, "FuelLevel", "OilPressure"))
+            Close(fail)
+            Dim pre = OpenScreen(domain, "Pre-Alarms")
+            Assert.Equal({False, False, False, False}, Enabled(pre, "HiFuelLvl", "CemComsFail", "LoCoolTemp", "BreakerCloseFailMonitor"))
+            Find(Of RadioButton)(pre, "BreakerCloseFailEnable").PerformClick()
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("prealarmGroup.BreakerCloseFail"))
+            Assert.True(Find(Of Control)(pre, "BreakerCloseFailMonitor").Enabled)
+            Close(pre)
+
+            domain.SaveSetting("systemGroup.fuelLevelFunction", "1")
+            domain.SaveSetting("remoteGroup.Cem", "1")
+            fail = OpenScreen(domain, "Sender Fail")
+            Assert.True(Find(Of Control)(fail, "FuelLevel").Enabled)
+            Close(fail)
+            pre = OpenScreen(domain, "Pre-Alarms")
+            Assert.Equal({True, True, True}, Enabled(pre, "HiFuelLvl", "CemComsFail", "BreakerCloseFailMonitor"))
+            Close(pre)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BreakerConfiguration_GenBreakerAlwaysConfigured_MainsSettingsFollowItsConfiguration_AndTransferItsType()
+        Using New DialogCloser()
+            Dim domain As Domain = Started("breakerGroup.GenBkrContactType", "1")
+            Dim controller = OpenScreen(domain, "Breaker Management Configuration")
+            Assert.True(Find(Of RadioButton)(controller, "GenBkrConfiguredConfigured").Checked)
+            Assert.Equal({False, True, False, False}, Enabled(controller, "GenBkrConfiguredNotConfigured", "GenBkrPanelOpenPulseTime", "MainsBkrPanel", "MainsBkrContactType"))
+            Assert.Equal({True, False}, Enabled(controller, "MainsFailTransferPanelParallelTime", "MainsFailTransferPanelPhaseMonitor"))
+
+            ' Configuring the mains breaker on this screen sets the Breaker Hardware setting and enables its settings.
+            Find(Of RadioButton)(controller, "MainsBkrConfiguredConfigured").PerformClick()
+            Find(Of RadioButton)(controller, "MainsFailTransferTypeEnable").PerformClick()
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("breakerGroup.MainsBkrConfigured"))
+            Assert.True(domain.MainsBreakerConfigured)
+            Assert.Equal({True, True, False, True}, Enabled(controller, "MainsBkrPanel", "MainsBkrContactType", "MainsFailTransferPanelParallelTime", "MainsFailTransferPanelPhaseMonitor"))
+            Close(controller)
+
+            domain.SaveSetting(Domain.STYLE_NUMER_GEN_FREQ_NAME, CStr(CInt(IDGC2020.GenFrequencyModes._400)))
+            controller = OpenScreen(domain, "Breaker Management Configuration")
+            Assert.False(Find(Of Control)(controller, "MainsFailTransfer").Enabled)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FileNew_DocksTheControlViewAtTheRight()
+        Using New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim control = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020.ControlViewController)
+                Assert.Equal("00.17", control.View.Tag.ToString())
+                Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.DockRight, DirectCast(control.View, WeifenLuo.WinFormsUI.Docking.DockContent).DockState)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Security_OfflineLogonWithTheFilesOemPassword_ListsThePasswordsUpToOem()
+        Using New DialogCloser() With {.Password = "OEM"}
+            Dim domain As Domain = NewDomain()
+            Dim controller = OpenScreen(domain, "Device Security Setup")
+            Assert.IsType(Of Basler.IXSATRO.DGC_2020.SecurityController)(controller)
+            Dim rows = Find(Of ListView)(controller, "uiPasswordLevels").Items.Cast(Of ListViewItem)().
+                Select(Function(i) i.SubItems(0).Text & "=" & i.SubItems(1).Text).OrderBy(Function(r) r).ToArray()
+            Assert.Equal({"OEM=OEM", "Operator=OP", "Settings=SET"}, rows)
+            Close(controller)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>The jobs against the device stand-in, started as model "DGC-2020" on 127.0.0.1 from the built database.</summary>
@@ -516,6 +656,28 @@ Public Class DeviceJobTests
                 Dim meter = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is TimerExerciseController)
                 Dim duration As BaslerMeterValue = Find(Of BaslerMeterValue)(meter, "ExerciseSessionDuration")
                 Assert.True(WaitFor(Function() duration.Value = "01:30:00"), "shown: " & duration.Value)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiveMetering_CurrentsAndPowerAreShownOnTheGeneratorAndPowerScreens()
+        Using sim = StartDevice("--meter-key", "786440", "--meter-key", "786446"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("2", TreeViewCollection.TreeViewLoadType.Metering)
+                main.OpenNewView("3", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim generator = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterGeneratorController)
+                Dim power = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterPowerController)
+                Dim ia As BaslerMeterValue = Find(Of BaslerMeterValue)(generator, "uiIa")
+                Dim kw As BaslerMeterValue = Find(Of BaslerMeterValue)(power, "uiGenKwTotal")
+                Assert.True(WaitFor(Function() Val(ia.Value) > 0 AndAlso Val(kw.Value) > 0), "shown: " & ia.Value & " / " & kw.Value)
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()

@@ -206,6 +206,52 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub ModemRs485AndSenderFail_BoxesShowTheirSettings_AndEditsAreSaved()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            Dim modem = OpenScreen(domain, "Dial-Out Modem")
+            Assert.Equal("1", Find(Of Control)(modem, "uiRingsToAnswer").Text)
+            DirectCast(modem.View, Form).Close()
+            Dim rs485 = OpenScreen(domain, "RS485 Setup")
+            Assert.Equal("1", Find(Of Control)(rs485, "uiAddress").Text)
+            DirectCast(rs485.View, Form).Close()
+
+            ' The fuel level group follows the fuel level function (1 = fuel level).
+            domain.SaveSetting("systemGroup.fuelLevelFunction", "0")
+            Dim senderFail = OpenScreen(domain, "Sender Fail")
+            Dim delay = Find(Of Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel)(senderFail, "uiCoolTempSndrFailAlmActDly")
+            Assert.Equal({"10", "s"}, {delay.Text, delay.Unit})
+            Assert.False(Find(Of Control)(senderFail, "uiFuelLevelGroupBox").Enabled)
+            ' Typed in and tabbed out of, as a user does (Validating, then Validated).
+            Dim inner As TextBox = DirectCast(delay.Controls.Find("uiTextBox", True).First(), TextBox)
+            inner.Text = "25"
+            Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            GetType(Control).GetMethod("OnValidating", f).Invoke(inner, {New ComponentModel.CancelEventArgs()})
+            GetType(Control).GetMethod("OnValidated", f).Invoke(inner, {EventArgs.Empty})
+            Pump()
+            Assert.Equal("25", domain.GetSettingValue("senderFailGroup.CoolTempDelay"))
+            DirectCast(senderFail.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClockSetup_ShowsTheUtcOffset_AndFloatingDstEnablesItsStartAndEnd()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.SaveSetting("clockGroup.UtcOffsetTotalMinute", "-300")
+            domain.SaveSetting("clockGroup.DstConfig", "1")
+            Dim clock = OpenScreen(domain, "Clock Setup")
+            Dim offset = Find(Of Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel)(clock, "uiUtcOffsetTotalMinute")
+            Assert.Equal({"-300", "min"}, {offset.Text, offset.Unit})
+            Assert.True(Find(Of Control)(clock, "uiStartDayGroup").Enabled)
+            Assert.True(Find(Of Control)(clock, "uiFloatStartWeek").Visible)
+            Assert.False(Find(Of Control)(clock, "uiFixedStartDay").Visible)
+            DirectCast(clock.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RpmProfile_ShowDiagram_OpensTheDiagramOnce()
         Using New DialogCloser()
             Dim domain As Domain = NewDomain()
@@ -312,6 +358,30 @@ Public Class DeviceJobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LiveMetering_BatteryVoltsFromThePuntsAreShownOnTheEngineScreen()
+        Using sim = StartDevice("--meter-key", "983100"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                ' The metering explorer opens the screen in the main window (BaseMainMDIViewController.OpenNewView).
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("2", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim meter = domain.MeterControllers.Controllers.Single(Function(c) TypeOf c Is Basler.IXSATRO.IEM_2020.MeterEngineController)
+                Dim volts = Find(Of Basler.IXSATRO.CustomControls.BaslerMeterValue)(meter, "uiBatteryVolts")
+                Dim until As DateTime = DateTime.Now.AddSeconds(10)
+                While Val(volts.Value) <= 0 AndAlso DateTime.Now < until
+                    Pump(50)
+                End While
+                Assert.True(Val(volts.Value) > 0, "shown: " & volts.Value & ", live: " & domain.GetRTSettingValue("engineMeterGroup.batteryVolts"))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
     Private Shared Function CheckFirmware(domain As Domain, fileId As String, packageVersion As String) As Boolean
         Dim fm As New FirmwareManagerEventArgs2(domain)
         fm.ConnectMethods = domain.SimpleConnectMethods
@@ -409,10 +479,30 @@ Public Class MeteringJobTests
 
 End Class
 
+''' <summary>The main window's start: the Control screen (metering tree 00.12) opens docked right.</summary>
+Public Class ControlScreenJobTests
+
+    <Fact>
+    Public Sub FileNew_OpensTheControlScreenDockedRight()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                Dim control = domain.MeterControllers.Controllers.Single(Function(c) TypeOf c Is Basler.IXSATRO.IEM_2020.ControlViewController)
+                Dim view = DirectCast(control.View, WeifenLuo.WinFormsUI.Docking.DockContent)
+                Assert.Equal("00.12", view.Tag)
+                Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.DockRight, view.DockState)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class
+
 ''' <summary>Run statistics: the commissioning date edited on its dialog and sent to the device.</summary>
 Public Class RunStatisticsJobTests
 
-    <Fact(Skip:="Hangs: after Upload on MeterComDateEditor the edit request (BaseBEProtocol.RequestEditKey) does not return with the device stand-in; not yet found why")>
+    <Fact>
     Public Sub CommissioningDate_IsSentAsTwoDigitYearMonthAndDay()
         Using sim = StartDevice("--login", "ENG=7"), closer As New DialogCloser() With {.Password = "ENG"}
             Dim domain As Domain = NewDomain()
@@ -423,18 +513,26 @@ Public Class RunStatisticsJobTests
                 DirectCast(controller.View, Form).Show()
                 Pump()
                 ' The user picks 4 March 2031 on the dialog and uploads it.
+                ' If the upload fails the dialog stays open: it is closed after 10 s so the test ends.
                 Dim edit As New Timer With {.Interval = 200}
+                Dim ticks As Integer = 0
                 AddHandler edit.Tick, Sub()
                                           Dim editor = Application.OpenForms.OfType(Of Basler.IXSATRO.IEM_2020.MeterComDateEditor)().FirstOrDefault()
                                           If editor Is Nothing OrElse Not editor.Visible Then Return
-                                          edit.Stop()
-                                          DirectCast(editor.Controls.Find("uiComDate", True).First(), DateTimePicker).Value = New Date(2031, 3, 4)
-                                          Dim upload As Button = DirectCast(editor.Controls.Find("uiUploadData", True).First(), Button)
-                                          editor.BeginInvoke(New Action(AddressOf upload.PerformClick))
+                                          ticks += 1
+                                          If ticks = 1 Then
+                                              DirectCast(editor.Controls.Find("uiComDate", True).First(), DateTimePicker).Value = New Date(2031, 3, 4)
+                                              Dim upload As Button = DirectCast(editor.Controls.Find("uiUploadData", True).First(), Button)
+                                              editor.BeginInvoke(New Action(AddressOf upload.PerformClick))
+                                          ElseIf ticks > 50 Then
+                                              closer.Texts.Add("editor left open")
+                                              editor.Close()
+                                          End If
                                       End Sub
                 edit.Start()
                 controller.uiEditComDate_Click()
                 edit.Dispose()
+                Assert.False(closer.Texts.Contains("editor left open"), String.Join(" | ", closer.Texts))
                 Assert.Equal({31UI, 3UI, 4UI}, {786452UI, 786450UI, 786451UI}.Select(Function(k) UInt(sim.Device.GetValue(k))).ToArray())
                 DirectCast(controller.View, Form).Close()
             Finally

@@ -67,6 +67,18 @@ Friend Module Pcs
                                          .IPPort = sim.Server.Port.ToString(), .DefaultConnectMethod = IConnection.ConnectionMethod.Tcp}
     End Function
 
+    Friend Function Find(Of T As Control)(controller As BaseController, name As String) As T
+        Return DirectCast(DirectCast(controller.View, Control).Controls.Find(name, True).First(), T)
+    End Function
+
+    Friend Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
+        While Not condition() AndAlso DateTime.Now < until
+            Pump(50)
+        End While
+        Return condition()
+    End Function
+
     ''' <summary>Runs the Windows Forms message loop for a while (views update through it).</summary>
     Friend Sub Pump(Optional ms As Integer = 200)
         Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)

@@ -31,6 +31,23 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub FileNew_OpensTheOperationViewAtItsTreeAddress()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                ' MainMDIViewController.AppSpecificLayout opens the node at AppRules.OPERATION_VIEW_TREE_ADDR, unasked.
+                Dim operation = domain.SettingControllers.Controllers.Single(Function(c) c.View IsNot Nothing AndAlso Equals(c.View.Tag, AppRules.OPERATION_VIEW_TREE_ADDR))
+                Assert.IsType(Of LogicController2)(operation)
+                Assert.True(DirectCast(operation.View, Form).Visible)
+                ' Picking its tree node shows the same view again.
+                Assert.Same(operation, OpenScreen(domain, "Logic"))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PFSetpoint_LeftBetweenTheBandsByALimitChange_IsResetWhenItsScreenUpdates()
         Dim domain As Domain = OpenNew()
         Using New DialogCloser()
@@ -254,6 +271,34 @@ Public Class JobTests
                     Pump()
                     Assert.Equal(120.0F, BitConverter.ToSingle(sim.Device.GetValue(500000004UI).Reverse().ToArray(), 0))
                     Assert.Equal(1, sim.Device.SaveCount)
+                Finally
+                    domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                    domain.MainView.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Device_LiveMetering_ShownOnTheInverterOperationScreen()
+        ' The inverter's active power in the metering punts (the stand-in's changing readings).
+        Using sim As DeviceSimulator.Simulator = StartDevice("--meter-key", "700600001")
+            Dim domain As Domain = OpenNew()
+            Using closer As New DialogCloser()
+                Try
+                    Connect(domain, sim, closer)
+                    Assert.True(WaitFor(Function() Val(domain.GetRTSettingValue("MeterPviOperationView.ActivePower")) > 0), "no live value")
+                    Dim item = domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = "Inverter Operation")
+                    Dim meter = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering), BaseMeterController)
+                    Assert.IsType(Of MeterPviOperationController)(meter)
+                    meter.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.ViewName, item.ControllerName)
+                    DirectCast(meter.View, Form).Show()
+                    Try
+                        Dim shown = Find(Of Basler.IXSATRO.CustomControls.BaslerMeterValue)(meter, "ActivePower")
+                        Assert.True(WaitFor(Function() Val(shown.Value) > 0), "shown: " & shown.Value)
+                    Finally
+                        DirectCast(meter.View, Form).Close()
+                    End Try
                 Finally
                     domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                     domain.MainView.Close()

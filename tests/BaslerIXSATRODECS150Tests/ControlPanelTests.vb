@@ -1,0 +1,41 @@
+Imports Basler.IXSATRO.CustomControls
+
+''' <summary>The control panel of the metering explorer against the device stand-in.</summary>
+Public Class ControlPanelTests
+
+    ''' <summary>The live bit field with the given binary points set (bit n = point n), as hex text.</summary>
+    Private Shared Function Bits(ParamArray points() As Integer) As String
+        Dim field(31) As Byte
+        For Each point As Integer In points
+            field(point \ 8) = field(point \ 8) Or CByte(1 << (point Mod 8))
+        Next
+        Return String.Concat(field.Select(Function(b) b.ToString("X2")))
+    End Function
+
+    <Fact>
+    Public Sub ControlPanel_LightsShowTheLiveBinaryPoints_VarWinsOverOff()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = StartDomain()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Try
+                ' The live bit field as the connection's reading stores it: the unit started (DECS_START_STOP, point 32)
+                ' with its var controller active (point 33).
+                domain.SaveSetting("AllBitsBitmap", Bits(32, 33), SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                Dim panel = OpenMeter(domain, "Control Panel")
+                Assert.IsType(Of Basler.IXSATRO.DECS_150.ControlViewController)(panel)
+                Dim var = Find(Of BaslerLEDAndLabel)(panel, "uiVARLed")
+                Dim off = Find(Of BaslerLEDAndLabel)(panel, "uiOffLed")
+                Assert.True(WaitFor(Function() var.LEDState = 1, 10000), "var light: " & var.LEDState)
+                Assert.Equal(0, off.LEDState)
+                Assert.Equal(0, Find(Of BaslerLEDAndLabel)(panel, "uiPfLed").LEDState)
+                ' Start and Stop share the point: Start lights on 1, Stop on 0.
+                Assert.Equal(1, Find(Of BaslerLEDAndLabel)(panel, "uiStartLed").LEDState)
+                Assert.Equal(0, Find(Of BaslerLEDAndLabel)(panel, "uiStopLed").LEDState)
+                DirectCast(panel.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+End Class

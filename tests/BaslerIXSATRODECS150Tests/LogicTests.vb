@@ -1,0 +1,54 @@
+Imports Basler.IXSATRO.Communications
+
+''' <summary>The DECS-150's programmable logic as its settings tree opens it in the logic designer.</summary>
+Public Class LogicTests
+
+    ''' <summary>A diagram drawn earlier and not yet compiled: INPUT1 (BPI 10) wired to OUTPUT1 (BPI 19).</summary>
+    Private Const Input1ToOutput1 As String =
+        "<LogicGraph Device=""DECS-150 Logic"" Version=""VER=01"" Protected=""false"" Password="""" PLCVerification=""NA"" LastPartID=""12"" LastOutputID=""0"">" &
+        "<Layer LayerNumber=""0"" LayerName=""Main Logic"" LinksLayer=""False"" UserName=""**DEFAULT**"">" &
+        "<Node Type=""29"" PointName=""INPUT1"" PartID=""0"" Locked=""false"" BPI=""10"" X=""10"" Y=""10""><Port PartID=""1"" /></Node>" &
+        "<Node Type=""37"" PointName=""OUTPUT1"" PartID=""2"" Locked=""false"" OutputID=""0"" X=""200"" Y=""10""><Port PartID=""3"" /><Port PartID=""4"" /></Node></Layer>" &
+        "<Layer LayerNumber=""1"" LayerName=""Main Logic Links"" LinksLayer=""True"">" &
+        "<Link Type=""0"" PartID=""12"" Locked=""false"" From=""1"" To=""3"" Points=""2"" X0=""80.5"" Y0=""35"" X1=""204.5"" Y1=""35"" /></Layer>" &
+        "<Layer LayerNumber=""2"" LayerName=""Physical Output Logic"" LinksLayer=""False"">" &
+        "<Node Type=""40"" PointName=""OUTPUT1"" PartID=""5"" Locked=""false"" OutputID=""0"" X=""10"" Y=""10""><Port PartID=""6"" /><Port PartID=""7"" /></Node>" &
+        "<Node Type=""41"" PointName=""OUTPUT1"" PartID=""9"" Locked=""false"" BPI=""19"" X=""350"" Y=""10""><Port PartID=""10"" /></Node></Layer>" &
+        "<Layer LayerNumber=""3"" LayerName=""Physical Output Logic Links"" LinksLayer=""True"">" &
+        "<Link Type=""2"" PartID=""8"" Locked=""false"" From=""4"" To=""7"" Points=""2"" X0=""301.5"" Y0=""35"" X1=""14.5"" Y1=""20"" />" &
+        "<Link Type=""1"" PartID=""11"" Locked=""false"" From=""6"" To=""10"" Points=""2"" X0=""103.5"" Y0=""20"" X1=""354.5"" Y1=""45"" /></Layer></LogicGraph>"
+
+    <Fact>
+    Public Sub Logic_OpensInTheDesigner_IsCompiledOnSave_AndUploaded()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                ' Connected first: the connection reads the device's settings and logic into the file.
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                closer.Texts.Clear()
+                domain.Dac.SettingsFileData.LogicData(0).LogicPicFile = ZipTools.CompressByteArray(Text.Encoding.UTF8.GetBytes(Input1ToOutput1))
+                ' The tree's Programmable Logic node opens the designer on the file's diagram.
+                Dim controller = OpenScreen(domain, "Programmable Logic")
+                Dim dock = Find(Of WeifenLuo.WinFormsUI.Docking.DockPanel)(controller, "uiDockPanel")
+                Assert.True(WaitFor(Function() dock.Visible, 10000), Find(Of Control)(controller, "uiBusyLabel").Text)
+                Assert.Empty(closer.Texts)
+                Assert.Equal({"Main Logic", "Physical Output Logic"}, dock.Documents.Cast(Of Form)().Select(Function(d) d.Text).OrderBy(Function(t) t).ToArray())
+                ' Saving the diagram compiles it into the file's PLC code: INPUT1 drives OUTPUT1.
+                controller.Save()
+                Dim code As String = domain.Dac.SettingsFileData.LogicData(0).PLCCode
+                Assert.True(domain.Dac.SettingsFileData.LogicData(0).PLCCodeValid, code)
+                Assert.Contains("BUF:0:19:", code)
+
+                Dim key As UInteger = UInteger.Parse(domain.Dac.SettingNames("LogicSettings").SettingKey)
+                domain.ProcessShellCommand(ShellCommands.Command.CommUploadLogic)
+                Assert.True(WaitFor(Function() Text.Encoding.ASCII.GetString(If(sim.Device.GetValue(key), {})).Contains("BUF:0:19:")),
+                            String.Join(" | ", closer.Texts))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+End Class
