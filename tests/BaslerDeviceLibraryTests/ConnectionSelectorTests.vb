@@ -43,10 +43,15 @@ Public Class ConnectionSelectorTests
                                        view.DialogResult = DialogResult.Cancel
                                    End Sub
             watch.Start()
+            ' Mono's drawing library now and then fails a background fill after earlier window tests; with
+            ' no handler WinForms answers that by exiting every loop, the dialog's included.
+            Dim paintFault As Threading.ThreadExceptionEventHandler = Sub(o, a) Debug.WriteLine(a.Exception.Message)
+            AddHandler Application.ThreadException, paintFault
             Dim selector As New NewConnectionSelector(plugin)
             Try
                 Assert.Null(selector.GetSelectedDevice(IConnection.ConnectionMethod.CONN_ALL, devices, settings))
             Finally
+                RemoveHandler Application.ThreadException, paintFault
                 DeleteUserSettings(plugin)
             End Try
         End Using
