@@ -63,14 +63,14 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
     ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
     ('File', 'File', 'FileStream', '', '', '', ''),
     ('Count', 'Count', 'UINT32', '0', '4294967295', '1', ''),
-    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'V'),
+    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'Volts'),
     ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', ''),
     ('Power', 'Power', 'UINT32', '5', '9999', '1', ''),
     ('PF', 'PF', 'Single', '0.5', '1', '0.01', ''),
     ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', ''),
-    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 's'),
-    ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'V'),
-    ('Percent', 'Percent', 'UINT16', '0', '100', '1', '%');
+    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 'Seconds'),
+    ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'Volts'),
+    ('Percent', 'Percent', 'UINT16', '0', '100', '1', 'Percent');
 -- The DGC-2020ES is 50/60 Hz only (ElementAttributesHelper: the frequency groups are always 50Hz:60Hz).
 INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
     ('FrequencyPU', 'FrequencyPU5060', 'Single', '50Hz:60Hz', '45', '66', '0.1', 'Hertz');
@@ -141,17 +141,17 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('StyleNumber.CustomerCode', 1, 'StyleNumber.CustomerCode', '', 'Text', 'Customer Code', 1, 1, 'StyleNumber.CustomerCode', 0),
     -- The settings Domain reads by key or name
     ('systemActionGroup.unitNameData', 2, 'systemActionGroup.unitNameData', '458880', 'Text', 'Device ID', 1, 6, '', 1),
-    ('SystemSettingsVi:SystemUnits', 2, 'systemGroup.systemUnits', '458755', 'List', 'System Units', 1, 6, 'SystemUnitsList', 1),
-    ('SystemSettingsVi:BattVolt', 2, 'systemGroup.batteryVoltage', '458756', 'List', 'Battery Voltage', 1, 6, 'BatteryVoltageList', 1),
-    ('SystemSettingsVi:PressureUnits', 2, 'systemGroup.pressureUnits', '458836', 'List', 'Metric Pressure Units', 1, 6, 'PressureUnitsList', 1),
-    ('SystemSettingsVi:NfpaLevel', 2, 'systemGroup.nfpaLevel', '458791', 'List', 'NFPA Level', 1, 6, 'NfpaLevelList', 1),
-    ('SystemSettingsVi:FuelLevelFunction', 2, 'systemGroup.fuelLevelFunction', '458788', 'List', 'Fuel Level Function', 1, 6, 'FuelLevelFunctionList', 1),
-    ('SystemSettingsVi:SpeedSource', 2, 'systemGroup.speedSignalSource', '458790', 'List', 'Speed Signal Source', 1, 6, 'SpeedSourceList', 1),
-    ('SystemSettingsVi:AutoConfigDetection', 2, 'systemGroup.autoConfigDetection', '458822', 'OnOff', 'Auto Config Detection', 1, 6, 'OnOffList', 1),
+    ('SystemSettingsV:SystemUnits', 2, 'systemGroup.systemUnits', '458755', 'List', 'System Units', 1, 6, 'SystemUnitsList', 1),
+    ('SystemSettingsV:BattVolt', 2, 'systemGroup.batteryVoltage', '458756', 'List', 'Battery Voltage', 1, 6, 'BatteryVoltageList', 1),
+    ('SystemSettingsV:PressureUnits', 2, 'systemGroup.pressureUnits', '458836', 'List', 'Metric Pressure Units', 1, 6, 'PressureUnitsList', 1),
+    ('SystemSettingsV:NfpaLevel', 2, 'systemGroup.nfpaLevel', '458791', 'List', 'NFPA Level', 1, 6, 'NfpaLevelList', 1),
+    ('SystemSettingsV:Panel2FuelLevelFunction', 2, 'systemGroup.fuelLevelFunction', '458788', 'List', 'Fuel Level Function', 1, 6, 'FuelLevelFunctionList', 1),
+    ('SystemSettingsV:Panel2SpeedSignalSource', 2, 'systemGroup.speedSignalSource', '458790', 'List', 'Speed Signal Source', 1, 6, 'SpeedSourceList', 1),
+    ('SystemSettingsV:AutoConfigMode', 2, 'systemGroup.autoConfigDetection', '458822', 'OnOff', 'Auto Config Detection', 1, 6, 'OnOffList', 1),
     ('PrealarmSetting:EcuComsFail', 2, 'prealarmGroup.ecuComsFail', '720934', 'OnOff', 'ECU Coms Fail Pre-Alarm', 1, 6, 'OnOffList', 1),
-    ('ecuConfigGroup.J1939startStopConfig2', 2, 'ecuConfigGroup.J1939startStopConfig2', '917516', 'List', 'J1939 Start Stop', 1, 6, '', 1),
-    ('CanbusSettingsVi:EcuSupport', 2, 'ecuConfigGroup.ecuSupport', '589841', 'OnOff', 'ECU Support', 1, 6, 'OnOffList', 1),
-    ('CanbusSettingsVi:DtcSupport', 2, 'ecuConfigGroup.dtcSupport', '589842', 'OnOff', 'DTC Support', 1, 6, 'OnOffList', 1),
+    ('EcuSetupView___:EcuType', 2, 'ecuConfigGroup.J1939startStopConfig2', '917516', 'List', 'ECU Type', 1, 6, 'EcuTypeList', 1),
+    ('CanbusSettingsV:Can1IfaceEnableECU', 2, 'ecuConfigGroup.ecuSupport', '589841', 'OnOff', 'ECU Support', 1, 6, 'OnOffList', 1),
+    ('CanbusSettingsV:Can1IfaceEnableDTC', 2, 'ecuConfigGroup.dtcSupport', '589842', 'OnOff', 'DTC Support', 1, 6, 'OnOffList', 1),
     ('RatedDataView__:VoltsRated', 2, 'ratedGroup.ratedVolts', '458753', 'Voltage', 'Rated Volts', 1, 6, '', 1),
     ('RatedDataView__:VtPrimary', 2, 'ratedGroup.genVtPrimary', '458771', 'Voltage', 'Gen VT Primary', 1, 6, '', 1),
     ('RatedDataView__:VtSecondary', 2, 'ratedGroup.genVtSecondary', '458772', 'Voltage', 'Gen VT Secondary', 1, 6, '', 1),
@@ -601,7 +601,9 @@ DROP TABLE m;
 -- The mains fail transfer (AppCommonKeys.MainsFailTransfer) and the ECU support the engine screen reads live.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('mainsFailGroup.mainsFailTransfer', 5, 'mainsFailGroup.mainsFailTransfer', '65561', 'OnOff', 'Mains Fail Transfer', 1, 0, 'OnOffList', 0);
-INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('mainsFailGroup.mainsFailTransfer', '0'), ('ecuConfigGroup.ecuSupport', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('mainsFailGroup.mainsFailTransfer', '0');
+-- The device's ECU support is read live with the metering (a custom read item).
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('ecuConfigGroup.ecuSupport', '0', 1, '0+');
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('2', 'Generator', 'MeterGenerator', 'MeterGeneratorController'),
     ('3', 'Power', 'MeterPower', 'MeterPowerController'),
@@ -891,3 +893,210 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('PrealarmSettingsView', 'BreakerOpenFail.BreakerOpenFailMonitor', 'NumericTextBox', 19, 'Time', -1, 'M', '');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('5.4', 'Pre-Alarms', 'PrealarmSettingsView', 'PrealarmSettingsController');
+
+-- ===================================================================================================
+-- Sensing transformers (SensingTransformersController: the generator and bus VTs and the generator CT, and a
+-- Rated Data button that opens the rated data dialog) and the CANbus interface (CanbusSettingsController: the
+-- whole screen disabled by engine sensing "A"; DTC support, addresses, contact output and pulsing only with ECU
+-- support, the SPN conversion method only with DTC support too).
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('SensingTransformersView', '', 1, 1, 0), ('CanbusSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('SensingTransformersView', 'GenVt', 'GroupBox', 0, 'Generator VT', -1, 'M', ''),
+    ('SensingTransformersView', 'GenVt.VtPrimary', 'NumericTextBox', 1, 'Primary', -1, 'M', ''),
+    ('SensingTransformersView', 'GenVt.VtSecondary', 'NumericTextBox', 2, 'Secondary', -1, 'M', ''),
+    ('SensingTransformersView', 'BusVt', 'GroupBox', 3, 'Bus VT', -1, 'M', ''),
+    ('SensingTransformersView', 'BusVt.BusVtPrimary', 'NumericTextBox', 4, 'Primary', -1, 'M', ''),
+    ('SensingTransformersView', 'BusVt.BusVtSecondary', 'NumericTextBox', 5, 'Secondary', -1, 'M', ''),
+    ('SensingTransformersView', 'GenCt', 'GroupBox', 6, 'Generator CT', -1, 'M', ''),
+    ('SensingTransformersView', 'GenCt.CtPrimary', 'NumericTextBox', 7, 'Primary', -1, 'M', ''),
+    ('SensingTransformersView', 'RatedData', 'Button', 8, 'Rated Data', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1', 'GroupBox', 0, 'CANbus Interface', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1IfaceEnableECU', 'CheckBox', 1, 'ECU Support', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1IfaceEnableDTC', 'CheckBox', 2, 'DTC Support', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1IfaceSPN', 'ComboBox', 3, 'SPN Conversion Method', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1IfaceAddress', 'NumericTextBox', 4, 'DGC-2020ES Address', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1IfaceEngineECUAddress', 'NumericTextBox', 5, 'Engine ECU Address', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1EcuContactOutputSelect', 'ComboBox', 6, 'ECU Contact Output', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1EcuContactPulsing', 'CheckBox', 7, 'ECU Pulsing', -1, 'M', ''),
+    ('CanbusSettingsView', 'Can1.Can1EcuTime', 'NumericTextBox', 8, 'ECU Pulse Cycle Time', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SensingTransfor:VtPrimary', 2, 'ratedGroup.genVtPrimary', '458771', 'Voltage', 'Gen VT Primary', 1, 6, '', 1),
+    ('SensingTransfor:VtSecondary', 2, 'ratedGroup.genVtSecondary', '458772', 'Voltage', 'Gen VT Secondary', 1, 6, '', 1),
+    ('SensingTransfor:BusVtPrimary', 2, 'ratedGroup.busVtPrimary', '458774', 'Voltage', 'Bus VT Primary', 1, 6, '', 1),
+    ('SensingTransfor:BusVtSecondary', 2, 'ratedGroup.busVtSecondary', '458775', 'Voltage', 'Bus VT Secondary', 1, 6, '', 1),
+    ('SensingTransfor:CtPrimary', 2, 'ratedGroup.genCtPrimary', '458773', 'Ratio', 'Gen CT Primary', 1, 6, '', 1),
+    ('CanbusSettingsV:Can1IfaceSPN', 2, 'ecuConfigGroup.spnConversion', '589844', 'List', 'SPN Conversion Method', 1, 6, 'SpnConversionList', 1),
+    ('CanbusSettingsV:Can1IfaceAddress', 2, 'ecuConfigGroup.canbusAddress', '917507', 'Address', 'CANbus Address', 1, 6, '', 1),
+    ('CanbusSettingsV:Can1IfaceEngineECUAddress', 2, 'ecuConfigGroup.engineEcuAddress', '589843', 'Address', 'Engine ECU Address', 1, 6, '', 1),
+    ('CanbusSettingsV:Can1EcuContactOutputSelect', 2, 'ecuConfigGroup.ecuContactOutput', '589845', 'List', 'ECU Contact Output', 1, 6, 'EcuContactOutputList', 1),
+    ('CanbusSettingsV:Can1EcuContactPulsing', 2, 'ecuConfigGroup.ecuPulsing', '589846', 'OnOff', 'ECU Pulsing', 1, 6, 'OnOffList', 1),
+    ('CanbusSettingsV:Can1EcuTime', 2, 'ecuConfigGroup.ecuPulseCycleTime', '589847', 'LongDelay', 'ECU Pulse Cycle Time', 1, 6, '', 1);
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('SpnConversionList', 0, '0', 'Method 1'), ('SpnConversionList', 1, '1', 'Method 2'), ('SpnConversionList', 2, '2', 'Method 3'),
+    ('SpnConversionList', 3, '3', 'Method 4'), ('EcuContactOutputList', 0, '0', 'Fuel Relay'), ('EcuContactOutputList', 1, '1', 'Pre-Start Relay');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ratedGroup.busVtPrimary', '480'), ('ratedGroup.busVtSecondary', '480'),
+    ('ecuConfigGroup.spnConversion', '0'), ('ecuConfigGroup.canbusAddress', '234'), ('ecuConfigGroup.engineEcuAddress', '0'),
+    ('ecuConfigGroup.ecuContactOutput', '0'), ('ecuConfigGroup.ecuPulsing', '0'), ('ecuConfigGroup.ecuPulseCycleTime', '60');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.7', 'Sensing Transformers', 'SensingTransformersView', 'SensingTransformersController'),
+    ('5.5', 'CANbus Setup', 'CanbusSettingsView', 'CanbusSettingsController');
+
+-- ===================================================================================================
+-- J1939 ECU (AppCanbusEcuController on 017's CanbusEcuController: disabled by engine sensing "A"; the ECU type, its
+-- list order the controller's EcuType enum, enables the Volvo, diesel and MTU settings; the MTU module types pick
+-- the MTU functions). The ECU type is the setting Domain.IsDraleriaSpeedDemandSwitchEnabled reads.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EcuSetupView', '', 1, 1, 0);
+CREATE TEMP TABLE e (Name TEXT, Caption TEXT, Type TEXT, Ord INTEGER, List TEXT);
+INSERT INTO e (Name, Caption, Type, Ord, List) VALUES
+    ('DraleriaGroupMdecModuleType', 'MDEC Module Type', 'ComboBox', 1, 'MdecModuleList'),
+    ('DraleriaGroupECU7ModuleDataType', 'ECU7 Module Data Type', 'ComboBox', 2, 'Ecu7ModuleList'),
+    ('DraleriaGroupmtuAliveRepeat', 'Alive Repeat', 'CheckBox', 3, ''),
+    ('DraleriaGroupSpeedDemandSwitch', 'Speed Demand Switch', 'ComboBox', 4, 'SpeedDemandList'),
+    ('DraleriaGroupSpeedOverspeedTest', 'Overspeed Test', 'CheckBox', 5, ''),
+    ('DraleriaGroupSpeedUp', 'Speed Up', 'Button', 6, ''),
+    ('DraleriaGroupSpeedDown', 'Speed Down', 'Button', 7, ''),
+    ('DraleriaGroupEcuInterOilPrime', 'Intermittent Oil Prime', 'CheckBox', 8, ''),
+    ('DraleriaGroupSpeedIncreaseIdle', 'Increased Idle', 'CheckBox', 9, ''),
+    ('DraleriaGroupEcuModeSwitch', 'Mode Switch', 'CheckBox', 10, ''),
+    ('DraleriaGroupEcuEngineStartPrime', 'Engine Start Prime', 'CheckBox', 11, ''),
+    ('DraleriaGroupEcuFanOverride', 'Fan Override', 'CheckBox', 12, ''),
+    ('DraleriaGroupEcuGovParamSetSelect', 'Governor Parameter Set Select', 'CheckBox', 13, ''),
+    ('DraleriaGroupEcuCanRatingSwitch1', 'CAN Rating Switch 1', 'CheckBox', 14, ''),
+    ('DraleriaGroupEcuCanRatingSwitch2', 'CAN Rating Switch 2', 'CheckBox', 15, ''),
+    ('DraleriaGroupEcuCylinderCutoutDisable1', 'Cylinder Cutout 1 Disable', 'CheckBox', 16, ''),
+    ('DraleriaGroupSpeedDemandLimit', 'Speed Demand Limit', 'CheckBox', 17, ''),
+    ('DraleriaGroupEcuCylinderCutoutDisable2', 'Cylinder Cutout 2 Disable', 'CheckBox', 18, ''),
+    ('DraleriaGroupEcuGovParamSwitch', 'Governor Parameter Switch', 'CheckBox', 19, ''),
+    ('DraleriaGroupEcuEngOperatingMode', 'Engine Operating Mode', 'CheckBox', 20, '');
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('EcuSetupView', 'EcuType', 'ComboBox', 0, 'ECU Type', -1, 'M', ''),
+    ('EcuSetupView', 'VolvoGroup', 'GroupBox', 30, 'Volvo Penta', -1, 'M', ''),
+    ('EcuSetupView', 'VolvoGroup.VolvoGroupSpeedSelect', 'CheckBox', 31, 'Secondary Speed Select', -1, 'M', ''),
+    ('EcuSetupView', 'DieselGroup', 'GroupBox', 32, 'Diesel', -1, 'M', ''),
+    ('EcuSetupView', 'DieselGroup.DieselGroupIdleRequest', 'CheckBox', 33, 'Idle Request', -1, 'M', ''),
+    ('EcuSetupView', 'DraleriaGroup', 'GroupBox', 40, 'MTU', -1, 'M', '');
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT 'EcuSetupView', 'DraleriaGroup.' || Name, Type, 40 + Ord, Caption, -1, 'M', '' FROM e;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'EcuSetupView___:' || Name, 2, 'ecuConfigGroup.' || Name, CAST(917760 + Ord AS TEXT), CASE WHEN Type = 'ComboBox' THEN 'List' ELSE 'OnOff' END,
+           'MTU ' || Caption, 1, 6, CASE WHEN Type = 'ComboBox' THEN List ELSE 'OnOffList' END, 1 FROM e WHERE Type <> 'Button'
+    UNION ALL SELECT 'EcuSetupView___:VolvoGroupSpeedSelect', 2, 'ecuConfigGroup.VolvoGroupSpeedSelect', '917790', 'OnOff', 'Volvo Secondary Speed Select', 1, 6, 'OnOffList', 1
+    UNION ALL SELECT 'EcuSetupView___:DieselGroupIdleRequest', 2, 'ecuConfigGroup.DieselGroupIdleRequest', '917791', 'OnOff', 'Diesel Idle Request', 1, 6, 'OnOffList', 1;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'ecuConfigGroup.' || Name, '0' FROM e WHERE Type <> 'Button'
+    UNION ALL VALUES ('ecuConfigGroup.VolvoGroupSpeedSelect', '0'), ('ecuConfigGroup.DieselGroupIdleRequest', '0');
+DROP TABLE e;
+WITH t(i, name) AS (VALUES (0, 'Standard'), (1, 'Volvo Penta'), (2, 'MTU MDEC'), (3, 'MTU ADEC'), (4, 'MTU ECU7'), (5, 'GM'),
+        (6, 'Cummins'), (7, 'MTU Smart Connect'), (8, 'Scania'), (9, 'John Deere'), (10, 'Isuzu'), (11, 'Daimler CPC4'), (12, 'Yanmar'))
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) SELECT 'EcuTypeList', i, CAST(i AS TEXT), name FROM t;
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('MdecModuleList', 0, '0', 'Module 201'), ('MdecModuleList', 1, '1', 'Module 302'), ('MdecModuleList', 2, '2', 'Module 303'),
+    ('MdecModuleList', 3, '3', 'Module 304'), ('Ecu7ModuleList', 0, '0', 'Type 501'), ('Ecu7ModuleList', 1, '1', 'Type 502'),
+    ('SpeedDemandList', 0, '0', 'Analog'), ('SpeedDemandList', 1, '1', 'Up/Down'), ('SpeedDemandList', 2, '2', 'CAN');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('5.6', 'ECU Setup', 'EcuSetupView', 'AppCanbusEcuController');
+
+-- ===================================================================================================
+-- System settings (SystemSettingsController: an NFPA level above 0 warns and sets the crank cycles and times, the
+-- low coolant temperature pre-alarm and the horn (AppCommonKeys keys); the metric pressure units only with metric
+-- units; the low-line scale factor only with low line on). The crank screen's times and the low coolant temperature
+-- pre-alarm are those keys.
+-- ===================================================================================================
+UPDATE ObjectDefinitions SET SettingKey = '458778' WHERE SettingName = 'crankGroup.CycleCrankTime';
+UPDATE ObjectDefinitions SET SettingKey = '458845' WHERE SettingName = 'crankGroup.CycleRestTime';
+UPDATE ObjectDefinitions SET SettingKey = '458779' WHERE SettingName = 'crankGroup.ContinuousCrankTime';
+UPDATE ObjectDefinitions SET SettingKey = '720915' WHERE SettingName = 'prealarmGroup.LoCoolTemp';
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('CrankCycles', 'CrankCycles', 'Byte', '1', '7', '1', ''), ('FlyWheelTeeth', 'FlyWheelTeeth', 'UINT16', '1', '50', '1', '');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SystemSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('SystemSettingsView', 'SystemUnits', 'GroupBox', 0, 'System Units', -1, 'M', ''),
+    ('SystemSettingsView', 'SystemUnits.English', 'RadioControl', 1, 'English', -1, 'M', 'Index=0'),
+    ('SystemSettingsView', 'SystemUnits.Metric', 'RadioControl', 2, 'Metric', -1, 'M', 'Index=1'),
+    ('SystemSettingsView', 'PressureUnits', 'GroupBox', 3, 'Metric Pressure Units', -1, 'M', ''),
+    ('SystemSettingsView', 'PressureUnits.Bar', 'RadioControl', 4, 'Bar', -1, 'M', 'Index=0'),
+    ('SystemSettingsView', 'PressureUnits.kPa', 'RadioControl', 5, 'kPa', -1, 'M', 'Index=1'),
+    ('SystemSettingsView', 'NfpaLevel', 'GroupBox', 6, 'NFPA Level', -1, 'M', ''),
+    ('SystemSettingsView', 'NfpaLevel.Nfpa0', 'RadioControl', 7, '0', -1, 'M', 'Index=0'),
+    ('SystemSettingsView', 'NfpaLevel.Nfpa1', 'RadioControl', 8, '1', -1, 'M', 'Index=1'),
+    ('SystemSettingsView', 'NfpaLevel.Nfpa2', 'RadioControl', 9, '2', -1, 'M', 'Index=2'),
+    ('SystemSettingsView', 'BattVolt', 'ComboBox', 10, 'Battery Voltage', -1, 'M', ''),
+    ('SystemSettingsView', 'AutoConfigMode', 'CheckBox', 11, 'Auto Config Detection', -1, 'M', ''),
+    ('SystemSettingsView', 'EpsScaleFactor', 'NumericTextBox', 12, 'Low Line Scale Factor', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2', 'Panel', 13, '', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2.Panel2NumFlyWheelTeethx10', 'NumericTextBox', 14, 'Number of Flywheel Teeth (x10)', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2.Panel2SpeedSignalSource', 'ComboBox', 15, 'Speed Signal Source', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2.Panel2PowerUpDelay', 'NumericTextBox', 16, 'Power Up Delay', -1, 'M', ''),
+    ('SystemSettingsView', 'Panel2.Panel2FuelLevelFunction', 'ComboBox', 17, 'Fuel Level Function', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SystemSettingsV:EpsScaleFactor', 2, 'systemGroup.epsScaleFactor', '458823', 'ScaleFactor', 'Low Line Scale Factor', 1, 6, '', 1),
+    ('SystemSettingsV:Panel2NumFlyWheelTeethx10', 2, 'systemGroup.numFlyWheelTeeth', '458789', 'FlyWheelTeeth', 'Number of Flywheel Teeth (x10)', 1, 6, '', 1),
+    ('SystemSettingsV:Panel2PowerUpDelay', 2, 'systemGroup.powerUpDelay', '458787', 'Delay', 'Power Up Delay', 1, 6, '', 1),
+    ('crankGroup.NumCrankCycles', 2, 'crankGroup.NumCrankCycles', '458777', 'CrankCycles', 'Number of Crank Cycles', 1, 6, '', 1),
+    ('prealarmGroup.LoCoolTempEnable', 2, 'prealarmGroup.LoCoolTempEnable', '720914', 'OnOff', 'Low Coolant Temperature Pre-Alarm', 1, 6, 'OnOffList', 1),
+    ('systemGroup.notInAutoHorn', 2, 'systemGroup.notInAutoHorn', '458831', 'OnOff', 'Not In Auto Horn', 1, 6, 'OnOffList', 1),
+    ('systemGroup.hornEnable', 2, 'systemGroup.hornEnable', '458792', 'OnOff', 'Horn', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('systemGroup.epsScaleFactor', '1'), ('systemGroup.numFlyWheelTeeth', '12'),
+    ('systemGroup.powerUpDelay', '0'), ('crankGroup.NumCrankCycles', '3'), ('prealarmGroup.LoCoolTempEnable', '0'),
+    ('systemGroup.notInAutoHorn', '0'), ('systemGroup.hornEnable', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.8', 'System Settings', 'SystemSettingsView', 'SystemSettingsController');
+
+-- ===================================================================================================
+-- ECU data metering (MeterEcuDataController): the J1939 lamps (0 off, 1 on, 2 slow blink, 3 fast blink), read live
+-- from the device as custom read items (read-only device values, so the device stand-in starts them from
+-- DefaultSettings), and the ECU's oil pressure from the metering punts.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('LampStatus', 'LampStatus', 'Byte', '0', '3', '1', '');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterEcuData', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('MeterEcuData', 'EcuLamps', 'GroupBox', 0, 'ECU Lamps', -1, 'M', ''),
+    ('MeterEcuData', 'EcuLamps.EcuLmpStatusProtect', 'LED', 1, 'Protect', -1, 'M', ''),
+    ('MeterEcuData', 'EcuLamps.EcuLmpStatusWarning', 'LED', 2, 'Amber Warning', -1, 'M', ''),
+    ('MeterEcuData', 'EcuLamps.EcuLmpStatusStop', 'LED', 3, 'Red Stop', -1, 'M', ''),
+    ('MeterEcuData', 'EcuLamps.EcuLmpStatusMalfunction', 'LED', 4, 'Malfunction', -1, 'M', ''),
+    ('MeterEcuData', 'EcuData', 'GroupBox', 5, 'ECU Data', -1, 'M', ''),
+    ('MeterEcuData', 'EcuData.EcuDataOilPres', 'MeterValue', 6, 'Oil Pressure', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('modbusECUMetering2Group.j1939ecuProtectLampStatusData', 2, 'modbusECUMetering2Group.j1939ecuProtectLampStatusData', '852110', 'LampStatus', 'ECU Protect Lamp', 1, 0, 0),
+    ('modbusECUMetering2Group.j1939ecuWarningLampStatusData', 2, 'modbusECUMetering2Group.j1939ecuWarningLampStatusData', '852111', 'LampStatus', 'ECU Amber Warning Lamp', 1, 0, 0),
+    ('modbusECUMetering2Group.j1939ecuRedStopLampStatusData', 2, 'modbusECUMetering2Group.j1939ecuRedStopLampStatusData', '852112', 'LampStatus', 'ECU Red Stop Lamp', 1, 0, 0),
+    ('modbusECUMetering2Group.j1939ecuMalfunctionStatusData', 2, 'modbusECUMetering2Group.j1939ecuMalfunctionStatusData', '852113', 'LampStatus', 'ECU Malfunction Lamp', 1, 0, 0),
+    ('MeterEcuData___:EcuDataOilPres', 5, 'ecuMeterGroup.oilPressure', '852114', 'MeterNumber', 'ECU Oil Pressure', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES
+    ('modbusECUMetering2Group.j1939ecuProtectLampStatusData', '0', 1, '0+'), ('modbusECUMetering2Group.j1939ecuWarningLampStatusData', '0', 1, '0+'),
+    ('modbusECUMetering2Group.j1939ecuRedStopLampStatusData', '0', 1, '0+'), ('modbusECUMetering2Group.j1939ecuMalfunctionStatusData', '0', 1, '0+'),
+    ('ecuMeterGroup.oilPressure', '0', 0, '');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('modbusECUMetering2Group.j1939ecuProtectLampStatusData', '0'), ('modbusECUMetering2Group.j1939ecuWarningLampStatusData', '0'),
+    ('modbusECUMetering2Group.j1939ecuRedStopLampStatusData', '0'), ('modbusECUMetering2Group.j1939ecuMalfunctionStatusData', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('6', 'ECU Data', 'MeterEcuData', 'MeterEcuDataController');
+
+-- ===================================================================================================
+-- Alarms (AlarmSettingsController: the low fuel level alarm only for the fuel level function, the low coolant level
+-- alarm only with ECU support)
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('AlarmTemp', 'AlarmTemp', 'UINT16', '100', '280', '1', '');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AlarmSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('AlarmSettingsView', 'HighCoolTemp', 'GroupBox', 0, 'High Coolant Temperature', -1, 'M', ''),
+    ('AlarmSettingsView', 'HighCoolTemp.HighCoolTempEnable', 'CheckBox', 1, 'Enable', -1, 'M', ''),
+    ('AlarmSettingsView', 'HighCoolTemp.HighCoolTempThreshold', 'NumericTextBox', 2, 'Threshold', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowFuelLvl', 'GroupBox', 3, 'Low Fuel Level', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowFuelLvl.LowFuelLvlEnable', 'CheckBox', 4, 'Enable', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowFuelLvl.LowFuelLvlThreshold', 'NumericTextBox', 5, 'Threshold', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowCoolLvl', 'GroupBox', 6, 'Low Coolant Level', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowCoolLvl.LowCoolLvlEnable', 'CheckBox', 7, 'Enable', -1, 'M', ''),
+    ('AlarmSettingsView', 'LowCoolLvl.LowCoolLvlThreshold', 'NumericTextBox', 8, 'Threshold', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AlarmSettingsVi:HighCoolTempEnable', 2, 'alarmGroup.HighCoolTempEnable', '720970', 'OnOff', 'High Coolant Temperature Alarm', 1, 6, 'OnOffList', 1),
+    ('AlarmSettingsVi:HighCoolTempThreshold', 2, 'alarmGroup.HighCoolTempThreshold', '720971', 'AlarmTemp', 'High Coolant Temperature Threshold', 1, 6, '', 1),
+    ('AlarmSettingsVi:LowFuelLvlEnable', 2, 'alarmGroup.LowFuelLvlEnable', '720972', 'OnOff', 'Low Fuel Level Alarm', 1, 6, 'OnOffList', 1),
+    ('AlarmSettingsVi:LowFuelLvlThreshold', 2, 'alarmGroup.LowFuelLvlThreshold', '720973', 'Percent', 'Low Fuel Level Threshold', 1, 6, '', 1),
+    ('AlarmSettingsVi:LowCoolLvlEnable', 2, 'alarmGroup.LowCoolLvlEnable', '720974', 'OnOff', 'Low Coolant Level Alarm', 1, 6, 'OnOffList', 1),
+    ('AlarmSettingsVi:LowCoolLvlThreshold', 2, 'alarmGroup.LowCoolLvlThreshold', '720975', 'Percent', 'Low Coolant Level Threshold', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('alarmGroup.HighCoolTempEnable', '1'), ('alarmGroup.HighCoolTempThreshold', '230'),
+    ('alarmGroup.LowFuelLvlEnable', '1'), ('alarmGroup.LowFuelLvlThreshold', '10'), ('alarmGroup.LowCoolLvlEnable', '0'), ('alarmGroup.LowCoolLvlThreshold', '50');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('5.7', 'Alarms', 'AlarmSettingsView', 'AlarmSettingsController');

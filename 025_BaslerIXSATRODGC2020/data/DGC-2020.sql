@@ -839,6 +839,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('CrankSettingsView', 'CrankStyle.CrankStyleCycle', 'RadioControl', 2, 'Cycle', -1, 'M', 'Index=0'),
     ('CrankSettingsView', 'CrankStyle.CrankStyleContinuous', 'RadioControl', 3, 'Continuous', -1, 'M', 'Index=1'),
     ('CrankSettingsView', 'Crank.Cycle', 'GroupBox', 4, 'Cycle Cranking', -1, 'M', ''),
+    ('CrankSettingsView', 'Cycle.NumCrankCycles', 'NumericTextBox', 14, 'Number of Crank Cycles', -1, 'M', ''),
     ('CrankSettingsView', 'Cycle.CycleCrankTime', 'NumericTextBox', 5, 'Crank Time', -1, 'M', ''),
     ('CrankSettingsView', 'Cycle.CycleRestTime', 'NumericTextBox', 6, 'Rest Time', -1, 'M', ''),
     ('CrankSettingsView', 'Crank.Continuous', 'GroupBox', 7, 'Continuous Cranking', -1, 'M', ''),
@@ -850,13 +851,14 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('CrankSettingsView', 'Crank.CoolDownOffModeCoolEnable', 'CheckBox', 13, 'Cool Down in Off Mode', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('CrankSettingsVi:CrankStyle', 2, 'crankGroup.CrankStyle', '266256', 'List', 'Cranking Style', 1, 6, 'CrankStyleList', 1),
-    ('CrankSettingsVi:CycleCrankTime', 2, 'crankGroup.CycleCrankTime', '266257', 'Delay', 'Crank Time', 1, 6, '', 1),
-    ('CrankSettingsVi:CycleRestTime', 2, 'crankGroup.CycleRestTime', '266258', 'Delay', 'Rest Time', 1, 6, '', 1),
-    ('CrankSettingsVi:ContinuousCrankTime', 2, 'crankGroup.ContinuousCrankTime', '266259', 'LongDelay', 'Crank Time', 1, 6, '', 1),
+    ('CrankSettingsVi:NumCrankCycles', 2, 'crankGroup.NumCrankCycles', '458777', 'CrankCycles', 'Number of Crank Cycles', 1, 6, '', 1),
+    ('CrankSettingsVi:CycleCrankTime', 2, 'crankGroup.CycleCrankTime', '458778', 'Delay', 'Crank Time', 1, 6, '', 1),
+    ('CrankSettingsVi:CycleRestTime', 2, 'crankGroup.CycleRestTime', '458848', 'Delay', 'Rest Time', 1, 6, '', 1),
+    ('CrankSettingsVi:ContinuousCrankTime', 2, 'crankGroup.ContinuousCrankTime', '458779', 'LongDelay', 'Crank Time', 1, 6, '', 1),
     ('CrankSettingsVi:OilPresCrankDisc', 2, 'crankGroup.OilPresCrankDisc', '266260', 'List', 'Oil Pressure Crank Disconnect', 1, 6, 'OnOffList', 1),
     ('CrankSettingsVi:OilPresCrankDiscPressure', 2, 'crankGroup.OilPresCrankDiscPressure', '266261', 'CrankSettingsDisconnectPres', 'Disconnect Pressure', 1, 6, '', 1),
-    ('CrankSettingsVi:CoolDownOffModeCoolEnable', 2, 'crankGroup.CoolDownOffModeCoolEnable', '266262', 'OnOff', 'Cool Down in Off Mode', 1, 6, 'OnOffList', 1);
-INSERT INTO DefaultSettings (SettingName, Data) VALUES ('crankGroup.CrankStyle', '0'), ('crankGroup.CycleCrankTime', '10'), ('crankGroup.CycleRestTime', '10'), ('crankGroup.ContinuousCrankTime', '60'), ('crankGroup.OilPresCrankDisc', '0'), ('crankGroup.OilPresCrankDiscPressure', '1'), ('crankGroup.CoolDownOffModeCoolEnable', '0');
+    ('CrankSettingsVi:CoolDownOffModeCoolEnable', 2, 'crankGroup.CoolDownOffModeCoolEnable', '458829', 'OnOff', 'Cool Down in Off Mode', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('crankGroup.CrankStyle', '0'), ('crankGroup.NumCrankCycles', '1'), ('crankGroup.CycleCrankTime', '10'), ('crankGroup.CycleRestTime', '10'), ('crankGroup.ContinuousCrankTime', '60'), ('crankGroup.OilPresCrankDisc', '0'), ('crankGroup.OilPresCrankDiscPressure', '1'), ('crankGroup.CoolDownOffModeCoolEnable', '0');
 
 
 -- Timer exercise (generated meter screen; TimerExerciseController shows the session times as h:mm:ss)
@@ -1355,7 +1357,7 @@ WITH p(name, text, ord, attr) AS (VALUES
         ('LoBattVoltThreshold', 'Low Battery Voltage', 0, 'BattVolts'),
         ('WeakBattVoltThreshold', 'Weak Battery Voltage', 1, 'BattVolts'),
         ('HiBattVoltThreshold', 'Battery Overvoltage', 2, 'BattVolts'),
-        ('LoCoolTemp', 'Low Coolant Temperature', 3, 'TempF'),
+        ('LoCoolTemp', 'Low Coolant Temperature', 3, 'LoCoolTempF'),
         ('HiFuelLvl', 'High Fuel Level', 4, 'Percent'),
         ('LoFuelLvl', 'Low Fuel Level', 5, 'Percent'),
         ('KwOverLoad1ScaleFactor', 'kW Overload 1 Low Line Scale Factor', 6, 'ScaleFactor'),
@@ -1377,7 +1379,7 @@ WITH p(name, text, ord, attr) AS (VALUES
         ('BreakerOpenFail', 'Breaker Open Fail', 22, 'List'),
         ('BreakerOpenFailMonitor', 'Breaker Open Fail Time', 23, 'Delay'))
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
-    SELECT 'PrealarmSetting:' || name, 2, 'prealarmGroup.' || name, CAST(721000 + ord AS TEXT), attr, text, 1, 6,
+    SELECT 'PrealarmSetting:' || name, 2, 'prealarmGroup.' || name, CASE name WHEN 'LoCoolTemp' THEN '720915' ELSE CAST(721000 + ord AS TEXT) END, attr, text, 1, 6,
            CASE WHEN attr IN ('OnOff', 'List') THEN 'OnOffList' ELSE '' END, 1 FROM p;
 WITH p(name, def) AS (VALUES ('LoBattVoltThreshold', '22'), ('WeakBattVoltThreshold', '20'), ('HiBattVoltThreshold', '30'), ('LoCoolTemp', '100'),
         ('HiFuelLvl', '95'), ('LoFuelLvl', '25'), ('KwOverLoad1ScaleFactor', '1'), ('KwOverLoad2ScaleFactor', '1'), ('KwOverLoad3ScaleFactor', '1'),
@@ -1518,3 +1520,96 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     FROM v JOIN m ON m.key BETWEEN v.firstKey AND v.lastKey ORDER BY v.firstKey, m.key;
 INSERT INTO DefaultRTSettings (SettingName, Data)
     SELECT DISTINCT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey BETWEEN '786437' AND '786457' AND LENGTH(SettingKey) = 6;
+
+-- ===================================================================================================
+-- NFPA level (SystemSettingsController.FixNFPADependentSettings): a level above 0 forces these settings under the keys
+-- AppCommonKeys names: crank cycles and times (Crank Settings above), the low coolant temperature pre-alarm and its
+-- enable, the horn (HornConfigurationController), cool down in off mode and the battery charger display
+-- (FrontPanelSettingsController).
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('CrankCycles', 'CrankCycles', 'Byte', '1', '7', '1', 'None'),
+    ('LoCoolTempF', 'LoCoolTempF', 'UINT16', '35', '150', '1', 'None');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('HornConfigurationView', '', 1, 1, 0), ('FrontPanelSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('HornConfigurationView', 'Horn', 'GroupBox', 0, 'Horn', -1, 'M', ''),
+    ('HornConfigurationView', 'Horn.HornEnable', 'CheckBox', 1, 'Horn', -1, 'M', ''),
+    ('HornConfigurationView', 'Horn.NotInAutoHorn', 'CheckBox', 2, 'Not In Auto Horn', -1, 'M', ''),
+    ('FrontPanelSettingsView', 'Panel', 'GroupBox', 0, 'Front Panel', -1, 'M', ''),
+    ('FrontPanelSettingsView', 'Panel.PanelBatteryChargerDisplay', 'CheckBox', 1, 'Battery Charger Display', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('prealarmGroup.LoCoolTempEnable', 2, 'prealarmGroup.LoCoolTempEnable', '720914', 'OnOff', 'Low Coolant Temperature Pre-Alarm Enable', 1, 6, 'OnOffList', 1),
+    ('HornConfigurati:HornEnable', 2, 'hornGroup.HornEnable', '458792', 'OnOff', 'Horn', 1, 6, 'OnOffList', 1),
+    ('HornConfigurati:NotInAutoHorn', 2, 'hornGroup.NotInAutoHorn', '458831', 'OnOff', 'Not In Auto Horn', 1, 6, 'OnOffList', 1),
+    ('FrontPanelSetti:PanelBatteryChargerDisplay', 2, 'frontPanelGroup.BatteryChargerDisplay', '37552158', 'OnOff', 'Battery Charger Display', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('prealarmGroup.LoCoolTempEnable', '0'), ('hornGroup.HornEnable', '0'),
+    ('hornGroup.NotInAutoHorn', '0'), ('frontPanelGroup.BatteryChargerDisplay', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.95', 'Horn Configuration', 'HornConfigurationView', '', 'HornConfigurationController'),
+    ('1.96', 'Front Panel', 'FrontPanelSettingsView', '', 'FrontPanelSettingsController');
+
+-- ===================================================================================================
+-- Run statistics, engine, status and summary metering (MeterRunStatistics, MeterEngine, MeterStatus, MeterSummary; live
+-- values from the metering punts). Run statistics keys are the ones MeterRunStatisticsEditorController uploads
+-- (AppCommonKeys.RunStats*). The status word's bits are the LEDs' Bit numbers; the synchronizer LEDs have a word of
+-- their own. The summary shows values of the other screens under their settings.
+-- ===================================================================================================
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('MeterCount', 'R7', '0', 1, '4294967295', 1, 0, 'R7', 'R7', 'None'),
+    ('MeterNumber', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'None'),
+    ('MeterPercent', 'R7', '-1000', 1, '1000', 1, 0, 'R7', 'R7', 'Percent');
+INSERT INTO ElementAttributes ("Group", Name, DataType, DisplayRangeAttribute, Unit) VALUES
+    ('MeterCount', 'MeterCount', 'UINT32', 'MeterCount', 'None'), ('MeterNumber', 'MeterNumber', 'Single', 'MeterNumber', 'None'),
+    ('MeterPercent', 'MeterPercent', 'Single', 'MeterPercent', 'Percent');
+WITH m(prefix, control, name, key, attr, text) AS (VALUES
+        ('MeterRunStatist:', 'uiNumStarts', 'runStatsGroup.numberOfStarts', 786494, 'MeterCount', 'Number of Starts'),
+        ('MeterRunStatist:', 'uiTimeToMaint', 'runStatsGroup.hrsTilMaintenance', 786475, 'MeterCount', 'Hours Until Maintenance'),
+        ('MeterRunStatist:', 'uiCumKwHrs', 'runStatsGroup.totalKwh', 786482, 'MeterKwh', 'Total kWh'),
+        ('MeterRunStatist:', 'uiSessionKwHrs', 'runStatsGroup.sessionKwh', 786530, 'MeterKwh', 'Session kWh'),
+        ('MeterEngine____:', 'uiBatteryVolts', 'engineMeterGroup.batteryVolts', 786458, 'MeterVolts', 'Battery Voltage'),
+        ('MeterEngine____:', 'uiEngSpeed', 'engineMeterGroup.engineSpeed', 786459, 'MeterNumber', 'Engine Speed'),
+        ('MeterEngine____:', 'uiCoolantTemp', 'engineMeterGroup.coolantTemp', 786460, 'MeterNumber', 'Coolant Temperature'),
+        ('MeterEngine____:', 'uiEngOilPressure', 'engineMeterGroup.oilPressure', 786461, 'MeterNumber', 'Oil Pressure'),
+        ('MeterEngine____:', 'uiFuelLevel', 'engineMeterGroup.fuelLevel', 786462, 'MeterPercent', 'Fuel Level'),
+        ('MeterEngine____:', 'uiEngLoad', 'engineMeterGroup.engineLoad', 786463, 'MeterPercent', 'Engine Load'),
+        ('MeterEngine____:', 'uiTimeToMaint', 'runStatsGroup.hrsTilMaintenance', 786475, 'MeterCount', 'Hours Until Maintenance'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT prefix || control, 5, name, CAST(key AS TEXT), attr, text, 1, 0, '', 0 FROM m;
+WITH l(control, word) AS (VALUES ('uiEpsSplyLoad', 1), ('uiSnglPhseOvride', 1), ('uiSnglPhseAcOvride', 1), ('uiLoLineOvride', 1),
+        ('uiAutoTransferSwitch', 1), ('uiBatlOvride', 1), ('uiMainsBrkrClsd', 1), ('uiGenBrkrClsd', 1), ('uiBusDead', 1),
+        ('uiBusStable', 1), ('uiBusFailed', 1), ('uiGenDead', 1), ('uiGenStable', 1), ('uiGenFailed', 1), ('uiLoCoolLvl', 1),
+        ('uiBattChargerFail', 1), ('uiFuelLeakDetect', 1), ('uiEngineRunning', 1), ('uiCooldownTimer', 1), ('VarModeActive', 1),
+        ('PfModeActive', 1), ('OffModeCoolDown', 1), ('ExternalStartDelay', 1), ('CoolDownReqLogic', 1), ('CoolDownStopLogic', 1),
+        ('AltFreqOverride', 1), ('ResetActive', 1), ('AlrmSilence', 1), ('LampTestActive', 1), ('IdleRequest', 1),
+        ('LoadTakeOver', 2), ('uiMainsFailTestActive', 2), ('uiParallelToMains', 2), ('uiSyncActive', 2), ('uiSyncVoltOK', 2),
+        ('uiSyncFreqOK', 2), ('uiSyncPhaseOK', 2), ('uiSyncBrkClOK', 2))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterStatus____:' || control, 5, CASE word WHEN 1 THEN 'statusGroup.statusLeds' ELSE 'statusGroup.syncLeds' END,
+           CASE word WHEN 1 THEN '786474' ELSE '786464' END, 'Count', CASE word WHEN 1 THEN 'Status' ELSE 'Synchronizer Status' END, 1, 0, '', 0 FROM l;
+WITH s(control, key) AS (VALUES ('uiGenVoltsAb', '786433'), ('uiGenVoltsBc', '786434'), ('uiGenVoltsCa', '786435'),
+        ('uiGenVoltsAn', '786437'), ('uiGenVoltsBn', '786438'), ('uiGenVoltsCn', '786439'), ('uiGenAmpsA', '786440'),
+        ('uiGenAmpsB', '786441'), ('uiGenAmpsC', '786442'), ('uiGenKwA', '786443'), ('uiGenKwB', '786444'), ('uiGenKwC', '786445'),
+        ('uiGenKwTotal', '786446'), ('uiGenKvaA', '786447'), ('uiGenKvaB', '786448'), ('uiGenKvaC', '786449'),
+        ('uiGenKvaTotal', '786450'), ('uiGenPf', '786451'), ('uiGenKwHours', '786452'), ('uiBusVolts', '786453'),
+        ('uiBusFreq', '786454'), ('uiGenFreq', '786436'), ('uiBatteryVolts', '786458'), ('uiEngSpeed', '786459'),
+        ('uiCoolantTemp', '786460'), ('uiEngOilPressure', '786461'), ('uiFuelLevel', '786462'), ('uiEngLoad', '786463'),
+        ('uiTimeToMaint', '786475'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterSummary___:' || s.control, 5, o.SettingName, o.SettingKey, o.ElementAttribute, o.Description, 1, 0, '', 0
+    FROM s JOIN ObjectDefinitions o ON o.rowid = (SELECT MIN(rowid) FROM ObjectDefinitions WHERE SettingKey = s.key);
+INSERT INTO DefaultRTSettings (SettingName, Data)
+    SELECT DISTINCT SettingName, '0' FROM ObjectDefinitions
+    WHERE ObjectType = 5 AND SettingName NOT IN (SELECT SettingName FROM DefaultRTSettings)
+      AND SettingKey IN ('786458', '786459', '786460', '786461', '786462', '786463', '786464', '786475', '786482', '786494', '786530');
+-- What the status and summary screens' rules read from the live collection (MeterStatusController,
+-- MeterSummaryController: the breakers, modules, ECU, low line, and the live generator and bus connections).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('statusGroup.genConnection', 5, 'statusGroup.genConnection', '983123', 'List', 'Generator Connection', 1, 0, 'GenConnectionList', 0),
+    ('statusGroup.busConnection', 5, 'statusGroup.busConnection', '983124', 'List', 'Bus Connection', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('statusGroup.genConnection', '8'), ('statusGroup.busConnection', '1');
+INSERT INTO DefaultRTSettings (SettingName, Data)
+    SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('systemGroup.loadShedding', 'ecuConfigGroup.Can1IfaceEnableECU',
+        'breakerGroup.GenBkrConfigured', 'breakerGroup.MainsBkrConfigured', 'remoteGroup.Lsm', 'remoteGroup.Cem', 'remoteGroup.Aem')
+      AND SettingName NOT IN (SELECT SettingName FROM DefaultRTSettings);

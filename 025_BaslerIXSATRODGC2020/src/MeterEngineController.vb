@@ -19,7 +19,8 @@ Public Class MeterEngineController
     ''' disabled, otherwise the base rule decides as for every other control.
     ''' </summary>
     Protected Overrides Sub SetCtlEnabledState_Handler(ctl As Control)
-        Select Case ctl.Name
+        Dim name As String = If(ctl.Name.StartsWith("ui"), ctl.Name.Substring(2), ctl.Name)
+        Select Case name
             Case "EcuCoolantLevel", "DefTank1Level", "DefTank2Level"
                 'If ECU "supports" coolant level, def level 1 ored def level 2, then enable these fields otherwise set them disabled.
                 If DGC2020.EcuSupport Then
@@ -39,7 +40,7 @@ Public Class MeterEngineController
         Dim separator As String
 
         'EngOilPressure, EcuDataOilPres
-        ctl = CType(View.ControlTable("EngOilPressure"), BaslerMeterValue)
+        ctl = CType(View.ControlTable("uiEngOilPressure"), BaslerMeterValue)
         ' Only "." in the shown text is swapped, e.g. "45.3" shows as "45,3" where the separator
         ' is a comma; a "." locale leaves it unchanged.
         separator = FormatUtils.GetRegionalDecimalSeparator()

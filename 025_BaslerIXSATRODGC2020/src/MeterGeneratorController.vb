@@ -12,6 +12,7 @@ Public Class MeterGeneratorController
     ''' value read from DGC2020 is below 3, and shown otherwise.
     ''' </summary>
     Protected Overrides Function GetControlState(ByVal ctl As System.Windows.Forms.Control) As BaseMeterController.ControlStateEnum
+        Dim name As String = If(ctl.Name.StartsWith("ui"), ctl.Name.Substring(2), ctl.Name)
         If ctl.Name = "BusConnection" Then
             If (DGC2020(SettingsCollection.SettingCollectionTypeEnum.Edited) < 3) Then
                 Return ControlStateEnum.Hide
@@ -25,7 +26,7 @@ Public Class MeterGeneratorController
             ' Single-phase A-B wiring has no C phase, so C-phase voltages, current and power
             ' meters are hidden.
             Case IDGC2020.GeneratorConnectionModes._1PhaseAB
-                Select Case ctl.Name
+                Select Case name
                     Case "Vbc"
                         Return ControlStateEnum.Hide
                     Case "Vca"
@@ -44,12 +45,12 @@ Public Class MeterGeneratorController
             ' Single-phase A-C wiring hides the B-phase meters and the line voltages that
             ' include B.
             Case IDGC2020.GeneratorConnectionModes._1PhaseAC
-                Select Case ctl.Name
+                Select Case name
                     Case "Vab", "Vbc", "Vb", "Ib", "GenKwB", "GenKvaB", "GenKvarB"
                         Return ControlStateEnum.Hide
                 End Select
             Case IDGC2020.GeneratorConnectionModes.Delta
-                Select Case ctl.Name
+                Select Case name
                     Case "Va", "Vb", "Vc"
                         ' On delta, phase-to-neutral voltages are hidden unless a
                         ' grounded-delta input is configured.
@@ -74,18 +75,18 @@ Public Class MeterGeneratorController
                 ' On a single-phase A-B bus, VbusAB stays visible only when CCValue is at
                 ' least 18. Below that, all three bus voltages are hidden.
                 If MyBase.App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.Edited).CCValue >= 18 Then
-                    Select Case ctl.Name
+                    Select Case name
                         Case "VbusBC", "VbusCA"
                             Return ControlStateEnum.Hide
                     End Select
                 Else
-                    Select Case ctl.Name
+                    Select Case name
                         Case "VbusAB", "VbusBC", "VbusCA"
                             Return ControlStateEnum.Hide
                     End Select
                 End If
             Case IDGC2020.BusConnectionModes._1PhaseAC
-                Select Case ctl.Name
+                Select Case name
                     Case "VbusAB", "VbusBC"
                         Return ControlStateEnum.Hide
                 End Select

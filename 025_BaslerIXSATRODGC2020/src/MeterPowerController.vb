@@ -1,3 +1,4 @@
+Option Compare Text
 Imports Basler.IXSATRO.MainLibrary
 Imports Basler.IXSATRO.DataLibrary
 Imports Basler.IXSATRO.CustomControls
@@ -12,14 +13,15 @@ Public Class MeterPowerController
     ''' Three-phase and every other name use the base state.
     ''' </summary>
     Protected Overrides Function GetControlState(ByVal ctl As System.Windows.Forms.Control) As BaseMeterController.ControlStateEnum
+        Dim name As String = If(ctl.Name.StartsWith("ui"), ctl.Name.Substring(2), ctl.Name)
         Select Case DGC2020.GeneratorConnection(SettingsCollection.SettingCollectionTypeEnum.Edited)
             Case IDGC2020.GeneratorConnectionModes._1PhaseAB
-                Select Case ctl.Name
+                Select Case name
                     Case "GenKwC", "GenKvaC", "GenKvarC"
                         Return ControlStateEnum.Hide
                 End Select
             Case IDGC2020.GeneratorConnectionModes._1PhaseAC
-                Select Case ctl.Name
+                Select Case name
                     Case "GenKwB", "GenKvaB", "GenKvarB"
                         Return ControlStateEnum.Hide
                 End Select

@@ -11,9 +11,10 @@ Public Class MeterStatusController
     ''' the base rules.
     ''' </summary>
     Protected Overrides Sub SetCtlEnabledState_Handler(ByVal ctl As System.Windows.Forms.Control)
+        Dim name As String = If(ctl.Name.StartsWith("ui"), ctl.Name.Substring(2), ctl.Name)
         Dim collectionType As SettingsCollection.SettingCollectionTypeEnum = SettingsCollection.SettingCollectionTypeEnum.ActiveCollection
 
-        Select Case ctl.Name
+        Select Case name
 
             Case "AutoTransferSwitch" : CheckInputMode(DGC2020.ATSInput, ctl)
 

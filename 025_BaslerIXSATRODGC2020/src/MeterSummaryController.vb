@@ -1,3 +1,4 @@
+Option Compare Text
 Imports System.Windows.Forms
 Imports Basler.IXSATRO.CustomControls
 Imports Basler.IXSATRO.MainLibrary
@@ -15,20 +16,21 @@ Public Class MeterSummaryController
     ''' control not hidden here goes to the base class.
     ''' </summary>
     Protected Overrides Function GetControlState(ByVal ctl As Control) As BaseMeterController.ControlStateEnum
+        Dim name As String = If(ctl.Name.StartsWith("ui"), ctl.Name.Substring(2), ctl.Name)
         'Get the voltages according to the generator configuration
         Select Case DGC2020.GeneratorConnection(SettingsCollection.SettingCollectionTypeEnum.ActiveCollection)
             Case IDGC2020.GeneratorConnectionModes._1PhaseAB
-                Select Case ctl.Name
+                Select Case name
                     Case "GenVoltsBc", "GenVoltsCa", "GenVoltsCn", "GenAmpsC", "GenKwC", "GenKvaC", "GenKvarC" : Return BaseMeterController.ControlStateEnum.Hidden
                 End Select
 
             Case IDGC2020.GeneratorConnectionModes._1PhaseAC
-                Select Case ctl.Name
+                Select Case name
                     Case "GenVoltsAb", "GenVoltsBc", "GenVoltsBn", "GenAmpsB", "GenKwB", "GenKvaB", "GenKvarB" : Return BaseMeterController.ControlStateEnum.Hidden
                 End Select
 
             Case IDGC2020.GeneratorConnectionModes.Delta
-                Select Case ctl.Name
+                Select Case name
                     ' On a delta connection, line-to-neutral voltages are shown only when a
                     ' grounded delta input is set.
                     Case "GenVoltsAn", "GenVoltsBn", "GenVoltsCn"
@@ -42,17 +44,17 @@ Public Class MeterSummaryController
                 ' Below 18 all three bus line voltages are hidden. At 18 or above BusVoltsAb stays
                 ' visible for a single-phase AB bus.
                 If Me.App.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.ActiveCollection).CCValue < 18 Then
-                    Select Case ctl.Name
+                    Select Case name
                         Case "BusVoltsAb", "BusVoltsBc", "BusVoltsCa" : Return BaseMeterController.ControlStateEnum.Hidden
                     End Select
                 Else
-                    Select Case ctl.Name
+                    Select Case name
                         Case "BusVoltsBc", "BusVoltsCa" : Return BaseMeterController.ControlStateEnum.Hidden
                     End Select
                 End If
 
             Case IDGC2020.BusConnectionModes._1PhaseAC
-                Select Case ctl.Name
+                Select Case name
                     Case "BusVoltsAb", "BusVoltsBc" : Return BaseMeterController.ControlStateEnum.Hidden
                 End Select
         End Select
@@ -88,7 +90,7 @@ Public Class MeterSummaryController
     ''' </summary>
     Private Sub MeterSummaryController_ControlsUpdated(ByVal initializedState As Boolean) Handles MyBase.ControlsUpdated
         'Make sure Engine Oil is correct format 
-        Dim oilPressureLabel As BaslerMeterValue = CType(View.ControlTable("EngOilPressure"), BaslerMeterValue)
+        Dim oilPressureLabel As BaslerMeterValue = CType(View.ControlTable("uiEngOilPressure"), BaslerMeterValue)
         Dim nfiSeparator As String = FormatUtils.GetRegionalDecimalSeparator
         If nfiSeparator <> "." Then
             oilPressureLabel.Value = oilPressureLabel.Value.Replace(".", nfiSeparator)

@@ -63,6 +63,104 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub SensingTransformers_EditedOnItsScreen_ItsRatedDataButtonShowsTheSecondaryRatingsFromThem()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                Dim view As Control = DirectCast(OpenScreen(domain, "Sensing Transformers").View, Control)
+                TypeInto(Find(Of NumericTextBoxAndLabel)(view, "VtSecondary"), "120")
+                TypeInto(Find(Of NumericTextBoxAndLabel)(view, "BusVtPrimary"), "4160")
+                Assert.Equal({"120", "4160"}, {domain.GetSettingValue("ratedGroup.genVtSecondary"), domain.GetSettingValue("ratedGroup.busVtPrimary")})
+                Dim shown As String() = Nothing
+                Using picker As New Timer With {.Interval = 100}
+                    AddHandler picker.Tick, Sub()
+                                                Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Controls.Find("RatedSecondaryVolts", True).Any())
+                                                If dialog Is Nothing Then Return
+                                                picker.Stop()
+                                                shown = {"RatedSecondaryVolts", "RatedSecondaryPhaseAmps"}.Select(Function(n) dialog.Controls.Find(n, True).First().Text).ToArray()
+                                                dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel" OrElse b.Text = "Close").PerformClick()
+                                            End Sub
+                    picker.Start()
+                    Find(Of Button)(view, "RatedData").PerformClick()
+                End Using
+                ' 480 V on the 480:120 VT: 120 V; 601.4 A on the 500:5 CT: 6.01 A.
+                Assert.Equal({"120", "6.01"}, shown)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Canbus_DisabledByEngineSensingA_DtcAndTheAddressOnlyWithEcuSupport_TheSpnWithDtcToo()
+        Dim domain As Domain = OpenNew()
+        ' Out of test mode, so the screen's rules decide (BaseController.SetEnabled enables everything in test mode).
+        domain.ProgramData.InTestMode = False
+        Using New DialogCloser()
+            Try
+                ' The database's style has engine sensing A: the screen shows its notice.
+                Dim view As Control = DirectCast(OpenScreen(domain, "CANbus Setup").View, Control)
+                Assert.True(view.Controls.Find("FuncDisabledMessage", False).Any())
+                DirectCast(view, Form).Close()
+                Pump()
+                domain.SaveSetting(Domain.STYLE_ENGINE_SENSING_NAME, "C")
+                view = DirectCast(OpenScreen(domain, "CANbus Setup").View, Control)
+                Assert.False(view.Controls.Find("FuncDisabledMessage", False).Any())
+                Dim enabled = Function() {"Can1IfaceEnableDTC", "Can1IfaceAddress", "Can1IfaceSPN"}.Select(Function(n) Find(Of Control)(view, n).Enabled).ToArray()
+                Assert.Equal({False, False, False}, enabled())
+                Find(Of CheckBox)(view, "Can1IfaceEnableECU").Checked = True
+                Pump()
+                Assert.Equal({True, True, False}, enabled())
+                Find(Of CheckBox)(view, "Can1IfaceEnableDTC").Checked = True
+                Pump()
+                Assert.Equal({True, True, True}, enabled())
+                Assert.Equal("1", domain.GetSettingValue("ecuConfigGroup.dtcSupport"))
+                ' ECU support off clears DTC support.
+                Find(Of CheckBox)(view, "Can1IfaceEnableECU").Checked = False
+                Pump()
+                Assert.Equal({False, False, False}, enabled())
+                Assert.Equal("0", domain.GetSettingValue("ecuConfigGroup.dtcSupport"))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Ecu_DisabledByEngineSensingA_TheEcuTypeAndMtuModulePickItsSettings_AndTheLogicsSpeedDemandSwitch()
+        Dim domain As Domain = OpenNew()
+        ' Out of test mode, so the screen's rules decide (BaseController.SetEnabled enables everything in test mode).
+        domain.ProgramData.InTestMode = False
+        Using New DialogCloser()
+            Try
+                Dim view As Control = DirectCast(OpenScreen(domain, "ECU Setup").View, Control)
+                Assert.True(view.Controls.Find("FuncDisabledMessage", False).Any())
+                DirectCast(view, Form).Close()
+                Pump()
+                domain.SaveSetting(Domain.STYLE_ENGINE_SENSING_NAME, "B")
+                view = DirectCast(OpenScreen(domain, "ECU Setup").View, Control)
+                Dim pick = Sub(name As String, index As Integer)
+                               DirectCast(Find(Of Control)(view, name), IComboBox).SelectedIndex = index
+                               Pump()
+                           End Sub
+                Dim enabled = Function() {"VolvoGroup", "DraleriaGroupMdecModuleType", "DraleriaGroupSpeedDemandSwitch", "DraleriaGroupSpeedUp"}.Select(Function(n) Find(Of Control)(view, n).Enabled).ToArray()
+                Assert.Equal({False, False, False, False}, enabled())
+                ' MTU MDEC: its module type and speed demand switch; the speed buttons only with module 304.
+                pick("EcuType", 2)
+                Assert.Equal({False, True, True, False}, enabled())
+                Assert.True(domain.IsDraleriaSpeedDemandSwitchEnabled)
+                pick("DraleriaGroupMdecModuleType", 3)
+                Assert.Equal({False, True, True, True}, enabled())
+                pick("EcuType", 1)
+                Assert.Equal({True, False, False, False}, enabled())
+                Assert.False(domain.IsDraleriaSpeedDemandSwitchEnabled)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BreakerManagement_AnUnconfiguredBreakerDisablesItsSettings_PulseTimesOnlyForAContinuousContact()
         Dim domain As Domain = OpenNew()
         ' Out of test mode, so the screen's rules decide (BaseController.SetEnabled enables everything in test mode).
@@ -129,6 +227,26 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub CemContactInputs_EditableOnlyWithTheCem()
+        Dim domain As Domain = OpenNew()
+        ' Out of test mode, so the screen's rules decide (BaseController.SetEnabled enables everything in test mode).
+        domain.ProgramData.InTestMode = False
+        Using New DialogCloser()
+            Try
+                Dim controller As BaseController = OpenScreen(domain, "CEM Contact Inputs")
+                Dim view As Control = DirectCast(controller.View, Control)
+                Dim enabled = Function() {"Input8", "Input17"}.Select(Function(n) Find(Of Control)(view, n).Enabled).ToArray()
+                Assert.Equal({False, False}, enabled())
+                domain.SaveSetting("CEMEnabled", "1")
+                controller.UpdateViewControls()
+                Assert.Equal({True, True}, enabled())
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PreAlarms_TheEcuPreAlarmsNeedEcuSupport()
         Dim domain As Domain = OpenNew()
         ' Out of test mode, so the screen's rules decide (BaseController.SetEnabled enables everything in test mode).
@@ -162,6 +280,57 @@ Public Class ScreenTests
                 domain.SaveSetting("systemGroup.nfpaLevel", "1")
                 controller.UpdateViewControls()
                 Assert.Equal({False, False, False}, {"Cycle", "Continuous", "CoolDownOffModeCoolEnable"}.Select(Function(n) Find(Of Control)(view, n).Enabled).ToArray())
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SystemSettings_AnNfpaLevelWarnsAndSetsTheCranking_PressureUnitsOnlyForMetric()
+        Dim domain As Domain = OpenNew()
+        ' Out of test mode, so the screen's rules decide (BaseController.SetEnabled enables everything in test mode).
+        domain.ProgramData.InTestMode = False
+        Using closer As New DialogCloser()
+            Try
+                Dim view As Control = DirectCast(OpenScreen(domain, "System Settings").View, Control)
+                Dim click = Sub(name As String)
+                                Find(Of RadioButton)(view, name).PerformClick()
+                                Pump()
+                            End Sub
+                ' English units (the database default): no metric pressure units.
+                Assert.False(Find(Of Control)(view, "PressureUnits").Enabled)
+                click("Metric")
+                Assert.True(Find(Of Control)(view, "PressureUnits").Enabled)
+                Assert.Empty(closer.Texts)
+                click("Nfpa1")
+                Assert.Equal("1", domain.GetSettingValue("systemGroup.nfpaLevel"))
+                Assert.Contains(closer.Texts, Function(t) t.Contains("NFPA"))
+                Assert.Equal({"3", "15", "15", "45", "70", "1"},
+                             {"crankGroup.NumCrankCycles", "crankGroup.CycleCrankTime", "crankGroup.CycleRestTime", "crankGroup.ContinuousCrankTime",
+                              "prealarmGroup.LoCoolTemp", "systemGroup.hornEnable"}.Select(Function(n) domain.GetSettingValue(n)).ToArray())
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Alarms_LowFuelLevelOnlyForTheFuelLevelFunction_LowCoolantLevelOnlyWithEcuSupport()
+        Dim domain As Domain = OpenNew()
+        ' Out of test mode, so the screen's rules decide (BaseController.SetEnabled enables everything in test mode).
+        domain.ProgramData.InTestMode = False
+        Using New DialogCloser()
+            Try
+                Dim controller As BaseController = OpenScreen(domain, "Alarms")
+                Dim view As Control = DirectCast(controller.View, Control)
+                Dim enabled = Function() {"LowFuelLvl", "LowCoolLvl"}.Select(Function(n) Find(Of Control)(view, n).Enabled).ToArray()
+                ' Defaults: fuel level function "Fuel Level", no ECU support.
+                Assert.Equal({True, False}, enabled())
+                domain.SaveSetting("systemGroup.fuelLevelFunction", "2")
+                domain.SaveSetting("ecuConfigGroup.ecuSupport", "1")
+                controller.UpdateViewControls()
+                Assert.Equal({False, True}, enabled())
             Finally
                 domain.MainView.Close()
             End Try
@@ -220,6 +389,58 @@ Public Class ScreenTests
                 Dim vab As BaslerMeterValue = Find(Of BaslerMeterValue)(DirectCast(meter.View, Control), "Vab")
                 Assert.True(WaitFor(Function() Val(vab.Value) > 0), "shown: " & vab.Value)
                 Assert.False(Find(Of Control)(DirectCast(meter.View, Control), "Vbc").Enabled)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiveMetering_EngineOilPressureFromThePuntsIsShown_TheEcuValuesOnlyWithEcuSupport()
+        Using sim As DeviceSimulator.Simulator = StartDevice("--meter-key", "851996"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.True(WaitFor(Function() Val(domain.GetRTSettingValue("engineMeterGroup.oilPressure")) > 0), "no live value")
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("4", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim meter = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterEngineController)
+                Dim view As Control = DirectCast(meter.View, Control)
+                Dim oil As BaslerMeterValue = Find(Of BaslerMeterValue)(view, "EngOilPressure")
+                Assert.True(WaitFor(Function() Val(oil.Value) > 0), "shown: " & oil.Value)
+                Assert.Equal({True, False, False}, {"EngRpm", "EcuCoolantLevel", "DefTank1Level"}.Select(Function(n) Find(Of Control)(view, n).Enabled).ToArray())
+                ' The device's ECU support (read live, MeterEngineController: the Actual collection) turned on.
+                sim.Device.SetValue(589841UI, {1})
+                Assert.True(WaitFor(Function() Find(Of Control)(view, "EcuCoolantLevel").Enabled), "ECU coolant level")
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiveMetering_EcuLampsReadFromTheDevice_OnIsLit_AFastBlinkToggles_OffStaysDark()
+        Using sim As DeviceSimulator.Simulator = StartDevice("--value", "852110=03", "--value", "852111=01", "--value", "852112=00", "--value", "852113=00"),
+              closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.True(WaitFor(Function() domain.GetRTSettingValue("modbusECUMetering2Group.j1939ecuWarningLampStatusData") = "1"), "no live lamp")
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("6", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim view As Control = DirectCast(domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterEcuDataController).View, Control)
+                Dim led = Function(name As String) Find(Of BaslerLEDAndLabel)(view, name).LEDState
+                Assert.True(WaitFor(Function() led("EcuLmpStatusWarning") = 1), "warning lamp")
+                Dim seen As New HashSet(Of Integer)
+                Assert.True(WaitFor(Function()
+                                        seen.Add(led("EcuLmpStatusProtect"))
+                                        Return seen.Count = 2
+                                    End Function), "protect lamp")
+                Assert.Equal({0, 0}, {led("EcuLmpStatusStop"), led("EcuLmpStatusMalfunction")})
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()

@@ -573,6 +573,31 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub NfpaLevel1_ForcesTheCrankHornCoolantAndChargerSettings_AndTheirScreensShowIt()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = Started()
+            Dim controller = OpenScreen(domain, "System Settings")
+            Find(Of RadioButton)(controller, "Nfpa1").PerformClick()
+            Pump()
+            Close(controller)
+            Assert.Equal("1", domain.GetSettingValue("systemGroup.nfpaLevel"))
+            Assert.Contains(closer.Texts, Function(t) t.StartsWith("These values can no longer be edited."))
+            Dim names() As String = {"crankGroup.NumCrankCycles", "crankGroup.CycleCrankTime", "crankGroup.CycleRestTime",
+                                     "crankGroup.ContinuousCrankTime", "prealarmGroup.LoCoolTemp", "prealarmGroup.LoCoolTempEnable",
+                                     "hornGroup.NotInAutoHorn", "hornGroup.HornEnable", "crankGroup.CoolDownOffModeCoolEnable",
+                                     "frontPanelGroup.BatteryChargerDisplay"}
+            Assert.Equal({"3", "15", "15", "45", "70", "1", "1", "1", "0", "1"}, names.Select(Function(n) domain.GetSettingValue(n)).ToArray())
+
+            Dim crank = OpenScreen(domain, "Crank Settings")
+            Assert.Equal("3", Find(Of NumericTextBoxAndLabel)(crank, "NumCrankCycles").Text)
+            Close(crank)
+            Dim horn = OpenScreen(domain, "Horn Configuration")
+            Assert.False(Find(Of Control)(horn, "Horn").Enabled)
+            Close(horn)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Security_OfflineLogonWithTheFilesOemPassword_ListsThePasswordsUpToOem()
         Using New DialogCloser() With {.Password = "OEM"}
             Dim domain As Domain = NewDomain()
@@ -678,6 +703,68 @@ Public Class DeviceJobTests
                 Dim ia As BaslerMeterValue = Find(Of BaslerMeterValue)(generator, "uiIa")
                 Dim kw As BaslerMeterValue = Find(Of BaslerMeterValue)(power, "uiGenKwTotal")
                 Assert.True(WaitFor(Function() Val(ia.Value) > 0 AndAlso Val(kw.Value) > 0), "shown: " & ia.Value & " / " & kw.Value)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiveMetering_SinglePhaseABGenerator_HidesThePhaseCMetersOnTheGeneratorAndPowerScreens()
+        ' The unit is wired 1 phase A-B (Generator Connection 0); connecting downloads that into the file.
+        Using sim = StartDevice("--value", "458782=00", "--meter-key", "786446"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.True(WaitFor(Function() domain.GeneratorConnection = IDGC2020.GeneratorConnectionModes._1PhaseAB))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                ' Each screen is checked while it is the one shown (a docked screen behind another is hidden).
+                main.OpenNewView("2", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim generator = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterGeneratorController)
+                Dim visible As Func(Of BaseMeterController, String(), Boolean()) = Function(c, names) names.Select(Function(n) Find(Of Control)(c, n).Visible).ToArray()
+                Assert.True(WaitFor(Function() visible(generator, {"uiVab", "uiVa", "uiIa"}).All(Function(v) v)))
+                Assert.Equal({False, False, False, False}, visible(generator, {"uiVbc", "uiVca", "uiVc", "uiIc"}))
+                main.OpenNewView("3", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim power = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterPowerController)
+                Assert.True(WaitFor(Function() Val(Find(Of BaslerMeterValue)(power, "uiGenKwTotal").Value) > 0))
+                Assert.True(WaitFor(Function() visible(power, {"uiGenKwA", "uiGenKwB", "GenkVarA"}).All(Function(v) v)))
+                Assert.Equal({False, False, False}, visible(power, {"uiGenKwC", "uiGenKvaC", "GenkVarC"}))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiveMetering_EngineStatusSummaryAndRunStatisticsScreensShowTheirLiveValues()
+        ' Punted: engine speed, generator VAB and number of starts.
+        Using sim = StartDevice("--meter-key", "786459", "--meter-key", "786433", "--meter-key", "786494"),
+              closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                For Each address As String In {"1", "4", "7", "5"}
+                    main.OpenNewView(address, TreeViewCollection.TreeViewLoadType.Metering)
+                Next
+                Dim meters = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().ToList()
+                Dim summary = meters.Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020.MeterSummaryController)
+                Dim engine = meters.Single(Function(c) TypeOf c Is MeterEngineController)
+                Dim status = meters.Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020.MeterStatusController)
+                Dim runStats = meters.Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020.MeterRunStatisticsController)
+                Dim shown As Func(Of BaseMeterController, String, Boolean) = Function(c, n) Val(Find(Of BaslerMeterValue)(c, n).Value) > 0
+                Assert.True(WaitFor(Function() shown(engine, "uiEngSpeed") AndAlso shown(summary, "uiEngSpeed") AndAlso shown(summary, "uiGenVoltsAb") AndAlso
+                                               shown(runStats, "uiNumStarts")))
+                ' The LEDs count their bits byte by byte in the order the device sends the word: Engine Running (bit 18)
+                ' is bit 2 of its third byte, the value 1024; it lights that LED alone.
+                domain.SaveSetting("statusGroup.statusLeds", "1024", SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                Dim lit As Func(Of String()) = Function() DirectCast(status.View, Control).Controls.Find("BaslerResizingGroupBox1", True)(0).Controls.
+                                                   OfType(Of BaslerLEDAndLabel)().Where(Function(l) l.LEDState = 1).Select(Function(l) l.Name).ToArray()
+                Assert.True(WaitFor(Function() lit().SequenceEqual({"uiEngineRunning"})), String.Join(",", lit()))
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()
