@@ -589,9 +589,9 @@ Partial Public MustInherit Class BaseController
             Dim servArgs As New RequestParameters("LiveMode Edit", workState.SendArgs.ToDeviceDataArray(), 10000, True)
             Dim requestArgs As RequestEventArgs = serv.GetNewRequestArgs(servArgs, True)
 
-            Dim saveArgs As BaseBEProtocol.RequestSaveArgs = Nothing
+            Dim saveArgs As BaseBEProtocol.RequestSaveArgs = New BaseBEProtocol.RequestSaveArgs()
             ' AutoSave and configuration mode use the same save options, while ActivateOnly uses
-            ' different ones. Any other LiveModeOperation leaves saveArgs as Nothing.
+            ' different ones. Any other LiveModeOperation only sends (neither save nor activate).
             If (App.IsLiveMode) Then
                 Select Case App.ProgramData.LiveModeOperation
                     Case IApplication.LiveModeOperations.AutoSave

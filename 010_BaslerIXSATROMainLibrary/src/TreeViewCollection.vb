@@ -18,7 +18,7 @@ Public Class TreeViewCollection
         ' (OpenNewView(CONTROL_VIEW_TREE_ADDR, ..., DockRight)) and when they load it (InitTreeView).
         Base = Metering ' 020 opens its control view (a metering screen) from the metering tree at start
         Defined = Settings
-        Edit = Settings
+        Edit = Metering ' 012 opens its control panel (a metering screen) from the metering tree at start
         FunctionBlockLogic = Settings
         LiveMode = Settings
         Protection = Settings

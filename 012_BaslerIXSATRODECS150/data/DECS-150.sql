@@ -910,3 +910,177 @@ INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRa
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('2', 'Control Panel', 'ControlView', 'ControlViewController'),
     ('3', 'Control Panel (Per Unit)', 'ControlViewPU', 'ControlViewPUController');
+-- The main window docks the control panel at the right when it opens (MainMDIViewController.CONTROL_VIEW_TREE_ADDR);
+-- that address has no parent node, so the explorer lists the panel under '2' only.
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('00.09.00', 'Control Panel', 'ControlView', 'ControlViewController');
+
+-- Data log setup (generated DataLogConfigView, the plug-in's DataLogConfigController): pre-trigger points of the
+-- 600 a record holds, the sample interval a multiple of the 60 Hz (4.166 ms) or 50 Hz (5 ms) base (CUSTOMCOMBODATA,
+-- after SystemConfig.NOM_FREQ), the post-trigger points and the durations worked out from them; Disabled disables the
+-- rest. The enable key is the one the data log meter and trigger screens read (401600000).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('TrigPoints', 'TrigPoints', 'UINT16', '0', '600', '1', 'None', 'None'),
+    ('SampleMultiple', 'SampleMultiple', 'UINT16', '1', '2500', '1', 'None', 'None');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('DataLogParamList', 0, '0', 'Generator Vab'), ('DataLogParamList', 1, '1', 'Generator Ia'),
+    ('DataLogParamList', 2, '2', 'Field Voltage'), ('DataLogParamList', 3, '3', 'Field Current');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DataLogConfigView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('DataLogConfigView', 'DataLogConfig', 'GroupBox', 0, 'Data Log Setup', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.DataLogEnabled', 'ComboBox', 1, 'Data Logger', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.PreTrigPoints', 'NumericTextBox', 2, 'Pre-Trigger Points', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.PostTrigPoints', 'ReadOnlyTextBox', 3, 'Post-Trigger Points', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.SampleInterval', 'ComboBox', 4, 'Sample Interval (ms)', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.PreTrigDuration', 'ReadOnlyTextBox', 5, 'Pre-Trigger Duration (s)', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.PostTrigDuration', 'ReadOnlyTextBox', 6, 'Post-Trigger Duration (s)', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfig.TotalDuration', 'ReadOnlyTextBox', 7, 'Total Duration (s)', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfigParams', 'GroupBox', 8, 'Logged Parameters', -1, 'M'),
+    ('DataLogConfigView', 'DataLogConfigParams.DataLogConfigParamsParam1', 'ComboBox', 9, 'Parameter 1', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, ControlSpecificData, PrintSetting) VALUES
+    ('DataLogConfigVi:DataLogEnabled', 2, 'DataLogSettings.logEnable', '401600000', 'List', 'Data Logger Enable', 1, 6, 'EnableList', '', 1),
+    ('DataLogConfigVi:PreTrigPoints', 2, 'DataLogSettings.logselectPreTrigPts', '401600001', 'TrigPoints', 'Pre-Trigger Points', 1, 6, '', '', 1),
+    ('DataLogConfigVi:SampleInterval', 2, 'DataLogSettings.logselectSampTime', '401600002', 'SampleMultiple', 'Sample Interval', 1, 6, '', 'CUSTOMCOMBODATA-2500', 1),
+    ('DataLogConfigVi:PostTrigPoints', 1, 'DataLogSettings.PostTrigPoints', '', 'Text', 'Post-Trigger Points', 1, 0, '', '', 0),
+    ('DataLogConfigVi:PreTrigDuration', 1, 'DataLogSettings.PreTrigDuration', '', 'Text', 'Pre-Trigger Duration', 1, 0, '', '', 0),
+    ('DataLogConfigVi:PostTrigDuration', 1, 'DataLogSettings.PostTrigDuration', '', 'Text', 'Post-Trigger Duration', 1, 0, '', '', 0),
+    ('DataLogConfigVi:TotalDuration', 1, 'DataLogSettings.TotalDuration', '', 'Text', 'Total Duration', 1, 0, '', '', 0),
+    ('DataLogConfigVi:DataLogConfigParamsParam1', 2, 'DataLogSettings.Param1', '401600010', 'List', 'Data Log Parameter 1', 1, 6, 'DataLogParamList', '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DataLogSettings.logEnable', '0'), ('DataLogSettings.logselectPreTrigPts', '200'),
+    ('DataLogSettings.logselectSampTime', '1'), ('DataLogSettings.PostTrigPoints', ''), ('DataLogSettings.PreTrigDuration', ''),
+    ('DataLogSettings.PostTrigDuration', ''), ('DataLogSettings.TotalDuration', ''), ('DataLogSettings.Param1', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.3', 'Data Log', 'DataLogConfigView', '', 'DataLogConfigController', 0);
+
+-- Sequence of events (017 SOEConfigView, the plug-in's SOEConfigController over 017 BaseSOEConfigController): the
+-- points it may record under their headers (SOEFilterList, names of AllBinaryPoints), checked by the bits of the
+-- record mask (bit n = binary point n, the most significant bit of each byte first).
+CREATE TABLE SOEFilterList (ID INTEGER NOT NULL PRIMARY KEY, ParentID INTEGER NOT NULL DEFAULT 0, Name TEXT NOT NULL,
+    CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '',
+    Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1);
+INSERT INTO SOEFilterList (ID, ParentID, Name, Description) VALUES
+    (1, 0, 'header', 'Configurable Protection'), (2, 1, 'CONFIGPROT1_CONFPROTTHRESH1TRIP', 'Configurable Protection 1 Trip'),
+    (3, 1, 'CONFIGPROT2_CONFPROTTHRESH1TRIP', 'Configurable Protection 2 Trip');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('SOEConfigView__:uiSOEPoints', 2, 'SOE.RecordMask', '600310000', 'File', 'Sequence of Events Record Mask', 1, 6, 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SOE.RecordMask', '2000000000000000000000000000000000000000000000000000000000000000');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.4', 'Sequence of Events', 'SOEConfigView', '', 'SOEConfigController', 0);
+
+-- Power system stabilizer (generated PSSConfigView, PSSControlView and PSSParaView, the plug-in's PSSConfigController,
+-- PSSControlController and PSSParaController): the power level settings follow the Enable box; the control screen's
+-- button shows the stabilizer's model (PssModel).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('PSSConfigView', '', 1, 1, 0), ('PSSControlView', '', 1, 1, 0), ('PSSParaView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('PSSConfigView', 'PowerLevelGroup', 'GroupBox', 0, 'Power Level', -1, 'M'),
+    ('PSSConfigView', 'PowerLevelGroup.Enable', 'CheckBox', 1, 'Enable', -1, 'M'),
+    ('PSSConfigView', 'PowerLevelGroup.PowerLevelGroupThreshold', 'NumericTextBox', 2, 'Threshold', -1, 'M'),
+    ('PSSConfigView', 'PowerLevelGroup.PowerLevelGroupHysteresis', 'NumericTextBox', 3, 'Hysteresis', -1, 'M'),
+    ('PSSControlView', 'PSSControl', 'GroupBox', 0, 'Stabilizer', -1, 'M'),
+    ('PSSControlView', 'PSSControl.PSSControlEnable', 'CheckBox', 1, 'PSS Enable', -1, 'M'),
+    ('PSSControlView', 'PSSControl.PSSControlModel', 'Button', 2, 'PSS Model', -1, 'M'),
+    ('PSSParaView', 'Filters', 'GroupBox', 0, 'Phase Compensation', -1, 'M'),
+    ('PSSParaView', 'Filters.LeadTime1', 'NumericTextBox', 1, 'Lead Time Constant 1', -1, 'M'),
+    ('PSSParaView', 'Filters.LagTime1', 'NumericTextBox', 2, 'Lag Time Constant 1', -1, 'M'),
+    ('PSSParaView', 'Filters.StabilizerGain', 'NumericTextBox', 3, 'Stabilizer Gain', -1, 'M');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('PSSTime', 'PSSTime', 'Single', '0.001', '6', '0.001', 'Seconds', 'Seconds');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('PSSConfigView__:Enable', 2, 'PSS.PowerLevelEnable', '400000000', 'OnOff', 'PSS Power Level Enable', 1, 6, 'EnableList', 1),
+    ('PSSConfigView__:PowerLevelGroupThreshold', 2, 'PSS.PowerLevelThreshold', '400000001', 'Percent', 'PSS Power Level Threshold', 1, 6, '', 1),
+    ('PSSConfigView__:PowerLevelGroupHysteresis', 2, 'PSS.PowerLevelHysteresis', '400000002', 'Percent', 'PSS Power Level Hysteresis', 1, 6, '', 1),
+    ('PSSControlView_:PSSControlEnable', 2, 'PSS.Enable', '400000005', 'OnOff', 'PSS Enable', 1, 6, 'EnableList', 1),
+    ('PSSParaView____:LeadTime1', 2, 'PSS.LeadTime1', '400000010', 'PSSTime', 'PSS Lead Time Constant 1', 1, 6, '', 1),
+    ('PSSParaView____:LagTime1', 2, 'PSS.LagTime1', '400000011', 'PSSTime', 'PSS Lag Time Constant 1', 1, 6, '', 1),
+    ('PSSParaView____:StabilizerGain', 2, 'PSS.StabilizerGain', '400000012', 'Gain', 'PSS Stabilizer Gain', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PSS.PowerLevelEnable', '0'), ('PSS.PowerLevelThreshold', '50'),
+    ('PSS.PowerLevelHysteresis', '5'), ('PSS.Enable', '0'), ('PSS.LeadTime1', '1'), ('PSS.LagTime1', '0.1'), ('PSS.StabilizerGain', '5');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('3.15', 'PSS Configuration', 'PSSConfigView', '', 'PSSConfigController', 0),
+    ('3.16', 'PSS Control', 'PSSControlView', '', 'PSSControlController', 0),
+    ('3.17', 'PSS Parameters', 'PSSParaView', '', 'PSSParaController', 0);
+
+-- Sync check (25) (generated _25View, the plug-in's _25Controller; 017's over I25App._25EnableList is not used):
+-- Mode Disabled disables the other settings of its group (AppController.ModeChanged).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('SlipFreq', 'SlipFreq', 'Single', '0.01', '0.5', '0.01', 'Hertz', 'Hertz'),
+    ('Angle', 'Angle', 'Single', '1', '99', '0.1', 'None', 'None');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_25View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_25View', 'Sync', 'GroupBox', 0, 'Sync Check (25)', -1, 'M'),
+    ('_25View', 'Sync.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_25View', 'Sync.SlipFrequency', 'NumericTextBox', 2, 'Slip Frequency', -1, 'M'),
+    ('_25View', 'Sync.VoltageDiff', 'NumericTextBox', 3, 'Voltage Difference (%)', -1, 'M'),
+    ('_25View', 'Sync.PhaseAngle', 'NumericTextBox', 4, 'Phase Angle (deg)', -1, 'M'),
+    ('_25View', 'Sync.GenV>BusV', 'CheckBox', 5, 'Gen Voltage > Bus Voltage', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_25View________:Mode', 2, 'Prot25.Mode', '201250000', 'List', '25 Mode', 1, 6, 'EnableList', 1),
+    ('_25View________:SlipFrequency', 2, 'Prot25.SlipFrequency', '201250001', 'SlipFreq', '25 Slip Frequency', 1, 6, '', 1),
+    ('_25View________:VoltageDiff', 2, 'Prot25.VoltageDiff', '201250002', 'Percent', '25 Voltage Difference', 1, 6, '', 1),
+    ('_25View________:PhaseAngle', 2, 'Prot25.PhaseAngle', '201250003', 'Angle', '25 Phase Angle', 1, 6, '', 1),
+    ('_25View________:GenV>BusV', 2, 'Prot25.GenVoltAboveBus', '201250004', 'OnOff', '25 Voltage Above Bus', 1, 6, 'EnableList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Prot25.Mode', '0'), ('Prot25.SlipFrequency', '0.2'),
+    ('Prot25.VoltageDiff', '10'), ('Prot25.PhaseAngle', '10'), ('Prot25.GenVoltAboveBus', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('4.2', 'Sync Check (25)', '_25View', '', '_25Controller', 0);
+
+-- Modbus (generated ModbusView, the plug-in's ModbusController): the unit's address on the RS-485 port, its baud
+-- rate, parity and response delay.
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Milliseconds', 'ms', 'ms');
+INSERT INTO Strings (Name, English) VALUES ('ms', 'ms');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('Milliseconds', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Milliseconds');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('ModbusAddress', 'ModbusAddress', 'Byte', '1', '247', '1', 'None', 'None'),
+    ('ModbusDelay', 'ModbusDelay', 'UINT16', '0', '200', '10', 'Milliseconds', 'Milliseconds');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('ModbusBaudList', 0, '0', '9600'), ('ModbusBaudList', 1, '1', '19200'), ('ModbusBaudList', 2, '2', '38400'),
+    ('ModbusParityList', 0, '0', 'None'), ('ModbusParityList', 1, '1', 'Odd'), ('ModbusParityList', 2, '2', 'Even');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('ModbusView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('ModbusView', 'ModbusGroup', 'GroupBox', 0, 'Modbus', -1, 'M'),
+    ('ModbusView', 'ModbusGroup.ModbusAddress', 'NumericTextBox', 1, 'Address', -1, 'M'),
+    ('ModbusView', 'ModbusGroup.ModbusBaud', 'ComboBox', 2, 'Baud Rate', -1, 'M'),
+    ('ModbusView', 'ModbusGroup.ModbusParity', 'ComboBox', 3, 'Parity', -1, 'M'),
+    ('ModbusView', 'ModbusGroup.ModbusDelay', 'NumericTextBox', 4, 'Response Delay', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ModbusView_____:ModbusAddress', 2, 'Modbus.Address', '600500000', 'ModbusAddress', 'Modbus Address', 1, 6, '', 1),
+    ('ModbusView_____:ModbusBaud', 2, 'Modbus.Baud', '600500001', 'List', 'Modbus Baud Rate', 1, 6, 'ModbusBaudList', 1),
+    ('ModbusView_____:ModbusParity', 2, 'Modbus.Parity', '600500002', 'List', 'Modbus Parity', 1, 6, 'ModbusParityList', 1),
+    ('ModbusView_____:ModbusDelay', 2, 'Modbus.Delay', '600500003', 'ModbusDelay', 'Modbus Response Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Modbus.Address', '1'), ('Modbus.Baud', '0'), ('Modbus.Parity', '0'), ('Modbus.Delay', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.5', 'Modbus', 'ModbusView', '', 'ModbusController', 0);
+
+-- PSS and synchronizer metering (generated MeterPSS and MeterSync, the plug-in's MeterPSSController and
+-- MeterSyncController): the stabilizer's state from its binary point (DECSPSSMETER_DECS_PSS_ACTIVE) and output, and
+-- the slip, voltage and angle differences between generator and bus.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterPercent', 'MeterPercent', 'Single', '', '', '', 'Percent', 'Percent'),
+    ('MeterAngle', 'MeterAngle', 'Single', '', '', '', 'None', 'None');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterPSS', '', 1, 1, 0), ('MeterSync', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterPSS', 'PSS', 'GroupBox', 0, 'Power System Stabilizer', -1, 'M'),
+    ('MeterPSS', 'PSS.ActiveStatus', 'MeterValue', 1, 'Status', -1, 'M'),
+    ('MeterPSS', 'PSS.PSSOutput', 'MeterValue', 2, 'Output', -1, 'M'),
+    ('MeterSync', 'Sync', 'GroupBox', 0, 'Synchronizer', -1, 'M'),
+    ('MeterSync', 'Sync.SlipFrequency', 'MeterValue', 1, 'Slip Frequency', -1, 'M'),
+    ('MeterSync', 'Sync.VoltageDiff', 'MeterValue', 2, 'Voltage Difference', -1, 'M'),
+    ('MeterSync', 'Sync.AngleDiff', 'MeterValue', 3, 'Slip Angle', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterPSS_______:PSSOutput', 2, 'PSSMetering.Output', '300000200', 'MeterPercent', 'PSS Output', 1, 0, 1),
+    ('MeterSync______:SlipFrequency', 2, 'SyncMetering.SlipFrequency', '300000300', 'MeterFrequency', 'Slip Frequency', 1, 0, 1),
+    ('MeterSync______:VoltageDiff', 2, 'SyncMetering.VoltageDiff', '300000301', 'MeterPercent', 'Voltage Difference', 1, 0, 1),
+    ('MeterSync______:AngleDiff', 2, 'SyncMetering.AngleDiff', '300000302', 'MeterAngle', 'Slip Angle', 1, 0, 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PSSMetering.Output', '0'), ('SyncMetering.SlipFrequency', '0'),
+    ('SyncMetering.VoltageDiff', '0'), ('SyncMetering.AngleDiff', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('4', 'PSS', 'MeterPSS', 'MeterPSSController'),
+    ('5', 'Synchronizer', 'MeterSync', 'MeterSyncController');

@@ -243,12 +243,12 @@ Public Class BasePidCalcController
         _params = result
         _dialogResult = System.Windows.Forms.DialogResult.OK
         IsDirty = False
-        CType(View, Form).Close()
+        ForceClose()
     End Sub
 
     Public Sub Close()
         IsDirty = False
-        CType(View, Form).Close()
+        ForceClose()
     End Sub
 #End Region
 

@@ -202,11 +202,12 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('VARPFView______:PFPreposition3Setpoint', 2, 'PF.Preposition3', '200000057', 'PF', 'PF Preposition 3', 1, 6, '', 1),
     ('VARPFView______:PFSettingsPFLag', 2, 'PF.Lag', '200000030', 'PF', 'PF Lagging Limit', 1, 6, '', 1),
     ('VARPFView______:PFSettingsPFLead', 2, 'PF.Lead', '200000031', 'PF', 'PF Leading Limit', 1, 6, '', 1),
-    -- PID derivative gains the rated-data field type clears (RatedDataController; the AVR ones are on the AF gain screen)
-    ('DecsGains.FCRKd', 2, 'DecsGains.FCRKd', '200010009', 'Gain', 'FCR Kd', 1, 6, '', 1),
-    ('DecsGains.FCRTd', 2, 'DecsGains.FCRTd', '200010010', 'Gain', 'FCR Td', 1, 6, '', 1),
-    ('DecsGains.FVRKd', 2, 'DecsGains.FVRKd', '200010014', 'Gain', 'FVR Kd', 1, 6, '', 1),
-    ('DecsGains.FVRTd', 2, 'DecsGains.FVRTd', '200010015', 'Gain', 'FVR Td', 1, 6, '', 1),
+    -- PID derivative gains the rated-data field type clears (RatedDataController; the AVR ones are on the AF gain screen,
+    -- the FCR and FVR ones on the FCR/FVR gain screen)
+    ('FCRGainView____:FCRKd', 2, 'DecsGains.FCRKd', '200010009', 'Gain', 'FCR Kd', 1, 6, '', 1),
+    ('FCRGainView____:FCRTd', 2, 'DecsGains.FCRTd', '200010010', 'Gain', 'FCR Td', 1, 6, '', 1),
+    ('FCRGainView____:FVRKd', 2, 'DecsGains.FVRKd', '200010014', 'Gain', 'FVR Kd', 1, 6, '', 1),
+    ('FCRGainView____:FVRTd', 2, 'DecsGains.FVRTd', '200010015', 'Gain', 'FVR Td', 1, 6, '', 1),
     -- Synchronizer (SyncSettingsView, SyncSettingsController; Domain ISynchronizerApp)
     ('SyncSettingsVie:uiSyncEnable', 2, 'Synchronizer.SysOptionInputAutoSyncEnabled', '300010010', 'OnOff', 'Synchronizer Enable', 1, 6, 'EnableList', 1),
     ('SyncSettingsVie:uiSyncTypeSelect', 2, 'Synchronizer.SyncType', '300010000', 'List', 'Sync Type', 1, 6, 'SyncTypeList', 1),
@@ -275,7 +276,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('PortConnection', 0, 'PortConnection', '2147483652', 'Command', 'Port Connection', 0, 1, '', 0),
     ('Save', 0, 'Save', '2147549185', 'Command', 'Save', 0, 1, '', 0),
     ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', 0, 1, '', 0),
-    ('SelfTuneMode', 0, 'SelfTuneMode', '432100112', 'Command', 'Auto-Tune Mode', 1, 6, '', 0);
+    ('AutoTuneView___:SelfTuneMode', 2, 'SelfTuningParams.Self_Tune_Mode', '432100112', 'Command', 'Auto-Tune Mode', 1, 6, '', 0);
 
 -- A new file's settings. The device stand-in (--dat) also starts its keys from these values.
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
@@ -325,7 +326,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('Takeover.SecOnLowLevel', '3'), ('Takeover.SecOnHighLevel', '6'), ('Takeover.SecOnTimeDial', '1'),
     ('Takeover.SecOnResetCoeff', '1'), ('Takeover.SecOnResetMethod', '0'),
     ('AEMConfig.Enable', '0'), ('CEM.Enable', '0'), ('CEM.CEMOutputConfig', '0'),
-    ('OEMPassword', 'OEM'), ('EngineerPassword', 'ENG'), ('SelfTuneMode', '0'),
+    ('OEMPassword', 'OEM'), ('EngineerPassword', 'ENG'), ('SelfTuningParams.Self_Tune_Mode', '0'),
     ('GenMetering.Vab', '0'), ('GenMetering.Ia', '0'), ('GenMetering.Frequency', '0'),
     ('GenMetering.VabPU', '0'), ('GenMetering.IaPU', '0'), ('GenMetering.FrequencyPU', '0');
 
@@ -1470,3 +1471,170 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DataLogSettings.trendSelectTrendEnable', '0');
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('5', 'Trending', -1, 'MeterTrendingView', 'MeterTrendingController');
+
+-- Field overvoltage (generated FieldOVView, the plug-in's FieldOVController): a Mode of Disabled disables its
+-- group's settings; pickups in per unit of the rated field voltage when ThresholdDisplayMode is Per Unit.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FieldOVView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('FieldOVView', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
+    ('FieldOVView', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('FieldOVView', 'Primary.PrimaryPickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('FieldOVView', 'Primary.PrimaryDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('FieldOVView', 'Secondary', 'GroupBox', 4, 'Secondary', -1, 'M'),
+    ('FieldOVView', 'Secondary.SecondaryMode', 'ComboBox', 5, 'Mode', -1, 'M'),
+    ('FieldOVView', 'Secondary.SecondaryPickup', 'NumericTextBox', 6, 'Pickup', -1, 'M'),
+    ('FieldOVView', 'Secondary.SecondaryDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('FieldOVView____:PrimaryMode', 2, 'FieldOV.PrimaryMode', '200200000', 'List', 'Field OV Primary Mode', 1, 6, 'EnableList', 1),
+    ('FieldOVView____:PrimaryPickup', 2, 'FieldOV.PrimaryPickup', '200200001', 'FieldVoltage', 'Field OV Primary Pickup', 1, 6, '', 1),
+    ('FieldOVView____:PrimaryDelay', 2, 'FieldOV.PrimaryDelay', '200200002', 'Delay', 'Field OV Primary Delay', 1, 6, '', 1),
+    ('FieldOVView____:SecondaryMode', 2, 'FieldOV.SecondaryMode', '200200010', 'List', 'Field OV Secondary Mode', 1, 6, 'EnableList', 1),
+    ('FieldOVView____:SecondaryPickup', 2, 'FieldOV.SecondaryPickup', '200200011', 'FieldVoltage', 'Field OV Secondary Pickup', 1, 6, '', 1),
+    ('FieldOVView____:SecondaryDelay', 2, 'FieldOV.SecondaryDelay', '200200012', 'Delay', 'Field OV Secondary Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('FieldOV.PrimaryMode', '0'), ('FieldOV.PrimaryPickup', '75'),
+    ('FieldOV.PrimaryDelay', '10'), ('FieldOV.SecondaryMode', '0'), ('FieldOV.SecondaryPickup', '75'), ('FieldOV.SecondaryDelay', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('4.10', 'Field Overvoltage (59F)', -1, 'FieldOVView', 'FieldOVController');
+
+-- Droop and line drop (generated LineDropView, the plug-in's LineDropController): from CC 4 droop and line drop
+-- exclude each other; from CC 5 the washout filter settings are hidden.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('LineDropView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('LineDropView', 'Compensation', 'GroupBox', 0, 'Droop and Line Drop Compensation', -1, 'M'),
+    ('LineDropView', 'Compensation.DroopEnable', 'CheckBox', 1, 'Droop Enable', -1, 'M'),
+    ('LineDropView', 'Compensation.DroopValue', 'NumericTextBox', 2, 'Droop', -1, 'M'),
+    ('LineDropView', 'Compensation.LineDropEnable', 'CheckBox', 3, 'Line Drop Enable', -1, 'M'),
+    ('LineDropView', 'Compensation.LineDropValue', 'NumericTextBox', 4, 'Line Drop', -1, 'M'),
+    ('LineDropView', 'Compensation.CrossCurrentValue', 'NumericTextBox', 5, 'Cross Current Gain', -1, 'M'),
+    ('LineDropView', 'Compensation.WOFTimeConst', 'NumericTextBox', 6, 'Washout Filter Time Constant', -1, 'M'),
+    ('LineDropView', 'Compensation.WOFGain', 'NumericTextBox', 7, 'Washout Filter Gain', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('LineDropView___:DroopEnable', 2, 'LineDrop.DroopEnable', '200210000', 'OnOff', 'Droop Enable', 1, 6, 'EnableList', 1),
+    ('LineDropView___:DroopValue', 2, 'LineDrop.Droop', '200210001', 'Percent', 'Droop', 1, 6, '', 1),
+    ('LineDropView___:LineDropEnable', 2, 'LineDrop.LineDropEnable', '200210002', 'OnOff', 'Line Drop Enable', 1, 6, 'EnableList', 1),
+    ('LineDropView___:LineDropValue', 2, 'LineDrop.LineDrop', '200210003', 'Percent', 'Line Drop', 1, 6, '', 1),
+    ('LineDropView___:CrossCurrentValue', 2, 'LineDrop.CrossCurrentGain', '200210004', 'Percent', 'Cross Current Gain', 1, 6, '', 1),
+    ('LineDropView___:WOFTimeConst', 2, 'LineDrop.WOFTimeConst', '200210005', 'LimiterTime', 'Washout Filter Time Constant', 1, 6, '', 1),
+    ('LineDropView___:WOFGain', 2, 'LineDrop.WOFGain', '200210006', 'Gain', 'Washout Filter Gain', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('LineDrop.DroopEnable', '0'), ('LineDrop.Droop', '5'),
+    ('LineDrop.LineDropEnable', '0'), ('LineDrop.LineDrop', '5'), ('LineDrop.CrossCurrentGain', '0'),
+    ('LineDrop.WOFTimeConst', '1'), ('LineDrop.WOFGain', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('3.13', 'Droop and Line Drop', -1, 'LineDropView', 'LineDropController');
+
+-- Transient boost (generated TransientBoostView, the plug-in's TransientBoostController): its six settings follow
+-- the Enable box.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('TransientBoostView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('TransientBoostView', 'TransientBoost', 'GroupBox', 0, 'Transient Boost', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientEnable', 'CheckBox', 1, 'Enable', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostFaultVoltage', 'NumericTextBox', 2, 'Fault Voltage', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostFaultCurrent', 'NumericTextBox', 3, 'Fault Current', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostVoltSetLevel', 'NumericTextBox', 4, 'Voltage Setpoint Level', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostMinDuration', 'NumericTextBox', 5, 'Minimum Duration', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostClearVoltThld', 'NumericTextBox', 6, 'Clear Voltage Threshold', -1, 'M'),
+    ('TransientBoostView', 'TransientBoost.TransientBoostClearVoltDly', 'NumericTextBox', 7, 'Clear Voltage Delay', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('TransientBoostV:TransientEnable', 2, 'TransientBoost.Enable', '200220000', 'OnOff', 'Transient Boost Enable', 1, 6, 'EnableList', 1),
+    ('TransientBoostV:TransientBoostFaultVoltage', 2, 'TransientBoost.FaultVoltage', '200220001', 'Percent', 'Transient Boost Fault Voltage', 1, 6, '', 1),
+    ('TransientBoostV:TransientBoostFaultCurrent', 2, 'TransientBoost.FaultCurrent', '200220002', 'Percent', 'Transient Boost Fault Current', 1, 6, '', 1),
+    ('TransientBoostV:TransientBoostVoltSetLevel', 2, 'TransientBoost.VoltSetLevel', '200220003', 'Percent', 'Transient Boost Voltage Setpoint Level', 1, 6, '', 1),
+    ('TransientBoostV:TransientBoostMinDuration', 2, 'TransientBoost.MinDuration', '200220004', 'Delay', 'Transient Boost Minimum Duration', 1, 6, '', 1),
+    ('TransientBoostV:TransientBoostClearVoltThld', 2, 'TransientBoost.ClearVoltThld', '200220005', 'Percent', 'Transient Boost Clear Voltage Threshold', 1, 6, '', 1),
+    ('TransientBoostV:TransientBoostClearVoltDly', 2, 'TransientBoost.ClearVoltDly', '200220006', 'Delay', 'Transient Boost Clear Voltage Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('TransientBoost.Enable', '0'), ('TransientBoost.FaultVoltage', '80'),
+    ('TransientBoost.FaultCurrent', '150'), ('TransientBoost.VoltSetLevel', '110'), ('TransientBoost.MinDuration', '1'),
+    ('TransientBoost.ClearVoltThld', '90'), ('TransientBoost.ClearVoltDly', '0.5');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('3.14', 'Transient Boost', -1, 'TransientBoostView', 'TransientBoostController');
+
+-- PROFIBUS (generated ProfibusView, the plug-in's ProfibusController): all its settings locked when the style
+-- disables communications (Fn45_Communications).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('ProfibusAddress', 'ProfibusAddress', 'Byte', '1', '125', '1', 'NoUnit', 'NoUnit');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('ByteOrderList', 0, '0', 'MSB First'), ('ByteOrderList', 1, '1', 'LSB First');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('ProfibusView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('ProfibusView', 'Profibus', 'GroupBox', 0, 'PROFIBUS', -1, 'M'),
+    ('ProfibusView', 'Profibus.ProfibusAddress', 'NumericTextBox', 1, 'Address', -1, 'M'),
+    ('ProfibusView', 'Profibus.ProfibusByteOrder', 'ComboBox', 2, 'Byte Order', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ProfibusView___:ProfibusAddress', 2, 'Profibus.Address', '600910000', 'ProfibusAddress', 'PROFIBUS Address', 1, 6, '', 1),
+    ('ProfibusView___:ProfibusByteOrder', 2, 'Profibus.ByteOrder', '600910001', 'List', 'PROFIBUS Byte Order', 1, 6, 'ByteOrderList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Profibus.Address', '1'), ('Profibus.ByteOrder', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('1.6', 'PROFIBUS', -1, 'ProfibusView', 'ProfibusController');
+
+-- PSS control (generated PSSControlView, the plug-in's PSSControlController): locked with the other stabilizer
+-- screens; its Model button opens the stabilizer's model diagram (PssModel).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('PSSControlView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('PSSControlView', 'PSSControl', 'GroupBox', 0, 'Stabilizer Control', -1, 'M'),
+    ('PSSControlView', 'PSSControl.PSSControlEnable', 'ComboBox', 1, 'Stabilizer', -1, 'M'),
+    ('PSSControlView', 'PSSControl.PSSControlModel', 'Button', 2, 'Model', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('PSSControlView_:PSSControlEnable', 2, 'PSS.Enable', '400000020', 'List', 'PSS Enable', 1, 6, 'EnableList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PSS.Enable', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('3.15', 'PSS Control', -1, 'PSSControlView', 'PSSControlController');
+
+-- Auto-tune (017 AutoTuneController through the plug-in's AppAutoTuneController, opened from AVR Gains): the
+-- device's self-tune mode, its Vt and Vr sample streams (hex text, IEEE 754 big-endian singles), the loop gain
+-- estimate, where the step starts counted back from the end, the step's voltage reference, the rising time and
+-- the PID design method the gains are worked out with.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('SampleCount', 'SampleCount', 'UINT16', '0', '65535', '1', 'NoUnit', 'NoUnit');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('PIDDesignList', 0, '0', 'Rising Time'), ('PIDDesignList', 1, '1', 'Pole Placement');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SelfTuningData.Vt_Data_Stream', 0, 'SelfTuningData.Vt_Data_Stream', '432100120', 'Text', 'Auto-Tune Vt Data', 1, 0, '', 0),
+    ('SelfTuningData.Vr_Data_Stream', 0, 'SelfTuningData.Vr_Data_Stream', '432100121', 'Text', 'Auto-Tune Vr Data', 1, 0, '', 0),
+    ('AutoTuneView___:KgEstimate', 2, 'SelfTuningParams.KgEstimate', '432100113', 'Gain', 'Auto-Tune Kg Estimate', 1, 0, '', 0),
+    ('AutoTuneView___:StepOffsetFromEnd', 2, 'SelfTuningParams.StepOffsetFromEnd', '432100114', 'SampleCount', 'Auto-Tune Step Offset', 1, 0, '', 0),
+    ('AutoTuneView___:VrefForStep', 2, 'SelfTuningParams.VrefForStep', '432100115', 'Gain', 'Auto-Tune Step Reference', 1, 0, '', 0),
+    ('AutoTuneView___:RisingTime', 2, 'SelfTuningParams.RisingTime', '432100116', 'LimiterTime', 'Auto-Tune Rising Time', 1, 6, '', 1),
+    ('AutoTuneView___:uiConfigDesignMethod', 2, 'SelfTuningParams.DesignMethod', '432100117', 'List', 'Auto-Tune Design Method', 1, 6, 'PIDDesignList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SelfTuningData.Vt_Data_Stream', ''), ('SelfTuningData.Vr_Data_Stream', ''),
+    ('SelfTuningParams.KgEstimate', '0'), ('SelfTuningParams.StepOffsetFromEnd', '0'), ('SelfTuningParams.VrefForStep', '0'),
+    ('SelfTuningParams.RisingTime', '0.2'), ('SelfTuningParams.DesignMethod', '0');
+
+-- FCR and FVR gains (generated FCRGainView, the plug-in's FCRGainController): the recommended Ka of each is the
+-- no-load field voltage over 1.35 x the power input voltage; Kd and Td are locked for the main field (SerIEEEtfdv).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FCRGainView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('FCRGainView', 'FCR', 'GroupBox', 0, 'FCR Gains', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRKp', 'NumericTextBox', 1, 'Kp - Proportional Gain', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRKi', 'NumericTextBox', 2, 'Ki - Integral Gain', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRKd', 'NumericTextBox', 3, 'Kd - Derivative Gain', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRTd', 'NumericTextBox', 4, 'Td - Derivative Time Constant', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRKa', 'NumericTextBox', 5, 'Ka - Loop Gain', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRRecommendedKa', 'NumericTextBox', 6, 'Recommended Ka', -1, 'M'),
+    ('FCRGainView', 'FVR', 'GroupBox', 7, 'FVR Gains', -1, 'M'),
+    ('FCRGainView', 'FVR.FVRKp', 'NumericTextBox', 8, 'Kp - Proportional Gain', -1, 'M'),
+    ('FCRGainView', 'FVR.FVRKi', 'NumericTextBox', 9, 'Ki - Integral Gain', -1, 'M'),
+    ('FCRGainView', 'FVR.FVRKd', 'NumericTextBox', 10, 'Kd - Derivative Gain', -1, 'M'),
+    ('FCRGainView', 'FVR.FVRTd', 'NumericTextBox', 11, 'Td - Derivative Time Constant', -1, 'M'),
+    ('FCRGainView', 'FVR.FVRKa', 'NumericTextBox', 12, 'Ka - Loop Gain', -1, 'M'),
+    ('FCRGainView', 'FVR.FVRRecommendedKa', 'NumericTextBox', 13, 'Recommended Ka', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('FCRGainView____:FCRKp', 2, 'DecsGains.FCRKp', '200010006', 'Gain', 'FCR Kp', 1, 6, '', 1),
+    ('FCRGainView____:FCRKi', 2, 'DecsGains.FCRKi', '200010007', 'Gain', 'FCR Ki', 1, 6, '', 1),
+    ('FCRGainView____:FCRKa', 2, 'DecsGains.FCRKa', '200010008', 'Gain', 'FCR Ka', 1, 6, '', 1),
+    ('FCRGainView____:FCRRecommendedKa', 1, 'DecsGains.RecommendedKaFcr', '', 'Gain', 'FCR Recommended Ka', 1, 0, '', 0),
+    ('FCRGainView____:FVRKp', 2, 'DecsGains.FVRKp', '200010011', 'Gain', 'FVR Kp', 1, 6, '', 1),
+    ('FCRGainView____:FVRKi', 2, 'DecsGains.FVRKi', '200010012', 'Gain', 'FVR Ki', 1, 6, '', 1),
+    ('FCRGainView____:FVRKa', 2, 'DecsGains.FVRKa', '200010013', 'Gain', 'FVR Ka', 1, 6, '', 1),
+    ('FCRGainView____:FVRRecommendedKa', 1, 'DecsGains.RecommendedKaFvr', '', 'Gain', 'FVR Recommended Ka', 1, 0, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DecsGains.FCRKp', '5'), ('DecsGains.FCRKi', '1'), ('DecsGains.FCRKa', '1'),
+    ('DecsGains.RecommendedKaFcr', '0'), ('DecsGains.FVRKp', '5'), ('DecsGains.FVRKi', '1'), ('DecsGains.FVRKa', '1'),
+    ('DecsGains.RecommendedKaFvr', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('3.16', 'FCR/FVR Gains', -1, 'FCRGainView', 'FCRGainController');

@@ -38,4 +38,26 @@ Public Class ControlPanelTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub PssMeter_ShowsTheStabilizerOnFromItsBinaryPoint_SyncMeterOpens()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = StartDomain()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Try
+                ' The stabilizer active (DECSPSSMETER_DECS_PSS_ACTIVE, point 34).
+                domain.SaveSetting("AllBitsBitmap", Bits(34), SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                Dim meter = OpenMeter(domain, "PSS")
+                Assert.IsType(Of MeterPSSController)(meter)
+                Dim status = Find(Of BaslerMeterValue)(meter, "ActiveStatus")
+                Assert.True(WaitFor(Function() status.Value = "On", 10000), "status: " & status.Value)
+                DirectCast(meter.View, Form).Close()
+                Dim sync = OpenMeter(domain, "Synchronizer")
+                Assert.IsType(Of MeterSyncController)(sync)
+                DirectCast(sync.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -135,6 +135,8 @@ Friend NotInheritable Class DialogCloser
 
     Private ReadOnly _timer As New Timer With {.Interval = 100}
     Public ReadOnly Texts As New List(Of String)
+    ''' <summary>A file dialog that opens is answered with this path (its name box filled, Save or Open clicked).</summary>
+    Public FileName As String
 
     Public Sub New()
         AddHandler _timer.Tick, AddressOf Tick
@@ -154,6 +156,13 @@ Friend NotInheritable Class DialogCloser
                     f.DialogResult = DialogResult.OK
                 End If
                 If f.Visible Then f.Close()
+            ElseIf f.Modal AndAlso FileName IsNot Nothing AndAlso f.GetType().Name = "DialogForm" Then
+                ' Mono's file dialog: its editable name box, then its Save/Open button.
+                Dim all As List(Of Control) = Flatten(f).ToList()
+                Dim name As ComboBox = all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                name.Text = FileName
+                FileName = Nothing
+                all.OfType(Of Button)().First(Function(b) {"Save", "Open"}.Contains(b.Text.Replace("&", ""))).PerformClick()
             End If
         Next
     End Sub

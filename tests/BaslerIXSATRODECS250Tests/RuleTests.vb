@@ -109,4 +109,22 @@ Public Class RuleTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AlarmGrid_RowsFromTheAlarmList_ReportStateSavedPerAlarm()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            ' As the grid screen sets up its rows (017 GridSettingsController): one an alarm of AlarmSettings.
+            domain.InitializeAlarmRules()
+            Dim rules As GridSettingsRules = domain.AlarmRules
+            rules.SetupGridCollection(domain.StyleNumber(), domain.ActiveCCData())
+            Assert.Equal(2, rules.NumberOfRows)
+            Assert.Equal("Report", rules.ColumnName(0))
+            Assert.Equal("DynamicAlarms.EDM_OPENDIODE_ALARM", rules.GetRowSettingName(1))
+            ' Offline a changed cell goes to the file only.
+            Assert.True(rules.SendAndSaveEventData(1, 0, 1, Nothing))
+            Assert.Equal("1", domain.GetSettingValue("DynamicAlarms.EDM_OPENDIODE_ALARM"))
+            Assert.Equal("1", domain.GetSettingValue("DynamicAlarms.FIELDOC_ALARM"))
+        End Using
+    End Sub
+
 End Class

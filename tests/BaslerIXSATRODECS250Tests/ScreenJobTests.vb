@@ -260,6 +260,281 @@ Public Class ScreenJobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FieldOvervoltage_DisabledModeDisablesItsGroup_PickupsInPerUnit()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            domain.ProgramData.InTestMode = False
+            domain.SaveSetting("FieldOV.PrimaryMode", "1")
+            domain.SaveSetting("ThresholdDisplayMode", "1")
+            Dim controller = OpenScreen(domain, "Field Overvoltage (59F)")
+            ' 75 V of the 50 V full-load field voltage: 1.5 per unit.
+            Assert.Equal(1.5, CDbl(Find(Of Control)(controller, "PrimaryPickup").Text), 3)
+            Assert.True(Find(Of Control)(controller, "PrimaryDelay").Enabled)
+            Assert.False(Find(Of Control)(controller, "SecondaryPickup").Enabled)
+            Assert.False(Find(Of Control)(controller, "SecondaryDelay").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LineDrop_DroopAndLineDropExcludeEachOther()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Droop and Line Drop")
+            ' The newest firmware (CC 8) has no washout filter settings.
+            Assert.False(Find(Of Control)(controller, "WOFGain").Visible)
+            Assert.True(Find(Of Control)(controller, "LineDropEnable").Enabled)
+            Click(Find(Of CheckBox)(controller, "DroopEnable"))
+            Assert.Equal("1", domain.GetSettingValue("LineDrop.DroopEnable"))
+            Assert.False(Find(Of Control)(controller, "LineDropEnable").Enabled)
+            Click(Find(Of CheckBox)(controller, "DroopEnable"))
+            Assert.True(Find(Of Control)(controller, "LineDropEnable").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TransientBoost_SettingsFollowTheEnableBox()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Transient Boost")
+            Assert.False(Find(Of Control)(controller, "TransientBoostFaultVoltage").Enabled)
+            Click(Find(Of CheckBox)(controller, "TransientEnable"))
+            Assert.Equal("1", domain.GetSettingValue("TransientBoost.Enable"))
+            Assert.True(Find(Of Control)(controller, "TransientBoostFaultVoltage").Enabled)
+            Assert.True(Find(Of Control)(controller, "TransientBoostClearVoltDly").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Profibus_SettingsShownAndEditable()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            domain.ProgramData.InTestMode = False
+            domain.SaveSetting("Profibus.Address", "17")
+            Dim controller = OpenScreen(domain, "PROFIBUS")
+            Dim address As Control = Find(Of Control)(controller, "ProfibusAddress")
+            Assert.Equal("17", address.Text)
+            Assert.True(address.Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PssControl_ModelButtonOpensTheStabilizerModel()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            Dim controller = OpenScreen(domain, "PSS Control")
+            Find(Of Button)(controller, "PSSControlModel").PerformClick()
+            Pump()
+            Dim models As List(Of PssModel) = Application.OpenForms.OfType(Of PssModel)().ToList()
+            Assert.NotEmpty(models)
+            Assert.True(models(0).Visible)
+            models.ForEach(Sub(m) m.Close())
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReversePower32AndLossOfExcitation40Q_ModeEnablesItsGroup()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            ' Out of test mode, where every control is left enabled.
+            domain.ProgramData.InTestMode = False
+            domain.SaveSetting("Prot32.PrimaryMode", "1")
+            Dim controller = OpenScreen(domain, "Reverse Power (32)")
+            Assert.True(Find(Of Control)(controller, "PrimaryPickup").Enabled)
+            Assert.False(Find(Of Control)(controller, "SecondaryPickup").Enabled)
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSetting("Prot40Q.SecondaryMode", "1")
+            controller = OpenScreen(domain, "Loss of Excitation (40Q)")
+            Assert.False(Find(Of Control)(controller, "PrimaryDelay").Enabled)
+            Assert.True(Find(Of Control)(controller, "SecondaryDelay").Enabled)
+            ' Its pickups show no fixed unit.
+            Assert.True(Find(Of NumericTextBoxAndLabel)(controller, "SecondaryPickup").HideUnit)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PerUnitMeter_ShowsThePerUnitValues_WordedForTheOperatingMode()
+        Using New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                ' The device reports motor mode and 1.02 per unit Vab.
+                domain.SaveRTSetting("SystemConfig.OperatingMode", "1")
+                domain.SaveRTSetting("GenMetering.VabPU", "1.02")
+                Dim meter = OpenMeter(domain, "Generator Per Unit")
+                Assert.Equal("Motor Voltage", Find(Of Control)(meter, "Generator Voltage").Text)
+                Assert.Equal("Motor Current", Find(Of Control)(meter, "Generator Line Current").Text)
+                Assert.Equal(1.02, Val(Find(Of BaslerMeterValue)(meter, "GenVabPU").Value), 3)
+                DirectCast(meter.View, Form).Close()
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Trending_DownloadSavesTheDeviceTrendLogToTheChosenFile()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "decs250-trend-" & Guid.NewGuid().ToString("N"))
+        ' Trending enabled on the device, its trend log holding two lines.
+        Const Log As String = "Time,Vab" & vbCrLf & "0,480" & vbCrLf
+        Using sim = StartDevice("--value", "600400020=01",
+                                "--value", "402000010=" & String.Concat(Text.Encoding.ASCII.GetBytes(Log).Select(Function(b) b.ToString("X2")))),
+              closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                closer.Texts.Clear()
+                Dim meter = OpenMeter(domain, "Trending")
+                Dim download As Button = Find(Of Button)(meter, "Download")
+                Assert.True(WaitFor(Function() download.Enabled), "download not enabled while connected")
+                ' The save dialog is answered with a name without extension: ".log" is added.
+                closer.FileName = file
+                download.PerformClick()
+                Assert.True(WaitFor(Function() IO.File.Exists(file & ".log"), 10000), String.Join(" | ", closer.Texts))
+                Assert.Equal(Log, IO.File.ReadAllText(file & ".log"))
+                DirectCast(meter.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+                IO.File.Delete(file & ".log")
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AutoTune_RunsToPidGains_WithTheDeviceAnswering()
+        ' The stand-in holds the self-tune keys; this test plays its firmware: it follows the mode the auto-tune
+        ' writes, serves a loop-gain stage, then a step (Vr 1.0 to 1.1 at 1 s, Vt rising with a 1 s time constant;
+        ' 240 samples a second at 60 Hz) and ends it.
+        Const Mode As UInteger = 432100112UI, Vt As UInteger = 432100120UI, Vr As UInteger = 432100121UI
+        Dim hex = Function(values As IEnumerable(Of Double)) Text.Encoding.ASCII.GetBytes(String.Concat(values.Select(
+                      Function(v) String.Concat(BitConverter.GetBytes(CSng(v)).Reverse().Select(Function(b) b.ToString("X2"))))))
+        Dim stepVr = Enumerable.Range(0, 720).Select(Function(i) If(i < 240, 1.0, 1.1))
+        Dim stepVt = Enumerable.Range(0, 720).Select(Function(i) If(i < 240, 1.0, 1.0 + 0.1 * (1 - Math.Exp(-(i - 240) / 240.0))))
+        Using sim = StartDevice("--max-packet", "65000",
+                                "--value", "432100113=" & String.Concat(BitConverter.GetBytes(1.25F).Reverse().Select(Function(b) b.ToString("X2"))),
+                                "--value", "432100114=01E0", "--value", "432100115=" & String.Concat(BitConverter.GetBytes(1.1F).Reverse().Select(Function(b) b.ToString("X2")))),
+              closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Dim c As New AppAutoTuneController()
+            Using firmware As New Timer With {.Interval = 20}
+                Try
+                    Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                    closer.Texts.Clear()
+                    ' As the AVR Gains screen's Auto Tune button opens it.
+                    c.Initialize(domain, "", "Auto Tune", "AutoTuneView", "AppAutoTuneController")
+                    DirectCast(c.View, Form).Show()
+                    Pump()
+                    Dim stage As Integer = 0
+                    Dim since As DateTime = DateTime.Now
+                    Dim status As Control = Find(Of Control)(c, "uiStatus")
+                    AddHandler firmware.Tick,
+                        Sub()
+                            Dim m As Byte() = sim.Device.GetValue(Mode)
+                            Select Case stage
+                                Case 0 ' loop gain asked for: a few flat samples, then the step
+                                    If m IsNot Nothing AndAlso m.Length > 0 AndAlso m(0) = 6 Then
+                                        sim.Device.SetValue(Vt, hex(Enumerable.Repeat(1.0, 24)))
+                                        sim.Device.SetValue(Vr, hex(Enumerable.Repeat(1.0, 24)))
+                                        stage = 1 : since = DateTime.Now
+                                    End If
+                                Case 1
+                                    If (DateTime.Now - since).TotalMilliseconds > 400 Then
+                                        sim.Device.SetValue(Mode, {2})
+                                        stage = 2
+                                    End If
+                                Case 2 ' the step, once the auto-tune follows it
+                                    If status.Text = "Performing Step" Then
+                                        sim.Device.SetValue(Vt, hex(stepVt)) : sim.Device.SetValue(Vr, hex(stepVr))
+                                        stage = 3 : since = DateTime.Now
+                                    End If
+                                Case 3 ' step done
+                                    If (DateTime.Now - since).TotalMilliseconds > 400 Then
+                                        sim.Device.SetValue(Mode, {0})
+                                        stage = 4
+                                    End If
+                            End Select
+                        End Sub
+                    firmware.Start()
+                    Find(Of Button)(c, "uibtnAutoTune").PerformClick()
+                    Dim kp As Control = Find(Of Control)(c, "uiATResultsKp")
+                    Assert.True(WaitFor(Function() kp.Text <> "", 60000), "stage " & stage & ": " & status.Text & " | " & String.Join(" | ", closer.Texts))
+                    firmware.Stop()
+                    ' Kg from the device; Kp, Ki and Kd by the rising-time design (0.2 s) from the fitted T'do and Te.
+                    Assert.Equal("1.250", Find(Of Control)(c, "uiATResultsKg").Text)
+                    Dim tdo As Double = CDbl(Find(Of Control)(c, "uiResultsTdo").Text)
+                    Dim te As Double = CDbl(Find(Of Control)(c, "uiResultsTe").Text)
+                    Assert.True(tdo > 0 AndAlso te > 0, tdo & " " & te)
+                    Dim kd As Double = 2.1972 * tdo * te / 0.2
+                    Assert.Equal(Math.Round(kd, 2), CDbl(Find(Of Control)(c, "uiATResultsKd").Text), 1)
+                    Assert.Equal(Math.Round(kd * (tdo + te) / (tdo * te), 2), CDbl(kp.Text), 1)
+                    Assert.Equal(Math.Round(kd / (tdo * te), 2), CDbl(Find(Of Control)(c, "uiATResultsKi").Text), 1)
+                    Assert.True(Find(Of Button)(c, "uiSavePIDSettings").Enabled)
+                Finally
+                    firmware.Stop()
+                    DirectCast(c.View, Form).Close()
+                    domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                    domain.MainView.Close()
+                    Pump()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FcrFvrGains_RecommendedKaShown_DerivativeLockedForTheMainField()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            Dim controller = OpenScreen(domain, "FCR/FVR Gains")
+            ' 10 V no-load field voltage / (1.35 x 120 V power input).
+            Assert.Equal(10.0 / (1.35 * 120.0), CDbl(Find(Of Control)(controller, "FCRRecommendedKa").Text), 3)
+            Assert.Equal(10.0 / (1.35 * 120.0), CDbl(Find(Of Control)(controller, "FVRRecommendedKa").Text), 3)
+            Assert.True(Find(Of Control)(controller, "FCRKd").Enabled)
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSetting("DecsGains.FieldType", "1")
+            controller = OpenScreen(domain, "FCR/FVR Gains")
+            Assert.False(Find(Of Control)(controller, "FCRKd").Enabled)
+            Assert.False(Find(Of Control)(controller, "FVRTd").Enabled)
+            Assert.True(Find(Of Control)(controller, "FVRKp").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Trending_EmptyTrendLogSavesNoFile()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "decs250-trend-" & Guid.NewGuid().ToString("N") & ".log")
+        ' Trending enabled, nothing logged yet.
+        Using sim = StartDevice("--value", "600400020=01", "--value", "402000010="), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                closer.Texts.Clear()
+                Dim meter = OpenMeter(domain, "Trending")
+                Dim download As Button = Find(Of Button)(meter, "Download")
+                Assert.True(WaitFor(Function() download.Enabled), "download not enabled while connected")
+                closer.FileName = file
+                download.PerformClick()
+                Assert.True(WaitFor(Function() closer.Texts.Any(Function(t) t.StartsWith("Download Error")), 10000), String.Join(" | ", closer.Texts))
+                Assert.False(IO.File.Exists(file))
+                DirectCast(meter.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
     Private Shared Function AllControls(parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
