@@ -268,7 +268,7 @@ INSERT INTO DefaultSettings (SettingName, Data)
     WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 25)
     SELECT 'Access_Control.UserName' || (i + 1), CASE WHEN i = 0 THEN 'A' ELSE '' END FROM n
     UNION ALL SELECT 'Access_Control.Password' || (i + 1), CASE WHEN i = 0 THEN 'A' ELSE '' END FROM n
-    UNION ALL SELECT 'Access_Control.MaxAccessLevel' || (i + 1), CASE WHEN i = 0 THEN '7' ELSE '0' END FROM n
+    UNION ALL SELECT 'Access_Control.MaxAccessLevel' || (i + 1), CASE WHEN i = 0 THEN '6' ELSE '0' END FROM n
     UNION ALL SELECT 'Access_Control.ExpirationDays' || (i + 1), '0' FROM n
     UNION ALL SELECT 'Access_Control.UnsecuredAccess' || (i + 1), '1' FROM n WHERE i < 15
     UNION ALL SELECT 'Access_Control.SecuredAccess' || (i + 1), '7' FROM n WHERE i < 15;
@@ -742,22 +742,22 @@ INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignme
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterDeviceInfoView', 'MeterDeviceInfoView', 'GroupBox', 0, 'Device Info', -1, 'M'),
     ('MeterDeviceInfoView', 'MeterDeviceInfoView.StyleNumber', 'MeterValue', 1, 'Style Number', -1, 'M'),
-    ('MeterDeviceInfoView', 'MeterDeviceInfoView.DeviceID', 'MeterValue', 2, 'Device ID', -1, 'M'),
-    ('MeterDeviceInfoView', 'MeterDeviceInfoView.StationID', 'MeterValue', 3, 'Station ID', -1, 'M'),
-    ('MeterDeviceInfoView', 'MeterDeviceInfoView.UserID', 'MeterValue', 4, 'User ID', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.DeviceID', 'DataLabel', 2, 'Device ID', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.StationID', 'DataLabel', 3, 'Station ID', -1, 'M'),
+    ('MeterDeviceInfoView', 'MeterDeviceInfoView.UserID', 'DataLabel', 4, 'User ID', -1, 'M'),
     ('MeterDeviceInfoView', 'MeterDeviceInfoView.AppVersion', 'MeterValue', 5, 'Application Version', -1, 'M'),
     ('MeterDeviceInfoView', 'MeterDeviceInfoView.BootCodeVersion', 'MeterValue', 6, 'Boot Code Version', -1, 'M'),
     ('MeterDeviceInfoView', 'MeterDeviceInfoView.ControlAppVersion', 'MeterValue', 7, 'Control Application Version', -1, 'M'),
     ('MeterDeviceInfoView', 'MeterDeviceInfoView.HMIAppVersion', 'MeterValue', 8, 'HMI Application Version', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterDeviceInfo:StyleNumber', 2, 'MeterDeviceInfoView.StyleNumber', '700000001', 'Text', 'Style Number', 1, 0, '', 0),
-    ('MeterDeviceInfo:DeviceID', 2, 'MeterDeviceInfoView.DeviceID', '700000002', 'Text', 'Device ID', 1, 0, '', 0),
-    ('MeterDeviceInfo:StationID', 2, 'MeterDeviceInfoView.StationID', '700000003', 'Text', 'Station ID', 1, 0, '', 0),
-    ('MeterDeviceInfo:UserID', 2, 'MeterDeviceInfoView.UserID', '700000004', 'Text', 'User ID', 1, 0, '', 0),
-    ('MeterDeviceInfo:AppVersion', 2, 'MeterDeviceInfoView.AppVersion', '700000005', 'Text', 'Application Version', 1, 0, '', 0),
-    ('MeterDeviceInfo:BootCodeVersion', 2, 'MeterDeviceInfoView.BootCodeVersion', '700000006', 'Text', 'Boot Code Version', 1, 0, '', 0),
-    ('MeterDeviceInfo:ControlAppVersion', 2, 'MeterDeviceInfoView.ControlAppVersion', '700000007', 'Text', 'Control Application Version', 1, 0, '', 0),
-    ('MeterDeviceInfo:HMIAppVersion', 2, 'MeterDeviceInfoView.HMIAppVersion', '700000008', 'Text', 'HMI Application Version', 1, 0, '', 0);
+    ('MeterDeviceInfo:StyleNumber', 2, 'MeterDeviceInfoView.StyleNumber', '700000001', 'MeterText', 'Style Number', 1, 0, '', 0),
+    ('MeterDeviceInfo:DeviceID', 2, 'MeterDeviceInfoView.DeviceID', '700000002', 'MeterText', 'Device ID', 1, 0, '', 0),
+    ('MeterDeviceInfo:StationID', 2, 'MeterDeviceInfoView.StationID', '700000003', 'MeterText', 'Station ID', 1, 0, '', 0),
+    ('MeterDeviceInfo:UserID', 2, 'MeterDeviceInfoView.UserID', '700000004', 'MeterText', 'User ID', 1, 0, '', 0),
+    ('MeterDeviceInfo:AppVersion', 2, 'MeterDeviceInfoView.AppVersion', '700000005', 'MeterText', 'Application Version', 1, 0, '', 0),
+    ('MeterDeviceInfo:BootCodeVersion', 2, 'MeterDeviceInfoView.BootCodeVersion', '700000006', 'MeterText', 'Boot Code Version', 1, 0, '', 0),
+    ('MeterDeviceInfo:ControlAppVersion', 2, 'MeterDeviceInfoView.ControlAppVersion', '700000007', 'MeterText', 'Control Application Version', 1, 0, '', 0),
+    ('MeterDeviceInfo:HMIAppVersion', 2, 'MeterDeviceInfoView.HMIAppVersion', '700000008', 'MeterText', 'HMI Application Version', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '1'), ('MeterDeviceInfoView.StyleNumber', '0'), ('MeterDeviceInfoView.DeviceID', '0'), ('MeterDeviceInfoView.StationID', '0'), ('MeterDeviceInfoView.UserID', '0'), ('MeterDeviceInfoView.AppVersion', '0'), ('MeterDeviceInfoView.BootCodeVersion', '0'), ('MeterDeviceInfoView.ControlAppVersion', '0'), ('MeterDeviceInfoView.HMIAppVersion', '0');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandCurrentView', 'meter', 1, 1, 0);
@@ -767,8 +767,8 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterDemandCurrentView', 'MeterDemandCurrentView.Peak', 'MeterValue', 2, 'Peak (A)', -1, 'M'),
     ('MeterDemandCurrentView', 'MeterDemandCurrentView.EditButton', 'Button', 3, 'Edit', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterDemandCurr:Present', 2, 'MeterDemandCurrentView.Present', '700100001', 'Text', 'Present (A)', 1, 0, '', 0),
-    ('MeterDemandCurr:Peak', 2, 'MeterDemandCurrentView.Peak', '700100002', 'Text', 'Peak (A)', 1, 0, '', 0);
+    ('MeterDemandCurr:Present', 2, 'MeterDemandCurrentView.Present', '700100001', 'MeterText', 'Present (A)', 1, 0, '', 0),
+    ('MeterDemandCurr:Peak', 2, 'MeterDemandCurrentView.Peak', '700100002', 'MeterText', 'Peak (A)', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandCurrentView.Present', '0'), ('MeterDemandCurrentView.Peak', '0');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandWattView', 'meter', 1, 1, 0);
@@ -778,8 +778,8 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterDemandWattView', 'MeterDemandWattView.Peak', 'MeterValue', 2, 'Peak (W)', -1, 'M'),
     ('MeterDemandWattView', 'MeterDemandWattView.EditButton', 'Button', 3, 'Edit', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterDemandWatt:Present', 2, 'MeterDemandWattView.Present', '700101001', 'Text', 'Present (W)', 1, 0, '', 0),
-    ('MeterDemandWatt:Peak', 2, 'MeterDemandWattView.Peak', '700101002', 'Text', 'Peak (W)', 1, 0, '', 0);
+    ('MeterDemandWatt:Present', 2, 'MeterDemandWattView.Present', '700101001', 'MeterText', 'Present (W)', 1, 0, '', 0),
+    ('MeterDemandWatt:Peak', 2, 'MeterDemandWattView.Peak', '700101002', 'MeterText', 'Peak (W)', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandWattView.Present', '0'), ('MeterDemandWattView.Peak', '0');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandVarView', 'meter', 1, 1, 0);
@@ -789,8 +789,8 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterDemandVarView', 'MeterDemandVarView.Peak', 'MeterValue', 2, 'Peak (var)', -1, 'M'),
     ('MeterDemandVarView', 'MeterDemandVarView.EditButton', 'Button', 3, 'Edit', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterDemandVarV:Present', 2, 'MeterDemandVarView.Present', '700102001', 'Text', 'Present (var)', 1, 0, '', 0),
-    ('MeterDemandVarV:Peak', 2, 'MeterDemandVarView.Peak', '700102002', 'Text', 'Peak (var)', 1, 0, '', 0);
+    ('MeterDemandVarV:Present', 2, 'MeterDemandVarView.Present', '700102001', 'MeterText', 'Present (var)', 1, 0, '', 0),
+    ('MeterDemandVarV:Peak', 2, 'MeterDemandVarView.Peak', '700102002', 'MeterText', 'Peak (var)', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandVarView.Present', '0'), ('MeterDemandVarView.Peak', '0');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandVAView', 'meter', 1, 1, 0);
@@ -800,8 +800,8 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterDemandVAView', 'MeterDemandVAView.Peak', 'MeterValue', 2, 'Peak (VA)', -1, 'M'),
     ('MeterDemandVAView', 'MeterDemandVAView.EditButton', 'Button', 3, 'Edit', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterDemandVAVi:Present', 2, 'MeterDemandVAView.Present', '700103001', 'Text', 'Present (VA)', 1, 0, '', 0),
-    ('MeterDemandVAVi:Peak', 2, 'MeterDemandVAView.Peak', '700103002', 'Text', 'Peak (VA)', 1, 0, '', 0);
+    ('MeterDemandVAVi:Present', 2, 'MeterDemandVAView.Present', '700103001', 'MeterText', 'Present (VA)', 1, 0, '', 0),
+    ('MeterDemandVAVi:Peak', 2, 'MeterDemandVAView.Peak', '700103002', 'MeterText', 'Peak (VA)', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandVAView.Present', '0'), ('MeterDemandVAView.Peak', '0');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterEnergyView', 'meter', 1, 1, 0);
@@ -812,9 +812,9 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterEnergyView', 'MeterEnergyView.VAHours', 'MeterValue', 3, 'kVAh', -1, 'M'),
     ('MeterEnergyView', 'MeterEnergyView.EditButton', 'Button', 4, 'Edit', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterEnergyView:WattHours', 2, 'MeterEnergyView.WattHours', '700200001', 'Text', 'kWh', 1, 0, '', 0),
-    ('MeterEnergyView:VarHours', 2, 'MeterEnergyView.VarHours', '700200002', 'Text', 'kvarh', 1, 0, '', 0),
-    ('MeterEnergyView:VAHours', 2, 'MeterEnergyView.VAHours', '700200003', 'Text', 'kVAh', 1, 0, '', 0);
+    ('MeterEnergyView:WattHours', 2, 'MeterEnergyView.WattHours', '700200001', 'MeterText', 'kWh', 1, 0, '', 0),
+    ('MeterEnergyView:VarHours', 2, 'MeterEnergyView.VarHours', '700200002', 'MeterText', 'kvarh', 1, 0, '', 0),
+    ('MeterEnergyView:VAHours', 2, 'MeterEnergyView.VAHours', '700200003', 'MeterText', 'kVAh', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterEnergyView.WattHours', '0'), ('MeterEnergyView.VarHours', '0'), ('MeterEnergyView.VAHours', '0');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPQDipSwellView', 'meter', 1, 1, 0);
@@ -825,8 +825,8 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterPQDipSwellView', 'MeterPQDipSwellView.DipStatus', 'LED', 3, 'Dip', -1, 'M'),
     ('MeterPQDipSwellView', 'MeterPQDipSwellView.SwellStatus', 'LED', 4, 'Swell', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterPQDipSwell:DipCount', 2, 'MeterPQDipSwellView.DipCount', '700300001', 'Text', 'Dip Count', 1, 0, '', 0),
-    ('MeterPQDipSwell:SwellCount', 2, 'MeterPQDipSwellView.SwellCount', '700300002', 'Text', 'Swell Count', 1, 0, '', 0);
+    ('MeterPQDipSwell:DipCount', 2, 'MeterPQDipSwellView.DipCount', '700300001', 'MeterText', 'Dip Count', 1, 0, '', 0),
+    ('MeterPQDipSwell:SwellCount', 2, 'MeterPQDipSwellView.SwellCount', '700300002', 'MeterText', 'Swell Count', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterPQDipSwellView.DipCount', '0'), ('MeterPQDipSwellView.SwellCount', '0');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRecloserView', 'meter', 1, 1, 0);
@@ -835,8 +835,8 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterRecloserView', 'MeterRecloserView.ShotCount', 'MeterValue', 1, 'Shot Count', -1, 'M'),
     ('MeterRecloserView', 'MeterRecloserView.State', 'MeterValue', 2, 'State', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterRecloserVi:ShotCount', 2, 'MeterRecloserView.ShotCount', '700400001', 'Text', 'Shot Count', 1, 0, '', 0),
-    ('MeterRecloserVi:State', 2, 'MeterRecloserView.State', '700400002', 'Text', 'State', 1, 0, '', 0);
+    ('MeterRecloserVi:ShotCount', 2, 'MeterRecloserView.ShotCount', '700400001', 'MeterText', 'Shot Count', 1, 0, '', 0),
+    ('MeterRecloserVi:State', 2, 'MeterRecloserView.State', '700400002', 'MeterText', 'State', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterRecloserView.ShotCount', '0'), ('MeterRecloserView.State', '0');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterSyncView', 'meter', 1, 1, 0);
@@ -846,9 +846,9 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterSyncView', 'MeterSyncView.PhaseAngle', 'MeterValue', 2, 'Phase Angle', -1, 'M'),
     ('MeterSyncView', 'MeterSyncView.VoltageDiff', 'MeterValue', 3, 'Voltage Difference', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterSyncView__:SlipFreq', 2, 'MeterSyncView.SlipFreq', '700500001', 'Text', 'Slip Frequency', 1, 0, '', 0),
-    ('MeterSyncView__:PhaseAngle', 2, 'MeterSyncView.PhaseAngle', '700500002', 'Text', 'Phase Angle', 1, 0, '', 0),
-    ('MeterSyncView__:VoltageDiff', 2, 'MeterSyncView.VoltageDiff', '700500003', 'Text', 'Voltage Difference', 1, 0, '', 0);
+    ('MeterSyncView__:SlipFreq', 2, 'MeterSyncView.SlipFreq', '700500001', 'MeterText', 'Slip Frequency', 1, 0, '', 0),
+    ('MeterSyncView__:PhaseAngle', 2, 'MeterSyncView.PhaseAngle', '700500002', 'MeterText', 'Phase Angle', 1, 0, '', 0),
+    ('MeterSyncView__:VoltageDiff', 2, 'MeterSyncView.VoltageDiff', '700500003', 'MeterText', 'Voltage Difference', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterSyncView.SlipFreq', '0'), ('MeterSyncView.PhaseAngle', '0'), ('MeterSyncView.VoltageDiff', '0');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPviOperationView', 'meter', 1, 1, 0);
@@ -871,8 +871,8 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterBreakerStatusView', 'MeterBreakerStatusView.BreakerState', 'MeterValue', 1, 'Breaker', -1, 'M'),
     ('MeterBreakerStatusView', 'MeterBreakerStatusView.OperationCount', 'MeterValue', 2, 'Operations', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MeterBreakerSta:BreakerState', 2, 'MeterBreakerStatusView.BreakerState', '700700001', 'Text', 'Breaker', 1, 0, '', 0),
-    ('MeterBreakerSta:OperationCount', 2, 'MeterBreakerStatusView.OperationCount', '700700002', 'Text', 'Operations', 1, 0, '', 0);
+    ('MeterBreakerSta:BreakerState', 2, 'MeterBreakerStatusView.BreakerState', '700700001', 'MeterText', 'Breaker', 1, 0, '', 0),
+    ('MeterBreakerSta:OperationCount', 2, 'MeterBreakerStatusView.OperationCount', '700700002', 'MeterText', 'Operations', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterBreakerStatusView.BreakerState', '0'), ('MeterBreakerStatusView.OperationCount', '0');
 
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
@@ -1273,4 +1273,84 @@ INSERT INTO DefaultSettings (SettingName, Data)
 
 -- Live readings of the inverter operation screen: Single values in the metering punts (R7 display).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
-    ('MeterValue', 'MeterValue', 'Single', '', '', '', 'NoUnit', 'NoUnit');
+    ('MeterValue', 'MeterValue', 'Single', '', '', '', 'NoUnit', 'NoUnit'),
+    ('MeterText', 'MeterText', 'String', '', '', '', 'NoUnit', 'NoUnit');
+
+-- ===================================================================================================
+-- Modbus mapping (tree node 1.5: 017 MappingView/ModbusMappingController over 010 ModbusMappingRules, enabled by a
+-- style with "3" at index 15): the source registers, and the 125 poll block slots ModbusMappingsTable1.000-124
+-- (registers 9875-9999), each holding the register mapped to it or 9874 (free).
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('ModbusRegister', 'ModbusRegister', 'UINT16', '0', '9999', '1', 'NoUnit', 'NoUnit');
+INSERT INTO ModbusMappingItems (ID, RegID, Name, Description, RegSize, SizeInBytes, Type, Category, CategoryDesc) VALUES
+    (1, 40, 'VabMag', 'Vab Magnitude', 2, 4, 'Float', 'Metering', 'Voltage'),
+    (2, 42, 'VbcMag', 'Vbc Magnitude', 2, 4, 'Float', 'Metering', 'Voltage'),
+    (3, 44, 'VcaMag', 'Vca Magnitude', 2, 4, 'Float', 'Metering', 'Voltage'),
+    (4, 50, 'IaMag', 'Ia Magnitude', 2, 4, 'Float', 'Metering', 'Current'),
+    (5, 52, 'IbMag', 'Ib Magnitude', 2, 4, 'Float', 'Metering', 'Current'),
+    (6, 54, 'IcMag', 'Ic Magnitude', 2, 4, 'Float', 'Metering', 'Current'),
+    (7, 60, 'Frequency', 'Frequency', 2, 4, 'Float', 'Metering', 'Frequency'),
+    (8, 70, 'BreakerStatus', 'Breaker Status', 1, 2, 'Uint16', 'Status', 'Status');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 124)
+    SELECT 'ModbusMappingsTable1.' || printf('%03d', i), 2, 'ModbusMappingsTable1.' || printf('%03d', i), CAST(600160000 + i AS TEXT),
+           'ModbusRegister', 'Poll Block Register ' || (9875 + i), 1, 7, 0 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data)
+    WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 124)
+    SELECT 'ModbusMappingsTable1.' || printf('%03d', i), '9874' FROM n;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.5', 'Modbus Mapping', 'MappingView', '', 'ModbusMappingController', 0);
+
+-- ===================================================================================================
+-- DNP (tree nodes 1.6.x: 017 MappingView with the DNP mapping controllers, DnpScalingView with the scaling ones, over
+-- 010 DnpRules; enabled by the same style character as Modbus): the points, and the user maps "slot:point,..."
+-- with their active point counts and the "point:scale,..." factors (007 Dnp setting names).
+-- ===================================================================================================
+INSERT INTO DnpBinaryInList (Number, "Group", Name, BPI) VALUES
+    (0, 'Contacts', 'IN1', 7), (1, 'Contacts', 'IN2', 8), (2, 'Contacts', 'OUT1', 1), (3, 'Contacts', 'OUT2', 2);
+INSERT INTO DnpAnalogInList (Number, "Group", Name, Description, Scale, Units) VALUES
+    (0, 'Metering', 'VabMag', 'Vab Magnitude', 1, 'V'), (1, 'Metering', 'IaMag', 'Ia Magnitude', 1, 'A'),
+    (2, 'Metering', 'Frequency', 'Frequency', 0.01, 'Hz');
+INSERT INTO DnpAnalogOutList (Number, "Group", Name, Description, Scale, Units) VALUES
+    (0, 'Control', 'PFSetpoint', 'PF Setpoint', 0.01, '');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('DnpPoints', 'DnpPoints', 'UINT16', '0', '1000', '1', 'NoUnit', 'NoUnit');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('DNPBinaryPointMap', 2, 'DNPBinaryPointMap', '600170000', 'Text', 'DNP Binary Input Map', 1, 7, 0),
+    ('DNPNumberOfActiveBIPoints', 2, 'DNPNumberOfActiveBIPoints', '600170001', 'DnpPoints', 'DNP Active Binary Inputs', 1, 7, 0),
+    ('DNPAnalogPointMap', 2, 'DNPAnalogPointMap', '600170002', 'Text', 'DNP Analog Input Map', 1, 7, 0),
+    ('DNPNumberOfActiveAIpoints', 2, 'DNPNumberOfActiveAIpoints', '600170003', 'DnpPoints', 'DNP Active Analog Inputs', 1, 7, 0),
+    ('DNPDefaultAIScalingFactor', 2, 'DNPDefaultAIScalingFactor', '600170004', 'Text', 'DNP Analog Input Scale Factors', 1, 7, 0),
+    ('DNPDefaultAOScalingFactor', 2, 'DNPDefaultAOScalingFactor', '600170005', 'Text', 'DNP Analog Output Scale Factors', 1, 7, 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('DNPBinaryPointMap', '0:0,1:1'), ('DNPNumberOfActiveBIPoints', '2'), ('DNPAnalogPointMap', '0:0,1:1,2:2'),
+    ('DNPNumberOfActiveAIpoints', '3'), ('DNPDefaultAIScalingFactor', '0:1.000,1:1.000,2:0.010'), ('DNPDefaultAOScalingFactor', '0:0.010');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.6', 'DNP', '', '', '', 0),
+    ('1.6.1', 'DNP Binary Input Mapping', 'MappingView', '', 'DnpBinaryInputMappingController', 0),
+    ('1.6.2', 'DNP Analog Input Mapping', 'MappingView', '', 'DnpAnalogInputMappingController', 0),
+    ('1.6.3', 'DNP Analog Input Scaling', 'DnpScalingView', '', 'DnpAnalogInputScalingController', 0),
+    ('1.6.4', 'DNP Analog Output Scaling', 'DnpScalingView', '', 'DnpAnalogOutputScalingController', 0);
+
+-- ===================================================================================================
+-- Demand current editor (DemandEditorController over DemandCurrentEditor, opened by the Current demand meter's Edit
+-- button): the peak demand currents the user presets; an edit is kept as "<setting>_edit" and uploaded from the dialog
+-- (017 BaseEditController).
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('DemandPreset', 'DemandPreset', 'Single', '0', '99999', '0.01', 'A', 'A');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('DemandCurrentEd:uiCurrentIA', 2, 'DemandCurrentEditor.IA', '700100010', 'DemandPreset', 'Peak Demand IA', 1, 6, 0),
+    ('DemandCurrentEd:uiCurrentIB', 2, 'DemandCurrentEditor.IB', '700100011', 'DemandPreset', 'Peak Demand IB', 1, 6, 0),
+    ('DemandCurrentEd:uiCurrentIC', 2, 'DemandCurrentEditor.IC', '700100012', 'DemandPreset', 'Peak Demand IC', 1, 6, 0),
+    ('DemandCurrentEd:uiCurrentIG', 2, 'DemandCurrentEditor.IG', '700100013', 'DemandPreset', 'Peak Demand IG', 1, 6, 0),
+    ('DemandCurrentEd:uiSeqCurrentI2', 2, 'DemandCurrentEditor.I2', '700100014', 'DemandPreset', 'Peak Demand I2', 1, 6, 0),
+    ('DemandCurrentEd:uiSeqCurrent3I0', 2, 'DemandCurrentEditor.3I0', '700100015', 'DemandPreset', 'Peak Demand 3I0', 1, 6, 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DemandCurrentEditor.IA', '0'), ('DemandCurrentEditor.IB', '0'),
+    ('DemandCurrentEditor.IC', '0'), ('DemandCurrentEditor.IG', '0'), ('DemandCurrentEditor.I2', '0'), ('DemandCurrentEditor.3I0', '0');
+
+-- Device security setup (017 SecurityView/SecurityController over AppSecurity's 26 users; the Access_Control settings above).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.7', 'Device Security Setup', 'SecurityView', '', 'SecurityController', 0);
+

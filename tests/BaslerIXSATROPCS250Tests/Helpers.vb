@@ -92,13 +92,17 @@ End Module
 
 ''' <summary>
 ''' Answers every message box that opens while it is active (Yes where it asks, else OK), keeping its texts, so a
-''' job that shows a message runs to its end as a user who agrees would run it.
+''' job that shows a message runs to its end as a user who agrees would run it; a log-in prompt is answered with
+''' UserName and Password, or cancelled when no password is given.
 ''' </summary>
 Friend NotInheritable Class DialogCloser
     Implements IDisposable
 
     Private ReadOnly _timer As New Timer With {.Interval = 100}
     Public ReadOnly Texts As New List(Of String)
+    ''' <summary>Typed into a log-in prompt (with UserName) before Log On is pressed; without it the prompt is cancelled.</summary>
+    Public Property Password As String
+    Public Property UserName As String
 
     Public Sub New()
         AddHandler _timer.Tick, AddressOf Tick
@@ -107,7 +111,17 @@ Friend NotInheritable Class DialogCloser
 
     Private Sub Tick(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
+            If f.Modal AndAlso f.Visible AndAlso f.GetType().Name = "LogonView" Then
+                Dim all As List(Of Control) = Flatten(f).ToList()
+                Texts.Add(f.Text)
+                If Password Is Nothing Then
+                    all.OfType(Of Button)().First(Function(b) b.Name = "uiCancel").PerformClick()
+                Else
+                    all.First(Function(c) c.Name = "uiUsername").Text = UserName
+                    all.First(Function(c) c.Name = "uiPassword").Text = Password
+                    all.OfType(Of Button)().First(Function(b) b.Name = "uiLogOn").PerformClick()
+                End If
+            ElseIf f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
                 Dim all As List(Of Control) = Flatten(f).ToList()
                 Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)))
                 Dim answer As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")

@@ -31,6 +31,32 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Metering_EachScreenOfTheMeteringTreeOpens()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            Try
+                ' Output Override has no screen settings in the device database yet (see the part's report).
+                For Each item In domain.Dac.MeteringTreeView.Values.Where(Function(t) t.ViewName <> "" AndAlso t.TreeNodeName <> "Output Override").ToList()
+                    Dim meter = domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering)
+                    Dim opened As Boolean = False
+                    Try
+                        DirectCast(meter, BaseMeterController).Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.ViewName, item.ControllerName)
+                        DirectCast(meter.View, Form).Show()
+                        Pump(50)
+                        opened = DirectCast(meter.View, Form).Visible
+                        DirectCast(meter.View, Form).Close()
+                    Catch ex As Exception
+                        closer.Texts.Add(ex.ToString())
+                    End Try
+                    Assert.True(opened, item.TreeNodeName & ": " & String.Join(" | ", closer.Texts))
+                Next
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FileNew_OpensTheOperationViewAtItsTreeAddress()
         Dim domain As Domain = OpenNew()
         Using New DialogCloser()
@@ -133,14 +159,17 @@ Public Class JobTests
     <Fact>
     Public Sub DiagnosticsMode_IsTurnedOnOnlyByItsPassword()
         Dim domain As Domain = OpenNew()
-        Using New DialogCloser()
+        Using closer As New DialogCloser()
             Try
                 Dim controller = DirectCast(OpenScreen(domain, "Diagnostics Mode"), DiagnosticsModeSetupController)
                 Assert.False(controller.TryEnableDiagnostics("WRONG"))
                 Assert.False(controller.TryEnableDiagnostics(""))
                 Assert.False(domain.DiagnosticsMode)
-                Assert.True(controller.TryEnableDiagnostics(domain.GetSettingValue(AppCommonKeys.DiagnosticsPassword)))
+                ' The password typed on the screen and its Enable button pressed (EnableDiagnostics).
+                Find(Of Control)(controller, "uiPassword").Text = domain.GetSettingValue(AppCommonKeys.DiagnosticsPassword)
+                Find(Of Button)(controller, "uiEnableButton").PerformClick()
                 Assert.True(domain.DiagnosticsMode)
+                Assert.Equal({"PCS-250: OK"}, closer.Texts.ToArray())
             Finally
                 domain.MainView.Close()
             End Try
@@ -231,7 +260,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator, closer As DialogCloser) As Boolean
+    Friend Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator, closer As DialogCloser) As Boolean
         Dim device As DeviceDirectory = DeviceAt(sim)
         domain.SetDeviceDirectory(device)
         Dim connected As Boolean = DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
