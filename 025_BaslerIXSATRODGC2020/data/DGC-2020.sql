@@ -1613,3 +1613,149 @@ INSERT INTO DefaultRTSettings (SettingName, Data)
     SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('systemGroup.loadShedding', 'ecuConfigGroup.Can1IfaceEnableECU',
         'breakerGroup.GenBkrConfigured', 'breakerGroup.MainsBkrConfigured', 'remoteGroup.Lsm', 'remoteGroup.Cem', 'remoteGroup.Aem')
       AND SettingName NOT IN (SELECT SettingName FROM DefaultRTSettings);
+
+-- ===================================================================================================
+-- Mains metering (generated view MeterMains, MeterMainsController): shown only with the mains fail transfer on
+-- (AppCommonKeys.MainsFailTransfer, read live).
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterMains', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterMains', 'Mains', 'GroupBox', 0, 'Mains'),
+    ('MeterMains', 'Mains.MainsVab', 'MeterValue', 1, 'Mains Vab'), ('MeterMains', 'Mains.MainsVbc', 'MeterValue', 2, 'Mains Vbc'),
+    ('MeterMains', 'Mains.MainsVca', 'MeterValue', 3, 'Mains Vca'), ('MeterMains', 'Mains.MainsFreq', 'MeterValue', 4, 'Mains Frequency');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterMains_____:MainsVab', 5, 'mainsMeterGroup.vab', '786570', 'MeterVolts', 'Mains Vab', 1, 0, '', 0),
+    ('MeterMains_____:MainsVbc', 5, 'mainsMeterGroup.vbc', '786571', 'MeterVolts', 'Mains Vbc', 1, 0, '', 0),
+    ('MeterMains_____:MainsVca', 5, 'mainsMeterGroup.vca', '786572', 'MeterVolts', 'Mains Vca', 1, 0, '', 0),
+    ('MeterMains_____:MainsFreq', 5, 'mainsMeterGroup.frequency', '786573', 'MeterHertz', 'Mains Frequency', 1, 0, '', 0),
+    ('mainsFailGroup.mainsFailTransfer', 5, 'mainsFailGroup.mainsFailTransfer', '65561', 'OnOff', 'Mains Fail Transfer', 1, 0, 'OnOffList', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('mainsMeterGroup.vab', '0'), ('mainsMeterGroup.vbc', '0'),
+    ('mainsMeterGroup.vca', '0'), ('mainsMeterGroup.frequency', '0'), ('mainsFailGroup.mainsFailTransfer', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('10', 'Mains', 'MeterMains', 'MeterMainsController');
+
+-- Remote module connected LEDs (MeterStatus uiIOModuleConnectedContainer): read live with the remote module
+-- communication byte (AppCommonKeys.RMConnected; LED Bit 0 LSM, 1 CEM, 2 AEM); MeterStatusController enables each
+-- by its module's enable setting.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterStatus____:uiLSMConnected', 5, 'RMConnected', '983084', 'Bitmap', 'LSM Connected', 1, 0, '', 0),
+    ('MeterStatus____:uiCEMConnected', 5, 'RMConnected', '983084', 'Bitmap', 'CEM Connected', 1, 0, '', 0),
+    ('MeterStatus____:uiAEMConnected', 5, 'RMConnected', '983084', 'Bitmap', 'AEM Connected', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT 'RMConnected', '0' WHERE NOT EXISTS (SELECT 1 FROM DefaultRTSettings WHERE SettingName = 'RMConnected');
+-- The module enables those LEDs follow are read live with the metering (custom read items).
+UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+' WHERE SettingName IN ('remoteGroup.Lsm', 'remoteGroup.Cem', 'remoteGroup.Aem');
+
+-- ===================================================================================================
+-- Generator sequencing and generator network metering (generated views MeterSequencing, MeterGenNetwork;
+-- MeterSequencingController, MeterGenNetworkController): shown enabled only with load sharing (the LSM) on.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterSequencing', '', 1, 1, 0), ('MeterGenNetwork', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterSequencing', 'Seq', 'GroupBox', 0, 'Generator Sequencing'),
+    ('MeterSequencing', 'Seq.SeqUnitsOnline', 'MeterValue', 1, 'Units Online'), ('MeterSequencing', 'Seq.SeqNextStart', 'MeterValue', 2, 'Next Unit to Start'),
+    ('MeterSequencing', 'Seq.SeqNextStop', 'MeterValue', 3, 'Next Unit to Stop'),
+    ('MeterGenNetwork', 'Net', 'GroupBox', 0, 'Generator Network'),
+    ('MeterGenNetwork', 'Net.NetUnits', 'MeterValue', 1, 'Units on Network'), ('MeterGenNetwork', 'Net.NetKwTotal', 'MeterValue', 2, 'Network kW'),
+    ('MeterGenNetwork', 'Net.NetLoadPercent', 'MeterValue', 3, 'Network Load');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterSequencing:SeqUnitsOnline', 5, 'seqMeterGroup.unitsOnline', '786580', 'MeterNumber', 'Units Online', 1, 0, '', 0),
+    ('MeterSequencing:SeqNextStart', 5, 'seqMeterGroup.nextStart', '786581', 'MeterNumber', 'Next Unit to Start', 1, 0, '', 0),
+    ('MeterSequencing:SeqNextStop', 5, 'seqMeterGroup.nextStop', '786582', 'MeterNumber', 'Next Unit to Stop', 1, 0, '', 0),
+    ('MeterGenNetwork:NetUnits', 5, 'genNetworkGroup.units', '786583', 'MeterNumber', 'Units on Network', 1, 0, '', 0),
+    ('MeterGenNetwork:NetKwTotal', 5, 'genNetworkGroup.kwTotal', '786584', 'MeterKw', 'Network kW', 1, 0, '', 0),
+    ('MeterGenNetwork:NetLoadPercent', 5, 'genNetworkGroup.loadPercent', '786585', 'MeterPercent', 'Network Load', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('seqMeterGroup.unitsOnline', '0'), ('seqMeterGroup.nextStart', '0'),
+    ('seqMeterGroup.nextStop', '0'), ('genNetworkGroup.units', '0'), ('genNetworkGroup.kwTotal', '0'), ('genNetworkGroup.loadPercent', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('11', 'Generator Sequencing', 'MeterSequencing', 'MeterSequencingController'),
+    ('12', 'Generator Network', 'MeterGenNetwork', 'MeterGenNetworkController');
+
+-- ECU coolant and DEF tank levels on the engine screen (MeterEngineController enables them with ECU support,
+-- key 589841).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterEngine____:uiEcuCoolantLevel', 5, 'engineMeterGroup.ecuCoolantLevel', '786590', 'MeterPercent', 'ECU Coolant Level', 1, 0, '', 0),
+    ('MeterEngine____:uiDefTank1Level', 5, 'engineMeterGroup.defTank1Level', '786591', 'MeterPercent', 'DEF Tank 1 Level', 1, 0, '', 0),
+    ('MeterEngine____:uiDefTank2Level', 5, 'engineMeterGroup.defTank2Level', '786592', 'MeterPercent', 'DEF Tank 2 Level', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('engineMeterGroup.ecuCoolantLevel', '0'), ('engineMeterGroup.defTank1Level', '0'),
+    ('engineMeterGroup.defTank2Level', '0');
+
+-- Generator kvar on the power and summary screens (the summary hides the phase a single-phase connection lacks).
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Kilovars', 'kvar', 'kvar');
+INSERT INTO Strings (Name, English) VALUES ('kvar', 'kvar');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES ('MeterKvar', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Kilovars');
+INSERT INTO ElementAttributes ("Group", Name, DataType, DisplayRangeAttribute, Unit) VALUES ('MeterKvar', 'MeterKvar', 'Single', 'MeterKvar', 'Kilovars');
+WITH k(control, name, key, text) AS (VALUES ('GenkVarA', 'kvarA', 786593, 'Gen kvar A'), ('GenkVarB', 'kvarB', 786594, 'Gen kvar B'),
+        ('GenkVarC', 'kvarC', 786595, 'Gen kvar C'), ('GenkVarTotal', 'kvarTotal', 786596, 'Gen kvar Total'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterPower_____:' || control, 5, 'powerMeterGroup.' || name, CAST(key AS TEXT), 'MeterKvar', text, 1, 0, '', 0 FROM k
+    UNION ALL SELECT 'MeterSummary___:' || control, 5, 'powerMeterGroup.' || name, CAST(key AS TEXT), 'MeterKvar', text, 1, 0, '', 0 FROM k;
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('powerMeterGroup.kvarA', '0'), ('powerMeterGroup.kvarB', '0'),
+    ('powerMeterGroup.kvarC', '0'), ('powerMeterGroup.kvarTotal', '0');
+
+-- ===================================================================================================
+-- Device info metering (generated view MeterDeviceInfoView, MeterDeviceInfoController): the unit's style number
+-- and name, its versions and those of each remote module, whose group the controller enables with that module.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDeviceInfoView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterDeviceInfoView', 'Main', 'GroupBox', 0, 'Device Info'),
+    ('MeterDeviceInfoView', 'Main.StyleNumber', 'MeterValue', 1, 'Style Number'), ('MeterDeviceInfoView', 'Main.DeviceID', 'DataLabel', 2, 'Device ID'),
+    ('MeterDeviceInfoView', 'Main.AppVersion', 'MeterValue', 3, 'Application Version'), ('MeterDeviceInfoView', 'Main.BootCodeVersion', 'MeterValue', 4, 'Boot Code Version'),
+    ('MeterDeviceInfoView', 'Main.LangModuleVersion', 'MeterValue', 5, 'Language Module Version'),
+    ('MeterDeviceInfoView', 'LSMGroup', 'GroupBox', 6, 'LSM'),
+    ('MeterDeviceInfoView', 'LSMGroup.LsmAppVersion', 'MeterValue', 7, 'Application Version'), ('MeterDeviceInfoView', 'LSMGroup.LsmBootVersion', 'MeterValue', 8, 'Boot Code Version'),
+    ('MeterDeviceInfoView', 'CEMGroup', 'GroupBox', 9, 'CEM'),
+    ('MeterDeviceInfoView', 'CEMGroup.CemAppVersion', 'MeterValue', 10, 'Application Version'), ('MeterDeviceInfoView', 'CEMGroup.CemBootVersion', 'MeterValue', 11, 'Boot Code Version'),
+    ('MeterDeviceInfoView', 'AEMGroup', 'GroupBox', 12, 'AEM'),
+    ('MeterDeviceInfoView', 'AEMGroup.AemAppVersion', 'MeterValue', 13, 'Application Version'), ('MeterDeviceInfoView', 'AEMGroup.AemBootVersion', 'MeterValue', 14, 'Boot Code Version');
+WITH d(control, name) AS (VALUES ('AppVersion', 'AppVersionInfo'), ('BootCodeVersion', 'BootVersionInfo'), ('LangModuleVersion', 'FontModuleVersion'),
+        ('LsmAppVersion', 'deviceInfoGroup.LsmAppVersion'), ('LsmBootVersion', 'deviceInfoGroup.LsmBootVersion'),
+        ('CemAppVersion', 'deviceInfoGroup.CemAppVersion'), ('CemBootVersion', 'deviceInfoGroup.CemBootVersion'),
+        ('AemAppVersion', 'deviceInfoGroup.AemAppVersion'), ('AemBootVersion', 'deviceInfoGroup.AemBootVersion'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterDeviceInfo:' || d.control, 5, o.SettingName, o.SettingKey, o.ElementAttribute, o.Description, 1, 0, '', 0
+    FROM d JOIN ObjectDefinitions o ON o.rowid = (SELECT MIN(rowid) FROM ObjectDefinitions WHERE SettingName = d.name);
+INSERT INTO DefaultRTSettings (SettingName, Data)
+    SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('AppVersionInfo', 'BootVersionInfo', 'FontModuleVersion',
+        'systemActionGroup.unitNameData', 'deviceInfoGroup.LsmAppVersion', 'deviceInfoGroup.LsmBootVersion', 'deviceInfoGroup.CemAppVersion',
+        'deviceInfoGroup.CemBootVersion', 'deviceInfoGroup.AemAppVersion', 'deviceInfoGroup.AemBootVersion')
+      AND SettingName NOT IN (SELECT SettingName FROM DefaultRTSettings);
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('13', 'Device Info', 'MeterDeviceInfoView', 'MeterDeviceInfoController');
+
+-- ===================================================================================================
+-- CAN battery charger metering (generated view MeterBatteryCharger, MeterBatteryChargerController): each charger's
+-- values are enabled when its CAN bus type (ecuConfigGroup.BattCharger1/2) is not None.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterBatteryCharger', 'meter', 1, 1, 0);
+WITH c(n) AS (VALUES (1), (2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterBatteryCharger', 'Charger' || n, 'GroupBox', 10 * n, 'Battery Charger ' || n FROM c
+    UNION ALL SELECT 'MeterBatteryCharger', 'Charger' || n || '.Group' || n || 'Enable', 'MeterValue', 10 * n + 1, 'Enable' FROM c
+    UNION ALL SELECT 'MeterBatteryCharger', 'Charger' || n || '.Group' || n || 'Present', 'MeterValue', 10 * n + 2, 'Present' FROM c
+    UNION ALL SELECT 'MeterBatteryCharger', 'Charger' || n || '.Group' || n || 'Status', 'MeterValue', 10 * n + 3, 'Status' FROM c
+    UNION ALL SELECT 'MeterBatteryCharger', 'Charger' || n || '.Temperature' || n, 'MeterValue', 10 * n + 4, 'Temperature' FROM c;
+WITH c(n) AS (VALUES (1), (2)), v(control, name, offset, attr) AS (VALUES ('Enable', 'enable', 0, 'MeterNumber'), ('Present', 'present', 1, 'MeterNumber'),
+        ('Status', 'status', 2, 'MeterNumber'), ('Temperature', 'temperature', 3, 'MeterNumber'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterBatteryCha:' || CASE v.control WHEN 'Temperature' THEN 'Temperature' || c.n ELSE 'Group' || c.n || v.control END, 5,
+           'battChargerMeterGroup.charger' || c.n || v.name, CAST(786600 + 4 * (c.n - 1) + v.offset AS TEXT), v.attr,
+           'Battery Charger ' || c.n || ' ' || v.control, 1, 0, '', 0 FROM c, v;
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE ObjectID LIKE 'MeterBatteryCha:%';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('14', 'Battery Chargers', 'MeterBatteryCharger', 'MeterBatteryChargerController');
+
+-- ===================================================================================================
+-- ECU lamps (generated view MeterEcuData, MeterEcuDataController): from CC 12 on the controller lights and blinks
+-- each lamp LED itself from its J1939 lamp status (0 off, 1 on, 2 slow, 3 fast blink).
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterEcuData', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterEcuData', 'Lamps', 'GroupBox', 0, 'ECU Lamp Status'),
+    ('MeterEcuData', 'Lamps.EcuLmpStatusProtect', 'LED', 1, 'Protect'), ('MeterEcuData', 'Lamps.EcuLmpStatusWarning', 'LED', 2, 'Amber Warning'),
+    ('MeterEcuData', 'Lamps.EcuLmpStatusStop', 'LED', 3, 'Red Stop'), ('MeterEcuData', 'Lamps.EcuLmpStatusMalfunction', 'LED', 4, 'Malfunction');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterEcuData___:EcuLmpStatusProtect', 5, 'modbusECUMetering2Group.j1939ecuProtectLampStatusData', '786610', 'Bitmap', 'Protect Lamp', 1, 0, '', 0),
+    ('MeterEcuData___:EcuLmpStatusWarning', 5, 'modbusECUMetering2Group.j1939ecuWarningLampStatusData', '786611', 'Bitmap', 'Amber Warning Lamp', 1, 0, '', 0),
+    ('MeterEcuData___:EcuLmpStatusStop', 5, 'modbusECUMetering2Group.j1939ecuRedStopLampStatusData', '786612', 'Bitmap', 'Red Stop Lamp', 1, 0, '', 0),
+    ('MeterEcuData___:EcuLmpStatusMalfunction', 5, 'modbusECUMetering2Group.j1939ecuMalfunctionStatusData', '786613', 'Bitmap', 'Malfunction Lamp', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE ObjectID LIKE 'MeterEcuData___:%';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('15', 'ECU Data', 'MeterEcuData', 'MeterEcuDataController');

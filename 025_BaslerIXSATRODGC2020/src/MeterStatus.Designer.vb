@@ -965,7 +965,7 @@ Partial Class MeterStatus
         Me.uiLCEMConnected.LEDState3EndColor = System.Drawing.Color.Green
         Me.uiLCEMConnected.LEDState3StartColor = System.Drawing.Color.GreenYellow
         Me.uiLCEMConnected.LEDStyle = Basler.IXSATRO.CustomControls.BaslerLEDAndLabel.LEDStyleEnum.Circle
-        Me.uiLCEMConnected.Name = "uiLCEMConnected"
+        Me.uiLCEMConnected.Name = "uiCEMConnected"
         Me.uiLCEMConnected.TabStop = False
         Me.uiLCEMConnected.UseDescription = True
         '

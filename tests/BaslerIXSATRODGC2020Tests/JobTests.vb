@@ -773,6 +773,200 @@ Public Class DeviceJobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MeteringMains_ShowsItsDisabledNoticeUntilTheLiveMainsFailTransferIsOn()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                Dim mains As Func(Of BaseMeterController) = Function() domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterMainsController)
+                main.OpenNewView("10", TreeViewCollection.TreeViewLoadType.Metering)
+                Pump()
+                ' The live mains fail transfer (key 65561) is off in the database's live defaults.
+                Assert.True(DirectCast(mains().View, Control).Controls.Find("FuncDisabledMessage", False).Any())
+                DirectCast(mains().View, Form).Close()
+                Pump()
+                domain.SaveSetting("mainsFailGroup.mainsFailTransfer", "1", SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                main.OpenNewView("10", TreeViewCollection.TreeViewLoadType.Metering)
+                Pump()
+                Assert.False(DirectCast(mains().View, Control).Controls.Find("FuncDisabledMessage", False).Any())
+                Assert.True(Find(Of BaslerMeterValue)(mains(), "MainsVab").Visible)
+            Finally
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MeteringSequencingAndGenNetwork_FollowTheUnitsAndTheFilesLoadSharing()
+        ' The unit has its LSM (load sharing) on.
+        Using sim = StartDevice("--value", "589849=01"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                ' The unit's load sharing is read live with the metering (the screens take it when they open).
+                Assert.True(WaitFor(Function() domain.GetRTSettingValueByKey("589849") = "1"))
+                main.OpenNewView("11", TreeViewCollection.TreeViewLoadType.Metering)
+                main.OpenNewView("12", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim meters = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().ToList()
+                Dim seq = meters.Single(Function(m) TypeOf m Is MeterSequencingController)
+                Dim net = meters.Single(Function(m) TypeOf m Is MeterGenNetworkController)
+                Dim enabled As Func(Of Boolean()) = Function() {Find(Of BaslerMeterValue)(seq, "SeqUnitsOnline").Enabled, Find(Of BaslerMeterValue)(net, "NetUnits").Enabled}
+                Assert.True(WaitFor(Function() enabled().SequenceEqual({True, True})), String.Join(",", enabled()))
+                ' Load sharing off in the file: the network screen (edited settings) disables, sequencing follows the unit.
+                domain.SaveSetting("remoteGroup.Lsm", "0")
+                Assert.True(WaitFor(Function() enabled().SequenceEqual({True, False})), String.Join(",", enabled()))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiveEngine_EcuCoolantAndDefLevelsShowWithEcuSupportOnly()
+        ' The unit has its ECU on (CAN 1 ECU interface) and punts the ECU coolant level.
+        Using sim = StartDevice("--value", "589841=01", "--meter-key", "786590"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("4", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim engine = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterEngineController)
+                Dim level As BaslerMeterValue = Find(Of BaslerMeterValue)(engine, "uiEcuCoolantLevel")
+                Dim shown As Func(Of Boolean) = Function()
+                                                    Dim v As Double
+                                                    Return Double.TryParse(level.Value.Split(" "c)(0), v) AndAlso v > 0
+                                                End Function
+                Assert.True(WaitFor(Function() level.Enabled AndAlso shown()), level.Enabled & " [" & level.Value & "]")
+                Assert.True(Find(Of BaslerMeterValue)(engine, "uiDefTank1Level").Enabled)
+                domain.SaveSetting("ecuConfigGroup.Can1IfaceEnableECU", "0")
+                Assert.True(WaitFor(Function() Not level.Enabled AndAlso Not Find(Of BaslerMeterValue)(engine, "uiDefTank2Level").Enabled))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiveSummary_ShowsTheGeneratorKvar_AndHidesPhaseCKvarOnASinglePhaseABUnit()
+        ' The unit punts the total kvar; its live generator connection is 1 phase A-B (0).
+        Using sim = StartDevice("--meter-key", "786596"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                domain.SaveSetting("statusGroup.genConnection", "0", SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("1", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim summary = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020.MeterSummaryController)
+                Dim total As BaslerMeterValue = Find(Of BaslerMeterValue)(summary, "GenkVarTotal")
+                Dim shown As Func(Of Boolean) = Function()
+                                                    Dim v As Double
+                                                    Return Double.TryParse(total.Value.Split(" "c)(0), v) AndAlso v > 0
+                                                End Function
+                Assert.True(WaitFor(Function() shown() AndAlso Not Find(Of Control)(summary, "GenkVarC").Visible), "[" & total.Value & "]")
+                Assert.True(Find(Of Control)(summary, "GenkVarA").Visible)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MeteringDeviceInfo_ShowsTheStyleNumber_AndEnablesEachModulesGroupWithItsModule()
+        ' The unit has its CEM on, its LSM and AEM off.
+        Using sim = StartDevice("--value", "589854=01"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("13", TreeViewCollection.TreeViewLoadType.Metering)
+                Pump()
+                Dim info = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterDeviceInfoController)
+                Assert.True(WaitFor(Function() Find(Of BaslerMeterValue)(info, "StyleNumber").Value = domain.StyleNumber), Find(Of BaslerMeterValue)(info, "StyleNumber").Value)
+                Dim groups As Func(Of Boolean()) = Function() {"LSMGroup", "CEMGroup", "AEMGroup"}.Select(Function(n) Find(Of Control)(info, n).Enabled).ToArray()
+                Assert.True(WaitFor(Function() groups().SequenceEqual({False, True, False})), String.Join(",", groups()))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MeteringBatteryChargers_EnablesEachChargersValuesByItsCanbusType()
+        ' Charger 1 is a standard CAN charger, charger 2 none.
+        Using sim = StartDevice("--value", "917549=01", "--value", "917550=00"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("14", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim chargers = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterBatteryChargerController)
+                Dim enabled As Func(Of Boolean()) = Function() {"Group1Status", "Group2Status", "Temperature1", "Temperature2"}.Select(Function(n) Find(Of Control)(chargers, n).Enabled).ToArray()
+                Assert.True(WaitFor(Function() enabled().SequenceEqual({True, False, True, True})), String.Join(",", enabled()))
+                ' With both chargers none, the temperatures are disabled too.
+                domain.SaveSetting("ecuConfigGroup.BattCharger1", "0")
+                Assert.True(WaitFor(Function() enabled().SequenceEqual({False, False, False, False})), String.Join(",", enabled()))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiveEcuData_TheLampLedsFollowTheirJ1939LampStatus()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("15", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim ecu = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is MeterEcuDataController)
+                ' Red stop lamp on, the others off (the unit's CC 27 is past 12, where the controller drives the lamps).
+                domain.SaveSetting("modbusECUMetering2Group.j1939ecuRedStopLampStatusData", "1", SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                Dim states As Func(Of Integer()) = Function() {"EcuLmpStatusProtect", "EcuLmpStatusWarning", "EcuLmpStatusStop", "EcuLmpStatusMalfunction"}.
+                    Select(Function(n) Find(Of BaslerLEDAndLabel)(ecu, n).LEDState).ToArray()
+                Assert.True(WaitFor(Function() states().SequenceEqual({0, 0, 1, 0})), String.Join(",", states()))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiveStatus_ModuleConnectedLeds_EachFollowsItsModulesEnable()
+        ' The unit has its AEM enabled, its LSM and CEM off: the CEM LED is disabled by the CEM's own rule.
+        Using sim = StartDevice("--value", "589856=01"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("5", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim status = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020.MeterStatusController)
+                Dim enabled As Func(Of Boolean()) = Function() {"uiLSMConnected", "uiCEMConnected", "uiAEMConnected"}.
+                    Select(Function(n) DirectCast(status.View, Control).Controls.Find(n, True).Single().Enabled).ToArray()
+                Assert.True(WaitFor(Function() enabled().SequenceEqual({False, False, True})), String.Join(",", enabled()))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Connects to a stand-in whose LSM is enabled and communicating with the given LSM firmware version.</summary>
     Private Shared Function ConnectWithLsm(version As String) As List(Of String)
         Using sim = StartDevice("--value", "589849=01", "--value", "983084=01", "--value", "2147549220=" & Ascii(version)),
