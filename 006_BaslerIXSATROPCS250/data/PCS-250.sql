@@ -875,6 +875,78 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterBreakerSta:OperationCount', 2, 'MeterBreakerStatusView.OperationCount', '700700002', 'MeterText', 'Operations', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterBreakerStatusView.BreakerState', '0'), ('MeterBreakerStatusView.OperationCount', '0');
 
+-- Output Override (OutputOverrideController): per output an override enable and an action (its list and its button
+-- send the same key).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('OutputOverrideM:Output1Control', 2, 'OutputOverride.Output1Control', '700800001', 'List', 'Output 1 Override', 1, 7, '', 0),
+    ('OutputOverrideM:Output1ActionList', 2, 'OutputOverride.Output1Action', '700800011', 'List', 'Output 1 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output1ActionButton', 2, 'OutputOverride.Output1Action', '700800011', 'List', 'Output 1 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output2Control', 2, 'OutputOverride.Output2Control', '700800002', 'List', 'Output 2 Override', 1, 7, '', 0),
+    ('OutputOverrideM:Output2ActionList', 2, 'OutputOverride.Output2Action', '700800012', 'List', 'Output 2 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output2ActionButton', 2, 'OutputOverride.Output2Action', '700800012', 'List', 'Output 2 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output3Control', 2, 'OutputOverride.Output3Control', '700800003', 'List', 'Output 3 Override', 1, 7, '', 0),
+    ('OutputOverrideM:Output3ActionList', 2, 'OutputOverride.Output3Action', '700800013', 'List', 'Output 3 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output3ActionButton', 2, 'OutputOverride.Output3Action', '700800013', 'List', 'Output 3 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output4Control', 2, 'OutputOverride.Output4Control', '700800004', 'List', 'Output 4 Override', 1, 7, '', 0),
+    ('OutputOverrideM:Output4ActionList', 2, 'OutputOverride.Output4Action', '700800014', 'List', 'Output 4 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output4ActionButton', 2, 'OutputOverride.Output4Action', '700800014', 'List', 'Output 4 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output5Control', 2, 'OutputOverride.Output5Control', '700800005', 'List', 'Output 5 Override', 1, 7, '', 0),
+    ('OutputOverrideM:Output5ActionList', 2, 'OutputOverride.Output5Action', '700800015', 'List', 'Output 5 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output5ActionButton', 2, 'OutputOverride.Output5Action', '700800015', 'List', 'Output 5 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output6Control', 2, 'OutputOverride.Output6Control', '700800006', 'List', 'Output 6 Override', 1, 7, '', 0),
+    ('OutputOverrideM:Output6ActionList', 2, 'OutputOverride.Output6Action', '700800016', 'List', 'Output 6 Action', 1, 7, 'OutputActionList', 0),
+    ('OutputOverrideM:Output6ActionButton', 2, 'OutputOverride.Output6Action', '700800016', 'List', 'Output 6 Action', 1, 7, 'OutputActionList', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
+    ('OutputOverride.Output1Control', '0'), ('OutputOverride.Output1Action', '0'),
+    ('OutputOverride.Output2Control', '0'), ('OutputOverride.Output2Action', '0'),
+    ('OutputOverride.Output3Control', '0'), ('OutputOverride.Output3Action', '0'),
+    ('OutputOverride.Output4Control', '0'), ('OutputOverride.Output4Action', '0'),
+    ('OutputOverride.Output5Control', '0'), ('OutputOverride.Output5Action', '0'),
+    ('OutputOverride.Output6Control', '0'), ('OutputOverride.Output6Action', '0');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('OutputActionList', 0, '0', 'Open'), ('OutputActionList', 1, '1', 'Close'), ('OutputActionList', 2, '2', 'Pulse');
+-- Its lights and buttons follow the device's binary points, read live as one bit field (AllBitsBitmap, hex, bit n =
+-- binary point n; BaseController.GetBpiValue).
+INSERT INTO Types (Name, EnumValue) VALUES ('ByteArray', 10);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Bitmap', 'Bitmap', 'ByteArray', '', '', '', '', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('AllBitsBitmap', 5, 'AllBitsBitmap', '700900001', 'Bitmap', 'All Binary Points', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES
+    ('AllBitsBitmap', '0000000000000000000000000000000000000000000000000000000000000000', 1, '0+');
+-- The outputs' user labels shown beside them (Domain.OutputLabels, AppCommonKeys.OutputLabels: OUTA first).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('OutputLabels.OutA', 2, 'OutputLabels.OutA', '600390026', 'Text', 'OUTA Label', 1, 7, '', 1),
+    ('OutputLabels.Out1', 2, 'OutputLabels.Out1', '600390021', 'Text', 'OUT1 Label', 1, 7, '', 1),
+    ('OutputLabels.Out2', 2, 'OutputLabels.Out2', '600390022', 'Text', 'OUT2 Label', 1, 7, '', 1),
+    ('OutputLabels.Out3', 2, 'OutputLabels.Out3', '600390023', 'Text', 'OUT3 Label', 1, 7, '', 1),
+    ('OutputLabels.Out4', 2, 'OutputLabels.Out4', '600390024', 'Text', 'OUT4 Label', 1, 7, '', 1),
+    ('OutputLabels.Out5', 2, 'OutputLabels.Out5', '600390025', 'Text', 'OUT5 Label', 1, 7, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('OutputLabels.OutA', 'OUTA'), ('OutputLabels.Out1', 'OUT1'), ('OutputLabels.Out2', 'OUT2'), ('OutputLabels.Out3', 'OUT3'), ('OutputLabels.Out4', 'OUT4'), ('OutputLabels.Out5', 'OUT5');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('OutputLabels.OutA', 'OUTA'), ('OutputLabels.Out1', 'OUT1'), ('OutputLabels.Out2', 'OUT2'), ('OutputLabels.Out3', 'OUT3'), ('OutputLabels.Out4', 'OUT4'), ('OutputLabels.Out5', 'OUT5');
+
+-- Setting Group Control (SettingGroupControlController): the active group, and buttons that force the relay into a
+-- group (or back to logic selection); enabled only while connected and SettingsGroup.Mode (read live) is not 0.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SettingGroupControlView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('SettingGroupControlView', 'SettingGroupControl', 'GroupBox', 0, 'Setting Group Control', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.ActiveSettingsGroup', 'MeterValue', 1, 'Active Setting Group', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.LogicButton', 'Button', 2, 'Logic', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.SG0Button', 'Button', 3, 'SG0', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.SG1Button', 'Button', 4, 'SG1', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.SG2Button', 'Button', 5, 'SG2', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.SG3Button', 'Button', 6, 'SG3', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting) VALUES
+    ('SettingGroupCon:ActiveSettingsGroup', 2, 'SettingGroupControl.ActiveSettingsGroup', '700900010', 'MeterText', 'Active Setting Group', 1, 0, '', '', 0),
+    ('SettingGroupCon:LogicButton', 2, 'SettingGroupControl.Force', '700900011', 'List', 'Force Logic', 1, 7, 'ForceGroupList', '0', 0),
+    ('SettingGroupCon:SG0Button', 2, 'SettingGroupControl.Force', '700900011', 'List', 'Force SG0', 1, 7, 'ForceGroupList', '1', 0),
+    ('SettingGroupCon:SG1Button', 2, 'SettingGroupControl.Force', '700900011', 'List', 'Force SG1', 1, 7, 'ForceGroupList', '2', 0),
+    ('SettingGroupCon:SG2Button', 2, 'SettingGroupControl.Force', '700900011', 'List', 'Force SG2', 1, 7, 'ForceGroupList', '3', 0),
+    ('SettingGroupCon:SG3Button', 2, 'SettingGroupControl.Force', '700900011', 'List', 'Force SG3', 1, 7, 'ForceGroupList', '4', 0);
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('ForceGroupList', 0, '0', 'Logic'), ('ForceGroupList', 1, '1', 'SG0'), ('ForceGroupList', 2, '2', 'SG1'), ('ForceGroupList', 3, '3', 'SG2'), ('ForceGroupList', 4, '4', 'SG3');
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES
+    ('SettingGroupControl.ActiveSettingsGroup', '0', 0, ''), ('SettingGroupControl.Force', '0', 0, ''), ('SettingsGroup.Mode', '0', 1, '0+');
+
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('TimeDial', 'TimeDial', 'Single', '0', '9.9', '0.1', 'NoUnit', 'NoUnit'),
     ('VoltsPerHertz', 'VoltsPerHertz', 'Single', '0', '6', '0.01', 'V/Hz', 'V/Hz'),
@@ -1157,7 +1229,10 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('9.1', 'Output Override', 'OutputOverrideMeterView', 'OutputOverrideController'),
     ('9.2', 'Breaker Control', '_101MeteringView', '_101Controller'),
     ('9.3', 'Breaker Status', 'MeterBreakerStatusView', 'MeterBreakerStatusController'),
-    ('9.4', 'Virtual Switches', '_43View', '_43Controller');
+    ('9.4', 'Virtual Switches', '_43View', '_43Controller'),
+    ('9.5', 'Setting Group Control', 'SettingGroupControlView', 'SettingGroupControlController'),
+    ('9.6', 'Outputs', 'MeterOutputsView', 'PviMeterOutputsController'),
+    ('9.7', 'Lockout Status', 'MeterLockoutStatusView', 'MeterLockoutStatusController');
 
 -- ===================================================================================================
 -- Programmable logic (tree node 0.08: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules, the 024
@@ -1354,3 +1429,205 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DemandCurrentEditor.IA'
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.7', 'Device Security Setup', 'SecurityView', '', 'SecurityController', 0);
 
+
+-- ===================================================================================================
+-- RTD input editor (RTDInputEditorController over RTDInputEditor, a 017 BaseEditController dialog): the twelve RTD
+-- input temperatures; each has an English (degF, first) and a metric (degC) range, picked by System_Configure.SystemUnits.
+-- ===================================================================================================
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('degF', 'degF', 'degF'), ('degC', 'degC', 'degC');
+INSERT INTO Strings (Name, English) VALUES ('degF', 'F'), ('degC', 'C');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit)
+    SELECT Name, Name, '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', Name FROM Units WHERE Name IN ('degF', 'degC');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('RTDInput', 'RTDInputF', 'Single', 'English', '-58', '482', '1', 'degF', 'degF'),
+    ('RTDInput', 'RTDInputC', 'Single', 'Metric', '-50', '250', '1', 'degC', 'degC');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('RTDInputEditor_:uiRTD1', 2, 'RTDInputEditor.RTD1', '701000000', 'RTDInput', 'RTD Input 1', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD2', 2, 'RTDInputEditor.RTD2', '701000001', 'RTDInput', 'RTD Input 2', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD3', 2, 'RTDInputEditor.RTD3', '701000002', 'RTDInput', 'RTD Input 3', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD4', 2, 'RTDInputEditor.RTD4', '701000003', 'RTDInput', 'RTD Input 4', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD5', 2, 'RTDInputEditor.RTD5', '701000004', 'RTDInput', 'RTD Input 5', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD6', 2, 'RTDInputEditor.RTD6', '701000005', 'RTDInput', 'RTD Input 6', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD7', 2, 'RTDInputEditor.RTD7', '701000006', 'RTDInput', 'RTD Input 7', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD8', 2, 'RTDInputEditor.RTD8', '701000007', 'RTDInput', 'RTD Input 8', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD9', 2, 'RTDInputEditor.RTD9', '701000008', 'RTDInput', 'RTD Input 9', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD10', 2, 'RTDInputEditor.RTD10', '701000009', 'RTDInput', 'RTD Input 10', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD11', 2, 'RTDInputEditor.RTD11', '701000010', 'RTDInput', 'RTD Input 11', 1, 6, 0),
+    ('RTDInputEditor_:uiRTD12', 2, 'RTDInputEditor.RTD12', '701000011', 'RTDInput', 'RTD Input 12', 1, 6, 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RTDInputEditor.RTD1', '0'), ('RTDInputEditor.RTD2', '0'), ('RTDInputEditor.RTD3', '0'), ('RTDInputEditor.RTD4', '0'), ('RTDInputEditor.RTD5', '0'), ('RTDInputEditor.RTD6', '0'), ('RTDInputEditor.RTD7', '0'), ('RTDInputEditor.RTD8', '0'), ('RTDInputEditor.RTD9', '0'), ('RTDInputEditor.RTD10', '0'), ('RTDInputEditor.RTD11', '0'), ('RTDInputEditor.RTD12', '0');
+
+-- ===================================================================================================
+-- Outputs meter (PviMeterOutputsController over 017 MeterOutputsController): each output's name, label, state light
+-- (its binary point) and on/off label; the outputs after OUTA show only in diagnostics mode.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterOutputsView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterOutputsView', 'MeterOutputs', 'GroupBox', 0, 'Outputs', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.HeaderStaticLabel', 'Label', 1, 'Physical Output', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.HeaderLabel', 'Label', 2, 'Output Label', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.HeaderStatus', 'Label', 3, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.HeaderStateLabel', 'Label', 4, 'Status', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output1StaticLabel', 'Label', 5, 'OUTA', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output1Label', 'Label', 6, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output1Status', 'LED', 7, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output1StateLabel', 'Label', 8, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output2StaticLabel', 'Label', 9, 'OUT1', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output2Label', 'Label', 10, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output2Status', 'LED', 11, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output2StateLabel', 'Label', 12, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output3StaticLabel', 'Label', 13, 'OUT2', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output3Label', 'Label', 14, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output3Status', 'LED', 15, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output3StateLabel', 'Label', 16, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output4StaticLabel', 'Label', 17, 'OUT3', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output4Label', 'Label', 18, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output4Status', 'LED', 19, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output4StateLabel', 'Label', 20, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output5StaticLabel', 'Label', 21, 'OUT4', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output5Label', 'Label', 22, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output5Status', 'LED', 23, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output5StateLabel', 'Label', 24, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output6StaticLabel', 'Label', 25, 'OUT5', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output6Label', 'Label', 26, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output6Status', 'LED', 27, '', -1, 'M'),
+    ('MeterOutputsView', 'MeterOutputs.Output6StateLabel', 'Label', 28, '', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('OutputOnLabels.OutA', 2, 'OutputOnLabels.OutA', '600390036', 'Text', 'OUTA On Label', 1, 7, '', 1),
+    ('OutputOffLabels.OutA', 2, 'OutputOffLabels.OutA', '600390046', 'Text', 'OUTA Off Label', 1, 7, '', 1),
+    ('OutputOnLabels.Out1', 2, 'OutputOnLabels.Out1', '600390031', 'Text', 'OUT1 On Label', 1, 7, '', 1),
+    ('OutputOffLabels.Out1', 2, 'OutputOffLabels.Out1', '600390041', 'Text', 'OUT1 Off Label', 1, 7, '', 1),
+    ('OutputOnLabels.Out2', 2, 'OutputOnLabels.Out2', '600390032', 'Text', 'OUT2 On Label', 1, 7, '', 1),
+    ('OutputOffLabels.Out2', 2, 'OutputOffLabels.Out2', '600390042', 'Text', 'OUT2 Off Label', 1, 7, '', 1),
+    ('OutputOnLabels.Out3', 2, 'OutputOnLabels.Out3', '600390033', 'Text', 'OUT3 On Label', 1, 7, '', 1),
+    ('OutputOffLabels.Out3', 2, 'OutputOffLabels.Out3', '600390043', 'Text', 'OUT3 Off Label', 1, 7, '', 1),
+    ('OutputOnLabels.Out4', 2, 'OutputOnLabels.Out4', '600390034', 'Text', 'OUT4 On Label', 1, 7, '', 1),
+    ('OutputOffLabels.Out4', 2, 'OutputOffLabels.Out4', '600390044', 'Text', 'OUT4 Off Label', 1, 7, '', 1),
+    ('OutputOnLabels.Out5', 2, 'OutputOnLabels.Out5', '600390035', 'Text', 'OUT5 On Label', 1, 7, '', 1),
+    ('OutputOffLabels.Out5', 2, 'OutputOffLabels.Out5', '600390045', 'Text', 'OUT5 Off Label', 1, 7, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('OutputOnLabels.OutA', 'ENERGIZED'), ('OutputOffLabels.OutA', 'DE-ENERGIZED'),
+    ('OutputOnLabels.Out1', 'ENERGIZED'), ('OutputOffLabels.Out1', 'DE-ENERGIZED'),
+    ('OutputOnLabels.Out2', 'ENERGIZED'), ('OutputOffLabels.Out2', 'DE-ENERGIZED'),
+    ('OutputOnLabels.Out3', 'ENERGIZED'), ('OutputOffLabels.Out3', 'DE-ENERGIZED'),
+    ('OutputOnLabels.Out4', 'ENERGIZED'), ('OutputOffLabels.Out4', 'DE-ENERGIZED'),
+    ('OutputOnLabels.Out5', 'ENERGIZED'), ('OutputOffLabels.Out5', 'DE-ENERGIZED');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
+    ('OutputOnLabels.OutA', 'ENERGIZED'), ('OutputOffLabels.OutA', 'DE-ENERGIZED'),
+    ('OutputOnLabels.Out1', 'ENERGIZED'), ('OutputOffLabels.Out1', 'DE-ENERGIZED'),
+    ('OutputOnLabels.Out2', 'ENERGIZED'), ('OutputOffLabels.Out2', 'DE-ENERGIZED'),
+    ('OutputOnLabels.Out3', 'ENERGIZED'), ('OutputOffLabels.Out3', 'DE-ENERGIZED'),
+    ('OutputOnLabels.Out4', 'ENERGIZED'), ('OutputOffLabels.Out4', 'DE-ENERGIZED'),
+    ('OutputOnLabels.Out5', 'ENERGIZED'), ('OutputOffLabels.Out5', 'DE-ENERGIZED');
+
+-- Lockout status meter (MeterLockoutStatusController, a plain 010 BaseMeterController): the relay's lockout state.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterLockoutStatusView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterLockoutStatusView', 'MeterLockoutStatusView', 'GroupBox', 0, 'Lockout Status', -1, 'M'),
+    ('MeterLockoutStatusView', 'MeterLockoutStatusView.Lockout', 'MeterValue', 1, 'Lockout', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterLockoutSta:Lockout', 2, 'MeterLockoutStatusView.Lockout', '700900020', 'MeterText', 'Lockout', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterLockoutStatusView.Lockout', '0');
+
+-- ===================================================================================================
+-- Email (PviEmailController over 017 EmailController): eight messages, each with a priority (Disabled locks its
+-- addresses and subject), To, CC and subject; emails 3 to 8 show only in diagnostics mode.
+-- ===================================================================================================
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.8', 'Email', 'EmailView', '', 'PviEmailController', 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EmailView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('EmailView', 'Email1', 'GroupBox', 0, 'Email 1', -1, 'M'),
+    ('EmailView', 'Email1.Email1Mode', 'ComboBox', 1, 'Priority', -1, 'M'),
+    ('EmailView', 'Email1.Email1To', 'TextBox', 2, 'To', -1, 'M'),
+    ('EmailView', 'Email1.Email1CC', 'TextBox', 3, 'CC', -1, 'M'),
+    ('EmailView', 'Email1.Email1Subject', 'TextBox', 4, 'Subject', -1, 'M'),
+    ('EmailView', 'Email2', 'GroupBox', 5, 'Email 2', -1, 'M'),
+    ('EmailView', 'Email2.Email2Mode', 'ComboBox', 6, 'Priority', -1, 'M'),
+    ('EmailView', 'Email2.Email2To', 'TextBox', 7, 'To', -1, 'M'),
+    ('EmailView', 'Email2.Email2CC', 'TextBox', 8, 'CC', -1, 'M'),
+    ('EmailView', 'Email2.Email2Subject', 'TextBox', 9, 'Subject', -1, 'M'),
+    ('EmailView', 'Email3', 'GroupBox', 10, 'Email 3', -1, 'M'),
+    ('EmailView', 'Email3.Email3Mode', 'ComboBox', 11, 'Priority', -1, 'M'),
+    ('EmailView', 'Email3.Email3To', 'TextBox', 12, 'To', -1, 'M'),
+    ('EmailView', 'Email3.Email3CC', 'TextBox', 13, 'CC', -1, 'M'),
+    ('EmailView', 'Email3.Email3Subject', 'TextBox', 14, 'Subject', -1, 'M'),
+    ('EmailView', 'Email4', 'GroupBox', 15, 'Email 4', -1, 'M'),
+    ('EmailView', 'Email4.Email4Mode', 'ComboBox', 16, 'Priority', -1, 'M'),
+    ('EmailView', 'Email4.Email4To', 'TextBox', 17, 'To', -1, 'M'),
+    ('EmailView', 'Email4.Email4CC', 'TextBox', 18, 'CC', -1, 'M'),
+    ('EmailView', 'Email4.Email4Subject', 'TextBox', 19, 'Subject', -1, 'M'),
+    ('EmailView', 'Email5', 'GroupBox', 20, 'Email 5', -1, 'M'),
+    ('EmailView', 'Email5.Email5Mode', 'ComboBox', 21, 'Priority', -1, 'M'),
+    ('EmailView', 'Email5.Email5To', 'TextBox', 22, 'To', -1, 'M'),
+    ('EmailView', 'Email5.Email5CC', 'TextBox', 23, 'CC', -1, 'M'),
+    ('EmailView', 'Email5.Email5Subject', 'TextBox', 24, 'Subject', -1, 'M'),
+    ('EmailView', 'Email6', 'GroupBox', 25, 'Email 6', -1, 'M'),
+    ('EmailView', 'Email6.Email6Mode', 'ComboBox', 26, 'Priority', -1, 'M'),
+    ('EmailView', 'Email6.Email6To', 'TextBox', 27, 'To', -1, 'M'),
+    ('EmailView', 'Email6.Email6CC', 'TextBox', 28, 'CC', -1, 'M'),
+    ('EmailView', 'Email6.Email6Subject', 'TextBox', 29, 'Subject', -1, 'M'),
+    ('EmailView', 'Email7', 'GroupBox', 30, 'Email 7', -1, 'M'),
+    ('EmailView', 'Email7.Email7Mode', 'ComboBox', 31, 'Priority', -1, 'M'),
+    ('EmailView', 'Email7.Email7To', 'TextBox', 32, 'To', -1, 'M'),
+    ('EmailView', 'Email7.Email7CC', 'TextBox', 33, 'CC', -1, 'M'),
+    ('EmailView', 'Email7.Email7Subject', 'TextBox', 34, 'Subject', -1, 'M'),
+    ('EmailView', 'Email8', 'GroupBox', 35, 'Email 8', -1, 'M'),
+    ('EmailView', 'Email8.Email8Mode', 'ComboBox', 36, 'Priority', -1, 'M'),
+    ('EmailView', 'Email8.Email8To', 'TextBox', 37, 'To', -1, 'M'),
+    ('EmailView', 'Email8.Email8CC', 'TextBox', 38, 'CC', -1, 'M'),
+    ('EmailView', 'Email8.Email8Subject', 'TextBox', 39, 'Subject', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('EmailView______:Email1Mode', 2, 'Email1.Mode', '701100000', 'List', 'Email 1 Priority', 1, 6, 'EmailPriorityList', 1),
+    ('EmailView______:Email1To', 2, 'Email1.To', '701100001', 'Text', 'Email 1 To', 1, 6, '', 1),
+    ('EmailView______:Email1CC', 2, 'Email1.CC', '701100002', 'Text', 'Email 1 CC', 1, 6, '', 1),
+    ('EmailView______:Email1Subject', 2, 'Email1.Subject', '701100003', 'Text', 'Email 1 Subject', 1, 6, '', 1),
+    ('EmailView______:Email2Mode', 2, 'Email2.Mode', '701100004', 'List', 'Email 2 Priority', 1, 6, 'EmailPriorityList', 1),
+    ('EmailView______:Email2To', 2, 'Email2.To', '701100005', 'Text', 'Email 2 To', 1, 6, '', 1),
+    ('EmailView______:Email2CC', 2, 'Email2.CC', '701100006', 'Text', 'Email 2 CC', 1, 6, '', 1),
+    ('EmailView______:Email2Subject', 2, 'Email2.Subject', '701100007', 'Text', 'Email 2 Subject', 1, 6, '', 1),
+    ('EmailView______:Email3Mode', 2, 'Email3.Mode', '701100008', 'List', 'Email 3 Priority', 1, 6, 'EmailPriorityList', 1),
+    ('EmailView______:Email3To', 2, 'Email3.To', '701100009', 'Text', 'Email 3 To', 1, 6, '', 1),
+    ('EmailView______:Email3CC', 2, 'Email3.CC', '701100010', 'Text', 'Email 3 CC', 1, 6, '', 1),
+    ('EmailView______:Email3Subject', 2, 'Email3.Subject', '701100011', 'Text', 'Email 3 Subject', 1, 6, '', 1),
+    ('EmailView______:Email4Mode', 2, 'Email4.Mode', '701100012', 'List', 'Email 4 Priority', 1, 6, 'EmailPriorityList', 1),
+    ('EmailView______:Email4To', 2, 'Email4.To', '701100013', 'Text', 'Email 4 To', 1, 6, '', 1),
+    ('EmailView______:Email4CC', 2, 'Email4.CC', '701100014', 'Text', 'Email 4 CC', 1, 6, '', 1),
+    ('EmailView______:Email4Subject', 2, 'Email4.Subject', '701100015', 'Text', 'Email 4 Subject', 1, 6, '', 1),
+    ('EmailView______:Email5Mode', 2, 'Email5.Mode', '701100016', 'List', 'Email 5 Priority', 1, 6, 'EmailPriorityList', 1),
+    ('EmailView______:Email5To', 2, 'Email5.To', '701100017', 'Text', 'Email 5 To', 1, 6, '', 1),
+    ('EmailView______:Email5CC', 2, 'Email5.CC', '701100018', 'Text', 'Email 5 CC', 1, 6, '', 1),
+    ('EmailView______:Email5Subject', 2, 'Email5.Subject', '701100019', 'Text', 'Email 5 Subject', 1, 6, '', 1),
+    ('EmailView______:Email6Mode', 2, 'Email6.Mode', '701100020', 'List', 'Email 6 Priority', 1, 6, 'EmailPriorityList', 1),
+    ('EmailView______:Email6To', 2, 'Email6.To', '701100021', 'Text', 'Email 6 To', 1, 6, '', 1),
+    ('EmailView______:Email6CC', 2, 'Email6.CC', '701100022', 'Text', 'Email 6 CC', 1, 6, '', 1),
+    ('EmailView______:Email6Subject', 2, 'Email6.Subject', '701100023', 'Text', 'Email 6 Subject', 1, 6, '', 1),
+    ('EmailView______:Email7Mode', 2, 'Email7.Mode', '701100024', 'List', 'Email 7 Priority', 1, 6, 'EmailPriorityList', 1),
+    ('EmailView______:Email7To', 2, 'Email7.To', '701100025', 'Text', 'Email 7 To', 1, 6, '', 1),
+    ('EmailView______:Email7CC', 2, 'Email7.CC', '701100026', 'Text', 'Email 7 CC', 1, 6, '', 1),
+    ('EmailView______:Email7Subject', 2, 'Email7.Subject', '701100027', 'Text', 'Email 7 Subject', 1, 6, '', 1),
+    ('EmailView______:Email8Mode', 2, 'Email8.Mode', '701100028', 'List', 'Email 8 Priority', 1, 6, 'EmailPriorityList', 1),
+    ('EmailView______:Email8To', 2, 'Email8.To', '701100029', 'Text', 'Email 8 To', 1, 6, '', 1),
+    ('EmailView______:Email8CC', 2, 'Email8.CC', '701100030', 'Text', 'Email 8 CC', 1, 6, '', 1),
+    ('EmailView______:Email8Subject', 2, 'Email8.Subject', '701100031', 'Text', 'Email 8 Subject', 1, 6, '', 1);
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('EmailPriorityList', 0, '0', 'Disabled'), ('EmailPriorityList', 1, '1', 'Normal'), ('EmailPriorityList', 2, '2', 'High');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('Email1.Mode', '0'), ('Email1.To', '0'), ('Email1.CC', '0'), ('Email1.Subject', '0'),
+    ('Email2.Mode', '0'), ('Email2.To', '0'), ('Email2.CC', '0'), ('Email2.Subject', '0'),
+    ('Email3.Mode', '0'), ('Email3.To', '0'), ('Email3.CC', '0'), ('Email3.Subject', '0'),
+    ('Email4.Mode', '0'), ('Email4.To', '0'), ('Email4.CC', '0'), ('Email4.Subject', '0'),
+    ('Email5.Mode', '0'), ('Email5.To', '0'), ('Email5.CC', '0'), ('Email5.Subject', '0'),
+    ('Email6.Mode', '0'), ('Email6.To', '0'), ('Email6.CC', '0'), ('Email6.Subject', '0'),
+    ('Email7.Mode', '0'), ('Email7.To', '0'), ('Email7.CC', '0'), ('Email7.Subject', '0'),
+    ('Email8.Mode', '0'), ('Email8.To', '0'), ('Email8.CC', '0'), ('Email8.Subject', '0');
+
+-- ===================================================================================================
+-- Event log (the plug-in's ReportController over 017 ReportView, suffix SOE): read from the device's report file,
+-- cleared with its reset command.
+-- ===================================================================================================
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('10', 'Event Log', 'ReportView', 'SOE', 'ReportController');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('EventLog.ReadAll', 0, 'EventLog.ReadAll', '401000001', 'File', 'Event Log', 1, 0, '', 0),
+    ('EventLog.Reset', 0, 'EventLog.Reset', '401000006', 'Command', 'Reset Event Log', 0, 6, '', 0);

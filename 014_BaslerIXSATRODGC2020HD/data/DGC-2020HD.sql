@@ -908,3 +908,157 @@ INSERT INTO DefaultSettings (SettingName, Data)
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Sender.OilSource', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('5.4', 'Oil Pressure Sender', 'SenderCurveView', 'OilPressureController');
+
+-- ===================================================================================================
+-- CAN bus 1 (generated CanbusView, CanbusSettingsController): ECU support (AppCommonKeys.EcuSupport) enables
+-- the ECU settings, DTC support (DtcSupport) with it the SPN conversion method; a tie breaker configuration
+-- disables the whole CAN bus 1 group. The baud rate (CanBus1BaudRate) is Domain.CANBusBaudRate.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('CanAddress', 'CanAddress', 'Byte', '0', '253', '1', 'None'),
+    ('EcuTimeout', 'EcuTimeout', 'UINT16', '1', '60', '1', 's');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('CanBaudRateList', 0, '', '0', '125 kbps'), ('CanBaudRateList', 1, '', '1', '250 kbps'),
+    ('SpnConversionList', 0, '', '0', 'Version 1'), ('SpnConversionList', 1, '', '1', 'Version 2'),
+    ('SpnConversionList', 2, '', '2', 'Version 3'), ('SpnConversionList', 3, '', '3', 'Version 4'),
+    ('EcuContactOutputList', 0, '', '0', 'Fuel Solenoid'), ('EcuContactOutputList', 1, '', '1', 'Pre-Start'),
+    ('EcuOrDgcInputList', 0, '', '0', 'ECU'), ('EcuOrDgcInputList', 1, '', '1', 'DGC Input');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('CanbusView', '', 1, 1, 0);
+WITH c(Name, ControlType, Text, Ord, SettingName, SettingKey, EA, List, Data) AS (VALUES
+    ('Can1BaudRate', 'ComboBox', 'Baud Rate', 1, 'Canbus.BaudRate', '600130001', 'List', 'CanBaudRateList', '1'),
+    ('Can1IfaceEnableECU', 'CheckBox', 'ECU Support', 2, 'EcuConfig.EcuSupport', '600940000', 'OnOff', 'OnOffList', '0'),
+    ('Can1IfaceEnableDTC', 'CheckBox', 'DTC Support', 3, 'EcuConfig.DtcSupport', '600940001', 'OnOff', 'OnOffList', '0'),
+    ('Can1IfaceSPN', 'ComboBox', 'SPN Conversion Method', 4, 'EcuConfig.SpnConversion', '600940002', 'List', 'SpnConversionList', '0'),
+    ('Can1IfaceAddress', 'NumericTextBox', 'DGC-2020HD CAN Address', 5, 'EcuConfig.CanAddress', '600940003', 'CanAddress', '', '234'),
+    ('Can1IfaceEngineECUAddress', 'NumericTextBox', 'Engine ECU Address', 6, 'EcuConfig.EngineEcuAddress', '600940004', 'CanAddress', '', '0'),
+    ('Can1EcuContactOutputSelect', 'ComboBox', 'ECU Contact Output', 7, 'EcuConfig.ContactOutputSelect', '600940005', 'List', 'EcuContactOutputList', '0'),
+    ('Can1EcuContactPulsing', 'ComboBox', 'ECU Pulsing', 8, 'EcuConfig.ContactPulsing', '600940006', 'OnOff', 'OnOffList', '0'),
+    ('Can1EcuTime', 'NumericTextBox', 'ECU Response Timeout', 9, 'EcuConfig.ResponseTimeout', '600940007', 'EcuTimeout', '', '5'),
+    ('Can1EngParaTransit', 'ComboBox', 'Engine Parameter Transmit', 10, 'EcuConfig.EngParaTransmit', '600940008', 'OnOff', 'OnOffList', '0'),
+    ('Can1CoolantTempSourceEcuOrDgcInput', 'ComboBox', 'Coolant Temperature Source', 11, 'EcuConfig.CoolantTempSource', '600940010', 'List', 'EcuOrDgcInputList', '1'),
+    ('Can1OilPressureSourceEcuOrDgcInput', 'ComboBox', 'Oil Pressure Source', 12, 'EcuConfig.OilPressureSource', '600940011', 'List', 'EcuOrDgcInputList', '1'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT 'CanbusView', 'Can1', 'GroupBox', 0, 'CAN Bus 1', -1, 'M', ''
+    UNION ALL SELECT 'CanbusView', 'Can1.' || Name, ControlType, Ord, Text, -1, 'M', '' FROM c;
+WITH c(Name, SettingName, SettingKey, EA, List, Text) AS (VALUES
+    ('Can1BaudRate', 'Canbus.BaudRate', '600130001', 'List', 'CanBaudRateList', 'CAN Bus Baud Rate'),
+    ('Can1IfaceEnableECU', 'EcuConfig.EcuSupport', '600940000', 'OnOff', 'OnOffList', 'ECU Support'),
+    ('Can1IfaceEnableDTC', 'EcuConfig.DtcSupport', '600940001', 'OnOff', 'OnOffList', 'DTC Support'),
+    ('Can1IfaceSPN', 'EcuConfig.SpnConversion', '600940002', 'List', 'SpnConversionList', 'SPN Conversion Method'),
+    ('Can1IfaceAddress', 'EcuConfig.CanAddress', '600940003', 'CanAddress', '', 'CAN Address'),
+    ('Can1IfaceEngineECUAddress', 'EcuConfig.EngineEcuAddress', '600940004', 'CanAddress', '', 'Engine ECU Address'),
+    ('Can1EcuContactOutputSelect', 'EcuConfig.ContactOutputSelect', '600940005', 'List', 'EcuContactOutputList', 'ECU Contact Output'),
+    ('Can1EcuContactPulsing', 'EcuConfig.ContactPulsing', '600940006', 'OnOff', 'OnOffList', 'ECU Pulsing'),
+    ('Can1EcuTime', 'EcuConfig.ResponseTimeout', '600940007', 'EcuTimeout', '', 'ECU Response Timeout'),
+    ('Can1EngParaTransit', 'EcuConfig.EngParaTransmit', '600940008', 'OnOff', 'OnOffList', 'Engine Parameter Transmit'),
+    ('Can1CoolantTempSourceEcuOrDgcInput', 'EcuConfig.CoolantTempSource', '600940010', 'List', 'EcuOrDgcInputList', 'Coolant Temperature Source'),
+    ('Can1OilPressureSourceEcuOrDgcInput', 'EcuConfig.OilPressureSource', '600940011', 'List', 'EcuOrDgcInputList', 'Oil Pressure Source'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'CanbusView_____:' || Name, 2, SettingName, SettingKey, EA, Text, 1, 6, List, 1 FROM c;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('Canbus.BaudRate', '1'), ('EcuConfig.EcuSupport', '0'), ('EcuConfig.DtcSupport', '0'), ('EcuConfig.SpnConversion', '0'),
+    ('EcuConfig.CanAddress', '234'), ('EcuConfig.EngineEcuAddress', '0'), ('EcuConfig.ContactOutputSelect', '0'),
+    ('EcuConfig.ContactPulsing', '0'), ('EcuConfig.ResponseTimeout', '5'), ('EcuConfig.EngParaTransmit', '0'),
+    ('EcuConfig.CoolantTempSource', '1'), ('EcuConfig.OilPressureSource', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('5.5', 'CAN Bus', 'CanbusView', 'CanbusSettingsController');
+
+-- ===================================================================================================
+-- Modem dial-out (generated ModemView, ModemSettingsController): the DialoutConditions tree (headers and their
+-- binary points, AllBinaryPoints by name) in a checked tree; each checked condition sets its binary point's bit
+-- in LandLineModem.SelectedDialoutConditions (AppCommonKeys.SelectedDialoutConditions), eight bytes of bits.
+-- ===================================================================================================
+CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NULL, Description TEXT NOT NULL,
+    DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
+    IMApplicationField TEXT NOT NULL DEFAULT '');
+CREATE TABLE DialoutConditions (ID INTEGER NOT NULL PRIMARY KEY, ParentID INTEGER NOT NULL DEFAULT 0, Name TEXT NOT NULL,
+    CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '',
+    Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1);
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
+    (0, 'ALARM_OVERSPEED', 'Overspeed', 'Alarms'), (1, 'ALARM_LOW_OIL_PRESSURE', 'Low Oil Pressure', 'Alarms'),
+    (2, 'ALARM_HIGH_COOLANT_TEMP', 'High Coolant Temperature', 'Alarms'), (8, 'PREALARM_LOW_FUEL_LEVEL', 'Low Fuel Level', 'Pre-Alarms'),
+    (9, 'PREALARM_LOW_BATTERY_VOLTAGE', 'Low Battery Voltage', 'Pre-Alarms'), (16, 'STATUS_ENGINE_RUNNING', 'Engine Running', 'Status');
+INSERT INTO DialoutConditions (ID, ParentID, Name, Description) VALUES
+    (1, 0, 'header', 'Alarms'), (2, 1, 'ALARM_OVERSPEED', ''), (3, 1, 'ALARM_LOW_OIL_PRESSURE', ''), (4, 1, 'ALARM_HIGH_COOLANT_TEMP', ''),
+    (5, 0, 'header', 'Pre-Alarms'), (6, 5, 'PREALARM_LOW_FUEL_LEVEL', ''), (7, 5, 'PREALARM_LOW_BATTERY_VOLTAGE', ''),
+    (8, 0, 'STATUS_ENGINE_RUNNING', 'Engine Running');
+INSERT INTO Types (Name, EnumValue) VALUES ('ByteArray', 10);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('BpiMask', 'BpiMask', 'ByteArray', '', '', '', '');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('ModemView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('ModemView', 'Dialout', 'GroupBox', 0, 'Dial-Out Conditions', -1, 'M', ''),
+    ('ModemView', 'Dialout.DialoutConditions', 'HMICheckedTreeView', 1, '', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ModemView______:DialoutConditions', 2, 'LandLineModem.SelectedDialoutConditions', '600150014', 'BpiMask', 'Dial-Out Conditions', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('LandLineModem.SelectedDialoutConditions', '0000000000000000');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('6', 'Communications', '', ''),
+    ('6.1', 'Modem', 'ModemView', 'ModemSettingsController');
+
+-- ===================================================================================================
+-- Expansion modules (generated RemoteView, RemoteSetupController over IAEMex/ICEMex/IVRMex): each module's
+-- enable switches its J1939 address and serial number (CEM: its outputs too); AEM3/AEM4 can be enabled only
+-- at 250 kbps (Domain.CanEnableAem, Canbus.BaudRate). With VRM1 enabled the AVR output type follows it and a
+-- 125 kbps baud rate switches AEM3/AEM4 off (Domain.SettingChanged).
+-- ===================================================================================================
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('CemOutputsList', 0, '', '0', '18 Outputs'), ('CemOutputsList', 1, '', '1', '24 Outputs'),
+    ('AVROutputTypeList', 0, '', '0', 'Analog'), ('AVROutputTypeList', 1, '', '1', 'VRM');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemoteView', '', 3, 3, 1);
+WITH m(Ctl, Name, Base, Ord) AS (VALUES ('Aem1', 'AEM1', 600680000, 0), ('Aem2', 'AEM2', 601680000, 1), ('Aem3', 'AEM3', 602680000, 2),
+        ('Aem4', 'AEM4', 603680000, 3), ('Cem1', 'CEM1', 600740000, 4), ('Cem2', 'CEM2', 601740000, 5), ('Cem3', 'CEM3', 602740000, 6),
+        ('Cem4', 'CEM4', 603740000, 7), ('Vrm1', 'VRM1', 604740000, 8))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT 'RemoteView', Ctl, 'GroupBox', 10 * Ord, Name, -1, 'M', '' FROM m
+    UNION ALL SELECT 'RemoteView', Ctl || '.' || Ctl || substr(Ctl, 1, 3), 'CheckBox', 10 * Ord + 1, 'Enable ' || Name, -1, 'M', '' FROM m
+    UNION ALL SELECT 'RemoteView', Ctl || '.' || Ctl || 'J1939Addr', 'NumericTextBox', 10 * Ord + 2, 'J1939 Address', -1, 'M', '' FROM m
+    UNION ALL SELECT 'RemoteView', Ctl || '.' || Ctl || 'ExpSerialNum', 'TextBox', 10 * Ord + 3, 'Expected Serial Number', -1, 'M', '' FROM m WHERE Ctl <> 'Vrm1'
+    UNION ALL SELECT 'RemoteView', Ctl || '.' || Ctl || 'Outputs', 'ComboBox', 10 * Ord + 4, 'Outputs', -1, 'M', '' FROM m WHERE Ctl LIKE 'Cem%';
+-- The enables and CEM output styles the logic rules read keep their names and keys; the screen shows them.
+WITH m(Ctl, Name) AS (VALUES ('Aem1', 'AEM1'), ('Aem2', 'AEM2'), ('Aem3', 'AEM3'), ('Aem4', 'AEM4'),
+        ('Cem1', 'CEM1'), ('Cem2', 'CEM2'), ('Cem3', 'CEM3'), ('Cem4', 'CEM4'))
+UPDATE ObjectDefinitions SET ObjectID = (SELECT 'RemoteView_____:' || Ctl || substr(Ctl, 1, 3) FROM m WHERE m.Name || '.Enabled' = SettingName),
+    ElementAttribute = 'OnOff', ListMapping = 'OnOffList', PrintSetting = 1
+    WHERE SettingName IN (SELECT Name || '.Enabled' FROM m);
+WITH m(Ctl, Name) AS (VALUES ('Cem1', 'CEM1'), ('Cem2', 'CEM2'), ('Cem3', 'CEM3'), ('Cem4', 'CEM4'))
+UPDATE ObjectDefinitions SET ObjectID = (SELECT 'RemoteView_____:' || Ctl || 'Outputs' FROM m WHERE m.Name || '.OutputStyle' = SettingName),
+    ListMapping = 'CemOutputsList', PrintSetting = 1
+    WHERE SettingName IN (SELECT Name || '.OutputStyle' FROM m);
+WITH m(Ctl, Name, Base) AS (VALUES ('Aem1', 'AEM1', 600680000), ('Aem2', 'AEM2', 601680000), ('Aem3', 'AEM3', 602680000),
+        ('Aem4', 'AEM4', 603680000), ('Cem1', 'CEM1', 600740000), ('Cem2', 'CEM2', 601740000), ('Cem3', 'CEM3', 602740000),
+        ('Cem4', 'CEM4', 603740000), ('Vrm1', 'VRM1', 604740000))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'RemoteView_____:' || Ctl || 'J1939Addr', 2, Name || '.J1939Address', CAST(Base + 1 AS TEXT), 'CanAddress', Name || ' J1939 Address', 1, 6, '', 1 FROM m
+    UNION ALL SELECT 'RemoteView_____:' || Ctl || 'ExpSerialNum', 2, Name || '.ExpectedSerialNum', CAST(Base + 3 AS TEXT), 'Text', Name || ' Expected Serial Number', 1, 6, '', 1 FROM m WHERE Ctl <> 'Vrm1'
+    UNION ALL SELECT 'RemoteView_____:Vrm1Vrm', 2, 'VRM1.Enable', '604740000', 'OnOff', 'VRM1 Enable', 1, 6, 'OnOffList', 1 FROM m WHERE Ctl = 'Vrm1';
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('BiasControl.AVROutputType', 2, 'BiasControl.AVROutputType', '1911001', 'List', 'AVR Output Type', 1, 6, 'AVROutputTypeList', 1);
+WITH m(Name, Addr) AS (VALUES ('AEM1', '161'), ('AEM2', '162'), ('AEM3', '163'), ('AEM4', '164'),
+        ('CEM1', '165'), ('CEM2', '166'), ('CEM3', '167'), ('CEM4', '168'), ('VRM1', '169'))
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT Name || '.J1939Address', Addr FROM m
+    UNION ALL SELECT Name || '.ExpectedSerialNum', '' FROM m WHERE Name <> 'VRM1';
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('VRM1.Enable', '0'), ('BiasControl.AVROutputType', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('6.2', 'Expansion Modules', 'RemoteView', 'RemoteSetupController');
+
+-- ===================================================================================================
+-- Ethernet (Comm > Configure Ethernet; with the dual copper style the plug-in's EthernetConfigurationController):
+-- both ports' address, gateway, subnet and DHCP (IEthernetApp keys 6001100xx, port 2 6001101xx), each port's
+-- active address (read only) and redundant Ethernet (500000015). Addresses as 32-bit numbers, as on the wire.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('IPAddress', 'IPAddress', 'UINT32', '', '', '', '');
+WITH p(Port, Base, Ip, Active) AS (VALUES ('Eth0', 600110000, '3232235770', '3232235770'), ('Eth1', 600110100, '3232235898', '0')),
+     f(Field, Offset, EA, List, Type) AS (VALUES ('IpAddr', 0, 'IPAddress', '', 2), ('Subnet', 1, 'IPAddress', '', 2),
+        ('Gateway', 2, 'IPAddress', '', 2), ('UseDhcp', 3, 'OnOff', 'OnOffList', 2), ('ActiveIpAddr', 5, 'IPAddress', '', 5))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'Ethernet.' || Port || Field, Type, 'Ethernet.' || Port || Field, CAST(Base + Offset AS TEXT), EA, Port || ' ' || Field, 1,
+           CASE Type WHEN 5 THEN 0 ELSE 6 END, List, CASE Type WHEN 5 THEN 0 ELSE 1 END FROM p, f;
+WITH p(Port, Ip, Gateway, Active) AS (VALUES ('Eth0', '3232235770', '3232235521', '3232235770'), ('Eth1', '3232235898', '3232235649', '0'))
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'Ethernet.' || Port || 'IpAddr', Ip FROM p UNION ALL SELECT 'Ethernet.' || Port || 'Subnet', '4294967040' FROM p
+    UNION ALL SELECT 'Ethernet.' || Port || 'Gateway', Gateway FROM p UNION ALL SELECT 'Ethernet.' || Port || 'UseDhcp', '0' FROM p
+    UNION ALL SELECT 'Ethernet.' || Port || 'ActiveIpAddr', Active FROM p;
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('Ethernet.Eth0ActiveIpAddr', '3232235770'), ('Ethernet.Eth1ActiveIpAddr', '0');

@@ -629,6 +629,9 @@ Public Class BinaryUtils
                     ' File stream content is expected to be hex already and passes through
                     ' unchanged.
                     hexString = asciiValue
+                Case DeviceDataType.ByteArray
+                    ' A byte array (bit mask) is held as its hex text already.
+                    hexString = asciiValue
             End Select
 
         Catch ex As Exception
@@ -755,6 +758,9 @@ Public Class BinaryUtils
 
                 Case DeviceDataType.FileStream
                     ' File stream content is returned as the same hex text.
+                    asciiValue = hexValue
+                Case DeviceDataType.ByteArray
+                    ' A byte array (bit mask) is its hex text, as a file stream.
                     asciiValue = hexValue
             End Select
 

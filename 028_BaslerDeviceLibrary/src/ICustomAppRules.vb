@@ -18,8 +18,8 @@ Public Interface ICustomAppRules
         UsingDeviceMask
         HideAndCCMode
         JustSOECCOptions
-        WriteToDevice
-        ReadFromDevice
+        WriteToDevice = UsingDeviceMask
+        ReadFromDevice = UsingDeviceMask
     End Enum
 
     Property Protocol() As BaseBEProtocol

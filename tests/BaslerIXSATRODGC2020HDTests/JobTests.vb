@@ -44,7 +44,7 @@ Public Class JobTests
             Dim domain As Domain = OpenNew(startup)
             Try
                 Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
-                Assert.Equal({"General Settings", "Generator Protection", "Breakers and Synchronizer", "Programmable Logic", "Engine"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                Assert.Equal({"General Settings", "Generator Protection", "Breakers and Synchronizer", "Programmable Logic", "Engine", "Communications"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 Assert.Equal({"Device Info", "Style Number"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 Assert.Empty(closer.Texts)
             Finally
@@ -515,6 +515,168 @@ Public Class JobTests
             Assert.Equal({"1", "33", "690"}, firstRow(controller))
             DirectCast(controller.View, Form).Close()
             Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CanBus_EcuSupportEnablesTheEcuSettings_DtcTheSpnMethod_AndATieBreakerLocksTheBus()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim click = Sub(c As BaseController, name As String) GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Of CheckBox)(c, name), {EventArgs.Empty})
+            Dim controller = OpenScreen(domain, "CAN Bus")
+            ' No ECU support in a new file: its settings and DTC support are off.
+            Assert.False(Find(Of Control)(controller, "Can1IfaceEnableDTC").Enabled)
+            Assert.False(Find(Of Control)(controller, "Can1IfaceAddress").Enabled)
+            click(controller, "Can1IfaceEnableECU")
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("EcuConfig.EcuSupport"))
+            Assert.True(Find(Of Control)(controller, "Can1IfaceAddress").Enabled)
+            Assert.True(Find(Of Control)(controller, "Can1IfaceEnableDTC").Enabled)
+            ' The SPN conversion method needs DTC support as well.
+            Assert.False(Find(Of Control)(controller, "Can1IfaceSPN").Enabled)
+            click(controller, "Can1IfaceEnableDTC")
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("EcuConfig.DtcSupport"))
+            Assert.True(Find(Of Control)(controller, "Can1IfaceSPN").Enabled)
+            ' ECU support off again clears DTC support.
+            click(controller, "Can1IfaceEnableECU")
+            Pump()
+            Assert.Equal("0", domain.GetSettingValue("EcuConfig.DtcSupport"))
+            Assert.False(Find(Of Control)(controller, "Can1IfaceSPN").Enabled)
+            DirectCast(controller.View, Form).Close()
+            ' A tie breaker controller has no engine: the whole CAN bus 1 group is off.
+            domain.SaveSetting("SystemSettings.SystemBreakerConfig", CStr(CInt(IDGC2020HD.SystemBreakerConfigurationModes.TieBreakerControl)))
+            controller = OpenScreen(domain, "CAN Bus")
+            Assert.False(Find(Of Control)(controller, "Can1").Enabled)
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModemDialout_ConditionsTreeFromItsTable_CheckingAHeaderSetsItsConditionsBits()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim controller = OpenScreen(domain, "Modem")
+            Dim tree = Find(Of Basler.IXSATRO.CustomControls.HMICheckedTreeView)(controller, "DialoutConditions")
+            ' Headers with their binary points' descriptions beneath; a condition without a header stands alone.
+            Assert.Equal({"Alarms", "Pre-Alarms", "Engine Running"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+            Assert.Equal({"Overspeed", "Low Oil Pressure", "High Coolant Temperature"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+            ' A header stands for all its conditions' binary points (0, 1, 2).
+            Assert.Equal("0,1,2", CStr(tree.Nodes(0).Tag))
+            tree.Nodes(0).Checked = True
+            Pump()
+            Dim mask As String = domain.GetSettingValue("LandLineModem.SelectedDialoutConditions")
+            Assert.Equal("0700000000000000", mask)
+            ' One condition of the next header: binary point 9.
+            tree.Nodes(1).Nodes(1).Checked = True
+            Pump()
+            Assert.Equal("0702000000000000", domain.GetSettingValue("LandLineModem.SelectedDialoutConditions"))
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModemDialout_TheCheckedConditionsGoToTheDeviceOnUpload()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.EnableRegisteredMetering = False
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            ' The mask the device holds (eight bytes) sets its length; the file's bits go as they are.
+            domain.SaveSetting("LandLineModem.SelectedDialoutConditions", "0702000000000000")
+            domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
+            Pump()
+            Assert.Equal(New Byte() {7, 2, 0, 0, 0, 0, 0, 0}, sim.Device.GetValue(600150014UI))
+            domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExpansionModules_EnableSwitchesTheModulesSettings_AndAem3NeedsTheFasterCanBus()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Expansion Modules")
+            ' 250 kbps in a new file: AEM3 may be enabled. AEM1 is off, so its address too.
+            Assert.True(Find(Of Control)(controller, "Aem3").Enabled)
+            Assert.False(Find(Of Control)(controller, "Aem1J1939Addr").Enabled)
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Of CheckBox)(controller, "Aem1Aem"), {EventArgs.Empty})
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("AEM1.Enabled"))
+            Assert.True(Find(Of Control)(controller, "Aem1J1939Addr").Enabled)
+            Assert.False(Find(Of Control)(controller, "Cem1Outputs").Enabled)
+            DirectCast(controller.View, Form).Close()
+            domain.SaveSetting("Canbus.BaudRate", "0")
+            controller = OpenScreen(domain, "Expansion Modules")
+            Assert.False(Find(Of Control)(controller, "Aem3").Enabled)
+            Assert.True(Find(Of Control)(controller, "Aem2").Enabled)
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Vrm1_TakesTheAvrOutput_AndA125kbpsBusSwitchesAem3And4Off()
+        Dim domain As Domain = NewDomain()
+        domain.BaseStartup()
+        domain.SaveSetting("AEM3.Enabled", "1")
+        domain.SaveSetting("AEM4.Enabled", "1")
+        domain.SaveSetting("VRM1.Enable", "1")
+        Assert.Equal("1", domain.GetSettingValue("BiasControl.AVROutputType"))
+        ' At 250 kbps the modules stay on; 125 kbps cannot carry them with the VRM.
+        Assert.Equal("1", domain.GetSettingValue("AEM3.Enabled"))
+        domain.SaveSetting("Canbus.BaudRate", "0")
+        Assert.Equal("0", domain.GetSettingValue("AEM3.Enabled"))
+        Assert.Equal("0", domain.GetSettingValue("AEM4.Enabled"))
+        Assert.False(DirectCast(domain, IAEMex).CanEnableAem(IAEMex.AemModules.Aem3))
+    End Sub
+
+    <Fact>
+    Public Sub Ethernet_BothPortsReadFromTheDevice_DhcpLocksItsAddresses_AndTheEditIsSent()
+        Using sim = StartDevice(), closer As New DialogCloser(), timer As New Timer With {.Interval = 200}
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.EnableRegisteredMetering = False
+            Dim ip = Function(address As String) BitConverter.ToUInt32(Net.IPAddress.Parse(address).GetAddressBytes().Reverse().ToArray(), 0).ToString()
+            Dim shown As String = Nothing, dhcpLocks As Boolean = False, dialog As Form = Nothing
+            ' The dialog is modal: the timer acts as the user in it, once.
+            AddHandler timer.Tick, Sub()
+                                       Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Name = "EthernetConfigurationView" AndAlso x.Visible)
+                                       If f Is Nothing Then Return
+                                       timer.Stop()
+                                       dialog = f
+                                       Dim find = Function(name As String) f.Controls.Find(name, True).First()
+                                       shown = DirectCast(find("uiEth0IpAddr"), Basler.IXSATRO.CustomControls.IpAddressControl).IPAddressText
+                                       Dim dhcp = DirectCast(find("uiEth0UseDhcp"), CheckBox)
+                                       dhcp.Checked = True
+                                       dhcpLocks = Not find("uiEth0IpAddr").Enabled AndAlso find("uiEth1IpAddr").Enabled
+                                       dhcp.Checked = False
+                                       DirectCast(find("uiEth1Gateway"), Basler.IXSATRO.CustomControls.IpAddressControl).DeviceData = ip("192.168.1.7")
+                                       f.BeginInvoke(New Action(Sub()
+                                                                    DirectCast(find("uiSend"), Button).PerformClick()
+                                                                    f.Close()
+                                                                End Sub))
+                                   End Sub
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                timer.Start()
+                domain.ProcessShellCommand(ShellCommands.Command.CommConfigureEthernet)
+                Pump()
+                Assert.Equal("192.168.0.250", shown)
+                Assert.True(dhcpLocks)
+                Assert.Equal(ip("192.168.1.7"), BitConverter.ToUInt32(sim.Device.GetValue(600110102UI).Reverse().ToArray(), 0).ToString())
+                Assert.True(sim.Device.SaveCount > 0)
+            Finally
+                ' A dialog shown modally is not disposed by its closing.
+                If dialog IsNot Nothing Then dialog.Dispose()
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
         End Using
     End Sub
 

@@ -35,8 +35,7 @@ Public Class JobTests
         Dim domain As Domain = OpenNew()
         Using closer As New DialogCloser()
             Try
-                ' Output Override has no screen settings in the device database yet (see the part's report).
-                For Each item In domain.Dac.MeteringTreeView.Values.Where(Function(t) t.ViewName <> "" AndAlso t.TreeNodeName <> "Output Override").ToList()
+                For Each item In domain.Dac.MeteringTreeView.Values.Where(Function(t) t.ViewName <> "").ToList()
                     Dim meter = domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering)
                     Dim opened As Boolean = False
                     Try
