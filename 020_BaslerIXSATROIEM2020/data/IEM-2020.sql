@@ -57,6 +57,9 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
 -- The logic timers: the device counts in hundredths of a second (LogicRules.LogicTimerSecondsScaleFactor).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute, DeviceScalingFactor) VALUES
     ('LogicTimerSeconds', 'LogicTimerSeconds', 'UINT32', '0', '250', '0.01', 'Seconds', 'Seconds', 100);
+-- The total run time: minutes, up to 99999 hours (the run statistics editor shows it as hours and minutes).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('RunMinutes', 'RunMinutes', 'UINT32', '0', '5999940', '1', 'Minutes', 'Minutes');
 
 -- The application versions this plug-in knows (CC value -> version), shown on Device Info; the test-mode list
 -- gives the full version. Lists of the combo boxes, radio groups and style parts.
@@ -268,7 +271,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('runStatsGroup.commissionYear', 2, 'runStatsGroup.commissionYear', '786452', 'Count', 'Commission Year', 1, 6, '', 0),
     ('runStatsGroup.numberOfStarts', 5, 'runStatsGroup.numberOfStarts', '786455', 'Count', 'Number of Starts', 1, 6, '', 0),
     ('runStatsGroup.hrsTilMaintenance', 5, 'runStatsGroup.hrsTilMaintenance', '786447', 'Count', 'Hours Until Maintenance', 1, 6, '', 0),
-    ('runStatsGroup.totalMins', 5, 'runStatsGroup.totalMins', '786486', 'Count', 'Total Run Minutes', 1, 6, '', 0),
+    ('runStatsGroup.totalMins', 5, 'runStatsGroup.totalMins', '786486', 'RunMinutes', 'Total Run Minutes', 1, 6, '', 0),
     -- Security (AppSecurity / SecurityController keys from AppCommonKeys)
     ('EngineerPassword', 4, 'EngineerPassword', '39321602', 'Password', 'Engineer Password', 7, 7, '', 0),
     ('OEMPassword', 4, 'OEMPassword', '39321603', 'Password', 'OEM Password', 6, 6, '', 0),
@@ -419,6 +422,13 @@ WITH c(name, attr, list, text, ord) AS (VALUES ('uiUtcOffsetTotalMinute', 'UtcOf
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
     SELECT 'ClockView______:' || name, 2, 'clockGroup.' || substr(name, 3), CAST(589880 + ord AS TEXT), attr, text, 1, 6, list, 1 FROM c;
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('clockGroup.StartMonth', '2'), ('clockGroup.FinishMonth', '10'), ('clockGroup.BiasHour', '1');
+-- The two radio groups of the screen: the value is the index of the checked button (BaseController radio containers).
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('TimeReferenceList', 0, '', '0', 'Local'), ('TimeReferenceList', 1, '', '1', 'UTC'),
+    ('ClockNotSetList', 0, '', '0', 'Disable'), ('ClockNotSetList', 1, '', '1', 'Enable');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ClockView______:uiTimeReferenceGroup', 2, 'clockGroup.TimeReference', '589899', 'List', 'Time Reference', 1, 6, 'TimeReferenceList', 1),
+    ('ClockView______:uiClockNotSetGroup', 2, 'clockGroup.ClockNotSet', '589900', 'List', 'Clock Not Set', 1, 6, 'ClockNotSetList', 1);
 
 -- The relay functions of the pre-start, start and run outputs (0 = none: the logic rules set their elements to NA).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -435,6 +445,15 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Unit, DisplayRangeAttrib
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
     ('MeterEngine____:uiBatteryVolts', 5, 'engineMeterGroup.batteryVolts', '983100', 'MeterVolts', 'Battery Volts', 1, 0, 0),
     ('MeterEngine____:uiEngSpeed', 5, 'engineMeterGroup.engineSpeed', '983101', 'MeterRpm', 'Engine Speed', 1, 0, 0);
+-- ECU metering (the ECU Data screen): the ECU's readings arrive as text with their unit ("185 F", "45.5"), read on
+-- each metering pass (CustomReadItem); AppMeterController shows " F"/" C" as degrees.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Unit) VALUES ('MeterText', 'MeterText', 'String', 'None');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterEcuData___:uiEcuCoolantTemp', 5, 'ecuMeterGroup.coolantTemp', '983104', 'MeterText', 'ECU Coolant Temperature', 1, 0, 0),
+    ('MeterEcuData___:uiEcuOilPres', 5, 'ecuMeterGroup.oilPressure', '983105', 'MeterText', 'ECU Oil Pressure', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES
+    ('ecuMeterGroup.coolantTemp', '', 1, '0+'), ('ecuMeterGroup.oilPressure', '', 1, '0+');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ecuMeterGroup.coolantTemp', ''), ('ecuMeterGroup.oilPressure', '');
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
 INSERT INTO DefaultSettings (SettingName, Data) SELECT 'logicTimerGroup.timer' || i || 'Name', 'TIMER' || i FROM n;
 -- The live values (ObjectType 5) are here too: the device stand-in starts every key it answers from this table.
@@ -712,6 +731,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName)
     SELECT '6.3.' || i, 'Configurable Protection #' || i, 'ConfigProtectionView', CAST(i AS TEXT), 'ConfigProtectionController' FROM n;
+-- Not in the settings report: the security screen asks for a log-on and its passwords are not printed.
+UPDATE SettingsTreeView SET PrintScreen = 0 WHERE TreeAddress = '1.3';
 
 -- ===================================================================================================
 -- Metering explorer: the plug-in's meter views and the device reports (017 ReportView, ReportController by suffix);

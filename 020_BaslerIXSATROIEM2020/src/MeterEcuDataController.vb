@@ -15,7 +15,7 @@ Public Class MeterEcuDataController
 
 #Region "Methods Overridden"
     Private Sub MeterEcuDataController_ControlsUpdated() Handles Me.ControlsUpdated
-        Dim ctl As BaslerMeterValue = DirectCast(View.ControlTable("EcuOilPres"), BaslerMeterValue)
+        Dim ctl As BaslerMeterValue = DirectCast(View.ControlTable("uiEcuOilPres"), BaslerMeterValue)
         ' The oil pressure text arrives with "." as its separator. It is swapped for the regional
         ' one, so "3.5" becomes "3,5" when the separator is ",".
         Dim decimalSeparator As String = FormatUtils.GetRegionalDecimalSeparator()

@@ -111,6 +111,45 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub PreAlarms_FollowEcuAndDtcSupport_TheFuelLevelFunction_AndTheModules()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            Dim names As String() = {"PreAlarmEcuComsFail", "PreAlarmActiveDTC", "HiFuelLvl", "PreAlarm3", "CemComsFail"}
+            Dim controller = OpenScreen(domain, "Pre-Alarms")
+            ' A new file: no ECU, no DTCs, no load share module or CEM; the fuel level input is a fuel level.
+            Assert.Equal({False, False, True, False, False}, names.Select(Function(n) Find(Of Control)(controller, n).Enabled).ToArray())
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSettingByKey(AppCommonKeys.EcuSupport, "1")
+            domain.SaveSettingByKey(AppCommonKeys.DtcSupport, "1")
+            domain.SaveSettingByKey(AppCommonKeys.LoadSharingEnabled, "1")
+            domain.SaveSettingByKey(AppCommonKeys.CEMEnabled, "1")
+            domain.SaveSetting("systemGroup.fuelLevelFunction", "0")
+            controller = OpenScreen(domain, "Pre-Alarms")
+            Assert.Equal({True, True, False, True, True}, names.Select(Function(n) Find(Of Control)(controller, n).Enabled).ToArray())
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Alarms_LowFuelLevelFollowsTheFuelLevelFunction_AndLowCoolantLevelTheEcu()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Alarms")
+            Assert.Equal({True, False}, {Find(Of Control)(controller, "LowFuelLvl").Enabled, Find(Of Control)(controller, "LowCoolLvl").Enabled})
+            DirectCast(controller.View, Form).Close()
+
+            domain.SaveSetting("systemGroup.fuelLevelFunction", "0")
+            domain.SaveSettingByKey(AppCommonKeys.EcuSupport, "1")
+            controller = OpenScreen(domain, "Alarms")
+            Assert.Equal({False, True}, {Find(Of Control)(controller, "LowFuelLvl").Enabled, Find(Of Control)(controller, "LowCoolLvl").Enabled})
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GovernorBias_PulseOutput_DisablesTheAnalogLoopSettings()
         Using New DialogCloser()
             Dim domain As Domain = NewDomain()
@@ -382,6 +421,60 @@ Public Class DeviceJobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EcuMetering_TheEcusReadingsAreShownOnTheEcuDataScreen_TemperaturesInDegrees()
+        ' The ECU's readings as the device holds them: text with the unit.
+        Using sim = StartDevice("--value", "983104=" & Ascii("185 F"), "--value", "983105=" & Ascii("45.5")), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                ' The metering explorer opens the screen in the main window (BaseMainMDIViewController.OpenNewView).
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("3", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim ecu = domain.MeterControllers.Controllers.SingleOrDefault(Function(c) TypeOf c Is Basler.IXSATRO.IEM_2020.MeterEcuDataController)
+                Assert.True(ecu IsNot Nothing, String.Join(" | ", closer.Texts))
+                Dim coolant = Find(Of Basler.IXSATRO.CustomControls.BaslerMeterValue)(ecu, "uiEcuCoolantTemp")
+                Dim oil = Find(Of Basler.IXSATRO.CustomControls.BaslerMeterValue)(ecu, "uiEcuOilPres")
+                Dim until As DateTime = DateTime.Now.AddSeconds(10)
+                While (coolant.Value <> "185 °F" OrElse oil.Value <> "45.5") AndAlso DateTime.Now < until
+                    Pump(50)
+                End While
+                Assert.Equal({"185 °F", "45.5"}, {coolant.Value, oil.Value})
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ActiveDtcReport_IsReadFromTheDevice_OneRowPerCode()
+        ' The device supports DTCs and holds two active codes in its report file.
+        Using sim = StartDevice("--value", AppCommonKeys.DtcSupport & "=01",
+                                "--value", "14745603=" & Ascii("SPN,FMI,Count" & vbCrLf & "110,0,3" & vbCrLf & "190,2,1" & vbCrLf)), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("9.1", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim report = domain.MeterControllers.Controllers.OfType(Of Basler.IXSATRO.IEM_2020.ReportController)().SingleOrDefault()
+                Assert.True(report IsNot Nothing, String.Join(" | ", closer.Texts))
+                Dim list = Find(Of ListView)(report, "uiSoeList")
+                Dim until As DateTime = DateTime.Now.AddSeconds(10)
+                While list.Items.Count < 2 AndAlso DateTime.Now < until
+                    Pump(50)
+                End While
+                Assert.Equal({"SPN", "FMI", "Count"}, list.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToArray())
+                Assert.Equal({"110", "190"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
     Private Shared Function CheckFirmware(domain As Domain, fileId As String, packageVersion As String) As Boolean
         Dim fm As New FirmwareManagerEventArgs2(domain)
         fm.ConnectMethods = domain.SimpleConnectMethods
@@ -541,6 +634,44 @@ Public Class RunStatisticsJobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RunStatistics_EditedStartsAndRunTime_AreSentWithTheRunTimeInMinutes()
+        Using sim = StartDevice("--login", "ENG=7"), closer As New DialogCloser() With {.Password = "ENG"}
+            Dim domain As Domain = NewDomain()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim controller = DirectCast(domain.CreateController("MeterRunStatisticsController", TreeViewCollection.TreeViewLoadType.Metering), Basler.IXSATRO.IEM_2020.MeterRunStatisticsController)
+                controller.Initialize(domain, "", "Run Statistics", "MeterRunStatistics", "MeterRunStatisticsController")
+                DirectCast(controller.View, Form).Show()
+                Pump()
+                ' The user types 42 starts, 12 h 30 min of run time and 250 h to maintenance (into the box in use), uploads and closes the dialog.
+                Dim edit As New Timer With {.Interval = 200}
+                Dim ticks As Integer = 0
+                AddHandler edit.Tick, Sub()
+                                          Dim editor = Application.OpenForms.OfType(Of Basler.IXSATRO.IEM_2020.MeterRunStatisticsEditor)().FirstOrDefault()
+                                          If editor Is Nothing OrElse Not editor.Visible OrElse Not editor.Enabled Then Return
+                                          ticks += 1
+                                          If ticks = 1 Then
+                                              For Each pair In {({"uiNumberOfStarts", "42"}), ({"uiTotalTimeHr", "12"}), ({"uiTotalTimeMin", "30"}), ({"uiHrsTilMntnce", "250"})}
+                                                  DirectCast(editor.Controls.Find(pair(0), True).First(), Basler.IXSATRO.CustomControls.INumericControl).Text = pair(1)
+                                              Next
+                                              Dim upload As Button = DirectCast(editor.Controls.Find("uiUploadData", True).First(), Button)
+                                              editor.BeginInvoke(New Action(AddressOf upload.PerformClick))
+                                          ElseIf ticks = 3 OrElse ticks > 50 Then
+                                              editor.Close()
+                                          End If
+                                      End Sub
+                edit.Start()
+                controller.uiEditRunStats_Click()
+                edit.Dispose()
+                Assert.Equal({42UI, 750UI, 250UI}, {786455UI, 786486UI, 786447UI}.Select(Function(k) UInt(sim.Device.GetValue(k))).ToArray())
+                DirectCast(controller.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>A UINT32 key's value as the device holds it (big-endian).</summary>
     Private Shared Function UInt(bytes As Byte()) As UInteger
         Return bytes.Aggregate(0UI, Function(acc, b) (acc << 8) Or b)
@@ -576,6 +707,69 @@ Public Class SecurityAndStyleJobTests
             Assert.Contains(closer.Texts, Function(t) t.StartsWith("Internal Dial-Out Modem Port Change"))
             Assert.Equal("IEM-2020-A0ARNN", domain.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.SettingsFile))
             DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>File > Print Preview of the settings: every printable screen of the settings tree in the report.</summary>
+Public Class PrintJobTests
+
+    <Fact>
+    Public Sub Settings_PrintPreview_ShowsTheScreensWithTheFilesValues()
+        Dim csv As String = Path.Combine(Path.GetTempPath(), "iem-" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            domain.SaveSetting("crankGroup.cycleCrankTime", "12")
+            ' The preview is modal: once shown, Include Settings is checked and the pages exported (as its Export button does), then it is closed.
+            Dim closePreview As New Timer With {.Interval = 200}
+            AddHandler closePreview.Tick, Sub()
+                                              Dim preview = Application.OpenForms.OfType(Of SettingsPrintPreview)().FirstOrDefault(Function(f) f.Visible)
+                                              If preview Is Nothing Then Return
+                                              closePreview.Stop()
+                                              DirectCast(preview.Controls.Find("uiIncludeSettings", True).First(), DevExpress.XtraEditors.CheckEdit).Checked = True
+                                              preview.Controls.Find("PrintControl1", True).OfType(Of DevExpress.XtraPrinting.Control.PrintControl)().First().PrintingSystem.ExportToCsv(csv)
+                                              preview.Close()
+                                          End Sub
+            Try
+                closePreview.Start()
+                domain.ProcessShellCommand(ShellCommands.Command.Print)
+                ' The exporter places cells in columns by position: runs of empty cells are dropped here.
+                Dim lines As String() = System.IO.File.ReadAllLines(csv).Select(Function(l) Text.RegularExpressions.Regex.Replace(l, ",+", ",")).ToArray()
+                For Each screen As String In {"General Settings,Clock Setup", "Communications,Dial-Out Modem", "System Parameters,Crank Settings",
+                                              "Alarm Configuration,Pre-Alarms", "Alarm Configuration | Configurable Protection,Configurable Protection #8",
+                                              "Programmable Logic,Logic Timers"}
+                    Assert.Contains(screen, lines)
+                Next
+                Assert.Contains(lines, Function(l) l.Contains(",Cycle Crank Time :  ,12 s,"))
+                ' The security screen asks for a log-on and is left out.
+                Assert.DoesNotContain(lines, Function(l) l.Contains("Device Security Setup"))
+            Finally
+                closePreview.Dispose()
+                domain.MainView.Close()
+                If System.IO.File.Exists(csv) Then System.IO.File.Delete(csv)
+            End Try
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>The clock screen's radio groups, each bound to its setting by the checked button's index.</summary>
+Public Class ClockJobTests
+
+    <Fact>
+    Public Sub ClockSetup_TimeReferenceAndClockNotSet_ShowAndSaveTheirSettings()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.SaveSetting("clockGroup.TimeReference", "1")
+            Dim clock = OpenScreen(domain, "Clock Setup")
+            Dim utc = Find(Of RadioButton)(clock, "uiUtc")
+            Assert.Equal({"UTC", "True"}, {utc.Text, utc.Checked.ToString()})
+            Assert.True(Find(Of RadioButton)(clock, "uiClockNotSetDisable").Checked)
+            Click(Find(Of RadioButton)(clock, "uiLocal"))
+            Click(Find(Of RadioButton)(clock, "uiClockNotSetEnable"))
+            Assert.Equal({"0", "1"}, {domain.GetSettingValue("clockGroup.TimeReference"), domain.GetSettingValue("clockGroup.ClockNotSet")})
+            DirectCast(clock.View, Form).Close()
         End Using
     End Sub
 
