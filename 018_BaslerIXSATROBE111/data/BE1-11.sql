@@ -1671,3 +1671,510 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_62_8.Timer2', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.20', 'Logic Timers (62)', '_62View', '_62Controller', 0);
+
+-- Fault recording. Settings (017 FaultRecordController, the domain's IFaultRecordApp keys: the record length in
+-- cycles is MaxSamples / (samples a cycle x records)); records read from the device (017 FaultRecordingController:
+-- the list, the selected record's report, its oscillography files; 010 CommonKeys by these setting names).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('OscSamples', 'OscSamples', 'UINT16', '4', '64', '1', 'None'), ('OscRecords', 'OscRecords', 'UINT16', '1', '32', '1', 'None');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FaultRecordView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('FaultRecordView', 'Group', 'GroupBox', 0, 'Oscillography', -1, 'M', ''),
+    ('FaultRecordView', 'Group.Samples', 'NumericTextBox', 1, 'Samples per Cycle', -1, 'M', ''),
+    ('FaultRecordView', 'Group.NumRecords', 'NumericTextBox', 2, 'Number of Records', -1, 'M', ''),
+    ('FaultRecordView', 'Group.RecordLength', 'TextBox', 3, 'Cycles per Record', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('FaultRecordView:Samples', 2, 'Oscillography.SampleResolution', '600210000', 'OscSamples', 'Samples per Cycle', 1, 6, '', 1),
+    ('FaultRecordView:NumRecords', 2, 'Oscillography.NumRecords', '600210001', 'OscRecords', 'Number of Records', 1, 6, '', 1),
+    ('FaultRecordView:RecordLength', 1, 'Oscillography.RecordLength', '', 'Text', 'Cycles per Record', 1, 1, '', 0),
+    ('FaultReportReadAll', 0, 'FaultReportReadAll', '401100001', 'File', 'All Fault Records', 1, 0, '', 0),
+    ('FaultReportReadNew', 0, 'FaultReportReadNew', '401100002', 'File', 'New Fault Records', 1, 0, '', 0),
+    ('FaultReportReadSelected', 0, 'FaultReportReadSelected', '401100003', 'File', 'Selected Fault Report', 1, 0, '', 0),
+    ('FaultReportReadLatestFaultID', 0, 'FaultReportReadLatestFaultID', '401100004', 'Count', 'Latest Fault', 1, 0, '', 0),
+    ('FaultReportSelection', 0, 'FaultReportSelection', '401100005', 'Count', 'Fault Record Selection', 1, 1, '', 0),
+    ('FaultReportReset', 0, 'FaultReportReset', '401100006', 'Command', 'Reset Fault Records', 1, 6, '', 0),
+    ('FaultReportTrigger', 0, 'FaultReportTrigger', '401100007', 'Command', 'Trigger Fault Record', 1, 6, '', 0),
+    ('SoeEventNumber', 0, 'SoeEventNumber', '401100008', 'Count', 'SER Event Selection', 1, 1, '', 0),
+    ('SoeReadFault', 0, 'SoeReadFault', '401100009', 'File', 'Fault SER', 1, 0, '', 0),
+    ('OscReportSelection', 0, 'OscReportSelection', '401200000', 'Count', 'Oscillography Selection', 1, 1, '', 0),
+    ('OscReportReadConfig', 0, 'OscReportReadConfig', '401200001', 'File', 'Oscillography CFG', 1, 0, '', 0),
+    ('OscReportReadData', 0, 'OscReportReadData', '401200002', 'File', 'Oscillography DAT', 1, 0, '', 0),
+    ('OscReportReadHeader', 0, 'OscReportReadHeader', '401200005', 'File', 'Oscillography Header', 1, 0, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Oscillography.SampleResolution', '32'), ('Oscillography.NumRecords', '8'),
+    ('Oscillography.RecordLength', '64');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
+    ('1.7', 'Fault Recording', 'FaultRecordView', 'FaultRecordController', 0);
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.4', 'Fault Records', 'FaultRecordingView', 'FaultRecordingController');
+
+-- Differential check record (018 DiffReportController, a metering screen: its MySettings names are the screen's
+-- objects, read from the device when connected, else from the file; 323000003 is the device's active-group flag,
+-- 323000001 the record's validity, read with the live values).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('DiffValue', 'DiffValue', 'Single', '-100000', '100000', '0.001', 'None');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('DiffCTConnList', 0, '0', 'Wye'), ('DiffCTConnList', 1, '1', 'Delta AB'), ('DiffCTConnList', 2, '2', 'Delta AC'),
+    ('DiffTXConnList', 0, '0', 'Wye'), ('DiffTXConnList', 1, '1', 'Delta AB'), ('DiffTXConnList', 2, '2', 'Delta AC'),
+    ('DiffYesNoList', 0, '0', 'No'), ('DiffYesNoList', 1, '1', 'Yes'),
+    ('DiffABCSwapList', 0, '0', 'A'), ('DiffABCSwapList', 1, '1', 'B'), ('DiffABCSwapList', 2, '2', 'C'),
+    ('DiffUnrestrainedList', 0, '0', 'Off'), ('DiffUnrestrainedList', 1, '1', 'On'),
+    ('DiffAlarmList', 0, '0', 'Ok'), ('DiffAlarmList', 1, '1', 'Alarm'),
+    ('DiffCompAngleList', 0, '0', '0'),
+    ('DiffCompAngleList', 1, '1', '30'),
+    ('DiffCompAngleList', 2, '2', '60'),
+    ('DiffCompAngleList', 3, '3', '90'),
+    ('DiffCompAngleList', 4, '4', '120'),
+    ('DiffCompAngleList', 5, '5', '150'),
+    ('DiffCompAngleList', 6, '6', '180'),
+    ('DiffCompAngleList', 7, '7', '210'),
+    ('DiffCompAngleList', 8, '8', '240'),
+    ('DiffCompAngleList', 9, '9', '270'),
+    ('DiffCompAngleList', 10, '10', '300'),
+    ('DiffCompAngleList', 11, '11', '330');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DiffReport_____:ProductName', 2, 'DiffReport.ProductName', '323000010', 'Text', 'ProductName', 1, 0, '', 0),
+    ('DiffReport_____:TimeStamp', 2, 'DiffReport.TimeStamp', '323000011', 'Text', 'TimeStamp', 1, 0, '', 0),
+    ('DiffReport_____:DeviceID', 2, 'DiffReport.DeviceID', '323000012', 'Text', 'DeviceID', 1, 0, '', 0),
+    ('DiffReport_____:UserID', 2, 'DiffReport.UserID', '323000013', 'Text', 'UserID', 1, 0, '', 0),
+    ('DiffReport_____:StationName', 2, 'DiffReport.StationName', '323000014', 'Text', 'StationName', 1, 0, '', 0),
+    ('DiffReport_____:Address', 2, 'DiffReport.Address', '323000015', 'Text', 'Address', 1, 0, '', 0),
+    ('DiffReport_____:EthernetAddress', 2, 'DiffReport.EthernetAddress', '323000016', 'Text', 'EthernetAddress', 1, 0, '', 0),
+    ('DiffReport_____:SettingsFileName', 2, 'DiffReport.SettingsFileName', '323000017', 'Text', 'SettingsFileName', 1, 0, '', 0),
+    ('DiffReport_____:RelayVersion', 2, 'DiffReport.RelayVersion', '323000018', 'Text', 'RelayVersion', 1, 0, '', 0),
+    ('DiffReport_____:CT1Connection', 2, 'DiffReport.CT1Connection', '323000019', 'List', 'CT1Connection', 1, 0, 'DiffCTConnList', 0),
+    ('DiffReport_____:CT2Connection', 2, 'DiffReport.CT2Connection', '323000020', 'List', 'CT2Connection', 1, 0, 'DiffCTConnList', 0),
+    ('DiffReport_____:TX1Connection', 2, 'DiffReport.TX1Connection', '323000021', 'List', 'TX1Connection', 1, 0, 'DiffTXConnList', 0),
+    ('DiffReport_____:TX2Connection', 2, 'DiffReport.TX2Connection', '323000022', 'List', 'TX2Connection', 1, 0, 'DiffTXConnList', 0),
+    ('DiffReport_____:Grounded1', 2, 'DiffReport.Grounded1', '323000023', 'List', 'Grounded1', 1, 0, 'DiffYesNoList', 0),
+    ('DiffReport_____:Grounded2', 2, 'DiffReport.Grounded2', '323000024', 'List', 'Grounded2', 1, 0, 'DiffYesNoList', 0),
+    ('DiffReport_____:CircuitType1', 2, 'DiffReport.CircuitType1', '323000025', 'List', 'CircuitType1', 1, 0, '', 0),
+    ('DiffReport_____:CircuitType2', 2, 'DiffReport.CircuitType2', '323000026', 'List', 'CircuitType2', 1, 0, '', 0),
+    ('DiffReport_____:ABCSwap1', 2, 'DiffReport.ABCSwap1', '323000027', 'List', 'ABCSwap1', 1, 0, 'DiffABCSwapList', 0),
+    ('DiffReport_____:ABCSwap2', 2, 'DiffReport.ABCSwap2', '323000028', 'List', 'ABCSwap2', 1, 0, 'DiffABCSwapList', 0),
+    ('DiffReport_____:UnrestainedMode', 2, 'DiffReport.UnrestainedMode', '323000029', 'List', 'UnrestainedMode', 1, 0, 'DiffUnrestrainedList', 0),
+    ('DiffReport_____:CompAngle1', 2, 'DiffReport.CompAngle1', '323000030', 'List', 'CompAngle1', 1, 0, 'DiffCompAngleList', 0),
+    ('DiffReport_____:CompAngle2', 2, 'DiffReport.CompAngle2', '323000031', 'List', 'CompAngle2', 1, 0, 'DiffCompAngleList', 0),
+    ('DiffReport_____:CompRotate1', 2, 'DiffReport.CompRotate1', '323000032', 'List', 'CompRotate1', 1, 0, 'DiffYesNoList', 0),
+    ('DiffReport_____:CompRotate2', 2, 'DiffReport.CompRotate2', '323000033', 'List', 'CompRotate2', 1, 0, 'DiffYesNoList', 0),
+    ('DiffReport_____:CompCkt1_180', 2, 'DiffReport.CompCkt1_180', '323000034', 'List', 'CompCkt1_180', 1, 0, 'DiffYesNoList', 0),
+    ('DiffReport_____:CompCkt2_180', 2, 'DiffReport.CompCkt2_180', '323000035', 'List', 'CompCkt2_180', 1, 0, 'DiffYesNoList', 0),
+    ('DiffReport_____:RptValid', 2, 'DiffReport.RptValid', '323000001', 'List', 'RptValid', 1, 0, '', 0),
+    ('DiffReport_____:AlarmDiffA', 2, 'DiffReport.AlarmDiffA', '323000036', 'List', 'AlarmDiffA', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmDiffB', 2, 'DiffReport.AlarmDiffB', '323000037', 'List', 'AlarmDiffB', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmDiffC', 2, 'DiffReport.AlarmDiffC', '323000038', 'List', 'AlarmDiffC', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmPolarityA', 2, 'DiffReport.AlarmPolarityA', '323000039', 'List', 'AlarmPolarityA', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmPolarityB', 2, 'DiffReport.AlarmPolarityB', '323000040', 'List', 'AlarmPolarityB', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmPolarityC', 2, 'DiffReport.AlarmPolarityC', '323000041', 'List', 'AlarmPolarityC', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmAngleCompA', 2, 'DiffReport.AlarmAngleCompA', '323000042', 'List', 'AlarmAngleCompA', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmAngleCompB', 2, 'DiffReport.AlarmAngleCompB', '323000043', 'List', 'AlarmAngleCompB', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmAngleCompC', 2, 'DiffReport.AlarmAngleCompC', '323000044', 'List', 'AlarmAngleCompC', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmMismatchA', 2, 'DiffReport.AlarmMismatchA', '323000045', 'List', 'AlarmMismatchA', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmMismatchB', 2, 'DiffReport.AlarmMismatchB', '323000046', 'List', 'AlarmMismatchB', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:AlarmMismatchC', 2, 'DiffReport.AlarmMismatchC', '323000047', 'List', 'AlarmMismatchC', 1, 0, 'DiffAlarmList', 0),
+    ('DiffReport_____:PhaseCTR1', 2, 'DiffReport.PhaseCTR1', '323000048', 'DiffValue', 'PhaseCTR1', 1, 0, '', 0),
+    ('DiffReport_____:PhaseCTR2', 2, 'DiffReport.PhaseCTR2', '323000049', 'DiffValue', 'PhaseCTR2', 1, 0, '', 0),
+    ('DiffReport_____:MinPU', 2, 'DiffReport.MinPU', '323000050', 'DiffValue', 'MinPU', 1, 0, '', 0),
+    ('DiffReport_____:SecondPU', 2, 'DiffReport.SecondPU', '323000051', 'DiffValue', 'SecondPU', 1, 0, '', 0),
+    ('DiffReport_____:Slope1', 2, 'DiffReport.Slope1', '323000052', 'DiffValue', 'Slope1', 1, 0, '', 0),
+    ('DiffReport_____:Slope2', 2, 'DiffReport.Slope2', '323000053', 'DiffValue', 'Slope2', 1, 0, '', 0),
+    ('DiffReport_____:AlarmSlope', 2, 'DiffReport.AlarmSlope', '323000054', 'DiffValue', 'AlarmSlope', 1, 0, '', 0),
+    ('DiffReport_____:UnrestainedValue', 2, 'DiffReport.UnrestainedValue', '323000055', 'DiffValue', 'UnrestainedValue', 1, 0, '', 0),
+    ('DiffReport_____:CompTap1', 2, 'DiffReport.CompTap1', '323000056', 'DiffValue', 'CompTap1', 1, 0, '', 0),
+    ('DiffReport_____:CompTap2', 2, 'DiffReport.CompTap2', '323000057', 'DiffValue', 'CompTap2', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt1PhaseAMag', 2, 'DiffReport.MeasCkt1PhaseAMag', '323000058', 'DiffValue', 'MeasCkt1PhaseAMag', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt1PhaseAAng', 2, 'DiffReport.MeasCkt1PhaseAAng', '323000059', 'DiffValue', 'MeasCkt1PhaseAAng', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt1PhaseBMag', 2, 'DiffReport.MeasCkt1PhaseBMag', '323000060', 'DiffValue', 'MeasCkt1PhaseBMag', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt1PhaseBAng', 2, 'DiffReport.MeasCkt1PhaseBAng', '323000061', 'DiffValue', 'MeasCkt1PhaseBAng', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt1PhaseCMag', 2, 'DiffReport.MeasCkt1PhaseCMag', '323000062', 'DiffValue', 'MeasCkt1PhaseCMag', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt1PhaseCAng', 2, 'DiffReport.MeasCkt1PhaseCAng', '323000063', 'DiffValue', 'MeasCkt1PhaseCAng', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt2PhaseAMag', 2, 'DiffReport.MeasCkt2PhaseAMag', '323000064', 'DiffValue', 'MeasCkt2PhaseAMag', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt2PhaseAAng', 2, 'DiffReport.MeasCkt2PhaseAAng', '323000065', 'DiffValue', 'MeasCkt2PhaseAAng', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt2PhaseBMag', 2, 'DiffReport.MeasCkt2PhaseBMag', '323000066', 'DiffValue', 'MeasCkt2PhaseBMag', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt2PhaseBAng', 2, 'DiffReport.MeasCkt2PhaseBAng', '323000067', 'DiffValue', 'MeasCkt2PhaseBAng', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt2PhaseCMag', 2, 'DiffReport.MeasCkt2PhaseCMag', '323000068', 'DiffValue', 'MeasCkt2PhaseCMag', 1, 0, '', 0),
+    ('DiffReport_____:MeasCkt2PhaseCAng', 2, 'DiffReport.MeasCkt2PhaseCAng', '323000069', 'DiffValue', 'MeasCkt2PhaseCAng', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt1PhaseAMag', 2, 'DiffReport.CompCkt1PhaseAMag', '323000070', 'DiffValue', 'CompCkt1PhaseAMag', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt1PhaseAAng', 2, 'DiffReport.CompCkt1PhaseAAng', '323000071', 'DiffValue', 'CompCkt1PhaseAAng', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt1PhaseBMag', 2, 'DiffReport.CompCkt1PhaseBMag', '323000072', 'DiffValue', 'CompCkt1PhaseBMag', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt1PhaseBAng', 2, 'DiffReport.CompCkt1PhaseBAng', '323000073', 'DiffValue', 'CompCkt1PhaseBAng', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt1PhaseCMag', 2, 'DiffReport.CompCkt1PhaseCMag', '323000074', 'DiffValue', 'CompCkt1PhaseCMag', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt1PhaseCAng', 2, 'DiffReport.CompCkt1PhaseCAng', '323000075', 'DiffValue', 'CompCkt1PhaseCAng', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt2PhaseAMag', 2, 'DiffReport.CompCkt2PhaseAMag', '323000076', 'DiffValue', 'CompCkt2PhaseAMag', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt2PhaseAAng', 2, 'DiffReport.CompCkt2PhaseAAng', '323000077', 'DiffValue', 'CompCkt2PhaseAAng', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt2PhaseBMag', 2, 'DiffReport.CompCkt2PhaseBMag', '323000078', 'DiffValue', 'CompCkt2PhaseBMag', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt2PhaseBAng', 2, 'DiffReport.CompCkt2PhaseBAng', '323000079', 'DiffValue', 'CompCkt2PhaseBAng', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt2PhaseCMag', 2, 'DiffReport.CompCkt2PhaseCMag', '323000080', 'DiffValue', 'CompCkt2PhaseCMag', 1, 0, '', 0),
+    ('DiffReport_____:CompCkt2PhaseCAng', 2, 'DiffReport.CompCkt2PhaseCAng', '323000081', 'DiffValue', 'CompCkt2PhaseCAng', 1, 0, '', 0),
+    ('DiffReport_____:IopA', 2, 'DiffReport.IopA', '323000082', 'DiffValue', 'IopA', 1, 0, '', 0),
+    ('DiffReport_____:IopB', 2, 'DiffReport.IopB', '323000083', 'DiffValue', 'IopB', 1, 0, '', 0),
+    ('DiffReport_____:IopC', 2, 'DiffReport.IopC', '323000084', 'DiffValue', 'IopC', 1, 0, '', 0),
+    ('DiffReport_____:IrA', 2, 'DiffReport.IrA', '323000085', 'DiffValue', 'IrA', 1, 0, '', 0),
+    ('DiffReport_____:IrB', 2, 'DiffReport.IrB', '323000086', 'DiffValue', 'IrB', 1, 0, '', 0),
+    ('DiffReport_____:IrC', 2, 'DiffReport.IrC', '323000087', 'DiffValue', 'IrC', 1, 0, '', 0),
+    ('DiffReport_____:SlopeA1', 2, 'DiffReport.SlopeA1', '323000088', 'DiffValue', 'SlopeA1', 1, 0, '', 0),
+    ('DiffReport_____:SlopeB1', 2, 'DiffReport.SlopeB1', '323000089', 'DiffValue', 'SlopeB1', 1, 0, '', 0),
+    ('DiffReport_____:SlopeC1', 2, 'DiffReport.SlopeC1', '323000090', 'DiffValue', 'SlopeC1', 1, 0, '', 0),
+    ('DiffReport_____:SlopeA2', 2, 'DiffReport.SlopeA2', '323000091', 'DiffValue', 'SlopeA2', 1, 0, '', 0),
+    ('DiffReport_____:SlopeB2', 2, 'DiffReport.SlopeB2', '323000092', 'DiffValue', 'SlopeB2', 1, 0, '', 0),
+    ('DiffReport_____:SlopeC2', 2, 'DiffReport.SlopeC2', '323000093', 'DiffValue', 'SlopeC2', 1, 0, '', 0),
+    ('DiffReport.ActiveGroup', 0, 'DiffReport.ActiveGroup', '323000003', 'List', 'Active Group', 1, 0, '', 0),
+    ('DiffReport.Trigger', 0, 'DiffReport.Trigger', '323000000', 'Command', 'Trigger Differential Record', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DiffReport.ActiveGroup', '1'),
+    ('DiffReport.ProductName', 'BE1-11'), ('DiffReport.TimeStamp', '12/15/26 02:00:00'), ('DiffReport.DeviceID', 'UNIT1'), ('DiffReport.UserID', 'USER1'),
+    ('DiffReport.StationName', 'SUBSTATION 1'), ('DiffReport.Address', '1'), ('DiffReport.EthernetAddress', '1'), ('DiffReport.SettingsFileName', 'BE1-11.bstx'),
+    ('DiffReport.RelayVersion', '1.00.00'), ('DiffReport.CT1Connection', '0'), ('DiffReport.CT2Connection', '0'), ('DiffReport.TX1Connection', '0'),
+    ('DiffReport.TX2Connection', '0'), ('DiffReport.Grounded1', '0'), ('DiffReport.Grounded2', '0'), ('DiffReport.CircuitType1', '0'),
+    ('DiffReport.CircuitType2', '0'), ('DiffReport.ABCSwap1', '0'), ('DiffReport.ABCSwap2', '0'), ('DiffReport.UnrestainedMode', '0'),
+    ('DiffReport.CompAngle1', '0'), ('DiffReport.CompAngle2', '0'), ('DiffReport.CompRotate1', '0'), ('DiffReport.CompRotate2', '0'),
+    ('DiffReport.CompCkt1_180', '0'), ('DiffReport.CompCkt2_180', '0'), ('DiffReport.RptValid', '1'), ('DiffReport.AlarmDiffA', '0'),
+    ('DiffReport.AlarmDiffB', '0'), ('DiffReport.AlarmDiffC', '0'), ('DiffReport.AlarmPolarityA', '0'), ('DiffReport.AlarmPolarityB', '0'),
+    ('DiffReport.AlarmPolarityC', '0'), ('DiffReport.AlarmAngleCompA', '0'), ('DiffReport.AlarmAngleCompB', '0'), ('DiffReport.AlarmAngleCompC', '0'),
+    ('DiffReport.AlarmMismatchA', '0'), ('DiffReport.AlarmMismatchB', '0'), ('DiffReport.AlarmMismatchC', '0'), ('DiffReport.PhaseCTR1', '120'),
+    ('DiffReport.PhaseCTR2', '40'), ('DiffReport.MinPU', '0.35'), ('DiffReport.SecondPU', '1'), ('DiffReport.Slope1', '30'),
+    ('DiffReport.Slope2', '60'), ('DiffReport.AlarmSlope', '20'), ('DiffReport.UnrestainedValue', '8'), ('DiffReport.CompTap1', '3.49'),
+    ('DiffReport.CompTap2', '2.09'), ('DiffReport.MeasCkt1PhaseAMag', '0'), ('DiffReport.MeasCkt1PhaseAAng', '0'), ('DiffReport.MeasCkt1PhaseBMag', '0'),
+    ('DiffReport.MeasCkt1PhaseBAng', '0'), ('DiffReport.MeasCkt1PhaseCMag', '0'), ('DiffReport.MeasCkt1PhaseCAng', '0'), ('DiffReport.MeasCkt2PhaseAMag', '0'),
+    ('DiffReport.MeasCkt2PhaseAAng', '0'), ('DiffReport.MeasCkt2PhaseBMag', '0'), ('DiffReport.MeasCkt2PhaseBAng', '0'), ('DiffReport.MeasCkt2PhaseCMag', '0'),
+    ('DiffReport.MeasCkt2PhaseCAng', '0'), ('DiffReport.CompCkt1PhaseAMag', '0'), ('DiffReport.CompCkt1PhaseAAng', '0'), ('DiffReport.CompCkt1PhaseBMag', '0'),
+    ('DiffReport.CompCkt1PhaseBAng', '0'), ('DiffReport.CompCkt1PhaseCMag', '0'), ('DiffReport.CompCkt1PhaseCAng', '0'), ('DiffReport.CompCkt2PhaseAMag', '0'),
+    ('DiffReport.CompCkt2PhaseAAng', '0'), ('DiffReport.CompCkt2PhaseBMag', '0'), ('DiffReport.CompCkt2PhaseBAng', '0'), ('DiffReport.CompCkt2PhaseCMag', '0'),
+    ('DiffReport.CompCkt2PhaseCAng', '0'), ('DiffReport.IopA', '0'), ('DiffReport.IopB', '0'), ('DiffReport.IopC', '0'),
+    ('DiffReport.IrA', '0'), ('DiffReport.IrB', '0'), ('DiffReport.IrC', '0'), ('DiffReport.SlopeA1', '0'),
+    ('DiffReport.SlopeB1', '0'), ('DiffReport.SlopeC1', '0'), ('DiffReport.SlopeA2', '0'), ('DiffReport.SlopeB2', '0'),
+    ('DiffReport.SlopeC2', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('DiffReport.RptValid', '0', 1, '0+');
+
+-- Virtual control switches 43 (018 _43SetupController: a switch's name and state labels open with its mode; keys 6043nn00x).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_43ModeList', 0, '0', 'Disabled'), ('_43ModeList', 1, '1', 'On/Off/Pulse'), ('_43ModeList', 2, '2', 'On/Off'), ('_43ModeList', 3, '3', 'Off/Momentary On');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_43SetupView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_43SetupView', '_43Group', 'GroupBox', 0, '43 Virtual Switch', -1, 'M', ''),
+    ('_43SetupView', '_43Group._43Mode', 'ComboBox', 1, '43 Mode', -1, 'M', ''),
+    ('_43SetupView', '_43Group._43NameLabel', 'TextBox', 2, '43 Name', -1, 'M', ''),
+    ('_43SetupView', '_43Group._43OffLabel', 'TextBox', 3, '43 Off Label', -1, 'M', ''),
+    ('_43SetupView', '_43Group._43OnLabel', 'TextBox', 4, '43 On Label', -1, 'M', ''),
+    ('_43SetupView', '_143Group', 'GroupBox', 5, '143 Virtual Switch', -1, 'M', ''),
+    ('_43SetupView', '_143Group._143Mode', 'ComboBox', 6, '143 Mode', -1, 'M', ''),
+    ('_43SetupView', '_143Group._143NameLabel', 'TextBox', 7, '143 Name', -1, 'M', ''),
+    ('_43SetupView', '_143Group._143OffLabel', 'TextBox', 8, '143 Off Label', -1, 'M', ''),
+    ('_43SetupView', '_143Group._143OnLabel', 'TextBox', 9, '143 On Label', -1, 'M', ''),
+    ('_43SetupView', '_243Group', 'GroupBox', 10, '243 Virtual Switch', -1, 'M', ''),
+    ('_43SetupView', '_243Group._243Mode', 'ComboBox', 11, '243 Mode', -1, 'M', ''),
+    ('_43SetupView', '_243Group._243NameLabel', 'TextBox', 12, '243 Name', -1, 'M', ''),
+    ('_43SetupView', '_243Group._243OffLabel', 'TextBox', 13, '243 Off Label', -1, 'M', ''),
+    ('_43SetupView', '_243Group._243OnLabel', 'TextBox', 14, '243 On Label', -1, 'M', ''),
+    ('_43SetupView', '_343Group', 'GroupBox', 15, '343 Virtual Switch', -1, 'M', ''),
+    ('_43SetupView', '_343Group._343Mode', 'ComboBox', 16, '343 Mode', -1, 'M', ''),
+    ('_43SetupView', '_343Group._343NameLabel', 'TextBox', 17, '343 Name', -1, 'M', ''),
+    ('_43SetupView', '_343Group._343OffLabel', 'TextBox', 18, '343 Off Label', -1, 'M', ''),
+    ('_43SetupView', '_343Group._343OnLabel', 'TextBox', 19, '343 On Label', -1, 'M', ''),
+    ('_43SetupView', '_443Group', 'GroupBox', 20, '443 Virtual Switch', -1, 'M', ''),
+    ('_43SetupView', '_443Group._443Mode', 'ComboBox', 21, '443 Mode', -1, 'M', ''),
+    ('_43SetupView', '_443Group._443NameLabel', 'TextBox', 22, '443 Name', -1, 'M', ''),
+    ('_43SetupView', '_443Group._443OffLabel', 'TextBox', 23, '443 Off Label', -1, 'M', ''),
+    ('_43SetupView', '_443Group._443OnLabel', 'TextBox', 24, '443 On Label', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_43SetupView___:_43Mode', 2, '_43.Mode', '604301000', 'List', '43 Mode', 1, 6, '_43ModeList', 1),
+    ('_43SetupView___:_43NameLabel', 2, '_43.Name', '604301001', 'Text', '43 Name', 1, 6, '', 1),
+    ('_43SetupView___:_43OffLabel', 2, '_43.Off', '604301002', 'Text', '43 Off Label', 1, 6, '', 1),
+    ('_43SetupView___:_43OnLabel', 2, '_43.On', '604301003', 'Text', '43 On Label', 1, 6, '', 1),
+    ('_43SetupView___:_143Mode', 2, '_143.Mode', '604302000', 'List', '143 Mode', 1, 6, '_43ModeList', 1),
+    ('_43SetupView___:_143NameLabel', 2, '_143.Name', '604302001', 'Text', '143 Name', 1, 6, '', 1),
+    ('_43SetupView___:_143OffLabel', 2, '_143.Off', '604302002', 'Text', '143 Off Label', 1, 6, '', 1),
+    ('_43SetupView___:_143OnLabel', 2, '_143.On', '604302003', 'Text', '143 On Label', 1, 6, '', 1),
+    ('_43SetupView___:_243Mode', 2, '_243.Mode', '604303000', 'List', '243 Mode', 1, 6, '_43ModeList', 1),
+    ('_43SetupView___:_243NameLabel', 2, '_243.Name', '604303001', 'Text', '243 Name', 1, 6, '', 1),
+    ('_43SetupView___:_243OffLabel', 2, '_243.Off', '604303002', 'Text', '243 Off Label', 1, 6, '', 1),
+    ('_43SetupView___:_243OnLabel', 2, '_243.On', '604303003', 'Text', '243 On Label', 1, 6, '', 1),
+    ('_43SetupView___:_343Mode', 2, '_343.Mode', '604304000', 'List', '343 Mode', 1, 6, '_43ModeList', 1),
+    ('_43SetupView___:_343NameLabel', 2, '_343.Name', '604304001', 'Text', '343 Name', 1, 6, '', 1),
+    ('_43SetupView___:_343OffLabel', 2, '_343.Off', '604304002', 'Text', '343 Off Label', 1, 6, '', 1),
+    ('_43SetupView___:_343OnLabel', 2, '_343.On', '604304003', 'Text', '343 On Label', 1, 6, '', 1),
+    ('_43SetupView___:_443Mode', 2, '_443.Mode', '604305000', 'List', '443 Mode', 1, 6, '_43ModeList', 1),
+    ('_43SetupView___:_443NameLabel', 2, '_443.Name', '604305001', 'Text', '443 Name', 1, 6, '', 1),
+    ('_43SetupView___:_443OffLabel', 2, '_443.Off', '604305002', 'Text', '443 Off Label', 1, 6, '', 1),
+    ('_43SetupView___:_443OnLabel', 2, '_443.On', '604305003', 'Text', '443 On Label', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_43.Mode', '0'), ('_43.Name', '43 SWITCH'), ('_43.Off', 'OFF'), ('_43.On', 'ON'),
+    ('_143.Mode', '0'), ('_143.Name', '143 SWITCH'), ('_143.Off', 'OFF'), ('_143.On', 'ON'),
+    ('_243.Mode', '0'), ('_243.Name', '243 SWITCH'), ('_243.Off', 'OFF'), ('_243.On', 'ON'),
+    ('_343.Mode', '0'), ('_343.Name', '343 SWITCH'), ('_343.Off', 'OFF'), ('_343.On', 'ON'),
+    ('_443.Mode', '0'), ('_443.Name', '443 SWITCH'), ('_443.Off', 'OFF'), ('_443.On', 'ON');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
+    ('2.21', 'Virtual Control Switches (43)', '_43SetupView', '_43SetupController', 0);
+
+-- Modbus register mapping (017 ModbusMappingController on 010 ModbusMappingRules, the domain's IModbusMappingApp; the
+-- style's communication characters enable it): the registers a user may map (ModbusMappingItems, 010 ModbusCollection)
+-- and the 125 poll-block slots from register 9875, each holding the register mapped to it (9874 = free).
+CREATE TABLE ModbusMappingItems (ID INTEGER NOT NULL PRIMARY KEY, RegID INTEGER NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
+    DescriptionID INTEGER NOT NULL DEFAULT -1, RegSize INTEGER NOT NULL DEFAULT 1, SizeInBytes INTEGER NOT NULL DEFAULT 2, Type TEXT NOT NULL DEFAULT '',
+    Category TEXT NOT NULL DEFAULT '', CategoryDesc TEXT NOT NULL DEFAULT '', CategoryDescID INTEGER NOT NULL DEFAULT -1, CCField TEXT NOT NULL DEFAULT '0+',
+    SubItems TEXT NOT NULL DEFAULT '');
+INSERT INTO ModbusMappingItems (ID, RegID, Name, Description, RegSize, SizeInBytes, Type, Category, CategoryDesc) VALUES
+    (1, 40, 'IA', 'Phase A Current', 2, 4, 'Uint32', 'Metering', 'Metering'),
+    (2, 42, 'IB', 'Phase B Current', 2, 4, 'Uint32', 'Metering', 'Metering'),
+    (3, 44, 'IC', 'Phase C Current', 2, 4, 'Uint32', 'Metering', 'Metering'),
+    (4, 60, 'FREQ', 'Frequency', 1, 2, 'Uint16', 'Metering', 'Metering');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('ModbusRegister', 'ModbusRegister', 'UINT16', '0', '65535', '1', 'None');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ModbusMappingsTable1.000', 2, 'ModbusMappingsTable1.000', '604400000', 'ModbusRegister', 'Modbus Register 9875', 1, 6, '', 0),
+    ('ModbusMappingsTable1.001', 2, 'ModbusMappingsTable1.001', '604400001', 'ModbusRegister', 'Modbus Register 9876', 1, 6, '', 0),
+    ('ModbusMappingsTable1.002', 2, 'ModbusMappingsTable1.002', '604400002', 'ModbusRegister', 'Modbus Register 9877', 1, 6, '', 0),
+    ('ModbusMappingsTable1.003', 2, 'ModbusMappingsTable1.003', '604400003', 'ModbusRegister', 'Modbus Register 9878', 1, 6, '', 0),
+    ('ModbusMappingsTable1.004', 2, 'ModbusMappingsTable1.004', '604400004', 'ModbusRegister', 'Modbus Register 9879', 1, 6, '', 0),
+    ('ModbusMappingsTable1.005', 2, 'ModbusMappingsTable1.005', '604400005', 'ModbusRegister', 'Modbus Register 9880', 1, 6, '', 0),
+    ('ModbusMappingsTable1.006', 2, 'ModbusMappingsTable1.006', '604400006', 'ModbusRegister', 'Modbus Register 9881', 1, 6, '', 0),
+    ('ModbusMappingsTable1.007', 2, 'ModbusMappingsTable1.007', '604400007', 'ModbusRegister', 'Modbus Register 9882', 1, 6, '', 0),
+    ('ModbusMappingsTable1.008', 2, 'ModbusMappingsTable1.008', '604400008', 'ModbusRegister', 'Modbus Register 9883', 1, 6, '', 0),
+    ('ModbusMappingsTable1.009', 2, 'ModbusMappingsTable1.009', '604400009', 'ModbusRegister', 'Modbus Register 9884', 1, 6, '', 0),
+    ('ModbusMappingsTable1.010', 2, 'ModbusMappingsTable1.010', '604400010', 'ModbusRegister', 'Modbus Register 9885', 1, 6, '', 0),
+    ('ModbusMappingsTable1.011', 2, 'ModbusMappingsTable1.011', '604400011', 'ModbusRegister', 'Modbus Register 9886', 1, 6, '', 0),
+    ('ModbusMappingsTable1.012', 2, 'ModbusMappingsTable1.012', '604400012', 'ModbusRegister', 'Modbus Register 9887', 1, 6, '', 0),
+    ('ModbusMappingsTable1.013', 2, 'ModbusMappingsTable1.013', '604400013', 'ModbusRegister', 'Modbus Register 9888', 1, 6, '', 0),
+    ('ModbusMappingsTable1.014', 2, 'ModbusMappingsTable1.014', '604400014', 'ModbusRegister', 'Modbus Register 9889', 1, 6, '', 0),
+    ('ModbusMappingsTable1.015', 2, 'ModbusMappingsTable1.015', '604400015', 'ModbusRegister', 'Modbus Register 9890', 1, 6, '', 0),
+    ('ModbusMappingsTable1.016', 2, 'ModbusMappingsTable1.016', '604400016', 'ModbusRegister', 'Modbus Register 9891', 1, 6, '', 0),
+    ('ModbusMappingsTable1.017', 2, 'ModbusMappingsTable1.017', '604400017', 'ModbusRegister', 'Modbus Register 9892', 1, 6, '', 0),
+    ('ModbusMappingsTable1.018', 2, 'ModbusMappingsTable1.018', '604400018', 'ModbusRegister', 'Modbus Register 9893', 1, 6, '', 0),
+    ('ModbusMappingsTable1.019', 2, 'ModbusMappingsTable1.019', '604400019', 'ModbusRegister', 'Modbus Register 9894', 1, 6, '', 0),
+    ('ModbusMappingsTable1.020', 2, 'ModbusMappingsTable1.020', '604400020', 'ModbusRegister', 'Modbus Register 9895', 1, 6, '', 0),
+    ('ModbusMappingsTable1.021', 2, 'ModbusMappingsTable1.021', '604400021', 'ModbusRegister', 'Modbus Register 9896', 1, 6, '', 0),
+    ('ModbusMappingsTable1.022', 2, 'ModbusMappingsTable1.022', '604400022', 'ModbusRegister', 'Modbus Register 9897', 1, 6, '', 0),
+    ('ModbusMappingsTable1.023', 2, 'ModbusMappingsTable1.023', '604400023', 'ModbusRegister', 'Modbus Register 9898', 1, 6, '', 0),
+    ('ModbusMappingsTable1.024', 2, 'ModbusMappingsTable1.024', '604400024', 'ModbusRegister', 'Modbus Register 9899', 1, 6, '', 0),
+    ('ModbusMappingsTable1.025', 2, 'ModbusMappingsTable1.025', '604400025', 'ModbusRegister', 'Modbus Register 9900', 1, 6, '', 0),
+    ('ModbusMappingsTable1.026', 2, 'ModbusMappingsTable1.026', '604400026', 'ModbusRegister', 'Modbus Register 9901', 1, 6, '', 0),
+    ('ModbusMappingsTable1.027', 2, 'ModbusMappingsTable1.027', '604400027', 'ModbusRegister', 'Modbus Register 9902', 1, 6, '', 0),
+    ('ModbusMappingsTable1.028', 2, 'ModbusMappingsTable1.028', '604400028', 'ModbusRegister', 'Modbus Register 9903', 1, 6, '', 0),
+    ('ModbusMappingsTable1.029', 2, 'ModbusMappingsTable1.029', '604400029', 'ModbusRegister', 'Modbus Register 9904', 1, 6, '', 0),
+    ('ModbusMappingsTable1.030', 2, 'ModbusMappingsTable1.030', '604400030', 'ModbusRegister', 'Modbus Register 9905', 1, 6, '', 0),
+    ('ModbusMappingsTable1.031', 2, 'ModbusMappingsTable1.031', '604400031', 'ModbusRegister', 'Modbus Register 9906', 1, 6, '', 0),
+    ('ModbusMappingsTable1.032', 2, 'ModbusMappingsTable1.032', '604400032', 'ModbusRegister', 'Modbus Register 9907', 1, 6, '', 0),
+    ('ModbusMappingsTable1.033', 2, 'ModbusMappingsTable1.033', '604400033', 'ModbusRegister', 'Modbus Register 9908', 1, 6, '', 0),
+    ('ModbusMappingsTable1.034', 2, 'ModbusMappingsTable1.034', '604400034', 'ModbusRegister', 'Modbus Register 9909', 1, 6, '', 0),
+    ('ModbusMappingsTable1.035', 2, 'ModbusMappingsTable1.035', '604400035', 'ModbusRegister', 'Modbus Register 9910', 1, 6, '', 0),
+    ('ModbusMappingsTable1.036', 2, 'ModbusMappingsTable1.036', '604400036', 'ModbusRegister', 'Modbus Register 9911', 1, 6, '', 0),
+    ('ModbusMappingsTable1.037', 2, 'ModbusMappingsTable1.037', '604400037', 'ModbusRegister', 'Modbus Register 9912', 1, 6, '', 0),
+    ('ModbusMappingsTable1.038', 2, 'ModbusMappingsTable1.038', '604400038', 'ModbusRegister', 'Modbus Register 9913', 1, 6, '', 0),
+    ('ModbusMappingsTable1.039', 2, 'ModbusMappingsTable1.039', '604400039', 'ModbusRegister', 'Modbus Register 9914', 1, 6, '', 0),
+    ('ModbusMappingsTable1.040', 2, 'ModbusMappingsTable1.040', '604400040', 'ModbusRegister', 'Modbus Register 9915', 1, 6, '', 0),
+    ('ModbusMappingsTable1.041', 2, 'ModbusMappingsTable1.041', '604400041', 'ModbusRegister', 'Modbus Register 9916', 1, 6, '', 0),
+    ('ModbusMappingsTable1.042', 2, 'ModbusMappingsTable1.042', '604400042', 'ModbusRegister', 'Modbus Register 9917', 1, 6, '', 0),
+    ('ModbusMappingsTable1.043', 2, 'ModbusMappingsTable1.043', '604400043', 'ModbusRegister', 'Modbus Register 9918', 1, 6, '', 0),
+    ('ModbusMappingsTable1.044', 2, 'ModbusMappingsTable1.044', '604400044', 'ModbusRegister', 'Modbus Register 9919', 1, 6, '', 0),
+    ('ModbusMappingsTable1.045', 2, 'ModbusMappingsTable1.045', '604400045', 'ModbusRegister', 'Modbus Register 9920', 1, 6, '', 0),
+    ('ModbusMappingsTable1.046', 2, 'ModbusMappingsTable1.046', '604400046', 'ModbusRegister', 'Modbus Register 9921', 1, 6, '', 0),
+    ('ModbusMappingsTable1.047', 2, 'ModbusMappingsTable1.047', '604400047', 'ModbusRegister', 'Modbus Register 9922', 1, 6, '', 0),
+    ('ModbusMappingsTable1.048', 2, 'ModbusMappingsTable1.048', '604400048', 'ModbusRegister', 'Modbus Register 9923', 1, 6, '', 0),
+    ('ModbusMappingsTable1.049', 2, 'ModbusMappingsTable1.049', '604400049', 'ModbusRegister', 'Modbus Register 9924', 1, 6, '', 0),
+    ('ModbusMappingsTable1.050', 2, 'ModbusMappingsTable1.050', '604400050', 'ModbusRegister', 'Modbus Register 9925', 1, 6, '', 0),
+    ('ModbusMappingsTable1.051', 2, 'ModbusMappingsTable1.051', '604400051', 'ModbusRegister', 'Modbus Register 9926', 1, 6, '', 0),
+    ('ModbusMappingsTable1.052', 2, 'ModbusMappingsTable1.052', '604400052', 'ModbusRegister', 'Modbus Register 9927', 1, 6, '', 0),
+    ('ModbusMappingsTable1.053', 2, 'ModbusMappingsTable1.053', '604400053', 'ModbusRegister', 'Modbus Register 9928', 1, 6, '', 0),
+    ('ModbusMappingsTable1.054', 2, 'ModbusMappingsTable1.054', '604400054', 'ModbusRegister', 'Modbus Register 9929', 1, 6, '', 0),
+    ('ModbusMappingsTable1.055', 2, 'ModbusMappingsTable1.055', '604400055', 'ModbusRegister', 'Modbus Register 9930', 1, 6, '', 0),
+    ('ModbusMappingsTable1.056', 2, 'ModbusMappingsTable1.056', '604400056', 'ModbusRegister', 'Modbus Register 9931', 1, 6, '', 0),
+    ('ModbusMappingsTable1.057', 2, 'ModbusMappingsTable1.057', '604400057', 'ModbusRegister', 'Modbus Register 9932', 1, 6, '', 0),
+    ('ModbusMappingsTable1.058', 2, 'ModbusMappingsTable1.058', '604400058', 'ModbusRegister', 'Modbus Register 9933', 1, 6, '', 0),
+    ('ModbusMappingsTable1.059', 2, 'ModbusMappingsTable1.059', '604400059', 'ModbusRegister', 'Modbus Register 9934', 1, 6, '', 0),
+    ('ModbusMappingsTable1.060', 2, 'ModbusMappingsTable1.060', '604400060', 'ModbusRegister', 'Modbus Register 9935', 1, 6, '', 0),
+    ('ModbusMappingsTable1.061', 2, 'ModbusMappingsTable1.061', '604400061', 'ModbusRegister', 'Modbus Register 9936', 1, 6, '', 0),
+    ('ModbusMappingsTable1.062', 2, 'ModbusMappingsTable1.062', '604400062', 'ModbusRegister', 'Modbus Register 9937', 1, 6, '', 0),
+    ('ModbusMappingsTable1.063', 2, 'ModbusMappingsTable1.063', '604400063', 'ModbusRegister', 'Modbus Register 9938', 1, 6, '', 0),
+    ('ModbusMappingsTable1.064', 2, 'ModbusMappingsTable1.064', '604400064', 'ModbusRegister', 'Modbus Register 9939', 1, 6, '', 0),
+    ('ModbusMappingsTable1.065', 2, 'ModbusMappingsTable1.065', '604400065', 'ModbusRegister', 'Modbus Register 9940', 1, 6, '', 0),
+    ('ModbusMappingsTable1.066', 2, 'ModbusMappingsTable1.066', '604400066', 'ModbusRegister', 'Modbus Register 9941', 1, 6, '', 0),
+    ('ModbusMappingsTable1.067', 2, 'ModbusMappingsTable1.067', '604400067', 'ModbusRegister', 'Modbus Register 9942', 1, 6, '', 0),
+    ('ModbusMappingsTable1.068', 2, 'ModbusMappingsTable1.068', '604400068', 'ModbusRegister', 'Modbus Register 9943', 1, 6, '', 0),
+    ('ModbusMappingsTable1.069', 2, 'ModbusMappingsTable1.069', '604400069', 'ModbusRegister', 'Modbus Register 9944', 1, 6, '', 0),
+    ('ModbusMappingsTable1.070', 2, 'ModbusMappingsTable1.070', '604400070', 'ModbusRegister', 'Modbus Register 9945', 1, 6, '', 0),
+    ('ModbusMappingsTable1.071', 2, 'ModbusMappingsTable1.071', '604400071', 'ModbusRegister', 'Modbus Register 9946', 1, 6, '', 0),
+    ('ModbusMappingsTable1.072', 2, 'ModbusMappingsTable1.072', '604400072', 'ModbusRegister', 'Modbus Register 9947', 1, 6, '', 0),
+    ('ModbusMappingsTable1.073', 2, 'ModbusMappingsTable1.073', '604400073', 'ModbusRegister', 'Modbus Register 9948', 1, 6, '', 0),
+    ('ModbusMappingsTable1.074', 2, 'ModbusMappingsTable1.074', '604400074', 'ModbusRegister', 'Modbus Register 9949', 1, 6, '', 0),
+    ('ModbusMappingsTable1.075', 2, 'ModbusMappingsTable1.075', '604400075', 'ModbusRegister', 'Modbus Register 9950', 1, 6, '', 0),
+    ('ModbusMappingsTable1.076', 2, 'ModbusMappingsTable1.076', '604400076', 'ModbusRegister', 'Modbus Register 9951', 1, 6, '', 0),
+    ('ModbusMappingsTable1.077', 2, 'ModbusMappingsTable1.077', '604400077', 'ModbusRegister', 'Modbus Register 9952', 1, 6, '', 0),
+    ('ModbusMappingsTable1.078', 2, 'ModbusMappingsTable1.078', '604400078', 'ModbusRegister', 'Modbus Register 9953', 1, 6, '', 0),
+    ('ModbusMappingsTable1.079', 2, 'ModbusMappingsTable1.079', '604400079', 'ModbusRegister', 'Modbus Register 9954', 1, 6, '', 0),
+    ('ModbusMappingsTable1.080', 2, 'ModbusMappingsTable1.080', '604400080', 'ModbusRegister', 'Modbus Register 9955', 1, 6, '', 0),
+    ('ModbusMappingsTable1.081', 2, 'ModbusMappingsTable1.081', '604400081', 'ModbusRegister', 'Modbus Register 9956', 1, 6, '', 0),
+    ('ModbusMappingsTable1.082', 2, 'ModbusMappingsTable1.082', '604400082', 'ModbusRegister', 'Modbus Register 9957', 1, 6, '', 0),
+    ('ModbusMappingsTable1.083', 2, 'ModbusMappingsTable1.083', '604400083', 'ModbusRegister', 'Modbus Register 9958', 1, 6, '', 0),
+    ('ModbusMappingsTable1.084', 2, 'ModbusMappingsTable1.084', '604400084', 'ModbusRegister', 'Modbus Register 9959', 1, 6, '', 0),
+    ('ModbusMappingsTable1.085', 2, 'ModbusMappingsTable1.085', '604400085', 'ModbusRegister', 'Modbus Register 9960', 1, 6, '', 0),
+    ('ModbusMappingsTable1.086', 2, 'ModbusMappingsTable1.086', '604400086', 'ModbusRegister', 'Modbus Register 9961', 1, 6, '', 0),
+    ('ModbusMappingsTable1.087', 2, 'ModbusMappingsTable1.087', '604400087', 'ModbusRegister', 'Modbus Register 9962', 1, 6, '', 0),
+    ('ModbusMappingsTable1.088', 2, 'ModbusMappingsTable1.088', '604400088', 'ModbusRegister', 'Modbus Register 9963', 1, 6, '', 0),
+    ('ModbusMappingsTable1.089', 2, 'ModbusMappingsTable1.089', '604400089', 'ModbusRegister', 'Modbus Register 9964', 1, 6, '', 0),
+    ('ModbusMappingsTable1.090', 2, 'ModbusMappingsTable1.090', '604400090', 'ModbusRegister', 'Modbus Register 9965', 1, 6, '', 0),
+    ('ModbusMappingsTable1.091', 2, 'ModbusMappingsTable1.091', '604400091', 'ModbusRegister', 'Modbus Register 9966', 1, 6, '', 0),
+    ('ModbusMappingsTable1.092', 2, 'ModbusMappingsTable1.092', '604400092', 'ModbusRegister', 'Modbus Register 9967', 1, 6, '', 0),
+    ('ModbusMappingsTable1.093', 2, 'ModbusMappingsTable1.093', '604400093', 'ModbusRegister', 'Modbus Register 9968', 1, 6, '', 0),
+    ('ModbusMappingsTable1.094', 2, 'ModbusMappingsTable1.094', '604400094', 'ModbusRegister', 'Modbus Register 9969', 1, 6, '', 0),
+    ('ModbusMappingsTable1.095', 2, 'ModbusMappingsTable1.095', '604400095', 'ModbusRegister', 'Modbus Register 9970', 1, 6, '', 0),
+    ('ModbusMappingsTable1.096', 2, 'ModbusMappingsTable1.096', '604400096', 'ModbusRegister', 'Modbus Register 9971', 1, 6, '', 0),
+    ('ModbusMappingsTable1.097', 2, 'ModbusMappingsTable1.097', '604400097', 'ModbusRegister', 'Modbus Register 9972', 1, 6, '', 0),
+    ('ModbusMappingsTable1.098', 2, 'ModbusMappingsTable1.098', '604400098', 'ModbusRegister', 'Modbus Register 9973', 1, 6, '', 0),
+    ('ModbusMappingsTable1.099', 2, 'ModbusMappingsTable1.099', '604400099', 'ModbusRegister', 'Modbus Register 9974', 1, 6, '', 0),
+    ('ModbusMappingsTable1.100', 2, 'ModbusMappingsTable1.100', '604400100', 'ModbusRegister', 'Modbus Register 9975', 1, 6, '', 0),
+    ('ModbusMappingsTable1.101', 2, 'ModbusMappingsTable1.101', '604400101', 'ModbusRegister', 'Modbus Register 9976', 1, 6, '', 0),
+    ('ModbusMappingsTable1.102', 2, 'ModbusMappingsTable1.102', '604400102', 'ModbusRegister', 'Modbus Register 9977', 1, 6, '', 0),
+    ('ModbusMappingsTable1.103', 2, 'ModbusMappingsTable1.103', '604400103', 'ModbusRegister', 'Modbus Register 9978', 1, 6, '', 0),
+    ('ModbusMappingsTable1.104', 2, 'ModbusMappingsTable1.104', '604400104', 'ModbusRegister', 'Modbus Register 9979', 1, 6, '', 0),
+    ('ModbusMappingsTable1.105', 2, 'ModbusMappingsTable1.105', '604400105', 'ModbusRegister', 'Modbus Register 9980', 1, 6, '', 0),
+    ('ModbusMappingsTable1.106', 2, 'ModbusMappingsTable1.106', '604400106', 'ModbusRegister', 'Modbus Register 9981', 1, 6, '', 0),
+    ('ModbusMappingsTable1.107', 2, 'ModbusMappingsTable1.107', '604400107', 'ModbusRegister', 'Modbus Register 9982', 1, 6, '', 0),
+    ('ModbusMappingsTable1.108', 2, 'ModbusMappingsTable1.108', '604400108', 'ModbusRegister', 'Modbus Register 9983', 1, 6, '', 0),
+    ('ModbusMappingsTable1.109', 2, 'ModbusMappingsTable1.109', '604400109', 'ModbusRegister', 'Modbus Register 9984', 1, 6, '', 0),
+    ('ModbusMappingsTable1.110', 2, 'ModbusMappingsTable1.110', '604400110', 'ModbusRegister', 'Modbus Register 9985', 1, 6, '', 0),
+    ('ModbusMappingsTable1.111', 2, 'ModbusMappingsTable1.111', '604400111', 'ModbusRegister', 'Modbus Register 9986', 1, 6, '', 0),
+    ('ModbusMappingsTable1.112', 2, 'ModbusMappingsTable1.112', '604400112', 'ModbusRegister', 'Modbus Register 9987', 1, 6, '', 0),
+    ('ModbusMappingsTable1.113', 2, 'ModbusMappingsTable1.113', '604400113', 'ModbusRegister', 'Modbus Register 9988', 1, 6, '', 0),
+    ('ModbusMappingsTable1.114', 2, 'ModbusMappingsTable1.114', '604400114', 'ModbusRegister', 'Modbus Register 9989', 1, 6, '', 0),
+    ('ModbusMappingsTable1.115', 2, 'ModbusMappingsTable1.115', '604400115', 'ModbusRegister', 'Modbus Register 9990', 1, 6, '', 0),
+    ('ModbusMappingsTable1.116', 2, 'ModbusMappingsTable1.116', '604400116', 'ModbusRegister', 'Modbus Register 9991', 1, 6, '', 0),
+    ('ModbusMappingsTable1.117', 2, 'ModbusMappingsTable1.117', '604400117', 'ModbusRegister', 'Modbus Register 9992', 1, 6, '', 0),
+    ('ModbusMappingsTable1.118', 2, 'ModbusMappingsTable1.118', '604400118', 'ModbusRegister', 'Modbus Register 9993', 1, 6, '', 0),
+    ('ModbusMappingsTable1.119', 2, 'ModbusMappingsTable1.119', '604400119', 'ModbusRegister', 'Modbus Register 9994', 1, 6, '', 0),
+    ('ModbusMappingsTable1.120', 2, 'ModbusMappingsTable1.120', '604400120', 'ModbusRegister', 'Modbus Register 9995', 1, 6, '', 0),
+    ('ModbusMappingsTable1.121', 2, 'ModbusMappingsTable1.121', '604400121', 'ModbusRegister', 'Modbus Register 9996', 1, 6, '', 0),
+    ('ModbusMappingsTable1.122', 2, 'ModbusMappingsTable1.122', '604400122', 'ModbusRegister', 'Modbus Register 9997', 1, 6, '', 0),
+    ('ModbusMappingsTable1.123', 2, 'ModbusMappingsTable1.123', '604400123', 'ModbusRegister', 'Modbus Register 9998', 1, 6, '', 0),
+    ('ModbusMappingsTable1.124', 2, 'ModbusMappingsTable1.124', '604400124', 'ModbusRegister', 'Modbus Register 9999', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('ModbusMappingsTable1.000', '9874'), ('ModbusMappingsTable1.001', '9874'), ('ModbusMappingsTable1.002', '9874'), ('ModbusMappingsTable1.003', '9874'), ('ModbusMappingsTable1.004', '9874'),
+    ('ModbusMappingsTable1.005', '9874'), ('ModbusMappingsTable1.006', '9874'), ('ModbusMappingsTable1.007', '9874'), ('ModbusMappingsTable1.008', '9874'), ('ModbusMappingsTable1.009', '9874'),
+    ('ModbusMappingsTable1.010', '9874'), ('ModbusMappingsTable1.011', '9874'), ('ModbusMappingsTable1.012', '9874'), ('ModbusMappingsTable1.013', '9874'), ('ModbusMappingsTable1.014', '9874'),
+    ('ModbusMappingsTable1.015', '9874'), ('ModbusMappingsTable1.016', '9874'), ('ModbusMappingsTable1.017', '9874'), ('ModbusMappingsTable1.018', '9874'), ('ModbusMappingsTable1.019', '9874'),
+    ('ModbusMappingsTable1.020', '9874'), ('ModbusMappingsTable1.021', '9874'), ('ModbusMappingsTable1.022', '9874'), ('ModbusMappingsTable1.023', '9874'), ('ModbusMappingsTable1.024', '9874'),
+    ('ModbusMappingsTable1.025', '9874'), ('ModbusMappingsTable1.026', '9874'), ('ModbusMappingsTable1.027', '9874'), ('ModbusMappingsTable1.028', '9874'), ('ModbusMappingsTable1.029', '9874'),
+    ('ModbusMappingsTable1.030', '9874'), ('ModbusMappingsTable1.031', '9874'), ('ModbusMappingsTable1.032', '9874'), ('ModbusMappingsTable1.033', '9874'), ('ModbusMappingsTable1.034', '9874'),
+    ('ModbusMappingsTable1.035', '9874'), ('ModbusMappingsTable1.036', '9874'), ('ModbusMappingsTable1.037', '9874'), ('ModbusMappingsTable1.038', '9874'), ('ModbusMappingsTable1.039', '9874'),
+    ('ModbusMappingsTable1.040', '9874'), ('ModbusMappingsTable1.041', '9874'), ('ModbusMappingsTable1.042', '9874'), ('ModbusMappingsTable1.043', '9874'), ('ModbusMappingsTable1.044', '9874'),
+    ('ModbusMappingsTable1.045', '9874'), ('ModbusMappingsTable1.046', '9874'), ('ModbusMappingsTable1.047', '9874'), ('ModbusMappingsTable1.048', '9874'), ('ModbusMappingsTable1.049', '9874'),
+    ('ModbusMappingsTable1.050', '9874'), ('ModbusMappingsTable1.051', '9874'), ('ModbusMappingsTable1.052', '9874'), ('ModbusMappingsTable1.053', '9874'), ('ModbusMappingsTable1.054', '9874'),
+    ('ModbusMappingsTable1.055', '9874'), ('ModbusMappingsTable1.056', '9874'), ('ModbusMappingsTable1.057', '9874'), ('ModbusMappingsTable1.058', '9874'), ('ModbusMappingsTable1.059', '9874'),
+    ('ModbusMappingsTable1.060', '9874'), ('ModbusMappingsTable1.061', '9874'), ('ModbusMappingsTable1.062', '9874'), ('ModbusMappingsTable1.063', '9874'), ('ModbusMappingsTable1.064', '9874'),
+    ('ModbusMappingsTable1.065', '9874'), ('ModbusMappingsTable1.066', '9874'), ('ModbusMappingsTable1.067', '9874'), ('ModbusMappingsTable1.068', '9874'), ('ModbusMappingsTable1.069', '9874'),
+    ('ModbusMappingsTable1.070', '9874'), ('ModbusMappingsTable1.071', '9874'), ('ModbusMappingsTable1.072', '9874'), ('ModbusMappingsTable1.073', '9874'), ('ModbusMappingsTable1.074', '9874'),
+    ('ModbusMappingsTable1.075', '9874'), ('ModbusMappingsTable1.076', '9874'), ('ModbusMappingsTable1.077', '9874'), ('ModbusMappingsTable1.078', '9874'), ('ModbusMappingsTable1.079', '9874'),
+    ('ModbusMappingsTable1.080', '9874'), ('ModbusMappingsTable1.081', '9874'), ('ModbusMappingsTable1.082', '9874'), ('ModbusMappingsTable1.083', '9874'), ('ModbusMappingsTable1.084', '9874'),
+    ('ModbusMappingsTable1.085', '9874'), ('ModbusMappingsTable1.086', '9874'), ('ModbusMappingsTable1.087', '9874'), ('ModbusMappingsTable1.088', '9874'), ('ModbusMappingsTable1.089', '9874'),
+    ('ModbusMappingsTable1.090', '9874'), ('ModbusMappingsTable1.091', '9874'), ('ModbusMappingsTable1.092', '9874'), ('ModbusMappingsTable1.093', '9874'), ('ModbusMappingsTable1.094', '9874'),
+    ('ModbusMappingsTable1.095', '9874'), ('ModbusMappingsTable1.096', '9874'), ('ModbusMappingsTable1.097', '9874'), ('ModbusMappingsTable1.098', '9874'), ('ModbusMappingsTable1.099', '9874'),
+    ('ModbusMappingsTable1.100', '9874'), ('ModbusMappingsTable1.101', '9874'), ('ModbusMappingsTable1.102', '9874'), ('ModbusMappingsTable1.103', '9874'), ('ModbusMappingsTable1.104', '9874'),
+    ('ModbusMappingsTable1.105', '9874'), ('ModbusMappingsTable1.106', '9874'), ('ModbusMappingsTable1.107', '9874'), ('ModbusMappingsTable1.108', '9874'), ('ModbusMappingsTable1.109', '9874'),
+    ('ModbusMappingsTable1.110', '9874'), ('ModbusMappingsTable1.111', '9874'), ('ModbusMappingsTable1.112', '9874'), ('ModbusMappingsTable1.113', '9874'), ('ModbusMappingsTable1.114', '9874'),
+    ('ModbusMappingsTable1.115', '9874'), ('ModbusMappingsTable1.116', '9874'), ('ModbusMappingsTable1.117', '9874'), ('ModbusMappingsTable1.118', '9874'), ('ModbusMappingsTable1.119', '9874'),
+    ('ModbusMappingsTable1.120', '9874'), ('ModbusMappingsTable1.121', '9874'), ('ModbusMappingsTable1.122', '9874'), ('ModbusMappingsTable1.123', '9874'), ('ModbusMappingsTable1.124', '9874');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
+    ('1.8', 'Modbus Mapping', 'MappingView', 'ModbusMappingController', 0);
+
+-- Loss of excitation 40Q (018 _40QController on 017 ProtectionController: the element's settings open with its mode; group settings, key G + 1300xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_40QModeList', 0, '0', 'Disabled'),
+    ('_40QModeList', 1, '1', 'Enabled');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_40QView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_40QView', 'GroupBox', 'GroupBox', 0, '40Q Element', -1, 'M', ''),
+    ('_40QView', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_40QView', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M', ''),
+    ('_40QView', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_40QView_______:Mode', 3, '_40Q.Mode#', '11300000,21300000,31300000,41300000', 'List', 'Mode', 1, 6, '_40QModeList', 1),
+    ('_40QView_______:Pickup', 3, '_40Q.Pickup#', '11300001,21300001,31300001,41300001', 'Power', 'Pickup', 1, 6, '', 1),
+    ('_40QView_______:TimeDelay', 3, '_40Q.TimeDelay#', '11300002,21300002,31300002,41300002', 'Time', 'Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_40Q.Mode0', '0'), ('_40Q.Mode1', '0'), ('_40Q.Mode2', '0'), ('_40Q.Mode3', '0'),
+    ('_40Q.Pickup0', '1000'), ('_40Q.Pickup1', '1000'), ('_40Q.Pickup2', '1000'), ('_40Q.Pickup3', '1000'),
+    ('_40Q.TimeDelay0', '500'), ('_40Q.TimeDelay1', '500'), ('_40Q.TimeDelay2', '500'), ('_40Q.TimeDelay3', '500');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.22', 'Loss of Excitation (40Q)', '_40QView', '', '_40QController', 1);
+
+-- Vector shift 78V (018 _78VController on 017 ProtectionController: the element's settings open with its mode; group settings, key G + 1400xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_78VModeList', 0, '0', 'Disabled'),
+    ('_78VModeList', 1, '1', 'Enabled');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_78VView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_78VView', 'GroupBox', 'GroupBox', 0, '78V Element', -1, 'M', ''),
+    ('_78VView', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_78VView', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup Angle', -1, 'M', ''),
+    ('_78VView', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_78VView_______:Mode', 3, '_78V.Mode#', '11400000,21400000,31400000,41400000', 'List', 'Mode', 1, 6, '_78VModeList', 1),
+    ('_78VView_______:Pickup', 3, '_78V.Pickup#', '11400001,21400001,31400001,41400001', 'Angle', 'Pickup Angle', 1, 6, '', 1),
+    ('_78VView_______:TimeDelay', 3, '_78V.TimeDelay#', '11400002,21400002,31400002,41400002', 'Time', 'Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_78V.Mode0', '0'), ('_78V.Mode1', '0'), ('_78V.Mode2', '0'), ('_78V.Mode3', '0'),
+    ('_78V.Pickup0', '10'), ('_78V.Pickup1', '10'), ('_78V.Pickup2', '10'), ('_78V.Pickup3', '10'),
+    ('_78V.TimeDelay0', '0'), ('_78V.TimeDelay1', '0'), ('_78V.TimeDelay2', '0'), ('_78V.TimeDelay3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.23', 'Vector Shift (78V)', '_78VView', '', '_78VController', 1);
+
+-- Motor starts 66 (018 _66Controller on 017 ProtectionController: the starts, the period and the time between starts open with its mode; group settings, key G + 1500xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_66ModeList', 0, '0', 'Disabled'),
+    ('_66ModeList', 1, '1', 'Enabled');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_66View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_66View', 'GroupBox', 'GroupBox', 0, '66 Element', -1, 'M', ''),
+    ('_66View', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_66View', 'GroupBox.MaxStarts', 'NumericTextBox', 2, 'Maximum Starts', -1, 'M', ''),
+    ('_66View', 'GroupBox.TimePeriod', 'NumericTextBox', 3, 'Time Period', -1, 'M', ''),
+    ('_66View', 'GroupBox.TimeBetweenStarts', 'NumericTextBox', 4, 'Time Between Starts', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_66View________:Mode', 3, '_66.Mode#', '11500000,21500000,31500000,41500000', 'List', 'Mode', 1, 6, '_66ModeList', 1),
+    ('_66View________:MaxStarts', 3, '_66.MaxStarts#', '11500001,21500001,31500001,41500001', 'Count', 'Maximum Starts', 1, 6, '', 1),
+    ('_66View________:TimePeriod', 3, '_66.TimePeriod#', '11500002,21500002,31500002,41500002', 'Minutes', 'Time Period', 1, 6, '', 1),
+    ('_66View________:TimeBetweenStarts', 3, '_66.TimeBetweenStarts#', '11500003,21500003,31500003,41500003', 'Minutes', 'Time Between Starts', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_66.Mode0', '0'), ('_66.Mode1', '0'), ('_66.Mode2', '0'), ('_66.Mode3', '0'),
+    ('_66.MaxStarts0', '2'), ('_66.MaxStarts1', '2'), ('_66.MaxStarts2', '2'), ('_66.MaxStarts3', '2'),
+    ('_66.TimePeriod0', '60'), ('_66.TimePeriod1', '60'), ('_66.TimePeriod2', '60'), ('_66.TimePeriod3', '60'),
+    ('_66.TimeBetweenStarts0', '10'), ('_66.TimeBetweenStarts1', '10'), ('_66.TimeBetweenStarts2', '10'), ('_66.TimeBetweenStarts3', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.24', 'Motor Starts (66)', '_66View', '', '_66Controller', 1);
+
+-- Motor records (018 MotorDataRecordingController on 017 FaultRecordingController with MotorRecordProcessor: the list,
+-- the selected record's values at the domain's IMotorReportApp keys (their wire types there), its oscillography set).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('MotorRecordSingle', 'MotorRecordSingle', 'Single', '-1000000', '1000000', '0.01', 'None');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MotorReportReadAll', 0, 'MotorReportReadAll', '401300001', 'File', 'All Motor Records', 1, 0, '', 0),
+    ('MotorReportReadNew', 0, 'MotorReportReadNew', '401300002', 'File', 'New Motor Records', 1, 0, '', 0),
+    ('MotorReportReadLatestFaultID', 0, 'MotorReportReadLatestFaultID', '401300004', 'Count', 'Latest Motor Record', 1, 0, '', 0),
+    ('MotorReportSelection', 0, 'MotorReportSelection', '401300005', 'Count', 'Motor Record Selection', 1, 1, '', 0),
+    ('MotorReportReset', 0, 'MotorReportReset', '401300006', 'Command', 'Reset Motor Records', 1, 6, '', 0),
+    ('MotorDataReadConfig', 0, 'MotorDataReadConfig', '401300007', 'File', 'Motor Record CFG', 1, 0, '', 0),
+    ('MotorDataReadData', 0, 'MotorDataReadData', '401300008', 'File', 'Motor Record DAT', 1, 0, '', 0),
+    ('MotorRecord.StationID', 0, 'MotorRecord.StationID', '341000009', 'MotorRecordSingle', 'Motor Record StationID', 1, 0, '', 0),
+    ('MotorRecord.DeviceID', 0, 'MotorRecord.DeviceID', '341000010', 'MotorRecordSingle', 'Motor Record DeviceID', 1, 0, '', 0),
+    ('MotorRecord.UserID', 0, 'MotorRecord.UserID', '341000011', 'MotorRecordSingle', 'Motor Record UserID', 1, 0, '', 0),
+    ('MotorRecord.StartTime', 0, 'MotorRecord.StartTime', '341000022', 'MotorRecordSingle', 'Motor Record StartTime', 1, 0, '', 0),
+    ('MotorRecord.StartNumber', 0, 'MotorRecord.StartNumber', '341000006', 'List', 'Motor Record StartNumber', 1, 0, '', 0),
+    ('MotorRecord.DurationMin', 0, 'MotorRecord.DurationMin', '341000033', 'OscRecords', 'Motor Record DurationMin', 1, 0, '', 0),
+    ('MotorRecord.DurationSec', 0, 'MotorRecord.DurationSec', '341000034', 'OscRecords', 'Motor Record DurationSec', 1, 0, '', 0),
+    ('MotorRecord.MaxCurrent', 0, 'MotorRecord.MaxCurrent', '341000024', 'Count', 'Motor Record MaxCurrent', 1, 0, '', 0),
+    ('MotorRecord.MinVoltage', 0, 'MotorRecord.MinVoltage', '341000025', 'Count', 'Motor Record MinVoltage', 1, 0, '', 0),
+    ('MotorRecord.MaxThermalCapacity', 0, 'MotorRecord.MaxThermalCapacity', '341000028', 'Count', 'Motor Record MaxThermalCapacity', 1, 0, '', 0),
+    ('MotorRecord.MaxRTD1', 0, 'MotorRecord.MaxRTD1', '341000029', 'Count', 'Motor Record MaxRTD1', 1, 0, '', 0),
+    ('MotorRecord.MaxRTD2', 0, 'MotorRecord.MaxRTD2', '341000030', 'Count', 'Motor Record MaxRTD2', 1, 0, '', 0),
+    ('MotorRecord.MaxRTD3', 0, 'MotorRecord.MaxRTD3', '341000031', 'Count', 'Motor Record MaxRTD3', 1, 0, '', 0),
+    ('MotorRecord.MaxRTD4', 0, 'MotorRecord.MaxRTD4', '341000032', 'Count', 'Motor Record MaxRTD4', 1, 0, '', 0),
+    ('MotorRecord.MaxCurrentTime', 0, 'MotorRecord.MaxCurrentTime', '341000035', 'MotorRecordSingle', 'Motor Record MaxCurrentTime', 1, 0, '', 0),
+    ('MotorRecord.MinVoltageTime', 0, 'MotorRecord.MinVoltageTime', '341000036', 'MotorRecordSingle', 'Motor Record MinVoltageTime', 1, 0, '', 0),
+    ('MotorRecord.MaxThermalCapacityTime', 0, 'MotorRecord.MaxThermalCapacityTime', '341000037', 'MotorRecordSingle', 'Motor Record MaxThermalCapacityTime', 1, 0, '', 0),
+    ('MotorRecord.MaxRTD1Time', 0, 'MotorRecord.MaxRTD1Time', '341000038', 'MotorRecordSingle', 'Motor Record MaxRTD1Time', 1, 0, '', 0),
+    ('MotorRecord.MaxRTD2Time', 0, 'MotorRecord.MaxRTD2Time', '341000039', 'MotorRecordSingle', 'Motor Record MaxRTD2Time', 1, 0, '', 0),
+    ('MotorRecord.MaxRTD3Time', 0, 'MotorRecord.MaxRTD3Time', '341000040', 'MotorRecordSingle', 'Motor Record MaxRTD3Time', 1, 0, '', 0),
+    ('MotorRecord.MaxRTD4Time', 0, 'MotorRecord.MaxRTD4Time', '341000041', 'MotorRecordSingle', 'Motor Record MaxRTD4Time', 1, 0, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('MotorRecord.StationID', '0'), ('MotorRecord.DeviceID', '0'), ('MotorRecord.UserID', '0'), ('MotorRecord.StartTime', '0'),
+    ('MotorRecord.StartNumber', '0'), ('MotorRecord.DurationMin', '0'), ('MotorRecord.DurationSec', '0'), ('MotorRecord.MaxCurrent', '0'),
+    ('MotorRecord.MinVoltage', '0'), ('MotorRecord.MaxThermalCapacity', '0'), ('MotorRecord.MaxRTD1', '0'), ('MotorRecord.MaxRTD2', '0'),
+    ('MotorRecord.MaxRTD3', '0'), ('MotorRecord.MaxRTD4', '0'), ('MotorRecord.MaxCurrentTime', '0'), ('MotorRecord.MinVoltageTime', '0'),
+    ('MotorRecord.MaxThermalCapacityTime', '0'), ('MotorRecord.MaxRTD1Time', '0'), ('MotorRecord.MaxRTD2Time', '0'), ('MotorRecord.MaxRTD3Time', '0'),
+    ('MotorRecord.MaxRTD4Time', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.5', 'Motor Records', 'FaultRecordingView', 'MotorDataRecordingController');

@@ -1765,9 +1765,9 @@ Public Class Domain
         ' Unsupported circuits fall back to a ratio of 1 and log at verbose level, so a caller
         ' multiplying by the result sees unscaled values.
         Dim retVal As Double = 1
-        If ct = IConversionHelpers.CTCircuit.Primary Then
+        If ct = IConversionHelpers.CTCircuit.Primary OrElse ct = IConversionHelpers.CTCircuit.PhaseCircuit1 Then
             retVal = Convert.ToDouble(GetSettingValue("ThreePhaseBus1.CtPrimary"))
-        ElseIf ct = IConversionHelpers.CTCircuit.Secondary Then
+        ElseIf ct = IConversionHelpers.CTCircuit.Secondary OrElse ct = IConversionHelpers.CTCircuit.PhaseCircuit2 Then
             retVal = Convert.ToDouble(GetSettingValue("PhaseCurrConfig2.Ratio"))
         ElseIf ct = IConversionHelpers.CTCircuit.Ground Then
             retVal = Convert.ToDouble(GetSettingValue("System_Configure.GroundCT"))

@@ -9,7 +9,7 @@ Imports Basler.IXSATRO.CustomControls
 ''' </summary>
 Public Class JobTests
 
-    Private Shared Function OpenNew(ByRef startup As Startup) As Domain
+    Friend Shared Function OpenNew(ByRef startup As Startup) As Domain
         startup = New Startup
         startup.Initialize(Nothing, "BE1-11", "BE1-11")
         Dim domain As Domain = DirectCast(startup.Domain, Domain)
@@ -328,6 +328,40 @@ Public Class JobTests
             Assert.True(Find(Of Control)(controller, "DeltaCompGroupAngle").Enabled)
             Dim graph As ZedGraph.ZedGraphControl = Find(Of ZedGraph.ZedGraphControl)(controller, "uiGph")
             Assert.Equal(Color.Green, graph.GraphPane.CurveList.Single(Function(c) c.Label.Text = "21-1C").Color)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModbusMapping_MappedRegistersFillTheirSlots_AnAddedOneIsSavedToItsSlot()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            ' A style with Modbus; the first two slots hold phase A current (registers 40-41).
+            domain.SaveSetting("StyleNumber.StyleNumber", "BE1-11fF1E1N2P0A0N000")
+            domain.SaveSetting("ModbusMappingsTable1.000", "40")
+            domain.SaveSetting("ModbusMappingsTable1.001", "41")
+            Dim controller = OpenScreen(domain, "Modbus Mapping")
+            Dim source = Find(Of ListView)(controller, "uiSourceList")
+            Dim slots = Find(Of ListView)(controller, "uiDestinationList")
+            Dim column = Function(list As ListView, i As Integer) list.Items.Cast(Of ListViewItem)().Select(Function(r) r.SubItems(i).Text).ToArray()
+            Assert.Equal(125, slots.Items.Count)
+            Assert.Equal("9875", slots.Items(0).Text)
+            Assert.Equal({"40 - Phase A Current", "41 - Phase A Current"}, column(slots, 1).Take(2).ToArray())
+            Assert.DoesNotContain("Phase A Current", column(source, 1))
+
+            ' The frequency (one register) added at the last slot; saved offline to that slot's setting.
+            source.SelectedItems.Clear()
+            slots.SelectedItems.Clear()
+            source.Items.Cast(Of ListViewItem)().Single(Function(r) r.SubItems(1).Text = "Frequency").Selected = True
+            slots.Items(124).Selected = True
+            Find(Of Button)(controller, "uiAddButton").PerformClick()
+            Pump()
+            Assert.Equal("60 - Frequency", column(slots, 1)(124))
+            controller.Save()
+            Assert.Equal("60", domain.GetSettingValue("ModbusMappingsTable1.124"))
+            Assert.Equal("9874", domain.GetSettingValue("ModbusMappingsTable1.002"))
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub

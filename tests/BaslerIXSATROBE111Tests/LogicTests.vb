@@ -51,4 +51,33 @@ Public Class LogicTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Logic_ACompiledDiagramIsUploadedToTheDevice()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            ' As File > New: the upload first asks the main window for an open, modified diagram.
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = JobTests.OpenNew(startup)
+            Dim device As Basler.IXSATRO.Communications.DeviceDirectory = DeviceAt(sim)
+            domain.SetDeviceDirectory(device)
+            ' Connecting reads the device's settings and logic into the file; the diagram is drawn after.
+            Assert.True(DirectCast(domain, IDeviceConnection).CreateConnection(Basler.IXSATRO.Communications.IConnection.ConnectionMethod.Tcp, device), String.Join(" | ", closer.Texts))
+            closer.Texts.Clear()
+            domain.Dac.SettingsFileData.LogicData(0).LogicPicFile = ZipTools.CompressByteArray(Text.Encoding.UTF8.GetBytes(In1ToOut1))
+            Dim controller = OpenDesigner(domain, closer)
+            controller.Save()
+            Assert.True(domain.Dac.SettingsFileData.LogicData(0).PLCCodeValid, domain.Dac.SettingsFileData.LogicData(0).PLCCode)
+
+            ' Comm > Upload Logic sends the compiled PLC code to the device's logic key.
+            Dim key As UInteger = UInteger.Parse(domain.Dac.SettingNames("LogicSettings").SettingKey)
+            domain.ProcessShellCommand(ShellCommands.Command.CommUploadLogic)
+            Assert.True(WaitFor(Function() Text.Encoding.ASCII.GetString(If(sim.Device.GetValue(key), {})).Contains("BUF:0:25:")),
+                        String.Join(" | ", closer.Texts))
+            DirectCast(controller.View, Form).Close()
+            Pump()
+            domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            domain.MainView.Close()
+            Pump()
+        End Using
+    End Sub
+
 End Class

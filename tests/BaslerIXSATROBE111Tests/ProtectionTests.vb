@@ -294,4 +294,74 @@ Public Class ProtectionTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub VirtualSwitches43_ASwitchsNameAndLabelsOpenWithItsMode()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            domain.SaveSetting("_143.Mode", "2")
+            Dim controller = JobTests.OpenScreen(domain, "Virtual Control Switches (43)")
+            ' 43 disabled (the default): its name and labels shut; 143 on/off: open.
+            Assert.False(Enabled(controller, "_43NameLabel"))
+            Assert.False(Enabled(controller, "_43OnLabel"))
+            Assert.True(Enabled(controller, "_143NameLabel"))
+            Assert.True(Enabled(controller, "_143OffLabel"))
+            Assert.Equal("143 SWITCH", JobTests.Find(Of Control)(controller, "_143NameLabel").Text)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReversePower40Q_TheSettingsOpenWithTheMode()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            Dim controller = JobTests.OpenScreen(domain, "Loss of Excitation (40Q)")
+            ' Disabled (the default): the element's settings shut, the mode open.
+            Assert.True(Enabled(controller, "Mode"))
+            Assert.False(Enabled(controller, "TimeDelay"))
+            Close(controller)
+
+            domain.SaveSetting("_40Q.Mode0", "1")
+            controller = JobTests.OpenScreen(domain, "Loss of Excitation (40Q)")
+            Assert.True(Enabled(controller, "TimeDelay"))
+            Assert.Equal("500", JobTests.Find(Of Control)(controller, "TimeDelay").Text)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VectorShift78V_TheSettingsOpenWithTheMode()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            Dim controller = JobTests.OpenScreen(domain, "Vector Shift (78V)")
+            ' Disabled (the default): the element's settings shut, the mode open.
+            Assert.True(Enabled(controller, "Mode"))
+            Assert.False(Enabled(controller, "Pickup"))
+            Close(controller)
+
+            domain.SaveSetting("_78V.Mode0", "1")
+            controller = JobTests.OpenScreen(domain, "Vector Shift (78V)")
+            Assert.True(Enabled(controller, "Pickup"))
+            Assert.Equal("10", JobTests.Find(Of Control)(controller, "Pickup").Text)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MotorStarts66_TheSettingsOpenWithTheMode()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            Dim controller = JobTests.OpenScreen(domain, "Motor Starts (66)")
+            ' Disabled (the default): the element's settings shut, the mode open.
+            Assert.True(Enabled(controller, "Mode"))
+            Assert.False(Enabled(controller, "MaxStarts"))
+            Close(controller)
+
+            domain.SaveSetting("_66.Mode0", "1")
+            controller = JobTests.OpenScreen(domain, "Motor Starts (66)")
+            Assert.True(Enabled(controller, "MaxStarts"))
+            Assert.Equal("2", JobTests.Find(Of Control)(controller, "MaxStarts").Text)
+            Close(controller)
+        End Using
+    End Sub
+
 End Class
