@@ -1084,3 +1084,91 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PSSMetering.Output', '0
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('4', 'PSS', 'MeterPSS', 'MeterPSSController'),
     ('5', 'Synchronizer', 'MeterSync', 'MeterSyncController');
+
+-- Data log metering (017 MeterDataLogView, the plug-in's MeterDataLogController): the summary report read from the
+-- device (401800005, a blank line between the summary and the record table), the record chosen (401800000), the
+-- commands (reset, trigger, stop, new-log counter, COMTRADE format) and the chosen record's files (COMTRADE .cfg/.dat,
+-- ASCII log); opening it writes the user-interface language to the device (600191303).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('RecordNumber', 'RecordNumber', 'UINT16', '0', '65535', '1', 'None', 'None');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('DeviceLanguageList', 0, '0', 'English'), ('DeviceLanguageList', 1, '1', 'Spanish'), ('DeviceLanguageList', 2, '2', 'German'),
+    ('DeviceLanguageList', 3, '3', 'Russian'), ('DeviceLanguageList', 4, '4', 'Chinese');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DataLog.ReportId', 0, 'DataLog.ReportId', '401800000', 'RecordNumber', 'Data Log Record Selection', 1, 1, '', 0),
+    ('DataLog.ResetLogs', 0, 'DataLog.ResetLogs', '401800001', 'Command', 'Reset Total Data Log Records', 1, 6, '', 0),
+    ('DataLog.ManualStart', 0, 'DataLog.ManualStart', '401800002', 'Command', 'Trigger Data Log Record', 1, 6, '', 0),
+    ('DataLog.ManualStop', 0, 'DataLog.ManualStop', '401800003', 'Command', 'Stop Data Logging', 1, 6, '', 0),
+    ('DataLog.NewLogCounter', 0, 'DataLog.NewLogCounter', '401800004', 'RecordNumber', 'New Data Log Records', 1, 6, '', 0),
+    ('DataLog.RecordSummary', 0, 'DataLog.RecordSummary', '401800005', 'File', 'Data Log Summary Report', 1, 0, '', 0),
+    ('DataLog.LogSummary', 0, 'DataLog.LogSummary', '401800006', 'File', 'Data Log Record Summary', 1, 0, '', 0),
+    ('DataLog.ComtradeFormat', 0, 'DataLog.ComtradeFormat', '401800007', 'Command', 'Data Log COMTRADE Format', 1, 1, '', 0),
+    ('DataLog.ComtradeConfig', 0, 'DataLog.ComtradeConfig', '401800008', 'File', 'Data Log COMTRADE Configuration', 1, 0, '', 0),
+    ('DataLog.ComtradeData', 0, 'DataLog.ComtradeData', '401800009', 'File', 'Data Log COMTRADE Data', 1, 0, '', 0),
+    ('DataLog.AsciiRecord', 0, 'DataLog.AsciiRecord', '401800010', 'File', 'Data Log ASCII Record', 1, 0, '', 0),
+    ('DeviceLanguage', 2, 'DeviceLanguage', '600191303', 'List', 'Device Language', 1, 1, 'DeviceLanguageList', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DeviceLanguage', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('6', 'Data Log', 'MeterDataLogView', 'MeterDataLogController');
+
+-- FCR gains (generated FCRGainView, the plug-in's FCRGainController): the field current regulator's PID gains, and
+-- beside its Ka the recommended Ka = no-load field voltage / (1.35 x power input voltage).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('FCRGainView____:FCRKp', 2, 'DecsGains.FcrKp', '200070020', 'Gain', 'FCR Kp', 1, 6, '', 1),
+    ('FCRGainView____:FCRKi', 2, 'DecsGains.FcrKi', '200070021', 'Gain', 'FCR Ki', 1, 6, '', 1),
+    ('FCRGainView____:FCRKd', 2, 'DecsGains.FcrKd', '200070022', 'Gain', 'FCR Kd', 1, 6, '', 1),
+    ('FCRGainView____:FCRTd', 2, 'DecsGains.FcrTd', '200070023', 'Gain', 'FCR Td', 1, 6, '', 1),
+    ('FCRGainView____:FCRKa', 2, 'DecsGains.FcrKa', '200070024', 'Gain', 'FCR Ka', 1, 6, '', 1),
+    ('FCRGainView____:FCRRecommendedKa', 1, 'DecsGains.FcrRecommendedKa', '', 'Gain', 'FCR Recommended Ka', 1, 0, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DecsGains.FcrKp', '25'), ('DecsGains.FcrKi', '15'),
+    ('DecsGains.FcrKd', '0'), ('DecsGains.FcrTd', '0'), ('DecsGains.FcrKa', '1'), ('DecsGains.FcrRecommendedKa', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FCRGainView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('FCRGainView', 'FCR', 'GroupBox', 0, 'FCR Gains', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRKp', 'NumericTextBox', 1, 'Kp', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRKi', 'NumericTextBox', 2, 'Ki', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRKd', 'NumericTextBox', 3, 'Kd', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRTd', 'NumericTextBox', 4, 'Td', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRKa', 'NumericTextBox', 5, 'Ka', -1, 'M'),
+    ('FCRGainView', 'FCR.FCRRecommendedKa', 'NumericTextBox', 6, 'Recommended Ka', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('3.18', 'FCR Gains', 'FCRGainView', '', 'FCRGainController', 0);
+
+-- Field overvoltage (generated FieldOVView, the plug-in's FieldOVController): two groups of mode, pickup and delay;
+-- a group's Disabled mode disables its other settings (AppController.ModeChanged).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('FieldOVView____:PrimaryMode', 2, 'FieldOV.PrimaryMode', '200060030', 'List', 'Primary Mode', 1, 6, 'EnableList', 1),
+    ('FieldOVView____:PrimaryPickup', 2, 'FieldOV.PrimaryPickup', '200060031', 'FieldVoltage', 'Primary Pickup', 1, 6, '', 1),
+    ('FieldOVView____:PrimaryActDelay', 2, 'FieldOV.PrimaryActDelay', '200060032', 'Delay', 'Primary Delay', 1, 6, '', 1),
+    ('FieldOVView____:SecondaryMode', 2, 'FieldOV.SecondaryMode', '200060040', 'List', 'Secondary Mode', 1, 6, 'EnableList', 1),
+    ('FieldOVView____:SecondaryPickup', 2, 'FieldOV.SecondaryPickup', '200060041', 'FieldVoltage', 'Secondary Pickup', 1, 6, '', 1),
+    ('FieldOVView____:SecondaryActDelay', 2, 'FieldOV.SecondaryActDelay', '200060042', 'Delay', 'Secondary Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('FieldOV.PrimaryMode', '1'), ('FieldOV.PrimaryPickup', '50'), ('FieldOV.PrimaryActDelay', '10'),
+    ('FieldOV.SecondaryMode', '0'), ('FieldOV.SecondaryPickup', '50'), ('FieldOV.SecondaryActDelay', '10');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FieldOVView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('FieldOVView', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
+    ('FieldOVView', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('FieldOVView', 'Primary.PrimaryPickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('FieldOVView', 'Primary.PrimaryActDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('FieldOVView', 'Secondary', 'GroupBox', 4, 'Secondary', -1, 'M'),
+    ('FieldOVView', 'Secondary.SecondaryMode', 'ComboBox', 5, 'Mode', -1, 'M'),
+    ('FieldOVView', 'Secondary.SecondaryPickup', 'NumericTextBox', 6, 'Pickup', -1, 'M'),
+    ('FieldOVView', 'Secondary.SecondaryActDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('4.3', 'Field Overvoltage', 'FieldOVView', '', 'FieldOVController', 0);
+
+-- Summary metering (generated MeterSummary, the plug-in's MeterSummaryController): On/Off of external and internal
+-- tracking, null balance and the stabilizer, each from its binary point.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterSummary', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterSummary', 'Summary', 'GroupBox', 0, 'Status', -1, 'M'),
+    ('MeterSummary', 'Summary.ExternalTrackStatus', 'MeterValue', 1, 'External Tracking', -1, 'M'),
+    ('MeterSummary', 'Summary.InternalTrackStatus', 'MeterValue', 2, 'Internal Tracking', -1, 'M'),
+    ('MeterSummary', 'Summary.NullBalanceStatus', 'MeterValue', 3, 'Null Balance', -1, 'M'),
+    ('MeterSummary', 'Summary.PSSActiveStatus', 'MeterValue', 4, 'PSS Active', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('7', 'Summary', 'MeterSummary', 'MeterSummaryController');

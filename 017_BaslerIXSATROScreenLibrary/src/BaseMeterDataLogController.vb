@@ -158,7 +158,7 @@ Public MustInherit Class BaseMeterDataLogController
                     ' ShowDialog blocks until the worker calls closeFormDelegate.
                     waitview.ShowDialog(_view)
                     _view.Refresh()
-                    UpdateViewButtons(False)
+                    UpdateViewButtons(enable)
                 End With
             End Using
         Catch ex As Exception

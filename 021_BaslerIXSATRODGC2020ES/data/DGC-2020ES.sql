@@ -1100,3 +1100,158 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('alarmGroup.HighCoolTempEnable', '1'), ('alarmGroup.HighCoolTempThreshold', '230'),
     ('alarmGroup.LowFuelLvlEnable', '1'), ('alarmGroup.LowFuelLvlThreshold', '10'), ('alarmGroup.LowCoolLvlEnable', '0'), ('alarmGroup.LowCoolLvlThreshold', '50');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('5.7', 'Alarms', 'AlarmSettingsView', 'AlarmSettingsController');
+
+-- ===================================================================================================
+-- Status metering (MeterStatusController: an override or alarm light only when its programmable input function is
+-- assigned, read live (Domain input properties read the live collection); the breaker lights only for a configured
+-- breaker, the CEM light with the CEM, the rotation lights not for a single-phase connection). Each light is a live
+-- on/off value from the metering punts.
+-- ===================================================================================================
+CREATE TEMP TABLE s (Container TEXT, Control TEXT, Caption TEXT, Ord INTEGER);
+INSERT INTO s (Container, Control, Caption, Ord) VALUES
+    ('Overrides', 'AutoTransferSwitch', 'Auto Transfer Switch', 1), ('Overrides', 'BatlOvride', 'Battle Override', 2),
+    ('Overrides', 'LoLineOvride', 'Low Line Override', 3), ('Overrides', 'GrndDeltaOvride', 'Grounded Delta Override', 4),
+    ('Overrides', 'SnglPhseOvride', 'Single Phase Override', 5),
+    ('Alarms', 'LoCoolLvl', 'Low Coolant Level', 7), ('Alarms', 'LoFuelLvl', 'Low Fuel Level', 8),
+    ('Alarms', 'BattChargerFail', 'Battery Charger Fail', 9), ('Alarms', 'FuelLeakDetect', 'Fuel Leak Detect', 10),
+    ('Breakers', 'GenBrkrClsd', 'Generator Breaker Closed', 12), ('Breakers', 'MainsBrkrClsd', 'Mains Breaker Closed', 13),
+    ('Breakers', 'CEMConnected', 'CEM Connected', 14),
+    ('Rotation', 'GenForwardRotation', 'Generator Forward Rotation', 16), ('Rotation', 'GenReverseRotation', 'Generator Reverse Rotation', 17),
+    ('Rotation', 'BusForwardRotation', 'Bus Forward Rotation', 18), ('Rotation', 'BusReverseRotation', 'Bus Reverse Rotation', 19);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterStatus', '', 2, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterStatus', Container, 'GroupBox', MIN(Ord) - 1, Container FROM s GROUP BY Container
+    UNION ALL SELECT 'MeterStatus', Container || '.' || Control, 'LED', Ord, Caption FROM s;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'MeterStatus____:' || Control, 5, 'statusGroup.' || Control, CAST(852200 + Ord AS TEXT), 'OnOff', Caption, 1, 0, 0 FROM s;
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT 'statusGroup.' || Control, '0' FROM s;
+DROP TABLE s;
+
+
+UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+' WHERE SettingName LIKE 'inputFunctionGroup.%'
+    OR SettingName IN ('modbusMetering2Group.genConnectionForMeteringData', 'modbusMetering2Group.busConnectionForMeteringData');
+-- The metered connections are read-only device values: the device stand-in starts them from DefaultSettings.
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('modbusMetering2Group.genConnectionForMeteringData', '8'),
+    ('modbusMetering2Group.busConnectionForMeteringData', '1');
+-- The CEM and the auto config detection (Domain.CemEnabled, IsLowLineEnabled beside the low line input) read live.
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('systemGroup.autoConfigDetection', '0', 1, '0+'),
+    ('CEMEnabled', '0', 1, '0+');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('1', 'Status', 'MeterStatus', 'MeterStatusController');
+
+-- ===================================================================================================
+-- Summary metering (MeterSummaryController: the phases a single-phase generator or bus connection lacks are disabled,
+-- the line-to-neutral volts of a delta generator only with the grounded delta input assigned; the power factor shown
+-- as received)
+-- ===================================================================================================
+CREATE TEMP TABLE m (Container TEXT, Control TEXT, Caption TEXT, Attr TEXT, Ord INTEGER);
+INSERT INTO m (Container, Control, Caption, Attr, Ord) VALUES
+    ('Generator', 'GenVoltsAb', 'Vab', 'MeterVolts', 1), ('Generator', 'GenVoltsBc', 'Vbc', 'MeterVolts', 2),
+    ('Generator', 'GenVoltsCa', 'Vca', 'MeterVolts', 3), ('Generator', 'GenVoltsAn', 'Van', 'MeterVolts', 4),
+    ('Generator', 'GenVoltsBn', 'Vbn', 'MeterVolts', 5), ('Generator', 'GenVoltsCn', 'Vcn', 'MeterVolts', 6),
+    ('Generator', 'GenAmpsA', 'Ia', 'MeterAmps', 7), ('Generator', 'GenAmpsB', 'Ib', 'MeterAmps', 8), ('Generator', 'GenAmpsC', 'Ic', 'MeterAmps', 9),
+    ('Generator', 'GenPf', 'Power Factor', 'MeterNumber', 10),
+    ('Power', 'GenKwA', 'kW A', 'MeterKw', 12), ('Power', 'GenKwB', 'kW B', 'MeterKw', 13), ('Power', 'GenKwC', 'kW C', 'MeterKw', 14),
+    ('Power', 'GenKvaA', 'kVA A', 'MeterKva', 15), ('Power', 'GenKvaB', 'kVA B', 'MeterKva', 16), ('Power', 'GenKvaC', 'kVA C', 'MeterKva', 17),
+    ('Power', 'GenkVarA', 'kvar A', 'MeterKvar', 18), ('Power', 'GenkVarB', 'kvar B', 'MeterKvar', 19), ('Power', 'GenkVarC', 'kvar C', 'MeterKvar', 20),
+    ('Bus', 'BusVoltsAb', 'Bus Vab', 'MeterVolts', 22), ('Bus', 'BusVoltsBc', 'Bus Vbc', 'MeterVolts', 23), ('Bus', 'BusVoltsCa', 'Bus Vca', 'MeterVolts', 24),
+    ('Engine', 'EngOilPressure', 'Oil Pressure', 'MeterNumber', 26);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterSummary', '', 2, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterSummary', Container, 'GroupBox', MIN(Ord) - 1, Container FROM m GROUP BY Container
+    UNION ALL SELECT 'MeterSummary', Container || '.' || Control, 'MeterValue', Ord, Caption FROM m;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'MeterSummary___:' || Control, 5, 'summaryGroup.' || Control, CAST(852300 + Ord AS TEXT), Attr, Caption, 1, 0, 0 FROM m;
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT 'summaryGroup.' || Control, '0' FROM m;
+DROP TABLE m;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('9', 'Summary', 'MeterSummary', 'MeterSummaryController');
+
+-- ===================================================================================================
+-- Clock setup (017 ClockView; the plug-in's ClockController shows one UTC offset box, the DST setup and clock-not-set,
+-- no display setup, NTP or time update priority): the UTC offset in minutes (signed), the DST rule (None, Floating,
+-- Fixed) with its start and end and its bias; the time reference and clock-not-set radio groups (index of the button).
+-- ===================================================================================================
+INSERT INTO Types (Name, EnumValue) VALUES ('INT16', 3);
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Hours', 'h', 'h'), ('Minutes', 'min', 'min');
+INSERT INTO Strings (Name, English) VALUES ('h', 'h'), ('min', 'min');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('UtcOffset', 'UtcOffset', 'INT16', '-720', '840', '1', 'Minutes'),
+    ('ClockHour', 'ClockHour', 'Byte', '0', '23', '1', 'Hours'),
+    ('ClockMinute', 'ClockMinute', 'Byte', '0', '59', '1', 'Minutes');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 30)
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description)
+    SELECT 'DstConfigList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'Disabled' WHEN 1 THEN 'Floating Dates' ELSE 'Fixed Dates' END FROM n WHERE i < 3
+    UNION ALL SELECT 'MonthList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'January' WHEN 1 THEN 'February' WHEN 2 THEN 'March' WHEN 3 THEN 'April'
+        WHEN 4 THEN 'May' WHEN 5 THEN 'June' WHEN 6 THEN 'July' WHEN 7 THEN 'August' WHEN 8 THEN 'September' WHEN 9 THEN 'October'
+        WHEN 10 THEN 'November' ELSE 'December' END FROM n WHERE i < 12
+    UNION ALL SELECT 'WeekList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'First' WHEN 1 THEN 'Second' WHEN 2 THEN 'Third' WHEN 3 THEN 'Fourth' ELSE 'Last' END FROM n WHERE i < 5
+    UNION ALL SELECT 'WeekdayList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'Sunday' WHEN 1 THEN 'Monday' WHEN 2 THEN 'Tuesday' WHEN 3 THEN 'Wednesday'
+        WHEN 4 THEN 'Thursday' WHEN 5 THEN 'Friday' ELSE 'Saturday' END FROM n WHERE i < 7
+    UNION ALL SELECT 'DayOfMonthList', i, '', CAST(i AS TEXT), CAST(i + 1 AS TEXT) FROM n;
+WITH c(name, attr, list, text, ord) AS (VALUES ('uiUtcOffsetTotalMinute', 'UtcOffset', '', 'UTC Offset', 0),
+        ('uiDstConfig', 'List', 'DstConfigList', 'DST Configuration', 1),
+        ('uiStartMonth', 'List', 'MonthList', 'DST Start Month', 2), ('uiFloatStartWeek', 'List', 'WeekList', 'DST Start Week', 3),
+        ('uiFloatStartDay', 'List', 'WeekdayList', 'DST Start Weekday', 4), ('uiFixedStartDay', 'List', 'DayOfMonthList', 'DST Start Day', 5),
+        ('uiStartHour', 'ClockHour', '', 'DST Start Hour', 6), ('uiStartMin', 'ClockMinute', '', 'DST Start Minute', 7),
+        ('uiFinishMonth', 'List', 'MonthList', 'DST End Month', 8), ('uiFloatFinishWeek', 'List', 'WeekList', 'DST End Week', 9),
+        ('uiFloatFinishDay', 'List', 'WeekdayList', 'DST End Weekday', 10), ('uiFixedFinishDay', 'List', 'DayOfMonthList', 'DST End Day', 11),
+        ('uiFinishHour', 'ClockHour', '', 'DST End Hour', 12), ('uiFinishMin', 'ClockMinute', '', 'DST End Minute', 13),
+        ('uiBiasHour', 'ClockHour', '', 'DST Bias Hours', 14), ('uiBiasMinute', 'ClockMinute', '', 'DST Bias Minutes', 15))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'ClockView______:' || name, 2, 'clockGroup.' || substr(name, 3), CAST(589880 + ord AS TEXT), attr, text, 1, 6, list, 1 FROM c;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'clockGroup.' || substr(name, 3), CASE name WHEN 'uiStartMonth' THEN '2' WHEN 'uiFinishMonth' THEN '10' WHEN 'uiBiasHour' THEN '1' ELSE '0' END
+    FROM (SELECT substr(ObjectID, 17) AS name FROM ObjectDefinitions WHERE ObjectID LIKE 'ClockView______:%');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('TimeReferenceList', 0, '', '0', 'Local'), ('TimeReferenceList', 1, '', '1', 'UTC'),
+    ('ClockNotSetList', 0, '', '0', 'Disable'), ('ClockNotSetList', 1, '', '1', 'Enable');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ClockView______:uiTimeReferenceGroup', 2, 'clockGroup.TimeReference', '589899', 'List', 'Time Reference', 1, 6, 'TimeReferenceList', 1),
+    ('ClockView______:uiClockNotSetGroup', 2, 'clockGroup.ClockNotSet', '589900', 'List', 'Clock Not Set', 1, 6, 'ClockNotSetList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('clockGroup.TimeReference', '0'), ('clockGroup.ClockNotSet', '0');
+
+-- Device security setup (017 SecurityViewGen1; SecurityController gives it the four password keys of AppCommonKeys).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.9', 'Device Security Setup', 'SecurityViewGen1', 'SecurityController'),
+    ('1.10', 'Clock Setup', 'ClockView', 'ClockController');
+
+-- ===================================================================================================
+-- Device info metering (MeterDeviceInfoController: the style number of the file, the device ID read live, the versions
+-- cut to three parts out of test mode; the CEM group only with the CEM enabled)
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Unit) VALUES ('MeterText', 'MeterText', 'String', 'None');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDeviceInfo', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterDeviceInfo', 'Device', 'GroupBox', 0, 'Device Info'),
+    ('MeterDeviceInfo', 'Device.StyleNumber', 'MeterValue', 1, 'Style Number'),
+    ('MeterDeviceInfo', 'Device.DeviceID', 'DataLabel', 2, 'Device ID'),
+    ('MeterDeviceInfo', 'Device.AppVersion', 'MeterValue', 3, 'Application Version'),
+    ('MeterDeviceInfo', 'Device.BootCodeVersion', 'MeterValue', 4, 'Boot Code Version'),
+    ('MeterDeviceInfo', 'Device.LangModuleVersion', 'MeterValue', 5, 'Language Module Version'),
+    ('MeterDeviceInfo', 'Device.FontModuleVersion', 'MeterValue', 6, 'Font Module Version'),
+    ('MeterDeviceInfo', 'CEMGroup', 'GroupBox', 7, 'CEM'),
+    ('MeterDeviceInfo', 'CEMGroup.CemAppVersion', 'MeterValue', 8, 'CEM Application Version'),
+    ('MeterDeviceInfo', 'CEMGroup.CemBootVersion', 'MeterValue', 9, 'CEM Boot Code Version');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterDeviceInfo:StyleNumber', 5, 'deviceInfoGroup.styleNumber', '852401', 'MeterText', 'Style Number', 1, 0, 0),
+    ('MeterDeviceInfo:AppVersion', 5, 'deviceInfoGroup.appVersion', '852402', 'MeterText', 'Application Version', 1, 0, 0),
+    ('MeterDeviceInfo:BootCodeVersion', 5, 'deviceInfoGroup.bootVersion', '852403', 'MeterText', 'Boot Code Version', 1, 0, 0),
+    ('MeterDeviceInfo:LangModuleVersion', 5, 'deviceInfoGroup.langModuleVersion', '852404', 'MeterText', 'Language Module Version', 1, 0, 0),
+    ('MeterDeviceInfo:FontModuleVersion', 5, 'deviceInfoGroup.fontModuleVersion', '852405', 'MeterText', 'Font Module Version', 1, 0, 0),
+    ('MeterDeviceInfo:CemAppVersion', 5, 'deviceInfoGroup.cemAppVersion', '852406', 'MeterText', 'CEM Application Version', 1, 0, 0),
+    ('MeterDeviceInfo:CemBootVersion', 5, 'deviceInfoGroup.cemBootVersion', '852407', 'MeterText', 'CEM Boot Code Version', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('deviceInfoGroup.styleNumber', ''), ('deviceInfoGroup.appVersion', ''),
+    ('deviceInfoGroup.bootVersion', ''), ('deviceInfoGroup.langModuleVersion', ''), ('deviceInfoGroup.fontModuleVersion', ''),
+    ('deviceInfoGroup.cemAppVersion', ''), ('deviceInfoGroup.cemBootVersion', '');
+-- The device ID (Device Info screen setting) read live.
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('systemActionGroup.unitNameData', '', 1, '0+');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('10', 'Device Info', 'MeterDeviceInfo', 'MeterDeviceInfoController');
+
+-- Programmable functions (ProgrammableFunctionsController): the programmable input each function is assigned to (the
+-- input function settings above; the status screen's override and alarm lights follow them).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('InputFunctions', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT 'InputFunctions', 'Functions', 'GroupBox', 0, 'Input Functions', -1, 'M', ''
+    UNION ALL SELECT 'InputFunctions', 'Functions.' || substr(ObjectID, 17), 'ComboBox', ROWID, Description, -1, 'M', ''
+    FROM ObjectDefinitions WHERE ObjectID LIKE 'InputFunctions_:%';
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.11', 'Programmable Functions', 'InputFunctions', 'ProgrammableFunctionsController');

@@ -1,8 +1,8 @@
 Imports Basler.IXSATRO.MainLibrary
 
 ''' <summary>
-''' Each access level has a fixed string that is returned on every read. The four properties are
-''' independent, so changing one leaves the other levels unchanged.
+''' Gives SecurityControllerGen1 the password setting key of each access level: OEM, engineer,
+''' settings and operator.
 ''' </summary>
 Public Class SecurityController
     Inherits ScreenLibrary.SecurityControllerGen1
@@ -12,25 +12,25 @@ Public Class SecurityController
     '---------------------------------------------------------------
     Public Overrides ReadOnly Property OEMPassword As String
         Get
-            Return "OEM_PASSWORD_PLACEHOLDER"
+            Return AppCommonKeys.OEMPassword
         End Get
     End Property
 
     Public Overrides ReadOnly Property EngineerPassword As String
         Get
-            Return "ENGINEER_PASSWORD_PLACEHOLDER"
+            Return AppCommonKeys.EngineerPassword
         End Get
     End Property
 
     Public Overrides ReadOnly Property SettingsPassword As String
         Get
-            Return "SETTINGS_PASSWORD_PLACEHOLDER"
+            Return AppCommonKeys.SettingsPassword
         End Get
     End Property
 
     Public Overrides ReadOnly Property OperatorPassword As String
         Get
-            Return "OPERATOR_PASSWORD_PLACEHOLDER"
+            Return AppCommonKeys.OperatorPassword
         End Get
     End Property
 

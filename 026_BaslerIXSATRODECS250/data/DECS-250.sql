@@ -1569,6 +1569,13 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Profibus.Address', '1'), ('Profibus.ByteOrder', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('1.6', 'PROFIBUS', -1, 'ProfibusView', 'ProfibusController');
+-- The alarm grid (017 GridSettingsView): one row per alarm of AlarmSettings, its report state per column.
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('1.7', 'Alarm Configuration', -1, 'GridSettingsView', 'AlarmListSettingsController');
+-- Its cells name an alarm's report state (GridSettingsRules.GetComboNames: the state key's list).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('AlarmReportStates', 0, '0', 'Disabled'), ('AlarmReportStates', 1, '1', 'Enabled');
+UPDATE ObjectDefinitions SET ListMapping = 'AlarmReportStates' WHERE ObjectID = 'AlarmReport.Mode';
 
 -- PSS control (generated PSSControlView, the plug-in's PSSControlController): locked with the other stabilizer
 -- screens; its Model button opens the stabilizer's model diagram (PssModel).

@@ -320,8 +320,8 @@ Public Class ConnectionView
     ''' <remarks></remarks>
     Friend Sub SetViewUserValues(userValues As DeviceDirectoryFormConfigSettings)
         With userValues
-            Me.Width = .FormWidth
-            Me.Height = .FormHeight
+            If .FormWidth > 0 Then Me.Width = .FormWidth
+            If .FormHeight > 0 Then Me.Height = .FormHeight
             uiIpAddress.IPAddressText = .IPAddress
             uiGatewayAddress.IPAddressText = .GatewayIPAddress
 

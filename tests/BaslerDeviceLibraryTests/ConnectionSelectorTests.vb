@@ -21,7 +21,7 @@ Public Class ConnectionSelectorTests
     ''' <summary>
     ''' The selector opens the connection view for a plug-in: its Ethernet fields start at the
     ''' plug-in's port, the serial list holds no COM port on this machine, and the USB list finds no
-    ''' device. Cancelling returns no device.
+    ''' device. With no size saved the dialog keeps its designed size. Cancelling returns no device.
     ''' </summary>
     <Fact>
     Public Sub SelectorShowsThePortAndNoSerialOrUsbDeviceHere()
@@ -31,6 +31,7 @@ Public Class ConnectionSelectorTests
         devices.Add(plugin, "2102")
         Dim shown As DeviceDirectoryFormConfigSettings = Nothing
         Dim comPorts As Integer = -1
+        Dim clientSize As Size = Size.Empty
 
         Using watch As New Timer With {.Interval = 200}
             AddHandler watch.Tick, Sub()
@@ -40,18 +41,14 @@ Public Class ConnectionSelectorTests
                                        shown = New DeviceDirectoryFormConfigSettings()
                                        view.GetViewUserValues(shown)
                                        comPorts = CType(view.Controls.Find("uiComPort", True).Single(), ComboBox).Items.Count
+                                       clientSize = view.ClientSize
                                        view.DialogResult = DialogResult.Cancel
                                    End Sub
             watch.Start()
-            ' Mono's drawing library now and then fails a background fill after earlier window tests; with
-            ' no handler WinForms answers that by exiting every loop, the dialog's included.
-            Dim paintFault As Threading.ThreadExceptionEventHandler = Sub(o, a) Debug.WriteLine(a.Exception.Message)
-            AddHandler Application.ThreadException, paintFault
             Dim selector As New NewConnectionSelector(plugin)
             Try
                 Assert.Null(selector.GetSelectedDevice(IConnection.ConnectionMethod.CONN_ALL, devices, settings))
             Finally
-                RemoveHandler Application.ThreadException, paintFault
                 DeleteUserSettings(plugin)
             End Try
         End Using
@@ -60,6 +57,8 @@ Public Class ConnectionSelectorTests
         Assert.Equal("2102", shown.IPPort)
         Assert.Equal("N/A", shown.ComPort)
         Assert.Equal(1, comPorts)
+        ' No size saved yet: the dialog keeps its designed size instead of collapsing to nothing.
+        Assert.Equal(New Size(1562, 542), clientSize)
 
         Using usb As New ConnectedUSB()
             usb.UpdateListView(BinaryProtocolConnection.GetConnectedUsb(), MODEL)

@@ -60,4 +60,26 @@ Public Class ControlPanelTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SummaryMeter_ShowsTrackingNullBalanceAndStabilizerFromTheirBinaryPoints()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = StartDomain()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Try
+                ' External tracking (point 35) and null balance (point 27) on; internal tracking (36) and the PSS (34) off.
+                domain.SaveSetting("AllBitsBitmap", Bits(35, 27), SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                Dim meter = OpenMeter(domain, "Summary")
+                Assert.IsType(Of Basler.IXSATRO.DECS_150.MeterSummaryController)(meter)
+                Dim external = Find(Of BaslerMeterValue)(meter, "ExternalTrackStatus")
+                Assert.True(WaitFor(Function() external.Value = "On", 10000), "external: " & external.Value)
+                Assert.Equal("On", Find(Of BaslerMeterValue)(meter, "NullBalanceStatus").Value)
+                Assert.Equal("Off", Find(Of BaslerMeterValue)(meter, "InternalTrackStatus").Value)
+                Assert.Equal("Off", Find(Of BaslerMeterValue)(meter, "PSSActiveStatus").Value)
+                DirectCast(meter.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
 End Class

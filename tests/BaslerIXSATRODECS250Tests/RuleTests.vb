@@ -113,10 +113,13 @@ Public Class RuleTests
     Public Sub AlarmGrid_RowsFromTheAlarmList_ReportStateSavedPerAlarm()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()
-            ' As the grid screen sets up its rows (017 GridSettingsController): one an alarm of AlarmSettings.
-            domain.InitializeAlarmRules()
+            ' The grid screen of the tree (017 GridSettingsController) shows one row an alarm of AlarmSettings.
+            Dim screen = OpenScreen(domain, "Alarm Configuration")
+            Dim tree As Object = DirectCast(screen.View, Form).Controls.Find("BaslerDataTree1", True).Single()
+            Dim table = DirectCast(tree.DataSource, DataTable)
+            Assert.Equal(2, table.Rows.Count)
+            Assert.Equal("Enabled", table.Rows(0)(1)) ' field overcurrent's report state 1
             Dim rules As GridSettingsRules = domain.AlarmRules
-            rules.SetupGridCollection(domain.StyleNumber(), domain.ActiveCCData())
             Assert.Equal(2, rules.NumberOfRows)
             Assert.Equal("Report", rules.ColumnName(0))
             Assert.Equal("DynamicAlarms.EDM_OPENDIODE_ALARM", rules.GetRowSettingName(1))
@@ -124,6 +127,7 @@ Public Class RuleTests
             Assert.True(rules.SendAndSaveEventData(1, 0, 1, Nothing))
             Assert.Equal("1", domain.GetSettingValue("DynamicAlarms.EDM_OPENDIODE_ALARM"))
             Assert.Equal("1", domain.GetSettingValue("DynamicAlarms.FIELDOC_ALARM"))
+            DirectCast(screen.View, Form).Close()
         End Using
     End Sub
 
