@@ -1172,3 +1172,169 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterSummary', 'Summary.PSSActiveStatus', 'MeterValue', 4, 'PSS Active', -1, 'M');
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('7', 'Summary', 'MeterSummary', 'MeterSummaryController');
+
+-- Voltage and frequency protection (generated _27View/_59View/_81View, the plug-in's _27Controller/_59Controller/
+-- _81Controller): two groups of mode, pickup and delay; a group's Disabled mode disables its other settings.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27View________:PrimaryMode', 2, 'Undervoltage.PrimaryMode', '200060050', 'List', 'Primary Mode', 1, 6, 'EnableList', 1),
+    ('_27View________:PrimaryPickup', 2, 'Undervoltage.PrimaryPickup', '200060051', 'GenVoltage', 'Primary Pickup', 1, 6, '', 1),
+    ('_27View________:PrimaryActDelay', 2, 'Undervoltage.PrimaryActDelay', '200060052', 'Delay', 'Primary Delay', 1, 6, '', 1),
+    ('_27View________:SecondaryMode', 2, 'Undervoltage.SecondaryMode', '200060055', 'List', 'Secondary Mode', 1, 6, 'EnableList', 1),
+    ('_27View________:SecondaryPickup', 2, 'Undervoltage.SecondaryPickup', '200060056', 'GenVoltage', 'Secondary Pickup', 1, 6, '', 1),
+    ('_27View________:SecondaryActDelay', 2, 'Undervoltage.SecondaryActDelay', '200060057', 'Delay', 'Secondary Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('Undervoltage.PrimaryMode', '1'), ('Undervoltage.PrimaryPickup', '100'), ('Undervoltage.PrimaryActDelay', '10'), ('Undervoltage.SecondaryMode', '0'), ('Undervoltage.SecondaryPickup', '90'), ('Undervoltage.SecondaryActDelay', '10');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_27View', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_27View', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
+    ('_27View', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_27View', 'Primary.PrimaryPickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_27View', 'Primary.PrimaryActDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_27View', 'Secondary', 'GroupBox', 4, 'Secondary', -1, 'M'),
+    ('_27View', 'Secondary.SecondaryMode', 'ComboBox', 5, 'Mode', -1, 'M'),
+    ('_27View', 'Secondary.SecondaryPickup', 'NumericTextBox', 6, 'Pickup', -1, 'M'),
+    ('_27View', 'Secondary.SecondaryActDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('4.4', 'Undervoltage (27)', '_27View', '', '_27Controller', 0);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59View________:PrimaryMode', 2, 'Overvoltage.PrimaryMode', '200060060', 'List', 'Primary Mode', 1, 6, 'EnableList', 1),
+    ('_59View________:PrimaryPickup', 2, 'Overvoltage.PrimaryPickup', '200060061', 'GenVoltage', 'Primary Pickup', 1, 6, '', 1),
+    ('_59View________:PrimaryActDelay', 2, 'Overvoltage.PrimaryActDelay', '200060062', 'Delay', 'Primary Delay', 1, 6, '', 1),
+    ('_59View________:SecondaryMode', 2, 'Overvoltage.SecondaryMode', '200060065', 'List', 'Secondary Mode', 1, 6, 'EnableList', 1),
+    ('_59View________:SecondaryPickup', 2, 'Overvoltage.SecondaryPickup', '200060066', 'GenVoltage', 'Secondary Pickup', 1, 6, '', 1),
+    ('_59View________:SecondaryActDelay', 2, 'Overvoltage.SecondaryActDelay', '200060067', 'Delay', 'Secondary Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('Overvoltage.PrimaryMode', '1'), ('Overvoltage.PrimaryPickup', '140'), ('Overvoltage.PrimaryActDelay', '10'), ('Overvoltage.SecondaryMode', '0'), ('Overvoltage.SecondaryPickup', '130'), ('Overvoltage.SecondaryActDelay', '10');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59View', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_59View', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
+    ('_59View', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_59View', 'Primary.PrimaryPickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_59View', 'Primary.PrimaryActDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_59View', 'Secondary', 'GroupBox', 4, 'Secondary', -1, 'M'),
+    ('_59View', 'Secondary.SecondaryMode', 'ComboBox', 5, 'Mode', -1, 'M'),
+    ('_59View', 'Secondary.SecondaryPickup', 'NumericTextBox', 6, 'Pickup', -1, 'M'),
+    ('_59View', 'Secondary.SecondaryActDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('4.5', 'Overvoltage (59)', '_59View', '', '_59Controller', 0);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_81View________:PrimaryMode', 2, 'Frequency81.PrimaryMode', '200060070', 'List', 'Primary Mode', 1, 6, 'EnableList', 1),
+    ('_81View________:PrimaryPickup', 2, 'Frequency81.PrimaryPickup', '200060071', 'Frequency', 'Primary Pickup', 1, 6, '', 1),
+    ('_81View________:PrimaryActDelay', 2, 'Frequency81.PrimaryActDelay', '200060072', 'Delay', 'Primary Delay', 1, 6, '', 1),
+    ('_81View________:SecondaryMode', 2, 'Frequency81.SecondaryMode', '200060075', 'List', 'Secondary Mode', 1, 6, 'EnableList', 1),
+    ('_81View________:SecondaryPickup', 2, 'Frequency81.SecondaryPickup', '200060076', 'Frequency', 'Secondary Pickup', 1, 6, '', 1),
+    ('_81View________:SecondaryActDelay', 2, 'Frequency81.SecondaryActDelay', '200060077', 'Delay', 'Secondary Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('Frequency81.PrimaryMode', '1'), ('Frequency81.PrimaryPickup', '57'), ('Frequency81.PrimaryActDelay', '10'), ('Frequency81.SecondaryMode', '0'), ('Frequency81.SecondaryPickup', '58'), ('Frequency81.SecondaryActDelay', '10');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_81View', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('_81View', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
+    ('_81View', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('_81View', 'Primary.PrimaryPickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
+    ('_81View', 'Primary.PrimaryActDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
+    ('_81View', 'Secondary', 'GroupBox', 4, 'Secondary', -1, 'M'),
+    ('_81View', 'Secondary.SecondaryMode', 'ComboBox', 5, 'Mode', -1, 'M'),
+    ('_81View', 'Secondary.SecondaryPickup', 'NumericTextBox', 6, 'Pickup', -1, 'M'),
+    ('_81View', 'Secondary.SecondaryActDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('4.6', 'Frequency (81)', '_81View', '', '_81Controller', 0);
+
+-- Configurable protection (generated ConfigProtectionView per element, the plug-in's ConfigProtectionController):
+-- a setup parameter (ConfigProtN.ParamSelection) and four thresholds.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('ConfigProtThreshold', 'ConfigProtThreshold', 'Single', '-99999', '99999', '0.01', 'None', 'None');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('ConfigProtParamList', 0, '0', 'Gen Vab'), ('ConfigProtParamList', 1, '1', 'Gen Vbc'), ('ConfigProtParamList', 2, '2', 'Gen Vca'), ('ConfigProtParamList', 3, '3', 'Gen Vavg'), ('ConfigProtParamList', 4, '4', 'Bus Hz'), ('ConfigProtParamList', 5, '8', 'Gen Hz'), ('ConfigProtParamList', 6, '9', 'Gen PF'), ('ConfigProtParamList', 7, '16', 'kW Total'), ('ConfigProtParamList', 8, '17', 'kVA Total'), ('ConfigProtParamList', 9, '18', 'kvar Total'), ('ConfigProtParamList', 10, '20', 'Field V'), ('ConfigProtParamList', 11, '21', 'Field I');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ConfigProtectio1:ElementSetupParameter', 2, 'ConfigProt1.ParamSelection', '700020000', 'List', 'Config Protection 1 Parameter', 1, 6, 'ConfigProtParamList', 1),
+    ('ConfigProtectio1:ElementThreshold1Threshold', 2, 'ConfigProt1.Threshold1', '700020001', 'ConfigProtThreshold', 'Config Protection 1 Threshold 1', 1, 6, '', 1),
+    ('ConfigProtectio1:ElementThreshold2Threshold', 2, 'ConfigProt1.Threshold2', '700020002', 'ConfigProtThreshold', 'Config Protection 1 Threshold 2', 1, 6, '', 1),
+    ('ConfigProtectio1:ElementThreshold3Threshold', 2, 'ConfigProt1.Threshold3', '700020003', 'ConfigProtThreshold', 'Config Protection 1 Threshold 3', 1, 6, '', 1),
+    ('ConfigProtectio1:ElementThreshold4Threshold', 2, 'ConfigProt1.Threshold4', '700020004', 'ConfigProtThreshold', 'Config Protection 1 Threshold 4', 1, 6, '', 1),
+    ('ConfigProtectio2:ElementSetupParameter', 2, 'ConfigProt2.ParamSelection', '700020100', 'List', 'Config Protection 2 Parameter', 1, 6, 'ConfigProtParamList', 1),
+    ('ConfigProtectio2:ElementThreshold1Threshold', 2, 'ConfigProt2.Threshold1', '700020101', 'ConfigProtThreshold', 'Config Protection 2 Threshold 1', 1, 6, '', 1),
+    ('ConfigProtectio2:ElementThreshold2Threshold', 2, 'ConfigProt2.Threshold2', '700020102', 'ConfigProtThreshold', 'Config Protection 2 Threshold 2', 1, 6, '', 1),
+    ('ConfigProtectio2:ElementThreshold3Threshold', 2, 'ConfigProt2.Threshold3', '700020103', 'ConfigProtThreshold', 'Config Protection 2 Threshold 3', 1, 6, '', 1),
+    ('ConfigProtectio2:ElementThreshold4Threshold', 2, 'ConfigProt2.Threshold4', '700020104', 'ConfigProtThreshold', 'Config Protection 2 Threshold 4', 1, 6, '', 1),
+    ('ConfigProtectio3:ElementSetupParameter', 2, 'ConfigProt3.ParamSelection', '700020200', 'List', 'Config Protection 3 Parameter', 1, 6, 'ConfigProtParamList', 1),
+    ('ConfigProtectio3:ElementThreshold1Threshold', 2, 'ConfigProt3.Threshold1', '700020201', 'ConfigProtThreshold', 'Config Protection 3 Threshold 1', 1, 6, '', 1),
+    ('ConfigProtectio3:ElementThreshold2Threshold', 2, 'ConfigProt3.Threshold2', '700020202', 'ConfigProtThreshold', 'Config Protection 3 Threshold 2', 1, 6, '', 1),
+    ('ConfigProtectio3:ElementThreshold3Threshold', 2, 'ConfigProt3.Threshold3', '700020203', 'ConfigProtThreshold', 'Config Protection 3 Threshold 3', 1, 6, '', 1),
+    ('ConfigProtectio3:ElementThreshold4Threshold', 2, 'ConfigProt3.Threshold4', '700020204', 'ConfigProtThreshold', 'Config Protection 3 Threshold 4', 1, 6, '', 1),
+    ('ConfigProtectio4:ElementSetupParameter', 2, 'ConfigProt4.ParamSelection', '700020300', 'List', 'Config Protection 4 Parameter', 1, 6, 'ConfigProtParamList', 1),
+    ('ConfigProtectio4:ElementThreshold1Threshold', 2, 'ConfigProt4.Threshold1', '700020301', 'ConfigProtThreshold', 'Config Protection 4 Threshold 1', 1, 6, '', 1),
+    ('ConfigProtectio4:ElementThreshold2Threshold', 2, 'ConfigProt4.Threshold2', '700020302', 'ConfigProtThreshold', 'Config Protection 4 Threshold 2', 1, 6, '', 1),
+    ('ConfigProtectio4:ElementThreshold3Threshold', 2, 'ConfigProt4.Threshold3', '700020303', 'ConfigProtThreshold', 'Config Protection 4 Threshold 3', 1, 6, '', 1),
+    ('ConfigProtectio4:ElementThreshold4Threshold', 2, 'ConfigProt4.Threshold4', '700020304', 'ConfigProtThreshold', 'Config Protection 4 Threshold 4', 1, 6, '', 1),
+    ('ConfigProtectio5:ElementSetupParameter', 2, 'ConfigProt5.ParamSelection', '700020400', 'List', 'Config Protection 5 Parameter', 1, 6, 'ConfigProtParamList', 1),
+    ('ConfigProtectio5:ElementThreshold1Threshold', 2, 'ConfigProt5.Threshold1', '700020401', 'ConfigProtThreshold', 'Config Protection 5 Threshold 1', 1, 6, '', 1),
+    ('ConfigProtectio5:ElementThreshold2Threshold', 2, 'ConfigProt5.Threshold2', '700020402', 'ConfigProtThreshold', 'Config Protection 5 Threshold 2', 1, 6, '', 1),
+    ('ConfigProtectio5:ElementThreshold3Threshold', 2, 'ConfigProt5.Threshold3', '700020403', 'ConfigProtThreshold', 'Config Protection 5 Threshold 3', 1, 6, '', 1),
+    ('ConfigProtectio5:ElementThreshold4Threshold', 2, 'ConfigProt5.Threshold4', '700020404', 'ConfigProtThreshold', 'Config Protection 5 Threshold 4', 1, 6, '', 1),
+    ('ConfigProtectio6:ElementSetupParameter', 2, 'ConfigProt6.ParamSelection', '700020500', 'List', 'Config Protection 6 Parameter', 1, 6, 'ConfigProtParamList', 1),
+    ('ConfigProtectio6:ElementThreshold1Threshold', 2, 'ConfigProt6.Threshold1', '700020501', 'ConfigProtThreshold', 'Config Protection 6 Threshold 1', 1, 6, '', 1),
+    ('ConfigProtectio6:ElementThreshold2Threshold', 2, 'ConfigProt6.Threshold2', '700020502', 'ConfigProtThreshold', 'Config Protection 6 Threshold 2', 1, 6, '', 1),
+    ('ConfigProtectio6:ElementThreshold3Threshold', 2, 'ConfigProt6.Threshold3', '700020503', 'ConfigProtThreshold', 'Config Protection 6 Threshold 3', 1, 6, '', 1),
+    ('ConfigProtectio6:ElementThreshold4Threshold', 2, 'ConfigProt6.Threshold4', '700020504', 'ConfigProtThreshold', 'Config Protection 6 Threshold 4', 1, 6, '', 1),
+    ('ConfigProtectio7:ElementSetupParameter', 2, 'ConfigProt7.ParamSelection', '700020600', 'List', 'Config Protection 7 Parameter', 1, 6, 'ConfigProtParamList', 1),
+    ('ConfigProtectio7:ElementThreshold1Threshold', 2, 'ConfigProt7.Threshold1', '700020601', 'ConfigProtThreshold', 'Config Protection 7 Threshold 1', 1, 6, '', 1),
+    ('ConfigProtectio7:ElementThreshold2Threshold', 2, 'ConfigProt7.Threshold2', '700020602', 'ConfigProtThreshold', 'Config Protection 7 Threshold 2', 1, 6, '', 1),
+    ('ConfigProtectio7:ElementThreshold3Threshold', 2, 'ConfigProt7.Threshold3', '700020603', 'ConfigProtThreshold', 'Config Protection 7 Threshold 3', 1, 6, '', 1),
+    ('ConfigProtectio7:ElementThreshold4Threshold', 2, 'ConfigProt7.Threshold4', '700020604', 'ConfigProtThreshold', 'Config Protection 7 Threshold 4', 1, 6, '', 1),
+    ('ConfigProtectio8:ElementSetupParameter', 2, 'ConfigProt8.ParamSelection', '700020700', 'List', 'Config Protection 8 Parameter', 1, 6, 'ConfigProtParamList', 1),
+    ('ConfigProtectio8:ElementThreshold1Threshold', 2, 'ConfigProt8.Threshold1', '700020701', 'ConfigProtThreshold', 'Config Protection 8 Threshold 1', 1, 6, '', 1),
+    ('ConfigProtectio8:ElementThreshold2Threshold', 2, 'ConfigProt8.Threshold2', '700020702', 'ConfigProtThreshold', 'Config Protection 8 Threshold 2', 1, 6, '', 1),
+    ('ConfigProtectio8:ElementThreshold3Threshold', 2, 'ConfigProt8.Threshold3', '700020703', 'ConfigProtThreshold', 'Config Protection 8 Threshold 3', 1, 6, '', 1),
+    ('ConfigProtectio8:ElementThreshold4Threshold', 2, 'ConfigProt8.Threshold4', '700020704', 'ConfigProtThreshold', 'Config Protection 8 Threshold 4', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('ConfigProt1.ParamSelection', '0'), ('ConfigProt1.Threshold1', '0'), ('ConfigProt1.Threshold2', '0'), ('ConfigProt1.Threshold3', '0'), ('ConfigProt1.Threshold4', '0'),
+    ('ConfigProt2.ParamSelection', '0'), ('ConfigProt2.Threshold1', '0'), ('ConfigProt2.Threshold2', '0'), ('ConfigProt2.Threshold3', '0'), ('ConfigProt2.Threshold4', '0'),
+    ('ConfigProt3.ParamSelection', '0'), ('ConfigProt3.Threshold1', '0'), ('ConfigProt3.Threshold2', '0'), ('ConfigProt3.Threshold3', '0'), ('ConfigProt3.Threshold4', '0'),
+    ('ConfigProt4.ParamSelection', '0'), ('ConfigProt4.Threshold1', '0'), ('ConfigProt4.Threshold2', '0'), ('ConfigProt4.Threshold3', '0'), ('ConfigProt4.Threshold4', '0'),
+    ('ConfigProt5.ParamSelection', '0'), ('ConfigProt5.Threshold1', '0'), ('ConfigProt5.Threshold2', '0'), ('ConfigProt5.Threshold3', '0'), ('ConfigProt5.Threshold4', '0'),
+    ('ConfigProt6.ParamSelection', '0'), ('ConfigProt6.Threshold1', '0'), ('ConfigProt6.Threshold2', '0'), ('ConfigProt6.Threshold3', '0'), ('ConfigProt6.Threshold4', '0'),
+    ('ConfigProt7.ParamSelection', '0'), ('ConfigProt7.Threshold1', '0'), ('ConfigProt7.Threshold2', '0'), ('ConfigProt7.Threshold3', '0'), ('ConfigProt7.Threshold4', '0'),
+    ('ConfigProt8.ParamSelection', '0'), ('ConfigProt8.Threshold1', '0'), ('ConfigProt8.Threshold2', '0'), ('ConfigProt8.Threshold3', '0'), ('ConfigProt8.Threshold4', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('ConfigProtectionView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('ConfigProtectionView', 'Element', 'GroupBox', 0, 'Element', -1, 'M'),
+    ('ConfigProtectionView', 'Element.ElementSetupParameter', 'ComboBox', 1, 'Parameter', -1, 'M'),
+    ('ConfigProtectionView', 'Element.ElementThreshold1Threshold', 'NumericTextBox', 2, 'Threshold 1', -1, 'M'),
+    ('ConfigProtectionView', 'Element.ElementThreshold2Threshold', 'NumericTextBox', 3, 'Threshold 2', -1, 'M'),
+    ('ConfigProtectionView', 'Element.ElementThreshold3Threshold', 'NumericTextBox', 4, 'Threshold 3', -1, 'M'),
+    ('ConfigProtectionView', 'Element.ElementThreshold4Threshold', 'NumericTextBox', 5, 'Threshold 4', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('4.7', 'Configurable Protection', '', '', '', 0),
+    ('4.7.1', 'Configurable Protection 1', 'ConfigProtectionView', '1', 'ConfigProtectionController', 0),
+    ('4.7.2', 'Configurable Protection 2', 'ConfigProtectionView', '2', 'ConfigProtectionController', 0),
+    ('4.7.3', 'Configurable Protection 3', 'ConfigProtectionView', '3', 'ConfigProtectionController', 0),
+    ('4.7.4', 'Configurable Protection 4', 'ConfigProtectionView', '4', 'ConfigProtectionController', 0),
+    ('4.7.5', 'Configurable Protection 5', 'ConfigProtectionView', '5', 'ConfigProtectionController', 0),
+    ('4.7.6', 'Configurable Protection 6', 'ConfigProtectionView', '6', 'ConfigProtectionController', 0),
+    ('4.7.7', 'Configurable Protection 7', 'ConfigProtectionView', '7', 'ConfigProtectionController', 0),
+    ('4.7.8', 'Configurable Protection 8', 'ConfigProtectionView', '8', 'ConfigProtectionController', 0);
+
+-- UEL limiter (generated UELimiterView, the plug-in's UELimiterController with the base settings behaviour): the
+-- real-power filter, the voltage dependency exponent and the primary and secondary delays; the curves are on the
+-- UEL Custom Curve screens.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('UELimiterView__:PowerFilterTC', 2, 'DecsLimiters.UelPowerFilterTC', '200040030', 'Delay', 'UEL Power Filter Time Constant', 1, 6, '', 1),
+    ('UELimiterView__:VoltageDependency', 2, 'DecsLimiters.UelVoltageDependency', '200040031', 'Slope', 'UEL Voltage Dependency Exponent', 1, 6, '', 1),
+    ('UELimiterView__:PrimaryDelay', 2, 'DecsLimiters.UelPriDelay', '200040032', 'Delay', 'UEL Primary Delay', 1, 6, '', 1),
+    ('UELimiterView__:SecondaryDelay', 2, 'DecsLimiters.UelSecDelay', '200040033', 'Delay', 'UEL Secondary Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DecsLimiters.UelPowerFilterTC', '5'),
+    ('DecsLimiters.UelVoltageDependency', '2'), ('DecsLimiters.UelPriDelay', '0'), ('DecsLimiters.UelSecDelay', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('UELimiterView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('UELimiterView', 'UEL', 'GroupBox', 0, 'Underexcitation Limiter', -1, 'M'),
+    ('UELimiterView', 'UEL.PowerFilterTC', 'NumericTextBox', 1, 'Power Filter TC', -1, 'M'),
+    ('UELimiterView', 'UEL.VoltageDependency', 'NumericTextBox', 2, 'Voltage Dependency', -1, 'M'),
+    ('UELimiterView', 'UEL.PrimaryDelay', 'NumericTextBox', 3, 'Primary Delay', -1, 'M'),
+    ('UELimiterView', 'UEL.SecondaryDelay', 'NumericTextBox', 4, 'Secondary Delay', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('3.19', 'UEL', 'UELimiterView', '', 'UELimiterController', 0);

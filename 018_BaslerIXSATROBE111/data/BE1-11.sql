@@ -2178,3 +2178,75 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('MotorRecord.MaxRTD4Time', '0');
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1.5', 'Motor Records', 'FaultRecordingView', 'MotorDataRecordingController');
+
+-- RTD thermal 49RTD (018 _49RTDController on 017 ProtectionController: Over shuts the under pickup, Under the over pickup;
+-- the RTD block choices are rebuilt on each refresh; group settings, key G + 1600xxx).
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('DegreesC', 'C', 'C');
+INSERT INTO Strings (Name, English) VALUES ('C', 'C');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('Temperature', 'Temperature', 'Single', '-50', '250', '1', 'DegreesC');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_49RTDModeList', 0, '0', 'Disabled'),
+    ('_49RTDModeList', 1, '1', 'Over'),
+    ('_49RTDModeList', 2, '2', 'Under'),
+    ('_49RTDModeList', 3, '3', 'Over/Under'),
+    ('_49RTDBlockList', 0, '0', 'RTD Block 1'),
+    ('_49RTDBlockList', 1, '1', 'RTD Block 2');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_49RTDView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_49RTDView', 'GroupBox', 'GroupBox', 0, '49RTD Element', -1, 'M', ''),
+    ('_49RTDView', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_49RTDView', 'GroupBox.RTDConfigBlock', 'ComboBox', 2, 'RTD Block', -1, 'M', ''),
+    ('_49RTDView', 'GroupBox.Pickup', 'NumericTextBox', 3, 'Over Pickup', -1, 'M', ''),
+    ('_49RTDView', 'GroupBox.UnderPickup', 'NumericTextBox', 4, 'Under Pickup', -1, 'M', ''),
+    ('_49RTDView', 'GroupBox.TimeDelay', 'NumericTextBox', 5, 'Time Delay', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_49RTDView_____1:Mode', 3, '_49RTD1.Mode#', '11600000,21600000,31600000,41600000', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____1:RTDConfigBlock', 3, '_49RTD1.RTDConfigBlock#', '11600001,21600001,31600001,41600001', 'List', 'RTD Block', 1, 6, '_49RTDBlockList', 1),
+    ('_49RTDView_____1:Pickup', 3, '_49RTD1.Pickup#', '11600002,21600002,31600002,41600002', 'Temperature', 'Over Pickup', 1, 6, '', 1),
+    ('_49RTDView_____1:UnderPickup', 3, '_49RTD1.UnderPickup#', '11600003,21600003,31600003,41600003', 'Temperature', 'Under Pickup', 1, 6, '', 1),
+    ('_49RTDView_____1:TimeDelay', 3, '_49RTD1.TimeDelay#', '11600004,21600004,31600004,41600004', 'Time', 'Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_49RTD1.Mode0', '0'), ('_49RTD1.Mode1', '0'), ('_49RTD1.Mode2', '0'), ('_49RTD1.Mode3', '0'),
+    ('_49RTD1.RTDConfigBlock0', '0'), ('_49RTD1.RTDConfigBlock1', '0'), ('_49RTD1.RTDConfigBlock2', '0'), ('_49RTD1.RTDConfigBlock3', '0'),
+    ('_49RTD1.Pickup0', '100'), ('_49RTD1.Pickup1', '100'), ('_49RTD1.Pickup2', '100'), ('_49RTD1.Pickup3', '100'),
+    ('_49RTD1.UnderPickup0', '0'), ('_49RTD1.UnderPickup1', '0'), ('_49RTD1.UnderPickup2', '0'), ('_49RTD1.UnderPickup3', '0'),
+    ('_49RTD1.TimeDelay0', '0'), ('_49RTD1.TimeDelay1', '0'), ('_49RTD1.TimeDelay2', '0'), ('_49RTD1.TimeDelay3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.25', 'RTD Thermal (49RTD-1)', '_49RTDView', '1', '_49RTDController', 1);
+
+-- Motor configuration (018 MotorConfigController: the second nominal current opens only with two CT sets, the aux
+-- voltage is named by the aux VT connection; device settings, key 5000002xx).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MotorConfigView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('MotorConfigView', 'GroupBox', 'GroupBox', 0, 'Motor Configuration', -1, 'M', ''),
+    ('MotorConfigView', 'GroupBox.FullLoadAmps', 'NumericTextBox', 1, 'Full Load Amps', -1, 'M', ''),
+    ('MotorConfigView', 'GroupBox.NomPhaseCurrent2', 'NumericTextBox', 2, 'Nominal Phase Current 2', -1, 'M', ''),
+    ('MotorConfigView', 'GroupBox.NomPhaseVoltage', 'NumericTextBox', 3, 'Nominal Phase Voltage', -1, 'M', ''),
+    ('MotorConfigView', 'GroupBox.NomAuxVoltage', 'NumericTextBox', 4, 'Nominal Aux Voltage', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MotorConfigView:FullLoadAmps', 2, 'MotorConfig.FullLoadAmps', '500000200', 'Current', 'Full Load Amps', 1, 6, '', 1),
+    ('MotorConfigView:NomPhaseCurrent2', 2, 'MotorConfig.NomPhaseCurrent2', '500000201', 'Current', 'Nominal Phase Current 2', 1, 6, '', 1),
+    ('MotorConfigView:NomPhaseVoltage', 2, 'MotorConfig.NomPhaseVoltage', '500000202', 'Voltage', 'Nominal Phase Voltage', 1, 6, '', 1),
+    ('MotorConfigView:NomAuxVoltage', 2, 'MotorConfig.NomAuxVoltage', '500000203', 'Voltage', 'Nominal Aux Voltage', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('MotorConfig.FullLoadAmps', '5'), ('MotorConfig.NomPhaseCurrent2', '5'), ('MotorConfig.NomPhaseVoltage', '120'), ('MotorConfig.NomAuxVoltage', '120');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.9', 'Motor Configuration', 'MotorConfigView', '', 'MotorConfigController', 0);
+
+-- Motor restart (018 MotorRestartController: the group box shows no caption; device settings, key 5000002xx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('MotorRestartInhibitList', 0, '0', 'Disabled'),
+    ('MotorRestartInhibitList', 1, '1', 'Enabled');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MotorRestartView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('MotorRestartView', 'MotorGroup', 'GroupBox', 0, 'Motor Restart', -1, 'M', ''),
+    ('MotorRestartView', 'MotorGroup.RestartInhibit', 'ComboBox', 1, 'Restart Inhibit', -1, 'M', ''),
+    ('MotorRestartView', 'MotorGroup.InhibitTime', 'NumericTextBox', 2, 'Inhibit Time', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MotorRestartVie:RestartInhibit', 2, 'MotorRestart.RestartInhibit', '500000210', 'List', 'Restart Inhibit', 1, 6, 'MotorRestartInhibitList', 1),
+    ('MotorRestartVie:InhibitTime', 2, 'MotorRestart.InhibitTime', '500000211', 'Minutes', 'Inhibit Time', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('MotorRestart.RestartInhibit', '0'), ('MotorRestart.InhibitTime', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.10', 'Motor Restart', 'MotorRestartView', '', 'MotorRestartController', 0);

@@ -364,4 +364,52 @@ Public Class ProtectionTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RtdThermal49_OverShutsTheUnderPickup_UnderTheOverPickup()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            Dim controller = JobTests.OpenScreen(domain, "RTD Thermal (49RTD-1)")
+            ' Disabled (the default): both pickups shut, the mode open; the block choices are rebuilt from the list.
+            Assert.True(Enabled(controller, "Mode"))
+            Assert.False(Enabled(controller, "Pickup"))
+            Assert.False(Enabled(controller, "UnderPickup"))
+            Assert.Equal(2, Combo(controller, "RTDConfigBlock").Items.Count)
+            Close(controller)
+
+            domain.SaveSetting("_49RTD1.Mode0", "1")
+            controller = JobTests.OpenScreen(domain, "RTD Thermal (49RTD-1)")
+            Assert.True(Enabled(controller, "Pickup"))
+            Assert.False(Enabled(controller, "UnderPickup"))
+            Close(controller)
+
+            domain.SaveSetting("_49RTD1.Mode0", "2")
+            controller = JobTests.OpenScreen(domain, "RTD Thermal (49RTD-1)")
+            Assert.False(Enabled(controller, "Pickup"))
+            Assert.True(Enabled(controller, "UnderPickup"))
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MotorSettings_TheSecondNominalCurrentOpensOnlyWithTwoCtSets_TheRestartGroupHasNoCaption()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            Dim controller = JobTests.OpenScreen(domain, "Motor Configuration")
+            Assert.False(Enabled(controller, "NomPhaseCurrent2"))
+            Assert.True(Enabled(controller, "FullLoadAmps"))
+            Close(controller)
+
+            domain.SaveSetting("StyleNumber.StyleNumber", "BE1-11fF2E1N1P0A0N000")
+            controller = JobTests.OpenScreen(domain, "Motor Configuration")
+            Assert.True(Enabled(controller, "NomPhaseCurrent2"))
+            Close(controller)
+
+            ' Motor restart: its group box shows no caption, its settings stay open.
+            controller = JobTests.OpenScreen(domain, "Motor Restart")
+            Assert.Equal("", JobTests.Find(Of GroupBox)(controller, "MotorGroup").Text)
+            Assert.True(Enabled(controller, "InhibitTime"))
+            Close(controller)
+        End Using
+    End Sub
+
 End Class
