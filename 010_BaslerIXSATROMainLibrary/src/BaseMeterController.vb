@@ -765,7 +765,7 @@ Public Class BaseMeterController
     ' also covers the early exit on the UI thread.
     IsMetering = True
 
-    If (View Is Nothing) Then
+    If (View Is Nothing OrElse Not View.IsHandleCreated) Then
       IsMetering = False
       Return
     End If

@@ -475,6 +475,50 @@ Public Class DeviceJobTests
         End Using
     End Sub
 
+    ''' <summary>Opens a report of the metering tree while connected and waits for its list to fill.</summary>
+    Private Shared Function ReadReport(address As String, count As Integer, ParamArray values() As String) As String()
+        Dim args As New List(Of String)
+        For Each v As String In values
+            args.AddRange({"--value", v})
+        Next
+        Using sim = StartDevice(args.ToArray()), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView(address, TreeViewCollection.TreeViewLoadType.Metering)
+                Dim report = domain.MeterControllers.Controllers.OfType(Of Basler.IXSATRO.IEM_2020.ReportController)().SingleOrDefault()
+                Assert.True(report IsNot Nothing, String.Join(" | ", closer.Texts))
+                Dim list = Find(Of ListView)(report, "uiSoeList")
+                Dim until As DateTime = DateTime.Now.AddSeconds(10)
+                While list.Items.Count < count AndAlso DateTime.Now < until
+                    Pump(50)
+                End While
+                Return list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub SystemTableReport_WhileConnected_IsReadFromTheDevice()
+        ' The system table is read only while the load share module is enabled and connected; the list keeps column 10.
+        Assert.Equal({"Gen1", "Gen2"}, ReadReport("9.5", 2, "589849=01", "983079=FFFFFFFF", "14745606=" & Ascii("A,B,C,D,E,F,G,H,I,J,Name,L" & vbCrLf & "1,0,0,0,0,0,0,0,0,0,Gen1,0" & vbCrLf & "2,0,0,0,0,0,0,0,0,0,Gen2,0" & vbCrLf)))
+    End Sub
+
+    <Fact>
+    Public Sub MdecReport_IsReadFromTheDevice_OneRowPerCode()
+        Assert.Equal({"31", "47"}, ReadReport("9.3", 2, "14745602=" & Ascii("Code,Description" & vbCrLf & "31,Low Oil" & vbCrLf & "47,Overspeed" & vbCrLf)))
+    End Sub
+
+    <Fact>
+    Public Sub EventLogReport_IsReadFromTheDevice_OneRowPerEvent()
+        Assert.Equal({"1", "2"}, ReadReport("9.4", 2, "14745601=" & Ascii("Num,Event" & vbCrLf & "1,Start" & vbCrLf & "2,Stop" & vbCrLf)))
+    End Sub
+
     Private Shared Function CheckFirmware(domain As Domain, fileId As String, packageVersion As String) As Boolean
         Dim fm As New FirmwareManagerEventArgs2(domain)
         fm.ConnectMethods = domain.SimpleConnectMethods
