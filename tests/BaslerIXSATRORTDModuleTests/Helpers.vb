@@ -1,8 +1,4 @@
-Imports System.IO
 Imports Basler.IXSATRO.Communications
-
-' The jobs share one Windows Forms thread and the plug-in's static state: one test at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Starts the plug-in as the shell's File > New does (Startup.Initialize / ShowChildForm) on the device database the
@@ -10,12 +6,6 @@ Imports Basler.IXSATRO.Communications
 ''' Startup is used, not the shell's plug-in list, so no activation is involved.
 ''' </summary>
 Friend Module Rtd
-
-    Friend ReadOnly Property DataFolder As String
-        Get
-            Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data")
-        End Get
-    End Property
 
     Friend Function OpenNew(Optional file As DataFile = Nothing) As Domain
         Dim startup As New Startup
@@ -25,11 +15,6 @@ Friend Module Rtd
         If file Is Nothing Then startup.ShowChildForm(Nothing) Else startup.ShowChildForm(Nothing, file)
         Pump()
         Return domain
-    End Function
-
-    ''' <summary>Every node of a tree, parents first.</summary>
-    Friend Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
     Friend Function OpenScreen(domain As Domain, text As String) As BaseController
@@ -45,15 +30,11 @@ Friend Module Rtd
 
     ''' <summary>The device stand-in as model "RTD Module", its keys and defaults from the database.</summary>
     Friend Function StartDevice(ParamArray extra() As String) As DeviceSimulator.Simulator
-        Dim args As New List(Of String) From {"--quiet", "--model", "RTD Module", "--port", "0", "--discovery-port", "-1",
-                                              "--dat", Path.Combine(DataFolder, "RTDModule.dat"), "--access", "7"}
-        args.AddRange(extra)
-        Return DeviceSimulator.Simulator.Start(args.ToArray())
+        Return StartSimulator("RTD Module", "RTDModule.dat", extra)
     End Function
 
     Friend Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
-        Dim device As New DeviceDirectory With {.Model = "RTD Module", .IPAddress = "127.0.0.1",
-                                                .IPPort = sim.Server.Port.ToString(), .DefaultConnectMethod = IConnection.ConnectionMethod.Tcp}
+        Dim device As DeviceDirectory = DeviceFor("RTD Module", sim)
         Dim ok As Boolean = DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
         Pump()
         Return ok
@@ -69,77 +50,4 @@ Friend Module Rtd
         Return BitConverter.ToUInt32(sim.Device.GetValue(key).Reverse().ToArray(), 0).ToString()
     End Function
 
-    ''' <summary>The control of that name on a form or view (designer fields are Friend).</summary>
-    Friend Function Find(Of T As Control)(root As Control, name As String) As T
-        Return DirectCast(root.Controls.Find(name, True).Single(), T)
-    End Function
-
-    ''' <summary>Runs the Windows Forms message loop for a while (views update through it).</summary>
-    Friend Sub Pump(Optional ms As Integer = 200)
-        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
-        While DateTime.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
-
 End Module
-
-''' <summary>
-''' Answers every message box that opens while it is active (Yes where offered, else OK), keeping its texts, so a
-''' job that shows a message runs to its end. A form whose type name is given to Handle is passed to its action
-''' once it shows; a log-on prompt is cancelled.
-''' </summary>
-Friend NotInheritable Class DialogCloser
-    Implements IDisposable
-
-    Private ReadOnly _timer As New Timer With {.Interval = 100}
-    Private ReadOnly _handlers As New Dictionary(Of String, Action(Of Form))
-    Private ReadOnly _handled As New HashSet(Of Form)
-    Public ReadOnly Texts As New List(Of String)
-
-    Public Sub New()
-        AddHandler _timer.Tick, AddressOf Tick
-        _timer.Start()
-    End Sub
-
-    Public Sub Handle(typeName As String, action As Action(Of Form))
-        _handlers(typeName) = action
-    End Sub
-
-    Private Sub Tick(sender As Object, e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If _handlers.ContainsKey(f.GetType().Name) AndAlso f.Visible AndAlso _handled.Add(f) Then
-                _handlers(f.GetType().Name)(f)
-            ElseIf f.Modal AndAlso f.GetType().Name = "LogonView" Then
-                f.DialogResult = DialogResult.Cancel
-                f.Close()
-            ElseIf f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
-                Texts.Add(f.Text & ": " & MessageText(f))
-                Dim yes As Control = AllControls(f).FirstOrDefault(Function(c) TypeOf c Is Button AndAlso c.Text.Replace("&", "") = "Yes")
-                If yes IsNot Nothing Then
-                    DirectCast(yes, Button).PerformClick()
-                Else
-                    f.DialogResult = DialogResult.OK
-                    f.Close()
-                End If
-            End If
-        Next
-    End Sub
-
-    ''' <summary>The text of a message box (Mono's MessageBoxForm draws it, so it is no control's text).</summary>
-    Private Shared Function MessageText(f As Form) As String
-        Dim field As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Return If(field Is Nothing, String.Join(" ", AllControls(f).Select(Function(c) c.Text)), CStr(field.GetValue(f)))
-    End Function
-
-    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _timer.Stop()
-        _timer.Dispose()
-    End Sub
-
-End Class

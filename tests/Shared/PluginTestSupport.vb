@@ -1,0 +1,148 @@
+Imports System.IO
+Imports Basler.IXSATRO.Communications
+
+' Linked into each plug-in's test project: the jobs share one Windows Forms thread and the plug-in's static state,
+' so one test at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>The message loop, the built databases and the device stand-in, as every plug-in's tests use them.</summary>
+Friend Module PluginTestSupport
+
+    Friend ReadOnly Property DataFolder As String
+        Get
+            Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data")
+        End Get
+    End Property
+
+    ''' <summary>The device stand-in as that model, its keys and defaults from the database the build made.</summary>
+    Friend Function StartSimulator(model As String, database As String, extra() As String) As DeviceSimulator.Simulator
+        Dim args As New List(Of String) From {"--quiet", "--model", model, "--port", "0", "--discovery-port", "-1",
+                                              "--dat", Path.Combine(DataFolder, database), "--access", "7"}
+        args.AddRange(extra)
+        Return DeviceSimulator.Simulator.Start(args.ToArray())
+    End Function
+
+    Friend Function DeviceFor(model As String, sim As DeviceSimulator.Simulator) As DeviceDirectory
+        Return New DeviceDirectory With {.Model = model, .IPAddress = "127.0.0.1", .IPPort = sim.Server.Port.ToString(),
+                                         .DefaultConnectMethod = IConnection.ConnectionMethod.Tcp}
+    End Function
+
+    ''' <summary>Every node of a tree, parents first.</summary>
+    Friend Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    End Function
+
+    ''' <summary>The control of that name on a form or view (designer fields are Friend).</summary>
+    Friend Function Find(Of T As Control)(root As Control, name As String) As T
+        Return DirectCast(root.Controls.Find(name, True).First(), T)
+    End Function
+
+    Friend Function Find(Of T As Control)(controller As Basler.IXSATRO.MainLibrary.BaseController, name As String) As T
+        Return Find(Of T)(DirectCast(controller.View, Control), name)
+    End Function
+
+    ''' <summary>Clicks a control as the user does (its Click event, a check box toggling).</summary>
+    Friend Sub Click(control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(control, {EventArgs.Empty})
+        Pump()
+    End Sub
+
+    ''' <summary>A text as the hex of its ASCII bytes (the stand-in's --value form).</summary>
+    Friend Function Ascii(value As String) As String
+        Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
+    End Function
+
+    ''' <summary>Runs the Windows Forms message loop for a while (views update through it).</summary>
+    Friend Sub Pump(Optional ms As Integer = 200)
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
+        While DateTime.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>Pumps the message loop until the condition holds or the time is up.</summary>
+    Friend Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
+        While Not condition() AndAlso DateTime.Now < until
+            Pump(50)
+        End While
+        Return condition()
+    End Function
+
+End Module
+
+''' <summary>
+''' Answers every message box that opens while it is active (Yes where offered, else OK) and keeps its texts, so a job
+''' that shows a message runs to its end. A log-in prompt gets UserName and Password typed in and Log On pressed, as a
+''' user would, and is cancelled when no Password is set; a file dialog gets FileName; a form whose type name is given
+''' to Handle is passed to its action once it shows. Other dialogs (wait views) are left to close themselves.
+''' </summary>
+Friend NotInheritable Class DialogCloser
+    Implements IDisposable
+
+    Private ReadOnly _timer As New Timer With {.Interval = 100}
+    Private ReadOnly _handlers As New Dictionary(Of String, Action(Of Form))
+    Private ReadOnly _handled As New HashSet(Of Form)
+    Public ReadOnly Texts As New List(Of String)
+    Public Property Password As String
+    Public Property UserName As String
+    ''' <summary>A file dialog that opens is answered with this path (its name box filled, Save or Open clicked).</summary>
+    Public FileName As String
+
+    Public Sub New()
+        AddHandler _timer.Tick, AddressOf Tick
+        _timer.Start()
+    End Sub
+
+    Public Sub Handle(typeName As String, action As Action(Of Form))
+        _handlers(typeName) = action
+    End Sub
+
+    Private Sub Tick(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            Dim all As List(Of Control) = Flatten(f).ToList()
+            If _handlers.ContainsKey(f.GetType().Name) AndAlso f.Visible AndAlso _handled.Add(f) Then
+                _handlers(f.GetType().Name)(f)
+            ElseIf f.Modal AndAlso f.Visible AndAlso f.GetType().Name = "LogonView" Then
+                Texts.Add(f.Text)
+                If Password Is Nothing Then
+                    all.OfType(Of Button)().First(Function(b) b.Name = "uiCancel").PerformClick()
+                Else
+                    If UserName IsNot Nothing Then all.First(Function(c) c.Name = "uiUsername").Text = UserName
+                    all.First(Function(c) c.Name = "uiPassword").Text = Password
+                    all.OfType(Of Button)().First(Function(b) b.Name = "uiLogOn").PerformClick()
+                End If
+            ElseIf f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
+                ' Mono's MessageBoxForm draws its text, so it is no control's text.
+                Dim message As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)) & If(message Is Nothing, "", " " & CStr(message.GetValue(f))))
+                Dim answer As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                If answer Is Nothing Then answer = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
+                If answer IsNot Nothing Then
+                    answer.PerformClick()
+                Else
+                    f.DialogResult = DialogResult.OK
+                End If
+                If f.Visible Then f.Close()
+            ElseIf f.Modal AndAlso FileName IsNot Nothing AndAlso f.GetType().Name = "DialogForm" Then
+                ' Mono's file dialog: its editable name box, then its Save/Open button.
+                Dim name As ComboBox = all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                name.Text = FileName
+                FileName = Nothing
+                all.OfType(Of Button)().First(Function(b) {"Save", "Open"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+            End If
+        Next
+    End Sub
+
+    Private Shared Function Flatten(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Stop()
+        _timer.Dispose()
+    End Sub
+
+End Class
