@@ -63,9 +63,9 @@ Partial Public Class RegisteredMeteringController
         Friend CustomKeys As New Dictionary(Of String, Integer)
 
         Public Sub Add(ByVal key As String, Optional ByVal priority As MeteringPriority = MeteringPriority.High)
-            ' The key must be a numeric string, or CInt throws. Zero and negative keys are
+            ' The key must be a numeric string, or CLng throws. Zero and negative keys are
             ' dropped, and repeated keys collapse because the dictionaries serve as sets.
-            If CInt(key) > 0 Then
+            If CLng(key) > 0 Then
                 Select Case priority
                     Case MeteringPriority.High
                         HighKeys(key) = 1
@@ -265,13 +265,13 @@ Partial Public Class RegisteredMeteringController
 
     ''' <summary>
     ''' Each numeric key becomes eight upper-case hex digits, all concatenated: "12" and "300" give
-    ''' "0000000C0000012C". Non-numeric keys are skipped, and keys outside Int32 make CInt throw.
+    ''' "0000000C0000012C". Non-numeric keys are skipped.
     ''' </summary>
     Private Function ParseSettings(ByVal keys As IEnumerable(Of String)) As String
         Dim sb As New StringBuilder
         For Each key As String In keys
             If IsNumeric(key) Then
-                sb.Append(String.Format("{0:X8}", CInt(key)))
+                sb.Append(String.Format("{0:X8}", CUInt(key)))
             End If
         Next
         Return sb.ToString

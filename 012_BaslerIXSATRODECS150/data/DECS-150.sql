@@ -1338,3 +1338,165 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('UELimiterView', 'UEL.SecondaryDelay', 'NumericTextBox', 4, 'Secondary Delay', -1, 'M');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('3.19', 'UEL', 'UELimiterView', '', 'UELimiterController', 0);
+
+-- Control panel per unit (ControlViewPU, ControlViewPUController): the AVR, FCR and var setpoints in per unit of
+-- the rated generator voltage, field current and kVA, read live through the metering punts; the power factor setpoint as is.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('ControlViewPU__:uiAVRSetpoint', 2, 'ControlPanel.AvrSetpointPU', '300000400', 'MeterPU', 'AVR Setpoint', 1, 0, 0),
+    ('ControlViewPU__:uiFCRSetpoint', 2, 'ControlPanel.FcrSetpointPU', '300000401', 'MeterPU', 'FCR Setpoint', 1, 0, 0),
+    ('ControlViewPU__:uiVARSetpoint', 2, 'ControlPanel.VarSetpointPU', '300000402', 'MeterPU', 'Var Setpoint', 1, 0, 0),
+    ('ControlViewPU__:uiPFSetpoint', 2, 'ControlPanel.PfSetpoint', '300000403', 'PF', 'PF Setpoint', 1, 0, 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ControlPanel.AvrSetpointPU', '1'), ('ControlPanel.FcrSetpointPU', '1'),
+    ('ControlPanel.VarSetpointPU', '0'), ('ControlPanel.PfSetpoint', '1');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('ControlPanel.AvrSetpointPU', '0'), ('ControlPanel.FcrSetpointPU', '0'),
+    ('ControlPanel.VarSetpointPU', '0'), ('ControlPanel.PfSetpoint', '0');
+
+-- Power metering (generated MeterPower, MeterPowerController: an AppMeterController, blank in USB-power-only mode).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterPower_____:PowerKW', 2, 'PowerMetering.KW', '300000020', 'Power', 'kW', 1, 0, 1),
+    ('MeterPower_____:PowerKvar', 2, 'PowerMetering.Kvar', '300000021', 'ReactivePower', 'kvar', 1, 0, 1),
+    ('MeterPower_____:PowerPF', 2, 'PowerMetering.PF', '300000022', 'PF', 'PF', 1, 0, 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PowerMetering.KW', '0'), ('PowerMetering.Kvar', '0'), ('PowerMetering.PF', '1');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('PowerMetering.KW', '0'), ('PowerMetering.Kvar', '0'), ('PowerMetering.PF', '1');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPower', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterPower', 'Power', 'GroupBox', 0, 'Power', -1, 'M'),
+    ('MeterPower', 'Power.PowerKW', 'MeterValue', 1, 'kW', -1, 'M'),
+    ('MeterPower', 'Power.PowerKvar', 'MeterValue', 2, 'kvar', -1, 'M'),
+    ('MeterPower', 'Power.PowerPF', 'MeterValue', 3, 'PF', -1, 'M');
+
+-- Device info metering (generated MeterDeviceInfo, MeterDeviceInfoController): the style number of the settings,
+-- the device ID, and the firmware versions in full in test mode, else major.minor.build (a meter value names a unit).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterText', 'MeterText', 'String', '', '', '', 'None', 'None');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterDeviceInfo:AppVersion', 2, 'AppVersionInfo', '2147549220', 'MeterText', 'Application Version', 1, 0, 1),
+    ('MeterDeviceInfo:BootCodeVersion', 2, 'BootVersionInfo', '2147549222', 'MeterText', 'Boot Code Version', 1, 0, 1),
+    ('MeterDeviceInfo:StyleNumber', 2, 'StyleNum', '600230000', 'MeterText', 'Style Number', 1, 0, 1),
+    ('MeterDeviceInfo:DeviceID', 2, 'DeviceName', '600390000', 'MeterText', 'Device ID', 1, 0, 1);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDeviceInfo', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDeviceInfo', 'DeviceInfo', 'GroupBox', 0, 'Device Information', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.DeviceID', 'Label', 1, 'Device ID', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.StyleNumber', 'MeterValue', 2, 'Style Number', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.AppVersion', 'MeterValue', 3, 'Application Version', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.BootCodeVersion', 'MeterValue', 4, 'Boot Code Version', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('8', 'Power', 'MeterPower', 'MeterPowerController'),
+    ('9', 'Device Info', 'MeterDeviceInfo', 'MeterDeviceInfoController');
+
+-- Access (generated AccessView, the plug-in's AccessController): Telnet enable, shown in test mode only, sent to the
+-- device at once in live mode and kept out of the settings file.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AccessView_____:TelnetEnable', 2, 'Access.TelnetEnable', '600191101', 'OnOff', 'Telnet Enable', 1, 6, 'EnableList', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Access.TelnetEnable', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AccessView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('AccessView', 'Access', 'GroupBox', 0, 'Access', -1, 'M'),
+    ('AccessView', 'Access.TelnetEnable', 'CheckBox', 1, 'Telnet Enable', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.6', 'Access', 'AccessView', '', 'AccessController', 0);
+
+-- Energy metering (generated MeterEnergy, MeterEnergyController) and its editor (generated MeterEnergyEditor,
+-- MeterEnergyEditorController, opened modal by the meter's Edit button): the editor keeps the new values apart
+-- (<setting>_edit) and sends them to the device on Upload.
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('KiloWattHours', 'kWh', 'kWh'), ('KiloVarHours', 'kvarh', 'kvarh');
+INSERT INTO Strings (Name, English) VALUES ('kWh', 'kWh'), ('kvarh', 'kvarh');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('KiloWattHours', 'R7', '-1000000000', 1, '1000000000', 1, 0, 'R7', 'R7', 'KiloWattHours'),
+    ('KiloVarHours', 'R7', '-1000000000', 1, '1000000000', 1, 0, 'R7', 'R7', 'KiloVarHours');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('EnergyKWH', 'EnergyKWH', 'Single', '0', '1000000000', '1', 'KiloWattHours', 'KiloWattHours'),
+    ('EnergyKvarh', 'EnergyKvarh', 'Single', '0', '1000000000', '1', 'KiloVarHours', 'KiloVarHours');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterEnergy____:EnergyKWH', 2, 'EnergyMetering.KWH', '300000030', 'EnergyKWH', 'kWh', 1, 6, 1),
+    ('MeterEnergy____:EnergyKvarh', 2, 'EnergyMetering.Kvarh', '300000031', 'EnergyKvarh', 'kvarh', 1, 6, 1),
+    ('MeterEnergyEdit:EnergyKWH', 2, 'EnergyMetering.KWH', '300000030', 'EnergyKWH', 'kWh', 1, 6, 0),
+    ('MeterEnergyEdit:EnergyKvarh', 2, 'EnergyMetering.Kvarh', '300000031', 'EnergyKvarh', 'kvarh', 1, 6, 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('EnergyMetering.KWH', '0'), ('EnergyMetering.Kvarh', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('EnergyMetering.KWH', '0'), ('EnergyMetering.Kvarh', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterEnergy', '', 1, 1, 0), ('MeterEnergyEditor', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterEnergy', 'Energy', 'GroupBox', 0, 'Energy', -1, 'M'),
+    ('MeterEnergy', 'Energy.EnergyKWH', 'MeterValue', 1, 'kWh', -1, 'M'),
+    ('MeterEnergy', 'Energy.EnergyKvarh', 'MeterValue', 2, 'kvarh', -1, 'M'),
+    ('MeterEnergy', 'Energy.Edit', 'Button', 3, 'Edit', -1, 'M'),
+    ('MeterEnergyEditor', 'Energy', 'GroupBox', 0, 'Energy', -1, 'M'),
+    ('MeterEnergyEditor', 'Energy.EnergyKWH', 'NumericTextBox', 1, 'kWh', -1, 'M'),
+    ('MeterEnergyEditor', 'Energy.EnergyKvarh', 'NumericTextBox', 2, 'kvarh', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('10', 'Energy', 'MeterEnergy', 'MeterEnergyController');
+
+-- Clock (017 ClockView, the plug-in's ClockController): no NTP, time update priority, IRIG or IP address; the UTC
+-- offset as hours and minutes, the time and date display formats, the DST rule (Disabled, Floating, Fixed) with
+-- its start, end and bias, and the time reference.
+INSERT INTO Types (Name, EnumValue) VALUES ('INT16', 3);
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Hours', 'h', 'h'), ('Minutes', 'min', 'min');
+INSERT INTO Strings (Name, English) VALUES ('h', 'h'), ('min', 'min');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('UtcHour', 'UtcHour', 'INT16', '-12', '14', '1', 'Hours'),
+    ('ClockHour', 'ClockHour', 'Byte', '0', '23', '1', 'Hours'),
+    ('ClockMinute', 'ClockMinute', 'Byte', '0', '59', '1', 'Minutes');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 30)
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description)
+    SELECT 'DstConfigList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'Disabled' WHEN 1 THEN 'Floating Dates' ELSE 'Fixed Dates' END FROM n WHERE i < 3
+    UNION ALL SELECT 'MonthList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'January' WHEN 1 THEN 'February' WHEN 2 THEN 'March' WHEN 3 THEN 'April'
+        WHEN 4 THEN 'May' WHEN 5 THEN 'June' WHEN 6 THEN 'July' WHEN 7 THEN 'August' WHEN 8 THEN 'September' WHEN 9 THEN 'October'
+        WHEN 10 THEN 'November' ELSE 'December' END FROM n WHERE i < 12
+    UNION ALL SELECT 'WeekList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'First' WHEN 1 THEN 'Second' WHEN 2 THEN 'Third' WHEN 3 THEN 'Fourth' ELSE 'Last' END FROM n WHERE i < 5
+    UNION ALL SELECT 'WeekdayList', i, '', CAST(i AS TEXT), CASE i WHEN 0 THEN 'Sunday' WHEN 1 THEN 'Monday' WHEN 2 THEN 'Tuesday' WHEN 3 THEN 'Wednesday'
+        WHEN 4 THEN 'Thursday' WHEN 5 THEN 'Friday' ELSE 'Saturday' END FROM n WHERE i < 7
+    UNION ALL SELECT 'DayOfMonthList', i, '', CAST(i AS TEXT), CAST(i + 1 AS TEXT) FROM n;
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('TimeFormatList', 0, '', '0', '12 Hour'), ('TimeFormatList', 1, '', '1', '24 Hour'),
+    ('DateFormatList', 0, '', '0', 'MM-DD-YY'), ('DateFormatList', 1, '', '1', 'DD-MM-YY'),
+    ('TimeReferenceList', 0, '', '0', 'Local'), ('TimeReferenceList', 1, '', '1', 'UTC');
+WITH c(name, attr, list, text, ord) AS (VALUES ('uiUtcOffsetHour', 'UtcHour', '', 'UTC Offset Hours', 0),
+        ('uiUtcOffsetMinute', 'ClockMinute', '', 'UTC Offset Minutes', 1),
+        ('uiDstConfig', 'List', 'DstConfigList', 'DST Configuration', 2),
+        ('uiStartMonth', 'List', 'MonthList', 'DST Start Month', 3), ('uiFloatStartWeek', 'List', 'WeekList', 'DST Start Week', 4),
+        ('uiFloatStartDay', 'List', 'WeekdayList', 'DST Start Weekday', 5), ('uiFixedStartDay', 'List', 'DayOfMonthList', 'DST Start Day', 6),
+        ('uiStartHour', 'ClockHour', '', 'DST Start Hour', 7), ('uiStartMin', 'ClockMinute', '', 'DST Start Minute', 8),
+        ('uiFinishMonth', 'List', 'MonthList', 'DST End Month', 9), ('uiFloatFinishWeek', 'List', 'WeekList', 'DST End Week', 10),
+        ('uiFloatFinishDay', 'List', 'WeekdayList', 'DST End Weekday', 11), ('uiFixedFinishDay', 'List', 'DayOfMonthList', 'DST End Day', 12),
+        ('uiFinishHour', 'ClockHour', '', 'DST End Hour', 13), ('uiFinishMin', 'ClockMinute', '', 'DST End Minute', 14),
+        ('uiBiasHour', 'ClockHour', '', 'DST Bias Hours', 15), ('uiBiasMinute', 'ClockMinute', '', 'DST Bias Minutes', 16),
+        ('uiTimeFormat', 'List', 'TimeFormatList', 'Time Format', 17), ('uiDateFormat', 'List', 'DateFormatList', 'Date Format', 18),
+        ('uiTimeReferenceGroup', 'List', 'TimeReferenceList', 'Time Reference', 19))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'ClockView______:' || name, 2, 'clockGroup.' || substr(name, 3), CAST(589880 + ord AS TEXT), attr, text, 1, 6, list, 1 FROM c;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'clockGroup.' || substr(name, 3), CASE name WHEN 'uiStartMonth' THEN '2' WHEN 'uiFinishMonth' THEN '10' WHEN 'uiBiasHour' THEN '1' ELSE '0' END
+    FROM (SELECT substr(ObjectID, 17) AS name FROM ObjectDefinitions WHERE ObjectID LIKE 'ClockView______:%');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.7', 'Clock', 'ClockView', '', 'ClockController', 0);
+
+-- Sensing transformers (generated SensingTransformersView, the plug-in's SensingTransformersController): the
+-- generator sensing connection, open unless the style number gates it, and the generator and bus PT ratios.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('PTPrimary', 'PTPrimary', 'Single', '1', '500000', '1', 'Volts', 'Volts'),
+    ('PTSecondary', 'PTSecondary', 'Single', '1', '600', '1', 'Volts', 'Volts');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('SensingConnectionList', 0, '0', '1-Phase AC'), ('SensingConnectionList', 1, '1', '3-Phase ABC'), ('SensingConnectionList', 2, '2', '3-Phase ACB');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SensingTransfor:STConfigConnection', 2, 'GenVoltConfig.Connection', '501000000', 'List', 'Generator Sensing Connection', 1, 6, 'SensingConnectionList', 1),
+    ('SensingTransfor:GenPTPrimary', 2, 'GenVoltConfig.PT Primary', '501000001', 'PTPrimary', 'Generator PT Primary', 1, 6, '', 1),
+    ('SensingTransfor:GenPTSecondary', 2, 'GenVoltConfig.PT Secondary', '501000002', 'PTSecondary', 'Generator PT Secondary', 1, 6, '', 1),
+    ('SensingTransfor:BusPTPrimary', 2, 'BusVoltConfig.PT Primary', '502000001', 'PTPrimary', 'Bus PT Primary', 1, 6, '', 1),
+    ('SensingTransfor:BusPTSecondary', 2, 'BusVoltConfig.PT Secondary', '502000002', 'PTSecondary', 'Bus PT Secondary', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('GenVoltConfig.Connection', '1'), ('GenVoltConfig.PT Primary', '480'),
+    ('GenVoltConfig.PT Secondary', '120'), ('BusVoltConfig.PT Primary', '480'), ('BusVoltConfig.PT Secondary', '120');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SensingTransformersView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('SensingTransformersView', 'STConfig', 'GroupBox', 0, 'Sensing Transformers', -1, 'M'),
+    ('SensingTransformersView', 'STConfig.STConfigConnection', 'ComboBox', 1, 'Generator Sensing Connection', -1, 'M'),
+    ('SensingTransformersView', 'STConfig.GenPTPrimary', 'NumericTextBox', 2, 'Generator PT Primary', -1, 'M'),
+    ('SensingTransformersView', 'STConfig.GenPTSecondary', 'NumericTextBox', 3, 'Generator PT Secondary', -1, 'M'),
+    ('SensingTransformersView', 'STConfig.BusPTPrimary', 'NumericTextBox', 4, 'Bus PT Primary', -1, 'M'),
+    ('SensingTransformersView', 'STConfig.BusPTSecondary', 'NumericTextBox', 5, 'Bus PT Secondary', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.2', 'Sensing Transformers', 'SensingTransformersView', '', 'SensingTransformersController', 0);

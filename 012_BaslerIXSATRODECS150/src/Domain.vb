@@ -783,6 +783,7 @@ Public Class Domain
     Protected Overrides Sub InitAppSpecificTests()
         MyBase.AddAppSpecificTest(New EventsController.AppSpecificTest(
                               "Show System Table", AddressOf ShowSystemTable, False, False))
+        MyBase.AddAppSpecificTest(New EventsController.AppSpecificTest("Registered Metering Test", AddressOf ShowRegisteredMetering, False, False))
     End Sub
 
     ''' <summary>

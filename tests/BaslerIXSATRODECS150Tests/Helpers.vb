@@ -1,8 +1,4 @@
-Imports System.IO
 Imports Basler.IXSATRO.Communications
-
-' The jobs share one Windows Forms thread and the plug-in's static state: one test at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Starts the plug-in as the shell's File > New does (Startup.Initialize / ShowChildForm) on the device database the
@@ -10,12 +6,6 @@ Imports Basler.IXSATRO.Communications
 ''' Startup is used, not the shell's plug-in list, so no activation is involved.
 ''' </summary>
 Friend Module Decs
-
-    Friend ReadOnly Property DataFolder As String
-        Get
-            Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data")
-        End Get
-    End Property
 
     Friend Function OpenNew() As Domain
         Dim startup As New Startup
@@ -46,11 +36,6 @@ Friend Module Decs
         Return domain
     End Function
 
-    ''' <summary>Every node of a tree, parents first.</summary>
-    Friend Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
-    End Function
-
     Friend Function SettingsTree(domain As Domain) As TreeView
         Return domain.MainView.uiSettingsExplorer.uiTreeView
     End Function
@@ -78,36 +63,13 @@ Friend Module Decs
         Return controller
     End Function
 
-    Friend Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
-        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
-        While Not condition() AndAlso DateTime.Now < until
-            Pump(50)
-        End While
-        Return condition()
-    End Function
-
-    ''' <summary>Clicks a control as a user would (its OnClick; a check box toggles).</summary>
-    Friend Sub Click(control As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(control, {EventArgs.Empty})
-        Pump()
-    End Sub
-
-    Friend Function Find(Of T As Control)(controller As BaseController, name As String) As T
-        Return DirectCast(DirectCast(controller.View, Control).Controls.Find(name, True).First(), T)
-    End Function
-
     ''' <summary>The device stand-in as model "DECS-150", its keys and defaults from the database.</summary>
     Friend Function StartDevice(ParamArray extra() As String) As DeviceSimulator.Simulator
-        Dim args As New List(Of String) From {"--quiet", "--model", "DECS-150", "--port", "0", "--discovery-port", "-1",
-                                              "--dat", Path.Combine(DataFolder, "DECS-150.dat"), "--access", "7"}
-        args.AddRange(extra)
-        Return DeviceSimulator.Simulator.Start(args.ToArray())
+        Return StartSimulator("DECS-150", "DECS-150.dat", extra)
     End Function
 
     Friend Function DeviceAt(sim As DeviceSimulator.Simulator) As DeviceDirectory
-        Return New DeviceDirectory With {.Model = "DECS-150", .IPAddress = "127.0.0.1",
-                                         .IPPort = sim.Server.Port.ToString(), .DefaultConnectMethod = IConnection.ConnectionMethod.Tcp}
+        Return DeviceFor("DECS-150", sim)
     End Function
 
     ''' <summary>Connects as Comm > New Connection does to the given address (BaseDomain.CreateConnection).</summary>
@@ -117,61 +79,4 @@ Friend Module Decs
         Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
     End Function
 
-    ''' <summary>A text as the hex of its ASCII bytes (the stand-in's --value form for a text key).</summary>
-    Friend Function Ascii(value As String) As String
-        Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
-    End Function
-
-    ''' <summary>Runs the Windows Forms message loop for a while (views update through it).</summary>
-    Friend Sub Pump(Optional ms As Integer = 200)
-        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
-        While DateTime.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
-
 End Module
-
-''' <summary>
-''' Answers every message box that opens while it is active (Yes where it asks, else OK), keeping its texts, so a
-''' job that shows a message runs to its end.
-''' </summary>
-Friend NotInheritable Class DialogCloser
-    Implements IDisposable
-
-    Private ReadOnly _timer As New Timer With {.Interval = 100}
-    Public ReadOnly Texts As New List(Of String)
-
-    Public Sub New()
-        AddHandler _timer.Tick, AddressOf Tick
-        _timer.Start()
-    End Sub
-
-    Private Sub Tick(sender As Object, e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
-                Dim all As List(Of Control) = Flatten(f).ToList()
-                Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)))
-                Dim answer As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
-                If answer Is Nothing Then answer = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
-                If answer IsNot Nothing Then
-                    answer.PerformClick()
-                Else
-                    f.DialogResult = DialogResult.OK
-                End If
-                If f.Visible Then f.Close()
-            End If
-        Next
-    End Sub
-
-    Private Shared Function Flatten(parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _timer.Stop()
-        _timer.Dispose()
-    End Sub
-
-End Class
