@@ -188,14 +188,14 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('DemandsView____:ReactivePowerForward', 2, 'Demand.ReactivePowerForward', '600410032', 'Power', 'Forward Vars', 1, 6, '', 1),
     ('DemandsView____:ReactivePowerReverse', 2, 'Demand.ReactivePowerReverse', '600410033', 'Power', 'Reverse Vars', 1, 6, '', 1),
     ('DemandsView____:ApparentPowerSPos', 2, 'Demand.ApparentPowerSPos', '600410034', 'Power', 'Apparent Power', 1, 6, '', 1),
-    ('RemoteModules.RTDModule1Enabled', 2, 'RemoteModules.RTDModule1Enabled', '600600000', 'OnOff', 'RTD Module 1', 1, 6, 'OnOffList', 1),
-    ('RemoteModules.RTDModule2Enabled', 2, 'RemoteModules.RTDModule2Enabled', '600601000', 'OnOff', 'RTD Module 2', 1, 6, 'OnOffList', 1);
+    ('Remote_Module_1.Enable_Module', 2, 'Remote_Module_1.Enable_Module', '600600000', 'OnOff', 'RTD Module 1', 1, 6, 'OnOffList', 1),
+    ('Remote_Module_2.Enable_Module', 2, 'Remote_Module_2.Enable_Module', '600601000', 'OnOff', 'RTD Module 2', 1, 6, 'OnOffList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('BreakerMonitor.Mode', '0'), ('BreakerMonitor.Source', '0'), ('BreakerMonitor.Exponent', '2'), ('BreakerMonitor.MaxDuty', '0'), ('BreakerAlarm1.Type', '0'), ('BreakerAlarm1.Threshold', '0'),
     ('BreakerAlarm2.Type', '0'), ('BreakerAlarm2.Threshold', '0'), ('BreakerAlarm3.Type', '0'), ('BreakerAlarm3.Threshold', '0'), ('Demand.IntervalPhase', '15'), ('Demand.IntervalNeutral', '15'),
     ('Demand.IntervalNegSeq', '15'), ('Demand.CurrentPhase', '0'), ('Demand.CurrentNeutral', '0'), ('Demand.CurrentNegSeq', '0'), ('Demand.Current2Phase', '0'), ('Demand.Current2Neutral', '0'),
     ('Demand.Current2NegSeq', '0'), ('Demand.RealPowerForward', '0'), ('Demand.RealPowerReverse', '0'), ('Demand.ReactivePowerForward', '0'), ('Demand.ReactivePowerReverse', '0'), ('Demand.ApparentPowerSPos', '0'),
-    ('RemoteModules.RTDModule1Enabled', '0'), ('RemoteModules.RTDModule2Enabled', '0');
+    ('Remote_Module_1.Enable_Module', '0'), ('Remote_Module_2.Enable_Module', '0');
 
 -- 24 volts/hertz (017 _24View, _24Controller; group settings, key G + 0100xxx).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -460,7 +460,10 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, DescriptionID, CategoryName
     (47, '_43_4_TAGB_STATUS', '43 4 TAGB STATUS', -1, 'Status', '', ''),
     (48, '_43_4_TAGI_STATUS', '43 4 TAGI STATUS', -1, 'Status', '', ''),
     (49, '_43_5_TAGB_STATUS', '43 5 TAGB STATUS', -1, 'Status', '', ''),
-    (50, '_43_5_TAGI_STATUS', '43 5 TAGI STATUS', -1, 'Status', '', '');
+    (50, '_43_5_TAGI_STATUS', '43 5 TAGI STATUS', -1, 'Status', '', ''),
+    -- Binary-point CSV export: a reserved point and one the feeder and intertie manuals leave out.
+    (51, 'RESERVED_51', 'Reserved', -1, 'Status', '', ''),
+    (52, '_87_TRIP', '87 TRIP', -1, 'Protection', '', 'FI');
 
 -- Settings explorer: a node for each screen the plug-in has a view for.
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
@@ -2250,3 +2253,383 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('MotorRestart.RestartInhibit', '0'), ('MotorRestart.InhibitTime', '10');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.10', 'Motor Restart', 'MotorRestartView', '', 'MotorRestartController', 0);
+
+-- Incomplete sequence 48 (018 _48Controller on 017 ProtectionController: the delay opens with the mode; group settings, key G + 1700xxx).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_48View', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_48View', 'GroupBox', 'GroupBox', 0, '48 Element', -1, 'M', ''),
+    ('_48View', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_48View', 'GroupBox.TimeDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_48View________:Mode', 3, '_48.Mode#', '11700000,21700000,31700000,41700000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_48View________:TimeDelay', 3, '_48.TimeDelay#', '11700001,21700001,31700001,41700001', 'Time', 'Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_48.Mode0', '0'), ('_48.Mode1', '0'), ('_48.Mode2', '0'), ('_48.Mode3', '0'),
+    ('_48.TimeDelay0', '10000'), ('_48.TimeDelay1', '10000'), ('_48.TimeDelay2', '10000'), ('_48.TimeDelay3', '10000');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.26', 'Incomplete Sequence (48)', '_48View', '', '_48Controller', 1);
+
+-- Transformer through fault 51TF (018 _51TFController: three threshold/N/K pieces of the time curve K/(M-1)^N drawn log-log beside them while enabled; a curve setting tagged PLOT51TFGRAPH redraws it; group settings, key G + 1800xxx).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_51TFView', '', 2, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_51TFView', 'GroupBox', 'GroupBox', 0, '51TF Element', -1, 'M', ''),
+    ('_51TFView', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_51TFView', 'GroupBox.Source', 'ComboBox', 2, 'Source', -1, 'M', ''),
+    ('_51TFView', 'GroupBox.BaseCurrent', 'NumericTextBox', 3, 'Base Current', -1, 'M', ''),
+    ('_51TFView', 'CurveGroup1', 'GroupBox', 4, 'Curve 1', -1, 'M', ''),
+    ('_51TFView', 'CurveGroup1._51TFCurveGroup1Threshold', 'NumericTextBox', 5, 'Threshold', -1, 'M', 'Tag=PLOT51TFGRAPH'),
+    ('_51TFView', 'CurveGroup1._51TFCurveGroup1NConstant', 'NumericTextBox', 6, 'N', -1, 'M', 'Tag=PLOT51TFGRAPH'),
+    ('_51TFView', 'CurveGroup1._51TFCurveGroup1KConstant', 'NumericTextBox', 7, 'K', -1, 'M', 'Tag=PLOT51TFGRAPH'),
+    ('_51TFView', 'CurveGroup2', 'GroupBox', 8, 'Curve 2', -1, 'M', ''),
+    ('_51TFView', 'CurveGroup2._51TFCurveGroup2Threshold', 'NumericTextBox', 9, 'Threshold', -1, 'M', 'Tag=PLOT51TFGRAPH'),
+    ('_51TFView', 'CurveGroup2._51TFCurveGroup2NConstant', 'NumericTextBox', 10, 'N', -1, 'M', 'Tag=PLOT51TFGRAPH'),
+    ('_51TFView', 'CurveGroup2._51TFCurveGroup2KConstant', 'NumericTextBox', 11, 'K', -1, 'M', 'Tag=PLOT51TFGRAPH'),
+    ('_51TFView', 'CurveGroup3', 'GroupBox', 12, 'Curve 3', -1, 'M', ''),
+    ('_51TFView', 'CurveGroup3._51TFCurveGroup3Threshold', 'NumericTextBox', 13, 'Threshold', -1, 'M', 'Tag=PLOT51TFGRAPH'),
+    ('_51TFView', 'CurveGroup3._51TFCurveGroup3NConstant', 'NumericTextBox', 14, 'N', -1, 'M', 'Tag=PLOT51TFGRAPH'),
+    ('_51TFView', 'CurveGroup3._51TFCurveGroup3KConstant', 'NumericTextBox', 15, 'K', -1, 'M', 'Tag=PLOT51TFGRAPH'),
+    ('_51TFView', 'ZedGraph', 'ZedGraph', 16, '', -1, 'M', 'Width=420, Height=320');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_51TFView______:Mode', 3, '_51TF.Mode#', '11800000,21800000,31800000,41800000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_51TFView______:Source', 3, '_51TF.Source#', '11800001,21800001,31800001,41800001', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51TFView______:BaseCurrent', 3, '_51TF.BaseCurrent#', '11800002,21800002,31800002,41800002', 'Current', 'Base Current', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup1Threshold', 3, '_51TF.CurveGroup1Threshold#', '11800003,21800003,31800003,41800003', 'Number', 'Curve 1 Threshold', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup1NConstant', 3, '_51TF.CurveGroup1NConstant#', '11800004,21800004,31800004,41800004', 'Number', 'Curve 1 N', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup1KConstant', 3, '_51TF.CurveGroup1KConstant#', '11800005,21800005,31800005,41800005', 'Number', 'Curve 1 K', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup2Threshold', 3, '_51TF.CurveGroup2Threshold#', '11800006,21800006,31800006,41800006', 'Number', 'Curve 2 Threshold', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup2NConstant', 3, '_51TF.CurveGroup2NConstant#', '11800007,21800007,31800007,41800007', 'Number', 'Curve 2 N', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup2KConstant', 3, '_51TF.CurveGroup2KConstant#', '11800008,21800008,31800008,41800008', 'Number', 'Curve 2 K', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup3Threshold', 3, '_51TF.CurveGroup3Threshold#', '11800009,21800009,31800009,41800009', 'Number', 'Curve 3 Threshold', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup3NConstant', 3, '_51TF.CurveGroup3NConstant#', '11800010,21800010,31800010,41800010', 'Number', 'Curve 3 N', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup3KConstant', 3, '_51TF.CurveGroup3KConstant#', '11800011,21800011,31800011,41800011', 'Number', 'Curve 3 K', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_51TF.Mode0', '0'), ('_51TF.Mode1', '0'), ('_51TF.Mode2', '0'), ('_51TF.Mode3', '0'),
+    ('_51TF.Source0', '0'), ('_51TF.Source1', '0'), ('_51TF.Source2', '0'), ('_51TF.Source3', '0'),
+    ('_51TF.BaseCurrent0', '5'), ('_51TF.BaseCurrent1', '5'), ('_51TF.BaseCurrent2', '5'), ('_51TF.BaseCurrent3', '5'),
+    ('_51TF.CurveGroup1Threshold0', '2'), ('_51TF.CurveGroup1Threshold1', '2'), ('_51TF.CurveGroup1Threshold2', '2'), ('_51TF.CurveGroup1Threshold3', '2'),
+    ('_51TF.CurveGroup1NConstant0', '2'), ('_51TF.CurveGroup1NConstant1', '2'), ('_51TF.CurveGroup1NConstant2', '2'), ('_51TF.CurveGroup1NConstant3', '2'),
+    ('_51TF.CurveGroup1KConstant0', '1000'), ('_51TF.CurveGroup1KConstant1', '1000'), ('_51TF.CurveGroup1KConstant2', '1000'), ('_51TF.CurveGroup1KConstant3', '1000'),
+    ('_51TF.CurveGroup2Threshold0', '10'), ('_51TF.CurveGroup2Threshold1', '10'), ('_51TF.CurveGroup2Threshold2', '10'), ('_51TF.CurveGroup2Threshold3', '10'),
+    ('_51TF.CurveGroup2NConstant0', '1'), ('_51TF.CurveGroup2NConstant1', '1'), ('_51TF.CurveGroup2NConstant2', '1'), ('_51TF.CurveGroup2NConstant3', '1'),
+    ('_51TF.CurveGroup2KConstant0', '100'), ('_51TF.CurveGroup2KConstant1', '100'), ('_51TF.CurveGroup2KConstant2', '100'), ('_51TF.CurveGroup2KConstant3', '100'),
+    ('_51TF.CurveGroup3Threshold0', '0'), ('_51TF.CurveGroup3Threshold1', '0'), ('_51TF.CurveGroup3Threshold2', '0'), ('_51TF.CurveGroup3Threshold3', '0'),
+    ('_51TF.CurveGroup3NConstant0', '1'), ('_51TF.CurveGroup3NConstant1', '1'), ('_51TF.CurveGroup3NConstant2', '1'), ('_51TF.CurveGroup3NConstant3', '1'),
+    ('_51TF.CurveGroup3KConstant0', '1'), ('_51TF.CurveGroup3KConstant1', '1'), ('_51TF.CurveGroup3KConstant2', '1'), ('_51TF.CurveGroup3KConstant3', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.27', 'Through Fault (51TF)', '_51TFView', '', '_51TFController', 1);
+
+-- Motor thermal curve 49TC (018 _49TCController: the standard curve's time dial or the IEC curves' settings open with the mode, RTD biasing with a remote RTD module, the curve drawn beside from the motor's full load amps and service factor; group settings named <element>.<setting>.Group<n> as its MySettings reads them, key G + 1900xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_49TCModeList', 0, '0', 'Disabled'),
+    ('_49TCModeList', 1, '1', 'Standard Curve'),
+    ('_49TCModeList', 2, '2', 'IEC Curve'),
+    ('_49TCModeList', 3, '3', 'User Curve'),
+    ('RTDSourceList', 0, '0', 'Remote Module 1'),
+    ('RTDSourceList', 1, '1', 'Remote Module 2');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_49TCView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_49TCView', 'GroupBox', 'GroupBox', 0, '49TC Element', -1, 'M', ''),
+    ('_49TCView', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_49TCView', 'GroupBox.Overload', 'NumericTextBox', 2, 'Overload Scaler', -1, 'M', ''),
+    ('_49TCView', 'GroupBox.StandardCurveTD', 'NumericTextBox', 3, 'Standard Curve Time Dial', -1, 'M', ''),
+    ('_49TCView', 'GroupBox.IECTimeConstant', 'NumericTextBox', 4, 'IEC Time Constant', -1, 'M', ''),
+    ('_49TCView', 'GroupBox.IECHotCurveCurrent', 'NumericTextBox', 5, 'IEC Hot Curve Current', -1, 'M', ''),
+    ('_49TCView', 'GroupBox.IECHotStartTC', 'NumericTextBox', 6, 'IEC Hot Start Time Constant', -1, 'M', ''),
+    ('_49TCView', 'GroupBox.RTDBiasing', 'ComboBox', 7, 'RTD Biasing', -1, 'M', ''),
+    ('_49TCView', 'GroupBox.RTDSource', 'ComboBox', 8, 'RTD Source', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_49TCView______:Mode', 3, '_49TC.Mode.Group#', '11900000,21900000,31900000,41900000', 'List', 'Mode', 1, 6, '_49TCModeList', 1),
+    ('_49TCView______:Overload', 3, '_49TC.Overload.Group#', '11900001,21900001,31900001,41900001', 'Number', 'Overload Scaler', 1, 6, '', 1),
+    ('_49TCView______:StandardCurveTD', 3, '_49TC.StandardCurveTD.Group#', '11900002,21900002,31900002,41900002', 'Number', 'Standard Curve Time Dial', 1, 6, '', 1),
+    ('_49TCView______:IECTimeConstant', 3, '_49TC.IEC_TimeConst.Group#', '11900003,21900003,31900003,41900003', 'Number', 'IEC Time Constant', 1, 6, '', 1),
+    ('_49TCView______:IECHotCurveCurrent', 3, '_49TC.HotCurveCurrent.Group#', '11900004,21900004,31900004,41900004', 'Number', 'IEC Hot Curve Current', 1, 6, '', 1),
+    ('_49TCView______:IECHotStartTC', 3, '_49TC.HotStartTC.Group#', '11900005,21900005,31900005,41900005', 'Number', 'IEC Hot Start Time Constant', 1, 6, '', 1),
+    ('_49TCView______:RTDBiasing', 3, '_49TC.RTDBiasing.Group#', '11900006,21900006,31900006,41900006', 'List', 'RTD Biasing', 1, 6, 'OnOffList', 1),
+    ('_49TCView______:RTDSource', 3, '_49TC.RTDSource.Group#', '11900007,21900007,31900007,41900007', 'List', 'RTD Source', 1, 6, 'RTDSourceList', 1),
+    ('MotorConfig.ServiceFactor', 2, 'MotorConfig.ServiceFactor', '500000204', 'Number', 'Service Factor', 1, 6, '', 1),
+    ('ThermalTableCurveConfig1.CurveBVoltage', 2, 'ThermalTableCurveConfig1.CurveBVoltage', '500000205', 'Number', 'Curve B Voltage', 1, 6, '', 1),
+    ('ThermalTableCurveConfig1.CurveCVoltage', 2, 'ThermalTableCurveConfig1.CurveCVoltage', '500000206', 'Number', 'Curve C Voltage', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_49TC.Mode.Group0', '0'), ('_49TC.Mode.Group1', '0'), ('_49TC.Mode.Group2', '0'), ('_49TC.Mode.Group3', '0'),
+    ('_49TC.Overload.Group0', '1.05'), ('_49TC.Overload.Group1', '1.05'), ('_49TC.Overload.Group2', '1.05'), ('_49TC.Overload.Group3', '1.05'),
+    ('_49TC.StandardCurveTD.Group0', '1'), ('_49TC.StandardCurveTD.Group1', '1'), ('_49TC.StandardCurveTD.Group2', '1'), ('_49TC.StandardCurveTD.Group3', '1'),
+    ('_49TC.IEC_TimeConst.Group0', '10'), ('_49TC.IEC_TimeConst.Group1', '10'), ('_49TC.IEC_TimeConst.Group2', '10'), ('_49TC.IEC_TimeConst.Group3', '10'),
+    ('_49TC.HotCurveCurrent.Group0', '4'), ('_49TC.HotCurveCurrent.Group1', '4'), ('_49TC.HotCurveCurrent.Group2', '4'), ('_49TC.HotCurveCurrent.Group3', '4'),
+    ('_49TC.HotStartTC.Group0', '10'), ('_49TC.HotStartTC.Group1', '10'), ('_49TC.HotStartTC.Group2', '10'), ('_49TC.HotStartTC.Group3', '10'),
+    ('_49TC.RTDBiasing.Group0', '0'), ('_49TC.RTDBiasing.Group1', '0'), ('_49TC.RTDBiasing.Group2', '0'), ('_49TC.RTDBiasing.Group3', '0'),
+    ('_49TC.RTDSource.Group0', '0'), ('_49TC.RTDSource.Group1', '0'), ('_49TC.RTDSource.Group2', '0'), ('_49TC.RTDSource.Group3', '0'),
+    ('MotorConfig.ServiceFactor', '1.15'), ('ThermalTableCurveConfig1.CurveBVoltage', '0'), ('ThermalTableCurveConfig1.CurveCVoltage', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.28', 'Thermal Curve (49TC)', '_49TCView', '', '_49TCController', 1);
+
+-- Remote RTD/analog module setup (018 RemoteModulesSetupController: a module's communication type and RS-485 address open
+-- while it is enabled; device settings, module 1 in 6006000xx, module 2 in 6006010xx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('RemoteModuleCommList', 0, '0', 'Ethernet'),
+    ('RemoteModuleCommList', 1, '1', 'RS-485'),
+    ('AnalogInputTypeList', 0, '0', 'Voltage'),
+    ('AnalogInputTypeList', 1, '1', 'Current');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('Address', 'Address', 'Byte', '1', '247', '1', 'None'),
+    ('AnalogVolts', 'AnalogVolts', 'Single', '-10', '10', '0.01', 'Volts'),
+    ('AnalogMilliamps', 'AnalogMilliamps', 'Single', '4', '20', '0.01', 'None');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemoteModulesSetupView', '', 1, 1, 0),
+    ('RemAnalogInputsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RemoteModulesSetupView', 'RTDModule1', 'GroupBox', 0, 'Remote RTD Module 1', -1, 'M', ''),
+    ('RemoteModulesSetupView', 'RTDModule1.RTDModule1Status', 'ComboBox', 1, 'Status', -1, 'M', ''),
+    ('RemoteModulesSetupView', 'RTDModule1.RTDModule1CommType', 'ComboBox', 2, 'Communication Type', -1, 'M', ''),
+    ('RemoteModulesSetupView', 'RTDModule1.RTDModule1_485Address', 'NumericTextBox', 3, 'RS-485 Address', -1, 'M', ''),
+    ('RemoteModulesSetupView', 'RTDModule2', 'GroupBox', 4, 'Remote RTD Module 2', -1, 'M', ''),
+    ('RemoteModulesSetupView', 'RTDModule2.RTDModule2Status', 'ComboBox', 5, 'Status', -1, 'M', ''),
+    ('RemoteModulesSetupView', 'RTDModule2.RTDModule2CommType', 'ComboBox', 6, 'Communication Type', -1, 'M', ''),
+    ('RemoteModulesSetupView', 'RTDModule2.RTDModule2_485Address', 'NumericTextBox', 7, 'RS-485 Address', -1, 'M', ''),
+    ('RemAnalogInputsView', 'InputSetup', 'GroupBox', 0, 'Input Setup', -1, 'M', ''),
+    ('RemAnalogInputsView', 'InputSetup.InputSetupType', 'ComboBox', 1, 'Input Type', -1, 'M', ''),
+    ('RemAnalogInputsView', 'RangeSetup', 'GroupBox', 2, 'Range Setup', -1, 'M', ''),
+    ('RemAnalogInputsView', 'RangeSetup.RangeSetupVoltMin', 'NumericTextBox', 3, 'Minimum Voltage', -1, 'M', ''),
+    ('RemAnalogInputsView', 'RangeSetup.RangeSetupVoltMax', 'NumericTextBox', 4, 'Maximum Voltage', -1, 'M', ''),
+    ('RemAnalogInputsView', 'RangeSetup.RangeSetupCurrMin', 'NumericTextBox', 5, 'Minimum Current (mA)', -1, 'M', ''),
+    ('RemAnalogInputsView', 'RangeSetup.RangeSetupCurrMax', 'NumericTextBox', 6, 'Maximum Current (mA)', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RemoteModulesSe:RTDModule1Status', 2, 'Remote_Module_1.Enable_Module', '600600000', 'OnOff', 'RTD Module 1', 1, 6, 'OnOffList', 1),
+    ('RemoteModulesSe:RTDModule1CommType', 2, 'Remote_Module_1.Comm_Type', '600600001', 'List', 'RTD Module 1 Communication', 1, 6, 'RemoteModuleCommList', 1),
+    ('RemoteModulesSe:RTDModule1_485Address', 2, 'Remote_Module_1.RS485Address', '600600002', 'Address', 'RTD Module 1 RS-485 Address', 1, 6, '', 1),
+    ('RemoteModulesSe:RTDModule2Status', 2, 'Remote_Module_2.Enable_Module', '600601000', 'OnOff', 'RTD Module 2', 1, 6, 'OnOffList', 1),
+    ('RemoteModulesSe:RTDModule2CommType', 2, 'Remote_Module_2.Comm_Type', '600601001', 'List', 'RTD Module 2 Communication', 1, 6, 'RemoteModuleCommList', 1),
+    ('RemoteModulesSe:RTDModule2_485Address', 2, 'Remote_Module_2.RS485Address', '600601002', 'Address', 'RTD Module 2 RS-485 Address', 1, 6, '', 1),
+    ('RemAnalogInputs1:InputSetupType', 2, 'RemAnalogInput1.Type', '600602000', 'List', 'Analog Input 1 Type', 1, 6, 'AnalogInputTypeList', 1),
+    ('RemAnalogInputs1:RangeSetupVoltMin', 2, 'RemAnalogInput1.VoltMin', '600602001', 'AnalogVolts', 'Analog Input 1 Minimum Voltage', 1, 6, '', 1),
+    ('RemAnalogInputs1:RangeSetupVoltMax', 2, 'RemAnalogInput1.VoltMax', '600602002', 'AnalogVolts', 'Analog Input 1 Maximum Voltage', 1, 6, '', 1),
+    ('RemAnalogInputs1:RangeSetupCurrMin', 2, 'RemAnalogInput1.CurrMin', '600602003', 'AnalogMilliamps', 'Analog Input 1 Minimum Current', 1, 6, '', 1),
+    ('RemAnalogInputs1:RangeSetupCurrMax', 2, 'RemAnalogInput1.CurrMax', '600602004', 'AnalogMilliamps', 'Analog Input 1 Maximum Current', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('Remote_Module_1.Comm_Type', '0'), ('Remote_Module_1.RS485Address', '1'), ('Remote_Module_2.Comm_Type', '0'), ('Remote_Module_2.RS485Address', '2'),
+    ('RemAnalogInput1.Type', '0'), ('RemAnalogInput1.VoltMin', '0'), ('RemAnalogInput1.VoltMax', '10'), ('RemAnalogInput1.CurrMin', '4'), ('RemAnalogInput1.CurrMax', '20');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.11', 'Remote Module Setup', 'RemoteModulesSetupView', '', 'RemoteModulesSetupController', 0),
+    ('1.12', 'Remote Analog Input 1', 'RemAnalogInputsView', '1', 'RemAnalogInputsController', 0);
+
+-- DNP (018 DnpMiscSettingsController on 017's: every setting shut without a DNP style; the port group open only with DNP over
+-- Ethernet and no RS-485 option; choosing RS-485 warns while a remote module uses it; the UDP response port opens with its
+-- option). The port number is the response port above.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('DnpPortList', 0, '0', 'Ethernet'),
+    ('DnpPortList', 1, '1', 'RS-485'),
+    ('UdpPortOptionList', 0, '0', 'UDP Port'),
+    ('UdpPortOptionList', 1, '1', 'Same as Request');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DnpMiscSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('DnpMiscSettingsView', 'Port', 'GroupBox', 0, 'Port', -1, 'M', ''),
+    ('DnpMiscSettingsView', 'Port.PhysicalPort', 'ComboBox', 1, 'Physical Port', -1, 'M', ''),
+    ('DnpMiscSettingsView', 'Udp', 'GroupBox', 2, 'UDP Responses', -1, 'M', ''),
+    ('DnpMiscSettingsView', 'Udp.UDPPortForResponsesOption', 'ComboBox', 3, 'Response Port', -1, 'M', ''),
+    ('DnpMiscSettingsView', 'Udp.UDPPortForResponsesPortNumber', 'NumericTextBox', 4, 'Port Number', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DnpMiscSettings:PhysicalPort', 2, 'dnpPhysicalPortSelection', '600120011', 'List', 'DNP Physical Port', 1, 6, 'DnpPortList', 1),
+    ('DnpMiscSettings:UDPPortForResponsesOption', 1, 'UdpPortForResponse', '', 'OnOff', 'UDP Port For Response', 1, 1, 'UdpPortOptionList', 0),
+    ('DnpMiscSettings:UDPPortForResponsesPortNumber', 2, 'dst port other resp', '600120010', 'Port', 'DNP Response Port', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('dnpPhysicalPortSelection', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.13', 'DNP', 'DnpMiscSettingsView', '', 'DnpMiscSettingsController', 0);
+
+-- IEC 61850 control points' defaults (018 CTLGGIODefaultController: the group caption takes the screen's number, a note that
+-- these values go with settings, not logic, heads the screen; device settings, key 6006100nx).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('CTLGGIODefaultView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('CTLGGIODefaultView', 'DefaultGroup', 'GroupBox', 0, 'CTLGGIO# Default Values', -1, 'M', ''),
+    ('CTLGGIODefaultView', 'DefaultGroup.SPCSO1', 'ComboBox', 1, 'SPCSO1', -1, 'M', ''),
+    ('CTLGGIODefaultView', 'DefaultGroup.SPCSO2', 'ComboBox', 2, 'SPCSO2', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('CTLGGIODefaultV1:SPCSO1', 2, 'CTLGGIO1.SPCSO1', '600610010', 'OnOff', 'CTLGGIO1 SPCSO1 Default', 1, 6, 'OnOffList', 1),
+    ('CTLGGIODefaultV1:SPCSO2', 2, 'CTLGGIO1.SPCSO2', '600610011', 'OnOff', 'CTLGGIO1 SPCSO2 Default', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('CTLGGIO1.SPCSO1', '0'), ('CTLGGIO1.SPCSO2', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.14', 'IEC 61850 CTLGGIO 1 Defaults', 'CTLGGIODefaultView', '1', 'CTLGGIODefaultController', 0);
+
+-- Motor curve screens (017 BaseCustomCurveController over the domain's thermal curve tables, ICustomCurveApp: table 4 the
+-- locked rotor curve, 5 the RTD bias curve in degrees of the system units; 018 _49TCCustomCurveController draws the 49TC
+-- user curves A to C, B and C while their voltage setting is not 0). The points are the ThermalCurve.* settings above.
+-- The system units (AppCommonKeys.SystemUnits; BaseDomain.SystemUnits: "1" metric, else English).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('SystemUnitsList', 0, '0', 'English'), ('SystemUnitsList', 1, '1', 'Metric');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('System_Configure.SystemUnits', 2, 'System_Configure.SystemUnits', '500200009', 'List', 'System Units', 1, 6, 'SystemUnitsList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('System_Configure.SystemUnits', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.29', 'Locked Rotor Curve (49TC)', 'CustomCurve', '', 'LockedRotorCurveController', 0),
+    ('2.30', 'RTD Bias Curve (49TC)', 'CustomCurve', '', 'RTDBiasCurveController', 0),
+    ('2.31', 'User Curves (49TC)', '_49TCCustomCurve', '', '_49TCCustomCurveController', 0);
+
+-- Remote analog output 1 (018 RemAnalogOutputsController: shut while remote module 1 is off; the parameters it may carry
+-- follow the second CT set, the remote modules and the motor application; device settings, key 6006030xx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('AnalogOutputParamList', 0, '0', 'Phase A Current'),
+    ('AnalogOutputParamList', 1, '16', 'Phase A Current 2'),
+    ('AnalogOutputParamList', 2, '29', 'Module 1 RTD 1'),
+    ('AnalogOutputParamList', 3, '33', 'Module 2 RTD 1'),
+    ('AnalogOutputParamList', 4, '61', 'Thermal Capacity');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemAnalogOutputsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RemAnalogOutputsView', 'OutputSetup', 'GroupBox', 0, 'Output Setup', -1, 'M', ''),
+    ('RemAnalogOutputsView', 'OutputSetup.OutputSetupType', 'ComboBox', 1, 'Output Type', -1, 'M', ''),
+    ('RemAnalogOutputsView', 'OutputSetup.OutputSetupParam', 'ComboBox', 2, 'Parameter', -1, 'M', ''),
+    ('RemAnalogOutputsView', 'RangeSetup', 'GroupBox', 3, 'Range Setup', -1, 'M', ''),
+    ('RemAnalogOutputsView', 'RangeSetup.RangeSetupVoltMin', 'NumericTextBox', 4, 'Minimum Voltage', -1, 'M', ''),
+    ('RemAnalogOutputsView', 'RangeSetup.RangeSetupVoltMax', 'NumericTextBox', 5, 'Maximum Voltage', -1, 'M', ''),
+    ('RemAnalogOutputsView', 'RangeSetup.RangeSetupCurrMin', 'NumericTextBox', 6, 'Minimum Current (mA)', -1, 'M', ''),
+    ('RemAnalogOutputsView', 'RangeSetup.RangeSetupCurrMax', 'NumericTextBox', 7, 'Maximum Current (mA)', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RemAnalogOutput1:OutputSetupType', 2, 'RemAnalogOutput1.Type', '600603000', 'List', 'Analog Output 1 Type', 1, 6, 'AnalogInputTypeList', 1),
+    ('RemAnalogOutput1:OutputSetupParam', 2, 'RemAnalogOutput1.Param', '600603001', 'List', 'Analog Output 1 Parameter', 1, 6, 'AnalogOutputParamList', 1),
+    ('RemAnalogOutput1:RangeSetupVoltMin', 2, 'RemAnalogOutput1.VoltMin', '600603002', 'AnalogVolts', 'Analog Output 1 Minimum Voltage', 1, 6, '', 1),
+    ('RemAnalogOutput1:RangeSetupVoltMax', 2, 'RemAnalogOutput1.VoltMax', '600603003', 'AnalogVolts', 'Analog Output 1 Maximum Voltage', 1, 6, '', 1),
+    ('RemAnalogOutput1:RangeSetupCurrMin', 2, 'RemAnalogOutput1.CurrMin', '600603004', 'AnalogMilliamps', 'Analog Output 1 Minimum Current', 1, 6, '', 1),
+    ('RemAnalogOutput1:RangeSetupCurrMax', 2, 'RemAnalogOutput1.CurrMax', '600603005', 'AnalogMilliamps', 'Analog Output 1 Maximum Current', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('RemAnalogOutput1.Type', '0'), ('RemAnalogOutput1.Param', '0'), ('RemAnalogOutput1.VoltMin', '0'), ('RemAnalogOutput1.VoltMax', '10'),
+    ('RemAnalogOutput1.CurrMin', '4'), ('RemAnalogOutput1.CurrMax', '20');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.15', 'Remote Analog Output 1', 'RemAnalogOutputsView', '1', 'RemAnalogOutputsController', 0);
+
+-- Remote RTD modules' RTD types (018 RTDTypeConfigController: a module's types open while it is enabled, the screen shuts
+-- with neither; Domain's RTD function rule; device settings, module 1 in 6006000xx, module 2 in 6006010xx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('RTDTypeList', 0, '0', '100 Ohm Platinum'), ('RTDTypeList', 1, '1', '100 Ohm Nickel'), ('RTDTypeList', 2, '2', '120 Ohm Nickel'), ('RTDTypeList', 3, '3', '10 Ohm Copper');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RTDTypeConfigView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RTDTypeConfigView', 'RTDModule1', 'GroupBox', 0, 'Remote RTD Module 1', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD1Type', 'ComboBox', 1, 'RTD 1 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD2Type', 'ComboBox', 2, 'RTD 2 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD3Type', 'ComboBox', 3, 'RTD 3 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD4Type', 'ComboBox', 4, 'RTD 4 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD5Type', 'ComboBox', 5, 'RTD 5 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD6Type', 'ComboBox', 6, 'RTD 6 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD7Type', 'ComboBox', 7, 'RTD 7 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD8Type', 'ComboBox', 8, 'RTD 8 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD9Type', 'ComboBox', 9, 'RTD 9 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD10Type', 'ComboBox', 10, 'RTD 10 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD11Type', 'ComboBox', 11, 'RTD 11 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule1.RTDModule1RTD12Type', 'ComboBox', 12, 'RTD 12 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2', 'GroupBox', 13, 'Remote RTD Module 2', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD1Type', 'ComboBox', 14, 'RTD 1 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD2Type', 'ComboBox', 15, 'RTD 2 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD3Type', 'ComboBox', 16, 'RTD 3 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD4Type', 'ComboBox', 17, 'RTD 4 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD5Type', 'ComboBox', 18, 'RTD 5 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD6Type', 'ComboBox', 19, 'RTD 6 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD7Type', 'ComboBox', 20, 'RTD 7 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD8Type', 'ComboBox', 21, 'RTD 8 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD9Type', 'ComboBox', 22, 'RTD 9 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD10Type', 'ComboBox', 23, 'RTD 10 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD11Type', 'ComboBox', 24, 'RTD 11 Type', -1, 'M', ''),
+    ('RTDTypeConfigView', 'RTDModule2.RTDModule2RTD12Type', 'ComboBox', 25, 'RTD 12 Type', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RTDTypeConfigVi:RTDModule1RTD1Type', 2, 'Remote_Module_1.RTD1Type', '600600010', 'List', 'Module 1 RTD 1 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD2Type', 2, 'Remote_Module_1.RTD2Type', '600600011', 'List', 'Module 1 RTD 2 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD3Type', 2, 'Remote_Module_1.RTD3Type', '600600012', 'List', 'Module 1 RTD 3 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD4Type', 2, 'Remote_Module_1.RTD4Type', '600600013', 'List', 'Module 1 RTD 4 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD5Type', 2, 'Remote_Module_1.RTD5Type', '600600014', 'List', 'Module 1 RTD 5 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD6Type', 2, 'Remote_Module_1.RTD6Type', '600600015', 'List', 'Module 1 RTD 6 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD7Type', 2, 'Remote_Module_1.RTD7Type', '600600016', 'List', 'Module 1 RTD 7 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD8Type', 2, 'Remote_Module_1.RTD8Type', '600600017', 'List', 'Module 1 RTD 8 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD9Type', 2, 'Remote_Module_1.RTD9Type', '600600018', 'List', 'Module 1 RTD 9 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD10Type', 2, 'Remote_Module_1.RTD10Type', '600600019', 'List', 'Module 1 RTD 10 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD11Type', 2, 'Remote_Module_1.RTD11Type', '600600020', 'List', 'Module 1 RTD 11 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule1RTD12Type', 2, 'Remote_Module_1.RTD12Type', '600600021', 'List', 'Module 1 RTD 12 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD1Type', 2, 'Remote_Module_2.RTD1Type', '600601010', 'List', 'Module 2 RTD 1 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD2Type', 2, 'Remote_Module_2.RTD2Type', '600601011', 'List', 'Module 2 RTD 2 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD3Type', 2, 'Remote_Module_2.RTD3Type', '600601012', 'List', 'Module 2 RTD 3 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD4Type', 2, 'Remote_Module_2.RTD4Type', '600601013', 'List', 'Module 2 RTD 4 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD5Type', 2, 'Remote_Module_2.RTD5Type', '600601014', 'List', 'Module 2 RTD 5 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD6Type', 2, 'Remote_Module_2.RTD6Type', '600601015', 'List', 'Module 2 RTD 6 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD7Type', 2, 'Remote_Module_2.RTD7Type', '600601016', 'List', 'Module 2 RTD 7 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD8Type', 2, 'Remote_Module_2.RTD8Type', '600601017', 'List', 'Module 2 RTD 8 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD9Type', 2, 'Remote_Module_2.RTD9Type', '600601018', 'List', 'Module 2 RTD 9 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD10Type', 2, 'Remote_Module_2.RTD10Type', '600601019', 'List', 'Module 2 RTD 10 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD11Type', 2, 'Remote_Module_2.RTD11Type', '600601020', 'List', 'Module 2 RTD 11 Type', 1, 6, 'RTDTypeList', 1),
+    ('RTDTypeConfigVi:RTDModule2RTD12Type', 2, 'Remote_Module_2.RTD12Type', '600601021', 'List', 'Module 2 RTD 12 Type', 1, 6, 'RTDTypeList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('Remote_Module_1.RTD1Type', '0'), ('Remote_Module_1.RTD2Type', '0'), ('Remote_Module_1.RTD3Type', '0'), ('Remote_Module_1.RTD4Type', '0'), ('Remote_Module_1.RTD5Type', '0'), ('Remote_Module_1.RTD6Type', '0'), ('Remote_Module_1.RTD7Type', '0'), ('Remote_Module_1.RTD8Type', '0'), ('Remote_Module_1.RTD9Type', '0'), ('Remote_Module_1.RTD10Type', '0'), ('Remote_Module_1.RTD11Type', '0'), ('Remote_Module_1.RTD12Type', '0'), ('Remote_Module_2.RTD1Type', '0'), ('Remote_Module_2.RTD2Type', '0'), ('Remote_Module_2.RTD3Type', '0'), ('Remote_Module_2.RTD4Type', '0'), ('Remote_Module_2.RTD5Type', '0'), ('Remote_Module_2.RTD6Type', '0'), ('Remote_Module_2.RTD7Type', '0'), ('Remote_Module_2.RTD8Type', '0'), ('Remote_Module_2.RTD9Type', '0'), ('Remote_Module_2.RTD10Type', '0'), ('Remote_Module_2.RTD11Type', '0'), ('Remote_Module_2.RTD12Type', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.16', 'Remote RTD Types', 'RTDTypeConfigView', '', 'RTDTypeConfigController', 0);
+
+-- DNP binary input mapping (017 MappingView with 018 DnpBinaryInputMapController over 010 DnpRules, the domain's IDnpApp:
+-- a programmable alarm's, logic label's or target's point shows its user label; 007 Dnp reads the three point lists at
+-- start, the user map "slot:point,..." and its active point count from the file).
+CREATE TABLE DnpBinaryInList (Number INTEGER NOT NULL, "Group" TEXT NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
+    DescriptionID INTEGER NOT NULL DEFAULT -1, BPI INTEGER NOT NULL, CCField TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE DnpAnalogInList (Number INTEGER NOT NULL, "Group" TEXT NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
+    DescriptionID INTEGER NOT NULL DEFAULT -1, Scale REAL NOT NULL DEFAULT 1, Units TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+');
+CREATE TABLE DnpAnalogOutList (Number INTEGER NOT NULL, "Group" TEXT NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
+    DescriptionID INTEGER NOT NULL DEFAULT -1, Scale REAL NOT NULL DEFAULT 1, Units TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+');
+INSERT INTO AllBinaryPoints (BPI, Name, Description, DescriptionID, CategoryName, AttributeNames, IMApplicationField) VALUES
+    (2399, 'PROGRAMMABLE_ALARM_01', '**UserProgrammableLabels.ProgrammableAlarm1_Name**', -1, 'Alarms', '', '');
+INSERT INTO DnpBinaryInList (Number, "Group", Name, BPI) VALUES
+    (0, 'Contacts', 'IN1', 21), (1, 'Contacts', 'IN2', 22), (2, 'Alarms', 'ProgrammableAlarm1', 2399);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DNPBinaryPointMap', 2, 'DNPBinaryPointMap', '600170000', 'Text', 'DNP Binary Input Map', 1, 7, '', 0),
+    ('DNPNumberOfActiveBIPoints', 2, 'DNPNumberOfActiveBIPoints', '600170001', 'Count', 'DNP Active Binary Inputs', 1, 7, '', 0),
+    ('UserProgrammableLabels.ProgrammableAlarm1_Name', 2, 'UserProgrammableLabels.ProgrammableAlarm1_Name', '600710000', 'Text', 'Programmable Alarm 1 Label', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DNPBinaryPointMap', '0:0,1:1'), ('DNPNumberOfActiveBIPoints', '2'),
+    ('UserProgrammableLabels.ProgrammableAlarm1_Name', 'PROG ALARM 1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.17', 'DNP Binary Input Mapping', 'MappingView', '', 'DnpBinaryInputMapController', 0);
+
+-- Auto synchronizer 25A (018 _25AController: the mode opens its settings, phase-locked or anticipatory each shutting the
+-- other's; a pulsed correction output opens its pulse width and interval; device settings, key 6004500xx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_25AModeList', 0, '0', 'Disabled'), ('_25AModeList', 1, '1', 'Phase Lock Loop'), ('_25AModeList', 2, '2', 'Anticipatory'),
+    ('_25AOutputModeList', 0, '0', 'Continuous'), ('_25AOutputModeList', 1, '1', 'Proportional');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_25AView', '', 1, 3, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_25AView', 'SettingsGroup', 'GroupBox', 0, '25A Settings', -1, 'M', ''),
+    ('_25AView', 'SettingsGroup.SettingsGroupMode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_25AView', 'SettingsGroup.SettingsGroupMaxSlip', 'NumericTextBox', 2, 'Maximum Slip', -1, 'M', ''),
+    ('_25AView', 'SettingsGroup.SettingsGroupMinSlip', 'NumericTextBox', 3, 'Minimum Slip', -1, 'M', ''),
+    ('_25AView', 'SettingsGroup.SettingsGroupBreakerCloseAng', 'NumericTextBox', 4, 'Breaker Close Angle', -1, 'M', ''),
+    ('_25AView', 'SettingsGroup.SettingsGroupBreakerCloseTime', 'NumericTextBox', 5, 'Breaker Close Time', -1, 'M', ''),
+    ('_25AView', 'SettingsGroup.SettingsGroupBreakerClosePulseTime', 'NumericTextBox', 6, 'Breaker Close Pulse Time', -1, 'M', ''),
+    ('_25AView', 'SettingsGroup.SettingsGroupFreqSrcGTVoltDest', 'ComboBox', 7, 'Source Frequency Above Destination', -1, 'M', ''),
+    ('_25AView', 'FreqGroup', 'GroupBox', 8, 'Frequency Correction', -1, 'M', ''),
+    ('_25AView', 'FreqGroup.FreqGroupFreqOutputMode', 'ComboBox', 9, 'Output Mode', -1, 'M', ''),
+    ('_25AView', 'FreqGroup.FreqGroupFreqPulseWidth', 'NumericTextBox', 10, 'Pulse Width', -1, 'M', ''),
+    ('_25AView', 'FreqGroup.FreqGroupFreqPulseInterval', 'NumericTextBox', 11, 'Pulse Interval', -1, 'M', ''),
+    ('_25AView', 'VoltGroup', 'GroupBox', 12, 'Voltage Correction', -1, 'M', ''),
+    ('_25AView', 'VoltGroup.VoltGroupVoltOutputMode', 'ComboBox', 13, 'Output Mode', -1, 'M', ''),
+    ('_25AView', 'VoltGroup.VoltGroupVoltPulseWidth', 'NumericTextBox', 14, 'Pulse Width', -1, 'M', ''),
+    ('_25AView', 'VoltGroup.VoltGroupVoltPulseInterval', 'NumericTextBox', 15, 'Pulse Interval', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_25AView_______:SettingsGroupMode', 2, '_25A.Mode', '600450000', 'List', '25A Mode', 1, 6, '_25AModeList', 1),
+    ('_25AView_______:SettingsGroupMaxSlip', 2, '_25A.MaxSlip', '600450001', 'Number', 'Maximum Slip', 1, 6, '', 1),
+    ('_25AView_______:SettingsGroupMinSlip', 2, '_25A.MinSlip', '600450002', 'Number', 'Minimum Slip', 1, 6, '', 1),
+    ('_25AView_______:SettingsGroupBreakerCloseAng', 2, '_25A.BreakerCloseAng', '600450003', 'Angle', 'Breaker Close Angle', 1, 6, '', 1),
+    ('_25AView_______:SettingsGroupBreakerCloseTime', 2, '_25A.BreakerCloseTime', '600450004', 'Time', 'Breaker Close Time', 1, 6, '', 1),
+    ('_25AView_______:SettingsGroupBreakerClosePulseTime', 2, '_25A.BreakerClosePulseTime', '600450005', 'Time', 'Breaker Close Pulse Time', 1, 6, '', 1),
+    ('_25AView_______:SettingsGroupFreqSrcGTVoltDest', 2, '_25A.FreqSrcGTVoltDest', '600450006', 'OnOff', 'Source Frequency Above Destination', 1, 6, 'OnOffList', 1),
+    ('_25AView_______:FreqGroupFreqOutputMode', 2, '_25A.FreqOutputMode', '600450007', 'List', 'Frequency Output Mode', 1, 6, '_25AOutputModeList', 1),
+    ('_25AView_______:FreqGroupFreqPulseWidth', 2, '_25A.FreqPulseWidth', '600450008', 'Time', 'Frequency Pulse Width', 1, 6, '', 1),
+    ('_25AView_______:FreqGroupFreqPulseInterval', 2, '_25A.FreqPulseInterval', '600450009', 'Time', 'Frequency Pulse Interval', 1, 6, '', 1),
+    ('_25AView_______:VoltGroupVoltOutputMode', 2, '_25A.VoltOutputMode', '600450010', 'List', 'Voltage Output Mode', 1, 6, '_25AOutputModeList', 1),
+    ('_25AView_______:VoltGroupVoltPulseWidth', 2, '_25A.VoltPulseWidth', '600450011', 'Time', 'Voltage Pulse Width', 1, 6, '', 1),
+    ('_25AView_______:VoltGroupVoltPulseInterval', 2, '_25A.VoltPulseInterval', '600450012', 'Time', 'Voltage Pulse Interval', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_25A.Mode', '0'), ('_25A.MaxSlip', '0.3'), ('_25A.MinSlip', '0.05'), ('_25A.BreakerCloseAng', '10'), ('_25A.BreakerCloseTime', '50'), ('_25A.BreakerClosePulseTime', '100'), ('_25A.FreqSrcGTVoltDest', '0'), ('_25A.FreqOutputMode', '0'), ('_25A.FreqPulseWidth', '500'), ('_25A.FreqPulseInterval', '5000'), ('_25A.VoltOutputMode', '0'), ('_25A.VoltPulseWidth', '500'), ('_25A.VoltPulseInterval', '5000');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.32', 'Auto Synchronizer (25A)', '_25AView', '', '_25AController', 0);
+
+-- Neutral differential 87N (018 _87NController on 017 ProtectionController: the element's settings open with its mode;
+-- group settings, key G + 2000xxx).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_87NView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_87NView', 'GroupBox', 'GroupBox', 0, '87N Element', -1, 'M', ''),
+    ('_87NView', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('_87NView', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M', ''),
+    ('_87NView', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_87NView_______1:Mode', 3, '_87N1.Mode#', '12000000,22000000,32000000,42000000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_87NView_______1:Pickup', 3, '_87N1.Pickup#', '12000001,22000001,32000001,42000001', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_87NView_______1:TimeDelay', 3, '_87N1.TimeDelay#', '12000002,22000002,32000002,42000002', 'Time', 'Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_87N1.Mode0', '0'), ('_87N1.Mode1', '0'), ('_87N1.Mode2', '0'), ('_87N1.Mode3', '0'), ('_87N1.Pickup0', '0.5'), ('_87N1.Pickup1', '0.5'), ('_87N1.Pickup2', '0.5'), ('_87N1.Pickup3', '0.5'), ('_87N1.TimeDelay0', '50'), ('_87N1.TimeDelay1', '50'), ('_87N1.TimeDelay2', '50'), ('_87N1.TimeDelay3', '50');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.33', 'Neutral Differential (87N-1)', '_87NView', '1', '_87NController', 1);

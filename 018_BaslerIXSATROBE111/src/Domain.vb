@@ -1244,7 +1244,7 @@ Public Class Domain
                 ' module 1 and 2 for module 2. Example: module 1 at "0" and module 2 at "1" give d
                 ' = 1, so the function is DisabledBySettingsPartially with data "1". Both at "0"
                 ' give d = 3, which fully disables it with its own message.
-                Case FunctionListEnum.RTDs, FunctionListEnum.NAI_Inputs
+                Case FunctionListEnum.RTDs, FunctionListEnum.RTDTypes, FunctionListEnum.NAI_Inputs
                     If ActiveCCData(dataType).CCValue < 8 And ApplicationName <> "M" Then
                         retVal = FDType.DisabledByApp
                         disabledBySettingsDataValue = "0"
@@ -1763,15 +1763,15 @@ Public Class Domain
 
     Public Function GetCTRatio(ct As IConversionHelpers.CTCircuit) As Double Implements IConversionHelpers.GetCTRatio
         ' Unsupported circuits fall back to a ratio of 1 and log at verbose level, so a caller
-        ' multiplying by the result sees unscaled values.
+        ' multiplying by the result sees unscaled values. The screens name each circuit in their own words.
         Dim retVal As Double = 1
-        If ct = IConversionHelpers.CTCircuit.Primary OrElse ct = IConversionHelpers.CTCircuit.PhaseCircuit1 Then
+        If ct = IConversionHelpers.CTCircuit.Primary OrElse ct = IConversionHelpers.CTCircuit.PhaseCircuit1 OrElse {IConversionHelpers.CTCircuit.IA, IConversionHelpers.CTCircuit.CT1, IConversionHelpers.CTCircuit.CTC1, IConversionHelpers.CTCircuit.Phase1, IConversionHelpers.CTCircuit.Current1, IConversionHelpers.CTCircuit.Line, IConversionHelpers.CTCircuit.Bus1, IConversionHelpers.CTCircuit.ProtectionGroupCT}.Contains(ct) Then
             retVal = Convert.ToDouble(GetSettingValue("ThreePhaseBus1.CtPrimary"))
-        ElseIf ct = IConversionHelpers.CTCircuit.Secondary OrElse ct = IConversionHelpers.CTCircuit.PhaseCircuit2 Then
+        ElseIf ct = IConversionHelpers.CTCircuit.Secondary OrElse ct = IConversionHelpers.CTCircuit.PhaseCircuit2 OrElse {IConversionHelpers.CTCircuit.IB, IConversionHelpers.CTCircuit.CT2, IConversionHelpers.CTCircuit.CTC2, IConversionHelpers.CTCircuit.Phase2, IConversionHelpers.CTCircuit.Current2, IConversionHelpers.CTCircuit.Bus, IConversionHelpers.CTCircuit.Bus2}.Contains(ct) Then
             retVal = Convert.ToDouble(GetSettingValue("PhaseCurrConfig2.Ratio"))
-        ElseIf ct = IConversionHelpers.CTCircuit.Ground Then
+        ElseIf ct = IConversionHelpers.CTCircuit.Ground OrElse {IConversionHelpers.CTCircuit.Ground1, IConversionHelpers.CTCircuit.IGT1, IConversionHelpers.CTCircuit.OptionalCurrent1}.Contains(ct) Then
             retVal = Convert.ToDouble(GetSettingValue("System_Configure.GroundCT"))
-        ElseIf ct = IConversionHelpers.CTCircuit.Auxiliary Then
+        ElseIf ct = IConversionHelpers.CTCircuit.Auxiliary OrElse {IConversionHelpers.CTCircuit.Ground2, IConversionHelpers.CTCircuit.IGT2, IConversionHelpers.CTCircuit.OptionalCurrent2}.Contains(ct) Then
             retVal = Convert.ToDouble(GetSettingValue("AuxCurrConfig2.Ratio"))
         Else
             log.VerboseFormat("GetCTRatio - The ct parameter '{0}' is not supported.", ct.ToString)
@@ -1784,11 +1784,11 @@ Public Class Domain
     End Function
 
     Public Function GetVTRatio(vt As IConversionHelpers.VTCircuit) As Double Implements IConversionHelpers.GetVTRatio
-        ' Any circuit other than Primary and Auxiliary returns 1 without logging.
+        ' The phase VT (VT1A, VTC1, VT1Phase, Line, ...) or the aux VT (Vx modes' VT3Phase, the bus VT); any other returns 1.
         Dim retVal As Double = 1
-        If vt = IConversionHelpers.VTCircuit.Primary Then
+        If vt = IConversionHelpers.VTCircuit.Primary OrElse {IConversionHelpers.VTCircuit.PhaseCircuit1, IConversionHelpers.VTCircuit.VT1A, IConversionHelpers.VTCircuit.VTC1, IConversionHelpers.VTCircuit.VT1Phase, IConversionHelpers.VTCircuit.Phase, IConversionHelpers.VTCircuit.Line, IConversionHelpers.VTCircuit.Voltage1}.Contains(vt) Then
             retVal = Convert.ToDouble(GetSettingValue("ThreePhaseBus1.PtPrimary"))
-        ElseIf vt = IConversionHelpers.VTCircuit.Auxiliary Then
+        ElseIf vt = IConversionHelpers.VTCircuit.Auxiliary OrElse {IConversionHelpers.VTCircuit.AuxCircuit1, IConversionHelpers.VTCircuit.VT3Phase, IConversionHelpers.VTCircuit.Bus}.Contains(vt) Then
             retVal = Convert.ToDouble(GetSettingValue("ThreePhaseBus2.PtPrimary"))
         End If
         Return retVal

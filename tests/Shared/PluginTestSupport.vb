@@ -32,6 +32,11 @@ Friend Module PluginTestSupport
         Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
+    ''' <summary>Every control on a form or control, parents first.</summary>
+    Friend Function Flatten(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
+    End Function
+
     ''' <summary>The control of that name on a form or view (designer fields are Friend).</summary>
     Friend Function Find(Of T As Control)(root As Control, name As String) As T
         Return DirectCast(root.Controls.Find(name, True).First(), T)
@@ -102,10 +107,10 @@ Friend NotInheritable Class DialogCloser
 
     Private Sub Tick(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            Dim all As List(Of Control) = Flatten(f).ToList()
             If _handlers.ContainsKey(f.GetType().Name) AndAlso f.Visible AndAlso _handled.Add(f) Then
                 _handlers(f.GetType().Name)(f)
             ElseIf f.Modal AndAlso f.Visible AndAlso f.GetType().Name = "LogonView" Then
+                Dim all As List(Of Control) = Flatten(f).ToList()
                 Texts.Add(f.Text)
                 If Password Is Nothing Then
                     all.OfType(Of Button)().First(Function(b) b.Name = "uiCancel").PerformClick()
@@ -115,6 +120,7 @@ Friend NotInheritable Class DialogCloser
                     all.OfType(Of Button)().First(Function(b) b.Name = "uiLogOn").PerformClick()
                 End If
             ElseIf f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
+                Dim all As List(Of Control) = Flatten(f).ToList()
                 ' Mono's MessageBoxForm draws its text, so it is no control's text.
                 Dim message As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)) & If(message Is Nothing, "", " " & CStr(message.GetValue(f))))
@@ -128,6 +134,7 @@ Friend NotInheritable Class DialogCloser
                 If f.Visible Then f.Close()
             ElseIf f.Modal AndAlso FileName IsNot Nothing AndAlso f.GetType().Name = "DialogForm" Then
                 ' Mono's file dialog: its editable name box, then its Save/Open button.
+                Dim all As List(Of Control) = Flatten(f).ToList()
                 Dim name As ComboBox = all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
                 name.Text = FileName
                 FileName = Nothing
@@ -135,10 +142,6 @@ Friend NotInheritable Class DialogCloser
             End If
         Next
     End Sub
-
-    Private Shared Function Flatten(parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
-    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         _timer.Stop()
