@@ -1062,3 +1062,378 @@ INSERT INTO DefaultSettings (SettingName, Data)
     UNION ALL SELECT 'Ethernet.' || Port || 'Gateway', Gateway FROM p UNION ALL SELECT 'Ethernet.' || Port || 'UseDhcp', '0' FROM p
     UNION ALL SELECT 'Ethernet.' || Port || 'ActiveIpAddr', Active FROM p;
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('Ethernet.Eth0ActiveIpAddr', '3232235770'), ('Ethernet.Eth1ActiveIpAddr', '0');
+
+-- ===================================================================================================
+-- Protection 32, 40Q, 47, 78, 81 (generated views). 32 and 40Q: a single-phase and a three-phase element, each
+-- element's settings follow its own mode; the scale factor also needs low line. 47, 78 and 81: one element in a
+-- group box named GroupBox (ProtectionController.ModeChanged enables its children by Mode); 78 keeps its group
+-- breaker trip only where compatible; 81's mode list (_81Controller._81Mode order) chooses over/under settings
+-- (hysteresis, alternate scale factor) or rate-of-change ones (breaker trips), and the standard protection style
+-- hides the rate-of-change modes.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('PowerPickup', 'PowerPickup', 'Single', '-150', '150', '0.1', '%'),
+    ('VarPickup', 'VarPickup', 'Single', '0', '150', '0.1', '%'),
+    ('VectorShift', 'VectorShift', 'Single', '2', '20', '1', 'Number'),
+    ('FreqPickup', 'FreqPickup', 'Single', '0', '70', '0.01', 'Hz');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('DirectionList', 0, '', '0', 'Forward'), ('DirectionList', 1, '', '1', 'Reverse'),
+    ('OverUnderList', 0, '', '0', 'Over'), ('OverUnderList', 1, '', '1', 'Under'),
+    ('Mode81List', 0, '', '0', 'Disabled'), ('Mode81List', 1, '', '1', 'Over'), ('Mode81List', 2, '', '2', 'Under'),
+    ('Mode81List', 3, '', '3', 'ROC'), ('Mode81List', 4, '', '4', 'Positive ROC'), ('Mode81List', 5, '', '5', 'Negative ROC');
+WITH e(View, Name, Base) AS (VALUES ('_32View________', '_32', 423000000), ('_40QView_______', '_40Q', 422000000)),
+     p(Phase, Offset) AS (VALUES ('SinglePhase', 0), ('ThreePhase', 10)),
+     f(Field, Idx, EA, List) AS (VALUES ('Mode', 0, 'List', 'ModeList'), ('Pickup', 1, 'PowerPickup', ''),
+        ('Delay', 2, 'Delay', ''), ('AlmConfig', 3, 'List', 'AlarmConfigList'), ('Source', 4, 'List', 'SourceList'),
+        ('Hysteresis', 5, 'Hysteresis', ''), ('ScaleFactor', 6, 'ScaleFactor', ''), ('Direction', 7, 'List', 'DirectionList'),
+        ('OverUnder', 8, 'List', 'OverUnderList')),
+     c AS (SELECT e.*, p.*, f.*, CASE WHEN Field = 'Delay' THEN CASE Name WHEN '_32' THEN 'TimeDelay' ELSE 'ActDelay' END
+            WHEN Field = 'ScaleFactor' AND Name = '_32' THEN 'LowLineScaleFactor' ELSE Field END AS Ctl
+           FROM e, p, f WHERE Name = '_32' OR Idx < 7)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT View || ':' || Phase || Ctl, 2, Name || '.' || Phase || Ctl, CAST(Base + Offset + Idx AS TEXT),
+           CASE WHEN Name = '_40Q' AND Field = 'Pickup' THEN 'VarPickup' ELSE EA END, Name || ' ' || Phase || ' ' || Ctl, 1, 6, List, 1 FROM c;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, CASE WHEN SettingName LIKE '%ThreePhaseMode' THEN '1' WHEN SettingName LIKE '%Pickup' THEN '10'
+        WHEN SettingName LIKE '%Delay' THEN '2' WHEN SettingName LIKE '%Hysteresis' THEN '1' WHEN SettingName LIKE '%ScaleFactor' THEN '1'
+        WHEN SettingName LIKE '%Direction' THEN '1' ELSE '0' END
+    FROM ObjectDefinitions WHERE SettingName LIKE '\_32.%' ESCAPE '\' OR SettingName LIKE '\_40Q.%' ESCAPE '\';
+WITH e(View, Name, Base) AS (VALUES ('_47View________', '_47', 424000000), ('_78View________', '_78', 425000000), ('_81View________', '_81', 426000000)),
+     f(Ctl, Idx, EA, List, Text) AS (VALUES ('Mode', 0, 'List', 'ModeList', 'Mode'), ('Source', 1, 'List', 'SourceList', 'Source'),
+        ('Pickup', 2, 'VoltPickup', '', 'Pickup'), ('TimeDelay', 3, 'Delay', '', 'Time Delay'), ('Hysteresis', 4, 'Hysteresis', '', 'Hysteresis'),
+        ('AlarmConfig', 5, 'List', 'AlarmConfigList', 'Alarm Configuration'), ('ScaleFactor', 6, 'ScaleFactor', '', 'Scale Factor'),
+        ('InhibitVoltage', 7, 'VoltPickup', '', 'Inhibit Voltage'), ('ROCEnable', 8, 'List', 'OnOffList', 'ROC Enable'),
+        ('AltFreqScaleFactor', 9, 'ScaleFactor', '', 'Alternate Frequency Scale Factor'),
+        ('OpenMainsBrkrOnTrip', 10, 'List', 'OnOffList', 'Open Mains Breaker on Trip'),
+        ('OpenGenBrkrOnTrip', 11, 'List', 'OnOffList', 'Open Generator Breaker on Trip'),
+        ('OpenGroupBrkrOnTrip', 12, 'List', 'OnOffList', 'Open Group Breaker on Trip')),
+     c AS (SELECT e.*, f.*, CASE WHEN Name = '_81' AND Ctl = 'Mode' THEN 'Mode81List' ELSE List END AS L,
+            CASE WHEN Name = '_81' AND Ctl = 'Pickup' THEN 'FreqPickup' WHEN Name = '_78' AND Ctl = 'Pickup' THEN 'VectorShift' ELSE EA END AS A
+           FROM e, f WHERE (Name = '_47' AND Idx < 7) OR (Name = '_78' AND Idx IN (0, 1, 2, 5, 10, 11, 12))
+            OR (Name = '_81' AND Ctl <> 'ScaleFactor'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT View || ':' || Ctl, 2, Name || '.' || Ctl, CAST(Base + Idx AS TEXT), A, Name || ' ' || Text, 1, 6, L, 1 FROM c;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, CASE WHEN SettingName IN ('_47.Mode', '_78.Mode') THEN '1' WHEN SettingName = '_81.Mode' THEN '2'
+        WHEN SettingName = '_47.Pickup' THEN '12' WHEN SettingName = '_78.Pickup' THEN '10' WHEN SettingName = '_81.Pickup' THEN '57'
+        WHEN SettingName = '_81.InhibitVoltage' THEN '70' WHEN SettingName LIKE '%Delay' THEN '2' WHEN SettingName LIKE '%Hysteresis' THEN '1'
+        WHEN SettingName LIKE '%ScaleFactor' THEN '1' ELSE '0' END
+    FROM ObjectDefinitions WHERE SettingName LIKE '\_47.%' ESCAPE '\' OR SettingName LIKE '\_78.%' ESCAPE '\' OR SettingName LIKE '\_81.%' ESCAPE '\';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('_32View', '', 2, 1, 1), ('_40QView', '', 2, 1, 1), ('_47View', '', 1, 1, 1), ('_78View', '', 1, 1, 1), ('_81View', '', 1, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT v, 'ThreePhase', 'GroupBox', 0, t || ' Three Phase', -1, 'M' FROM (SELECT '_32View' v, '32' t UNION ALL SELECT '_40QView', '40Q')
+    UNION ALL SELECT v, 'SinglePhase', 'GroupBox', 50, t || ' Single Phase', -1, 'M' FROM (SELECT '_32View' v, '32' t UNION ALL SELECT '_40QView', '40Q')
+    UNION ALL SELECT '_47View', 'GroupBox', 'GroupBox', 0, '47 Phase Sequence', -1, 'M'
+    UNION ALL SELECT '_78View', 'GroupBox', 'GroupBox', 0, '78 Vector Shift', -1, 'M'
+    UNION ALL SELECT '_81View', 'GroupBox', 'GroupBox', 0, '81 Frequency', -1, 'M';
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT rtrim(substr(ObjectID, 1, 15), '_') AS v,
+           CASE WHEN instr(ObjectID, 'SinglePhase') THEN 'SinglePhase.' WHEN instr(ObjectID, 'ThreePhase') THEN 'ThreePhase.' ELSE 'GroupBox.' END
+               || substr(ObjectID, 17),
+           CASE WHEN ListMapping <> '' THEN 'ComboBox' ELSE 'NumericTextBox' END,
+           CAST(SettingKey AS INTEGER) % 100 + 1, Description, -1, 'M'
+    FROM ObjectDefinitions WHERE substr(ObjectID, 1, 15) IN ('_32View________', '_40QView_______', '_47View________', '_78View________', '_81View________');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('2.5', 'Power (32)', '_32View', '_32Controller'),
+    ('2.6', 'Loss of Excitation (40Q)', '_40QView', '_40QController'),
+    ('2.7', 'Phase Sequence (47)', '_47View', '_47Controller'),
+    ('2.8', 'Vector Shift (78)', '_78View', '_78Controller'),
+    ('2.9', 'Frequency (81)', '_81View', '_81Controller');
+
+-- ===================================================================================================
+-- AVR and governor bias (generated views; 6.x devices, CC >= 6: BiasGenerator.vb). Output configuration
+-- (AvrOutputConfigController, GovOutputConfigController): a continuous output has no contact type, pulse times
+-- only for a pulsed contact; the AVR output is off while VRM 1 drives the regulator. The voltage bias screen
+-- (BiasVoltageController) reads the AVR output type (600910044): its trim settings only for a continuous output,
+-- the trim setpoint table only for the setpoint source.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('BiasPulseTime', 'BiasPulseTime', 'Single', '0.1', '10', '0.1', 's'),
+    ('BiasGain', 'BiasGain', 'Single', '0', '1000', '0.001', 'Number'),
+    ('BiasPercent', 'BiasPercent', 'Single', '0', '100', '0.1', '%'),
+    ('DemandLevel', 'DemandLevel', 'Single', '0', '1.5', '0.01', 'Number'),
+    ('SeqDelay', 'SeqDelay', 'UINT16', '0', '7200', '1', 's');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('BiasOutputTypeList', 0, '', '0', 'Contact'), ('BiasOutputTypeList', 1, '', '1', 'Continuous'),
+    ('ContactTypeList', 0, '', '0', 'Momentary'), ('ContactTypeList', 1, '', '1', 'Proportional'),
+    ('TrimSourceList', 0, '', '0', 'Fixed'), ('TrimSourceList', 1, '', '1', 'Setpoint Table'),
+    ('DemandModeList', 0, '', '0', 'Disabled'), ('DemandModeList', 1, '', '1', 'Per Unit'), ('DemandModeList', 2, '', '2', 'Spinning Reserve');
+CREATE TEMP TABLE r (View TEXT, Grp TEXT, Ctl TEXT, Setting TEXT, Key TEXT, EA TEXT, List TEXT, Def TEXT);
+INSERT INTO r VALUES
+    ('AvrOutputView__', 'Panel', 'PanelOutputType', 'AvrOutput.OutputType', '600910044', 'List', 'BiasOutputTypeList', '0'),
+    ('AvrOutputView__', 'Panel', 'PanelContactType', 'AvrOutput.ContactType', '600910200', 'List', 'ContactTypeList', '0'),
+    ('AvrOutputView__', 'Panel', 'PanelPulseInterval', 'AvrOutput.PulseInterval', '600910201', 'BiasPulseTime', '', '1'),
+    ('AvrOutputView__', 'Panel', 'PanelPulseWidth', 'AvrOutput.PulseWidth', '600910202', 'BiasPulseTime', '', '0.5'),
+    ('GovOutputView__', 'Panel', 'PanelOutputType', 'GovOutput.OutputType', '600910045', 'List', 'BiasOutputTypeList', '0'),
+    ('GovOutputView__', 'Panel', 'PanelContactType', 'GovOutput.ContactType', '600910210', 'List', 'ContactTypeList', '1'),
+    ('GovOutputView__', 'Panel', 'PanelPulseInterval', 'GovOutput.PulseInterval', '600910211', 'BiasPulseTime', '', '1'),
+    ('GovOutputView__', 'Panel', 'PanelPulseWidth', 'GovOutput.PulseWidth', '600910212', 'BiasPulseTime', '', '0.5'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltTrim_Enable', 'VoltBias.TrimEnable', '600911000', 'List', 'OnOffList', '0'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_TrimSPSource', 'VoltBias.TrimSPSource', '600911001', 'List', 'TrimSourceList', '0'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_TrimBiasSource', 'VoltBias.TrimBiasSource', '600911002', 'List', 'TrimSourceList', '0'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_TrimDeadband', 'VoltBias.TrimDeadband', '600911003', 'BiasPercent', '', '1'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_TrimBiasPercent', 'VoltBias.TrimBiasPercent', '600911004', 'BiasPercent', '', '10'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_VoltTrimDroopOffset', 'VoltBias.DroopOffset', '600911005', 'BiasPercent', '', '0'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_VoltTrimDroopPercent', 'VoltBias.DroopPercent', '600911006', 'BiasPercent', '', '0'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_MaxSetpoint', 'VoltBias.MaxSetpoint', '600911007', 'VoltPickup', '', '528'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_MinSetpoint', 'VoltBias.MinSetpoint', '600911008', 'VoltPickup', '', '432'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_RampRate', 'VoltBias.RampRate', '600911009', 'BiasPercent', '', '1'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_TrimVoltage', 'VoltBias.TrimVoltage', '600911010', 'VoltPickup', '', '480'),
+    ('AvrVoltBiasView', 'VoltControl', 'VoltControl_AutoSave', 'VoltBias.AutoSave', '600911011', 'List', 'OnOffList', '0'),
+    ('AvrVoltBiasView', 'Gains', 'Gains_Ki', 'VoltBias.Ki', '600911020', 'BiasGain', '', '1'),
+    ('AvrVoltBiasView', 'Gains', 'Gains_Kd', 'VoltBias.Kd', '600911021', 'BiasGain', '', '0'),
+    ('AvrVoltBiasView', 'Gains', 'Gains_Td', 'VoltBias.Td', '600911022', 'BiasGain', '', '0'),
+    ('AvrVoltBiasView', 'Gains', 'Gains_LoopGain', 'VoltBias.LoopGain', '600911023', 'BiasGain', '', '1'),
+    ('AvrVoltBiasView', 'VoltTrimSP', 'VoltTrimSP_PP1_Setpoint', 'VoltBias.PP1Setpoint', '600911031', 'VoltPickup', '', '480'),
+    ('AvrVoltBiasView', 'VoltTrimSP', 'VoltTrimSP_PP2_Setpoint', 'VoltBias.PP2Setpoint', '600911032', 'VoltPickup', '', '480'),
+    ('AvrVoltBiasView', 'VoltTrimSP', 'VoltTrimSP_PP3_Setpoint', 'VoltBias.PP3Setpoint', '600911033', 'VoltPickup', '', '480'),
+    ('AvrVoltBiasView', 'VoltTrimSP', 'VoltTrimSP_PP4_Setpoint', 'VoltBias.PP4Setpoint', '600911034', 'VoltPickup', '', '480'),
+    ('AvrVoltBiasView', 'VoltTrimSP', 'VoltTrimSP_PP5_Setpoint', 'VoltBias.PP5Setpoint', '600911035', 'VoltPickup', '', '480'),
+    ('AvrVoltBiasView', 'VoltTrimSP', 'VoltTrimSP_PP1_RampRate', 'VoltBias.PP1RampRate', '600911041', 'BiasPercent', '', '1'),
+    ('AvrVoltBiasView', 'VoltTrimSP', 'VoltTrimSP_PP2_RampRate', 'VoltBias.PP2RampRate', '600911042', 'BiasPercent', '', '1'),
+    ('AvrVoltBiasView', 'VoltTrimSP', 'VoltTrimSP_PP3_RampRate', 'VoltBias.PP3RampRate', '600911043', 'BiasPercent', '', '1'),
+    ('AvrVoltBiasView', 'VoltTrimSP', 'VoltTrimSP_PP4_RampRate', 'VoltBias.PP4RampRate', '600911044', 'BiasPercent', '', '1'),
+    ('AvrVoltBiasView', 'VoltTrimSP', 'VoltTrimSP_PP5_RampRate', 'VoltBias.PP5RampRate', '600911045', 'BiasPercent', '', '1'),
+-- Demand start/stop (DemandStartStopController): each mode's per-unit or spinning-reserve levels; sequencing
+-- (GenSeqController): each mode's times. Both screens are off for a tie breaker controller.
+    ('DemandStartView', 'Islanded', 'IslandedEnable', 'DemandStart.IslandedMode', '600960000', 'List', 'DemandModeList', '0'),
+    ('DemandStartView', 'IslandedPerUnitGroup', 'IslandedPerUnitStart', 'DemandStart.IslandedPuStart', '600960001', 'DemandLevel', '', '0.8'),
+    ('DemandStartView', 'IslandedPerUnitGroup', 'IslandedPerUnitStop', 'DemandStart.IslandedPuStop', '600960002', 'DemandLevel', '', '0.3'),
+    ('DemandStartView', 'IslandedSpinGroup', 'IslandedSpinStart', 'DemandStart.IslandedSpinStart', '600960003', 'Power', '', '100'),
+    ('DemandStartView', 'IslandedSpinGroup', 'IslandedSpinStop', 'DemandStart.IslandedSpinStop', '600960004', 'Power', '', '300'),
+    ('DemandStartView', 'MainsParallel', 'MainsParallelEnable', 'DemandStart.MainsParallelMode', '600960010', 'List', 'DemandModeList', '0'),
+    ('DemandStartView', 'MainsParallelPerUnitGroup', 'MainsParallelPerUnitStart', 'DemandStart.MainsParallelPuStart', '600960011', 'DemandLevel', '', '0.8'),
+    ('DemandStartView', 'MainsParallelPerUnitGroup', 'MainsParallelPerUnitStop', 'DemandStart.MainsParallelPuStop', '600960012', 'DemandLevel', '', '0.3'),
+    ('DemandStartView', 'MainsParallelSpinGroup', 'MainsParallelSpinStart', 'DemandStart.MainsParallelSpinStart', '600960013', 'Power', '', '100'),
+    ('DemandStartView', 'MainsParallelSpinGroup', 'MainsParallelSpinStop', 'DemandStart.MainsParallelSpinStop', '600960014', 'Power', '', '300'),
+    ('GenSeqView_____', 'Islanded', 'IslandedMode', 'GenSeq.IslandedMode', '600961000', 'List', 'ModeList', '1'),
+    ('GenSeqView_____', 'Islanded', 'IslandedMaxGenStartTime', 'GenSeq.IslandedMaxStart', '600961001', 'SeqDelay', '', '120'),
+    ('GenSeqView_____', 'Islanded', 'IslandedMaxGenStopTime', 'GenSeq.IslandedMaxStop', '600961002', 'SeqDelay', '', '120'),
+    ('GenSeqView_____', 'Islanded', 'IslandedLastUnitShutdown', 'GenSeq.IslandedLastUnit', '600961003', 'List', 'OnOffList', '0'),
+    ('GenSeqView_____', 'MainsParallel', 'MainsParallelMode', 'GenSeq.MainsParallelMode', '600961010', 'List', 'ModeList', '0'),
+    ('GenSeqView_____', 'MainsParallel', 'MainsParallelMaxGenStartTime', 'GenSeq.MainsParallelMaxStart', '600961011', 'SeqDelay', '', '120'),
+    ('GenSeqView_____', 'MainsParallel', 'MainsParallelMaxGenStopTime', 'GenSeq.MainsParallelMaxStop', '600961012', 'SeqDelay', '', '120'),
+    ('GenSeqView_____', 'MainsParallel', 'MainsParallelLastUnitShutdown', 'GenSeq.MainsParallelLastUnit', '600961013', 'List', 'OnOffList', '0');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT View || ':' || Ctl, 2, Setting, Key, EA, Setting, 1, 6, List, 1 FROM r;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT Setting, Def FROM r;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment)
+    SELECT DISTINCT rtrim(View, '_'), '', 2, 1, 1 FROM r;
+-- A group box before its settings; the groups the output screens hide (SetVisible) stand empty.
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT rtrim(View, '_'), Grp, 'GroupBox', MIN(rowid) * 2, Grp, -1, 'M' FROM r GROUP BY View, Grp
+    UNION ALL SELECT rtrim(View, '_'), Grp || '.' || Ctl, CASE WHEN List <> '' THEN 'ComboBox' ELSE 'NumericTextBox' END, rowid * 2 + 1, Ctl, -1, 'M' FROM r
+    UNION ALL SELECT 'AvrOutputView', g, 'GroupBox', 200 + n, g, -1, 'M' FROM (SELECT 'Voltage' g, 1 n UNION ALL SELECT 'Droop', 2 UNION ALL SELECT 'VarPf', 3)
+    UNION ALL SELECT 'GovOutputView', g, 'GroupBox', 200 + n, g, -1, 'M' FROM (SELECT 'Loop' g, 1 n UNION ALL SELECT 'Droop', 2
+        UNION ALL SELECT 'LoadAnticipate', 3 UNION ALL SELECT 'kWIsland', 4 UNION ALL SELECT 'kWMainsParallel', 5 UNION ALL SELECT 'kWGains', 6);
+DROP TABLE r;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('3.6', 'AVR Output', 'AvrOutputView', 'AvrOutputConfigController'),
+    ('3.7', 'AVR Voltage Bias', 'AvrVoltBiasView', 'BiasVoltageController'),
+    ('3.8', 'Governor Output', 'GovOutputView', 'GovOutputConfigController'),
+    ('3.4', 'Demand Start/Stop', 'DemandStartView', 'DemandStartStopController'),
+    ('3.5', 'Generator Sequencing', 'GenSeqView', 'GenSeqController');
+
+-- ===================================================================================================
+-- Bus condition detection (generated BusStatusView, BusStatusDetectionSettingsController), one screen per source
+-- (ViewNameSuffix Gen, Bus1, Bus2): the title names the source (600330000-2), voltages are shown per unit of the
+-- source's rated volts (Bus PT 5010001xx / 5010002xx), frequencies per unit of rated frequency; Bus 2 needs the
+-- enhanced bus inputs style.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('BusFreq', 'BusFreq', 'Single', '20', '400', '0.05', 'Hz');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT b || 'PT.' || f, 2, b || 'PT.' || f, CAST(k + o AS TEXT), 'Voltage', b || ' VT ' || f, 1, 6, '', 1
+    FROM (SELECT 'Bus1' b, 501000100 k UNION ALL SELECT 'Bus2', 501000200),
+         (SELECT 'Primary' f, 2 o UNION ALL SELECT 'Secondary', 3 UNION ALL SELECT 'RatedVolts', 4);
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT b || 'PT.' || f, d FROM (SELECT 'Bus1' b UNION ALL SELECT 'Bus2'),
+        (SELECT 'Primary' f, '480' d UNION ALL SELECT 'Secondary', '120' UNION ALL SELECT 'RatedVolts', '480');
+CREATE TEMP TABLE r (Grp TEXT, Ctl TEXT, Idx INTEGER, EA TEXT, Def TEXT);
+INSERT INTO r VALUES
+    ('Condition', 'ConditionDeadThreshold', 0, 'VoltPickup', '100'),
+    ('StableVolt', 'StableOverVoltPickup', 1, 'VoltPickup', '528'), ('StableVolt', 'StableOverVoltDropout', 2, 'VoltPickup', '518'),
+    ('StableVolt', 'StableUnderVoltPickup', 3, 'VoltPickup', '432'), ('StableVolt', 'StableUnderVoltDropout', 4, 'VoltPickup', '442'),
+    ('StableFreq', 'StableOverFreqPickup', 5, 'BusFreq', '63'), ('StableFreq', 'StableOverFreqDropout', 6, 'BusFreq', '62.5'),
+    ('StableFreq', 'StableUnderFreqPickup', 7, 'BusFreq', '57'), ('StableFreq', 'StableUnderFreqDropout', 8, 'BusFreq', '57.5'),
+    ('StableScaleFreqPanel', 'StableScaleFreqPanelScaleFactor', 9, 'ScaleFactor', '1');
+CREATE TEMP TABLE s (Sfx TEXT, Base INTEGER);
+INSERT INTO s VALUES ('Gen', 600970000), ('Bus1', 600970100), ('Bus2', 600970200);
+CREATE TEMP TABLE ph (P TEXT, Off INTEGER);
+INSERT INTO ph VALUES ('Bus1P', 0), ('Bus3P', 50);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'BusStatusView__' || Sfx || ':' || P || Ctl, 2, 'BusDetect.' || Sfx || P || Ctl, CAST(Base + Off + Idx AS TEXT), EA, Sfx || ' ' || P || ' ' || Ctl, 1, 6, '', 1
+    FROM s, ph, r;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'BusDetect.' || Sfx || P || Ctl, Def FROM s, ph, r;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BusStatusView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'BusStatusView', 'Title', 'Label', 0, 'Condition Detection', -1, 'L'
+    UNION ALL SELECT 'BusStatusView', P || Grp, 'GroupBox', 10 * (Off + Idx) + 10, P || ' ' || Grp, -1, 'M' FROM ph, r WHERE Idx IN (0, 1, 5, 9)
+    UNION ALL SELECT 'BusStatusView', P || Grp || '.' || P || Ctl, 'NumericTextBox', 10 * (Off + Idx) + 11, Ctl, -1, 'M' FROM ph, r;
+DROP TABLE r; DROP TABLE s; DROP TABLE ph;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('3.9', 'Generator Condition Detection', 'BusStatusView', 'Gen', 'BusStatusDetectionSettingsController'),
+    ('3.10', 'Bus 1 Condition Detection', 'BusStatusView', 'Bus1', 'BusStatusDetectionSettingsController'),
+    ('3.11', 'Bus 2 Condition Detection', 'BusStatusView', 'Bus2', 'BusStatusDetectionSettingsController');
+
+-- ===================================================================================================
+-- Trending and data log (generated TrendingView / DataLogView; TrendingConfigController, DataLogConfigController).
+-- Trending: enable switches the duration and parameters; 1200 points over the duration (hours) give the sample
+-- interval. Data log: enable switches its settings; 1200 points split into pre- and post-trigger points, each
+-- duration points x sample time (ms). A parameter not in its list is set back to the first entry.
+-- Remote RTD and thermocouple inputs (generated RemoteRtdView / RemoteThermoView, ViewNameSuffix = module and
+-- input): no arming delay for a tie breaker controller.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('TrigPoints', 'TrigPoints', 'UINT16', '0', '1200', '1', 'Number'),
+    ('Seconds', 'Seconds', 'Single', '0', '100000', '0.001', 's'),
+    ('RtdThreshold', 'RtdThreshold', 'Single', '-50', '250', '1', 'Number'),
+    ('ArmingDelay', 'ArmingDelay', 'UINT16', '0', '300', '1', 's');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('TrendDurationList', 0, '', '1', '1 Hour'), ('TrendDurationList', 1, '', '24', '24 Hours'), ('TrendDurationList', 2, '', '720', '30 Days'),
+    ('LogSampleList', 0, '', '1', '1 ms'), ('LogSampleList', 1, '', '10', '10 ms'), ('LogSampleList', 2, '', '100', '100 ms'),
+    ('AnalogParamList', 0, '', '0', 'None'), ('AnalogParamList', 1, '', '1', 'Gen VAB'), ('AnalogParamList', 2, '', '2', 'Gen IA'),
+    ('AnalogParamList', 3, '', '3', 'Gen kW Total');
+CREATE TEMP TABLE r (View TEXT, Grp TEXT, Ctl TEXT, Setting TEXT, Type INTEGER, Key TEXT, EA TEXT, List TEXT, Def TEXT);
+INSERT INTO r VALUES
+    ('TrendingView', 'Trending', 'Enable', 'DataLogSettings.trendSelectTrendEnable', 2, '600985000', 'List', 'OnOffList', '0'),
+    ('TrendingView', 'Trending', 'Duration', 'DataLogSettings.trendSelectTrendSampleTime', 2, '600985001', 'List', 'TrendDurationList', '24'),
+    ('TrendingView', 'Trending', 'Points', 'Trending.Points', 1, '', 'TrigPoints', '', '1200'),
+    ('TrendingView', 'Trending', 'SampleInterval', 'Trending.SampleInterval', 1, '', 'Seconds', '', '72'),
+    ('DataLogView', 'DataLog', 'DataLogEnabled', 'DataLogSettings.logselectEnable', 2, '600986000', 'List', 'OnOffList', '1'),
+    ('DataLogView', 'DataLog', 'SampleInterval', 'DataLogSettings.logselectSampTime', 2, '600986001', 'List', 'LogSampleList', '10'),
+    ('DataLogView', 'DataLog', 'PreTrigPoints', 'DataLogSettings.logselectPreTrigPts', 2, '600986002', 'TrigPoints', '', '200'),
+    ('DataLogView', 'DataLog', 'PostTrigPoints', 'DataLog.PostTrigPoints', 1, '', 'TrigPoints', '', '1000'),
+    ('DataLogView', 'DataLog', 'PreTrigDuration', 'DataLog.PreTrigDuration', 1, '', 'Seconds', '', '2'),
+    ('DataLogView', 'DataLog', 'PostTrigDuration', 'DataLog.PostTrigDuration', 1, '', 'Seconds', '', '10'),
+    ('DataLogView', 'DataLog', 'TotalDuration', 'DataLog.TotalDuration', 1, '', 'Seconds', '', '12');
+INSERT INTO r SELECT 'TrendingView', 'TrendingParams', 'TrendingParamsParam' || n, 'DataLogSettings.trendParam' || n, 2, CAST(600985010 + n AS TEXT), 'List', 'AnalogParamList', '0'
+    FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4 UNION ALL SELECT 5 UNION ALL SELECT 6);
+INSERT INTO r SELECT 'DataLogView', 'DataLogConfigParams', 'DataLogConfigParamsParam' || n, 'DataLogSettings.logParam' || n, 2, CAST(600986010 + n AS TEXT), 'List', 'AnalogParamList', '0'
+    FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4 UNION ALL SELECT 5 UNION ALL SELECT 6);
+INSERT INTO r SELECT v, 'InputSetup', c, p || '.' || c, 2, CAST(k + o AS TEXT), ea, l, d
+    FROM (SELECT 'RemoteRtdView' v, 'RemoteRtd1' p, 600987000 k UNION ALL SELECT 'RemoteThermoView', 'RemoteThermo1', 600988000),
+         (SELECT 'InputSetupThreshold' c, 0 o, 'RtdThreshold' ea, '' l, '100' d UNION ALL SELECT 'InputSetupAlarmConfig', 1, 'List', 'AlarmConfigList', '0'
+          UNION ALL SELECT 'InputSetupArmingDelay', 2, 'ArmingDelay', '', '0');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT substr(View || '_______________', 1, 15) || CASE WHEN View LIKE 'Remote%' THEN '11' ELSE '' END || ':' || Ctl,
+           Type, Setting, Key, EA, Setting, 1, 6, List, 1 FROM r;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT Setting, Def FROM r;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) SELECT DISTINCT View, '', 2, 1, 1 FROM r;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT View, Grp, 'GroupBox', MIN(rowid) * 2, Grp, -1, 'M' FROM r GROUP BY View, Grp
+    UNION ALL SELECT View, Grp || '.' || Ctl, CASE WHEN List <> '' THEN 'ComboBox' ELSE 'NumericTextBox' END, rowid * 2 + 1, Ctl, -1, 'M' FROM r;
+DROP TABLE r;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.3', 'Trending', 'TrendingView', '', 'TrendingConfigController'),
+    ('1.4', 'Data Log', 'DataLogView', '', 'DataLogConfigController'),
+    ('6.3', 'Remote RTD Input 1', 'RemoteRtdView', '11', 'RemoteRtdInputsController'),
+    ('6.4', 'Remote Thermocouple Input 1', 'RemoteThermoView', '11', 'RemoteThermoInputsController');
+
+-- ===================================================================================================
+-- 46 negative sequence overcurrent (designer _46View over the 51 view, _46Controller over _51Controller): the
+-- 51 screen's settings under _46 names, both elements on the 46 curve (CurveList51 "46"); the view hides the
+-- curve constants and voltage restraint, which are never printed.
+-- ===================================================================================================
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT '_46View________' || substr(ObjectID, 16), ObjectType, '_46.' || substr(SettingName, 5), CAST(CAST(SettingKey AS INTEGER) + 10000000 AS TEXT),
+           ElementAttribute, '46' || substr(Description, 3), ReadAccess, WriteAccess, ListMapping, PrintSetting
+    FROM ObjectDefinitions WHERE ObjectID LIKE '\_51View\_%' ESCAPE '\';
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT '_46.' || substr(SettingName, 5), CASE WHEN SettingName LIKE '\_51.CurveIndex%' ESCAPE '\' THEN '17'
+        WHEN SettingName = '_51.Mode1P' THEN '4' ELSE Data END
+    FROM DefaultSettings WHERE SettingName LIKE '\_51.%' ESCAPE '\';
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('2.10', 'Negative Sequence Overcurrent (46)', '_46View', '_46Controller');
+
+-- ===================================================================================================
+-- Configurable protection (generated ConfigProtView, ConfigProtectionController; ViewNameSuffix = element): the
+-- first parameter (IDGC2020HD.ConfigProtectionParams) picks the thresholds' per-unit conversion; a power-factor
+-- parameter has no scale factor or offset; no arming delay for a tie breaker controller.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('ConfigThreshold', 'ConfigThreshold', 'Single', '-10000', '10000', '0.01', 'Number');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('ConfigParamList', 0, '', '0', 'None'), ('ConfigParamList', 1, '', '3', 'Battery Voltage'), ('ConfigParamList', 2, '', '6', 'Gen Hz'),
+    ('ConfigParamList', 3, '', '7', 'Gen VAB'), ('ConfigParamList', 4, '', '33', 'Gen PF');
+CREATE TEMP TABLE r (Grp TEXT, Ctl TEXT, Idx INTEGER, EA TEXT, List TEXT, Def TEXT);
+INSERT INTO r VALUES
+    ('ElementSetup', 'ElementSetupParameter1Selection', 0, 'List', 'ConfigParamList', '7'),
+    ('ElementSetup', 'ElementSetupParameter1ScaleFactor', 1, 'ScaleFactor', '', '1'),
+    ('ElementSetup', 'ElementSetupParameter1Offset', 2, 'ConfigThreshold', '', '0'),
+    ('ElementSetup', 'ElementSetupParameter2Selection', 3, 'List', 'ConfigParamList', '0'),
+    ('ElementSetup', 'ElementSetupParameter2ScaleFactor', 4, 'ScaleFactor', '', '1'),
+    ('ElementSetup', 'ElementSetupParameter2Offset', 5, 'ConfigThreshold', '', '0'),
+    ('ElementSetup', 'ElementSetupArmingDelay', 6, 'ArmingDelay', '', '0');
+INSERT INTO r SELECT 'ElementThreshold' || n, 'ElementThreshold' || n || 'Threshold', 6 + n, 'ConfigThreshold', '', '528'
+    FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'ConfigProtView_1:' || Ctl, 2, 'ConfigProt1.' || Ctl, CAST(600989000 + Idx AS TEXT), EA, Ctl, 1, 6, List, 1 FROM r;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'ConfigProt1.' || Ctl, Def FROM r;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('ConfigProtView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'ConfigProtView', Grp, 'GroupBox', MIN(Idx) * 2, Grp, -1, 'M' FROM r GROUP BY Grp
+    UNION ALL SELECT 'ConfigProtView', Grp || '.' || Ctl, CASE WHEN List <> '' THEN 'ComboBox' ELSE 'NumericTextBox' END, Idx * 2 + 1, Ctl, -1, 'M' FROM r;
+DROP TABLE r;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('2.11', 'Configurable Protection 1', 'ConfigProtView', '1', 'ConfigProtectionController');
+
+-- ===================================================================================================
+-- User-based security (017 SecurityView and SecurityController over AppSecurity): 26 user slots of name,
+-- password, highest access level and expiration days (AppCommonKeys.UserNames/Passwords/MaxAccessLevels/
+-- ExpirationDays), secured and unsecured access per port, access control. A settings file is logged on to by
+-- the first slot whose name and password match (AppSecurity.RequestOfflineLogon). A new file has one
+-- administrator, ADMIN.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('ExpirationDays', 'ExpirationDays', 'UINT16', '0', '365', '1', 'Number');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 25),
+     f(Field, Offset, EA) AS (VALUES ('UserName', 0, 'Text'), ('Password', 1, 'Password'), ('MaxAccessLevel', 2, 'AccessLevel'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'Security.' || Field || (i + 1), 4, 'Security.' || Field || (i + 1), CAST(600070000 + 3 * i + Offset AS TEXT), EA, 'User ' || (i + 1) || ' ' || Field, 6, 6, '', 0 FROM n, f
+    UNION ALL SELECT 'Security.ExpirationDays' || (i + 1), 4, 'Security.ExpirationDays' || (i + 1), CAST(600070134 + i AS TEXT), 'ExpirationDays', 'User ' || (i + 1) || ' Expiration Days', 6, 6, '', 0 FROM n;
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 19)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'Security.UnsecuredAccess' || i, 4, 'Security.UnsecuredAccess' || i, CAST(600070081 + 2 * i AS TEXT), 'AccessLevel', 'Port ' || i || ' Unsecured Access', 6, 6, '', 0 FROM n
+    UNION ALL SELECT 'Security.SecuredAccess' || i, 4, 'Security.SecuredAccess' || i, CAST(600070082 + 2 * i AS TEXT), 'AccessLevel', 'Port ' || i || ' Secured Access', 6, 6, '', 0 FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'Security.AccessControl' || n, 4, 'Security.AccessControl' || n, k, 'OnOff', 'Access Control ' || n, 6, 6, '', 0
+    FROM (SELECT 1 n, '600070133' k UNION ALL SELECT 2, '600070161' UNION ALL SELECT 3, '600070162' UNION ALL SELECT 4, '600070163');
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, CASE SettingName WHEN 'Security.UserName1' THEN 'ADMIN' WHEN 'Security.Password1' THEN 'ADMIN1'
+        WHEN 'Security.MaxAccessLevel1' THEN '6' WHEN 'Security.UserName2' THEN 'OPER' WHEN 'Security.Password2' THEN 'OPER1'
+        WHEN 'Security.MaxAccessLevel2' THEN '3' ELSE CASE WHEN ElementAttribute IN ('Text', 'Password') THEN '' ELSE '0' END END
+    FROM ObjectDefinitions WHERE SettingName LIKE 'Security.%';
+-- Not in the settings report (it would ask for a log-on, and holds the passwords).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, PrintScreen) VALUES
+    ('6.5', 'Device Security Setup', 'SecurityView', 'SecurityController', 0);
+
+-- ===================================================================================================
+-- Splash screen (designer SplashScreen, SplashScreenController): the front panel's start-up image (1911390), a
+-- compressed 480 x 272 bitmap; "Default" stands for the embedded BE_LCDScreen.png.
+-- ===================================================================================================
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('HMI.SplashScreen', 1, 'HMI.SplashScreen', '1911390', 'Text', 'Splash Screen Image', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('HMI.SplashScreen', 'Default');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.5', 'Splash Screen', 'SplashScreen', 'SplashScreenController');
+
+-- ===================================================================================================
+-- Modbus virtual switches (generated metering view MeterModbusSwitches, ModbusSwitchController): 128 status LEDs,
+-- each on its switch's binary point (MODBUSVIRTUALSWITCHES[n]_SWITCHm); devices before CC 5 have the first 32.
+-- ===================================================================================================
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 128)
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 1000 + i, 'MODBUSVIRTUALSWITCHES' || CASE (i - 1) / 32 WHEN 0 THEN '' ELSE CAST((i - 1) / 32 + 1 AS TEXT) END || '_SWITCH' || i,
+           'Modbus Virtual Switch ' || i, 'Modbus' FROM n;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterModbusSwitches', '', 4, 1, 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 128)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterModbusSwitches', 'Switches' || ((i - 1) / 32 + 1), 'GroupBox', (i - 1) / 32 * 40, 'Switches ' || i || '-' || (i + 31), -1, 'M' FROM n WHERE i % 32 = 1
+    UNION ALL SELECT 'MeterModbusSwitches', 'Switches' || ((i - 1) / 32 + 1) || '.StatusLED' || substr('00' || i, -3), 'LED', (i - 1) / 32 * 40 + (i - 1) % 32 + 1,
+           'Switch ' || i, -1, 'M' FROM n;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('2', 'Modbus Virtual Switches', 'MeterModbusSwitches', 'ModbusSwitchController');
+-- A settings file made for an earlier version (CC 4).
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES ('AppVersionList', 1, '', '4', '1.04.00');

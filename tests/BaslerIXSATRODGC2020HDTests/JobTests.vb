@@ -45,7 +45,7 @@ Public Class JobTests
             Try
                 Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
                 Assert.Equal({"General Settings", "Generator Protection", "Breakers and Synchronizer", "Programmable Logic", "Engine", "Communications"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
-                Assert.Equal({"Device Info", "Style Number"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                Assert.Equal({"Device Info", "Style Number", "Trending", "Data Log", "Splash Screen"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
                 Assert.Empty(closer.Texts)
             Finally
                 domain.MainView.Close()
@@ -55,7 +55,8 @@ Public Class JobTests
 
     <Fact>
     Public Sub EachScreenOfTheTree_Opens()
-        Using closer As New DialogCloser()
+        ' The security screen asks for a log-on: the file's administrator gives it.
+        Using closer As New DialogCloser() With {.UserName = "ADMIN", .Password = "ADMIN1"}
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
             For Each item In domain.Dac.SettingsTreeView.Values.Where(Function(t) t.ViewName <> "")
@@ -63,7 +64,7 @@ Public Class JobTests
                 Assert.True(DirectCast(controller.View, Form).Visible, item.TreeNodeName)
                 DirectCast(controller.View, Form).Close()
             Next
-            Assert.Empty(closer.Texts)
+            Assert.Equal({"Log in"}, closer.Texts)
         End Using
     End Sub
 
@@ -677,6 +678,392 @@ Public Class JobTests
                 If dialog IsNot Nothing Then dialog.Dispose()
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
             End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Protection27_32_40Q_EachPhaseFollowsItsOwnMode_AndTheScaleFactorNeedsLowLine()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            ' Each screen's own single-phase setting and its scale factor (32's is the low-line one).
+            For Each screen In {({"Undervoltage (27)", "_27", "SinglePhaseInhibitFreq", "SinglePhaseScaleFactor"}),
+                                ({"Power (32)", "_32", "SinglePhaseDirection", "SinglePhaseLowLineScaleFactor"}),
+                                ({"Loss of Excitation (40Q)", "_40Q", "SinglePhaseHysteresis", "SinglePhaseScaleFactor"})}
+                Dim controller = OpenScreen(domain, screen(0))
+                ' Single phase off, three phase on in a new file.
+                Assert.False(Find(Of Control)(controller, screen(2)).Enabled, screen(0))
+                Assert.False(Find(Of Control)(controller, screen(3)).Enabled, screen(0))
+                Assert.True(Find(Of Control)(controller, "ThreePhasePickup").Enabled, screen(0))
+                Find(Of BaslerComboBoxAndLabel)(controller, "SinglePhaseMode").SelectedIndex = 1
+                Pump()
+                Assert.Equal("1", domain.GetSettingValue(screen(1) & ".SinglePhaseMode"))
+                Assert.True(Find(Of Control)(controller, screen(2)).Enabled, screen(0))
+                Assert.True(Find(Of Control)(controller, screen(3)).Enabled, screen(0))
+                Find(Of BaslerComboBoxAndLabel)(controller, "ThreePhaseMode").SelectedIndex = 0
+                Pump()
+                Assert.False(Find(Of Control)(controller, "ThreePhasePickup").Enabled, screen(0))
+                DirectCast(controller.View, Form).Close()
+            Next
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Protection47_78_81_ModeSwitchesTheElement_And81sRateOfChangeModesTakeTheBreakerTrips()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            ' 47 and 78: the mode enables the element's settings (78 its breaker trips too, where compatible).
+            For Each screen In {({"Phase Sequence (47)", "ScaleFactor"}), ({"Vector Shift (78)", "OpenGroupBrkrOnTrip"})}
+                Dim controller = OpenScreen(domain, screen(0))
+                Assert.True(Find(Of Control)(controller, "Pickup").Enabled, screen(0))
+                Assert.True(Find(Of Control)(controller, screen(1)).Enabled, screen(0))
+                Find(Of BaslerComboBoxAndLabel)(controller, "Mode").SelectedIndex = 0
+                Pump()
+                Assert.False(Find(Of Control)(controller, "Pickup").Enabled, screen(0))
+                Assert.False(Find(Of Control)(controller, screen(1)).Enabled, screen(0))
+                DirectCast(controller.View, Form).Close()
+            Next
+
+            ' 81 under frequency: hysteresis, no breaker trips; rate of change the other way, its pickup starting again from 0.
+            Dim f81 = OpenScreen(domain, "Frequency (81)")
+            Dim enabled = Function(names As String()) names.Select(Function(n) Find(Of Control)(f81, n).Enabled).ToArray()
+            Dim names81 = {"Hysteresis", "AltFreqScaleFactor", "OpenGenBrkrOnTrip", "ROCEnable"}
+            Assert.Equal({True, True, False, False}, enabled(names81))
+            Dim mode = Find(Of BaslerComboBoxAndLabel)(f81, "Mode")
+            Assert.Equal(6, mode.Items.Count)
+            mode.SelectedIndex = 3
+            Pump()
+            Assert.Equal("3", domain.GetSettingValue("_81.Mode"))
+            Assert.Equal({False, False, True, True}, enabled(names81))
+            Assert.Equal(0.0, Val(domain.GetSettingValue("_81.Pickup")))
+            DirectCast(f81.View, Form).Close()
+            ' The standard protection style offers no rate-of-change modes.
+            domain.StyleNumber = "DGC-2020HD-5NS2DLSEA"
+            f81 = OpenScreen(domain, "Frequency (81)")
+            Assert.Equal(3, Find(Of BaslerComboBoxAndLabel)(f81, "Mode").Items.Count)
+            DirectCast(f81.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    ''' <summary>The screen shows its function-disabled message (BaseView.ShowFunctionDisabledMessage).</summary>
+    Private Shared Function ShowsDisabled(controller As BaseController) As Boolean
+        Return DirectCast(controller.View, Control).Controls.Find("FuncDisabledMessage", True).Any(Function(c) c.Visible)
+    End Function
+
+    <Fact>
+    Public Sub AvrAndGovernorBias_OutputTypeChoosesContactAndPulses_AndTheVoltageBiasFollowsTheAvrOutput()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            ' AVR output: a contact output with a momentary contact has no pulse times; a proportional one has.
+            Dim avr = OpenScreen(domain, "AVR Output")
+            Assert.True(Find(Of Control)(avr, "PanelContactType").Enabled)
+            Assert.False(Find(Of Control)(avr, "PanelPulseWidth").Enabled)
+            Find(Of BaslerComboBoxAndLabel)(avr, "PanelContactType").SelectedIndex = 1
+            Pump()
+            Assert.True(Find(Of Control)(avr, "PanelPulseWidth").Enabled)
+            ' A continuous output: neither.
+            Find(Of BaslerComboBoxAndLabel)(avr, "PanelOutputType").SelectedIndex = 1
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("AvrOutput.OutputType"))
+            Assert.False(Find(Of Control)(avr, "PanelContactType").Enabled)
+            Assert.False(Find(Of Control)(avr, "PanelPulseWidth").Enabled)
+            Assert.False(Find(Of Control)(avr, "Voltage").Visible)
+            DirectCast(avr.View, Form).Close()
+
+            ' Voltage bias: with the continuous AVR output its trim and gains; the setpoint table only with its source.
+            Dim bias = OpenScreen(domain, "AVR Voltage Bias")
+            Assert.True(Find(Of Control)(bias, "Gains_Ki").Enabled)
+            Assert.False(Find(Of Control)(bias, "VoltTrimSP_PP1_Setpoint").Enabled)
+            Find(Of BaslerComboBoxAndLabel)(bias, "VoltControl_TrimSPSource").SelectedIndex = 1
+            Pump()
+            Assert.True(Find(Of Control)(bias, "VoltTrimSP_PP1_Setpoint").Enabled)
+            DirectCast(bias.View, Form).Close()
+
+            ' Governor output: its own output type locks its contact type.
+            Dim gov = OpenScreen(domain, "Governor Output")
+            Assert.True(Find(Of Control)(gov, "PanelPulseWidth").Enabled)
+            Find(Of BaslerComboBoxAndLabel)(gov, "PanelOutputType").SelectedIndex = 1
+            Pump()
+            Assert.False(Find(Of Control)(gov, "PanelContactType").Enabled)
+            Assert.False(Find(Of Control)(gov, "PanelPulseWidth").Enabled)
+            DirectCast(gov.View, Form).Close()
+
+            ' VRM 1 drives the regulator: the AVR output screen is off.
+            domain.SaveSetting("VRM1.Enable", "1")
+            avr = OpenScreen(domain, "AVR Output")
+            Assert.True(ShowsDisabled(avr))
+            DirectCast(avr.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DemandStartStopAndSequencing_ModesChooseTheirSettings_AndATieBreakerControllerHasNeither()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim demand = OpenScreen(domain, "Demand Start/Stop")
+            Dim enabled = Function(c As BaseController, names As String()) names.Select(Function(n) Find(Of Control)(c, n).Enabled).ToArray()
+            ' Islanded demand start off: neither the per-unit nor the spinning-reserve levels.
+            Assert.Equal({False, False}, enabled(demand, {"IslandedPerUnitStart", "IslandedSpinStart"}))
+            Find(Of BaslerComboBoxAndLabel)(demand, "IslandedEnable").SelectedIndex = 1
+            Pump()
+            Assert.Equal({True, False}, enabled(demand, {"IslandedPerUnitStart", "IslandedSpinStart"}))
+            Find(Of BaslerComboBoxAndLabel)(demand, "IslandedEnable").SelectedIndex = 2
+            Pump()
+            Assert.Equal("2", domain.GetSettingValue("DemandStart.IslandedMode"))
+            Assert.Equal({False, True}, enabled(demand, {"IslandedPerUnitStart", "IslandedSpinStart"}))
+            Assert.Equal({False, False}, enabled(demand, {"MainsParallelPerUnitStart", "MainsParallelSpinStart"}))
+            DirectCast(demand.View, Form).Close()
+
+            ' Sequencing: islanded on, mains parallel off in a new file.
+            Dim seq = OpenScreen(domain, "Generator Sequencing")
+            Assert.False(ShowsDisabled(seq))
+            Assert.Equal({True, False}, enabled(seq, {"IslandedMaxGenStartTime", "MainsParallelMaxGenStartTime"}))
+            Find(Of BaslerComboBoxAndLabel)(seq, "MainsParallelMode").SelectedIndex = 1
+            Pump()
+            Assert.True(Find(Of Control)(seq, "MainsParallelLastUnitShutdown").Enabled)
+            DirectCast(seq.View, Form).Close()
+
+            domain.SaveSetting("SystemSettings.SystemBreakerConfig", CStr(CInt(IDGC2020HD.SystemBreakerConfigurationModes.TieBreakerControl)))
+            For Each name In {"Demand Start/Stop", "Generator Sequencing"}
+                Dim controller = OpenScreen(domain, name)
+                Assert.True(ShowsDisabled(controller), name)
+                DirectCast(controller.View, Form).Close()
+            Next
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BusConditionDetection_TitledBySourceName_VoltsPerUnitOfItsRating_AndBus2NeedsEnhancedBusInputs()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            domain.SaveSetting("SystemSettings.Bus1Name", "Utility")
+            Dim bus1 = OpenScreen(domain, "Bus 1 Condition Detection")
+            Assert.Equal("Utility Condition Detection", Find(Of Control)(bus1, "Title").Text)
+            ' Per unit of the bus's own rating (440 V; the generator's is 480 V): 528 V is 1.2.
+            domain.SaveSetting("Bus1PT.RatedVolts", "440")
+            Dim perUnit = DirectCast(Find(Of NumericTextBoxAndLabel)(bus1, "Bus3PStableOverVoltPickup").SpecialAltDisplayUnit.ConversionMethod, NumericDisplayUnitAttribute.SpecialConversionDelegate)
+            Assert.Equal(1.2, perUnit("Bus3PStableOverVoltPickup", New SpecialConversionEventArgs(528, True, SpecialConversionType.Value)), 6)
+            DirectCast(bus1.View, Form).Close()
+            Dim bus2 = OpenScreen(domain, "Bus 2 Condition Detection")
+            Assert.False(ShowsDisabled(bus2))
+            DirectCast(bus2.View, Form).Close()
+            ' Basic bus inputs: no second bus.
+            domain.StyleNumber = "DGC-2020HD-5NE2DLSBA"
+            bus2 = OpenScreen(domain, "Bus 2 Condition Detection")
+            Assert.True(ShowsDisabled(bus2))
+            DirectCast(bus2.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TrendingAndDataLog_EnableSwitchesTheirSettings_AndTheDurationsFollowThePointsAndSampleTime()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            ' Trending: 1200 points over 24 hours, a sample every 72 s; over 1 hour, every 3 s.
+            Dim trend = OpenScreen(domain, "Trending")
+            Assert.False(Find(Of Control)(trend, "TrendingParamsParam1").Enabled)
+            Find(Of BaslerComboBoxAndLabel)(trend, "Enable").SelectedIndex = 1
+            Pump()
+            Assert.True(Find(Of Control)(trend, "TrendingParamsParam1").Enabled)
+            Assert.Equal("72", Find(Of Control)(trend, "SampleInterval").Text)
+            Find(Of BaslerComboBoxAndLabel)(trend, "Duration").SelectedIndex = 0
+            Pump()
+            Assert.Equal("1", domain.GetSettingValue("DataLogSettings.trendSelectTrendSampleTime"))
+            Assert.Equal("3", Find(Of Control)(trend, "SampleInterval").Text)
+            DirectCast(trend.View, Form).Close()
+
+            ' Data log: 200 of 1200 points before the trigger at 10 ms: 2 s before, 1000 points and 10 s after.
+            ' A parameter the list does not hold is set back to its first entry.
+            domain.SaveSetting("DataLogSettings.logParam2", "9")
+            Dim log = OpenScreen(domain, "Data Log")
+            Assert.Equal("0", domain.GetSettingValue("DataLogSettings.logParam2"))
+            Find(Of BaslerComboBoxAndLabel)(log, "SampleInterval").SelectedIndex = 2
+            Pump()
+            Assert.Equal({"1,000", "20.000", "100.000", "120.000"}, {"PostTrigPoints", "PreTrigDuration", "PostTrigDuration", "TotalDuration"}.Select(Function(n) Find(Of Control)(log, n).Text).ToArray())
+            Find(Of BaslerComboBoxAndLabel)(log, "DataLogEnabled").SelectedIndex = 0
+            Pump()
+            Assert.False(Find(Of Control)(log, "PreTrigPoints").Enabled)
+            Assert.False(Find(Of Control)(log, "DataLogConfigParamsParam1").Enabled)
+            DirectCast(log.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemoteRtdAndThermocoupleInputs_HaveNoArmingDelayOnATieBreakerController()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            For Each tieBreaker In {False, True}
+                If tieBreaker Then domain.SaveSetting("SystemSettings.SystemBreakerConfig", CStr(CInt(IDGC2020HD.SystemBreakerConfigurationModes.TieBreakerControl)))
+                For Each name In {"Remote RTD Input 1", "Remote Thermocouple Input 1"}
+                    Dim controller = OpenScreen(domain, name)
+                    Assert.Equal(Not tieBreaker, Find(Of Control)(controller, "InputSetupArmingDelay").Enabled)
+                    Assert.True(Find(Of Control)(controller, "InputSetupThreshold").Enabled, name)
+                    DirectCast(controller.View, Form).Close()
+                Next
+            Next
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NegativeSequence46_DrawsThe46Curve_WithoutTheVoltageRestraintOrCurveConstants()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "Negative Sequence Overcurrent (46)")
+            Assert.IsType(Of _46Controller)(controller)
+            Dim graph = Find(Of BaslerZedGraphControl)(controller, "uiZedGraphControl")
+            ' The 46 curve (I2 squared times t): the trip time falls with the multiple of pickup, over I2 per unit.
+            Dim points = graph.GraphPane.CurveList(0).Points
+            Assert.True(points.Count > 2, "points: " & points.Count)
+            Assert.True(points(0).Y > points(points.Count - 1).Y)
+            Assert.StartsWith("I2 Per Unit", graph.GraphPane.XAxis.Title.Text)
+            Dim view = DirectCast(controller.View, _46View)
+            Assert.False(view.uiCurveConstants3P.Visible)
+            Assert.False(view.uiVoltRestraintGroup3P.Visible)
+            Assert.False(controller.IsControlPrintable(view.uiVoltRestraintMode3P))
+            Assert.True(controller.IsControlPrintable(view.uiTimeDial3P))
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurableProtection_TheParameterPicksThePerUnitBase_APowerFactorHasNoScaling_AndATieBreakerNoArmingDelay()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.ProgramData.InTestMode = False
+            ' Generator VAB: thresholds per unit of the generator's rated volts (480 V).
+            Dim controller = OpenScreen(domain, "Configurable Protection 1")
+            Dim threshold = Find(Of NumericTextBoxAndLabel)(controller, "ElementThreshold1Threshold")
+            Dim perUnit = DirectCast(threshold.SpecialAltDisplayUnit.ConversionMethod, NumericDisplayUnitAttribute.SpecialConversionDelegate)
+            Assert.Equal(1.1, perUnit("ElementThreshold1Threshold", New SpecialConversionEventArgs(528, True, SpecialConversionType.Value)), 6)
+            Assert.True(Find(Of Control)(controller, "ElementSetupParameter1ScaleFactor").Enabled)
+            Assert.True(Find(Of Control)(controller, "ElementSetupArmingDelay").Enabled)
+            ' Generator PF: no scale factor or offset for it; the second parameter keeps its own.
+            Find(Of BaslerComboBoxAndLabel)(controller, "ElementSetupParameter1Selection").SelectedIndex = 4
+            Pump()
+            Assert.Equal("33", domain.GetSettingValue("ConfigProt1.ElementSetupParameter1Selection"))
+            Assert.False(Find(Of Control)(controller, "ElementSetupParameter1ScaleFactor").Enabled)
+            Assert.False(Find(Of Control)(controller, "ElementSetupParameter1Offset").Enabled)
+            Assert.True(Find(Of Control)(controller, "ElementSetupParameter2Offset").Enabled)
+            DirectCast(controller.View, Form).Close()
+
+            ' A parameter the list does not hold goes back to none; a tie breaker controller has no arming delay.
+            domain.SaveSetting("ConfigProt1.ElementSetupParameter1Selection", "99")
+            domain.SaveSetting("SystemSettings.SystemBreakerConfig", CStr(CInt(IDGC2020HD.SystemBreakerConfigurationModes.TieBreakerControl)))
+            controller = OpenScreen(domain, "Configurable Protection 1")
+            Assert.Equal("0", domain.GetSettingValue("ConfigProt1.ElementSetupParameter1Selection"))
+            Assert.False(Find(Of Control)(controller, "ElementSetupArmingDelay").Enabled)
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Security_AFileIsLoggedOnByTheFirstMatchingUserSlot_AndItsUsersAreListed()
+        Using closer As New DialogCloser() With {.UserName = "ADMIN", .Password = "ADMIN1"}
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim controller = OpenScreen(domain, "Device Security Setup")
+            ' Slot 1 (administrator) logged on offline: the users of the 26 slots that have a name are listed.
+            Assert.Equal(ISecurity.AccessLevels.Admin, domain.Security.Port.ActiveAccess)
+            ' All 26 slots are listed, the named ones with their highest access level.
+            Dim rows = Find(Of ListView)(controller, "uiUsers").Items.Cast(Of ListViewItem)().
+                Select(Function(r) r.SubItems(0).Text & "|" & r.SubItems(1).Text).ToArray()
+            Assert.Equal(AppSecurity.NUM_USERS, rows.Length)
+            Assert.Equal({"ADMIN|" & domain.Security.ConvertEnumToString(ISecurity.AccessLevels.Admin),
+                          "OPER|" & domain.Security.ConvertEnumToString(ISecurity.AccessLevels.Operator)}, rows.Where(Function(r) Not r.StartsWith("|")).ToArray())
+            DirectCast(controller.View, Form).Close()
+            Assert.Single(closer.Texts)
+        End Using
+        ' The operator's slot gives operator access, which is asked to go on with and lists no users.
+        Using closer As New DialogCloser() With {.UserName = "OPER", .Password = "OPER1"}
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim controller = OpenScreen(domain, "Device Security Setup")
+            Assert.Equal(ISecurity.AccessLevels.Operator, domain.Security.Port.ActiveAccess)
+            Assert.Empty(Find(Of ListView)(controller, "uiUsers").Items)
+            Assert.Equal(2, closer.Texts.Count)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SplashScreen_ANewFileShowsTheDefaultImage_AndOnlyA480By272ImageIsTaken()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim controller = OpenScreen(domain, "Splash Screen")
+            ' "Default": the built-in image is shown and kept in the file as a compressed bitmap.
+            Dim picture = Find(Of PictureBox)(controller, "uiSplashImage")
+            Assert.Equal(New Size(480, 272), picture.Image.Size)
+            Assert.NotEqual("Default", domain.GetSettingValue("HMI.SplashScreen"))
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+        Dim file As String = Path.Combine(Path.GetTempPath(), "dgchd-splash-" & Guid.NewGuid().ToString("N") & ".bmp")
+        Try
+            Dim message As String = Nothing
+            Using small As New Bitmap(100, 50)
+                small.Save(file, Drawing.Imaging.ImageFormat.Bmp)
+            End Using
+            Assert.False(SplashScreenImageUtils.IsValid(file, message))
+            Assert.Contains("480 pixels wide by 272", message)
+            Using right As New Bitmap(480, 272)
+                right.Save(file, Drawing.Imaging.ImageFormat.Bmp)
+            End Using
+            Assert.True(SplashScreenImageUtils.IsValid(file, message))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ModbusVirtualSwitches_EachLedOnItsSwitchsBinaryPoint_AndAFileBeforeCc5HasOnlyTheFirst32()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim open = Function() As BaseMeterController
+                           Dim item = domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = "Modbus Virtual Switches")
+                           Dim meter = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering), BaseMeterController)
+                           meter.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.ViewName, item.ControllerName)
+                           DirectCast(meter.View, Form).Show()
+                           Pump()
+                           Return meter
+                       End Function
+            Dim switches = open()
+            Assert.IsType(Of ModbusSwitchController)(switches)
+            Assert.Equal({1001, 1033, 1128}, {"StatusLED001", "StatusLED033", "StatusLED128"}.Select(Function(n) Find(Of BaslerLEDAndLabel)(switches, n).Bit).ToArray())
+            Assert.True(Find(Of Control)(switches, "StatusLED128").Visible)
+            DirectCast(switches.View, Form).Close()
+            domain.SaveSetting("AppVersionList", "4")
+            switches = open()
+            Assert.True(Find(Of Control)(switches, "StatusLED032").Visible)
+            Assert.False(Find(Of Control)(switches, "StatusLED033").Visible)
+            DirectCast(switches.View, Form).Close()
+            Assert.Empty(closer.Texts)
         End Using
     End Sub
 

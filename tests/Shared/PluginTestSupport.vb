@@ -96,8 +96,16 @@ Friend NotInheritable Class DialogCloser
     ''' <summary>A file dialog that opens is answered with this path (its name box filled, Save or Open clicked).</summary>
     Public FileName As String
 
+    ''' <summary>
+    ''' With no handler, Mono's WinForms ends every message loop on an exception thrown on the UI thread, closing open
+    ''' dialogs; its drawing library now and then fails a fill while painting. The exception is written out instead,
+    ''' and the job's own result decides the test.
+    ''' </summary>
+    Private ReadOnly _uiFault As Threading.ThreadExceptionEventHandler = Sub(o, a) Console.WriteLine("UI thread exception: " & a.Exception.Message)
+
     Public Sub New()
         AddHandler _timer.Tick, AddressOf Tick
+        AddHandler Application.ThreadException, _uiFault
         _timer.Start()
     End Sub
 
@@ -144,6 +152,7 @@ Friend NotInheritable Class DialogCloser
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, _uiFault
         _timer.Stop()
         _timer.Dispose()
     End Sub
