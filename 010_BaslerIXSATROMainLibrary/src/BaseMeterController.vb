@@ -853,7 +853,7 @@ Public Class BaseMeterController
       Return Nothing
     End If
     ' Tested before GroupBox, so a container that is also a GroupBox is still found.
-    If (TypeOf (ctl.Parent) Is CustomControls.BaslerLedAndLabelContainer) Then
+    If (TypeOf (ctl.Parent) Is CustomControls.BaslerLedAndLabelContainer OrElse TypeOf (ctl.Parent) Is CustomControls.BaslerLedAndLabelResizingContainer) Then
       Return ctl.Parent
     End If
     If (TypeOf (ctl.Parent) Is GroupBox) Then

@@ -454,6 +454,43 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES
     ('ecuMeterGroup.coolantTemp', '', 1, '0+'), ('ecuMeterGroup.oilPressure', '', 1, '0+');
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ecuMeterGroup.coolantTemp', ''), ('ecuMeterGroup.oilPressure', '');
+-- The metering device info (MeterDeviceInfoController): the device's and the modules' versions, live, as the
+-- settings screen's device info reads them.
+WITH m(control, source) AS (VALUES ('AppVersion', 'MainAppVersion'), ('BootCodeVersion', 'MainBootVersion'),
+        ('LangModuleVersion', 'MainLanguageVersion'), ('LsmAppVersion', 'LsmAppVersion'), ('LsmBootVersion', 'LsmBootVersion'),
+        ('CemAppVersion', 'CemAppVersion'), ('CemBootVersion', 'CemBootVersion'), ('AemAppVersion', 'AemAppVersion'), ('AemBootVersion', 'AemBootVersion'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'MeterDeviceInfo:' || m.control, 5, o.SettingName, o.SettingKey, 'MeterText', o.Description, 1, 0, 0
+    FROM m JOIN ObjectDefinitions o ON o.ObjectID = 'DeviceInfoView_:' || m.source;
+-- Load share module status (MeterLSM): its LEDs are bits 0-12 of the module's alarm word (AppCommonKeys.MeterLSMAlarms).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterLSM_______:uiLSMContainer', 5, 'lsmMeterGroup.alarms', '786488', 'Word', 'LSM Alarms', 1, 0, 0);
+-- The configurable elements' labels (MeterConfigElementsController; AppCommonKeys.ConfigurableElementLabels), live.
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 7)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'configElementGroup' || (i + 1) || '.label', 5, 'configElementGroup' || (i + 1) || '.label', CAST(13565967 + 4 * i AS TEXT), 'Text', 'Element Label', 1, 0, 0 FROM n;
+-- The contact inputs' and outputs' labels (MeterInputsController, MeterOutputsController; AppCommonKeys.InputLabels, OutputLabels).
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 15)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'inputGroup' || (i + 1) || '.label', 5, 'inputGroup' || (i + 1) || '.label', CAST(393220 + 4 * i AS TEXT), 'Text', 'Input Label', 1, 0, 0 FROM n
+    UNION ALL SELECT 'outputGroup' || (i + 1) || '.label', 5, 'outputGroup' || (i + 1) || '.label', CAST(13565953 + i AS TEXT), 'Text', 'Output Label', 1, 0, 0 FROM n WHERE i < 12;
+-- The local (AppCommonKeys.LocalAnalogInputLabels) and AEM (AEMInputLabels) analog inputs' labels.
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 7)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'localAnalogGroup' || (i + 1) || '.label', 5, 'localAnalogGroup' || (i + 1) || '.label', CAST(40960006 + i AS TEXT), 'Text', 'Local Analog Input Label', 1, 0, 0 FROM n WHERE i < 2
+    UNION ALL SELECT 'aemInputGroup' || (i + 1) || '.label', 5, 'aemInputGroup' || (i + 1) || '.label', CAST(9502720 + i AS TEXT), 'Text', 'Remote Analog Input Label', 1, 0, 0 FROM n
+    UNION ALL SELECT 'aemRtdGroup' || (i + 1) || '.label', 5, 'aemRtdGroup' || (i + 1) || '.label', CAST(9502728 + i AS TEXT), 'Text', 'RTD Input Label', 1, 0, 0 FROM n
+    UNION ALL SELECT 'aemThermoGroup' || (i + 1) || '.label', 5, 'aemThermoGroup' || (i + 1) || '.label', CAST(9502736 + i AS TEXT), 'Text', 'Thermocouple Input Label', 1, 0, 0 FROM n WHERE i < 2;
+-- The AEM's analog outputs are named by the parameter each puts out (AppCommonKeys.AEMOutputParameters; the
+-- configurable protection's parameter list).
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 3)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'aemOutputGroup' || (i + 1) || '.parameter', 2, 'aemOutputGroup' || (i + 1) || '.parameter', CAST(9371654 + 9 * i AS TEXT), 'List', 'Analog Output Parameter', 1, 6, 'ConfigParameterList', 0 FROM n;
+-- The CEM's inputs' and outputs' labels (AppCommonKeys.RemoteInputLabels, RemoteOutputLabels).
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 23)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'cemInputGroup' || (i + 1) || '.label', 5, 'cemInputGroup' || (i + 1) || '.label', CAST(13631493 + 5 * i AS TEXT), 'Text', 'CEM Input Label', 1, 0, 0 FROM n WHERE i < 10
+    UNION ALL SELECT 'cemOutputGroup' || (i + 1) || '.label', 5, 'cemOutputGroup' || (i + 1) || '.label', CAST(13697025 + i AS TEXT), 'Text', 'CEM Output Label', 1, 0, 0 FROM n;
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
 INSERT INTO DefaultSettings (SettingName, Data) SELECT 'logicTimerGroup.timer' || i || 'Name', 'TIMER' || i FROM n;
 -- The live values (ObjectType 5) are here too: the device stand-in starts every key it answers from this table.
@@ -754,3 +791,91 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('9.3', 'MDEC Fault Codes', 'ReportView', 'MDC', 'ReportController'),
     ('9.4', 'Event Log', 'ReportView', 'EVL', 'ReportController'),
     ('9.5', 'System Table', 'ReportView', 'ST', 'ReportController');
+-- The meters the plug-in's own controllers drive: generated views (the LSM status is the plug-in's form MeterLSM),
+-- control names as the controllers and their 017 bases look them up.
+INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES
+    ('MeterConfigElements', 3, 1), ('MeterConfigProtection', 2, 4), ('MeterLsmInputs', 1, 1), ('MeterInputs', 3, 1), ('MeterOutputs', 1, 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 16), g(name, text, pos) AS (VALUES ('Status', 'Status', 0), ('Alarm', 'Alarm', 1), ('PreAlarm', 'Pre-Alarm', 2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterInputs', name || 'Inputs', 'GroupBox', pos * 100, text FROM g
+    UNION ALL SELECT 'MeterInputs', name || 'Inputs.' || name || 'Input' || i, 'LED', pos * 100 + i, 'Input ' || i FROM g, n
+    UNION ALL SELECT 'MeterOutputs', 'Outputs', 'GroupBox', 0, 'Outputs'
+    UNION ALL SELECT 'MeterOutputs', 'Outputs.StatusOutput' || i, 'LED', i, 'Output ' || i FROM n WHERE i <= 12;
+INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES ('MeterDeviceInfo', 2, 2);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterDeviceInfo', 'Main', 'GroupBox', 0, 'Device Info'),
+    ('MeterDeviceInfo', 'Main.DeviceID', 'DataLabel', 1, ''),
+    ('MeterDeviceInfo', 'Main.StyleNumber', 'MeterValue', 2, 'Style Number'),
+    ('MeterDeviceInfo', 'Main.AppVersion', 'MeterValue', 3, 'Application Version'),
+    ('MeterDeviceInfo', 'Main.BootCodeVersion', 'MeterValue', 4, 'Boot Code Version'),
+    ('MeterDeviceInfo', 'Main.LangModuleVersion', 'MeterValue', 5, 'Language Module Version'),
+    ('MeterDeviceInfo', 'LSMGroup', 'GroupBox', 10, 'Load Share Module'),
+    ('MeterDeviceInfo', 'LSMGroup.LsmAppVersion', 'MeterValue', 11, 'Application Version'),
+    ('MeterDeviceInfo', 'LSMGroup.LsmBootVersion', 'MeterValue', 12, 'Boot Code Version'),
+    ('MeterDeviceInfo', 'CEMGroup', 'GroupBox', 20, 'Contact Expansion Module'),
+    ('MeterDeviceInfo', 'CEMGroup.CemAppVersion', 'MeterValue', 21, 'Application Version'),
+    ('MeterDeviceInfo', 'CEMGroup.CemBootVersion', 'MeterValue', 22, 'Boot Code Version'),
+    ('MeterDeviceInfo', 'AEMGroup', 'GroupBox', 30, 'Analog Expansion Module'),
+    ('MeterDeviceInfo', 'AEMGroup.AemAppVersion', 'MeterValue', 31, 'Application Version'),
+    ('MeterDeviceInfo', 'AEMGroup.AemBootVersion', 'MeterValue', 32, 'Boot Code Version');
+-- Analog inputs (017 BaseMeterAnalogController): per input its label group with the value and a status, pre-alarm and
+-- alarm container of out-of-range, over and under LEDs.
+INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES ('MeterLocalAnalogInputs', 2, 1), ('MeterAnalogInputs', 2, 4),
+    ('MeterRTDInputs', 2, 4), ('MeterThermoInputs', 2, 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+    v(view, count) AS (VALUES ('MeterLocalAnalogInputs', 2), ('MeterAnalogInputs', 8), ('MeterRTDInputs', 8), ('MeterThermoInputs', 2)),
+    g(name, text, pos) AS (VALUES ('Status', 'Status', 0), ('PreAlarm', 'Pre-Alarm', 1), ('Alarm', 'Alarm', 2)),
+    b(name, text, pos) AS (VALUES ('OutOfRange', 'Out of Range', 0), ('Over1', 'Over 1', 1), ('Over2', 'Over 2', 2), ('Under1', 'Under 1', 3), ('Under2', 'Under 2', 4))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT view, 'Input' || i, 'GroupBox', i * 100, 'Analog Input ' || i FROM v, n WHERE i <= count
+    UNION ALL SELECT view, 'Input' || i || '.Input' || i || 'Value', 'MeterValue', i * 100 + 1, 'Value' FROM v, n WHERE i <= count
+    UNION ALL SELECT view, 'Input' || i || '.Input' || i || g.name, 'LEDcontainer', i * 100 + (g.pos + 1) * 10, g.text FROM v, n, g WHERE i <= count
+    UNION ALL SELECT view, 'Input' || i || g.name || '.Input' || i || g.name || b.name, 'LED', i * 100 + (g.pos + 1) * 10 + b.pos + 1, b.text FROM v, n, g, b
+        WHERE i <= count AND NOT (view = 'MeterThermoInputs' AND b.name = 'OutOfRange');
+-- The AEM's four analog outputs (MeterAnalogOutputsController): value, raw value and out-of-range LEDs.
+INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES ('MeterAnalogOutputs', 2, 2);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 4),
+    c(name, type, text, pos) AS (VALUES ('AnalogOutput', 'MeterValue', 'Value', 1), ('AnalogRawOutput', 'MeterValue', 'Raw Value', 2),
+        ('OutOfRangeStatusOutput', 'LED', 'Out of Range', 3), ('OutOfRangePreAlarmOutput', 'LED', 'Out of Range Pre-Alarm', 4),
+        ('OutOfRangeAlarmOutput', 'LED', 'Out of Range Alarm', 5))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterAnalogOutputs', 'Output' || i, 'GroupBox', i * 10, 'Analog Output ' || i FROM n
+    UNION ALL SELECT 'MeterAnalogOutputs', 'Output' || i || '.' || name || i, type, i * 10 + pos, text FROM n, c;
+-- The CEM's inputs 17-26 and outputs 13-36 (numbered after the unit's own 16 inputs and 12 outputs).
+INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES ('MeterRemoteInputs', 3, 1), ('MeterRemoteOutputs', 1, 1);
+WITH RECURSIVE n(i) AS (SELECT 13 UNION ALL SELECT i + 1 FROM n WHERE i < 36), g(name, text, pos) AS (VALUES ('Status', 'Status', 0), ('Alarm', 'Alarm', 1), ('PreAlarm', 'Pre-Alarm', 2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterRemoteInputs', name || 'Inputs', 'GroupBox', pos * 100, text FROM g
+    UNION ALL SELECT 'MeterRemoteInputs', name || 'Inputs.' || name || 'Input' || i, 'LED', pos * 100 + i, 'Input ' || i FROM g, n WHERE i BETWEEN 17 AND 26
+    UNION ALL SELECT 'MeterRemoteOutputs', 'Outputs', 'GroupBox', 0, 'CEM Outputs'
+    UNION ALL SELECT 'MeterRemoteOutputs', 'Outputs.StatusOutput' || i, 'LED', i, 'Output ' || i FROM n;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8), g(name, text, pos) AS (VALUES ('Status', 'Status', 0), ('Alarm', 'Alarm', 1), ('PreAlarm', 'Pre-Alarm', 2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterConfigElements', name || 'Elements', 'GroupBox', pos * 10, text FROM g
+    UNION ALL SELECT 'MeterConfigElements', name || 'Elements.' || name || 'Element' || i, 'LED', pos * 10 + i, 'Element ' || i FROM g, n;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+    g(name, text, pos) AS (VALUES ('Status', 'Status', 0), ('PreAlarm', 'Pre-Alarm', 1), ('Alarm', 'Alarm', 2)),
+    b(name, text, pos) AS (VALUES ('Over1', 'Over 1', 0), ('Over2', 'Over 2', 1), ('Under1', 'Under 1', 2), ('Under2', 'Under 2', 3))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterConfigProtection', 'Element' || i, 'GroupBox', i * 100, 'Configurable Protection #' || i FROM n
+    UNION ALL SELECT 'MeterConfigProtection', 'Element' || i || '.Element' || i || g.name, 'LEDcontainer', i * 100 + (g.pos + 1) * 10, g.text FROM n, g
+    UNION ALL SELECT 'MeterConfigProtection', 'Element' || i || g.name || '.Element' || i || g.name || b.name, 'LED', i * 100 + (g.pos + 1) * 10 + b.pos + 1, b.text FROM n, g, b;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterLsmInputs', 'Input1', 'GroupBox', 0, 'LSM Analog Input 1'),
+    ('MeterLsmInputs', 'Input1.VoltageInput', 'MeterValue', 1, 'Voltage Input'),
+    ('MeterLsmInputs', 'Input1.CurrentInput', 'MeterValue', 2, 'Current Input');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('10', 'Configurable Elements', 'MeterConfigElements', '', 'MeterConfigElementsController'),
+    ('11', 'Configurable Protection', 'MeterConfigProtection', '', 'MeterConfigProtectionController'),
+    ('12', 'LSM Status', 'MeterLSM', '', 'BaseMeterController'),
+    ('13', 'LSM Inputs', 'MeterLsmInputs', '', 'MeterLsmInputsController'),
+    ('14', 'Inputs', 'MeterInputs', '', 'MeterInputsController'),
+    ('15', 'Outputs', 'MeterOutputs', '', 'MeterOutputsController'),
+    ('16', 'Local Analog Inputs', 'MeterLocalAnalogInputs', '', 'MeterLocalAnalogInputsController'),
+    ('17', 'Remote Analog Inputs', 'MeterAnalogInputs', '', 'MeterAnalogInputsController'),
+    ('18', 'Device Info', 'MeterDeviceInfo', '', 'MeterDeviceInfoController'),
+    ('19', 'RTD Inputs', 'MeterRTDInputs', '', 'MeterRTDInputsController'),
+    ('20', 'Thermocouple Inputs', 'MeterThermoInputs', '', 'MeterThermoInputsController'),
+    ('21', 'CEM Inputs', 'MeterRemoteInputs', '', 'MeterRemoteInputsController'),
+    ('22', 'CEM Outputs', 'MeterRemoteOutputs', '', 'MeterRemoteOutputsController'),
+    ('23', 'Remote Analog Outputs', 'MeterAnalogOutputs', '', 'MeterAnalogOutputsController');

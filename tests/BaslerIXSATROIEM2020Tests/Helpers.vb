@@ -1,8 +1,4 @@
-Imports System.IO
 Imports Basler.IXSATRO.Communications
-
-' The jobs share one Windows Forms thread and the plug-in's static state: one test at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Starts the plug-in as the shell's File > New does (Startup.Initialize / ShowChildForm), or just its domain, on the
@@ -10,12 +6,6 @@ Imports Basler.IXSATRO.Communications
 ''' The plug-in's own Startup is used, not the shell's plug-in list, so no activation is involved.
 ''' </summary>
 Friend Module Iem
-
-    Friend ReadOnly Property DataFolder As String
-        Get
-            Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data")
-        End Get
-    End Property
 
     ''' <summary>File > New IEM-2020: the main window with its trees.</summary>
     Friend Function OpenNew() As Domain
@@ -45,10 +35,6 @@ Friend Module Iem
         Return controller
     End Function
 
-    Friend Function Find(Of T As Control)(controller As BaseController, name As String) As T
-        Return DirectCast(DirectCast(controller.View, Control).Controls.Find(name, True).First(), T)
-    End Function
-
     ''' <summary>A mouse click on a node of an explorer tree (the explorer opens the node's screen 100 ms later).</summary>
     Friend Sub ClickNode(node As TreeNode)
         node.EnsureVisible()
@@ -72,92 +58,13 @@ Friend Module Iem
         Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
     End Function
 
-    ''' <summary>A user's click on a control (a radio button is checked by it, then raises Click).</summary>
-    Friend Sub Click(control As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(control, {EventArgs.Empty})
-        Pump()
-    End Sub
-
-    ''' <summary>Every node of a tree, parents first.</summary>
-    Friend Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
-    End Function
-
     ''' <summary>The device stand-in as model "IEM-2020", its keys and defaults from the database.</summary>
     Friend Function StartDevice(ParamArray extra() As String) As DeviceSimulator.Simulator
-        Dim args As New List(Of String) From {"--quiet", "--model", "IEM-2020", "--port", "0", "--discovery-port", "-1",
-                                              "--dat", Path.Combine(DataFolder, "IEM-2020.dat"), "--access", "7"}
-        args.AddRange(extra)
-        Return DeviceSimulator.Simulator.Start(args.ToArray())
+        Return StartSimulator("IEM-2020", "IEM-2020.dat", extra)
     End Function
 
     Friend Function DeviceAt(sim As DeviceSimulator.Simulator) As DeviceDirectory
-        Return New DeviceDirectory With {.Model = "IEM-2020", .IPAddress = "127.0.0.1",
-                                         .IPPort = sim.Server.Port.ToString(), .DefaultConnectMethod = IConnection.ConnectionMethod.Tcp}
+        Return DeviceFor("IEM-2020", sim)
     End Function
-
-    ''' <summary>Runs the Windows Forms message loop for a while (views update through it).</summary>
-    Friend Sub Pump(Optional ms As Integer = 200)
-        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
-        While DateTime.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
 
 End Module
-
-''' <summary>
-''' Answers every message box that opens while it is active (Yes where it asks, else OK), and keeps its texts, so a job that
-''' shows a message can be run to its end; a log-in prompt gets Password typed in and Log On pressed, as a user
-''' would. Other dialogs (wait views) are left to close themselves.
-''' </summary>
-Friend NotInheritable Class DialogCloser
-    Implements IDisposable
-
-    Private ReadOnly _timer As New Timer With {.Interval = 100}
-    Public ReadOnly Texts As New List(Of String)
-    Public Property Password As String
-
-    Public Sub New()
-        AddHandler _timer.Tick, AddressOf Tick
-        _timer.Start()
-    End Sub
-
-    Private Sub Tick(sender As Object, e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Modal AndAlso f.GetType().Name = "LogonView" AndAlso Password IsNot Nothing Then
-                Dim all As List(Of Control) = Flatten(f).ToList()
-                Dim box As TextBox = all.OfType(Of TextBox)().FirstOrDefault(Function(t) t.Name = "uiPassword")
-                Dim logOn As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Name = "uiLogOn")
-                If box IsNot Nothing AndAlso logOn IsNot Nothing Then
-                    Texts.Add(f.Text)
-                    box.Text = Password
-                    logOn.PerformClick()
-                End If
-            ElseIf f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
-                Dim all As List(Of Control) = Flatten(f).ToList()
-                Texts.Add(f.Text & ": " & String.Join(" ", all.Select(Function(c) c.Text)))
-                Dim answer As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
-                If answer Is Nothing Then answer = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
-                If answer IsNot Nothing Then
-                    answer.PerformClick()
-                Else
-                    f.DialogResult = DialogResult.OK
-                End If
-                If f.Visible Then f.Close()
-            End If
-        Next
-    End Sub
-
-    Private Shared Function Flatten(parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _timer.Stop()
-        _timer.Dispose()
-    End Sub
-
-End Class

@@ -669,6 +669,8 @@ Public Class RunStatisticsJobTests
                 edit.Start()
                 controller.uiEditComDate_Click()
                 edit.Dispose()
+                ' The click handler logs and swallows its errors: a dialog that never opened is named as such.
+                Assert.True(ticks > 0, "the commissioning date dialog did not open")
                 Assert.False(closer.Texts.Contains("editor left open"), String.Join(" | ", closer.Texts))
                 Assert.Equal({31UI, 3UI, 4UI}, {786452UI, 786450UI, 786451UI}.Select(Function(k) UInt(sim.Device.GetValue(k))).ToArray())
                 DirectCast(controller.View, Form).Close()
