@@ -209,6 +209,12 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('LogicSettings', 0, 'LogicSettings', '600800000', 'File', 'Logic', 1, 6, '', 0),
     ('LogicSettingsPic', 0, 'LogicSettingsPic', '600800001', 'File', 'Logic Picture', 1, 6, '', 0);
 
+-- The application firmware file of a device package (manifest id UploadFirmware, AppRules.PreFirmwareUploadRules),
+-- looked up by the uploader (028 PackageUploadManager.SetFMArgsKeys): no keys of its own, as the image goes to the
+-- boot loader over USB (FirmwareUploadController), and no post-upload status or reboot requests.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('UploadFirmware', 0, 'UploadFirmware', '', 'Command', 'Application Firmware', 0, 6, 0);
+
 -- Live settings (program RT settings: the real-time monitor sample time the graphs read).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
     ('RealTimeMonitor.RealTimeMonitorSampleTime_GG', 2, 'RealTimeMonitor.RealTimeMonitorSampleTime_GG', '432100200', 'SampleTime', 'RTM Sample Time', 1, 6, 0),

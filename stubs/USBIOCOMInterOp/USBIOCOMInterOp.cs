@@ -1,7 +1,10 @@
-// Stand-in for the USB driver's COM interop assembly (USBIOCOMInterOp). No USB driver and no device
-// exist on this machine, so device enumeration finds none and every call on a device reports that no
-// device is open. Only the members that 003's UsbIoDeviceInstance calls are here.
+// Stand-in for the USB driver's COM interop assembly (USBIOCOMInterOp). No USB driver exists on this machine.
+// By default device enumeration finds none and every call on a device reports that no device is open.
+// When the environment variable USBIO_STANDIN_IMAGE_BYTES holds a byte count, one device is present: a boot
+// loader (BootLoaderStandIn) waiting for a firmware image of that many bytes. Only the members that 003's
+// UsbIoDeviceInstance calls are here, plus BootLoaderStandIn.Received for a test to read back.
 using System;
+using System.Collections.Generic;
 
 namespace USBIOCOMInterOp
 {
@@ -35,12 +38,112 @@ namespace USBIOCOMInterOp
 
     public delegate void USBIOEventHandler(object obj);
 
-    /// <summary>One driver interface object. Without a device every call fails with DEVICE_NOT_OPEN.</summary>
+    /// <summary>
+    /// The one device offered when USBIO_STANDIN_IMAGE_BYTES is set: a boot loader answering as 012's firmware
+    /// upload expects. "?text" + LF is echoed as "text" + LF; "V" gives the loader version with "BOOT" in it;
+    /// "E" (erase) is answered "*"; "P" (program) is answered "*" and starts the image, whose 132-byte records
+    /// are each answered "*", the one completing the image ":"; "R" (reboot) has no answer. Other bytes are
+    /// ignored. Configuring the device starts a new session.
+    /// </summary>
+    public static class BootLoaderStandIn
+    {
+        public const string ImageBytesVariable = "USBIO_STANDIN_IMAGE_BYTES";
+        private const string Version = "BOOT 1.00.00.00.01";
+        private const int RecordSize = 132;
+
+        private static readonly object Sync = new object();
+        private static readonly List<byte> FromHost = new List<byte>();
+        private static readonly Queue<byte> ToHost = new Queue<byte>();
+        private static readonly List<byte> Line = new List<byte>();
+        private static bool _echoing;
+        private static long _imageBytes = -1;
+        private static int _imageSize;
+
+        /// <summary>Whether the setting offers the device, and the image size it waits for.</summary>
+        internal static bool Present(out int imageSize)
+        {
+            return int.TryParse(Environment.GetEnvironmentVariable(ImageBytesVariable), out imageSize) && imageSize > 0;
+        }
+
+        /// <summary>Every byte the host wrote since the device was last configured.</summary>
+        public static byte[] Received
+        {
+            get { lock (Sync) { return FromHost.ToArray(); } }
+        }
+
+        internal static void StartSession()
+        {
+            lock (Sync)
+            {
+                Present(out _imageSize);
+                FromHost.Clear(); ToHost.Clear(); Line.Clear();
+                _echoing = false;
+                _imageBytes = -1;
+            }
+        }
+
+        internal static void Take(byte[] data)
+        {
+            lock (Sync)
+            {
+                foreach (byte b in data)
+                {
+                    FromHost.Add(b);
+                    if (_imageBytes >= 0)
+                    {
+                        _imageBytes++;
+                        if (_imageBytes % RecordSize == 0)
+                        {
+                            bool complete = _imageBytes >= _imageSize;
+                            Answer(complete ? ":" : "*");
+                            if (complete) _imageBytes = -1;
+                        }
+                    }
+                    else if (_echoing)
+                    {
+                        Line.Add(b);
+                        if (b == (byte)'\n') { foreach (byte e in Line) ToHost.Enqueue(e); Line.Clear(); _echoing = false; }
+                    }
+                    else if (b == (byte)'?') _echoing = true;
+                    else if (b == (byte)'V') Answer(Version);
+                    else if (b == (byte)'E') Answer("*");
+                    else if (b == (byte)'P') { Answer("*"); _imageBytes = 0; }
+                }
+            }
+        }
+
+        /// <summary>Moves waiting answer bytes into buffer; returns how many.</summary>
+        internal static int Give(byte[] buffer, int max)
+        {
+            lock (Sync)
+            {
+                int n = 0;
+                while (n < max && n < buffer.Length && ToHost.Count > 0) buffer[n++] = ToHost.Dequeue();
+                return n;
+            }
+        }
+
+        private static void Answer(string text)
+        {
+            foreach (char c in text) ToHost.Enqueue((byte)c);
+        }
+    }
+
+    /// <summary>
+    /// One driver interface object. With no device offered every call fails with DEVICE_NOT_OPEN; with the boot
+    /// loader offered it opens as device 0 with a bulk IN endpoint 0x81 and a bulk OUT endpoint 0x01.
+    /// </summary>
     public class USBIOInterface3Class
     {
         private const int NotOpen = (int)USBIOCOM_ERR_CODES.USBIO_ERR_DEVICE_NOT_OPEN;
+        private const int Ok = (int)USBIOCOM_ERR_CODES.USBIO_ERR_SUCCESS;
+        private const byte InEndpoint = 0x81;
+        private const byte OutEndpoint = 0x01;
 
-        // No device means no transfers and no plug-and-play changes, so these are never raised.
+        private bool _open;
+        private byte _bound;
+
+        // Transfers are polled by ReadData and the device never leaves, so these are never raised.
 #pragma warning disable 67
         public event USBIOEventHandler ReadComplete;
         public event USBIOEventHandler WriteComplete;
@@ -49,33 +152,76 @@ namespace USBIOCOMInterOp
         public event USBIOEventHandler PnPRemoveNotification;
 #pragma warning restore 67
 
-        /// <summary>0: no device is open, so it does not run at high speed.</summary>
+        /// <summary>0: the device runs at full speed.</summary>
         public int IsOperatingAtHighSpeed { get { return 0; } }
 
-        /// <summary>0: no endpoint is bound.</summary>
+        /// <summary>0: only read at high speed, which this device never runs at.</summary>
         public int EndpointFifoSize { get { return 0; } }
 
-        /// <summary>Counts the devices of the interface class; there are none here.</summary>
-        public void EnumerateDevices(string guid, ref int numberOfDevices) { numberOfDevices = 0; }
+        /// <summary>Counts the devices of the interface class: one when the boot loader is offered.</summary>
+        public void EnumerateDevices(string guid, ref int numberOfDevices)
+        {
+            int size;
+            numberOfDevices = BootLoaderStandIn.Present(out size) ? 1 : 0;
+        }
 
-        public void OpenDevice(int index, ref int err) { err = (int)USBIOCOM_ERR_CODES.USBIO_ERR_DEVICE_NOT_PRESENT; }
-        public void CloseDevice() { }
-        public void AddInterface(int interfaceIndex, int alternateSetting, int maxTransferSize, ref int err) { err = NotOpen; }
-        public void SetConfiguration(int configIndex, ref int err) { err = NotOpen; }
+        public void OpenDevice(int index, ref int err)
+        {
+            int size;
+            _open = index == 0 && BootLoaderStandIn.Present(out size);
+            err = _open ? Ok : (int)USBIOCOM_ERR_CODES.USBIO_ERR_DEVICE_NOT_PRESENT;
+        }
+
+        public void CloseDevice() { _open = false; _bound = 0; }
+        public void AddInterface(int interfaceIndex, int alternateSetting, int maxTransferSize, ref int err) { err = _open ? Ok : NotOpen; }
+
+        public void SetConfiguration(int configIndex, ref int err)
+        {
+            err = _open ? Ok : NotOpen;
+            if (_open) BootLoaderStandIn.StartSession();
+        }
+
         public void GetConfiguration(ref byte configValue, ref int err) { err = NotOpen; }
         public void GetStatus(ref int statusValue, USBIOCOM_REQUEST_RECIPIENT recipient, int index, ref int err) { err = NotOpen; }
         public void GetDeviceDescriptor(ref byte[] descriptor, ref int size, ref int err) { size = 0; err = NotOpen; }
         public void GetConfigurationDescriptor(ref byte[] descriptor, ref int size, byte index, ref int err) { size = 0; err = NotOpen; }
-        public void GetDescriptor(ref byte[] descriptor, ref int size, USBIOCOM_REQUEST_RECIPIENT recipient, USBIOCOM_DESCRIPTOR_TYPE type, int index, int languageId, ref int err) { size = 0; err = NotOpen; }
+
+        /// <summary>Endpoint descriptors 1 (read) and 2 (write): length, type, address, bulk, 64-byte packets.</summary>
+        public void GetDescriptor(ref byte[] descriptor, ref int size, USBIOCOM_REQUEST_RECIPIENT recipient, USBIOCOM_DESCRIPTOR_TYPE type, int index, int languageId, ref int err)
+        {
+            if (!_open || type != USBIOCOM_DESCRIPTOR_TYPE.USBIOCOM_DESCRIPTOR_TYPE_ENDPOINT || index < 1 || index > 2)
+            {
+                size = 0; err = _open ? (int)USBIOCOM_ERR_CODES.USBIO_ERR_FAILED : NotOpen;
+                return;
+            }
+            descriptor = new byte[] { 7, 5, index == 1 ? InEndpoint : OutEndpoint, 2, 64, 0, 0 };
+            size = descriptor.Length;
+            err = Ok;
+        }
+
         public void GetStringDescriptor(ref byte[] descriptor, ref int size, byte index, int languageId, ref int err) { size = 0; err = NotOpen; }
-        public void Bind(byte endpointAddress, ref int err) { err = NotOpen; }
-        public void Unbind(ref int err) { err = NotOpen; }
-        public void AbortPipe(ref int err) { err = NotOpen; }
-        public void StartReading(int fifoSize, int numberOfBuffers, int maxErrorCount, ref int err) { err = NotOpen; }
-        public void StartWriting(int fifoSize, int numberOfBuffers, int maxErrorCount, int checkWriteStatus, ref int err) { err = NotOpen; }
-        public void ReadData(ref byte[] buffer, ref int byteCount, ref int err) { byteCount = 0; err = NotOpen; }
-        public void WriteData(ref byte[] buffer, int userId, ref int err) { err = NotOpen; }
+        public void Bind(byte endpointAddress, ref int err) { err = _open ? Ok : NotOpen; if (_open) _bound = endpointAddress; }
+        public void Unbind(ref int err) { err = _bound != 0 ? Ok : NotOpen; _bound = 0; }
+        public void AbortPipe(ref int err) { err = _bound != 0 ? Ok : NotOpen; }
+        public void StartReading(int fifoSize, int numberOfBuffers, int maxErrorCount, ref int err) { err = _bound == InEndpoint ? Ok : NotOpen; }
+        public void StartWriting(int fifoSize, int numberOfBuffers, int maxErrorCount, int checkWriteStatus, ref int err) { err = _bound == OutEndpoint ? Ok : NotOpen; }
+
+        /// <summary>Hands over the boot loader's waiting answer bytes, none when it has nothing to say.</summary>
+        public void ReadData(ref byte[] buffer, ref int byteCount, ref int err)
+        {
+            if (_bound != InEndpoint) { byteCount = 0; err = NotOpen; return; }
+            byteCount = BootLoaderStandIn.Give(buffer, byteCount);
+            err = Ok;
+        }
+
+        public void WriteData(ref byte[] buffer, int userId, ref int err)
+        {
+            if (_bound != OutEndpoint) { err = NotOpen; return; }
+            BootLoaderStandIn.Take(buffer);
+            err = Ok;
+        }
+
         public void ResetDevice(ref int err) { err = NotOpen; }
-        public void ResetPipe(ref int err) { err = NotOpen; }
+        public void ResetPipe(ref int err) { err = _bound != 0 ? Ok : NotOpen; }
     }
 }
