@@ -329,10 +329,10 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_27XView', '27XView.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
     ('_27XView', '27XView.InhibitLevel', 'NumericTextBox', 4, 'Inhibit Level', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_27XView_______X1:Mode', 3, '_27XX1.Mode#', '10300000,20300000,30300000,40300000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_27XView_______X2:Mode', 3, '_27XX2.Mode#', '10300100,20300100,30300100,40300100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_27XView_______X3:Mode', 3, '_27XX3.Mode#', '10300200,20300200,30300200,40300200', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_27XView_______X4:Mode', 3, '_27XX4.Mode#', '10300300,20300300,30300300,40300300', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_27XView_______X1:Mode', 3, '_27XX1.Mode#', '10300000,20300000,30300000,40300000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X2:Mode', 3, '_27XX2.Mode#', '10300100,20300100,30300100,40300100', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X3:Mode', 3, '_27XX3.Mode#', '10300200,20300200,30300200,40300200', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X4:Mode', 3, '_27XX4.Mode#', '10300300,20300300,30300300,40300300', 'List', 'Mode', 1, 6, '_27XModeList', 1),
     ('_27XView_______X1:Pickup', 3, '_27XX1.Pickup#', '10300002,20300002,30300002,40300002', 'Voltage', 'Pickup', 1, 6, '', 1),
     ('_27XView_______X2:Pickup', 3, '_27XX2.Pickup#', '10300102,20300102,30300102,40300102', 'Voltage', 'Pickup', 1, 6, '', 1),
     ('_27XView_______X3:Pickup', 3, '_27XX3.Pickup#', '10300202,20300202,30300202,40300202', 'Voltage', 'Pickup', 1, 6, '', 1),
@@ -376,12 +376,12 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_50View', '50View.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
     ('_50View', '50View.Source', 'ComboBox', 4, 'Source', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_50View________1:Mode', 3, '_501.Mode#', '10700000,20700000,30700000,40700000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_50View________2:Mode', 3, '_502.Mode#', '10700100,20700100,30700100,40700100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_50View________3:Mode', 3, '_503.Mode#', '10700200,20700200,30700200,40700200', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_50View________4:Mode', 3, '_504.Mode#', '10700300,20700300,30700300,40700300', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_50View________5:Mode', 3, '_505.Mode#', '10700400,20700400,30700400,40700400', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_50View________6:Mode', 3, '_506.Mode#', '10700500,20700500,30700500,40700500', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_50View________1:Mode', 3, '_501.Mode#', '10700000,20700000,30700000,40700000', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________2:Mode', 3, '_502.Mode#', '10700100,20700100,30700100,40700100', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________3:Mode', 3, '_503.Mode#', '10700200,20700200,30700200,40700200', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________4:Mode', 3, '_504.Mode#', '10700300,20700300,30700300,40700300', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________5:Mode', 3, '_505.Mode#', '10700400,20700400,30700400,40700400', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________6:Mode', 3, '_506.Mode#', '10700500,20700500,30700500,40700500', 'List', 'Mode', 1, 6, '_50ModeList', 1),
     ('_50View________1:Pickup', 3, '_501.Pickup#', '10700002,20700002,30700002,40700002', 'Pickup', 'Pickup', 1, 6, '', 1),
     ('_50View________2:Pickup', 3, '_502.Pickup#', '10700102,20700102,30700102,40700102', 'Pickup', 'Pickup', 1, 6, '', 1),
     ('_50View________3:Pickup', 3, '_503.Pickup#', '10700202,20700202,30700202,40700202', 'Pickup', 'Pickup', 1, 6, '', 1),
@@ -411,13 +411,13 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_51View', '51View.TimeDial', 'NumericTextBox', 4, 'Time Dial', -1, 'M'),
     ('_51View', '51View.Source', 'ComboBox', 5, 'Source', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_51View________1:Mode', 3, '_511.Mode#', '10800000,20800000,30800000,40800000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_51View________2:Mode', 3, '_512.Mode#', '10800100,20800100,30800100,40800100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_51View________3:Mode', 3, '_513.Mode#', '10800200,20800200,30800200,40800200', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_51View________4:Mode', 3, '_514.Mode#', '10800300,20800300,30800300,40800300', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_51View________5:Mode', 3, '_515.Mode#', '10800400,20800400,30800400,40800400', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_51View________6:Mode', 3, '_516.Mode#', '10800500,20800500,30800500,40800500', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_51View________7:Mode', 3, '_517.Mode#', '10800600,20800600,30800600,40800600', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_51View________1:Mode', 3, '_511.Mode#', '10800000,20800000,30800000,40800000', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________2:Mode', 3, '_512.Mode#', '10800100,20800100,30800100,40800100', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________3:Mode', 3, '_513.Mode#', '10800200,20800200,30800200,40800200', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________4:Mode', 3, '_514.Mode#', '10800300,20800300,30800300,40800300', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________5:Mode', 3, '_515.Mode#', '10800400,20800400,30800400,40800400', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________6:Mode', 3, '_516.Mode#', '10800500,20800500,30800500,40800500', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________7:Mode', 3, '_517.Mode#', '10800600,20800600,30800600,40800600', 'List', 'Mode', 1, 6, '_50ModeList', 1),
     ('_51View________1:Pickup', 3, '_511.Pickup#', '10800002,20800002,30800002,40800002', 'Pickup', 'Pickup', 1, 6, '', 1),
     ('_51View________2:Pickup', 3, '_512.Pickup#', '10800102,20800102,30800102,40800102', 'Pickup', 'Pickup', 1, 6, '', 1),
     ('_51View________3:Pickup', 3, '_513.Pickup#', '10800202,20800202,30800202,40800202', 'Pickup', 'Pickup', 1, 6, '', 1),
@@ -476,10 +476,10 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_59XView', '59XView.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
     ('_59XView', '59XView.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_59XView_______X1:Mode', 3, '_59XX1.Mode#', '10900000,20900000,30900000,40900000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_59XView_______X2:Mode', 3, '_59XX2.Mode#', '10900100,20900100,30900100,40900100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_59XView_______X3:Mode', 3, '_59XX3.Mode#', '10900200,20900200,30900200,40900200', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_59XView_______X4:Mode', 3, '_59XX4.Mode#', '10900300,20900300,30900300,40900300', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_59XView_______X1:Mode', 3, '_59XX1.Mode#', '10900000,20900000,30900000,40900000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59XView_______X2:Mode', 3, '_59XX2.Mode#', '10900100,20900100,30900100,40900100', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59XView_______X3:Mode', 3, '_59XX3.Mode#', '10900200,20900200,30900200,40900200', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59XView_______X4:Mode', 3, '_59XX4.Mode#', '10900300,20900300,30900300,40900300', 'List', 'Mode', 1, 6, '_27XModeList', 1),
     ('_59XView_______X1:Pickup', 3, '_59XX1.Pickup#', '10900002,20900002,30900002,40900002', 'Voltage', 'Pickup', 1, 6, '', 1),
     ('_59XView_______X2:Pickup', 3, '_59XX2.Pickup#', '10900102,20900102,30900102,40900102', 'Voltage', 'Pickup', 1, 6, '', 1),
     ('_59XView_______X3:Pickup', 3, '_59XX3.Pickup#', '10900202,20900202,30900202,40900202', 'Voltage', 'Pickup', 1, 6, '', 1),
@@ -496,8 +496,8 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_81View', '81View.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
     ('_81View', '81View.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M'),
     ('_81View', '81View.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M'),
-    ('_81View', '81View.InhibitVoltage', 'NumericTextBox', 4, 'Inhibit Voltage', -1, 'M'),
-    ('_81View', '81View.Source', 'ComboBox', 5, 'Source', -1, 'M');
+    ('_81View', '81View.InhibitVoltage', 'NumericTextBox', 5, 'Inhibit Voltage', -1, 'M'),
+    ('_81View', '81View.Source', 'ComboBox', 4, 'Source', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('_81View________1:Mode', 3, '_811.Mode#', '11000000,21000000,31000000,41000000', 'List', 'Mode', 1, 6, '_81ModeList', 1),
     ('_81View________2:Mode', 3, '_812.Mode#', '11000100,21000100,31000100,41000100', 'List', 'Mode', 1, 6, '_81ModeList', 1),
@@ -973,7 +973,9 @@ INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('SGMonitorList', 0, '0', 'Manual'), ('SGMonitorList', 1, '1', 'Phase Current'), ('SGMonitorList', 2, '2', 'Ground Current'),
     ('SGMonitorList', 3, '3', 'Negative Sequence Current'), ('SGMonitorList', 4, '4', 'Voltage'), ('SGMonitorList', 5, '5', 'Cold Load Pickup'),
     ('SwitchModeList', 0, '0', 'Disabled'), ('SwitchModeList', 1, '1', 'Switch'), ('SwitchModeList', 2, '2', 'Pulse'),
-    ('TimerModeList', 0, '0', 'Disabled'), ('TimerModeList', 1, '1', 'Pickup/Dropout'), ('TimerModeList', 2, '2', 'One Shot'),
+    ('TimerModeList', 0, '0', 'Disabled'), ('TimerModeList', 1, '1', 'Pickup/Dropout'), ('TimerModeList', 2, '2', 'One Shot Nonretriggerable'),
+    ('TimerModeList', 3, '3', 'One Shot Retriggerable'), ('TimerModeList', 4, '4', 'Oscillator'), ('TimerModeList', 5, '5', 'Integrating'),
+    ('TimerModeList', 6, '6', 'Latched'),
     ('ThresholdDisplayModeList', 0, '0', 'Secondary'), ('ThresholdDisplayModeList', 1, '1', 'Primary');
 
 -- Primary/secondary display of thresholds (the protection controllers' UseSpecialDisplayUnit), a program setting.
@@ -1631,3 +1633,39 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('EventLog.ReadAll', 0, 'EventLog.ReadAll', '401000001', 'File', 'Event Log', 1, 0, '', 0),
     ('EventLog.Reset', 0, 'EventLog.Reset', '401000006', 'Command', 'Reset Event Log', 0, 6, '', 0);
+
+-- ===================================================================================================
+-- Protection mode lists the controllers' rules index: 27X/59X modes 4 and 5 (Vx) take the auxiliary VT ratio
+-- (_27XController, _59XController), 50/51 mode 7 (IG) the ground CT ratio and the IG1/IG2 source labels.
+-- ===================================================================================================
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_27XModeList', 0, '0', 'Disabled'), ('_27XModeList', 1, '1', '3V0'), ('_27XModeList', 2, '2', 'V1'),
+    ('_27XModeList', 3, '3', 'V2'), ('_27XModeList', 4, '4', 'Vx Fundamental'), ('_27XModeList', 5, '5', 'Vx Third Harmonic'),
+    ('_50ModeList', 0, '0', 'Disabled'), ('_50ModeList', 1, '1', '3 Phase'), ('_50ModeList', 2, '2', '1 of 3'),
+    ('_50ModeList', 3, '3', '2 of 3'), ('_50ModeList', 4, '4', '3 of 3'), ('_50ModeList', 5, '5', 'Neutral (3I0)'),
+    ('_50ModeList', 6, '6', 'Negative Sequence (I2)'), ('_50ModeList', 7, '7', 'Ground (IG)');
+
+-- Breaker control (_101MeteringView: select then operate, 1 trip / 2 close; tag and untag, 1 informational / 2 blocking).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_101.Operate', 0, '_101.Operate', '1400001', 'Command', '101 Operate', 0, 6, '', 0),
+    ('_101.Untag', 0, '_101.Untag', '1400002', 'Command', '101 Untag', 0, 6, '', 0),
+    ('_101.Tag', 0, '_101.Tag', '1400003', 'Command', '101 Tag', 0, 6, '', 0),
+    ('_101.Select', 0, '_101.Select', '1400004', 'Command', '101 Select', 0, 6, '', 0);
+
+-- 67N polarization (_67NController: at least one of Q, V and IG stays checked; V unlocks the zero sequence group):
+-- the three boxes are bits 0 (Q), 1 (V) and 2 (IG) of one setting, the group's buttons its zero sequence modes.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting) VALUES
+    ('_67NView_______:ui67N_Q', 2, '_67N.Polarization', '2100000', 'List', 'Negative Sequence Polarization (Q)', 1, 6, '_67NPolarizationList', '0', 1),
+    ('_67NView_______:ui67N_V', 2, '_67N.Polarization', '2100000', 'List', 'Zero Sequence Polarization (V)', 1, 6, '_67NPolarizationList', '1', 1),
+    ('_67NView_______:ui67N_IG', 2, '_67N.Polarization', '2100000', 'List', 'Zero Sequence Current Polarization (IG)', 1, 6, '_67NPolarizationList', '2', 1),
+    ('_67NView_______:ui67N_ZeroSequenceModes', 2, '_67N.ZeroSequenceMode', '2100001', 'List', 'Zero Sequence Mode', 1, 6, '_67NZeroSequenceList', '', 1);
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('_67NPolarizationList', 0, '0', 'Q'), ('_67NPolarizationList', 1, '1', 'V'), ('_67NPolarizationList', 2, '2', 'IG'),
+    ('_67NZeroSequenceList', 0, '0', 'V0IN'), ('_67NZeroSequenceList', 1, '1', 'VXIG'), ('_67NZeroSequenceList', 2, '2', 'VXIN'),
+    ('_67NZeroSequenceList', 3, '3', 'V0IG');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_67N.Polarization', '3'), ('_67N.ZeroSequenceMode', '0');
+-- Its lights: the trip/close, informational and blocking tag statuses, bits of the live binary points (AllBitsBitmap).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('_101MeteringVie:_101Container', 5, 'AllBitsBitmap', '700900001', 'Bitmap', '101 Trip/Close Status', 1, 0, 0),
+    ('_101MeteringVie:uiInfoContainer1', 5, 'AllBitsBitmap', '700900001', 'Bitmap', '101 Informational Tag', 1, 0, 0),
+    ('_101MeteringVie:uiBlockContainer1', 5, 'AllBitsBitmap', '700900001', 'Bitmap', '101 Blocking Tag', 1, 0, 0);

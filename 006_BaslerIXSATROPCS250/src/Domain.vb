@@ -929,14 +929,14 @@ Public Class Domain
     ''' </summary>
     ''' <returns>The VT ratio for the specified device</returns>
     Public Function GetVTRatio(ByVal vt As IConversionHelpers.VTCircuit) As Double Implements ICtApp.GetVTRatio
-        ' The phase VT (VT1, PhaseMainVT, PhaseCircuit1) and the auxiliary VT (VT2, ReferenceVT, VX) have ratios;
+        ' The phase VT (VT1, PhaseMainVT, PhaseCircuit1) and the auxiliary VT (VT2, ReferenceVT, VX, AuxCircuit1) have ratios;
         ' any other circuit returns a ratio of 1.
         Dim vtratio As Double = 1
 
         If vt = IConversionHelpers.VTCircuit.VT1 OrElse vt = IConversionHelpers.VTCircuit.PhaseMainVT OrElse vt = IConversionHelpers.VTCircuit.PhaseCircuit1 Then
             vtratio = Convert.ToDouble(GetSettingValue("ThreePhaseBus1.PtPrimary"))
 
-        ElseIf vt = IConversionHelpers.VTCircuit.VT2 OrElse vt = IConversionHelpers.VTCircuit.ReferenceVT OrElse vt = IConversionHelpers.VTCircuit.VX Then
+        ElseIf vt = IConversionHelpers.VTCircuit.VT2 OrElse vt = IConversionHelpers.VTCircuit.ReferenceVT OrElse vt = IConversionHelpers.VTCircuit.VX OrElse vt = IConversionHelpers.VTCircuit.AuxCircuit1 Then
             vtratio = Convert.ToDouble(GetSettingValue("ThreePhaseBus2.PtPrimary"))
         End If
 

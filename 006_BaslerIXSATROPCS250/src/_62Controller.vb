@@ -6,8 +6,8 @@ Public Class _62Controller
     Inherits BaseSettingsController
 
     ''' <summary>
-    ''' Member values are cast to Int32 and member names are passed as strings in the rules below,
-    ''' so renaming or renumbering a member changes which mode a rule matches.
+    ''' Member values are compared with the mode's selected index in the rules below, so
+    ''' renumbering a member changes which mode a rule matches.
     ''' </summary>
     Private Enum Mode
         Disabled = 0
@@ -38,46 +38,47 @@ Public Class _62Controller
 
     ''' <summary>
     ''' Timer1 depends only on the Disabled mode, passed as its value 0. Timer2 depends on both
-    ''' Disabled and Latched, passed by name. The same pair of rules repeats for elements 2 to 8.
+    ''' Disabled and Latched, passed as their values (the mode's index as text). The same pair of
+    ''' rules repeats for elements 2 to 8.
     ''' </summary>
     Private Sub _62_1ModeChanged()
         SetEnabledDependency("62_1TimerMode", CType(Mode.Disabled, Int32), "62_1TimerTimer1")
-        SetEnabledDependency("62_1TimerMode", New String() {Mode.Disabled.ToString(), Mode.Latched.ToString()}, "62_1TimerTimer2")
+        SetEnabledDependency("62_1TimerMode", New String() {CInt(Mode.Disabled).ToString(), CInt(Mode.Latched).ToString()}, "62_1TimerTimer2")
     End Sub
 
     Private Sub _62_2ModeChanged()
         SetEnabledDependency("62_2TimerMode", CType(Mode.Disabled, Int32), "62_2TimerTimer1")
-        SetEnabledDependency("62_2TimerMode", New String() {Mode.Disabled.ToString(), Mode.Latched.ToString()}, "62_2TimerTimer2")
+        SetEnabledDependency("62_2TimerMode", New String() {CInt(Mode.Disabled).ToString(), CInt(Mode.Latched).ToString()}, "62_2TimerTimer2")
     End Sub
 
     Private Sub _62_3ModeChanged()
         SetEnabledDependency("62_3TimerMode", CType(Mode.Disabled, Int32), "62_3TimerTimer1")
-        SetEnabledDependency("62_3TimerMode", New String() {Mode.Disabled.ToString(), Mode.Latched.ToString()}, "62_3TimerTimer2")
+        SetEnabledDependency("62_3TimerMode", New String() {CInt(Mode.Disabled).ToString(), CInt(Mode.Latched).ToString()}, "62_3TimerTimer2")
     End Sub
 
     Private Sub _62_4ModeChanged()
         SetEnabledDependency("62_4TimerMode", CType(Mode.Disabled, Int32), "62_4TimerTimer1")
-        SetEnabledDependency("62_4TimerMode", New String() {Mode.Disabled.ToString(), Mode.Latched.ToString()}, "62_4TimerTimer2")
+        SetEnabledDependency("62_4TimerMode", New String() {CInt(Mode.Disabled).ToString(), CInt(Mode.Latched).ToString()}, "62_4TimerTimer2")
     End Sub
 
     Private Sub _62_5ModeChanged()
         SetEnabledDependency("62_5TimerMode", CType(Mode.Disabled, Int32), "62_5TimerTimer1")
-        SetEnabledDependency("62_5TimerMode", New String() {Mode.Disabled.ToString(), Mode.Latched.ToString()}, "62_5TimerTimer2")
+        SetEnabledDependency("62_5TimerMode", New String() {CInt(Mode.Disabled).ToString(), CInt(Mode.Latched).ToString()}, "62_5TimerTimer2")
     End Sub
 
     Private Sub _62_6ModeChanged()
         SetEnabledDependency("62_6TimerMode", CType(Mode.Disabled, Int32), "62_6TimerTimer1")
-        SetEnabledDependency("62_6TimerMode", New String() {Mode.Disabled.ToString(), Mode.Latched.ToString()}, "62_6TimerTimer2")
+        SetEnabledDependency("62_6TimerMode", New String() {CInt(Mode.Disabled).ToString(), CInt(Mode.Latched).ToString()}, "62_6TimerTimer2")
     End Sub
 
     Private Sub _62_7ModeChanged()
         SetEnabledDependency("62_7TimerMode", CType(Mode.Disabled, Int32), "62_7TimerTimer1")
-        SetEnabledDependency("62_7TimerMode", New String() {Mode.Disabled.ToString(), Mode.Latched.ToString()}, "62_7TimerTimer2")
+        SetEnabledDependency("62_7TimerMode", New String() {CInt(Mode.Disabled).ToString(), CInt(Mode.Latched).ToString()}, "62_7TimerTimer2")
     End Sub
 
     Private Sub _62_8ModeChanged()
         SetEnabledDependency("62_8TimerMode", CType(Mode.Disabled, Int32), "62_8TimerTimer1")
-        SetEnabledDependency("62_8TimerMode", New String() {Mode.Disabled.ToString(), Mode.Latched.ToString()}, "62_8TimerTimer2")
+        SetEnabledDependency("62_8TimerMode", New String() {CInt(Mode.Disabled).ToString(), CInt(Mode.Latched).ToString()}, "62_8TimerTimer2")
     End Sub
 
 End Class

@@ -176,17 +176,76 @@ Public Class ControlTests
         Dim log As String = "Date,Event,ID" & vbCrLf & "12/01/2026 10:00:00,51 Trip,1" & vbCrLf & "12/02/2026 11:00:00,79 Lockout,2" & vbCrLf
         Using sim As DeviceSimulator.Simulator = StartDevice("--value", "401000001=" & String.Concat(Text.Encoding.ASCII.GetBytes(log).Select(Function(b) b.ToString("X2"))))
             Dim domain As Domain = OpenNew()
+            Dim report As Basler.IXSATRO.PCS_250.ReportController = Nothing
             Using closer As New DialogCloser()
                 Try
                     JobTests.Connect(domain, sim, closer)
                     ' The metering explorer's node opened as the main window opens it.
                     Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
                     main.OpenNewView("10", TreeViewCollection.TreeViewLoadType.Metering)
-                    Dim report = domain.MeterControllers.Controllers.OfType(Of Basler.IXSATRO.PCS_250.ReportController)().SingleOrDefault()
+                    report = domain.MeterControllers.Controllers.OfType(Of Basler.IXSATRO.PCS_250.ReportController)().SingleOrDefault()
                     Assert.True(report IsNot Nothing, String.Join(" | ", closer.Texts))
                     Dim list = Find(Of ListView)(report, "uiSoeList")
                     Assert.True(WaitFor(Function() list.Items.Count >= 2, 10000), String.Join(" | ", closer.Texts))
                     Assert.Equal({"51 Trip", "79 Lockout"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).OrderBy(Function(t) t).ToArray())
+                Finally
+                    ' Its metering thread stopped (closing the main window leaves it running into the test domain's unload).
+                    If report IsNot Nothing Then StopMeter(report)
+                    domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                    domain.MainView.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BreakerControl_TripAndCloseAreSelectedThenOperated_AndABlockingTagStopsClose()
+        ' The breaker control switch on (101 mode 1) on the device.
+        Using sim As DeviceSimulator.Simulator = StartDevice("--value", "1800000=01")
+            Dim domain As Domain = OpenNew()
+            Using closer As New DialogCloser()
+                Try
+                    JobTests.Connect(domain, sim, closer)
+                    domain.SaveRTSetting("_101.Mode", "1")
+                    Dim meter = OpenMeter(domain, "Breaker Control")
+                    Assert.IsType(Of _101Controller)(meter)
+                    Dim click = Sub(name As String)
+                                    GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Find(Of Control)(meter, name), {EventArgs.Empty})
+                                    Pump(100)
+                                End Sub
+                    Dim sent = Function(key As UInteger) As String
+                                   Dim value = sim.Device.GetValue(key)
+                                   Return If(value Is Nothing, "", String.Join(",", value))
+                               End Function
+                    Assert.True(Find(Of Control)(meter, "uiTrip").Enabled AndAlso Find(Of Control)(meter, "uiClose").Enabled)
+
+                    ' Trip: the first click selects (1), the second operates (1).
+                    click("uiTrip")
+                    Assert.Equal({"1", ""}, {sent(1400004UI), sent(1400001UI)})
+                    Assert.Equal("Trip Selected", Find(Of Control)(meter, "uiSelectedMessage").Text)
+                    click("uiTrip")
+                    Assert.Equal("1", sent(1400001UI))
+                    Assert.Equal("", Find(Of Control)(meter, "uiSelectedMessage").Text)
+
+                    ' Close: the same with 2.
+                    click("uiClose")
+                    Assert.Equal("2", sent(1400004UI))
+                    click("uiClose")
+                    Assert.Equal("2", sent(1400001UI))
+
+                    ' A blocking tag (binary point 25) on the device: close is refused, nothing is sent.
+                    sim.Device.SetValue(1400004UI, Nothing)
+                    domain.SaveRTSetting("AllBitsBitmap", "00000002".PadRight(64, "0"c))
+                    meter.UpdateViewControls()
+                    Pump(50)
+                    ' Its light on, its button offers to reset it; the refused close is told in a message.
+                    Assert.Equal("Reset", Find(Of Control)(meter, "uiBlockButton").Text)
+                    Dim messages As Integer = closer.Texts.Count
+                    click("uiClose")
+                    Assert.Equal("", sent(1400004UI))
+                    Assert.Equal(messages + 1, closer.Texts.Count)
+                    DirectCast(meter.View, Form).Close()
+                    StopMeter(meter)
                 Finally
                     domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                     domain.MainView.Close()

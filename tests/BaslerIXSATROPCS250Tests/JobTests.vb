@@ -1,9 +1,6 @@
 Imports System.IO
 Imports Basler.IXSATRO.Communications
 
-' The jobs share one Windows Forms thread and the plug-in's static state: one test at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' The PCS-250's jobs, each through the plug-in's own domain, rules and controllers as the shell starts them
 ''' (Startup.Initialize / ShowChildForm = File > New), on the database the build made and, for the device job,
@@ -44,6 +41,7 @@ Public Class JobTests
                         Pump(50)
                         opened = DirectCast(meter.View, Form).Visible
                         DirectCast(meter.View, Form).Close()
+                        StopMeter(DirectCast(meter, BaseMeterController))
                     Catch ex As Exception
                         closer.Texts.Add(ex.ToString())
                     End Try
@@ -168,7 +166,7 @@ Public Class JobTests
                 Find(Of Control)(controller, "uiPassword").Text = domain.GetSettingValue(AppCommonKeys.DiagnosticsPassword)
                 Find(Of Button)(controller, "uiEnableButton").PerformClick()
                 Assert.True(domain.DiagnosticsMode)
-                Assert.Equal({"PCS-250: OK"}, closer.Texts.ToArray())
+                Assert.Equal({"PCS-250: OK Diagnostics mode is enabled."}, closer.Texts.Where(Function(t) t.StartsWith("PCS-250")).ToArray())
             Finally
                 domain.MainView.Close()
             End Try

@@ -11,7 +11,8 @@ Public Class ProtectionTests
                 domain.SaveSetting("_24.DTTime10", "750")
                 Dim controller = OpenScreen(domain, "24 Volts/Hertz")
                 Assert.IsType(Of Basler.IXSATRO.PCS_250._24Controller)(controller)
-                Assert.Empty(closer.Texts)
+                ' (The operation view's logic designer may ask to keep its diagram while screens open beside it.)
+                Assert.Empty(closer.Texts.Where(Function(t) Not t.StartsWith("Logic Diagram Changed")))
                 ' Every box of the screen shows its setting of the active group.
                 Assert.Equal("750", Find(Of NumericTextBoxAndLabel)(controller, "uiDTTime1").Text)
                 Assert.Equal("1.0", Find(Of NumericTextBoxAndLabel)(controller, "uiITTimeDial").Text)
@@ -26,6 +27,228 @@ Public Class ProtectionTests
                 controller.UpdateViewControls()
                 Assert.Equal(ProgramData.PrimaryUnitFormat, Find(Of NumericTextBoxAndLabel)(controller, "uiITPickup").UnitFormat)
             Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function Shown(controller As BaseController, name As String) As Double
+        Return Double.Parse(Find(Of Control)(controller, name).Text, Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    Private Shared Function IsEnabled(controller As BaseController, name As String) As Boolean
+        Return Find(Of Control)(controller, name).Enabled
+    End Function
+
+    <Fact>
+    Public Sub VoltageElements_ModeEnablesTheTiming_InverseTimingDrawsTheCurve_AndThePickupTakesItsVT()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            ' Started without the shell's "testmode" argument (test mode enables every control).
+            domain.ProgramData.InTestMode = False
+            Try
+                domain.SaveSetting("ThreePhaseBus1.PtPrimary", "60")
+                domain.SaveSetting("ThreePhaseBus2.PtPrimary", "35")
+                domain.SaveSetting("ThresholdDisplayMode", "1")
+                For Each element In {"27P-1:_27P1", "27X-1:_27XX1", "59P-1:_59P1", "59X-1:_59XX1"}
+                    Dim node As String = element.Split(":"c)(0), prefix As String = element.Split(":"c)(1)
+                    domain.SaveSetting(prefix & ".Pickup0", "100")
+                    domain.SaveSetting(prefix & ".TimingMode0", "1")
+                    domain.SaveSetting(prefix & ".TMS0", "1")
+                    Dim controller = OpenScreen(domain, node)
+                    Dim graph = Find(Of ZedGraph.ZedGraphControl)(controller, "ZedGraph")
+                    ' Disabled: no timing input, a grey graph, the pickup in secondary volts.
+                    Assert.False(IsEnabled(controller, "TMS") OrElse IsEnabled(controller, "TimeDelay") OrElse graph.Enabled, node)
+                    Assert.Equal(100.0, Shown(controller, "Pickup"))
+
+                    ' On with inverse timing: the time multiplier, the computed curve, the pickup in primary volts.
+                    domain.SaveSetting(prefix & ".Mode0", "1")
+                    controller.UpdateViewControls()
+                    Assert.True(IsEnabled(controller, "TMS") AndAlso graph.Enabled, node)
+                    Assert.False(IsEnabled(controller, "TimeDelay"), node)
+                    Assert.True(graph.GraphPane.CurveList(0).Points.Count > 2, node)
+                    Assert.Equal(6000.0, Shown(controller, "Pickup"))
+
+                    ' Definite timing: the delay, drawn flat at its seconds.
+                    domain.SaveSetting(prefix & ".TimingMode0", "0")
+                    domain.SaveSetting(prefix & ".TimeDelay0", "2500")
+                    controller.UpdateViewControls()
+                    Assert.True(IsEnabled(controller, "TimeDelay") AndAlso Not IsEnabled(controller, "TMS"), node)
+                    Dim curve = graph.GraphPane.CurveList(0).Points
+                    Assert.Equal({2.5, 2.5}, {curve(0).Y, curve(curve.Count - 1).Y})
+
+                    ' 27X and 59X on a Vx mode (4, 5) take the auxiliary VT.
+                    If prefix.Contains("X") Then
+                        domain.SaveSetting(prefix & ".Mode0", "4")
+                        controller.UpdateViewControls()
+                        Assert.Equal(3500.0, Shown(controller, "Pickup"))
+                    End If
+                Next
+
+                ' 81: the inhibit voltage takes the phase VT, or the auxiliary VT with source Vx (1).
+                For Each element In {"1", "2"}
+                    domain.SaveSetting("_81" & element & ".InhibitVoltage0", "20")
+                    domain.SaveSetting("_81" & element & ".Mode0", "1")
+                Next
+                domain.SaveSetting("_812.Source0", "1")
+                Assert.Equal(1200.0, Shown(OpenScreen(domain, "81-1"), "InhibitVoltage"))
+                Assert.Equal(700.0, Shown(OpenScreen(domain, "81-2"), "InhibitVoltage"))
+                ' (The operation view's logic designer may ask to keep its diagram while screens open beside it.)
+                Assert.Empty(closer.Texts.Where(Function(t) Not t.StartsWith("Logic Diagram Changed")))
+            Finally
+                domain.ProgramData.InTestMode = True
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CurrentAndPowerElements_PickupsTakeTheirCTs_SourceStaysLocked_AndTheGroundModeRelabelsIt()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            domain.ProgramData.InTestMode = False
+            Try
+                domain.SaveSetting("ThreePhaseBus1.CtPrimary", "200")
+                domain.SaveSetting("System_Configure.GroundCT", "50")
+                domain.SaveSetting("ThreePhaseBus1.PtPrimary", "60")
+                domain.SaveSetting("ThresholdDisplayMode", "1")
+                For Each element In {"50-1:_501", "51-1:_511"}
+                    Dim node As String = element.Split(":"c)(0), prefix As String = element.Split(":"c)(1)
+                    domain.SaveSetting(prefix & ".Pickup0", "2")
+                    domain.SaveSetting(prefix & ".Mode0", "1")
+                    Dim controller = OpenScreen(domain, node)
+                    Dim source = Find(Of BaslerComboBoxAndLabel)(controller, "Source")
+                    ' A phase mode: the phase CT, the CT circuit names; the source is never chosen here.
+                    Assert.Equal(400.0, Shown(controller, "Pickup"))
+                    Assert.Equal("CT Circuit 1", source.Items(0).ToString())
+                    Assert.False(source.Enabled, node)
+                    ' Ground (IG, mode 7): the ground CT, the ground inputs' names.
+                    domain.SaveSetting(prefix & ".Mode0", "7")
+                    controller.UpdateViewControls()
+                    Assert.Equal(100.0, Shown(controller, "Pickup"))
+                    Assert.Equal({"IG1", "IG2"}, {source.Items(0).ToString(), source.Items(1).ToString()})
+                    Assert.False(source.Enabled, node)
+                Next
+                ' 51's 27R threshold in primary volts.
+                domain.SaveSetting("_511._27RGroup_27RThreshold0", "10")
+                Dim timed = OpenScreen(domain, "51-1")
+                timed.UpdateViewControls()
+                Assert.Equal(600.0, Shown(timed, "_27RGroup_27RThreshold"))
+
+                ' 32: over/under only while the element is on; the pickup in primary watts (ground CT x phase VT).
+                domain.SaveSetting("_321.Pickup0", "10")
+                Dim power = OpenScreen(domain, "32-1")
+                Assert.False(IsEnabled(power, "OverUnder"))
+                domain.SaveSetting("_321.Mode0", "1")
+                power.UpdateViewControls()
+                Assert.True(IsEnabled(power, "OverUnder"))
+                Assert.Equal(30000.0, Shown(power, "Pickup"))
+                ' (The operation view's logic designer may ask to keep its diagram while screens open beside it.)
+                Assert.Empty(closer.Texts.Where(Function(t) Not t.StartsWith("Logic Diagram Changed")))
+            Finally
+                domain.ProgramData.InTestMode = True
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BreakerFailureAndGroundDirectional_ModeUnlocksTheGroups_AndOnePolarizationStaysOn()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            domain.ProgramData.InTestMode = False
+            Try
+                domain.SaveSetting("ThreePhaseBus1.CtPrimary", "200")
+                domain.SaveSetting("System_Configure.GroundCT", "50")
+                domain.SaveSetting("ThresholdDisplayMode", "1")
+                domain.SaveSetting("_50BF.PhasePickup", "2")
+                domain.SaveSetting("_50BF.NeutralPickup", "2")
+                Dim bf = OpenScreen(domain, "50BF Breaker Failure")
+                Dim groups = {"uiControlTimeGroup", "uiDelayTimerGroup", "uiGroundPickupGroup", "uiPhasePickupGroup"}
+                Assert.Equal("50BF Breaker Failure", Find(Of Control)(bf, "uiTitle").Text)
+                Assert.True(groups.All(Function(g) Not IsEnabled(bf, g)))
+                ' Turned on: the groups unlock; on the next refresh each pickup takes its own CT; the source stays locked.
+                Find(Of BaslerComboBoxAndLabel)(bf, "Mode").SelectedIndex = 1
+                Pump(50)
+                Assert.Equal("1", domain.GetSettingValue("_50BF.Mode"))
+                Assert.True(groups.All(Function(g) IsEnabled(bf, g)))
+                bf.UpdateViewControls()
+                Assert.True(groups.All(Function(g) IsEnabled(bf, g)))
+                Assert.False(IsEnabled(bf, "uiSource"))
+                Assert.Equal({400.0, 100.0}, {Shown(bf, "uiPhasePickup"), Shown(bf, "uiGroundPickup")})
+
+                ' 67N: the zero sequence group follows V; the last polarization left is not unchecked.
+                Dim gd = OpenScreen(domain, "67N Ground Directional")
+                Assert.True(gd IsNot Nothing, String.Join(" | ", closer.Texts))
+                Dim zeroSequence = Find(Of Control)(gd, "ui67N_ZeroSequenceModes")
+                Assert.Equal("67N Ground Directional", Find(Of Control)(gd, "uiTitle").Text)
+                Assert.True(zeroSequence.Controls.Cast(Of Control).All(Function(c) c.Enabled))
+                ' Q alone (bit 0).
+                domain.SaveSetting("_67N.Polarization", "1")
+                gd.UpdateViewControls()
+                Assert.True(zeroSequence.Controls.Cast(Of Control).All(Function(c) Not c.Enabled))
+                Dim q = Find(Of CheckBox)(gd, "ui67N_Q")
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(q, {EventArgs.Empty})
+                Pump()
+                Assert.True(q.Checked)
+                Assert.Equal("1", domain.GetSettingValue("_67N.Polarization"))
+                Assert.Contains(closer.Texts, Function(t) t.StartsWith("67N Selection Message"))
+            Finally
+                domain.ProgramData.InTestMode = True
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlElements_TheirModesUnlockTheirSettings_AndTheRecloserChainsItsShots()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            domain.ProgramData.InTestMode = False
+            Try
+                ' 62: Disabled locks both times, Latched only the second.
+                Dim timers = OpenScreen(domain, "62 Logic Timers")
+                Dim times = Function() {IsEnabled(timers, "62_1TimerTimer1"), IsEnabled(timers, "62_1TimerTimer2")}
+                Assert.Equal({False, False}, times())
+                domain.SaveSetting("_62_1.Mode0", "1")
+                timers.UpdateViewControls()
+                Assert.Equal({True, True}, times())
+                domain.SaveSetting("_62_1.Mode0", "6")
+                timers.UpdateViewControls()
+                Assert.Equal({True, False}, times())
+
+                ' 43: a disabled switch's labels are locked.
+                Dim switches = OpenScreen(domain, "43 Virtual Switches")
+                Assert.False(IsEnabled(switches, "_143NameLabel"))
+                domain.SaveSetting("_143.Mode", "2")
+                switches.UpdateViewControls()
+                Assert.True(IsEnabled(switches, "_143NameLabel") AndAlso IsEnabled(switches, "_143OnLabel"))
+                Assert.False(IsEnabled(switches, "_243NameLabel"))
+
+                Assert.Equal("60FL Fuse Loss", Find(Of Control)(OpenScreen(domain, "60FL Fuse Loss"), "uiTitle").Text)
+
+                ' 79: each reclose time above 0 unlocks the next shot; the maximum cycle warns below their sum.
+                domain.SaveSetting("_79.Mode", "1")
+                domain.SaveSetting("_79.ReclosureTime1", "2000")
+                domain.SaveSetting("_79.ReclosureTime2", "0")
+                domain.SaveSetting("_79.ReclosureTime3", "5000")
+                domain.SaveSetting("_79.MaxTime", "6000")
+                Dim recloser = OpenScreen(domain, "79 Recloser")
+                Dim state = Function(names As String()) names.Select(Function(n) IsEnabled(recloser, n)).ToArray()
+                Dim shots = {"uiRecloseTime2", "uiTrip2", "uiRecloseTime3", "uiTrip3", "uiRecloseTime4", "uiTrip5"}
+                Assert.Equal({True, True, False, False, False, False}, state(shots))
+                Assert.True(Find(Of Control)(recloser, "uiMaxTimeMessage").Visible)
+                domain.SaveSetting("_79.MaxTime", "7000")
+                recloser.UpdateViewControls()
+                Assert.False(Find(Of Control)(recloser, "uiMaxTimeMessage").Visible)
+                ' Off: every time locked.
+                domain.SaveSetting("_79.Mode", "0")
+                recloser.UpdateViewControls()
+                Assert.True(state({"uiRecloseTime1", "uiRecloseTime2", "uiFailTime", "uiTrip1"}).All(Function(e) Not e))
+                ' (The operation view's logic designer may ask to keep its diagram while screens open beside it.)
+                Assert.Empty(closer.Texts.Where(Function(t) Not t.StartsWith("Logic Diagram Changed")))
+            Finally
+                domain.ProgramData.InTestMode = True
                 domain.MainView.Close()
             End Try
         End Using
