@@ -383,11 +383,11 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_51Group.3PPickup', '0.
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59View', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('_59View', 'ThreePhase', 'GroupBox', 0, '3 Phase', -1, 'M', ''),
-    ('_59View', 'ThreePhase.ThreePhasePickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_59View', 'ThreePhase.ThreePhasePickup', 'NumericTextBoxwAltView', 1, 'Pickup', -1, 'M', ''),
     ('_59View', 'ThreePhase.ThreePhaseDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
     ('_59View', 'ThreePhase.ThreePhaseAlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', ''),
     ('_59View', 'SinglePhase', 'GroupBox', 4, 'Single Phase', -1, 'M', ''),
-    ('_59View', 'SinglePhase.SinglePhasePickup', 'NumericTextBox', 5, 'Pickup', -1, 'M', ''),
+    ('_59View', 'SinglePhase.SinglePhasePickup', 'NumericTextBoxwAltView', 5, 'Pickup', -1, 'M', ''),
     ('_59View', 'SinglePhase.SinglePhaseDelay', 'NumericTextBox', 6, 'Time Delay', -1, 'M', ''),
     ('_59View', 'SinglePhase.SinglePhaseAlarmConfig', 'ComboBox', 7, 'Alarm Configuration', -1, 'M', ''),
     ('_59View', 'ScaleFactorScaleFactor', 'NumericTextBox', 8, 'Low Line Scale Factor', -1, 'M', '');
@@ -688,20 +688,34 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('RemoteSetupView:AemJ1939Addr', 2, 'remoteGroup.AemJ1939Addr', '589884', 'Address', 'J1939 Address', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('remoteGroup.Lsm', '0'), ('remoteGroup.LsmJ1939Addr', '236'), ('remoteGroup.LsmAuxInSrc', '0'), ('remoteGroup.Cem', '0'), ('remoteGroup.CemJ1939Addr', '235'), ('communicationConfigGroup.cem1OutputsData', '0'), ('remoteGroup.Aem', '0'), ('remoteGroup.AemJ1939Addr', '237');
 
--- _27View ()
+-- _27View (_27Controller): 3-phase and single-phase elements; pickups shown also per unit of rated secondary volts,
+-- inhibit frequencies per unit of rated frequency; the low line scale factor editable only with low line on.
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_27View', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
-    ('_27View', 'Element', 'GroupBox', 0, '27 Undervoltage', -1, 'M', ''),
-    ('_27View', 'Element.Pickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
-    ('_27View', 'Element.TimeDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
-    ('_27View', 'Element.AlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', ''),
-    ('_27View', 'Element.InhibitVolts', 'NumericTextBox', 4, 'Inhibit Volts', -1, 'M', '');
+    ('_27View', 'ThreePhase', 'GroupBox', 0, '3 Phase', -1, 'M', ''),
+    ('_27View', 'ThreePhase.ThreePhasePickup', 'NumericTextBoxwAltView', 1, 'Pickup', -1, 'M', ''),
+    ('_27View', 'ThreePhase.ThreePhaseDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
+    ('_27View', 'ThreePhase.ThreePhaseInhibitFreq', 'NumericTextBoxwAltView', 3, 'Inhibit Frequency', -1, 'M', ''),
+    ('_27View', 'ThreePhase.ThreePhaseAlarmConfig', 'ComboBox', 4, 'Alarm Configuration', -1, 'M', ''),
+    ('_27View', 'SinglePhase', 'GroupBox', 5, 'Single Phase', -1, 'M', ''),
+    ('_27View', 'SinglePhase.SinglePhasePickup', 'NumericTextBoxwAltView', 6, 'Pickup', -1, 'M', ''),
+    ('_27View', 'SinglePhase.SinglePhaseDelay', 'NumericTextBox', 7, 'Time Delay', -1, 'M', ''),
+    ('_27View', 'SinglePhase.SinglePhaseInhibitFreq', 'NumericTextBoxwAltView', 8, 'Inhibit Frequency', -1, 'M', ''),
+    ('_27View', 'SinglePhase.SinglePhaseAlarmConfig', 'ComboBox', 9, 'Alarm Configuration', -1, 'M', ''),
+    ('_27View', 'ScaleFactorScaleFactor', 'NumericTextBox', 10, 'Low Line Scale Factor', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_27View________:Pickup', 2, '_27Group.Pickup', '264192', 'Pickup59', 'Pickup', 1, 6, '', 1),
-    ('_27View________:TimeDelay', 2, '_27Group.TimeDelay', '264193', 'Delay', 'Time Delay', 1, 6, '', 1),
-    ('_27View________:AlarmConfig', 2, '_27Group.AlarmConfig', '264194', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
-    ('_27View________:InhibitVolts', 2, '_27Group.InhibitVolts', '264195', 'InhibitVolts', 'Inhibit Volts', 1, 6, '', 1);
-INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_27Group.Pickup', '432'), ('_27Group.TimeDelay', '5'), ('_27Group.AlarmConfig', '0'), ('_27Group.InhibitVolts', '70');
+    ('_27View________:ThreePhasePickup', 2, '_27Group.ThreePhasePickup', '264192', 'Pickup59', '27 3 Phase Pickup', 1, 6, '', 1),
+    ('_27View________:ThreePhaseDelay', 2, '_27Group.ThreePhaseDelay', '264193', 'Delay', '27 3 Phase Time Delay', 1, 6, '', 1),
+    ('_27View________:ThreePhaseInhibitFreq', 2, '_27Group.ThreePhaseInhibitFreq', '264194', 'FrequencyPU', '27 3 Phase Inhibit Frequency', 1, 6, '', 1),
+    ('_27View________:ThreePhaseAlarmConfig', 2, '_27Group.ThreePhaseAlarmConfig', '264195', 'List', '27 3 Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_27View________:SinglePhasePickup', 2, '_27Group.SinglePhasePickup', '264196', 'Pickup59', '27 Single Phase Pickup', 1, 6, '', 1),
+    ('_27View________:SinglePhaseDelay', 2, '_27Group.SinglePhaseDelay', '264197', 'Delay', '27 Single Phase Time Delay', 1, 6, '', 1),
+    ('_27View________:SinglePhaseInhibitFreq', 2, '_27Group.SinglePhaseInhibitFreq', '264198', 'FrequencyPU', '27 Single Phase Inhibit Frequency', 1, 6, '', 1),
+    ('_27View________:SinglePhaseAlarmConfig', 2, '_27Group.SinglePhaseAlarmConfig', '264199', 'List', '27 Single Phase Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_27View________:ScaleFactorScaleFactor', 2, '_27Group.ScaleFactor', '264200', 'ScaleFactor', '27 Low Line Scale Factor', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_27Group.ThreePhasePickup', '432'), ('_27Group.ThreePhaseDelay', '5'),
+    ('_27Group.ThreePhaseInhibitFreq', '54'), ('_27Group.ThreePhaseAlarmConfig', '0'), ('_27Group.SinglePhasePickup', '432'),
+    ('_27Group.SinglePhaseDelay', '5'), ('_27Group.SinglePhaseInhibitFreq', '54'), ('_27Group.SinglePhaseAlarmConfig', '0'), ('_27Group.ScaleFactor', '1');
 
 -- _32View ()
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_32View', '', 1, 1, 0);
@@ -729,18 +743,22 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_40View________:AlarmConfig', 2, '_40Group.AlarmConfig', '264706', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_40Group.Pickup', '50'), ('_40Group.TimeDelay', '5'), ('_40Group.AlarmConfig', '0');
 
--- _47View ()
+-- _47View (_47Controller): pickup shown also per unit of rated secondary volts; the scale factor with low line on;
+-- the whole screen disabled for the standard protection style (S).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_47View', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('_47View', 'Element', 'GroupBox', 0, '47 Phase Imbalance', -1, 'M', ''),
-    ('_47View', 'Element.Pickup', 'NumericTextBox', 1, 'Pickup', -1, 'M', ''),
+    ('_47View', 'Element.Pickup', 'NumericTextBoxwAltView', 1, 'Pickup', -1, 'M', ''),
     ('_47View', 'Element.TimeDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', ''),
-    ('_47View', 'Element.AlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', '');
+    ('_47View', 'Element.AlarmConfig', 'ComboBox', 3, 'Alarm Configuration', -1, 'M', ''),
+    ('_47View', 'Element.ScaleFactor', 'NumericTextBox', 4, 'Low Line Scale Factor', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_47View________:Pickup', 2, '_47Group.Pickup', '264960', 'Percent', 'Pickup', 1, 6, '', 1),
-    ('_47View________:TimeDelay', 2, '_47Group.TimeDelay', '264961', 'Delay', 'Time Delay', 1, 6, '', 1),
-    ('_47View________:AlarmConfig', 2, '_47Group.AlarmConfig', '264962', 'List', 'Alarm Configuration', 1, 6, 'AlarmConfigList', 1);
-INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_47Group.Pickup', '20'), ('_47Group.TimeDelay', '5'), ('_47Group.AlarmConfig', '0');
+    ('_47View________:Pickup', 2, '_47Group.Pickup', '264960', 'Pickup47', '47 Pickup', 1, 6, '', 1),
+    ('_47View________:TimeDelay', 2, '_47Group.TimeDelay', '264961', 'Delay', '47 Time Delay', 1, 6, '', 1),
+    ('_47View________:AlarmConfig', 2, '_47Group.AlarmConfig', '264962', 'List', '47 Alarm Configuration', 1, 6, 'AlarmConfigList', 1),
+    ('_47View________:ScaleFactor', 2, '_47Group.ScaleFactor', '264963', 'ScaleFactor', '47 Low Line Scale Factor', 1, 6, '', 1);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('Pickup47', 'Pickup47', 'UINT16', '5', '100', '1', 'Volts');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_47Group.Pickup', '24'), ('_47Group.TimeDelay', '5'), ('_47Group.AlarmConfig', '0'), ('_47Group.ScaleFactor', '1');
 
 -- _78View ()
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_78View', '', 1, 1, 0);
@@ -924,10 +942,10 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.1', 'Frequency (81O/U)', 'ProtectionFreqView', '', 'ProtectFreqViewController'),
     ('2.2', 'Overcurrent (51)', '_51View', '1', '_51Controller'),
     ('2.3', 'Overvoltage (59)', '_59View', '', '_59Controller'),
-    ('2.4', 'Undervoltage (27)', '_27View', '', ''),
+    ('2.4', 'Undervoltage (27)', '_27View', '', '_27Controller'),
     ('2.5', 'Reverse Power (32)', '_32View', '', ''),
     ('2.6', 'Loss of Excitation (40Q)', '_40View', '', ''),
-    ('2.7', 'Phase Imbalance (47)', '_47View', '', ''),
+    ('2.7', 'Phase Imbalance (47)', '_47View', '', '_47Controller'),
     ('2.8', 'Vector Shift (78)', '_78View', '', ''),
     ('3', 'Breaker Management', '', '', ''),
     ('3.1', 'Breaker Hardware', 'BreakerHardwareView', '', 'BreakerHardwareController'),
@@ -1759,3 +1777,200 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterEcuData___:EcuLmpStatusMalfunction', 5, 'modbusECUMetering2Group.j1939ecuMalfunctionStatusData', '786613', 'Bitmap', 'Malfunction Lamp', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE ObjectID LIKE 'MeterEcuData___:%';
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('15', 'ECU Data', 'MeterEcuData', 'MeterEcuDataController');
+
+-- ===================================================================================================
+-- Contact inputs and outputs metering (generated views MeterInputs, MeterOutputs; MeterInputsController,
+-- MeterOutputsController): one LED per input in each of the status, alarm and pre-alarm words, one per output in the
+-- output word (each word an LED container; input or output n is bit n-1, counted from the word's first byte sent);
+-- each LED carries its input's or output's label, read live from the unit (IIoGenApp.InputLabels,
+-- OutputLabels: AppCommonKeys.InputLabels, OutputLabels). Outputs 5-12 exist only with relay outputs style B.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterInputs', '', 1, 1, 0), ('MeterOutputs', '', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 16),
+    g(name, text, ord) AS (VALUES ('Status', 'Input Status', 0), ('Alarm', 'Alarm', 1), ('PreAlarm', 'Pre-Alarm', 2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterInputs', name, 'LEDcontainer', 20 * ord, text FROM g
+    UNION ALL SELECT 'MeterInputs', name || '.' || name || 'Input' || i, 'LED', 20 * ord + i, 'Input ' || i FROM g, n;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 12)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterOutputs', 'Outputs', 'LEDcontainer', 0, 'Output Status'
+    UNION ALL SELECT 'MeterOutputs', 'Outputs.StatusOutput' || i, 'LED', i, 'Output ' || i FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterInputs____:Status', 5, 'inputMeterGroup.status', '786620', 'Count', 'Input Status', 1, 0, '', 0),
+    ('MeterInputs____:Alarm', 5, 'inputMeterGroup.alarm', '786621', 'Count', 'Input Alarms', 1, 0, '', 0),
+    ('MeterInputs____:PreAlarm', 5, 'inputMeterGroup.preAlarm', '786622', 'Count', 'Input Pre-Alarms', 1, 0, '', 0),
+    ('MeterOutputs___:Outputs', 5, 'outputMeterGroup.status', '786623', 'Count', 'Output Status', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('inputMeterGroup.status', '0'), ('inputMeterGroup.alarm', '0'),
+    ('inputMeterGroup.preAlarm', '0'), ('outputMeterGroup.status', '0');
+-- The labels: device settings of the unit (no screen of this file shows them), read live with the metering.
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 16)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'inputLabelGroup.label' || i, 2, 'inputLabelGroup.label' || i, CAST(393220 + 4 * (i - 1) AS TEXT), 'Text', 'Input ' || i || ' Label', 1, 6, '', 1 FROM n;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 12)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'outputLabelGroup.label' || i, 2, 'outputLabelGroup.label' || i, CAST(13565952 + i AS TEXT), 'Text', 'Output ' || i || ' Label', 1, 6, '', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, 'IN' || SUBSTR(SettingName, 22) FROM ObjectDefinitions WHERE SettingName LIKE 'inputLabelGroup.label%'
+    UNION ALL SELECT SettingName, 'OUT' || SUBSTR(SettingName, 23) FROM ObjectDefinitions WHERE SettingName LIKE 'outputLabelGroup.label%';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'inputLabelGroup.label%' OR SettingName LIKE 'outputLabelGroup.label%';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('16', 'Inputs', 'MeterInputs', 'MeterInputsController'), ('17', 'Outputs', 'MeterOutputs', 'MeterOutputsController');
+
+-- ===================================================================================================
+-- AEM analog inputs 1-8 (generated view RemoteAnalogInputsView, one tree node per input by its suffix;
+-- RemoteAnalogInputsController over AnalogInputsController): the screen is there only with the AEM enabled; the input
+-- mode (voltage or current) enables its own range.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('AnalogVolts', 'AnalogVolts', 'Single', '0', '10', '0.1', 'Volts'), ('AnalogMilliamps', 'AnalogMilliamps', 'Single', '4', '20', '0.1', 'None');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('AnalogInputModeList', 0, '', '0', 'Voltage'), ('AnalogInputModeList', 1, '', '1', 'Current');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemoteAnalogInputsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RemoteAnalogInputsView', 'Input', 'GroupBox', 0, 'Analog Input', -1, 'M', ''),
+    ('RemoteAnalogInputsView', 'Input.InputSetupMode', 'ComboBox', 1, 'Input Type', -1, 'M', ''),
+    ('RemoteAnalogInputsView', 'Input.InputRangeVolt', 'GroupBox', 2, 'Voltage Range', -1, 'M', ''),
+    ('RemoteAnalogInputsView', 'InputRangeVolt.InputRangeVoltMin', 'NumericTextBox', 3, 'Minimum', -1, 'M', ''),
+    ('RemoteAnalogInputsView', 'InputRangeVolt.InputRangeVoltMax', 'NumericTextBox', 4, 'Maximum', -1, 'M', ''),
+    ('RemoteAnalogInputsView', 'Input.InputRangeCurr', 'GroupBox', 5, 'Current Range (mA)', -1, 'M', ''),
+    ('RemoteAnalogInputsView', 'InputRangeCurr.InputRangeCurrMin', 'NumericTextBox', 6, 'Minimum', -1, 'M', ''),
+    ('RemoteAnalogInputsView', 'InputRangeCurr.InputRangeCurrMax', 'NumericTextBox', 7, 'Maximum', -1, 'M', '');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+    c(control, name, offset, attr, list, def) AS (VALUES ('InputSetupMode', 'Mode', 0, 'List', 'AnalogInputModeList', '0'),
+        ('InputRangeVoltMin', 'VoltMin', 1, 'AnalogVolts', '', '0'), ('InputRangeVoltMax', 'VoltMax', 2, 'AnalogVolts', '', '10'),
+        ('InputRangeCurrMin', 'CurrMin', 3, 'AnalogMilliamps', '', '4'), ('InputRangeCurrMax', 'CurrMax', 4, 'AnalogMilliamps', '', '20'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'RemoteAnalogInp' || i || ':' || control, 2, 'aemAnalogInput' || i || 'Group.' || name, CAST(9502800 + 8 * (i - 1) + offset AS TEXT), attr,
+           'AEM Analog Input ' || i || ' ' || name, 1, 6, list, 1 FROM n, c;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+    c(name, def) AS (VALUES ('Mode', '0'), ('VoltMin', '0'), ('VoltMax', '10'), ('CurrMin', '4'), ('CurrMax', '20'))
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'aemAnalogInput' || i || 'Group.' || name, def FROM n, c;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName)
+    SELECT '1.97', 'AEM Analog Inputs', '', '', ''
+    UNION ALL SELECT '1.97.' || i, 'AEM Analog Input ' || i, 'RemoteAnalogInputsView', CAST(i AS TEXT), 'RemoteAnalogInputsController' FROM n;
+
+-- ===================================================================================================
+-- Logic control relays (designed view MeterLCR, MeterLCRController): relay n is bit n-1 of the live relay word.
+-- ECU engine configuration (designed view MeterEngineConfig, MeterEngineConfigController): the J1939 engine
+-- configuration the ECU reports, read live.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('Word', 'Word', 'UINT16', '0', '65535', '1', 'None');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 16)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterLCR_______:uiLogicControlRelay' || i, 5, 'lcrMeterGroup.status', '786624', 'Word', 'LCR ' || i, 1, 0, 'LcrBitList', 0 FROM n;
+-- Each relay LED's text: its bit number mapped to the relay's name.
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 16)
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) SELECT 'LcrBitList', i - 1, '', CAST(i - 1 AS TEXT), 'LCR ' || i FROM n;
+WITH m(control, name, key, attr, text) AS (VALUES
+        ('uiEcuEngSpdPnt1', 'speedPoint1', 786630, 'MeterNumber', 'Engine Speed Point 1 (rpm)'), ('uiEcuTorquePnt1', 'torquePoint1', 786631, 'MeterPercent', 'Torque Point 1'),
+        ('uiEcuEngSpdPnt2', 'speedPoint2', 786632, 'MeterNumber', 'Engine Speed Point 2 (rpm)'), ('uiEcuTorquePnt2', 'torquePoint2', 786633, 'MeterPercent', 'Torque Point 2'),
+        ('uiEcuEngSpdPnt3', 'speedPoint3', 786634, 'MeterNumber', 'Engine Speed Point 3 (rpm)'), ('uiEcuTorquePnt3', 'torquePoint3', 786635, 'MeterPercent', 'Torque Point 3'),
+        ('uiEcuEngSpdPnt4', 'speedPoint4', 786636, 'MeterNumber', 'Engine Speed Point 4 (rpm)'), ('uiEcuTorquePnt4', 'torquePoint4', 786637, 'MeterPercent', 'Torque Point 4'),
+        ('uiEcuEngSpdPnt5', 'speedPoint5', 786638, 'MeterNumber', 'Engine Speed Point 5 (rpm)'), ('uiEcuTorquePnt5', 'torquePoint5', 786639, 'MeterPercent', 'Torque Point 5'),
+        ('uiEcuEngSpdPnt6', 'speedPoint6', 786640, 'MeterNumber', 'Engine Speed Point 6 (rpm)'),
+        ('uiEcuEndspdGovGain', 'endSpeedGovGain', 786641, 'MeterNumber', 'Endspeed Governor Gain'),
+        ('uiEcuRefEngTorque', 'refTorque', 786642, 'MeterNumber', 'Reference Engine Torque (Nm)'),
+        ('uiEcuMaxEngOvrideSpdPnt7', 'overrideSpeedPoint7', 786643, 'MeterNumber', 'Max Override Speed Point 7 (rpm)'),
+        ('uiEcuMaxEngOvrideTimeLmt', 'overrideTimeLimit', 786644, 'MeterNumber', 'Max Override Time Limit (s)'),
+        ('uiEcuSpeedCtrlLwrLmt', 'speedLowerLimit', 786645, 'MeterNumber', 'Speed Control Lower Limit (rpm)'),
+        ('uiEcuSpeedCtrlUprLmt', 'speedUpperLimit', 786646, 'MeterNumber', 'Speed Control Upper Limit (rpm)'),
+        ('uiEcuTorqueCtrlLwrLmt', 'torqueLowerLimit', 786647, 'MeterPercent', 'Torque Control Lower Limit'),
+        ('uiEcuTorqueCtrlUprLmt', 'torqueUpperLimit', 786648, 'MeterPercent', 'Torque Control Upper Limit'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterEngineConf:' || control, 5, 'ecuEngineConfigGroup.' || name, CAST(key AS TEXT), attr, text, 1, 0, '', 0 FROM m;
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('lcrMeterGroup.status', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE ObjectID LIKE 'MeterEngineConf:%';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('18', 'Logic Control Relays', 'MeterLCR', 'MeterLCRController'), ('19', 'ECU Engine Configuration', 'MeterEngineConfig', 'MeterEngineConfigController');
+
+-- Identification (generated view IdentificationView, IdentificationController): the unit's ID among the load sharing
+-- units, editable only with load sharing (the LSM) on.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('UnitId', 'UnitId', 'Byte', '1', '16', '1', 'None');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('IdentificationView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('IdentificationView', 'Identification', 'GroupBox', 0, 'Identification', -1, 'M', ''),
+    ('IdentificationView', 'Identification.UnitId', 'NumericTextBox', 1, 'Unit ID', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('IdentificationV:UnitId', 2, 'identificationGroup.unitId', '458850', 'UnitId', 'Unit ID', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('identificationGroup.unitId', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('5.4', 'Identification', 'IdentificationView', '', 'IdentificationController');
+
+-- SENS battery charger pre-alarms (generated view BatteryChargerSensPrealarmView, BatteryChargerSensPrealarmController):
+-- each charger's SENS pre-alarms are editable only when its CAN bus type is SENS (ecuConfigGroup.BattCharger1/2 = 2).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BatteryChargerSensPrealarmView', '', 1, 1, 0);
+WITH c(n) AS (VALUES (1), (2)),
+    a(name, text, ord) AS (VALUES ('HighOutputVoltage', 'High Output Voltage', 1), ('InvalidSettings', 'Invalid Settings', 2),
+        ('LowCrankingVoltage', 'Low Cranking Voltage', 3), ('LowOutputVoltage', 'Low Output Voltage', 4),
+        ('SingleUnitFail', 'Single Unit Fail', 5), ('ThermalLimit', 'Thermal Limit', 6))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT 'BatteryChargerSensPrealarmView', 'Charger' || n, 'GroupBox', 10 * n, 'SENS Battery Charger ' || n, -1, 'M', '' FROM c
+    UNION ALL SELECT 'BatteryChargerSensPrealarmView', 'Charger' || n || '.SensPreAlarm' || n || name, 'CheckBox', 10 * n + ord, text, -1, 'M', '' FROM c, a;
+WITH c(n) AS (VALUES (1), (2)),
+    a(name, text, ord) AS (VALUES ('HighOutputVoltage', 'High Output Voltage', 1), ('InvalidSettings', 'Invalid Settings', 2),
+        ('LowCrankingVoltage', 'Low Cranking Voltage', 3), ('LowOutputVoltage', 'Low Output Voltage', 4),
+        ('SingleUnitFail', 'Single Unit Fail', 5), ('ThermalLimit', 'Thermal Limit', 6))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'BatteryChargerS:SensPreAlarm' || n || name, 2, 'chargerSensPrealarmGroup.PreAlarm' || n || name, CAST(917570 + 6 * (n - 1) + ord AS TEXT), 'OnOff',
+           'SENS Charger ' || n || ' ' || text, 1, 6, 'OnOffList', 1 FROM c, a;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE ObjectID LIKE 'BatteryChargerS:%';
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.51', 'SENS Battery Charger Pre-Alarms', 'BatteryChargerSensPrealarmView', '', 'BatteryChargerSensPrealarmController');
+
+-- LSM analog input (generated view RemoteLsmInputsView, RemoteLsmInputsController over AnalogInputsController): there
+-- only with load sharing (the LSM) on; its mode (voltage or current) enables its own range.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemoteLsmInputsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RemoteLsmInputsView', 'Input1', 'GroupBox', 0, 'LSM Analog Input', -1, 'M', ''),
+    ('RemoteLsmInputsView', 'Input1.Input1Mode', 'ComboBox', 1, 'Input Type', -1, 'M', ''),
+    ('RemoteLsmInputsView', 'Input1.Input1VoltMin', 'NumericTextBox', 2, 'Voltage Minimum', -1, 'M', ''),
+    ('RemoteLsmInputsView', 'Input1.Input1VoltMax', 'NumericTextBox', 3, 'Voltage Maximum', -1, 'M', ''),
+    ('RemoteLsmInputsView', 'Input1.Input1CurrMin', 'NumericTextBox', 4, 'Current Minimum (mA)', -1, 'M', ''),
+    ('RemoteLsmInputsView', 'Input1.Input1CurrMax', 'NumericTextBox', 5, 'Current Maximum (mA)', -1, 'M', '');
+-- The input type is the LSM input type setting (IDGC2020.LsmInput), now shown on this screen.
+UPDATE ObjectDefinitions SET ObjectID = 'RemoteLsmInputs:Input1Mode', ListMapping = 'AnalogInputModeList' WHERE SettingName = 'lsmGroup.lsmInputType';
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RemoteLsmInputs:Input1VoltMin', 2, 'lsmGroup.lsmInputVoltMin', '8716289', 'AnalogVolts', 'LSM Input Voltage Minimum', 1, 6, '', 1),
+    ('RemoteLsmInputs:Input1VoltMax', 2, 'lsmGroup.lsmInputVoltMax', '8716290', 'AnalogVolts', 'LSM Input Voltage Maximum', 1, 6, '', 1),
+    ('RemoteLsmInputs:Input1CurrMin', 2, 'lsmGroup.lsmInputCurrMin', '8716291', 'AnalogMilliamps', 'LSM Input Current Minimum', 1, 6, '', 1),
+    ('RemoteLsmInputs:Input1CurrMax', 2, 'lsmGroup.lsmInputCurrMax', '8716292', 'AnalogMilliamps', 'LSM Input Current Maximum', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('lsmGroup.lsmInputVoltMin', '0'), ('lsmGroup.lsmInputVoltMax', '10'),
+    ('lsmGroup.lsmInputCurrMin', '4'), ('lsmGroup.lsmInputCurrMax', '20');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('5.5', 'LSM Analog Input', 'RemoteLsmInputsView', '', 'RemoteLsmInputsController');
+
+-- LSM input metering (generated view MeterLsmInputs, MeterLsmInputsController): the LSM analog input in volts or in
+-- milliamps, each shown only for its LSM input type and with load sharing on.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterLsmInputs', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterLsmInputs', 'Input1', 'GroupBox', 0, 'LSM Analog Input'),
+    ('MeterLsmInputs', 'Input1.Input1Volts', 'MeterValue', 1, 'Voltage'), ('MeterLsmInputs', 'Input1.Input1Current', 'MeterValue', 2, 'Current (mA)');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterLsmInputs_:Input1Volts', 5, 'lsmMeterGroup.inputVolts', '786650', 'MeterVolts', 'LSM Input Voltage', 1, 0, '', 0),
+    ('MeterLsmInputs_:Input1Current', 5, 'lsmMeterGroup.inputCurrent', '786651', 'MeterNumber', 'LSM Input Current', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('lsmMeterGroup.inputVolts', '0'), ('lsmMeterGroup.inputCurrent', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('20', 'LSM Inputs', 'MeterLsmInputs', 'MeterLsmInputsController');
+
+-- CEM contact inputs metering (generated view MeterRemoteInputs, MeterRemoteInputsController over 017
+-- BaseMeterRemoteInputsController): the CEM's ten inputs are numbered after the sixteen local ones (inputs 17-26), one
+-- LED each in the status, alarm and pre-alarm words (LED containers, CEM input n bit n-1), under the CEM's labels read live (ICEM.RemoteInputLabels).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRemoteInputs', '', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 17 UNION ALL SELECT i + 1 FROM n WHERE i < 26),
+    g(name, text, ord) AS (VALUES ('Status', 'CEM Input Status', 0), ('Alarm', 'CEM Alarm', 1), ('PreAlarm', 'CEM Pre-Alarm', 2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterRemoteInputs', name, 'LEDcontainer', 20 * ord, text FROM g
+    UNION ALL SELECT 'MeterRemoteInputs', name || '.' || name || 'Input' || i, 'LED', 20 * ord + i - 16, 'Input ' || i FROM g, n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterRemoteInpu:Status', 5, 'cemInputMeterGroup.status', '786625', 'Count', 'CEM Input Status', 1, 0, '', 0),
+    ('MeterRemoteInpu:Alarm', 5, 'cemInputMeterGroup.alarm', '786626', 'Count', 'CEM Input Alarms', 1, 0, '', 0),
+    ('MeterRemoteInpu:PreAlarm', 5, 'cemInputMeterGroup.preAlarm', '786627', 'Count', 'CEM Input Pre-Alarms', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('cemInputMeterGroup.status', '0'), ('cemInputMeterGroup.alarm', '0'), ('cemInputMeterGroup.preAlarm', '0');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'cemLabelGroup.inputLabel' || i, 2, 'cemLabelGroup.inputLabel' || i, CAST(13631493 + 5 * (i - 1) AS TEXT), 'Text', 'CEM Input ' || i || ' Label', 1, 6, '', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'CEM IN ' || SUBSTR(SettingName, 25) FROM ObjectDefinitions WHERE SettingName LIKE 'cemLabelGroup.inputLabel%';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'cemLabelGroup.inputLabel%';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('22', 'CEM Inputs', 'MeterRemoteInputs', 'MeterRemoteInputsController');

@@ -24,7 +24,7 @@ Public Class MeterEngineConfigController
         ' This cast is valid only because View was just assigned a MeterEngineConfig.
         _view = CType(View, MeterEngineConfig)
 
-        UpdateViewControls()
+        MyBase.Initialize(appInstance, viewNameSuffix, viewText)
     End Sub
 
 #End Region

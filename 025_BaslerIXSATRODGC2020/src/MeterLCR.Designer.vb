@@ -37,23 +37,23 @@ Partial Class MeterLCR
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MeterLCR))
-        Me.uiLogicControlRelay1 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay2 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
+        Me.uiLogicControlRelay1 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay2 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
         Me.uiLCRStatusContainer = New Basler.IXSATRO.CustomControls.BaslerLedAndLabelResizingContainer
-        Me.uiLogicControlRelay16 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay15 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay14 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay13 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay12 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay11 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay10 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay9 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay8 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay7 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay6 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay5 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay4 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
-        Me.uiLogicControlRelay3 = New Basler.IXSATRO.CustomControls.BaslerLEDAndLabel
+        Me.uiLogicControlRelay16 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay15 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay14 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay13 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay12 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay11 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay10 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay9 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay8 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay7 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay6 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay5 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay4 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
+        Me.uiLogicControlRelay3 = New Basler.IXSATRO.CustomControls.BaslerBitmappedLEDAndLabel
         Me.uiLCRStatusContainer.SuspendLayout()
         Me.SuspendLayout()
         '

@@ -28,8 +28,8 @@ Public Class MeterLCRController
         ' together if the view type changes.
         _view = CType(View, MeterLCR)
 
-        ' The refresh runs last, once the view is initialized and _view is set.
-        UpdateViewControls()
+        ' The base initialization runs last, once the view is initialized and _view is set; it ends with the refresh.
+        MyBase.Initialize(appInstance, viewNameSuffix, viewText)
     End Sub
 #End Region
 

@@ -49,15 +49,4 @@ Friend Module Dgc
         Return ok
     End Function
 
-    ''' <summary>Types a value into a numeric box and tabs out of it, as a user does (Validating, then Validated).</summary>
-    Friend Sub TypeInto(box As Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel, text As String)
-        Dim inner As TextBox = Find(Of TextBox)(box, "uiTextBox")
-        inner.Text = text
-        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        Dim e As New ComponentModel.CancelEventArgs()
-        GetType(Control).GetMethod("OnValidating", f).Invoke(inner, {e})
-        If Not e.Cancel Then GetType(Control).GetMethod("OnValidated", f).Invoke(inner, {EventArgs.Empty})
-        Pump()
-    End Sub
-
 End Module

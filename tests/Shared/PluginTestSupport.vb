@@ -53,6 +53,17 @@ Friend Module PluginTestSupport
         Pump()
     End Sub
 
+    ''' <summary>Types a value into a numeric box and tabs out of it, as a user does (Validating, then Validated).</summary>
+    Friend Sub TypeInto(box As Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel, text As String)
+        Dim inner As TextBox = Find(Of TextBox)(box, "uiTextBox")
+        inner.Text = text
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim e As New ComponentModel.CancelEventArgs()
+        GetType(Control).GetMethod("OnValidating", f).Invoke(inner, {e})
+        If Not e.Cancel Then GetType(Control).GetMethod("OnValidated", f).Invoke(inner, {EventArgs.Empty})
+        Pump()
+    End Sub
+
     ''' <summary>A text as the hex of its ASCII bytes (the stand-in's --value form).</summary>
     Friend Function Ascii(value As String) As String
         Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
