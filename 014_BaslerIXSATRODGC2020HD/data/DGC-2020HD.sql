@@ -1437,3 +1437,66 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('2', 'Modbus Virtual Switches', 'MeterModbusSwitches', 'ModbusSwitchController');
 -- A settings file made for an earlier version (CC 4).
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES ('AppVersionList', 1, '', '4', '1.04.00');
+
+-- ===================================================================================================
+-- Status reports (017 ReportView, ReportController by suffix): each report's read key is a file the device sends
+-- (CSV rows), its reset keys commands (AppCommonKeys). The DTC reports need the file's DTC support and no tie-breaker.
+-- ===================================================================================================
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('Report.MDECReadAll', 0, 'Report.MDECReadAll', '403200000', 'File', 'MDEC Fault Codes', 1, 0, '', 0),
+    ('Report.DTCActiveReadAll', 0, 'Report.DTCActiveReadAll', '403200001', 'File', 'Active DTC Codes', 1, 0, '', 0),
+    ('Report.DTCPreviousReadAll', 0, 'Report.DTCPreviousReadAll', '403200002', 'File', 'Previously Active DTC Codes', 1, 0, '', 0),
+    ('Report.DTCActiveReset', 0, 'Report.DTCActiveReset', '600940049', 'Command', 'Reset Active DTC Codes', 0, 6, '', 0),
+    ('Report.DTCPreviousReset', 0, 'Report.DTCPreviousReset', '600940050', 'Command', 'Reset Previous DTC Codes', 0, 6, '', 0),
+    ('Report.EventLogReadLog', 0, 'Report.EventLogReadLog', '402300000', 'File', 'Event Log', 1, 0, '', 0),
+    ('Report.EventLogRemoveLogItem', 0, 'Report.EventLogRemoveLogItem', '402300001', 'Command', 'Remove Event', 0, 6, '', 0),
+    ('Report.EventLogResetLog', 0, 'Report.EventLogResetLog', '402300002', 'Command', 'Reset Event Log', 0, 6, '', 0),
+    ('Report.SoeReadNew', 0, 'Report.SoeReadNew', '401000001', 'File', 'Sequence of Events', 1, 0, '', 0),
+    ('Report.SoeReset', 0, 'Report.SoeReset', '401000006', 'Command', 'Reset Sequence of Events', 0, 6, '', 0),
+    ('Report.SecurityLogReadAll', 0, 'Report.SecurityLogReadAll', '600200000', 'File', 'Security Log', 1, 0, '', 0),
+    ('Report.SecurityLogReset', 0, 'Report.SecurityLogReset', '600200001', 'Command', 'Reset Security Log', 0, 6, '', 0);
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('3', 'Reports', '', '', ''),
+    ('3.1', 'Active DTC', 'ReportView', 'DTA', 'ReportController'),
+    ('3.2', 'Previous DTC', 'ReportView', 'DTP', 'ReportController'),
+    ('3.3', 'MDEC Fault Codes', 'ReportView', 'MDC', 'ReportController'),
+    ('3.4', 'Event Log', 'ReportView', 'EVL', 'ReportController'),
+    ('3.5', 'Sequence of Events', 'ReportView', 'SOE', 'ReportController'),
+    ('3.6', 'Security Log', 'ReportView', 'SL', 'ReportController');
+
+-- ===================================================================================================
+-- E-mail dial-out (generated EmailView, AppEMailController over 017 EmailController): an alert's address fields
+-- and its mail domain only when its mode is not Disabled; the dial-out conditions tree as on the modem screen,
+-- its bits in Email.SelectedEmailOutConditions.
+-- ===================================================================================================
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('EmailPriorityList', 0, '', '0', 'Disabled'), ('EmailPriorityList', 1, '', '1', 'Normal'), ('EmailPriorityList', 2, '', '2', 'High');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EmailView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('EmailView', 'Email1', 'GroupBox', 0, 'E-Mail Alert', -1, 'M', ''),
+    ('EmailView', 'Email1.Email1Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('EmailView', 'Email1.Email1To', 'TextBox', 2, 'To', -1, 'M', ''),
+    ('EmailView', 'Email1.Email1CC', 'TextBox', 3, 'CC', -1, 'M', ''),
+    ('EmailView', 'Email1.Email1Subject', 'TextBox', 4, 'Subject', -1, 'M', ''),
+    ('EmailView', 'Email1.Email1Domain', 'TextBox', 5, 'Mail Domain', -1, 'M', ''),
+    ('EmailView', 'Dialout', 'GroupBox', 6, 'Dial-Out Conditions', -1, 'M', ''),
+    ('EmailView', 'Dialout.DialoutConditions', 'HMICheckedTreeView', 7, '', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('EmailView______:Email1Mode', 2, 'Email.Mode', '600260000', 'List', 'E-Mail Mode', 1, 6, 'EmailPriorityList', 1),
+    ('EmailView______:Email1To', 2, 'Email.To', '600260001', 'Text', 'E-Mail To', 1, 6, '', 1),
+    ('EmailView______:Email1CC', 2, 'Email.CC', '600260002', 'Text', 'E-Mail CC', 1, 6, '', 1),
+    ('EmailView______:Email1Subject', 2, 'Email.Subject', '600260003', 'Text', 'E-Mail Subject', 1, 6, '', 1),
+    ('EmailView______:Email1Domain', 2, 'Email.Domain', '600260004', 'Text', 'E-Mail Domain', 1, 6, '', 1),
+    ('EmailView______:DialoutConditions', 2, 'Email.SelectedEmailOutConditions', '600260014', 'BpiMask', 'E-Mail Dial-Out Conditions', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Email.Mode', '0'), ('Email.To', '0'), ('Email.CC', '0'),
+    ('Email.Subject', '0'), ('Email.Domain', '0'), ('Email.SelectedEmailOutConditions', '0000000000000000');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('6.6', 'E-Mail', 'EmailView', 'AppEMailController');
+
+-- ===================================================================================================
+-- Screen markup (Domain: AppRules.AccessScreenMarkup, CC 5 on): the front panel's user markup file (1911385), kept
+-- compressed in the settings; "Default" stands for the embedded user.screenmarkup.xml.def.
+-- ===================================================================================================
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('HMI.ScreenMarkup', 1, 'HMI.ScreenMarkup', '1911385', 'Text', 'Screen Markup', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('HMI.ScreenMarkup', 'Default');

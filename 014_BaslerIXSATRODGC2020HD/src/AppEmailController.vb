@@ -133,7 +133,7 @@ Public Class AppEMailController
         _hmiTree = CType(View.ControlTable(DB_DIALOUT_CONDN_TABLE_NAME), Basler.IXSATRO.CustomControls.HMICheckedTreeView)
 
         ' Change settings on email page
-        _hmiTree.BitOrder = Utilities.BinaryUtils.BitOrderingEnum.BigEndian
+        _hmiTree.BitOrder = Utilities.BinaryUtils.BitOrderingEnum.LsbFirst
         _hmiTree.Width = 450
 
         ' Override setting in email-page settings file to allow sub node selections

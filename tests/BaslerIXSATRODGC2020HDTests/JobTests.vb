@@ -1067,4 +1067,78 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EventLogReport_IsReadFromTheDevicesFile_OneRowPerEvent()
+        ' The device holds two events in its event log file (CSV rows, a header first).
+        Using sim = StartDevice("--value", AppCommonKeys.EventLogReadLog & "=" & Ascii("Num,Event" & vbCrLf & "1,Start" & vbCrLf & "2,Stop" & vbCrLf)), closer As New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("3.4", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim report = domain.MeterControllers.Controllers.OfType(Of Basler.IXSATRO.DGC_2020HD.ReportController)().SingleOrDefault()
+                Assert.True(report IsNot Nothing, String.Join(" | ", closer.Texts))
+                Dim list = Find(Of ListView)(report, "uiSoeList")
+                Assert.True(WaitFor(Function() list.Items.Count >= 2), String.Join(" | ", closer.Texts))
+                Assert.Equal({"Num", "Event"}, list.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToArray())
+                Assert.Equal({"1", "2"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmailDialout_ModeEnablesTheAlertsFieldsAndDomain_AndTheConditionsTreeIsTheModems()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            ' Test mode leaves every control enabled (BaseController.SetEnabled): a user's run is not in it.
+            domain.ProgramData.InTestMode = False
+            Dim controller = OpenScreen(domain, "E-Mail")
+            Assert.IsType(Of AppEMailController)(controller)
+            Dim fields = {"Email1To", "Email1CC", "Email1Subject", "Email1Domain"}
+            ' A new file's alert is Disabled: its fields and mail domain are locked.
+            Assert.All(fields, Sub(n) Assert.False(Find(Of Control)(controller, n).Enabled, n))
+            Find(Of BaslerComboBoxAndLabel)(controller, "Email1Mode").SelectedIndex = 1
+            Pump()
+            Assert.All(fields, Sub(n) Assert.True(Find(Of Control)(controller, n).Enabled, n))
+            Assert.Equal("1", domain.GetSettingValue("Email.Mode"))
+            Dim tree = Find(Of Basler.IXSATRO.CustomControls.HMICheckedTreeView)(controller, "DialoutConditions")
+            Assert.Equal({"Alarms", "Pre-Alarms", "Engine Running"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+            ' As on the modem screen and in the export (Domain.GetCustomSettingExportData), binary point n is bit n counted
+            ' from the low end of each byte: the header's points 0, 1, 2 give 07.
+            tree.Nodes(0).Checked = True
+            Pump()
+            Assert.Equal("0700000000000000", domain.GetSettingValue("Email.SelectedEmailOutConditions"))
+            DirectCast(controller.View, Form).Close()
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScreenMarkup_ReadFromTheDeviceOnConnect_AndSentBackOnUpload()
+        Dim markup As String = "<ScreenMarkup><Screen Name=""Main"" /></ScreenMarkup>"
+        Using sim = StartDevice("--file-key", AppCommonKeys.ScreenMarkup, "--value", AppCommonKeys.ScreenMarkup & "=" & Ascii(markup)), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.EnableRegisteredMetering = False
+            ' Connecting downloads the device's markup file into the settings (kept compressed, CC 8 file).
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Assert.NotEqual("Default", domain.GetSettingValue("HMI.ScreenMarkup"))
+            sim.Device.SetValue(1911385UI, New Byte() {})
+            domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
+            Pump()
+            Assert.Equal(markup, System.Text.Encoding.ASCII.GetString(sim.Device.GetValue(1911385UI)))
+            ' A file without markup ("Default", a new file's) sends the embedded default markup.
+            domain.SaveSetting("HMI.ScreenMarkup", "Default")
+            Assert.True(domain.SendScreenMarkupToDevice())
+            Assert.Contains("<ScreenMarkup />", System.Text.Encoding.UTF8.GetString(sim.Device.GetValue(1911385UI)))
+            domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+        End Using
+    End Sub
+
 End Class
