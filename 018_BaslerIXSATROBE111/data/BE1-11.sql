@@ -940,7 +940,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_501.DirectionSource0', '0'), ('_501.DirectionSource1', '0'), ('_501.DirectionSource2', '0'), ('_501.DirectionSource3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.10', 'Instantaneous Overcurrent (50-1)', '_50View', '1', '_50Controller', 1);
--- Directional power 32 (018 _32Controller: a 3W-D phase VT leaves the modes Disabled and Total; Over/Under opens while enabled without 61850; group settings, key G + 0450xxx).
+-- Directional power 32 (018 _32Controller: a 3W-D phase VT leaves the modes Disabled and Total; Over/Under opens while enabled without 61850; group settings, key G + 0500xxx, the Over/Under G + 0500005).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_32ModeList', 0, '0', 'Disabled'),
     ('_32ModeList', 1, '1', '1 of 3'),
@@ -957,15 +957,15 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_32View', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', ''),
     ('_32View', 'GroupBox.OverUnder', 'ComboBox', 4, 'Over/Under', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_32View________1:Mode', 3, '_321.Mode#', '10450000,20450000,30450000,40450000', 'List', 'Mode', 1, 6, '_32ModeList', 1),
-    ('_32View________1:Pickup', 3, '_321.Pickup#', '10450001,20450001,30450001,40450001', 'Power', 'Pickup', 1, 6, '', 1),
-    ('_32View________1:TimeDelay', 3, '_321.TimeDelay#', '10450002,20450002,30450002,40450002', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('_32View________1:OverUnder', 3, '_321.OverUnder#', '10450003,20450003,30450003,40450003', 'List', 'Over/Under', 1, 6, 'OverUnderList', 1);
+    ('_32View________1:Mode', 3, '_321.Mode#', '10500000,20500000,30500000,40500000', 'List', 'Mode', 1, 6, '_32ModeList', 1),
+    ('_32View________1:Pickup', 3, '_321.Pickup#', '10500001,20500001,30500001,40500001', 'Power', 'Pickup', 1, 6, '', 1),
+    ('_32View________1:TimeDelay', 3, '_321.TimeDelay#', '10500002,20500002,30500002,40500002', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_32View________1:OverUnder', 3, '_32.Over_Under.Group#', '10500005,20500005,30500005,40500005', 'List', 'Over/Under', 1, 6, 'OverUnderList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_321.Mode0', '0'), ('_321.Mode1', '0'), ('_321.Mode2', '0'), ('_321.Mode3', '0'),
     ('_321.Pickup0', '0'), ('_321.Pickup1', '0'), ('_321.Pickup2', '0'), ('_321.Pickup3', '0'),
     ('_321.TimeDelay0', '0'), ('_321.TimeDelay1', '0'), ('_321.TimeDelay2', '0'), ('_321.TimeDelay3', '0'),
-    ('_321.OverUnder0', '0'), ('_321.OverUnder1', '0'), ('_321.OverUnder2', '0'), ('_321.OverUnder3', '0');
+    ('_32.Over_Under.Group0', '0'), ('_32.Over_Under.Group1', '0'), ('_32.Over_Under.Group2', '0'), ('_32.Over_Under.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.11', 'Directional Power (32-1)', '_32View', '1', '_32Controller', 1);
 -- Sync check 25 (018 _25Controller on 017's: the settings of the domain's 25 enable list open with the mode; group settings, key G + 0200xxx).
@@ -1134,7 +1134,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_511._27RGroup_27RThreshold0', '60'), ('_511._27RGroup_27RThreshold1', '60'), ('_511._27RGroup_27RThreshold2', '60'), ('_511._27RGroup_27RThreshold3', '60');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.14', 'Time Overcurrent (51-1)', '_51View', '1', '_51Controller', 1);
--- Phase overvoltage 59 (018 _59Controller on 017's 27 screen: the 27X screen's timing, programmable curve and graph, an over curve; group settings, key G + 0500xxx).
+-- Phase overvoltage 59 (018 _59Controller on 017's 27 screen: the 27X screen's timing, programmable curve and graph, an over curve; group settings, key G + 0450xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_59ModeList', 0, '0', 'Disabled'),
     ('_59ModeList', 1, '1', '1 of 3'),
@@ -1162,19 +1162,19 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_59View', 'Display.DisplayReset', 'RadioControl', 17, 'Reset', -1, 'M', ''),
     ('_59View', 'ZedGraph', 'ZedGraph', 18, '', -1, 'M', 'Width=420, Height=320');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_59View________1:Mode', 3, '_591.Mode#', '10500000,20500000,30500000,40500000', 'List', 'Mode', 1, 6, '_59ModeList', 1),
-    ('_59View________1:TimingMode', 3, '_591.TimingMode#', '10500001,20500001,30500001,40500001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
-    ('_59View________1:Pickup', 3, '_591.Pickup#', '10500002,20500002,30500002,40500002', 'Voltage', 'Pickup', 1, 6, '', 1),
-    ('_59View________1:InhibitLevel', 3, '_591.InhibitLevel#', '10500003,20500003,30500003,40500003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
-    ('_59View________1:TimeDelay', 3, '_591.TimeDelay#', '10500004,20500004,30500004,40500004', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('_59View________1:CurveIndex', 3, '_591.CurveIndex#', '10500005,20500005,30500005,40500005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
-    ('_59View________1:UseInstReset', 3, '_591.UseInstReset#', '10500006,20500006,30500006,40500006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
-    ('_59View________1:TMS', 3, '_591.TMS#', '10500007,20500007,30500007,40500007', 'Number', 'Time Dial', 1, 6, '', 1),
-    ('_59View________1:PCurveGroupAConstant', 3, '_591.PCurveGroupAConstant#', '10500008,20500008,30500008,40500008', 'Number', 'A', 1, 6, '', 1),
-    ('_59View________1:PCurveGroupBConstant', 3, '_591.PCurveGroupBConstant#', '10500009,20500009,30500009,40500009', 'Number', 'B', 1, 6, '', 1),
-    ('_59View________1:PCurveGroupCConstant', 3, '_591.PCurveGroupCConstant#', '10500010,20500010,30500010,40500010', 'Number', 'C', 1, 6, '', 1),
-    ('_59View________1:PCurveGroupNConstant', 3, '_591.PCurveGroupNConstant#', '10500011,20500011,30500011,40500011', 'Number', 'N', 1, 6, '', 1),
-    ('_59View________1:PCurveGroupRConstant', 3, '_591.PCurveGroupRConstant#', '10500012,20500012,30500012,40500012', 'Number', 'R', 1, 6, '', 1);
+    ('_59View________1:Mode', 3, '_591.Mode#', '10450000,20450000,30450000,40450000', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________1:TimingMode', 3, '_591.TimingMode#', '10450001,20450001,30450001,40450001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59View________1:Pickup', 3, '_591.Pickup#', '10450002,20450002,30450002,40450002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________1:InhibitLevel', 3, '_591.InhibitLevel#', '10450003,20450003,30450003,40450003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59View________1:TimeDelay', 3, '_591.TimeDelay#', '10450004,20450004,30450004,40450004', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59View________1:CurveIndex', 3, '_591.CurveIndex#', '10450005,20450005,30450005,40450005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59View________1:UseInstReset', 3, '_591.UseInstReset#', '10450006,20450006,30450006,40450006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59View________1:TMS', 3, '_591.TMS#', '10450007,20450007,30450007,40450007', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupAConstant', 3, '_591.PCurveGroupAConstant#', '10450008,20450008,30450008,40450008', 'Number', 'A', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupBConstant', 3, '_591.PCurveGroupBConstant#', '10450009,20450009,30450009,40450009', 'Number', 'B', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupCConstant', 3, '_591.PCurveGroupCConstant#', '10450010,20450010,30450010,40450010', 'Number', 'C', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupNConstant', 3, '_591.PCurveGroupNConstant#', '10450011,20450011,30450011,40450011', 'Number', 'N', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupRConstant', 3, '_591.PCurveGroupRConstant#', '10450012,20450012,30450012,40450012', 'Number', 'R', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_591.Mode0', '0'), ('_591.Mode1', '0'), ('_591.Mode2', '0'), ('_591.Mode3', '0'),
     ('_591.TimingMode0', '0'), ('_591.TimingMode1', '0'), ('_591.TimingMode2', '0'), ('_591.TimingMode3', '0'),
@@ -1243,7 +1243,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_59X1.PCurveGroupRConstant0', '0'), ('_59X1.PCurveGroupRConstant1', '0'), ('_59X1.PCurveGroupRConstant2', '0'), ('_59X1.PCurveGroupRConstant3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.16', 'Auxiliary Overvoltage (59X-1)', '_59XView', '1', '_59XController', 1);
--- Frequency 81 (017 _81Controller: the element's settings open with its mode; group settings, key G + 1000xxx).
+-- Frequency 81 (017 _81Controller: the element's settings open with its mode; group settings, key G + 1100xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_81ModeList', 0, '0', 'Disabled'),
     ('_81ModeList', 1, '1', 'Over'),
@@ -1259,10 +1259,10 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_81View', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', ''),
     ('_81View', 'GroupBox.InhibitVoltage', 'NumericTextBox', 4, 'Inhibit Voltage', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_81View________1:Mode', 3, '_811.Mode#', '11000000,21000000,31000000,41000000', 'List', 'Mode', 1, 6, '_81ModeList', 1),
-    ('_81View________1:Pickup', 3, '_811.Pickup#', '11000001,21000001,31000001,41000001', 'Frequency', 'Pickup', 1, 6, '', 1),
-    ('_81View________1:TimeDelay', 3, '_811.TimeDelay#', '11000002,21000002,31000002,41000002', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('_81View________1:InhibitVoltage', 3, '_811.InhibitVoltage#', '11000003,21000003,31000003,41000003', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1);
+    ('_81View________1:Mode', 3, '_811.Mode#', '11100000,21100000,31100000,41100000', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________1:Pickup', 3, '_811.Pickup#', '11100001,21100001,31100001,41100001', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________1:TimeDelay', 3, '_811.TimeDelay#', '11100002,21100002,31100002,41100002', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________1:InhibitVoltage', 3, '_811.InhibitVoltage#', '11100003,21100003,31100003,41100003', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_811.Mode0', '0'), ('_811.Mode1', '0'), ('_811.Mode2', '0'), ('_811.Mode3', '0'),
     ('_811.Pickup0', '60'), ('_811.Pickup1', '60'), ('_811.Pickup2', '60'), ('_811.Pickup3', '60'),
@@ -1270,6 +1270,46 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_811.InhibitVoltage0', '40'), ('_811.InhibitVoltage1', '40'), ('_811.InhibitVoltage2', '40'), ('_811.InhibitVoltage3', '40');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.17', 'Frequency (81-1)', '_81View', '1', '_81Controller', 1);
+-- The settings the IEC 61850 check on upload reads and mends (018 AppRules.SetupSettingsFor61850, by key over the four
+-- groups) that no screen of the tree shows: 32-2 Over/Under, the 51-1 to 51-9 voltage restraint modes and the 81-2 to 81-8 modes.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('VoltageControlList', 0, '0', 'Disabled'), ('VoltageControlList', 1, '1', 'Voltage Control'), ('VoltageControlList', 2, '2', 'Voltage Restraint');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_132.Over_Under.Group', 3, '_132.Over_Under.Group#', '10500105,20500105,30500105,40500105', 'List', '32-2 Over/Under', 1, 6, 'OverUnderList', 1),
+    ('_51P.Voltage_Restraint_Mode.Group', 3, '_51P.Voltage_Restraint_Mode.Group#', '10800013,20800013,30800013,40800013', 'List', '51-1 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
+    ('_151P.Voltage_Restraint_Mode.Group', 3, '_151P.Voltage_Restraint_Mode.Group#', '10800113,20800113,30800113,40800113', 'List', '51-2 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
+    ('_251P.Voltage_Restraint_Mode.Group', 3, '_251P.Voltage_Restraint_Mode.Group#', '10800213,20800213,30800213,40800213', 'List', '51-3 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
+    ('_351P.Voltage_Restraint_Mode.Group', 3, '_351P.Voltage_Restraint_Mode.Group#', '10800313,20800313,30800313,40800313', 'List', '51-4 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
+    ('_451P.Voltage_Restraint_Mode.Group', 3, '_451P.Voltage_Restraint_Mode.Group#', '10800413,20800413,30800413,40800413', 'List', '51-5 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
+    ('_551P.Voltage_Restraint_Mode.Group', 3, '_551P.Voltage_Restraint_Mode.Group#', '10800513,20800513,30800513,40800513', 'List', '51-6 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
+    ('_651P.Voltage_Restraint_Mode.Group', 3, '_651P.Voltage_Restraint_Mode.Group#', '10800613,20800613,30800613,40800613', 'List', '51-7 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
+    ('_751P.Voltage_Restraint_Mode.Group', 3, '_751P.Voltage_Restraint_Mode.Group#', '10800713,20800713,30800713,40800713', 'List', '51-8 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
+    ('_851P.Voltage_Restraint_Mode.Group', 3, '_851P.Voltage_Restraint_Mode.Group#', '10800813,20800813,30800813,40800813', 'List', '51-9 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
+    ('_812.Mode', 3, '_812.Mode#', '11100100,21100100,31100100,41100100', 'List', '81-2 Mode', 1, 6, '_81ModeList', 1),
+    ('_813.Mode', 3, '_813.Mode#', '11100200,21100200,31100200,41100200', 'List', '81-3 Mode', 1, 6, '_81ModeList', 1),
+    ('_814.Mode', 3, '_814.Mode#', '11100300,21100300,31100300,41100300', 'List', '81-4 Mode', 1, 6, '_81ModeList', 1),
+    ('_815.Mode', 3, '_815.Mode#', '11100400,21100400,31100400,41100400', 'List', '81-5 Mode', 1, 6, '_81ModeList', 1),
+    ('_816.Mode', 3, '_816.Mode#', '11100500,21100500,31100500,41100500', 'List', '81-6 Mode', 1, 6, '_81ModeList', 1),
+    ('_817.Mode', 3, '_817.Mode#', '11100600,21100600,31100600,41100600', 'List', '81-7 Mode', 1, 6, '_81ModeList', 1),
+    ('_818.Mode', 3, '_818.Mode#', '11100700,21100700,31100700,41100700', 'List', '81-8 Mode', 1, 6, '_81ModeList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_132.Over_Under.Group0', '1'), ('_132.Over_Under.Group1', '1'), ('_132.Over_Under.Group2', '1'), ('_132.Over_Under.Group3', '1'),
+    ('_51P.Voltage_Restraint_Mode.Group0', '0'), ('_51P.Voltage_Restraint_Mode.Group1', '0'), ('_51P.Voltage_Restraint_Mode.Group2', '0'), ('_51P.Voltage_Restraint_Mode.Group3', '0'),
+    ('_151P.Voltage_Restraint_Mode.Group0', '0'), ('_151P.Voltage_Restraint_Mode.Group1', '0'), ('_151P.Voltage_Restraint_Mode.Group2', '0'), ('_151P.Voltage_Restraint_Mode.Group3', '0'),
+    ('_251P.Voltage_Restraint_Mode.Group0', '0'), ('_251P.Voltage_Restraint_Mode.Group1', '0'), ('_251P.Voltage_Restraint_Mode.Group2', '0'), ('_251P.Voltage_Restraint_Mode.Group3', '0'),
+    ('_351P.Voltage_Restraint_Mode.Group0', '0'), ('_351P.Voltage_Restraint_Mode.Group1', '0'), ('_351P.Voltage_Restraint_Mode.Group2', '0'), ('_351P.Voltage_Restraint_Mode.Group3', '0'),
+    ('_451P.Voltage_Restraint_Mode.Group0', '0'), ('_451P.Voltage_Restraint_Mode.Group1', '0'), ('_451P.Voltage_Restraint_Mode.Group2', '0'), ('_451P.Voltage_Restraint_Mode.Group3', '0'),
+    ('_551P.Voltage_Restraint_Mode.Group0', '1'), ('_551P.Voltage_Restraint_Mode.Group1', '1'), ('_551P.Voltage_Restraint_Mode.Group2', '1'), ('_551P.Voltage_Restraint_Mode.Group3', '1'),
+    ('_651P.Voltage_Restraint_Mode.Group0', '1'), ('_651P.Voltage_Restraint_Mode.Group1', '1'), ('_651P.Voltage_Restraint_Mode.Group2', '1'), ('_651P.Voltage_Restraint_Mode.Group3', '1'),
+    ('_751P.Voltage_Restraint_Mode.Group0', '0'), ('_751P.Voltage_Restraint_Mode.Group1', '0'), ('_751P.Voltage_Restraint_Mode.Group2', '0'), ('_751P.Voltage_Restraint_Mode.Group3', '0'),
+    ('_851P.Voltage_Restraint_Mode.Group0', '0'), ('_851P.Voltage_Restraint_Mode.Group1', '0'), ('_851P.Voltage_Restraint_Mode.Group2', '0'), ('_851P.Voltage_Restraint_Mode.Group3', '0'),
+    ('_812.Mode0', '0'), ('_812.Mode1', '0'), ('_812.Mode2', '0'), ('_812.Mode3', '0'),
+    ('_813.Mode0', '0'), ('_813.Mode1', '0'), ('_813.Mode2', '0'), ('_813.Mode3', '0'),
+    ('_814.Mode0', '0'), ('_814.Mode1', '0'), ('_814.Mode2', '0'), ('_814.Mode3', '0'),
+    ('_815.Mode0', '0'), ('_815.Mode1', '0'), ('_815.Mode2', '0'), ('_815.Mode3', '0'),
+    ('_816.Mode0', '0'), ('_816.Mode1', '0'), ('_816.Mode2', '0'), ('_816.Mode3', '0'),
+    ('_817.Mode0', '0'), ('_817.Mode1', '0'), ('_817.Mode2', '0'), ('_817.Mode3', '0'),
+    ('_818.Mode0', '0'), ('_818.Mode1', '0'), ('_818.Mode2', '0'), ('_818.Mode3', '0');
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Hertz', 'Hz', 'Hz');
 INSERT INTO Strings (Name, English) VALUES ('Hz', 'Hz');
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('Frequency', 'Frequency', 'Single', '15', '70', '0.01', 'Hertz');
@@ -2633,3 +2673,178 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_87N1.Mode0', '0'), ('_87N1.Mode1', '0'), ('_87N1.Mode2', '0'), ('_87N1.Mode3', '0'), ('_87N1.Pickup0', '0.5'), ('_87N1.Pickup1', '0.5'), ('_87N1.Pickup2', '0.5'), ('_87N1.Pickup3', '0.5'), ('_87N1.TimeDelay0', '50'), ('_87N1.TimeDelay1', '50'), ('_87N1.TimeDelay2', '50'), ('_87N1.TimeDelay3', '50');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.33', 'Neutral Differential (87N-1)', '_87NView', '1', '_87NController', 1);
+
+-- 49TC configuration (018 _49TCConfigController: a screen the style never shuts; device settings): the voltages that
+-- open the user curves B and C of the 49TC user curve screen (the ThermalTableCurveConfig1 settings above).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_49TCConfigView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_49TCConfigView', 'CurveGroup', 'GroupBox', 0, 'Thermal User Curves', -1, 'M', ''),
+    ('_49TCConfigView', 'CurveGroup.CurveBVoltage', 'NumericTextBox', 1, 'Curve B Voltage', -1, 'M', ''),
+    ('_49TCConfigView', 'CurveGroup.CurveCVoltage', 'NumericTextBox', 2, 'Curve C Voltage', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_49TCConfigView:CurveBVoltage', 2, 'ThermalTableCurveConfig1.CurveBVoltage', '500000205', 'Number', 'Curve B Voltage', 1, 6, '', 1),
+    ('_49TCConfigView:CurveCVoltage', 2, 'ThermalTableCurveConfig1.CurveCVoltage', '500000206', 'Number', 'Curve C Voltage', 1, 6, '', 1);
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.34', 'Thermal Curve Configuration (49TC)', '_49TCConfigView', '', '_49TCConfigController', 0);
+
+-- Analog input protection (018 AnalogInputProtController: shut while neither remote module is enabled; the source lists
+-- only the analog inputs of the enabled modules, 0-3 module 1 and 4-7 module 2; the inhibit level opens with the inhibit
+-- mode from CC 12 on; group settings, key G + 2700xxx).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('AnalogInputProtModeList', 0, '0', 'Disabled'), ('AnalogInputProtModeList', 1, '1', 'Over'), ('AnalogInputProtModeList', 2, '2', 'Under'),
+    ('AnalogInputSourceList', 0, '0', 'Module 1 Analog Input 1'),
+    ('AnalogInputSourceList', 1, '1', 'Module 1 Analog Input 2'),
+    ('AnalogInputSourceList', 2, '2', 'Module 1 Analog Input 3'),
+    ('AnalogInputSourceList', 3, '3', 'Module 1 Analog Input 4'),
+    ('AnalogInputSourceList', 4, '4', 'Module 2 Analog Input 1'),
+    ('AnalogInputSourceList', 5, '5', 'Module 2 Analog Input 2'),
+    ('AnalogInputSourceList', 6, '6', 'Module 2 Analog Input 3'),
+    ('AnalogInputSourceList', 7, '7', 'Module 2 Analog Input 4');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AnalogInputProtView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('AnalogInputProtView', 'GroupBox', 'GroupBox', 0, 'Analog Input Protection', -1, 'M', ''),
+    ('AnalogInputProtView', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
+    ('AnalogInputProtView', 'GroupBox.Source', 'ComboBox', 2, 'Source', -1, 'M', ''),
+    ('AnalogInputProtView', 'GroupBox.Pickup', 'NumericTextBox', 3, 'Pickup', -1, 'M', ''),
+    ('AnalogInputProtView', 'GroupBox.TimeDelay', 'NumericTextBox', 4, 'Time Delay', -1, 'M', ''),
+    ('AnalogInputProtView', 'GroupBox.InhibitMode', 'ComboBox', 5, 'Inhibit Mode', -1, 'M', ''),
+    ('AnalogInputProtView', 'GroupBox.InhibitLevel', 'NumericTextBox', 6, 'Inhibit Level', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AnalogInputProt1:Mode', 3, 'AnalogInputProt1.Mode#', '12700000,22700000,32700000,42700000', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt1:Source', 3, 'AnalogInputProt1.Source#', '12700001,22700001,32700001,42700001', 'List', 'Source', 1, 6, 'AnalogInputSourceList', 1),
+    ('AnalogInputProt1:Pickup', 3, 'AnalogInputProt1.Pickup#', '12700002,22700002,32700002,42700002', 'Number', 'Pickup', 1, 6, '', 1),
+    ('AnalogInputProt1:TimeDelay', 3, 'AnalogInputProt1.TimeDelay#', '12700003,22700003,32700003,42700003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('AnalogInputProt1:InhibitMode', 3, 'AnalogInputProt1.InhibitMode#', '12700004,22700004,32700004,42700004', 'List', 'Inhibit Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt1:InhibitLevel', 3, 'AnalogInputProt1.InhibitLevel#', '12700005,22700005,32700005,42700005', 'Number', 'Inhibit Level', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('AnalogInputProt1.Mode0', '0'), ('AnalogInputProt1.Mode1', '0'), ('AnalogInputProt1.Mode2', '0'), ('AnalogInputProt1.Mode3', '0'),
+    ('AnalogInputProt1.Source0', '0'), ('AnalogInputProt1.Source1', '0'), ('AnalogInputProt1.Source2', '0'), ('AnalogInputProt1.Source3', '0'),
+    ('AnalogInputProt1.Pickup0', '0'), ('AnalogInputProt1.Pickup1', '0'), ('AnalogInputProt1.Pickup2', '0'), ('AnalogInputProt1.Pickup3', '0'),
+    ('AnalogInputProt1.TimeDelay0', '50'), ('AnalogInputProt1.TimeDelay1', '50'), ('AnalogInputProt1.TimeDelay2', '50'), ('AnalogInputProt1.TimeDelay3', '50'),
+    ('AnalogInputProt1.InhibitMode0', '0'), ('AnalogInputProt1.InhibitMode1', '0'), ('AnalogInputProt1.InhibitMode2', '0'), ('AnalogInputProt1.InhibitMode3', '0'),
+    ('AnalogInputProt1.InhibitLevel0', '0'), ('AnalogInputProt1.InhibitLevel1', '0'), ('AnalogInputProt1.InhibitLevel2', '0'), ('AnalogInputProt1.InhibitLevel3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.35', 'Analog Input Protection (AIP-1)', 'AnalogInputProtView', '1', 'AnalogInputProtController', 1);
+
+-- RTD input editor (018 RTDInputEditorController, a 017 BaseEditController: its group takes the dialog's caption; each of
+-- the twelve RTD inputs has an English (degrees F, first) and a metric (degrees C) range, picked by the system units; an edit dialog, opened by its controller as the meters open theirs, no tree screen).
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('DegreesF', 'F', 'F');
+INSERT INTO Strings (Name, English) VALUES ('F', 'F');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit)
+    SELECT Name, Name, '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', Name FROM Units WHERE Name IN ('DegreesF', 'DegreesC');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('RTDInput', 'RTDInputF', 'Single', 'English', '-58', '482', '1', 'DegreesF', 'DegreesF'),
+    ('RTDInput', 'RTDInputC', 'Single', 'Metric', '-50', '250', '1', 'DegreesC', 'DegreesC');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RTDInputEditor', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('RTDInputEditor', 'RTDCalGRP', 'GroupBox', 0, 'RTD Inputs', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD1', 'NumericTextBox', 1, 'RTD 1', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD2', 'NumericTextBox', 2, 'RTD 2', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD3', 'NumericTextBox', 3, 'RTD 3', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD4', 'NumericTextBox', 4, 'RTD 4', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD5', 'NumericTextBox', 5, 'RTD 5', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD6', 'NumericTextBox', 6, 'RTD 6', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD7', 'NumericTextBox', 7, 'RTD 7', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD8', 'NumericTextBox', 8, 'RTD 8', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD9', 'NumericTextBox', 9, 'RTD 9', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD10', 'NumericTextBox', 10, 'RTD 10', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD11', 'NumericTextBox', 11, 'RTD 11', -1, 'M', ''),
+    ('RTDInputEditor', 'RTDCalGRP.uiRTD12', 'NumericTextBox', 12, 'RTD 12', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RTDInputEditor_:uiRTD1', 2, 'RTDInputEditor.RTD1', '600720000', 'RTDInput', 'RTD Input 1', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD2', 2, 'RTDInputEditor.RTD2', '600720001', 'RTDInput', 'RTD Input 2', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD3', 2, 'RTDInputEditor.RTD3', '600720002', 'RTDInput', 'RTD Input 3', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD4', 2, 'RTDInputEditor.RTD4', '600720003', 'RTDInput', 'RTD Input 4', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD5', 2, 'RTDInputEditor.RTD5', '600720004', 'RTDInput', 'RTD Input 5', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD6', 2, 'RTDInputEditor.RTD6', '600720005', 'RTDInput', 'RTD Input 6', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD7', 2, 'RTDInputEditor.RTD7', '600720006', 'RTDInput', 'RTD Input 7', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD8', 2, 'RTDInputEditor.RTD8', '600720007', 'RTDInput', 'RTD Input 8', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD9', 2, 'RTDInputEditor.RTD9', '600720008', 'RTDInput', 'RTD Input 9', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD10', 2, 'RTDInputEditor.RTD10', '600720009', 'RTDInput', 'RTD Input 10', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD11', 2, 'RTDInputEditor.RTD11', '600720010', 'RTDInput', 'RTD Input 11', 1, 6, '', 0),
+    ('RTDInputEditor_:uiRTD12', 2, 'RTDInputEditor.RTD12', '600720011', 'RTDInput', 'RTD Input 12', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RTDInputEditor.RTD1', '0'), ('RTDInputEditor.RTD2', '0'), ('RTDInputEditor.RTD3', '0'), ('RTDInputEditor.RTD4', '0'), ('RTDInputEditor.RTD5', '0'), ('RTDInputEditor.RTD6', '0'), ('RTDInputEditor.RTD7', '0'), ('RTDInputEditor.RTD8', '0'), ('RTDInputEditor.RTD9', '0'), ('RTDInputEditor.RTD10', '0'), ('RTDInputEditor.RTD11', '0'), ('RTDInputEditor.RTD12', '0');
+
+-- DNP analog input mapping (017 MappingView with 017 DnpAnalogInputMappingController over 010 DnpRules: shut while the
+-- style has no DNP; the analog points of DnpAnalogInList, the user map "slot:point,..." and its active point count).
+INSERT INTO DnpAnalogInList (Number, "Group", Name, Scale, Units) VALUES
+    (0, 'Current', 'IA', 1, 'A'), (1, 'Current', 'IB', 1, 'A'), (2, 'Current', 'IC', 1, 'A');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DNPAnalogPointMap', 2, 'DNPAnalogPointMap', '600170002', 'Text', 'DNP Analog Input Map', 1, 7, '', 0),
+    ('DNPNumberOfActiveAIpoints', 2, 'DNPNumberOfActiveAIpoints', '600170003', 'Count', 'DNP Active Analog Inputs', 1, 7, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DNPAnalogPointMap', '0:0'), ('DNPNumberOfActiveAIpoints', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.19', 'DNP Analog Input Mapping', 'MappingView', '', 'DnpAnalogInputMappingController', 0);
+
+-- RTD group configuration 49RTD (018 _49RTDConfigController: the RTDs of each remote module open while the module is
+-- enabled, as on the RTD types screen, and the group's name can be set; RTDConfiguration_n.RTD1 holds the group's RTDs
+-- as bits, 0-11 module 1 and 12-23 module 2, each a BinaryCheckBox by its SelectedListMapping bit).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('RTDBitList', 0, '0', 'Bit 0'), ('RTDBitList', 1, '1', 'Bit 1'), ('RTDBitList', 2, '2', 'Bit 2'), ('RTDBitList', 3, '3', 'Bit 3'), ('RTDBitList', 4, '4', 'Bit 4'), ('RTDBitList', 5, '5', 'Bit 5'), ('RTDBitList', 6, '6', 'Bit 6'), ('RTDBitList', 7, '7', 'Bit 7'), ('RTDBitList', 8, '8', 'Bit 8'), ('RTDBitList', 9, '9', 'Bit 9'), ('RTDBitList', 10, '10', 'Bit 10'), ('RTDBitList', 11, '11', 'Bit 11'), ('RTDBitList', 12, '12', 'Bit 12'), ('RTDBitList', 13, '13', 'Bit 13'), ('RTDBitList', 14, '14', 'Bit 14'), ('RTDBitList', 15, '15', 'Bit 15'), ('RTDBitList', 16, '16', 'Bit 16'), ('RTDBitList', 17, '17', 'Bit 17'), ('RTDBitList', 18, '18', 'Bit 18'), ('RTDBitList', 19, '19', 'Bit 19'), ('RTDBitList', 20, '20', 'Bit 20'), ('RTDBitList', 21, '21', 'Bit 21'), ('RTDBitList', 22, '22', 'Bit 22'), ('RTDBitList', 23, '23', 'Bit 23');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_49RTDConfigView', '', 3, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('_49RTDConfigView', 'ConfigGroup', 'GroupBox', 0, 'RTD Group 1', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroup.Name', 'TextBox', 1, 'Name', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1', 'GroupBox', 2, 'Remote RTD Module 1', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD1', 'BinaryCheckBox', 3, 'RTD 1', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD2', 'BinaryCheckBox', 4, 'RTD 2', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD3', 'BinaryCheckBox', 5, 'RTD 3', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD4', 'BinaryCheckBox', 6, 'RTD 4', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD5', 'BinaryCheckBox', 7, 'RTD 5', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD6', 'BinaryCheckBox', 8, 'RTD 6', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD7', 'BinaryCheckBox', 9, 'RTD 7', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD8', 'BinaryCheckBox', 10, 'RTD 8', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD9', 'BinaryCheckBox', 11, 'RTD 9', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD10', 'BinaryCheckBox', 12, 'RTD 10', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD11', 'BinaryCheckBox', 13, 'RTD 11', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup1.ConfigGroupGroup1RTD12', 'BinaryCheckBox', 14, 'RTD 12', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2', 'GroupBox', 15, 'Remote RTD Module 2', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD1', 'BinaryCheckBox', 16, 'RTD 1', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD2', 'BinaryCheckBox', 17, 'RTD 2', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD3', 'BinaryCheckBox', 18, 'RTD 3', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD4', 'BinaryCheckBox', 19, 'RTD 4', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD5', 'BinaryCheckBox', 20, 'RTD 5', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD6', 'BinaryCheckBox', 21, 'RTD 6', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD7', 'BinaryCheckBox', 22, 'RTD 7', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD8', 'BinaryCheckBox', 23, 'RTD 8', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD9', 'BinaryCheckBox', 24, 'RTD 9', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD10', 'BinaryCheckBox', 25, 'RTD 10', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD11', 'BinaryCheckBox', 26, 'RTD 11', -1, 'M', ''),
+    ('_49RTDConfigView', 'ConfigGroupGroup2.ConfigGroupGroup2RTD12', 'BinaryCheckBox', 27, 'RTD 12', -1, 'M', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting) VALUES
+    ('_49RTDConfigVie1:Name', 2, 'RTDGroup1.Label', '600390125', 'Text', 'RTD Group 1 Name', 1, 6, '', '', 1),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD1', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 1', 1, 6, 'RTDBitList', '0', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD2', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 2', 1, 6, 'RTDBitList', '1', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD3', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 3', 1, 6, 'RTDBitList', '2', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD4', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 4', 1, 6, 'RTDBitList', '3', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD5', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 5', 1, 6, 'RTDBitList', '4', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD6', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 6', 1, 6, 'RTDBitList', '5', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD7', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 7', 1, 6, 'RTDBitList', '6', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD8', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 8', 1, 6, 'RTDBitList', '7', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD9', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 9', 1, 6, 'RTDBitList', '8', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD10', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 10', 1, 6, 'RTDBitList', '9', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD11', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 11', 1, 6, 'RTDBitList', '10', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup1RTD12', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 1 RTD 12', 1, 6, 'RTDBitList', '11', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD1', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 1', 1, 6, 'RTDBitList', '12', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD2', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 2', 1, 6, 'RTDBitList', '13', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD3', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 3', 1, 6, 'RTDBitList', '14', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD4', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 4', 1, 6, 'RTDBitList', '15', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD5', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 5', 1, 6, 'RTDBitList', '16', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD6', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 6', 1, 6, 'RTDBitList', '17', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD7', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 7', 1, 6, 'RTDBitList', '18', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD8', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 8', 1, 6, 'RTDBitList', '19', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD9', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 9', 1, 6, 'RTDBitList', '20', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD10', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 10', 1, 6, 'RTDBitList', '21', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD11', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 11', 1, 6, 'RTDBitList', '22', 0),
+    ('_49RTDConfigVie1:ConfigGroupGroup2RTD12', 2, 'RTDConfiguration_1.RTD1', '600390110', 'Count', 'Module 2 RTD 12', 1, 6, 'RTDBitList', '23', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RTDGroup1.Label', 'RTD GROUP 1'), ('RTDConfiguration_1.RTD1', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.36', 'RTD Group Configuration (49RTD-1)', '_49RTDConfigView', '1', '_49RTDConfigController', 0);
+
+-- DNP analog input scaling (017 DnpScalingView with 017 DnpAnalogInputScalingController: shut while the style has no DNP;
+-- each analog point's scale factor, "point:factor,..." in DNPDefaultAIScalingFactor, a point left out keeps its table scale).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DNPDefaultAIScalingFactor', 2, 'DNPDefaultAIScalingFactor', '600170004', 'Text', 'DNP Analog Input Scale Factors', 1, 7, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DNPDefaultAIScalingFactor', '0:1,1:1,2:1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.18', 'DNP Analog Input Scaling', 'DnpScalingView', '', 'DnpAnalogInputScalingController', 0);

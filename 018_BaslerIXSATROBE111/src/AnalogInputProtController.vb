@@ -124,8 +124,8 @@ Public Class AnalogInputProtController
     Private Sub SetInhibitState()
         Dim isDisabled As Boolean = GetSelectedIndex("Mode") = Mode.Diabled
         Dim notInhibtDisabled As Boolean = Not (App.ActiveCCData.CCValue >= 12) OrElse (GetSelectedIndex("InhibitMode") <> Mode.Diabled)
-        SetEnabledDependency(Not (isDisabled AndAlso notInhibtDisabled), "Mode", Mode.Diabled, "InhibitLevel")
-        SetEnabledDependency(Not isDisabled, "Mode", Mode.Diabled, "InhibitMode")
+        SetEnabledDependency(Not (Not isDisabled AndAlso notInhibtDisabled), "Mode", Mode.Diabled, "InhibitLevel")
+        SetEnabledDependency(isDisabled, "Mode", Mode.Diabled, "InhibitMode")
     End Sub
 
     ''' <summary>

@@ -232,6 +232,34 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Upload_To61850Device_MendsThe32_51And81SettingsIEC61850Needs_AndListsThem()
+        ' Ethernet option 5 (IEC 61850) on a feeder.
+        Using sim = StartDevice("--value", "2147549226=" & Ascii("BE1-11fF1E1N5P0A0N000")), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            domain.SaveSetting("_811.Mode1", "1")
+            domain.SaveSetting("_817.Mode3", "2")
+            domain.SaveSetting("_551P.Voltage_Restraint_Mode.Group0", "0")
+            domain.SaveSetting("_32.Over_Under.Group2", "1")
+            domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
+            Pump()
+            ' Each setting IEC 61850 does not allow takes the first allowed value, and the box lists it (the group zero-based).
+            Dim shown As String = String.Join(" | ", closer.Texts)
+            For Each line In {"81-1 Mode Group 1", "81-7 Mode Group 3", "51-6 Voltage Control Group 0", "32-1 Over Under Power Group 2"}
+                Assert.Contains(line, shown)
+            Next
+            Assert.DoesNotContain("51-1", shown)
+            Assert.Equal(DeviceSimulator.Device.Encode("0", 0), sim.Device.GetValue(21100000UI))
+            Assert.Equal(DeviceSimulator.Device.Encode("0", 0), sim.Device.GetValue(41100600UI))
+            Assert.Equal(DeviceSimulator.Device.Encode("1", 0), sim.Device.GetValue(10800513UI))
+            Assert.Equal(DeviceSimulator.Device.Encode("0", 0), sim.Device.GetValue(30500005UI))
+            Assert.Equal(1, sim.Device.SaveCount)
+            domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Device_LiveMeteringOnConnect_ShownOnTheCurrentsScreen()
         ' Phase A current of CT circuit 1 in the metering punts (the stand-in's changing readings).
         Using sim = StartDevice("--meter-key", "400100000"), closer As New DialogCloser()

@@ -269,7 +269,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub Dnp_ShutWithoutADnpStyle_ThePortOverRs485WarnsWhileARemoteModuleUsesIt()
+    Public Sub Dnp_ShutWithoutADnpStyle_ThePortOverRs485WarnsWhileARemoteModuleUsesIt_TheMapsAndScalingListTheirPoints()
         Using closer As New DialogCloser()
             Dim domain As Domain = NewStarted()
             Dim controller = JobTests.OpenScreen(domain, "DNP")
@@ -296,6 +296,26 @@ Public Class ScreenTests
             Dim source = Find(Of ListView)(controller, "uiSourceList")
             Assert.Equal("FEEDER TRIP", source.Items.Cast(Of ListViewItem)().Single().SubItems(1).Text)
             Close(controller)
+
+            ' Analog input mapping: IA mapped, IB and IC left to map; shut again without a DNP style.
+            controller = JobTests.OpenScreen(domain, "DNP Analog Input Mapping")
+            source = Find(Of ListView)(controller, "uiSourceList")
+            Assert.Equal(2, source.Items.Count)
+            Assert.True(source.Enabled)
+            Close(controller)
+            ' Analog input scaling: each point with its factor from the stored list.
+            domain.SaveSetting("DNPDefaultAIScalingFactor", "0:1,1:1,2:0.5")
+            controller = JobTests.OpenScreen(domain, "DNP Analog Input Scaling")
+            source = Find(Of ListView)(controller, "uiSourceList")
+            Assert.Equal(3, source.Items.Count)
+            Assert.Contains(source.Items(2).SubItems.Cast(Of ListViewItem.ListViewSubItem)(), Function(s) s.Text.Contains("0.5"))
+            Close(controller)
+            domain.SaveSetting("StyleNumber.StyleNumber", "BE1-11fF1E1N1P0A0N000")
+            For Each screen In {"DNP Analog Input Mapping", "DNP Analog Input Scaling"}
+                controller = JobTests.OpenScreen(domain, screen)
+                Assert.False(Find(Of ListView)(controller, "uiSourceList").Enabled)
+                Close(controller)
+            Next
         End Using
     End Sub
 
@@ -402,6 +422,69 @@ Public Class ScreenTests
             Assert.True(Find(Of Control)(controller, "SettingsGroupBreakerCloseTime").Enabled)
             Assert.True(Find(Of Control)(controller, "FreqGroupFreqPulseWidth").Enabled)
             Assert.False(Find(Of Control)(controller, "VoltGroupVoltPulseWidth").Enabled)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemoteModuleElements_AnalogInputProtectionAndTheRTDGroupOpenTheEnabledModulesInputs_49TCConfigOpens()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            ' The 49TC configuration: never shut by the style, its curve voltages shown.
+            domain.SaveSetting("ThermalTableCurveConfig1.CurveBVoltage", "120")
+            Dim controller = JobTests.OpenScreen(domain, "Thermal Curve Configuration (49TC)")
+            Assert.Null(DirectCast(controller.View, BaseView).FunctionDisabledMessage)
+            Assert.Equal(120.0, Val(Find(Of NumericTextBoxAndLabel)(controller, "CurveBVoltage").Text))
+            Close(controller)
+
+            ' Neither remote module on: the element is shut with the modules' message.
+            controller = JobTests.OpenScreen(domain, "Analog Input Protection (AIP-1)")
+            Assert.Contains("no Remote RTD Modules are enabled", DirectCast(controller.View, BaseView).FunctionDisabledMessage.ErrorMessage)
+            Close(controller)
+
+            ' Module 2 alone: only its four inputs are sources; an enabled mode with the inhibit disabled shuts the inhibit level.
+            domain.SaveSetting("Remote_Module_2.Enable_Module", "1")
+            domain.SaveSetting("AnalogInputProt1.Mode0", "1")
+            controller = JobTests.OpenScreen(domain, "Analog Input Protection (AIP-1)")
+            Dim source = DirectCast(Find(Of Control)(controller, "Source"), IComboBox)
+            Assert.Equal({"Module 2 Analog Input 1", "Module 2 Analog Input 4"}, {source.Items(0).ToString(), source.Items(3).ToString()})
+            Assert.Equal(4, source.Items.Count)
+            Assert.True(Find(Of Control)(controller, "InhibitMode").Enabled)
+            Assert.False(Find(Of Control)(controller, "InhibitLevel").Enabled)
+            Close(controller)
+
+            ' The RTD group's RTDs, one bit each: module 2's open (bit 12 its RTD 1), module 1's stay shut.
+            domain.SaveSetting("RTDConfiguration_1.RTD1", "4096")
+            controller = JobTests.OpenScreen(domain, "RTD Group Configuration (49RTD-1)")
+            Assert.True(Find(Of CheckBox)(controller, "ConfigGroupGroup2RTD1").Checked)
+            Assert.True(Find(Of Control)(controller, "ConfigGroupGroup2RTD12").Enabled)
+            Assert.False(Find(Of CheckBox)(controller, "ConfigGroupGroup1RTD1").Checked)
+            Assert.False(Find(Of Control)(controller, "ConfigGroupGroup1RTD1").Enabled)
+            Close(controller)
+
+            domain.SaveSetting("AnalogInputProt1.InhibitMode0", "2")
+            controller = JobTests.OpenScreen(domain, "Analog Input Protection (AIP-1)")
+            Assert.True(Find(Of Control)(controller, "InhibitLevel").Enabled)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RTDInputEditor_ItsGroupTakesTheDialogsCaption_AndItsRangeAndUnitFollowTheSystemUnits()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            ' An edit dialog, opened as the meters open theirs (BaseEditController.Initialize).
+            Dim controller As New RTDInputEditorController
+            controller.Initialize(domain, "", "RTD Input Editor", False, "RTDInputEditor", "RTDInputEditorController")
+            DirectCast(controller.View, Form).Show()
+            Pump()
+            Dim rtd = Find(Of NumericTextBoxAndLabel)(controller, "uiRTD12")
+            ' English units (a new file's): the first range.
+            Assert.Equal({"F", "482"}, {rtd.Unit, CStr(rtd.DeviceNumMax)})
+            Assert.Equal(DirectCast(controller.View, WeifenLuo.WinFormsUI.Docking.DockContent).TabText, Find(Of Control)(controller, "RTDCalGRP").Text)
+            domain.SaveSetting("System_Configure.SystemUnits", "1")
+            controller.UpdateViewControls()
+            Assert.Equal({"C", "250"}, {rtd.Unit, CStr(rtd.DeviceNumMax)})
             Close(controller)
         End Using
     End Sub
