@@ -275,8 +275,9 @@ INSERT INTO DefaultSettings (SettingName, Data)
 
 -- The default logic picture: the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated
 -- as 027 ZipTools.CompressByteArray stores it: <LogicGraph Device="PCS-250 Logic" Version="VER=01" />
--- (ProgramData.LOGIC_XML_FILE_VERSION); logic CC 1 is the one AppVersionRules.GetCompatibleLogicCCValue gives.
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 1,
+-- (ProgramData.LOGIC_XML_FILE_VERSION); logic CC 1 is the one AppVersionRules.GetCompatibleLogicCCValue gives, and
+-- its application option the default style's ninth character (Domain.ApplicationOption), else the designer loads it as changed.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, PLCCodeApplicationOption, LogicPicFile) VALUES (0, '', 1, 'U',
     X'78DAB3F1C94FCF4C762F4A2CC85070492DCB4C4EB5550A700ED635323550004B292984A5161567E6E7D92A85B906D91A182A29E8DB0100E1151065');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES

@@ -62,6 +62,9 @@ Public Class JobTests
                 Dim operation = domain.SettingControllers.Controllers.Single(Function(c) c.View IsNot Nothing AndAlso Equals(c.View.Tag, AppRules.OPERATION_VIEW_TREE_ADDR))
                 Assert.IsType(Of LogicController2)(operation)
                 Assert.True(DirectCast(operation.View, Form).Visible)
+                ' Its default logic, once the designer has loaded it, is no change of the new file.
+                Assert.True(WaitFor(Function() Find(Of Control)(operation, "uiDockPanel").Visible), "logic designer not ready")
+                Assert.False(DirectCast(operation, LogicController2).IsDirty)
                 ' Picking its tree node shows the same view again.
                 Assert.Same(operation, OpenScreen(domain, "Logic"))
             Finally
@@ -258,6 +261,11 @@ Public Class JobTests
     End Sub
 
     Friend Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator, closer As DialogCloser) As Boolean
+        ' File > New opens the logic view, whose designer builds its diagram 500 ms after activation (024
+        ' LogicDesignerController.ViewActivated); the read after connecting refreshes that diagram, so, as a user
+        ' does, the connection waits for it.
+        Dim logic = domain.SettingControllers.Controllers.OfType(Of LogicController2)().First()
+        Assert.True(WaitFor(Function() Find(Of Control)(logic, "uiDockPanel").Visible), "logic designer not ready")
         Dim device As DeviceDirectory = DeviceAt(sim)
         domain.SetDeviceDirectory(device)
         Dim connected As Boolean = DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)

@@ -11,8 +11,7 @@ Public Class ProtectionTests
                 domain.SaveSetting("_24.DTTime10", "750")
                 Dim controller = OpenScreen(domain, "24 Volts/Hertz")
                 Assert.IsType(Of Basler.IXSATRO.PCS_250._24Controller)(controller)
-                ' (The operation view's logic designer may ask to keep its diagram while screens open beside it.)
-                Assert.Empty(closer.Texts.Where(Function(t) Not t.StartsWith("Logic Diagram Changed")))
+                Assert.Empty(closer.Texts)
                 ' Every box of the screen shows its setting of the active group.
                 Assert.Equal("750", Find(Of NumericTextBoxAndLabel)(controller, "uiDTTime1").Text)
                 Assert.Equal("1.0", Find(Of NumericTextBoxAndLabel)(controller, "uiITTimeDial").Text)
@@ -93,8 +92,7 @@ Public Class ProtectionTests
                 domain.SaveSetting("_812.Source0", "1")
                 Assert.Equal(1200.0, Shown(OpenScreen(domain, "81-1"), "InhibitVoltage"))
                 Assert.Equal(700.0, Shown(OpenScreen(domain, "81-2"), "InhibitVoltage"))
-                ' (The operation view's logic designer may ask to keep its diagram while screens open beside it.)
-                Assert.Empty(closer.Texts.Where(Function(t) Not t.StartsWith("Logic Diagram Changed")))
+                Assert.Empty(closer.Texts)
             Finally
                 domain.ProgramData.InTestMode = True
                 domain.MainView.Close()
@@ -143,8 +141,7 @@ Public Class ProtectionTests
                 power.UpdateViewControls()
                 Assert.True(IsEnabled(power, "OverUnder"))
                 Assert.Equal(30000.0, Shown(power, "Pickup"))
-                ' (The operation view's logic designer may ask to keep its diagram while screens open beside it.)
-                Assert.Empty(closer.Texts.Where(Function(t) Not t.StartsWith("Logic Diagram Changed")))
+                Assert.Empty(closer.Texts)
             Finally
                 domain.ProgramData.InTestMode = True
                 domain.MainView.Close()
@@ -245,8 +242,7 @@ Public Class ProtectionTests
                 domain.SaveSetting("_79.Mode", "0")
                 recloser.UpdateViewControls()
                 Assert.True(state({"uiRecloseTime1", "uiRecloseTime2", "uiFailTime", "uiTrip1"}).All(Function(e) Not e))
-                ' (The operation view's logic designer may ask to keep its diagram while screens open beside it.)
-                Assert.Empty(closer.Texts.Where(Function(t) Not t.StartsWith("Logic Diagram Changed")))
+                Assert.Empty(closer.Texts)
             Finally
                 domain.ProgramData.InTestMode = True
                 domain.MainView.Close()
