@@ -119,7 +119,7 @@ INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) 
     ('SpnFormatList', 0, '', '0', 'Version 1'), ('SpnFormatList', 1, '', '1', 'Version 2'),
     ('SourceList', 0, '', '0', 'Sender'), ('SourceList', 1, '', '1', 'ECU'),
     ('BatteryChargerTypeList', 0, '', '0', 'None'), ('BatteryChargerTypeList', 1, '', '1', 'Standard'), ('BatteryChargerTypeList', 2, '', '2', 'SENS'),
-    ('CemOutputsList', 0, '', '0', '24 Outputs'), ('CemOutputsList', 1, '', '1', '18 Outputs'),
+    ('CemOutputsList', 0, '', '0', '18 Outputs'), ('CemOutputsList', 1, '', '1', '24 Outputs'),
     ('CrankStyleList', 0, '', '0', 'Cycle'), ('CrankStyleList', 1, '', '1', 'Continuous'),
     ('TransferTypeList', 0, '', '0', 'Open Transition'), ('TransferTypeList', 1, '', '1', 'Closed Transition'),
     ('BaudRateList', 0, '', '0', '1200'), ('BaudRateList', 1, '', '1', '2400'), ('BaudRateList', 2, '', '2', '4800'), ('BaudRateList', 3, '', '3', '9600'),
@@ -1974,3 +1974,107 @@ INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'CEM IN ' ||
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
     SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'cemLabelGroup.inputLabel%';
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('22', 'CEM Inputs', 'MeterRemoteInputs', 'MeterRemoteInputsController');
+
+-- CEM contact outputs metering (generated view MeterRemoteOutputs, MeterRemoteOutputsController over 017
+-- BaseMeterRemoteOutputsController): the CEM's 24 outputs are numbered after the twelve local ones (outputs 13-36), one
+-- LED each in the CEM output word (CEM output n bit n-1) under the CEM's labels read live (ICEM.RemoteOutputLabels);
+-- all are greyed with the CEM off, outputs 31-36 with the 18-output CEM (cem1OutputsData 0).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRemoteOutputs', '', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 13 UNION ALL SELECT i + 1 FROM n WHERE i < 36)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterRemoteOutputs', 'Outputs', 'LEDcontainer', 0, 'CEM Output Status'
+    UNION ALL SELECT 'MeterRemoteOutputs', 'Outputs.StatusOutput' || i, 'LED', i - 12, 'Output ' || i FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterRemoteOutp:Outputs', 5, 'cemOutputMeterGroup.status', '786628', 'Count', 'CEM Output Status', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('cemOutputMeterGroup.status', '0');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 24)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'cemLabelGroup.outputLabel' || i, 2, 'cemLabelGroup.outputLabel' || i, CAST(13697024 + i AS TEXT), 'Text', 'CEM Output ' || i || ' Label', 1, 6, '', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'CEM OUT ' || SUBSTR(SettingName, 26) FROM ObjectDefinitions WHERE SettingName LIKE 'cemLabelGroup.outputLabel%';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'cemLabelGroup.outputLabel%';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('23', 'CEM Outputs', 'MeterRemoteOutputs', 'MeterRemoteOutputsController');
+
+-- ===================================================================================================
+-- Configurable elements metering (generated view MeterConfigElements, MeterConfigElementsController over 017
+-- BaseMeterConfigElementsController): one LED per element in each of the status, alarm and pre-alarm words (LED
+-- containers, element n bit n-1) under the element's label read live (IConfigElement.ConfigurableElementLabels);
+-- the alarm and pre-alarm LEDs light red.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterConfigElements', '', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+    g(name, text, ord) AS (VALUES ('Status', 'Element Status', 0), ('Alarm', 'Alarm', 1), ('PreAlarm', 'Pre-Alarm', 2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterConfigElements', name, 'LEDcontainer', 10 * ord, text FROM g
+    UNION ALL SELECT 'MeterConfigElements', name || '.' || name || 'Element' || i, 'LED', 10 * ord + i, 'Element ' || i FROM g, n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterConfigElem:Status', 5, 'configElementMeterGroup.status', '786652', 'Count', 'Configurable Element Status', 1, 0, '', 0),
+    ('MeterConfigElem:Alarm', 5, 'configElementMeterGroup.alarm', '786653', 'Count', 'Configurable Element Alarms', 1, 0, '', 0),
+    ('MeterConfigElem:PreAlarm', 5, 'configElementMeterGroup.preAlarm', '786654', 'Count', 'Configurable Element Pre-Alarms', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('configElementMeterGroup.status', '0'), ('configElementMeterGroup.alarm', '0'), ('configElementMeterGroup.preAlarm', '0');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'configElementGroup' || i || '.label', 2, 'configElementGroup' || i || '.label', CAST(13565963 + 4 * i AS TEXT), 'Text', 'Configurable Element ' || i || ' Label', 1, 6, '', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'CONFIG ELEMENT ' || SUBSTR(SettingName, 19, 1) FROM ObjectDefinitions WHERE SettingName LIKE 'configElementGroup%.label';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'configElementGroup%.label';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('24', 'Configurable Elements', 'MeterConfigElements', 'MeterConfigElementsController');
+
+-- ===================================================================================================
+-- AEM analog outputs metering (generated view MeterAnalogOutputs, MeterAnalogOutputsController over 017
+-- BaseMeterAnalogOutputsController): per output its value, raw value and an out-of-range word (status, pre-alarm,
+-- alarm: bits 0-2), all named by the parameter the output puts out (AppCommonKeys.AEMOutputParameters, read live);
+-- all greyed with the AEM off.
+-- ===================================================================================================
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('AemOutputParameterList', 0, '', '0', 'Oil Pressure'), ('AemOutputParameterList', 1, '', '1', 'Coolant Temperature'),
+    ('AemOutputParameterList', 2, '', '2', 'Battery Volts'), ('AemOutputParameterList', 3, '', '3', 'Engine RPM'),
+    ('AemOutputParameterList', 4, '', '4', 'Fuel Level');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterAnalogOutputs', 'meter', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 4)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterAnalogOutputs', 'Output' || i, 'GroupBox', 10 * i, 'Analog Output ' || i FROM n
+    UNION ALL SELECT 'MeterAnalogOutputs', 'Output' || i || '.AnalogOutput' || i, 'MeterValue', 10 * i + 1, 'Value' FROM n
+    UNION ALL SELECT 'MeterAnalogOutputs', 'Output' || i || '.AnalogRawOutput' || i, 'MeterValue', 10 * i + 2, 'Raw Value' FROM n
+    UNION ALL SELECT 'MeterAnalogOutputs', 'Output' || i || '.OutOfRangeOutput' || i, 'LEDcontainer', 10 * i + 3, 'Out of Range' FROM n
+    UNION ALL SELECT 'MeterAnalogOutputs', 'OutOfRangeOutput' || i || '.OutOfRangeStatusOutput' || i, 'LED', 10 * i + 4, 'Status' FROM n
+    UNION ALL SELECT 'MeterAnalogOutputs', 'OutOfRangeOutput' || i || '.OutOfRangePreAlarmOutput' || i, 'LED', 10 * i + 5, 'Pre-Alarm' FROM n
+    UNION ALL SELECT 'MeterAnalogOutputs', 'OutOfRangeOutput' || i || '.OutOfRangeAlarmOutput' || i, 'LED', 10 * i + 6, 'Alarm' FROM n;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 4)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterAnalogOutp:AnalogOutput' || i, 5, 'aemOutputMeterGroup.value' || i, CAST(786654 + i AS TEXT), 'MeterNumber', 'Analog Output ' || i, 1, 0, '', 0 FROM n
+    UNION ALL SELECT 'MeterAnalogOutp:AnalogRawOutput' || i, 5, 'aemOutputMeterGroup.rawValue' || i, CAST(786658 + i AS TEXT), 'MeterNumber', 'Analog Output ' || i || ' Raw', 1, 0, '', 0 FROM n
+    UNION ALL SELECT 'MeterAnalogOutp:OutOfRangeOutput' || i, 5, 'aemOutputMeterGroup.outOfRange' || i, CAST(786662 + i AS TEXT), 'Count', 'Analog Output ' || i || ' Out of Range', 1, 0, '', 0 FROM n
+    UNION ALL SELECT 'aemOutputGroup' || i || '.parameter', 2, 'aemOutputGroup' || i || '.parameter', CAST(9371645 + 9 * i AS TEXT), 'List', 'Analog Output ' || i || ' Parameter', 1, 6, 'AemOutputParameterList', 1 FROM n;
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE 'aemOutputMeterGroup.%';
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE 'aemOutputGroup%.parameter';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'aemOutputGroup%.parameter';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('25', 'AEM Analog Outputs', 'MeterAnalogOutputs', 'MeterAnalogOutputsController');
+
+-- ===================================================================================================
+-- AEM thermocouple inputs metering (generated view MeterThermoInputs, MeterThermoInputsController over 017
+-- BaseMeterAnalogController): per input its value and a status, pre-alarm and alarm container of over and under LEDs
+-- (no out-of-range LED; input 1 from bit 21, input 2 from bit 26 of the AEM's words), named by the input's label
+-- read live (AppCommonKeys.AEMThermoLabels); all greyed with the AEM off.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterThermoInputs', 'meter', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 2),
+    g(name, text, ord) AS (VALUES ('Status', 'Status', 1), ('PreAlarm', 'Pre-Alarm', 2), ('Alarm', 'Alarm', 3)),
+    b(name, text, ord) AS (VALUES ('Over1', 'Over 1', 1), ('Over2', 'Over 2', 2), ('Under1', 'Under 1', 3), ('Under2', 'Under 2', 4))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterThermoInputs', 'Input' || i, 'GroupBox', 100 * i, 'Thermocouple Input ' || i FROM n
+    UNION ALL SELECT 'MeterThermoInputs', 'Input' || i || '.Input' || i || 'Value', 'MeterValue', 100 * i + 1, 'Value' FROM n
+    UNION ALL SELECT 'MeterThermoInputs', 'Input' || i || '.Input' || i || g.name, 'LEDcontainer', 100 * i + 10 * g.ord, g.text FROM n, g
+    UNION ALL SELECT 'MeterThermoInputs', 'Input' || i || g.name || '.Input' || i || g.name || b.name, 'LED', 100 * i + 10 * g.ord + b.ord, b.text FROM n, g, b;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 2),
+    g(name, text, ord) AS (VALUES ('Status', 'Status', 0), ('PreAlarm', 'Pre-Alarm', 1), ('Alarm', 'Alarm', 2))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterThermoInpu:Input' || i || 'Value', 5, 'aemThermoMeterGroup.value' || i, CAST(983056 + i AS TEXT), 'MeterNumber', 'Thermocouple Input ' || i, 1, 0, '', 0 FROM n
+    UNION ALL SELECT 'MeterThermoInpu:Input' || i || g.name, 5, 'aemInputMeterGroup.' || LOWER(SUBSTR(g.name, 1, 1)) || SUBSTR(g.name, 2), CAST(786667 + g.ord AS TEXT), 'Count', 'AEM Input ' || g.text, 1, 0, '', 0 FROM n, g
+    UNION ALL SELECT 'aemThermoGroup' || i || '.label', 2, 'aemThermoGroup' || i || '.label', CAST(9502735 + i AS TEXT), 'Text', 'Thermocouple Input ' || i || ' Label', 1, 6, '', 1 FROM n;
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT DISTINCT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE 'aemThermoMeterGroup.%' OR SettingName LIKE 'aemInputMeterGroup.%';
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'THERMO IN ' || SUBSTR(SettingName, 15, 1) FROM ObjectDefinitions WHERE SettingName LIKE 'aemThermoGroup%.label';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'aemThermoGroup%.label';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('26', 'Thermocouple Inputs', 'MeterThermoInputs', 'MeterThermoInputsController');

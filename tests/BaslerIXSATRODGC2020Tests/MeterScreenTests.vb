@@ -72,6 +72,83 @@ Public Class MeterScreenTests
         End Using
     End Sub
 
+    ''' <summary>The CEM's contact outputs and the AEM's analog outputs: each screen greyed with its module off.</summary>
+    <Fact>
+    Public Sub MeterRemoteAndAnalogOutputs_GreyedWithTheirModuleOff_Cem31To36OnlyWith24Outputs_AemOutputsNamedByTheirParameter()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim cem = OpenMeter(Of MeterRemoteOutputsController)(domain, "23")
+                Dim outputs = OpenMeter(Of MeterAnalogOutputsController)(domain, "25")
+                Dim enabled As Func(Of Boolean()) = Function() {"StatusOutput13", "StatusOutput30", "StatusOutput31", "StatusOutput36"}.Select(Function(n) Find(Of Control)(cem, n).Enabled).
+                    Concat({"AnalogOutput1", "OutOfRangeAlarmOutput4"}.Select(Function(n) Find(Of Control)(outputs, n).Enabled)).ToArray()
+                Dim check As Action(Of String, String, Boolean()) =
+                    Sub(modulesOn, cemOutputs, expected)
+                        domain.SaveSetting("remoteGroup.Cem", modulesOn)
+                        domain.SaveSetting("remoteGroup.Aem", modulesOn)
+                        domain.SaveSetting("communicationConfigGroup.cem1OutputsData", cemOutputs)
+                        cem.UpdateViewControls()
+                        outputs.UpdateViewControls()
+                        Assert.True(WaitFor(Function() enabled().SequenceEqual(expected)), modulesOn & cemOutputs & ": " & String.Join(",", enabled()))
+                    End Sub
+                check("1", "0", {True, True, False, False, True, True})
+                check("1", "1", {True, True, True, True, True, True})
+                check("0", "1", {False, False, False, False, False, False})
+                ' CEM output 1 is output 13, under the CEM's own label.
+                Assert.Equal({"CEM OUT 1", "CEM OUT 24"}, {Find(Of BaslerLEDAndLabel)(cem, "StatusOutput13").Description, Find(Of BaslerLEDAndLabel)(cem, "StatusOutput36").Description})
+                ' AEM output 2 puts out engine speed: its five controls carry that name.
+                domain.SaveSetting("aemOutputGroup2.parameter", "3", SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                outputs.UpdateViewControls()
+                Dim names As Func(Of String()) = Function() {Find(Of BaslerMeterValue)(outputs, "AnalogOutput2").Description, Find(Of BaslerMeterValue)(outputs, "AnalogRawOutput2").Description,
+                    Find(Of BaslerLEDAndLabel)(outputs, "OutOfRangeAlarmOutput2").Description, Find(Of BaslerLEDAndLabel)(outputs, "OutOfRangeStatusOutput1").Description}
+                Assert.True(WaitFor(Function() names().SequenceEqual({"Engine RPM", "Engine RPM", "Engine RPM", "Oil Pressure"})), String.Join(",", names()))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MeterConfigElements_EachElementsLedsCarryItsLiveLabel_AndOnlyAlarmsAndPreAlarmsShowRed()
+        Using New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim elements = OpenMeter(Of MeterConfigElementsController)(domain, "24")
+                Assert.True({"AlarmElement8", "PreAlarmElement1"}.All(Function(n) Find(Of BaslerLEDAndLabel)(elements, n).LEDState2ColorScheme = LEDState.ColorScheme.Red))
+                Assert.NotEqual(LEDState.ColorScheme.Red, Find(Of BaslerLEDAndLabel)(elements, "StatusElement1").LEDState2ColorScheme)
+                domain.SaveSetting("configElementGroup3.label", "LOW FUEL", SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                elements.UpdateViewControls()
+                Dim labels As Func(Of String()) = Function() {"StatusElement3", "AlarmElement3", "PreAlarmElement3", "StatusElement4"}.Select(Function(n) Find(Of BaslerLEDAndLabel)(elements, n).Description).ToArray()
+                Assert.True(WaitFor(Function() labels().SequenceEqual({"LOW FUEL", "LOW FUEL", "LOW FUEL", "CONFIG ELEMENT 4"})), String.Join(",", labels()))
+            Finally
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MeterThermoInputs_EachInputsLedsTakeItsFourBitsAfterItsStartBit_AndTheInputIsNamedByItsLiveLabel()
+        Using New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim thermo = OpenMeter(Of MeterThermoInputsController)(domain, "26")
+                ' No out-of-range bit: input 1 starts at 20 (over 1 bit 21 ... under 2 bit 24), input 2 at 25.
+                Assert.Equal({21, 24, 26, 29}, {"Input1StatusOver1", "Input1AlarmUnder2", "Input2PreAlarmOver1", "Input2AlarmUnder2"}.Select(Function(n) Find(Of BaslerLEDAndLabel)(thermo, n).Bit))
+                domain.SaveSetting("aemThermoGroup2.label", "EXHAUST", SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                thermo.UpdateViewControls()
+                Dim names As Func(Of String()) = Function() {Find(Of Control)(thermo, "Input2").Text, Find(Of BaslerMeterValue)(thermo, "Input2Value").Description, Find(Of Control)(thermo, "Input1").Text}
+                Assert.True(WaitFor(Function() names().SequenceEqual({"EXHAUST", "EXHAUST", "THERMO IN 1"})), String.Join(",", names()))
+            Finally
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>The two designed views their controllers make themselves (MeterLCR, MeterEngineConfig).</summary>
     <Fact>
     Public Sub MeterLcrAndEngineConfig_RelaysLightFromTheirBitsOfTheLiveWord_AndTheEcuConfigurationIsShown()
