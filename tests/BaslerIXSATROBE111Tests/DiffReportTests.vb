@@ -21,11 +21,11 @@ Public Class DiffReportTests
 
             Dim meter = FaultRecordTests.OpenMeter(domain, "Differential Report")
             ' The download opens once the live values say the device holds a valid record.
-            Dim download = JobTests.Find(Of Control)(meter, "uiDownload")
+            Dim download = Find(Of Control)(meter, "uiDownload")
             Assert.True(WaitFor(Function() download.Enabled AndAlso domain.GetRTSettingValue("DiffReport.RptValid") = "1"), "download stays shut")
             DirectCast(download, Button).PerformClick()
             Pump()
-            Dim report As String = JobTests.Find(Of TextBox)(meter, "uiRpt").Text
+            Dim report As String = Find(Of TextBox)(meter, "uiRpt").Text
             Assert.Contains("BE1-11 DIFFERENTIAL CHECK RECORD", report)
             Assert.Contains("SG2", report)
             ' Primary = secondary x the circuit's CT ratio (CT1, 120).

@@ -4,10 +4,6 @@ Imports Basler.IXSATRO.CustomControls
 ''' <summary>The BE1-11's fault recording: its oscillography settings and its records read from the device stand-in.</summary>
 Public Class FaultRecordTests
 
-    Private Shared Function Ascii(value As String) As String
-        Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
-    End Function
-
     Friend Shared Function OpenMeter(domain As Domain, treeNodeName As String) As BaseMeterController
         Dim item = domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName)
         Dim meter = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering), BaseMeterController)
@@ -39,14 +35,14 @@ Public Class FaultRecordTests
             domain.ProgramData.InTestMode = False
             ' 32 samples a cycle, 8 records (the defaults): 16384 / 256 = 64 cycles.
             Dim controller = JobTests.OpenScreen(domain, "Fault Recording")
-            Assert.Equal("64", JobTests.Find(Of Control)(controller, "RecordLength").Text)
+            Assert.Equal("64", Find(Of Control)(controller, "RecordLength").Text)
             DirectCast(controller.View, Form).Close()
 
             ' 4 records of 24 samples a cycle: 170.67, rounded down.
             domain.SaveSetting("Oscillography.SampleResolution", "24")
             domain.SaveSetting("Oscillography.NumRecords", "4")
             controller = JobTests.OpenScreen(domain, "Fault Recording")
-            Assert.Equal("170", JobTests.Find(Of Control)(controller, "RecordLength").Text)
+            Assert.Equal("170", Find(Of Control)(controller, "RecordLength").Text)
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub
@@ -68,17 +64,17 @@ Public Class FaultRecordTests
 
             ' Opening the screen on a connection reads the new records into the list.
             Dim meter = OpenMeter(domain, "Fault Records")
-            Dim records = JobTests.Find(Of ListView)(meter, "uiFaultRecords")
+            Dim records = Find(Of ListView)(meter, "uiFaultRecords")
             Assert.True(WaitFor(Function() records.Items.Count = 2), "records: " & records.Items.Count)
             Assert.Equal({"2", "12/15/26", "01:02:03.000", "GROUND TRIP", "1"},
                          records.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text).ToArray())
 
             ' Selecting a record writes its number to the device and shows the report it then gives.
             records.Items(1).Selected = True
-            Dim text = JobTests.Find(Of Control)(meter, "uiFaultReport")
+            Dim text = Find(Of Control)(meter, "uiFaultReport")
             Assert.True(WaitFor(Function() text.Text = report), "report: " & text.Text)
             Assert.Equal(DeviceSimulator.Device.Encode("2", 4), sim.Device.GetValue(401100005UI))
-            Assert.True(JobTests.Find(Of Control)(meter, "uiDownload").Enabled)
+            Assert.True(Find(Of Control)(meter, "uiDownload").Enabled)
 
             ' Download: a folder is chosen, the file names are taken as offered (RO-2), and the record's
             ' oscillography set (one, from the list), its header, summary and SER are saved there.
@@ -88,7 +84,7 @@ Public Class FaultRecordTests
                 Using answer As New Timer With {.Interval = 100}
                     AddHandler answer.Tick, Sub() AnswerDownloadDialogs(folder)
                     answer.Start()
-                    JobTests.Find(Of Button)(meter, "uiDownload").PerformClick()
+                    Find(Of Button)(meter, "uiDownload").PerformClick()
                 End Using
                 Pump()
                 Assert.Equal({"RO-2.hdr", "RO-2B1.cfg", "RO-2B1.dat", "RO-2_SEQ.txt", "RO-2_SUM.txt"},
@@ -116,14 +112,14 @@ Public Class FaultRecordTests
             Assert.True(DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device), String.Join(" | ", closer.Texts))
 
             Dim meter = OpenMeter(domain, "Motor Records")
-            Dim records = JobTests.Find(Of ListView)(meter, "uiFaultRecords")
+            Dim records = Find(Of ListView)(meter, "uiFaultRecords")
             Assert.True(WaitFor(Function() records.Items.Count = 1), "records: " & records.Items.Count)
             Assert.Equal({"1", "12/15/26", "01:00:00.000", "5.2", "True", "False"},
                          records.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text).ToArray())
 
             ' Selecting it writes its number and shows the record's values read from their keys.
             records.Items(0).Selected = True
-            Dim text = JobTests.Find(Of Control)(meter, "uiFaultReport")
+            Dim text = Find(Of Control)(meter, "uiFaultReport")
             Assert.True(WaitFor(Function() text.Text.Contains("Max Current")), "report: " & text.Text)
             Assert.Contains("250.00", text.Text.Split({vbCrLf, vbLf}, StringSplitOptions.None).Single(Function(l) l.StartsWith("Max Current  ")))
             Assert.Equal(DeviceSimulator.Device.Encode("1", 4), sim.Device.GetValue(401300005UI))

@@ -32,22 +32,10 @@ Public Class JobTests
         Return OpenScreen(domain, domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName))
     End Function
 
-    Friend Shared Function Find(Of T As Control)(controller As BaseController, name As String) As T
-        Return DirectCast(DirectCast(controller.View, Control).Controls.Find(name, True).First(), T)
-    End Function
-
-    Private Shared Function Flatten(parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Flatten(c)))
-    End Function
-
     Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
         Dim device As DeviceDirectory = DeviceAt(sim)
         domain.SetDeviceDirectory(device)
         Return DirectCast(domain, IDeviceConnection).CreateConnection(Basler.IXSATRO.Communications.IConnection.ConnectionMethod.Tcp, device)
-    End Function
-
-    Private Shared Function Ascii(value As String) As String
-        Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
     End Function
 
     <Fact>

@@ -20,8 +20,8 @@ Public Class LogicTests
         Dim controller = JobTests.OpenScreen(domain, "Programmable Logic")
         ' As the view's activation does: the designer loads the diagram on its timer, its pages hidden meanwhile.
         controller.ViewActivated()
-        Dim dock = JobTests.Find(Of WeifenLuo.WinFormsUI.Docking.DockPanel)(controller, "uiDockPanel")
-        Assert.True(WaitFor(Function() dock.Visible, 10000), JobTests.Find(Of Control)(controller, "uiBusyLabel").Text)
+        Dim dock = Find(Of WeifenLuo.WinFormsUI.Docking.DockPanel)(controller, "uiDockPanel")
+        Assert.True(WaitFor(Function() dock.Visible, 10000), Find(Of Control)(controller, "uiBusyLabel").Text)
         Assert.Empty(closer.Texts)
         Assert.Equal({"Main Logic", "Physical Output Logic"}, dock.Documents.Cast(Of Form)().Select(Function(d) d.Text).OrderBy(Function(t) t).ToArray())
         Return controller

@@ -14,11 +14,11 @@ Public Class ProtectionTests
     End Function
 
     Private Shared Function Enabled(controller As BaseSettingsController, name As String) As Boolean
-        Return JobTests.Find(Of Control)(controller, name).Enabled
+        Return Find(Of Control)(controller, name).Enabled
     End Function
 
     Private Shared Function Combo(controller As BaseSettingsController, name As String) As BaslerComboBoxAndLabel
-        Return JobTests.Find(Of BaslerComboBoxAndLabel)(controller, name)
+        Return Find(Of BaslerComboBoxAndLabel)(controller, name)
     End Function
 
     Private Shared Sub Close(controller As BaseSettingsController)
@@ -104,7 +104,7 @@ Public Class ProtectionTests
             Dim domain As Domain = NewStarted()
             domain.SaveSetting("_27X1.Mode0", "1")
             Dim controller = JobTests.OpenScreen(domain, "Auxiliary Undervoltage (27X-1)")
-            Assert.Equal("27X-1 Element", JobTests.Find(Of Control)(controller, "GroupBox").Text)
+            Assert.Equal("27X-1 Element", Find(Of Control)(controller, "GroupBox").Text)
             ' Definite (the default): the delay, no time dial or curve choice.
             Assert.True(Enabled(controller, "TimeDelay"))
             Assert.False(Enabled(controller, "TMS"))
@@ -116,7 +116,7 @@ Public Class ProtectionTests
             Assert.False(Enabled(controller, "TimeDelay"))
             Assert.True(Enabled(controller, "TMS"))
             Assert.True(Enabled(controller, "PCurveGroup"))
-            Dim graph As ZedGraph.ZedGraphControl = JobTests.Find(Of ZedGraph.ZedGraphControl)(controller, "ZedGraph")
+            Dim graph As ZedGraph.ZedGraphControl = Find(Of ZedGraph.ZedGraphControl)(controller, "ZedGraph")
             Assert.True(graph.Enabled)
             Assert.True(graph.GraphPane.CurveList.Count > 0 AndAlso graph.GraphPane.CurveList(0).Points.Count > 2)
             Close(controller)
@@ -148,9 +148,9 @@ Public Class ProtectionTests
             domain.SaveSetting("_591.Mode0", "1")
             domain.SaveSetting("_591.TimingMode0", "1")
             Dim controller = JobTests.OpenScreen(domain, "Overvoltage (59-1)")
-            Assert.Equal("59-1 Element", JobTests.Find(Of Control)(controller, "GroupBox").Text)
+            Assert.Equal("59-1 Element", Find(Of Control)(controller, "GroupBox").Text)
             Assert.True(Enabled(controller, "PCurveGroup"))
-            Dim graph As ZedGraph.ZedGraphControl = JobTests.Find(Of ZedGraph.ZedGraphControl)(controller, "ZedGraph")
+            Dim graph As ZedGraph.ZedGraphControl = Find(Of ZedGraph.ZedGraphControl)(controller, "ZedGraph")
             Assert.True(graph.GraphPane.CurveList.Count > 0 AndAlso graph.GraphPane.CurveList(0).Points.Count > 2)
             Close(controller)
 
@@ -218,8 +218,8 @@ Public Class ProtectionTests
             controller.ViewActive = True
             Assert.False(Enabled(controller, "TTGTTGCkt1Tap"))
             Assert.True(Enabled(controller, "TTGTTHCalcTaps"))
-            Assert.Equal("Dy1", JobTests.Find(Of Control)(controller, "TSGIECGIECText").Text)
-            JobTests.Find(Of Button)(controller, "TTGTTHCalcTaps").PerformClick()
+            Assert.Equal("Dy1", Find(Of Control)(controller, "TSGIECGIECText").Text)
+            Find(Of Button)(controller, "TTGTTHCalcTaps").PerformClick()
             Pump()
             Assert.Equal(3.49, Val(domain.GetSettingValue("TransDiff1.Tap")))
             Assert.Equal(2.09, Val(domain.GetSettingValue("TransDiff2.Tap")))
@@ -236,11 +236,11 @@ Public Class ProtectionTests
             domain.SaveSetting("_87._87GroupMode0", "1")
             Dim controller = JobTests.OpenScreen(domain, "Phase Differential (87)")
             Assert.Equal(2, Combo(controller, "_87GroupMode").Items.Count)
-            Assert.False(JobTests.Find(Of Control)(controller, "_87GroupFluxPickup").Visible)
+            Assert.False(Find(Of Control)(controller, "_87GroupFluxPickup").Visible)
             Assert.True(Enabled(controller, "_87GroupSlope1"))
-            Assert.True(JobTests.Find(Of Control)(controller, "HarmonicGroup").Visible)
-            Assert.False(JobTests.Find(Of Control)(controller, "TransientGroup").Visible)
-            Dim graph = JobTests.Find(Of PhaseDiffOpChartUC)(controller, "PhaseDiffGph")
+            Assert.True(Find(Of Control)(controller, "HarmonicGroup").Visible)
+            Assert.False(Find(Of Control)(controller, "TransientGroup").Visible)
+            Dim graph = Find(Of PhaseDiffOpChartUC)(controller, "PhaseDiffGph")
             Assert.True(graph.Enabled)
             Assert.True(graph.uiGph.GraphPane.CurveList.Count > 0)
             Close(controller)
@@ -250,7 +250,7 @@ Public Class ProtectionTests
             domain.SaveSetting("_87._87GroupMinRestrainedPickup0", "0")
             controller = JobTests.OpenScreen(domain, "Phase Differential (87)")
             Assert.Equal(3, Combo(controller, "_87GroupMode").Items.Count)
-            Assert.True(JobTests.Find(Of Control)(controller, "TransientGroup").Visible)
+            Assert.True(Find(Of Control)(controller, "TransientGroup").Visible)
             Assert.False(Enabled(controller, "_87GroupSlope1"))
             Assert.False(Enabled(controller, "UTripGroupMode"))
             Close(controller)
@@ -305,7 +305,7 @@ Public Class ProtectionTests
             Assert.False(Enabled(controller, "_43OnLabel"))
             Assert.True(Enabled(controller, "_143NameLabel"))
             Assert.True(Enabled(controller, "_143OffLabel"))
-            Assert.Equal("143 SWITCH", JobTests.Find(Of Control)(controller, "_143NameLabel").Text)
+            Assert.Equal("143 SWITCH", Find(Of Control)(controller, "_143NameLabel").Text)
             Close(controller)
         End Using
     End Sub
@@ -323,7 +323,7 @@ Public Class ProtectionTests
             domain.SaveSetting("_40Q.Mode0", "1")
             controller = JobTests.OpenScreen(domain, "Loss of Excitation (40Q)")
             Assert.True(Enabled(controller, "TimeDelay"))
-            Assert.Equal("500", JobTests.Find(Of Control)(controller, "TimeDelay").Text)
+            Assert.Equal("500", Find(Of Control)(controller, "TimeDelay").Text)
             Close(controller)
         End Using
     End Sub
@@ -341,7 +341,7 @@ Public Class ProtectionTests
             domain.SaveSetting("_78V.Mode0", "1")
             controller = JobTests.OpenScreen(domain, "Vector Shift (78V)")
             Assert.True(Enabled(controller, "Pickup"))
-            Assert.Equal("10", JobTests.Find(Of Control)(controller, "Pickup").Text)
+            Assert.Equal("10", Find(Of Control)(controller, "Pickup").Text)
             Close(controller)
         End Using
     End Sub
@@ -359,7 +359,7 @@ Public Class ProtectionTests
             domain.SaveSetting("_66.Mode0", "1")
             controller = JobTests.OpenScreen(domain, "Motor Starts (66)")
             Assert.True(Enabled(controller, "MaxStarts"))
-            Assert.Equal("2", JobTests.Find(Of Control)(controller, "MaxStarts").Text)
+            Assert.Equal("2", Find(Of Control)(controller, "MaxStarts").Text)
             Close(controller)
         End Using
     End Sub
@@ -406,7 +406,7 @@ Public Class ProtectionTests
 
             ' Motor restart: its group box shows no caption, its settings stay open.
             controller = JobTests.OpenScreen(domain, "Motor Restart")
-            Assert.Equal("", JobTests.Find(Of GroupBox)(controller, "MotorGroup").Text)
+            Assert.Equal("", Find(Of GroupBox)(controller, "MotorGroup").Text)
             Assert.True(Enabled(controller, "InhibitTime"))
             Close(controller)
         End Using

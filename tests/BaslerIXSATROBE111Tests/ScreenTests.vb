@@ -14,10 +14,6 @@ Public Class ScreenTests
         Return domain
     End Function
 
-    Private Shared Function Find(Of T As Control)(controller As BaseController, name As String) As T
-        Return JobTests.Find(Of T)(controller, name)
-    End Function
-
     Private Shared Sub Close(controller As BaseController)
         DirectCast(controller.View, Form).Close()
     End Sub

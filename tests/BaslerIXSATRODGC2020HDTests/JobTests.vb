@@ -33,10 +33,6 @@ Public Class JobTests
         Return controller
     End Function
 
-    Private Shared Function Find(Of T As Control)(controller As BaseController, name As String) As T
-        Return DirectCast(DirectCast(controller.View, Control).Controls.Find(name, True).First(), T)
-    End Function
-
     <Fact>
     Public Sub FileNew_OpensMainWindowWithItsSettingsTree()
         Using closer As New DialogCloser()
@@ -72,10 +68,6 @@ Public Class JobTests
         Dim device As DeviceDirectory = DeviceAt(sim)
         domain.SetDeviceDirectory(device)
         Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
-    End Function
-
-    Private Shared Function Ascii(value As String) As String
-        Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
     End Function
 
     <Fact>

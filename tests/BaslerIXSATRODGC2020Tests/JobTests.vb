@@ -615,15 +615,6 @@ End Class
 ''' <summary>The jobs against the device stand-in, started as model "DGC-2020" on 127.0.0.1 from the built database.</summary>
 Public Class DeviceJobTests
 
-    ''' <summary>Runs the message loop until the condition holds or the time is up.</summary>
-    Private Shared Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
-        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
-        While Not condition() AndAlso DateTime.Now < until
-            Pump(50)
-        End While
-        Return condition()
-    End Function
-
     <Fact>
     Public Sub Device_InfoReadOnConnect_SettingsAndLogicDownloaded_SettingsUploaded()
         Using sim = StartDevice("--value", "13369349=" & Ascii("H00000042"), "--value", "263427=" & "3F4CCCCD"), closer As New DialogCloser()

@@ -6,14 +6,6 @@ Imports Basler.IXSATRO.CustomControls
 ''' </summary>
 Public Class MeterScreenTests
 
-    Private Shared Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
-        Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
-        While Not condition() AndAlso DateTime.Now < until
-            Pump(50)
-        End While
-        Return condition()
-    End Function
-
     ''' <summary>Opens the metering tree node and returns its controller.</summary>
     Private Shared Function OpenMeter(Of T As BaseMeterController)(domain As Domain, address As String) As T
         Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)

@@ -372,10 +372,6 @@ End Class
 ''' <summary>The device jobs against the device stand-in started as model "IEM-2020" on 127.0.0.1 from the built database.</summary>
 Public Class DeviceJobTests
 
-    Private Shared Function Ascii(value As String) As String
-        Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
-    End Function
-
     <Fact>
     Public Sub Device_InfoReadOnConnect_SettingsDownloadedAndUploaded()
         Using sim = StartDevice("--value", "13369349=" & Ascii("E00000042")), closer As New DialogCloser()
