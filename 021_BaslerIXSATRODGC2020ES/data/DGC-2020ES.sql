@@ -1255,3 +1255,132 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     FROM ObjectDefinitions WHERE ObjectID LIKE 'InputFunctions_:%';
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1.11', 'Programmable Functions', 'InputFunctions', 'ProgrammableFunctionsController');
+
+-- ===================================================================================================
+-- Contact inputs and outputs metering (generated views MeterInputs, MeterOutputs; MeterInputsController,
+-- MeterOutputsController over 017 BaseMeterInputsGenController / BaseMeterOutputsGenController): one LED per input
+-- (IIoGenApp.NumInputs 7) in each of the status, alarm and pre-alarm words, one per output (NumOutputs 4) in the output
+-- word (each word an LED container, input or output n bit n-1), each under its label read live (AppCommonKeys.InputLabels,
+-- OutputLabels); the alarm and pre-alarm LEDs light red.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterInputs', '', 1, 1, 0), ('MeterOutputs', '', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 7),
+    g(name, text, ord) AS (VALUES ('Status', 'Input Status', 0), ('Alarm', 'Alarm', 1), ('PreAlarm', 'Pre-Alarm', 2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterInputs', name, 'LEDcontainer', 10 * ord, text FROM g
+    UNION ALL SELECT 'MeterInputs', name || '.' || name || 'Input' || i, 'LED', 10 * ord + i, 'Input ' || i FROM g, n;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 4)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterOutputs', 'Outputs', 'LEDcontainer', 0, 'Output Status'
+    UNION ALL SELECT 'MeterOutputs', 'Outputs.StatusOutput' || i, 'LED', i, 'Output ' || i FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterInputs____:Status', 5, 'inputMeterGroup.status', '852501', 'Count', 'Input Status', 1, 0, '', 0),
+    ('MeterInputs____:Alarm', 5, 'inputMeterGroup.alarm', '852502', 'Count', 'Input Alarms', 1, 0, '', 0),
+    ('MeterInputs____:PreAlarm', 5, 'inputMeterGroup.preAlarm', '852503', 'Count', 'Input Pre-Alarms', 1, 0, '', 0),
+    ('MeterOutputs___:Outputs', 5, 'outputMeterGroup.status', '852504', 'Count', 'Output Status', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('inputMeterGroup.status', '0'), ('inputMeterGroup.alarm', '0'),
+    ('inputMeterGroup.preAlarm', '0'), ('outputMeterGroup.status', '0');
+-- The labels: device settings no screen of this file shows, read live with the metering.
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 7)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'inputLabelGroup.label' || i, 2, 'inputLabelGroup.label' || i, CAST(393220 + 4 * (i - 1) AS TEXT), 'Text', 'Input ' || i || ' Label', 1, 6, '', 1 FROM n;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 4)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'outputLabelGroup.label' || i, 2, 'outputLabelGroup.label' || i, CAST(13565952 + i AS TEXT), 'Text', 'Output ' || i || ' Label', 1, 6, '', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, 'IN' || SUBSTR(SettingName, 22) FROM ObjectDefinitions WHERE SettingName LIKE 'inputLabelGroup.label%'
+    UNION ALL SELECT SettingName, 'OUT' || SUBSTR(SettingName, 23) FROM ObjectDefinitions WHERE SettingName LIKE 'outputLabelGroup.label%';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'inputLabelGroup.label%' OR SettingName LIKE 'outputLabelGroup.label%';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('11', 'Inputs', 'MeterInputs', 'MeterInputsController'), ('12', 'Outputs', 'MeterOutputs', 'MeterOutputsController');
+
+-- ===================================================================================================
+-- CEM contact inputs and outputs metering (generated views MeterRemoteInputs, MeterRemoteOutputs;
+-- MeterRemoteInputsController, MeterRemoteOutputsController over 017's bases): the CEM's ten inputs numbered after
+-- the seven local ones (inputs 8-17) in status, alarm and pre-alarm words, its 24 outputs after the four local ones
+-- (outputs 5-28) in one word, under the CEM's labels (the CEM contact screens' settings, read live); all greyed with
+-- the CEM off, outputs 23-28 with the 18-output CEM (cem1OutputsData 0, read live).
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRemoteInputs', '', 1, 1, 0), ('MeterRemoteOutputs', '', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 8 UNION ALL SELECT i + 1 FROM n WHERE i < 17),
+    g(name, text, ord) AS (VALUES ('Status', 'CEM Input Status', 0), ('Alarm', 'CEM Alarm', 1), ('PreAlarm', 'CEM Pre-Alarm', 2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterRemoteInputs', name, 'LEDcontainer', 20 * ord, text FROM g
+    UNION ALL SELECT 'MeterRemoteInputs', name || '.' || name || 'Input' || i, 'LED', 20 * ord + i - 7, 'Input ' || i FROM g, n;
+WITH RECURSIVE n(i) AS (SELECT 5 UNION ALL SELECT i + 1 FROM n WHERE i < 28)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterRemoteOutputs', 'Outputs', 'LEDcontainer', 0, 'CEM Output Status'
+    UNION ALL SELECT 'MeterRemoteOutputs', 'Outputs.StatusOutput' || i, 'LED', i - 4, 'Output ' || i FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterRemoteInpu:Status', 5, 'cemInputMeterGroup.status', '852505', 'Count', 'CEM Input Status', 1, 0, '', 0),
+    ('MeterRemoteInpu:Alarm', 5, 'cemInputMeterGroup.alarm', '852506', 'Count', 'CEM Input Alarms', 1, 0, '', 0),
+    ('MeterRemoteInpu:PreAlarm', 5, 'cemInputMeterGroup.preAlarm', '852507', 'Count', 'CEM Input Pre-Alarms', 1, 0, '', 0),
+    ('MeterRemoteOutp:Outputs', 5, 'cemOutputMeterGroup.status', '852508', 'Count', 'CEM Output Status', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('cemInputMeterGroup.status', '0'), ('cemInputMeterGroup.alarm', '0'),
+    ('cemInputMeterGroup.preAlarm', '0'), ('cemOutputMeterGroup.status', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'remoteInputGroup.input%Label' OR SettingName LIKE 'remoteOutputGroup.output%Label'
+    UNION ALL VALUES ('communicationConfigGroup.cem1OutputsData', '0', 1, '0+');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('13', 'CEM Inputs', 'MeterRemoteInputs', 'MeterRemoteInputsController'), ('14', 'CEM Outputs', 'MeterRemoteOutputs', 'MeterRemoteOutputsController');
+
+-- ===================================================================================================
+-- Configurable elements metering (generated view MeterConfigElements, MeterConfigElementsController over 017
+-- BaseMeterConfigElementsController): one LED per element (eight) in each of the status, alarm and pre-alarm words
+-- (LED containers, element n bit n-1) under the element's label read live (AppCommonKeys.ConfigurableElementLabels);
+-- the alarm and pre-alarm LEDs light red.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterConfigElements', '', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+    g(name, text, ord) AS (VALUES ('Status', 'Element Status', 0), ('Alarm', 'Alarm', 1), ('PreAlarm', 'Pre-Alarm', 2))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterConfigElements', name, 'LEDcontainer', 10 * ord, text FROM g
+    UNION ALL SELECT 'MeterConfigElements', name || '.' || name || 'Element' || i, 'LED', 10 * ord + i, 'Element ' || i FROM g, n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterConfigElem:Status', 5, 'configElementMeterGroup.status', '852509', 'Count', 'Configurable Element Status', 1, 0, '', 0),
+    ('MeterConfigElem:Alarm', 5, 'configElementMeterGroup.alarm', '852510', 'Count', 'Configurable Element Alarms', 1, 0, '', 0),
+    ('MeterConfigElem:PreAlarm', 5, 'configElementMeterGroup.preAlarm', '852511', 'Count', 'Configurable Element Pre-Alarms', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('configElementMeterGroup.status', '0'), ('configElementMeterGroup.alarm', '0'),
+    ('configElementMeterGroup.preAlarm', '0');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'configElementGroup' || i || '.label', 2, 'configElementGroup' || i || '.label', CAST(13565963 + 4 * i AS TEXT), 'Text', 'Configurable Element ' || i || ' Label', 1, 6, '', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'CONFIG ELEMENT ' || SUBSTR(SettingName, 19, 1) FROM ObjectDefinitions WHERE SettingName LIKE 'configElementGroup%.label';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'configElementGroup%.label';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('15', 'Configurable Elements', 'MeterConfigElements', 'MeterConfigElementsController');
+
+-- ===================================================================================================
+-- MTU status (generated view MeterDraleriaStatus, MeterDraleriaStatusController): the oil pressure limit the MTU ECU
+-- reports, a text with "." as its decimal separator (a number would already be formatted for the user's culture),
+-- shown with the regional separator.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDraleriaStatus', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterDraleriaStatus', 'Limits', 'GroupBox', 0, 'Limits'), ('MeterDraleriaStatus', 'Limits.LimitsOilPressure', 'MeterValue', 1, 'Oil Pressure');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterDraleriaSt:LimitsOilPressure', 5, 'draleriaStatusGroup.limitsOilPressure', '852512', 'MeterText', 'MTU Oil Pressure Limit', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('draleriaStatusGroup.limitsOilPressure', '');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('16', 'MTU Status', 'MeterDraleriaStatus', 'MeterDraleriaStatusController');
+
+-- ===================================================================================================
+-- Reports (017 ReportView, ReportController by suffix): each report's read key is a file the device sends (CSV rows),
+-- its reset keys commands; the DTC reports need the device's DTC support (read live).
+-- ===================================================================================================
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('reportGroup.dtcActive', 0, 'reportGroup.dtcActive', '14745603', 'File', 'Active DTC', 1, 0, '', 0),
+    ('reportGroup.dtcPrevious', 0, 'reportGroup.dtcPrevious', '14745604', 'File', 'Previous DTC', 1, 0, '', 0),
+    ('reportGroup.mdec', 0, 'reportGroup.mdec', '14745602', 'File', 'MDEC Fault Codes', 1, 0, '', 0),
+    ('SoeReadAll', 0, 'SoeReadAll', '14745601', 'File', 'Event Log', 1, 0, '', 0),
+    ('reportGroup.dtcActiveReset', 0, 'reportGroup.dtcActiveReset', '34078784', 'Command', 'Reset Active DTC', 0, 6, '', 0),
+    ('reportGroup.dtcPreviousReset', 0, 'reportGroup.dtcPreviousReset', '34078785', 'Command', 'Reset Previous DTC', 0, 6, '', 0),
+    ('reportGroup.eventLogReset', 0, 'reportGroup.eventLogReset', '36175872', 'Command', 'Reset Event Log', 0, 6, '', 0),
+    ('reportGroup.eventLogResetSelected', 0, 'reportGroup.eventLogResetSelected', '37486596', 'Command', 'Reset Selected Events', 0, 6, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('ecuConfigGroup.dtcSupport', '0', 1, '0+');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('17', 'Reports', '', '', ''),
+    ('17.1', 'Active DTC', 'ReportView', 'DTA', 'ReportController'),
+    ('17.2', 'Previous DTC', 'ReportView', 'DTP', 'ReportController'),
+    ('17.3', 'MDEC Fault Codes', 'ReportView', 'MDC', 'ReportController'),
+    ('17.4', 'Event Log', 'ReportView', 'EVL', 'ReportController');

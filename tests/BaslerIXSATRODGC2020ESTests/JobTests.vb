@@ -12,6 +12,13 @@ Public Class JobTests
                 Dim tree As TreeView = SettingsTree(domain)
                 Assert.Equal({"General Settings", "Generator Protection", "Breaker Management", "Engine", "Programmable Logic"},
                              tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                ' Each screen of the metering explorer (BaseMainMDIViewController.OpenNewView).
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                For Each item In domain.Dac.MeteringTreeView.Values.Where(Function(t) t.ViewName <> "").ToList()
+                    main.OpenNewView(item.TreeAddress, TreeViewCollection.TreeViewLoadType.Metering)
+                    Pump(50)
+                    Assert.True(domain.MeterControllers.Controllers.Any(Function(c) c.View.Text = item.TreeNodeName), item.TreeNodeName & ": " & String.Join(" | ", closer.Texts))
+                Next
                 For Each leaf As TreeNode In AllNodes(tree.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
                     ' The tree opens a screen on Enter or a click, as the user picks it.
                     tree.SelectedNode = leaf
