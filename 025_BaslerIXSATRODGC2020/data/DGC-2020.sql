@@ -2078,3 +2078,102 @@ INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'THERMO IN '
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
     SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'aemThermoGroup%.label';
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('26', 'Thermocouple Inputs', 'MeterThermoInputs', 'MeterThermoInputsController');
+
+-- ===================================================================================================
+-- AEM RTD and analog inputs metering (generated views MeterRTDInputs, MeterAnalogInputs; MeterRTDInputsController,
+-- MeterAnalogInputsController over 017 BaseMeterAnalogController): per input its value and a status, pre-alarm and
+-- alarm container of out-of-range, over and under LEDs (five bits from the input's start bit, set by the controller),
+-- named by the input's label read live (AppCommonKeys.AEMRTDLabels, AEMInputLabels); all greyed with the AEM off.
+-- The RTD values are AppCommonKeys.AEMRTDMeterInputs.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterRTDInputs', 'meter', 2, 4, 0), ('MeterAnalogInputs', 'meter', 2, 4, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+    v(view, text) AS (VALUES ('MeterRTDInputs', 'RTD Input '), ('MeterAnalogInputs', 'Analog Input ')),
+    g(name, text, ord) AS (VALUES ('Status', 'Status', 1), ('PreAlarm', 'Pre-Alarm', 2), ('Alarm', 'Alarm', 3)),
+    b(name, text, ord) AS (VALUES ('OutOfRange', 'Out of Range', 0), ('Over1', 'Over 1', 1), ('Over2', 'Over 2', 2), ('Under1', 'Under 1', 3), ('Under2', 'Under 2', 4))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT view, 'Input' || i, 'GroupBox', 100 * i, v.text || i FROM v, n
+    UNION ALL SELECT view, 'Input' || i || '.Input' || i || 'Value', 'MeterValue', 100 * i + 1, 'Value' FROM v, n
+    UNION ALL SELECT view, 'Input' || i || '.Input' || i || g.name, 'LEDcontainer', 100 * i + 10 * g.ord, g.text FROM v, n, g
+    UNION ALL SELECT view, 'Input' || i || g.name || '.Input' || i || g.name || b.name, 'LED', 100 * i + 10 * g.ord + b.ord + 1, b.text FROM v, n, g, b;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterRTDInputs_:Input' || i || 'Value', 5, 'aemRtdMeterGroup.value' || i, CAST(983048 + i AS TEXT), 'MeterNumber', 'RTD Input ' || i, 1, 0, '', 0 FROM n
+    UNION ALL SELECT 'aemRtdGroup' || i || '.label', 2, 'aemRtdGroup' || i || '.label', CAST(9502727 + i AS TEXT), 'Text', 'RTD Input ' || i || ' Label', 1, 6, '', 1 FROM n
+    UNION ALL SELECT 'aemAnalogInput' || i || 'Group.label', 2, 'aemAnalogInput' || i || 'Group.label', CAST(9502719 + i AS TEXT), 'Text', 'AEM Analog Input ' || i || ' Label', 1, 6, '', 1 FROM n;
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE 'aemRtdMeterGroup.%';
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, CASE WHEN SettingName LIKE 'aemRtd%' THEN 'RTD IN ' || SUBSTR(SettingName, 12, 1) ELSE 'ANALOG IN ' || SUBSTR(SettingName, 15, 1) END
+    FROM ObjectDefinitions WHERE SettingName LIKE 'aemRtdGroup%.label' OR SettingName LIKE 'aemAnalogInput%Group.label';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'aemRtdGroup%.label' OR SettingName LIKE 'aemAnalogInput%Group.label';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('27', 'RTD Inputs', 'MeterRTDInputs', 'MeterRTDInputsController'), ('28', 'AEM Analog Inputs', 'MeterAnalogInputs', 'MeterAnalogInputsController');
+
+-- ===================================================================================================
+-- Configurable protection metering (generated view MeterConfigProtection, MeterConfigProtectionController over 017
+-- BaseMeterConfigProtectionController): per element a status, pre-alarm and alarm container of over and under LEDs
+-- (four bits from the element's start bit, elements four bits apart), the element named by its label read live
+-- (AppCommonKeys.ConfigProtectionLabels).
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterConfigProtection', 'meter', 2, 4, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+    g(name, text, ord) AS (VALUES ('Status', 'Status', 1), ('PreAlarm', 'Pre-Alarm', 2), ('Alarm', 'Alarm', 3)),
+    b(name, text, ord) AS (VALUES ('Over1', 'Over 1', 1), ('Over2', 'Over 2', 2), ('Under1', 'Under 1', 3), ('Under2', 'Under 2', 4))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterConfigProtection', 'Element' || i, 'GroupBox', 100 * i, 'Configurable Protection ' || i FROM n
+    UNION ALL SELECT 'MeterConfigProtection', 'Element' || i || '.Element' || i || g.name, 'LEDcontainer', 100 * i + 10 * g.ord, g.text FROM n, g
+    UNION ALL SELECT 'MeterConfigProtection', 'Element' || i || g.name || '.Element' || i || g.name || b.name, 'LED', 100 * i + 10 * g.ord + b.ord, b.text FROM n, g, b;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'configProtect' || i || '.label', 2, 'configProtect' || i || '.label', CAST(9699327 + i AS TEXT), 'Text', 'Configurable Protection ' || i || ' Label', 1, 6, '', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'CONFIG PROT ' || SUBSTR(SettingName, 14, 1) FROM ObjectDefinitions WHERE SettingName LIKE 'configProtect%.label';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'configProtect%.label';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('29', 'Configurable Protection', 'MeterConfigProtection', 'MeterConfigProtectionController');
+
+-- ===================================================================================================
+-- Draleria status screens (generated views MeterDraleriaStatus, MeterDraleriaEngStatus; MeterDraleriaStatusController,
+-- MeterDraleriaEngStatusController): the engine's oil pressure (engineMeterGroup.oilPressure), shown with the regional
+-- decimal separator.
+-- ===================================================================================================
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterDraleriaStatus', 'meter', 1, 1, 0), ('MeterDraleriaEngStatus', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterDraleriaStatus', 'Limits', 'GroupBox', 0, 'Limits'),
+    ('MeterDraleriaStatus', 'Limits.LimitsOilPressure', 'MeterValue', 1, 'Oil Pressure'),
+    ('MeterDraleriaEngStatus', 'DraleriaEngData', 'GroupBox', 0, 'Engine Data'),
+    ('MeterDraleriaEngStatus', 'DraleriaEngData.DraleriaEngDataOilPres', 'MeterValue', 1, 'Oil Pressure');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterDraleriaSt:LimitsOilPressure', 5, 'engineMeterGroup.oilPressure', '786461', 'MeterNumber', 'Oil Pressure', 1, 0, '', 0),
+    ('MeterDraleriaEn:DraleriaEngDataOilPres', 5, 'engineMeterGroup.oilPressure', '786461', 'MeterNumber', 'Oil Pressure', 1, 0, '', 0);
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('30', 'Draleria Status', 'MeterDraleriaStatus', 'MeterDraleriaStatusController'),
+    ('31', 'Draleria Engine Status', 'MeterDraleriaEngStatus', 'MeterDraleriaEngStatusController');
+
+-- ===================================================================================================
+-- Reports (017 ReportView, ReportController by suffix): each report's read key is a file the device sends (CSV rows),
+-- its reset keys commands. The DTC reports need the unit's DTC support (read live); the system table is read only
+-- with the LSM enabled and communicating, after its setup command (ST keeps the LSM columns 10 and 13, STF all).
+-- ===================================================================================================
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SoeReadAll', 0, 'SoeReadAll', '14745601', 'File', 'Event Log', 1, 0, '', 0),
+    ('reportGroup.mdec', 0, 'reportGroup.mdec', '14745602', 'File', 'MDEC Fault Codes', 1, 0, '', 0),
+    ('reportGroup.dtcActive', 0, 'reportGroup.dtcActive', '14745603', 'File', 'Active DTC', 1, 0, '', 0),
+    ('reportGroup.dtcPrevious', 0, 'reportGroup.dtcPrevious', '14745604', 'File', 'Previous DTC', 1, 0, '', 0),
+    ('reportGroup.systemTable', 0, 'reportGroup.systemTable', '14745606', 'File', 'System Table', 1, 0, '', 0),
+    ('reportGroup.dtcActiveReset', 0, 'reportGroup.dtcActiveReset', '34078784', 'Command', 'Reset Active DTC', 0, 6, '', 0),
+    ('reportGroup.dtcPreviousReset', 0, 'reportGroup.dtcPreviousReset', '34078785', 'Command', 'Reset Previous DTC', 0, 6, '', 0),
+    ('reportGroup.eventLogReset', 0, 'reportGroup.eventLogReset', '36175872', 'Command', 'Reset Event Log', 0, 6, '', 0),
+    ('reportGroup.eventLogResetSelected', 0, 'reportGroup.eventLogResetSelected', '37486596', 'Command', 'Reset Selected Events', 0, 6, '', 0),
+    ('reportGroup.systemTableSetup', 0, 'reportGroup.systemTableSetup', '8585217', 'Command', 'System Table Setup', 0, 1, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('ecuConfigGroup.Can1IfaceEnableDTC', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('32', 'Reports', '', '', ''),
+    ('32.1', 'Active DTC', 'ReportView', 'DTA', 'ReportController'),
+    ('32.2', 'Previous DTC', 'ReportView', 'DTP', 'ReportController'),
+    ('32.3', 'MDEC Fault Codes', 'ReportView', 'MDC', 'ReportController'),
+    ('32.4', 'Event Log', 'ReportView', 'EVL', 'ReportController'),
+    ('32.5', 'System Table', 'ReportView', 'ST', 'ReportController'),
+    ('32.6', 'System Table (All Columns)', 'ReportView', 'STF', 'ReportController');
