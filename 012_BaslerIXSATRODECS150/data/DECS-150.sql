@@ -969,7 +969,7 @@ INSERT INTO SOEFilterList (ID, ParentID, Name, Description) VALUES
     (1, 0, 'header', 'Configurable Protection'), (2, 1, 'CONFIGPROT1_CONFPROTTHRESH1TRIP', 'Configurable Protection 1 Trip'),
     (3, 1, 'CONFIGPROT2_CONFPROTTHRESH1TRIP', 'Configurable Protection 2 Trip');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
-    ('SOEConfigView__:uiSOEPoints', 2, 'SOE.RecordMask', '600310000', 'File', 'Sequence of Events Record Mask', 1, 6, 1);
+    ('SOEConfigView__:uiSOEPoints', 2, 'SOE.RecordMask', '600320000', 'File', 'Sequence of Events Record Mask', 1, 6, 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SOE.RecordMask', '2000000000000000000000000000000000000000000000000000000000000000');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.4', 'Sequence of Events', 'SOEConfigView', '', 'SOEConfigController', 0);
@@ -1056,10 +1056,10 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('ModbusView', 'ModbusGroup.ModbusDelay', 'NumericTextBox', 4, 'Response Delay', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('ModbusView_____:ModbusAddress', 2, 'Modbus.Address', '600500000', 'ModbusAddress', 'Modbus Address', 1, 6, '', 1),
-    ('ModbusView_____:ModbusBaud', 2, 'Modbus.Baud', '600500001', 'List', 'Modbus Baud Rate', 1, 6, 'ModbusBaudList', 1),
-    ('ModbusView_____:ModbusParity', 2, 'Modbus.Parity', '600500002', 'List', 'Modbus Parity', 1, 6, 'ModbusParityList', 1),
-    ('ModbusView_____:ModbusDelay', 2, 'Modbus.Delay', '600500003', 'ModbusDelay', 'Modbus Response Delay', 1, 6, '', 1);
+    ('ModbusView_____:ModbusAddress', 2, 'Modbus.Address', '600510000', 'ModbusAddress', 'Modbus Address', 1, 6, '', 1),
+    ('ModbusView_____:ModbusBaud', 2, 'Modbus.Baud', '600510001', 'List', 'Modbus Baud Rate', 1, 6, 'ModbusBaudList', 1),
+    ('ModbusView_____:ModbusParity', 2, 'Modbus.Parity', '600510002', 'List', 'Modbus Parity', 1, 6, 'ModbusParityList', 1),
+    ('ModbusView_____:ModbusDelay', 2, 'Modbus.Delay', '600510003', 'ModbusDelay', 'Modbus Response Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Modbus.Address', '1'), ('Modbus.Baud', '0'), ('Modbus.Parity', '0'), ('Modbus.Delay', '10');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.5', 'Modbus', 'ModbusView', '', 'ModbusController', 0);
@@ -1154,7 +1154,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('FieldOV.PrimaryMode', '1'), ('FieldOV.PrimaryPickup', '50'), ('FieldOV.PrimaryActDelay', '10'),
     ('FieldOV.SecondaryMode', '0'), ('FieldOV.SecondaryPickup', '50'), ('FieldOV.SecondaryActDelay', '10');
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FieldOVView', '', 2, 1, 1);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FieldOVView', '', 2, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('FieldOVView', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
     ('FieldOVView', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
@@ -1191,7 +1191,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_27View________:SecondaryActDelay', 2, 'Undervoltage.SecondaryActDelay', '200060057', 'Delay', 'Secondary Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('Undervoltage.PrimaryMode', '1'), ('Undervoltage.PrimaryPickup', '100'), ('Undervoltage.PrimaryActDelay', '10'), ('Undervoltage.SecondaryMode', '0'), ('Undervoltage.SecondaryPickup', '90'), ('Undervoltage.SecondaryActDelay', '10');
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_27View', '', 2, 1, 1);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_27View', '', 2, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('_27View', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
     ('_27View', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
@@ -1213,7 +1213,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_59View________:SecondaryActDelay', 2, 'Overvoltage.SecondaryActDelay', '200060067', 'Delay', 'Secondary Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('Overvoltage.PrimaryMode', '1'), ('Overvoltage.PrimaryPickup', '140'), ('Overvoltage.PrimaryActDelay', '10'), ('Overvoltage.SecondaryMode', '0'), ('Overvoltage.SecondaryPickup', '130'), ('Overvoltage.SecondaryActDelay', '10');
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59View', '', 2, 1, 1);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59View', '', 2, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('_59View', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
     ('_59View', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
@@ -1235,7 +1235,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_81View________:SecondaryActDelay', 2, 'Frequency81.SecondaryActDelay', '200060077', 'Delay', 'Secondary Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('Frequency81.PrimaryMode', '1'), ('Frequency81.PrimaryPickup', '57'), ('Frequency81.PrimaryActDelay', '10'), ('Frequency81.SecondaryMode', '0'), ('Frequency81.SecondaryPickup', '58'), ('Frequency81.SecondaryActDelay', '10');
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_81View', '', 2, 1, 1);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_81View', '', 2, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('_81View', 'Primary', 'GroupBox', 0, 'Primary', -1, 'M'),
     ('_81View', 'Primary.PrimaryMode', 'ComboBox', 1, 'Mode', -1, 'M'),
@@ -1506,3 +1506,197 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('SensingTransformersView', 'STConfig.BusPTSecondary', 'NumericTextBox', 5, 'Bus PT Secondary', -1, 'M');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.2', 'Sensing Transformers', 'SensingTransformersView', '', 'SensingTransformersController', 0);
+
+-- Bus, auxiliary input and field output metering, each with its per-unit form beside it as the generator's
+-- (generated MeterBus/MeterBusPU, MeterAux, MeterOutput/MeterOutputPU, MeterPowerPU, MeterSyncPU; the plug-in's
+-- AppMeterController subclasses, blank in USB-power-only mode), and the system status lights (MeterSystemStatus:
+-- an LED container on the live bit field, each light its binary point).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting) VALUES
+    ('MeterBus_______:BusVab', 2, 'BusMetering.Vab', '300000500', 'MeterVoltage', 'Bus Vab', 1, 0, '', 1),
+    ('MeterBus_______:BusFrequency', 2, 'BusMetering.Frequency', '300000501', 'MeterFrequency', 'Bus Frequency', 1, 0, '', 1),
+    ('MeterBusPU_____:BusVabPU', 2, 'BusMetering.VabPU', '300000600', 'MeterPU', 'Bus Vab', 1, 0, '', 1),
+    ('MeterAux_______:AuxInput', 2, 'AuxMetering.Voltage', '300000700', 'MeterVoltage', 'Auxiliary Input', 1, 0, '', 1),
+    ('MeterOutput____:FieldVoltage', 2, 'OutputMetering.FieldVoltage', '300000800', 'MeterVoltage', 'Field Voltage', 1, 0, '', 1),
+    ('MeterOutput____:FieldCurrent', 2, 'OutputMetering.FieldCurrent', '300000801', 'MeterCurrent', 'Field Current', 1, 0, '', 1),
+    ('MeterOutputPU__:FieldVoltagePU', 2, 'OutputMetering.FieldVoltagePU', '300000900', 'MeterPU', 'Field Voltage', 1, 0, '', 1),
+    ('MeterOutputPU__:FieldCurrentPU', 2, 'OutputMetering.FieldCurrentPU', '300000901', 'MeterPU', 'Field Current', 1, 0, '', 1),
+    ('MeterPowerPU___:PowerKWPU', 2, 'PowerMetering.KWPU', '300001000', 'MeterPU', 'kW', 1, 0, '', 1),
+    ('MeterPowerPU___:PowerKvarPU', 2, 'PowerMetering.KvarPU', '300001001', 'MeterPU', 'kvar', 1, 0, '', 1),
+    ('MeterSyncPU____:SlipFrequency', 2, 'SyncMetering.SlipFrequency', '300000300', 'MeterFrequency', 'Slip Frequency', 1, 0, '', 1),
+    ('MeterSyncPU____:VoltageDiffPU', 2, 'SyncMetering.VoltageDiffPU', '300001100', 'MeterPU', 'Voltage Difference', 1, 0, '', 1),
+    ('MeterSystemStat:SystemStatus', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'System Status', 1, 0, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('BusMetering.Vab', '0'), ('BusMetering.Frequency', '0'), ('BusMetering.VabPU', '0'),
+    ('AuxMetering.Voltage', '0'), ('OutputMetering.FieldVoltage', '0'), ('OutputMetering.FieldCurrent', '0'),
+    ('OutputMetering.FieldVoltagePU', '0'), ('OutputMetering.FieldCurrentPU', '0'), ('PowerMetering.KWPU', '0'),
+    ('PowerMetering.KvarPU', '0'), ('SyncMetering.VoltageDiffPU', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('BusMetering.Vab', '0'), ('BusMetering.Frequency', '0'), ('BusMetering.VabPU', '0'),
+    ('AuxMetering.Voltage', '0'), ('OutputMetering.FieldVoltage', '0'), ('OutputMetering.FieldCurrent', '0'),
+    ('OutputMetering.FieldVoltagePU', '0'), ('OutputMetering.FieldCurrentPU', '0'), ('PowerMetering.KWPU', '0'),
+    ('PowerMetering.KvarPU', '0'), ('SyncMetering.VoltageDiffPU', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterBus', '', 1, 1, 0), ('MeterBusPU', '', 1, 1, 0), ('MeterAux', '', 1, 1, 0), ('MeterOutput', '', 1, 1, 0),
+    ('MeterOutputPU', '', 1, 1, 0), ('MeterPowerPU', '', 1, 1, 0), ('MeterSyncPU', '', 1, 1, 0), ('MeterSystemStatus', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('MeterBus', 'Bus', 'GroupBox', 0, 'Bus', -1, 'M', ''),
+    ('MeterBus', 'Bus.BusVab', 'MeterValue', 1, 'Vab', -1, 'M', ''),
+    ('MeterBus', 'Bus.BusFrequency', 'MeterValue', 2, 'Frequency', -1, 'M', ''),
+    ('MeterBusPU', 'Bus', 'GroupBox', 0, 'Bus', -1, 'M', ''),
+    ('MeterBusPU', 'Bus.BusVabPU', 'MeterValue', 1, 'Vab', -1, 'M', ''),
+    ('MeterAux', 'Aux', 'GroupBox', 0, 'Auxiliary Input', -1, 'M', ''),
+    ('MeterAux', 'Aux.AuxInput', 'MeterValue', 1, 'Aux Input', -1, 'M', ''),
+    ('MeterOutput', 'Field', 'GroupBox', 0, 'Field', -1, 'M', ''),
+    ('MeterOutput', 'Field.FieldVoltage', 'MeterValue', 1, 'Field Voltage', -1, 'M', ''),
+    ('MeterOutput', 'Field.FieldCurrent', 'MeterValue', 2, 'Field Current', -1, 'M', ''),
+    ('MeterOutputPU', 'Field', 'GroupBox', 0, 'Field', -1, 'M', ''),
+    ('MeterOutputPU', 'Field.FieldVoltagePU', 'MeterValue', 1, 'Field Voltage', -1, 'M', ''),
+    ('MeterOutputPU', 'Field.FieldCurrentPU', 'MeterValue', 2, 'Field Current', -1, 'M', ''),
+    ('MeterPowerPU', 'Power', 'GroupBox', 0, 'Power', -1, 'M', ''),
+    ('MeterPowerPU', 'Power.PowerKWPU', 'MeterValue', 1, 'kW', -1, 'M', ''),
+    ('MeterPowerPU', 'Power.PowerKvarPU', 'MeterValue', 2, 'kvar', -1, 'M', ''),
+    ('MeterSyncPU', 'Sync', 'GroupBox', 0, 'Synchronizer', -1, 'M', ''),
+    ('MeterSyncPU', 'Sync.SlipFrequency', 'MeterValue', 1, 'Slip Frequency', -1, 'M', ''),
+    ('MeterSyncPU', 'Sync.VoltageDiffPU', 'MeterValue', 2, 'Voltage Difference', -1, 'M', ''),
+    ('MeterSystemStatus', 'SystemStatus', 'LEDcontainer', 0, 'System Status', -1, 'M', ''),
+    ('MeterSystemStatus', 'SystemStatus.SetpointAtLowerLimit', 'LED', 1, 'Setpoint At Lower Limit', -1, 'M', 'Bit=37'),
+    ('MeterSystemStatus', 'SystemStatus.SetpointAtUpperLimit', 'LED', 2, 'Setpoint At Upper Limit', -1, 'M', 'Bit=38');
+
+-- Tracking and the per-unit summary (generated MeterTracking and MeterSummaryPU, the plug-in's MeterTrackingController
+-- and MeterSummaryPUController): On/Off of external and internal tracking and null balance (and the stabilizer),
+-- each from its binary point, as on the summary; and the network load share meter (generated MeterNLS, the plug-in's
+-- MeterNLSController over 010 BaseMeterController: shown whatever the power mode).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterCount', 'MeterCount', 'UINT16', '', '', '', 'None', 'None');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterNLS_______:NLSStatusNumGen', 2, 'NLSMetering.GensOnline', '300001200', 'MeterCount', 'Generators Online', 1, 0, 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('NLSMetering.GensOnline', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('NLSMetering.GensOnline', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterTracking', '', 1, 1, 0), ('MeterSummaryPU', '', 1, 1, 0), ('MeterNLS', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterTracking', 'Tracking', 'GroupBox', 0, 'Tracking', -1, 'M'),
+    ('MeterTracking', 'Tracking.ExternalTrackStatus', 'MeterValue', 1, 'External Tracking', -1, 'M'),
+    ('MeterTracking', 'Tracking.InternalTrackStatus', 'MeterValue', 2, 'Internal Tracking', -1, 'M'),
+    ('MeterTracking', 'Tracking.NullBalanceStatus', 'MeterValue', 3, 'Null Balance', -1, 'M'),
+    ('MeterSummaryPU', 'Summary', 'GroupBox', 0, 'Status', -1, 'M'),
+    ('MeterSummaryPU', 'Summary.ExternalTrackStatus', 'MeterValue', 1, 'External Tracking', -1, 'M'),
+    ('MeterSummaryPU', 'Summary.InternalTrackStatus', 'MeterValue', 2, 'Internal Tracking', -1, 'M'),
+    ('MeterSummaryPU', 'Summary.NullBalanceStatus', 'MeterValue', 3, 'Null Balance', -1, 'M'),
+    ('MeterSummaryPU', 'Summary.PSSActiveStatus', 'MeterValue', 4, 'PSS Active', -1, 'M'),
+    ('MeterNLS', 'NLS', 'GroupBox', 0, 'Network Load Share', -1, 'M'),
+    ('MeterNLS', 'NLS.NLSStatusNumGen', 'MeterValue', 1, 'Generators Online', -1, 'M');
+
+-- Contact inputs and outputs, configurable elements and configurable protection metering (generated MeterInputs,
+-- MeterOutputs, MeterConfigElements, MeterConfigProtection; the plug-in's controllers over 017's): LED containers
+-- on the live bit field (AllBitsBitmap), each LED given its binary point by its controller (inputs, outputs,
+-- CONFIGELEMENTn_OUTPUT/_ALARM, each protection element's threshold 1 trip point and the three after it two apart)
+-- and its label: inputs, outputs and protection elements read live (AppCommonKeys.InputLabels, OutputLabels,
+-- ConfigProtectionLabels), the configurable elements from the settings (ConfigurableElementLabels).
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+    SELECT 44 + i, 'CONFIGELEMENT' || i || '_OUTPUT', 'Configelement' || i || ' Output', 'CONFIGELEMENT' || i FROM n
+    UNION ALL SELECT 52 + i, 'CONFIGELEMENT' || i || '_ALARM', 'Configelement' || i || ' Alarm', 'CONFIGELEMENT' || i FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterInputs____:Inputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Inputs', 1, 0, 0),
+    ('MeterOutputs___:Outputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Outputs', 1, 0, 0),
+    ('MeterConfigElem:ConfigElements', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Configurable Elements', 1, 0, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'MeterConfigProt:Element' || i, 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Configurable Protection ' || i, 1, 0, 0 FROM n
+    UNION ALL SELECT 'InputLabels.Input' || i, 2, 'InputLabels.Input' || i, CAST(600500000 + i - 1 AS TEXT), 'Text', 'Input ' || i || ' Label', 1, 6, 1 FROM n
+    UNION ALL SELECT 'ConfigElement' || i || '.Label', 2, 'ConfigElement' || i || '.Label', CAST(1902700 + i - 1 AS TEXT), 'Text', 'Configurable Element ' || i || ' Label', 1, 6, 1 FROM n
+    UNION ALL SELECT 'ConfigProt' || i || '.Label', 2, 'ConfigProt' || i || '.Label', CAST(700020016 + 100 * (i - 1) AS TEXT), 'Text', 'Config Protection ' || i || ' Label', 1, 6, 1 FROM n
+    UNION ALL SELECT 'OutputLabels.Output' || i, 2, 'OutputLabels.Output' || i, CAST(600600000 + i - 1 AS TEXT), 'Text', 'Output ' || i || ' Label', 1, 6, 1 FROM n WHERE i <= 2;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, 'IN' || substr(SettingName, 18) FROM ObjectDefinitions WHERE SettingName LIKE 'InputLabels.Input%'
+    UNION ALL SELECT SettingName, 'OUT' || substr(SettingName, 20) FROM ObjectDefinitions WHERE SettingName LIKE 'OutputLabels.Output%'
+    UNION ALL SELECT SettingName, 'CONFIG ELEMENT ' || substr(SettingName, 14, 1) FROM ObjectDefinitions WHERE SettingName LIKE 'ConfigElement_.Label'
+    UNION ALL SELECT SettingName, 'CONFIG PROT ' || substr(SettingName, 11, 1) FROM ObjectDefinitions WHERE SettingName LIKE 'ConfigProt_.Label';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings
+    WHERE SettingName LIKE 'InputLabels.Input%' OR SettingName LIKE 'OutputLabels.Output%' OR SettingName LIKE 'ConfigProt_.Label';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterInputs', '', 1, 1, 0), ('MeterOutputs', '', 1, 1, 0), ('MeterConfigElements', '', 2, 1, 1), ('MeterConfigProtection', '', 4, 2, 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterInputs', 'Inputs', 'LEDcontainer', 0, 'Contact Inputs'
+    UNION ALL SELECT 'MeterInputs', 'Inputs.Input' || i, 'LED', i, 'Input ' || i FROM n
+    UNION ALL SELECT 'MeterOutputs', 'Outputs', 'LEDcontainer', 0, 'Contact Outputs'
+    UNION ALL SELECT 'MeterOutputs', 'Outputs.Watchdog', 'LED', 1, 'Watchdog'
+    UNION ALL SELECT 'MeterOutputs', 'Outputs.BreakerShunt', 'LED', 2, 'Breaker Shunt Trip'
+    UNION ALL SELECT 'MeterOutputs', 'Outputs.Output' || i, 'LED', 2 + i, 'Output ' || i FROM n WHERE i <= 2
+    UNION ALL SELECT 'MeterConfigElements', 'ConfigElements', 'LEDcontainer', 0, 'Configurable Elements'
+    UNION ALL SELECT 'MeterConfigElements', 'ConfigElements.StatusElement' || i, 'LED', 2 * i - 1, 'Element ' || i FROM n
+    UNION ALL SELECT 'MeterConfigElements', 'ConfigElements.AlarmElement' || i, 'LED', 2 * i, 'Element ' || i || ' Alarm' FROM n
+    UNION ALL SELECT 'MeterConfigProtection', 'Element' || i, 'LEDcontainer', 10 * i, 'Configurable Protection ' || i FROM n
+    UNION ALL SELECT 'MeterConfigProtection', 'Element' || i || '.Element' || i || 'Threshold' || t, 'LED', 10 * i + t, 'Threshold ' || t
+        FROM n, (SELECT 1 AS t UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4);
+
+-- Sequence of events report (017 ReportView, the plug-in's ReportController, suffix SOE): the event log read from
+-- the device's report file (a row per event: time, binary point, state; the point shown by its description),
+-- cleared with its reset command; opening it writes the user-interface language to the device (600191303). The same
+-- screen with suffix LS shows the network load share status report (read only, unsorted).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('EventLog.ReadAll', 0, 'EventLog.ReadAll', '401000001', 'File', 'Event Log', 1, 0, 0),
+    ('EventLog.Reset', 0, 'EventLog.Reset', '401000006', 'Command', 'Reset Event Log', 1, 6, 0),
+    ('LoadShare.StatusReport', 0, 'LoadShare.StatusReport', '300051000', 'File', 'Network Load Share Status', 1, 0, 0);
+
+-- Alarms (the plug-in's designer MeterAlarmsView, MeterAlarmsController): the active alarms, each read from the device
+-- as its binary point (the next one on each read, 0 after the last) and shown by the point's description; with
+-- registered metering it also registers every alarm source's label (the inputs', outputs' and elements' above).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting) VALUES
+    ('MeterAlarmsView:uiAlarmsList', 5, 'Alarms.ActiveAlarm', '600290010', 'BPI', 'Active Alarm', 1, 0, '**ALLBINARYPOINTS**', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Alarms.ActiveAlarm', '0');
+-- The programmable alarms' labels, read with the alarm screen (AppCommonKeys.ProgrammableAlarmLabels).
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 16)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'ProgrammableAlarm' || i || '.Label', 2, 'ProgrammableAlarm' || i || '.Label', CAST(600310000 + i - 1 AS TEXT), 'Text', 'Programmable Alarm ' || i || ' Label', 1, 6, 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, 'ALARM ' || replace(substr(SettingName, 18), '.Label', '') FROM ObjectDefinitions WHERE SettingName LIKE 'ProgrammableAlarm%.Label';
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName LIKE 'ProgrammableAlarm%.Label';
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('Alarms.ActiveAlarm', '0');
+
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('11', 'Bus', '', '', ''),
+    ('11.1', 'Bus Primary', 'MeterBus', '', 'MeterBusController'),
+    ('11.2', 'Bus Per Unit', 'MeterBusPU', '', 'MeterBusPUController'),
+    ('12', 'Field Output', '', '', ''),
+    ('12.1', 'Field Output Primary', 'MeterOutput', '', 'MeterOutputController'),
+    ('12.2', 'Field Output Per Unit', 'MeterOutputPU', '', 'MeterOutputPUController'),
+    ('13', 'Power (Per Unit)', 'MeterPowerPU', '', 'MeterPowerPUController'),
+    ('14', 'Synchronizer (Per Unit)', 'MeterSyncPU', '', 'MeterSyncPUController'),
+    ('15', 'Summary (Per Unit)', 'MeterSummaryPU', '', 'MeterSummaryPUController'),
+    ('16', 'Auxiliary Input', 'MeterAux', '', 'MeterAuxController'),
+    ('17', 'Tracking', 'MeterTracking', '', 'MeterTrackingController'),
+    ('18', 'Network Load Share', 'MeterNLS', '', 'MeterNLSController'),
+    ('19', 'System Status', 'MeterSystemStatus', '', 'MeterSystemStatusController'),
+    ('20', 'Alarms', 'MeterAlarmsView', '', 'MeterAlarmsController'),
+    ('21', 'Inputs', 'MeterInputs', '', 'MeterInputsController'),
+    ('22', 'Outputs', 'MeterOutputs', '', 'MeterOutputsController'),
+    ('23', 'Configurable Elements', 'MeterConfigElements', '', 'MeterConfigElementsController'),
+    ('24', 'Configurable Protection', 'MeterConfigProtection', '', 'MeterConfigProtectionController'),
+    ('25', 'Sequence of Events', 'ReportView', 'SOE', 'ReportController'),
+    ('26', 'Network Load Share Status', 'ReportView', 'LS', 'ReportController');
+
+-- Startup (generated StartupView, the plug-in's StartupController): the soft-start level and time of the primary and
+-- secondary groups side by side, their tops lined up.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('SoftStartLevel', 'SoftStartLevel', 'Single', '0', '90', '1', 'Percent', 'Percent'),
+    ('SoftStartTime', 'SoftStartTime', 'Single', '1', '7200', '1', 'Seconds', 'Seconds');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('StartupView____:SoftStartPrimaryLevel', 2, 'SoftStart.PriLevel', '200200000', 'SoftStartLevel', 'Primary Soft Start Level', 1, 6, '', 1),
+    ('StartupView____:SoftStartPrimaryTime', 2, 'SoftStart.PriTime', '200200001', 'SoftStartTime', 'Primary Soft Start Time', 1, 6, '', 1),
+    ('StartupView____:SoftStartSecondaryLevel', 2, 'SoftStart.SecLevel', '200200002', 'SoftStartLevel', 'Secondary Soft Start Level', 1, 6, '', 1),
+    ('StartupView____:SoftStartSecondaryTime', 2, 'SoftStart.SecTime', '200200003', 'SoftStartTime', 'Secondary Soft Start Time', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SoftStart.PriLevel', '5'), ('SoftStart.PriTime', '5'),
+    ('SoftStart.SecLevel', '5'), ('SoftStart.SecTime', '5');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('StartupView', '', 2, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('StartupView', 'SoftStartPrimary', 'GroupBox', 0, 'Primary Soft Start', -1, 'M', ''),
+    ('StartupView', 'SoftStartPrimary.SoftStartPrimaryLevel', 'NumericTextBox', 1, 'Level', -1, 'M', ''),
+    ('StartupView', 'SoftStartPrimary.SoftStartPrimaryTime', 'NumericTextBox', 2, 'Time', -1, 'M', ''),
+    ('StartupView', 'SoftStartSecondary', 'GroupBox', 3, 'Secondary Soft Start', -1, 'M', ''),
+    ('StartupView', 'SoftStartSecondary.SoftStartSecondaryLevel', 'NumericTextBox', 4, 'Level', -1, 'M', ''),
+    ('StartupView', 'SoftStartSecondary.SoftStartSecondaryTime', 'NumericTextBox', 5, 'Time', -1, 'M', '');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('3.20', 'Startup', 'StartupView', '', 'StartupController', 0);
