@@ -586,13 +586,14 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('DeviceInfoView', 'Modules.CemAppVersion', 'ReadOnlyTextBox', 12, 'CEM Application Version', -1, 'M'),
     ('DeviceInfoView', 'Modules.CemBootVersion', 'ReadOnlyTextBox', 13, 'CEM Boot Version', -1, 'M');
 
--- The device's logic (PLC code text) and its picture, file keys (010 BEProtocol.AccessLogicItem); a new device's
+-- The device's logic (PLC code text) and its picture, file keys (010 BEProtocol.AccessLogicItem; looked up by name, so
+-- free numbers clear of AppCommonKeys.AEMOutputParameters); a new device's
 -- picture key holds "DEFAULT" (hex, as file keys are): the picture of DefaultLogicData.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('File', 'File', 'FileStream', '', '', '', '', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
-    ('LogicSettings', 0, 'LogicSettings', '600800000', 'File', 'Logic', 1, 6, 0),
-    ('LogicSettingsPic', 0, 'LogicSettingsPic', '600800001', 'File', 'Logic Picture', 1, 6, 0);
+    ('LogicSettings', 0, 'LogicSettings', '710009000', 'File', 'Logic', 1, 6, 0),
+    ('LogicSettingsPic', 0, 'LogicSettingsPic', '710009001', 'File', 'Logic Picture', 1, 6, 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54');
 
 -- The logic variables DeviceLogicRules shows, hides or enables by style and module (its names, in name order).
@@ -1348,7 +1349,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('DataLogConfigView', 'DataLogConfigParams.DataLogConfigParamsParam1', 'ComboBox', 9, 'Parameter 1', -1, 'M');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, ControlSpecificData, PrintSetting) VALUES
-    ('DataLogConfigVi:DataLogEnabled', 2, 'DataLogSettings.logEnable', '600400000', 'List', 'Data Logger Enable', 1, 6, 'EnableList', '', 1),
+    ('DataLogConfigVi:DataLogEnabled', 2, 'DataLogSettings.logEnable', '401600000', 'List', 'Data Logger Enable', 1, 6, 'EnableList', '', 1),
     ('DataLogConfigVi:PreTrigPoints', 2, 'DataLogSettings.logselectPreTrigPts', '600400001', 'TrigPoints', 'Pre-Trigger Points', 1, 6, '', '', 1),
     ('DataLogConfigVi:SampleInterval', 2, 'DataLogSettings.logselectSampTime', '600400002', 'SampleMultiple', 'Sample Interval', 1, 6, '', 'CUSTOMCOMBODATA-2500', 1),
     ('DataLogConfigVi:PostTrigPoints', 1, 'DataLogSettings.PostTrigPoints', '', 'Text', 'Post-Trigger Points', 1, 0, '', '', 0),
@@ -1645,3 +1646,601 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DecsGains.FCRKp', '5'),
     ('DecsGains.RecommendedKaFvr', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('3.16', 'FCR/FVR Gains', -1, 'FCRGainView', 'FCRGainController');
+
+-- ===================================================================================================
+-- The rest of the plug-in's settings screens (generated views; the controllers named in each tree row).
+-- Keys 710000000 and up are free numbers in this file (README: keys no code names).
+-- ===================================================================================================
+
+-- Access (generated AccessView, AccessController): Telnet enable, shown in test mode only, sent at once.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AccessView_____:TelnetEnable', 2, 'Access.TelnetEnable', '600191101', 'OnOff', 'Telnet Enable', 1, 6, 'EnableList', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Access.TelnetEnable', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AccessView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('AccessView', 'Access', 'GroupBox', 0, 'Access', -1, 'M'),
+    ('AccessView', 'Access.TelnetEnable', 'CheckBox', 1, 'Telnet Enable', -1, 'M');
+
+-- Data log triggers (generated DataLogModeTrigView, DataLogLevelTrigView; their controllers): all locked while
+-- the data logger (401600000) is disabled; the level triggers worded for the operating mode.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('ModeTrigList', 0, '0', 'Disabled'), ('ModeTrigList', 1, '1', 'Start'), ('ModeTrigList', 2, '2', 'Stop');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DataLogModeTrig:DataLogModeTrigAVR', 2, 'DataLogModeTrig.AVR', '710000000', 'List', 'AVR Mode Trigger', 1, 6, 'ModeTrigList', 1),
+    ('DataLogModeTrig:DataLogModeTrigFCR', 2, 'DataLogModeTrig.FCR', '710000001', 'List', 'FCR Mode Trigger', 1, 6, 'ModeTrigList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DataLogModeTrig.AVR', '0'), ('DataLogModeTrig.FCR', '0');
+WITH RECURSIVE n(i) AS (SELECT 19 UNION ALL SELECT i + 1 FROM n WHERE i < 31)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'DataLogLevelTri:LevelTrigger' || i || 'Enable', 2, 'DataLogLevelTrig.Enable' || i, CAST(710000100 + i AS TEXT), 'OnOff', 'Level Trigger ' || i || ' Enable', 1, 6, 'EnableList', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE ObjectID LIKE 'DataLogLevelTri:%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('DataLogModeTrigView', '', 1, 1, 0), ('DataLogLevelTrigView', '', 2, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('DataLogModeTrigView', 'DataLogModeTrigGroup', 'GroupBox', 0, 'Mode Triggers', -1, 'M'),
+    ('DataLogModeTrigView', 'DataLogModeTrigGroup.DataLogModeTrigAVR', 'ComboBox', 1, 'AVR', -1, 'M'),
+    ('DataLogModeTrigView', 'DataLogModeTrigGroup.DataLogModeTrigFCR', 'ComboBox', 2, 'FCR', -1, 'M');
+WITH RECURSIVE n(i) AS (SELECT 19 UNION ALL SELECT i + 1 FROM n WHERE i < 31)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'DataLogLevelTrigView', 'LevelTrigger' || i, 'GroupBox', 2 * i, 'Level Trigger ' || i, -1, 'M' FROM n
+    UNION ALL SELECT 'DataLogLevelTrigView', 'LevelTrigger' || i || '.LevelTrigger' || i || 'Enable', 'CheckBox', 2 * i + 1, 'Enable', -1, 'M' FROM n;
+
+-- Sensing transformers (generated SensingTransformersView, SensingTransformersController): the generator PT and
+-- CT groups and the generator voltage, worded for the operating mode.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('SensingConnectionList', 0, '0', '1-Phase AC'), ('SensingConnectionList', 1, '1', '3-Phase ABC'), ('SensingConnectionList', 2, '2', '3-Phase ACB');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SensingTransfor:STConfigVoltage', 2, 'GenVoltConfig.Connection', '501000000', 'List', 'Generator Sensing Connection', 1, 6, 'SensingConnectionList', 1),
+    ('SensingTransfor:STGenPtPrimary', 2, 'GenVoltConfig.PT Primary', '501000001', 'GenVoltage', 'Generator PT Primary', 1, 6, '', 1),
+    ('SensingTransfor:STGenPtSecondary', 2, 'GenVoltConfig.PT Secondary', '501000002', 'GenVoltage', 'Generator PT Secondary', 1, 6, '', 1),
+    ('SensingTransfor:STGenCtPrimary', 2, 'GenCurrConfig.CT Primary', '503000001', 'GenCurrent', 'Generator CT Primary', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('GenVoltConfig.Connection', '1'), ('GenVoltConfig.PT Primary', '480'),
+    ('GenVoltConfig.PT Secondary', '120'), ('GenCurrConfig.CT Primary', '600');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SensingTransformersView', '', 3, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('SensingTransformersView', 'STConfig', 'GroupBox', 0, 'Configuration', -1, 'M'),
+    ('SensingTransformersView', 'STConfig.STConfigVoltage', 'ComboBox', 1, 'Generator Voltage', -1, 'M'),
+    ('SensingTransformersView', 'STGenPt', 'GroupBox', 2, 'Generator PT', -1, 'M'),
+    ('SensingTransformersView', 'STGenPt.STGenPtPrimary', 'NumericTextBox', 3, 'Primary', -1, 'M'),
+    ('SensingTransformersView', 'STGenPt.STGenPtSecondary', 'NumericTextBox', 4, 'Secondary', -1, 'M'),
+    ('SensingTransformersView', 'STGenCt', 'GroupBox', 5, 'Generator CT', -1, 'M'),
+    ('SensingTransformersView', 'STGenCt.STGenCtPrimary', 'NumericTextBox', 6, 'Primary', -1, 'M');
+
+-- Operating mode (generated OperatingModeView, OperatingModeController): generator or motor (renames the trees),
+-- and the raise/lower configuration, open in motor mode from CC 6.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('RaiseLowerConfigList', 0, '0', 'Setpoint'), ('RaiseLowerConfigList', 1, '1', 'Var/PF');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('OperatingModeVi:Mode', 2, 'SystemConfig.OperatingMode', '500000030', 'List', 'Operating Mode', 1, 6, 'OperatingModeList', 1),
+    ('OperatingModeVi:RaiseLowerConfig', 2, 'SystemConfig.RaiseLowerConfig', '710000200', 'List', 'Raise/Lower Configuration', 1, 6, 'RaiseLowerConfigList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SystemConfig.RaiseLowerConfig', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('OperatingModeView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('OperatingModeView', 'OperatingMode', 'GroupBox', 0, 'Operating Mode', -1, 'M'),
+    ('OperatingModeView', 'OperatingMode.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('OperatingModeView', 'OperatingMode.RaiseLowerConfig', 'ComboBox', 2, 'Raise/Lower Configuration', -1, 'M');
+
+-- Bridge (generated BridgeView, BridgeViewController): phases (DC on the base model only), phase selection on a
+-- 1-phase 250N/250E, and the power input voltage, frequency and overspeed of the 250N/250E.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('BridgeFreq', 'BridgeFreq', 'Single', '50', '500', '1', 'Hz', 'Hz');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('BridgePhaseList', 0, '0', '3-Phase'), ('BridgePhaseList', 1, '1', '1-Phase'), ('BridgePhaseList', 2, '2', 'DC'),
+    ('BridgePhaseSelList', 0, '0', 'A-B'), ('BridgePhaseSelList', 1, '1', 'B-C'), ('BridgePhaseSelList', 2, '2', 'C-A'),
+    ('BridgeVoltageList', 0, '0', '60 - 120'), ('BridgeVoltageList', 1, '1', '120 - 240');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('BridgeView_____:Phase', 2, 'Bridge.Phase', '710000300', 'List', 'Bridge Power Input Phases', 1, 6, 'BridgePhaseList', 1),
+    ('BridgeView_____:PhaseSelection', 2, 'Bridge.PhaseSelection', '710000301', 'List', 'Bridge Phase Selection', 1, 6, 'BridgePhaseSelList', 1),
+    ('BridgeView_____:Voltage', 2, 'Bridge.Voltage', '710000302', 'List', 'Bridge Power Input Voltage', 1, 6, 'BridgeVoltageList', 1),
+    ('BridgeView_____:Freq', 2, 'Bridge.Freq', '710000303', 'BridgeFreq', 'Bridge Power Input Frequency', 1, 6, '', 1),
+    ('BridgeView_____:MaxOverSpeed', 2, 'Bridge.MaxOverSpeed', '710000304', 'Percent', 'Bridge Maximum Overspeed', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Bridge.Phase', '0'), ('Bridge.PhaseSelection', '0'), ('Bridge.Voltage', '0'),
+    ('Bridge.Freq', '60'), ('Bridge.MaxOverSpeed', '110');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BridgeView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('BridgeView', 'Bridge', 'GroupBox', 0, 'Bridge', -1, 'M'),
+    ('BridgeView', 'Bridge.Phase', 'ComboBox', 1, 'Power Input Phases', -1, 'M'),
+    ('BridgeView', 'Bridge.PhaseSelection', 'ComboBox', 2, 'Phase Selection', -1, 'M'),
+    ('BridgeView', 'Bridge.Voltage', 'ComboBox', 3, 'Power Input Voltage', -1, 'M'),
+    ('BridgeView', 'Bridge.Freq', 'NumericTextBox', 4, 'Power Input Frequency', -1, 'M'),
+    ('BridgeView', 'Bridge.MaxOverSpeed', 'NumericTextBox', 5, 'Maximum Overspeed', -1, 'M');
+
+-- Bus condition detection (generated BusStatusView, BusStatusDetectionSettingsController): generator and bus dead
+-- and stable levels, in per unit of their rated voltages when thresholds are per unit; worded for the mode.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'BusStatusView__:' || c, 2, 'BusStatus.' || c, CAST(710000400 + rowid AS TEXT), a, c, 1, 6, '', 1 FROM (
+        SELECT 1 AS rowid, 'GenConditionDeadThreshold' AS c, 'GenVoltage' AS a UNION ALL SELECT 2, 'GenConditionDeadActDelay', 'Delay'
+        UNION ALL SELECT 3, 'GenConditionFailedActDelay', 'Delay' UNION ALL SELECT 4, 'GenStableOverVoltPickup', 'GenVoltage'
+        UNION ALL SELECT 5, 'GenStableOverVoltDropout', 'GenVoltage' UNION ALL SELECT 6, 'GenStableUnderVoltPickup', 'GenVoltage'
+        UNION ALL SELECT 7, 'GenStableUnderVoltDropout', 'GenVoltage' UNION ALL SELECT 8, 'GenStableStableActDelay', 'Delay'
+        UNION ALL SELECT 9, 'BusConditionDeadThreshold', 'GenVoltage' UNION ALL SELECT 10, 'BusStableOverVoltPickup', 'GenVoltage'
+        UNION ALL SELECT 11, 'BusStableOverVoltDropout', 'GenVoltage' UNION ALL SELECT 12, 'BusStableUnderVoltPickup', 'GenVoltage'
+        UNION ALL SELECT 13, 'BusStableUnderVoltDropout', 'GenVoltage');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('BusStatus.GenConditionDeadThreshold', '50'), ('BusStatus.GenConditionDeadActDelay', '1'),
+    ('BusStatus.GenConditionFailedActDelay', '1'), ('BusStatus.GenStableOverVoltPickup', '528'), ('BusStatus.GenStableOverVoltDropout', '518'),
+    ('BusStatus.GenStableUnderVoltPickup', '432'), ('BusStatus.GenStableUnderVoltDropout', '442'), ('BusStatus.GenStableStableActDelay', '1'),
+    ('BusStatus.BusConditionDeadThreshold', '60'), ('BusStatus.BusStableOverVoltPickup', '528'), ('BusStatus.BusStableOverVoltDropout', '518'),
+    ('BusStatus.BusStableUnderVoltPickup', '432'), ('BusStatus.BusStableUnderVoltDropout', '442');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BusStatusView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('BusStatusView', 'Gen', 'GroupBox', 0, 'Generator Sensing', -1, 'M'),
+    ('BusStatusView', 'Gen.GenCondition', 'GroupBox', 1, 'Generator Condition', -1, 'M'),
+    ('BusStatusView', 'GenCondition.GenConditionDeadThreshold', 'NumericTextBox', 2, 'Dead Gen Threshold', -1, 'M'),
+    ('BusStatusView', 'GenCondition.GenConditionDeadActDelay', 'NumericTextBox', 3, 'Dead Gen Activation Delay', -1, 'M'),
+    ('BusStatusView', 'GenCondition.GenConditionFailedActDelay', 'NumericTextBox', 4, 'Gen Failed Activation Delay', -1, 'M'),
+    ('BusStatusView', 'Gen.GenStable', 'GroupBox', 5, 'Generator Stable', -1, 'M'),
+    ('BusStatusView', 'GenStable.GenStableOverVoltPickup', 'NumericTextBox', 6, 'Overvoltage Pickup', -1, 'M'),
+    ('BusStatusView', 'GenStable.GenStableOverVoltDropout', 'NumericTextBox', 7, 'Overvoltage Dropout', -1, 'M'),
+    ('BusStatusView', 'GenStable.GenStableUnderVoltPickup', 'NumericTextBox', 8, 'Undervoltage Pickup', -1, 'M'),
+    ('BusStatusView', 'GenStable.GenStableUnderVoltDropout', 'NumericTextBox', 9, 'Undervoltage Dropout', -1, 'M'),
+    ('BusStatusView', 'GenStable.GenStableStableActDelay', 'NumericTextBox', 10, 'Gen Stable Activation Delay', -1, 'M'),
+    ('BusStatusView', 'Bus', 'GroupBox', 11, 'Bus Sensing', -1, 'M'),
+    ('BusStatusView', 'Bus.BusConditionDeadThreshold', 'NumericTextBox', 12, 'Dead Bus Threshold', -1, 'M'),
+    ('BusStatusView', 'Bus.BusStableOverVoltPickup', 'NumericTextBox', 13, 'Overvoltage Pickup', -1, 'M'),
+    ('BusStatusView', 'Bus.BusStableOverVoltDropout', 'NumericTextBox', 14, 'Overvoltage Dropout', -1, 'M'),
+    ('BusStatusView', 'Bus.BusStableUnderVoltPickup', 'NumericTextBox', 15, 'Undervoltage Pickup', -1, 'M'),
+    ('BusStatusView', 'Bus.BusStableUnderVoltDropout', 'NumericTextBox', 16, 'Undervoltage Dropout', -1, 'M');
+
+-- Breaker hardware (generated BrkrMngmtConfigView, BrkrMngmtConfigSettingsController): the generator breaker
+-- always configured, its contact type, pulse times and dead-bus close; worded for the operating mode.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('BkrConfiguredList', 0, '0', 'NOT Configured'), ('BkrConfiguredList', 1, '1', 'Configured'),
+    ('BkrContactTypeList', 0, '0', 'Pulse'), ('BkrContactTypeList', 1, '1', 'Continuous');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('BrkrMngmtConfig:GenBkrConfigured', 2, 'GenBreaker.Configured', '710000500', 'List', 'Gen Breaker Configured', 1, 6, 'BkrConfiguredList', 1),
+    ('BrkrMngmtConfig:GenBkrContactType', 2, 'GenBreaker.ContactType', '710000501', 'List', 'Gen Breaker Contact Type', 1, 6, 'BkrContactTypeList', 1),
+    ('BrkrMngmtConfig:GenBkrPanelOpenPulseTime', 2, 'GenBreaker.OpenPulseTime', '710000502', 'Delay', 'Gen Breaker Open Pulse Time', 1, 6, '', 1),
+    ('BrkrMngmtConfig:GenBkrPanelClosePulseTime', 2, 'GenBreaker.ClosePulseTime', '710000503', 'Delay', 'Gen Breaker Close Pulse Time', 1, 6, '', 1),
+    ('BrkrMngmtConfig:GenBkrDeadGenClose', 2, 'GenBreaker.DeadGenClose', '710000504', 'OnOff', 'Dead Gen Close Enable', 1, 6, 'EnableList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('GenBreaker.Configured', '1'), ('GenBreaker.ContactType', '0'),
+    ('GenBreaker.OpenPulseTime', '0.1'), ('GenBreaker.ClosePulseTime', '0.1'), ('GenBreaker.DeadGenClose', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BrkrMngmtConfigView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('BrkrMngmtConfigView', 'GenAndMainsBkr', 'GroupBox', 0, 'Gen Breaker', -1, 'M', ''),
+    ('BrkrMngmtConfigView', 'GenAndMainsBkr.GenBkr', 'GroupBox', 1, 'Generator Breaker Hardware', -1, 'M', ''),
+    ('BrkrMngmtConfigView', 'GenBkr.GenBkrConfigured', 'GroupBox', 2, 'Gen Breaker', -1, 'M', ''),
+    ('BrkrMngmtConfigView', 'GenBkrConfigured.GenBkrConfiguredNotConfigured', 'RadioControl', 3, 'NOT Configured', -1, 'M', 'Index=0'),
+    ('BrkrMngmtConfigView', 'GenBkrConfigured.GenBkrConfiguredConfigured', 'RadioControl', 4, 'Configured', -1, 'M', 'Index=1'),
+    ('BrkrMngmtConfigView', 'GenBkr.GenBkrContactType', 'GroupBox', 5, 'Contact Type', -1, 'M', ''),
+    ('BrkrMngmtConfigView', 'GenBkrContactType.GenBkrContactTypePulse', 'RadioControl', 6, 'Pulse', -1, 'M', 'Index=0'),
+    ('BrkrMngmtConfigView', 'GenBkrContactType.GenBkrContactTypeContinuous', 'RadioControl', 7, 'Continuous', -1, 'M', 'Index=1'),
+    ('BrkrMngmtConfigView', 'GenBkr.GenBkrPanel', 'GroupBox', 8, 'Pulse Times', -1, 'M', ''),
+    ('BrkrMngmtConfigView', 'GenBkrPanel.GenBkrPanelOpenPulseTime', 'NumericTextBox', 9, 'Open Pulse Time', -1, 'M', ''),
+    ('BrkrMngmtConfigView', 'GenBkrPanel.GenBkrPanelClosePulseTime', 'NumericTextBox', 10, 'Close Pulse Time', -1, 'M', ''),
+    ('BrkrMngmtConfigView', 'GenBkr.GenBkrDeadGenClose', 'CheckBox', 11, 'Dead Gen Close Enable', -1, 'M', '');
+
+-- CANbus (generated CanbusSettingsView, CanbusSettingsController): the J1939 address.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('CanbusSettingsV:CanbusEnable', 2, 'Canbus.Enable', '710000600', 'OnOff', 'CANbus Enable', 1, 6, 'EnableList', 1),
+    ('CanbusSettingsV:CanbusAddress', 2, 'Canbus.Address', '710000601', 'J1939Address', 'CANbus J1939 Address', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Canbus.Enable', '0'), ('Canbus.Address', '234');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('CanbusSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('CanbusSettingsView', 'Canbus', 'GroupBox', 0, 'CANbus', -1, 'M'),
+    ('CanbusSettingsView', 'Canbus.CanbusEnable', 'CheckBox', 1, 'Enable', -1, 'M'),
+    ('CanbusSettingsView', 'Canbus.CanbusAddress', 'NumericTextBox', 2, 'J1939 Address', -1, 'M');
+
+-- Contact inputs and outputs (generated ConfigurableInputsView, OutputView; their controllers): a group an
+-- input/output, those the style has not hidden (the 250E has 10 inputs and 9 outputs).
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 14)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'ConfigurableInp:Input' || i || 'Label', 2, 'ContactInput.Label' || i, CAST(600500000 + i - 1 AS TEXT), 'Text', 'Input ' || i || ' Label', 1, 6, '', 1 FROM n
+    UNION ALL SELECT 'OutputView_____:Output' || i || 'Label', 2, 'ContactOutput.Label' || i, CAST(600600000 + i - 1 AS TEXT), 'Text', 'Output ' || i || ' Label', 1, 6, '', 1 FROM n WHERE i <= 11;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, CASE WHEN ObjectID LIKE 'Output%' THEN 'OUTPUT ' ELSE 'INPUT ' END || substr(SettingName, instr(SettingName, 'Label') + 5)
+    FROM ObjectDefinitions WHERE ObjectID LIKE 'ConfigurableInp:%' OR ObjectID LIKE 'OutputView_____:%';
+-- The labels are the device's (AppCommonKeys.InputLabels/OutputLabels), also read live (Domain.NumInputs).
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName LIKE 'ContactInput.Label%' OR SettingName LIKE 'ContactOutput.Label%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('ConfigurableInputsView', '', 2, 1, 0), ('OutputView', '', 2, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 14)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'ConfigurableInputsView', 'Input' || i, 'GroupBox', 2 * i, 'Input ' || i, -1, 'M' FROM n
+    UNION ALL SELECT 'ConfigurableInputsView', 'Input' || i || '.Input' || i || 'Label', 'TextBox', 2 * i + 1, 'Label', -1, 'M' FROM n
+    UNION ALL SELECT 'OutputView', 'Output' || i, 'GroupBox', 2 * i, 'Output ' || i, -1, 'M' FROM n WHERE i <= 11
+    UNION ALL SELECT 'OutputView', 'Output' || i || '.Output' || i || 'Label', 'TextBox', 2 * i + 1, 'Label', -1, 'M' FROM n WHERE i <= 11;
+
+-- Remote RTD and thermocouple inputs (generated views; their controllers): editable only with the AEM enabled.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RemoteRTDInputs:RTD1Label', 2, 'AEMRtd.Label1', '710000700', 'Text', 'RTD Input 1 Label', 1, 6, '', 1),
+    ('RemoteThermoInp:Thermo1Label', 2, 'AEMThermo.Label1', '710000701', 'Text', 'Thermocouple Input 1 Label', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('AEMRtd.Label1', 'RTD INPUT 1'), ('AEMThermo.Label1', 'THRM INPUT 1');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('RemoteRTDInputsView', '', 1, 1, 0), ('RemoteThermoInputsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('RemoteRTDInputsView', 'RTD1', 'GroupBox', 0, 'RTD Input 1', -1, 'M'),
+    ('RemoteRTDInputsView', 'RTD1.RTD1Label', 'TextBox', 1, 'Label', -1, 'M'),
+    ('RemoteThermoInputsView', 'Thermo1', 'GroupBox', 0, 'Thermocouple Input 1', -1, 'M'),
+    ('RemoteThermoInputsView', 'Thermo1.Thermo1Label', 'TextBox', 1, 'Label', -1, 'M');
+
+-- PMG and PSS output (generated PMGView, PSSOutputView; their controllers, the PSS output locked without the
+-- PSS option).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('PMGView________:PMGEnable', 2, 'PMG.Enable', '710000800', 'OnOff', 'PMG Enable', 1, 6, 'EnableList', 1),
+    ('PSSOutputView__:PSSOutputLimitUpper', 2, 'PSSOutput.LimitUpper', '710000810', 'Percent', 'PSS Output Upper Limit', 1, 6, '', 1),
+    ('PSSOutputView__:PSSOutputLimitLower', 2, 'PSSOutput.LimitLower', '710000811', 'Percent', 'PSS Output Lower Limit', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PMG.Enable', '0'), ('PSSOutput.LimitUpper', '10'), ('PSSOutput.LimitLower', '10');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('PMGView', '', 1, 1, 0), ('PSSOutputView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('PMGView', 'PMG', 'GroupBox', 0, 'PMG', -1, 'M'),
+    ('PMGView', 'PMG.PMGEnable', 'CheckBox', 1, 'Enable', -1, 'M'),
+    ('PSSOutputView', 'PSSOutputLimit', 'GroupBox', 0, 'Output Limiter', -1, 'M'),
+    ('PSSOutputView', 'PSSOutputLimit.PSSOutputLimitUpper', 'NumericTextBox', 1, 'Upper Limit', -1, 'M'),
+    ('PSSOutputView', 'PSSOutputLimit.PSSOutputLimitLower', 'NumericTextBox', 2, 'Lower Limit', -1, 'M');
+
+-- Auto tracking (generated AutoTrackingView, AutoTrackingController): each tracking's delay and traverse rate
+-- editable only while it is enabled; external tracking as the style allows.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AutoTrackingView', '', 2, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('AutoTrackingView', 'InternalTrackingGroup', 'GroupBox', 0, 'Internal Tracking', -1, 'M'),
+    ('AutoTrackingView', 'InternalTrackingGroup.InternalTrackingGroupEnable', 'CheckBox', 1, 'Enable', -1, 'M'),
+    ('AutoTrackingView', 'InternalTrackingGroup.InternalTrackingGroupDelay', 'NumericTextBox', 2, 'Delay', -1, 'M'),
+    ('AutoTrackingView', 'InternalTrackingGroup.InternalTrackingGroupTraverseRate', 'NumericTextBox', 3, 'Traverse Rate', -1, 'M'),
+    ('AutoTrackingView', 'ExternalTrackingGroup', 'GroupBox', 4, 'External Tracking', -1, 'M'),
+    ('AutoTrackingView', 'ExternalTrackingGroup.ExternalTrackingGroupEnable', 'CheckBox', 5, 'Enable', -1, 'M'),
+    ('AutoTrackingView', 'ExternalTrackingGroup.ExternalTrackingGroupDelay', 'NumericTextBox', 6, 'Delay', -1, 'M'),
+    ('AutoTrackingView', 'ExternalTrackingGroup.ExternalTrackingGroupTraverseRate', 'NumericTextBox', 7, 'Traverse Rate', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AutoTrackingVie:InternalTrackingGroupEnable', 2, 'AutoTracking.InternalEnable', '710000900', 'OnOff', 'Internal Tracking Enable', 1, 6, 'EnableList', 1),
+    ('AutoTrackingVie:InternalTrackingGroupDelay', 2, 'AutoTracking.InternalDelay', '710000901', 'Delay', 'Internal Tracking Delay', 1, 6, '', 1),
+    ('AutoTrackingVie:InternalTrackingGroupTraverseRate', 2, 'AutoTracking.InternalTraverseRate', '710000902', 'Delay', 'Internal Tracking Traverse Rate', 1, 6, '', 1),
+    ('AutoTrackingVie:ExternalTrackingGroupEnable', 2, 'AutoTracking.ExternalEnable', '710000903', 'OnOff', 'External Tracking Enable', 1, 6, 'EnableList', 1),
+    ('AutoTrackingVie:ExternalTrackingGroupDelay', 2, 'AutoTracking.ExternalDelay', '710000904', 'Delay', 'External Tracking Delay', 1, 6, '', 1),
+    ('AutoTrackingVie:ExternalTrackingGroupTraverseRate', 2, 'AutoTracking.ExternalTraverseRate', '710000905', 'Delay', 'External Tracking Traverse Rate', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('AutoTracking.InternalEnable', '0'), ('AutoTracking.InternalDelay', '0.1'),
+    ('AutoTracking.InternalTraverseRate', '20'), ('AutoTracking.ExternalEnable', '0'), ('AutoTracking.ExternalDelay', '0.1'),
+    ('AutoTracking.ExternalTraverseRate', '20');
+
+-- Summing point (generated SummingPointView, SummingPointController): OEL levels in per unit of the rated current
+-- when thresholds are per unit.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'SummingPointVie:' || c, 2, 'SummingPointOEL.' || c, CAST(710001000 + rowid AS TEXT), 'GenCurrent', c, 1, 6, '', 1 FROM (
+        SELECT 1 AS rowid, 'PriOffLineHighLevel' AS c UNION ALL SELECT 2, 'PriOffLineLowLevel' UNION ALL SELECT 3, 'SecOffLineHighLevel'
+        UNION ALL SELECT 4, 'SecOffLineLowLevel' UNION ALL SELECT 5, 'PriOnLineHighLevel' UNION ALL SELECT 6, 'PriOnLineMediumLevel'
+        UNION ALL SELECT 7, 'PriOnLineLowLevel' UNION ALL SELECT 8, 'SecOnLineHighLevel' UNION ALL SELECT 9, 'SecOnLineMediumLevel'
+        UNION ALL SELECT 10, 'SecOnLineLowLevel');
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '600' FROM ObjectDefinitions WHERE ObjectID LIKE 'SummingPointVie:%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SummingPointView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'SummingPointView', 'OffLine', 'GroupBox', 0, 'Off-Line', -1, 'M'
+    UNION ALL SELECT 'SummingPointView', 'OnLine', 'GroupBox', 5, 'On-Line', -1, 'M'
+    UNION ALL SELECT 'SummingPointView', CASE WHEN SettingName LIKE '%OffLine%' THEN 'OffLine.' ELSE 'OnLine.' END || substr(ObjectID, 17),
+        'NumericTextBox', 10 + CAST(SettingKey AS INTEGER) - 710001000, substr(ObjectID, 17), -1, 'M'
+    FROM ObjectDefinitions WHERE ObjectID LIKE 'SummingPointVie:%';
+
+-- Governor bias (generated GovernorBiasView, GovernorBiasController): pulse interval and width only for a
+-- pulsed contact.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('ControlContactTypeList', 0, '0', 'Continuous'), ('ControlContactTypeList', 1, '1', 'Proportional');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('GovernorBiasVie:ControlContactType', 2, 'SpeedController.ControlContactType', '710001100', 'List', 'Contact Type', 1, 6, 'ControlContactTypeList', 1),
+    ('GovernorBiasVie:PanelPulseInterval', 2, 'SpeedController.PulseInterval', '710001101', 'Delay', 'Pulse Interval', 1, 6, '', 1),
+    ('GovernorBiasVie:PanelPulseWidth', 2, 'SpeedController.PulseWidth', '710001102', 'Delay', 'Pulse Width', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SpeedController.ControlContactType', '0'), ('SpeedController.PulseInterval', '1'),
+    ('SpeedController.PulseWidth', '0.5');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('GovernorBiasView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('GovernorBiasView', 'Panel', 'GroupBox', 0, 'Governor Bias Control', -1, 'M'),
+    ('GovernorBiasView', 'Panel.ControlContactType', 'ComboBox', 1, 'Contact Type', -1, 'M'),
+    ('GovernorBiasView', 'Panel.PanelPulseInterval', 'NumericTextBox', 2, 'Pulse Interval', -1, 'M'),
+    ('GovernorBiasView', 'Panel.PanelPulseWidth', 'NumericTextBox', 3, 'Pulse Width', -1, 'M');
+
+-- Configurable protection (generated ConfigProtectionView, ConfigProtectionController; one element): a setup
+-- parameter of the device's list (an unknown one falls back to the first) and four thresholds.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('ConfigProtThreshold', 'ConfigProtThreshold', 'Single', '-99999', '99999', '0.01', 'NoUnit', 'NoUnit');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('ConfigProtParamList', 0, '0', 'Gen Vab'), ('ConfigProtParamList', 1, '8', 'Gen Hz'), ('ConfigProtParamList', 2, '20', 'Field V');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ConfigProtectio1:ElementSetupParameter', 2, 'ConfigProt1.ParamSelection', '710001200', 'List', 'Config Protection 1 Parameter', 1, 6, 'ConfigProtParamList', 1),
+    ('ConfigProtectio1:ElementThreshold1Threshold', 2, 'ConfigProt1.Threshold1', '710001201', 'ConfigProtThreshold', 'Config Protection 1 Threshold 1', 1, 6, '', 1),
+    ('ConfigProtectio1:ElementThreshold2Threshold', 2, 'ConfigProt1.Threshold2', '710001202', 'ConfigProtThreshold', 'Config Protection 1 Threshold 2', 1, 6, '', 1),
+    ('ConfigProtectio1:ElementThreshold3Threshold', 2, 'ConfigProt1.Threshold3', '710001203', 'ConfigProtThreshold', 'Config Protection 1 Threshold 3', 1, 6, '', 1),
+    ('ConfigProtectio1:ElementThreshold4Threshold', 2, 'ConfigProt1.Threshold4', '710001204', 'ConfigProtThreshold', 'Config Protection 1 Threshold 4', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ConfigProt1.ParamSelection', '0'), ('ConfigProt1.Threshold1', '0'),
+    ('ConfigProt1.Threshold2', '0'), ('ConfigProt1.Threshold3', '0'), ('ConfigProt1.Threshold4', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('ConfigProtectionView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('ConfigProtectionView', 'Element', 'GroupBox', 0, 'Element', -1, 'M'),
+    ('ConfigProtectionView', 'Element.ElementSetupParameter', 'ComboBox', 1, 'Parameter', -1, 'M'),
+    ('ConfigProtectionView', 'Element.ElementThreshold1Threshold', 'NumericTextBox', 2, 'Threshold 1', -1, 'M'),
+    ('ConfigProtectionView', 'Element.ElementThreshold2Threshold', 'NumericTextBox', 3, 'Threshold 2', -1, 'M'),
+    ('ConfigProtectionView', 'Element.ElementThreshold3Threshold', 'NumericTextBox', 4, 'Threshold 3', -1, 'M'),
+    ('ConfigProtectionView', 'Element.ElementThreshold4Threshold', 'NumericTextBox', 5, 'Threshold 4', -1, 'M');
+
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.8', 'Access', -1, 'AccessView', '', 'AccessController'),
+    ('1.9', 'Data Log Mode Triggers', -1, 'DataLogModeTrigView', '', 'DataLogModeTrigController'),
+    ('1.10', 'Data Log Level Triggers', -1, 'DataLogLevelTrigView', '', 'DataLogLevelTrigController'),
+    ('1.11', 'CANbus', -1, 'CanbusSettingsView', '', 'CanbusSettingsController'),
+    ('1.12', 'Remote RTD Inputs', -1, 'RemoteRTDInputsView', '', 'RemoteRTDInputsController'),
+    ('1.13', 'Remote Thermocouple Inputs', -1, 'RemoteThermoInputsView', '', 'RemoteThermoInputsController'),
+    ('2.2', 'Sensing Transformers', -1, 'SensingTransformersView', '', 'SensingTransformersController'),
+    ('2.3', 'Operating Mode', -1, 'OperatingModeView', '', 'OperatingModeController'),
+    ('2.4', 'Bridge', -1, 'BridgeView', '', 'BridgeViewController'),
+    ('2.5', 'Bus Condition Detection', -1, 'BusStatusView', '', 'BusStatusDetectionSettingsController'),
+    ('2.6', 'Breaker Hardware', -1, 'BrkrMngmtConfigView', '', 'BrkrMngmtConfigSettingsController'),
+    ('2.7', 'Contact Inputs', -1, 'ConfigurableInputsView', '', 'ConfigurableInputsController'),
+    ('2.8', 'Contact Outputs', -1, 'OutputView', '', 'OutputController'),
+    ('2.9', 'PMG', -1, 'PMGView', '', 'PMGController'),
+    ('3.17', 'Auto Tracking', -1, 'AutoTrackingView', '', 'AutoTrackingController'),
+    ('3.18', 'Summing Point', -1, 'SummingPointView', '', 'SummingPointController'),
+    ('3.19', 'Governor Bias Control', -1, 'GovernorBiasView', '', 'GovernorBiasController'),
+    ('3.20', 'PSS Output Limiter', -1, 'PSSOutputView', '', 'PSSOutputController'),
+    ('4.11', 'Configurable Protection 1', -1, 'ConfigProtectionView', '1', 'ConfigProtectionController');
+
+-- ===================================================================================================
+-- The rest of the metering explorer (generated meter views; the plug-in's meter controllers).
+-- ===================================================================================================
+
+-- Status meters (generated MeterSummary, MeterSummaryPU, MeterTracking, MeterPSS; their controllers): On/Off of
+-- external and internal tracking, null balance and the stabilizer, each from its binary point (the PSS meter
+-- closed without the PSS option).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterSummary', '', 1, 1, 0), ('MeterSummaryPU', '', 1, 1, 0), ('MeterTracking', '', 1, 1, 0), ('MeterPSS', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT v, 'Status', 'GroupBox', 0, 'Status', -1, 'M' FROM (SELECT 'MeterSummary' AS v UNION ALL SELECT 'MeterSummaryPU' UNION ALL SELECT 'MeterTracking')
+    UNION ALL SELECT v, 'Status.' || c, 'MeterValue', o, t, -1, 'M' FROM
+        (SELECT 'MeterSummary' AS v UNION ALL SELECT 'MeterSummaryPU' UNION ALL SELECT 'MeterTracking'),
+        (SELECT 'ExternalTrackStatus' AS c, 1 AS o, 'External Tracking' AS t UNION ALL SELECT 'InternalTrackStatus', 2, 'Internal Tracking'
+         UNION ALL SELECT 'NullBalanceStatus', 3, 'Null Balance')
+    UNION ALL SELECT v, 'Status.PSSActiveStatus', 'MeterValue', 4, 'PSS Active', -1, 'M' FROM (SELECT 'MeterSummary' AS v UNION ALL SELECT 'MeterSummaryPU')
+    UNION ALL SELECT 'MeterPSS', 'PSS', 'GroupBox', 0, 'Power System Stabilizer', -1, 'M'
+    UNION ALL SELECT 'MeterPSS', 'PSS.ActiveStatus', 'MeterValue', 1, 'Status', -1, 'M';
+
+-- Synchronizer and network load share meters (generated MeterSync, MeterNLS; their controllers): the generator
+-- (motor) dead, stable and failed lights and the units online, worded for the live operating mode.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterCount', 'MeterCount', 'UINT16', '0', '65535', '1', 'NoUnit', 'NoUnit');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterNLS_______:NLSStatusNumGen', 2, 'NLSMetering.GensOnline', '710002000', 'MeterCount', 'Generators Online', 1, 0, 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('NLSMetering.GensOnline', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('NLSMetering.GensOnline', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterSync', '', 1, 1, 0), ('MeterNLS', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterSync', 'Sync', 'GroupBox', 0, 'Synchronizer', -1, 'M'),
+    ('MeterSync', 'Sync.LED3', 'LED', 1, 'Gen Dead', -1, 'M'),
+    ('MeterSync', 'Sync.LED4', 'LED', 2, 'Gen Stable', -1, 'M'),
+    ('MeterSync', 'Sync.LED5', 'LED', 3, 'Gen Failed', -1, 'M'),
+    ('MeterNLS', 'NLS', 'GroupBox', 0, 'Network Load Share', -1, 'M'),
+    ('MeterNLS', 'NLS.NLSStatusNumGen', 'MeterValue', 1, 'Generators Online', -1, 'M');
+
+-- Contact inputs and outputs, system status and configurable protection (generated MeterInputs, MeterOutputs,
+-- MeterSystemStatus, MeterConfigProtection; their controllers): LED containers on the live bit field
+-- (AllBitsBitmap), each LED given its binary point by its controller; inputs and outputs the style hides (the
+-- 250E has 10 and 9) and the 250E's own status lights (LED27-29) shown by model.
+INSERT INTO Types (Name, EnumValue) VALUES ('ByteArray', 10);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Bitmap', 'Bitmap', 'ByteArray', '', '', '', '', '');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'MeterInputs____:Inputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Inputs', 1, 0, 0
+    UNION ALL SELECT 'MeterOutputs___:Outputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Outputs', 1, 0, 0
+    UNION ALL SELECT 'MeterSystemStat:SystemStatus', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'System Status', 1, 0, 0
+    UNION ALL SELECT 'MeterConfigProt:Element' || i, 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Configurable Protection ' || i, 1, 0, 0 FROM n;
+-- Each protection element's label, read live (AppCommonKeys.ConfigProtectionLabels).
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'ConfigProt' || i || '.Label', 2, 'ConfigProt' || i || '.Label', CAST(700020016 + 100 * (i - 1) AS TEXT), 'Text', 'Config Protection ' || i || ' Label', 1, 6, 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'CONFIG PROT ' || substr(SettingName, 11, 1) FROM ObjectDefinitions WHERE SettingName LIKE 'ConfigProt_.Label';
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName LIKE 'ConfigProt_.Label';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterInputs', '', 1, 1, 0), ('MeterOutputs', '', 1, 1, 0), ('MeterSystemStatus', '', 1, 1, 0), ('MeterConfigProtection', '', 4, 2, 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 14)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
+    SELECT 'MeterInputs', 'Inputs', 'LEDcontainer', 0, 'Contact Inputs'
+    UNION ALL SELECT 'MeterInputs', 'Inputs.Start', 'LED', 1, 'Start'
+    UNION ALL SELECT 'MeterInputs', 'Inputs.Stop', 'LED', 2, 'Stop'
+    UNION ALL SELECT 'MeterInputs', 'Inputs.Input' || i, 'LED', 2 + i, 'Input ' || i FROM n
+    UNION ALL SELECT 'MeterOutputs', 'Outputs', 'LEDcontainer', 0, 'Contact Outputs'
+    UNION ALL SELECT 'MeterOutputs', 'Outputs.Watchdog', 'LED', 1, 'Watchdog'
+    UNION ALL SELECT 'MeterOutputs', 'Outputs.Output' || i, 'LED', 1 + i, 'Output ' || i FROM n WHERE i <= 11
+    UNION ALL SELECT 'MeterSystemStatus', 'SystemStatus', 'LEDcontainer', 0, 'System Status'
+    UNION ALL SELECT 'MeterSystemStatus', 'SystemStatus.LED' || (26 + i), 'LED', i, 'Status ' || (26 + i) FROM n WHERE i <= 3
+    UNION ALL SELECT 'MeterConfigProtection', 'Element' || i, 'LEDcontainer', 10 * i, 'Configurable Protection ' || i FROM n WHERE i <= 8
+    UNION ALL SELECT 'MeterConfigProtection', 'Element' || i || '.Element' || i || 'Threshold' || t, 'LED', 10 * i + t, 'Threshold ' || t
+        FROM n, (SELECT 1 AS t UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4) WHERE i <= 8;
+
+-- Device info metering (generated MeterDeviceInfo, MeterDeviceInfoController): the live style number and device ID,
+-- and the firmware versions, in full in test mode, else major.minor.build.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterText', 'MeterText', 'String', '', '', '', 'NoUnit', 'NoUnit');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterDeviceInfo:AppVersion', 2, 'AppVersionInfo', '2147549220', 'MeterText', 'Application Version', 1, 0, 1),
+    ('MeterDeviceInfo:BootCodeVersion', 2, 'BootVersionInfo', '2147549222', 'MeterText', 'Boot Code Version', 1, 0, 1),
+    ('MeterDeviceInfo:StyleNumber', 2, 'StyleNum', '600230000', 'MeterText', 'Style Number', 1, 0, 1),
+    ('MeterDeviceInfo:DeviceID', 2, 'DeviceName', '600390000', 'MeterText', 'Device ID', 1, 0, 1);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('DeviceName', '');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDeviceInfo', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDeviceInfo', 'DeviceInfo', 'GroupBox', 0, 'Device Information', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.DeviceID', 'Label', 1, 'Device ID', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.StyleNumber', 'MeterValue', 2, 'Style Number', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.AppVersion', 'MeterValue', 3, 'Application Version', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.BootCodeVersion', 'MeterValue', 4, 'Boot Code Version', -1, 'M');
+
+-- Energy metering (generated MeterEnergy, MeterEnergyController) and its editor (generated MeterEnergyEditor,
+-- MeterEnergyEditorController, a dialog opened by the meter's Edit button).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('EnergyKWH', 'EnergyKWH', 'Single', '0', '1000000000', '1', 'NoUnit', 'NoUnit');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterEnergy____:EnergyKWH', 2, 'EnergyMetering.KWH', '710002100', 'EnergyKWH', 'kWh', 1, 6, 0),
+    ('MeterEnergyEdit:EnergyKWH', 2, 'EnergyMetering.KWH', '710002100', 'EnergyKWH', 'kWh', 1, 6, 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('EnergyMetering.KWH', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('EnergyMetering.KWH', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterEnergy', '', 1, 1, 0), ('MeterEnergyEditor', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterEnergy', 'Energy', 'GroupBox', 0, 'Energy', -1, 'M'),
+    ('MeterEnergy', 'Energy.EnergyKWH', 'MeterValue', 1, 'kWh', -1, 'M'),
+    ('MeterEnergy', 'Energy.Edit', 'Button', 2, 'Edit', -1, 'M'),
+    ('MeterEnergyEditor', 'Energy', 'GroupBox', 0, 'Energy', -1, 'M'),
+    ('MeterEnergyEditor', 'Energy.EnergyKWH', 'NumericTextBox', 1, 'kWh', -1, 'M');
+
+-- Data log metering (017 MeterDataLogView, MeterDataLogController): the device's summary report, record choice,
+-- commands and record files (keys 4018000nn the controller names).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('RecordNumber', 'RecordNumber', 'UINT16', '0', '65535', '1', 'NoUnit', 'NoUnit');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DataLog.ReportId', 0, 'DataLog.ReportId', '401800000', 'RecordNumber', 'Data Log Record Selection', 1, 1, '', 0),
+    ('DataLog.ResetLogs', 0, 'DataLog.ResetLogs', '401800001', 'Command', 'Reset Total Data Log Records', 1, 6, '', 0),
+    ('DataLog.ManualStart', 0, 'DataLog.ManualStart', '401800002', 'Command', 'Trigger Data Log Record', 1, 6, '', 0),
+    ('DataLog.ManualStop', 0, 'DataLog.ManualStop', '401800003', 'Command', 'Stop Data Logging', 1, 6, '', 0),
+    ('DataLog.NewLogCounter', 0, 'DataLog.NewLogCounter', '401800004', 'RecordNumber', 'New Data Log Records', 1, 6, '', 0),
+    ('DataLog.RecordSummary', 0, 'DataLog.RecordSummary', '401800005', 'File', 'Data Log Summary Report', 1, 0, '', 0),
+    ('DataLog.LogSummary', 0, 'DataLog.LogSummary', '401800006', 'File', 'Data Log Record Summary', 1, 0, '', 0),
+    ('DataLog.ComtradeFormat', 0, 'DataLog.ComtradeFormat', '401800007', 'Command', 'Data Log COMTRADE Format', 1, 1, '', 0),
+    ('DataLog.ComtradeConfig', 0, 'DataLog.ComtradeConfig', '401800008', 'File', 'Data Log COMTRADE Configuration', 1, 0, '', 0),
+    ('DataLog.ComtradeData', 0, 'DataLog.ComtradeData', '401800009', 'File', 'Data Log COMTRADE Data', 1, 0, '', 0),
+    ('DataLog.AsciiRecord', 0, 'DataLog.AsciiRecord', '401800010', 'File', 'Data Log ASCII Record', 1, 0, '', 0);
+
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('6', 'Summary', -1, 'MeterSummary', 'MeterSummaryController'),
+    ('7', 'Summary (Per Unit)', -1, 'MeterSummaryPU', 'MeterSummaryPUController'),
+    ('8', 'Tracking', -1, 'MeterTracking', 'MeterTrackingController'),
+    ('9', 'PSS', -1, 'MeterPSS', 'MeterPSSController'),
+    ('10', 'Synchronizer', -1, 'MeterSync', 'MeterSyncController'),
+    ('11', 'Network Load Share', -1, 'MeterNLS', 'MeterNLSController'),
+    ('12', 'Contact Inputs', -1, 'MeterInputs', 'MeterInputsController'),
+    ('13', 'Contact Outputs', -1, 'MeterOutputs', 'MeterOutputsController'),
+    ('14', 'System Status', -1, 'MeterSystemStatus', 'MeterSystemStatusController'),
+    ('15', 'Configurable Protection', -1, 'MeterConfigProtection', 'MeterConfigProtectionController'),
+    ('16', 'Device Info', -1, 'MeterDeviceInfo', 'MeterDeviceInfoController'),
+    ('17', 'Energy', -1, 'MeterEnergy', 'MeterEnergyController'),
+    ('18', 'Data Log', -1, 'MeterDataLogView', 'MeterDataLogController');
+
+-- Data log logic triggers (generated DataLogLogicTrigView, DataLogLogicTrigController): locked while the data
+-- logger is disabled; the voltage alarms worded for the operating mode, the 250E's own alarms (23-25) shown on
+-- it only, and the inputs and outputs the style hides.
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 25),
+     t(g, c, i, txt) AS (SELECT 'DataLogLogicAlarms', 'Alarm', i, 'Alarm ' || i FROM n WHERE i IN (1, 2, 23, 24, 25)
+        UNION ALL SELECT 'DataLogLogicInputs', 'Input', i, 'Input ' || i FROM n WHERE i <= 14
+        UNION ALL SELECT 'DataLogLogicOutputs', 'Output', i, 'Output ' || i FROM n WHERE i <= 11)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'DataLogLogicTri:' || g || c || i, 2, 'DataLogLogicTrig.' || c || i,
+        CAST(710003000 + CASE c WHEN 'Alarm' THEN 0 WHEN 'Input' THEN 100 ELSE 200 END + i AS TEXT), 'OnOff', 'Logic Trigger ' || txt, 1, 6, 'EnableList', 1 FROM t;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE ObjectID LIKE 'DataLogLogicTri:%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DataLogLogicTrigView', '', 3, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'DataLogLogicTrigView', 'DataLogLogicAlarms', 'GroupBox', 0, 'Alarms', -1, 'M'
+    UNION ALL SELECT 'DataLogLogicTrigView', 'DataLogLogicInputs', 'GroupBox', 100, 'Inputs', -1, 'M'
+    UNION ALL SELECT 'DataLogLogicTrigView', 'DataLogLogicOutputs', 'GroupBox', 200, 'Outputs', -1, 'M'
+    UNION ALL SELECT 'DataLogLogicTrigView', CASE WHEN CAST(SettingKey AS INTEGER) - 710003000 < 100 THEN 'DataLogLogicAlarms' WHEN CAST(SettingKey AS INTEGER) - 710003000 < 200
+        THEN 'DataLogLogicInputs' ELSE 'DataLogLogicOutputs' END || '.' || substr(ObjectID, 17), 'CheckBox',
+        CAST(SettingKey AS INTEGER) - 710003000, substr(Description, 15), -1, 'M'
+    FROM ObjectDefinitions WHERE ObjectID LIKE 'DataLogLogicTri:%';
+
+-- Clock (017 ClockView, ClockController): NTP and IRIG-B ranked for time updates (ClockNtpPriority,
+-- ClockIrigBPriority), the IRIG standard, the time and date formats, UTC offset and DST rule.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('UtcHour', 'UtcHour', 'Single', '-12', '14', '1', 'NoUnit', 'NoUnit'),
+    ('UtcMinute', 'UtcMinute', 'Single', '-59', '59', '1', 'NoUnit', 'NoUnit'),
+    ('TimePriority', 'TimePriority', 'Byte', '0', '9', '1', 'NoUnit', 'NoUnit');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('TimeFormatList', 0, '0', '12 Hour'), ('TimeFormatList', 1, '1', '24 Hour'),
+    ('DateFormatList', 0, '0', 'MM-dd-yyyy'), ('DateFormatList', 1, '1', 'dd-MM-yyyy'),
+    ('DstList', 0, '0', 'Disabled'), ('DstList', 1, '1', 'Floating Dates'), ('DstList', 2, '2', 'Fixed Dates'),
+    ('TimeRefList', 0, '0', 'Local'), ('TimeRefList', 1, '1', 'UTC'),
+    ('IrigList', 0, '0', 'Without Year'), ('IrigList', 1, '1', 'With Year');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting) VALUES
+    ('ClockView______:uiTimeFormat', 2, 'Clock.TimeFormat', '710004000', 'List', 'Time Format', 1, 6, 'TimeFormatList', '', 1),
+    ('ClockView______:uiDateFormat', 2, 'Clock.DateFormat', '710004001', 'List', 'Date Format', 1, 6, 'DateFormatList', '', 1),
+    ('ClockView______:uiUtcOffsetHour', 2, 'Clock.UtcOffsetHour', '710004002', 'UtcHour', 'UTC Offset Hours', 1, 6, '', '', 1),
+    ('ClockView______:uiUtcOffsetMinute', 2, 'Clock.UtcOffsetMinute', '710004003', 'UtcMinute', 'UTC Offset Minutes', 1, 6, '', '', 1),
+    ('ClockView______:uiDstConfig', 2, 'Clock.DstConfig', '710004004', 'List', 'Daylight Saving Time', 1, 6, 'DstList', '', 1),
+    ('ClockView______:uiLocal', 2, 'Clock.TimeReference', '710004005', 'List', 'DST Time Reference Local', 1, 6, 'TimeRefList', '0', 1),
+    ('ClockView______:uiUtc', 2, 'Clock.TimeReference', '710004005', 'List', 'DST Time Reference UTC', 1, 6, 'TimeRefList', '1', 1),
+    ('ClockView______:uiIRIGwithoutYear', 2, 'Clock.IrigStandard', '710004006', 'List', 'IRIG-B Without Year', 1, 6, 'IrigList', '0', 1),
+    ('ClockView______:uiIRIGwithYear', 2, 'Clock.IrigStandard', '710004006', 'List', 'IRIG-B With Year', 1, 6, 'IrigList', '1', 1),
+    ('ClockNtpPriority', 2, 'ClockNtpPriority', '710004010', 'TimePriority', 'NTP Time Priority', 1, 6, '', '', 1),
+    ('ClockIrigBPriority', 2, 'ClockIrigBPriority', '710004011', 'TimePriority', 'IRIG-B Time Priority', 1, 6, '', '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Clock.TimeFormat', '1'), ('Clock.DateFormat', '0'), ('Clock.UtcOffsetHour', '0'),
+    ('Clock.UtcOffsetMinute', '0'), ('Clock.DstConfig', '0'), ('Clock.TimeReference', '0'), ('Clock.IrigStandard', '0'),
+    ('ClockNtpPriority', '1'), ('ClockIrigBPriority', '2');
+
+-- Front panel (generated FrontPanelView, FrontPanelSettingsController): the scrolling screens tree (HMIScrollList;
+-- NodeData = the bit of FrontPanel.ScrollList), generator or motor primary values named for the operating mode.
+CREATE TABLE HMIScrollList (TreeAddress TEXT NOT NULL PRIMARY KEY, NodeData TEXT NOT NULL DEFAULT '',
+    ApplicationField TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1);
+INSERT INTO HMIScrollList (TreeAddress, NodeData, TreeNodeName) VALUES
+    ('1', '0', 'GV Primary Vab'), ('2', '1', 'GC Primary Ia'), ('3', '2', 'Field Voltage');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('BpiMask', 'BpiMask', 'ByteArray', '', '', '', '', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('FrontPanelView_:ScrollSettings', 2, 'FrontPanel.ScrollList', '710004100', 'BpiMask', 'Front Panel Scrolling Screens', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('FrontPanel.ScrollList', 'E0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FrontPanelView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('FrontPanelView', 'Scroll', 'GroupBox', 0, 'Scrolling Screens', -1, 'M'),
+    ('FrontPanelView', 'Scroll.ScrollSettings', 'HMICheckedTreeView', 1, '', -1, 'M');
+
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.14', 'Data Log Logic Triggers', -1, 'DataLogLogicTrigView', '', 'DataLogLogicTrigController'),
+    ('1.15', 'Clock', -1, 'ClockView', '', 'ClockController'),
+    ('1.16', 'Front Panel', -1, 'FrontPanelView', '', 'FrontPanelSettingsController');
+
+-- Expansion module meters (generated MeterAnalogInputs, MeterRTDInputs, MeterAnalogOutputs, MeterRemoteInputs,
+-- MeterRemoteOutputs; their controllers over 017's): per AEM input its value and a status container of the
+-- out-of-range light and the four threshold lights of its protection (two points apart), labelled by the input's
+-- label setting (AppCommonKeys.AEMInputLabels, AEMRTDLabels); per AEM output its value, raw value and out-of-range
+-- light, labelled by its parameter (AEMOutputParameters); the CEM's inputs and outputs numbered after the unit's
+-- own 14 and 11, each on its CEM point and labelled by RemoteInputLabels/RemoteOutputLabels.
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+    SELECT 201 + i, 'AEMCONFIG_AEM_INPUT_' || i || '_OUT_OF_RANGE', 'AEM Input ' || i || ' Out Of Range', 'AEMCONFIG' FROM n
+    UNION ALL SELECT 209 + i, 'AEMCONFIG_RTD_INPUT_' || i || '_OUT_OF_RANGE', 'RTD Input ' || i || ' Out Of Range', 'AEMCONFIG' FROM n
+    UNION ALL SELECT 217 + i, 'AEMCONFIG_AEM_OUTPUT_' || i || '_OUT_OF_RANGE', 'AEM Output ' || i || ' Out Of Range', 'AEMCONFIG' FROM n WHERE i <= 4
+    UNION ALL SELECT 222 + i, 'AEMPROTECTION' || i || '_THRESH1_TRIP', 'AEM Protection ' || i || ' Threshold 1 Trip', 'AEMPROTECTION' || i FROM n
+    UNION ALL SELECT 230 + i, 'RTDPROTECTION' || i || '_THRESH1_TRIP', 'RTD Protection ' || i || ' Threshold 1 Trip', 'RTDPROTECTION' || i FROM n;
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterAnalog', 'MeterAnalog', 'Single', '-99999', '99999', '0.01', 'NoUnit', 'NoUnit');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('AEMOutputParamList', 0, '0', 'Gen VAB'), ('AEMOutputParamList', 1, '1', 'Gen IA'), ('AEMOutputParamList', 2, '2', 'Gen Freq'),
+    ('AEMOutputParamList', 3, '3', 'Gen PF');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 24)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'AEMInput' || i || '.Label', 2, 'AEMInput' || i || '.Label', CAST(600690000 + i - 1 AS TEXT), 'Text', 'AEM Input ' || i || ' Label', 1, 6, '', 1 FROM n WHERE i <= 8
+    UNION ALL SELECT 'AEMRtd' || i || '.Label', 2, 'AEMRtd' || i || '.Label', CAST(600690008 + i - 1 AS TEXT), 'Text', 'RTD Input ' || i || ' Label', 1, 6, '', 1 FROM n WHERE i <= 8
+    UNION ALL SELECT 'AEMOutput' || i || '.Parameter', 2, 'AEMOutput' || i || '.Parameter', CAST(600800000 + 100 * (i - 1) AS TEXT), 'List', 'AEM Output ' || i || ' Parameter', 1, 6, 'AEMOutputParamList', 1 FROM n WHERE i <= 4
+    UNION ALL SELECT 'CEMInput' || i || '.Label', 2, 'CEMInput' || i || '.Label', CAST(600750000 + i - 1 AS TEXT), 'Text', 'CEM Input ' || i || ' Label', 1, 6, '', 1 FROM n WHERE i <= 10
+    UNION ALL SELECT 'CEMOutput' || i || '.Label', 2, 'CEMOutput' || i || '.Label', CAST(600750010 + i - 1 AS TEXT), 'Text', 'CEM Output ' || i || ' Label', 1, 6, '', 1 FROM n
+    UNION ALL SELECT 'MeterAnalogInpu:Input' || i || 'Value', 2, 'AEMMetering.Input' || i, CAST(710005000 + i AS TEXT), 'MeterAnalog', 'AEM Input ' || i, 1, 0, '', 1 FROM n WHERE i <= 8
+    UNION ALL SELECT 'MeterRTDInputs_:Input' || i || 'Value', 2, 'AEMMetering.Rtd' || i, CAST(710005100 + i AS TEXT), 'MeterAnalog', 'RTD Input ' || i, 1, 0, '', 1 FROM n WHERE i <= 8
+    UNION ALL SELECT 'MeterAnalogOutp:AnalogOutput' || i, 2, 'AEMMetering.Output' || i, CAST(710005200 + i AS TEXT), 'MeterAnalog', 'AEM Output ' || i, 1, 0, '', 1 FROM n WHERE i <= 4
+    UNION ALL SELECT 'MeterAnalogOutp:AnalogRawOutput' || i, 2, 'AEMMetering.RawOutput' || i, CAST(710005300 + i AS TEXT), 'MeterAnalog', 'AEM Raw Output ' || i, 1, 0, '', 1 FROM n WHERE i <= 4
+    UNION ALL SELECT 'MeterAnalogInpu:Input' || i || 'Status', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'AEM Input ' || i || ' Status', 1, 0, '', 0 FROM n WHERE i <= 8
+    UNION ALL SELECT 'MeterRTDInputs_:Input' || i || 'Status', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'RTD Input ' || i || ' Status', 1, 0, '', 0 FROM n WHERE i <= 8
+    UNION ALL SELECT 'MeterAnalogOutp:OutOfRange', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'AEM Outputs Out Of Range', 1, 0, '', 0
+    UNION ALL SELECT 'MeterRemoteInpu:StatusInputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'CEM Inputs', 1, 0, '', 0
+    UNION ALL SELECT 'MeterRemoteOutp:Outputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'CEM Outputs', 1, 0, '', 0;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, CASE WHEN SettingName LIKE '%.Parameter' THEN '0' ELSE upper(replace(substr(SettingName, 1, instr(SettingName, '.') - 1), 'AEM', 'AEM ')) END
+    FROM ObjectDefinitions WHERE SettingName LIKE 'AEMInput%.Label' OR SettingName LIKE 'AEMRtd%.Label' OR SettingName LIKE 'AEMOutput%.Parameter'
+        OR SettingName LIKE 'CEMInput%.Label' OR SettingName LIKE 'CEMOutput%.Label'
+    UNION ALL SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE 'AEMMetering.%';
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE 'AEMMetering.%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterAnalogInputs', '', 2, 4, 1), ('MeterRTDInputs', '', 2, 4, 1), ('MeterAnalogOutputs', '', 2, 2, 1),
+    ('MeterRemoteInputs', '', 1, 1, 0), ('MeterRemoteOutputs', '', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 36),
+     v(view) AS (VALUES ('MeterAnalogInputs'), ('MeterRTDInputs')),
+     b(name, pos) AS (VALUES ('OutOfRange', 2), ('Threshold1', 3), ('Threshold2', 4), ('Threshold3', 5), ('Threshold4', 6))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT view, 'Input' || i, 'GroupBox', i * 10, 'Input ' || i, -1, 'M' FROM v, n WHERE i <= 8
+    UNION ALL SELECT view, 'Input' || i || '.Input' || i || 'Value', 'MeterValue', i * 10 + 1, 'Value', -1, 'M' FROM v, n WHERE i <= 8
+    UNION ALL SELECT view, 'Input' || i || '.Input' || i || 'Status', 'LEDcontainer', i * 10 + 2, 'Status', -1, 'M' FROM v, n WHERE i <= 8
+    UNION ALL SELECT view, 'Input' || i || 'Status.Input' || i || 'Status' || b.name, 'LED', i * 10 + b.pos + 1, b.name, -1, 'M' FROM v, n, b WHERE i <= 8
+    UNION ALL SELECT 'MeterAnalogOutputs', 'Output' || i, 'GroupBox', i * 10, 'Output ' || i, -1, 'M' FROM n WHERE i <= 4
+    UNION ALL SELECT 'MeterAnalogOutputs', 'Output' || i || '.AnalogOutput' || i, 'MeterValue', i * 10 + 1, 'Value', -1, 'M' FROM n WHERE i <= 4
+    UNION ALL SELECT 'MeterAnalogOutputs', 'Output' || i || '.AnalogRawOutput' || i, 'MeterValue', i * 10 + 2, 'Raw Value', -1, 'M' FROM n WHERE i <= 4
+    UNION ALL SELECT 'MeterAnalogOutputs', 'OutOfRange', 'LEDcontainer', 100, 'Out of Range', -1, 'M'
+    UNION ALL SELECT 'MeterAnalogOutputs', 'OutOfRange.OutOfRangeStatusOutput' || i, 'LED', 100 + i, 'Output ' || i, -1, 'M' FROM n WHERE i <= 4
+    UNION ALL SELECT 'MeterRemoteInputs', 'StatusInputs', 'LEDcontainer', 0, 'CEM Inputs', -1, 'M'
+    UNION ALL SELECT 'MeterRemoteInputs', 'StatusInputs.StatusInput' || (14 + i), 'LED', i, 'Input ' || (14 + i), -1, 'M' FROM n WHERE i <= 10
+    UNION ALL SELECT 'MeterRemoteOutputs', 'Outputs', 'LEDcontainer', 0, 'CEM Outputs', -1, 'M'
+    UNION ALL SELECT 'MeterRemoteOutputs', 'Outputs.StatusOutput' || (11 + i), 'LED', i, 'Output ' || (11 + i), -1, 'M' FROM n WHERE i <= 24;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('19', 'AEM Analog Inputs', -1, 'MeterAnalogInputs', 'MeterAnalogInputsController'),
+    ('20', 'AEM RTD Inputs', -1, 'MeterRTDInputs', 'MeterRTDInputsController'),
+    ('21', 'AEM Analog Outputs', -1, 'MeterAnalogOutputs', 'MeterAnalogOutputsController'),
+    ('22', 'CEM Inputs', -1, 'MeterRemoteInputs', 'MeterRemoteInputsController'),
+    ('23', 'CEM Outputs', -1, 'MeterRemoteOutputs', 'MeterRemoteOutputsController');

@@ -23,8 +23,11 @@ Public Class JobTests
                     DirectCast(controller.View, Form).Close()
                 Next
                 Dim meters As TreeView = domain.MainView.uiMeteringExplorer.uiTreeView
-                Assert.Equal({"Generator", "Generator Primary", "Generator Per Unit", "Control Panel", "Control Panel (Per Unit)", "Real Time Monitor", "Trending"},
-                             AllNodes(meters.Nodes).Select(Function(n) n.Text).ToArray())
+                Assert.Equal({"Generator", "Generator Primary", "Generator Per Unit", "Control Panel", "Control Panel (Per Unit)", "Real Time Monitor", "Trending",
+                              "Summary", "Summary (Per Unit)", "Tracking", "PSS", "Synchronizer", "Network Load Share", "Contact Inputs",
+                              "Contact Outputs", "System Status", "Configurable Protection", "Device Info", "Energy", "Data Log",
+                              "AEM Analog Inputs", "AEM RTD Inputs", "AEM Analog Outputs", "CEM Inputs", "CEM Outputs"}.OrderBy(Function(t) t),
+                             AllNodes(meters.Nodes).Select(Function(n) n.Text).OrderBy(Function(t) t))
                 For Each leaf As TreeNode In AllNodes(meters.Nodes).Where(Function(n) n.Nodes.Count = 0).ToList()
                     DirectCast(OpenMeter(domain, leaf.Text).View, Form).Close()
                 Next
@@ -167,8 +170,11 @@ Public Class JobTests
                 sim.Device.SetValue(500000030UI, {0})
                 domain.UpdateTreeViews()
                 Pump()
-                Assert.Equal({"Generator", "Generator Primary", "Generator Per Unit", "Control Panel", "Control Panel (Per Unit)", "Real Time Monitor", "Trending"},
-                             AllNodes(meters.Nodes).Select(Function(n) n.Text).ToArray())
+                Assert.Equal({"Generator", "Generator Primary", "Generator Per Unit", "Control Panel", "Control Panel (Per Unit)", "Real Time Monitor", "Trending",
+                              "Summary", "Summary (Per Unit)", "Tracking", "PSS", "Synchronizer", "Network Load Share", "Contact Inputs",
+                              "Contact Outputs", "System Status", "Configurable Protection", "Device Info", "Energy", "Data Log",
+                              "AEM Analog Inputs", "AEM RTD Inputs", "AEM Analog Outputs", "CEM Inputs", "CEM Outputs"}.OrderBy(Function(t) t),
+                             AllNodes(meters.Nodes).Select(Function(n) n.Text).OrderBy(Function(t) t))
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
             Finally
                 domain.MainView.Close()
