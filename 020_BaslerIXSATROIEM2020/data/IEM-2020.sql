@@ -879,3 +879,21 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('21', 'CEM Inputs', 'MeterRemoteInputs', '', 'MeterRemoteInputsController'),
     ('22', 'CEM Outputs', 'MeterRemoteOutputs', '', 'MeterRemoteOutputsController'),
     ('23', 'Remote Analog Outputs', 'MeterAnalogOutputs', '', 'MeterAnalogOutputsController');
+-- DRALERIA status screens (generated views; MeterDraleriaStatusController, MeterDraleriaEngStatusController): the oil
+-- pressure limit and the engine's oil pressure as the ECU reports them, text with "." as its decimal separator (a
+-- number would already be formatted for the user's culture), shown with the regional separator. The engine status
+-- reading is the ECU's oil pressure of the ECU Data screen.
+INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES ('MeterDraleriaStatus', 1, 1), ('MeterDraleriaEngStatus', 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
+    ('MeterDraleriaStatus', 'Limits', 'GroupBox', 0, 'Limits'),
+    ('MeterDraleriaStatus', 'Limits.LimitsOilPressure', 'MeterValue', 1, 'Oil Pressure'),
+    ('MeterDraleriaEngStatus', 'EngineStatus', 'GroupBox', 0, 'Engine Status'),
+    ('MeterDraleriaEngStatus', 'EngineStatus.EngineStatusOilPressure', 'MeterValue', 1, 'Oil Pressure');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('MeterDraleriaSt:LimitsOilPressure', 5, 'draleriaStatusGroup.limitsOilPressure', '983110', 'MeterText', 'DRALERIA Oil Pressure Limit', 1, 0, 0),
+    ('MeterDraleriaEn:EngineStatusOilPressure', 5, 'ecuMeterGroup.oilPressure', '983105', 'MeterText', 'ECU Oil Pressure', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('draleriaStatusGroup.limitsOilPressure', '', 1, '0+');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('draleriaStatusGroup.limitsOilPressure', '');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('24', 'DRALERIA Status', 'MeterDraleriaStatus', '', 'MeterDraleriaStatusController'),
+    ('25', 'DRALERIA Engine Status', 'MeterDraleriaEngStatus', '', 'MeterDraleriaEngStatusController');
