@@ -1670,3 +1670,27 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_101MeteringVie:_101Container', 5, 'AllBitsBitmap', '700900001', 'Bitmap', '101 Trip/Close Status', 1, 0, 0),
     ('_101MeteringVie:uiInfoContainer1', 5, 'AllBitsBitmap', '700900001', 'Bitmap', '101 Informational Tag', 1, 0, 0),
     ('_101MeteringVie:uiBlockContainer1', 5, 'AllBitsBitmap', '700900001', 'Bitmap', '101 Blocking Tag', 1, 0, 0);
+
+-- ===================================================================================================
+-- Demands (DemandsController over the generated DemandsView; its settings are with the summaries' above): a zero
+-- interval locks the thresholds it drives; in primary units the currents take CT circuit 1 (the phase CT), the
+-- powers that CT and the phase VT.
+-- ===================================================================================================
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.4', 'Demands', 'DemandsView', '', 'DemandsController', 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DemandsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('DemandsView', 'Intervals', 'GroupBox', 0, 'Demand Intervals', -1, 'M'),
+    ('DemandsView', 'Intervals.IntervalPhase', 'NumericTextBox', 1, 'Phase', -1, 'M'),
+    ('DemandsView', 'Intervals.IntervalNeutral', 'NumericTextBox', 2, 'Neutral', -1, 'M'),
+    ('DemandsView', 'Intervals.IntervalNegSeq', 'NumericTextBox', 3, 'Negative Sequence', -1, 'M'),
+    ('DemandsView', 'Current', 'GroupBox', 4, 'Current Thresholds', -1, 'M'),
+    ('DemandsView', 'Current.CurrentPhase', 'NumericTextBox', 5, 'Phase', -1, 'M'),
+    ('DemandsView', 'Current.CurrentNeutral', 'NumericTextBox', 6, 'Neutral', -1, 'M'),
+    ('DemandsView', 'Current.CurrentNegSeq', 'NumericTextBox', 7, 'Negative Sequence', -1, 'M'),
+    ('DemandsView', 'Power', 'GroupBox', 8, 'Power Thresholds', -1, 'M'),
+    ('DemandsView', 'Power.RealPowerForward', 'NumericTextBox', 9, 'Forward Watts', -1, 'M'),
+    ('DemandsView', 'Power.RealPowerReverse', 'NumericTextBox', 10, 'Reverse Watts', -1, 'M'),
+    ('DemandsView', 'Power.ReactivePowerForward', 'NumericTextBox', 11, 'Forward Vars', -1, 'M'),
+    ('DemandsView', 'Power.ReactivePowerReverse', 'NumericTextBox', 12, 'Reverse Vars', -1, 'M'),
+    ('DemandsView', 'Power.ApparentPowerSPos', 'NumericTextBox', 13, 'Apparent Power', -1, 'M');

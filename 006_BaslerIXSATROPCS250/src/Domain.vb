@@ -898,7 +898,7 @@ Public Class Domain
         ' logged at verbose level.
         Dim ctratio As Double = 1.0F
 
-        If ct = IConversionHelpers.CTCircuit.Phase OrElse ct = IConversionHelpers.CTCircuit.PhaseMainCT Then
+        If ct = IConversionHelpers.CTCircuit.Phase OrElse ct = IConversionHelpers.CTCircuit.PhaseMainCT OrElse ct = IConversionHelpers.CTCircuit.CTCircuit1 Then
             'these calculations repeat many times throughout BESTCOMMS
             '   it would be nice to centralize them.
             ctratio = Convert.ToDouble(GetSettingValue("ThreePhaseBus1.CtPrimary"))
