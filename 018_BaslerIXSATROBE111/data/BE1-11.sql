@@ -2848,3 +2848,462 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DNPDefaultAIScalingFactor', '0:1,1:1,2:1');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.18', 'DNP Analog Input Scaling', 'DnpScalingView', '', 'DnpAnalogInputScalingController', 0);
+
+-- IP settings (generated EthernetView, the plug-in's EthernetController; Domain IEthernetApp keys). An address is kept
+-- as the number System.Net.IPAddress takes (192.168.0.10 = 167815360).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('IPAddress', 'IPAddress', 'IPAddress', '', '', '', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('EthernetView___:UseDHCP', 2, 'Network.EnableDHCP', '600110003', 'OnOff', 'Use DHCP', 1, 6, 'OnOffList', 1),
+    ('EthernetView___:IP', 2, 'Network.IP', '600110000', 'IPAddress', 'IP Address', 1, 6, '', 1),
+    ('EthernetView___:Subnet', 2, 'Network.Subnet', '600110002', 'IPAddress', 'Subnet Mask', 1, 6, '', 1),
+    ('EthernetView___:Gateway', 2, 'Network.Gateway', '600110001', 'IPAddress', 'Default Gateway', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Network.EnableDHCP', '0'), ('Network.IP', '167815360'),
+    ('Network.Subnet', '16777215'), ('Network.Gateway', '16820416');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EthernetView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('EthernetView', 'Ethernet', 'GroupBox', 0, 'IP Settings', -1, 'M'),
+    ('EthernetView', 'Ethernet.UseDHCP', 'CheckBox', 1, 'Use DHCP', -1, 'M'),
+    ('EthernetView', 'Ethernet.IP', 'IpAddressControl', 2, 'IP Address', -1, 'M'),
+    ('EthernetView', 'Ethernet.Subnet', 'IpAddressControl', 3, 'Subnet Mask', -1, 'M'),
+    ('EthernetView', 'Ethernet.Gateway', 'IpAddressControl', 4, 'Default Gateway', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.20', 'IP Settings', 'EthernetView', '', 'EthernetController', 0);
+
+-- Clock (017 ClockView, the plug-in's ClockController): NTP, IRIG-B and DNP ranked for time updates (the priorities
+-- above), three NTP servers, the IRIG standard, the time and date formats, UTC offset
+-- and the DST rule.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('UtcHour', 'UtcHour', 'Single', '-12', '14', '1', 'None'),
+    ('UtcMinute', 'UtcMinute', 'Single', '-59', '59', '1', 'None');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('TimeFormatList', 0, '0', '12 Hour'), ('TimeFormatList', 1, '1', '24 Hour'),
+    ('DateFormatList', 0, '0', 'MM-dd-yyyy'), ('DateFormatList', 1, '1', 'dd-MM-yyyy'),
+    ('DstList', 0, '0', 'Disabled'), ('DstList', 1, '1', 'Floating Dates'), ('DstList', 2, '2', 'Fixed Dates'),
+    ('TimeRefList', 0, '0', 'Local'), ('TimeRefList', 1, '1', 'UTC'),
+    ('IrigList', 0, '0', 'Without Year'), ('IrigList', 1, '1', 'With Year');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting) VALUES
+    ('ClockView______:uiTimeFormat', 2, 'Clock.TimeFormat', '600190000', 'List', 'Time Format', 1, 6, 'TimeFormatList', '', 1),
+    ('ClockView______:uiDateFormat', 2, 'Clock.DateFormat', '600190001', 'List', 'Date Format', 1, 6, 'DateFormatList', '', 1),
+    ('ClockView______:uiUtcOffsetHour', 2, 'Clock.UtcOffsetHour', '600190002', 'UtcHour', 'UTC Offset Hours', 1, 6, '', '', 1),
+    ('ClockView______:uiUtcOffsetMinute', 2, 'Clock.UtcOffsetMinute', '600190003', 'UtcMinute', 'UTC Offset Minutes', 1, 6, '', '', 1),
+    ('ClockView______:uiDstConfig', 2, 'Clock.DstConfig', '600190004', 'List', 'Daylight Saving Time', 1, 6, 'DstList', '', 1),
+    ('ClockView______:uiLocal', 2, 'Clock.TimeReference', '600190005', 'List', 'DST Time Reference Local', 1, 6, 'TimeRefList', '0', 1),
+    ('ClockView______:uiUtc', 2, 'Clock.TimeReference', '600190005', 'List', 'DST Time Reference UTC', 1, 6, 'TimeRefList', '1', 1),
+    ('ClockView______:uiIRIGwithoutYear', 2, 'Clock.IrigStandard', '600190006', 'List', 'IRIG-B Without Year', 1, 6, 'IrigList', '0', 1),
+    ('ClockView______:uiIRIGwithYear', 2, 'Clock.IrigStandard', '600190006', 'List', 'IRIG-B With Year', 1, 6, 'IrigList', '1', 1),
+    ('ClockView______:uiNtpAddr1', 2, 'Clock.NtpServer1', '600190007', 'IPAddress', 'NTP Server 1', 1, 6, '', '', 1),
+    ('ClockView______:uiNtpAddr2', 2, 'Clock.NtpServer2', '600190008', 'IPAddress', 'NTP Server 2', 1, 6, '', '', 1),
+    ('ClockView______:uiNtpAddr3', 2, 'Clock.NtpServer3', '600190009', 'IPAddress', 'NTP Server 3', 1, 6, '', '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Clock.TimeFormat', '1'), ('Clock.DateFormat', '0'), ('Clock.UtcOffsetHour', '0'),
+    ('Clock.UtcOffsetMinute', '0'), ('Clock.DstConfig', '0'), ('Clock.TimeReference', '0'), ('Clock.IrigStandard', '0'),
+    ('Clock.NtpServer1', '0'), ('Clock.NtpServer2', '0'), ('Clock.NtpServer3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.21', 'Clock', 'ClockView', '', 'ClockController', 0);
+
+-- Access (generated AccessView, the plug-in's AccessController): the access timeout, login limits and the alarm
+-- and target reset levels, editable only by an administrator while no live connection is valid.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('AccessTimeout', 'AccessTimeout', 'UINT16', '10', '3600', '1', 'None'),
+    ('LoginCount', 'LoginCount', 'Byte', '1', '20', '1', 'None'),
+    ('ResetAccess', 'ResetAccess', 'Byte', '0', '7', '1', 'None');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AccessView_____:Timeout', 2, 'Access.Timeout', '600191000', 'AccessTimeout', 'Access Timeout', 1, 7, '', 1),
+    ('AccessView_____:login_attempts', 2, 'Access.LoginAttempts', '600191001', 'LoginCount', 'Login Attempts', 1, 7, '', 1),
+    ('AccessView_____:login_time_window', 2, 'Access.LoginTimeWindow', '600191002', 'AccessTimeout', 'Login Time Window', 1, 7, '', 1),
+    ('AccessView_____:login_lockout_time', 2, 'Access.LoginLockoutTime', '600191003', 'AccessTimeout', 'Login Lockout Time', 1, 7, '', 1),
+    ('AccessView_____:AlarmReset', 2, 'Access.AlarmReset', '600191004', 'ResetAccess', 'Alarm Reset Access', 1, 7, '', 1),
+    ('AccessView_____:TargetReset', 2, 'Access.TargetReset', '600191005', 'ResetAccess', 'Target Reset Access', 1, 7, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Access.Timeout', '300'), ('Access.LoginAttempts', '3'),
+    ('Access.LoginTimeWindow', '60'), ('Access.LoginLockoutTime', '60'), ('Access.AlarmReset', '0'), ('Access.TargetReset', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AccessView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('AccessView', 'Access', 'GroupBox', 0, 'Access', -1, 'M'),
+    ('AccessView', 'Access.Timeout', 'NumericTextBox', 1, 'Access Timeout', -1, 'M'),
+    ('AccessView', 'Access.login_attempts', 'NumericTextBox', 2, 'Login Attempts', -1, 'M'),
+    ('AccessView', 'Access.login_time_window', 'NumericTextBox', 3, 'Login Time Window', -1, 'M'),
+    ('AccessView', 'Access.login_lockout_time', 'NumericTextBox', 4, 'Login Lockout Time', -1, 'M'),
+    ('AccessView', 'Access.AlarmReset', 'NumericTextBox', 5, 'Alarm Reset Access', -1, 'M'),
+    ('AccessView', 'Access.TargetReset', 'NumericTextBox', 6, 'Target Reset Access', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.22', 'Access', 'AccessView', '', 'AccessController', 0);
+
+-- Sequence of events (017 SOEConfigView, the plug-in's SOEConfigController over 017 BaseSOEConfigController): the
+-- points it may record under their headers (SOEFilterList, names of AllBinaryPoints), checked by the record mask bits.
+CREATE TABLE SOEFilterList (ID INTEGER NOT NULL PRIMARY KEY, ParentID INTEGER NOT NULL DEFAULT 0, Name TEXT NOT NULL,
+    CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '',
+    Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1);
+INSERT INTO SOEFilterList (ID, ParentID, Name, Description) VALUES
+    (1, 0, 'header', 'Contact Inputs'), (2, 1, 'EXPANDEDCONTACTINPUTS_IN10', 'Input 10'), (3, 1, 'EXPANDEDCONTACTINPUTS_IN5', 'Input 5');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('SOEConfigView__:uiSOEPoints', 2, 'SOE.RecordMask', '600192000', 'File', 'Sequence of Events Record Mask', 1, 6, 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SOE.RecordMask', '8000000000000000');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.23', 'Sequence of Events', 'SOEConfigView', '', 'SOEConfigController', 0);
+
+-- Front panel (generated FrontPanelView, the plug-in's FrontPanelSettingsController, whose screens' sub-screens may be
+-- chosen one by one): the scrolling screens tree (HMIScrollList; NodeData = the bit of FrontPanel.ScrollList).
+CREATE TABLE HMIScrollList (TreeAddress TEXT NOT NULL PRIMARY KEY, NodeData TEXT NOT NULL DEFAULT '',
+    ApplicationField TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1);
+INSERT INTO HMIScrollList (TreeAddress, NodeData, TreeNodeName) VALUES
+    ('1', '0,1', 'Metering'), ('1.1', '0', 'Currents'), ('1.2', '1', 'Voltages'), ('2', '2', 'Status');
+INSERT INTO Types (Name, EnumValue) VALUES ('ByteArray', 10);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('BpiMask', 'BpiMask', 'ByteArray', '', '', '', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('FrontPanelView_:ScrollSettings', 2, 'FrontPanel.ScrollList', '600193000', 'BpiMask', 'Front Panel Scrolling Screens', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('FrontPanel.ScrollList', '00');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FrontPanelView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('FrontPanelView', 'Scroll', 'GroupBox', 0, 'Scrolling Screens', -1, 'M'),
+    ('FrontPanelView', 'Scroll.ScrollSettings', 'HMICheckedTreeView', 1, '', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.24', 'Front Panel', 'FrontPanelView', '', 'FrontPanelSettingsController', 0);
+
+-- Per-unit bases (generated ConversionsView, the plug-in's ConversionsController): MVA and kV line-to-line bases are
+-- set; the phase and ground current bases and the line-to-neutral bases follow from them on screen.
+INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('MVA', 'MVA', 'MVA'), ('KiloVolts', 'kV', 'kV');
+INSERT INTO Strings (Name, English) VALUES ('MVA', 'MVA'), ('kV', 'kV');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('MvaBase', 'MvaBase', 'Single', '0', '1000', '0.1', 'MVA'),
+    ('KvBase', 'KvBase', 'Single', '0', '1000', '0.01', 'KiloVolts'),
+    ('IBase', 'IBase', 'Single', '0', '100000', '0.1', 'Amps');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ConversionsView:MvaBase', 2, 'Conversions.MvaBase', '600194000', 'MvaBase', 'MVA Base', 1, 6, '', 1),
+    ('ConversionsView:_3PhaseKvllBase', 2, 'Conversions.PhaseKvllBase', '600194001', 'KvBase', 'Phase kV L-L Base', 1, 6, '', 1),
+    ('ConversionsView:_3PhaseKvlnBase', 2, 'Conversions.PhaseKvlnBase', '600194002', 'KvBase', 'Phase kV L-N Base', 1, 6, '', 1),
+    ('ConversionsView:_3PhaseIbase', 2, 'Conversions.PhaseIbase', '600194003', 'IBase', 'Phase Current Base', 1, 6, '', 1),
+    ('ConversionsView:IgCtKvllBase', 2, 'Conversions.IgKvllBase', '600194004', 'KvBase', 'Ground CT kV L-L Base', 1, 6, '', 1),
+    ('ConversionsView:IgCtKvlnBase', 2, 'Conversions.IgKvlnBase', '600194005', 'KvBase', 'Ground CT kV L-N Base', 1, 6, '', 0),
+    ('ConversionsView:IgCtIbase', 2, 'Conversions.IgIbase', '600194006', 'IBase', 'Ground Current Base', 1, 6, '', 1),
+    ('ConversionsView:Vx1VtKvllBase', 2, 'Conversions.VxKvllBase', '600194007', 'KvBase', 'Aux VT kV L-L Base', 1, 6, '', 1),
+    ('ConversionsView:Vx1VtKvlnBase', 2, 'Conversions.VxKvlnBase', '600194008', 'KvBase', 'Aux VT kV L-N Base', 1, 6, '', 1),
+    ('ConversionsView:Vx1VtIbase', 2, 'Conversions.VxIbase', '600194009', 'IBase', 'Aux VT Current Base', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Conversions.MvaBase', '100'), ('Conversions.PhaseKvllBase', '138'),
+    ('Conversions.PhaseKvlnBase', '79.67'), ('Conversions.PhaseIbase', '418.4'), ('Conversions.IgKvllBase', '138'),
+    ('Conversions.IgKvlnBase', '79.67'), ('Conversions.IgIbase', '418.4'), ('Conversions.VxKvllBase', '138'),
+    ('Conversions.VxKvlnBase', '79.67'), ('Conversions.VxIbase', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('ConversionsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('ConversionsView', 'Bases', 'GroupBox', 0, 'Per Unit Bases', -1, 'M'),
+    ('ConversionsView', 'Bases.MvaBase', 'NumericTextBox', 1, 'MVA Base', -1, 'M'),
+    ('ConversionsView', 'Bases._3PhaseKvllBase', 'NumericTextBox', 2, 'Phase kV L-L', -1, 'M'),
+    ('ConversionsView', 'Bases._3PhaseKvlnBase', 'NumericTextBox', 3, 'Phase kV L-N', -1, 'M'),
+    ('ConversionsView', 'Bases._3PhaseIbase', 'NumericTextBox', 4, 'Phase Current', -1, 'M'),
+    ('ConversionsView', 'Bases.IgCtKvllBase', 'NumericTextBox', 5, 'Ground CT kV L-L', -1, 'M'),
+    ('ConversionsView', 'Bases.IgCtKvlnBase', 'NumericTextBox', 6, 'Ground CT kV L-N', -1, 'M'),
+    ('ConversionsView', 'Bases.IgCtIbase', 'NumericTextBox', 7, 'Ground Current', -1, 'M'),
+    ('ConversionsView', 'Bases.Vx1VtKvllBase', 'NumericTextBox', 8, 'Aux VT kV L-L', -1, 'M'),
+    ('ConversionsView', 'Bases.Vx1VtKvlnBase', 'NumericTextBox', 9, 'Aux VT kV L-N', -1, 'M'),
+    ('ConversionsView', 'Bases.Vx1VtIbase', 'NumericTextBox', 10, 'Aux VT Current', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.25', 'Per Unit Conversions', 'ConversionsView', '', 'ConversionsController', 0);
+
+-- User LEDs and logic labels (generated UserLEDView / LogicLabelView, the plug-in's UserLEDController and
+-- LogicLabelController): names kept in the settings file, sent only by Upload Settings (the note under the title).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('UserLEDView____:LED1Label', 2, 'UserLED.LED1Label', '600195000', 'Text', 'User LED 1 Label', 1, 6, '', 1),
+    ('UserLEDView____:LED2Label', 2, 'UserLED.LED2Label', '600195001', 'Text', 'User LED 2 Label', 1, 6, '', 1),
+    ('LogicLabelView_:Input1Label', 2, 'LogicLabels.Input1', '600196000', 'Text', 'Input 1 Label', 1, 6, '', 1),
+    ('LogicLabelView_:Output1Label', 2, 'LogicLabels.Output1', '600196001', 'Text', 'Output 1 Label', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('UserLED.LED1Label', 'USER LED 1'), ('UserLED.LED2Label', 'USER LED 2'),
+    ('LogicLabels.Input1', 'INPUT 1'), ('LogicLabels.Output1', 'OUTPUT 1');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('UserLEDView', '', 1, 1, 0), ('LogicLabelView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('UserLEDView', 'Title', 'Title', 0, 'User LEDs', -1, 'M'),
+    ('UserLEDView', 'LEDs', 'GroupBox', 1, 'LED Labels', -1, 'M'),
+    ('UserLEDView', 'LEDs.LED1Label', 'TextBox', 2, 'LED 1', -1, 'M'),
+    ('UserLEDView', 'LEDs.LED2Label', 'TextBox', 3, 'LED 2', -1, 'M'),
+    ('LogicLabelView', 'Title', 'Title', 0, 'Logic Labels', -1, 'M'),
+    ('LogicLabelView', 'Labels', 'GroupBox', 1, 'Labels', -1, 'M'),
+    ('LogicLabelView', 'Labels.Input1Label', 'TextBox', 2, 'Input 1', -1, 'M'),
+    ('LogicLabelView', 'Labels.Output1Label', 'TextBox', 3, 'Output 1', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.26', 'User LEDs', 'UserLEDView', '', 'UserLEDController', 0),
+    ('1.27', 'Logic Labels', 'LogicLabelView', '', 'LogicLabelController', 0);
+
+-- Small live meters (generated views; each value a text read live, keys 4090xxxxx): device info, demands (their Edit
+-- buttons open the demand editors), energy (its Edit button opens the energy editor), power quality dips and swells,
+-- harmonic currents of CT circuit 1 and 2 (017-style current meters: CT 2 only where the application and style give
+-- a second CT set), recloser, sync, breaker and lockout status.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('MeterText', 'MeterText', 'String', '', '', '', 'None');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('StationName', 2, 'StationName', '500100001', 'Text', 'Station ID', 1, 6, '', 1),
+    ('UserProgrammableLabels.UserID', 2, 'UserProgrammableLabels.UserID', '500100002', 'Text', 'User ID', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('StationName', 'STATION'), ('UserProgrammableLabels.UserID', 'USER');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('DeviceName', ''), ('StationName', ''), ('UserProgrammableLabels.UserID', '');
+WITH m(view, ctl, text, nr) AS (VALUES
+        ('MeterDemandCurrent', 'Present', 'Present (A)', 10), ('MeterDemandCurrent', 'Peak', 'Peak (A)', 11),
+        ('MeterDemandWatt', 'Present', 'Present (W)', 20), ('MeterDemandWatt', 'Peak', 'Peak (W)', 21),
+        ('MeterDemandVar', 'Present', 'Present (var)', 30), ('MeterDemandVar', 'Peak', 'Peak (var)', 31),
+        ('MeterDemandVA', 'Present', 'Present (VA)', 40), ('MeterDemandVA', 'Peak', 'Peak (VA)', 41),
+        ('MeterEnergy', 'WattHours', 'kWh', 50), ('MeterEnergy', 'VarHours', 'kvarh', 51),
+        ('MeterPQDipSwell', 'DipCount', 'Dip Count', 60), ('MeterPQDipSwell', 'SwellCount', 'Swell Count', 61),
+        ('MeterPQHarmCur', 'IATHD', 'Ia THD', 70), ('MeterPQHarmCur', 'IBTHD', 'Ib THD', 71), ('MeterPQHarmCur', 'ICTHD', 'Ic THD', 72),
+        ('MeterRecloser', 'ShotCount', 'Shot Count', 80), ('MeterRecloser', 'State', 'State', 81),
+        ('MeterSync', 'SlipFreq', 'Slip Frequency', 90), ('MeterSync', 'PhaseAngle', 'Phase Angle', 91), ('MeterSync', 'VoltageDiff', 'Voltage Difference', 92),
+        ('MeterBreakerStatus', 'BreakerState', 'Breaker', 100), ('MeterBreakerStatus', 'OperationCount', 'Operations', 101),
+        ('MeterLockoutStatus', 'Lockout86', '86 Lockout', 110)),
+    s(view, suffix) AS (SELECT DISTINCT view, '' FROM m WHERE view <> 'MeterPQHarmCur' UNION ALL VALUES ('MeterPQHarmCur', '1'), ('MeterPQHarmCur', '2'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT substr(m.view || '_______________', 1, 15) || s.suffix || ':' || m.ctl, 2, m.view || s.suffix || '.' || m.ctl,
+        CAST(409000000 + 1000 * (CASE s.suffix WHEN '2' THEN 1 ELSE 0 END) + m.nr AS TEXT), 'MeterText', m.text, 1, 0, '', 0
+    FROM m JOIN s ON s.view = m.view;
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4090%';
+-- The device info meter shows the versions the device reports on connect.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterDeviceInfo:AppVersion', 2, 'AppVersionInfo', '2147549220', 'MeterText', 'Application Version', 1, 0, '', 0),
+    ('MeterDeviceInfo:BootCodeVersion', 2, 'BootVersionInfo', '2147549222', 'MeterText', 'Boot Code Version', 1, 0, '', 0),
+    ('MeterDeviceInfo:LangModuleVersion', 2, 'LanguageModuleVersion', '2147549227', 'MeterText', 'Language Module Version', 1, 0, '', 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterDeviceInfo', 'meter', 1, 1, 0), ('MeterDemandCurrent', 'meter', 1, 1, 0), ('MeterDemandWatt', 'meter', 1, 1, 0),
+    ('MeterDemandVar', 'meter', 1, 1, 0), ('MeterDemandVA', 'meter', 1, 1, 0), ('MeterEnergy', 'meter', 1, 1, 0),
+    ('MeterPQDipSwell', 'meter', 1, 1, 0), ('MeterPQHarmCur', 'meter', 1, 1, 0), ('MeterRecloser', 'meter', 1, 1, 0),
+    ('MeterSync', 'meter', 1, 1, 0), ('MeterBreakerStatus', 'meter', 1, 1, 0), ('MeterLockoutStatus', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDeviceInfo', 'DeviceInfo', 'GroupBox', 0, 'Device Info', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.StyleNumber', 'MeterValue', 1, 'Style Number', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.DeviceID', 'DataLabel', 2, 'Device ID', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.StationID', 'DataLabel', 3, 'Station ID', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.UserID', 'DataLabel', 4, 'User ID', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.AppVersion', 'MeterValue', 5, 'Application Version', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.BootCodeVersion', 'MeterValue', 6, 'Boot Code Version', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.LangModuleVersion', 'MeterValue', 7, 'Language Module Version', -1, 'M'),
+    ('MeterEnergy', 'Energy', 'GroupBox', 0, 'Energy', -1, 'M'),
+    ('MeterEnergy', 'Energy.WattHours', 'MeterValue', 1, 'kWh', -1, 'M'),
+    ('MeterEnergy', 'Energy.VarHours', 'MeterValue', 2, 'kvarh', -1, 'M'),
+    ('MeterEnergy', 'Energy.EditButton', 'Button', 3, 'Edit', -1, 'M'),
+    ('MeterPQDipSwell', 'PQ', 'GroupBox', 0, 'Power Quality', -1, 'M'),
+    ('MeterPQDipSwell', 'PQ.DipCount', 'MeterValue', 1, 'Dip Count', -1, 'M'),
+    ('MeterPQDipSwell', 'PQ.SwellCount', 'MeterValue', 2, 'Swell Count', -1, 'M'),
+    ('MeterPQDipSwell', 'PQ.DipStatus', 'LED', 3, 'Dip', -1, 'M'),
+    ('MeterPQDipSwell', 'PQ.SwellStatus', 'LED', 4, 'Swell', -1, 'M'),
+    ('MeterPQHarmCur', 'Harmonics', 'GroupBox', 0, 'Current THD', -1, 'M'),
+    ('MeterPQHarmCur', 'Harmonics.IATHD', 'MeterValue', 1, 'Ia THD', -1, 'M'),
+    ('MeterPQHarmCur', 'Harmonics.IBTHD', 'MeterValue', 2, 'Ib THD', -1, 'M'),
+    ('MeterPQHarmCur', 'Harmonics.ICTHD', 'MeterValue', 3, 'Ic THD', -1, 'M'),
+    ('MeterRecloser', 'Recloser', 'GroupBox', 0, 'Recloser', -1, 'M'),
+    ('MeterRecloser', 'Recloser.ShotCount', 'MeterValue', 1, 'Shot Count', -1, 'M'),
+    ('MeterRecloser', 'Recloser.State', 'MeterValue', 2, 'State', -1, 'M'),
+    ('MeterSync', 'Sync', 'GroupBox', 0, 'Sync', -1, 'M'),
+    ('MeterSync', 'Sync.SlipFreq', 'MeterValue', 1, 'Slip Frequency', -1, 'M'),
+    ('MeterSync', 'Sync.PhaseAngle', 'MeterValue', 2, 'Phase Angle', -1, 'M'),
+    ('MeterSync', 'Sync.VoltageDiff', 'MeterValue', 3, 'Voltage Difference', -1, 'M'),
+    ('MeterBreakerStatus', 'Breaker', 'GroupBox', 0, 'Breaker Status', -1, 'M'),
+    ('MeterBreakerStatus', 'Breaker.BreakerState', 'MeterValue', 1, 'Breaker', -1, 'M'),
+    ('MeterBreakerStatus', 'Breaker.OperationCount', 'MeterValue', 2, 'Operations', -1, 'M'),
+    ('MeterLockoutStatus', 'Lockout', 'GroupBox', 0, 'Lockout Status', -1, 'M'),
+    ('MeterLockoutStatus', 'Lockout.Lockout86', 'MeterValue', 1, '86 Lockout', -1, 'M');
+WITH d(v, t) AS (VALUES ('MeterDemandCurrent', 'Demand Current'), ('MeterDemandWatt', 'Demand Real Power'),
+        ('MeterDemandVar', 'Demand Reactive Power'), ('MeterDemandVA', 'Demand Apparent Power'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT v, 'Demand', 'GroupBox', 0, t, -1, 'M' FROM d
+    UNION ALL SELECT substr(SettingName, 1, instr(SettingName, '.') - 1), 'Demand.' || substr(ObjectID, 17), 'MeterValue',
+        CAST(SettingKey AS INTEGER) % 10 + 1, Description, -1, 'M' FROM ObjectDefinitions WHERE SettingName LIKE 'MeterDemand%'
+    UNION ALL SELECT v, 'Demand.EditButton', 'Button', 3, 'Edit', -1, 'M' FROM d;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.1.2', 'Breaker Status', 'MeterBreakerStatus', '', 'MeterBreakerStatusController'),
+    ('1.1.3', 'Lockout Status', 'MeterLockoutStatus', '', 'MeterLockoutStatusController'),
+    ('1.6', 'Device Info', 'MeterDeviceInfo', '', 'MeterDeviceInfoController'),
+    ('1.7', 'Demand', '', '', ''),
+    ('1.7.1', 'Demand Current', 'MeterDemandCurrent', '', 'MeterDemandCurrentController'),
+    ('1.7.2', 'Demand Real Power', 'MeterDemandWatt', '', 'MeterDemandWattController'),
+    ('1.7.3', 'Demand Reactive Power', 'MeterDemandVar', '', 'MeterDemandVarController'),
+    ('1.7.4', 'Demand Apparent Power', 'MeterDemandVA', '', 'MeterDemandVAController'),
+    ('1.8', 'Energy', 'MeterEnergy', '', 'MeterEnergyController'),
+    ('1.9', 'Power Quality', 'MeterPQDipSwell', '', 'MeterPQDipSwellController'),
+    ('1.10', 'Harmonic Currents CT 1', 'MeterPQHarmCur', '1', 'MeterPQHarmCurController'),
+    ('1.11', 'Harmonic Currents CT 2', 'MeterPQHarmCur', '2', 'MeterPQHarmCurController'),
+    ('1.12', 'Recloser', 'MeterRecloser', '', 'MeterRecloserController'),
+    ('1.13', 'Sync', 'MeterSync', '', 'MeterSyncController');
+
+-- Motor recording (generated MotorRecordView, the plug-in's MotorRecordController): the sample interval in seconds;
+-- the record length shown beside it is six samples in minutes.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('MotorRecordIntervalList', 0, '0', '10'), ('MotorRecordIntervalList', 1, '1', '30'), ('MotorRecordIntervalList', 2, '2', '60'),
+    ('MotorRecordIntervalList', 3, '3', '300'), ('MotorRecordIntervalList', 4, '4', '600');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MotorRecordView:Interval', 2, 'MotorRecord.Interval', '600197000', 'List', 'Motor Record Interval (s)', 1, 6, 'MotorRecordIntervalList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('MotorRecord.Interval', '2');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MotorRecordView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MotorRecordView', 'Recording', 'GroupBox', 0, 'Motor Recording', -1, 'M'),
+    ('MotorRecordView', 'Recording.Interval', 'ComboBox', 1, 'Interval (s)', -1, 'M'),
+    ('MotorRecordView', 'Recording.RecordLength', 'ReadOnlyTextBox', 2, 'Record Length (min)', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.28', 'Motor Recording', 'MotorRecordView', '', 'MotorRecordController', 0);
+
+-- Motor meters (generated views, keys 4091xxxxx): motor alarms with their reset, start data (the longest start as
+-- minutes:seconds), total starts and running time; each Edit button opens its editor.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterMotor_____:ThermalCapacity', 2, 'MotorMetering.ThermalCapacity', '409100000', 'MeterText', 'Thermal Capacity Used', 1, 0, '', 0),
+    ('MeterMotor_____:TimeToTrip', 2, 'MotorMetering.TimeToTrip', '409100001', 'MeterText', 'Time to Trip', 1, 0, '', 0),
+    ('MeterMotorStart:MaxVoltStart', 2, 'MaintenanceMotorData.MaxVoltStart', '409100010', 'MeterText', 'Max Start Voltage', 1, 0, '', 0),
+    ('MeterMotorStart:MaxCurStart', 2, 'MaintenanceMotorData.MaxCurStart', '409100011', 'MeterText', 'Max Start Current', 1, 0, '', 0),
+    ('MaintenanceMotorData.MaxDurStartMin', 2, 'MaintenanceMotorData.MaxDurStartMin', '409100012', 'MeterText', 'Longest Start Minutes', 1, 0, '', 0),
+    ('MaintenanceMotorData.MaxDurStartSecs', 2, 'MaintenanceMotorData.MaxDurStartSecs', '409100013', 'MeterText', 'Longest Start Seconds', 1, 0, '', 0),
+    ('MeterMotorTotal:TotSucNormStarts', 2, 'MotorStarts.TotSucNormStarts', '409100020', 'MeterText', 'Successful Normal Starts', 1, 0, '', 0),
+    ('MeterMotorTotal:TotFailNormStarts', 2, 'MotorStarts.TotFailNormStarts', '409100021', 'MeterText', 'Failed Normal Starts', 1, 0, '', 0),
+    ('MeterMotorRunTi:Hours', 2, 'MotorRunTime.Hours', '409100030', 'MeterText', 'Running Hours', 1, 0, '', 0),
+    ('MeterMotorRunTi:Minutes', 2, 'MotorRunTime.Minutes', '409100031', 'MeterText', 'Running Minutes', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4091%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterMotor', 'meter', 2, 1, 1), ('MeterMotorStartData', 'meter', 1, 1, 0), ('MeterMotorTotalStarts', 'meter', 1, 1, 0),
+    ('MeterMotorRunTime', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterMotor', 'MotorGroup', 'GroupBox', 0, 'Motor', -1, 'M'),
+    ('MeterMotor', 'MotorGroup.ThermalCapacity', 'MeterValue', 1, 'Thermal Capacity Used', -1, 'M'),
+    ('MeterMotor', 'MotorGroup.TimeToTrip', 'MeterValue', 2, 'Time to Trip', -1, 'M'),
+    ('MeterMotor', 'ResetGroup', 'GroupBox', 3, 'Reset', -1, 'M'),
+    ('MeterMotor', 'ResetGroup.ResetButton', 'Button', 4, 'Reset Thermal Capacity', -1, 'M'),
+    ('MeterMotorStartData', 'StartData', 'GroupBox', 0, 'Motor Start Data', -1, 'M'),
+    ('MeterMotorStartData', 'StartData.MaxVoltStart', 'MeterValue', 1, 'Max Start Voltage', -1, 'M'),
+    ('MeterMotorStartData', 'StartData.MaxCurStart', 'MeterValue', 2, 'Max Start Current', -1, 'M'),
+    ('MeterMotorStartData', 'StartData.DurationLevel', 'MeterValue', 3, 'Longest Start (m:ss)', -1, 'M'),
+    ('MeterMotorStartData', 'StartData.EditButton', 'Button', 4, 'Edit', -1, 'M'),
+    ('MeterMotorTotalStarts', 'Starts', 'GroupBox', 0, 'Motor Total Starts', -1, 'M'),
+    ('MeterMotorTotalStarts', 'Starts.TotSucNormStarts', 'MeterValue', 1, 'Successful Normal Starts', -1, 'M'),
+    ('MeterMotorTotalStarts', 'Starts.TotFailNormStarts', 'MeterValue', 2, 'Failed Normal Starts', -1, 'M'),
+    ('MeterMotorTotalStarts', 'Starts.EditButton', 'Button', 3, 'Edit', -1, 'M'),
+    ('MeterMotorRunTime', 'RunTime', 'GroupBox', 0, 'Motor Running Time', -1, 'M'),
+    ('MeterMotorRunTime', 'RunTime.Hours', 'MeterValue', 1, 'Hours', -1, 'M'),
+    ('MeterMotorRunTime', 'RunTime.Minutes', 'MeterValue', 2, 'Minutes', -1, 'M'),
+    ('MeterMotorRunTime', 'RunTime.EditButton', 'Button', 3, 'Edit', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.14', 'Motor', '', '', ''),
+    ('1.14.1', 'Motor Alarms', 'MeterMotor', '', 'MeterMotorController'),
+    ('1.14.2', 'Motor Start Data', 'MeterMotorStartData', '', 'MeterMotorStartDataController'),
+    ('1.14.3', 'Motor Total Starts', 'MeterMotorTotalStarts', '', 'MeterMotorTotalStartsController'),
+    ('1.14.4', 'Motor Running Time', 'MeterMotorRunTime', '', 'MeterMotorRunTimeController');
+
+-- Differential and transformer damage meters (generated views, keys 4092xxxxx): the operate and restraint currents
+-- with the neutral differential beside them (not in the motor application), the differential summary views and the
+-- accumulated through-fault damage, whose Edit button opens its editor.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterDiff______:IopA', 2, 'DiffMetering.IopA', '409200000', 'MeterText', 'Operate Current A', 1, 0, '', 0),
+    ('MeterDiff______:IrestA', 2, 'DiffMetering.IrestA', '409200001', 'MeterText', 'Restraint Current A', 1, 0, '', 0),
+    ('MeterDiff______:IopN', 2, 'DiffMetering.IopN', '409200002', 'MeterText', 'Neutral Operate Current', 1, 0, '', 0),
+    ('MeterDifferenti:Iop', 2, 'DiffSummary.Iop', '409200010', 'MeterText', 'Operate Current', 1, 0, '', 0),
+    ('MeterDiffMStyle:Iop', 2, 'DiffMStyle.Iop', '409200020', 'MeterText', 'Motor Differential Current', 1, 0, '', 0),
+    ('TransformerDama:DamageA', 2, 'TransformerDamage.DamageA', '409200030', 'MeterText', 'Phase A Damage', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4092%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterDiff', 'meter', 2, 1, 1), ('MeterDifferential', 'meter', 1, 1, 0), ('MeterDiffMStyle', 'meter', 1, 1, 0),
+    ('TransformerDamage', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDiff', 'PhaseGroup', 'GroupBox', 0, 'Phase Differential', -1, 'M'),
+    ('MeterDiff', 'PhaseGroup.IopA', 'MeterValue', 1, 'Iop A', -1, 'M'),
+    ('MeterDiff', 'PhaseGroup.IrestA', 'MeterValue', 2, 'Irest A', -1, 'M'),
+    ('MeterDiff', 'DiffGroup', 'GroupBox', 3, 'Neutral Differential', -1, 'M'),
+    ('MeterDiff', 'DiffGroup.IopN', 'MeterValue', 4, 'Iop N', -1, 'M'),
+    ('MeterDifferential', 'Differential', 'GroupBox', 0, 'Differential', -1, 'M'),
+    ('MeterDifferential', 'Differential.Iop', 'MeterValue', 1, 'Iop', -1, 'M'),
+    ('MeterDiffMStyle', 'Differential', 'GroupBox', 0, 'Motor Differential', -1, 'M'),
+    ('MeterDiffMStyle', 'Differential.Iop', 'MeterValue', 1, 'Iop', -1, 'M'),
+    ('TransformerDamage', 'Damage', 'GroupBox', 0, 'Transformer Damage', -1, 'M'),
+    ('TransformerDamage', 'Damage.DamageA', 'MeterValue', 1, 'Phase A', -1, 'M'),
+    ('TransformerDamage', 'Damage.EditButton', 'Button', 2, 'Edit', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.15', 'Differential', '', '', ''),
+    ('1.15.1', 'Differential Currents', 'MeterDiff', '', 'MeterDiffController'),
+    ('1.15.2', 'Differential Summary', 'MeterDifferential', '', 'MeterDifferentialController'),
+    ('1.15.3', 'Motor Differential', 'MeterDiffMStyle', '', 'MeterDiffMStyleController'),
+    ('1.16', 'Transformer Damage', 'TransformerDamage', '', 'TransformerDamageController');
+
+-- Setting group control (generated SettingGroupControlView, the plug-in's SettingGroupControlController): the active
+-- group, and buttons that force the relay into a group (asking first) or back to logic selection; enabled only while
+-- connected and the group selection mode (the settings group screen's Mode, read live) is not 0.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('SGModeList', 0, '0', 'Disabled'), ('SGModeList', 1, '1', 'Enabled'),
+    ('ForceGroupList', 0, '0', 'Logic'), ('ForceGroupList', 1, '1', 'SG0'), ('ForceGroupList', 2, '2', 'SG1'),
+    ('ForceGroupList', 3, '3', 'SG2'), ('ForceGroupList', 4, '4', 'SG3');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting) VALUES
+    ('SettingsGroupVi:Mode', 2, 'SettingsGroup.Mode', '409300000', 'List', 'Setting Group Selection Mode', 1, 6, 'SGModeList', '', 1),
+    ('SettingGroupCon:ActiveSettingsGroup', 2, 'SettingGroupControl.ActiveSettingsGroup', '409300001', 'MeterText', 'Active Setting Group', 1, 0, '', '', 0),
+    ('SettingGroupCon:LogicButton', 2, 'SettingGroupControl.Force', '409300002', 'List', 'Force Logic', 1, 7, 'ForceGroupList', '0', 0),
+    ('SettingGroupCon:SG0Button', 2, 'SettingGroupControl.Force', '409300002', 'List', 'Force SG0', 1, 7, 'ForceGroupList', '1', 0),
+    ('SettingGroupCon:SG1Button', 2, 'SettingGroupControl.Force', '409300002', 'List', 'Force SG1', 1, 7, 'ForceGroupList', '2', 0),
+    ('SettingGroupCon:SG2Button', 2, 'SettingGroupControl.Force', '409300002', 'List', 'Force SG2', 1, 7, 'ForceGroupList', '3', 0),
+    ('SettingGroupCon:SG3Button', 2, 'SettingGroupControl.Force', '409300002', 'List', 'Force SG3', 1, 7, 'ForceGroupList', '4', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SettingsGroup.Mode', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES
+    ('SettingGroupControl.ActiveSettingsGroup', '0', 0, ''), ('SettingGroupControl.Force', '0', 0, ''), ('SettingsGroup.Mode', '0', 1, '0+');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SettingGroupControlView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('SettingGroupControlView', 'SettingGroupControl', 'GroupBox', 0, 'Setting Group Control', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.ActiveSettingsGroup', 'MeterValue', 1, 'Active Setting Group', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.LogicButton', 'Button', 2, 'Logic', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.SG0Button', 'Button', 3, 'SG0', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.SG1Button', 'Button', 4, 'SG1', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.SG2Button', 'Button', 5, 'SG2', -1, 'M'),
+    ('SettingGroupControlView', 'SettingGroupControl.SG3Button', 'Button', 6, 'SG3', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.17', 'Setting Group Control', 'SettingGroupControlView', '', 'SettingGroupControlController');
+
+-- Remote RTD inputs meter (generated MeterRTDInputs, MeterRTDInputsController, keys 4094xxxxx): the two remote RTD
+-- modules' temperatures, module 2's box set beside module 1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterRTDInputs_:RTD1_1', 2, 'RTDMetering.Module1RTD1', '409400000', 'MeterText', 'Module 1 RTD 1', 1, 0, '', 0),
+    ('MeterRTDInputs_:RTD1_2', 2, 'RTDMetering.Module1RTD2', '409400001', 'MeterText', 'Module 1 RTD 2', 1, 0, '', 0),
+    ('MeterRTDInputs_:RTD2_1', 2, 'RTDMetering.Module2RTD1', '409400010', 'MeterText', 'Module 2 RTD 1', 1, 0, '', 0),
+    ('MeterRTDInputs_:RTD2_2', 2, 'RTDMetering.Module2RTD2', '409400011', 'MeterText', 'Module 2 RTD 2', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4094%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRTDInputs', 'meter', 1, 2, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterRTDInputs', 'RTDGRP1', 'GroupBox', 0, 'Remote RTD Module 1', -1, 'M'),
+    ('MeterRTDInputs', 'RTDGRP1.RTD1_1', 'MeterValue', 1, 'RTD 1', -1, 'M'),
+    ('MeterRTDInputs', 'RTDGRP1.RTD1_2', 'MeterValue', 2, 'RTD 2', -1, 'M'),
+    ('MeterRTDInputs', 'RTDGRP2', 'GroupBox', 3, 'Remote RTD Module 2', -1, 'M'),
+    ('MeterRTDInputs', 'RTDGRP2.RTD2_1', 'MeterValue', 4, 'RTD 1', -1, 'M'),
+    ('MeterRTDInputs', 'RTDGRP2.RTD2_2', 'MeterValue', 5, 'RTD 2', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.18', 'Remote RTD Inputs', 'MeterRTDInputs', '', 'MeterRTDInputsController');
+
+-- Learned motor data and motor RTD data meters (generated views, keys 4095xxxxx): the average start as
+-- minutes:seconds and a value per RTD group named by the group's label (RTDGroup1-7.Label); the RTD data meter's
+-- Edit button opens its editor.
+WITH g(n, k) AS (VALUES (2, '600390126'), (3, '600390127'), (4, '600390128'), (5, '600390138'), (6, '600390139'), (7, '600390140'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'RTDGroup' || n || '.Label', 2, 'RTDGroup' || n || '.Label', k, 'Text', 'RTD Group ' || n || ' Name', 1, 6, '', 1 FROM g;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'RTD GROUP ' || substr(SettingName, 9, 1) FROM ObjectDefinitions
+    WHERE SettingName LIKE 'RTDGroup_.Label' AND SettingName <> 'RTDGroup1.Label';
+WITH RECURSIVE g(n) AS (SELECT 1 UNION ALL SELECT n + 1 FROM g WHERE n < 7)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'LearnedMotorDat:RTDGroup' || n, 2, 'LearnedMotorData.RTDGroup' || n, CAST(409500000 + n AS TEXT), 'MeterText', 'RTD Group ' || n, 1, 0, '', 0 FROM g
+    UNION ALL SELECT 'MeterMotorRTDDa:Group' || n, 2, 'MotorRTDData.Group' || n, CAST(409500010 + n AS TEXT), 'MeterText', 'RTD Group ' || n, 1, 0, '', 0 FROM g;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('LearnedMotorData.AvgStartDurMin', 2, 'LearnedMotorData.AvgStartDurMin', '409500020', 'MeterText', 'Average Start Minutes', 1, 0, '', 0),
+    ('LearnedMotorData.AvgStartDurSec', 2, 'LearnedMotorData.AvgStartDurSec', '409500021', 'MeterText', 'Average Start Seconds', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4095%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('LearnedMotorData', 'meter', 1, 1, 0), ('MeterMotorRTDData', 'meter', 1, 1, 0);
+WITH RECURSIVE g(n) AS (SELECT 1 UNION ALL SELECT n + 1 FROM g WHERE n < 7)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'LearnedMotorData', 'Learned', 'GroupBox', 0, 'Learned Motor Data', -1, 'M'
+    UNION ALL SELECT 'LearnedMotorData', 'Learned.StartDuration', 'MeterValue', 1, 'Average Start Duration', -1, 'M'
+    UNION ALL SELECT 'LearnedMotorData', 'Learned.RTDGroup' || n, 'MeterValue', 1 + n, 'RTD Group ' || n, -1, 'M' FROM g
+    UNION ALL SELECT 'MeterMotorRTDData', 'RTDData', 'GroupBox', 0, 'Motor RTD Data', -1, 'M'
+    UNION ALL SELECT 'MeterMotorRTDData', 'RTDData.Group' || n || 'Lbl', 'Label', 2 * n - 1, 'RTD Group ' || n, -1, 'M' FROM g
+    UNION ALL SELECT 'MeterMotorRTDData', 'RTDData.Group' || n, 'MeterValue', 2 * n, 'Max Temperature', -1, 'M' FROM g
+    UNION ALL SELECT 'MeterMotorRTDData', 'RTDData.EditButton', 'Button', 15, 'Edit', -1, 'M';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.14.5', 'Learned Motor Data', 'LearnedMotorData', '', 'LearnedMotorDataController'),
+    ('1.14.6', 'Motor RTD Data', 'MeterMotorRTDData', '', 'MeterMotorRTDDataController');
+
+-- Power meter (generated MeterPower, MeterPowerController, keys 4096xxxxx): per phase and total the power factor,
+-- marked LAG or LEAD by the sign of its var value while it is between 0.0001 and 0.995, and the var value.
+WITH p(ph, nr) AS (VALUES ('A', 0), ('B', 1), ('C', 2), ('Total', 3))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterPower_____:Pf' || ph, 2, 'PowerMetering.Pf' || ph, CAST(409600000 + nr AS TEXT), 'MeterText', 'PF ' || ph, 1, 0, '', 0 FROM p
+    UNION ALL SELECT 'MeterPower_____:VarPM' || ph, 2, 'PowerMetering.Var' || ph, CAST(409600010 + nr AS TEXT), 'MeterText', 'var ' || ph, 1, 0, '', 0 FROM p;
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4096%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPower', 'meter', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterPower', 'PfGroup', 'GroupBox', 0, 'Power Factor', -1, 'M'
+    UNION ALL SELECT 'MeterPower', 'VarGroup', 'GroupBox', 10, 'Reactive Power', -1, 'M'
+    UNION ALL SELECT 'MeterPower', CASE WHEN substr(ObjectID, 17, 2) = 'Pf' THEN 'PfGroup.' ELSE 'VarGroup.' END || substr(ObjectID, 17), 'MeterValue',
+        CAST(SettingKey AS INTEGER) - 409600000 + 1, Description, -1, 'M' FROM ObjectDefinitions WHERE SettingKey LIKE '4096%';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.19', 'Power', 'MeterPower', '', 'MeterPowerController');
