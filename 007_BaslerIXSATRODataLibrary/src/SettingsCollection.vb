@@ -138,7 +138,7 @@ Public Class SettingsCollection
         Metering = RealTimeData
         MeteringSetting = RealTimeData
         OnLine = RealTimeData
-        Pending = RealTimeData
+        Pending = SettingsData
         RAM = RealTimeData
         RAM2 = RealTimeData
         Real_Time = RealTimeData

@@ -356,6 +356,8 @@ Public Enum FunctionListEnum
     POWERTRANSDISBLECTSRCPWRPHSUN
     BRK1FAILCTSRCPWRPHUSL
     IMPEDANCECTSRCPWRPHIMPEDANC
+    ' 014's bias control screens (CanbusEcuController, BiasOutputController).
+    BiasControl
     ' Names plug-ins use for the functions above.
     [_32] = F32
     [_40Z] = F40Z

@@ -388,7 +388,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterGenerator_:VBCMagnitude', 2, 'GenMetering.VBC', '408100001', 'MeterVoltage', 'Vbc', 1, 0, '', 1),
     ('MeterGenerator_:VCAMagnitude', 2, 'GenMetering.VCA', '408100002', 'MeterVoltage', 'Vca', 1, 0, '', 1),
     ('GenMetering.Connection', 5, 'GenMetering.Connection', '408103066', 'Count', 'Live Generator Connection', 1, 0, '', 0),
-    ('SystemData.ControlTaskRate', 5, 'SystemData.ControlTaskRate', '600870400', 'Count', 'Control Task Rate', 1, 0, '', 0);
+    ('SystemData.ControlTaskRate', 5, 'SystemData.ControlTaskRate', '401900005', 'Count', 'Control Task Rate', 1, 0, '', 0);
 -- The expansion modules' device info (AEM 1-4, CEM 1-4: 61m0n000x; VRM 1: 6121000xx).
 WITH m(Name, Base) AS (VALUES ('AEM1', 610100000), ('AEM2', 610200000), ('AEM3', 610300000), ('AEM4', 610400000),
                                ('CEM1', 611100000), ('CEM2', 611200000), ('CEM3', 611300000), ('CEM4', 611400000),
@@ -753,9 +753,9 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('CrankSettingsVi:CrankStyle', 2, 'Crank.CrankStyle', '600810000', 'List', 'Cranking Style', 1, 6, 'CrankStyleList', 1),
-    ('CrankSettingsVi:CycleCrankTime', 2, 'Crank.CycleCrankTime', '600810001', 'CrankTime', 'Crank Time', 1, 6, '', 1),
-    ('CrankSettingsVi:CycleRestTime', 2, 'Crank.CycleRestTime', '600810002', 'CrankTime', 'Rest Time', 1, 6, '', 1),
-    ('CrankSettingsVi:ContinuousCrankTime', 2, 'Crank.ContinuousCrankTime', '600810003', 'LongDelay', 'Crank Time', 1, 6, '', 1),
+    ('CrankSettingsVi:CycleCrankTime', 2, 'Crank.CycleCrankTime', '600810010', 'CrankTime', 'Crank Time', 1, 6, '', 1),
+    ('CrankSettingsVi:CycleRestTime', 2, 'Crank.CycleRestTime', '600810034', 'CrankTime', 'Rest Time', 1, 6, '', 1),
+    ('CrankSettingsVi:ContinuousCrankTime', 2, 'Crank.ContinuousCrankTime', '600810011', 'LongDelay', 'Crank Time', 1, 6, '', 1),
     ('CrankSettingsVi:OilPresCrankDisc', 2, 'Crank.OilPresCrankDisc', '600810004', 'List', 'Oil Pressure Crank Disconnect', 1, 6, 'OnOffList', 1),
     ('CrankSettingsVi:OilPresCrankDiscPressure', 2, 'Crank.OilPresCrankDiscPressure', '600810005', 'CrankDiscPressure', 'Disconnect Pressure', 1, 6, '', 1),
     ('CrankSettingsVi:CoolDownOffModeCoolEnable', 2, 'Crank.CoolDownOffModeCoolEnable', '600810006', 'OnOff', 'Cool Down in Off Mode', 1, 6, 'OnOffList', 1),
@@ -795,12 +795,12 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     SELECT 'Sender.CoolantDegrees' || (i + 1), 2, 'Sender.CoolantDegrees' || (i + 1), CAST(1904500 + 2 * i AS TEXT), 'SenderDegrees', 'Coolant Point ' || (i + 1) || ' Temperature', 1, 6, '', 1 FROM n
     UNION ALL SELECT 'Sender.CoolantOhms' || (i + 1), 2, 'Sender.CoolantOhms' || (i + 1), CAST(1904501 + 2 * i AS TEXT), 'SenderOhms', 'Coolant Point ' || (i + 1) || ' Resistance', 1, 6, '', 1 FROM n;
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('Sender.CoolantSource', 2, 'Sender.CoolantSource', '1908805', 'Count', 'Coolant Temperature Sender Source', 1, 6, '', 1);
+    ('EngineSource.CoolantTempSource', 2, 'EngineSource.CoolantTempSource', '1908805', 'Count', 'Coolant Temperature Sender Source', 1, 6, '', 1);
 WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
 INSERT INTO DefaultSettings (SettingName, Data)
     SELECT 'Sender.CoolantDegrees' || (i + 1), CAST(300 - 20 * i AS TEXT) FROM n
     UNION ALL SELECT 'Sender.CoolantOhms' || (i + 1), CAST(40 + i * i * 5 + i * 5 AS TEXT) FROM n;
-INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Sender.CoolantSource', '0');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('EngineSource.CoolantTempSource', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('5.2', 'Coolant Temperature Sender', 'SenderCurveView', 'CoolantTempCurveController');
 
@@ -876,8 +876,8 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 WITH s(name, text, ord) AS (VALUES ('Coolant', 'Coolant Temperature Sender', 0), ('OilPressure', 'Oil Pressure Sender', 1),
         ('FuelLevel', 'Fuel Level Sender', 2))
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
-    SELECT 'SenderFailView_:' || name || 'AlarmConfig', 2, 'SenderFail.' || name || 'AlarmConfig', CAST(600880000 + 2 * ord AS TEXT), 'List', text || ' Fail Alarm Configuration', 1, 6, 'AlarmConfigList', 1 FROM s
-    UNION ALL SELECT 'SenderFailView_:' || name || 'Delay', 2, 'SenderFail.' || name || 'Delay', CAST(600880001 + 2 * ord AS TEXT), 'Delay', text || ' Fail Activation Delay', 1, 6, '', 1 FROM s;
+    SELECT 'SenderFailView_:' || name || 'AlarmConfig', 2, 'SenderFail.' || name || 'AlarmConfig', CAST(600889000 + 2 * ord AS TEXT), 'List', text || ' Fail Alarm Configuration', 1, 6, 'AlarmConfigList', 1 FROM s
+    UNION ALL SELECT 'SenderFailView_:' || name || 'Delay', 2, 'SenderFail.' || name || 'Delay', CAST(600889001 + 2 * ord AS TEXT), 'Delay', text || ' Fail Activation Delay', 1, 6, '', 1 FROM s;
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('Sender.FuelLevelFunction', 2, 'Sender.FuelLevelFunction', '1908804', 'List', 'Fuel Level Function', 1, 6, 'FuelLevelFunctionList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SenderFail.CoolantAlarmConfig', '1'), ('SenderFail.CoolantDelay', '10'),
@@ -900,12 +900,12 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     SELECT 'Sender.OilPsi' || (i + 1), 2, 'Sender.OilPsi' || (i + 1), CAST(1904600 + 2 * i AS TEXT), 'SenderPsi', 'Oil Pressure Point ' || (i + 1) || ' Pressure', 1, 6, '', 1 FROM n
     UNION ALL SELECT 'Sender.OilOhms' || (i + 1), 2, 'Sender.OilOhms' || (i + 1), CAST(1904601 + 2 * i AS TEXT), 'SenderOhms', 'Oil Pressure Point ' || (i + 1) || ' Resistance', 1, 6, '', 1 FROM n;
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('Sender.OilSource', 2, 'Sender.OilSource', '1908806', 'Count', 'Oil Pressure Sender Source', 1, 6, '', 1);
+    ('EngineSource.OilPressureSource', 2, 'EngineSource.OilPressureSource', '1908806', 'Count', 'Oil Pressure Sender Source', 1, 6, '', 1);
 WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
 INSERT INTO DefaultSettings (SettingName, Data)
     SELECT 'Sender.OilPsi' || (i + 1), CAST(100 - 10 * i AS TEXT) FROM n
     UNION ALL SELECT 'Sender.OilOhms' || (i + 1), CAST(33 + 20 * i AS TEXT) FROM n;
-INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Sender.OilSource', '0');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('EngineSource.OilPressureSource', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('5.4', 'Oil Pressure Sender', 'SenderCurveView', 'OilPressureController');
 
@@ -1156,17 +1156,17 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
     ('SeqDelay', 'SeqDelay', 'UINT16', '0', '7200', '1', 's');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('BiasOutputTypeList', 0, '', '0', 'Contact'), ('BiasOutputTypeList', 1, '', '1', 'Continuous'),
-    ('ContactTypeList', 0, '', '0', 'Momentary'), ('ContactTypeList', 1, '', '1', 'Proportional'),
+    ('BiasContactTypeList', 0, '', '0', 'Momentary'), ('BiasContactTypeList', 1, '', '1', 'Proportional'),
     ('TrimSourceList', 0, '', '0', 'Fixed'), ('TrimSourceList', 1, '', '1', 'Setpoint Table'),
     ('DemandModeList', 0, '', '0', 'Disabled'), ('DemandModeList', 1, '', '1', 'Per Unit'), ('DemandModeList', 2, '', '2', 'Spinning Reserve');
 CREATE TEMP TABLE r (View TEXT, Grp TEXT, Ctl TEXT, Setting TEXT, Key TEXT, EA TEXT, List TEXT, Def TEXT);
 INSERT INTO r VALUES
     ('AvrOutputView__', 'Panel', 'PanelOutputType', 'AvrOutput.OutputType', '600910044', 'List', 'BiasOutputTypeList', '0'),
-    ('AvrOutputView__', 'Panel', 'PanelContactType', 'AvrOutput.ContactType', '600910200', 'List', 'ContactTypeList', '0'),
+    ('AvrOutputView__', 'Panel', 'PanelContactType', 'AvrOutput.ContactType', '600910200', 'List', 'BiasContactTypeList', '0'),
     ('AvrOutputView__', 'Panel', 'PanelPulseInterval', 'AvrOutput.PulseInterval', '600910201', 'BiasPulseTime', '', '1'),
     ('AvrOutputView__', 'Panel', 'PanelPulseWidth', 'AvrOutput.PulseWidth', '600910202', 'BiasPulseTime', '', '0.5'),
     ('GovOutputView__', 'Panel', 'PanelOutputType', 'GovOutput.OutputType', '600910045', 'List', 'BiasOutputTypeList', '0'),
-    ('GovOutputView__', 'Panel', 'PanelContactType', 'GovOutput.ContactType', '600910210', 'List', 'ContactTypeList', '1'),
+    ('GovOutputView__', 'Panel', 'PanelContactType', 'GovOutput.ContactType', '600910210', 'List', 'BiasContactTypeList', '1'),
     ('GovOutputView__', 'Panel', 'PanelPulseInterval', 'GovOutput.PulseInterval', '600910211', 'BiasPulseTime', '', '1'),
     ('GovOutputView__', 'Panel', 'PanelPulseWidth', 'GovOutput.PulseWidth', '600910212', 'BiasPulseTime', '', '0.5'),
     ('AvrVoltBiasView', 'VoltControl', 'VoltTrim_Enable', 'VoltBias.TrimEnable', '600911000', 'List', 'OnOffList', '0'),
@@ -1301,7 +1301,7 @@ INSERT INTO r VALUES
     ('TrendingView', 'Trending', 'Duration', 'DataLogSettings.trendSelectTrendSampleTime', 2, '600985001', 'List', 'TrendDurationList', '24'),
     ('TrendingView', 'Trending', 'Points', 'Trending.Points', 1, '', 'TrigPoints', '', '1200'),
     ('TrendingView', 'Trending', 'SampleInterval', 'Trending.SampleInterval', 1, '', 'Seconds', '', '72'),
-    ('DataLogView', 'DataLog', 'DataLogEnabled', 'DataLogSettings.logselectEnable', 2, '600986000', 'List', 'OnOffList', '1'),
+    ('DataLogView', 'DataLog', 'DataLogEnabled', 'DataLogSettings.logselectEnable', 2, '401600000', 'List', 'OnOffList', '1'),
     ('DataLogView', 'DataLog', 'SampleInterval', 'DataLogSettings.logselectSampTime', 2, '600986001', 'List', 'LogSampleList', '10'),
     ('DataLogView', 'DataLog', 'PreTrigPoints', 'DataLogSettings.logselectPreTrigPts', 2, '600986002', 'TrigPoints', '', '200'),
     ('DataLogView', 'DataLog', 'PostTrigPoints', 'DataLog.PostTrigPoints', 1, '', 'TrigPoints', '', '1000'),
@@ -1500,3 +1500,3184 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('HMI.ScreenMarkup', 1, 'HMI.ScreenMarkup', '1911385', 'Text', 'Screen Markup', 1, 6, '', 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('HMI.ScreenMarkup', 'Default');
+
+-- ===================================================================================================
+-- Metering screens, part A (helper mta; metering tree 5 and 8). Generated meter views hold the controls their
+-- controllers name; live readings are RT program settings (keys 4087xxxxx), LEDs sit on their binary points
+-- (AllBinaryPoints 1500-1799, bits of the live AllBitsBitmap).
+-- ===================================================================================================
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('MtaReading', 'R7', '-1000000000', 1, '1000000000', 1, 0, 'R7', 'R7', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MtaReading', 'MtaReading', 'Single', '', '', '', 'Number', 'MtaReading'),
+    ('MtaText', 'MtaText', 'String', '', '', '', 'Number', ''),
+    ('MtaBitmap', 'MtaBitmap', 'ByteArray', '', '', '', '', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AllBitsBitmap', 5, 'AllBitsBitmap', '600160007', 'MtaBitmap', 'All Binary Points', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AllBitsBitmap', '00000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000');
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
+    (1500, 'GENCONDITION_DEAD', 'Dead', 'Metering'),
+    (1501, 'GENCONDITION_STABLE', 'Stable', 'Metering'),
+    (1502, 'BUS1CONDITION_DEAD', 'Dead', 'Metering'),
+    (1503, 'BUS1CONDITION_STABLE', 'Stable', 'Metering'),
+    (1504, 'BUS2CONDITION_DEAD', 'Dead', 'Metering'),
+    (1505, 'BUS2CONDITION_STABLE', 'Stable', 'Metering'),
+    (1506, 'POWERMETER1_PF_LAGGING', 'Power Meter 1 PF Lagging', 'Metering'),
+    (1507, 'POWERMETER2_PF_LAGGING', 'Power Meter 2 PF Lagging', 'Metering'),
+    (1508, 'POWERMETER3_PF_LAGGING', 'Power Meter 3 PF Lagging', 'Metering'),
+    (1509, 'LOADSHEDDING_LOADADDDEMANDSTART', 'Load Add Demand Start', 'Metering'),
+    (1510, 'LOADSHEDDING_PRIORITY1LOADENABLED', 'Priority 1', 'Metering'),
+    (1511, 'LOADSHEDDING_PRIORITY2LOADENABLED', 'Priority 2', 'Metering'),
+    (1512, 'LOADSHEDDING_PRIORITY3LOADENABLED', 'Priority 3', 'Metering'),
+    (1513, 'LOADSHEDDING_PRIORITY4LOADENABLED', 'Priority 4', 'Metering'),
+    (1514, 'LOADSHEDDING_PRIORITY5LOADENABLED', 'Priority 5', 'Metering'),
+    (1515, 'LOADSHEDDING_PRIORITY6LOADENABLED', 'Priority 6', 'Metering'),
+    (1516, 'LOADSHEDDING_PRIORITY7LOADENABLED', 'Priority 7', 'Metering'),
+    (1517, 'LOADSHEDDING_PRIORITY8LOADENABLED', 'Priority 8', 'Metering'),
+    (1518, 'LOADSHEDDING_PRIORITY9LOADENABLED', 'Priority 9', 'Metering'),
+    (1519, 'LOADSHEDDING_PRIORITY10LOADENABLED', 'Priority 10', 'Metering'),
+    (1520, 'LOADSHEDDING_PRIORITY11LOADENABLED', 'Priority 11', 'Metering'),
+    (1521, 'LOADSHEDDING_PRIORITY12LOADENABLED', 'Priority 12', 'Metering'),
+    (1522, 'LOADSHEDDING_PRIORITY13LOADENABLED', 'Priority 13', 'Metering'),
+    (1523, 'LOADSHEDDING_PRIORITY14LOADENABLED', 'Priority 14', 'Metering'),
+    (1524, 'LOADSHEDDING_PRIORITY15LOADENABLED', 'Priority 15', 'Metering'),
+    (1525, 'LOADSHEDDING_PRIORITY16LOADENABLED', 'Priority 16', 'Metering'),
+    (1526, 'LOADSHEDDING_PRIORITY17LOADENABLED', 'Priority 17', 'Metering'),
+    (1527, 'LOADSHEDDING_PRIORITY18LOADENABLED', 'Priority 18', 'Metering'),
+    (1528, 'LOADSHEDDING_PRIORITY19LOADENABLED', 'Priority 19', 'Metering'),
+    (1529, 'LOADSHEDDING_PRIORITY20LOADENABLED', 'Priority 20', 'Metering'),
+    (1530, 'LOADSHEDDING_PRIORITY21LOADENABLED', 'Priority 21', 'Metering'),
+    (1531, 'LOADSHEDDING_PRIORITY22LOADENABLED', 'Priority 22', 'Metering'),
+    (1532, 'LOADSHEDDING_PRIORITY23LOADENABLED', 'Priority 23', 'Metering'),
+    (1533, 'LOADSHEDDING_PRIORITY24LOADENABLED', 'Priority 24', 'Metering'),
+    (1534, 'LOADSHEDDING_PRIORITY25LOADENABLED', 'Priority 25', 'Metering'),
+    (1535, 'LOADSHEDDING_PRIORITY26LOADENABLED', 'Priority 26', 'Metering'),
+    (1536, 'LOADSHEDDING_PRIORITY27LOADENABLED', 'Priority 27', 'Metering'),
+    (1537, 'LOADSHEDDING_PRIORITY28LOADENABLED', 'Priority 28', 'Metering'),
+    (1538, 'LOADSHEDDING_PRIORITY29LOADENABLED', 'Priority 29', 'Metering'),
+    (1539, 'LOADSHEDDING_PRIORITY30LOADENABLED', 'Priority 30', 'Metering'),
+    (1540, 'LOADSHEDDING_PRIORITY31LOADENABLED', 'Priority 31', 'Metering'),
+    (1541, 'LOADSHEDDING_PRIORITY32LOADENABLED', 'Priority 32', 'Metering'),
+    (1542, 'LOADSHEDDING_PRIORITY33LOADENABLED', 'Priority 33', 'Metering'),
+    (1543, 'LOADSHEDDING_PRIORITY34LOADENABLED', 'Priority 34', 'Metering'),
+    (1544, 'LOADSHEDDING_PRIORITY35LOADENABLED', 'Priority 35', 'Metering'),
+    (1545, 'LOADSHEDDING_PRIORITY36LOADENABLED', 'Priority 36', 'Metering'),
+    (1546, 'LOADSHEDDING_PRIORITY37LOADENABLED', 'Priority 37', 'Metering'),
+    (1547, 'LOADSHEDDING_PRIORITY38LOADENABLED', 'Priority 38', 'Metering'),
+    (1548, 'LOADSHEDDING_PRIORITY39LOADENABLED', 'Priority 39', 'Metering'),
+    (1549, 'LOADSHEDDING_PRIORITY40LOADENABLED', 'Priority 40', 'Metering'),
+    (1550, 'LOADSHEDDING_PRIORITY41LOADENABLED', 'Priority 41', 'Metering'),
+    (1551, 'LOADSHEDDING_PRIORITY42LOADENABLED', 'Priority 42', 'Metering'),
+    (1552, 'LOADSHEDDING_PRIORITY43LOADENABLED', 'Priority 43', 'Metering'),
+    (1553, 'LOADSHEDDING_PRIORITY44LOADENABLED', 'Priority 44', 'Metering'),
+    (1554, 'LOADSHEDDING_PRIORITY45LOADENABLED', 'Priority 45', 'Metering'),
+    (1555, 'LOADSHEDDING_PRIORITY46LOADENABLED', 'Priority 46', 'Metering'),
+    (1556, 'LOADSHEDDING_PRIORITY47LOADENABLED', 'Priority 47', 'Metering'),
+    (1557, 'LOADSHEDDING_PRIORITY48LOADENABLED', 'Priority 48', 'Metering'),
+    (1558, 'LOADSHEDDING_PRIORITY49LOADENABLED', 'Priority 49', 'Metering'),
+    (1559, 'LOADSHEDDING_PRIORITY50LOADENABLED', 'Priority 50', 'Metering'),
+    (1560, 'LOADSHEDDING_PRIORITY51LOADENABLED', 'Priority 51', 'Metering'),
+    (1561, 'LOADSHEDDING_PRIORITY52LOADENABLED', 'Priority 52', 'Metering'),
+    (1562, 'LOADSHEDDING_PRIORITY53LOADENABLED', 'Priority 53', 'Metering'),
+    (1563, 'LOADSHEDDING_PRIORITY54LOADENABLED', 'Priority 54', 'Metering'),
+    (1564, 'LOADSHEDDING_PRIORITY55LOADENABLED', 'Priority 55', 'Metering'),
+    (1565, 'LOADSHEDDING_PRIORITY56LOADENABLED', 'Priority 56', 'Metering'),
+    (1566, 'LOADSHEDDING_PRIORITY57LOADENABLED', 'Priority 57', 'Metering'),
+    (1567, 'LOADSHEDDING_PRIORITY58LOADENABLED', 'Priority 58', 'Metering'),
+    (1568, 'LOADSHEDDING_PRIORITY59LOADENABLED', 'Priority 59', 'Metering'),
+    (1569, 'LOADSHEDDING_PRIORITY60LOADENABLED', 'Priority 60', 'Metering'),
+    (1570, 'LOADSHEDDING_PRIORITY61LOADENABLED', 'Priority 61', 'Metering'),
+    (1571, 'LOADSHEDDING_PRIORITY62LOADENABLED', 'Priority 62', 'Metering'),
+    (1572, 'LOADSHEDDING_PRIORITY63LOADENABLED', 'Priority 63', 'Metering'),
+    (1573, 'LOADSHEDDING_PRIORITY64LOADENABLED', 'Priority 64', 'Metering'),
+    (1574, 'AVROUTPUT_OUT_OF_RANGE_ALARM', 'Out of Range Alarm', 'Metering'),
+    (1575, 'AVROUTPUT_OUT_OF_RANGE_PREALARM', 'Out of Range PreAlarm', 'Metering'),
+    (1576, 'AVROUTPUT_OUT_OF_RANGE', 'Out of Range Status', 'Metering'),
+    (1577, 'GOVOUTPUT_OUT_OF_RANGE_ALARM', 'Out of Range Alarm', 'Metering'),
+    (1578, 'GOVOUTPUT_OUT_OF_RANGE_PREALARM', 'Out of Range PreAlarm', 'Metering'),
+    (1579, 'GOVOUTPUT_OUT_OF_RANGE', 'Out of Range Status', 'Metering'),
+    (1580, 'LSOUTPUT_OUT_OF_RANGE_ALARM', 'Out of Range Alarm', 'Metering'),
+    (1581, 'LSOUTPUT_OUT_OF_RANGE_PREALARM', 'Out of Range PreAlarm', 'Metering'),
+    (1582, 'LSOUTPUT_OUT_OF_RANGE', 'Out of Range Status', 'Metering'),
+    (1583, 'BIASCONTROL_VAR_MODE_ACTIVE', 'var Mode Active', 'Metering'),
+    (1584, 'BIASCONTROL_PF_MODE_ACTIVE', 'PF Mode Active', 'Metering');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterSync______:SlipFrequency', 5, 'SyncMetering.SlipFrequency', '408700000', 'MtaReading', 'Slip Frequency', 1, 0, '', 0),
+    ('MeterSync______:SlipAngle', 5, 'SyncMetering.SlipAngle', '408700001', 'MtaReading', 'Slip Angle', 1, 0, '', 0),
+    ('MeterSync______:VoltageDifference', 5, 'SyncMetering.VoltageDifference', '408700002', 'MtaReading', 'Voltage Difference', 1, 0, '', 0),
+    ('MeterGenNetwork:Unit1Status', 5, 'GenNetwork.Unit1Status', '408700003', 'MtaWhole', 'Unit 1', 1, 0, '', 0),
+    ('MeterGenNetwork:Unit2Status', 5, 'GenNetwork.Unit2Status', '408700004', 'MtaWhole', 'Unit 2', 1, 0, '', 0),
+    ('MeterGenNetwork:Unit3Status', 5, 'GenNetwork.Unit3Status', '408700005', 'MtaWhole', 'Unit 3', 1, 0, '', 0),
+    ('MeterGenNetwork:Unit4Status', 5, 'GenNetwork.Unit4Status', '408700006', 'MtaWhole', 'Unit 4', 1, 0, '', 0),
+    ('MeterDiff______:IADiff', 5, 'DiffMetering.IAOperate', '408700007', 'MtaReading', 'IA Operate', 1, 0, '', 0),
+    ('MeterDiff______:IARestraint', 5, 'DiffMetering.IARestraint', '408700008', 'MtaReading', 'IA Restraint', 1, 0, '', 0),
+    ('MeterDiff______:IBDiff', 5, 'DiffMetering.IBOperate', '408700009', 'MtaReading', 'IB Operate', 1, 0, '', 0),
+    ('MeterDiff______:IBRestraint', 5, 'DiffMetering.IBRestraint', '408700010', 'MtaReading', 'IB Restraint', 1, 0, '', 0),
+    ('MeterDiff______:ICDiff', 5, 'DiffMetering.ICOperate', '408700011', 'MtaReading', 'IC Operate', 1, 0, '', 0),
+    ('MeterDiff______:ICRestraint', 5, 'DiffMetering.ICRestraint', '408700012', 'MtaReading', 'IC Restraint', 1, 0, '', 0),
+    ('MeterPower_____:GenkwB', 5, 'PowerMetering.GenkwB', '408700013', 'MtaReading', 'kW B', 1, 0, '', 0),
+    ('MeterPower_____:GenkwC', 5, 'PowerMetering.GenkwC', '408700014', 'MtaReading', 'kW C', 1, 0, '', 0),
+    ('MeterPower_____:GenkvarB', 5, 'PowerMetering.GenkvarB', '408700015', 'MtaReading', 'kvar B', 1, 0, '', 0),
+    ('MeterPower_____:GenkvarC', 5, 'PowerMetering.GenkvarC', '408700016', 'MtaReading', 'kvar C', 1, 0, '', 0),
+    ('MeterPower_____:GenkVAB', 5, 'PowerMetering.GenkVAB', '408700017', 'MtaReading', 'kVA B', 1, 0, '', 0),
+    ('MeterPower_____:GenkVAC', 5, 'PowerMetering.GenkVAC', '408700018', 'MtaReading', 'kVA C', 1, 0, '', 0),
+    ('MeterPower_____:GenpfB', 5, 'PowerMetering.GenpfB', '408700019', 'MtaReading', 'PF B', 1, 0, '', 0),
+    ('MeterPower_____:GenpfC', 5, 'PowerMetering.GenpfC', '408700020', 'MtaReading', 'PF C', 1, 0, '', 0),
+    ('MeterPower_____:Bus1kwB', 5, 'PowerMetering.Bus1kwB', '408700021', 'MtaReading', 'kW B', 1, 0, '', 0),
+    ('MeterPower_____:Bus1kwC', 5, 'PowerMetering.Bus1kwC', '408700022', 'MtaReading', 'kW C', 1, 0, '', 0),
+    ('MeterPower_____:Bus1kvarB', 5, 'PowerMetering.Bus1kvarB', '408700023', 'MtaReading', 'kvar B', 1, 0, '', 0),
+    ('MeterPower_____:Bus1kvarC', 5, 'PowerMetering.Bus1kvarC', '408700024', 'MtaReading', 'kvar C', 1, 0, '', 0),
+    ('MeterPower_____:Bus1kVAB', 5, 'PowerMetering.Bus1kVAB', '408700025', 'MtaReading', 'kVA B', 1, 0, '', 0),
+    ('MeterPower_____:Bus1kVAC', 5, 'PowerMetering.Bus1kVAC', '408700026', 'MtaReading', 'kVA C', 1, 0, '', 0),
+    ('MeterPower_____:Bus1pfB', 5, 'PowerMetering.Bus1pfB', '408700027', 'MtaReading', 'PF B', 1, 0, '', 0),
+    ('MeterPower_____:Bus1pfC', 5, 'PowerMetering.Bus1pfC', '408700028', 'MtaReading', 'PF C', 1, 0, '', 0),
+    ('MeterPower_____:Bus2kwB', 5, 'PowerMetering.Bus2kwB', '408700029', 'MtaReading', 'kW B', 1, 0, '', 0),
+    ('MeterPower_____:Bus2kwC', 5, 'PowerMetering.Bus2kwC', '408700030', 'MtaReading', 'kW C', 1, 0, '', 0),
+    ('MeterPower_____:Bus2kvarB', 5, 'PowerMetering.Bus2kvarB', '408700031', 'MtaReading', 'kvar B', 1, 0, '', 0),
+    ('MeterPower_____:Bus2kvarC', 5, 'PowerMetering.Bus2kvarC', '408700032', 'MtaReading', 'kvar C', 1, 0, '', 0),
+    ('MeterPower_____:Bus2kVAB', 5, 'PowerMetering.Bus2kVAB', '408700033', 'MtaReading', 'kVA B', 1, 0, '', 0),
+    ('MeterPower_____:Bus2kVAC', 5, 'PowerMetering.Bus2kVAC', '408700034', 'MtaReading', 'kVA C', 1, 0, '', 0),
+    ('MeterPower_____:Bus2pfB', 5, 'PowerMetering.Bus2pfB', '408700035', 'MtaReading', 'PF B', 1, 0, '', 0),
+    ('MeterPower_____:Bus2pfC', 5, 'PowerMetering.Bus2pfC', '408700036', 'MtaReading', 'PF C', 1, 0, '', 0),
+    ('MeterEnergy____:GenPosWattHours', 5, 'Energy.GenPosWattHours', '408700037', 'MtaReading', 'Positive kWh', 1, 0, '', 0),
+    ('MeterEnergy____:GenPosVarHours', 5, 'Energy.GenPosVarHours', '408700038', 'MtaReading', 'Positive kvarh', 1, 0, '', 0),
+    ('MeterEnergy____:Bus1PosWattHours', 5, 'Energy.Bus1PosWattHours', '408700039', 'MtaReading', 'Positive kWh', 1, 0, '', 0),
+    ('MeterEnergy____:Bus1PosVarHours', 5, 'Energy.Bus1PosVarHours', '408700040', 'MtaReading', 'Positive kvarh', 1, 0, '', 0),
+    ('MeterEnergy____:Bus2PosWattHours', 5, 'Energy.Bus2PosWattHours', '408700041', 'MtaReading', 'Positive kWh', 1, 0, '', 0),
+    ('MeterEnergy____:Bus2PosVarHours', 5, 'Energy.Bus2PosVarHours', '408700042', 'MtaReading', 'Positive kvarh', 1, 0, '', 0),
+    ('MeterBus_______Bus1:VABMagnitude', 5, 'BusMetering.Bus1VABMagnitude', '408700043', 'MtaReading', 'Vab', 1, 0, '', 0),
+    ('MeterBus_______Bus1:VBCMagnitude', 5, 'BusMetering.Bus1VBCMagnitude', '408700044', 'MtaReading', 'Vbc', 1, 0, '', 0),
+    ('MeterBus_______Bus1:VCAMagnitude', 5, 'BusMetering.Bus1VCAMagnitude', '408700045', 'MtaReading', 'Vca', 1, 0, '', 0),
+    ('MeterBus_______Bus1:VAMagnitude', 5, 'BusMetering.Bus1VAMagnitude', '408700046', 'MtaReading', 'Va', 1, 0, '', 0),
+    ('MeterBus_______Bus1:VBMagnitude', 5, 'BusMetering.Bus1VBMagnitude', '408700047', 'MtaReading', 'Vb', 1, 0, '', 0),
+    ('MeterBus_______Bus1:VCMagnitude', 5, 'BusMetering.Bus1VCMagnitude', '408700048', 'MtaReading', 'Vc', 1, 0, '', 0),
+    ('MeterBus_______Bus1:IAMagnitude', 5, 'BusMetering.Bus1IAMagnitude', '408700049', 'MtaReading', 'Ia', 1, 0, '', 0),
+    ('MeterBus_______Bus1:IBMagnitude', 5, 'BusMetering.Bus1IBMagnitude', '408700050', 'MtaReading', 'Ib', 1, 0, '', 0),
+    ('MeterBus_______Bus1:ICMagnitude', 5, 'BusMetering.Bus1ICMagnitude', '408700051', 'MtaReading', 'Ic', 1, 0, '', 0),
+    ('MeterBus_______Bus2:VABMagnitude', 5, 'BusMetering.Bus2VABMagnitude', '408700052', 'MtaReading', 'Vab', 1, 0, '', 0),
+    ('MeterBus_______Bus2:VBCMagnitude', 5, 'BusMetering.Bus2VBCMagnitude', '408700053', 'MtaReading', 'Vbc', 1, 0, '', 0),
+    ('MeterBus_______Bus2:VCAMagnitude', 5, 'BusMetering.Bus2VCAMagnitude', '408700054', 'MtaReading', 'Vca', 1, 0, '', 0),
+    ('MeterBus_______Bus2:VAMagnitude', 5, 'BusMetering.Bus2VAMagnitude', '408700055', 'MtaReading', 'Va', 1, 0, '', 0),
+    ('MeterBus_______Bus2:VBMagnitude', 5, 'BusMetering.Bus2VBMagnitude', '408700056', 'MtaReading', 'Vb', 1, 0, '', 0),
+    ('MeterBus_______Bus2:VCMagnitude', 5, 'BusMetering.Bus2VCMagnitude', '408700057', 'MtaReading', 'Vc', 1, 0, '', 0),
+    ('MeterBus_______Bus2:IAMagnitude', 5, 'BusMetering.Bus2IAMagnitude', '408700058', 'MtaReading', 'Ia', 1, 0, '', 0),
+    ('MeterBus_______Bus2:IBMagnitude', 5, 'BusMetering.Bus2IBMagnitude', '408700059', 'MtaReading', 'Ib', 1, 0, '', 0),
+    ('MeterBus_______Bus2:ICMagnitude', 5, 'BusMetering.Bus2ICMagnitude', '408700060', 'MtaReading', 'Ic', 1, 0, '', 0),
+    ('MeterSequencing:StatusSeqMode', 5, 'Sequencing.SeqMode', '408700061', 'MtaWhole', 'Sequencing Mode', 1, 0, '', 0),
+    ('MeterSequencing:StatusMode', 5, 'Sequencing.Mode', '408700062', 'MtaWhole', 'Demand Start Stop Mode', 1, 0, '', 0),
+    ('MeterSequencing:puStatus', 5, 'Sequencing.PuLoad', '408700063', 'MtaReading', 'Per Unit Load', 1, 0, '', 0),
+    ('MeterSequencing:spinStatus', 5, 'Sequencing.SpinningReserve', '408700064', 'MtaReading', 'Spinning Reserve', 1, 0, '', 0),
+    ('MeterAnalogOutp:AVRRaw', 5, 'AnalogOutputs.AVRRaw', '408700065', 'MtaReading', 'Raw', 1, 0, '', 0),
+    ('MeterAnalogOutp:AVRScaled', 5, 'AnalogOutputs.AVRScaled', '408700066', 'MtaReading', 'Scaled', 1, 0, '', 0),
+    ('MeterAnalogOutp:GOVRaw', 5, 'AnalogOutputs.GOVRaw', '408700067', 'MtaReading', 'Raw', 1, 0, '', 0),
+    ('MeterAnalogOutp:GOVScaled', 5, 'AnalogOutputs.GOVScaled', '408700068', 'MtaReading', 'Scaled', 1, 0, '', 0),
+    ('MeterAnalogOutp:LSRaw', 5, 'AnalogOutputs.LSRaw', '408700069', 'MtaReading', 'Raw', 1, 0, '', 0),
+    ('MeterAnalogOutp:LSScaled', 5, 'AnalogOutputs.LSScaled', '408700070', 'MtaReading', 'Scaled', 1, 0, '', 0),
+    ('MeterBiasContro:SpeedTrim', 5, 'BiasMetering.SpeedTrim', '408700071', 'MtaReading', 'Speed Trim', 1, 0, '', 0),
+    ('MeterBiasContro:VoltTrim', 5, 'BiasMetering.VoltTrim', '408700072', 'MtaReading', 'Voltage Trim', 1, 0, '', 0),
+    ('MeterBiasContro:IslandedBaseloadLevel', 5, 'BiasMetering.IslandedBaseloadLevel', '408700073', 'MtaReading', 'Islanded Baseload Level', 1, 0, '', 0),
+    ('MeterBiasContro:VrmAvrSetpoint', 5, 'BiasMetering.VrmAvrSetpoint', '408700074', 'MtaReading', 'VRM AVR Setpoint', 1, 0, '', 0),
+    ('MeterBiasContro:VrmFcrSetpoint', 5, 'BiasMetering.VrmFcrSetpoint', '408700075', 'MtaReading', 'VRM FCR Setpoint', 1, 0, '', 0),
+    ('MeterBiasContro:OperatingMode', 5, 'BiasMetering.OperatingMode', '408700076', 'MtaReading', 'Operating Mode', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
+    ('SyncMetering.SlipFrequency', '0'),
+    ('SyncMetering.SlipAngle', '0'),
+    ('SyncMetering.VoltageDifference', '0'),
+    ('GenNetwork.Unit1Status', '0'),
+    ('GenNetwork.Unit2Status', '0'),
+    ('GenNetwork.Unit3Status', '0'),
+    ('GenNetwork.Unit4Status', '0'),
+    ('DiffMetering.IAOperate', '0'),
+    ('DiffMetering.IARestraint', '0'),
+    ('DiffMetering.IBOperate', '0'),
+    ('DiffMetering.IBRestraint', '0'),
+    ('DiffMetering.ICOperate', '0'),
+    ('DiffMetering.ICRestraint', '0'),
+    ('PowerMetering.GenkwB', '0'),
+    ('PowerMetering.GenkwC', '0'),
+    ('PowerMetering.GenkvarB', '0'),
+    ('PowerMetering.GenkvarC', '0'),
+    ('PowerMetering.GenkVAB', '0'),
+    ('PowerMetering.GenkVAC', '0'),
+    ('PowerMetering.GenpfB', '0'),
+    ('PowerMetering.GenpfC', '0'),
+    ('PowerMetering.Bus1kwB', '0'),
+    ('PowerMetering.Bus1kwC', '0'),
+    ('PowerMetering.Bus1kvarB', '0'),
+    ('PowerMetering.Bus1kvarC', '0'),
+    ('PowerMetering.Bus1kVAB', '0'),
+    ('PowerMetering.Bus1kVAC', '0'),
+    ('PowerMetering.Bus1pfB', '0'),
+    ('PowerMetering.Bus1pfC', '0'),
+    ('PowerMetering.Bus2kwB', '0'),
+    ('PowerMetering.Bus2kwC', '0'),
+    ('PowerMetering.Bus2kvarB', '0'),
+    ('PowerMetering.Bus2kvarC', '0'),
+    ('PowerMetering.Bus2kVAB', '0'),
+    ('PowerMetering.Bus2kVAC', '0'),
+    ('PowerMetering.Bus2pfB', '0'),
+    ('PowerMetering.Bus2pfC', '0'),
+    ('Energy.GenPosWattHours', '0'),
+    ('Energy.GenPosVarHours', '0'),
+    ('Energy.Bus1PosWattHours', '0'),
+    ('Energy.Bus1PosVarHours', '0'),
+    ('Energy.Bus2PosWattHours', '0'),
+    ('Energy.Bus2PosVarHours', '0'),
+    ('BusMetering.Bus1VABMagnitude', '0'),
+    ('BusMetering.Bus1VBCMagnitude', '0'),
+    ('BusMetering.Bus1VCAMagnitude', '0'),
+    ('BusMetering.Bus1VAMagnitude', '0'),
+    ('BusMetering.Bus1VBMagnitude', '0'),
+    ('BusMetering.Bus1VCMagnitude', '0'),
+    ('BusMetering.Bus1IAMagnitude', '0'),
+    ('BusMetering.Bus1IBMagnitude', '0'),
+    ('BusMetering.Bus1ICMagnitude', '0'),
+    ('BusMetering.Bus2VABMagnitude', '0'),
+    ('BusMetering.Bus2VBCMagnitude', '0'),
+    ('BusMetering.Bus2VCAMagnitude', '0'),
+    ('BusMetering.Bus2VAMagnitude', '0'),
+    ('BusMetering.Bus2VBMagnitude', '0'),
+    ('BusMetering.Bus2VCMagnitude', '0'),
+    ('BusMetering.Bus2IAMagnitude', '0'),
+    ('BusMetering.Bus2IBMagnitude', '0'),
+    ('BusMetering.Bus2ICMagnitude', '0'),
+    ('Sequencing.SeqMode', '0'),
+    ('Sequencing.Mode', '0'),
+    ('Sequencing.PuLoad', '0'),
+    ('Sequencing.SpinningReserve', '0'),
+    ('AnalogOutputs.AVRRaw', '0'),
+    ('AnalogOutputs.AVRScaled', '0'),
+    ('AnalogOutputs.GOVRaw', '0'),
+    ('AnalogOutputs.GOVScaled', '0'),
+    ('AnalogOutputs.LSRaw', '0'),
+    ('AnalogOutputs.LSScaled', '0'),
+    ('BiasMetering.SpeedTrim', '0'),
+    ('BiasMetering.VoltTrim', '0'),
+    ('BiasMetering.IslandedBaseloadLevel', '0'),
+    ('BiasMetering.VrmAvrSetpoint', '0'),
+    ('BiasMetering.VrmFcrSetpoint', '0'),
+    ('BiasMetering.OperatingMode', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterSync', '', 2, 1, 1),
+    ('MeterGenNetwork', '', 2, 1, 1),
+    ('MeterDiff', '', 2, 1, 1),
+    ('MeterMains', '', 2, 1, 1),
+    ('MeterPower', '', 2, 1, 1),
+    ('MeterEnergy', '', 2, 1, 1),
+    ('MeterBus', '', 2, 1, 1),
+    ('MeterSequencing', '', 2, 1, 1),
+    ('MeterLoadShed', '', 4, 1, 1),
+    ('MeterAnalogOutputs', '', 2, 1, 1),
+    ('MeterBiasControl', '', 2, 1, 1),
+    ('MeterTrending', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterSync', 'Sync', 'GroupBox', 0, 'Synchronizer', -1, 'M'),
+    ('MeterSync', 'Sync.SlipFrequency', 'MeterValue', 1, 'Slip Frequency', -1, 'M'),
+    ('MeterSync', 'Sync.SlipAngle', 'MeterValue', 2, 'Slip Angle', -1, 'M'),
+    ('MeterSync', 'Sync.VoltageDifference', 'MeterValue', 3, 'Voltage Difference', -1, 'M'),
+    ('MeterGenNetwork', 'Network', 'GroupBox', 0, 'Generator Network', -1, 'M'),
+    ('MeterGenNetwork', 'Network.Unit1Status', 'MeterValue', 1, 'Unit 1', -1, 'M'),
+    ('MeterGenNetwork', 'Network.Unit2Status', 'MeterValue', 2, 'Unit 2', -1, 'M'),
+    ('MeterGenNetwork', 'Network.Unit3Status', 'MeterValue', 3, 'Unit 3', -1, 'M'),
+    ('MeterGenNetwork', 'Network.Unit4Status', 'MeterValue', 4, 'Unit 4', -1, 'M'),
+    ('MeterDiff', 'Diff', 'GroupBox', 0, 'Differential Current', -1, 'M'),
+    ('MeterDiff', 'Diff.IADiff', 'MeterValue', 1, 'IA Operate', -1, 'M'),
+    ('MeterDiff', 'Diff.IARestraint', 'MeterValue', 2, 'IA Restraint', -1, 'M'),
+    ('MeterDiff', 'Diff.IBDiff', 'MeterValue', 3, 'IB Operate', -1, 'M'),
+    ('MeterDiff', 'Diff.IBRestraint', 'MeterValue', 4, 'IB Restraint', -1, 'M'),
+    ('MeterDiff', 'Diff.ICDiff', 'MeterValue', 5, 'IC Operate', -1, 'M'),
+    ('MeterDiff', 'Diff.ICRestraint', 'MeterValue', 6, 'IC Restraint', -1, 'M'),
+    ('MeterMains', 'ConditionGen', 'GroupBox', 0, 'Generator Condition', -1, 'M'),
+    ('MeterMains', 'ConditionGen.ConditionGenDead', 'LED', 1, 'Dead', -1, 'M'),
+    ('MeterMains', 'ConditionGen.ConditionGenStable', 'LED', 2, 'Stable', -1, 'M'),
+    ('MeterMains', 'ConditionBus1', 'GroupBox', 3, 'Bus 1 Condition', -1, 'M'),
+    ('MeterMains', 'ConditionBus1.ConditionBus1Dead', 'LED', 4, 'Dead', -1, 'M'),
+    ('MeterMains', 'ConditionBus1.ConditionBus1Stable', 'LED', 5, 'Stable', -1, 'M'),
+    ('MeterMains', 'ConditionBus2', 'GroupBox', 6, 'Bus 2 Condition', -1, 'M'),
+    ('MeterMains', 'ConditionBus2.ConditionBus2Dead', 'LED', 7, 'Dead', -1, 'M'),
+    ('MeterMains', 'ConditionBus2.ConditionBus2Stable', 'LED', 8, 'Stable', -1, 'M'),
+    ('MeterPower', 'Gen', 'GroupBox', 0, 'Gen', -1, 'M'),
+    ('MeterPower', 'Gen.GenkwB', 'MeterValue', 1, 'kW B', -1, 'M'),
+    ('MeterPower', 'Gen.GenkwC', 'MeterValue', 2, 'kW C', -1, 'M'),
+    ('MeterPower', 'Gen.GenkvarB', 'MeterValue', 3, 'kvar B', -1, 'M'),
+    ('MeterPower', 'Gen.GenkvarC', 'MeterValue', 4, 'kvar C', -1, 'M'),
+    ('MeterPower', 'Gen.GenkVAB', 'MeterValue', 5, 'kVA B', -1, 'M'),
+    ('MeterPower', 'Gen.GenkVAC', 'MeterValue', 6, 'kVA C', -1, 'M'),
+    ('MeterPower', 'Gen.GenpfB', 'MeterValue', 7, 'PF B', -1, 'M'),
+    ('MeterPower', 'Gen.GenpfC', 'MeterValue', 8, 'PF C', -1, 'M'),
+    ('MeterPower', 'Bus1', 'GroupBox', 9, 'Bus1', -1, 'M'),
+    ('MeterPower', 'Bus1.Bus1kwB', 'MeterValue', 10, 'kW B', -1, 'M'),
+    ('MeterPower', 'Bus1.Bus1kwC', 'MeterValue', 11, 'kW C', -1, 'M'),
+    ('MeterPower', 'Bus1.Bus1kvarB', 'MeterValue', 12, 'kvar B', -1, 'M'),
+    ('MeterPower', 'Bus1.Bus1kvarC', 'MeterValue', 13, 'kvar C', -1, 'M'),
+    ('MeterPower', 'Bus1.Bus1kVAB', 'MeterValue', 14, 'kVA B', -1, 'M'),
+    ('MeterPower', 'Bus1.Bus1kVAC', 'MeterValue', 15, 'kVA C', -1, 'M'),
+    ('MeterPower', 'Bus1.Bus1pfB', 'MeterValue', 16, 'PF B', -1, 'M'),
+    ('MeterPower', 'Bus1.Bus1pfC', 'MeterValue', 17, 'PF C', -1, 'M'),
+    ('MeterPower', 'Bus2', 'GroupBox', 18, 'Bus2', -1, 'M'),
+    ('MeterPower', 'Bus2.Bus2kwB', 'MeterValue', 19, 'kW B', -1, 'M'),
+    ('MeterPower', 'Bus2.Bus2kwC', 'MeterValue', 20, 'kW C', -1, 'M'),
+    ('MeterPower', 'Bus2.Bus2kvarB', 'MeterValue', 21, 'kvar B', -1, 'M'),
+    ('MeterPower', 'Bus2.Bus2kvarC', 'MeterValue', 22, 'kvar C', -1, 'M'),
+    ('MeterPower', 'Bus2.Bus2kVAB', 'MeterValue', 23, 'kVA B', -1, 'M'),
+    ('MeterPower', 'Bus2.Bus2kVAC', 'MeterValue', 24, 'kVA C', -1, 'M'),
+    ('MeterPower', 'Bus2.Bus2pfB', 'MeterValue', 25, 'PF B', -1, 'M'),
+    ('MeterPower', 'Bus2.Bus2pfC', 'MeterValue', 26, 'PF C', -1, 'M'),
+    ('MeterEnergy', 'Gen', 'GroupBox', 0, 'Gen', -1, 'M'),
+    ('MeterEnergy', 'Gen.GenPosWattHours', 'MeterValue', 1, 'Positive kWh', -1, 'M'),
+    ('MeterEnergy', 'Gen.GenPosVarHours', 'MeterValue', 2, 'Positive kvarh', -1, 'M'),
+    ('MeterEnergy', 'Gen.GenEdit', 'Button', 3, 'Edit', -1, 'M'),
+    ('MeterEnergy', 'Bus1', 'GroupBox', 4, 'Bus1', -1, 'M'),
+    ('MeterEnergy', 'Bus1.Bus1PosWattHours', 'MeterValue', 5, 'Positive kWh', -1, 'M'),
+    ('MeterEnergy', 'Bus1.Bus1PosVarHours', 'MeterValue', 6, 'Positive kvarh', -1, 'M'),
+    ('MeterEnergy', 'Bus1.Bus1Edit', 'Button', 7, 'Edit', -1, 'M'),
+    ('MeterEnergy', 'Bus2', 'GroupBox', 8, 'Bus2', -1, 'M'),
+    ('MeterEnergy', 'Bus2.Bus2PosWattHours', 'MeterValue', 9, 'Positive kWh', -1, 'M'),
+    ('MeterEnergy', 'Bus2.Bus2PosVarHours', 'MeterValue', 10, 'Positive kvarh', -1, 'M'),
+    ('MeterEnergy', 'Bus2.Bus2Edit', 'Button', 11, 'Edit', -1, 'M'),
+    ('MeterBus', 'Bus', 'GroupBox', 0, 'Bus', -1, 'M'),
+    ('MeterBus', 'Bus.Name', 'Label', 1, 'Bus', -1, 'M'),
+    ('MeterBus', 'Bus.VABMagnitude', 'MeterValue', 2, 'Vab', -1, 'M'),
+    ('MeterBus', 'Bus.VBCMagnitude', 'MeterValue', 3, 'Vbc', -1, 'M'),
+    ('MeterBus', 'Bus.VCAMagnitude', 'MeterValue', 4, 'Vca', -1, 'M'),
+    ('MeterBus', 'Bus.VAMagnitude', 'MeterValue', 5, 'Va', -1, 'M'),
+    ('MeterBus', 'Bus.VBMagnitude', 'MeterValue', 6, 'Vb', -1, 'M'),
+    ('MeterBus', 'Bus.VCMagnitude', 'MeterValue', 7, 'Vc', -1, 'M'),
+    ('MeterBus', 'Bus.IAMagnitude', 'MeterValue', 8, 'Ia', -1, 'M'),
+    ('MeterBus', 'Bus.IBMagnitude', 'MeterValue', 9, 'Ib', -1, 'M'),
+    ('MeterBus', 'Bus.ICMagnitude', 'MeterValue', 10, 'Ic', -1, 'M'),
+    ('MeterSequencing', 'Status', 'GroupBox', 0, 'Sequencing', -1, 'M'),
+    ('MeterSequencing', 'Status.StatusSeqMode', 'MeterValue', 1, 'Sequencing Mode', -1, 'M'),
+    ('MeterSequencing', 'Status.StatusMode', 'MeterValue', 2, 'Demand Start Stop Mode', -1, 'M'),
+    ('MeterSequencing', 'Status.puStatus', 'MeterValue', 3, 'Per Unit Load', -1, 'M'),
+    ('MeterSequencing', 'Status.spinStatus', 'MeterValue', 4, 'Spinning Reserve', -1, 'M'),
+    ('MeterLoadShed', 'LoadShed', 'GroupBox', 0, 'Load Shedding', -1, 'M'),
+    ('MeterLoadShed', 'LoadShed.DemandStart', 'LED', 1, 'Load Add Demand Start', -1, 'M'),
+    ('MeterLoadShed', 'Priorities', 'GroupBox', 2, 'Priority Load Enabled', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri1Enabled', 'LED', 3, 'Priority 1', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri2Enabled', 'LED', 4, 'Priority 2', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri3Enabled', 'LED', 5, 'Priority 3', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri4Enabled', 'LED', 6, 'Priority 4', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri5Enabled', 'LED', 7, 'Priority 5', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri6Enabled', 'LED', 8, 'Priority 6', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri7Enabled', 'LED', 9, 'Priority 7', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri8Enabled', 'LED', 10, 'Priority 8', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri9Enabled', 'LED', 11, 'Priority 9', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri10Enabled', 'LED', 12, 'Priority 10', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri11Enabled', 'LED', 13, 'Priority 11', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri12Enabled', 'LED', 14, 'Priority 12', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri13Enabled', 'LED', 15, 'Priority 13', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri14Enabled', 'LED', 16, 'Priority 14', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri15Enabled', 'LED', 17, 'Priority 15', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri16Enabled', 'LED', 18, 'Priority 16', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri17Enabled', 'LED', 19, 'Priority 17', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri18Enabled', 'LED', 20, 'Priority 18', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri19Enabled', 'LED', 21, 'Priority 19', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri20Enabled', 'LED', 22, 'Priority 20', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri21Enabled', 'LED', 23, 'Priority 21', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri22Enabled', 'LED', 24, 'Priority 22', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri23Enabled', 'LED', 25, 'Priority 23', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri24Enabled', 'LED', 26, 'Priority 24', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri25Enabled', 'LED', 27, 'Priority 25', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri26Enabled', 'LED', 28, 'Priority 26', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri27Enabled', 'LED', 29, 'Priority 27', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri28Enabled', 'LED', 30, 'Priority 28', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri29Enabled', 'LED', 31, 'Priority 29', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri30Enabled', 'LED', 32, 'Priority 30', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri31Enabled', 'LED', 33, 'Priority 31', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri32Enabled', 'LED', 34, 'Priority 32', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri33Enabled', 'LED', 35, 'Priority 33', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri34Enabled', 'LED', 36, 'Priority 34', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri35Enabled', 'LED', 37, 'Priority 35', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri36Enabled', 'LED', 38, 'Priority 36', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri37Enabled', 'LED', 39, 'Priority 37', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri38Enabled', 'LED', 40, 'Priority 38', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri39Enabled', 'LED', 41, 'Priority 39', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri40Enabled', 'LED', 42, 'Priority 40', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri41Enabled', 'LED', 43, 'Priority 41', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri42Enabled', 'LED', 44, 'Priority 42', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri43Enabled', 'LED', 45, 'Priority 43', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri44Enabled', 'LED', 46, 'Priority 44', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri45Enabled', 'LED', 47, 'Priority 45', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri46Enabled', 'LED', 48, 'Priority 46', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri47Enabled', 'LED', 49, 'Priority 47', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri48Enabled', 'LED', 50, 'Priority 48', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri49Enabled', 'LED', 51, 'Priority 49', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri50Enabled', 'LED', 52, 'Priority 50', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri51Enabled', 'LED', 53, 'Priority 51', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri52Enabled', 'LED', 54, 'Priority 52', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri53Enabled', 'LED', 55, 'Priority 53', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri54Enabled', 'LED', 56, 'Priority 54', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri55Enabled', 'LED', 57, 'Priority 55', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri56Enabled', 'LED', 58, 'Priority 56', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri57Enabled', 'LED', 59, 'Priority 57', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri58Enabled', 'LED', 60, 'Priority 58', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri59Enabled', 'LED', 61, 'Priority 59', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri60Enabled', 'LED', 62, 'Priority 60', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri61Enabled', 'LED', 63, 'Priority 61', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri62Enabled', 'LED', 64, 'Priority 62', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri63Enabled', 'LED', 65, 'Priority 63', -1, 'M'),
+    ('MeterLoadShed', 'Priorities.Pri64Enabled', 'LED', 66, 'Priority 64', -1, 'M'),
+    ('MeterAnalogOutputs', 'AVR', 'GroupBox', 0, 'AVR Output', -1, 'M'),
+    ('MeterAnalogOutputs', 'AVR.AvrLabel', 'Label', 1, 'AVR', -1, 'M'),
+    ('MeterAnalogOutputs', 'AVR.AVRLbl', 'Label', 2, 'AVR', -1, 'M'),
+    ('MeterAnalogOutputs', 'AVR.AVROutOfRangeAlarm', 'LED', 3, 'Out of Range Alarm', -1, 'M'),
+    ('MeterAnalogOutputs', 'AVR.AVROutOfRangePreAlarm', 'LED', 4, 'Out of Range PreAlarm', -1, 'M'),
+    ('MeterAnalogOutputs', 'AVR.AVROutOfRangeStatus', 'LED', 5, 'Out of Range Status', -1, 'M'),
+    ('MeterAnalogOutputs', 'AVR.AVRRaw', 'MeterValue', 6, 'Raw', -1, 'M'),
+    ('MeterAnalogOutputs', 'AVR.AVRScaled', 'MeterValue', 7, 'Scaled', -1, 'M'),
+    ('MeterAnalogOutputs', 'GOV', 'GroupBox', 8, 'GOV Output', -1, 'M'),
+    ('MeterAnalogOutputs', 'GOV.GovLabel', 'Label', 9, 'GOV', -1, 'M'),
+    ('MeterAnalogOutputs', 'GOV.GOVLbl', 'Label', 10, 'GOV', -1, 'M'),
+    ('MeterAnalogOutputs', 'GOV.GOVOutOfRangeAlarm', 'LED', 11, 'Out of Range Alarm', -1, 'M'),
+    ('MeterAnalogOutputs', 'GOV.GOVOutOfRangePreAlarm', 'LED', 12, 'Out of Range PreAlarm', -1, 'M'),
+    ('MeterAnalogOutputs', 'GOV.GOVOutOfRangeStatus', 'LED', 13, 'Out of Range Status', -1, 'M'),
+    ('MeterAnalogOutputs', 'GOV.GOVRaw', 'MeterValue', 14, 'Raw', -1, 'M'),
+    ('MeterAnalogOutputs', 'GOV.GOVScaled', 'MeterValue', 15, 'Scaled', -1, 'M'),
+    ('MeterAnalogOutputs', 'LS', 'GroupBox', 16, 'LS Output', -1, 'M'),
+    ('MeterAnalogOutputs', 'LS.LSOutOfRangeAlarm', 'LED', 17, 'Out of Range Alarm', -1, 'M'),
+    ('MeterAnalogOutputs', 'LS.LSOutOfRangePreAlarm', 'LED', 18, 'Out of Range PreAlarm', -1, 'M'),
+    ('MeterAnalogOutputs', 'LS.LSOutOfRangeStatus', 'LED', 19, 'Out of Range Status', -1, 'M'),
+    ('MeterAnalogOutputs', 'LS.LSRaw', 'MeterValue', 20, 'Raw', -1, 'M'),
+    ('MeterAnalogOutputs', 'LS.LSScaled', 'MeterValue', 21, 'Scaled', -1, 'M'),
+    ('MeterBiasControl', 'Bias', 'GroupBox', 0, 'Bias Control', -1, 'M'),
+    ('MeterBiasControl', 'Bias.LEDSVarMode', 'LED', 1, 'var Mode Active', -1, 'M'),
+    ('MeterBiasControl', 'Bias.LEDSPfMode', 'LED', 2, 'PF Mode Active', -1, 'M'),
+    ('MeterBiasControl', 'Bias.SpeedTrim', 'MeterValue', 3, 'Speed Trim', -1, 'M'),
+    ('MeterBiasControl', 'Bias.VoltTrim', 'MeterValue', 4, 'Voltage Trim', -1, 'M'),
+    ('MeterBiasControl', 'Bias.IslandedBaseloadLevel', 'MeterValue', 5, 'Islanded Baseload Level', -1, 'M'),
+    ('MeterBiasControl', 'Bias.VrmAvrSetpoint', 'MeterValue', 6, 'VRM AVR Setpoint', -1, 'M'),
+    ('MeterBiasControl', 'Bias.VrmFcrSetpoint', 'MeterValue', 7, 'VRM FCR Setpoint', -1, 'M'),
+    ('MeterBiasControl', 'Bias.OperatingMode', 'MeterValue', 8, 'Operating Mode', -1, 'M'),
+    ('MeterTrending', 'Trending', 'GroupBox', 0, 'Trending', -1, 'M'),
+    ('MeterTrending', 'Trending.Download', 'Button', 1, 'Download', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('5', 'Metering', '', '', ''),
+    ('5.1', 'Power', 'MeterPower', '', 'MeterPowerController'),
+    ('5.2', 'Energy', 'MeterEnergy', '', 'MeterEnergyController'),
+    ('5.3', 'Bus 1', 'MeterBus', 'Bus1', 'MeterBusController'),
+    ('5.4', 'Bus 2', 'MeterBus', 'Bus2', 'MeterBusController'),
+    ('5.5', 'Mains', 'MeterMains', '', 'MeterMainsController'),
+    ('5.6', 'Synchronization', 'MeterSync', '', 'MeterSyncController'),
+    ('5.7', 'Differential', 'MeterDiff', '', 'MeterDiffController'),
+    ('5.8', 'Generator Network', 'MeterGenNetwork', '', 'MeterGenNetworkController'),
+    ('5.9', 'Load Shed Status', 'MeterLoadShed', '', 'MeterLoadShedController'),
+    ('5.10', 'Sequencing Status', 'MeterSequencing', '', 'MeterSequencingController'),
+    ('5.11', 'Analog Outputs', 'MeterAnalogOutputs', '', 'MeterAnalogOutputsController'),
+    ('5.12', 'Bias Control', 'MeterBiasControl', '', 'MeterBiasControlController'),
+    ('8', 'Status and Logs', '', '', ''),
+    ('8.1', 'Trend Log', 'MeterTrending', '', 'MeterTrendingController');
+
+-- ===================================================================================================
+-- Voltage regulation module (VRM) and exciter screens (settings tree 7): generated views for the AppController
+-- screens (each gated by its style function), the AVR gains (AVRController: 20 preset gain rows and Custom, which
+-- alone unlocks the gains; droop and line drop exclude each other), the underfrequency limiter (Corner2 limited
+-- by Corner, the high limiter by the low one), loss of sensing (each phase's settings follow its mode), the summing
+-- point (dv/dt level follows its enable); the 017 UELCustomCurve view (internal curve from its constant, or five
+-- custom kW/kvar points) and the VRM style number (017 StyleNumber view over VRM_StyleChart). Keys: AppCommonKeys
+-- (VRM setup 1920000-1920106, VRM RTD labels 604740015-22), others 1920200 on.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('VrmGain', 'VrmGain', 'Single', '0', '1000', '0.001', 'Number'),
+    ('VrmVolts', 'VrmVolts', 'Single', '0', '600', '0.1', 'V'),
+    ('VrmPercent', 'VrmPercent', 'Single', '0', '200', '0.1', '%'),
+    ('VrmAmps', 'VrmAmps', 'Single', '0', '30', '0.01', 'A'),
+    ('VrmFreq', 'VrmFreq', 'Single', '15', '90', '0.01', 'Hz'),
+    ('VrmVoltsPerHz', 'VrmVoltsPerHz', 'Single', '0', '3', '0.01', 'Number'),
+    ('VrmPower', 'VrmPower', 'Single', '0', '100000', '0.1', 'Number'),
+    ('VrmRatio', 'VrmRatio', 'Single', '0', '10', '0.01', 'Number');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('VrmOperatingModeList', 0, '', '0', 'AVR'), ('VrmOperatingModeList', 1, '', '1', 'FCR'),
+    ('VrmUfModeList', 0, '', '0', 'Disabled'), ('VrmUfModeList', 1, '', '1', 'Underfrequency'), ('VrmUfModeList', 2, '', '2', 'Volts per Hertz'),
+    ('VrmUelCurveList', 0, '', '0', 'Internal'), ('VrmUelCurveList', 1, '', '1', 'Custom');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 20)
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description)
+    SELECT 'VrmGainOptionList', i, '', CAST(i AS TEXT), CASE WHEN i = 20 THEN 'Custom' ELSE 'Gain ' || (i + 1) END FROM n;
+CREATE TEMP TABLE vrm_r (View TEXT, Grp TEXT, Ctl TEXT, CtlType TEXT, Txt TEXT, Setting TEXT, Key TEXT, EA TEXT, List TEXT, Def TEXT);
+INSERT INTO vrm_r VALUES
+    ('VoltRegView', 'Mode', 'OperatingMode', 'ComboBox', 'Operating Mode', 'VrmControllerSettings.OperatingMode', '1920000', 'List', 'VrmOperatingModeList', '0'),
+    ('VoltRegView', 'AvrSetpoints', 'AvrSetpoint', 'NumericTextBox', 'AVR Setpoint', 'VrmControllerSettings.AvrSetpoint', '1920005', 'VrmVolts', '', '480'),
+    ('VoltRegView', 'AvrSetpoints', 'AvrMinSetpointLimit', 'NumericTextBox', 'Minimum Setpoint Limit', 'VrmControllerSettings.AvrMinSetpointLimit', '1920006', 'VrmPercent', '', '90'),
+    ('VoltRegView', 'AvrSetpoints', 'AvrMaxSetpointLimit', 'NumericTextBox', 'Maximum Setpoint Limit', 'VrmControllerSettings.AvrMaxSetpointLimit', '1920007', 'VrmPercent', '', '110'),
+    ('FCRView', 'FcrSetpoints', 'FcrSetpoint', 'NumericTextBox', 'FCR Setpoint', 'VrmControllerSettings.FcrSetpoint', '1920028', 'VrmAmps', '', '1'),
+    ('FCRView', 'FcrSetpoints', 'FcrMinSetpointLimit', 'NumericTextBox', 'Minimum Setpoint Limit', 'VrmControllerSettings.FcrMinSetpointLimit', '1920029', 'VrmPercent', '', '0'),
+    ('FCRView', 'FcrSetpoints', 'FcrMaxSetpointLimit', 'NumericTextBox', 'Maximum Setpoint Limit', 'VrmControllerSettings.FcrMaxSetpointLimit', '1920030', 'VrmPercent', '', '120'),
+    ('AVRView', 'AVRPID', 'AVRPIDGainOption', 'ComboBox', 'Gain Option', 'VrmControllerSettings.AvrGainOption', '1920200', 'List', 'VrmGainOptionList', '20'),
+    ('AVRView', 'AVRPID', 'AVRPIDCalculator', 'Button', 'PID Calculator', '', '', '', '', ''),
+    ('AVRView', 'AVRGains', 'AVRGainsKp', 'NumericTextBox', 'Kp', 'VrmControllerSettings.AvrKp', '1920201', 'VrmGain', '', '80'),
+    ('AVRView', 'AVRGains', 'AVRGainsKi', 'NumericTextBox', 'Ki', 'VrmControllerSettings.AvrKi', '1920202', 'VrmGain', '', '20'),
+    ('AVRView', 'AVRGains', 'AVRGainsKd', 'NumericTextBox', 'Kd', 'VrmControllerSettings.AvrKd', '1920203', 'VrmGain', '', '10'),
+    ('AVRView', 'AVRGains', 'AVRGainsKa', 'NumericTextBox', 'Ka', 'VrmControllerSettings.AvrKa', '1920204', 'VrmGain', '', '1'),
+    ('AVRView', 'AVRGains', 'AVRGainsTd', 'NumericTextBox', 'Td', 'VrmControllerSettings.AvrTd', '1920205', 'VrmGain', '', '0.01'),
+    ('AVRView', 'AVRAutoTuning', 'AVRAutoTuningAutoTune', 'Button', 'Auto Tune', '', '', '', '', ''),
+    ('AVRView', 'Compensation', 'DroopEnabled', 'CheckBox', 'Droop', 'VrmControllerSettings.DroopEnable', '1920206', 'OnOff', 'OnOffList', '0'),
+    ('AVRView', 'Compensation', 'LineDropEnabled', 'CheckBox', 'Line Drop Compensation', 'VrmControllerSettings.LineDropEnable', '1920207', 'OnOff', 'OnOffList', '0'),
+    ('OELView', 'OEL', 'OELEnable', 'ComboBox', 'Enable', 'VrmControllerSettings.OelEnable', '1920210', 'List', 'OnOffList', '0'),
+    ('OELView', 'OEL', 'OELPickup', 'NumericTextBox', 'Pickup', 'VrmControllerSettings.OelPickup', '1920211', 'VrmAmps', '', '2'),
+    ('OELView', 'OEL', 'OELTimeDelay', 'NumericTextBox', 'Time Delay', 'VrmControllerSettings.OelTimeDelay', '1920212', 'Delay', '', '10'),
+    ('UELView', 'UEL', 'UELEnable', 'ComboBox', 'Enable', 'VrmControllerSettings.UelEnable', '1920215', 'List', 'OnOffList', '0'),
+    ('UELView', 'UEL', 'UELTimeDelay', 'NumericTextBox', 'Time Delay', 'VrmControllerSettings.UelTimeDelay', '1920217', 'Delay', '', '1'),
+    ('UfLimiterView', 'UFMode', 'Mode', 'ComboBox', 'Mode', 'VrmControllerSettings.UfMode', '1920230', 'List', 'VrmUfModeList', '1'),
+    ('UfLimiterView', 'UFGroup', 'Corner', 'NumericTextBox', 'Corner Frequency', 'VrmControllerSettings.UfCornerFrequency', '1920100', 'VrmFreq', '', '57'),
+    ('UfLimiterView', 'UFGroup', 'Corner2', 'NumericTextBox', 'Corner Frequency 2', 'VrmControllerSettings.UfCornerFrequency2', '1920231', 'VrmFreq', '', '55'),
+    ('UfLimiterView', 'V2HGroup', 'LowLimiter', 'NumericTextBox', 'Low Limiter', 'VrmControllerSettings.UfLowLimiter', '1920106', 'VrmVoltsPerHz', '', '1'),
+    ('UfLimiterView', 'V2HGroup', 'HighLimiter', 'NumericTextBox', 'High Limiter', 'VrmControllerSettings.UfHighLimiter', '1920104', 'VrmVoltsPerHz', '', '1.1'),
+    ('SummingPointView', 'OELVoltagedvdt', 'OELVoltagedvdtEnable', 'CheckBox', 'Voltage dv/dt Enable', 'VrmControllerSettings.OelVoltagedvdtEnable', '1920265', 'OnOff', 'OnOffList', '0'),
+    ('SummingPointView', 'OELVoltagedvdt', 'OELVoltagedvdtLevel', 'NumericTextBox', 'Voltage dv/dt Level', 'VrmControllerSettings.OelVoltagedvdtLevel', '1920266', 'VrmPercent', '', '10'),
+    ('LOSView', 'SinglePhase', 'SinglePhaseMode', 'ComboBox', 'Mode', 'LossOfSensing.SinglePhaseMode', '1920240', 'List', 'OnOffList', '0'),
+    ('LOSView', 'SinglePhase', 'SinglePhaseVoltageLevel', 'NumericTextBox', 'Voltage Level', 'LossOfSensing.SinglePhaseVoltageLevel', '1920241', 'VrmPercent', '', '50'),
+    ('LOSView', 'SinglePhase', 'SinglePhaseFaultCurrent', 'NumericTextBox', 'Fault Current', 'LossOfSensing.SinglePhaseFaultCurrent', '1920242', 'VrmPercent', '', '100'),
+    ('LOSView', 'SinglePhase', 'SinglePhaseTimeDelay', 'NumericTextBox', 'Time Delay', 'LossOfSensing.SinglePhaseTimeDelay', '1920243', 'Delay', '', '2'),
+    ('LOSView', 'SinglePhase', 'SinglePhaseScaleFactor', 'NumericTextBox', 'Scale Factor', 'LossOfSensing.SinglePhaseScaleFactor', '1920244', 'ScaleFactor', '', '1'),
+    ('LOSView', 'SinglePhase', 'SinglePhaseAlmConfig', 'ComboBox', 'Alarm Configuration', 'LossOfSensing.SinglePhaseAlmConfig', '1920245', 'List', 'AlarmConfigList', '0'),
+    ('LOSView', 'ThreePhase', 'ThreePhaseMode', 'ComboBox', 'Mode', 'LossOfSensing.ThreePhaseMode', '1920246', 'List', 'OnOffList', '1'),
+    ('LOSView', 'ThreePhase', 'ThreePhaseVoltageBalancedLevel', 'NumericTextBox', 'Balanced Voltage Level', 'LossOfSensing.ThreePhaseVoltageBalancedLevel', '1920247', 'VrmPercent', '', '50'),
+    ('LOSView', 'ThreePhase', 'ThreePhaseVoltageUnbalancedLevel', 'NumericTextBox', 'Unbalanced Voltage Level', 'LossOfSensing.ThreePhaseVoltageUnbalancedLevel', '1920248', 'VrmPercent', '', '25'),
+    ('LOSView', 'ThreePhase', 'ThreePhaseFaultCurrent', 'NumericTextBox', 'Fault Current', 'LossOfSensing.ThreePhaseFaultCurrent', '1920249', 'VrmPercent', '', '100'),
+    ('LOSView', 'ThreePhase', 'ThreePhaseTimeDelay', 'NumericTextBox', 'Time Delay', 'LossOfSensing.ThreePhaseTimeDelay', '1920250', 'Delay', '', '2'),
+    ('LOSView', 'ThreePhase', 'ThreePhaseScaleFactor', 'NumericTextBox', 'Scale Factor', 'LossOfSensing.ThreePhaseScaleFactor', '1920251', 'ScaleFactor', '', '1'),
+    ('LOSView', 'ThreePhase', 'ThreePhaseAlmConfig', 'ComboBox', 'Alarm Configuration', 'LossOfSensing.ThreePhaseAlmConfig', '1920252', 'List', 'AlarmConfigList', '0'),
+    ('FieldOVView', 'FieldOV', 'FieldOVMode', 'ComboBox', 'Mode', 'FieldOV.Mode', '1920255', 'List', 'OnOffList', '0'),
+    ('FieldOVView', 'FieldOV', 'FieldOVPickup', 'NumericTextBox', 'Pickup', 'FieldOV.Pickup', '1920256', 'VrmVolts', '', '100'),
+    ('FieldOVView', 'FieldOV', 'FieldOVTimeDelay', 'NumericTextBox', 'Time Delay', 'FieldOV.TimeDelay', '1920257', 'Delay', '', '10'),
+    ('FieldOVView', 'FieldOV', 'FieldOVAlmConfig', 'ComboBox', 'Alarm Configuration', 'FieldOV.AlmConfig', '1920258', 'List', 'AlarmConfigList', '0'),
+    ('FieldRatedDataView', 'FieldRated', 'NoLoadFieldVoltage', 'NumericTextBox', 'No Load Field Voltage', 'FieldRatedData.NoLoadFieldVoltage', '1920260', 'VrmVolts', '', '20'),
+    ('FieldRatedDataView', 'FieldRated', 'FullLoadFieldVoltage', 'NumericTextBox', 'Full Load Field Voltage', 'FieldRatedData.FullLoadFieldVoltage', '1920261', 'VrmVolts', '', '60'),
+    ('FieldRatedDataView', 'FieldRated', 'NoLoadFieldCurrent', 'NumericTextBox', 'No Load Field Current', 'FieldRatedData.NoLoadFieldCurrent', '1920262', 'VrmAmps', '', '1'),
+    ('FieldRatedDataView', 'FieldRated', 'FullLoadFieldCurrent', 'NumericTextBox', 'Full Load Field Current', 'FieldRatedData.FullLoadFieldCurrent', '1920263', 'VrmAmps', '', '3'),
+    ('EDMView', 'EDM', 'PoleRatio', 'NumericTextBox', 'Exciter Pole Ratio', 'EDM.PoleRatio', '1920270', 'VrmRatio', '', '1'),
+    ('EDMView', 'EDM', 'OpenDiodeEnable', 'ComboBox', 'Open Diode Enable', 'EDM.OpenDiodeEnable', '1920271', 'List', 'OnOffList', '0'),
+    ('EDMView', 'EDM', 'OpenDiodePickup', 'NumericTextBox', 'Open Diode Pickup', 'EDM.OpenDiodePickup', '1920272', 'VrmPercent', '', '10'),
+    ('EDMView', 'EDM', 'OpenDiodeDelay', 'NumericTextBox', 'Open Diode Delay', 'EDM.OpenDiodeDelay', '1920273', 'Delay', '', '10'),
+    ('EDMView', 'EDM', 'ShortedDiodeEnable', 'ComboBox', 'Shorted Diode Enable', 'EDM.ShortedDiodeEnable', '1920274', 'List', 'OnOffList', '0'),
+    ('EDMView', 'EDM', 'ShortedDiodePickup', 'NumericTextBox', 'Shorted Diode Pickup', 'EDM.ShortedDiodePickup', '1920275', 'VrmPercent', '', '50'),
+    ('EDMView', 'EDM', 'ShortedDiodeDelay', 'NumericTextBox', 'Shorted Diode Delay', 'EDM.ShortedDiodeDelay', '1920276', 'Delay', '', '5');
+INSERT INTO vrm_r SELECT 'VoltRegView', 'AvrSetpoints', 'AvrPreposition' || n, 'NumericTextBox', 'Preposition ' || n, 'VrmControllerSettings.AvrPreposition' || n,
+        CAST(1920007 + 2 * n AS TEXT), 'VrmVolts', '', '480' FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4 UNION ALL SELECT 5);
+INSERT INTO vrm_r SELECT 'FCRView', 'FcrSetpoints', 'FcrPreposition' || n, 'NumericTextBox', 'Preposition ' || n, 'VrmControllerSettings.FcrPreposition' || n,
+        CAST(1920030 + 2 * n AS TEXT), 'VrmAmps', '', '1' FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4 UNION ALL SELECT 5);
+-- The VRM1 RTD input labels (IVRMex.Vrm1RTDInputLabels), which the VRM RTD meters show.
+INSERT INTO vrm_r SELECT 'VRMRTDInputsView', 'RTDLabels', 'RTDLabel' || n, 'TextBox', 'RTD Input ' || n || ' Label', 'VRM1.RTDLabel' || n,
+        CAST(604740014 + n AS TEXT), 'Text', '', 'RTD ' || n FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4
+        UNION ALL SELECT 5 UNION ALL SELECT 6 UNION ALL SELECT 7 UNION ALL SELECT 8);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT substr(View || '_______________', 1, 15) || ':' || Ctl, 2, Setting, Key, EA, Txt, 1, 6, List, 1 FROM vrm_r WHERE Setting <> '';
+INSERT INTO DefaultSettings (SettingName, Data) SELECT Setting, Def FROM vrm_r WHERE Setting <> '';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) SELECT DISTINCT View, '', 2, 1, 1 FROM vrm_r;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT View, Grp, 'GroupBox', MIN(rowid) * 2, Grp, -1, 'M' FROM vrm_r GROUP BY View, Grp
+    UNION ALL SELECT View, Grp || '.' || Ctl, CtlType, rowid * 2 + 1, Txt, -1, 'M' FROM vrm_r;
+DROP TABLE vrm_r;
+-- The VRM's own information (read from the module on connect, VRM1_DeviceInfo keys) on its screen.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('VrmInfoView', '', 1, 1, 0);
+WITH f(Field, Offset, Txt) AS (VALUES ('AppVersionNum', 2, 'Application Version'), ('AppBuildDate', 0, 'Application Build Date'),
+        ('BootVersionNum', 3, 'Boot Code Version'), ('AppPartNum', 1, 'Part Number'), ('ModelNum', 4, 'Model Number'),
+        ('SerialNum', 5, 'Serial Number'), ('StyleNumber', 6, 'Style Number'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'VrmInfoView', 'VrmInfo', 'GroupBox', 0, 'VRM Information', -1, 'M'
+    UNION ALL SELECT 'VrmInfoView', 'VrmInfo.VrmInfo' || Field, 'ReadOnlyTextBox', Offset + 1, Txt, -1, 'M' FROM f;
+WITH f(Field, Offset) AS (VALUES ('AppBuildDate', 0), ('AppPartNum', 1), ('AppVersionNum', 2), ('BootVersionNum', 3), ('ModelNum', 4),
+        ('SerialNum', 5), ('StyleNumber', 6))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'VrmInfoView____:VrmInfo' || Field, 5, 'VRM1_DeviceInfo.' || Field, CAST(612100000 + Offset AS TEXT), 'Text', 'VRM1 ' || Field, 1, 0, '', 1 FROM f;
+-- UEL curve (017 UELCustomCurve view): the internal curve's constant (uiKVar), the Internal/Custom choice kept in
+-- the file, and the five custom points; the first point's object gives the curve's number format.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('UELCustomCurve_:uiKVar', 2, 'VrmControllerSettings.UelInternalCurveConstant', '1920216', 'VrmPower', 'UEL Internal Curve kvar', 1, 6, '', 1),
+    ('UELCustomCurve_:uiCurveSelection', 1, 'CustomCurve.uiCurveSelection', '', 'List', 'UEL Curve Selection', 1, 1, 'VrmUelCurveList', 0),
+    ('UELCustomCurve_:UelCurveKW1', 2, 'VrmControllerSettings.UelCurveKW1', '1920220', 'VrmPower', 'UEL Curve kW 1', 1, 6, '', 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 5)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'VrmControllerSettings.UelCurveKW' || i, 2, 'VrmControllerSettings.UelCurveKW' || i, CAST(1920219 + i AS TEXT), 'VrmPower', 'UEL Curve kW ' || i, 1, 6, '', 1 FROM n WHERE i > 1
+    UNION ALL SELECT 'VrmControllerSettings.UelCurveKvar' || i, 2, 'VrmControllerSettings.UelCurveKvar' || i, CAST(1920224 + i AS TEXT), 'VrmPower', 'UEL Curve kvar ' || i, 1, 6, '', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('VrmControllerSettings.UelInternalCurveConstant', '100'), ('CustomCurve.uiCurveSelection', '0'),
+    ('VrmControllerSettings.UelCurveKW1', '0'), ('VrmControllerSettings.UelCurveKW2', '100'), ('VrmControllerSettings.UelCurveKW3', '200'),
+    ('VrmControllerSettings.UelCurveKW4', '300'), ('VrmControllerSettings.UelCurveKW5', '400'),
+    ('VrmControllerSettings.UelCurveKvar1', '300'), ('VrmControllerSettings.UelCurveKvar2', '280'), ('VrmControllerSettings.UelCurveKvar3', '250'),
+    ('VrmControllerSettings.UelCurveKvar4', '200'), ('VrmControllerSettings.UelCurveKvar5', '100');
+-- VRM style number "VRM-" + power input, field output, RTD, diode monitor, crowbar (IVRMex.StyleNumberPart 4..8;
+-- Domain.vrmStyles and the VRMX1 EDM/RTD/crowbar gates read the parts).
+CREATE TABLE VRM_StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
+    OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
+    AlwaysDisabled bit NOT NULL DEFAULT 0, Editable bit NOT NULL DEFAULT 1, SettingAndListMapping TEXT NOT NULL);
+INSERT INTO VRM_StyleChart (ID, OptionName, OptionText, StyleIndex, PartLength, SettingAndListMapping) VALUES
+    (1, 'Phase', 'Power Input', 4, 1, 'VRMStyleNumber.Phase'), (2, 'Current', 'Field Output', 5, 1, 'VRMStyleNumber.Current'),
+    (3, 'RTD', 'RTD Inputs', 6, 1, 'VRMStyleNumber.RTD'), (4, 'EDM', 'Diode Monitor', 7, 1, 'VRMStyleNumber.EDM'),
+    (5, 'Crowbar', 'Crowbar', 8, 1, 'VRMStyleNumber.Crowbar');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('VRMStyleNumber.Phase', 0, 'S', 'S', 'Single Phase'), ('VRMStyleNumber.Phase', 1, 'T', 'T', 'Three Phase'),
+    ('VRMStyleNumber.Current', 0, '1', '1', '10 A'), ('VRMStyleNumber.Current', 1, '2', '2', '20 A'),
+    ('VRMStyleNumber.RTD', 0, '0', '0', 'None'), ('VRMStyleNumber.RTD', 1, '1', '1', 'RTD Inputs'),
+    ('VRMStyleNumber.EDM', 0, 'N', 'N', 'None'), ('VRMStyleNumber.EDM', 1, 'E', 'E', 'Exciter Diode Monitor'),
+    ('VRMStyleNumber.Crowbar', 0, '0', '0', 'None'), ('VRMStyleNumber.Crowbar', 1, '1', '1', 'Crowbar');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT SettingAndListMapping, 1, SettingAndListMapping, '', 'List', OptionText, 1, 1, SettingAndListMapping, 0 FROM VRM_StyleChart;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('VRM1_DeviceInfo.StyleNumber', 'VRM-T21E1'), ('VRMStyleNumber.Phase', 'T'),
+    ('VRMStyleNumber.Current', '2'), ('VRMStyleNumber.RTD', '1'), ('VRMStyleNumber.EDM', 'E'), ('VRMStyleNumber.Crowbar', '1');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('7', 'Voltage Regulation', '', ''),
+    ('7.1', 'Voltage Regulation Setpoints', 'VoltRegView', 'VoltRegController'),
+    ('7.2', 'AVR Gains', 'AVRView', 'AVRController'),
+    ('7.3', 'Field Current Regulation', 'FCRView', 'FCRController'),
+    ('7.4', 'Overexcitation Limiter', 'OELView', 'OELController'),
+    ('7.5', 'Underexcitation Limiter', 'UELView', 'UELLimiterController'),
+    ('7.6', 'UEL Custom Curve', 'UELCustomCurve', 'UELCustomCurveController'),
+    ('7.7', 'Underfrequency Limiter', 'UfLimiterView', 'UfLimiterController'),
+    ('7.8', 'Summing Point', 'SummingPointView', 'SummingPointController'),
+    ('7.9', 'Loss of Sensing', 'LOSView', 'LOSController'),
+    ('7.10', 'Field Overvoltage', 'FieldOVView', 'FieldOVController'),
+    ('7.11', 'Field Rated Data', 'FieldRatedDataView', 'FieldRatedDataController'),
+    ('7.12', 'Exciter Diode Monitor', 'EDMView', 'EDMController'),
+    ('7.13', 'VRM RTD Inputs', 'VRMRTDInputsView', 'VRMRTDInputsController'),
+    ('7.14', 'VRM Style Number', 'StyleNumber', 'VRMStyleNumberController'),
+    ('7.15', 'VRM Info', 'VrmInfoView', 'VrmInfoController');
+-- (mta) The power meters' lagging flags, taken from the live binary points by the power and summary screens.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('POWERMETER1_PF_LAGGING', 5, 'POWERMETER1_PF_LAGGING', '408700900', 'OnOff', 'Power Meter 1 PF Lagging', 1, 0, '', 0),
+    ('POWERMETER2_PF_LAGGING', 5, 'POWERMETER2_PF_LAGGING', '408700901', 'OnOff', 'Power Meter 2 PF Lagging', 1, 0, '', 0),
+    ('POWERMETER3_PF_LAGGING', 5, 'POWERMETER3_PF_LAGGING', '408700902', 'OnOff', 'Power Meter 3 PF Lagging', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('POWERMETER1_PF_LAGGING', '0'), ('POWERMETER2_PF_LAGGING', '0'), ('POWERMETER3_PF_LAGGING', '0');
+
+-- ===================================================================================================
+-- Engine and ECU (eng): metering tree 4 (Engine) with the generated engine, engine configuration, ECU data, logic
+-- control relay, battery charger and MTU (Draleria) screens, their LEDs on their binary points (BPI 1800-1999, the
+-- names the controllers look up); settings node 5.30 ECU Setup (generated CanbusEcuView, CanbusEcuController: the
+-- ECU type and MDEC module type enable the ECU functions; Cummins ECM 1587 from CC 7 the memory commands).
+-- ===================================================================================================
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
+    (1800, 'LCRINPUTS_INPUT_1', 'Logic Control Relay 1', 'Logic Control Relays'),
+    (1801, 'LCRINPUTS_INPUT_2', 'Logic Control Relay 2', 'Logic Control Relays'),
+    (1802, 'LCRINPUTS_INPUT_3', 'Logic Control Relay 3', 'Logic Control Relays'),
+    (1803, 'LCRINPUTS_INPUT_4', 'Logic Control Relay 4', 'Logic Control Relays'),
+    (1804, 'LCRINPUTS_INPUT_5', 'Logic Control Relay 5', 'Logic Control Relays'),
+    (1805, 'LCRINPUTS_INPUT_6', 'Logic Control Relay 6', 'Logic Control Relays'),
+    (1806, 'LCRINPUTS_INPUT_7', 'Logic Control Relay 7', 'Logic Control Relays'),
+    (1807, 'LCRINPUTS_INPUT_8', 'Logic Control Relay 8', 'Logic Control Relays'),
+    (1808, 'LCRINPUTS_INPUT_9', 'Logic Control Relay 9', 'Logic Control Relays'),
+    (1809, 'LCRINPUTS_INPUT_10', 'Logic Control Relay 10', 'Logic Control Relays'),
+    (1810, 'LCRINPUTS_INPUT_11', 'Logic Control Relay 11', 'Logic Control Relays'),
+    (1811, 'LCRINPUTS_INPUT_12', 'Logic Control Relay 12', 'Logic Control Relays'),
+    (1812, 'LCRINPUTS_INPUT_13', 'Logic Control Relay 13', 'Logic Control Relays'),
+    (1813, 'LCRINPUTS_INPUT_14', 'Logic Control Relay 14', 'Logic Control Relays'),
+    (1814, 'LCRINPUTS_INPUT_15', 'Logic Control Relay 15', 'Logic Control Relays'),
+    (1815, 'LCRINPUTS_INPUT_16', 'Logic Control Relay 16', 'Logic Control Relays'),
+    (1816, 'LCRINPUTS2_INPUT17', 'Logic Control Relay 17', 'Logic Control Relays'),
+    (1817, 'LCRINPUTS2_INPUT18', 'Logic Control Relay 18', 'Logic Control Relays'),
+    (1818, 'LCRINPUTS2_INPUT19', 'Logic Control Relay 19', 'Logic Control Relays'),
+    (1819, 'LCRINPUTS2_INPUT20', 'Logic Control Relay 20', 'Logic Control Relays'),
+    (1820, 'LCRINPUTS2_INPUT21', 'Logic Control Relay 21', 'Logic Control Relays'),
+    (1821, 'LCRINPUTS2_INPUT22', 'Logic Control Relay 22', 'Logic Control Relays'),
+    (1822, 'LCRINPUTS2_INPUT23', 'Logic Control Relay 23', 'Logic Control Relays'),
+    (1823, 'LCRINPUTS2_INPUT24', 'Logic Control Relay 24', 'Logic Control Relays'),
+    (1824, 'LCRINPUTS2_INPUT25', 'Logic Control Relay 25', 'Logic Control Relays'),
+    (1825, 'LCRINPUTS2_INPUT26', 'Logic Control Relay 26', 'Logic Control Relays'),
+    (1826, 'LCRINPUTS2_INPUT27', 'Logic Control Relay 27', 'Logic Control Relays'),
+    (1827, 'LCRINPUTS2_INPUT28', 'Logic Control Relay 28', 'Logic Control Relays'),
+    (1828, 'LCRINPUTS2_INPUT29', 'Logic Control Relay 29', 'Logic Control Relays'),
+    (1829, 'LCRINPUTS2_INPUT30', 'Logic Control Relay 30', 'Logic Control Relays'),
+    (1830, 'LCRINPUTS2_INPUT31', 'Logic Control Relay 31', 'Logic Control Relays'),
+    (1831, 'LCRINPUTS2_INPUT32', 'Logic Control Relay 32', 'Logic Control Relays'),
+    (1832, 'LCRINPUTS3_INPUT33', 'Logic Control Relay 33', 'Logic Control Relays'),
+    (1833, 'LCRINPUTS3_INPUT34', 'Logic Control Relay 34', 'Logic Control Relays'),
+    (1834, 'LCRINPUTS3_INPUT35', 'Logic Control Relay 35', 'Logic Control Relays'),
+    (1835, 'LCRINPUTS3_INPUT36', 'Logic Control Relay 36', 'Logic Control Relays'),
+    (1836, 'LCRINPUTS3_INPUT37', 'Logic Control Relay 37', 'Logic Control Relays'),
+    (1837, 'LCRINPUTS3_INPUT38', 'Logic Control Relay 38', 'Logic Control Relays'),
+    (1838, 'LCRINPUTS3_INPUT39', 'Logic Control Relay 39', 'Logic Control Relays'),
+    (1839, 'LCRINPUTS3_INPUT40', 'Logic Control Relay 40', 'Logic Control Relays'),
+    (1840, 'LCRINPUTS3_INPUT41', 'Logic Control Relay 41', 'Logic Control Relays'),
+    (1841, 'LCRINPUTS3_INPUT42', 'Logic Control Relay 42', 'Logic Control Relays'),
+    (1842, 'LCRINPUTS3_INPUT43', 'Logic Control Relay 43', 'Logic Control Relays'),
+    (1843, 'LCRINPUTS3_INPUT44', 'Logic Control Relay 44', 'Logic Control Relays'),
+    (1844, 'LCRINPUTS3_INPUT45', 'Logic Control Relay 45', 'Logic Control Relays'),
+    (1845, 'LCRINPUTS3_INPUT46', 'Logic Control Relay 46', 'Logic Control Relays'),
+    (1846, 'LCRINPUTS3_INPUT47', 'Logic Control Relay 47', 'Logic Control Relays'),
+    (1847, 'LCRINPUTS3_INPUT48', 'Logic Control Relay 48', 'Logic Control Relays'),
+    (1848, 'LCRINPUTS4_INPUT49', 'Logic Control Relay 49', 'Logic Control Relays'),
+    (1849, 'LCRINPUTS4_INPUT50', 'Logic Control Relay 50', 'Logic Control Relays'),
+    (1850, 'LCRINPUTS4_INPUT51', 'Logic Control Relay 51', 'Logic Control Relays'),
+    (1851, 'LCRINPUTS4_INPUT52', 'Logic Control Relay 52', 'Logic Control Relays'),
+    (1852, 'LCRINPUTS4_INPUT53', 'Logic Control Relay 53', 'Logic Control Relays'),
+    (1853, 'LCRINPUTS4_INPUT54', 'Logic Control Relay 54', 'Logic Control Relays'),
+    (1854, 'LCRINPUTS4_INPUT55', 'Logic Control Relay 55', 'Logic Control Relays'),
+    (1855, 'LCRINPUTS4_INPUT56', 'Logic Control Relay 56', 'Logic Control Relays'),
+    (1856, 'LCRINPUTS4_INPUT57', 'Logic Control Relay 57', 'Logic Control Relays'),
+    (1857, 'LCRINPUTS4_INPUT58', 'Logic Control Relay 58', 'Logic Control Relays'),
+    (1858, 'LCRINPUTS4_INPUT59', 'Logic Control Relay 59', 'Logic Control Relays'),
+    (1859, 'LCRINPUTS4_INPUT60', 'Logic Control Relay 60', 'Logic Control Relays'),
+    (1860, 'LCRINPUTS4_INPUT61', 'Logic Control Relay 61', 'Logic Control Relays'),
+    (1861, 'LCRINPUTS4_INPUT62', 'Logic Control Relay 62', 'Logic Control Relays'),
+    (1862, 'LCRINPUTS4_INPUT63', 'Logic Control Relay 63', 'Logic Control Relays'),
+    (1863, 'LCRINPUTS4_INPUT64', 'Logic Control Relay 64', 'Logic Control Relays'),
+    (1870, 'BATTERYCHARGER1_CHARGER_COMMS_ENABLED', 'Batterycharger1 Charger Comms Enabled', 'Battery Chargers'),
+    (1871, 'BATTERYCHARGER1_CHARGER_CONFIG_IS_SENS', 'Batterycharger1 Charger Config Is Sens', 'Battery Chargers'),
+    (1872, 'BATTERYCHARGER1_COMMS_FAIL_STATUS', 'Batterycharger1 Comms Fail Status', 'Battery Chargers'),
+    (1873, 'BATTERYCHARGER1_BATTERY_FAILURE_STATUS', 'Batterycharger1 Battery Failure Status', 'Battery Chargers'),
+    (1874, 'BATTERYCHARGER1_CHARGER_FAIL_STATUS', 'Batterycharger1 Charger Fail Status', 'Battery Chargers'),
+    (1875, 'BATTERYCHARGER1_SINGLE_UNIT_FAIL_STATUS', 'Batterycharger1 Single Unit Fail Status', 'Battery Chargers'),
+    (1876, 'BATTERYCHARGER1_AC_OFF_STATUS', 'Batterycharger1 Ac Off Status', 'Battery Chargers'),
+    (1877, 'BATTERYCHARGER1_THERMAL_LIMIT_STATUS', 'Batterycharger1 Thermal Limit Status', 'Battery Chargers'),
+    (1878, 'BATTERYCHARGER1_HI_OUTPUT_VOLTS_STATUS', 'Batterycharger1 Hi Output Volts Status', 'Battery Chargers'),
+    (1879, 'BATTERYCHARGER1_LO_OUTPUT_VOLTS_STATUS', 'Batterycharger1 Lo Output Volts Status', 'Battery Chargers'),
+    (1880, 'BATTERYCHARGER1_LO_CRANKING_VOLTS_STATUS', 'Batterycharger1 Lo Cranking Volts Status', 'Battery Chargers'),
+    (1881, 'BATTERYCHARGER1_INVALID_SETTINGS_STATUS', 'Batterycharger1 Invalid Settings Status', 'Battery Chargers'),
+    (1882, 'BATTERYCHARGER2_CHARGER_COMMS_ENABLED', 'Batterycharger2 Charger Comms Enabled', 'Battery Chargers'),
+    (1883, 'BATTERYCHARGER2_CHARGER_CONFIG_IS_SENS', 'Batterycharger2 Charger Config Is Sens', 'Battery Chargers'),
+    (1884, 'BATTERYCHARGER2_COMMS_FAIL_STATUS', 'Batterycharger2 Comms Fail Status', 'Battery Chargers'),
+    (1885, 'BATTERYCHARGER2_BATTERY_FAILURE_STATUS', 'Batterycharger2 Battery Failure Status', 'Battery Chargers'),
+    (1886, 'BATTERYCHARGER2_CHARGER_FAIL_STATUS', 'Batterycharger2 Charger Fail Status', 'Battery Chargers'),
+    (1887, 'BATTERYCHARGER2_SINGLE_UNIT_FAIL_STATUS', 'Batterycharger2 Single Unit Fail Status', 'Battery Chargers'),
+    (1888, 'BATTERYCHARGER2_AC_OFF_STATUS', 'Batterycharger2 Ac Off Status', 'Battery Chargers'),
+    (1889, 'BATTERYCHARGER2_THERMAL_LIMIT_STATUS', 'Batterycharger2 Thermal Limit Status', 'Battery Chargers'),
+    (1890, 'BATTERYCHARGER2_HI_OUTPUT_VOLTS_STATUS', 'Batterycharger2 Hi Output Volts Status', 'Battery Chargers'),
+    (1891, 'BATTERYCHARGER2_LO_OUTPUT_VOLTS_STATUS', 'Batterycharger2 Lo Output Volts Status', 'Battery Chargers'),
+    (1892, 'BATTERYCHARGER2_LO_CRANKING_VOLTS_STATUS', 'Batterycharger2 Lo Cranking Volts Status', 'Battery Chargers'),
+    (1893, 'BATTERYCHARGER2_INVALID_SETTINGS_STATUS', 'Batterycharger2 Invalid Settings Status', 'Battery Chargers'),
+    (1894, 'BATTERYCHARGER1_COMMS_FAIL_PREALARM', 'Batterycharger1 Comms Fail Prealarm', 'Battery Chargers'),
+    (1895, 'BATTERYCHARGER1_BATTERY_FAILURE_PREALARM', 'Batterycharger1 Battery Failure Prealarm', 'Battery Chargers'),
+    (1896, 'BATTERYCHARGER1_FAIL_PREALARM', 'Batterycharger1 Fail Prealarm', 'Battery Chargers'),
+    (1897, 'BATTERYCHARGER1_SINGLE_UNIT_FAIL_PREALARM', 'Batterycharger1 Single Unit Fail Prealarm', 'Battery Chargers'),
+    (1898, 'BATTERYCHARGER1_AC_OFF_PREALARM', 'Batterycharger1 Ac Off Prealarm', 'Battery Chargers'),
+    (1899, 'BATTERYCHARGER1_THERMAL_LIMIT_PREALARM', 'Batterycharger1 Thermal Limit Prealarm', 'Battery Chargers'),
+    (1900, 'BATTERYCHARGER1_HI_OUTPUT_VOLTS_PREALARM', 'Batterycharger1 Hi Output Volts Prealarm', 'Battery Chargers'),
+    (1901, 'BATTERYCHARGER1_LO_OUTPUT_VOLTS_PREALARM', 'Batterycharger1 Lo Output Volts Prealarm', 'Battery Chargers'),
+    (1902, 'BATTERYCHARGER1_LO_CRANKING_VOLTS_PREALARM', 'Batterycharger1 Lo Cranking Volts Prealarm', 'Battery Chargers'),
+    (1903, 'BATTERYCHARGER1_INVALID_SETTINGS_PREALARM', 'Batterycharger1 Invalid Settings Prealarm', 'Battery Chargers'),
+    (1904, 'BATTERYCHARGER2_COMMS_FAIL_PREALARM', 'Batterycharger2 Comms Fail Prealarm', 'Battery Chargers'),
+    (1905, 'BATTERYCHARGER2_BATTERY_FAILURE_PREALARM', 'Batterycharger2 Battery Failure Prealarm', 'Battery Chargers'),
+    (1906, 'BATTERYCHARGER2_FAIL_PREALARM', 'Batterycharger2 Fail Prealarm', 'Battery Chargers'),
+    (1907, 'BATTERYCHARGER2_SINGLE_UNIT_FAIL_PREALARM', 'Batterycharger2 Single Unit Fail Prealarm', 'Battery Chargers'),
+    (1908, 'BATTERYCHARGER2_AC_OFF_PREALARM', 'Batterycharger2 Ac Off Prealarm', 'Battery Chargers'),
+    (1909, 'BATTERYCHARGER2_THERMAL_LIMIT_PREALARM', 'Batterycharger2 Thermal Limit Prealarm', 'Battery Chargers'),
+    (1910, 'BATTERYCHARGER2_HI_OUTPUT_VOLTS_PREALARM', 'Batterycharger2 Hi Output Volts Prealarm', 'Battery Chargers'),
+    (1911, 'BATTERYCHARGER2_LO_OUTPUT_VOLTS_PREALARM', 'Batterycharger2 Lo Output Volts Prealarm', 'Battery Chargers'),
+    (1912, 'BATTERYCHARGER2_LO_CRANKING_VOLTS_PREALARM', 'Batterycharger2 Lo Cranking Volts Prealarm', 'Battery Chargers'),
+    (1913, 'BATTERYCHARGER2_INVALID_SETTINGS_PREALARM', 'Batterycharger2 Invalid Settings Prealarm', 'Battery Chargers'),
+    (1920, 'ECUCONFIG_MD_HIGH_CHARGE_AIR_TEMP_ALARM_BIT', 'Md High Charge Air Temp Alarm Bit', 'ECU'),
+    (1921, 'ECUCONFIG_MD_HIGH_OIL_TEMP_ALARM_BIT', 'Md High Oil Temp Alarm Bit', 'ECU'),
+    (1922, 'ECUCONFIG_MD_HIGH_COOLANT_TEMP_ALARM_BIT', 'Md High Coolant Temp Alarm Bit', 'ECU'),
+    (1923, 'ECUCONFIG_MD_LOW_AFTRCLR_COOL_LVL_ALM_BIT', 'Md Low Aftrclr Cool Lvl Alm Bit', 'ECU'),
+    (1924, 'ECUCONFIG_MD_LOW_FUEL_DELIVERY_PRES_ALM_BIT', 'Md Low Fuel Delivery Pres Alm Bit', 'ECU'),
+    (1925, 'ECUCONFIG_MD_LOW_OIL_PRESSURE_ALARM_BIT', 'Md Low Oil Pressure Alarm Bit', 'ECU'),
+    (1926, 'ECUCONFIG_MD_OVERSPEED_ALARM_BIT', 'Md Overspeed Alarm Bit', 'ECU'),
+    (1927, 'ECUCONFIG_MD_COMBINED_RED_ALARM_STATUS_FROM_ECU', 'Md Combined Red Alarm Status From Ecu', 'ECU'),
+    (1928, 'ECUCONFIG_BP_HIGH_ECU_SUPPLY_VOLTAGE_ALARM_BIT', 'Bp High Ecu Supply Voltage Alarm Bit', 'ECU'),
+    (1929, 'ECUCONFIG_MD_HIGH_ECU_TEMP_PREALARM_BIT', 'Md High Ecu Temp Prealarm Bit', 'ECU'),
+    (1930, 'ECUCONFIG_MD_HIGH_OIL_TEMP_PREALARM_BIT', 'Md High Oil Temp Prealarm Bit', 'ECU'),
+    (1931, 'ECUCONFIG_MD_HIGH_INTERCLR_TEMP_PREALM_BIT', 'Md High Interclr Temp Prealm Bit', 'ECU'),
+    (1932, 'ECUCONFIG_MD_HIGH_CHARGE_AIR_TMP_PREALM_BIT', 'Md High Charge Air Tmp Prealm Bit', 'ECU'),
+    (1933, 'ECUCONFIG_MD_HIGH_COOLANT_TMP_PREALM_BIT', 'Md High Coolant Tmp Prealm Bit', 'ECU'),
+    (1934, 'ECUCONFIG_MD_SHUTDOWN_OVERRIDE_PREALM_BIT', 'Md Shutdown Override Prealm Bit', 'ECU'),
+    (1935, 'ECUCONFIG_MD_HIGH_FUEL_RAIL_PRES_PREALM_BIT', 'Md High Fuel Rail Pres Prealm Bit', 'ECU'),
+    (1936, 'ECUCONFIG_MD_LOW_FUEL_RAIL_PRES_PREALM_BIT', 'Md Low Fuel Rail Pres Prealm Bit', 'ECU'),
+    (1937, 'ECUCONFIG_MD_LOW_COOLANT_LEVEL_PREALM_BIT', 'Md Low Coolant Level Prealm Bit', 'ECU'),
+    (1938, 'ECUCONFIG_MD_LOW_CHARGE_AIR_PRES_PREALM_BIT', 'Md Low Charge Air Pres Prealm Bit', 'ECU'),
+    (1939, 'ECUCONFIG_MD_LOW_FUEL_DELIVERY_PRES_PREALM_BIT', 'Md Low Fuel Delivery Pres Prealm Bit', 'ECU'),
+    (1940, 'ECUCONFIG_MD_LOW_OIL_PRESSURE_PREALARM_BIT', 'Md Low Oil Pressure Prealarm Bit', 'ECU'),
+    (1941, 'ECUCONFIG_MD_COMBINED_YELLOW_PREALARM_BIT', 'Md Combined Yellow Prealarm Bit', 'ECU'),
+    (1942, 'ECUCONFIG_BP_ECU_FAULTY_PREALARM_BIT', 'Bp Ecu Faulty Prealarm Bit', 'ECU'),
+    (1943, 'ECUCONFIG_BP_SPEED_DEMAND_FAIL_PREALARM_BIT', 'Bp Speed Demand Fail Prealarm Bit', 'ECU'),
+    (1944, 'ECUCONFIG_BP_LOW_VOLTAGE_SUPPLY_PREALARM_BIT', 'Bp Low Voltage Supply Prealarm Bit', 'ECU'),
+    (1945, 'ECUCONFIG_BP_HIGH_VOLTAGE_SUPPLY_PREALARM_BIT', 'Bp High Voltage Supply Prealarm Bit', 'ECU'),
+    (1946, 'ECUCONFIG_BP_ENGINE_SPEED_TOO_LOW_PREALARM_BIT', 'Bp Engine Speed Too Low Prealarm Bit', 'ECU'),
+    (1947, 'ECUCONFIG_BP_LOW_ECU_SUPPLY_VOLTAGE_PREALARM_BIT', 'Bp Low Ecu Supply Voltage Prealarm Bit', 'ECU'),
+    (1948, 'ECUCONFIG_BP_HIGH_EXHAUST_TEMP_A_PREALARM_BIT', 'Bp High Exhaust Temp A Prealarm Bit', 'ECU'),
+    (1949, 'ECUCONFIG_BP_HIGH_EXHAUST_TEMP_B_PREALARM_BIT', 'Bp High Exhaust Temp B Prealarm Bit', 'ECU'),
+    (1950, 'ECUCONFIG_BP_HIGH_FUEL_TEMP_PREALARM_BIT', 'Bp High Fuel Temp Prealarm Bit', 'ECU'),
+    (1951, 'ECUCONFIG_BP_LOW_CHARGE_AIR_COOLANT_LEVEL_PREALARM_BIT', 'Bp Low Charge Air Coolant Level Prealarm Bit', 'ECU'),
+    (1952, 'ECUCONFIG_BP_PRIMING_FAULT_PREALARM_BIT', 'Bp Priming Fault Prealarm Bit', 'ECU'),
+    (1953, 'ECUCONFIG_BP_START_SPEED_LOW_PREALARM_BIT', 'Bp Start Speed Low Prealarm Bit', 'ECU'),
+    (1954, 'ECUCONFIG_BP_RUNUP_SPEED_LOW_PREALARM_BIT', 'Bp Runup Speed Low Prealarm Bit', 'ECU'),
+    (1955, 'ECUCONFIG_BP_IDLE_SPEED_LOW_PREALARM_BIT', 'Bp Idle Speed Low Prealarm Bit', 'ECU'),
+    (1956, 'ECUCONFIG_BP_T_ALTERNATOR_WIRING_PREALARM_BIT', 'Bp T Alternator Wiring Prealarm Bit', 'ECU'),
+    (1957, 'ECUCONFIG_BP_HI_DAY_TANK_LEVEL_PREALARM_BIT', 'Bp Hi Day Tank Level Prealarm Bit', 'ECU'),
+    (1958, 'ECUCONFIG_BP_LOW_DAY_TANK_LEVEL_PREALARM_BIT', 'Bp Low Day Tank Level Prealarm Bit', 'ECU'),
+    (1959, 'ECUCONFIG_BP_HIGH_STORAGE_TANK_LEVEL_PREALARM_BIT', 'Bp High Storage Tank Level Prealarm Bit', 'ECU'),
+    (1960, 'ECUCONFIG_BP_LOW_STORAGE_TANK_LEVEL_PREALARM_BIT', 'Bp Low Storage Tank Level Prealarm Bit', 'ECU'),
+    (1961, 'ECUCONFIG_BP_HI_PRESSURE_IN_1_PREALARM_BIT', 'Bp Hi Pressure In 1 Prealarm Bit', 'ECU'),
+    (1962, 'ECUCONFIG_BP_HI_PRESSURE_IN_2_PREALARM_BIT', 'Bp Hi Pressure In 2 Prealarm Bit', 'ECU'),
+    (1963, 'ECUCONFIG_BP_HI_TCOIL_1_PREALARM_BIT', 'Bp Hi Tcoil 1 Prealarm Bit', 'ECU'),
+    (1964, 'ECUCONFIG_BP_HI_TCOIL_2_PREALARM_BIT', 'Bp Hi Tcoil 2 Prealarm Bit', 'ECU'),
+    (1965, 'ECUCONFIG_BP_HI_TCOIL_3_PREALARM_BIT', 'Bp Hi Tcoil 3 Prealarm Bit', 'ECU'),
+    (1966, 'ECUCONFIG_BP_HI_T_AMBIENT_PREALARM_BIT', 'Bp Hi T Ambient Prealarm Bit', 'ECU'),
+    (1967, 'ECUCONFIG_MD_TEST_OVRSPD_ACTIVE_PALARM_BIT', 'Md Test Ovrspd Active Palarm Bit', 'ECU'),
+    (1968, 'ECUCONFIG_MD_HI_FUEL_FILTER_DIFF_PRESSURE_PALARM_BIT', 'Md Hi Fuel Filter Diff Pressure Palarm Bit', 'ECU'),
+    (1969, 'ECUCONFIG_BP_CYLINDER_CUTOUT_STATUS_BIT', 'Bp Cylinder Cutout Status Bit', 'ECU'),
+    (1970, 'ECUCONFIG_ADEC_MCS5_SHUTDOWN_FEEDBACK_BIT', 'Adec Mcs5 Shutdown Feedback Bit', 'ECU'),
+    (1971, 'ECUCONFIG_BP_ENGINE_RUNNING_STATUS_BIT', 'Bp Engine Running Status Bit', 'ECU'),
+    (1972, 'ECUCONFIG_BP_LOAD_GEN_ON_STATUS_BIT', 'Bp Load Gen On Status Bit', 'ECU'),
+    (1973, 'ECUCONFIG_BP_PREHEAT_TEMP_NOT_REACHED_STATUS_BIT', 'Bp Preheat Temp Not Reached Status Bit', 'ECU'),
+    (1974, 'ECUCONFIG_BP_PRIMING_PUMP_ON_STATUS_BIT', 'Bp Priming Pump On Status Bit', 'ECU'),
+    (1975, 'ECUCONFIG_BP_SPEED_DEMAND_FAIL_MODE_STATUS_BIT', 'Bp Speed Demand Fail Mode Status Bit', 'ECU'),
+    (1976, 'ECUCONFIG_BP_CAN_MODE_FEEDBACK_STATUS_BIT', 'Bp Can Mode Feedback Status Bit', 'ECU'),
+    (1977, 'ECUCONFIG_BP_ECU_OVERRIDE_FEEDBACK_STATUS_BIT', 'Bp Ecu Override Feedback Status Bit', 'ECU'),
+    (1978, 'ECUCONFIG_BP_EXTERNAL_STOP_ACTIVE_STATUS_BIT', 'Bp External Stop Active Status Bit', 'ECU'),
+    (1979, 'ECUCONFIG_BP_SPEED_DEC_FEEDBACK_STATUS_BIT', 'Bp Speed Dec Feedback Status Bit', 'ECU'),
+    (1980, 'ECUCONFIG_BP_SPEED_INC_FEEDBACK_STATUS_BIT', 'Bp Speed Inc Feedback Status Bit', 'ECU');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('EngReading', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('EngReading', 'EngReading', 'Single', '', '', '', 'Number', 'EngReading'),
+    ('EngCode', 'EngCode', 'UINT16', '', '', '', 'Number', 'EngReading');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterEngine', '', 1, 1, 1), ('MeterEngineConfig', '', 1, 1, 1), ('MeterEcuData', '', 1, 1, 1), ('MeterLCR', '', 4, 1, 1), ('MeterBatteryCharger', '', 3, 2, 1), ('MeterDraleriaAlarms', '', 2, 1, 1), ('MeterDraleriaEngStatus', '', 1, 1, 1), ('MeterDraleriaStatus', '', 2, 2, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterEngine', 'Engine', 'GroupBox', 0, 'Engine', -1, 'M'),
+    ('MeterEngine', 'Engine.EngineBatteryVolts', 'MeterValue', 1, 'Battery Voltage', -1, 'M'),
+    ('MeterEngine', 'Engine.EngineSpeed', 'MeterValue', 2, 'Engine Speed', -1, 'M'),
+    ('MeterEngine', 'Engine.EngineEngSpeedSource', 'MeterValue', 3, 'Speed Source', -1, 'M'),
+    ('MeterEngine', 'Engine.EngineEcuCoolantLevel', 'MeterValue', 4, 'ECU Coolant Level', -1, 'M'),
+    ('MeterEngine', 'Engine.EngineDefTank1Level', 'MeterValue', 5, 'DEF Tank 1 Level', -1, 'M'),
+    ('MeterEngine', 'Engine.EngineDefTank2Level', 'MeterValue', 6, 'DEF Tank 2 Level', -1, 'M'),
+    ('MeterEngineConfig', 'EngineConfig', 'GroupBox', 0, 'Engine Configuration', -1, 'M'),
+    ('MeterEngineConfig', 'EngineConfig.EngineConfigIdleSpeed', 'MeterValue', 1, 'Engine Speed at Idle', -1, 'M'),
+    ('MeterEngineConfig', 'EngineConfig.EngineConfigRefTorque', 'MeterValue', 2, 'Reference Engine Torque', -1, 'M'),
+    ('MeterEcuData', 'EcuLmpStatus', 'GroupBox', 0, 'ECU Lamp Status', -1, 'M'),
+    ('MeterEcuData', 'EcuLmpStatus.EcuLmpStatusProtect', 'LED', 1, 'Protect', -1, 'M'),
+    ('MeterEcuData', 'EcuLmpStatus.EcuLmpStatusWarning', 'LED', 2, 'Amber Warning', -1, 'M'),
+    ('MeterEcuData', 'EcuLmpStatus.EcuLmpStatusStop', 'LED', 3, 'Red Stop', -1, 'M'),
+    ('MeterEcuData', 'EcuLmpStatus.EcuLmpStatusMalfunction', 'LED', 4, 'Malfunction', -1, 'M'),
+    ('MeterEcuData', 'EcuData', 'GroupBox', 5, 'ECU Data', -1, 'M'),
+    ('MeterEcuData', 'EcuData.EcuDataFuelRate', 'MeterValue', 6, 'Fuel Rate', -1, 'M'),
+    ('MeterEcuData', 'EcuData.EcuDataOilTemp', 'MeterValue', 7, 'Oil Temperature', -1, 'M'),
+    ('MeterLCR', 'LCR1', 'GroupBox', 0, 'Logic Control Relays 1-16', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED0', 'LED', 1, 'Logic Control Relay 1', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED1', 'LED', 2, 'Logic Control Relay 2', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED2', 'LED', 3, 'Logic Control Relay 3', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED3', 'LED', 4, 'Logic Control Relay 4', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED4', 'LED', 5, 'Logic Control Relay 5', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED5', 'LED', 6, 'Logic Control Relay 6', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED6', 'LED', 7, 'Logic Control Relay 7', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED7', 'LED', 8, 'Logic Control Relay 8', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED8', 'LED', 9, 'Logic Control Relay 9', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED9', 'LED', 10, 'Logic Control Relay 10', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED10', 'LED', 11, 'Logic Control Relay 11', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED11', 'LED', 12, 'Logic Control Relay 12', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED12', 'LED', 13, 'Logic Control Relay 13', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED13', 'LED', 14, 'Logic Control Relay 14', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED14', 'LED', 15, 'Logic Control Relay 15', -1, 'M'),
+    ('MeterLCR', 'LCR1.LED15', 'LED', 16, 'Logic Control Relay 16', -1, 'M'),
+    ('MeterLCR', 'LCR2', 'GroupBox', 17, 'Logic Control Relays 17-32', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED16', 'LED', 18, 'Logic Control Relay 17', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED17', 'LED', 19, 'Logic Control Relay 18', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED18', 'LED', 20, 'Logic Control Relay 19', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED19', 'LED', 21, 'Logic Control Relay 20', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED20', 'LED', 22, 'Logic Control Relay 21', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED21', 'LED', 23, 'Logic Control Relay 22', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED22', 'LED', 24, 'Logic Control Relay 23', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED23', 'LED', 25, 'Logic Control Relay 24', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED24', 'LED', 26, 'Logic Control Relay 25', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED25', 'LED', 27, 'Logic Control Relay 26', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED26', 'LED', 28, 'Logic Control Relay 27', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED27', 'LED', 29, 'Logic Control Relay 28', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED28', 'LED', 30, 'Logic Control Relay 29', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED29', 'LED', 31, 'Logic Control Relay 30', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED30', 'LED', 32, 'Logic Control Relay 31', -1, 'M'),
+    ('MeterLCR', 'LCR2.LED31', 'LED', 33, 'Logic Control Relay 32', -1, 'M'),
+    ('MeterLCR', 'LCR3', 'GroupBox', 34, 'Logic Control Relays 33-48', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED32', 'LED', 35, 'Logic Control Relay 33', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED33', 'LED', 36, 'Logic Control Relay 34', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED34', 'LED', 37, 'Logic Control Relay 35', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED35', 'LED', 38, 'Logic Control Relay 36', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED36', 'LED', 39, 'Logic Control Relay 37', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED37', 'LED', 40, 'Logic Control Relay 38', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED38', 'LED', 41, 'Logic Control Relay 39', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED39', 'LED', 42, 'Logic Control Relay 40', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED40', 'LED', 43, 'Logic Control Relay 41', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED41', 'LED', 44, 'Logic Control Relay 42', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED42', 'LED', 45, 'Logic Control Relay 43', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED43', 'LED', 46, 'Logic Control Relay 44', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED44', 'LED', 47, 'Logic Control Relay 45', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED45', 'LED', 48, 'Logic Control Relay 46', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED46', 'LED', 49, 'Logic Control Relay 47', -1, 'M'),
+    ('MeterLCR', 'LCR3.LED47', 'LED', 50, 'Logic Control Relay 48', -1, 'M'),
+    ('MeterLCR', 'LCR4', 'GroupBox', 51, 'Logic Control Relays 49-64', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED48', 'LED', 52, 'Logic Control Relay 49', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED49', 'LED', 53, 'Logic Control Relay 50', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED50', 'LED', 54, 'Logic Control Relay 51', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED51', 'LED', 55, 'Logic Control Relay 52', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED52', 'LED', 56, 'Logic Control Relay 53', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED53', 'LED', 57, 'Logic Control Relay 54', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED54', 'LED', 58, 'Logic Control Relay 55', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED55', 'LED', 59, 'Logic Control Relay 56', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED56', 'LED', 60, 'Logic Control Relay 57', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED57', 'LED', 61, 'Logic Control Relay 58', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED58', 'LED', 62, 'Logic Control Relay 59', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED59', 'LED', 63, 'Logic Control Relay 60', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED60', 'LED', 64, 'Logic Control Relay 61', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED61', 'LED', 65, 'Logic Control Relay 62', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED62', 'LED', 66, 'Logic Control Relay 63', -1, 'M'),
+    ('MeterLCR', 'LCR4.LED63', 'LED', 67, 'Logic Control Relay 64', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1', 'GroupBox', 0, 'Battery Charger 1', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1.Group1Enable', 'LED', 1, 'Comms Enabled', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1.Group1Present', 'LED', 2, 'Sens Charger', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1.Temperature1', 'MeterValue', 3, 'Temperature', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status', 'GroupBox', 4, 'Battery Charger 1 Status', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status.Group1StatusLedChargerCommsFail', 'LED', 5, 'Charger Comms Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status.Group1StatusLedBatteryFailure', 'LED', 6, 'Battery Failure', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status.Group1StatusLedChargerFail', 'LED', 7, 'Charger Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status.Group1StatusLedSingleUnitFail', 'LED', 8, 'Single Unit Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status.Group1StatusLedACOff', 'LED', 9, 'ACOff', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status.Group1StatusLedThermalLimit', 'LED', 10, 'Thermal Limit', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status.Group1StatusLedHiOutputVolts', 'LED', 11, 'Hi Output Volts', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status.Group1StatusLedLoOutputVolts', 'LED', 12, 'Lo Output Volts', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status.Group1StatusLedLoCrankingVolt', 'LED', 13, 'Lo Cranking Volt', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Status.Group1StatusLedInvalidSetting', 'LED', 14, 'Invalid Setting', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm', 'GroupBox', 15, 'Battery Charger 1 Pre-Alarms', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm.Group1PrealmLedChargerCommsFail', 'LED', 16, 'Charger Comms Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm.Group1PrealmLedBatteryFailure', 'LED', 17, 'Battery Failure', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm.Group1PrealmLedChargerFail', 'LED', 18, 'Charger Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm.Group1PrealmLedSingleUnitFail', 'LED', 19, 'Single Unit Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm.Group1PrealmLedACOff', 'LED', 20, 'ACOff', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm.Group1PrealmLedThermalLimit', 'LED', 21, 'Thermal Limit', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm.Group1PrealmLedHiOutputVolts', 'LED', 22, 'Hi Output Volts', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm.Group1PrealmLedLoOutputVolts', 'LED', 23, 'Lo Output Volts', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm.Group1PrealmLedLoCrankingVolt', 'LED', 24, 'Lo Cranking Volt', -1, 'M'),
+    ('MeterBatteryCharger', 'Group1Prealm.Group1PrealmLedInvalidSetting', 'LED', 25, 'Invalid Setting', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2', 'GroupBox', 26, 'Battery Charger 2', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2.Group2Enable', 'LED', 27, 'Comms Enabled', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2.Group2Present', 'LED', 28, 'Sens Charger', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2.Temperature2', 'MeterValue', 29, 'Temperature', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status', 'GroupBox', 30, 'Battery Charger 2 Status', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status.Group2StatusLedChargerCommsFail', 'LED', 31, 'Charger Comms Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status.Group2StatusLedBatteryFailure', 'LED', 32, 'Battery Failure', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status.Group2StatusLedChargerFail', 'LED', 33, 'Charger Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status.Group2StatusLedSingleUnitFail', 'LED', 34, 'Single Unit Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status.Group2StatusLedACOff', 'LED', 35, 'ACOff', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status.Group2StatusLedThermalLimit', 'LED', 36, 'Thermal Limit', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status.Group2StatusLedHiOutputVolts', 'LED', 37, 'Hi Output Volts', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status.Group2StatusLedLoOutputVolts', 'LED', 38, 'Lo Output Volts', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status.Group2StatusLedLoCrankingVolt', 'LED', 39, 'Lo Cranking Volt', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Status.Group2StatusLedInvalidSetting', 'LED', 40, 'Invalid Setting', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm', 'GroupBox', 41, 'Battery Charger 2 Pre-Alarms', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm.Group2PrealmLedChargerCommsFail', 'LED', 42, 'Charger Comms Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm.Group2PrealmLedBatteryFailure', 'LED', 43, 'Battery Failure', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm.Group2PrealmLedChargerFail', 'LED', 44, 'Charger Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm.Group2PrealmLedSingleUnitFail', 'LED', 45, 'Single Unit Fail', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm.Group2PrealmLedACOff', 'LED', 46, 'ACOff', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm.Group2PrealmLedThermalLimit', 'LED', 47, 'Thermal Limit', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm.Group2PrealmLedHiOutputVolts', 'LED', 48, 'Hi Output Volts', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm.Group2PrealmLedLoOutputVolts', 'LED', 49, 'Lo Output Volts', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm.Group2PrealmLedLoCrankingVolt', 'LED', 50, 'Lo Cranking Volt', -1, 'M'),
+    ('MeterBatteryCharger', 'Group2Prealm.Group2PrealmLedInvalidSetting', 'LED', 51, 'Invalid Setting', -1, 'M'),
+    ('MeterDraleriaAlarms', 'AlarmGroup', 'GroupBox', 0, 'Alarms', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup', 'GroupBox', 1, 'Pre-Alarms', -1, 'M'),
+    ('MeterDraleriaAlarms', 'AlarmGroup.AlarmGroupBit1', 'LED', 2, 'Md High Charge Air Temp Alarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'AlarmGroup.AlarmGroupBit2', 'LED', 3, 'Md High Oil Temp Alarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'AlarmGroup.AlarmGroupBit3', 'LED', 4, 'Md High Coolant Temp Alarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'AlarmGroup.AlarmGroupBit4', 'LED', 5, 'Md Low Aftrclr Cool Lvl Alm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'AlarmGroup.AlarmGroupBit5', 'LED', 6, 'Md Low Fuel Delivery Pres Alm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'AlarmGroup.AlarmGroupBit6', 'LED', 7, 'Md Low Oil Pressure Alarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'AlarmGroup.AlarmGroupBit7', 'LED', 8, 'Md Overspeed Alarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'AlarmGroup.AlarmGroupBit8', 'LED', 9, 'Md Combined Red Alarm Status From Ecu', -1, 'M'),
+    ('MeterDraleriaAlarms', 'AlarmGroup.AlarmGroupBit9', 'LED', 10, 'Bp High Ecu Supply Voltage Alarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit01', 'LED', 11, 'Md High Ecu Temp Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit02', 'LED', 12, 'Md High Oil Temp Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit03', 'LED', 13, 'Md High Interclr Temp Prealm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit04', 'LED', 14, 'Md High Charge Air Tmp Prealm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit05', 'LED', 15, 'Md High Coolant Tmp Prealm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit06', 'LED', 16, 'Md Shutdown Override Prealm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit07', 'LED', 17, 'Md High Fuel Rail Pres Prealm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit08', 'LED', 18, 'Md Low Fuel Rail Pres Prealm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit09', 'LED', 19, 'Md Low Coolant Level Prealm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit10', 'LED', 20, 'Md Low Charge Air Pres Prealm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit11', 'LED', 21, 'Md Low Fuel Delivery Pres Prealm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit12', 'LED', 22, 'Md Low Oil Pressure Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit13', 'LED', 23, 'Md Combined Yellow Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit14', 'LED', 24, 'Bp Ecu Faulty Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit15', 'LED', 25, 'Bp Speed Demand Fail Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit16', 'LED', 26, 'Bp Low Voltage Supply Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit17', 'LED', 27, 'Bp High Voltage Supply Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit18', 'LED', 28, 'Bp Engine Speed Too Low Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit19', 'LED', 29, 'Bp Low Ecu Supply Voltage Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit20', 'LED', 30, 'Bp High Exhaust Temp A Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit21', 'LED', 31, 'Bp High Exhaust Temp B Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit22', 'LED', 32, 'Bp High Fuel Temp Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit23', 'LED', 33, 'Bp Low Charge Air Coolant Level Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit24', 'LED', 34, 'Bp Priming Fault Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit25', 'LED', 35, 'Bp Start Speed Low Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit26', 'LED', 36, 'Bp Runup Speed Low Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit27', 'LED', 37, 'Bp Idle Speed Low Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit28', 'LED', 38, 'Bp T Alternator Wiring Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit29', 'LED', 39, 'Bp Hi Day Tank Level Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit30', 'LED', 40, 'Bp Low Day Tank Level Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit31', 'LED', 41, 'Bp High Storage Tank Level Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit32', 'LED', 42, 'Bp Low Storage Tank Level Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit33', 'LED', 43, 'Bp Hi Pressure In 1 Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit34', 'LED', 44, 'Bp Hi Pressure In 2 Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit35', 'LED', 45, 'Bp Hi Tcoil 1 Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit36', 'LED', 46, 'Bp Hi Tcoil 2 Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit37', 'LED', 47, 'Bp Hi Tcoil 3 Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit38', 'LED', 48, 'Bp Hi T Ambient Prealarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit39', 'LED', 49, 'Md Test Ovrspd Active Palarm Bit', -1, 'M'),
+    ('MeterDraleriaAlarms', 'PreAlarmGroup.PreAlarmGroupBit40', 'LED', 50, 'Md Hi Fuel Filter Diff Pressure Palarm Bit', -1, 'M'),
+    ('MeterDraleriaEngStatus', 'DraleriaEngStatus', 'GroupBox', 0, 'Engine Status', -1, 'M'),
+    ('MeterDraleriaEngStatus', 'DraleriaEngStatus.DraleriaEngStatusCylinderCutout', 'LED', 1, 'Cylinder Cutout', -1, 'M'),
+    ('MeterDraleriaEngStatus', 'DraleriaEngStatus.DraleriaEngStatusEcuShutdown', 'LED', 2, 'Ecu Shutdown', -1, 'M'),
+    ('MeterDraleriaEngStatus', 'DraleriaEngStatus.DraleriaEngStatusEngRunning', 'LED', 3, 'Eng Running', -1, 'M'),
+    ('MeterDraleriaEngStatus', 'DraleriaEngStatus.DraleriaEngStatusLoadGenOn', 'LED', 4, 'Load Gen On', -1, 'M'),
+    ('MeterDraleriaEngStatus', 'DraleriaEngStatus.DraleriaEngStatusPreheatTempNotReached', 'LED', 5, 'Preheat Temp Not Reached', -1, 'M'),
+    ('MeterDraleriaEngStatus', 'DraleriaEngStatus.DraleriaEngStatusPrimingPumpOn', 'LED', 6, 'Priming Pump On', -1, 'M'),
+    ('MeterDraleriaStatus', 'SpeedBits', 'GroupBox', 0, 'Speed', -1, 'M'),
+    ('MeterDraleriaStatus', 'SpeedBits.SpeedBitsDemandFlMd', 'LED', 1, 'Demand Fl Md', -1, 'M'),
+    ('MeterDraleriaStatus', 'SignalFbBits', 'GroupBox', 2, 'Signal Feedback', -1, 'M'),
+    ('MeterDraleriaStatus', 'SignalFbBits.SignalFbBitsCanModeFb', 'LED', 3, 'Can Mode Fb', -1, 'M'),
+    ('MeterDraleriaStatus', 'SignalFbBits.SignalFbBitsCylCutout', 'LED', 4, 'Cyl Cutout', -1, 'M'),
+    ('MeterDraleriaStatus', 'SignalFbBits.SignalFbBitsEcuOvrdFb', 'LED', 5, 'Ecu Ovrd Fb', -1, 'M'),
+    ('MeterDraleriaStatus', 'SignalFbBits.SignalFbBitsExtStopActive', 'LED', 6, 'Ext Stop Active', -1, 'M'),
+    ('MeterDraleriaStatus', 'SignalFbBits.SignalFbBitsSpeedDownIn', 'LED', 7, 'Speed Down In', -1, 'M'),
+    ('MeterDraleriaStatus', 'SignalFbBits.SignalFbBitsSpeedUpIn', 'LED', 8, 'Speed Up In', -1, 'M'),
+    ('MeterDraleriaStatus', 'DiagBits', 'GroupBox', 9, 'Diagnostics', -1, 'M'),
+    ('MeterDraleriaStatus', 'DiagBits.DiagBitsEcuShutdown', 'LED', 10, 'Ecu Shutdown', -1, 'M'),
+    ('MeterDraleriaStatus', 'CanbusBits', 'GroupBox', 11, 'CAN Bus', -1, 'M'),
+    ('MeterDraleriaStatus', 'CanbusBits.CanbusBitsModeFb', 'LED', 12, 'Mode Fb', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterEngine____:EngineBatteryVolts', 2, 'Engine.EngineBatteryVolts', '409000000', 'EngReading', 'Battery Voltage', 1, 0, '', 1),
+    ('MeterEngine____:EngineSpeed', 2, 'Engine.EngineSpeed', '409000001', 'EngReading', 'Engine Speed', 1, 0, '', 1),
+    ('MeterEngine____:EngineEngSpeedSource', 2, 'Engine.EngineEngSpeedSource', '409000002', 'EngCode', 'Speed Source', 1, 0, '', 1),
+    ('MeterEngine____:EngineEcuCoolantLevel', 2, 'Engine.EngineEcuCoolantLevel', '409000003', 'EngReading', 'ECU Coolant Level', 1, 0, '', 1),
+    ('MeterEngine____:EngineDefTank1Level', 2, 'Engine.EngineDefTank1Level', '409000004', 'EngReading', 'DEF Tank 1 Level', 1, 0, '', 1),
+    ('MeterEngine____:EngineDefTank2Level', 2, 'Engine.EngineDefTank2Level', '409000005', 'EngReading', 'DEF Tank 2 Level', 1, 0, '', 1),
+    ('MeterEngineConf:EngineConfigIdleSpeed', 2, 'EngineConfig.EngineConfigIdleSpeed', '409000010', 'EngReading', 'Engine Speed at Idle', 1, 0, '', 1),
+    ('MeterEngineConf:EngineConfigRefTorque', 2, 'EngineConfig.EngineConfigRefTorque', '409000011', 'EngReading', 'Reference Engine Torque', 1, 0, '', 1),
+    ('MeterEcuData___:EcuDataFuelRate', 2, 'EcuData.EcuDataFuelRate', '409100010', 'EngReading', 'Fuel Rate', 1, 0, '', 1),
+    ('MeterEcuData___:EcuDataOilTemp', 2, 'EcuData.EcuDataOilTemp', '409100011', 'EngReading', 'Oil Temperature', 1, 0, '', 1),
+    ('MeterBatteryCha:Temperature1', 2, 'BatteryCharger.Temperature1', '409200000', 'EngReading', 'Temperature', 1, 0, '', 1),
+    ('MeterBatteryCha:Temperature2', 2, 'BatteryCharger.Temperature2', '409200001', 'EngReading', 'Temperature', 1, 0, '', 1),
+    ('EcuMetering.j1939ecuProtectLampStatusData', 2, 'EcuMetering.j1939ecuProtectLampStatusData', '409100000', 'EngCode', 'ECU ProtectLamp Lamp', 1, 0, '', 1),
+    ('EcuMetering.j1939ecuWarningLampStatusData', 2, 'EcuMetering.j1939ecuWarningLampStatusData', '409100001', 'EngCode', 'ECU WarningLamp Lamp', 1, 0, '', 1),
+    ('EcuMetering.j1939ecuRedStopLampStatusData', 2, 'EcuMetering.j1939ecuRedStopLampStatusData', '409100002', 'EngCode', 'ECU RedStopLamp Lamp', 1, 0, '', 1),
+    ('EcuMetering.j1939ecuMalfunctionStatusData', 2, 'EcuMetering.j1939ecuMalfunctionStatusData', '409100003', 'EngCode', 'ECU Malfunction Lamp', 1, 0, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('Engine.EngineBatteryVolts', '0'), ('Engine.EngineSpeed', '0'), ('Engine.EngineEngSpeedSource', '0'), ('Engine.EngineEcuCoolantLevel', '0'), ('Engine.EngineDefTank1Level', '0'), ('Engine.EngineDefTank2Level', '0'), ('EngineConfig.EngineConfigIdleSpeed', '0'), ('EngineConfig.EngineConfigRefTorque', '0'), ('EcuData.EcuDataFuelRate', '0'), ('EcuData.EcuDataOilTemp', '0'), ('BatteryCharger.Temperature1', '0'), ('BatteryCharger.Temperature2', '0'), ('EcuMetering.j1939ecuProtectLampStatusData', '0'), ('EcuMetering.j1939ecuWarningLampStatusData', '0'), ('EcuMetering.j1939ecuRedStopLampStatusData', '0'), ('EcuMetering.j1939ecuMalfunctionStatusData', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
+    ('Engine.EngineBatteryVolts', '0'), ('Engine.EngineSpeed', '0'), ('Engine.EngineEngSpeedSource', '0'), ('Engine.EngineEcuCoolantLevel', '0'), ('Engine.EngineDefTank1Level', '0'), ('Engine.EngineDefTank2Level', '0'), ('EngineConfig.EngineConfigIdleSpeed', '0'), ('EngineConfig.EngineConfigRefTorque', '0'), ('EcuData.EcuDataFuelRate', '0'), ('EcuData.EcuDataOilTemp', '0'), ('BatteryCharger.Temperature1', '0'), ('BatteryCharger.Temperature2', '0'), ('EcuMetering.j1939ecuProtectLampStatusData', '0'), ('EcuMetering.j1939ecuWarningLampStatusData', '0'), ('EcuMetering.j1939ecuRedStopLampStatusData', '0'), ('EcuMetering.j1939ecuMalfunctionStatusData', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('4', 'Engine', '', ''),
+    ('4.1', 'Engine Data', 'MeterEngine', 'MeterEngineController'),
+    ('4.2', 'Engine Configuration', 'MeterEngineConfig', 'MeterEngineConfigController'),
+    ('4.3', 'ECU Data', 'MeterEcuData', 'MeterEcuDataController'),
+    ('4.4', 'Logic Control Relays', 'MeterLCR', 'MeterLCRController'),
+    ('4.5', 'Battery Chargers', 'MeterBatteryCharger', 'MeterBatteryChargerController'),
+    ('4.6', 'MTU Alarms', 'MeterDraleriaAlarms', 'MeterDraleriaAlarmsController'),
+    ('4.7', 'MTU Engine Status', 'MeterDraleriaEngStatus', 'MeterDraleriaEngStatusController'),
+    ('4.8', 'MTU Status', 'MeterDraleriaStatus', 'MeterDraleriaStatusController');
+-- ECU setup (5.30): the ECU type list in CanbusEcuController.EcuType order, the MDEC module types in MDECModuleType order.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('CanbusEcuView', '', 1, 1, 0);
+CREATE TEMP TABLE eng_e (Name TEXT, Caption TEXT, Type TEXT, Ord INTEGER, List TEXT);
+INSERT INTO eng_e (Name, Caption, Type, Ord, List) VALUES
+    ('DraleriaGroupMdecModuleType', 'MDEC Module Type', 'ComboBox', 1, 'EngMdecModuleList'),
+    ('DraleriaGroupECU7ModuleDataType', 'ECU7 Module Data Type', 'ComboBox', 2, 'EngEcu7ModuleList'),
+    ('DraleriaGroupmtuAliveRepeat', 'Alive Repeat', 'CheckBox', 3, ''),
+    ('DraleriaGroupSpeedDemandSwitch', 'Speed Demand Switch', 'ComboBox', 4, 'EngSpeedDemandList'),
+    ('DraleriaGroupSpeedOverspeedTest', 'Overspeed Test', 'CheckBox', 5, ''),
+    ('DraleriaGroupSpeedUp', 'Speed Up', 'Button', 6, ''),
+    ('DraleriaGroupSpeedDown', 'Speed Down', 'Button', 7, ''),
+    ('DraleriaGroupEcuInterOilPrime', 'Intermittent Oil Prime', 'CheckBox', 8, ''),
+    ('DraleriaGroupSpeedIncreaseIdle', 'Increased Idle', 'CheckBox', 9, ''),
+    ('DraleriaGroupEcuModeSwitch', 'Mode Switch', 'CheckBox', 10, ''),
+    ('DraleriaGroupEcuEngineStartPrime', 'Engine Start Prime', 'CheckBox', 11, ''),
+    ('DraleriaGroupEcuFanOverride', 'Fan Override', 'CheckBox', 12, ''),
+    ('DraleriaGroupEcuGovParamSetSelect', 'Governor Parameter Set Select', 'CheckBox', 13, ''),
+    ('DraleriaGroupEcuCanRatingSwitch1', 'CAN Rating Switch 1', 'CheckBox', 14, ''),
+    ('DraleriaGroupEcuCanRatingSwitch2', 'CAN Rating Switch 2', 'CheckBox', 15, ''),
+    ('DraleriaGroupEcuCylinderCutoutDisable1', 'Cylinder Cutout 1 Disable', 'CheckBox', 16, ''),
+    ('DraleriaGroupSpeedDemandLimit', 'Speed Demand Limit', 'CheckBox', 17, ''),
+    ('DraleriaGroupEcuCylinderCutoutDisable2', 'Cylinder Cutout 2 Disable', 'CheckBox', 18, ''),
+    ('DraleriaGroupEcuGovParamSwitch', 'Governor Parameter Switch', 'CheckBox', 19, ''),
+    ('DraleriaGroupEcuEngOperatingMode', 'Engine Operating Mode', 'CheckBox', 20, '');
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('CanbusEcuView', 'EcuType', 'ComboBox', 0, 'ECU Type', -1, 'M', ''),
+    ('CanbusEcuView', 'EcuCommands', 'GroupBox', 1, 'ECU Commands', -1, 'M', ''),
+    ('CanbusEcuView', 'EcuCommands.ClearECUMemory', 'Button', 2, 'Clear ECU Memory', -1, 'M', ''),
+    ('CanbusEcuView', 'EcuCommands.EscapeModeRequest', 'Button', 3, 'Escape Mode Request', -1, 'M', ''),
+    ('CanbusEcuView', 'VolvoGroup', 'GroupBox', 30, 'Volvo Penta', -1, 'M', ''),
+    ('CanbusEcuView', 'VolvoGroup.VolvoGroupSpeedSelect', 'CheckBox', 31, 'Secondary Speed Select', -1, 'M', ''),
+    ('CanbusEcuView', 'DieselGroup', 'GroupBox', 32, 'Diesel', -1, 'M', ''),
+    ('CanbusEcuView', 'DieselGroup.DieselGroupIdleRequest', 'CheckBox', 33, 'Idle Request', -1, 'M', ''),
+    ('CanbusEcuView', 'DraleriaGroup', 'GroupBox', 40, 'MTU', -1, 'M', '');
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT 'CanbusEcuView', 'DraleriaGroup.' || Name, Type, 40 + Ord, Caption, -1, 'M', '' FROM eng_e;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'CanbusEcuView__:' || Name, 2, 'EcuSetup.' || Name, CAST(600944000 + Ord AS TEXT), CASE WHEN Type = 'ComboBox' THEN 'List' ELSE 'OnOff' END,
+           'MTU ' || Caption, 1, 6, CASE WHEN Type = 'ComboBox' THEN List ELSE 'OnOffList' END, 1 FROM eng_e WHERE Type <> 'Button'
+    UNION ALL SELECT 'CanbusEcuView__:EcuType', 2, 'EcuSetup.EcuType', '600944000', 'List', 'ECU Type', 1, 6, 'EngEcuTypeList', 1
+    UNION ALL SELECT 'CanbusEcuView__:VolvoGroupSpeedSelect', 2, 'EcuSetup.VolvoGroupSpeedSelect', '600944030', 'OnOff', 'Volvo Secondary Speed Select', 1, 6, 'OnOffList', 1
+    UNION ALL SELECT 'CanbusEcuView__:DieselGroupIdleRequest', 2, 'EcuSetup.DieselGroupIdleRequest', '600944031', 'OnOff', 'Diesel Idle Request', 1, 6, 'OnOffList', 1;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'EcuSetup.' || Name, '0' FROM eng_e WHERE Type <> 'Button'
+    UNION ALL VALUES ('EcuSetup.EcuType', '0'), ('EcuSetup.VolvoGroupSpeedSelect', '0'), ('EcuSetup.DieselGroupIdleRequest', '0');
+DROP TABLE eng_e;
+WITH t(i, name) AS (VALUES (0, 'Standard'), (1, 'Volvo Penta'), (2, 'MTU MDEC'), (3, 'MTU ADEC'), (4, 'MTU ECU7'), (5, 'GM'),
+        (6, 'Cummins'), (7, 'MTU Smart Connect'), (8, 'Scania'), (9, 'John Deere'), (10, 'Isuzu'), (11, 'Daimler CPC4'), (12, 'Yanmar'),
+        (13, 'Scania (Insulated)'), (14, 'Deutz (Old)'), (15, 'Deutz EMR2'), (16, 'Cummins ECM 1587'))
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) SELECT 'EngEcuTypeList', i, CAST(i AS TEXT), name FROM t;
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('EngMdecModuleList', 0, '0', 'Module 201'), ('EngMdecModuleList', 1, '1', 'Module 302'), ('EngMdecModuleList', 2, '2', 'Module 303'),
+    ('EngMdecModuleList', 3, '3', 'Module 304'), ('EngMdecModuleList', 4, '4', 'ADEC IP'), ('EngMdecModuleList', 5, '5', 'ADEC Generic'),
+    ('EngEcu7ModuleList', 0, '0', 'Type 501'), ('EngEcu7ModuleList', 1, '1', 'Type 502'),
+    ('EngSpeedDemandList', 0, '0', 'Analog'), ('EngSpeedDemandList', 1, '1', 'Up/Down'), ('EngSpeedDemandList', 2, '2', 'CAN');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('5.30', 'ECU Setup', 'CanbusEcuView', 'CanbusEcuController');
+-- (mta) The analog outputs' parameters (AppCommonKeys.AVROutputParameter / GOVOutputParameter, their names label the
+-- analog output meter) and the governor output type; the live VRM 1 enable (bias control meter rules).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('BiasControl.AVROutputParameter', 2, 'BiasControl.AVROutputParameter', '1911000', 'List', 'AVR Output Parameter', 1, 6, 'ConfigParamList', 1),
+    ('BiasControl.GOVOutputParameter', 2, 'BiasControl.GOVOutputParameter', '1911100', 'List', 'GOV Output Parameter', 1, 6, 'ConfigParamList', 1),
+    ('BiasControl.GOVOutputType', 2, 'BiasControl.GOVOutputType', '1911101', 'List', 'GOV Output Type', 1, 6, 'AVROutputTypeList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('BiasControl.AVROutputParameter', '3'), ('BiasControl.GOVOutputParameter', '6'),
+    ('BiasControl.GOVOutputType', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('BiasControl.AVROutputParameter', '3'), ('BiasControl.GOVOutputParameter', '6'),
+    ('BiasControl.GOVOutputType', '0'), ('BiasControl.AVROutputType', '0'), ('VRM1.Enable', '0');
+
+-- ===================================================================================================
+-- sys: general and system settings (settings tree 1.10-1.39, engine 5.10-5.29). Generated views, one row a
+-- control in sys_r (Parent = the container; a row with a Setting is shown from it; Compat = an existing object the
+-- control shows: a copy of that object under the control's ObjectID, on the same setting). Keys the code gives are used; others are in 6011nn0xx.
+-- Rules: HornConfigurationController (horn options only at NFPA level 0); ProgrammableFunctionsController (the ATS,
+-- battle override, fuel leak, low coolant and E-stop inputs and the engine-run-only options not for a tie breaker);
+-- LogicTimersController (a blank timer name becomes "0"); AutoRestartController (attempts and timeout only when
+-- enabled); ExerciseTimerController (the mode picks the times and days); MainsPowerController (the mode picks its
+-- setpoint group; peak shave local start not for a tie breaker); AlarmSettingsController (low fuel with the fuel
+-- level function, low coolant level with ECU support, DTC with DTC support); BatteryCharger(Sens)PrealarmController
+-- (a charger's pre-alarms with its CAN bus type); Startup, Speed, Relay Control and Redundant Ethernet screens are
+-- gated by the style (FDApp.IsFunctionDisabledbyStyle).
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('SysHours', 'SysHours', 'Byte', '0', '23', '1', 'Number'),
+    ('SysMinutes', 'SysMinutes', 'Byte', '0', '59', '1', 'Number'),
+    ('SysDayOfMonth', 'SysDayOfMonth', 'Byte', '1', '31', '1', 'Number'),
+    ('SysAttempts', 'SysAttempts', 'Byte', '1', '10', '1', 'Number'),
+    ('SysLongDelay', 'SysLongDelay', 'UINT16', '1', '3600', '1', 's'),
+    ('SysTimerDelay', 'SysTimerDelay', 'Single', '0', '1800', '0.1', 's'),
+    ('SysTeeth', 'SysTeeth', 'UINT16', '50', '500', '1', 'Number'),
+    ('SysKw', 'SysKw', 'Single', '0', '30000', '1', 'Number'),
+    ('SysPf', 'SysPf', 'Single', '-1', '1', '0.01', 'Number');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('SysNoYesList', 0, '', '0', 'No'), ('SysNoYesList', 1, '', '1', 'Yes'),
+    ('SysExerciseModeList', 0, '', '0', 'Disable'), ('SysExerciseModeList', 1, '', '1', 'Daily'), ('SysExerciseModeList', 2, '', '2', 'Weekly'),
+    ('SysExerciseModeList', 3, '', '3', 'Monthly'), ('SysExerciseModeList', 4, '', '4', 'Weekday of Month'),
+    ('SysDayOfWeekList', 0, '', '0', 'Sunday'), ('SysDayOfWeekList', 1, '', '1', 'Monday'), ('SysDayOfWeekList', 2, '', '2', 'Tuesday'),
+    ('SysDayOfWeekList', 3, '', '3', 'Wednesday'), ('SysDayOfWeekList', 4, '', '4', 'Thursday'), ('SysDayOfWeekList', 5, '', '5', 'Friday'),
+    ('SysDayOfWeekList', 6, '', '6', 'Saturday'),
+    ('SysWeekOfMonthList', 0, '', '0', 'First'), ('SysWeekOfMonthList', 1, '', '1', 'Second'), ('SysWeekOfMonthList', 2, '', '2', 'Third'),
+    ('SysWeekOfMonthList', 3, '', '3', 'Fourth'), ('SysWeekOfMonthList', 4, '', '4', 'Last'),
+    ('SysInputList', 0, '', '0', 'None'), ('SysInputList', 1, '', '1', 'Input 1'), ('SysInputList', 2, '', '2', 'Input 2'),
+    ('SysInputList', 3, '', '3', 'Input 3'), ('SysInputList', 4, '', '4', 'Input 4'),
+    ('SysRelayCtlList', 0, '', '0', 'Predefined'), ('SysRelayCtlList', 1, '', '1', 'Programmable'),
+    ('SysMainsModeList', 0, '', '0', 'Baseload'), ('SysMainsModeList', 1, '', '1', 'Peak Shave'), ('SysMainsModeList', 2, '', '2', 'Import/Export'),
+    ('SysSpeedSourceList', 0, '', '0', 'MPU'), ('SysSpeedSourceList', 1, '', '1', 'Generator Frequency'), ('SysSpeedSourceList', 2, '', '2', 'ECU');
+CREATE TEMP TABLE sys_r (View TEXT, Ctl TEXT, Parent TEXT, CtlType TEXT, Txt TEXT, Setting TEXT, Key TEXT, EA TEXT,
+    List TEXT, Def TEXT, Compat TEXT, Props TEXT DEFAULT '');
+INSERT INTO sys_r (View, Ctl, Parent, CtlType, Txt, Setting, Key, EA, List, Def, Compat) VALUES
+    ('IdentificationView', 'Ident', '', 'GroupBox', 'Identification', '', '', '', '', '', ''),
+    ('IdentificationView', 'DeviceName', 'Ident', 'TextBox', 'Device ID', '', '', '', '', '', 'DeviceName'),
+    ('HornView', 'HornGroup', '', 'GroupBox', 'Horn Configuration', '', '', '', '', '', ''),
+    ('HornView', 'Horn', 'HornGroup', 'CheckBox', 'Horn Enabled', 'Horn.Enable', '600155000', 'OnOff', 'OnOffList', '1', ''),
+    ('HornView', 'NotInAutoHorn', 'HornGroup', 'CheckBox', 'Not In Auto Horn', 'Horn.NotInAutoHorn', '600155001', 'OnOff', 'OnOffList', '0', ''),
+    ('ProgFunctionsView', 'ATS', '', 'GroupBox', 'Auto Transfer Switch', '', '', '', '', '', ''),
+    ('ProgFunctionsView', 'ATSInput', 'ATS', 'ComboBox', 'Input', 'ProgFunc.ATSInput', '1900900', 'List', 'SysInputList', '0', ''),
+    ('ProgFunctionsView', 'GDO', '', 'GroupBox', 'Grounded Delta Override', '', '', '', '', '', ''),
+    ('ProgFunctionsView', 'GDOInput', 'GDO', 'ComboBox', 'Input', 'ProgFunc.GDOInput', '1901000', 'List', 'SysInputList', '0', ''),
+    ('ProgFunctionsView', 'GDOEngRunOnly', 'GDO', 'CheckBox', 'Engine Run Only', 'ProgFunc.GDOEngRunOnly', '601102000', 'OnOff', 'OnOffList', '0', ''),
+    ('ProgFunctionsView', 'BO', '', 'GroupBox', 'Battle Override', '', '', '', '', '', ''),
+    ('ProgFunctionsView', 'BOInput', 'BO', 'ComboBox', 'Input', 'ProgFunc.BOInput', '1901100', 'List', 'SysInputList', '0', ''),
+    ('ProgFunctionsView', 'LLO', '', 'GroupBox', 'Low Line Override', '', '', '', '', '', ''),
+    ('ProgFunctionsView', 'LLOInput', 'LLO', 'ComboBox', 'Input', 'ProgFunc.LLOInput', '1901200', 'List', 'SysInputList', '0', ''),
+    ('ProgFunctionsView', 'LLOEngRunOnly', 'LLO', 'CheckBox', 'Engine Run Only', 'ProgFunc.LLOEngRunOnly', '601102001', 'OnOff', 'OnOffList', '0', ''),
+    ('ProgFunctionsView', 'SPO', '', 'GroupBox', 'Single Phase Override', '', '', '', '', '', ''),
+    ('ProgFunctionsView', 'SPOInput', 'SPO', 'ComboBox', 'Input', 'ProgFunc.SPOInput', '1901300', 'List', 'SysInputList', '0', ''),
+    ('ProgFunctionsView', 'SPOEngRunOnly', 'SPO', 'CheckBox', 'Engine Run Only', 'ProgFunc.SPOEngRunOnly', '601102002', 'OnOff', 'OnOffList', '0', ''),
+    ('ProgFunctionsView', 'SPACO', '', 'GroupBox', 'Single Phase AC Override', '', '', '', '', '', ''),
+    ('ProgFunctionsView', 'SPACOInput', 'SPACO', 'ComboBox', 'Input', 'ProgFunc.SPACOInput', '1901400', 'List', 'SysInputList', '0', ''),
+    ('ProgFunctionsView', 'SPACOEngRunOnly', 'SPACO', 'CheckBox', 'Engine Run Only', 'ProgFunc.SPACOEngRunOnly', '601102003', 'OnOff', 'OnOffList', '0', ''),
+    ('ProgFunctionsView', 'BattCharge', '', 'GroupBox', 'Battery Charger Fail', '', '', '', '', '', ''),
+    ('ProgFunctionsView', 'BattChargeInput', 'BattCharge', 'ComboBox', 'Input', 'ProgFunc.BattChargeInput', '1901500', 'List', 'SysInputList', '0', ''),
+    ('ProgFunctionsView', 'LoCool', '', 'GroupBox', 'Low Coolant Level', '', '', '', '', '', ''),
+    ('ProgFunctionsView', 'LoCoolInput', 'LoCool', 'ComboBox', 'Input', 'ProgFunc.LoCoolInput', '1901600', 'List', 'SysInputList', '0', ''),
+    ('ProgFunctionsView', 'FuelLeak', '', 'GroupBox', 'Fuel Leak Detect', '', '', '', '', '', ''),
+    ('ProgFunctionsView', 'FuelLeakInput', 'FuelLeak', 'ComboBox', 'Input', 'ProgFunc.FuelLeakInput', '1901700', 'List', 'SysInputList', '0', ''),
+    ('ProgFunctionsView', 'EStop', '', 'GroupBox', 'Emergency Stop', '', '', '', '', '', ''),
+    ('ProgFunctionsView', 'EStopInput', 'EStop', 'ComboBox', 'Input', 'ProgFunc.EStopInput', '601102009', 'List', 'SysInputList', '0', ''),
+    ('RelayControlView', 'RelayControl', '', 'GroupBox', 'Relay Control', '', '', '', '', '', ''),
+    ('RelayControlView', 'PreStartRelay', 'RelayControl', 'ComboBox', 'Pre-Start Relay', 'RelayControl.PreStart', '601103000', 'List', 'SysRelayCtlList', '0', ''),
+    ('RelayControlView', 'StartRelay', 'RelayControl', 'ComboBox', 'Start Relay', 'RelayControl.Start', '601103001', 'List', 'SysRelayCtlList', '0', ''),
+    ('RelayControlView', 'RunRelay', 'RelayControl', 'ComboBox', 'Run Relay', 'RelayControl.Run', '601103002', 'List', 'SysRelayCtlList', '0', ''),
+    ('RedundantEthernetView', 'REConfig', '', 'GroupBox', 'Redundant Ethernet', '', '', '', '', '', ''),
+    ('RedundantEthernetView', 'RedundantEthernet', 'REConfig', 'ComboBox', 'Redundant Ethernet', '', '', '', '', '', 'Ethernet.RedundantEthernet'),
+    ('StartupView', 'Startup', '', 'GroupBox', 'Startup', '', '', '', '', '', ''),
+    ('StartupView', 'PreCrankDelay', 'Startup', 'NumericTextBox', 'Pre-Crank Delay', 'Startup.PreCrankDelay', '601104000', 'SysTimerDelay', '', '0', ''),
+    ('StartupView', 'PreStartAfterCrank', 'Startup', 'CheckBox', 'Pre-Start Contact After Crank', 'Startup.PreStartAfterCrank', '601104001', 'OnOff', 'OnOffList', '0', ''),
+    ('SpeedView', 'Speed', '', 'GroupBox', 'Speed', '', '', '', '', '', ''),
+    ('SpeedView', 'RatedRpm', 'Speed', 'NumericTextBox', 'Rated Engine RPM', '', '', '', '', '', 'RatedData.RatedRpm'),
+    ('SpeedView', 'SpeedSignalSource', 'Speed', 'ComboBox', 'Speed Signal Source', 'Speed.SignalSource', '1908800', 'List', 'SysSpeedSourceList', '1', ''),
+    ('SpeedView', 'FlywheelTeeth', 'Speed', 'NumericTextBox', 'Flywheel Teeth', 'Speed.FlywheelTeeth', '601105000', 'SysTeeth', '', '144', ''),
+    ('AutoRestartView', 'AutoRestart', '', 'GroupBox', 'Automatic Restart', '', '', '', '', '', ''),
+    ('AutoRestartView', 'Enable', 'AutoRestart', 'ComboBox', 'Enable', 'AutoRestart.Enable', '601106000', 'List', 'SysNoYesList', '0', ''),
+    ('AutoRestartView', 'RestartAttempts', 'AutoRestart', 'NumericTextBox', 'Restart Attempts', 'AutoRestart.Attempts', '601106001', 'SysAttempts', '', '3', ''),
+    ('AutoRestartView', 'RestartTimeout', 'AutoRestart', 'NumericTextBox', 'Restart Time Delay', 'AutoRestart.Timeout', '601106002', 'SysLongDelay', '', '60', ''),
+    ('ExerciseTimerView', 'Exercise', '', 'GroupBox', 'Generator Exercise Timer', '', '', '', '', '', ''),
+    ('ExerciseTimerView', 'Mode', 'Exercise', 'ComboBox', 'Mode', 'ExerciseTimer.Mode', '601107000', 'List', 'SysExerciseModeList', '0', ''),
+    ('ExerciseTimerView', 'RunWithLoad', 'Exercise', 'CheckBox', 'Run With Load', 'ExerciseTimer.RunWithLoad', '601107001', 'OnOff', 'OnOffList', '0', ''),
+    ('ExerciseTimerView', 'StartHours', 'Exercise', 'NumericTextBox', 'Start Hour', 'ExerciseTimer.StartHours', '601107002', 'SysHours', '', '12', ''),
+    ('ExerciseTimerView', 'StartMinutes', 'Exercise', 'NumericTextBox', 'Start Minute', 'ExerciseTimer.StartMinutes', '601107003', 'SysMinutes', '', '0', ''),
+    ('ExerciseTimerView', 'PeriodHours', 'Exercise', 'NumericTextBox', 'Run Period Hours', 'ExerciseTimer.PeriodHours', '601107004', 'SysHours', '', '0', ''),
+    ('ExerciseTimerView', 'PeriodMinutes', 'Exercise', 'NumericTextBox', 'Run Period Minutes', 'ExerciseTimer.PeriodMinutes', '601107005', 'SysMinutes', '', '30', ''),
+    ('ExerciseTimerView', 'StartDayOfWeek', 'Exercise', 'ComboBox', 'Start Day of Week', 'ExerciseTimer.StartDayOfWeek', '601107006', 'List', 'SysDayOfWeekList', '1', ''),
+    ('ExerciseTimerView', 'StartDayOfMonth', 'Exercise', 'NumericTextBox', 'Start Day of Month', 'ExerciseTimer.StartDayOfMonth', '601107007', 'SysDayOfMonth', '', '1', ''),
+    ('ExerciseTimerView', 'WeekOfMonth', 'Exercise', 'ComboBox', 'Week of Month', 'ExerciseTimer.WeekOfMonth', '601107008', 'List', 'SysWeekOfMonthList', '0', ''),
+    ('MainsPowerView', 'MainsPower', '', 'GroupBox', 'Mains Power Control', '', '', '', '', '', ''),
+    ('MainsPowerView', 'Mode', 'MainsPower', 'ComboBox', 'Mode', 'MainsPower.Mode', '601108000', 'List', 'SysMainsModeList', '0', ''),
+    ('MainsPowerView', 'Baseload', '', 'GroupBox', 'Baseload', '', '', '', '', '', ''),
+    ('MainsPowerView', 'BaseloadSetpointKw', 'Baseload', 'NumericTextBox', 'kW Setpoint', 'BaseloadSetpointHandler.Kw', '601108001', 'SysMainsKw', '', '100', ''),
+    ('MainsPowerView', 'PeakShave', '', 'GroupBox', 'Peak Shave', '', '', '', '', '', ''),
+    ('MainsPowerView', 'PeakShaveSetpointKw', 'PeakShave', 'NumericTextBox', 'kW Setpoint', 'PeakShaveSetpointHandler.Kw', '601108002', 'SysMainsKw', '', '100', ''),
+    ('MainsPowerView', 'PeakShaveLocalStartMode', 'PeakShave', 'CheckBox', 'Local Start', 'PeakShaveSetpointHandler.LocalStartMode', '601108003', 'OnOff', 'OnOffList', '0', ''),
+    ('MainsPowerView', 'ImportExport', '', 'GroupBox', 'Import/Export', '', '', '', '', '', ''),
+    ('MainsPowerView', 'ImportExportSetpointKw', 'ImportExport', 'NumericTextBox', 'kW Setpoint', 'ImportExportSetpointHandler.Kw', '601108004', 'SysMainsKw', '', '0', ''),
+    ('MainsPowerView', 'ImportExportSetpointPf', 'ImportExport', 'NumericTextBox', 'PF Setpoint', 'ImportExportSetpointHandler.Pf', '601108005', 'SysMainsPf', '', '1', ''),
+    ('AlarmSettingsView', 'Alarms', '', 'GroupBox', 'Alarm Configuration', '', '', '', '', '', ''),
+    ('AlarmSettingsView', 'LowFuelLvl', 'Alarms', 'ComboBox', 'Low Fuel Level', 'Alarms.LowFuelLvl', '601109000', 'List', 'AlarmConfigList', '1', ''),
+    ('AlarmSettingsView', 'LowCoolLvl', 'Alarms', 'ComboBox', 'Low Coolant Level', 'Alarms.LowCoolLvl', '601109001', 'List', 'AlarmConfigList', '1', ''),
+    ('AlarmSettingsView', 'CANBusLowCoolLvl', 'Alarms', 'ComboBox', 'CAN Bus Low Coolant Level', 'Alarms.CANBusLowCoolLvl', '601109002', 'List', 'AlarmConfigList', '0', ''),
+    ('AlarmSettingsView', 'ActiveDTC', 'Alarms', 'ComboBox', 'Active DTC', 'Alarms.ActiveDTC', '601109003', 'List', 'AlarmConfigList', '0', ''),
+    ('LogicCountersView', 'CounterPnl', '', 'GroupBox', 'Logic Counters', '', '', '', '', '', '');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 16)
+INSERT INTO sys_r (View, Ctl, Parent, CtlType, Txt, Setting, Key, EA, List, Def, Compat)
+    SELECT 'LogicTimersView', 'TimerPnlTimer' || i || 'Name', 'TimerPnl', 'TextBox', 'Timer ' || i || ' Name', 'LogicTimer' || i || '.Name', CAST(601110000 + 2 * i AS TEXT), 'Text', '', 'TIMER' || i, '' FROM n
+    UNION ALL SELECT 'LogicTimersView', 'TimerPnlTimer' || i || 'Delay', 'TimerPnl', 'NumericTextBox', 'Timer ' || i || ' Delay', 'LogicTimer' || i || '.Delay', CAST(601110001 + 2 * i AS TEXT), 'SysTimerDelay', '', '0', '' FROM n
+    UNION ALL SELECT 'LogicCountersView', 'CounterPnlCounter' || i || 'Name', 'CounterPnl', 'TextBox', 'Counter ' || i || ' Name', 'LogicCounter' || i || '.Name', CAST(601111000 + i AS TEXT), 'Text', '', 'COUNTER' || i, '' FROM n WHERE i <= 8;
+INSERT INTO sys_r (View, Ctl, Parent, CtlType, Txt, Setting, Key, EA, List, Def, Compat)
+    SELECT 'LogicTimersView', 'TimerPnl', '', 'GroupBox', 'Logic Timers', '', '', '', '', '', '';
+-- Battery charger pre-alarms (standard and Sens CAN bus chargers): each an enable of the charger's pre-alarm.
+INSERT INTO sys_r (View, Ctl, Parent, CtlType, Txt, Setting, Key, EA, List, Def, Compat)
+    SELECT v, g, '', 'GroupBox', t, '', '', '', '', '', '' FROM (SELECT 'BattChargerPrealarmView' v, 'PreAlarm1' g, 'Battery Charger 1' t
+        UNION ALL SELECT 'BattChargerPrealarmView', 'PreAlarm2', 'Battery Charger 2' UNION ALL SELECT 'BattChargerSensPrealarmView', 'SensPreAlarm1', 'Battery Charger 1'
+        UNION ALL SELECT 'BattChargerSensPrealarmView', 'SensPreAlarm2', 'Battery Charger 2');
+INSERT INTO sys_r (View, Ctl, Parent, CtlType, Txt, Setting, Key, EA, List, Def, Compat)
+    SELECT v, p || c.n || a.a, p || c.n, 'CheckBox', a.t, 'BattCharger' || c.n || '.' || p || a.a, CAST(b + 100 * (c.n - 1) + a.o AS TEXT), 'OnOff', 'OnOffList', '0', ''
+    FROM (SELECT 'BattChargerPrealarmView' v, 'PreAlarm' p, 601112000 b UNION ALL SELECT 'BattChargerSensPrealarmView', 'SensPreAlarm', 601112010) k,
+         (SELECT 1 n UNION ALL SELECT 2) c,
+         (SELECT 'BattChargerPrealarmView' av, 'AcDisconnected' a, 'AC Disconnected' t, 0 o UNION ALL SELECT 'BattChargerPrealarmView', 'BatteryFailure', 'Battery Failure', 1
+          UNION ALL SELECT 'BattChargerPrealarmView', 'ChargerFail', 'Charger Failure', 2 UNION ALL SELECT 'BattChargerPrealarmView', 'CommsFail', 'Communications Failure', 3
+          UNION ALL SELECT 'BattChargerSensPrealarmView', 'HighOutputVoltage', 'High Output Voltage', 0 UNION ALL SELECT 'BattChargerSensPrealarmView', 'InvalidSettings', 'Invalid Settings', 1
+          UNION ALL SELECT 'BattChargerSensPrealarmView', 'LowCrankingVoltage', 'Low Cranking Voltage', 2 UNION ALL SELECT 'BattChargerSensPrealarmView', 'LowOutputVoltage', 'Low Output Voltage', 3
+          UNION ALL SELECT 'BattChargerSensPrealarmView', 'SingleUnitFail', 'Single Unit Failure', 4 UNION ALL SELECT 'BattChargerSensPrealarmView', 'ThermalLimit', 'Thermal Limit', 5) a
+    WHERE a.av = k.v;
+-- sys: the rows of the generated views above (sys_r), then the nodes.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT substr(View || '_______________', 1, 15) || ':' || Ctl, 2, Setting, Key, EA, Txt, 1, 6, List, 1 FROM sys_r WHERE Setting <> '';
+INSERT INTO DefaultSettings (SettingName, Data) SELECT Setting, Def FROM sys_r WHERE Setting <> '';
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) SELECT substr(View || '_______________', 1, 15) || ':' || Ctl, o.ObjectType, o.SettingName, o.SettingKey, o.ElementAttribute, o.Description, o.ReadAccess, o.WriteAccess, o.ListMapping, o.PrintSetting FROM sys_r JOIN ObjectDefinitions o ON o.ObjectID = sys_r.Compat;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) SELECT DISTINCT View, '', 2, 1, 1 FROM sys_r;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT View, CASE WHEN Parent = '' THEN Ctl ELSE Parent || '.' || Ctl END, CtlType, CASE WHEN Parent = '' THEN rowid ELSE rowid + 1000 END, Txt, -1, 'M', Props FROM sys_r;
+DROP TABLE sys_r;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.10', 'Identification', 'IdentificationView', 'IdentificationController'),
+    ('1.11', 'Horn Configuration', 'HornView', 'HornConfigurationController'),
+    ('1.12', 'Programmable Functions', 'ProgFunctionsView', 'ProgrammableFunctionsController'),
+    ('1.13', 'Logic Timers', 'LogicTimersView', 'LogicTimersController'),
+    ('1.14', 'Logic Counters', 'LogicCountersView', 'LogicCountersController'),
+    ('1.15', 'Relay Control', 'RelayControlView', 'RelayControlController'),
+    ('1.16', 'Redundant Ethernet', 'RedundantEthernetView', 'RedundantEthernetController'),
+    ('1.17', 'Mains Power Control', 'MainsPowerView', 'MainsPowerController'),
+    ('1.18', 'Alarm Configuration', 'AlarmSettingsView', 'AlarmSettingsController'),
+    ('1.19', 'Battery Charger Pre-Alarms', 'BattChargerPrealarmView', 'BatteryChargerPrealarmController'),
+    ('1.20', 'Battery Charger Sens Pre-Alarms', 'BattChargerSensPrealarmView', 'BatteryChargerSensPrealarmController'),
+    ('5.10', 'Startup', 'StartupView', 'StartupController'),
+    ('5.11', 'Speed', 'SpeedView', 'SpeedController'),
+    ('5.12', 'Automatic Restart', 'AutoRestartView', 'AutoRestartController'),
+    ('5.13', 'Exercise Timer', 'ExerciseTimerView', 'ExerciseTimerController');
+
+-- ===================================================================================================
+-- brk: breakers, system and I/O module settings (generated views). Mains, group and tie breakers
+-- (Mains/Group/TieBreakerHardwareController over BaseBreakerHardwareController): the whole screen follows whether
+-- the system breaker configuration has that breaker; pulse times only for a pulse contact; the mains live-bus close
+-- only with a load bus; a tie breaker's power sign and sides only when it is no mains tie; the configuration's
+-- description and diagram (My/Images). Mains fail transfer (BreakerHardwareController): parallel time with the
+-- closed transfer, phase monitor with the open one, no start mode for a tie breaker. Group segments: the group
+-- numbers the configuration's segments use. Analog outputs (BiasOutputController, RemoteSysMgrController,
+-- RemoteAnalogOutputsController) and inputs: the output type picks its range; the engine-run-only recognition of
+-- the inputs and elements is off for a tie breaker controller. 87N (_87NController): each element's settings follow
+-- its mode, the minimum operate current per unit of the CT secondary. The AVR and governor bias screens of firmware
+-- before CC 6 (AvrBiasController, GovernorBiasController) share the output settings of the later screens.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('BrkSegNumber', 'BrkSegNumber', 'UINT16', '1', '32', '1', 'Number'),
+    ('BrkAnalogVolts', 'BrkAnalogVolts', 'Single', '-10', '10', '0.01', 'V'),
+    ('BrkAnalogCurrent', 'BrkAnalogCurrent', 'Single', '0', '20', '0.01', 'Number'),
+    ('BrkParamRange', 'BrkParamRange', 'Single', '-99999', '99999', '0.01', 'Number'),
+    ('BrkPwm', 'BrkPwm', 'Single', '0', '100', '0.1', '%'),
+    ('BrkCoefficient', 'BrkCoefficient', 'Single', '0', '1', '0.01', 'Number'),
+    ('BrkPfCode', 'BrkPfCode', 'Single', '100', '300', '1', 'Number'),
+    ('BrkParamList', 'BrkParamList', 'UINT16', '0', '65535', '1', '');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
+    ('_87N_Iop_Min_ATTR', '_87N_Iop_Min_1A', 'Single', '1A', '0.02', '0.4', '0.01', 'A'),
+    ('_87N_Iop_Min_ATTR', '_87N_Iop_Min_5A', 'Single', '5A', '0.1', '2', '0.01', 'A');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('BrkContactTypeList', 0, '', '0', 'Pulse'), ('BrkContactTypeList', 1, '', '1', 'Continuous'),
+    ('BrkTieSideList', 0, '', '0', 'None'), ('BrkTieSideList', 1, '', '1', 'Bus 1'), ('BrkTieSideList', 2, '', '2', 'Bus 2'),
+    ('BrkPowerSignList', 0, '', '0', 'Bus 1 to Bus 2'), ('BrkPowerSignList', 1, '', '1', 'Bus 2 to Bus 1'),
+    ('BrkBusSideList', 0, '', '0', 'Bus 1'), ('BrkBusSideList', 1, '', '1', 'Bus 2'),
+    ('BrkAnalogTypeList', 0, '', '0', 'Voltage'), ('BrkAnalogTypeList', 1, '', '1', 'Current'), ('BrkAnalogTypeList', 2, '', '2', 'PWM'),
+    ('BrkSysMgrTypeList', 0, '', '0', 'Voltage'), ('BrkSysMgrTypeList', 1, '', '1', 'Current'), ('BrkSysMgrTypeList', 2, '', '2', 'None'),
+    ('BrkAnalogModeList', 0, '', '0', 'Voltage'), ('BrkAnalogModeList', 1, '', '1', 'Current'),
+    ('BrkBiasParamList', 0, '', '0', 'None'), ('BrkBiasParamList', 1, '', '7', 'Gen VAB'), ('BrkBiasParamList', 2, '', '372', 'AVR Output'),
+    ('BrkBiasParamList', 3, '', '373', 'GOV Output'), ('BrkBiasParamList', 4, '', '374', 'LS Output'),
+    ('BrkOutputParamList', 0, '', '0', 'None'), ('BrkOutputParamList', 1, '', '1', 'Oil Pressure'), ('BrkOutputParamList', 2, '', '7', 'Gen VAB'),
+    ('BrkBaseLoadSourceList', 0, '', '0', 'Fixed'), ('BrkBaseLoadSourceList', 1, '', '1', 'Analog Input');
+-- View, ViewNameSuffix, container, control, control type ('' = combo box for a list, else a number box), setting,
+-- key, element attribute, list, default (NULL: a setting another screen owns, or no setting), properties.
+CREATE TEMP TABLE brk (V TEXT, Sfx TEXT, Grp TEXT, Ctl TEXT, T TEXT, S TEXT, K TEXT, EA TEXT, L TEXT, D TEXT, P TEXT DEFAULT '');
+INSERT INTO brk (V, Sfx, Grp, Ctl, T, S, K, EA, L, D) VALUES
+    ('MainsBreakerView', '', 'MainsBkr', 'MainsBkrContactType', '', 'MainsBreaker.ContactType', '600880100', 'List', 'BrkContactTypeList', '0'),
+    ('MainsBreakerView', '', 'MainsBkr', 'MainsBkrOpenPulseTime', '', 'MainsBreaker.OpenPulseTime', '600880101', 'PulseTime', '', '0.1'),
+    ('MainsBreakerView', '', 'MainsBkr', 'MainsBkrClosePulseTime', '', 'MainsBreaker.ClosePulseTime', '600880102', 'PulseTime', '', '0.1'),
+    ('MainsBreakerView', '', 'MainsBkr', 'MainsBkrLiveBusCloseEnable', '', 'MainsBreaker.LiveBusCloseEnable', '600880103', 'List', 'OnOffList', '0'),
+    ('MainsBreakerView', '', 'Bkr', 'BkrConfig', 'Label', NULL, NULL, NULL, '', NULL),
+    ('MainsBreakerView', '', 'Bkr', 'BkrPicture', 'PictureBox', NULL, NULL, NULL, '', NULL),
+    ('GroupBreakerView', '', 'GroupBkr', 'GroupBkrContactType', '', 'GroupBreaker.ContactType', '600880200', 'List', 'BrkContactTypeList', '0'),
+    ('GroupBreakerView', '', 'GroupBkr', 'GroupBkrOpenPulseTime', '', 'GroupBreaker.OpenPulseTime', '600880201', 'PulseTime', '', '0.1'),
+    ('GroupBreakerView', '', 'GroupBkr', 'GroupBkrClosePulseTime', '', 'GroupBreaker.ClosePulseTime', '600880202', 'PulseTime', '', '0.1'),
+    ('GroupBreakerView', '', 'Bkr', 'BkrConfig', 'Label', NULL, NULL, NULL, '', NULL),
+    ('GroupBreakerView', '', 'Bkr', 'BkrPicture', 'PictureBox', NULL, NULL, NULL, '', NULL),
+    ('BreakerMgmtView', '', 'MainsFail', 'MainsFailStartMode', '', 'MainsFail.StartMode', '600870404', 'List', 'OnOffList', '0'),
+    ('BreakerMgmtView', '', 'MainsFail', 'MainsFailTransferType', 'GroupBox', 'MainsFail.TransferType', '600870401', 'List', 'OnOffList', '0'),
+    ('BreakerMgmtView', '', 'MainsFailTransferType', 'MainsFailTransferTypeDisable', 'RadioControl', NULL, NULL, NULL, '', NULL),
+    ('BreakerMgmtView', '', 'MainsFailTransferType', 'MainsFailTransferTypeEnable', 'RadioControl', NULL, NULL, NULL, '', NULL),
+    ('BreakerMgmtView', '', 'MainsFail', 'MainsFailParallelTime', '', 'MainsFail.ParallelTime', '600870402', 'Delay', '', '1'),
+    ('BreakerMgmtView', '', 'MainsFail', 'MainsFailPhaseMonitor', '', 'MainsFail.PhaseMonitor', '600870403', 'List', 'OnOffList', '0'),
+    ('BreakerMgmtView', '', 'MainsFail', 'MainsFailMaxTransferTime', '', 'MainsFail.MaxTransferTime', '600870405', 'Delay', '', '10'),
+    ('BreakerMgmtView', '', 'MainsFail', 'MainsFailMaxReturnTime', '', 'MainsFail.MaxReturnTime', '600870424', 'Delay', '', '10'),
+    ('GroupSegmentView', '', 'Segments', 'GenGroupANumber', '', 'GroupSegment.GenGroupANumber', '600880500', 'BrkSegNumber', '', '1'),
+    ('GroupSegmentView', '', 'Segments', 'GroupASegment', '', 'GroupSegment.GroupASegment', '600880501', 'BrkSegNumber', '', '1'),
+    ('GroupSegmentView', '', 'Segments', 'GenGroupBNumber', '', 'GroupSegment.GenGroupBNumber', '600880502', 'BrkSegNumber', '', '1'),
+    ('GroupSegmentView', '', 'Segments', 'GroupBSegment', '', 'GroupSegment.GroupBSegment', '600880503', 'BrkSegNumber', '', '1'),
+    ('GroupSegmentView', '', 'Segments', 'GenGroupCNumber', '', 'GroupSegment.GenGroupCNumber', '600880504', 'BrkSegNumber', '', '1'),
+    ('GroupSegmentView', '', 'Segments', 'GroupCSegment', '', 'GroupSegment.GroupCSegment', '600880505', 'BrkSegNumber', '', '1'),
+    ('GroupStartView', '', 'GroupStart', 'GroupStartMode', '', 'GroupStart.Mode', '600880600', 'List', 'ModeList', '0'),
+    ('GroupStartView', '', 'GroupStart', 'GroupStartDelay', '', 'GroupStart.Delay', '600880601', 'Delay', '', '0'),
+    ('RemoteSysMgrView', '', 'Output', 'Type', '', 'RemoteSysMgr.Type', '600880700', 'List', 'BrkSysMgrTypeList', '0'),
+    ('RemoteSysMgrView', '', 'Output', 'VoltMin', '', 'RemoteSysMgr.VoltMin', '600880701', 'BrkAnalogVolts', '', '0'),
+    ('RemoteSysMgrView', '', 'Output', 'VoltMax', '', 'RemoteSysMgr.VoltMax', '600880702', 'BrkAnalogVolts', '', '10'),
+    ('RemoteSysMgrView', '', 'Output', 'CurrMin', '', 'RemoteSysMgr.CurrMin', '600880703', 'BrkAnalogCurrent', '', '4'),
+    ('RemoteSysMgrView', '', 'Output', 'CurrMax', '', 'RemoteSysMgr.CurrMax', '600880704', 'BrkAnalogCurrent', '', '20'),
+    ('LoadShareOutputView', '', 'LsOutput', 'LsOutputType', '', 'LoadShareOutput.Type', '600912200', 'List', 'BrkAnalogModeList', '0'),
+    ('LoadShareOutputView', '', 'LsOutput', 'LsOutputMin', '', 'LoadShareOutput.Min', '600912201', 'BrkAnalogVolts', '', '0'),
+    ('LoadShareOutputView', '', 'LsOutput', 'LsOutputMax', '', 'LoadShareOutput.Max', '600912202', 'BrkAnalogVolts', '', '10'),
+    ('DiffTransformersView', '', 'Gen', 'GenCT', '', 'GenCT.Primary', '502000002', 'Ratio', '', NULL),
+    ('DiffTransformersView', '', 'Gen', '87GCTType', '', 'Diff87G.Connection', '502000314', 'List', 'CtConnectionList', NULL),
+    ('DiffTransformersView', '', 'Gen', 'GenTap', '', 'GenCT.Tap', '502000010', 'Tap', '', NULL),
+    ('DiffTransformersView', '', 'Gen', 'Diff87GTap', '', 'Diff87G.Tap', '502000310', 'Tap', '', NULL),
+    ('DiffTransformersView', '', 'Gen', 'BtnEdit', 'Button', NULL, NULL, NULL, '', NULL),
+    ('DiffTransformersView', '', 'Gen', 'BtnCalculate', 'Button', NULL, NULL, NULL, '', NULL);
+UPDATE brk SET P = 'Index=0' WHERE Ctl = 'MainsFailTransferTypeDisable';
+UPDATE brk SET P = 'Index=1' WHERE Ctl = 'MainsFailTransferTypeEnable';
+-- The two tie breakers (ViewNameSuffix 1 and 2).
+INSERT INTO brk (V, Sfx, Grp, Ctl, T, S, K, EA, L, D)
+    SELECT 'TieBreakerView', n, g, c, t, CASE WHEN s IS NULL THEN NULL ELSE 'TieBreaker' || n || '.' || s END,
+           CASE WHEN s IS NULL THEN NULL ELSE CAST(600880300 + 100 * (n - 1) + o AS TEXT) END, ea, l, d
+    FROM (SELECT 1 n UNION ALL SELECT 2),
+         (SELECT 'TieBkr' g, 'TieBkrContactType' c, '' t, 'ContactType' s, 0 o, 'List' ea, 'BrkContactTypeList' l, '0' d
+          UNION ALL SELECT 'TieBkr', 'TieBkrOpenPulseTime', '', 'OpenPulseTime', 1, 'PulseTime', '', '0.1'
+          UNION ALL SELECT 'TieBkr', 'TieBkrClosePulseTime', '', 'ClosePulseTime', 2, 'PulseTime', '', '0.1'
+          UNION ALL SELECT 'TieBkr', 'TieBkrMainsTieSide', '', 'MainsTieSide', 3, 'List', 'BrkTieSideList', '0'
+          UNION ALL SELECT 'TieBkr', 'TieBkrPositivePowerSign', '', 'PositivePowerSign', 4, 'List', 'BrkPowerSignList', '0'
+          UNION ALL SELECT 'TieBkr', 'TieBkrSyncAdjustSide', '', 'SyncAdjustSide', 5, 'List', 'BrkBusSideList', '0'
+          UNION ALL SELECT 'TieBkr', 'TieBkrPowerMeasurementSide', '', 'PowerMeasurementSide', 6, 'List', 'BrkBusSideList', '0'
+          UNION ALL SELECT 'Bkr', 'BkrConfig', 'Label', NULL, 0, NULL, '', NULL
+          UNION ALL SELECT 'Bkr', 'BkrPicture', 'PictureBox', NULL, 0, NULL, '', NULL);
+-- The AVR and governor bias outputs (ViewNameSuffix AVR and GOV).
+INSERT INTO brk (V, Sfx, Grp, Ctl, T, S, K, EA, L, D)
+    SELECT 'BiasOutputView', x, 'Output', c, '', x || 'BiasOutput.' || c, CAST(b + o AS TEXT), ea, l, CASE WHEN c = 'Param' THEN p ELSE d END
+    FROM (SELECT 'AVR' x, 600912000 b, '372' p UNION ALL SELECT 'GOV', 600912100, '373'),
+         (SELECT 'OutputType' c, 0 o, 'List' ea, 'BrkAnalogTypeList' l, '0' d
+          UNION ALL SELECT 'Param', 1, 'BrkParamList', 'BrkBiasParamList', '0'
+          UNION ALL SELECT 'RangeParamMin', 2, 'BrkParamRange', '', '0' UNION ALL SELECT 'RangeParamMax', 3, 'BrkParamRange', '', '100'
+          UNION ALL SELECT 'RangeVoltMin', 4, 'BrkAnalogVolts', '', '-3' UNION ALL SELECT 'RangeVoltMax', 5, 'BrkAnalogVolts', '', '3'
+          UNION ALL SELECT 'RangeCurrMin', 6, 'BrkAnalogCurrent', '', '4' UNION ALL SELECT 'RangeCurrMax', 7, 'BrkAnalogCurrent', '', '20'
+          UNION ALL SELECT 'RangePWMMin', 8, 'BrkPwm', '', '10' UNION ALL SELECT 'RangePWMMax', 9, 'BrkPwm', '', '90');
+-- 87N: one element per phase mode.
+INSERT INTO brk (V, Sfx, Grp, Ctl, T, S, K, EA, L, D)
+    SELECT '_87NView', '', g, g || c, CASE WHEN c = 'Iop_Minimum' THEN 'NumericTextBoxwAltView' ELSE '' END, '_87N.' || g || c, CAST(b + o AS TEXT), ea, l, CASE WHEN c = 'Mode' THEN m ELSE d END
+    FROM (SELECT 'SinglePhase' g, 431000000 b, '0' m UNION ALL SELECT 'ThreePhase', 431000100, '1'),
+         (SELECT 'Mode' c, 0 o, 'List' ea, 'ModeList' l, '0' d UNION ALL SELECT 'Source', 1, 'List', 'SourceList', '0'
+          UNION ALL SELECT 'Iop_Minimum', 2, '_87N_Iop_Min_ATTR', '', '0.5' UNION ALL SELECT 'Time_Delay', 3, 'Delay', '', '0.1'
+          UNION ALL SELECT 'Overcorrection_Coefficient', 4, 'BrkCoefficient', '', '0.2' UNION ALL SELECT 'CT_Flip', 5, 'List', 'OnOffList', '0'
+          UNION ALL SELECT 'AlmConfig', 6, 'List', 'AlarmConfigList', '0' UNION ALL SELECT 'TransientDelayTime', 7, 'Delay', '', '0'
+          UNION ALL SELECT 'LowLineScale', 8, 'ScaleFactor', '', '1');
+-- Engine-run-only recognition of the configurable inputs and elements and of a CEM's inputs; a CEM's output labels
+-- (the outputs screen's ViewNameSuffix is the ICEMex.CemModules value: 0 for CEM 1).
+INSERT INTO brk (V, Sfx, Grp, Ctl, T, S, K, EA, L, D)
+    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 24)
+    SELECT 'ConfigInputsView', '', 'Inputs', printf('Input%02dEngRunOnly', i), 'CheckBox', printf('ConfigInput%d.EngRunOnly', i), CAST(600881100 + i AS TEXT), 'OnOff', 'OnOffList', '0' FROM n WHERE i <= 16
+    UNION ALL SELECT 'ConfigElementsView', '', 'Elements', 'Element' || i || 'EngRunOnly', 'CheckBox', 'ConfigElement' || i || '.EngRunOnly', CAST(600881000 + i AS TEXT), 'OnOff', 'OnOffList', '0' FROM n WHERE i <= 8
+    UNION ALL SELECT 'RemoteContactInputsView', '1', 'Inputs', printf('Input%02dEngRunOnly', i), 'CheckBox', printf('CEM1Input%d.EngRunOnly', i), CAST(600742000 + i AS TEXT), 'OnOff', 'OnOffList', '0' FROM n WHERE i <= 10
+    UNION ALL SELECT 'RemoteContactOutputsView', '0', 'Outputs', 'Output' || i, 'TextBox', 'CEM1Output' || i || '.Label', CAST(600743000 + i AS TEXT), 'Text', '', 'Output ' || i FROM n;
+-- An AEM's first analog input and output (ViewNameSuffix module and point).
+INSERT INTO brk (V, Sfx, Grp, Ctl, T, S, K, EA, L, D) VALUES
+    ('RemoteAnalogInputsView', '11', 'InputSetup', 'InputSetupMode', '', 'AEM1Input1.Mode', '600682000', 'List', 'BrkAnalogModeList', '0'),
+    ('RemoteAnalogInputsView', '11', 'InputSetup', 'InputSetupArmingDelay', '', 'AEM1Input1.ArmingDelay', '600682001', 'ArmingDelay', '', '0'),
+    ('RemoteAnalogInputsView', '11', 'InputRange', 'InputRangeVoltMin', '', 'AEM1Input1.VoltMin', '600682002', 'BrkAnalogVolts', '', '0'),
+    ('RemoteAnalogInputsView', '11', 'InputRange', 'InputRangeVoltMax', '', 'AEM1Input1.VoltMax', '600682003', 'BrkAnalogVolts', '', '10'),
+    ('RemoteAnalogInputsView', '11', 'InputRange', 'InputRangeCurrMin', '', 'AEM1Input1.CurrMin', '600682004', 'BrkAnalogCurrent', '', '4'),
+    ('RemoteAnalogInputsView', '11', 'InputRange', 'InputRangeCurrMax', '', 'AEM1Input1.CurrMax', '600682005', 'BrkAnalogCurrent', '', '20'),
+    ('RemoteAnalogOutputsView', '11', 'OutputSetup', 'OutputSetupMode', '', 'AEM1Output1.Mode', '600683000', 'List', 'BrkAnalogModeList', '0'),
+    ('RemoteAnalogOutputsView', '11', 'OutputSetup', 'OutputSetupParameter', '', 'AEM1Output1.Parameter', '600683001', 'List', 'BrkOutputParamList', '7'),
+    ('RemoteAnalogOutputsView', '11', 'OutputRange', 'OutputRangeParamMin', '', 'AEM1Output1.ParamMin', '600683002', 'BrkParamRange', '', '0'),
+    ('RemoteAnalogOutputsView', '11', 'OutputRange', 'OutputRangeParamMax', '', 'AEM1Output1.ParamMax', '600683003', 'BrkParamRange', '', '600'),
+    ('RemoteAnalogOutputsView', '11', 'OutputRange', 'OutputRangeVoltMin', '', 'AEM1Output1.VoltMin', '600683004', 'BrkAnalogVolts', '', '0'),
+    ('RemoteAnalogOutputsView', '11', 'OutputRange', 'OutputRangeVoltMax', '', 'AEM1Output1.VoltMax', '600683005', 'BrkAnalogVolts', '', '10'),
+    ('RemoteAnalogOutputsView', '11', 'OutputRange', 'OutputRangeCurrMin', '', 'AEM1Output1.CurrMin', '600683006', 'BrkAnalogCurrent', '', '4'),
+    ('RemoteAnalogOutputsView', '11', 'OutputRange', 'OutputRangeCurrMax', '', 'AEM1Output1.CurrMax', '600683007', 'BrkAnalogCurrent', '', '20');
+-- The bias screens of firmware before CC 6: the output settings are those of the AVR and governor output screens.
+INSERT INTO brk (V, Sfx, Grp, Ctl, T, S, K, EA, L, D) VALUES
+    ('AvrBiasView', '', 'Panel', 'PanelOutputType', '', 'AvrOutput.OutputType', '600910044', 'List', 'BiasOutputTypeList', NULL),
+    ('AvrBiasView', '', 'Panel', 'PanelContactType', '', 'AvrOutput.ContactType', '600910200', 'List', 'BiasContactTypeList', NULL),
+    ('AvrBiasView', '', 'Panel', 'PanelPulseInterval', '', 'AvrOutput.PulseInterval', '600910201', 'BiasPulseTime', '', NULL),
+    ('AvrBiasView', '', 'Panel', 'PanelPulseWidth', '', 'AvrOutput.PulseWidth', '600910202', 'BiasPulseTime', '', NULL),
+    ('AvrBiasView', '', 'VoltagePanel', 'VoltagePanelTrimEnable', '', 'VoltBias.TrimEnable', '600911000', 'List', 'OnOffList', NULL),
+    ('AvrBiasView', '', 'VoltagePanel', 'VoltagePanelTrimSPSource', '', 'VoltBias.TrimSPSource', '600911001', 'List', 'TrimSourceList', NULL),
+    ('AvrBiasView', '', 'VoltagePanel', 'VoltagePanelTrimBiasSource', '', 'VoltBias.TrimBiasSource', '600911002', 'List', 'TrimSourceList', NULL),
+    ('AvrBiasView', '', 'VoltagePanel', 'VoltagePanelVoltTrimDeadband', '', 'VoltBias.TrimDeadband', '600911003', 'BiasPercent', '', NULL),
+    ('AvrBiasView', '', 'VoltagePanel', 'VoltagePanelTrimBiasPercent', '', 'VoltBias.TrimBiasPercent', '600911004', 'BiasPercent', '', NULL),
+    ('AvrBiasView', '', 'VoltagePanel', 'VoltagePanelKi', '', 'VoltBias.Ki', '600911020', 'BiasGain', '', NULL),
+    ('AvrBiasView', '', 'VoltagePanel', 'VoltagePanelKd', '', 'VoltBias.Kd', '600911021', 'BiasGain', '', NULL),
+    ('AvrBiasView', '', 'VoltagePanel', 'VoltagePanelTd', '', 'VoltBias.Td', '600911022', 'BiasGain', '', NULL),
+    ('AvrBiasView', '', 'VoltagePanel', 'VoltagePanelLoopGain', '', 'VoltBias.LoopGain', '600911023', 'BiasGain', '', NULL),
+    ('AvrBiasView', '', 'VoltageTrimSP', 'VoltageTrimSPTrimVoltage', '', 'VoltBias.TrimVoltage', '600911010', 'VoltPickup', '', NULL),
+    ('AvrBiasView', '', 'VoltageTrimSP', 'VoltageTrimSPAltVoltage1', '', 'VoltBias.PP1Setpoint', '600911031', 'VoltPickup', '', NULL),
+    ('AvrBiasView', '', 'VoltageTrimSP', 'VoltageTrimSPAltVoltage2', '', 'VoltBias.PP2Setpoint', '600911032', 'VoltPickup', '', NULL),
+    ('AvrBiasView', '', 'VoltageTrimSP', 'VoltageTrimSPAltVoltage3', '', 'VoltBias.PP3Setpoint', '600911033', 'VoltPickup', '', NULL),
+    ('AvrBiasView', '', 'VoltageTrimSP', 'VoltageTrimSPAltVoltage4', '', 'VoltBias.PP4Setpoint', '600911034', 'VoltPickup', '', NULL),
+    ('AvrBiasView', '', 'kVar', 'kVarKi', '', 'AvrBias.kVarKi', '600913000', 'BiasGain', '', '1'),
+    ('AvrBiasView', '', 'kVar', 'kVarKd', '', 'AvrBias.kVarKd', '600913001', 'BiasGain', '', '0'),
+    ('AvrBiasView', '', 'kVar', 'kVarTd', '', 'AvrBias.kVarTd', '600913002', 'BiasGain', '', '0'),
+    ('AvrBiasView', '', 'kVar', 'kVarKg', '', 'AvrBias.kVarKg', '600913003', 'BiasGain', '', '1'),
+    ('AvrBiasView', '', 'kVar', 'KvarParToMainsGain', '', 'AvrBias.KvarParToMainsGain', '600913004', 'BiasGain', '', '1'),
+    ('AvrBiasView', '', 'pf', 'pfSetpoint', '', 'AvrBias.PfSetpoint', '600913010', 'BrkPfCode', '', '200'),
+    ('AvrBiasView', '', 'pf', 'pfAnalogMax', '', 'AvrBias.PfAnalogMax', '600913011', 'BrkPfCode', '', '200'),
+    ('AvrBiasView', '', 'pf', 'pfAnalogMin', '', 'AvrBias.PfAnalogMin', '600913012', 'BrkPfCode', '', '180'),
+    ('GovBiasView', '', 'Panel', 'PanelOutputType', '', 'GovOutput.OutputType', '600910045', 'List', 'BiasOutputTypeList', NULL),
+    ('GovBiasView', '', 'Panel', 'PanelContactType', '', 'GovOutput.ContactType', '600910210', 'List', 'BiasContactTypeList', NULL),
+    ('GovBiasView', '', 'Panel', 'PanelPulseInterval', '', 'GovOutput.PulseInterval', '600910211', 'BiasPulseTime', '', NULL),
+    ('GovBiasView', '', 'Panel', 'PanelPulseWidth', '', 'GovOutput.PulseWidth', '600910212', 'BiasPulseTime', '', NULL),
+    ('GovBiasView', '', 'Loop', 'LoopSpeedTrim', '', 'GovBias.SpeedTrim', '600914000', 'List', 'OnOffList', '0'),
+    ('GovBiasView', '', 'Loop', 'LoopKi', '', 'GovBias.Ki', '600914001', 'BiasGain', '', '1'),
+    ('GovBiasView', '', 'Loop', 'LoopKd', '', 'GovBias.Kd', '600914002', 'BiasGain', '', '0'),
+    ('GovBiasView', '', 'Loop', 'LoopTd', '', 'GovBias.Td', '600914003', 'BiasGain', '', '0'),
+    ('GovBiasView', '', 'Loop', 'LoopLoopGain', '', 'GovBias.LoopGain', '600914004', 'BiasGain', '', '1'),
+    ('GovBiasView', '', 'Loop', 'LoopSpeedTrimSetPt', '', 'GovBias.SpeedTrimSetPt', '600914005', 'Rpm', '', '1800'),
+    ('GovBiasView', '', 'Loop', 'LoopSpeedTrimDeadband', '', 'GovBias.SpeedTrimDeadband', '600914006', 'BiasPercent', '', '1'),
+    ('GovBiasView', '', 'Loop', 'LoopRemoteSpeedBias', '', 'GovBias.RemoteSpeedBias', '600914007', 'List', 'OnOffList', '0'),
+    ('GovBiasView', '', 'Loop', 'LoopRemoteSpdBiasPercent', '', 'GovBias.RemoteSpdBiasPercent', '600914008', 'BiasPercent', '', '5'),
+    ('GovBiasView', '', 'kWGains', 'kWGainsKi', '', 'GovBias.kWKi', '600914010', 'BiasGain', '', '1'),
+    ('GovBiasView', '', 'kWGains', 'kWGainsKd', '', 'GovBias.kWKd', '600914011', 'BiasGain', '', '0'),
+    ('GovBiasView', '', 'kWGains', 'kWGainsTd', '', 'GovBias.kWTd', '600914012', 'BiasGain', '', '0'),
+    ('GovBiasView', '', 'kWGains', 'kWGainsLoopGain', '', 'GovBias.kWLoopGain', '600914013', 'BiasGain', '', '1'),
+    ('GovBiasView', '', 'kWGains', 'kWGainsKwParToMainsGain', '', 'GovBias.KwParToMainsGain', '600914014', 'BiasGain', '', '1'),
+    ('GovBiasView', '', 'kWGains', 'kWGainsSyncGain', '', 'GovBias.SyncGain', '600914015', 'BiasGain', '', '1'),
+    ('GovBiasView', '', 'LoadAnticipate', 'LoadAnticipateEnable', 'CheckBox', 'GovBias.LoadAnticipateEnable', '600914020', 'OnOff', 'OnOffList', '0'),
+    ('GovBiasView', '', 'LoadAnticipate', 'LoadAnticipatePanel', 'Panel', NULL, NULL, NULL, '', NULL),
+    ('GovBiasView', '', 'LoadAnticipatePanel', 'LoadAnticipateGain', '', 'GovBias.LoadAnticipateGain', '600914021', 'BiasGain', '', '1'),
+    ('GovBiasView', '', 'kWIsland', 'kWIslandBaseLoadSource', '', 'GovBias.IslandBaseLoadSource', '600914030', 'List', 'BrkBaseLoadSourceList', '0'),
+    ('GovBiasView', '', 'kWIsland', 'kWIslandBaseLoadLevel', '', 'GovBias.IslandBaseLoadLevel', '600914031', 'BiasPercent', '', '50'),
+    ('GovBiasView', '', 'kWIsland', 'kWIslandBaseLoadAnalogMax', '', 'GovBias.IslandBaseLoadAnalogMax', '600914032', 'BiasPercent', '', '100'),
+    ('GovBiasView', '', 'kWIsland', 'kWIslandBaseLoadAnalogMin', '', 'GovBias.IslandBaseLoadAnalogMin', '600914033', 'BiasPercent', '', '0'),
+    ('GovBiasView', '', 'kWMainsParallel', 'kWMainsParallelBaseLoadLevelSource', '', 'GovBias.MainsBaseLoadSource', '600914040', 'List', 'BrkBaseLoadSourceList', '0'),
+    ('GovBiasView', '', 'kWMainsParallel', 'kwMainsBaseLoadLevel', '', 'GovBias.MainsBaseLoadLevel', '600914041', 'BiasPercent', '', '50'),
+    ('GovBiasView', '', 'kWMainsParallel', 'kwMainsBaseLoadAnalogMax', '', 'GovBias.MainsBaseLoadAnalogMax', '600914042', 'BiasPercent', '', '100'),
+    ('GovBiasView', '', 'kWMainsParallel', 'kwMainsBaseLoadAnalogMin', '', 'GovBias.MainsBaseLoadAnalogMin', '600914043', 'BiasPercent', '', '0');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT substr(V || '_______________', 1, 15) || Sfx || ':' || Ctl, 2, S, K, EA, S, 1, 6, L, 1 FROM brk WHERE S IS NOT NULL;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT S, D FROM brk WHERE S IS NOT NULL AND D IS NOT NULL;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) SELECT DISTINCT V, '', 2, 1, 1 FROM brk;
+-- A container before its controls (a container that is itself a control of another container is made there).
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT V, Grp, 'GroupBox', MIN(rowid) * 2, Grp, -1, 'M', '' FROM brk b
+        WHERE NOT EXISTS (SELECT 1 FROM brk c WHERE c.V = b.V AND c.Ctl = b.Grp) GROUP BY V, Grp
+    UNION ALL SELECT V, Grp || '.' || Ctl, CASE WHEN T <> '' THEN T WHEN L <> '' THEN 'ComboBox' ELSE 'NumericTextBox' END,
+        MIN(rowid) * 2 + 1, CASE WHEN T IN ('Label', 'PictureBox') THEN '' ELSE Ctl END, -1, 'M', P FROM brk GROUP BY V, Grp, Ctl;
+DROP TABLE brk;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('2.20', 'Neutral Differential (87N)', '_87NView', '', '_87NController'),
+    ('2.21', 'Differential Transformers', 'DiffTransformersView', '', 'DifferentialTransformersController'),
+    ('3.20', 'Mains Breaker', 'MainsBreakerView', '', 'MainsBreakerHardwareController'),
+    ('3.21', 'Group Breaker', 'GroupBreakerView', '', 'GroupBreakerHardwareController'),
+    ('3.22', 'Tie Breaker 1', 'TieBreakerView', '1', 'TieBreakerHardwareController'),
+    ('3.23', 'Tie Breaker 2', 'TieBreakerView', '2', 'TieBreakerHardwareController'),
+    ('3.24', 'Mains Fail Transfer', 'BreakerMgmtView', '', 'BreakerHardwareController'),
+    ('3.25', 'Group Segments', 'GroupSegmentView', '', 'GroupSegmentController'),
+    ('3.26', 'Group Start', 'GroupStartView', '', 'GroupStartController'),
+    ('3.27', 'Remote System Manager Output', 'RemoteSysMgrView', '', 'RemoteSysMgrController'),
+    ('3.28', 'Load Share Output', 'LoadShareOutputView', '', 'LoadShareOutputController'),
+    ('3.29', 'AVR Bias Output', 'BiasOutputView', 'AVR', 'BiasOutputController'),
+    ('3.30', 'Governor Bias Output', 'BiasOutputView', 'GOV', 'BiasOutputController'),
+    ('3.31', 'AVR Bias', 'AvrBiasView', '', 'AvrBiasController'),
+    ('3.32', 'Governor Bias', 'GovBiasView', '', 'GovernorBiasController'),
+    ('6.10', 'Configurable Inputs', 'ConfigInputsView', '', 'ConfigurableInputsController'),
+    ('6.11', 'Configurable Elements', 'ConfigElementsView', '', 'ConfigurableElementsController'),
+    ('6.12', 'Remote Analog Input 1', 'RemoteAnalogInputsView', '11', 'RemoteAnalogInputsController'),
+    ('6.13', 'Remote Analog Output 1', 'RemoteAnalogOutputsView', '11', 'RemoteAnalogOutputsController'),
+    ('6.14', 'Remote Contact Inputs 1', 'RemoteContactInputsView', '1', 'RemoteContactInputsController'),
+    ('6.15', 'Remote Contact Outputs 1', 'RemoteContactOutputsView', '0', 'RemoteContactOutputsController');
+
+-- ===================================================================================================
+-- Metering screens, part B (helper mtb; metering tree 6 and 9). System status reports (designer views
+-- MeterSystemStatusView / MeterSystemBusStatusView, MeterSystemStatusController by suffix GEN, BKR, SEG, LGC): each
+-- report is one text key the device answers with CSV rows, the first row the column names
+-- (AppCommonKeys.ReadGeneratorTable ...). The breaker and bus status meters are generated views of LEDs on their
+-- binary points (AllBinaryPoints 1200-1499 here).
+-- ===================================================================================================
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('StatusReport.Generator', 0, 'StatusReport.Generator', '1913100', 'Text', 'Generator Status Report', 1, 0, '', 0),
+    ('StatusReport.Breaker', 0, 'StatusReport.Breaker', '1913101', 'Text', 'Breaker Status Report', 1, 0, '', 0),
+    ('StatusReport.Bus', 0, 'StatusReport.Bus', '1913102', 'Text', 'Bus Status Report', 1, 0, '', 0),
+    ('StatusReport.BroadcastLogic', 0, 'StatusReport.BroadcastLogic', '1913104', 'Text', 'Broadcast Logic Report', 1, 0, '', 0),
+    ('SystemGroupBusPF_LAGGING', 5, 'SystemGroupBusPF_LAGGING', '1913110', 'OnOff', 'Group Bus PF Lagging', 1, 0, '', 0),
+    ('SystemMainsBusPF_LAGGING', 5, 'SystemMainsBusPF_LAGGING', '1913111', 'OnOff', 'Mains Bus PF Lagging', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('SystemGroupBusPF_LAGGING', '0'), ('SystemMainsBusPF_LAGGING', '0');
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
+    (1200, 'SEQSTARTSTOP_GENBREAKERCLOSEDINSYSTEM', 'Any Generator Breaker Closed', 'System'),
+    (1201, 'SYSTEMBREAKERPOINTS_SYSTEMGROUPBREAKERSTATUS', 'Group Breaker Closed', 'System'),
+    (1202, 'SYSTEMBREAKERPOINTS_SYSTEMGROUPBREAKEROKTOCLOSE', 'Group Breaker OK to Close', 'System'),
+    (1203, 'SYSTEMBREAKERPOINTS_SYSTEMGROUPBREAKERFAILTOCLOSE', 'Group Breaker Fail to Close', 'System'),
+    (1204, 'SYSTEMBREAKERPOINTS_SYSTEMGROUPBREAKERFAILTOOPEN', 'Group Breaker Fail to Open', 'System'),
+    (1205, 'SYSTEMBREAKERPOINTS_SYSTEMMAINSBREAKERSTATUS', 'Mains Breaker Closed', 'System'),
+    (1206, 'SYSTEMBREAKERPOINTS_SYSTEMMAINSBREAKEROKTOCLOSE', 'Mains Breaker OK to Close', 'System'),
+    (1207, 'SYSTEMBREAKERPOINTS_SYSTEMMAINSBREAKERFAILTOCLOSE', 'Mains Breaker Fail to Close', 'System'),
+    (1208, 'SYSTEMBREAKERPOINTS_SYSTEMMAINSBREAKERFAILTOOPEN', 'Mains Breaker Fail to Open', 'System');
+WITH b(Bus, Base) AS (VALUES ('GROUP', 1210), ('LOAD', 1220), ('MAINS', 1230)),
+     s(Field, Offset, Description) AS (VALUES ('DEAD', 0, 'Dead'), ('FAILED', 1, 'Failed'), ('STABLE', 2, 'Stable'),
+        ('FORWARDROTATION', 3, 'Forward Rotation'), ('REVERSEROTATION', 4, 'Reverse Rotation'), ('PFLAGGING', 5, 'PF Lagging'))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT Base + Offset, 'SYSTEMBREAKERPOINTS_SYSTEM' || Bus || 'BUS' || Field, Description, 'System' FROM b, s
+    WHERE Field <> 'PFLAGGING' OR Bus <> 'LOAD';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterSystemBreakers', '', 3, 1, 1), ('MeterSystemGroupBus', '', 1, 1, 1), ('MeterSystemLoadBus', '', 1, 1, 1),
+    ('MeterSystemMainsBus', '', 1, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterSystemBreakers', 'Group', 'GroupBox', 0, 'Group Breaker', -1, 'M'),
+    ('MeterSystemBreakers', 'Group.AnyGBClosed', 'LED', 1, 'Any Generator Breaker Closed', -1, 'M'),
+    ('MeterSystemBreakers', 'Group.GroupClosed', 'LED', 2, 'Closed', -1, 'M'),
+    ('MeterSystemBreakers', 'Group.GroupOKtoClose', 'LED', 3, 'OK to Close', -1, 'M'),
+    ('MeterSystemBreakers', 'Group.GroupFailtoClose', 'LED', 4, 'Fail to Close', -1, 'M'),
+    ('MeterSystemBreakers', 'Group.GroupFailtoOpen', 'LED', 5, 'Fail to Open', -1, 'M'),
+    ('MeterSystemBreakers', 'Mains', 'GroupBox', 10, 'Mains Breaker', -1, 'M'),
+    ('MeterSystemBreakers', 'Mains.MainsClosed', 'LED', 11, 'Closed', -1, 'M'),
+    ('MeterSystemBreakers', 'Mains.MainsOKtoClose', 'LED', 12, 'OK to Close', -1, 'M'),
+    ('MeterSystemBreakers', 'Mains.MainsFailtoClose', 'LED', 13, 'Fail to Close', -1, 'M'),
+    ('MeterSystemBreakers', 'Mains.MainsFailtoOpen', 'LED', 14, 'Fail to Open', -1, 'M'),
+    ('MeterSystemBreakers', 'Config', 'GroupBox', 20, 'System Breaker Configuration', -1, 'M'),
+    ('MeterSystemBreakers', 'Config.BkrConfig', 'DataLabel', 21, '', -1, 'M'),
+    ('MeterSystemBreakers', 'Config.BkrPicture', 'PictureBox', 22, '', -1, 'M');
+WITH v(ViewName, Title) AS (VALUES ('MeterSystemGroupBus', 'Group Bus'), ('MeterSystemLoadBus', 'Load Bus'), ('MeterSystemMainsBus', 'Mains Bus')),
+     l(Ctl, Ord, Text) AS (VALUES ('StatusDead', 1, 'Dead'), ('StatusFailed', 2, 'Failed'), ('StatusStable', 3, 'Stable'),
+        ('StatusForwardRotation', 4, 'Forward Rotation'), ('StatusReverseRotation', 5, 'Reverse Rotation'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT ViewName, 'Status', 'GroupBox', 0, Title || ' Status', -1, 'M' FROM v
+    UNION ALL SELECT ViewName, 'Status.' || Ctl, 'LED', Ord, Text, -1, 'M' FROM v, l;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('6', 'System Status', '', '', ''),
+    ('6.1', 'Generator Status', 'MeterSystemStatusView', 'GEN', 'MeterSystemStatusController'),
+    ('6.2', 'Breaker Status', 'MeterSystemStatusView', 'BKR', 'MeterSystemStatusController'),
+    ('6.3', 'Bus Status', 'MeterSystemBusStatusView', 'SEG', 'MeterSystemStatusController'),
+    ('6.4', 'Broadcast Logic Status', 'MeterSystemStatusView', 'LGC', 'MeterSystemStatusController'),
+    ('6.5', 'System Breakers', 'MeterSystemBreakers', '', 'MeterSystemBreakerStatusController'),
+    ('6.6', 'Group Bus', 'MeterSystemGroupBus', '', 'MeterSystemGroupBusStatusController'),
+    ('6.7', 'Load Bus', 'MeterSystemLoadBus', '', 'MeterSystemLoadBusStatusController'),
+    ('6.8', 'Mains Bus', 'MeterSystemMainsBus', '', 'MeterSystemMainsBusStatusController');
+
+-- ===================================================================================================
+-- VRM meters (metering tree 7): the VRM control panel (designer ControlViewVRM, ControlViewVRMController: its
+-- LEDs on the VRM controller's binary points, BPI 600-615, bits of the live AllBitsBitmap), VRM diagnostics and
+-- RTD values (generated; Calibrate opens the VRM temperature calibration, MeterVrmCalController) and the VRM
+-- RTD input status (each input's out-of-range bits, BPI 620-643, and its protection's four thresholds
+-- of trip, alarm and pre-alarm bits four apart, BPI 650-777).
+-- ===================================================================================================
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 600 + i, 'VRMCONTROLLERSETTINGS_' || n, replace(n, '_', ' '), 'VRM' FROM (
+        SELECT 0 i, 'AVR_ACTIVE' n UNION ALL SELECT 1, 'FCR_ACTIVE' UNION ALL SELECT 2, 'REGULATOR_STARTED'
+        UNION ALL SELECT 3, 'PREPOSITION_1_ACTIVE' UNION ALL SELECT 4, 'PREPOSITION_2_ACTIVE' UNION ALL SELECT 5, 'PREPOSITION_3_ACTIVE'
+        UNION ALL SELECT 6, 'PREPOSITION_4_ACTIVE' UNION ALL SELECT 7, 'PREPOSITION_5_ACTIVE' UNION ALL SELECT 8, 'SETPOINT_LOWER_LIMIT'
+        UNION ALL SELECT 9, 'SETPOINT_UPPER_LIMIT' UNION ALL SELECT 10, 'NULLBALANCE' UNION ALL SELECT 11, 'OEL_ACTIVE'
+        UNION ALL SELECT 12, 'UEL_ACTIVE' UNION ALL SELECT 13, 'UNDERFREQUENCY_ACTIVE' UNION ALL SELECT 14, 'SOFT_START_ACTIVE'
+        UNION ALL SELECT 15, 'STOP_REGULATOR');
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+     f(Base, Step, Ofs, Fmt) AS (VALUES (620, 3, 0, 'VRM1_RTD_INPUT_%d_OUT_OF_RANGE'), (620, 3, 1, 'VRM1_RTD_INPUT_%d_OUT_OF_RANGE_ALARM'),
+        (620, 3, 2, 'VRM1_RTD_INPUT_%d_OUT_OF_RANGE_PREALARM'), (650, 16, 0, 'VRM1_RTDPROTECTION%d_THRESH1_TRIP'),
+        (650, 16, 1, 'VRM1_RTDPROTECTION%d_THRESH1_ALARM'), (650, 16, 2, 'VRM1_RTDPROTECTION%d_THRESH1_PREALARM'))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT Base + Step * (i - 1) + Ofs, printf(Fmt, i), replace(printf(Fmt, i), '_', ' '), 'VRM' FROM n, f;
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('VrmReading', 'R7', '-1000000000', 1, '1000000000', 1, 0, 'R7', 'R7', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('VrmReading', 'VrmReading', 'Single', '', '', '', 'Number', 'VrmReading');
+CREATE TEMP TABLE vrm_m (View TEXT, Grp TEXT, Ctl TEXT, CtlType TEXT, Txt TEXT, Setting TEXT, Key TEXT);
+INSERT INTO vrm_m VALUES
+    ('MeterVrmDiagnostics', 'VrmDiagnostics', 'FieldVoltage', 'MeterValue', 'Field Voltage', 'VrmMetering.FieldVoltage', '604760000'),
+    ('MeterVrmDiagnostics', 'VrmDiagnostics', 'FieldCurrent', 'MeterValue', 'Field Current', 'VrmMetering.FieldCurrent', '604760001'),
+    ('MeterVrmDiagnostics', 'VrmDiagnostics', 'ExciterRipple', 'MeterValue', 'Exciter Diode Ripple', 'VrmMetering.ExciterRipple', '604760002'),
+    ('MeterVrmRtdValues', 'Calibration', 'Calibrate', 'Button', 'Calibrate', '', '');
+INSERT INTO vrm_m SELECT 'MeterVrmRtdValues', 'RTD', 'RTDInput' || n, 'MeterValue', 'RTD ' || n, 'VrmMetering.RTDInput' || n, CAST(600830307 + n AS TEXT)
+    FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4 UNION ALL SELECT 5 UNION ALL SELECT 6 UNION ALL SELECT 7 UNION ALL SELECT 8);
+INSERT INTO vrm_m SELECT 'MeterVrmRtdValues', 'RTDRaw', 'RTDRawInput' || n, 'MeterValue', 'RTD ' || n, 'VrmMetering.RTDRawInput' || n, CAST(600830315 + n AS TEXT)
+    FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4 UNION ALL SELECT 5 UNION ALL SELECT 6 UNION ALL SELECT 7 UNION ALL SELECT 8);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT substr(View || '_______________', 1, 15) || ':' || Ctl, 5, Setting, Key, 'VrmReading', Txt, 1, 0, '', 0 FROM vrm_m WHERE Setting <> '';
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT Setting, '0' FROM vrm_m WHERE Setting <> '';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) SELECT DISTINCT View, '', 2, 1, 1 FROM vrm_m;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT View, Grp, 'GroupBox', MIN(rowid) * 2, Grp, -1, 'M' FROM vrm_m GROUP BY View, Grp
+    UNION ALL SELECT View, Grp || '.' || Ctl, CtlType, rowid * 2 + 1, Txt, -1, 'M' FROM vrm_m;
+DROP TABLE vrm_m;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('7', 'Voltage Regulation', '', ''),
+    ('7.1', 'VRM Control Panel', 'ControlViewVRM', 'ControlViewVRMController'),
+    ('7.2', 'VRM Diagnostics', 'MeterVrmDiagnostics', 'MeterVrmDiagnosticsController'),
+    ('7.3', 'VRM RTD Values', 'MeterVrmRtdValues', 'MeterVrmRtdValuesController');
+-- (mta) Status and log meters: alarms (designer MeterAlarmsView; the last soft alarm as a binary point index), device
+-- info (generated MeterDeviceInfo: style, device, station and user IDs, versions), run statistics (designer
+-- MeterRunStatistics; the session the device shows is picked relative to its current one), data log (017
+-- MeterDataLogView; AppCommonKeys.DataLogEnable is the data log screen's enable) and the differential check record
+-- (017 MeterDiffReportView; built only once the device marks its report valid).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterAlarmsView:uiSoftAlarmReason', 5, 'Alarms.LastSoftAlarm', '408700950', 'MtaWhole', 'Last Soft Alarm', 1, 0, '', 0),
+    ('UserProgrammableLabels.StationNameLabel', 2, 'UserProgrammableLabels.StationNameLabel', '600390001', 'Text', 'Station ID', 1, 6, '', 1),
+    ('UserProgrammableLabels.UserID', 2, 'UserProgrammableLabels.UserID', '600390002', 'Text', 'User ID', 1, 6, '', 1),
+    ('MeterDeviceInfo:DeviceInfo_AppVersion', 2, 'AppVersionInfo', '600000000', 'MtaText', 'Application Version', 1, 0, '', 0),
+    ('MeterDeviceInfo:DeviceInfo_BootCodeVersion', 2, 'BootVersionInfo', '600000001', 'MtaText', 'Boot Code Version', 1, 0, '', 0),
+    ('MeterRunStatist:uiNumStarts', 5, 'RunStats.NumberOfStarts', '600900008', 'MtaWhole', 'Number of Starts', 1, 6, '', 0),
+    ('MeterRunStatist:uiTimeToMaint', 5, 'RunStats.HrsTilMaintenance', '600900005', 'MtaWhole', 'Hours Until Maintenance', 1, 6, '', 0),
+    ('MeterRunStatist:uiCumKwHrs', 5, 'RunStats.TotalKwh', '404101003', 'MtaWhole', 'Total kWh', 1, 6, '', 0),
+    ('RunStats.LoggedStarts', 5, 'RunStats.LoggedStarts', '600900013', 'RunCount', 'Logged Starts', 1, 0, '', 0),
+    ('RunStats.SelectedSession', 5, 'RunStats.SelectedSession', '600900014', 'RunCount', 'Selected Session', 1, 6, '', 0),
+    ('RunStats.CurrentSession', 5, 'RunStats.CurrentSession', '600900036', 'RunCount', 'Current Session', 1, 0, '', 0),
+    ('MeterDataLogVie:DataLogEnable', 2, 'DataLogSettings.logselectEnable', '401600000', 'List', 'Data Log Enable', 1, 6, 'OnOffList', 0),
+    ('DataLog.ReportId', 0, 'DataLog.ReportId', '401800000', 'Count', 'Data Log Record Selection', 1, 1, '', 0),
+    ('DataLog.ResetLogs', 0, 'DataLog.ResetLogs', '401800001', 'Command', 'Reset Total Data Log Records', 1, 6, '', 0),
+    ('DataLog.ManualStart', 0, 'DataLog.ManualStart', '401800002', 'Command', 'Trigger Data Log Record', 1, 6, '', 0),
+    ('DataLog.ManualStop', 0, 'DataLog.ManualStop', '401800003', 'Command', 'Stop Data Logging', 1, 6, '', 0),
+    ('DataLog.NewLogCounter', 0, 'DataLog.NewLogCounter', '401800004', 'Count', 'New Data Log Records', 1, 6, '', 0),
+    ('DataLog.RecordSummary', 0, 'DataLog.RecordSummary', '401800005', 'File', 'Data Log Summary Report', 1, 0, '', 0),
+    ('DataLog.LogSummary', 0, 'DataLog.LogSummary', '401800006', 'File', 'Data Log Record Summary', 1, 0, '', 0),
+    ('DataLog.ComtradeFormat', 0, 'DataLog.ComtradeFormat', '401800007', 'Command', 'Data Log COMTRADE Format', 1, 1, '', 0),
+    ('DataLog.ComtradeConfig', 0, 'DataLog.ComtradeConfig', '401800008', 'File', 'Data Log COMTRADE Configuration', 1, 0, '', 0),
+    ('DataLog.ComtradeData', 0, 'DataLog.ComtradeData', '401800009', 'File', 'Data Log COMTRADE Data', 1, 0, '', 0),
+    ('DataLog.AsciiRecord', 0, 'DataLog.AsciiRecord', '401800010', 'File', 'Data Log ASCII Record', 1, 0, '', 0),
+    ('DiffReport.Trigger', 0, 'DiffReport.Trigger', '600158000', 'Command', 'Trigger Differential Report', 1, 6, '', 0),
+    ('DiffReport.Valid', 5, 'DiffReport.Valid', '600158001', 'OnOff', 'Differential Report Valid', 1, 0, '', 0),
+    ('DiffReport.TimeStamp', 5, 'DiffReport.TimeStamp', '600158002', 'Text', 'Differential Report Time', 1, 0, '', 0),
+    ('DiffReport.SettingsGroup', 5, 'DiffReport.SettingsGroup', '600158003', 'Count', 'Differential Report Settings Group', 1, 0, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('UserProgrammableLabels.StationNameLabel', 'STATION'),
+    ('UserProgrammableLabels.UserID', 'USER');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('Alarms.LastSoftAlarm', '0'),
+    ('UserProgrammableLabels.StationNameLabel', ''), ('UserProgrammableLabels.UserID', ''), ('DeviceName', ''),
+    ('AppVersionInfo', ''), ('BootVersionInfo', ''),
+    ('RunStats.LoggedStarts', '0'), ('RunStats.SelectedSession', '0'), ('RunStats.CurrentSession', '0'),
+    ('RunStats.CommissionDay', '1'), ('RunStats.CommissionMonth', '1'), ('RunStats.CommissionYear', '2020'),
+    ('DiffReport.Valid', '0'), ('DiffReport.TimeStamp', ''), ('DiffReport.SettingsGroup', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDeviceInfo', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDeviceInfo', 'DeviceInfo', 'GroupBox', 0, 'Device Information', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.DeviceInfo_StyleNumber', 'MeterValue', 1, 'Style Number', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.DeviceInfo_AppVersion', 'MeterValue', 2, 'Application Version', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceInfo.DeviceInfo_BootCodeVersion', 'MeterValue', 3, 'Boot Code Version', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceID', 'GroupBox', 10, 'Device Identification', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceID.DeviceID_DeviceID', 'Label', 11, 'Device ID', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceID.DeviceID_StationID', 'Label', 12, 'Station ID', -1, 'M'),
+    ('MeterDeviceInfo', 'DeviceID.DeviceID_UserID', 'Label', 13, 'User ID', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('8.2', 'Alarms', 'MeterAlarmsView', '', 'MeterAlarmsController'),
+    ('8.3', 'Device Information', 'MeterDeviceInfo', '', 'MeterDeviceInfoController'),
+    ('8.4', 'Run Statistics', 'MeterRunStatistics', '', 'MeterRunStatisticsController'),
+    ('8.5', 'Data Log Records', 'MeterDataLogView', '', 'MeterDataLogController'),
+    ('8.6', 'Differential Check Record', 'MeterDiffReportView', '', 'MeterDiffReportController');
+-- vrm: the VRM RTD meters read the input labels from the live collection too.
+INSERT INTO DefaultRTSettings (SettingName, Data)
+    SELECT SettingName, Data FROM DefaultSettings WHERE SettingName LIKE 'VRM1.RTDLabel%';
+-- mtb: AppMeterController.UpdateBreakerConfig reads the live 600990036 (the file and device sets are one collection here).
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('SystemSettings.BreakerDependentAppOption', '0');
+-- vrm: VRM RTD input status (generated MeterVrmRTDInputs, MeterVrmRTDInputsController): one group per input, titled
+-- by its label, holding its status, alarm and pre-alarm LEDs (out of range, thresholds 1-4).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterVrmRTDInputs', '', 4, 2, 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+     k(Kind, KOrd) AS (VALUES ('Status', 0), ('Alarm', 1), ('PreAlarm', 2)),
+     l(Led, LOrd, Txt) AS (VALUES ('OutOfRange', 0, 'Out of Range'), ('Threshold1', 1, 'T1'), ('Threshold2', 2, 'T2'),
+        ('Threshold3', 3, 'T3'), ('Threshold4', 4, 'T4'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterVrmRTDInputs', 'Input' || i, 'GroupBox', 100 * i, 'RTD ' || i, -1, 'M' FROM n
+    UNION ALL SELECT 'MeterVrmRTDInputs', 'Input' || i || '.Input' || i || Kind || Led, 'LED', 100 * i + 10 * KOrd + LOrd + 1,
+        CASE WHEN LOrd = 0 THEN Kind ELSE Txt END, -1, 'S' FROM n, k, l;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('7.4', 'VRM RTD Inputs Status', 'MeterVrmRTDInputs', 'MeterVrmRTDInputsController');
+-- mtb: contact inputs and outputs (generated MeterInputs / MeterOutputs, MeterInputsController / MeterOutputsController:
+-- each input's status, alarm and pre-alarm LEDs and each output's LED on AppCommonBinaryPoints' bits, described by the
+-- file's labels), configurable elements (MeterConfigElements), configurable protection (MeterConfigProtection: a group
+-- per element titled by its live label, its threshold LEDs at THRESH1 + 4(n - 1); elements 3 to 32 show their title
+-- only), analog inputs (MeterAnalogInputs: inputs 3 and 4 disabled for resistive senders). Labels are device
+-- settings, live copies in DefaultRTSettings (the Active/Revisions collections are the live one).
+WITH n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 16),
+     f(Field, Offset, Description) AS (VALUES ('STATE', 0, 'Status'), ('ALARM', 16, 'Alarm'), ('PREALARM', 32, 'Pre-Alarm'))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 1239 + i + Offset, 'CONTACTINPUT' || i || '_' || Field, 'Input ' || i || ' ' || Description, 'Contact Inputs' FROM n, f;
+WITH n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 12)
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 1287 + i, 'CONTACTOUTPUTS_OUTPUT' || i, 'Output ' || i, 'Contact Outputs' FROM n;
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
+    (1300, 'CONTACTOUTPUTS_PREHEAT_PRELUBE_RELAY', 'Pre-Start Relay', 'Contact Outputs'),
+    (1301, 'CONTACTOUTPUTS_FUEL_SOLENOID_RELAY', 'Run Relay', 'Contact Outputs'),
+    (1302, 'CONTACTOUTPUTS_MASTER_START_RELAY', 'Start Relay', 'Contact Outputs');
+WITH n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
+     f(Field, Offset) AS (VALUES ('OUTPUT', 0), ('ALARM', 8), ('PREALARM', 16))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 1309 + i + Offset, 'CONFIGELEMENT' || i || '_' || Field, 'Configurable Element ' || i || ' ' || Field, 'Configurable Elements' FROM n, f;
+WITH n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 4),
+     f(Name, Offset) AS (VALUES ('INPUTCONFIG_ANALOG_INPUT_OUT_OF_RANGE', 0), ('INPUTCONFIG_ANALOG_INPUT_OUT_OF_RANGE_ALARM', 1),
+        ('INPUTCONFIG_ANALOG_INPUT_OUT_OF_RANGE_PREALARM', 2),
+        ('PROTECTION_THRESH1_TRIP', 3), ('PROTECTION_THRESH1_ALARM', 4), ('PROTECTION_THRESH1_PREALARM', 5),
+        ('PROTECTION_THRESH2_TRIP', 6), ('PROTECTION_THRESH2_ALARM', 7), ('PROTECTION_THRESH2_PREALARM', 8),
+        ('PROTECTION_THRESH3_TRIP', 9), ('PROTECTION_THRESH3_ALARM', 10), ('PROTECTION_THRESH3_PREALARM', 11),
+        ('PROTECTION_THRESH4_TRIP', 12), ('PROTECTION_THRESH4_ALARM', 13), ('PROTECTION_THRESH4_PREALARM', 14))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 1340 + 15 * (i - 1) + Offset, 'AI' || i || f.Name, 'Analog Input ' || i || ' ' || f.Name, 'Analog Inputs' FROM n, f;
+-- Configurable protection: 16 bits per element (threshold n's trip, alarm and pre-alarm at THRESH1 + 4(n - 1)), past
+-- the live AllBitsBitmap's 2000 bits: no screen object reads them.
+WITH n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 32),
+     f(Field, Offset) AS (VALUES ('TRIP', 0), ('ALARM', 1), ('PREALARM', 2))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 6000 + 16 * (i - 1) + Offset, 'CONFIGPROT' || i || '_CONFPROTTHRESH1' || Field, 'Configurable Protection ' || i || ' Threshold 1 ' || Field, 'Configurable Protection' FROM n, f;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 32),
+     s(SettingName, SettingKey, Description, Data) AS (
+        SELECT 'ContactInputs.Label' || i, CAST(600499999 + i AS TEXT), 'Input ' || i || ' Label', 'INPUT ' || i FROM n WHERE i <= 16
+        UNION ALL SELECT 'ContactOutputs.Label' || i, CAST(600599999 + i AS TEXT), 'Output ' || i || ' Label', 'OUTPUT ' || i FROM n WHERE i <= 12
+        UNION ALL SELECT 'ConfigElements.Label' || i, CAST(1902699 + i AS TEXT), 'Configurable Element ' || i || ' Label', 'CONFIG ELEMENT ' || i FROM n WHERE i <= 8
+        UNION ALL SELECT 'ConfigProtection.Label' || i, CAST(700019922 + 100 * i AS TEXT), 'Configurable Protection ' || i || ' Label', 'CONFIG PROT ' || i FROM n
+        UNION ALL SELECT 'AnalogInputs.Label' || i, CAST(1908600 + 300 * i AS TEXT), 'Analog Input ' || i || ' Label', 'ANALOG INPUT ' || i FROM n WHERE i <= 4)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT SettingName, 2, SettingName, SettingKey, 'Text', Description, 1, 6, '', 0 FROM s;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, upper(replace(replace(replace(replace(replace(SettingName, 'ContactInputs.Label', 'INPUT '), 'ContactOutputs.Label', 'OUTPUT '),
+        'ConfigElements.Label', 'CONFIG ELEMENT '), 'ConfigProtection.Label', 'CONFIG PROT '), 'AnalogInputs.Label', 'ANALOG INPUT '))
+    FROM ObjectDefinitions WHERE SettingName GLOB 'ContactInputs.Label*' OR SettingName GLOB 'ContactOutputs.Label*'
+        OR SettingName GLOB 'ConfigElements.Label*' OR SettingName GLOB 'ConfigProtection.Label*' OR SettingName GLOB 'AnalogInputs.Label*';
+INSERT INTO DefaultRTSettings (SettingName, Data)
+    SELECT SettingName, Data FROM DefaultSettings WHERE SettingName GLOB 'ContactInputs.Label*' OR SettingName GLOB 'ContactOutputs.Label*'
+        OR SettingName GLOB 'ConfigElements.Label*' OR SettingName GLOB 'ConfigProtection.Label*' OR SettingName GLOB 'AnalogInputs.Label*';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterInputs', '', 3, 1, 1), ('MeterOutputs', '', 2, 1, 1), ('MeterConfigElements', '', 3, 1, 1),
+    ('MeterConfigProtection', '', 8, 4, 1), ('MeterAnalogInputs', '', 4, 1, 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 32),
+     g(Grp, Ord, Text) AS (VALUES ('Status', 0, 'Status'), ('Alarm', 1, 'Alarm'), ('PreAlarm', 2, 'Pre-Alarm'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterInputs', Grp, 'GroupBox', 20 * Ord, Text, -1, 'M' FROM g
+    UNION ALL SELECT 'MeterInputs', Grp || '.' || Grp || 'Input' || i, 'LED', 20 * Ord + i, 'Input ' || i, -1, 'M' FROM g, n WHERE i <= 16
+    UNION ALL SELECT 'MeterConfigElements', Grp, 'GroupBox', 10 * Ord, Text, -1, 'M' FROM g
+    UNION ALL SELECT 'MeterConfigElements', Grp || '.' || Grp || 'Element' || i, 'LED', 10 * Ord + i, 'Element ' || i, -1, 'M' FROM g, n WHERE i <= 8
+    UNION ALL SELECT 'MeterOutputs', 'Outputs', 'GroupBox', 0, 'Outputs', -1, 'M'
+    UNION ALL SELECT 'MeterOutputs', 'Outputs.StatusOutput' || i, 'LED', i, 'Output ' || i, -1, 'M' FROM n WHERE i <= 12
+    UNION ALL SELECT 'MeterOutputs', 'Relays', 'GroupBox', 20, 'Relays', -1, 'M'
+    UNION ALL SELECT 'MeterOutputs', 'Relays.StatusPrestart', 'LED', 21, 'Pre-Start', -1, 'M'
+    UNION ALL SELECT 'MeterOutputs', 'Relays.StatusRun', 'LED', 22, 'Run', -1, 'M'
+    UNION ALL SELECT 'MeterOutputs', 'Relays.StatusStart', 'LED', 23, 'Start', -1, 'M'
+    UNION ALL SELECT 'MeterConfigProtection', 'Element' || i, 'GroupBox', 20 * i, 'Element ' || i, -1, 'M' FROM n;
+WITH n(i) AS (VALUES (1), (2)), t(j) AS (VALUES (1), (2), (3), (4)),
+     g(Grp, Ord, Text) AS (VALUES ('Status', 0, 'Status'), ('Alarm', 1, 'Alarm'), ('PreAlarm', 2, 'Pre-Alarm'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterConfigProtection', 'Element' || i || '.Element' || i || Grp || 'Threshold' || j, 'LED', 20 * i + 1 + 4 * Ord + j,
+           Text || ' ' || j, -1, 'M' FROM n, t, g;
+WITH n(i) AS (VALUES (1), (2), (3), (4)),
+     l(Ctl, Ord, Text) AS (VALUES ('StatusOutOfRange', 1, 'Out of Range'), ('StatusThreshold1', 2, 'Threshold 1'), ('StatusThreshold2', 3, 'Threshold 2'),
+        ('StatusThreshold3', 4, 'Threshold 3'), ('StatusThreshold4', 5, 'Threshold 4'),
+        ('AlarmOutOfRange', 6, 'Out of Range Alarm'), ('AlarmThreshold1', 7, 'Threshold 1 Alarm'), ('AlarmThreshold2', 8, 'Threshold 2 Alarm'),
+        ('AlarmThreshold3', 9, 'Threshold 3 Alarm'), ('AlarmThreshold4', 10, 'Threshold 4 Alarm'),
+        ('PreAlarmOutOfRange', 11, 'Out of Range Pre-Alarm'), ('PreAlarmThreshold1', 12, 'Threshold 1 Pre-Alarm'),
+        ('PreAlarmThreshold2', 13, 'Threshold 2 Pre-Alarm'), ('PreAlarmThreshold3', 14, 'Threshold 3 Pre-Alarm'),
+        ('PreAlarmThreshold4', 15, 'Threshold 4 Pre-Alarm'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterAnalogInputs', 'Input' || i, 'GroupBox', 20 * i, 'Analog Input ' || i, -1, 'M' FROM n
+    UNION ALL SELECT 'MeterAnalogInputs', 'Input' || i || '.Input' || i || Ctl, 'LED', 20 * i + Ord, Text, -1, 'M' FROM n, l;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('9', 'Inputs and Outputs', '', '', ''),
+    ('9.1', 'Contact Inputs', 'MeterInputs', '', 'MeterInputsController'),
+    ('9.2', 'Contact Outputs', 'MeterOutputs', '', 'MeterOutputsController'),
+    ('9.3', 'Configurable Elements', 'MeterConfigElements', '', 'MeterConfigElementsController'),
+    ('9.4', 'Configurable Protection', 'MeterConfigProtection', '', 'MeterConfigProtectionController'),
+    ('9.5', 'Analog Inputs', 'MeterAnalogInputs', '', 'MeterAnalogInputsController');
+
+-- ===================================================================================================
+-- sys (2): system settings (generated SystemSettings, SystemSettingsController: NFPA level, units, names, breaker
+-- configuration with its diagram, sender sources; its objects SystemSettings_:* above), sensing transformers
+-- (SensingTransformersView: the groups are shown, edited through the rated data editor), rated data per source
+-- (RatedDataView, ViewNameSuffix Gen/Bus1/Bus2: the computed ratings of PerUnitConversionHelper) and the engine
+-- pre-alarms (PrealarmView, PrealarmSettingsController: battery thresholds per unit of the battery voltage).
+-- The bus ratings and transformers use the keys of AppCommonKeys. The breaker configuration and the coolant and oil
+-- pressure sender sources are shown through objects of their own with the lists the controller checks against.
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('SysBattVolts', 'SysBattVolts', 'Single', '6', '32', '0.1', 'V'),
+    ('SysComputed', 'SysComputed', 'Single', '0', '10000000', '0.01', 'Number'),
+    ('SysCoolTemp', 'SysCoolTemp', 'UINT16', '35', '150', '1', 'Number');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('SysSenderSourceList', 0, '', '0', 'Resistive Sender'), ('SysSenderSourceList', 1, '', '1', 'AEM 1 Input 1'),
+    ('SysSenderSourceList', 2, '', '35', 'Analog Input 3'), ('SysSenderSourceList', 3, '', '36', 'Analog Input 4'),
+    ('SysSystemTypeList', 0, '', '0', 'Standalone'), ('SysSystemTypeList', 1, '', '1', 'Paralleled'),
+    ('SysBreakerConfigList', 0, '', '0', 'None'), ('SysBreakerConfigList', 1, '', '1', 'Generator Breaker'),
+    ('SysBreakerConfigList', 2, '', '2', 'Generator and Mains Breakers'), ('SysBreakerConfigList', 3, '', '3', 'Generator and Mains Breakers with Load Bus'),
+    ('SysBreakerConfigList', 4, '', '4', 'Generator and Group Breakers'), ('SysBreakerConfigList', 5, '', '5', 'Generator and Group Breakers with Load Bus'),
+    ('SysBreakerConfigList', 6, '', '6', 'Generator Group and Mains Breakers'), ('SysBreakerConfigList', 7, '', '7', 'Generator Breaker to Segmented System'),
+    ('SysBreakerConfigList', 8, '', '8', 'Generator and Group Breakers to Segmented System'), ('SysBreakerConfigList', 9, '', '9', 'Tie Breaker'),
+    ('SysBreakerConfigList', 10, '', '10', 'Generator and Tie Breakers'), ('SysBreakerConfigList', 11, '', '11', 'Tie and Tie Breakers');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SystemSettings_:BkrControl', 2, 'SystemSettings.SystemBreakerConfig', '600870309', 'Count', 'System Breaker Configuration', 1, 6, 'SysBreakerConfigList', 0),
+    ('SystemSettings_:Panel2CoolantTempSource', 2, 'EngineSource.CoolantTempSource', '1908805', 'Count', 'Coolant Temperature Sender Source', 1, 6, 'SysSenderSourceList', 0),
+    ('SystemSettings_:Panel2OilPressureSource', 2, 'EngineSource.OilPressureSource', '1908806', 'Count', 'Oil Pressure Sender Source', 1, 6, 'SysSenderSourceList', 0);
+CREATE TEMP TABLE sys_r (View TEXT, Ctl TEXT, Parent TEXT, CtlType TEXT, Txt TEXT, Setting TEXT, Key TEXT, EA TEXT,
+    List TEXT, Def TEXT, Compat TEXT, Props TEXT DEFAULT '');
+INSERT INTO sys_r (View, Ctl, Parent, CtlType, Txt, Setting, Key, EA, List, Def, Compat, Props) VALUES
+    ('SystemSettings', 'NfpaLevel', '', 'GroupBox', 'NFPA Level', '', '', '', '', '', 'SystemSettings.NfpaLevel', ''),
+    ('SystemSettings', 'Nfpa0', 'NfpaLevel', 'RadioControl', 'None', '', '', '', '', '', '', 'Index=0'),
+    ('SystemSettings', 'Nfpa1', 'NfpaLevel', 'RadioControl', 'Level 1', '', '', '', '', '', '', 'Index=1'),
+    ('SystemSettings', 'Nfpa2', 'NfpaLevel', 'RadioControl', 'Level 2', '', '', '', '', '', '', 'Index=2'),
+    ('SystemSettings', 'SystemUnits', '', 'GroupBox', 'System Units', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'English', 'SystemUnits', 'RadioControl', 'English', '', '', '', '', '', '', 'Index=0'),
+    ('SystemSettings', 'Metric', 'SystemUnits', 'RadioControl', 'Metric', '', '', '', '', '', '', 'Index=1'),
+    ('SystemSettings', 'PressureUnits', 'SystemUnits', 'ComboBox', 'Metric Pressure Units', '', '', '', '', '', 'SystemSettings.PressureUnits', ''),
+    ('SystemSettings', 'Rated', '', 'GroupBox', 'Rated Data', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'Freq', 'Rated', 'ComboBox', 'Rated Frequency', '', '', '', '', '', 'RatedData.RatedFrequency', ''),
+    ('SystemSettings', 'BatteryVoltage', 'Rated', 'ComboBox', 'Battery Voltage', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'RPM', 'Rated', 'NumericTextBox', 'Rated Engine RPM', '', '', '', '', '', 'RatedData.RatedRpm', ''),
+    ('SystemSettings', 'Edit', 'Rated', 'Button', 'Edit...', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'LowLine', '', 'GroupBox', 'Low Line', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'AutoConfigMode', 'LowLine', 'ComboBox', 'Auto Configuration Detection', 'SystemSettings.AutoConfigDetection', '1904400', 'List', 'OnOffList', '0', '', ''),
+    ('SystemSettings', 'EpsScaleFactor', 'LowLine', 'NumericTextBox', 'EPS Low Line Scale Factor', 'SystemSettings.EpsScaleFactor', '601113000', 'ScaleFactor', '', '1', '', ''),
+    ('SystemSettings', 'Names', '', 'GroupBox', 'Point Names', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'GenName', 'Names', 'TextBox', 'Generator', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'Bus1Name', 'Names', 'TextBox', 'Bus 1', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'Bus2Name', 'Names', 'TextBox', 'Bus 2', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'Bkr', '', 'GroupBox', 'Breaker Configuration', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'BkrControl', 'Bkr', 'ComboBox', 'System Breaker Configuration', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'BkrSwapBus1Bus2', 'Bkr', 'CheckBox', 'Swap Bus 1 and Bus 2', '', '', '', '', '', 'SystemSettings_:SwapBus1Bus2', ''),
+    ('SystemSettings', 'BkrPicture', 'Bkr', 'PictureBox', '', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'Panel2', '', 'GroupBox', 'Engine', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'Panel2SystemType', 'Panel2', 'ComboBox', 'System Type', 'SystemSettings.SystemType', '601113001', 'List', 'SysSystemTypeList', '0', '', ''),
+    ('SystemSettings', 'Panel2CoolantTempSource', 'Panel2', 'ComboBox', 'Coolant Temperature Source', '', '', '', '', '', '', ''),
+    ('SystemSettings', 'Panel2FuelLevelSource', 'Panel2', 'ComboBox', 'Fuel Level Source', 'Sender.FuelSource', '1908803', 'Count', 'SysSenderSourceList', '0', '', ''),
+    ('SystemSettings', 'Panel2OilPressureSource', 'Panel2', 'ComboBox', 'Oil Pressure Source', '', '', '', '', '', '', ''),
+    ('SensingTransformersView', 'Gen', '', 'GroupBox', 'Generator', '', '', '', '', '', '', ''),
+    ('SensingTransformersView', 'GenConnection', 'Gen', 'ComboBox', 'Connection', '', '', '', '', '', 'GenPT.Connection', ''),
+    ('SensingTransformersView', 'GenPTPrimary', 'Gen', 'NumericTextBox', 'PT Primary', '', '', '', '', '', 'GenPT.Primary', ''),
+    ('SensingTransformersView', 'GenPTSecondary', 'Gen', 'NumericTextBox', 'PT Secondary', '', '', '', '', '', 'GenPT.Secondary', ''),
+    ('SensingTransformersView', 'GenCTPrimary', 'Gen', 'NumericTextBox', 'CT Primary', '', '', '', '', '', 'GenCT.Primary', ''),
+    ('SensingTransformersView', 'Bus1', '', 'GroupBox', 'Bus 1', '', '', '', '', '', '', ''),
+    ('SensingTransformersView', 'Bus1Connection', 'Bus1', 'ComboBox', 'Connection', 'Bus1PT.Connection', '501000100', 'List', 'GenConnectionList', '8', '', ''),
+    ('SensingTransformersView', 'Bus1PTPrimary', 'Bus1', 'NumericTextBox', 'PT Primary', '', '', '', '', '', 'Bus1PT.Primary', ''),
+    ('SensingTransformersView', 'Bus1PTSecondary', 'Bus1', 'NumericTextBox', 'PT Secondary', '', '', '', '', '', 'Bus1PT.Secondary', ''),
+    ('SensingTransformersView', 'Bus1CTPrimary', 'Bus1', 'NumericTextBox', 'CT Primary', 'Bus1CT.Primary', '502000102', 'Ratio', '', '500', '', ''),
+    ('SensingTransformersView', 'Bus2', '', 'GroupBox', 'Bus 2', '', '', '', '', '', '', ''),
+    ('SensingTransformersView', 'Bus2Connection', 'Bus2', 'ComboBox', 'Connection', 'Bus2PT.Connection', '501000200', 'List', 'GenConnectionList', '8', '', ''),
+    ('SensingTransformersView', 'Bus2PTPrimary', 'Bus2', 'NumericTextBox', 'PT Primary', '', '', '', '', '', 'Bus2PT.Primary', ''),
+    ('SensingTransformersView', 'Bus2PTSecondary', 'Bus2', 'NumericTextBox', 'PT Secondary', '', '', '', '', '', 'Bus2PT.Secondary', ''),
+    ('SensingTransformersView', 'Bus2CTPrimary', 'Bus2', 'NumericTextBox', 'CT Primary', 'Bus2CT.Primary', '502000202', 'Ratio', '', '500', '', ''),
+    ('SensingTransformersView', 'IG', '', 'GroupBox', 'Ground Current', '', '', '', '', '', '', ''),
+    ('SensingTransformersView', 'IGPrimary', 'IG', 'NumericTextBox', 'CT Primary', '', '', '', '', '', 'GroundCT.Primary', ''),
+    ('SensingTransformersView', 'AuxCTs', '', 'GroupBox', 'Auxiliary CT Inputs', '', '', '', '', '', '', ''),
+    ('SensingTransformersView', 'AuxCT1', 'AuxCTs', 'ComboBox', 'Aux CT 1 Connection', 'AuxCT1.Connection', '500000005', 'List', 'CtConnectionList', '0', '', ''),
+    ('SensingTransformersView', 'AuxCT2', 'AuxCTs', 'ComboBox', 'Aux CT 2 Connection', 'AuxCT2.Connection', '500000006', 'List', 'CtConnectionList', '0', '', ''),
+    ('SensingTransformersView', 'AuxCT3', 'AuxCTs', 'ComboBox', 'Aux CT 3 Connection', 'AuxCT3.Connection', '500000007', 'List', 'CtConnectionList', '0', '', ''),
+    ('SensingTransformersView', 'AuxCT4', 'AuxCTs', 'ComboBox', 'Aux CT 4 Connection', 'AuxCT4.Connection', '500000008', 'List', 'CtConnectionList', '0', '', ''),
+    ('SensingTransformersView', 'Edit', '', 'Button', 'Edit...', '', '', '', '', '', '', ''),
+    ('PrealarmView', 'Battery', '', 'GroupBox', 'Battery Voltage', '', '', '', '', '', '', ''),
+    ('PrealarmView', 'HiBattVoltThreshold', 'Battery', 'NumericTextBox', 'High Battery Voltage', 'Prealarm.HiBattVoltThreshold', '601114000', 'SysBattVolts', '', '30', '', ''),
+    ('PrealarmView', 'LoBattVoltThreshold', 'Battery', 'NumericTextBox', 'Low Battery Voltage', 'Prealarm.LoBattVoltThreshold', '601114001', 'SysBattVolts', '', '24', '', ''),
+    ('PrealarmView', 'WeakBattVoltThreshold', 'Battery', 'NumericTextBox', 'Weak Battery Voltage', 'Prealarm.WeakBattVoltThreshold', '601114002', 'SysBattVolts', '', '16', '', ''),
+    ('PrealarmView', 'Engine', '', 'GroupBox', 'Engine Pre-Alarms', '', '', '', '', '', '', ''),
+    ('PrealarmView', 'LoOilPres', 'Engine', 'CheckBox', 'Low Oil Pressure', 'Prealarm.LoOilPres', '601114010', 'OnOff', 'OnOffList', '1', '', ''),
+    ('PrealarmView', 'HiCoolTemp', 'Engine', 'CheckBox', 'High Coolant Temperature', 'Prealarm.HiCoolTemp', '601114011', 'OnOff', 'OnOffList', '1', '', ''),
+    ('PrealarmView', 'MaintInterval', 'Engine', 'CheckBox', 'Maintenance Interval', 'Prealarm.MaintInterval', '601114012', 'OnOff', 'OnOffList', '0', '', ''),
+    ('PrealarmView', 'RDP', 'Engine', 'CheckBox', 'Reverse Direction Power', 'Prealarm.RDP', '601114013', 'OnOff', 'OnOffList', '0', '', ''),
+    ('PrealarmView', 'IGenSetComsFail', 'Engine', 'CheckBox', 'Intergenset Communications Failure', 'Prealarm.IGenSetComsFail', '601114014', 'OnOff', 'OnOffList', '0', '', ''),
+    ('PrealarmView', 'EcuComsFail', 'Engine', 'CheckBox', 'ECU Communications Failure', 'Prealarm.EcuComsFail', '600940047', 'OnOff', 'OnOffList', '0', '', ''),
+    ('PrealarmView', 'LoCoolLvl', 'Engine', 'CheckBox', 'Low Coolant Level', 'Prealarm.LoCoolLvl', '601114015', 'OnOff', 'OnOffList', '0', '', ''),
+    ('PrealarmView', 'HiFuelLvl', 'Engine', 'CheckBox', 'High Fuel Level', 'Prealarm.HiFuelLvl', '601114016', 'OnOff', 'OnOffList', '0', '', ''),
+    ('PrealarmView', 'LoFuelLvl', 'Engine', 'CheckBox', 'Low Fuel Level', 'Prealarm.LoFuelLvl', '601114017', 'OnOff', 'OnOffList', '1', '', ''),
+    ('PrealarmView', 'ActiveDTC', 'Engine', 'CheckBox', 'Active DTC', 'Prealarm.ActiveDTC', '601114018', 'OnOff', 'OnOffList', '0', '', ''),
+    ('PrealarmView', 'GenBelow10Hz', 'Engine', 'CheckBox', 'Generator Below 10 Hz', 'Prealarm.GenBelow10Hz', '601114019', 'OnOff', 'OnOffList', '0', '', ''),
+    ('PrealarmView', 'LoCoolTemp', '', 'GroupBox', 'Low Coolant Temperature', '', '', '', '', '', '', ''),
+    ('PrealarmView', 'LoCoolTempEnable', 'LoCoolTemp', 'CheckBox', 'Enable', 'Prealarm.LoCoolTempEnable', '1500302', 'OnOff', 'OnOffList', '1', '', ''),
+    ('PrealarmView', 'LoCoolTempThreshold', 'LoCoolTemp', 'NumericTextBox', 'Threshold', 'Prealarm.LoCoolTempThreshold', '1500305', 'SysCoolTemp', '', '70', '', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT substr(View || '_______________', 1, 15) || ':' || Ctl, 2, Setting, Key, EA, Txt, 1, 6, List, 1 FROM sys_r WHERE Setting <> '';
+INSERT INTO DefaultSettings (SettingName, Data) SELECT Setting, Def FROM sys_r WHERE Setting <> '';
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) SELECT substr(View || '_______________', 1, 15) || ':' || Ctl, o.ObjectType, o.SettingName, o.SettingKey, o.ElementAttribute, o.Description, o.ReadAccess, o.WriteAccess, o.ListMapping, o.PrintSetting FROM sys_r JOIN ObjectDefinitions o ON o.ObjectID = sys_r.Compat;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) SELECT DISTINCT View, '', 2, 1, 1 FROM sys_r;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT View, CASE WHEN Parent = '' THEN Ctl ELSE Parent || '.' || Ctl END, CtlType, CASE WHEN Parent = '' THEN rowid ELSE rowid + 1000 END, Txt, -1, 'M', Props FROM sys_r;
+DROP TABLE sys_r;
+-- Rated data per source: volts, kW and PF are the source's settings; the computed ratings are file settings the
+-- controller fills (UpdateNumericControls).
+CREATE TEMP TABLE sys_s (Sfx TEXT, Volts TEXT, Kw TEXT, Pf TEXT);
+INSERT INTO sys_s VALUES ('Gen', '', '', ''), ('Bus1', '', '503000104', '503000103'), ('Bus2', '', '503000204', '503000203');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'RatedDataView__' || Sfx || ':RatedVolts', 2, Sfx || 'Rated.Volts', Volts, 'Voltage', Sfx || ' Rated Volts', 1, 6, '', 1 FROM sys_s WHERE Volts <> ''
+    UNION ALL SELECT 'RatedDataView__' || Sfx || ':RatedKw', 2, Sfx || 'Rated.Kw', Kw, 'Power', Sfx || ' Rated kW', 1, 6, '', 1 FROM sys_s WHERE Kw <> ''
+    UNION ALL SELECT 'RatedDataView__' || Sfx || ':RatedPf', 2, Sfx || 'Rated.Pf', Pf, 'PF', Sfx || ' Rated PF', 1, 6, '', 1 FROM sys_s WHERE Pf <> ''
+    UNION ALL SELECT 'RatedDataView__' || Sfx || ':' || c, 1, 'RatedData' || Sfx || '.' || c, '', 'SysComputed', Sfx || ' ' || c, 1, 1, '', 1
+        FROM sys_s, (SELECT 'RatedPhaseAmps' c UNION ALL SELECT 'RatedKva' UNION ALL SELECT 'RatedKvar' UNION ALL SELECT 'RatedSecondaryPhaseAmps'
+                     UNION ALL SELECT 'RatedSecondaryGroundAmps' UNION ALL SELECT 'RatedSecondaryVolts');
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT Sfx || 'Rated.Volts', '480' FROM sys_s WHERE Volts <> '' UNION ALL SELECT Sfx || 'Rated.Kw', '400' FROM sys_s WHERE Kw <> ''
+    UNION ALL SELECT Sfx || 'Rated.Pf', '0.8' FROM sys_s WHERE Pf <> ''
+    UNION ALL SELECT 'RatedData' || Sfx || '.' || c, '0' FROM sys_s, (SELECT 'RatedPhaseAmps' c UNION ALL SELECT 'RatedKva' UNION ALL SELECT 'RatedKvar'
+        UNION ALL SELECT 'RatedSecondaryPhaseAmps' UNION ALL SELECT 'RatedSecondaryGroundAmps' UNION ALL SELECT 'RatedSecondaryVolts');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) SELECT c.ID, o.ObjectType, o.SettingName, o.SettingKey, o.ElementAttribute, o.Description, o.ReadAccess, o.WriteAccess, o.ListMapping, o.PrintSetting
+    FROM (SELECT 'RatedDataView__Gen:RatedVolts' ID, 'GenPT.RatedVolts' Src UNION ALL SELECT 'RatedDataView__Bus1:RatedVolts', 'Bus1PT.RatedVolts' UNION ALL SELECT 'RatedDataView__Bus2:RatedVolts', 'Bus2PT.RatedVolts'
+    UNION ALL SELECT 'RatedDataView__Gen:RatedKw', 'GenRated.Kw' UNION ALL SELECT 'RatedDataView__Gen:RatedPf', 'GenRated.Pf') c JOIN ObjectDefinitions o ON o.ObjectID = c.Src;
+DROP TABLE sys_s;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RatedDataView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('RatedDataView', 'Title', 'Label', 0, 'Rated Data', -1, 'L'),
+    ('RatedDataView', 'MainPanel', 'GroupBox', 1, 'Rated Data', -1, 'M'),
+    ('RatedDataView', 'MainPanel.RatedVolts', 'NumericTextBox', 2, 'Rated Volts', -1, 'M'),
+    ('RatedDataView', 'MainPanel.RatedKw', 'NumericTextBox', 3, 'Rated kW', -1, 'M'),
+    ('RatedDataView', 'MainPanel.RatedPf', 'NumericTextBox', 4, 'Rated PF', -1, 'M'),
+    ('RatedDataView', 'MainPanel.RatedKva', 'NumericTextBox', 5, 'Rated kVA', -1, 'M'),
+    ('RatedDataView', 'MainPanel.RatedKvar', 'NumericTextBox', 6, 'Rated kvar', -1, 'M'),
+    ('RatedDataView', 'MainPanel.RatedPhaseAmps', 'NumericTextBox', 7, 'Rated Phase Amps', -1, 'M'),
+    ('RatedDataView', 'MainPanel.RatedSecondaryPhaseAmps', 'NumericTextBox', 8, 'Rated Secondary Phase Amps', -1, 'M'),
+    ('RatedDataView', 'MainPanel.RatedSecondaryGroundAmps', 'NumericTextBox', 9, 'Rated Secondary Ground Amps', -1, 'M'),
+    ('RatedDataView', 'MainPanel.RatedSecondaryVolts', 'NumericTextBox', 10, 'Rated Secondary Volts', -1, 'M'),
+    ('RatedDataView', 'Edit', 'Button', 11, 'Edit...', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.21', 'System Settings', 'SystemSettings', '', 'SystemSettingsController'),
+    ('1.22', 'Sensing Transformers', 'SensingTransformersView', '', 'SensingTransformersController'),
+    ('1.23', 'Generator Rated Data', 'RatedDataView', 'Gen', 'RatedDataController'),
+    ('1.24', 'Bus 1 Rated Data', 'RatedDataView', 'Bus1', 'RatedDataController'),
+    ('1.25', 'Bus 2 Rated Data', 'RatedDataView', 'Bus2', 'RatedDataController'),
+    ('5.14', 'Pre-Alarms', 'PrealarmView', '', 'PrealarmSettingsController');
+
+-- sys (3): the rated data editor's tables (RatedDataHelper: the settings a rated value change rescales, by group,
+-- and the filters that pick them). Empty: no setting is rescaled.
+CREATE TABLE IF NOT EXISTS RatedDataGroups ("Group" TEXT NOT NULL, SettingsGroup TEXT NOT NULL DEFAULT '', FilterGroup TEXT NOT NULL DEFAULT '',
+    Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1, CCField TEXT NOT NULL DEFAULT '0+',
+    ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS RatedDataSettings (SettingsGroup TEXT NOT NULL, SettingName TEXT NOT NULL, IsGroupSetting bit NOT NULL DEFAULT 0,
+    useCustomConversion bit NOT NULL DEFAULT 0, CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
+    Properties TEXT NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS RatedDataFilters (SettingsGroup TEXT NOT NULL, FilterGroup TEXT NOT NULL DEFAULT '', SettingName TEXT NOT NULL DEFAULT '',
+    FilterID INTEGER NOT NULL DEFAULT 0, FilterType TEXT NOT NULL DEFAULT '', FilterLeft TEXT NOT NULL DEFAULT '', FilterRight TEXT NOT NULL DEFAULT '',
+    CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '');
+-- vrm: the VRM's self-tuning mode (IAutoTune.GetSelfTuneModeKey; the control panel's Stop writes it off), a key only.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SelfTuningParams.Self_Tune_Mode', 0, 'SelfTuningParams.Self_Tune_Mode', '432100112', 'Command', 'Self Tuning Mode', 1, 6, '', 0);
+-- mtb: expansion module meters (suffix = module): CEM contact inputs (MeterRemoteInputs, MeterRemoteInputsController),
+-- AEM analog inputs (MeterRemoteAnalogInputs), RTD inputs (MeterAemRTDInputs, suffix RTDn), thermocouple inputs
+-- (MeterThermoInputs), analog outputs (MeterRemoteAnalogOutputs), the modules' device info (MeterRemoteDeviceInfo,
+-- suffix AEM/CEM/VRM). Their binary points sit past the live AllBitsBitmap (BPI 6600-9099): no screen object reads
+-- them. Each module's labels are device settings with live copies; the live enables (AEMn/CEMn.Enabled) start off.
+WITH m(i) AS (VALUES (1), (2), (3), (4)),
+     n(j) AS (SELECT 1 UNION ALL SELECT j + 1 FROM n WHERE j < 24)
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 6600 + 60 * (i - 1) + j - 1, 'CEM' || i || '_INPUT_' || j, 'CEM ' || i || ' Input ' || j, 'CEM' FROM m, n WHERE j <= 10
+    UNION ALL SELECT 6610 + 60 * (i - 1) + j - 1, 'CEM' || i || '_OUTPUT_' || j, 'CEM ' || i || ' Output ' || j, 'CEM' FROM m, n
+    UNION ALL SELECT 6634 + 60 * (i - 1) + j - 1, 'CEM' || i || 'CONTACTINPUT' || j || '_ALARM', 'CEM ' || i || ' Input ' || j || ' Alarm', 'CEM' FROM m, n WHERE j <= 10
+    UNION ALL SELECT 6644 + 60 * (i - 1) + j - 1, 'CEM' || i || 'CONTACTINPUT' || j || '_PREALARM', 'CEM ' || i || ' Input ' || j || ' Pre-Alarm', 'CEM' FROM m, n WHERE j <= 10;
+-- Inputs: 20 bits each (out of range +0..2, threshold n's trip, alarm and pre-alarm at +4 + 4(n - 1)).
+WITH m(i) AS (VALUES (1), (2), (3), (4)),
+     n(j) AS (VALUES (1), (2), (3), (4), (5), (6), (7), (8)),
+     f(Kind, Base, Name, Offset) AS (VALUES
+        ('AEM', 7000, 'AEM_INPUT_#_OUT_OF_RANGE', 0), ('AEM', 7000, 'AEM_INPUT_#_OUT_OF_RANGE_ALARM', 1),
+        ('AEM', 7000, 'AEM_INPUT_#_OUT_OF_RANGE_PREALARM', 2), ('AEM', 7000, 'PROTECTION#_THRESH1_TRIP', 4),
+        ('AEM', 7000, 'PROTECTION#_THRESH1_ALARM', 5), ('AEM', 7000, 'PROTECTION#_THRESH1_PREALARM', 6),
+        ('RTD', 8000, 'RTD_INPUT_#_OUT_OF_RANGE', 0), ('RTD', 8000, 'RTD_INPUT_#_OUT_OF_RANGE_ALARM', 1),
+        ('RTD', 8000, 'RTD_INPUT_#_OUT_OF_RANGE_PREALARM', 2), ('RTD', 8000, 'RTDPROTECTION#_THRESH1_TRIP', 4),
+        ('RTD', 8000, 'RTDPROTECTION#_THRESH1_ALARM', 5), ('RTD', 8000, 'RTDPROTECTION#_THRESH1_PREALARM', 6),
+        ('THERM', 8800, 'THERMPROTECTION#_THRESH1_TRIP', 0), ('THERM', 8800, 'THERMPROTECTION#_THRESH1_ALARM', 1),
+        ('THERM', 8800, 'THERMPROTECTION#_THRESH1_PREALARM', 2),
+        ('OUT', 9000, 'AEM_OUTPUT_#_OUT_OF_RANGE', 0), ('OUT', 9000, 'AEM_OUTPUT_#_OUT_OF_RANGE_ALARM', 1),
+        ('OUT', 9000, 'AEM_OUTPUT_#_OUT_OF_RANGE_PREALARM', 2))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT Base + CASE Kind WHEN 'THERM' THEN 40 * (i - 1) + 16 * (j - 1) WHEN 'OUT' THEN 20 * (i - 1) + 3 * (j - 1)
+                            ELSE 200 * (i - 1) + 20 * (j - 1) END + Offset,
+           'AEM' || i || '_' || replace(Name, '#', j), 'AEM ' || i || ' ' || replace(Name, '#', j), 'AEM'
+    FROM m, n, f WHERE (Kind <> 'THERM' OR j <= 2) AND (Kind <> 'OUT' OR j <= 4);
+WITH m(i) AS (VALUES (1), (2), (3), (4)),
+     n(j) AS (SELECT 1 UNION ALL SELECT j + 1 FROM n WHERE j < 10),
+     s(SettingName, SettingKey, Description, Data, EA, List) AS (
+        SELECT 'CEM' || i || '.InputLabel' || j, CAST(600750000 + 1000000 * (i - 1) + j - 1 AS TEXT), 'CEM ' || i || ' Input ' || j || ' Label', 'CEM' || i || ' INPUT ' || j, 'Text', '' FROM m, n
+        UNION ALL SELECT 'AEM' || i || '.InputLabel' || j, CAST(600690000 + 1000000 * (i - 1) + j - 1 AS TEXT), 'AEM ' || i || ' Input ' || j || ' Label', 'AEM' || i || ' INPUT ' || j, 'Text', '' FROM m, n WHERE j <= 8
+        UNION ALL SELECT 'AEM' || i || '.RTDLabel' || j, CAST(600690008 + 1000000 * (i - 1) + j - 1 AS TEXT), 'AEM ' || i || ' RTD ' || j || ' Label', 'AEM' || i || ' RTD ' || j, 'Text', '' FROM m, n WHERE j <= 8
+        UNION ALL SELECT 'AEM' || i || '.ThermoLabel' || j, CAST(600690016 + 1000000 * (i - 1) + j - 1 AS TEXT), 'AEM ' || i || ' Thermocouple ' || j || ' Label', 'AEM' || i || ' THERMO ' || j, 'Text', '' FROM m, n WHERE j <= 2
+        UNION ALL SELECT 'AEM' || i || '.OutputParameter' || j, CAST(600800000 + 1000000 * (i - 1) + 100 * (j - 1) AS TEXT), 'AEM ' || i || ' Output ' || j || ' Parameter', '0', 'List', 'BrkOutputParamList' FROM m, n WHERE j <= 4)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT SettingName, 2, SettingName, SettingKey, EA, Description, 1, 6, List, 0 FROM s;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, CASE WHEN SettingName GLOB '*.OutputParameter*' THEN '0'
+        ELSE upper(replace(replace(replace(replace(replace(SettingName, '.InputLabel', ' INPUT '), '.RTDLabel', ' RTD '), '.ThermoLabel', ' THERMO '), 'CEM', 'CEM'), 'AEM', 'AEM')) END
+    FROM ObjectDefinitions WHERE SettingName GLOB '[AC]EM[1-4].InputLabel*' OR SettingName GLOB 'AEM[1-4].RTDLabel*'
+        OR SettingName GLOB 'AEM[1-4].ThermoLabel*' OR SettingName GLOB 'AEM[1-4].OutputParameter*';
+INSERT INTO DefaultRTSettings (SettingName, Data)
+    SELECT SettingName, Data FROM DefaultSettings WHERE SettingName GLOB '[AC]EM[1-4].InputLabel*' OR SettingName GLOB 'AEM[1-4].RTDLabel*'
+        OR SettingName GLOB 'AEM[1-4].ThermoLabel*' OR SettingName GLOB 'AEM[1-4].OutputParameter*'
+    UNION ALL SELECT m || i || '.Enabled', '0' FROM (SELECT 'AEM' m UNION ALL SELECT 'CEM'), (SELECT 1 i UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterRemoteInputs', '', 3, 1, 1), ('MeterRemoteAnalogInputs', '', 4, 2, 1), ('MeterAemRTDInputs', '', 4, 2, 1),
+    ('MeterThermoInputs', '', 2, 1, 1), ('MeterRemoteAnalogOutputs', '', 4, 1, 1), ('MeterRemoteDeviceInfo', '', 4, 1, 1);
+WITH n(j) AS (SELECT 1 UNION ALL SELECT j + 1 FROM n WHERE j < 10),
+     g(Grp, Ord, Text) AS (VALUES ('Status', 0, 'Status'), ('Alarm', 1, 'Alarm'), ('PreAlarm', 2, 'Pre-Alarm'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterRemoteInputs', Grp, 'GroupBox', 20 * Ord, Text, -1, 'M' FROM g
+    UNION ALL SELECT 'MeterRemoteInputs', Grp || '.' || Grp || 'Input' || j, 'LED', 20 * Ord + j, 'Input ' || j, -1, 'M' FROM g, n;
+-- Analog and RTD inputs: a group per input (titled by its label) with its value and its LEDs.
+WITH v(ViewName, Kind) AS (VALUES ('MeterRemoteAnalogInputs', 'Analog Input'), ('MeterAemRTDInputs', 'RTD Input')),
+     n(j) AS (VALUES (1), (2), (3), (4), (5), (6), (7), (8)),
+     l(Ctl, Ord, Text) AS (VALUES ('Value', 1, 'Value'), ('StatusOutOfRange', 2, 'Out of Range'), ('StatusThreshold1', 3, 'Threshold 1'),
+        ('StatusThreshold2', 4, 'Threshold 2'), ('StatusThreshold3', 5, 'Threshold 3'), ('StatusThreshold4', 6, 'Threshold 4'),
+        ('AlarmOutOfRange', 7, 'Out of Range Alarm'), ('AlarmThreshold1', 8, 'Threshold 1 Alarm'), ('AlarmThreshold2', 9, 'Threshold 2 Alarm'),
+        ('AlarmThreshold3', 10, 'Threshold 3 Alarm'), ('AlarmThreshold4', 11, 'Threshold 4 Alarm'),
+        ('PreAlarmOutOfRange', 12, 'Out of Range Pre-Alarm'), ('PreAlarmThreshold1', 13, 'Threshold 1 Pre-Alarm'),
+        ('PreAlarmThreshold2', 14, 'Threshold 2 Pre-Alarm'), ('PreAlarmThreshold3', 15, 'Threshold 3 Pre-Alarm'),
+        ('PreAlarmThreshold4', 16, 'Threshold 4 Pre-Alarm'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT ViewName, 'Input' || j, 'GroupBox', 20 * j, Kind || ' ' || j, -1, 'M' FROM v, n
+    UNION ALL SELECT ViewName, 'Input' || j || '.Input' || j || Ctl, CASE Ctl WHEN 'Value' THEN 'MeterValue' ELSE 'LED' END, 20 * j + Ord, Text, -1, 'S' FROM v, n, l;
+WITH n(j) AS (VALUES (1), (2)), t(k) AS (VALUES (1), (2), (3), (4)),
+     g(Grp, Ord, Text) AS (VALUES ('Status', 0, 'Threshold'), ('Alarm', 1, 'Alarm'), ('PreAlarm', 2, 'Pre-Alarm'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterThermoInputs', 'Input' || j, 'GroupBox', 20 * j, 'Thermocouple ' || j, -1, 'M' FROM n
+    UNION ALL SELECT 'MeterThermoInputs', 'Input' || j || '.Input' || j || 'Value', 'MeterValue', 20 * j + 1, 'Value', -1, 'S' FROM n
+    UNION ALL SELECT 'MeterThermoInputs', 'Input' || j || '.Input' || j || Grp || 'Threshold' || k, 'LED', 20 * j + 2 + 4 * Ord + k, Text || ' ' || k, -1, 'S' FROM n, t, g;
+WITH n(j) AS (VALUES (1), (2), (3), (4)),
+     l(Ctl, Ord, Type, Text) AS (VALUES ('AnalogOutput', 1, 'MeterValue', 'Output'), ('AnalogRawOutput', 2, 'MeterValue', 'Raw Output'),
+        ('OutOfRangeStatusOutput', 3, 'LED', 'Out of Range'), ('OutOfRangeAlarmOutput', 4, 'LED', 'Out of Range Alarm'),
+        ('OutOfRangePreAlarmOutput', 5, 'LED', 'Out of Range Pre-Alarm'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterRemoteAnalogOutputs', 'Output' || j, 'GroupBox', 10 * j, 'Analog Output ' || j, -1, 'M' FROM n
+    UNION ALL SELECT 'MeterRemoteAnalogOutputs', 'Output' || j || '.' || Ctl || j, Type, 10 * j + Ord, Text, -1, 'S' FROM n, l;
+-- Device info: a group per module (AEM1_ ... CEM4_, VRM1_), the screen's suffix picks the modules it shows.
+WITH m(Ctl, Text, Ord) AS (VALUES ('AEM1_', 'AEM 1', 1), ('AEM2_', 'AEM 2', 2), ('AEM3_', 'AEM 3', 3), ('AEM4_', 'AEM 4', 4),
+        ('CEM1_', 'CEM 1', 5), ('CEM2_', 'CEM 2', 6), ('CEM3_', 'CEM 3', 7), ('CEM4_', 'CEM 4', 8), ('VRM1_', 'VRM 1', 9)),
+     f(Field, Off, Text) AS (VALUES ('AppVersionNum', 1, 'Application Version'), ('SerialNum', 2, 'Serial Number'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterRemoteDeviceInfo', Ctl, 'GroupBox', 10 * Ord, Text, -1, 'M' FROM m
+    UNION ALL SELECT 'MeterRemoteDeviceInfo', Ctl || '.' || Ctl || Field, 'MeterValue', 10 * Ord + Off, f.Text, -1, 'M' FROM m, f;
+WITH m(i) AS (VALUES (1), (2), (3), (4))
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName)
+    SELECT '9.' || (9 + i), 'CEM ' || i || ' Inputs', 'MeterRemoteInputs', CAST(i AS TEXT), 'MeterRemoteInputsController' FROM m
+    UNION ALL SELECT '9.' || (13 + i), 'AEM ' || i || ' Analog Inputs', 'MeterRemoteAnalogInputs', CAST(i AS TEXT), 'MeterRemoteAnalogInputsController' FROM m
+    UNION ALL SELECT '9.' || (17 + i), 'AEM ' || i || ' RTD Inputs', 'MeterAemRTDInputs', 'RTD' || i, 'MeterAemRTDInputsController' FROM m
+    UNION ALL SELECT '9.' || (21 + i), 'AEM ' || i || ' Thermocouple Inputs', 'MeterThermoInputs', CAST(i AS TEXT), 'MeterThermoInputsController' FROM m
+    UNION ALL SELECT '9.' || (25 + i), 'AEM ' || i || ' Analog Outputs', 'MeterRemoteAnalogOutputs', CAST(i AS TEXT), 'MeterRemoteAnalogOutputsController' FROM m
+    UNION ALL SELECT '9.' || (29 + i), Name || ' Device Info', 'MeterRemoteDeviceInfo', Name, 'MeterRemoteDeviceInfoController'
+        FROM (SELECT 1 k, 'AEM' Name UNION ALL SELECT 2, 'CEM' UNION ALL SELECT 3, 'VRM') JOIN m ON i = k;
+-- vrm: real-time monitor (metering tree 7.5, 017 AnalysisView with AppAnalysisViewController on the Domain's IRTM).
+-- Six graphs, each plotting the parameter its selection names (the device data IDs of
+-- IDGC2020HD.ConfigProtectionParams; the power factors 33-35 on the folded axis, Domain.GetSpecialScaleLabel);
+-- data points read from 401900002 (GetReadDataPointsKey), time per division 401900003 (GetTimeDivisionKey).
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('RTMParameterList', 0, '', '0', 'None'), ('RTMParameterList', 1, '', '3', 'Battery Voltage'), ('RTMParameterList', 2, '', '6', 'Gen Hz'),
+    ('RTMParameterList', 3, '', '7', 'Gen VAB'), ('RTMParameterList', 4, '', '33', 'Generator Power Factor'),
+    ('RTMParameterList', 5, '', '34', 'Bus 1 Power Factor'), ('RTMParameterList', 6, '', '35', 'Bus 2 Power Factor'),
+    ('RTMTimeDivList', 0, '', '1', '1 s'), ('RTMTimeDivList', 1, '', '2', '2 s'), ('RTMTimeDivList', 2, '', '5', '5 s'),
+    ('RTMTimeDivList', 3, '', '10', '10 s');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('VrmRtmBuffer', 'VrmRtmBuffer', 'FileStream', '', '', '', '');
+WITH n(i, d) AS (VALUES (0, '7'), (1, '33'), (2, '6'), (3, '34'), (4, '3'), (5, '0'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'AnalysisView___:uiParameter' || i, 2, 'RealTimeMonitor.ParameterSelection' || i, CAST(401900020 + i AS TEXT), 'List', 'RTM Graph ' || (i + 1) || ' Parameter', 1, 6, 'RTMParameterList', 0 FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('RealTimeMonitor.ReadBuffer', 0, 'RealTimeMonitor.ReadBuffer', '401900002', 'VrmRtmBuffer', 'RTM Data Points', 1, 6, '', 0),
+    ('AnalysisView___:uiTimePerDivValue', 2, 'RealTimeMonitor.TimeDiv', '401900003', 'List', 'RTM Time Division', 1, 6, 'RTMTimeDivList', 0),
+    ('RealTimeMonitor.RealTimeMonitorSampleTime', 5, 'RealTimeMonitor.RealTimeMonitorSampleTime', '401900004', 'Count', 'RTM Sample Time', 1, 0, '', 0);
+WITH n(i, d) AS (VALUES (0, '7'), (1, '33'), (2, '6'), (3, '34'), (4, '3'), (5, '0'))
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'RealTimeMonitor.ParameterSelection' || i, d FROM n
+    UNION ALL SELECT 'RealTimeMonitor.TimeDiv', '1';
+WITH n(i, d) AS (VALUES (0, '7'), (1, '33'), (2, '6'), (3, '34'), (4, '3'), (5, '0'))
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT 'RealTimeMonitor.ParameterSelection' || i, d FROM n
+    UNION ALL SELECT 'RealTimeMonitor.TimeDiv', '1' UNION ALL SELECT 'RealTimeMonitor.RealTimeMonitorSampleTime', '10';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('7.5', 'Real Time Monitor', 'AnalysisView', 'AppAnalysisViewController');
+-- (mta) The energy editor (designer MeterEnergyEditor, by the source's suffix) edits the totals its source's meter shows.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MtaEnergy', 'MtaEnergy', 'Single', '0', '1000000000', '1', 'Number', 'MtaReading');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterEnergyEdit' || s || ':uiPosWattTotal', 5, 'Energy.' || s || 'PosWattHours', SettingKey, 'MtaEnergy', 'Positive kWh', 1, 6, '', 0
+        FROM ObjectDefinitions, (SELECT 'Gen' s UNION ALL SELECT 'Bus1' UNION ALL SELECT 'Bus2') WHERE ObjectID = 'MeterEnergy____:' || s || 'PosWattHours'
+    UNION ALL SELECT 'MeterEnergyEdit' || s || ':uiPosVarTotal', 5, 'Energy.' || s || 'PosVarHours', SettingKey, 'MtaEnergy', 'Positive kvarh', 1, 6, '', 0
+        FROM ObjectDefinitions, (SELECT 'Gen' s UNION ALL SELECT 'Bus1' UNION ALL SELECT 'Bus2') WHERE ObjectID = 'MeterEnergy____:' || s || 'PosVarHours';
+-- mtb: broadcast logic status (generated MeterBcastLogic, MeterBcastLogicController): a group per broadcast logic group
+-- (1 to 128, titled by its live label) with its local status and AND / OR / exactly-one outputs (BPI 9200-9711).
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 128),
+     f(Field, Offset) AS (VALUES ('LOCAL_STATUS_', 0), ('AND_OUTPUT_', 1), ('OR_OUTPUT_', 2), ('EXACTLY_ONE_OUTPUT_', 3))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 9200 + 4 * (i - 1) + Offset, 'DISTRIBUTEDLOGICPOINTS_' || Field || i, 'Broadcast Logic ' || i || ' ' || Field, 'Broadcast Logic' FROM n, f;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 128)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'BroadcastLogic.Label' || i, 2, 'BroadcastLogic.Label' || i, CAST(1914999 + i AS TEXT), 'Text', 'Broadcast Logic ' || i || ' Label', 1, 6, '', 0 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'BCAST LOGIC ' || substr(SettingName, 21) FROM ObjectDefinitions WHERE SettingName GLOB 'BroadcastLogic.Label*';
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName GLOB 'BroadcastLogic.Label*';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterBcastLogic', '', 8, 16, 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 128),
+     l(Ctl, Ord, Text) AS (VALUES ('Status', 1, 'Status'), ('And', 2, 'And'), ('Or', 3, 'Or'), ('ExactOne', 4, 'Exactly One'))
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterBcastLogic', 'Group' || substr('00' || i, -3), 'GroupBox', 5 * i, 'Group ' || i, -1, 'S' FROM n
+    UNION ALL SELECT 'MeterBcastLogic', 'Group' || substr('00' || i, -3) || '.Group' || substr('00' || i, -3) || Ctl, 'LED', 5 * i + Ord, Text, -1, 'S' FROM n, l;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('6.9', 'Broadcast Logic', 'MeterBcastLogic', '', 'MeterBcastLogicController');
+
+-- brk: the control panel (designer ControlView, ControlViewController; a metering screen): its LEDs on these
+-- binary points (bits of the live AllBitsBitmap); the mains and group breaker LEDs on the system breaker points.
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 460 + i, n, replace(n, '_', ' '), 'Control' FROM (
+        SELECT 0 i, 'GENSETCONTROLLER_EMERGENCY_STOP_ALARM' n UNION ALL SELECT 1, 'GENSETCONTROLLER_RUN_MODE_STATUS'
+        UNION ALL SELECT 2, 'GENSETCONTROLLER_OFF_MODE_STATUS' UNION ALL SELECT 3, 'GENSETCONTROLLER_AUTO_MODE_STATUS'
+        UNION ALL SELECT 4, 'GENBREAKER_BREAKER_STATUS' UNION ALL SELECT 5, 'MAINSBREAKER_BREAKER_STATUS'
+        UNION ALL SELECT 6, 'GROUPBREAKER_BREAKER_STATUS' UNION ALL SELECT 7, 'TIEBREAKER_BREAKER_STATUS'
+        UNION ALL SELECT 8, 'TIEBREAKER2_BREAKER_STATUS' UNION ALL SELECT 9, 'VIRTUALSWITCH_VIRTUALSWITCH1'
+        UNION ALL SELECT 10, 'VIRTUALSWITCH_VIRTUALSWITCH2' UNION ALL SELECT 11, 'VIRTUALSWITCH_VIRTUALSWITCH3'
+        UNION ALL SELECT 12, 'VIRTUALSWITCH_VIRTUALSWITCH4' UNION ALL SELECT 13, 'VIRTUALSWITCH_VIRTUALSWITCH5'
+        UNION ALL SELECT 14, 'VIRTUALSWITCH_VIRTUALSWITCH6');
+
+-- ===================================================================================================
+-- sys (4): the designer screens of 017 and the plug-in (ClockView: ClockController with NTP and IRIG-B ranked,
+-- the IRIG standard and clock-not-set choices; SOEConfigView: the points the sequence of events records, the warning
+-- from CC 3 on; TakeoverView: the OEL takeover pickup and reset curves), the front panel (generated FrontPanelView:
+-- the scrolling screens tree, touch screen settings only for a touch screen style, the battery charger display only
+-- at NFPA level 0), auto tracking (017 AutoTrackingController: delay and traverse rate with internal tracking on),
+-- analog input 1 (AnalogInputsController: the mode picks the voltage or current range; no arming delay for a tie
+-- breaker), the fuel level sender (017 SenderCurveView, PercentFuelController: AppCommonKeys.PercentFuelSenders*,
+-- source 1908803) and the diagnostics meter (DiagnosticsController: the load share contacts LED on its binary point).
+-- ===================================================================================================
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('SysTakeoverLevel', 'SysTakeoverLevel', 'Single', '0', '30', '0.01', 'A'),
+    ('SysTimeDial', 'SysTimeDial', 'Single', '0.1', '20', '0.1', 'Number'),
+    ('SysResetCoeff', 'SysResetCoeff', 'Single', '0.01', '100', '0.01', 'Number'),
+    ('SysTimeConst', 'SysTimeConst', 'Single', '0', '100', '0.01', 's'),
+    ('SysUtcHour', 'SysUtcHour', 'Single', '-12', '14', '1', 'Number'),
+    ('SysUtcMinute', 'SysUtcMinute', 'Single', '-59', '59', '1', 'Number'),
+    ('SysPriority', 'SysPriority', 'Byte', '0', '9', '1', 'Number'),
+    ('SysAnalogVolts', 'SysAnalogVolts', 'Single', '0', '10', '0.01', 'V'),
+    ('SysAnalogMilliAmps', 'SysAnalogMilliAmps', 'Single', '4', '20', '0.01', 'Number'),
+    ('SysTrackDelay', 'SysTrackDelay', 'Single', '0', '8', '0.1', 's'),
+    ('SysTraverseRate', 'SysTraverseRate', 'Single', '1', '80', '0.1', 's'),
+    ('SysSeconds', 'SysSeconds', 'UINT16', '0', '3600', '1', 's');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('SysResetMethodList', 0, '', '0', 'Inverse'), ('SysResetMethodList', 1, '', '1', 'Integrating'), ('SysResetMethodList', 2, '', '2', 'Instantaneous'),
+    ('SysTimeFormatList', 0, '', '0', '12 Hour'), ('SysTimeFormatList', 1, '', '1', '24 Hour'),
+    ('SysDateFormatList', 0, '', '0', 'yyyy-MM-dd'), ('SysDateFormatList', 1, '', '1', 'MM-dd-yyyy'), ('SysDateFormatList', 2, '', '2', 'dd-MM-yyyy'),
+    ('SysDstList', 0, '', '0', 'Disabled'), ('SysDstList', 1, '', '1', 'Floating Dates'), ('SysDstList', 2, '', '2', 'Fixed Dates'),
+    ('SysTimeRefList', 0, '', '0', 'Local'), ('SysTimeRefList', 1, '', '1', 'UTC'),
+    ('SysIrigList', 0, '', '0', 'Without Year'), ('SysIrigList', 1, '', '1', 'With Year'),
+    ('SysAnalogModeList', 0, '', '0', 'Voltage'), ('SysAnalogModeList', 1, '', '1', 'Current');
+-- Clock (017 ClockView): each radio its own object on its group's setting (SelectedListMapping = its value).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting) VALUES
+    ('ClockView______:uiTimeFormat', 2, 'Clock.TimeFormat', '601117000', 'List', 'Time Format', 1, 6, 'SysTimeFormatList', '', 1),
+    ('ClockView______:uiDateFormat', 2, 'Clock.DateFormat', '600060028', 'List', 'Date Format', 1, 6, 'SysDateFormatList', '', 1),
+    ('ClockView______:uiUtcOffsetHour', 2, 'Clock.UtcOffsetHour', '601117001', 'SysUtcHour', 'UTC Offset Hours', 1, 6, '', '', 1),
+    ('ClockView______:uiUtcOffsetMinute', 2, 'Clock.UtcOffsetMinute', '601117002', 'SysUtcMinute', 'UTC Offset Minutes', 1, 6, '', '', 1),
+    ('ClockView______:uiDstConfig', 2, 'Clock.DstConfig', '601117003', 'List', 'Daylight Saving Time', 1, 6, 'SysDstList', '', 1),
+    ('ClockView______:uiLocal', 2, 'Clock.TimeReference', '601117004', 'List', 'DST Time Reference Local', 1, 6, 'SysTimeRefList', '0', 1),
+    ('ClockView______:uiUtc', 2, 'Clock.TimeReference', '601117004', 'List', 'DST Time Reference UTC', 1, 6, 'SysTimeRefList', '1', 1),
+    ('ClockView______:uiIRIGwithoutYear', 2, 'Clock.IrigStandard', '601117005', 'List', 'IRIG-B Without Year', 1, 6, 'SysIrigList', '0', 1),
+    ('ClockView______:uiIRIGwithYear', 2, 'Clock.IrigStandard', '601117005', 'List', 'IRIG-B With Year', 1, 6, 'SysIrigList', '1', 1),
+    ('ClockView______:uiClockNotSetDisable', 2, 'Clock.NotSetAlarm', '601117006', 'List', 'Clock Not Set Disabled', 1, 6, 'OnOffList', '0', 1),
+    ('ClockView______:uiClockNotSetEnable', 2, 'Clock.NotSetAlarm', '601117006', 'List', 'Clock Not Set Enabled', 1, 6, 'OnOffList', '1', 1),
+    ('ClockView______:uiNtpAddr', 2, 'Clock.NtpAddress', '601117007', 'IPAddress', 'NTP Server Address', 1, 6, '', '', 1),
+    ('ClockNtpPriority', 2, 'ClockNtpPriority', '601117010', 'SysPriority', 'NTP Time Priority', 1, 6, '', '', 1),
+    ('ClockIrigBPriority', 2, 'ClockIrigBPriority', '601117011', 'SysPriority', 'IRIG-B Time Priority', 1, 6, '', '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Clock.TimeFormat', '1'), ('Clock.DateFormat', '0'), ('Clock.UtcOffsetHour', '0'),
+    ('Clock.UtcOffsetMinute', '0'), ('Clock.DstConfig', '0'), ('Clock.TimeReference', '0'), ('Clock.IrigStandard', '0'), ('Clock.NotSetAlarm', '0'),
+    ('Clock.NtpAddress', '0'), ('ClockNtpPriority', '1'), ('ClockIrigBPriority', '2');
+-- Sequence of events: the record mask's points under their headers.
+CREATE TABLE IF NOT EXISTS SOEFilterList (ID INTEGER NOT NULL PRIMARY KEY, ParentID INTEGER NOT NULL DEFAULT 0, Name TEXT NOT NULL,
+    CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '',
+    Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1);
+INSERT INTO SOEFilterList (ID, ParentID, Name, Description) VALUES
+    (1, 0, 'header', 'Alarms'), (2, 1, 'ALARM_OVERSPEED', ''), (3, 1, 'ALARM_LOW_OIL_PRESSURE', ''), (4, 1, 'ALARM_HIGH_COOLANT_TEMP', ''),
+    (5, 0, 'header', 'Pre-Alarms'), (6, 5, 'PREALARM_LOW_FUEL_LEVEL', ''), (7, 5, 'PREALARM_LOW_BATTERY_VOLTAGE', ''),
+    (8, 0, 'header', 'Status'), (9, 8, 'STATUS_ENGINE_RUNNING', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SOEConfigView__:uiSOEPoints', 2, 'SOE.RecordMask', '601118000', 'BpiMask', 'Sequence of Events Record Mask', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SOE.RecordMask', 'F0C08000');
+-- OEL takeover.
+CREATE TEMP TABLE sys_t (Ctl TEXT, Key TEXT, EA TEXT, List TEXT, Def TEXT);
+INSERT INTO sys_t VALUES
+    ('uiPriOffLowLevel', '601115000', 'SysTakeoverLevel', '', '3'), ('uiPriOffHighLevel', '601115001', 'SysTakeoverLevel', '', '6'),
+    ('uiPriOffTimeDial', '601115002', 'SysTimeDial', '', '1'), ('uiPriOffResetCoeff', '601115003', 'SysResetCoeff', '', '1'),
+    ('uiPriOffResetMethod', '601115004', 'List', 'SysResetMethodList', '0'),
+    ('uiPriOnLowLevel', '601115010', 'SysTakeoverLevel', '', '3'), ('uiPriOnHighLevel', '601115011', 'SysTakeoverLevel', '', '6'),
+    ('uiPriOnTimeDial', '601115012', 'SysTimeDial', '', '1'), ('uiPriOnResetCoeff', '601115013', 'SysResetCoeff', '', '1'),
+    ('uiPriOnResetMethod', '601115014', 'List', 'SysResetMethodList', '0'),
+    ('uiHysteresis', '601115020', 'Hysteresis', '', '1'), ('uiActivationDelay', '601115021', 'Delay', '', '0'),
+    ('uiTimeConstant', '601115022', 'SysTimeConst', '', '1'), ('uiKg', '601115023', 'Gain', '', '1'), ('uiKi', '601115024', 'Gain', '', '1');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'TakeoverView___:' || Ctl, 2, 'Takeover.' || substr(Ctl, 3), Key, EA, 'Takeover ' || substr(Ctl, 3), 1, 6, List, 1 FROM sys_t;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'Takeover.' || substr(Ctl, 3), Def FROM sys_t;
+DROP TABLE sys_t;
+-- Front panel: the scrolling screens tree (HMIScrollList; NodeData = the bit of FrontPanel.ScrollList).
+CREATE TABLE IF NOT EXISTS HMIScrollList (TreeAddress TEXT NOT NULL PRIMARY KEY, NodeData TEXT NOT NULL DEFAULT '',
+    ApplicationField TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', TreeNodeName TEXT NOT NULL DEFAULT '',
+    TreeNodeNameID INTEGER NOT NULL DEFAULT -1);
+INSERT INTO HMIScrollList (TreeAddress, NodeData, TreeNodeName) VALUES
+    ('1', '0,1,2', 'Generator'), ('1.1', '0', 'Generator Voltage'), ('1.2', '1', 'Generator Current'), ('1.3', '2', 'Generator Power'),
+    ('2', '3,4', 'Engine'), ('2.1', '3', 'Oil Pressure'), ('2.2', '4', 'Coolant Temperature');
+CREATE TEMP TABLE sys_r (View TEXT, Sfx TEXT, Ctl TEXT, Parent TEXT, CtlType TEXT, Txt TEXT, Setting TEXT, Key TEXT, EA TEXT,
+    List TEXT, Def TEXT, Compat TEXT);
+INSERT INTO sys_r VALUES
+    ('FrontPanelView', '', 'Scroll', '', 'GroupBox', 'Scrolling Screens', '', '', '', '', '', ''),
+    ('FrontPanelView', '', 'ScrollSettings', 'Scroll', 'HMICheckedTreeView', '', 'FrontPanel.ScrollList', '601119000', 'BpiMask', '', 'F8', ''),
+    ('FrontPanelView', '', 'TouchScreenGroup', '', 'GroupBox', 'Touch Screen', '', '', '', '', '', ''),
+    ('FrontPanelView', '', 'TouchScreenGroupSleepDelay', 'TouchScreenGroup', 'NumericTextBox', 'Backlight Sleep Delay', 'FrontPanel.TouchScreenSleepDelay', '601119001', 'SysSeconds', '', '300', ''),
+    ('FrontPanelView', '', 'Display', '', 'GroupBox', 'Overview Screen', '', '', '', '', '', ''),
+    ('FrontPanelView', '', 'BattChargerParamsEnable', 'Display', 'CheckBox', 'Battery Charger Parameters', 'FrontPanel.BattChargerParamsEnable', '1911306', 'OnOff', 'OnOffList', '0', ''),
+    ('AutoTrackingView', '', 'InternalTrackingGroup', '', 'GroupBox', 'Internal Auto Tracking', '', '', '', '', '', ''),
+    ('AutoTrackingView', '', 'InternalTrackingGroupEnable', 'InternalTrackingGroup', 'CheckBox', 'Enable', 'AutoTracking.Enable', '601120000', 'OnOff', 'OnOffList', '0', ''),
+    ('AutoTrackingView', '', 'InternalTrackingGroupDelay', 'InternalTrackingGroup', 'NumericTextBox', 'Delay', 'AutoTracking.Delay', '601120001', 'SysTrackDelay', '', '0.1', ''),
+    ('AutoTrackingView', '', 'InternalTrackingGroupTraverseRate', 'InternalTrackingGroup', 'NumericTextBox', 'Traverse Rate', 'AutoTracking.TraverseRate', '601120002', 'SysTraverseRate', '', '20', ''),
+    ('AnalogInputView', '1', 'InputSetup', '', 'GroupBox', 'Input Setup', '', '', '', '', '', ''),
+    ('AnalogInputView', '1', 'InputSetupMode', 'InputSetup', 'ComboBox', 'Input Type', 'AnalogInput1.Type', '1909000', 'List', 'SysAnalogModeList', '0', ''),
+    ('AnalogInputView', '1', 'InputSetupLabel', 'InputSetup', 'TextBox', 'Label', '', '', '', '', '', 'AnalogInputs.Label1'),
+    ('AnalogInputView', '1', 'InputSetupHysteresis', 'InputSetup', 'NumericTextBox', 'Hysteresis', 'AnalogInput1.Hysteresis', '601121000', 'Hysteresis', '', '1', ''),
+    ('AnalogInputView', '1', 'InputSetupArmingDelay', 'InputSetup', 'NumericTextBox', 'Arming Delay', 'AnalogInput1.ArmingDelay', '601121001', 'ArmingDelay', '', '0', ''),
+    ('AnalogInputView', '1', 'InputSetupOutOfRangeAlarmType', 'InputSetup', 'ComboBox', 'Out of Range Alarm', 'AnalogInput1.OutOfRangeAlarm', '601121002', 'List', 'AlarmConfigList', '0', ''),
+    ('AnalogInputView', '1', 'InputRange', '', 'GroupBox', 'Input Range', '', '', '', '', '', ''),
+    ('AnalogInputView', '1', 'InputRangeVoltMin', 'InputRange', 'NumericTextBox', 'Minimum Voltage', 'AnalogInput1.VoltMin', '601121003', 'SysAnalogVolts', '', '0', ''),
+    ('AnalogInputView', '1', 'InputRangeVoltMax', 'InputRange', 'NumericTextBox', 'Maximum Voltage', 'AnalogInput1.VoltMax', '601121004', 'SysAnalogVolts', '', '10', ''),
+    ('AnalogInputView', '1', 'InputRangeCurrMin', 'InputRange', 'NumericTextBox', 'Minimum Current', 'AnalogInput1.CurrMin', '601121005', 'SysAnalogMilliAmps', '', '4', ''),
+    ('AnalogInputView', '1', 'InputRangeCurrMax', 'InputRange', 'NumericTextBox', 'Maximum Current', 'AnalogInput1.CurrMax', '601121006', 'SysAnalogMilliAmps', '', '20', '');
+INSERT INTO sys_r SELECT 'AnalogInputView', '1', 'InputThreshold' || n, '', 'GroupBox', 'Threshold ' || n, '', '', '', '', '', '' FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4);
+INSERT INTO sys_r SELECT 'AnalogInputView', '1', 'InputThreshold' || n || 'Pickup', 'InputThreshold' || n, 'NumericTextBox', 'Pickup', 'AnalogInput1.Threshold' || n,
+    CAST(601121010 + n AS TEXT), 'ConfigThreshold', '', '0', '' FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4);
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT substr(View || '_______________', 1, 15) || Sfx || ':' || Ctl, 2, Setting, Key, EA, Txt, 1, 6, List, 1 FROM sys_r WHERE Setting <> '';
+INSERT INTO DefaultSettings (SettingName, Data) SELECT Setting, Def FROM sys_r WHERE Setting <> '';
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) SELECT substr(View || '_______________', 1, 15) || Sfx || ':' || Ctl, o.ObjectType, o.SettingName, o.SettingKey, o.ElementAttribute, o.Description, o.ReadAccess, o.WriteAccess, o.ListMapping, o.PrintSetting FROM sys_r JOIN ObjectDefinitions o ON o.ObjectID = sys_r.Compat;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) SELECT DISTINCT View, '', 2, 1, 1 FROM sys_r;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
+    SELECT View, CASE WHEN Parent = '' THEN Ctl ELSE Parent || '.' || Ctl END, CtlType, CASE WHEN Parent = '' THEN rowid ELSE rowid + 1000 END, Txt, -1, 'M', '' FROM sys_r;
+DROP TABLE sys_r;
+-- The other analog inputs' types (Domain.AnalogInputType), not on a screen of this section.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'AnalogInput' || n || '.Type', 2, 'AnalogInput' || n || '.Type', CAST(1909000 + 300 * (n - 1) AS TEXT), 'List', 'Analog Input ' || n || ' Type', 1, 6, 'SysAnalogModeList', 1
+    FROM (SELECT 2 n UNION ALL SELECT 3 UNION ALL SELECT 4);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('AnalogInput2.Type', '0'), ('AnalogInput3.Type', '0'), ('AnalogInput4.Type', '0');
+-- Fuel level sender: eleven points, percent (X) and Ohms (Y) interleaved.
+INSERT INTO DefaultSenderCurves (CurveType, CurveName, XValues, YValues, IsSlopePositive) VALUES
+    ('Percent Fuel Level', 'Default', '0,10,20,30,40,50,60,70,80,90,100', '240,213,186,159,132,106,84,62,45,33,33', 0);
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('SysSenderPercent', 'SysSenderPercent', 'UINT16', '0', '100', '1', 'Number');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'Sender.FuelPercent' || (i + 1), 2, 'Sender.FuelPercent' || (i + 1), CAST(1904700 + 2 * i AS TEXT), 'SysSenderPercent', 'Fuel Level Point ' || (i + 1) || ' Percent', 1, 6, '', 1 FROM n
+    UNION ALL SELECT 'Sender.FuelOhms' || (i + 1), 2, 'Sender.FuelOhms' || (i + 1), CAST(1904701 + 2 * i AS TEXT), 'SenderOhms', 'Fuel Level Point ' || (i + 1) || ' Resistance', 1, 6, '', 1 FROM n;
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'Sender.FuelPercent' || (i + 1), CAST(10 * i AS TEXT) FROM n
+    UNION ALL SELECT 'Sender.FuelOhms' || (i + 1), CAST(240 - 20 * i AS TEXT) FROM n;
+-- Diagnostics meter.
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES (4700, 'BIASCONTROL_CLOSE_LOAD_SHARE_CONTACTS', 'Load Share Contacts Closed', 'Metering');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDiagnostics', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterDiagnostics', 'Bits', 'GroupBox', 0, 'Load Share', -1, 'M'),
+    ('MeterDiagnostics', 'Bits.BitsLoadShareActive', 'LED', 1, 'Load Share Contacts Closed', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.26', 'Clock Setup', 'ClockView', '', 'ClockController'),
+    ('1.27', 'Sequence of Events Setup', 'SOEConfigView', '', 'SOEConfigController'),
+    ('1.28', 'Front Panel', 'FrontPanelView', '', 'FrontPanelSettingsController'),
+    ('1.29', 'Auto Tracking', 'AutoTrackingView', '', 'AppAutoTrackingController'),
+    ('1.30', 'Analog Input 1', 'AnalogInputView', '1', 'AnalogInputsController'),
+    ('1.31', 'OEL Takeover', 'TakeoverView', '', 'TakeoverController'),
+    ('5.15', 'Fuel Level Sender', 'SenderCurveView', '', 'PercentFuelController');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('10', 'Diagnostics', 'MeterDiagnostics', 'DiagnosticsController');
+-- (mta) Summary (generated MeterSummary: readings whose names start with Summary are off for a tie breaker controller,
+-- the TieBrk ones only for it; phases and AEM 1 inputs by the wiring and the module) and the detail summary
+-- (generated MeterDetailSummary: readings named reading + source, Bus 2 only with enhanced bus inputs, the engine
+-- readings off for a tie breaker controller, the ECU ones only with ECU support). AEM 1's RTD and thermocouple
+-- labels (AppCommonKeys.AEM1RTDLabels / AEM1ThermoLabels) title the AEM 1 readings.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterSummary___:SummaryGenFrequency', 5, 'Summary.GenFrequency', '408700200', 'MtaReading', 'Frequency', 1, 0, '', 0),
+    ('MeterSummary___:SummaryGenKw', 5, 'Summary.GenKw', '408700201', 'MtaReading', 'kW Total', 1, 0, '', 0),
+    ('MeterSummary___:TieBrkStatus', 5, 'Summary.TieBrkStatus', '408700202', 'MtaReading', 'Tie Breaker Status', 1, 0, '', 0),
+    ('MeterSummary___:GenVAB', 5, 'Summary.GenVAB', '408700203', 'MtaReading', 'Vab', 1, 0, '', 0),
+    ('MeterSummary___:GenVBC', 5, 'Summary.GenVBC', '408700204', 'MtaReading', 'Vbc', 1, 0, '', 0),
+    ('MeterSummary___:GenVCA', 5, 'Summary.GenVCA', '408700205', 'MtaReading', 'Vca', 1, 0, '', 0),
+    ('MeterSummary___:GenVA', 5, 'Summary.GenVA', '408700206', 'MtaReading', 'VA', 1, 0, '', 0),
+    ('MeterSummary___:GenVB', 5, 'Summary.GenVB', '408700207', 'MtaReading', 'VB', 1, 0, '', 0),
+    ('MeterSummary___:GenVC', 5, 'Summary.GenVC', '408700208', 'MtaReading', 'VC', 1, 0, '', 0),
+    ('MeterSummary___:GenIA', 5, 'Summary.GenIA', '408700209', 'MtaReading', 'IA', 1, 0, '', 0),
+    ('MeterSummary___:GenIB', 5, 'Summary.GenIB', '408700210', 'MtaReading', 'IB', 1, 0, '', 0),
+    ('MeterSummary___:GenIC', 5, 'Summary.GenIC', '408700211', 'MtaReading', 'IC', 1, 0, '', 0),
+    ('MeterSummary___:AEM1RTD1', 5, 'Summary.AEM1RTD1', '408700212', 'MtaReading', 'RTD 1', 1, 0, '', 0),
+    ('MeterSummary___:AEM1RTD2', 5, 'Summary.AEM1RTD2', '408700213', 'MtaReading', 'RTD 2', 1, 0, '', 0),
+    ('MeterSummary___:AEM1RTD3', 5, 'Summary.AEM1RTD3', '408700214', 'MtaReading', 'RTD 3', 1, 0, '', 0),
+    ('MeterSummary___:AEM1RTD4', 5, 'Summary.AEM1RTD4', '408700215', 'MtaReading', 'RTD 4', 1, 0, '', 0),
+    ('MeterSummary___:AEM1RTD5', 5, 'Summary.AEM1RTD5', '408700216', 'MtaReading', 'RTD 5', 1, 0, '', 0),
+    ('MeterSummary___:AEM1RTD6', 5, 'Summary.AEM1RTD6', '408700217', 'MtaReading', 'RTD 6', 1, 0, '', 0),
+    ('MeterSummary___:AEM1RTD7', 5, 'Summary.AEM1RTD7', '408700218', 'MtaReading', 'RTD 7', 1, 0, '', 0),
+    ('MeterSummary___:AEM1RTD8', 5, 'Summary.AEM1RTD8', '408700219', 'MtaReading', 'RTD 8', 1, 0, '', 0),
+    ('MeterSummary___:AEM1TC1', 5, 'Summary.AEM1TC1', '408700220', 'MtaReading', 'Thermocouple 1', 1, 0, '', 0),
+    ('MeterSummary___:AEM1TC2', 5, 'Summary.AEM1TC2', '408700221', 'MtaReading', 'Thermocouple 2', 1, 0, '', 0),
+    ('MeterDetailSumm:VABGen', 5, 'DetailSummary.VABGen', '408700222', 'MtaReading', 'VAB', 1, 0, '', 0),
+    ('MeterDetailSumm:VBCGen', 5, 'DetailSummary.VBCGen', '408700223', 'MtaReading', 'VBC', 1, 0, '', 0),
+    ('MeterDetailSumm:VCAGen', 5, 'DetailSummary.VCAGen', '408700224', 'MtaReading', 'VCA', 1, 0, '', 0),
+    ('MeterDetailSumm:VAGen', 5, 'DetailSummary.VAGen', '408700225', 'MtaReading', 'VA', 1, 0, '', 0),
+    ('MeterDetailSumm:VBGen', 5, 'DetailSummary.VBGen', '408700226', 'MtaReading', 'VB', 1, 0, '', 0),
+    ('MeterDetailSumm:VCGen', 5, 'DetailSummary.VCGen', '408700227', 'MtaReading', 'VC', 1, 0, '', 0),
+    ('MeterDetailSumm:IAGen', 5, 'DetailSummary.IAGen', '408700228', 'MtaReading', 'IA', 1, 0, '', 0),
+    ('MeterDetailSumm:IBGen', 5, 'DetailSummary.IBGen', '408700229', 'MtaReading', 'IB', 1, 0, '', 0),
+    ('MeterDetailSumm:ICGen', 5, 'DetailSummary.ICGen', '408700230', 'MtaReading', 'IC', 1, 0, '', 0),
+    ('MeterDetailSumm:I2Gen', 5, 'DetailSummary.I2Gen', '408700231', 'MtaReading', 'I2', 1, 0, '', 0),
+    ('MeterDetailSumm:VABBus1', 5, 'DetailSummary.VABBus1', '408700232', 'MtaReading', 'VAB', 1, 0, '', 0),
+    ('MeterDetailSumm:VBCBus1', 5, 'DetailSummary.VBCBus1', '408700233', 'MtaReading', 'VBC', 1, 0, '', 0),
+    ('MeterDetailSumm:VCABus1', 5, 'DetailSummary.VCABus1', '408700234', 'MtaReading', 'VCA', 1, 0, '', 0),
+    ('MeterDetailSumm:VABus1', 5, 'DetailSummary.VABus1', '408700235', 'MtaReading', 'VA', 1, 0, '', 0),
+    ('MeterDetailSumm:VBBus1', 5, 'DetailSummary.VBBus1', '408700236', 'MtaReading', 'VB', 1, 0, '', 0),
+    ('MeterDetailSumm:VCBus1', 5, 'DetailSummary.VCBus1', '408700237', 'MtaReading', 'VC', 1, 0, '', 0),
+    ('MeterDetailSumm:IABus1', 5, 'DetailSummary.IABus1', '408700238', 'MtaReading', 'IA', 1, 0, '', 0),
+    ('MeterDetailSumm:IBBus1', 5, 'DetailSummary.IBBus1', '408700239', 'MtaReading', 'IB', 1, 0, '', 0),
+    ('MeterDetailSumm:ICBus1', 5, 'DetailSummary.ICBus1', '408700240', 'MtaReading', 'IC', 1, 0, '', 0),
+    ('MeterDetailSumm:I2Bus1', 5, 'DetailSummary.I2Bus1', '408700241', 'MtaReading', 'I2', 1, 0, '', 0),
+    ('MeterDetailSumm:VABBus2', 5, 'DetailSummary.VABBus2', '408700242', 'MtaReading', 'VAB', 1, 0, '', 0),
+    ('MeterDetailSumm:VBCBus2', 5, 'DetailSummary.VBCBus2', '408700243', 'MtaReading', 'VBC', 1, 0, '', 0),
+    ('MeterDetailSumm:VCABus2', 5, 'DetailSummary.VCABus2', '408700244', 'MtaReading', 'VCA', 1, 0, '', 0),
+    ('MeterDetailSumm:VABus2', 5, 'DetailSummary.VABus2', '408700245', 'MtaReading', 'VA', 1, 0, '', 0),
+    ('MeterDetailSumm:VBBus2', 5, 'DetailSummary.VBBus2', '408700246', 'MtaReading', 'VB', 1, 0, '', 0),
+    ('MeterDetailSumm:VCBus2', 5, 'DetailSummary.VCBus2', '408700247', 'MtaReading', 'VC', 1, 0, '', 0),
+    ('MeterDetailSumm:IABus2', 5, 'DetailSummary.IABus2', '408700248', 'MtaReading', 'IA', 1, 0, '', 0),
+    ('MeterDetailSumm:IBBus2', 5, 'DetailSummary.IBBus2', '408700249', 'MtaReading', 'IB', 1, 0, '', 0),
+    ('MeterDetailSumm:ICBus2', 5, 'DetailSummary.ICBus2', '408700250', 'MtaReading', 'IC', 1, 0, '', 0),
+    ('MeterDetailSumm:I2Bus2', 5, 'DetailSummary.I2Bus2', '408700251', 'MtaReading', 'I2', 1, 0, '', 0),
+    ('MeterDetailSumm:EngineEngSpeedSource', 5, 'DetailSummary.EngineEngSpeedSource', '408700252', 'MtaReading', 'Speed Source', 1, 0, '', 0),
+    ('MeterDetailSumm:EngineOilPressure', 5, 'DetailSummary.EngineOilPressure', '408700253', 'MtaReading', 'Oil Pressure', 1, 0, '', 0),
+    ('MeterDetailSumm:EngineEcuCoolantLevel', 5, 'DetailSummary.EngineEcuCoolantLevel', '408700254', 'MtaReading', 'ECU Coolant Level', 1, 0, '', 0),
+    ('MeterDetailSumm:EngineDefTank1Level', 5, 'DetailSummary.EngineDefTank1Level', '408700255', 'MtaReading', 'DEF Tank 1 Level', 1, 0, '', 0),
+    ('MeterDetailSumm:EngineDefTank2Level', 5, 'DetailSummary.EngineDefTank2Level', '408700256', 'MtaReading', 'DEF Tank 2 Level', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
+    ('Summary.GenFrequency', '0'),
+    ('Summary.GenKw', '0'),
+    ('Summary.TieBrkStatus', '0'),
+    ('Summary.GenVAB', '0'),
+    ('Summary.GenVBC', '0'),
+    ('Summary.GenVCA', '0'),
+    ('Summary.GenVA', '0'),
+    ('Summary.GenVB', '0'),
+    ('Summary.GenVC', '0'),
+    ('Summary.GenIA', '0'),
+    ('Summary.GenIB', '0'),
+    ('Summary.GenIC', '0'),
+    ('Summary.AEM1RTD1', '0'),
+    ('Summary.AEM1RTD2', '0'),
+    ('Summary.AEM1RTD3', '0'),
+    ('Summary.AEM1RTD4', '0'),
+    ('Summary.AEM1RTD5', '0'),
+    ('Summary.AEM1RTD6', '0'),
+    ('Summary.AEM1RTD7', '0'),
+    ('Summary.AEM1RTD8', '0'),
+    ('Summary.AEM1TC1', '0'),
+    ('Summary.AEM1TC2', '0'),
+    ('DetailSummary.VABGen', '0'),
+    ('DetailSummary.VBCGen', '0'),
+    ('DetailSummary.VCAGen', '0'),
+    ('DetailSummary.VAGen', '0'),
+    ('DetailSummary.VBGen', '0'),
+    ('DetailSummary.VCGen', '0'),
+    ('DetailSummary.IAGen', '0'),
+    ('DetailSummary.IBGen', '0'),
+    ('DetailSummary.ICGen', '0'),
+    ('DetailSummary.I2Gen', '0'),
+    ('DetailSummary.VABBus1', '0'),
+    ('DetailSummary.VBCBus1', '0'),
+    ('DetailSummary.VCABus1', '0'),
+    ('DetailSummary.VABus1', '0'),
+    ('DetailSummary.VBBus1', '0'),
+    ('DetailSummary.VCBus1', '0'),
+    ('DetailSummary.IABus1', '0'),
+    ('DetailSummary.IBBus1', '0'),
+    ('DetailSummary.ICBus1', '0'),
+    ('DetailSummary.I2Bus1', '0'),
+    ('DetailSummary.VABBus2', '0'),
+    ('DetailSummary.VBCBus2', '0'),
+    ('DetailSummary.VCABus2', '0'),
+    ('DetailSummary.VABus2', '0'),
+    ('DetailSummary.VBBus2', '0'),
+    ('DetailSummary.VCBus2', '0'),
+    ('DetailSummary.IABus2', '0'),
+    ('DetailSummary.IBBus2', '0'),
+    ('DetailSummary.ICBus2', '0'),
+    ('DetailSummary.I2Bus2', '0'),
+    ('DetailSummary.EngineEngSpeedSource', '0'),
+    ('DetailSummary.EngineOilPressure', '0'),
+    ('DetailSummary.EngineEcuCoolantLevel', '0'),
+    ('DetailSummary.EngineDefTank1Level', '0'),
+    ('DetailSummary.EngineDefTank2Level', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterSummary', '', 2, 1, 1),
+    ('MeterDetailSummary', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterSummary', 'Summary', 'GroupBox', 0, 'Summary', -1, 'M'),
+    ('MeterSummary', 'Summary.SummaryGenFrequency', 'MeterValue', 1, 'Frequency', -1, 'M'),
+    ('MeterSummary', 'Summary.SummaryGenKw', 'MeterValue', 2, 'kW Total', -1, 'M'),
+    ('MeterSummary', 'TieBrk', 'GroupBox', 3, 'Tie Breaker', -1, 'M'),
+    ('MeterSummary', 'TieBrk.TieBrkStatus', 'MeterValue', 4, 'Tie Breaker Status', -1, 'M'),
+    ('MeterSummary', 'Gen', 'GroupBox', 5, 'Gen', -1, 'M'),
+    ('MeterSummary', 'Gen.GenVAB', 'MeterValue', 6, 'Vab', -1, 'M'),
+    ('MeterSummary', 'Gen.GenVBC', 'MeterValue', 7, 'Vbc', -1, 'M'),
+    ('MeterSummary', 'Gen.GenVCA', 'MeterValue', 8, 'Vca', -1, 'M'),
+    ('MeterSummary', 'Gen.GenVA', 'MeterValue', 9, 'VA', -1, 'M'),
+    ('MeterSummary', 'Gen.GenVB', 'MeterValue', 10, 'VB', -1, 'M'),
+    ('MeterSummary', 'Gen.GenVC', 'MeterValue', 11, 'VC', -1, 'M'),
+    ('MeterSummary', 'Gen.GenIA', 'MeterValue', 12, 'IA', -1, 'M'),
+    ('MeterSummary', 'Gen.GenIB', 'MeterValue', 13, 'IB', -1, 'M'),
+    ('MeterSummary', 'Gen.GenIC', 'MeterValue', 14, 'IC', -1, 'M'),
+    ('MeterSummary', 'AEM1', 'GroupBox', 15, 'AEM 1', -1, 'M'),
+    ('MeterSummary', 'AEM1.AEM1RTD1', 'MeterValue', 16, 'RTD 1', -1, 'M'),
+    ('MeterSummary', 'AEM1.AEM1RTD2', 'MeterValue', 17, 'RTD 2', -1, 'M'),
+    ('MeterSummary', 'AEM1.AEM1RTD3', 'MeterValue', 18, 'RTD 3', -1, 'M'),
+    ('MeterSummary', 'AEM1.AEM1RTD4', 'MeterValue', 19, 'RTD 4', -1, 'M'),
+    ('MeterSummary', 'AEM1.AEM1RTD5', 'MeterValue', 20, 'RTD 5', -1, 'M'),
+    ('MeterSummary', 'AEM1.AEM1RTD6', 'MeterValue', 21, 'RTD 6', -1, 'M'),
+    ('MeterSummary', 'AEM1.AEM1RTD7', 'MeterValue', 22, 'RTD 7', -1, 'M'),
+    ('MeterSummary', 'AEM1.AEM1RTD8', 'MeterValue', 23, 'RTD 8', -1, 'M'),
+    ('MeterSummary', 'AEM1.AEM1TC1', 'MeterValue', 24, 'Thermocouple 1', -1, 'M'),
+    ('MeterSummary', 'AEM1.AEM1TC2', 'MeterValue', 25, 'Thermocouple 2', -1, 'M'),
+    ('MeterDetailSummary', 'Gen', 'GroupBox', 0, 'Gen', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.GenLbl', 'Label', 1, 'Gen', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.VABGen', 'MeterValue', 2, 'VAB', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.VBCGen', 'MeterValue', 3, 'VBC', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.VCAGen', 'MeterValue', 4, 'VCA', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.VAGen', 'MeterValue', 5, 'VA', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.VBGen', 'MeterValue', 6, 'VB', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.VCGen', 'MeterValue', 7, 'VC', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.IAGen', 'MeterValue', 8, 'IA', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.IBGen', 'MeterValue', 9, 'IB', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.ICGen', 'MeterValue', 10, 'IC', -1, 'M'),
+    ('MeterDetailSummary', 'Gen.I2Gen', 'MeterValue', 11, 'I2', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1', 'GroupBox', 12, 'Bus1', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.Bus1Lbl', 'Label', 13, 'Bus1', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.VABBus1', 'MeterValue', 14, 'VAB', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.VBCBus1', 'MeterValue', 15, 'VBC', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.VCABus1', 'MeterValue', 16, 'VCA', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.VABus1', 'MeterValue', 17, 'VA', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.VBBus1', 'MeterValue', 18, 'VB', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.VCBus1', 'MeterValue', 19, 'VC', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.IABus1', 'MeterValue', 20, 'IA', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.IBBus1', 'MeterValue', 21, 'IB', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.ICBus1', 'MeterValue', 22, 'IC', -1, 'M'),
+    ('MeterDetailSummary', 'Bus1.I2Bus1', 'MeterValue', 23, 'I2', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2', 'GroupBox', 24, 'Bus2', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.Bus2Lbl', 'Label', 25, 'Bus2', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.VABBus2', 'MeterValue', 26, 'VAB', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.VBCBus2', 'MeterValue', 27, 'VBC', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.VCABus2', 'MeterValue', 28, 'VCA', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.VABus2', 'MeterValue', 29, 'VA', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.VBBus2', 'MeterValue', 30, 'VB', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.VCBus2', 'MeterValue', 31, 'VC', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.IABus2', 'MeterValue', 32, 'IA', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.IBBus2', 'MeterValue', 33, 'IB', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.ICBus2', 'MeterValue', 34, 'IC', -1, 'M'),
+    ('MeterDetailSummary', 'Bus2.I2Bus2', 'MeterValue', 35, 'I2', -1, 'M'),
+    ('MeterDetailSummary', 'Engine', 'GroupBox', 36, 'Engine', -1, 'M'),
+    ('MeterDetailSummary', 'Engine.EngineEngSpeedSource', 'MeterValue', 37, 'Speed Source', -1, 'M'),
+    ('MeterDetailSummary', 'Engine.EngineOilPressure', 'MeterValue', 38, 'Oil Pressure', -1, 'M'),
+    ('MeterDetailSummary', 'Engine.EngineEcuCoolantLevel', 'MeterValue', 39, 'ECU Coolant Level', -1, 'M'),
+    ('MeterDetailSummary', 'Engine.EngineDefTank1Level', 'MeterValue', 40, 'DEF Tank 1 Level', -1, 'M'),
+    ('MeterDetailSummary', 'Engine.EngineDefTank2Level', 'MeterValue', 41, 'DEF Tank 2 Level', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('5.13', 'Summary', 'MeterSummary', '', 'MeterSummaryController'),
+    ('5.14', 'Detail Summary', 'MeterDetailSummary', '', 'MeterDetailSummaryController');
+-- (mta) Status (generated MeterStatus, MeterStatusController): its status, expansion module, breaker, condition, run
+-- request, mains power and VRM LEDs on their binary points; the status block or the tie breaker's, and each breaker's
+-- block, by the breaker configuration (the device's, or offline the file's) and the device's version.
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
+    (1600, 'AEM1_AEM_CONNECTED', 'Aem1 Aem Connected', 'Status'),
+    (1601, 'AEM2_AEM_CONNECTED', 'Aem2 Aem Connected', 'Status'),
+    (1602, 'AEM3_AEM_CONNECTED', 'Aem3 Aem Connected', 'Status'),
+    (1603, 'AEM4_AEM_CONNECTED', 'Aem4 Aem Connected', 'Status'),
+    (1604, 'CEM1_CEM_CONNECTED', 'Cem1 Cem Connected', 'Status'),
+    (1605, 'CEM2_CEM_CONNECTED', 'Cem2 Cem Connected', 'Status'),
+    (1606, 'CEM3_CEM_CONNECTED', 'Cem3 Cem Connected', 'Status'),
+    (1607, 'CEM4_CEM_CONNECTED', 'Cem4 Cem Connected', 'Status'),
+    (1608, 'VRM1_VRM_CONNECTED', 'Vrm1 Vrm Connected', 'Status'),
+    (1609, 'BUZZER_ALARM_SILENCE_ACTIVE', 'Buzzer Alarm Silence Active', 'Status'),
+    (1610, 'SCALE_FACTOR_OVERRIDE_ALT_FREQ_OVERRIDE', 'Scale Factor Override Alt Freq Override', 'Status'),
+    (1611, 'BREAKERLOCALREQUESTGENERATION_AUTO_BREAKER_OP_INHIBIT', 'Breakerlocalrequestgeneration Auto Breaker Op Inhibit', 'Status'),
+    (1612, 'GENSETCONTROLLER_ATS_INPUT_GLBL', 'Gensetcontroller Ats Input Glbl', 'Status'),
+    (1613, 'BATTLEOVERRIDE_STATUS', 'Battleoverride Status', 'Status'),
+    (1614, 'BATTERYCHARGERFAIL_STATUS', 'Batterychargerfail Status', 'Status'),
+    (1615, 'BREAKERLOCALREQUESTGENERATION_CLOSED_TRANSITION_OVERRIDE_FROM_PLC', 'Breakerlocalrequestgeneration Closed Transition Override From Plc', 'Status'),
+    (1616, 'GENSETCONTROLLER_COOLDOWN_REQUEST_FROM_LOGIC', 'Gensetcontroller Cooldown Request From Logic', 'Status'),
+    (1617, 'GENSETCONTROLLER_COOLDOWN_AND_STOP_REQUEST_FROM_LOGIC', 'Gensetcontroller Cooldown And Stop Request From Logic', 'Status'),
+    (1618, 'GENSETCONTROLLER_COOLDOWN_TIMER_ACTIVE', 'Gensetcontroller Cooldown Timer Active', 'Status'),
+    (1619, 'GENSETCONTROLLER_ENGINE_RUNNING', 'Gensetcontroller Engine Running', 'Status'),
+    (1620, 'LOADDETECTION_SUPPLYINGLOAD', 'Loaddetection Supplyingload', 'Status'),
+    (1621, 'GENSETCONTROLLER_EXTERNAL_START_DELAY', 'Gensetcontroller External Start Delay', 'Status'),
+    (1622, 'FUELLEAKDETECT_STATUS', 'Fuelleakdetect Status', 'Status'),
+    (1623, 'GROUNDEDDELTAOVERRIDE_STATUS', 'Groundeddeltaoverride Status', 'Status'),
+    (1624, 'GENSETCONTROLLER_IDLE_REQUEST_ACTIVE', 'Gensetcontroller Idle Request Active', 'Status'),
+    (1625, 'COMSCONTROLGROUP_LAMP_TEST_ACTIVE', 'Comscontrolgroup Lamp Test Active', 'Status'),
+    (1626, 'BIASCONTROL_TAKE_OVER_LOAD_ACTIVE', 'Biascontrol Take Over Load Active', 'Status'),
+    (1627, 'GENSETCONTROLLER_LOWCOOLANTSTATUS_GLBL', 'Gensetcontroller Lowcoolantstatus Glbl', 'Status'),
+    (1628, 'SCALE_FACTOR_OVERRIDE_LOW_LINE_INPUT_GLBL', 'Scale Factor Override Low Line Input Glbl', 'Status'),
+    (1629, 'BREAKERLOCALREQUESTGENERATION_MAINS_FAIL_TEST_ACTIVE', 'Breakerlocalrequestgeneration Mains Fail Test Active', 'Status'),
+    (1630, 'BREAKERLOCALREQUESTGENERATION_MAINS_FAIL_TRANSFER_INHIBIT_FROM_PLC', 'Breakerlocalrequestgeneration Mains Fail Transfer Inhibit From Plc', 'Status'),
+    (1631, 'DEMANDSTARTSTOP_MAINTENANCEMODE', 'Demandstartstop Maintenancemode', 'Status'),
+    (1632, 'GENSETCONTROLLER_OFF_MODE_COOLDOWN', 'Gensetcontroller Off Mode Cooldown', 'Status'),
+    (1633, 'GENSETCONTROLLER_PARALLELED_TO_MAINS', 'Gensetcontroller Paralleled To Mains', 'Status'),
+    (1634, 'COMSCONTROLGROUP_RESET_ACTIVE', 'Comscontrolgroup Reset Active', 'Status'),
+    (1635, 'GENSETCONTROLLER_RESTART_DELAY_ACTIVE', 'Gensetcontroller Restart Delay Active', 'Status'),
+    (1636, 'SINGLE_PHASE_OVERRIDE_AC_SENSE_GLBL', 'Single Phase Override Ac Sense Glbl', 'Status'),
+    (1637, 'SINGLE_PHASE_OVERRIDE_INPUT_GLBL', 'Single Phase Override Input Glbl', 'Status'),
+    (1638, 'GENSETCONTROLLER_START_DELAY_BYPASS', 'Gensetcontroller Start Delay Bypass', 'Status'),
+    (1639, 'AUTOSYNCHRONIZER_ACTIVE', 'Autosynchronizer Active', 'Status'),
+    (1640, 'AUTOSYNCHRONIZER_BREAKER_CLOSE_OK', 'Autosynchronizer Breaker Close Ok', 'Status'),
+    (1641, 'AUTOSYNCHRONIZER_FREQ_OK', 'Autosynchronizer Freq Ok', 'Status'),
+    (1642, 'AUTOSYNCHRONIZER_PHASE_OK', 'Autosynchronizer Phase Ok', 'Status'),
+    (1643, 'AUTOSYNCHRONIZER_VOLT_OK', 'Autosynchronizer Volt Ok', 'Status'),
+    (1644, 'GENSETCONTROLLER_GLOBAL_SOFTALARM', 'Gensetcontroller Global Softalarm', 'Status'),
+    (1645, 'BREAKERTABLEHANDLER_BREAKERCONTROLGRANTED', 'Breakertablehandler Breakercontrolgranted', 'Status'),
+    (1646, 'GENBREAKER_OK_TO_CLOSE', 'Genbreaker Ok To Close', 'Status'),
+    (1647, 'GENBREAKER_OPEN_SETPOINT_REACHED', 'Genbreaker Open Setpoint Reached', 'Status'),
+    (1648, 'GENBREAKER_FAIL_TO_CLOSE_STATUS', 'Genbreaker Fail To Close Status', 'Status'),
+    (1649, 'GENBREAKER_FAIL_TO_OPEN_STATUS', 'Genbreaker Fail To Open Status', 'Status'),
+    (1650, 'GROUPBREAKER_OK_TO_CLOSE', 'Groupbreaker Ok To Close', 'Status'),
+    (1651, 'GROUPBREAKER_OPEN_SETPOINT_REACHED', 'Groupbreaker Open Setpoint Reached', 'Status'),
+    (1652, 'GROUPBREAKER_FAIL_TO_CLOSE_STATUS', 'Groupbreaker Fail To Close Status', 'Status'),
+    (1653, 'GROUPBREAKER_FAIL_TO_OPEN_STATUS', 'Groupbreaker Fail To Open Status', 'Status'),
+    (1654, 'MAINSBREAKER_OK_TO_CLOSE', 'Mainsbreaker Ok To Close', 'Status'),
+    (1655, 'MAINSBREAKER_OPEN_SETPOINT_REACHED', 'Mainsbreaker Open Setpoint Reached', 'Status'),
+    (1656, 'MAINSBREAKER_FAIL_TO_CLOSE_STATUS', 'Mainsbreaker Fail To Close Status', 'Status'),
+    (1657, 'MAINSBREAKER_FAIL_TO_OPEN_STATUS', 'Mainsbreaker Fail To Open Status', 'Status'),
+    (1658, 'TIEBREAKER_OK_TO_CLOSE', 'Tiebreaker Ok To Close', 'Status'),
+    (1659, 'TIEBREAKER_OPEN_SETPOINT_REACHED', 'Tiebreaker Open Setpoint Reached', 'Status'),
+    (1660, 'TIEBREAKER_FAIL_TO_CLOSE_STATUS', 'Tiebreaker Fail To Close Status', 'Status'),
+    (1661, 'TIEBREAKER_FAIL_TO_OPEN_STATUS', 'Tiebreaker Fail To Open Status', 'Status'),
+    (1662, 'TIEBREAKER2_OK_TO_CLOSE', 'Tiebreaker2 Ok To Close', 'Status'),
+    (1663, 'TIEBREAKER2_OPEN_SETPOINT_REACHED', 'Tiebreaker2 Open Setpoint Reached', 'Status'),
+    (1664, 'TIEBREAKER2_FAIL_TO_CLOSE_STATUS', 'Tiebreaker2 Fail To Close Status', 'Status'),
+    (1665, 'TIEBREAKER2_FAIL_TO_OPEN_STATUS', 'Tiebreaker2 Fail To Open Status', 'Status'),
+    (1666, 'GENCONDITION_FAILED', 'Gencondition Failed', 'Status'),
+    (1667, 'GENCONNECTION_FORWARDROTATION', 'Genconnection Forwardrotation', 'Status'),
+    (1668, 'GENCONNECTION_REVERSEROTATION', 'Genconnection Reverserotation', 'Status'),
+    (1669, 'BUS1CONDITION_FAILED', 'Bus1Condition Failed', 'Status'),
+    (1670, 'BUS1CONNECTION_FORWARDROTATION', 'Bus1Connection Forwardrotation', 'Status'),
+    (1671, 'BUS1CONNECTION_REVERSEROTATION', 'Bus1Connection Reverserotation', 'Status'),
+    (1672, 'BUS2CONDITION_FAILED', 'Bus2Condition Failed', 'Status'),
+    (1673, 'BUS2CONNECTION_FORWARDROTATION', 'Bus2Connection Forwardrotation', 'Status'),
+    (1674, 'BUS2CONNECTION_REVERSEROTATION', 'Bus2Connection Reverserotation', 'Status'),
+    (1675, 'GENSETCONTROLLER_RUNREQCOMS', 'Gensetcontroller Runreqcoms', 'Status'),
+    (1676, 'GENSETCONTROLLER_RUNREQCONTACTORPLC', 'Gensetcontroller Runreqcontactorplc', 'Status'),
+    (1677, 'GENSETCONTROLLER_RUNREQMAINSFAIL', 'Gensetcontroller Runreqmainsfail', 'Status'),
+    (1678, 'GENSETCONTROLLER_RUNREQGENEXERCISER', 'Gensetcontroller Runreqgenexerciser', 'Status'),
+    (1679, 'GENSETCONTROLLER_RUNREQDEMANDSTART', 'Gensetcontroller Runreqdemandstart', 'Status'),
+    (1680, 'GENSETCONTROLLER_RUNREQRUNWITHLOAD', 'Gensetcontroller Runreqrunwithload', 'Status'),
+    (1681, 'GENSETCONTROLLER_RUNREQENGINERUN', 'Gensetcontroller Runreqenginerun', 'Status'),
+    (1682, 'GENSETCONTROLLER_RUNREQLOGICGROUPSTART', 'Gensetcontroller Runreqlogicgroupstart', 'Status'),
+    (1683, 'GENSETCONTROLLER_RUNREQPEAKSHAVEGROUPSTART', 'Gensetcontroller Runreqpeakshavegroupstart', 'Status'),
+    (1684, 'MAINSPOWERCONTROLLER_RUNREQPEAKSHAVELOCALSTART', 'Mainspowercontroller Runreqpeakshavelocalstart', 'Status'),
+    (1685, 'GENSETCONTROLLER_RUNREQMAINSFAILGROUPSTART', 'Gensetcontroller Runreqmainsfailgroupstart', 'Status'),
+    (1686, 'GENSETCONTROLLER_RUNREQLOADTAKEOVERGROUPSTART', 'Gensetcontroller Runreqloadtakeovergroupstart', 'Status'),
+    (1687, 'MAINSPOWERCONTROLLER_BASELOADMODEACTIVE', 'Mainspowercontroller Baseloadmodeactive', 'Status'),
+    (1688, 'MAINSPOWERCONTROLLER_IMPORTEXPORTMODEACTIVE', 'Mainspowercontroller Importexportmodeactive', 'Status'),
+    (1689, 'MAINSPOWERCONTROLLER_PEAKSHAVEMODEACTIVE', 'Mainspowercontroller Peakshavemodeactive', 'Status'),
+    (1690, 'MAINSPOWERCONTROLLER_PEAKSHAVEINPROGRESS', 'Mainspowercontroller Peakshaveinprogress', 'Status'),
+    (1691, 'ALARMS_RTCNOTSETALM', 'Alarms Rtcnotsetalm', 'Status'),
+    (1692, 'ALARMS_RTCBATLOWALM', 'Alarms Rtcbatlowalm', 'Status');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterStatus', '', 4, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterStatus', 'IOStat', 'GroupBox', 0, 'Expansion Modules', -1, 'M'),
+    ('MeterStatus', 'IOStat.IOStatAEM1Connected', 'LED', 1, 'AEM1 Connected', -1, 'M'),
+    ('MeterStatus', 'IOStat.IOStatAEM2Connected', 'LED', 2, 'AEM2 Connected', -1, 'M'),
+    ('MeterStatus', 'IOStat.IOStatAEM3Connected', 'LED', 3, 'AEM3 Connected', -1, 'M'),
+    ('MeterStatus', 'IOStat.IOStatAEM4Connected', 'LED', 4, 'AEM4 Connected', -1, 'M'),
+    ('MeterStatus', 'IOStat.IOStatCEM1Connected', 'LED', 5, 'CEM1 Connected', -1, 'M'),
+    ('MeterStatus', 'IOStat.IOStatCEM2Connected', 'LED', 6, 'CEM2 Connected', -1, 'M'),
+    ('MeterStatus', 'IOStat.IOStatCEM3Connected', 'LED', 7, 'CEM3 Connected', -1, 'M'),
+    ('MeterStatus', 'IOStat.IOStatCEM4Connected', 'LED', 8, 'CEM4 Connected', -1, 'M'),
+    ('MeterStatus', 'IOStat.IOStatVRM1Connected', 'LED', 9, 'VRM1 Connected', -1, 'M'),
+    ('MeterStatus', 'Stat', 'GroupBox', 10, 'Status', -1, 'M'),
+    ('MeterStatus', 'Stat.StatAlrmSilence', 'LED', 11, 'Alrm Silence', -1, 'M'),
+    ('MeterStatus', 'Stat.StatAltFreqOverride', 'LED', 12, 'Alt Freq Override', -1, 'M'),
+    ('MeterStatus', 'Stat.StatAutoBrkrOperationInhibit', 'LED', 13, 'Auto Brkr Operation Inhibit', -1, 'M'),
+    ('MeterStatus', 'Stat.StatAutoTransferSwitch', 'LED', 14, 'Auto Transfer Switch', -1, 'M'),
+    ('MeterStatus', 'Stat.StatBatlOvride', 'LED', 15, 'Batl Ovride', -1, 'M'),
+    ('MeterStatus', 'Stat.StatBattChargerFail', 'LED', 16, 'Batt Charger Fail', -1, 'M'),
+    ('MeterStatus', 'Stat.StatClosedTransitionOvride', 'LED', 17, 'Closed Transition Ovride', -1, 'M'),
+    ('MeterStatus', 'Stat.StatCoolDownReqLogic', 'LED', 18, 'Cool Down Req Logic', -1, 'M'),
+    ('MeterStatus', 'Stat.StatCoolDownStopLogic', 'LED', 19, 'Cool Down Stop Logic', -1, 'M'),
+    ('MeterStatus', 'Stat.StatCooldownTimer', 'LED', 20, 'Cooldown Timer', -1, 'M'),
+    ('MeterStatus', 'Stat.StatEngineRunning', 'LED', 21, 'Engine Running', -1, 'M'),
+    ('MeterStatus', 'Stat.StatEpsSplyLoad', 'LED', 22, 'Eps Sply Load', -1, 'M'),
+    ('MeterStatus', 'Stat.StatExternalStartDelay', 'LED', 23, 'External Start Delay', -1, 'M'),
+    ('MeterStatus', 'Stat.StatFuelLeakDetect', 'LED', 24, 'Fuel Leak Detect', -1, 'M'),
+    ('MeterStatus', 'Stat.StatGrndDeltaOvride', 'LED', 25, 'Grnd Delta Ovride', -1, 'M'),
+    ('MeterStatus', 'Stat.StatIdleRequest', 'LED', 26, 'Idle Request', -1, 'M'),
+    ('MeterStatus', 'Stat.StatLampTestActive', 'LED', 27, 'Lamp Test Active', -1, 'M'),
+    ('MeterStatus', 'Stat.StatLoadTakeOver', 'LED', 28, 'Load Take Over', -1, 'M'),
+    ('MeterStatus', 'Stat.StatLoCoolLvl', 'LED', 29, 'Lo Cool Lvl', -1, 'M'),
+    ('MeterStatus', 'Stat.StatLoLineOvride', 'LED', 30, 'Lo Line Ovride', -1, 'M'),
+    ('MeterStatus', 'Stat.StatMainsFailTestActive', 'LED', 31, 'Mains Fail Test Active', -1, 'M'),
+    ('MeterStatus', 'Stat.StatMainsFailTransferInhibit', 'LED', 32, 'Mains Fail Transfer Inhibit', -1, 'M'),
+    ('MeterStatus', 'Stat.StatMaintMode', 'LED', 33, 'Maint Mode', -1, 'M'),
+    ('MeterStatus', 'Stat.StatOffModeCoolDown', 'LED', 34, 'Off Mode Cool Down', -1, 'M'),
+    ('MeterStatus', 'Stat.StatParallelToMains', 'LED', 35, 'Parallel To Mains', -1, 'M'),
+    ('MeterStatus', 'Stat.StatPfModeActive', 'LED', 36, 'Pf Mode Active', -1, 'M'),
+    ('MeterStatus', 'Stat.StatResetActive', 'LED', 37, 'Reset Active', -1, 'M'),
+    ('MeterStatus', 'Stat.StatRestartDelayActive', 'LED', 38, 'Restart Delay Active', -1, 'M'),
+    ('MeterStatus', 'Stat.StatSnglPhseAcOvride', 'LED', 39, 'Sngl Phse Ac Ovride', -1, 'M'),
+    ('MeterStatus', 'Stat.StatSnglPhseOvride', 'LED', 40, 'Sngl Phse Ovride', -1, 'M'),
+    ('MeterStatus', 'Stat.StatStartDelayBypass', 'LED', 41, 'Start Delay Bypass', -1, 'M'),
+    ('MeterStatus', 'Stat.StatSyncActive', 'LED', 42, 'Sync Active', -1, 'M'),
+    ('MeterStatus', 'Stat.StatSyncBreakerOK', 'LED', 43, 'Sync Breaker OK', -1, 'M'),
+    ('MeterStatus', 'Stat.StatSyncFreqOK', 'LED', 44, 'Sync Freq OK', -1, 'M'),
+    ('MeterStatus', 'Stat.StatSyncPhaseOK', 'LED', 45, 'Sync Phase OK', -1, 'M'),
+    ('MeterStatus', 'Stat.StatSyncVoltOK', 'LED', 46, 'Sync Volt OK', -1, 'M'),
+    ('MeterStatus', 'Stat.StatVarModeActive', 'LED', 47, 'Var Mode Active', -1, 'M'),
+    ('MeterStatus', 'Stat.StatGSoftAlarm', 'LED', 48, 'GSoft Alarm', -1, 'M'),
+    ('MeterStatus', 'Stat.StatBkrControlGranted', 'LED', 49, 'Bkr Control Granted', -1, 'M'),
+    ('MeterStatus', 'Stat.StatClockNotSet', 'LED', 50, 'Clock Not Set', -1, 'M'),
+    ('MeterStatus', 'Stat.StatClockBattLow', 'LED', 51, 'Clock Batt Low', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat', 'GroupBox', 52, 'Status', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatEpsSplyLoad', 'LED', 53, 'Eps Sply Load', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatLoLineOvride', 'LED', 54, 'Lo Line Ovride', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatGrndDeltaOvride', 'LED', 55, 'Grnd Delta Ovride', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatSnglPhseAcOvride', 'LED', 56, 'Sngl Phse Ac Ovride', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatSnglPhseOvride', 'LED', 57, 'Sngl Phse Ovride', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatBattChargerFail', 'LED', 58, 'Batt Charger Fail', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatAltFreqOverride', 'LED', 59, 'Alt Freq Override', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatLampTestActive', 'LED', 60, 'Lamp Test Active', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatLoadTakeOver', 'LED', 61, 'Load Take Over', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatMainsFailTestActive', 'LED', 62, 'Mains Fail Test Active', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatParallelToMains', 'LED', 63, 'Parallel To Mains', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatSyncActive', 'LED', 64, 'Sync Active', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatSyncBreakerOK', 'LED', 65, 'Sync Breaker OK', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatSyncFreqOK', 'LED', 66, 'Sync Freq OK', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatSyncPhaseOK', 'LED', 67, 'Sync Phase OK', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatSyncVoltOK', 'LED', 68, 'Sync Volt OK', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatMainsFailTransferInhibit', 'LED', 69, 'Mains Fail Transfer Inhibit', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatAutoBrkrOperationInhibit', 'LED', 70, 'Auto Brkr Operation Inhibit', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatClosedTransitionOvride', 'LED', 71, 'Closed Transition Ovride', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatBkrControlGranted', 'LED', 72, 'Bkr Control Granted', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatClockNotSet', 'LED', 73, 'Clock Not Set', -1, 'M'),
+    ('MeterStatus', 'TieBrkStat.TieBrkStatClockBattLow', 'LED', 74, 'Clock Batt Low', -1, 'M'),
+    ('MeterStatus', 'BkrStatGen', 'GroupBox', 75, 'Generator Breaker', -1, 'M'),
+    ('MeterStatus', 'BkrStatGen.BkrStatGenClosed', 'LED', 76, 'Closed', -1, 'M'),
+    ('MeterStatus', 'BkrStatGen.BkrStatGenOKtoClose', 'LED', 77, 'OKto Close', -1, 'M'),
+    ('MeterStatus', 'BkrStatGen.BkrStatGenOKtoOpen', 'LED', 78, 'OKto Open', -1, 'M'),
+    ('MeterStatus', 'BkrStatGen.BkrStatGenFailtoClose', 'LED', 79, 'Failto Close', -1, 'M'),
+    ('MeterStatus', 'BkrStatGen.BkrStatGenFailtoOpen', 'LED', 80, 'Failto Open', -1, 'M'),
+    ('MeterStatus', 'BkrStatGroup', 'GroupBox', 81, 'Group Breaker', -1, 'M'),
+    ('MeterStatus', 'BkrStatGroup.BkrStatGroupClosed', 'LED', 82, 'Closed', -1, 'M'),
+    ('MeterStatus', 'BkrStatGroup.BkrStatGroupOKtoClose', 'LED', 83, 'OKto Close', -1, 'M'),
+    ('MeterStatus', 'BkrStatGroup.BkrStatGroupOKtoOpen', 'LED', 84, 'OKto Open', -1, 'M'),
+    ('MeterStatus', 'BkrStatGroup.BkrStatGroupFailtoClose', 'LED', 85, 'Failto Close', -1, 'M'),
+    ('MeterStatus', 'BkrStatGroup.BkrStatGroupFailtoOpen', 'LED', 86, 'Failto Open', -1, 'M'),
+    ('MeterStatus', 'BkrStatMains', 'GroupBox', 87, 'Mains Breaker', -1, 'M'),
+    ('MeterStatus', 'BkrStatMains.BkrStatMainsClosed', 'LED', 88, 'Closed', -1, 'M'),
+    ('MeterStatus', 'BkrStatMains.BkrStatMainsOKtoClose', 'LED', 89, 'OKto Close', -1, 'M'),
+    ('MeterStatus', 'BkrStatMains.BkrStatMainsOKtoOpen', 'LED', 90, 'OKto Open', -1, 'M'),
+    ('MeterStatus', 'BkrStatMains.BkrStatMainsFailtoClose', 'LED', 91, 'Failto Close', -1, 'M'),
+    ('MeterStatus', 'BkrStatMains.BkrStatMainsFailtoOpen', 'LED', 92, 'Failto Open', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie2', 'GroupBox', 93, 'Tie Breaker 2', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie2.BkrStatTie2Closed', 'LED', 94, 'Closed', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie2.BkrStatTie2OKtoClose', 'LED', 95, 'OKto Close', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie2.BkrStatTie2OKtoOpen', 'LED', 96, 'OKto Open', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie2.BkrStatTie2FailtoClose', 'LED', 97, 'Failto Close', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie2.BkrStatTie2FailtoOpen', 'LED', 98, 'Failto Open', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie', 'GroupBox', 99, 'Tie Breaker', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie.BkrStatTieClosed', 'LED', 100, 'Closed', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie.BkrStatTieOKtoClose', 'LED', 101, 'OKto Close', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie.BkrStatTieOKtoOpen', 'LED', 102, 'OKto Open', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie.BkrStatTieFailtoClose', 'LED', 103, 'Failto Close', -1, 'M'),
+    ('MeterStatus', 'BkrStatTie.BkrStatTieFailtoOpen', 'LED', 104, 'Failto Open', -1, 'M'),
+    ('MeterStatus', 'ConditionGen', 'GroupBox', 105, 'Gen Condition', -1, 'M'),
+    ('MeterStatus', 'ConditionGen.ConditionGenDead', 'LED', 106, 'Dead', -1, 'M'),
+    ('MeterStatus', 'ConditionGen.ConditionGenFailed', 'LED', 107, 'Failed', -1, 'M'),
+    ('MeterStatus', 'ConditionGen.ConditionGenStable', 'LED', 108, 'Stable', -1, 'M'),
+    ('MeterStatus', 'ConditionGen.ConditionGenForwardRotation', 'LED', 109, 'Forward Rotation', -1, 'M'),
+    ('MeterStatus', 'ConditionGen.ConditionGenReverseRotation', 'LED', 110, 'Reverse Rotation', -1, 'M'),
+    ('MeterStatus', 'ConditionBus1', 'GroupBox', 111, 'Bus 1 Condition', -1, 'M'),
+    ('MeterStatus', 'ConditionBus1.ConditionBus1Dead', 'LED', 112, 'Dead', -1, 'M'),
+    ('MeterStatus', 'ConditionBus1.ConditionBus1Failed', 'LED', 113, 'Failed', -1, 'M'),
+    ('MeterStatus', 'ConditionBus1.ConditionBus1Stable', 'LED', 114, 'Stable', -1, 'M'),
+    ('MeterStatus', 'ConditionBus1.ConditionBus1ForwardRotation', 'LED', 115, 'Forward Rotation', -1, 'M'),
+    ('MeterStatus', 'ConditionBus1.ConditionBus1ReverseRotation', 'LED', 116, 'Reverse Rotation', -1, 'M'),
+    ('MeterStatus', 'ConditionBus2', 'GroupBox', 117, 'Bus 2 Condition', -1, 'M'),
+    ('MeterStatus', 'ConditionBus2.ConditionBus2Dead', 'LED', 118, 'Dead', -1, 'M'),
+    ('MeterStatus', 'ConditionBus2.ConditionBus2Failed', 'LED', 119, 'Failed', -1, 'M'),
+    ('MeterStatus', 'ConditionBus2.ConditionBus2Stable', 'LED', 120, 'Stable', -1, 'M'),
+    ('MeterStatus', 'ConditionBus2.ConditionBus2ForwardRotation', 'LED', 121, 'Forward Rotation', -1, 'M'),
+    ('MeterStatus', 'ConditionBus2.ConditionBus2ReverseRotation', 'LED', 122, 'Reverse Rotation', -1, 'M'),
+    ('MeterStatus', 'RunRequest', 'GroupBox', 123, 'Run Requests', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestComs', 'LED', 124, 'Coms', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestContactOrPLC', 'LED', 125, 'Contact Or PLC', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestMainsFail', 'LED', 126, 'Mains Fail', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestGenExerciser', 'LED', 127, 'Gen Exerciser', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestDemandStart', 'LED', 128, 'Demand Start', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestRunWithLoad', 'LED', 129, 'Run With Load', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestEngineRun', 'LED', 130, 'Engine Run', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestLogicGroupStart', 'LED', 131, 'Logic Group Start', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestPeakShaveGroupStart', 'LED', 132, 'Peak Shave Group Start', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestPeakShaveLocalStart', 'LED', 133, 'Peak Shave Local Start', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestMainsFailGroupStart', 'LED', 134, 'Mains Fail Group Start', -1, 'M'),
+    ('MeterStatus', 'RunRequest.RunRequestLoadTakeoverGroupStart', 'LED', 135, 'Load Takeover Group Start', -1, 'M'),
+    ('MeterStatus', 'MainsPower', 'GroupBox', 136, 'Mains Power Control', -1, 'M'),
+    ('MeterStatus', 'MainsPower.MainsPowerBaseloadMode', 'LED', 137, 'Baseload Mode', -1, 'M'),
+    ('MeterStatus', 'MainsPower.MainsPowerImportExportMode', 'LED', 138, 'Import Export Mode', -1, 'M'),
+    ('MeterStatus', 'MainsPower.MainsPowerPeakShaveMode', 'LED', 139, 'Peak Shave Mode', -1, 'M'),
+    ('MeterStatus', 'MainsPower.MainsPowerPeakShaveInProgress', 'LED', 140, 'Peak Shave In Progress', -1, 'M'),
+    ('MeterStatus', 'Vrm', 'GroupBox', 141, 'Voltage Regulation', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmAVRActive', 'LED', 142, 'AVRActive', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmFCRActive', 'LED', 143, 'FCRActive', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmOELActive', 'LED', 144, 'OELActive', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmUELActive', 'LED', 145, 'UELActive', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmUnderfreqActive', 'LED', 146, 'Underfreq Active', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmPrePos1Active', 'LED', 147, 'Pre Pos1 Active', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmPrePos2Active', 'LED', 148, 'Pre Pos2 Active', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmPrePos3Active', 'LED', 149, 'Pre Pos3 Active', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmPrePos4Active', 'LED', 150, 'Pre Pos4 Active', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmPrePos5Active', 'LED', 151, 'Pre Pos5 Active', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmSoftStartActive', 'LED', 152, 'Soft Start Active', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmSetpointUpperLimit', 'LED', 153, 'Setpoint Upper Limit', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmSetpointLowerLimit', 'LED', 154, 'Setpoint Lower Limit', -1, 'M'),
+    ('MeterStatus', 'Vrm.VrmNullBalance', 'LED', 155, 'Null Balance', -1, 'M'),
+    ('MeterStatus', 'Eth', 'GroupBox', 156, 'Ethernet', -1, 'M'),
+    ('MeterStatus', 'Bus2', 'GroupBox', 157, 'Bus 2', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('8.7', 'Status', 'MeterStatus', '', 'MeterStatusController');
+
+-- sys (5): the mains power setpoints' ranges by configuration membership (MainsPowerController.GetConfigurationMembership:
+-- a setting named after its setpoint handler takes that setpoint's row).
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
+    ('SysMainsKw', 'SysMainsKw_Baseload', 'Single', 'BaseloadSetpoint', '0', '30000', '1', 'Number'),
+    ('SysMainsKw', 'SysMainsKw_PeakShave', 'Single', 'PeakShaveSetpoint', '0', '30000', '1', 'Number'),
+    ('SysMainsKw', 'SysMainsKw_ImportExport', 'Single', 'ImportExportSetpoint', '-30000', '30000', '1', 'Number'),
+    ('SysMainsPf', 'SysMainsPf_ImportExport', 'Single', 'ImportExportSetpoint', '-1', '1', '0.01', 'Number');
+-- (mta) The programmable inputs' functions as the live collection holds them (Domain.BattleInput ... read by key).
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('ProgFunc.ATSInput',
+    'ProgFunc.GDOInput', 'ProgFunc.BOInput', 'ProgFunc.LLOInput', 'ProgFunc.SPOInput', 'ProgFunc.SPACOInput', 'ProgFunc.BattChargeInput',
+    'ProgFunc.LoCoolInput', 'ProgFunc.FuelLeakInput');
+-- (mta) AEM inputs (generated MeterAemInputs, MeterAnalogNumInputsController by the module's suffix 1-4): each analog,
+-- RTD and thermocouple input's scaled and raw readings titled by the module's input labels, all off while the module
+-- is not enabled; Calibrate opens the module's calibration.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterAemInputs_1:AnalogInput1', 5, 'AEM1Metering.AnalogInput1', '408700300', 'MtaReading', 'Analog Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogRawInput1', 5, 'AEM1Metering.AnalogRawInput1', '408700301', 'MtaReading', 'Analog Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogInput2', 5, 'AEM1Metering.AnalogInput2', '408700302', 'MtaReading', 'Analog Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogRawInput2', 5, 'AEM1Metering.AnalogRawInput2', '408700303', 'MtaReading', 'Analog Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogInput3', 5, 'AEM1Metering.AnalogInput3', '408700304', 'MtaReading', 'Analog Input 3', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogRawInput3', 5, 'AEM1Metering.AnalogRawInput3', '408700305', 'MtaReading', 'Analog Input 3 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogInput4', 5, 'AEM1Metering.AnalogInput4', '408700306', 'MtaReading', 'Analog Input 4', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogRawInput4', 5, 'AEM1Metering.AnalogRawInput4', '408700307', 'MtaReading', 'Analog Input 4 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogInput5', 5, 'AEM1Metering.AnalogInput5', '408700308', 'MtaReading', 'Analog Input 5', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogRawInput5', 5, 'AEM1Metering.AnalogRawInput5', '408700309', 'MtaReading', 'Analog Input 5 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogInput6', 5, 'AEM1Metering.AnalogInput6', '408700310', 'MtaReading', 'Analog Input 6', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogRawInput6', 5, 'AEM1Metering.AnalogRawInput6', '408700311', 'MtaReading', 'Analog Input 6 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogInput7', 5, 'AEM1Metering.AnalogInput7', '408700312', 'MtaReading', 'Analog Input 7', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogRawInput7', 5, 'AEM1Metering.AnalogRawInput7', '408700313', 'MtaReading', 'Analog Input 7 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogInput8', 5, 'AEM1Metering.AnalogInput8', '408700314', 'MtaReading', 'Analog Input 8', 1, 0, '', 0),
+    ('MeterAemInputs_1:AnalogRawInput8', 5, 'AEM1Metering.AnalogRawInput8', '408700315', 'MtaReading', 'Analog Input 8 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDInput1', 5, 'AEM1Metering.RTDInput1', '408700316', 'MtaReading', 'RTD Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDRawInput1', 5, 'AEM1Metering.RTDRawInput1', '408700317', 'MtaReading', 'RTD Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDInput2', 5, 'AEM1Metering.RTDInput2', '408700318', 'MtaReading', 'RTD Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDRawInput2', 5, 'AEM1Metering.RTDRawInput2', '408700319', 'MtaReading', 'RTD Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDInput3', 5, 'AEM1Metering.RTDInput3', '408700320', 'MtaReading', 'RTD Input 3', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDRawInput3', 5, 'AEM1Metering.RTDRawInput3', '408700321', 'MtaReading', 'RTD Input 3 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDInput4', 5, 'AEM1Metering.RTDInput4', '408700322', 'MtaReading', 'RTD Input 4', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDRawInput4', 5, 'AEM1Metering.RTDRawInput4', '408700323', 'MtaReading', 'RTD Input 4 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDInput5', 5, 'AEM1Metering.RTDInput5', '408700324', 'MtaReading', 'RTD Input 5', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDRawInput5', 5, 'AEM1Metering.RTDRawInput5', '408700325', 'MtaReading', 'RTD Input 5 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDInput6', 5, 'AEM1Metering.RTDInput6', '408700326', 'MtaReading', 'RTD Input 6', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDRawInput6', 5, 'AEM1Metering.RTDRawInput6', '408700327', 'MtaReading', 'RTD Input 6 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDInput7', 5, 'AEM1Metering.RTDInput7', '408700328', 'MtaReading', 'RTD Input 7', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDRawInput7', 5, 'AEM1Metering.RTDRawInput7', '408700329', 'MtaReading', 'RTD Input 7 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDInput8', 5, 'AEM1Metering.RTDInput8', '408700330', 'MtaReading', 'RTD Input 8', 1, 0, '', 0),
+    ('MeterAemInputs_1:RTDRawInput8', 5, 'AEM1Metering.RTDRawInput8', '408700331', 'MtaReading', 'RTD Input 8 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:ThermoInput1', 5, 'AEM1Metering.ThermoInput1', '408700332', 'MtaReading', 'Thermocouple Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_1:ThermoRawInput1', 5, 'AEM1Metering.ThermoRawInput1', '408700333', 'MtaReading', 'Thermocouple Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_1:ThermoInput2', 5, 'AEM1Metering.ThermoInput2', '408700334', 'MtaReading', 'Thermocouple Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_1:ThermoRawInput2', 5, 'AEM1Metering.ThermoRawInput2', '408700335', 'MtaReading', 'Thermocouple Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogInput1', 5, 'AEM2Metering.AnalogInput1', '408700336', 'MtaReading', 'Analog Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogRawInput1', 5, 'AEM2Metering.AnalogRawInput1', '408700337', 'MtaReading', 'Analog Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogInput2', 5, 'AEM2Metering.AnalogInput2', '408700338', 'MtaReading', 'Analog Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogRawInput2', 5, 'AEM2Metering.AnalogRawInput2', '408700339', 'MtaReading', 'Analog Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogInput3', 5, 'AEM2Metering.AnalogInput3', '408700340', 'MtaReading', 'Analog Input 3', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogRawInput3', 5, 'AEM2Metering.AnalogRawInput3', '408700341', 'MtaReading', 'Analog Input 3 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogInput4', 5, 'AEM2Metering.AnalogInput4', '408700342', 'MtaReading', 'Analog Input 4', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogRawInput4', 5, 'AEM2Metering.AnalogRawInput4', '408700343', 'MtaReading', 'Analog Input 4 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogInput5', 5, 'AEM2Metering.AnalogInput5', '408700344', 'MtaReading', 'Analog Input 5', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogRawInput5', 5, 'AEM2Metering.AnalogRawInput5', '408700345', 'MtaReading', 'Analog Input 5 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogInput6', 5, 'AEM2Metering.AnalogInput6', '408700346', 'MtaReading', 'Analog Input 6', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogRawInput6', 5, 'AEM2Metering.AnalogRawInput6', '408700347', 'MtaReading', 'Analog Input 6 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogInput7', 5, 'AEM2Metering.AnalogInput7', '408700348', 'MtaReading', 'Analog Input 7', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogRawInput7', 5, 'AEM2Metering.AnalogRawInput7', '408700349', 'MtaReading', 'Analog Input 7 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogInput8', 5, 'AEM2Metering.AnalogInput8', '408700350', 'MtaReading', 'Analog Input 8', 1, 0, '', 0),
+    ('MeterAemInputs_2:AnalogRawInput8', 5, 'AEM2Metering.AnalogRawInput8', '408700351', 'MtaReading', 'Analog Input 8 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDInput1', 5, 'AEM2Metering.RTDInput1', '408700352', 'MtaReading', 'RTD Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDRawInput1', 5, 'AEM2Metering.RTDRawInput1', '408700353', 'MtaReading', 'RTD Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDInput2', 5, 'AEM2Metering.RTDInput2', '408700354', 'MtaReading', 'RTD Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDRawInput2', 5, 'AEM2Metering.RTDRawInput2', '408700355', 'MtaReading', 'RTD Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDInput3', 5, 'AEM2Metering.RTDInput3', '408700356', 'MtaReading', 'RTD Input 3', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDRawInput3', 5, 'AEM2Metering.RTDRawInput3', '408700357', 'MtaReading', 'RTD Input 3 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDInput4', 5, 'AEM2Metering.RTDInput4', '408700358', 'MtaReading', 'RTD Input 4', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDRawInput4', 5, 'AEM2Metering.RTDRawInput4', '408700359', 'MtaReading', 'RTD Input 4 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDInput5', 5, 'AEM2Metering.RTDInput5', '408700360', 'MtaReading', 'RTD Input 5', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDRawInput5', 5, 'AEM2Metering.RTDRawInput5', '408700361', 'MtaReading', 'RTD Input 5 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDInput6', 5, 'AEM2Metering.RTDInput6', '408700362', 'MtaReading', 'RTD Input 6', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDRawInput6', 5, 'AEM2Metering.RTDRawInput6', '408700363', 'MtaReading', 'RTD Input 6 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDInput7', 5, 'AEM2Metering.RTDInput7', '408700364', 'MtaReading', 'RTD Input 7', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDRawInput7', 5, 'AEM2Metering.RTDRawInput7', '408700365', 'MtaReading', 'RTD Input 7 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDInput8', 5, 'AEM2Metering.RTDInput8', '408700366', 'MtaReading', 'RTD Input 8', 1, 0, '', 0),
+    ('MeterAemInputs_2:RTDRawInput8', 5, 'AEM2Metering.RTDRawInput8', '408700367', 'MtaReading', 'RTD Input 8 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:ThermoInput1', 5, 'AEM2Metering.ThermoInput1', '408700368', 'MtaReading', 'Thermocouple Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_2:ThermoRawInput1', 5, 'AEM2Metering.ThermoRawInput1', '408700369', 'MtaReading', 'Thermocouple Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_2:ThermoInput2', 5, 'AEM2Metering.ThermoInput2', '408700370', 'MtaReading', 'Thermocouple Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_2:ThermoRawInput2', 5, 'AEM2Metering.ThermoRawInput2', '408700371', 'MtaReading', 'Thermocouple Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogInput1', 5, 'AEM3Metering.AnalogInput1', '408700372', 'MtaReading', 'Analog Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogRawInput1', 5, 'AEM3Metering.AnalogRawInput1', '408700373', 'MtaReading', 'Analog Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogInput2', 5, 'AEM3Metering.AnalogInput2', '408700374', 'MtaReading', 'Analog Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogRawInput2', 5, 'AEM3Metering.AnalogRawInput2', '408700375', 'MtaReading', 'Analog Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogInput3', 5, 'AEM3Metering.AnalogInput3', '408700376', 'MtaReading', 'Analog Input 3', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogRawInput3', 5, 'AEM3Metering.AnalogRawInput3', '408700377', 'MtaReading', 'Analog Input 3 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogInput4', 5, 'AEM3Metering.AnalogInput4', '408700378', 'MtaReading', 'Analog Input 4', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogRawInput4', 5, 'AEM3Metering.AnalogRawInput4', '408700379', 'MtaReading', 'Analog Input 4 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogInput5', 5, 'AEM3Metering.AnalogInput5', '408700380', 'MtaReading', 'Analog Input 5', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogRawInput5', 5, 'AEM3Metering.AnalogRawInput5', '408700381', 'MtaReading', 'Analog Input 5 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogInput6', 5, 'AEM3Metering.AnalogInput6', '408700382', 'MtaReading', 'Analog Input 6', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogRawInput6', 5, 'AEM3Metering.AnalogRawInput6', '408700383', 'MtaReading', 'Analog Input 6 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogInput7', 5, 'AEM3Metering.AnalogInput7', '408700384', 'MtaReading', 'Analog Input 7', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogRawInput7', 5, 'AEM3Metering.AnalogRawInput7', '408700385', 'MtaReading', 'Analog Input 7 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogInput8', 5, 'AEM3Metering.AnalogInput8', '408700386', 'MtaReading', 'Analog Input 8', 1, 0, '', 0),
+    ('MeterAemInputs_3:AnalogRawInput8', 5, 'AEM3Metering.AnalogRawInput8', '408700387', 'MtaReading', 'Analog Input 8 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDInput1', 5, 'AEM3Metering.RTDInput1', '408700388', 'MtaReading', 'RTD Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDRawInput1', 5, 'AEM3Metering.RTDRawInput1', '408700389', 'MtaReading', 'RTD Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDInput2', 5, 'AEM3Metering.RTDInput2', '408700390', 'MtaReading', 'RTD Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDRawInput2', 5, 'AEM3Metering.RTDRawInput2', '408700391', 'MtaReading', 'RTD Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDInput3', 5, 'AEM3Metering.RTDInput3', '408700392', 'MtaReading', 'RTD Input 3', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDRawInput3', 5, 'AEM3Metering.RTDRawInput3', '408700393', 'MtaReading', 'RTD Input 3 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDInput4', 5, 'AEM3Metering.RTDInput4', '408700394', 'MtaReading', 'RTD Input 4', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDRawInput4', 5, 'AEM3Metering.RTDRawInput4', '408700395', 'MtaReading', 'RTD Input 4 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDInput5', 5, 'AEM3Metering.RTDInput5', '408700396', 'MtaReading', 'RTD Input 5', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDRawInput5', 5, 'AEM3Metering.RTDRawInput5', '408700397', 'MtaReading', 'RTD Input 5 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDInput6', 5, 'AEM3Metering.RTDInput6', '408700398', 'MtaReading', 'RTD Input 6', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDRawInput6', 5, 'AEM3Metering.RTDRawInput6', '408700399', 'MtaReading', 'RTD Input 6 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDInput7', 5, 'AEM3Metering.RTDInput7', '408700400', 'MtaReading', 'RTD Input 7', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDRawInput7', 5, 'AEM3Metering.RTDRawInput7', '408700401', 'MtaReading', 'RTD Input 7 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDInput8', 5, 'AEM3Metering.RTDInput8', '408700402', 'MtaReading', 'RTD Input 8', 1, 0, '', 0),
+    ('MeterAemInputs_3:RTDRawInput8', 5, 'AEM3Metering.RTDRawInput8', '408700403', 'MtaReading', 'RTD Input 8 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:ThermoInput1', 5, 'AEM3Metering.ThermoInput1', '408700404', 'MtaReading', 'Thermocouple Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_3:ThermoRawInput1', 5, 'AEM3Metering.ThermoRawInput1', '408700405', 'MtaReading', 'Thermocouple Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_3:ThermoInput2', 5, 'AEM3Metering.ThermoInput2', '408700406', 'MtaReading', 'Thermocouple Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_3:ThermoRawInput2', 5, 'AEM3Metering.ThermoRawInput2', '408700407', 'MtaReading', 'Thermocouple Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogInput1', 5, 'AEM4Metering.AnalogInput1', '408700408', 'MtaReading', 'Analog Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogRawInput1', 5, 'AEM4Metering.AnalogRawInput1', '408700409', 'MtaReading', 'Analog Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogInput2', 5, 'AEM4Metering.AnalogInput2', '408700410', 'MtaReading', 'Analog Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogRawInput2', 5, 'AEM4Metering.AnalogRawInput2', '408700411', 'MtaReading', 'Analog Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogInput3', 5, 'AEM4Metering.AnalogInput3', '408700412', 'MtaReading', 'Analog Input 3', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogRawInput3', 5, 'AEM4Metering.AnalogRawInput3', '408700413', 'MtaReading', 'Analog Input 3 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogInput4', 5, 'AEM4Metering.AnalogInput4', '408700414', 'MtaReading', 'Analog Input 4', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogRawInput4', 5, 'AEM4Metering.AnalogRawInput4', '408700415', 'MtaReading', 'Analog Input 4 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogInput5', 5, 'AEM4Metering.AnalogInput5', '408700416', 'MtaReading', 'Analog Input 5', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogRawInput5', 5, 'AEM4Metering.AnalogRawInput5', '408700417', 'MtaReading', 'Analog Input 5 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogInput6', 5, 'AEM4Metering.AnalogInput6', '408700418', 'MtaReading', 'Analog Input 6', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogRawInput6', 5, 'AEM4Metering.AnalogRawInput6', '408700419', 'MtaReading', 'Analog Input 6 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogInput7', 5, 'AEM4Metering.AnalogInput7', '408700420', 'MtaReading', 'Analog Input 7', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogRawInput7', 5, 'AEM4Metering.AnalogRawInput7', '408700421', 'MtaReading', 'Analog Input 7 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogInput8', 5, 'AEM4Metering.AnalogInput8', '408700422', 'MtaReading', 'Analog Input 8', 1, 0, '', 0),
+    ('MeterAemInputs_4:AnalogRawInput8', 5, 'AEM4Metering.AnalogRawInput8', '408700423', 'MtaReading', 'Analog Input 8 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDInput1', 5, 'AEM4Metering.RTDInput1', '408700424', 'MtaReading', 'RTD Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDRawInput1', 5, 'AEM4Metering.RTDRawInput1', '408700425', 'MtaReading', 'RTD Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDInput2', 5, 'AEM4Metering.RTDInput2', '408700426', 'MtaReading', 'RTD Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDRawInput2', 5, 'AEM4Metering.RTDRawInput2', '408700427', 'MtaReading', 'RTD Input 2 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDInput3', 5, 'AEM4Metering.RTDInput3', '408700428', 'MtaReading', 'RTD Input 3', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDRawInput3', 5, 'AEM4Metering.RTDRawInput3', '408700429', 'MtaReading', 'RTD Input 3 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDInput4', 5, 'AEM4Metering.RTDInput4', '408700430', 'MtaReading', 'RTD Input 4', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDRawInput4', 5, 'AEM4Metering.RTDRawInput4', '408700431', 'MtaReading', 'RTD Input 4 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDInput5', 5, 'AEM4Metering.RTDInput5', '408700432', 'MtaReading', 'RTD Input 5', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDRawInput5', 5, 'AEM4Metering.RTDRawInput5', '408700433', 'MtaReading', 'RTD Input 5 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDInput6', 5, 'AEM4Metering.RTDInput6', '408700434', 'MtaReading', 'RTD Input 6', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDRawInput6', 5, 'AEM4Metering.RTDRawInput6', '408700435', 'MtaReading', 'RTD Input 6 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDInput7', 5, 'AEM4Metering.RTDInput7', '408700436', 'MtaReading', 'RTD Input 7', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDRawInput7', 5, 'AEM4Metering.RTDRawInput7', '408700437', 'MtaReading', 'RTD Input 7 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDInput8', 5, 'AEM4Metering.RTDInput8', '408700438', 'MtaReading', 'RTD Input 8', 1, 0, '', 0),
+    ('MeterAemInputs_4:RTDRawInput8', 5, 'AEM4Metering.RTDRawInput8', '408700439', 'MtaReading', 'RTD Input 8 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:ThermoInput1', 5, 'AEM4Metering.ThermoInput1', '408700440', 'MtaReading', 'Thermocouple Input 1', 1, 0, '', 0),
+    ('MeterAemInputs_4:ThermoRawInput1', 5, 'AEM4Metering.ThermoRawInput1', '408700441', 'MtaReading', 'Thermocouple Input 1 Raw', 1, 0, '', 0),
+    ('MeterAemInputs_4:ThermoInput2', 5, 'AEM4Metering.ThermoInput2', '408700442', 'MtaReading', 'Thermocouple Input 2', 1, 0, '', 0),
+    ('MeterAemInputs_4:ThermoRawInput2', 5, 'AEM4Metering.ThermoRawInput2', '408700443', 'MtaReading', 'Thermocouple Input 2 Raw', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
+    ('AEM1Metering.AnalogInput1', '0'),
+    ('AEM1Metering.AnalogRawInput1', '0'),
+    ('AEM1Metering.AnalogInput2', '0'),
+    ('AEM1Metering.AnalogRawInput2', '0'),
+    ('AEM1Metering.AnalogInput3', '0'),
+    ('AEM1Metering.AnalogRawInput3', '0'),
+    ('AEM1Metering.AnalogInput4', '0'),
+    ('AEM1Metering.AnalogRawInput4', '0'),
+    ('AEM1Metering.AnalogInput5', '0'),
+    ('AEM1Metering.AnalogRawInput5', '0'),
+    ('AEM1Metering.AnalogInput6', '0'),
+    ('AEM1Metering.AnalogRawInput6', '0'),
+    ('AEM1Metering.AnalogInput7', '0'),
+    ('AEM1Metering.AnalogRawInput7', '0'),
+    ('AEM1Metering.AnalogInput8', '0'),
+    ('AEM1Metering.AnalogRawInput8', '0'),
+    ('AEM1Metering.RTDInput1', '0'),
+    ('AEM1Metering.RTDRawInput1', '0'),
+    ('AEM1Metering.RTDInput2', '0'),
+    ('AEM1Metering.RTDRawInput2', '0'),
+    ('AEM1Metering.RTDInput3', '0'),
+    ('AEM1Metering.RTDRawInput3', '0'),
+    ('AEM1Metering.RTDInput4', '0'),
+    ('AEM1Metering.RTDRawInput4', '0'),
+    ('AEM1Metering.RTDInput5', '0'),
+    ('AEM1Metering.RTDRawInput5', '0'),
+    ('AEM1Metering.RTDInput6', '0'),
+    ('AEM1Metering.RTDRawInput6', '0'),
+    ('AEM1Metering.RTDInput7', '0'),
+    ('AEM1Metering.RTDRawInput7', '0'),
+    ('AEM1Metering.RTDInput8', '0'),
+    ('AEM1Metering.RTDRawInput8', '0'),
+    ('AEM1Metering.ThermoInput1', '0'),
+    ('AEM1Metering.ThermoRawInput1', '0'),
+    ('AEM1Metering.ThermoInput2', '0'),
+    ('AEM1Metering.ThermoRawInput2', '0'),
+    ('AEM2Metering.AnalogInput1', '0'),
+    ('AEM2Metering.AnalogRawInput1', '0'),
+    ('AEM2Metering.AnalogInput2', '0'),
+    ('AEM2Metering.AnalogRawInput2', '0'),
+    ('AEM2Metering.AnalogInput3', '0'),
+    ('AEM2Metering.AnalogRawInput3', '0'),
+    ('AEM2Metering.AnalogInput4', '0'),
+    ('AEM2Metering.AnalogRawInput4', '0'),
+    ('AEM2Metering.AnalogInput5', '0'),
+    ('AEM2Metering.AnalogRawInput5', '0'),
+    ('AEM2Metering.AnalogInput6', '0'),
+    ('AEM2Metering.AnalogRawInput6', '0'),
+    ('AEM2Metering.AnalogInput7', '0'),
+    ('AEM2Metering.AnalogRawInput7', '0'),
+    ('AEM2Metering.AnalogInput8', '0'),
+    ('AEM2Metering.AnalogRawInput8', '0'),
+    ('AEM2Metering.RTDInput1', '0'),
+    ('AEM2Metering.RTDRawInput1', '0'),
+    ('AEM2Metering.RTDInput2', '0'),
+    ('AEM2Metering.RTDRawInput2', '0'),
+    ('AEM2Metering.RTDInput3', '0'),
+    ('AEM2Metering.RTDRawInput3', '0'),
+    ('AEM2Metering.RTDInput4', '0'),
+    ('AEM2Metering.RTDRawInput4', '0'),
+    ('AEM2Metering.RTDInput5', '0'),
+    ('AEM2Metering.RTDRawInput5', '0'),
+    ('AEM2Metering.RTDInput6', '0'),
+    ('AEM2Metering.RTDRawInput6', '0'),
+    ('AEM2Metering.RTDInput7', '0'),
+    ('AEM2Metering.RTDRawInput7', '0'),
+    ('AEM2Metering.RTDInput8', '0'),
+    ('AEM2Metering.RTDRawInput8', '0'),
+    ('AEM2Metering.ThermoInput1', '0'),
+    ('AEM2Metering.ThermoRawInput1', '0'),
+    ('AEM2Metering.ThermoInput2', '0'),
+    ('AEM2Metering.ThermoRawInput2', '0'),
+    ('AEM3Metering.AnalogInput1', '0'),
+    ('AEM3Metering.AnalogRawInput1', '0'),
+    ('AEM3Metering.AnalogInput2', '0'),
+    ('AEM3Metering.AnalogRawInput2', '0'),
+    ('AEM3Metering.AnalogInput3', '0'),
+    ('AEM3Metering.AnalogRawInput3', '0'),
+    ('AEM3Metering.AnalogInput4', '0'),
+    ('AEM3Metering.AnalogRawInput4', '0'),
+    ('AEM3Metering.AnalogInput5', '0'),
+    ('AEM3Metering.AnalogRawInput5', '0'),
+    ('AEM3Metering.AnalogInput6', '0'),
+    ('AEM3Metering.AnalogRawInput6', '0'),
+    ('AEM3Metering.AnalogInput7', '0'),
+    ('AEM3Metering.AnalogRawInput7', '0'),
+    ('AEM3Metering.AnalogInput8', '0'),
+    ('AEM3Metering.AnalogRawInput8', '0'),
+    ('AEM3Metering.RTDInput1', '0'),
+    ('AEM3Metering.RTDRawInput1', '0'),
+    ('AEM3Metering.RTDInput2', '0'),
+    ('AEM3Metering.RTDRawInput2', '0'),
+    ('AEM3Metering.RTDInput3', '0'),
+    ('AEM3Metering.RTDRawInput3', '0'),
+    ('AEM3Metering.RTDInput4', '0'),
+    ('AEM3Metering.RTDRawInput4', '0'),
+    ('AEM3Metering.RTDInput5', '0'),
+    ('AEM3Metering.RTDRawInput5', '0'),
+    ('AEM3Metering.RTDInput6', '0'),
+    ('AEM3Metering.RTDRawInput6', '0'),
+    ('AEM3Metering.RTDInput7', '0'),
+    ('AEM3Metering.RTDRawInput7', '0'),
+    ('AEM3Metering.RTDInput8', '0'),
+    ('AEM3Metering.RTDRawInput8', '0'),
+    ('AEM3Metering.ThermoInput1', '0'),
+    ('AEM3Metering.ThermoRawInput1', '0'),
+    ('AEM3Metering.ThermoInput2', '0'),
+    ('AEM3Metering.ThermoRawInput2', '0'),
+    ('AEM4Metering.AnalogInput1', '0'),
+    ('AEM4Metering.AnalogRawInput1', '0'),
+    ('AEM4Metering.AnalogInput2', '0'),
+    ('AEM4Metering.AnalogRawInput2', '0'),
+    ('AEM4Metering.AnalogInput3', '0'),
+    ('AEM4Metering.AnalogRawInput3', '0'),
+    ('AEM4Metering.AnalogInput4', '0'),
+    ('AEM4Metering.AnalogRawInput4', '0'),
+    ('AEM4Metering.AnalogInput5', '0'),
+    ('AEM4Metering.AnalogRawInput5', '0'),
+    ('AEM4Metering.AnalogInput6', '0'),
+    ('AEM4Metering.AnalogRawInput6', '0'),
+    ('AEM4Metering.AnalogInput7', '0'),
+    ('AEM4Metering.AnalogRawInput7', '0'),
+    ('AEM4Metering.AnalogInput8', '0'),
+    ('AEM4Metering.AnalogRawInput8', '0'),
+    ('AEM4Metering.RTDInput1', '0'),
+    ('AEM4Metering.RTDRawInput1', '0'),
+    ('AEM4Metering.RTDInput2', '0'),
+    ('AEM4Metering.RTDRawInput2', '0'),
+    ('AEM4Metering.RTDInput3', '0'),
+    ('AEM4Metering.RTDRawInput3', '0'),
+    ('AEM4Metering.RTDInput4', '0'),
+    ('AEM4Metering.RTDRawInput4', '0'),
+    ('AEM4Metering.RTDInput5', '0'),
+    ('AEM4Metering.RTDRawInput5', '0'),
+    ('AEM4Metering.RTDInput6', '0'),
+    ('AEM4Metering.RTDRawInput6', '0'),
+    ('AEM4Metering.RTDInput7', '0'),
+    ('AEM4Metering.RTDRawInput7', '0'),
+    ('AEM4Metering.RTDInput8', '0'),
+    ('AEM4Metering.RTDRawInput8', '0'),
+    ('AEM4Metering.ThermoInput1', '0'),
+    ('AEM4Metering.ThermoRawInput1', '0'),
+    ('AEM4Metering.ThermoInput2', '0'),
+    ('AEM4Metering.ThermoRawInput2', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterAemInputs', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('MeterAemInputs', 'Inputs', 'GroupBox', 0, 'Inputs', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogInput1', 'MeterValue', 1, 'Analog Input 1', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogRawInput1', 'MeterValue', 2, 'Analog Input 1 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogInput2', 'MeterValue', 3, 'Analog Input 2', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogRawInput2', 'MeterValue', 4, 'Analog Input 2 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogInput3', 'MeterValue', 5, 'Analog Input 3', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogRawInput3', 'MeterValue', 6, 'Analog Input 3 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogInput4', 'MeterValue', 7, 'Analog Input 4', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogRawInput4', 'MeterValue', 8, 'Analog Input 4 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogInput5', 'MeterValue', 9, 'Analog Input 5', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogRawInput5', 'MeterValue', 10, 'Analog Input 5 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogInput6', 'MeterValue', 11, 'Analog Input 6', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogRawInput6', 'MeterValue', 12, 'Analog Input 6 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogInput7', 'MeterValue', 13, 'Analog Input 7', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogRawInput7', 'MeterValue', 14, 'Analog Input 7 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogInput8', 'MeterValue', 15, 'Analog Input 8', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.AnalogRawInput8', 'MeterValue', 16, 'Analog Input 8 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDInput1', 'MeterValue', 17, 'RTD Input 1', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDRawInput1', 'MeterValue', 18, 'RTD Input 1 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDInput2', 'MeterValue', 19, 'RTD Input 2', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDRawInput2', 'MeterValue', 20, 'RTD Input 2 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDInput3', 'MeterValue', 21, 'RTD Input 3', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDRawInput3', 'MeterValue', 22, 'RTD Input 3 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDInput4', 'MeterValue', 23, 'RTD Input 4', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDRawInput4', 'MeterValue', 24, 'RTD Input 4 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDInput5', 'MeterValue', 25, 'RTD Input 5', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDRawInput5', 'MeterValue', 26, 'RTD Input 5 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDInput6', 'MeterValue', 27, 'RTD Input 6', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDRawInput6', 'MeterValue', 28, 'RTD Input 6 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDInput7', 'MeterValue', 29, 'RTD Input 7', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDRawInput7', 'MeterValue', 30, 'RTD Input 7 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDInput8', 'MeterValue', 31, 'RTD Input 8', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.RTDRawInput8', 'MeterValue', 32, 'RTD Input 8 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.ThermoInput1', 'MeterValue', 33, 'Thermocouple Input 1', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.ThermoRawInput1', 'MeterValue', 34, 'Thermocouple Input 1 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.ThermoInput2', 'MeterValue', 35, 'Thermocouple Input 2', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.ThermoRawInput2', 'MeterValue', 36, 'Thermocouple Input 2 Raw', -1, 'M'),
+    ('MeterAemInputs', 'Inputs.Calibrate', 'Button', 37, 'Calibrate', -1, 'M');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('5.15', 'AEM 1 Inputs', 'MeterAemInputs', '1', 'MeterAnalogNumInputsController'),
+    ('5.16', 'AEM 2 Inputs', 'MeterAemInputs', '2', 'MeterAnalogNumInputsController'),
+    ('5.17', 'AEM 3 Inputs', 'MeterAemInputs', '3', 'MeterAnalogNumInputsController'),
+    ('5.18', 'AEM 4 Inputs', 'MeterAemInputs', '4', 'MeterAnalogNumInputsController');
+-- (mta) The generator CT's phases (IDGC2020HD.GenCTConnectionModes, key 502000000) and the buses' live connections
+-- (408103070 / 408103074, as the generator's 408103066): the summary, power, bus and detail summary meters' wiring
+-- rules read them live, with the aux CTs' connections and the ECU support.
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('GenCTPhaseList', 0, '', '0', 'A'), ('GenCTPhaseList', 1, '', '1', 'B'), ('GenCTPhaseList', 2, '', '2', 'C'),
+    ('GenCTPhaseList', 3, '', '3', 'AB'), ('GenCTPhaseList', 4, '', '4', 'BC'), ('GenCTPhaseList', 5, '', '5', 'CA'),
+    ('GenCTPhaseList', 6, '', '6', 'ABC');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('GenCT.PhaseConnection', 2, 'GenCT.PhaseConnection', '502000000', 'List', 'Generator CT Phases', 1, 6, 'GenCTPhaseList', 1),
+    ('Bus1Metering.Connection', 5, 'Bus1Metering.Connection', '408103070', 'Count', 'Live Bus 1 Connection', 1, 0, '', 0),
+    ('Bus2Metering.Connection', 5, 'Bus2Metering.Connection', '408103074', 'Count', 'Live Bus 2 Connection', 1, 0, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('GenCT.PhaseConnection', '6');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('GenCT.PhaseConnection', '6'), ('Bus1Metering.Connection', '8'),
+    ('Bus2Metering.Connection', '8');
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('EcuConfig.EcuSupport',
+    'AuxCT1.Connection', 'AuxCT2.Connection', 'AuxCT3.Connection', 'AuxCT4.Connection');
+-- vrm: the VRM control panel's regulator start and stop commands (its Stop then turns self-tuning off).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ControlViewVRM_:uiStartBtn', 0, 'VrmControllerSettings.RegulatorStart', '1920280', 'Command', 'Start Regulator', 0, 1, '', 0),
+    ('ControlViewVRM_:uiStopBtn', 0, 'VrmControllerSettings.RegulatorStop', '1920281', 'Command', 'Stop Regulator', 0, 1, '', 0);
+-- (mta) The buses' names as the live collection holds them (the meters title their groups by them when connected).
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('SystemSettings.Bus1Name',
+    'SystemSettings.Bus2Name');
+-- (mta) Whole-number readings (codes, counts, a unit's network status) are shown without decimals.
+INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('F0', 'Whole number', 'F0');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('MtaWhole', 'F0', '-1000000000', 1, '1000000000', 1, 0, 'F0', 'F0', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MtaWhole', 'MtaWhole', 'Single', '', '', '', 'Number', 'MtaWhole');
+
+-- sys (6): the rated data editor (designer RatedDataEditorView, RatedDataEditorController; opened by Edit on the
+-- rated data, sensing transformers and system settings screens): its inputs show the sources' settings (copies of
+-- their objects under the editor's control names); the worked-out ratings are filled by the controller.
+WITH c(Ctl, Src) AS (VALUES ('uiGenPTPrimary', 'GenPT.Primary'), ('uiGenPTSecondary', 'GenPT.Secondary'), ('uiGenCTPrimary', 'GenCT.Primary'),
+                 ('uiGenRatedVolts', 'GenPT.RatedVolts'), ('uiGenkW', 'GenRated.Kw'), ('uiGenPF', 'GenRated.Pf'), ('uiGenSTConnection', 'GenPT.Connection'),
+                 ('uiBus1PTPrimary', 'Bus1PT.Primary'), ('uiBus1PTSecondary', 'Bus1PT.Secondary'), ('uiBus1CTPrimary', 'SensingTransfor:Bus1CTPrimary'),
+                 ('uiBus1RatedVolts', 'Bus1PT.RatedVolts'), ('uiBus1kW', 'RatedDataView__Bus1:RatedKw'), ('uiBus1PF', 'RatedDataView__Bus1:RatedPf'),
+                 ('uiBus2PTPrimary', 'Bus2PT.Primary'), ('uiBus2PTSecondary', 'Bus2PT.Secondary'), ('uiBus2CTPrimary', 'SensingTransfor:Bus2CTPrimary'),
+                 ('uiBus2RatedVolts', 'Bus2PT.RatedVolts'), ('uiBus2kW', 'RatedDataView__Bus2:RatedKw'), ('uiBus2PF', 'RatedDataView__Bus2:RatedPf'),
+                 ('uiRpm', 'RatedData.RatedRpm'), ('uiRatedFrequency', 'RatedData.RatedFrequency'), ('uiBatteryVoltage', 'SystemSettings_:BatteryVoltage'),
+                 ('uiCTType', 'StyleNumber.CT'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'RatedDataEditor:' || c.Ctl, o.ObjectType, o.SettingName, o.SettingKey, o.ElementAttribute, o.Description, o.ReadAccess, o.WriteAccess, o.ListMapping, 0
+    FROM c JOIN ObjectDefinitions o ON o.ObjectID = c.Src;
+-- vrm: the VRM RTD calibration values the calibration dialog (MeterVrmCalController) writes, one per input.
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'VrmMetering.RTDCalibration' || i, 0, 'VrmMetering.RTDCalibration' || i, CAST(604700001 + 100 * (i - 1) AS TEXT), 'Count', 'VRM RTD ' || i || ' Calibration', 1, 6, '', 0 FROM n;
+-- The real-time monitor's parameter picker (metering tree 7.6, designer AnalysisConfigurationView with
+-- AnalysisConfigurationController over the RTMParmsTreeList table; the selections are the monitor's).
+CREATE TABLE RTMParmsTreeList (SortOrder INTEGER NOT NULL, ParentID TEXT NOT NULL DEFAULT '', Name TEXT NOT NULL DEFAULT '',
+    CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '',
+    EnumValue TEXT NOT NULL DEFAULT '', Description TEXT NOT NULL, DescriptionID INTEGER NOT NULL DEFAULT -1);
+INSERT INTO RTMParmsTreeList (SortOrder, ParentID, Name, EnumValue, Description) VALUES
+    (1, '', 'Generator', '', 'Generator'), (2, '', 'Bus', '', 'Bus'), (3, '', 'System', '', 'System'),
+    (1, 'Generator', '', '7', 'Gen VAB'), (2, 'Generator', '', '6', 'Gen Hz'), (3, 'Generator', '', '33', 'Generator Power Factor'),
+    (1, 'Bus', '', '34', 'Bus 1 Power Factor'), (2, 'Bus', '', '35', 'Bus 2 Power Factor'),
+    (1, 'System', '', '3', 'Battery Voltage');
+WITH n(i) AS (VALUES (0), (1), (2), (3), (4), (5))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'AnalysisConfigu:uiParm' || i, 2, 'RealTimeMonitor.ParameterSelection' || i, CAST(401900020 + i AS TEXT), 'List', 'RTM Graph ' || (i + 1) || ' Parameter', 1, 6, 'RTMParameterList', 0 FROM n;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('7.6', 'Real Time Monitor Parameters', 'AnalysisConfigurationView', 'AnalysisConfigurationController');
+-- The mains-fail power-up (AppCommonKeys.MainsFailTransfer: MeterMainsController shows the Mains screen only while it
+-- is on) and the number of crank cycles (AppCommonKeys.NumCrankCycles, set with an NFPA level).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MainsFail.Powerup', 2, 'MainsFail.Powerup', '600870400', 'List', 'Mains Fail Power Up', 1, 6, 'OnOffList', 1),
+    ('Crank.NumCrankCycles', 2, 'Crank.NumCrankCycles', '600810009', 'Count', 'Number of Crank Cycles', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('MainsFail.Powerup', '1'), ('Crank.NumCrankCycles', '3');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MainsFail.Powerup', '1');
+-- The control panel (designer ControlView, ControlViewController).
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('11', 'Control Panel', 'ControlView', 'ControlViewController');
+-- The modules' device info screens (MeterRemoteDeviceInfo by suffix AEM/CEM/VRM) show the modules' device info settings.
+WITH m(Name, Sfx) AS (VALUES ('AEM1', 'AEM'), ('AEM2', 'AEM'), ('AEM3', 'AEM'), ('AEM4', 'AEM'), ('CEM1', 'CEM'), ('CEM2', 'CEM'),
+                             ('CEM3', 'CEM'), ('CEM4', 'CEM'), ('VRM1', 'VRM')),
+     f(Field, Offset) AS (VALUES ('AppVersionNum', 2), ('SerialNum', 5))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterRemoteDevi' || m.Sfx || ':' || m.Name || '_' || f.Field, 5, m.Name || '_DeviceInfo.' || f.Field,
+           CAST(CASE substr(m.Name, 1, 3) WHEN 'AEM' THEN 610000000 WHEN 'CEM' THEN 611000000 ELSE 612000000 END
+                + 100000 * CAST(substr(m.Name, 4, 1) AS INTEGER) + f.Offset AS TEXT), 'MtaText', m.Name || ' ' || f.Field, 1, 0, '', 0
+    FROM m, f;

@@ -68,7 +68,7 @@ Public Class AppAnalysisViewController
         keys.Add("401900003", RegisteredMeteringController.MeteringPriority.medium)
 
         ' Real Time Monitor Sample Time
-        keys.Add(GetSettingKey(SettingsCollection.RtmSampleTime), RegisteredMeteringController.MeteringPriority.medium)
+        keys.Add(App.GetSettingKey(SettingsCollection.RtmSampleTime), RegisteredMeteringController.MeteringPriority.medium)
 
         ' Input and temperature labels are polled at low priority, below status and timers.
         Array.ForEach(AppCommonKeys.AnalogInputLabels, Sub(key As String) keys.Add(key, RegisteredMeteringController.MeteringPriority.low))

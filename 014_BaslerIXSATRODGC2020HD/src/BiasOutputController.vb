@@ -75,7 +75,7 @@ Public Class BiasOutputController
     ''' </summary>
     ''' <returns>true if enabled, false if disabled</returns>
     Protected Overrides Function FunctionDisabledCheck() As Boolean
-        Return FDApp.IsFunctionDisabledbyStyle(6) 'BiasControl
+        Return FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.BiasControl)
     End Function
 
     ''' <summary>

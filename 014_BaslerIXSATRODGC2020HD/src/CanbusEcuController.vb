@@ -50,7 +50,7 @@ Public Class CanbusEcuController
     ''' <returns>true if enabled, false if disabled</returns>
     Protected Overrides Function FunctionDisabledCheck() As Boolean
         ' This screen uses the same style check and tie-breaker message as the bias output screen.
-        Return FDApp.IsFunctionDisabledbyStyle(6) 'BiasControl
+        Return FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.BiasControl)
     End Function
 
     ''' <summary>

@@ -27,8 +27,8 @@ Public Class UfLimiterController
 
     Protected Overrides Sub LimiterModeChanged()
         MyBase.SetEnabledDependency("Mode", Mode.Disabled, New String() {"UFGroup", "V2HGroup"})
-        MyBase.SetEnabledDependency("Mode", New String() {Mode.Disabled.ToString(), Mode.UF.ToString()}, "UFGroup")
-        MyBase.SetEnabledDependency("Mode", New String() {Mode.Disabled.ToString(), Mode.V2H.ToString()}, "V2HGroup")
+        MyBase.SetEnabledDependency("Mode", New String() {Mode.Disabled.ToString("d"), Mode.UF.ToString("d")}, "UFGroup")
+        MyBase.SetEnabledDependency("Mode", New String() {Mode.Disabled.ToString("d"), Mode.V2H.ToString("d")}, "V2HGroup")
     End Sub
 
     Private Sub _UfLimiterController_AutoGenControlsAdded() Handles MyBase.AutoGenControlsAdded

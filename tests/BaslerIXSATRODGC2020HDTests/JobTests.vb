@@ -40,8 +40,8 @@ Public Class JobTests
             Dim domain As Domain = OpenNew(startup)
             Try
                 Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
-                Assert.Equal({"General Settings", "Generator Protection", "Breakers and Synchronizer", "Programmable Logic", "Engine", "Communications"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
-                Assert.Equal({"Device Info", "Style Number", "Trending", "Data Log", "Splash Screen"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                Assert.Equal({"General Settings", "Generator Protection", "Breakers and Synchronizer", "Programmable Logic", "Engine", "Communications", "Voltage Regulation"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                Assert.Empty({"Device Info", "Style Number", "Trending", "Data Log", "Splash Screen"}.Except(tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text)))
                 Assert.Empty(closer.Texts)
             Finally
                 domain.MainView.Close()

@@ -55,7 +55,7 @@ Namespace DeviceLoader
                                 SetLoginInfo()
                                 Dim status As IStatusView.StatusMessages = IStatusView.StatusMessages.None
                                 Dim message As String = String.Empty
-                                result = ProcessPackage(pkg, message) = IStatusView.StatusMessages.Success
+                                result = ProcessPackage(pkg, message) = IStatusView.StatusMessages.FirmwareSendSuccess
                                 log.Verbose(status)
                             End If
                         Next

@@ -357,7 +357,8 @@ namespace DevExpress.XtraGrid.Views.Grid
             try
             {
                 g.RowCount = 0;
-                g.RowCount = rows.Count;
+                // A DataGridView without columns takes no rows.
+                g.RowCount = g.ColumnCount == 0 ? 0 : rows.Count;
                 g.Invalidate();
             }
             finally { wiring = false; }
@@ -452,7 +453,7 @@ namespace DevExpress.XtraGrid.Views.Grid
                     };
                     g.Columns.Add(gc);
                 }
-                g.RowCount = rows.Count;
+                g.RowCount = g.ColumnCount == 0 ? 0 : rows.Count;
             }
             finally { wiring = false; }
             ApplyOptions();

@@ -820,7 +820,7 @@ namespace DevExpress.XtraTreeList.Columns
         public string Name { get; set; } = "";
         public string FieldName { get => fieldName; set { fieldName = value ?? ""; owner?.ColumnsChanged(); } }
         /// <summary>Header text; the field name when none was set.</summary>
-        public string Caption { get => caption ?? fieldName; set { caption = value; owner?.ColumnsChanged(); } }
+        public string Caption { get => caption ?? fieldName; set { if (caption == value) return; caption = value; owner?.ColumnsChanged(); } }
         public int Width { get => width; set { width = Math.Max(MinWidth, value); owner?.ColumnsChanged(); } }
         public int MinWidth { get; set; } = 20;
         public int VisibleWidth => owner != null && visibleWidth > 0 ? visibleWidth : width;

@@ -1,0 +1,194 @@
+Imports Basler.IXSATRO.Communications
+
+''' <summary>
+''' The metering screens of the metering tree's nodes 6 and 9 (system status reports, system breakers and buses,
+''' inputs and outputs, configurable elements and protection, analog inputs, expansion module meters), each opened as
+''' the metering explorer opens it, on the built database.
+''' </summary>
+Public Class StatusMeterScreenTests
+
+    ''' <summary>Opens a screen of the metering tree as the metering explorer does.</summary>
+    Private Shared Function OpenMeter(domain As Domain, item As TreeViewCollection.TreeViewItem) As BaseMeterController
+        Dim meter = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering), BaseMeterController)
+        meter.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.ViewName, item.ControllerName)
+        DirectCast(meter.View, Form).Show()
+        Pump(50)
+        Return meter
+    End Function
+
+    Private Shared Function OpenMeter(domain As Domain, treeNodeName As String) As BaseMeterController
+        Return OpenMeter(domain, domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName))
+    End Function
+
+    Private Shared Sub Close(meter As BaseController)
+        DirectCast(meter.View, Form).Close()
+    End Sub
+
+    <Fact>
+    Public Sub EachMeterScreenOfNodes6And9_Opens()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim items = domain.Dac.MeteringTreeView.Values.Where(Function(t) t.ViewName <> "" AndAlso (t.TreeAddress.StartsWith("6.") OrElse t.TreeAddress.StartsWith("9."))).ToList()
+            Assert.NotEmpty(items)
+            Dim failed As New List(Of String)
+            For Each item In items
+                Try
+                    Dim meter = OpenMeter(domain, item)
+                    Assert.True(DirectCast(meter.View, Form).Visible, item.TreeNodeName)
+                    Close(meter)
+                Catch ex As Exception
+                    failed.Add(item.TreeNodeName & ": " & ex.ToString().Split({vbLf}, StringSplitOptions.None).Take(6).Aggregate(Function(a, b) a & " " & b))
+                End Try
+            Next
+            Assert.True(failed.Count = 0, String.Join(vbLf & vbLf, failed))
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
+        Dim device As DeviceDirectory = DeviceAt(sim)
+        domain.SetDeviceDirectory(device)
+        Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
+    End Function
+
+    ''' <summary>The rows a status screen's grid or tree is bound to.</summary>
+    Private Shared Function Shown(meter As BaseMeterController) As DataTable
+        Dim status As Object = Find(Of Control)(meter, "uiStatus")
+        Return DirectCast(status.DataSource, DataTable)
+    End Function
+
+    <Fact>
+    Public Sub BusStatusReport_ParsesTheDevicesCsvRows_AndNestsEachSegmentsRowsUnderItsFirst()
+        ' The device's bus report: a header row, then a row per breaker; segment 1 has two, and a blank line is skipped.
+        Dim report As String = "Segment,Breaker" & vbCrLf & "1,GB1" & vbCrLf & vbCrLf & "1,MB" & vbCrLf & "2,GB2" & vbCrLf
+        Using sim = StartDevice("--value", "1913102=" & Ascii(report)), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Try
+                Dim meter = OpenMeter(domain, "Bus Status")
+                Dim table As DataTable = Shown(meter)
+                Assert.Equal({"Segment", "Breaker", "ParentID", "ID"}, table.Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName).ToArray())
+                Dim rows = table.Rows.Cast(Of DataRow)().ToArray()
+                Assert.Equal({"1|GB1", "1|MB", "2|GB2"}, rows.Select(Function(r) r(0).ToString() & "|" & r(1).ToString()).ToArray())
+                ' The first row of a segment is its parent; the segment's other rows are its children.
+                Assert.Equal({"0", rows(0)("ID").ToString(), "0"}, rows.Select(Function(r) r("ParentID").ToString()).ToArray())
+                Assert.Equal(3, rows.Select(Function(r) r("ID")).Distinct().Count())
+                Close(meter)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SystemBreakers_ShowTheFilesBreakerConfiguration_AndFollowItsChange()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim meter = OpenMeter(domain, "System Breakers")
+            Dim label As Control = Find(Of Control)(meter, "BkrConfig")
+            Dim picture As PictureBox = Find(Of PictureBox)(meter, "BkrPicture")
+            ' The file's configuration 0: no breaker control, with its diagram.
+            Assert.Equal("No Breaker Control", label.Text)
+            Assert.NotNull(picture.Image)
+            Dim before As Image = picture.Image
+            domain.SaveSetting("SystemSettings.SystemBreakerConfig", "2")
+            meter.UpdateViewControls()
+            Assert.Equal("Generator and Mains Breaker Control", label.Text)
+            Assert.NotSame(before, picture.Image)
+            Close(meter)
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GroupAndMainsBusMeters_KeepTheirPfLaggingBitAsALiveSetting()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            ' The live binary points: group bus PF lagging (bit 1215) set, mains bus PF lagging (bit 1235) clear.
+            Dim bits(249) As Byte
+            bits(1215 \ 8) = CByte(1 << (1215 Mod 8))
+            domain.SaveRTSetting("AllBitsBitmap", String.Concat(bits.Select(Function(b) b.ToString("X2"))))
+            domain.SaveRTSetting("SystemMainsBusPF_LAGGING", "1")
+            Dim meter = OpenMeter(domain, "Group Bus")
+            Assert.Equal("1", domain.GetRTSettingValue("SystemGroupBusPF_LAGGING"))
+            Close(meter)
+            meter = OpenMeter(domain, "Mains Bus")
+            Assert.Equal("0", domain.GetRTSettingValue("SystemMainsBusPF_LAGGING"))
+            Close(meter)
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModuleMeters_ShowOnlyTheModulesTheDeviceHasOn()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Try
+                ' The device reports CEM 1 and AEM 1 on, the other modules off.
+                domain.SaveRTSetting("CEM1.Enabled", "1")
+                domain.SaveRTSetting("AEM1.Enabled", "1")
+                For Each screen In {"CEM 1 Inputs|StatusInput1|True", "CEM 2 Inputs|StatusInput1|False",
+                                    "AEM 1 Analog Outputs|OutOfRangeStatusOutput1|True", "AEM 2 Analog Outputs|OutOfRangeStatusOutput1|False"}
+                    Dim parts = screen.Split("|"c)
+                    Dim meter = OpenMeter(domain, parts(0))
+                    Assert.True(Find(Of Control)(meter, parts(1)).Visible = CBool(parts(2)), parts(0))
+                    Close(meter)
+                Next
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnalogInputs_ResistiveSendersDisableInputs3And4()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Try
+                ' Analog senders (the style number's last character A): every input's LEDs are live.
+                Dim meter = OpenMeter(domain, "Analog Inputs")
+                Assert.True(Find(Of Control)(meter, "Input1StatusThreshold1").Enabled)
+                Assert.True(Find(Of Control)(meter, "Input3StatusThreshold1").Enabled)
+                Close(meter)
+                ' Resistive senders (R): inputs 3 and 4 are off, inputs 1 and 2 stay live.
+                domain.SaveSetting("StyleNumber.StyleNumber", "DGC-2020HD-5NE2DLSER")
+                meter = OpenMeter(domain, "Analog Inputs")
+                Assert.False(Find(Of Control)(meter, "Input3StatusThreshold1").Enabled)
+                Assert.False(Find(Of Control)(meter, "Input4AlarmOutOfRange").Enabled)
+                Assert.True(Find(Of Control)(meter, "Input1StatusThreshold1").Enabled)
+                Assert.True(Find(Of Control)(meter, "Input2PreAlarmThreshold4").Enabled)
+                Close(meter)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurableProtection_ElementsTitledByTheirLiveLabels_ThresholdBitsFourApart()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.SaveRTSetting("ConfigProtection.Label2", "LOW FUEL")
+            Dim meter = OpenMeter(domain, "Configurable Protection")
+            Assert.Equal("LOW FUEL", Find(Of Control)(meter, "Element2").Text)
+            Assert.Equal("CONFIG PROT 32", Find(Of Control)(meter, "Element32").Text)
+            ' Threshold n of a row sits 4(n - 1) bits after the row's threshold 1 point.
+            Dim trip As Integer = domain.Dac.BinaryPoints.GetBPI("CONFIGPROT2_CONFPROTTHRESH1TRIP")
+            Dim alarm As Integer = domain.Dac.BinaryPoints.GetBPI("CONFIGPROT2_CONFPROTTHRESH1ALARM")
+            Assert.Equal({trip, trip + 4, trip + 8, trip + 12}, {1, 2, 3, 4}.Select(Function(n) Find(Of BaslerLEDAndLabel)(meter, "Element2StatusThreshold" & n).Bit).ToArray())
+            Assert.Equal(alarm + 12, Find(Of BaslerLEDAndLabel)(meter, "Element2AlarmThreshold4").Bit)
+            Close(meter)
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+End Class
