@@ -3307,3 +3307,92 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
         CAST(SettingKey AS INTEGER) - 409600000 + 1, Description, -1, 'M' FROM ObjectDefinitions WHERE SettingKey LIKE '4096%';
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.19', 'Power', 'MeterPower', '', 'MeterPowerController');
+
+-- Indicator status and motor status meters (generated MeterIndicatorStatus and MeterMotorStatus, the plug-in's
+-- controllers): LED containers on the live bit field (AllBitsBitmap), each LED lit from the binary point its
+-- controller names (indicators 4416-4422, captioned by the live labels 600390129-600390135; the motor's restart
+-- inhibit, 49TC and 49RTD pickup points), described by the container's bit list.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('Bitmap', 'Bitmap', 'ByteArray', '', '', '', '');
+WITH b(list, nr, bit, text) AS (VALUES
+        ('IndicatorBitList', 0, 4416, 'Indicator 1'), ('IndicatorBitList', 1, 4417, 'Indicator 2'), ('IndicatorBitList', 2, 4418, 'Indicator 3'),
+        ('IndicatorBitList', 3, 4419, 'Indicator 4'), ('IndicatorBitList', 4, 4420, 'Indicator 5'), ('IndicatorBitList', 5, 4421, 'Indicator 6'),
+        ('IndicatorBitList', 6, 4422, 'Indicator 7'),
+        ('MotorStatusBitList', 0, 3367, 'Motor Stopped'), ('MotorStatusBitList', 1, 3365, 'Motor Starting'),
+        ('MotorStatusBitList', 2, 3366, 'Motor Running'), ('MotorStatusBitList', 3, 3650, 'Overload'),
+        ('MotorStatusBitList', 4, 3364, 'Lockout'), ('MotorStatusBitList', 5, 3393, 'RTD Alarm'),
+        ('MotorStatusBitList', 6, 3368, 'Start Blocked'), ('MotorStatusBitList', 7, 3653, 'Hot/Cold'))
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) SELECT list, nr, CAST(bit AS TEXT), text FROM b;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AllBitsBitmap', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'All Binary Points', 1, 0, '', 0),
+    ('MeterIndicatorS:IndicatorStatusLEDs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Indicator Status', 1, 0, 'IndicatorBitList', 0),
+    ('MeterMotorStatu:MotorStausLEDS', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Motor Status', 1, 0, 'MotorStatusBitList', 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 7)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'IndicatorLabels.Indicator' || i, 2, 'IndicatorLabels.Indicator' || i, CAST(600390128 + i AS TEXT), 'Text', 'Indicator ' || i || ' Label', 1, 6, '', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, 'INDICATOR ' || substr(SettingName, 26) FROM ObjectDefinitions WHERE SettingName LIKE 'IndicatorLabels.%';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'IndicatorLabels.%'
+    UNION ALL SELECT 'AllBitsBitmap', hex(zeroblob(600)), 0, '';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('MeterIndicatorStatus', 'meter', 1, 1, 0), ('MeterMotorStatus', 'meter', 1, 1, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 7)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterIndicatorStatus', 'IndicatorStatusLEDs', 'LEDcontainer', 0, 'Indicator Status', -1, 'M'
+    UNION ALL SELECT 'MeterIndicatorStatus', 'IndicatorStatusLEDs.IndicatorStatusLEDsIndicator' || i, 'LED', i, 'Indicator ' || i, -1, 'M' FROM n
+    UNION ALL SELECT 'MeterMotorStatus', 'MotorStausLEDS', 'LEDcontainer', 0, 'Motor Status', -1, 'M'
+    UNION ALL SELECT 'MeterMotorStatus', 'MotorStausLEDS.MotorStausLEDS' || replace(replace(Description, ' ', ''), '/', ''), 'LED', 1 + SortOrder, Description, -1, 'M'
+        FROM ListMapping WHERE Name = 'MotorStatusBitList';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.1.4', 'Indicator Status', 'MeterIndicatorStatus', '', 'MeterIndicatorStatusController'),
+    ('1.14.7', 'Motor Status', 'MeterMotorStatus', '', 'MeterMotorStatusController');
+
+-- Remote analog inputs meter (generated MeterAnalogInputs, the plug-in's MeterAnalogInputsController, keys 4098xxxxx):
+-- four inputs per remote module, as many as the module's type settings (506c0000, c = channel 0-7), each described
+-- by its live label (AnalogInputLabels.Label<module>-<input>, keys 600440000-600440007).
+WITH RECURSIVE c(n) AS (SELECT 0 UNION ALL SELECT n + 1 FROM c WHERE n < 7)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'RemoteAnalogInput' || n || '.ModuleType', 2, 'RemoteAnalogInput' || n || '.ModuleType', CAST(506000000 + 10000 * n AS TEXT), 'List',
+        'Module ' || (n / 4 + 1) || ' Input ' || (n % 4 + 1) || ' Type', 1, 6, 'AnalogInputTypeList', 1 FROM c
+    UNION ALL SELECT 'AnalogInputLabels.Label' || (n / 4 + 1) || '-' || (n % 4 + 1), 2, 'AnalogInputLabels.Label' || (n / 4 + 1) || '-' || (n % 4 + 1),
+        CAST(600440000 + n AS TEXT), 'Text', 'Module ' || (n / 4 + 1) || ' Input ' || (n % 4 + 1) || ' Label', 1, 6, '', 1 FROM c
+    UNION ALL SELECT 'MeterAnalogInpu:Module' || (n / 4 + 1) || 'Input' || (n % 4 + 1), 2, 'AnalogInputMetering.Module' || (n / 4 + 1) || 'Input' || (n % 4 + 1),
+        CAST(409800000 + n AS TEXT), 'MeterText', 'Module ' || (n / 4 + 1) || ' Input ' || (n % 4 + 1), 1, 0, '', 0 FROM c;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE 'RemoteAnalogInput_.ModuleType'
+    UNION ALL SELECT SettingName, 'ANALOG ' || substr(SettingName, 24) FROM ObjectDefinitions WHERE SettingName LIKE 'AnalogInputLabels.Label%';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'AnalogInputLabels.Label%'
+    UNION ALL SELECT SettingName, '0', 0, '' FROM ObjectDefinitions WHERE SettingKey LIKE '4098%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterAnalogInputs', 'meter', 2, 1, 1);
+WITH RECURSIVE c(n) AS (SELECT 0 UNION ALL SELECT n + 1 FROM c WHERE n < 7)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterAnalogInputs', 'Module' || m, 'GroupBox', 10 * m, 'Remote Module ' || m, -1, 'M' FROM (SELECT 1 AS m UNION ALL SELECT 2)
+    UNION ALL SELECT 'MeterAnalogInputs', 'Module' || (n / 4 + 1) || '.Module' || (n / 4 + 1) || 'Input' || (n % 4 + 1), 'MeterValue',
+        10 * (n / 4 + 1) + n % 4 + 1, 'Input ' || (n % 4 + 1), -1, 'M' FROM c;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.20', 'Remote Analog Inputs', 'MeterAnalogInputs', '', 'MeterAnalogInputsController');
+
+-- Remote analog outputs meter (generated MeterAnalogOutputs, the plug-in's MeterAnalogOutputsController, keys
+-- 4099xxxxx): four outputs per remote module, as many as the module's type settings (507c0000, c = channel 0-7),
+-- each described by the parameter it sends (AnalogOutputConfig<c+1>.ParamSelection, 507c0007), read live.
+WITH RECURSIVE c(n) AS (SELECT 0 UNION ALL SELECT n + 1 FROM c WHERE n < 7)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'AnalogOutputConfig' || (n + 1) || '.Type', 2, 'AnalogOutputConfig' || (n + 1) || '.Type', CAST(507000000 + 10000 * n AS TEXT), 'List',
+        'Module ' || (n / 4 + 1) || ' Output ' || (n % 4 + 1) || ' Type', 1, 6, 'AnalogInputTypeList', 1 FROM c
+    UNION ALL SELECT 'AnalogOutputConfig' || (n + 1) || '.ParamSelection', 2, 'AnalogOutputConfig' || (n + 1) || '.ParamSelection',
+        CAST(507000007 + 10000 * n AS TEXT), 'List', 'Module ' || (n / 4 + 1) || ' Output ' || (n % 4 + 1) || ' Parameter', 1, 6, 'AnalogOutputParamList', 1 FROM c
+    UNION ALL SELECT 'MeterAnalogOutp:Module' || (n / 4 + 1) || 'Output' || (n % 4 + 1), 2, 'AnalogOutputMetering.Module' || (n / 4 + 1) || 'Output' || (n % 4 + 1),
+        CAST(409900000 + n AS TEXT), 'MeterText', 'Module ' || (n / 4 + 1) || ' Output ' || (n % 4 + 1), 1, 0, '', 0 FROM c;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE 'AnalogOutputConfig%';
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, '0', 1, '0+' FROM ObjectDefinitions WHERE SettingName LIKE 'AnalogOutputConfig%.ParamSelection'
+    UNION ALL SELECT SettingName, '0', 0, '' FROM ObjectDefinitions WHERE SettingKey LIKE '4099%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterAnalogOutputs', 'meter', 2, 1, 1);
+WITH RECURSIVE c(n) AS (SELECT 0 UNION ALL SELECT n + 1 FROM c WHERE n < 7)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterAnalogOutputs', 'Module' || m, 'GroupBox', 10 * m, 'Remote Module ' || m, -1, 'M' FROM (SELECT 1 AS m UNION ALL SELECT 2)
+    UNION ALL SELECT 'MeterAnalogOutputs', 'Module' || (n / 4 + 1) || '.Module' || (n / 4 + 1) || 'Output' || (n % 4 + 1), 'MeterValue',
+        10 * (n / 4 + 1) + n % 4 + 1, 'Output ' || (n % 4 + 1), -1, 'M' FROM c;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.21', 'Remote Analog Outputs', 'MeterAnalogOutputs', '', 'MeterAnalogOutputsController');

@@ -59,19 +59,19 @@ Public Class MeterMotorStatusController
                 Select Case led.Name
                     Case "MotorStausLEDSMotorStopped"
                         state = BinaryUtils.GetBitFromByteArray(bitMap, RESTARTINHIBIT_STOPPED)
-                        led.LEDState = state
+                        led.LEDState = If(state, 1, 0)
                     Case "MotorStausLEDSMotorStarting"
                         state = BinaryUtils.GetBitFromByteArray(bitMap, RESTARTINHIBIT_STARTING)
-                        led.LEDState = state
+                        led.LEDState = If(state, 1, 0)
                     Case "MotorStausLEDSMotorRunning"
                         state = BinaryUtils.GetBitFromByteArray(bitMap, RESTARTINHIBIT_RUNNING)
-                        led.LEDState = state
+                        led.LEDState = If(state, 1, 0)
                     Case "MotorStausLEDSOverload"
                         state = BinaryUtils.GetBitFromByteArray(bitMap, _49TC_PROTECTION49TCOVERLOADED)
-                        led.LEDState = state
+                        led.LEDState = If(state, 1, 0)
                     Case "MotorStausLEDSLockout"
                         state = BinaryUtils.GetBitFromByteArray(bitMap, RESTARTINHIBIT_LOCKOUT)
-                        led.LEDState = state
+                        led.LEDState = If(state, 1, 0)
                     ' The alarm lights when any one of the six RTD pickup bits is set.
                     Case "MotorStausLEDSRTDAlarm"
                         'Check all RTD bits.  Col 12, bit 1. Col 14, bit 1. Col 16, bit 1. Col 18, bit 1. Col 20, bit 1. Col 22, bit 1.
@@ -81,13 +81,13 @@ Public Class MeterMotorStatusController
                                 BinaryUtils.GetBitFromByteArray(bitMap, _49RTD_4_PICKUP) Or _
                                 BinaryUtils.GetBitFromByteArray(bitMap, _49RTD_5_PICKUP) Or _
                                 BinaryUtils.GetBitFromByteArray(bitMap, _49RTD_6_PICKUP)
-                        led.LEDState = state
+                        led.LEDState = If(state, 1, 0)
                     Case "MotorStausLEDSStartBlocked"
                         state = BinaryUtils.GetBitFromByteArray(bitMap, RESTARTINHIBIT_STARTBLOCK)
-                        led.LEDState = state
+                        led.LEDState = If(state, 1, 0)
                     Case "MotorStausLEDSHotCold"
                         state = BinaryUtils.GetBitFromByteArray(bitMap, _49TC_PROTECTION49TCHOTCURVE)
-                        led.LEDState = state
+                        led.LEDState = If(state, 1, 0)
                     Case Else
                         ' Unlisted LEDs return the base result directly and skip the removeLed =
                         ' True below.
