@@ -22,7 +22,7 @@ CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NU
     DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
     IMApplicationField TEXT NOT NULL DEFAULT '');
 
--- 024 LogicIOData / DeviceBPIData / DeviceLogicVariables: the logic designer's inputs and outputs (none listed here).
+-- 024 LogicIOData / DeviceBPIData / DeviceLogicVariables: the logic designer's inputs and outputs.
 CREATE TABLE LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
     PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
@@ -312,6 +312,7 @@ INSERT INTO LogicElements (ElementName, PalettePosition, Version, Description) V
     ('PRESTARTOUT', 1, 1, 'Pre-Start Output'), ('STARTOUTPUT', 2, 1, 'Start Output'), ('RUNOUTPUT', 3, 1, 'Run Output'),
     ('GENBRK', 4, 1, 'Generator Breaker'), ('MAINSBRK', 5, 1, 'Mains Breaker'), ('MTUSPDDMDSW', 6, 1, 'Speed Demand Switch');
 INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, IsLogicVariable) VALUES
+    ('9', 'Status', 'Status', 'STATUS', 'False'),
     ('9.1', 'Gen Breaker Status', 'Gen Breaker Status', 'GENBRKSTA', 'True'),
     ('9.2', 'Mains Breaker Status', 'Mains Breaker Status', 'MAINSBRKSTA', 'True'),
     ('9.3', 'Input 1', 'Input 1', 'IN1', 'True'),

@@ -93,6 +93,9 @@ Public Class JobTests
                 Dim controller = OpenScreen(domain, "Programmable Logic")
                 Assert.IsType(Of LogicController2)(controller)
                 Assert.Same(controller, domain.LogicController)
+                ' The designer sets itself up on its own timer, then lays out the file's diagram on its pages.
+                Dim view As Control = DirectCast(controller.View, Control)
+                Assert.True(WaitFor(Function() Flatten(view).Any(Function(c) c.GetType().Name = "LogicLayerView" AndAlso c.Text = "Main Logic")))
                 Assert.Empty(closer.Texts)
             Finally
                 domain.MainView.Close()
