@@ -227,8 +227,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('PowerSystemView:uiNomFrequency', 2, 'System_Configure.NOM_FREQ', '500200000', 'List', 'Nominal Frequency', 1, 6, 'NomFrequencyList', 1),
     ('PowerSystemView:uiNomPhaseVoltage', 2, 'RatedValues.NP_V', '500000010', 'Voltage', 'Nominal Phase Voltage', 1, 6, '', 1),
-    ('PowerSystemView:uiNomPhaseCurrent1', 2, 'RatedValues.NP_I', '500000011', 'Current', 'Nominal Phase Current', 1, 6, '', 1),
-    ('PowerSystemView:uiNomPhaseCurrent2', 2, 'RatedValues.NP_I2', '500000012', 'Current', 'Nominal Phase Current 2', 1, 6, '', 1),
+    ('PowerSystemView:uiNomPhaseCurrent1', 2, 'ThreePhaseBus1.Irated', '500000011', 'Current', 'Nominal Phase Current', 1, 6, '', 1),
+    ('PowerSystemView:uiNomPhaseCurrent2', 2, 'PhaseCurrConfig2.Rated', '500000012', 'Current', 'Nominal Phase Current 2', 1, 6, '', 1),
     ('PowerSystemView:uiNomAuxVoltage', 2, 'RatedValues.NVA', '500000110', 'Voltage', 'Nominal Aux Voltage', 1, 6, '', 1),
     ('PowerSystemView:uiPhaseRotation', 2, 'System_Configure.PhaseRotation', '500200001', 'List', 'Phase Rotation', 1, 6, 'PhaseRotationList', 1),
     ('PowerSystemView:uiPowerPolarity', 2, 'System_Configure.PowerPolarity', '500200002', 'List', 'Power Direction', 1, 6, 'PowerPolarityList', 1),
@@ -307,7 +307,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('DeviceInfoView_:DIGroupLangVersion', 2, 'LanguageModuleVersion', '2147549227', 'Text', 'Language Version', 1, 0, '', 1),
     ('DeviceInfoView_:DIGroupLangPartNo', 2, 'LanguageModulePartNum', '2147549228', 'Text', 'Language Part Number', 1, 0, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('System_Configure.NOM_FREQ', '60'), ('RatedValues.NP_V', '120'), ('RatedValues.NP_I', '5'), ('RatedValues.NP_I2', '5'), ('RatedValues.NVA', '120'), ('System_Configure.PhaseRotation', '0'),
+    ('System_Configure.NOM_FREQ', '60'), ('RatedValues.NP_V', '120'), ('ThreePhaseBus1.Irated', '5'), ('PhaseCurrConfig2.Rated', '5'), ('RatedValues.NVA', '120'), ('System_Configure.PhaseRotation', '0'),
     ('System_Configure.PowerPolarity', '0'), ('LineParameters.Z1Mag', '8'), ('LineParameters.Z1Angle', '80'), ('LineParameters.Z0Mag', '24'), ('LineParameters.Z0Angle', '80'), ('LineParameters.Length', '100'),
     ('LineParameters.MTZ1Angle', '80'), ('LineParameters.MTZ2Angle', '80'), ('LineParameters.MTZ0Angle', '80'), ('LineParameters.MTZ1Angle2', '80'), ('LineParameters.MTZ2Angle2', '80'), ('LineParameters.MTZ0Angle2', '80'),
     ('ThreePhaseBus1.CtPrimary', '1'), ('System_Configure.GroundCT', '1'), ('PhaseCurrConfig1.Tap', '5'), ('PhaseCurrConfig1.Connection', '0'), ('PhaseCurrConfig2.Ratio', '1'), ('AuxCurrConfig2.Ratio', '1'),
@@ -3396,3 +3396,118 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
         10 * (n / 4 + 1) + n % 4 + 1, 'Output ' || (n % 4 + 1), -1, 'M' FROM c;
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.21', 'Remote Analog Outputs', 'MeterAnalogOutputs', '', 'MeterAnalogOutputsController');
+
+-- Contact inputs and output labels (Domain's IIoApp: AppCommonKeys.InputLabels/InputOnLabels/InputOffLabels, inputs 1-4
+-- then 5-10; OutputLabels, OUTA first then OUT1-OUT8): device settings, read live at connect.
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10),
+     k(SettingName, SettingKey, Description) AS (
+        SELECT 'ContactInputs.Label' || i, CAST(CASE WHEN i <= 4 THEN 600390016 + i ELSE 600390084 + i END AS TEXT), 'Input ' || i || ' Label' FROM n
+        UNION ALL SELECT 'ContactInputs.OnLabel' || i, CAST(CASE WHEN i <= 4 THEN 600390026 + i ELSE 600390096 + i END AS TEXT), 'Input ' || i || ' Energized Label' FROM n
+        UNION ALL SELECT 'ContactInputs.OffLabel' || i, CAST(CASE WHEN i <= 4 THEN 600390036 + i ELSE 600390108 + i END AS TEXT), 'Input ' || i || ' De-Energized Label' FROM n
+        UNION ALL SELECT 'ContactOutputs.Label' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END,
+            CAST(CASE WHEN i = 1 THEN 600390026 WHEN i <= 6 THEN 600390019 + i ELSE 600390088 + i END AS TEXT),
+            'Output ' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END || ' Label' FROM n WHERE i <= 9)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT SettingName, 2, SettingName, SettingKey, 'Text', Description, 1, 6, '', 1 FROM k;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'ContactInputs.Label' || i, 'INPUT ' || i FROM n
+    UNION ALL SELECT 'ContactInputs.OnLabel' || i, 'ON' FROM n
+    UNION ALL SELECT 'ContactInputs.OffLabel' || i, 'OFF' FROM n
+    UNION ALL SELECT 'ContactOutputs.Label' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END, 'OUT' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END FROM n WHERE i <= 9;
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'ContactInputs.%' OR SettingName LIKE 'ContactOutputs.%';
+
+-- Contact inputs meter (generated MeterInputs, the plug-in's MeterInputsController over 017's): a row per input (its
+-- number, live label, LED on its binary point from AppCommonBinaryPoints.InputBits, on/off label), all in the view's LED
+-- container on the live bit field. Case J shuts inputs 5-7, and 8-10 too with contact I/O option 3 or 4.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterInputs____:LedContainer', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Inputs', 1, 0, '', 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterInputs', 'meter', 4, 11, 1);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterInputs', 'HeaderStaticLabel', 'Label', 0, 'Physical Input', -1, 'M'
+    UNION ALL SELECT 'MeterInputs', 'HeaderLabel', 'Label', 1, 'Input Label', -1, 'M'
+    UNION ALL SELECT 'MeterInputs', 'HeaderStatus', 'Label', 2, '', -1, 'M'
+    UNION ALL SELECT 'MeterInputs', 'HeaderStateLabel', 'Label', 3, 'Status', -1, 'M'
+    UNION ALL SELECT 'MeterInputs', 'Input' || i || 'StaticLabel', 'Label', 4 * i, 'Input #' || i, -1, 'M' FROM n
+    UNION ALL SELECT 'MeterInputs', 'Input' || i || 'Label', 'Label', 4 * i + 1, '', -1, 'M' FROM n
+    UNION ALL SELECT 'MeterInputs', 'Input' || i || 'Status', 'LED', 4 * i + 2, '', -1, 'M' FROM n
+    UNION ALL SELECT 'MeterInputs', 'Input' || i || 'StateLabel', 'Label', 4 * i + 3, '', -1, 'M' FROM n;
+
+-- Alarms and targets (017's designer MeterAlarms and MeterTargets, the plug-in's MeterAlarmsController and
+-- MeterTargetsController): each list reads its group's queue key (the next active binary point on each read, 0 after
+-- the last) and shows the point's description; the logic alarm group only from logic CC 10. The device answers the
+-- queue keys 0 until an alarm is active.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting) VALUES
+    ('MeterAlarms____:uiMajorAlarmsList', 5, 'MeterAlarms.Major', '600290005', 'Count', 'Major Alarms', 1, 0, '**ALLBINARYPOINTS**', 1),
+    ('MeterAlarms____:uiMinorAlarmsList', 5, 'MeterAlarms.Minor', '600300005', 'Count', 'Minor Alarms', 1, 0, '**ALLBINARYPOINTS**', 1),
+    ('MeterAlarms____:uiLogicAlarmsList', 5, 'MeterAlarms.Logic', '600330005', 'Count', 'Logic Alarms', 1, 0, '**ALLBINARYPOINTS**', 1),
+    ('MeterTargets___:uiTargetsList', 5, 'MeterTargets.Active', '600310005', 'Count', 'Targets', 1, 0, '**ALLBINARYPOINTS**', 1);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
+    ('MeterAlarms.Major', '0'), ('MeterAlarms.Minor', '0'), ('MeterAlarms.Logic', '0'), ('MeterTargets.Active', '0');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('AlarmMajor.QueueBPI', '0'), ('AlarmMinor.QueueBPI', '0'), ('AlarmLogic.QueueBPI', '0'), ('Target.QueueBPI', '0');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.1.5', 'Contact Inputs', 'MeterInputs', '', 'MeterInputsController'),
+    ('1.1.6', 'Alarms', 'MeterAlarms', '', 'MeterAlarmsController'),
+    ('1.1.7', 'Targets', 'MeterTargets', '', 'MeterTargetsController');
+
+-- Output override (the plug-in's designer OutputOverrideMeterView, OutputOverrideController): per output (OUTA, OUT1-OUT8)
+-- an override toggle and an action (its list and its button send the same key; live values, not file settings); its
+-- lights and toggles follow the outputs' binary points in the live bit field. Outputs 7-9 only with case J and contact
+-- I/O option 1 or 2.
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 9)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'OutputOverrideM:Output' || i || 'Control', 5, 'OutputOverride.Output' || i || 'Control', CAST(700800000 + i AS TEXT), 'List', 'Output ' || i || ' Override', 1, 7, '', 0 FROM n
+    UNION ALL SELECT 'OutputOverrideM:Output' || i || 'ActionList', 5, 'OutputOverride.Output' || i || 'Action', CAST(700800010 + i AS TEXT), 'List', 'Output ' || i || ' Action', 1, 7, 'OutputActionList', 0 FROM n
+    UNION ALL SELECT 'OutputOverrideM:Output' || i || 'ActionButton', 5, 'OutputOverride.Output' || i || 'Action', CAST(700800010 + i AS TEXT), 'List', 'Output ' || i || ' Action', 1, 7, 'OutputActionList', 0 FROM n
+    UNION ALL SELECT 'OutputOverrideM:LedContainer', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Output Override', 1, 0, '', 0;
+INSERT INTO DefaultRTSettings (SettingName, Data)
+    SELECT DISTINCT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE 'OutputOverride.Output%';
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('OutputActionList', 0, '0', 'Open'), ('OutputActionList', 1, '1', 'Close'), ('OutputActionList', 2, '2', 'Pulse');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.22', 'Output Override', 'OutputOverrideMeterView', '', 'OutputOverrideController');
+
+-- Current phasors (017's designer MeterPhasorView, the plug-in's MeterCurrentPhasorController; Domain's IMeterPhasorApp
+-- names the keys by view suffix): CT circuit 1 primary (PriC) and secondary (SecC) magnitudes with their angles, CT
+-- circuit 2 likewise (Pr2C, Se2C; shut outside the motor application); full scale from the nominal current and CT ratio
+-- read live at connect (ThreePhaseBus1.Irated, as the code names the nominal current; ThreePhaseBus1.CtPrimary).
+WITH q(nr, q) AS (VALUES (0, 'IA'), (1, 'IB'), (2, 'IC'), (3, 'I1'), (4, 'I2'), (5, '3I0')),
+     m(SettingName, SettingKey, Description) AS (
+        SELECT 'ThreePhaseBusMeter1.' || q || '_Pri', 410100000 + nr, q || ' Primary' FROM q
+        UNION ALL SELECT 'ThreePhaseBusMeter1.' || q || '_Mag', 410100010 + nr, q || ' Secondary' FROM q
+        UNION ALL SELECT 'ThreePhaseBusMeter1.' || q || '_Angle', 410100020 + nr, q || ' Angle' FROM q
+        UNION ALL SELECT 'PhaseCurrentMeterPri2.' || q, 410200000 + nr, q || ' Primary (CT 2)' FROM q
+        UNION ALL SELECT 'PhaseCurrentMeterMag2.' || q, 410200010 + nr, q || ' Secondary (CT 2)' FROM q
+        UNION ALL SELECT 'PhaseCurrentMeterAng2.' || q, 410200020 + nr, q || ' Angle (CT 2)' FROM q)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT SettingName, 2, SettingName, CAST(SettingKey AS TEXT), 'MeterText', Description, 1, 0, '', 0 FROM m;
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, '0', 0, '' FROM ObjectDefinitions WHERE SettingKey LIKE '4101000__' OR SettingKey LIKE '4102000__'
+    UNION ALL SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName IN ('ThreePhaseBus1.Irated', 'ThreePhaseBus1.CtPrimary');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.23', 'Current Phasors', '', '', ''),
+    ('1.23.1', 'Current Phasors CT 1 Primary', 'MeterPhasorView', 'PriC', 'MeterCurrentPhasorController'),
+    ('1.23.2', 'Current Phasors CT 1 Secondary', 'MeterPhasorView', 'SecC', 'MeterCurrentPhasorController'),
+    ('1.23.3', 'Current Phasors CT 2 Primary', 'MeterPhasorView', 'Pr2C', 'MeterCurrentPhasorController'),
+    ('1.23.4', 'Current Phasors CT 2 Secondary', 'MeterPhasorView', 'Se2C', 'MeterCurrentPhasorController');
+
+-- BESTsrvr status meter (the plug-in's designer MeterBestsrvrView, MeterBestsrvrController): the certificate and key
+-- statuses (valid when the device answers a single NUL) and the two servers' tunnel lights, read live by the names the
+-- controller gives while the screen is metered (keys not named by the code). They are not connect-time reads: a key
+-- the device does not answer fails the whole 30-key custom-read packet it travels in, emptying the others.
+WITH s(ctl, n, k, e, d) AS (VALUES
+        ('uiCertFileStatus', 'LDAPSSLClient.TLSCertificateFileStatus', 600470000, 'MeterText', 'Certificate File'),
+        ('uiPrivateKeyStatus', 'LDAPSSLClient.TLSPrivateKeyStatus', 600470001, 'MeterText', 'Private Key'),
+        ('uiCA1Status', 'LDAPSSLClient.TLSCA1Status_GG', 600470002, 'MeterText', 'CA Certificate 1'),
+        ('uiCA2Status', 'LDAPSSLClient.TLSCA2Status_GG', 600470003, 'MeterText', 'CA Certificate 2'),
+        ('uiConnectionStatus1', 'LocalConnect.BESTsrvr1TunConnStatus_GG', 600470010, 'Count', 'Server 1 Connection'),
+        ('uiConnectionStatus2', 'LocalConnect.BESTsrvr2TunConnStatus_GG', 600470011, 'Count', 'Server 2 Connection'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'MeterBestsrvrVi:' || ctl, 5, n, CAST(k AS TEXT), e, d, 1, 0, '', 0 FROM s;
+INSERT INTO DefaultRTSettings (SettingName, Data)
+    SELECT SettingName, CASE ElementAttribute WHEN 'MeterText' THEN '' ELSE '0' END FROM ObjectDefinitions WHERE ObjectID LIKE 'MeterBestsrvrVi:%';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.24', 'BESTsrvr', 'MeterBestsrvrView', '', 'MeterBestsrvrController');

@@ -32,7 +32,7 @@ Public Class JobTests
         Return OpenScreen(domain, domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName))
     End Function
 
-    Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
+    Friend Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
         Dim device As DeviceDirectory = DeviceAt(sim)
         domain.SetDeviceDirectory(device)
         Return DirectCast(domain, IDeviceConnection).CreateConnection(Basler.IXSATRO.Communications.IConnection.ConnectionMethod.Tcp, device)
