@@ -544,12 +544,12 @@ INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
     (13, 'Drop Out Timer', 'DropOutTimer');
 -- Inputs and outputs (DeviceLogicRules marks OUT5-OUT12 by relay outputs and the CEM's IN17-IN26, OUT13-OUT36 by CEMEnabled).
 INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
-    ('01', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
-    ('02', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False');
+    ('1', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
+    ('2', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False');
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 36)
 INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable)
-    SELECT printf('01%02d', i), 'IN' || i, 'Input ' || i, 'IN' || i, 'IN' || i, 'PhysicalInput', i, 'True' FROM n WHERE i <= 26
-    UNION ALL SELECT printf('02%02d', i), 'OUT' || i, 'Output ' || i, 'OUT' || i, 'OUT' || i, 'PhysicalOutput', 100 + i, 'True' FROM n;
+    SELECT printf('1.%02d', i), 'IN' || i, 'Input ' || i, 'IN' || i, 'IN' || i, 'PhysicalInput', i, 'True' FROM n WHERE i <= 26
+    UNION ALL SELECT printf('2.%02d', i), 'OUT' || i, 'Output ' || i, 'OUT' || i, 'OUT' || i, 'PhysicalOutput', 100 + i, 'True' FROM n;
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 36)
 INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) SELECT 'OUT' || i, '0', '1' FROM n;
 -- The modem and the pre-start, start and run outputs DeviceLogicRules sets by the modem and relay settings.

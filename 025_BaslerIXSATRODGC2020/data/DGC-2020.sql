@@ -1012,20 +1012,20 @@ INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
     (13, 'Drop Out Timer', 'DropOutTimer');
 -- Inputs, outputs and the status points DeviceLogicRules switches by style and settings.
 INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
-    ('01', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
-    ('0101', 'IN1', 'Input 1', 'IN1', 'IN1', 'PhysicalInput', 1, 'True'),
-    ('0102', 'IN2', 'Input 2', 'IN2', 'IN2', 'PhysicalInput', 2, 'True'),
-    ('0103', 'IN3', 'Input 3', 'IN3', 'IN3', 'PhysicalInput', 3, 'True'),
-    ('0104', 'IN4', 'Input 4', 'IN4', 'IN4', 'PhysicalInput', 4, 'True'),
-    ('02', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
-    ('0201', 'OUT1', 'Output 1', 'OUT1', 'OUT1', 'PhysicalOutput', 101, 'True'),
-    ('0202', 'OUT2', 'Output 2', 'OUT2', 'OUT2', 'PhysicalOutput', 102, 'True'),
-    ('0203', 'OUT3', 'Output 3', 'OUT3', 'OUT3', 'PhysicalOutput', 103, 'True'),
-    ('0204', 'OUT4', 'Output 4', 'OUT4', 'OUT4', 'PhysicalOutput', 104, 'True'),
-    ('03', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False'),
-    ('0301', 'Gen Breaker Status', 'Gen Breaker Status', 'GENBRKSTA', 'GENBRKSTA', 'PhysicalInput', 201, 'True'),
-    ('0302', 'Mains Breaker Status', 'Mains Breaker Status', 'MAINSBRKSTA', 'MAINSBRKSTA', 'PhysicalInput', 202, 'True'),
-    ('0303', 'Low DPF Temp Add Load', 'Low DPF Temperature Add Load', 'LOWDPFTEMPADDLOAD', 'LOWDPFTEMPADDLOAD', 'PhysicalInput', 203, 'True');
+    ('1', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
+    ('1.1', 'IN1', 'Input 1', 'IN1', 'IN1', 'PhysicalInput', 1, 'True'),
+    ('1.2', 'IN2', 'Input 2', 'IN2', 'IN2', 'PhysicalInput', 2, 'True'),
+    ('1.3', 'IN3', 'Input 3', 'IN3', 'IN3', 'PhysicalInput', 3, 'True'),
+    ('1.4', 'IN4', 'Input 4', 'IN4', 'IN4', 'PhysicalInput', 4, 'True'),
+    ('2', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
+    ('2.1', 'OUT1', 'Output 1', 'OUT1', 'OUT1', 'PhysicalOutput', 101, 'True'),
+    ('2.2', 'OUT2', 'Output 2', 'OUT2', 'OUT2', 'PhysicalOutput', 102, 'True'),
+    ('2.3', 'OUT3', 'Output 3', 'OUT3', 'OUT3', 'PhysicalOutput', 103, 'True'),
+    ('2.4', 'OUT4', 'Output 4', 'OUT4', 'OUT4', 'PhysicalOutput', 104, 'True'),
+    ('3', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False'),
+    ('3.1', 'Gen Breaker Status', 'Gen Breaker Status', 'GENBRKSTA', 'GENBRKSTA', 'PhysicalInput', 201, 'True'),
+    ('3.2', 'Mains Breaker Status', 'Mains Breaker Status', 'MAINSBRKSTA', 'MAINSBRKSTA', 'PhysicalInput', 202, 'True'),
+    ('3.3', 'Low DPF Temp Add Load', 'Low DPF Temperature Add Load', 'LOWDPFTEMPADDLOAD', 'LOWDPFTEMPADDLOAD', 'PhysicalInput', 203, 'True');
 INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES
     ('OUT1', '0', '1'), ('OUT2', '0', '1'), ('OUT3', '0', '1'), ('OUT4', '0', '1');
 -- The protection trip elements (version 1 from CC 26 on) and the pre-start, start and run outputs (logic CC 6 on),

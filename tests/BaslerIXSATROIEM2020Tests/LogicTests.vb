@@ -42,6 +42,12 @@ Public Class LogicTests
                 controller.ViewActivated()
                 Dim dock = Find(Of Control)(controller, "uiDockPanel")
                 Assert.True(WaitFor(Function() dock.Visible), Find(Of Control)(controller, "uiBusyLabel").Text)
+                ' The designer lays out the file's diagram on its pages.
+                Assert.True(WaitFor(Function() Flatten(DirectCast(controller.View, Control)).Any(Function(c) c.GetType().Name = "LogicLayerView" AndAlso c.Text = "Main Logic")))
+                ' Its inputs and outputs panel groups the inputs under their Inputs node (tree address 1).
+                Dim io = Flatten(DirectCast(controller.View, Control)).OfType(Of TreeView)().First(Function(tv) tv.Parent.GetType().Name = "LogicTreeView")
+                Assert.Equal("Inputs", io.Nodes("1").Text)
+                Assert.Contains("IN1", io.Nodes("1").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
                 Assert.Empty(closer.Texts)
 
                 ' Saving the diagram compiles it into the file's PLC code: IN1 (BPI 1) drives OUT1 (BPI 101).

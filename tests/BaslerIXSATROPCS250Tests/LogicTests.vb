@@ -62,6 +62,8 @@ Public Class LogicTests
                 controller.ViewActivated()
                 Dim dock = Find(Of WeifenLuo.WinFormsUI.Docking.DockPanel)(controller, "uiDockPanel")
                 Assert.True(WaitFor(Function() dock.Visible, 10000), Find(Of Control)(controller, "uiBusyLabel").Text)
+                ' The designer lays out the file's diagram on its pages.
+                Assert.True(WaitFor(Function() Flatten(DirectCast(controller.View, Control)).Any(Function(c) c.GetType().Name = "LogicLayerView" AndAlso c.Text = "Main Logic")))
                 Assert.Empty(closer.Texts)
                 ' Saving the diagram compiles it into the file's PLC code: IN1 (BPI 7) drives OUT1 (BPI 11).
                 DirectCast(controller, LogicController2).Save()
