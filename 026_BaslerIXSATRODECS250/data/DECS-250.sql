@@ -2244,3 +2244,11 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewNam
     ('21', 'AEM Analog Outputs', -1, 'MeterAnalogOutputs', 'MeterAnalogOutputsController'),
     ('22', 'CEM Inputs', -1, 'MeterRemoteInputs', 'MeterRemoteInputsController'),
     ('23', 'CEM Outputs', -1, 'MeterRemoteOutputs', 'MeterRemoteOutputsController');
+
+-- The status points (9.x) the designer can place: each one the device's binary point table names (Name is
+-- <CategoryName>_<point>) becomes a Status Input on that point's own BPI; the rest keep 'NA' and -1, which the designer leaves out.
+UPDATE LogicInputsOutputs SET GoObjectName = 'StatusInput',
+    EmbeddedPointName = (SELECT b.Name FROM AllBinaryPoints b WHERE b.Name IN (PointName, b.CategoryName || '_' || PointName)),
+    BinaryPointIndex = (SELECT b.BPI FROM AllBinaryPoints b WHERE b.Name IN (PointName, b.CategoryName || '_' || PointName))
+WHERE TreeAddress LIKE '9.%' AND IsLogicVariable = 'True'
+    AND EXISTS (SELECT 1 FROM AllBinaryPoints b WHERE b.Name IN (PointName, b.CategoryName || '_' || PointName));

@@ -3,11 +3,12 @@ Imports Basler.IXSATRO.Communications
 ''' <summary>The DECS-250's programmable logic as its settings tree opens it in the logic designer.</summary>
 Public Class LogicTests
 
-    ''' <summary>A diagram drawn earlier and not yet compiled: INPUT1 wired to OUTPUT1.</summary>
+    ''' <summary>A diagram drawn earlier and not yet compiled: INPUT1 wired to OUTPUT1, and a status point (Type 32) placed.</summary>
     Private Const Input1ToOutput1 As String =
-        "<LogicGraph Device=""DECS-250 Logic"" Version=""VER=03"" Protected=""false"" Password="""" PLCVerification=""NA"" LastPartID=""12"" LastOutputID=""0"">" &
+        "<LogicGraph Device=""DECS-250 Logic"" Version=""VER=03"" Protected=""false"" Password="""" PLCVerification=""NA"" LastPartID=""14"" LastOutputID=""0"">" &
         "<Layer LayerNumber=""0"" LayerName=""Main Logic"" LinksLayer=""False"" UserName=""**DEFAULT**"">" &
         "<Node Type=""29"" PointName=""INPUT1"" PartID=""0"" Locked=""false"" BPI=""1"" X=""10"" Y=""10""><Port PartID=""1"" /></Node>" &
+        "<Node Type=""32"" PointName=""AEM_OUTPUT_1_OUT_OF_RANGE"" PartID=""13"" Locked=""false"" X=""10"" Y=""100""><Port PartID=""14"" /></Node>" &
         "<Node Type=""37"" PointName=""OUTPUT1"" PartID=""2"" Locked=""false"" OutputID=""0"" X=""200"" Y=""10""><Port PartID=""3"" /><Port PartID=""4"" /></Node></Layer>" &
         "<Layer LayerNumber=""1"" LayerName=""Main Logic Links"" LinksLayer=""True"">" &
         "<Link Type=""0"" PartID=""12"" Locked=""false"" From=""1"" To=""3"" Points=""2"" X0=""80.5"" Y0=""35"" X1=""204.5"" Y1=""35"" /></Layer>" &
@@ -35,6 +36,14 @@ Public Class LogicTests
                 Assert.True(WaitFor(Function() dock.Visible, 10000), Find(Of Control)(controller, "uiBusyLabel").Text)
                 Assert.Empty(closer.Texts)
                 Assert.Equal({"Main Logic", "Physical Output Logic"}, dock.Documents.Cast(Of Form)().Select(Function(d) d.Text).OrderBy(Function(t) t).ToArray())
+                ' The inputs/outputs tree lists, under Status, the status points the device's binary points name, draggable.
+                Dim ioTree = Find(Of TreeView)(dock.Contents.OfType(Of Form)().First(Function(c) c.GetType().Name = "LogicTreeView"), "uiTreeView")
+                Dim status = ioTree.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Status")
+                Assert.Contains(status.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Aem Output 1 Out Of Range").ImageIndex, {1, 2})
+                ' A status point placed on the diagram carries the database's own binary point (AEMCONFIG_AEM_OUTPUT_1_OUT_OF_RANGE).
+                Dim goView As Object = Flatten(dock.Documents.OfType(Of Form)().First(Function(d) d.Text = "Main Logic")).First(Function(c) c.GetType().Name = "BaslerGoView")
+                Dim placed As Object = CType(goView.Document, IEnumerable).Cast(Of Object)().Single(Function(o) o.GetType().Name = "StatusInput")
+                Assert.Equal(218, CInt(placed.BinaryPointIndex))
                 ' Saving the diagram compiles it into the file's PLC code: INPUT1 (BPI 1) drives OUTPUT1 (BPI 101).
                 controller.Save()
                 Dim code As String = domain.Dac.SettingsFileData.LogicData(0).PLCCode
