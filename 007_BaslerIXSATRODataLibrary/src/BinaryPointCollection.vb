@@ -308,8 +308,8 @@ Public Class BinaryPointCollection
     ''' Binary point names (the AllBinaryPoints table's names) a device plug-in reads through GetBPI.
     ''' </summary>
     Public NotInheritable Class SettingKeys
-        Public Const GensetController_EngineRunning As String = "GensetController.EngineRunning"
-        Public Const VrmControllerSettings_StopRegulator As String = "VrmControllerSettings.StopRegulator"
+        Public Const GensetController_EngineRunning As String = "GENSETCONTROLLER_ENGINE_RUNNING"
+        Public Const VrmControllerSettings_StopRegulator As String = "VRMCONTROLLERSETTINGS_STOP_REGULATOR"
     End Class
 
 End Class

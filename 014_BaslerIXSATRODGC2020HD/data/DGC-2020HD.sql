@@ -295,8 +295,9 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '8')
     ('StyleNumber.StyleNumber', 'DGC-2020HD-5NE2DLSEA'), ('SystemSettings.ActiveSysBreakerConfig', '0'),
     ('SystemSettings.SystemBreakerConfig', '0'), ('SystemSettings.SwapBus1Bus2', '0');
 
--- An empty picture, not NULL: a settings file's logic picture is read back with GetBytes.
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 8, X'');
+-- An empty diagram, compressed as ZipTools.CompressByteArray stores it: <LogicGraph Device="DGC-2020HD Logic" Version="VER=02" />.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 8,
+    X'789CB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555727177D635323032F0705100CB2A2984A5161567E6E7D92A85B906D91A182929E8DB01000C651107');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),
@@ -642,8 +643,8 @@ CREATE TABLE IF NOT EXISTS LogicSetupData (ID INTEGER NOT NULL DEFAULT 0, Proper
 CREATE TABLE IF NOT EXISTS LogicUserSettings (UserSettingName TEXT NOT NULL, LogicStringID INTEGER NOT NULL DEFAULT -1, IsComboBoxString TEXT NOT NULL DEFAULT 'False');
 CREATE TABLE IF NOT EXISTS LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName TEXT NOT NULL DEFAULT '', ViewNameID INTEGER NOT NULL DEFAULT -1, ViewDescription TEXT NOT NULL DEFAULT '', ViewDescriptionID INTEGER NOT NULL DEFAULT -1, ViewType TEXT NOT NULL DEFAULT '', UserChangeableName TEXT NOT NULL DEFAULT 'False', DisplayOrderID INTEGER NOT NULL DEFAULT 0);
 INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewNameID, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
-    (0, 'Main Logic', 768, 'Main Logic View', '0', 'True', 1),
-    (1, 'Physical Output Logic', 771, 'Physical Output Logic', '1', 'False', 2);
+    (0, 'Main Logic', -1, 'Main Logic View', '0', 'True', 1),
+    (1, 'Physical Output Logic', -1, 'Physical Output Logic', '1', 'False', 2);
 INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
     (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '8'),
     (4, 'LogicTimersAvailable', '10'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
@@ -657,16 +658,16 @@ INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
     (10, 'Rising Edge', 'RisingEdge'), (11, 'Falling Edge', 'FallingEdge'), (12, 'Pick Up Timer', 'PickUpTimer'),
     (13, 'Drop Out Timer', 'DropOutTimer');
 INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
-    ('01', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
-    ('0101', 'IN1', 'Input 1', 'IN1', 'IN1', 'PhysicalInput', 1, 'True'),
-    ('0102', 'IN2', 'Input 2', 'IN2', 'IN2', 'PhysicalInput', 2, 'True'),
-    ('02', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
-    ('0201', 'OUT1', 'Output 1', 'OUT1', 'OUT1', 'PhysicalOutput', 101, 'True'),
-    ('0202', 'OUT2', 'Output 2', 'OUT2', 'OUT2', 'PhysicalOutput', 102, 'True'),
-    ('03', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False'),
-    ('0301', 'Predefined Pre-Start', 'Predefined Pre-Start', 'PREDEFINEDPRESTART', 'PREDEFINEDPRESTART', 'PhysicalInput', 201, 'True'),
-    ('0302', 'Predefined Start', 'Predefined Start', 'PREDEFINEDSTART', 'PREDEFINEDSTART', 'PhysicalInput', 202, 'True'),
-    ('0303', 'Predefined Run', 'Predefined Run', 'PREDEFINEDRUN', 'PREDEFINEDRUN', 'PhysicalInput', 203, 'True');
+    ('1', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
+    ('1.01', 'IN1', 'Input 1', 'IN1', 'IN1', 'PhysicalInput', 1, 'True'),
+    ('1.02', 'IN2', 'Input 2', 'IN2', 'IN2', 'PhysicalInput', 2, 'True'),
+    ('2', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
+    ('2.01', 'OUT1', 'Output 1', 'OUT1', 'OUT1', 'PhysicalOutput', 101, 'True'),
+    ('2.02', 'OUT2', 'Output 2', 'OUT2', 'OUT2', 'PhysicalOutput', 102, 'True'),
+    ('3', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False'),
+    ('3.01', 'Predefined Pre-Start', 'Predefined Pre-Start', 'PREDEFINEDPRESTART', 'PREDEFINEDPRESTART', 'PhysicalInput', 201, 'True'),
+    ('3.02', 'Predefined Start', 'Predefined Start', 'PREDEFINEDSTART', 'PREDEFINEDSTART', 'PhysicalInput', 202, 'True'),
+    ('3.03', 'Predefined Run', 'Predefined Run', 'PREDEFINEDRUN', 'PREDEFINEDRUN', 'PhysicalInput', 203, 'True');
 INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES ('OUT1', '0', '1'), ('OUT2', '0', '1');
 -- The system breaker and bus status variables DeviceLogicRules greys when the breaker-dependent option is off.
 WITH v(i, Name) AS (VALUES (1, 'SYSGENBKRCLOSED'), (2, 'SYSGROUPBREAKERSTATUS'), (3, 'SYSGROUPBREAKEROKTOCLOSE'),
@@ -676,7 +677,7 @@ WITH v(i, Name) AS (VALUES (1, 'SYSGENBKRCLOSED'), (2, 'SYSGROUPBREAKERSTATUS'),
     (16, 'SYSMAINSBUSFAILED'), (17, 'SYSMAINSBUSFWROTATION'), (18, 'SYSMAINSBUSREVROTATION'), (19, 'SYSMAINSBUSSTABLE'),
     (20, 'SYSLOADBUSDEAD'), (21, 'SYSLOADBUSFAILED'), (22, 'SYSLOADBUSFWROTATION'), (23, 'SYSLOADBUSREVROTATION'), (24, 'SYSLOADBUSSTABLE'))
 INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable)
-    SELECT printf('03%02d', 3 + i), Name, Name, Name, Name, 'PhysicalInput', 203 + i, 'True' FROM v;
+    SELECT printf('3.%02d', 3 + i), Name, Name, Name, Name, 'PhysicalInput', 203 + i, 'True' FROM v;
 WITH e(Name, Description) AS (VALUES
     ('46-1_1p', '46-1 1 Phase'), ('46-1_3p', '46-1 3 Phase'), ('46-2_1p', '46-2 1 Phase'), ('46-2_3p', '46-2 3 Phase'),
     ('46-3_1p', '46-3 1 Phase'), ('46-3_3p', '46-3 3 Phase'), ('46-4_1p', '46-4 1 Phase'), ('46-4_3p', '46-4 3 Phase'),
@@ -4681,3 +4682,74 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
            CAST(CASE substr(m.Name, 1, 3) WHEN 'AEM' THEN 610000000 WHEN 'CEM' THEN 611000000 ELSE 612000000 END
                 + 100000 * CAST(substr(m.Name, 4, 1) AS INTEGER) + f.Offset AS TEXT), 'MtaText', m.Name || ' ' || f.Field, 1, 0, '', 0
     FROM m, f;
+
+-- alarms: the Alarms meter (MeterAlarmsController) registers, and its 32/81 alarm texts read, each element's settings
+-- per group (_32Controller/_81Controller.RegisterKeysForAlarms): _32_e.Mode/Over_Under/Direction{1,3}P.Groupg (Mode:
+-- 0 disabled, 4 enabled) and _81_e.Mode.Groupg. Keys: the element's base + 10000 group + 100 element + the field's
+-- place in the _32/_81 rows above (three phase + 10).
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('Mode32AlarmList', 0, '', '0', 'Disabled'), ('Mode32AlarmList', 1, '', '4', 'Enabled');
+WITH RECURSIVE e(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM e WHERE i < 8),
+     g(j) AS (VALUES (0), (1), (2), (3)),
+     p(Phase, Offset) AS (VALUES (1, 0), (3, 10)),
+     f(Field, Idx, List) AS (VALUES ('Mode', 0, 'Mode32AlarmList'), ('Direction', 7, 'DirectionList'), ('Over_Under', 8, 'OverUnderList')),
+     s(SettingName, SettingKey, List) AS (
+        SELECT '_32_' || i || '.' || Field || Phase || 'P.Group' || j, 423000000 + 10000 * j + 100 * i + Offset + Idx, List
+            FROM e, g, p, f WHERE i <= 6
+        UNION ALL SELECT '_81_' || i || '.Mode.Group' || j, 426000000 + 10000 * j + 100 * i, 'Mode81List' FROM e, g)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT SettingName, 2, SettingName, CAST(SettingKey AS TEXT), 'List', SettingName, 1, 6, List, 1 FROM s;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE '\_32\_%.Group_' ESCAPE '\' OR SettingName LIKE '\_81\_%.Mode.Group_' ESCAPE '\';
+
+-- alarms: the AVR screen's auto-tune (017 AutoTuneController through AppAutoTuneController): the VRM's self-tune mode
+-- under the dialog's name, its Vt and Vr sample streams, loop gain estimate, step offset and reference, rising time
+-- and PID design method (the VRM's keys 4321001nn), and the gains "Apply Gain Parameters" writes: the AVR gains
+-- (Kg is the loop gain Ka).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('SampleCount', 'SampleCount', 'UINT16', '0', '65535', '1', 'Number');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('PIDDesignList', 0, '', '0', 'Rising Time'), ('PIDDesignList', 1, '', '1', 'Pole Placement');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AutoTuneView___:SelfTuneMode', 0, 'SelfTuningParams.Self_Tune_Mode', '432100112', 'Command', 'Self Tuning Mode', 1, 6, '', 0),
+    ('SelfTuningData.Vt_Data_Stream', 0, 'SelfTuningData.Vt_Data_Stream', '432100120', 'Text', 'Auto-Tune Vt Data', 1, 0, '', 0),
+    ('SelfTuningData.Vr_Data_Stream', 0, 'SelfTuningData.Vr_Data_Stream', '432100121', 'Text', 'Auto-Tune Vr Data', 1, 0, '', 0),
+    ('AutoTuneView___:KgEstimate', 2, 'SelfTuningParams.KgEstimate', '432100113', 'Gain', 'Auto-Tune Kg Estimate', 1, 0, '', 0),
+    ('AutoTuneView___:StepOffsetFromEnd', 2, 'SelfTuningParams.StepOffsetFromEnd', '432100114', 'SampleCount', 'Auto-Tune Step Offset', 1, 0, '', 0),
+    ('AutoTuneView___:VrefForStep', 2, 'SelfTuningParams.VrefForStep', '432100115', 'Gain', 'Auto-Tune Step Reference', 1, 0, '', 0),
+    ('AutoTuneView___:RisingTime', 2, 'SelfTuningParams.RisingTime', '432100116', 'Delay', 'Auto-Tune Rising Time', 1, 6, '', 1),
+    ('AutoTuneView___:uiConfigDesignMethod', 2, 'SelfTuningParams.DesignMethod', '432100117', 'List', 'Auto-Tune Design Method', 1, 6, 'PIDDesignList', 1),
+    ('AutoTuneView___:AvrKgPri', 2, 'VrmControllerSettings.AvrKa', '1920204', 'VrmGain', 'Ka', 1, 6, '', 0),
+    ('AutoTuneView___:AvrKpPri', 2, 'VrmControllerSettings.AvrKp', '1920201', 'VrmGain', 'Kp', 1, 6, '', 0),
+    ('AutoTuneView___:AvrKiPri', 2, 'VrmControllerSettings.AvrKi', '1920202', 'VrmGain', 'Ki', 1, 6, '', 0),
+    ('AutoTuneView___:AvrKdPri', 2, 'VrmControllerSettings.AvrKd', '1920203', 'VrmGain', 'Kd', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SelfTuningData.Vt_Data_Stream', ''), ('SelfTuningData.Vr_Data_Stream', ''),
+    ('SelfTuningParams.KgEstimate', '0'), ('SelfTuningParams.StepOffsetFromEnd', '0'), ('SelfTuningParams.VrefForStep', '0'),
+    ('SelfTuningParams.RisingTime', '0.2'), ('SelfTuningParams.DesignMethod', '0');
+
+-- Device loader: the unit's firmware file of a device package (manifest id UploadFirmware), looked up by the uploader
+-- (028 PackageUploadManager.SetFMArgsKeys): ControlSpecificData = file key, post-upload reboot and status requests
+-- (none), their keys; no pre-upload version key.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting) VALUES
+    ('UploadFirmware', 0, 'UploadFirmware', '', 'Command', 'Application Firmware', 0, 6, '600000100,0,0,,', 0);
+
+-- alarms: the 32 and 81 elements' alarm and pre-alarm points, whose descriptions the Alarms meter words from the
+-- element's settings in the active settings group (<<32-n ALM>>: _32Controller.Get32AlarmText; <<81-n PALM>>:
+-- _81Controller.Get81AlarmText), and that group (AppCommonKeys.ActiveSettingsGroup, IDGC2020HD.ActiveSettingGroup).
+WITH RECURSIVE e(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM e WHERE i < 8),
+     k(Elem, Base, Count) AS (VALUES ('32', 1700, 6), ('81', 1712, 8)),
+     a(Kind, Tag, Offset) AS (VALUES ('ALARM', 'ALM', 0), ('PREALARM', 'PALM', 1))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT Base + 2 * (i - 1) + Offset, 'PROT' || Elem || '_' || i || '_' || Kind, '<<' || Elem || '-' || i || ' ' || Tag || '>>', 'Protection'
+    FROM e, k, a WHERE i <= Count;
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('SettingGroupList', 0, '', '0', 'Group 0'), ('SettingGroupList', 1, '', '1', 'Group 1'),
+    ('SettingGroupList', 2, '', '2', 'Group 2'), ('SettingGroupList', 3, '', '3', 'Group 3');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SettingGroups.ActiveGroup', 2, 'SettingGroups.ActiveGroup', '500000016', 'List', 'Active Settings Group', 1, 0, 'SettingGroupList', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SettingGroups.ActiveGroup', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('SettingGroups.ActiveGroup', '0');
+
+-- Device loader: a connection without a settings read keeps the unit's device info in the live collection
+-- (AppRules.PreConnectionOnlyRules -> BaseRules.SaveDeviceInfo(LiveSetting)).
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppBuildInfo', ''), ('AppPartNum', ''), ('ModelNum', ''), ('SerialNum', '');

@@ -417,7 +417,7 @@ Public Class FirmwareMetaDataParser
                                 ' FileType is only known once the type element has been read,
                                 ' so type must come before firmware_type in the manifest or
                                 ' the file fails. A non-numeric value makes CInt throw.
-                                If file.FileType = BasePackageController2.PackageFileTypes.Firmware OrElse file.FileType = BasePackageController2.PackageFileTypes.System OrElse file.FileType = BasePackageController2.PackageFileTypes.MainNVA Then
+                                If file.FileType = BasePackageController2.PackageFileTypes.Firmware OrElse file.FileType = BasePackageController2.PackageFileTypes.System OrElse file.FileType = BasePackageController2.PackageFileTypes.MainNVA OrElse file.FileType = BasePackageController2.PackageFileTypes.EXE Then
                                     file.FirmwareType = CType(CInt(firmwareTypeStr), IDeviceData.ProductTypes)
                                 Else
                                     success = False

@@ -349,6 +349,10 @@ Public Class JobTests
                 controller.ViewActivated()
                 Dim dock = Find(Of Control)(controller, "uiDockPanel")
                 Assert.True(WaitFor(Function() dock.Visible, 10000), Find(Of Control)(controller, "uiBusyLabel").Text)
+                ' The designer lays out the diagram on its named pages, the inputs grouped under their Inputs node.
+                Assert.True(WaitFor(Function() Flatten(DirectCast(controller.View, Control)).Any(Function(c) c.GetType().Name = "LogicLayerView" AndAlso c.Text = "Main Logic")))
+                Dim io = Flatten(DirectCast(controller.View, Control)).OfType(Of TreeView)().First(Function(tv) tv.Parent.GetType().Name = "LogicTreeView")
+                Assert.Contains("IN1", io.Nodes("1").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
                 Assert.Empty(closer.Texts)
 
                 ' Saving compiles the diagram into the file's PLC code: IN1 (BPI 1) drives OUT1 (BPI 101).

@@ -1,0 +1,197 @@
+Imports System.IO
+Imports ICSharpCode.SharpZipLib.GZip
+Imports ICSharpCode.SharpZipLib.Tar
+
+''' <summary>The multi-unit device loader's upload (test menu "Device Firmware Loader"), against the device stand-in.</summary>
+Public Class DeviceLoaderTests
+
+    ''' <summary>
+    ''' The loader's units each start a domain whose database is found as the program finds it, in Data beside the
+    ''' running program (Application.StartupPath); under the test runner that is the runner's folder. For the test's
+    ''' duration that folder gets the program's layout (a Data link to the test's own Data, removed if the test made
+    ''' it), and the loader's folders (common and local application data) are put back as they were.
+    ''' </summary>
+    Private NotInheritable Class ProgramLayout
+        Implements IDisposable
+
+        Private ReadOnly _link As String = Path.Combine(Application.StartupPath, "Data")
+        Private ReadOnly _madeLink As Boolean
+        ' Per loader folder: its vendor folder, whether that and the loader folder were there, the loader file's bytes.
+        Private ReadOnly _folders As New List(Of Tuple(Of String, Boolean, Boolean, Byte()))
+
+        Public Sub New()
+            ' A Data folder there is used as it is; a broken link (left by a run that was killed) is replaced.
+            If Not Directory.Exists(_link) Then
+                Using ln As Process = Process.Start(New ProcessStartInfo("ln", $"-sfn ""{DataFolder}"" ""{_link}""") With {.UseShellExecute = False})
+                    ln.WaitForExit()
+                End Using
+                _madeLink = True
+            End If
+            For Each special In {Environment.SpecialFolder.CommonApplicationData, Environment.SpecialFolder.LocalApplicationData}
+                Dim vendor As String = Path.Combine(Environment.GetFolderPath(special), "Basler Electric")
+                Dim file As String = Path.Combine(vendor, "Firmware Upload Tool", "DeviceUploader_DGC-2020HD.dat")
+                _folders.Add(Tuple.Create(vendor, Directory.Exists(vendor), Directory.Exists(Path.GetDirectoryName(file)),
+                                          If(IO.File.Exists(file), IO.File.ReadAllBytes(file), Nothing)))
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If _madeLink Then File.Delete(_link)
+            For Each f In _folders
+                Dim folder As String = Path.Combine(f.Item1, "Firmware Upload Tool")
+                Dim file As String = Path.Combine(folder, "DeviceUploader_DGC-2020HD.dat")
+                If Not f.Item3 Then
+                    If Directory.Exists(folder) Then Directory.Delete(folder, True)
+                    If Not f.Item2 AndAlso Directory.Exists(f.Item1) AndAlso Not Directory.EnumerateFileSystemEntries(f.Item1).Any() Then Directory.Delete(f.Item1)
+                ElseIf f.Item4 IsNot Nothing Then
+                    IO.File.WriteAllBytes(file, f.Item4)
+                ElseIf IO.File.Exists(file) Then
+                    IO.File.Delete(file)
+                End If
+            Next
+        End Sub
+    End Class
+
+    ''' <summary>The unit's firmware file key (the UploadFirmware row of the database).</summary>
+    Private Const FirmwareKey As UInteger = 600000100UI
+
+    Private Shared Sub AddEntry(tar As TarOutputStream, name As String, data() As Byte)
+        Dim entry As TarEntry = TarEntry.CreateTarEntry(name)
+        entry.Size = data.Length
+        tar.PutNextEntry(entry)
+        tar.Write(data, 0, data.Length)
+        tar.CloseEntry()
+    End Sub
+
+    ''' <summary>A device package (manifest and image, tar in gzip) holding one second-generation application image.</summary>
+    Private Shared Function MakePackage(image() As Byte) As String
+        Dim package As String = Path.Combine(Path.GetTempPath(), "DGC2020HDTests_" & Guid.NewGuid().ToString("N") & BasePackageController2.PACKAGE_FILE_EXT)
+        Dim manifest As String = String.Join(vbCrLf,
+            "<package>",
+            "  <metadata><product>DGC-2020HD</product><package_version>1.01.00.00.01</package_version></metadata>",
+            "  <file name=""app.bin"" text=""DGC-2020HD Application""><type>EXE</type><id>UploadFirmware</id>" &
+            "<firmware_type>" & CInt(Basler.DeviceDataLibrary.IDeviceData.ProductTypes.ColdFireGenII) & "</firmware_type><version>2.01.00.00.8</version></file>",
+            "</package>")
+        Using output As New GZipOutputStream(File.Create(package)), tar As New TarOutputStream(output, Text.Encoding.ASCII)
+            AddEntry(tar, BasePackageController2.MANIFEST_FILENAME, Text.Encoding.ASCII.GetBytes(manifest))
+            AddEntry(tar, "app.bin", image)
+        End Using
+        Return package
+    End Function
+
+    Private Shared Function OpenNew(ByRef startup As Startup) As Domain
+        startup = New Startup
+        startup.Initialize(Nothing, "DGC-2020HD", "DGC-2020HD")
+        Dim domain As Domain = DirectCast(startup.Domain, Domain)
+        domain.DefaultDatabasePath = DataFolder
+        startup.ShowChildForm(Nothing)
+        Pump()
+        Return domain
+    End Function
+
+    ''' <summary>
+    ''' As the user does from the main window's test menu: the loader opens, a unit is added at the address and
+    ''' ticked, the wait set to 2 s, the package picked and uploaded; the unit's row statuses are kept (each new one
+    ''' passed to onStatus) until the loader is no longer busy, then it is closed. Returns whether it finished.
+    ''' </summary>
+    Private Shared Function Upload(address As String, package As String, statuses As List(Of String), Optional onStatus As Action(Of String) = Nothing) As Boolean
+        Dim finished As Boolean
+        Using closer As New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                closer.Handle("AddDeviceDialog", Sub(f)
+                                                     Find(Of TextBox)(f, "uiDevice").Text = "Unit 1"
+                                                     Find(Of Control)(f, "uiAddress").Text = address
+                                                     f.BeginInvoke(New Action(Sub() Click(Find(Of Button)(f, "uiOK"))))
+                                                 End Sub)
+                closer.Handle("DeviceLoaderOptions", Sub(f)
+                                                         Find(Of TextBox)(f, "uiWaitForComplete").Text = "2"
+                                                         f.BeginInvoke(New Action(Sub() Click(Find(Of Button)(f, "uiClose"))))
+                                                     End Sub)
+                closer.Handle("DeviceLoaderView", Sub(f)
+                                                      f.BeginInvoke(New Action(
+                                                        Sub()
+                                                            Click(Find(Of Button)(f, "uiAdd"))
+                                                            Click(Find(Of Button)(f, "uiOptions"))
+                                                            Dim list = Find(Of DevExpress.XtraTreeList.TreeList)(f, "uiDeviceList")
+                                                            Dim row = list.Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode)().Single(Function(n) CStr(n.GetValue(list.Columns("Name"))) = "Unit 1")
+                                                            row.SetValue(list.Columns("Selected"), True)
+                                                            closer.FileName = package
+                                                            Click(Find(Of Button)(f, "uiBrowse"))
+                                                            Click(Find(Of Button)(f, "uiUpload"))
+                                                            ' The upload runs on a task; the first status comes after it marks the loader busy.
+                                                            Dim close As Button = Find(Of Button)(f, "uiClose")
+                                                            finished = WaitFor(Function()
+                                                                                   Dim status As String = CStr(row.GetValue(list.Columns("Status")))
+                                                                                   If statuses.LastOrDefault() <> status Then
+                                                                                       statuses.Add(status)
+                                                                                       onStatus?.Invoke(status)
+                                                                                   End If
+                                                                                   Return statuses.Count > 0 AndAlso close.Enabled
+                                                                               End Function, 30000)
+                                                            Click(close)
+                                                        End Sub))
+                                                  End Sub)
+                domain.TestMethods.Single(Function(t) t.Name = "Device Firmware Loader").Test.Invoke(Nothing, Nothing)
+                Console.WriteLine("loader: " & String.Join(" | ", closer.Texts.Concat(statuses)))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+        Return finished
+    End Function
+
+    ''' <summary>
+    ''' With the unit's own settings kept (the loader's default): its settings are backed up, the image arrives at its
+    ''' firmware file key, the wait counts down, the backup is written back (a value changed meanwhile is restored)
+    ''' and the unit's row ends "Complete".
+    ''' </summary>
+    <Fact>
+    Public Sub Upload_BacksUpSendsFirmwareWaitsAndRestores_Complete()
+        Dim image(2999) As Byte
+        Dim random As New Random(2020)
+        random.NextBytes(image)
+        Dim package As String = MakePackage(image)
+        ' The unit takes the loader's log-on.
+        Using layout As New ProgramLayout(), sim = StartDevice("--file-key", FirmwareKey.ToString(), "--login", "A|A=7")
+            Try
+                Dim kwKey As UInteger = 503000004UI
+                Dim kw() As Byte = sim.Device.GetValue(kwKey)
+                Dim statuses As New List(Of String)
+                ' While the unit restarts, one of its settings changes.
+                Assert.True(Upload("127.0.0.1:" & sim.Server.Port, package, statuses,
+                                   Sub(status) If status.StartsWith("Waiting") Then sim.Device.SetValue(kwKey, DeviceSimulator.Device.Encode("640", 4))))
+
+                Assert.Equal(image, sim.Device.GetValue(FirmwareKey))
+                ' (The steps between are shown briefly, the status sampled as the message loop runs.)
+                Dim steps As String() = {"Sending Firmware ...", "Waiting for complete 1 ...", "Waiting for complete 0 ...", "Uploading Settings and Logic ...", "Complete"}
+                Assert.Equal(steps, statuses.Where(Function(s) steps.Contains(s)))
+                Assert.Equal("Complete", statuses.Last())
+                Assert.Equal(kw, sim.Device.GetValue(kwKey))
+            Finally
+                File.Delete(package)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A unit that does not answer is cancelled before anything is sent, and the loader is free again.</summary>
+    <Fact>
+    Public Sub Upload_UnitNotAnswering_CancelledAndLoaderFree()
+        Dim package As String = MakePackage({0})
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port As Integer = DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+        Using layout As New ProgramLayout()
+            Try
+                Dim statuses As New List(Of String)
+                Assert.True(Upload("127.0.0.1:" & port, package, statuses))
+                Assert.Equal({"Downloading Settings and Logic...", "Failed connecting to device.  Cancelled."}, statuses)
+            Finally
+                File.Delete(package)
+            End Try
+        End Using
+    End Sub
+
+End Class
