@@ -4753,3 +4753,46 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('SettingGroups.ActiveG
 -- Device loader: a connection without a settings read keeps the unit's device info in the live collection
 -- (AppRules.PreConnectionOnlyRules -> BaseRules.SaveDeviceInfo(LiveSetting)).
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppBuildInfo', ''), ('AppPartNum', ''), ('ModelNum', ''), ('SerialNum', '');
+
+-- Logic variables (vars): every point name DeviceLogicRules switches by name and the Status rows above lack: analog
+-- inputs 1-4 (thresholds, range), CEM1-4 (status, outputs 1-24, contact inputs 1-10), AEM1-4 (status, input/RTD/
+-- output ranges, protection thresholds), 51/47/78/46/87/87N protection, bus 2 and battery chargers 1-2. Each is a
+-- status input under Status ('3'), at '3.9nnnn' so the rows sort after 3.01-3.27 (the designer orders by TreeAddress
+-- as text), by name. Binary point: the AllBinaryPoints row whose name, its underscores dropped, is the point name
+-- (e.g. CEM1_OUTPUT_1, BUS2CONDITION_DEAD); the rest take 10000 + their row number, a block no other row uses.
+WITH RECURSIVE n(k) AS (SELECT 1 UNION ALL SELECT k + 1 FROM n WHERE k < 24),
+     m(k) AS (SELECT k FROM n WHERE k <= 4),
+     s3(s) AS (VALUES ('TRIP'), ('ALM'), ('PALM')),
+     ci(s) AS (VALUES ('STATE'), ('ALM'), ('PALM')),
+     rng(s) AS (VALUES ('RANGE'), ('RANGEALM'), ('RANGEPALM')),
+     cem(s) AS (VALUES ('CONNECTED'), ('COMMSFAILURE'), ('HWMISMATCH'), ('NOTCONFIGURED')),
+     aem(s) AS (VALUES ('CONNECTED'), ('COMMSFAILURE'), ('NOTCONFIGURED')),
+     aemr(p, c) AS (VALUES ('INPUT', 8), ('RTDINPUT', 8), ('OUTPUT', 4)),
+     aemp(p, c) AS (VALUES ('PROT', 8), ('RTDPROT', 8), ('TCPROT', 2)),
+     prot(p, c) AS (VALUES ('51PROT', 6), ('47PROT', 6), ('78PROT', 2), ('46_1P_PROT', 6), ('46_3P_PROT', 6), ('87PROT', 1), ('87NPROT', 1)),
+     other(s) AS (VALUES ('BUS2CONDITIONDEAD'), ('BUS2CONDITIONFAILED'), ('BUS2CONDITIONSTABLE'), ('BUS2FORWARDROTATION'), ('BUS2REVERSEROTATION'),
+        ('BATTERYCHARGER1COMMSFAIL'), ('BATTERY1FAILURE'), ('CHARGER1FAIL'), ('BATTERYCHARGER1ACOFF'),
+        ('BATRYCHRGR1COMMSFAILPALM'), ('BATTERY1FAILUREPALM'), ('CHARGER1FAILPALM'), ('BATTERYCHARGER1ACOFFPALM'),
+        ('BATTERYCHARGER1THERMLIMIT'), ('BATTERYCHARGER1HIOUTVOUTS'), ('BATTERYCHARGER1LOOUTVOLTS'), ('BATRYCHRGR1LOCRANKVOLTS'),
+        ('BATRYCHRGR1INVALIDSETTING'), ('BATRYCHRGR1SINGLEUNITFAIL'), ('BATRYCHRGR1THERMLIMITPALM'), ('BATRYCHRGR1HIOUTVOUTSPALM'),
+        ('BATRYCHRGR1LOOUTVOLTSPALM'), ('BATRYCHG1LOCRANKVOLTSPALM'), ('BATRYCHG1INVLDSETTINGPALM'), ('BATRYCHG1SNGLUNITFAILPALM'),
+        ('BATTERYCHARGER2COMMSFAIL'), ('BATTERY2FAILURE'), ('CHARGER2FAIL'), ('BATTERYCHARGER2ACOFF'),
+        ('BATRYCHRGR2COMMSFAILPALM'), ('BATTERY2FAILUREPALM'), ('CHARGER2FAILPALM'), ('BATRYCHRGR2ACOFFPALM'),
+        ('BATTERYCHARGER2THERMLIMIT'), ('BATTERYCHARGER2HIOUTVOUTS'), ('BATTERYCHARGER2LOOUTVOLTS'), ('BATRYCHRGR2LOCRANKVOLTS'),
+        ('BATRYCHRGR2INVALIDSETTING'), ('BATRYCHRGR2SINGLEUNITFAIL'), ('BATRYCHRGR2THERMLIMITPALM'), ('BATRYCHRGR2HIOUTVOUTSPALM'),
+        ('BATRYCHRGR2LOOUTVOLTSPALM'), ('BATRYCHG2LOCRANKVOLTSPALM'), ('BATRYCHG2INVLDSETTINGPALM'), ('BATRYCHG2SNGLUNITFAILPALM')),
+     v(Name) AS (
+        SELECT 'AI' || i.k || 'PROTTHRESH' || t.k || s FROM m i, m t, s3
+        UNION ALL SELECT 'AI' || i.k || 'INPUT' || s FROM m i, rng
+        UNION ALL SELECT 'CEM' || i.k || s FROM m i, cem
+        UNION ALL SELECT 'CEM' || i.k || 'OUTPUT' || o.k FROM m i, n o
+        UNION ALL SELECT 'CEM' || i.k || 'CONTACTINPUT' || o.k || s FROM m i, n o, ci WHERE o.k <= 10
+        UNION ALL SELECT 'AEM' || i.k || s FROM m i, aem
+        UNION ALL SELECT 'AEM' || i.k || p || o.k || s FROM m i, aemr, n o, rng WHERE o.k <= c
+        UNION ALL SELECT 'AEM' || i.k || p || o.k || 'THRESH' || t.k || s FROM m i, aemp, n o, m t, s3 WHERE o.k <= c
+        UNION ALL SELECT p || o.k || s FROM prot, n o, s3 WHERE o.k <= c
+        UNION ALL SELECT s FROM other),
+     r(i, Name) AS (SELECT row_number() OVER (ORDER BY Name), Name FROM v WHERE Name NOT IN (SELECT PointName FROM LogicInputsOutputs))
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable)
+    SELECT printf('3.9%04d', i), r.Name, coalesce(b.Description, r.Name), r.Name, coalesce(b.Name, r.Name), 'StatusInput', coalesce(b.BPI, 10000 + i), 'True'
+    FROM r LEFT JOIN AllBinaryPoints b ON replace(b.Name, '_', '') = r.Name;

@@ -353,6 +353,8 @@ Public Class JobTests
                 Assert.True(WaitFor(Function() Flatten(DirectCast(controller.View, Control)).Any(Function(c) c.GetType().Name = "LogicLayerView" AndAlso c.Text = "Main Logic")))
                 Dim io = Flatten(DirectCast(controller.View, Control)).OfType(Of TreeView)().First(Function(tv) tv.Parent.GetType().Name = "LogicTreeView")
                 Assert.Contains("IN1", io.Nodes("1").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+                ' Under Status, the variables the rules switch by name: CEM1's, greyed (image 2) while CEM1 is off.
+                Assert.Equal(2, io.Nodes("3").Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "CEM1CONNECTED").ImageIndex)
                 Assert.Empty(closer.Texts)
 
                 ' Saving compiles the diagram into the file's PLC code: IN1 (BPI 1) drives OUT1 (BPI 101).
