@@ -22,4 +22,13 @@ Friend Module Be111
         Return DeviceFor("BE1-11", sim)
     End Function
 
+    ''' <summary>The live bit field (600 bytes, as in the database) with the given binary points set.</summary>
+    Friend Function BitsWith(ParamArray bpis As Integer()) As String
+        Dim bytes(599) As Byte
+        For Each bpi In bpis
+            BinaryUtils.ToggleBitInByteArray(bytes, bpi)
+        Next
+        Return BinaryUtils.ByteArrayToHex(bytes)
+    End Function
+
 End Module

@@ -12,15 +12,6 @@ Public Class LastScreenTests
         Return "BE1-11fF1E1N1" & caseAndIo & "A0N000"
     End Function
 
-    ''' <summary>The live bit field (600 bytes, as in the database) with the given binary points set.</summary>
-    Private Shared Function BitsWith(ParamArray bpis As Integer()) As String
-        Dim bytes(599) As Byte
-        For Each bpi In bpis
-            BinaryUtils.ToggleBitInByteArray(bytes, bpi)
-        Next
-        Return BinaryUtils.ByteArrayToHex(bytes)
-    End Function
-
     <Fact>
     Public Sub ContactInputsAndOutputOverride_EachRowShowsItsLabels_TheOverrideToggleFollowsItsPoint()
         Using New DialogCloser()

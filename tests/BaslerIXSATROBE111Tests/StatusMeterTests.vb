@@ -7,15 +7,6 @@ Imports Basler.Utilities
 ''' </summary>
 Public Class StatusMeterTests
 
-    ''' <summary>The live bit field (600 bytes, as in the database) with the given binary points set.</summary>
-    Private Shared Function BitsWith(ParamArray bpis As Integer()) As String
-        Dim bytes(599) As Byte
-        For Each bpi In bpis
-            BinaryUtils.ToggleBitInByteArray(bytes, bpi)
-        Next
-        Return BinaryUtils.ByteArrayToHex(bytes)
-    End Function
-
     <Fact>
     Public Sub IndicatorStatus_EachLightFollowsItsPoint_CaptionedByItsLiveLabel()
         Using New DialogCloser()

@@ -6,12 +6,6 @@ Imports Basler.IXSATRO.Communications
 ''' </summary>
 Public Class AlarmAutoTuneTests
 
-    Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
-        Dim device As DeviceDirectory = DeviceAt(sim)
-        domain.SetDeviceDirectory(device)
-        Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
-    End Function
-
     <Fact>
     Public Sub Alarms_OpensConnected_AndWordsTheLastSoftAlarmByTheUnits32And81Settings()
         ' The unit runs settings group 1, where its 32-1 three-phase element is enabled for reverse power and its
@@ -53,13 +47,7 @@ Public Class AlarmAutoTuneTests
             domain.BaseStartup()
             Try
                 Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
-                Dim item = domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = "AVR Gains")
-                Dim avr = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
-                avr.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
-                avr.Initialized = True
-                DirectCast(avr.View, Form).Show()
-                avr.ViewActive = True
-                Pump()
+                Dim avr = OpenScreen(domain, "AVR Gains")
                 ' The tuning's results (loop gain Kg, T'do 2 s, Te 0.5 s): a design method chosen works out the PID gains
                 ' (rising time 0.2 s, the unit's), which Apply writes to the AVR.
                 Dim gains As String() = Nothing

@@ -4,18 +4,6 @@
 ''' </summary>
 Public Class BreakerModuleScreenTests
 
-    ''' <summary>Opens a screen of the settings tree as the main window's tree does.</summary>
-    Private Shared Function OpenScreen(domain As Domain, treeNodeName As String) As BaseSettingsController
-        Dim item As TreeViewCollection.TreeViewItem = domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName)
-        Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
-        controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
-        controller.Initialized = True
-        DirectCast(controller.View, Form).Show()
-        controller.ViewActive = True
-        Pump()
-        Return controller
-    End Function
-
     Private Shared Sub Close(controller As BaseController)
         DirectCast(controller.View, Form).Close()
     End Sub

@@ -16,8 +16,7 @@ Public Class DeviceLoaderTests
 
         Private ReadOnly _link As String = Path.Combine(Application.StartupPath, "Data")
         Private ReadOnly _madeLink As Boolean
-        ' Per loader folder: its vendor folder, whether that and the loader folder were there, the loader file's bytes.
-        Private ReadOnly _folders As New List(Of Tuple(Of String, Boolean, Boolean, Byte()))
+        Private ReadOnly _folders As New LoaderFolders()
 
         Public Sub New()
             ' A Data folder there is used as it is; a broken link (left by a run that was killed) is replaced.
@@ -27,28 +26,11 @@ Public Class DeviceLoaderTests
                 End Using
                 _madeLink = True
             End If
-            For Each special In {Environment.SpecialFolder.CommonApplicationData, Environment.SpecialFolder.LocalApplicationData}
-                Dim vendor As String = Path.Combine(Environment.GetFolderPath(special), "Basler Electric")
-                Dim file As String = Path.Combine(vendor, "Firmware Upload Tool", "DeviceUploader_DGC-2020HD.dat")
-                _folders.Add(Tuple.Create(vendor, Directory.Exists(vendor), Directory.Exists(Path.GetDirectoryName(file)),
-                                          If(IO.File.Exists(file), IO.File.ReadAllBytes(file), Nothing)))
-            Next
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
             If _madeLink Then File.Delete(_link)
-            For Each f In _folders
-                Dim folder As String = Path.Combine(f.Item1, "Firmware Upload Tool")
-                Dim file As String = Path.Combine(folder, "DeviceUploader_DGC-2020HD.dat")
-                If Not f.Item3 Then
-                    If Directory.Exists(folder) Then Directory.Delete(folder, True)
-                    If Not f.Item2 AndAlso Directory.Exists(f.Item1) AndAlso Not Directory.EnumerateFileSystemEntries(f.Item1).Any() Then Directory.Delete(f.Item1)
-                ElseIf f.Item4 IsNot Nothing Then
-                    IO.File.WriteAllBytes(file, f.Item4)
-                ElseIf IO.File.Exists(file) Then
-                    IO.File.Delete(file)
-                End If
-            Next
+            _folders.Dispose()
         End Sub
     End Class
 
@@ -77,16 +59,6 @@ Public Class DeviceLoaderTests
             AddEntry(tar, "app.bin", image)
         End Using
         Return package
-    End Function
-
-    Private Shared Function OpenNew(ByRef startup As Startup) As Domain
-        startup = New Startup
-        startup.Initialize(Nothing, "DGC-2020HD", "DGC-2020HD")
-        Dim domain As Domain = DirectCast(startup.Domain, Domain)
-        domain.DefaultDatabasePath = DataFolder
-        startup.ShowChildForm(Nothing)
-        Pump()
-        Return domain
     End Function
 
     ''' <summary>

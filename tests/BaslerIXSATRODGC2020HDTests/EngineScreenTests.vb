@@ -8,51 +8,6 @@ Imports Basler.IXSATRO.DGC_2020HD.DeviceLoader
 Public Class EngineScreenTests
 
     ''' <summary>
-    ''' The folders the loader keeps its file in (common and local application data); the run puts back what was
-    ''' there: a folder it made is removed, a file that was there is written back.
-    ''' </summary>
-    Private NotInheritable Class LoaderFolders
-        Implements IDisposable
-
-        Private ReadOnly _state As New List(Of Tuple(Of String, Boolean, Boolean, Byte()))
-
-        Public Sub New()
-            For Each special In {Environment.SpecialFolder.CommonApplicationData, Environment.SpecialFolder.LocalApplicationData}
-                Dim vendor As String = Path.Combine(Environment.GetFolderPath(special), "Basler Electric")
-                Dim file As String = Path.Combine(vendor, "Firmware Upload Tool", "DeviceUploader_DGC-2020HD.dat")
-                _state.Add(Tuple.Create(vendor, Directory.Exists(vendor), Directory.Exists(Path.GetDirectoryName(file)),
-                                        If(IO.File.Exists(file), IO.File.ReadAllBytes(file), Nothing)))
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            For Each s In _state
-                Dim folder As String = Path.Combine(s.Item1, "Firmware Upload Tool")
-                Dim file As String = Path.Combine(folder, "DeviceUploader_DGC-2020HD.dat")
-                If Not s.Item3 Then
-                    If Directory.Exists(folder) Then Directory.Delete(folder, True)
-                    ' The vendor folder goes too if the run made it and nothing else is in it now.
-                    If Not s.Item2 AndAlso Directory.Exists(s.Item1) AndAlso Not Directory.EnumerateFileSystemEntries(s.Item1).Any() Then Directory.Delete(s.Item1)
-                ElseIf s.Item4 IsNot Nothing Then
-                    IO.File.WriteAllBytes(file, s.Item4)
-                ElseIf IO.File.Exists(file) Then
-                    IO.File.Delete(file)
-                End If
-            Next
-        End Sub
-    End Class
-
-    Private Shared Function OpenNew(ByRef startup As Startup) As Domain
-        startup = New Startup
-        startup.Initialize(Nothing, "DGC-2020HD", "DGC-2020HD")
-        Dim domain As Domain = DirectCast(startup.Domain, Domain)
-        domain.DefaultDatabasePath = DataFolder
-        startup.ShowChildForm(Nothing)
-        Pump()
-        Return domain
-    End Function
-
-    ''' <summary>
     ''' From the main window's test menu the loader opens; a unit added in its dialog and the options set in theirs
     ''' are saved when it closes, and a new loader reads them back.
     ''' </summary>
@@ -97,18 +52,6 @@ Public Class EngineScreenTests
             End Try
         End Using
     End Sub
-
-    ''' <summary>Opens a screen of the settings tree as the main window's tree does (BaseMainMDIViewController.OpenNewView).</summary>
-    Private Shared Function OpenScreen(domain As Domain, treeNodeName As String) As BaseSettingsController
-        Dim item As TreeViewCollection.TreeViewItem = domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName)
-        Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
-        controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
-        controller.Initialized = True
-        DirectCast(controller.View, Form).Show()
-        controller.ViewActive = True
-        Pump()
-        Return controller
-    End Function
 
     ''' <summary>
     ''' The ECU type enables the ECU functions: the MTU speed commands only for an MDEC with an ADEC module (not a
@@ -157,12 +100,6 @@ Public Class EngineScreenTests
         DirectCast(meter.View, Form).Show()
         Pump()
         Return meter
-    End Function
-
-    Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
-        Dim device As DeviceDirectory = DeviceAt(sim)
-        domain.SetDeviceDirectory(device)
-        Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
     End Function
 
     ''' <summary>

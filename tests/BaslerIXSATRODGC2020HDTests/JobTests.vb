@@ -9,30 +9,6 @@ Imports Basler.IXSATRO.Communications
 ''' </summary>
 Public Class JobTests
 
-    Private Shared Function OpenNew(ByRef startup As Startup) As Domain
-        startup = New Startup
-        startup.Initialize(Nothing, "DGC-2020HD", "DGC-2020HD")
-        Dim domain As Domain = DirectCast(startup.Domain, Domain)
-        domain.DefaultDatabasePath = DataFolder
-        startup.ShowChildForm(Nothing)
-        Pump()
-        Return domain
-    End Function
-
-    ''' <summary>Opens a screen of the settings tree as the main window's tree does (BaseMainMDIViewController.OpenNewView).</summary>
-    Private Shared Function OpenScreen(domain As Domain, treeNodeName As String) As BaseSettingsController
-        Dim item As TreeViewCollection.TreeViewItem = domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName)
-        Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
-        controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
-        ' As the main window (BaseMainMDIViewController.OpenNewView), it is marked initialized once made.
-        controller.Initialized = True
-        DirectCast(controller.View, Form).Show()
-        ' The main window marks the screen it shows as the active one; only then are edits saved.
-        controller.ViewActive = True
-        Pump()
-        Return controller
-    End Function
-
     <Fact>
     Public Sub FileNew_OpensMainWindowWithItsSettingsTree()
         Using closer As New DialogCloser()
@@ -63,12 +39,6 @@ Public Class JobTests
             Assert.Equal({"Log in"}, closer.Texts)
         End Using
     End Sub
-
-    Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
-        Dim device As DeviceDirectory = DeviceAt(sim)
-        domain.SetDeviceDirectory(device)
-        Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
-    End Function
 
     <Fact>
     Public Sub DeviceInfo_ShowsTheFileValues()

@@ -21,12 +21,6 @@ Public Class MeterScreenTests
         Return OpenMeter(domain, domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName))
     End Function
 
-    Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
-        Dim device As DeviceDirectory = DeviceAt(sim)
-        domain.SetDeviceDirectory(device)
-        Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
-    End Function
-
     ''' <summary>The live values arrive as the metering thread stores them; the screen shows them on its next update.</summary>
     Private Shared Sub Live(domain As Domain, meter As BaseMeterController, ParamArray nameValues() As String)
         For i As Integer = 0 To nameValues.Length - 1 Step 2

@@ -46,12 +46,6 @@ Public Class StatusMeterScreenTests
         End Using
     End Sub
 
-    Private Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean
-        Dim device As DeviceDirectory = DeviceAt(sim)
-        domain.SetDeviceDirectory(device)
-        Return DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device)
-    End Function
-
     ''' <summary>The rows a status screen's grid or tree is bound to.</summary>
     Private Shared Function Shown(meter As BaseMeterController) As DataTable
         Dim status As Object = Find(Of Control)(meter, "uiStatus")

@@ -8,18 +8,6 @@ Imports Basler.IXSATRO.Communications
 ''' </summary>
 Public Class VrmScreenTests
 
-    ''' <summary>Opens a screen of the settings tree as the main window's tree does.</summary>
-    Private Shared Function OpenScreen(domain As Domain, treeNodeName As String) As BaseSettingsController
-        Dim item As TreeViewCollection.TreeViewItem = domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName)
-        Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
-        controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
-        controller.Initialized = True
-        DirectCast(controller.View, Form).Show()
-        controller.ViewActive = True
-        Pump()
-        Return controller
-    End Function
-
     ''' <summary>Opens a screen of the metering tree as the metering explorer does.</summary>
     Private Shared Function OpenMeter(domain As Domain, item As TreeViewCollection.TreeViewItem) As BaseMeterController
         Dim meter = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering), BaseMeterController)
