@@ -14,7 +14,7 @@ Public Class DockPanelSkinTheme
             builtIn = panel.Theme.Extender
         End Using
         With Extender
-            .AutoHideStripFactory = builtIn.AutoHideStripFactory
+            .AutoHideStripFactory = New BackAutoHideStripFactory(builtIn.AutoHideStripFactory)
             .AutoHideWindowFactory = builtIn.AutoHideWindowFactory
             .DockIndicatorFactory = builtIn.DockIndicatorFactory
             .DockOutlineFactory = builtIn.DockOutlineFactory
@@ -30,5 +30,25 @@ Public Class DockPanelSkinTheme
         End With
         Skin = panelSkin
     End Sub
+
+    ''' <summary>
+    ''' The built-in auto-hide strip, kept behind the panel's dock windows as in an unthemed panel: it spans
+    ''' the whole panel and is see-through only where a window region is honoured.
+    ''' </summary>
+    Private Class BackAutoHideStripFactory
+        Implements DockPanelExtender.IAutoHideStripFactory
+
+        Private ReadOnly _builtIn As DockPanelExtender.IAutoHideStripFactory
+
+        Public Sub New(ByVal builtIn As DockPanelExtender.IAutoHideStripFactory)
+            _builtIn = builtIn
+        End Sub
+
+        Public Function CreateAutoHideStrip(ByVal panel As DockPanel) As AutoHideStripBase Implements DockPanelExtender.IAutoHideStripFactory.CreateAutoHideStrip
+            Dim strip As AutoHideStripBase = _builtIn.CreateAutoHideStrip(panel)
+            AddHandler panel.ControlAdded, Sub(sender, e) strip.SendToBack()
+            Return strip
+        End Function
+    End Class
 
 End Class
