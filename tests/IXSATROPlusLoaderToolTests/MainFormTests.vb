@@ -68,6 +68,39 @@ Public Class MainFormTests
     End Sub
 
     ''' <summary>
+    ''' Add Device on the main window made as the program makes it (MainForm sets the DevExpress default
+    ''' font, which every editor of the dialog then starts with): the accepted entry shows in the grid.
+    ''' The file box is filled as its browse button fills it, without the file dialog.
+    ''' </summary>
+    <Fact>
+    Public Sub AddDeviceShowsTheNewEntryInTheGrid()
+        Dim app As Domain = _store.NewDomain()
+        app.AvailablePlugins = Basler.IXSATRO.MainShellLibrary.ShellPlugins.FindPlugins(Path.GetDirectoryName(GetType(MainFormTests).Assembly.Location), 1)
+
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog = Application.OpenForms.OfType(Of DeviceOptionsDialog)().FirstOrDefault()
+                If dialog Is Nothing OrElse Not dialog.Visible Then Return
+                timer.Stop()
+                dialog.Controls.Find("uiFile", True).Single().Text = "/data/one.bstx"
+                dialog.Controls.Find("uiName", True).Single().Text = "Gen set 1"
+                DirectCast(dialog.Controls.Find("uiDevice", True).Single(), DevExpress.XtraEditors.ComboBoxEdit).SelectedItem = "Load Share Module"
+                dialog.Controls.Find("uiBarcode", True).Single().Text = "LSM-001"
+                DirectCast(dialog.Controls.Find("uiOkButton", True).Single(), Button).PerformClick()
+            End Sub
+        Using form As New MainForm(app)
+            form.Show()
+            Application.DoEvents()
+            timer.Start()
+            DirectCast(form.Controls.Find("uiAddDevice", True).Single(), Button).PerformClick()
+            timer.Dispose()
+            Assert.Equal({"LSM-001"}.ToList(), ShownBarCodes(form))
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Configure (per-device options) with the plug-ins of bin/: the device's tab edits a copy of its
     ''' options, and OK stores them for the device.
     ''' </summary>

@@ -108,7 +108,8 @@ namespace DevExpress.XtraEditors
         }
         public bool ReadOnly { get => properties.ReadOnly; set => properties.ReadOnly = value; }
         public override string Text { get => Inner.Text; set => EditValue = value; }
-        public override Font Font { get => base.Font; set { base.Font = value; Inner.Font = value; } }
+        // BaseControl's constructor sets the default font before Inner exists; Inner then takes it from this control.
+        public override Font Font { get => base.Font; set { base.Font = value; if (Inner != null) Inner.Font = value; } }
         public void SelectAll() { var t = Inner as TextBoxBase; t?.SelectAll(); (Inner as ComboBox)?.SelectAll(); }
         public int SelectionStart { get => (Inner as TextBoxBase)?.SelectionStart ?? 0; set { if (Inner is TextBoxBase t) t.SelectionStart = value; } }
         public int SelectionLength { get => (Inner as TextBoxBase)?.SelectionLength ?? 0; set { if (Inner is TextBoxBase t) t.SelectionLength = value; } }

@@ -5,6 +5,7 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
+using System.Collections.Specialized;
 using System.ComponentModel;
 using System.Data;
 using System.Drawing;
@@ -301,9 +302,12 @@ namespace DevExpress.XtraGrid.Views.Grid
         internal void SetDataSource(object source)
         {
             if (list is IBindingList old) old.ListChanged -= ListChanged;
+            else if (list is INotifyCollectionChanged oldCollection) oldCollection.CollectionChanged -= CollectionChanged;
             dataSource = source;
             list = source is DataTable t ? t.DefaultView : source is IListSource ls ? ls.GetList() : source as IList ?? (source is IEnumerable e ? e.Cast<object>().ToList() : null);
             if (list is IBindingList bl) bl.ListChanged += ListChanged;
+            // As the real grid does, a collection that tells of added and removed items (ObservableCollection) is followed too.
+            else if (list is INotifyCollectionChanged collection) collection.CollectionChanged += CollectionChanged;
             props = list == null ? null : ListBindingHelper.GetListItemProperties(list);
             // Columns made from an earlier source are made again from the new one; columns the caller made stay.
             if (Columns.Count == 0 || autoColumns) { PopulateColumns(); autoColumns = true; }
@@ -315,6 +319,7 @@ namespace DevExpress.XtraGrid.Views.Grid
                 props = ListBindingHelper.GetListItemProperties(list);
             RefreshData();
         }
+        void CollectionChanged(object sender, NotifyCollectionChangedEventArgs e) => RefreshData();
         void PopulateColumns()
         {
             Columns.Clear();
