@@ -62,6 +62,14 @@ namespace DeviceSimulator
         public readonly List<uint> MeterKeys = new List<uint>();
 
         public string Model = "DEVICE";
+
+        /// <summary>
+        /// Whether the model name request is answered with Model. The shell activates an inactive plug-in
+        /// on a connection to a device that reports that plug-in's model, so this stand-in refuses the
+        /// request (as an operation not permitted) unless a test's own in-process call sets this; no
+        /// command-line option does.
+        /// </summary>
+        public bool AnswersModelName;
         public int InitialAccessLevel;
         public int WriteAccessLevel = 1;
         public int SaveCount, ActivateCount, MeterPunts;
@@ -83,6 +91,7 @@ namespace DeviceSimulator
             switch (command)
             {
                 case ModelName:
+                    if (!AnswersModelName) goto default;
                     reply.Pairs.Add(new Pair(0, Encoding.ASCII.GetBytes(Model)));
                     break;
                 case Read:

@@ -1,6 +1,7 @@
 // Stand-in for the devices the suite configures (no device exists here). It listens on one
 // address (127.0.0.1 by default) at the plug-in's TCP port and answers the packet protocol:
-// model name, read and edit of 32-bit keys (values kept per key), save and activate, port
+// model name (refused unless a test sets Device.AnswersModelName), read and edit of 32-bit keys
+// (values kept per key), save and activate, port
 // connection, login, port access and logout, file keys, metering punts with changing values, and
 // error replies with codes. Discovery and the network configure request are answered over UDP
 // on the same address.

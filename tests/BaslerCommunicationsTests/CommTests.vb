@@ -50,6 +50,7 @@ Public Class CommTests
     <Fact>
     Public Sub ConnectsAndReadsTheModelName()
         Using sim As Simulator = StartSimulator()
+            sim.Device.AnswersModelName = True
             Dim connected As ConnectedEventArgs = Nothing
             Dim device As New DeviceDirectory With {.IPAddress = "127.0.0.1", .IPPort = sim.Server.Port.ToString()}
             Using conn As New Comm(IConnection.ConnectionMethod.TCPIP, device)

@@ -25,7 +25,10 @@ Friend Module TestHarness
                                               "--key", "Login=" & LOGIN_KEY, "--key", "Save=" & SAVE_KEY, "--key", "PortAccess=" & PORT_ACCESS_KEY,
                                               "--login", LOGIN & "=2", "--file-key", FILE_KEY, "--max-packet", "512"}
         args.AddRange(extra)
-        Return Simulator.Start(args.ToArray())
+        Dim sim As Simulator = Simulator.Start(args.ToArray())
+        ' No plug-in is activated here, so the stand-in answers its model to the library's connectors.
+        sim.Device.AnswersModelName = True
+        Return sim
     End Function
 
     Public Function DeviceFor(ByVal sim As Simulator) As DeviceDirectory

@@ -71,6 +71,8 @@ Public Class UploadTests
         Using sim = DeviceSimulator.Simulator.Start({"--quiet", "--model", DEVICE_NAME, "--port", "0", "--discovery-port", "-1",
                                                      "--dat", Path.Combine(BinFolder, "Data", "LoadShareModule.dat"),
                                                      "--login", PASSWORD & "=7"})
+            ' The loader checks the device's model; no plug-in is activated by it.
+            sim.Device.AnswersModelName = True
             Dim start As New ProcessStartInfo(Process.GetCurrentProcess().MainModule.FileName) With {
                 .Arguments = String.Join(" ", {Path.Combine(BinFolder, "IXSATROPlusLoaderToolTests.LoaderHost.exe"), Path.Combine(_dir, "store"),
                                                file, sim.Server.Port.ToString(), PASSWORD, readBack, DEVICE_NAME}.Select(Function(a) """" & a & """")),

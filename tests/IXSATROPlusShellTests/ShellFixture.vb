@@ -2,8 +2,6 @@ Imports System.Collections.ObjectModel
 Imports System.IO
 Imports Basler.DeviceLibrary
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' What the shell's tests share: a plug-in folder holding the test plug-in alone, an activation store
 ''' of their own (no plug-in is active there), and a driver for the dialogs a job opens.
@@ -58,9 +56,5 @@ Friend Module ShellFixture
             job()
         End Using
     End Sub
-
-    Public Function Find(Of T As Control)(form As Form, name As String) As T
-        Return CType(form.Controls.Find(name, True).Single(), T)
-    End Function
 
 End Module

@@ -19,7 +19,10 @@ Friend Module PluginTestSupport
         Dim args As New List(Of String) From {"--quiet", "--model", model, "--port", "0", "--discovery-port", "-1",
                                               "--dat", Path.Combine(DataFolder, database), "--access", "7"}
         args.AddRange(extra)
-        Return DeviceSimulator.Simulator.Start(args.ToArray())
+        Dim sim As DeviceSimulator.Simulator = DeviceSimulator.Simulator.Start(args.ToArray())
+        ' The tests connect plug-ins they open themselves (no licence check runs), so the stand-in answers its model.
+        sim.Device.AnswersModelName = True
+        Return sim
     End Function
 
     Friend Function DeviceFor(model As String, sim As DeviceSimulator.Simulator) As DeviceDirectory

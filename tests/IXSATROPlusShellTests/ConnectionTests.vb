@@ -1,0 +1,40 @@
+Imports System.IO
+
+''' <summary>
+''' Communications &gt; New Connection &gt; Device (Auto-Detect): the shell connects, takes the plug-in the
+''' device reports, activates it where the device is one of its model, and opens it connected.
+''' </summary>
+Public Class ConnectionTests
+
+    ''' <summary>Clicks Device (Auto-Detect) and, in the connection dialog, connects to the stand-in over Ethernet as a user types it.</summary>
+    Private Shared Function AutoDetect(shell As MainShell, sim As DeviceSimulator.Simulator) As List(Of String)
+        Using closer As New DialogCloser()
+            closer.Handle("ConnectionView", Sub(f) f.BeginInvoke(New MethodInvoker(
+                Sub()
+                    Dim address As Object = Find(Of Control)(f, "uiIpAddress")
+                    address.IPAddressText = "127.0.0.1"
+                    address.IpPortValue = sim.Server.Port.ToString()
+                    Click(Find(Of Control)(f, "uiConnect"))
+                End Sub)))
+            shell.uiCommNewDeviceConn.PerformClick()
+            Return closer.Texts
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A new install connecting to the device stand-in as a user starts it: the stand-in refuses its model, so the
+    ''' connection fails, the plug-in stays inactive and no activation record is written.
+    ''' </summary>
+    <Fact>
+    Public Sub AutoDetect_ToTheStandIn_LeavesThePluginInactive()
+        Dim plugins As PluginCollection = FindTestPlugins()
+        Using sim = DeviceSimulator.Simulator.Start({"--quiet", "--model", TEST_DEVICE, "--port", "0", "--discovery-port", "-1"}),
+              shell As MainShell = NewShell(plugins)
+            Assert.Equal({"Connection Failed!: OK Failed connecting to device."}, AutoDetect(shell, sim))
+            Assert.Equal(0, shell.ActivePlugins.Count)
+            Assert.False(plugins(TEST_DEVICE).PluginActive)
+            Assert.False(File.Exists(PluginCollection.ActivationStoreFile))
+        End Using
+    End Sub
+
+End Class
