@@ -1236,8 +1236,10 @@ Public Class MainShell
                 If selectedDevice.Model = "" Then
                     ' The model is blank only in the nonspecific case, so the plug-in becomes
                     ' whatever the device reports. For example, a device reporting "BE1-11" makes
-                    ' requestedPlugin "BE1-11", and the comparison below then always holds.
+                    ' requestedPlugin "BE1-11", and the comparison below then always holds. The
+                    ' device is that model from here on, so the plug-in's own connection expects it.
                     requestedPlugin = quickConnector.ModelName
+                    selectedDevice.Model = requestedPlugin
                 Else
                     requestedPlugin = selectedDevice.Model
                 End If

@@ -6,30 +6,18 @@ Imports ICSharpCode.SharpZipLib.Tar
 Public Class DeviceLoaderTests
 
     ''' <summary>
-    ''' The loader's units each start a domain whose database is found as the program finds it, in Data beside the
-    ''' running program (Application.StartupPath); under the test runner that is the runner's folder. For the test's
-    ''' duration that folder gets the program's layout (a Data link to the test's own Data, removed if the test made
-    ''' it), and the loader's folders (common and local application data) are put back as they were.
+    ''' The loader's units each start a domain whose database is found as the program finds it (ProgramDataLink). For
+    ''' the test's duration the runner's folder gets the program's layout, and the loader's folders (common and local
+    ''' application data) are put back as they were.
     ''' </summary>
     Private NotInheritable Class ProgramLayout
         Implements IDisposable
 
-        Private ReadOnly _link As String = Path.Combine(Application.StartupPath, "Data")
-        Private ReadOnly _madeLink As Boolean
+        Private ReadOnly _data As New ProgramDataLink()
         Private ReadOnly _folders As New LoaderFolders()
 
-        Public Sub New()
-            ' A Data folder there is used as it is; a broken link (left by a run that was killed) is replaced.
-            If Not Directory.Exists(_link) Then
-                Using ln As Process = Process.Start(New ProcessStartInfo("ln", $"-sfn ""{DataFolder}"" ""{_link}""") With {.UseShellExecute = False})
-                    ln.WaitForExit()
-                End Using
-                _madeLink = True
-            End If
-        End Sub
-
         Public Sub Dispose() Implements IDisposable.Dispose
-            If _madeLink Then File.Delete(_link)
+            _data.Dispose()
             _folders.Dispose()
         End Sub
     End Class

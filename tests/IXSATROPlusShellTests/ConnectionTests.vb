@@ -37,4 +37,23 @@ Public Class ConnectionTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' To a device of an active plug-in's model (this test sets the RTD Module plug-in active on its in-memory item,
+    ''' and the stand-in answers its model, PluginTestSupport.StartSimulator): the plug-in the device reports opens,
+    ''' and its own connection, handed the model the shell found, ends online.
+    ''' </summary>
+    <Fact>
+    Public Sub AutoDetect_OpensTheReportedPluginOnline()
+        PluginCollection.ActivationStoreFile = Path.Combine(NewPluginFolder(), "Activation.dat")
+        Dim plugins As PluginCollection = ShellPlugins.FindPlugins(AppDomain.CurrentDomain.BaseDirectory, 1)
+        plugins("RTD Module").PluginActive = True
+        Using data As New ProgramDataLink(), sim = StartSimulator("RTD Module", "RTDModule.dat", {}), shell As MainShell = NewShell(plugins)
+            shell.Show()
+            Assert.Empty(AutoDetect(shell, sim))
+            Dim plugin = DirectCast(shell.ActivePlugins.GetActivePlugin, BaseStartup)
+            Assert.Equal("RTD Module", plugin.Name)
+            Assert.True(WaitFor(Function() plugin.Domain.IsConnected))
+        End Using
+    End Sub
+
 End Class

@@ -93,6 +93,33 @@ Friend Module PluginTestSupport
 End Module
 
 ''' <summary>
+''' A domain the program starts (the shell's plug-in, the loader's units) finds its database in Data beside the running
+''' program (Application.StartupPath); under the test runner that is the runner's folder. For a test's duration that
+''' folder gets a Data link to the test's own Data, removed if the test made it.
+''' </summary>
+Friend NotInheritable Class ProgramDataLink
+    Implements IDisposable
+
+    Private ReadOnly _link As String = Path.Combine(Application.StartupPath, "Data")
+    Private ReadOnly _madeLink As Boolean
+
+    Public Sub New()
+        ' A Data folder there is used as it is; a broken link (left by a run that was killed) is replaced.
+        If Not Directory.Exists(_link) Then
+            Using ln As Process = Process.Start(New ProcessStartInfo("ln", $"-sfn ""{DataFolder}"" ""{_link}""") With {.UseShellExecute = False})
+                ln.WaitForExit()
+            End Using
+            _madeLink = True
+        End If
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If _madeLink Then File.Delete(_link)
+    End Sub
+
+End Class
+
+''' <summary>
 ''' Answers every message box that opens while it is active (Yes where offered, else OK) and keeps its texts, so a job
 ''' that shows a message runs to its end. A log-in prompt gets UserName and Password typed in and Log On pressed, as a
 ''' user would, and is cancelled when no Password is set; a file dialog gets FileName; a form whose type name is given
