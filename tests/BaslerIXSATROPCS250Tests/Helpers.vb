@@ -7,14 +7,14 @@ Imports Basler.IXSATRO.Communications
 ''' </summary>
 Friend Module Pcs
 
-    Friend Function OpenNew() As Domain
+    Friend Function OpenNew(Optional owner As Form = Nothing) As Domain
         Dim startup As New Startup
         ' Start-up messages are answered and written out, so a start that asks something does not hang.
         Using closer As New DialogCloser()
             startup.Initialize(Nothing, "PCS", "PCS-250")
             Dim domain As Domain = DirectCast(startup.Domain, Domain)
             domain.DefaultDatabasePath = DataFolder
-            startup.ShowChildForm(Nothing)
+            startup.ShowChildForm(owner)
             Pump()
             For Each text As String In closer.Texts
                 Console.WriteLine("start-up message: " & text)

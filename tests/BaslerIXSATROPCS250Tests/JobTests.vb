@@ -8,6 +8,32 @@ Imports Basler.IXSATRO.Communications
 ''' </summary>
 Public Class JobTests
 
+    ''' <summary>
+    ''' The plug-in window's side-docked windows show after File > New in the shell's window (the shell's size, the
+    ''' plug-in window maximised in it): each explorer's dock window in front of its panel's auto-hide strip (which
+    ''' spans the whole panel) with a usable size, and the auto-hidden Setting Information given its tab's room on the
+    ''' settings panel's strip.
+    ''' </summary>
+    <Fact>
+    Public Sub FileNew_SideDockedWindowsShowInFrontOfTheAutoHideStrip_WithAUsableSize()
+        Using shell As New Form With {.IsMdiContainer = True, .ClientSize = New Size(1008, 729)}
+            shell.Show()
+            Dim domain As Domain = OpenNew(shell)
+            Try
+                For Each explorer As WeifenLuo.WinFormsUI.Docking.DockContent In {domain.MainView.uiSettingsExplorer, domain.MainView.uiMeteringExplorer}
+                    Dim panel As WeifenLuo.WinFormsUI.Docking.DockPanel = explorer.DockPanel
+                    Dim strip As Control = panel.Controls.OfType(Of WeifenLuo.WinFormsUI.Docking.AutoHideStripBase)().Single()
+                    Assert.True(explorer.Visible AndAlso explorer.Width >= 100 AndAlso explorer.Height >= 100, explorer.Text & " " & explorer.Size.ToString())
+                    Assert.True(panel.Controls.GetChildIndex(explorer.Pane.Parent) < panel.Controls.GetChildIndex(strip), explorer.Text & " behind the auto-hide strip")
+                Next
+                Dim settingsPanel As WeifenLuo.WinFormsUI.Docking.DockPanel = domain.MainView.uiSettingsDockPanel
+                Assert.True(settingsPanel.DockArea.Bottom < settingsPanel.ClientRectangle.Bottom, "no room for the Setting Information tab")
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub FileNew_OpensMainWindowWithItsSettingsTree_AndEachScreen()
         Dim domain As Domain = OpenNew()
