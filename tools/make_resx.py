@@ -36,7 +36,7 @@ ENUMS = {"RightToLeft": "No", "ImeMode": "NoControl", "AnchorStyles": "Top, Left
          "ToolTipIconType": "None", "MaskType": "None", "ButtonPredefines": "Combo", "DockStyle": "None"}
 INTS = {"ImageIndex": -1, "MaxLength": 32767, "MaxDropDownItems": 8, "ItemHeight": 13, "Width": 100}
 BOOLS = {"Visible": True, "Enabled": True, "WordWrap": True, "IntegralHeight": True}
-SIZES = [(r"BarDockControl", (0, 0)), (r"(Menu|Tool|Status)Strip$", (400, 24)),
+SIZES = [(r"BarDockControl", (0, 0)), (r"TabControl$", (360, 240)), (r"IpAddress", (224, 26)), (r"(Menu|Tool|Status)Strip$", (400, 24)),
          (r"AndLabel|LEDAndLabel|Container$", (260, 24)), (r"Title$", (300, 24)),
          (r"CheckBox$|RadioButton$|CheckEdit$|LED$", (160, 20)), (r"(Button|ButtonItem)$", (90, 23)),
          (r"(Line|Spacer)$", (300, 6)), (r"PictureBox$", (32, 32)), (r"ProgressBar$", (250, 20)),
@@ -45,6 +45,10 @@ SIZES = [(r"BarDockControl", (0, 0)), (r"(Menu|Tool|Status)Strip$", (400, 24)),
 NO_TEXT = r"TextBox|ComboBox|Panel|TableLayout|FlowLayout|List|Tree|Grid|PictureBox|ProgressBar|Split|TabControl" \
           r"|Numeric|Meter|Line$|Spacer|Graph|IpAddress|DateTime|Edit$|Strip$|DockControl|ToolTip|Timer|ImageList|Manager"
 CAPTIONED = r"Label|Button|Check|Radio(?!Group)|Group(?!.*Edit)|Title|Page|Item|LED"
+GENERIC = r"^(?:ui)?(?:Basler)?(?:Enhanced)?(?:Resizing)?(Label|LabelControl|GroupBox|Group|Title|Panel|FlowLayoutPanel|" \
+          r"TableLayoutPanel|TabPage|XtraTabPage|SplitContainer)\d*$"  # names that say nothing
+COMPOSITE = r"AndLabel$|MeterValue$"  # their caption is their Description (Text is the value)
+BIG_FONT = r"^Basler\w*(GroupBox|Container)$"  # containers whose font (9.75 pt) their children take
 CONTROLLESS = r"(Item|Column|ColumnHeader|ToolTip|ToolTipController|Timer|ImageList|Bar|BarManager|Container|" \
               r"DataColumn|DataTable|DataSet|Menu|Provider|Dialog|Document|Category)$"
 
@@ -60,24 +64,32 @@ def caption(name, form=False):
         return words(s)
     s = re.sub(r"^(m_)?[a-z]+(?=[A-Z0-9])", "", s) or s
     t = re.sub(r"(Button|Btn|Label|Lbl|TextBox|Text|Txt|CheckBox|Chk|Check|ComboBox|Combo|Cbo|GroupBox|Group|"
-               r"RadioButton|Radio|MenuItem|Menu|Item|Caption|Title|Tab|Page)$", "", s)
+               r"RadioButton|Radio|MenuItem|Menu|Item|Caption|Title|Tab|Page|Led|LED|Value)$", "", s)
     return words(t or s)
 
 
 def item_text(obj, prop):
-    """uiMode.Items, uiMode.Items1... -> "Mode 1", "Mode 2"..."""
-    return "%s %d" % (caption(obj), int(re.sub(r"\D", "", prop) or 0) + 1)
+    """uiMode.Items, uiMode.Items1... -> "Mode 1", "Mode 2"...; a radio group's X.Properties.Items1, Items3... (each
+    item's value and text in turn) -> "X 1", "X 2"..."""
+    i = int(re.sub(r"\D", "", prop) or 0)
+    return "%s %d" % (caption(obj.split(".")[0]), (i + 1) // 2 if ".Properties" in obj else i + 1)
 
 
 def short(t):
     return t.split(".")[-1]
 
 
-def default_size(typ, text):
+def default_size(typ, text, big=False):
+    """A control's size; one with a caption holds it (`big`: in a 9.75 pt font, a button then 26 px high)."""
+    per = 8 if big else 7
     for pat, wh in SIZES:
         if re.search(pat, short(typ)):
             if pat.startswith(r"Label") and text:
-                return (max(150, 7 * len(text) + 10), 20)
+                return (max(150, per * len(text) + 10), 20)
+            if pat.startswith(r"CheckBox") and text:
+                return (max(wh[0], per * len(text) + 30), wh[1])
+            if pat.startswith(r"(Button") and not short(typ).endswith("Item"):
+                return (max(wh[0], per * len(text) + 24), 26 if big else wh[1])
             return wh
     return (150, 23)
 
@@ -189,6 +201,9 @@ class Form:
                 self.cell[cell.group(1)] = (int(cell.group(2)), int(cell.group(3)))
         self.applied = re.findall(r"resources\.ApplyResources\(Me(?:\.\w+)?\s*,\s*\"([^\"]+)\"\)", self.src)
         self.coded_dock = set(re.findall(r"Me\.(\w+)\.Dock\s*=\s*(?!CType\(resources)", self.src))
+        self.column = {n: int(c) for n, c in re.findall(r"Me\.(\w+)\.ColumnNumber\s*=\s*(\d+)", self.src)}
+        self.screen = re.search(r"(View|DockContent)$", self.base) is not None  # a settings or meter screen: it scrolls
+        self.dock = {}
         self.pos, self.size = {}, {}
         self.size["$this"] = self.measure("$this")
 
@@ -204,14 +219,65 @@ class Form:
         if n == "$this":
             return caption(self.cls, True)
         t = self.typ(n)
-        return caption(n) if re.search(CAPTIONED, t) or not re.search(NO_TEXT, t) else ""
+        if not (re.search(CAPTIONED + "|" + COMPOSITE, t) or not re.search(NO_TEXT, t)):
+            return ""
+        return self.labelled(n) if re.match(GENERIC, n.lstrip("_")) else caption(n)
+
+    def labelled(self, n):
+        """The caption of a control whose name says nothing, from what it labels: a title its screen or group, a group
+        what its controls' captions share, a label the control beside it (next in its table row, else next in order)."""
+        p, kind = self.parent.get(n, "$this"), re.match(GENERIC, n.lstrip("_")).group(1)
+        if kind == "Title":
+            return self.text(p) if p == "$this" or not re.match(GENERIC, p.lstrip("_")) else ""
+        if kind not in ("Label", "LabelControl"):
+            inner = lambda c: [d for k in self.kids.get(c, []) for d in (inner(k) if re.match(GENERIC, k.lstrip("_")) else [k])]
+            named = [caption(k).split() for k in inner(n)]
+            common = []
+            for ws in zip(*named) if named else []:
+                if len(set(ws)) > 1:
+                    break
+                common.append(ws[0])
+            return " ".join(common or (named[0] if named and "Page" in kind else []))  # a tab needs a caption
+        sibs = sorted(self.kids.get(p, []), key=lambda k: self.order.get(k, 0))
+        if n in self.cell:
+            c, r = self.cell[n]
+            sibs = [k for k in sibs if self.cell.get(k, (-1, -1))[1] == r and self.cell[k][0] > c]
+            sibs.sort(key=lambda k: self.cell[k][0])
+        else:
+            sibs = sibs[sibs.index(n) + 1:] if n in sibs else []
+        after = [k for k in sibs if not re.search(r"Label|Title", self.typ(k))][:1]
+        return caption(after[0]) if after and not re.match(GENERIC, after[0].lstrip("_")) else ""
+
+    def big_font(self, n):
+        p = self.parent.get(n)
+        while p and p != "$this":
+            if re.match(BIG_FONT, self.typ(p)):
+                return True
+            p = self.parent.get(p)
+        return False
+
+    def paired(self, kids):
+        """Kids in order, each label moved to just before the control its name names (uiUserNameLbl, uiUsername)."""
+        stem = lambda k, suffix: re.sub(suffix, "", re.sub(r"^_?(m_)?(ui)?", "", k).lower())
+        label = lambda k: re.search(r"Label$|LabelControl$", self.typ(k)) is not None
+        out = list(kids)
+        for l in [k for k in kids if label(k)]:
+            want = stem(l, r"(label|lbl|caption)$")
+            match = [k for k in out if not label(k) and stem(k, r"(textbox|txt|combobox|combo|cbo|edit|box)$") == want]
+            if want and match:
+                out.remove(l)
+                out.insert(out.index(match[0]), l)
+        return out
 
     def measure(self, n):
         """Size of n; places its children (self.pos) on the way."""
         kids = sorted(self.kids.get(n, []), key=lambda k: self.order.get(k, 0))
         t = self.typ(n)
         if not kids:
-            return (300, 200) if n == "$this" else default_size(t, self.text(n))
+            if re.search(r"MeterValue$", t):  # its value box (ValueLength wide) and its caption beside it
+                v = re.search(r"Me\.%s\.ValueLength\s*=\s*(\d+)" % n, self.src)
+                return (int(v.group(1) if v else 100) + 18 + (8 if self.big_font(n) else 7) * len(self.text(n)), 20)
+            return (300, 200) if n == "$this" else default_size(t, self.text(n), self.big_font(n))
         sizes = {k: self.measure(k) for k in kids}
         for k in kids:
             self.size[k] = sizes[k]
@@ -222,7 +288,7 @@ class Form:
                 cw[c] = max(cw.get(c, 0), sizes[k][0] + GAP)
                 rh[r] = max(rh.get(r, 0), sizes[k][1] + GAP)
             self.grid = getattr(self, "grid", {})
-            self.grid[n] = (max(cw) + 1, max(rh) + 1)
+            self.grid[n] = (max(cw) + 1, max(rh) + 1, cw, rh, [(k,) + self.cell.get(k, (0, i)) for i, k in enumerate(kids)])
             return (sum(cw.values()) + GAP, sum(rh.values()) + GAP)
         if t == "TabControl":
             return (max(w for w, h in sizes.values()) + 8, max(h for w, h in sizes.values()) + 26)
@@ -231,9 +297,28 @@ class Form:
             self.split = getattr(self, "split", {})
             self.split[n] = w1
             return (w1 + 4 + sizes.get(n + ".Panel2", (100, 100))[0], max(h for w, h in sizes.values()))
-        free = [k for k in kids if not re.search(r"Strip$|DockControl", self.typ(k))]
+        free = self.paired([k for k in kids if not re.search(r"Strip$|DockControl", self.typ(k))])
         top = 28 if len(free) < len(kids) else 0
         top += 14 if re.search(r"Group", t) else 0
+        if n == "$this" and not self.screen:  # a dialog: a panel of buttons alone docks at the bottom, the one
+            bars = [k for k in free if k in self.kids and all(re.search(r"Button$", self.typ(b)) for b in self.kids[k])]
+            rest = [k for k in free if k not in bars]  # other container fills what is left
+            if len(bars) == 1 and len(rest) == 1 and rest[0] in self.kids and n not in self.coded_dock and \
+                    self.kids[n].index(rest[0]) < self.kids[n].index(bars[0]):  # docked after the bar
+                self.dock = {bars[0]: "Bottom", rest[0]: "Fill"}
+                w = max(sizes[bars[0]][0], sizes[rest[0]][0])
+                return (w, sizes[bars[0]][1] + sizes[rest[0]][1])
+        if any(self.column.get(k, 1) > 1 for k in free):  # the controls stand in the columns they name, each
+            cols, x, bottom = {}, PAD, PAD + top     # column's controls one under another
+            for k in free:
+                cols.setdefault(self.column.get(k, 1), []).append(k)
+            for c in sorted(cols):
+                y = PAD + top
+                for k in cols[c]:
+                    self.pos[k] = (x, y)
+                    y += sizes[k][1] + GAP
+                x, bottom = x + max(sizes[k][0] for k in cols[c]) + 2 * GAP, max(bottom, y)
+            return (max(360, x + PAD), bottom + PAD)
         width = max([360] + [sizes[k][0] + 2 * PAD for k in free])
         rows, x, prev_big = [], PAD, False  # rows of a flow `width` wide; a label or a wide control starts a row
         for k in free:
@@ -260,8 +345,13 @@ class Form:
         return (max(width, right + PAD), bottom + PAD + (4 if top else 0))
 
     def fills(self, n):
-        """A lone child that is a container or a big control fills its parent (Dock Fill)."""
+        """A lone child that is a container or a big control fills its parent (Dock Fill); on a screen, a group or
+        panel keeps its size (the screen scrolls)."""
         p = self.parent.get(n)
+        if self.dock.get(n) == "Fill":
+            return True
+        if p == "$this" and self.screen and re.search(r"Group|Panel$", self.typ(n)) and not re.search(r"Layout", self.typ(n)):
+            return False
         return p is not None and self.kids[p] == [n] and n not in self.coded_dock and \
             (n in self.kids or self.size.get(n, (0, 0))[0] >= 300) and self.typ(p) != "FlowLayoutPanel"
 
@@ -304,6 +394,28 @@ class Form:
         return ENUMS.get(s)
 
 
+def layout_settings(cols, rows, cw, rh, cells):
+    """Base64 of a BinaryFormatter TableLayoutSettings (as the designer stores a TableLayoutPanel's LayoutSettings; Mono
+    takes them only deserialized): its cells, and each column and row a share (Percent) of the table as wide or high as
+    its largest control, so the table lays out as measured and shares out what is more."""
+    styles = lambda count, sizes: ",".join("Percent,%d" % sizes[i] if i in sizes else "AutoSize,0" for i in range(count))
+    ctl = "".join('<Control Name="%s" Row="%d" RowSpan="1" Column="%d" ColumnSpan="1" />' % (k, r, c) for k, c, r in cells)
+    xml = '<?xml version="1.0" encoding="utf-16"?><TableLayoutSettings><Controls>%s</Controls><Columns Styles="%s" />' \
+          '<Rows Styles="%s" /></TableLayoutSettings>' % (ctl, styles(cols, cw), styles(rows, rh))
+
+    def lps(t):  # a string with its 7-bit encoded length
+        b, n, out = t.encode(), len(t.encode()), bytearray()
+        while True:
+            out.append((n & 0x7F) | (0x80 if n > 0x7F else 0))
+            n >>= 7
+            if not n:
+                return bytes(out) + b
+    nrbf = (struct.pack("<BiiIIBi", 0, 1, -1, 1, 0, 12, 2) + lps(SWF) + struct.pack("<Bi", 5, 1)
+            + lps("System.Windows.Forms.TableLayoutSettings") + struct.pack("<i", 1) + lps("SerializedString")
+            + bytes([1]) + struct.pack("<iBi", 2, 6, 3) + lps(xml) + b"\x0b")
+    return base64.b64encode(nrbf).decode()
+
+
 def entries(f, stubs):
     out, tab = {}, 0
     for n in f.applied:
@@ -311,28 +423,34 @@ def entries(f, stubs):
         if n == "$this":
             out["$this.Text"] = (None, f.text(n))
             out["$this.ClientSize"] = ("System.Drawing.Size, System.Drawing", "%d, %d" % f.size["$this"])
+            if re.search(r"DockContent$", f.base):  # a screen larger than its pane scrolls
+                out["$this.AutoScroll"] = ("System.Boolean, mscorlib", "True")
             continue
         cap = f.text(n)
         if cap:
             prop = "Caption" if re.search(r"Bar\w*Item$|TreeListColumn$|GridColumn$", t) else \
-                "HeaderText" if re.search(r"DataGridView\w*Column$", t) else "Text"
+                "HeaderText" if re.search(r"DataGridView\w*Column$", t) else \
+                "Description" if re.search(COMPOSITE, t) else "Text"
             out[n + "." + prop] = (None, cap)
         if re.search(CONTROLLESS, t) and n not in f.parent:
             continue
         out[n + ".Size"] = ("System.Drawing.Size, System.Drawing", "%d, %d" % (f.size.get(n) or default_size(t, cap)))
-        if f.fills(n):
-            out[n + ".Dock"] = ("System.Windows.Forms.DockStyle, System.Windows.Forms", "Fill")
+        if re.search(r"Button$", t) and f.big_font(n):  # a button that sizes itself to its caption keeps room for it
+            out[n + ".MinimumSize"] = ("System.Drawing.Size, System.Drawing", "0, 26")
+        if f.fills(n) or f.dock.get(n):
+            out[n + ".Dock"] = ("System.Windows.Forms.DockStyle, System.Windows.Forms", f.dock.get(n, "Fill"))
         elif n in f.pos and n not in f.coded_dock:
             out[n + ".Location"] = ("System.Drawing.Point, System.Drawing", "%d, %d" % f.pos[n])
         if n in getattr(f, "grid", {}):
             out[n + ".ColumnCount"] = ("System.Int32, mscorlib", str(f.grid[n][0]))
             out[n + ".RowCount"] = ("System.Int32, mscorlib", str(f.grid[n][1]))
+            out[n + ".LayoutSettings"] = (MIME, layout_settings(*f.grid[n]))
         if n in getattr(f, "split", {}):
             out[n + ".SplitterDistance"] = ("System.Int32, mscorlib", str(f.split[n]))
     for key in re.findall(r"resources\.GetString\(\"([^\"]+)\"\)", f.src):
         obj, _, prop = key.rpartition(".")
         val = item_text(obj, prop) if re.match(r"Items\d*$", prop) else \
-            (f.text(obj) or caption(obj)) if prop in ("Text", "Caption", "TabText", "HeaderText") else ""
+            (f.text(obj) or caption(obj.split(".")[0])) if prop in ("Text", "Caption", "TabText", "HeaderText") else ""
         out.setdefault(key, (None, val))
     for m in re.finditer(r"(CType|DirectCast|TryCast)?\(?resources\.GetObject\(\"([^\"]+)\"\)(?:\s*,\s*([\w.]+)\))?", f.src):
         key, cast = m.group(2), m.group(3) if m.group(1) else None
