@@ -949,10 +949,9 @@ Public Class BEProtocol
                 ' Six steps are shown, but only two points are set: 3 of 6 before the request and
                 ' 6 of 6 after it. CInt(6 / 2) = 3.
                 Dim totalSteps As Integer = 6
-                ' Without FullManufacture access the step ends with Success still True. Nothing is
-                ' transferred and callers see no error.
+                ' Without FullManufacture access nothing is transferred and the step fails.
                 If Not AccessCheck(ISecurity.AccessLevels.FullManufacture, .Owner, .EventArgs) Then
-                    .Success = True
+                    .Success = False
                     Exit Sub
                 End If
 

@@ -10,7 +10,9 @@ Public Interface ISecurity
     ''' <summary>
     ''' Access levels as the devices number them (the screen library's Gen1 levels use the same
     ''' values). Devices and plug-ins name the same level differently, so several names share a value.
-    ''' None is the only level that locks a port.
+    ''' None is the only level that locks a port. FullManufacture, which the security transfer asks for
+    ''' (BEProtocol.AccessAllSecuritySettings), is the level from which the plug-ins hand out and write
+    ''' security settings (OEM, Admin, L6).
     ''' </summary>
     Enum AccessLevels As Integer
         None = 0
@@ -42,12 +44,12 @@ Public Interface ISecurity
         OEM = 6
         AccessOEM = 6
         L6 = 6
+        FullManufacture = 6
         Factory = 7
         Engineer = 7
         AccessEngineer = 7
         Manufacture = 7
         ReleaseBoot = 7
-        FullManufacture = 8
     End Enum
 
     ''' <summary>What a request does with a key, as the security rules and the app rules see it.</summary>

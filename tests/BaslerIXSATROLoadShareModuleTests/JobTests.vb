@@ -91,13 +91,12 @@ Public Class JobTests
 
     <Fact>
     Public Sub Security_PasswordsReadFromTheDevice_AndANewOneSaved()
-        ' Writing security takes full manufacture access (8).
-        Using sim = StartDevice("--value", AppCommonKeys.OEMPassword & "=" & Ascii("DEVOEM"), "--value", AppCommonKeys.EngineerPassword & "=" & Ascii("DEVENG"), "--access", "8"),
+        Using sim = StartDevice("--value", AppCommonKeys.OEMPassword & "=" & Ascii("DEVOEM"), "--value", AppCommonKeys.EngineerPassword & "=" & Ascii("DEVENG")),
               closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
             Assert.True(Connect(domain, sim))
-            ' Connected at full manufacture level: both passwords are read from the device into the list and the file.
+            ' Connected with Engineer access: both passwords are read from the device into the list and the file.
             Dim controller = OpenScreen(domain, "Device Security Setup")
             Dim list As ListView = Find(Of ListView)(controller, "uiPasswordLevels")
             Assert.Equal({"Engineer=DEVENG", "OEM=DEVOEM"}, list.Items.Cast(Of ListViewItem)().
@@ -115,6 +114,33 @@ Public Class JobTests
             Pump()
             Assert.Equal("NEWOEM1", System.Text.Encoding.ASCII.GetString(sim.Device.GetValue(UInteger.Parse(AppCommonKeys.OEMPassword))).TrimEnd(ChrW(0)))
             DirectCast(controller.View, Form).Close()
+            domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Security_DownloadedAndUploadedWithOemAccess_OnlyTheOemPassword()
+        ' Connected with Read access; Download and Upload Security ask for a log-in, answered with the OEM password.
+        Using sim = StartDevice("--value", AppCommonKeys.OEMPassword & "=" & Ascii("DEVOEM"), "--value", AppCommonKeys.EngineerPassword & "=" & Ascii("DEVENG"),
+                                "--access", "1", "--login", "OEM=6"),
+              closer As New DialogCloser() With {.Password = "OEM"}
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Assert.True(Connect(domain, sim))
+            domain.SaveSetting("EngineerPassword", "ENG")
+            domain.ProcessShellCommand(ShellCommands.Command.CommDownloadSecurity)
+            Pump()
+            Assert.Contains(closer.Texts, Function(t) t.Contains("logged in with OEM access"))
+            Assert.Contains(closer.Texts, Function(t) t.Contains("Successfully Read All Security"))
+            Assert.Equal("DEVOEM", domain.GetSettingValue("OEMPassword"))
+            Assert.Equal("ENG", domain.GetSettingValue("EngineerPassword"))
+
+            domain.SaveSetting("OEMPassword", "NEWOEM")
+            domain.SaveSetting("EngineerPassword", "NEWENG")
+            domain.ProcessShellCommand(ShellCommands.Command.CommUploadSecurity)
+            Pump()
+            Assert.Equal("NEWOEM", System.Text.Encoding.ASCII.GetString(sim.Device.GetValue(UInteger.Parse(AppCommonKeys.OEMPassword))).TrimEnd(ChrW(0)))
+            Assert.Equal("DEVENG", System.Text.Encoding.ASCII.GetString(sim.Device.GetValue(UInteger.Parse(AppCommonKeys.EngineerPassword))))
             domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
         End Using
     End Sub

@@ -154,8 +154,8 @@ Public Class JobTests
 
     <Fact>
     Public Sub Passwords_ReadFromTheDevice_ChangedOnTheirScreen_AndUploaded()
-        ' A factory-level (FullManufacture) session: Comm > Upload Security asks for it (BEProtocol.AccessAllSecuritySettings).
-        Using sim As DeviceSimulator.Simulator = StartDevice("--access", "8")
+        ' An Engineer session (7): Comm > Upload Security asks for FullManufacture (6) or more (BEProtocol.AccessAllSecuritySettings).
+        Using sim As DeviceSimulator.Simulator = StartDevice("--access", "7")
             Using closer As New DialogCloser()
                 Dim domain As Domain = OpenNew()
                 Try
