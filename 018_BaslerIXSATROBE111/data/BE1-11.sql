@@ -2,6 +2,8 @@
 -- The build runs this text through sqlite3 into bin/Data/BE1-11.dat (Directory.Build.targets), which the plug-in
 -- reads through the SQL CE stand-in. The pattern: README.md, "Device databases".
 -- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
+-- A setting of each settings group is named <name>.Group# (# is the group, 0-3), as the code names them and as
+-- Tools > Copy Settings Group (010 CopySettingsGroupController) finds them.
 
 -- The shared tables are in 010_BaslerIXSATROMainLibrary/data/DeviceTables.sql; this file adds the
 -- plug-in's own tables and its rows.
@@ -199,29 +201,29 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 
 -- 24 volts/hertz (017 _24View, _24Controller; group settings, key G + 0100xxx).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_24View________:uiMode', 3, '_24.Mode#', '10100000,20100000,30100000,40100000', 'List', '24 Mode', 1, 6, 'OnOffList', 1),
-    ('_24View________:uiITPickup', 3, '_24.ITPickup#', '10100001,20100001,30100001,40100001', 'VoltsPerHertz', 'Inverse Time Pickup', 1, 6, '', 1),
-    ('_24View________:uiDTPickup1', 3, '_24.DTPickup1#', '10100002,20100002,30100002,40100002', 'VoltsPerHertz', 'Definite Time Pickup 1', 1, 6, '', 1),
-    ('_24View________:uiDTPickup2', 3, '_24.DTPickup2#', '10100003,20100003,30100003,40100003', 'VoltsPerHertz', 'Definite Time Pickup 2', 1, 6, '', 1),
-    ('_24View________:uiAlarmThreshold', 3, '_24.AlarmThreshold#', '10100004,20100004,30100004,40100004', 'VoltsPerHertz', 'Alarm Threshold', 1, 6, '', 1),
-    ('_24View________:uiITTimeDial', 3, '_24.ITTimeDial#', '10100005,20100005,30100005,40100005', 'Number', 'Inverse Time Dial', 1, 6, '', 1),
-    ('_24View________:uiITCurve', 3, '_24.ITCurve#', '10100006,20100006,30100006,40100006', 'List', 'Inverse Time Curve', 1, 6, 'VoltsPerHertzCurveList', 1),
-    ('_24View________:uiITResetDial', 3, '_24.ITResetDial#', '10100007,20100007,30100007,40100007', 'Number', 'Inverse Time Reset Dial', 1, 6, '', 1),
-    ('_24View________:uiDTTime1', 3, '_24.DTTime1#', '10100008,20100008,30100008,40100008', 'Time', 'Definite Time 1', 1, 6, '', 1),
-    ('_24View________:uiDTTime2', 3, '_24.DTTime2#', '10100009,20100009,30100009,40100009', 'Time', 'Definite Time 2', 1, 6, '', 1),
-    ('_24View________:uiAlarmTime', 3, '_24.AlarmTime#', '10100010,20100010,30100010,40100010', 'Time', 'Alarm Time Delay', 1, 6, '', 1);
+    ('_24View________:uiMode', 3, '_24.Mode.Group#', '10100000,20100000,30100000,40100000', 'List', '24 Mode', 1, 6, 'OnOffList', 1),
+    ('_24View________:uiITPickup', 3, '_24.ITPickup.Group#', '10100001,20100001,30100001,40100001', 'VoltsPerHertz', 'Inverse Time Pickup', 1, 6, '', 1),
+    ('_24View________:uiDTPickup1', 3, '_24.DTPickup1.Group#', '10100002,20100002,30100002,40100002', 'VoltsPerHertz', 'Definite Time Pickup 1', 1, 6, '', 1),
+    ('_24View________:uiDTPickup2', 3, '_24.DTPickup2.Group#', '10100003,20100003,30100003,40100003', 'VoltsPerHertz', 'Definite Time Pickup 2', 1, 6, '', 1),
+    ('_24View________:uiAlarmThreshold', 3, '_24.AlarmThreshold.Group#', '10100004,20100004,30100004,40100004', 'VoltsPerHertz', 'Alarm Threshold', 1, 6, '', 1),
+    ('_24View________:uiITTimeDial', 3, '_24.ITTimeDial.Group#', '10100005,20100005,30100005,40100005', 'Number', 'Inverse Time Dial', 1, 6, '', 1),
+    ('_24View________:uiITCurve', 3, '_24.ITCurve.Group#', '10100006,20100006,30100006,40100006', 'List', 'Inverse Time Curve', 1, 6, 'VoltsPerHertzCurveList', 1),
+    ('_24View________:uiITResetDial', 3, '_24.ITResetDial.Group#', '10100007,20100007,30100007,40100007', 'Number', 'Inverse Time Reset Dial', 1, 6, '', 1),
+    ('_24View________:uiDTTime1', 3, '_24.DTTime1.Group#', '10100008,20100008,30100008,40100008', 'Time', 'Definite Time 1', 1, 6, '', 1),
+    ('_24View________:uiDTTime2', 3, '_24.DTTime2.Group#', '10100009,20100009,30100009,40100009', 'Time', 'Definite Time 2', 1, 6, '', 1),
+    ('_24View________:uiAlarmTime', 3, '_24.AlarmTime.Group#', '10100010,20100010,30100010,40100010', 'Time', 'Alarm Time Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_24.Mode0', '0'), ('_24.Mode1', '0'), ('_24.Mode2', '0'), ('_24.Mode3', '0'),
-    ('_24.ITPickup0', '1.1'), ('_24.ITPickup1', '1.1'), ('_24.ITPickup2', '1.1'), ('_24.ITPickup3', '1.1'),
-    ('_24.DTPickup10', '1.2'), ('_24.DTPickup11', '1.2'), ('_24.DTPickup12', '1.2'), ('_24.DTPickup13', '1.2'),
-    ('_24.DTPickup20', '1.3'), ('_24.DTPickup21', '1.3'), ('_24.DTPickup22', '1.3'), ('_24.DTPickup23', '1.3'),
-    ('_24.AlarmThreshold0', '1.05'), ('_24.AlarmThreshold1', '1.05'), ('_24.AlarmThreshold2', '1.05'), ('_24.AlarmThreshold3', '1.05'),
-    ('_24.ITTimeDial0', '1'), ('_24.ITTimeDial1', '1'), ('_24.ITTimeDial2', '1'), ('_24.ITTimeDial3', '1'),
-    ('_24.ITCurve0', '0'), ('_24.ITCurve1', '0'), ('_24.ITCurve2', '0'), ('_24.ITCurve3', '0'),
-    ('_24.ITResetDial0', '1'), ('_24.ITResetDial1', '1'), ('_24.ITResetDial2', '1'), ('_24.ITResetDial3', '1'),
-    ('_24.DTTime10', '50'), ('_24.DTTime11', '50'), ('_24.DTTime12', '50'), ('_24.DTTime13', '50'),
-    ('_24.DTTime20', '50'), ('_24.DTTime21', '50'), ('_24.DTTime22', '50'), ('_24.DTTime23', '50'),
-    ('_24.AlarmTime0', '50'), ('_24.AlarmTime1', '50'), ('_24.AlarmTime2', '50'), ('_24.AlarmTime3', '50');
+    ('_24.Mode.Group0', '0'), ('_24.Mode.Group1', '0'), ('_24.Mode.Group2', '0'), ('_24.Mode.Group3', '0'),
+    ('_24.ITPickup.Group0', '1.1'), ('_24.ITPickup.Group1', '1.1'), ('_24.ITPickup.Group2', '1.1'), ('_24.ITPickup.Group3', '1.1'),
+    ('_24.DTPickup1.Group0', '1.2'), ('_24.DTPickup1.Group1', '1.2'), ('_24.DTPickup1.Group2', '1.2'), ('_24.DTPickup1.Group3', '1.2'),
+    ('_24.DTPickup2.Group0', '1.3'), ('_24.DTPickup2.Group1', '1.3'), ('_24.DTPickup2.Group2', '1.3'), ('_24.DTPickup2.Group3', '1.3'),
+    ('_24.AlarmThreshold.Group0', '1.05'), ('_24.AlarmThreshold.Group1', '1.05'), ('_24.AlarmThreshold.Group2', '1.05'), ('_24.AlarmThreshold.Group3', '1.05'),
+    ('_24.ITTimeDial.Group0', '1'), ('_24.ITTimeDial.Group1', '1'), ('_24.ITTimeDial.Group2', '1'), ('_24.ITTimeDial.Group3', '1'),
+    ('_24.ITCurve.Group0', '0'), ('_24.ITCurve.Group1', '0'), ('_24.ITCurve.Group2', '0'), ('_24.ITCurve.Group3', '0'),
+    ('_24.ITResetDial.Group0', '1'), ('_24.ITResetDial.Group1', '1'), ('_24.ITResetDial.Group2', '1'), ('_24.ITResetDial.Group3', '1'),
+    ('_24.DTTime1.Group0', '50'), ('_24.DTTime1.Group1', '50'), ('_24.DTTime1.Group2', '50'), ('_24.DTTime1.Group3', '50'),
+    ('_24.DTTime2.Group0', '50'), ('_24.DTTime2.Group1', '50'), ('_24.DTTime2.Group2', '50'), ('_24.DTTime2.Group3', '50'),
+    ('_24.AlarmTime.Group0', '50'), ('_24.AlarmTime.Group1', '50'), ('_24.AlarmTime.Group2', '50'), ('_24.AlarmTime.Group3', '50');
 
 -- The settings the tree's screens show (ObjectID = view name padded to 15 with '_' + suffix + ':' + control).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -258,10 +260,10 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('CTVTView_______:PhaseVT27RMode', 2, 'System_Configure.PHASE-TO_PHASE27R', '500200008', 'List', '27R Mode', 1, 6, 'PPPNList', 1),
     ('CTVTView_______:AuxVTConnection', 2, 'ThreePhaseBus2.PtConnection', '500000101', 'List', 'Aux VT Connection', 1, 6, 'PtConnection', 1),
     ('CTVTView_______:AuxVTRatio', 2, 'ThreePhaseBus2.PtPrimary', '500000104', 'Ratio', 'Aux VT Ratio', 1, 6, '', 1),
-    ('_55View________:uiMode', 3, '_55.Mode#', '12300000,22300000,32300000,42300000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_55View________:uiLead', 3, '_55.Lead#', '12300001,22300001,32300001,42300001', 'PF', 'Leading Power Factor', 1, 6, '', 1),
-    ('_55View________:uiLag', 3, '_55.Lag#', '12300002,22300002,32300002,42300002', 'PF', 'Lagging Power Factor', 1, 6, '', 1),
-    ('_55View________:uiTimeDelay', 3, '_55.TimeDelay#', '12300003,22300003,32300003,42300003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_55View________:uiMode', 3, '_55.Mode.Group#', '12300000,22300000,32300000,42300000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_55View________:uiLead', 3, '_55.Lead.Group#', '12300001,22300001,32300001,42300001', 'PF', 'Leading Power Factor', 1, 6, '', 1),
+    ('_55View________:uiLag', 3, '_55.Lag.Group#', '12300002,22300002,32300002,42300002', 'PF', 'Lagging Power Factor', 1, 6, '', 1),
+    ('_55View________:uiTimeDelay', 3, '_55.TimeDelay.Group#', '12300003,22300003,32300003,42300003', 'Time', 'Time Delay', 1, 6, '', 1),
     ('_60FLView______:uiBlockVoltageControl', 2, '_60FL.BlockVoltageControl', '2600000', 'OnOff', 'BlockVoltageControl', 1, 6, 'OnOffList', 1),
     ('_60FLView______:uiBlockPhase', 2, '_60FL.BlockPhase', '2600001', 'OnOff', 'BlockPhase', 1, 6, 'OnOffList', 1),
     ('_60FLView______:uiBlock3V0', 2, '_60FL.Block3V0', '2600002', 'OnOff', 'Block3V0', 1, 6, 'OnOffList', 1),
@@ -269,15 +271,15 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_60FLView______:uiBlockImpedance', 2, '_60FL.BlockImpedance', '2600004', 'OnOff', 'BlockImpedance', 1, 6, 'OnOffList', 1),
     ('_60FLView______:uiBlockPowerPF', 2, '_60FL.BlockPowerPF', '2600005', 'OnOff', 'BlockPowerPF', 1, 6, 'OnOffList', 1),
     ('_60FLView______:uiIgnoreBreakerStatus', 2, '_60FL.IgnoreBreakerStatus', '2600006', 'OnOff', 'IgnoreBreakerStatus', 1, 6, 'OnOffList', 1),
-    ('_67NView_______:uiMode', 3, '_67N.Mode#', '12100000,22100000,32100000,42100000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_67NView_______:ui67N_ZeroSequenceModes', 3, '_67N.ZeroSequenceMode#', '12100002,22100002,32100002,42100002', 'List', 'Zero Sequence Mode', 1, 6, 'ZeroSequenceModeList', 1),
-    ('_67NView_______:uiSource', 3, '_67N.Source#', '12100001,22100001,32100001,42100001', 'List', 'Source', 1, 6, 'BusCTList', 1),
-    ('_67NView_______:uiMinFwdLoadZ', 3, '_67N.MinFwdLoadZ#', '12100003,22100003,32100003,42100003', 'Impedance', 'Minimum Forward Load Impedance', 1, 6, '', 1),
-    ('_67NView_______:uiPosFwdAngle', 3, '_67N.PosFwdAngle#', '12100004,22100004,32100004,42100004', 'Angle', 'Positive Forward Angle', 1, 6, '', 1),
-    ('_67NView_______:uiNegFwdAngle', 3, '_67N.NegFwdAngle#', '12100005,22100005,32100005,42100005', 'Angle', 'Negative Forward Angle', 1, 6, '', 1),
-    ('_67NView_______:uiMinRevLoadZ', 3, '_67N.MinRevLoadZ#', '12100006,22100006,32100006,42100006', 'Impedance', 'Minimum Reverse Load Impedance', 1, 6, '', 1),
-    ('_67NView_______:uiPosRevAngle', 3, '_67N.PosRevAngle#', '12100007,22100007,32100007,42100007', 'Angle', 'Positive Reverse Angle', 1, 6, '', 1),
-    ('_67NView_______:uiNegRevAngle', 3, '_67N.NegRevAngle#', '12100008,22100008,32100008,42100008', 'Angle', 'Negative Reverse Angle', 1, 6, '', 1),
+    ('_67NView_______:uiMode', 3, '_67N.Mode.Group#', '12100000,22100000,32100000,42100000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_67NView_______:ui67N_ZeroSequenceModes', 3, '_67N.ZeroSequenceMode.Group#', '12100002,22100002,32100002,42100002', 'List', 'Zero Sequence Mode', 1, 6, 'ZeroSequenceModeList', 1),
+    ('_67NView_______:uiSource', 3, '_67N.Source.Group#', '12100001,22100001,32100001,42100001', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_67NView_______:uiMinFwdLoadZ', 3, '_67N.MinFwdLoadZ.Group#', '12100003,22100003,32100003,42100003', 'Impedance', 'Minimum Forward Load Impedance', 1, 6, '', 1),
+    ('_67NView_______:uiPosFwdAngle', 3, '_67N.PosFwdAngle.Group#', '12100004,22100004,32100004,42100004', 'Angle', 'Positive Forward Angle', 1, 6, '', 1),
+    ('_67NView_______:uiNegFwdAngle', 3, '_67N.NegFwdAngle.Group#', '12100005,22100005,32100005,42100005', 'Angle', 'Negative Forward Angle', 1, 6, '', 1),
+    ('_67NView_______:uiMinRevLoadZ', 3, '_67N.MinRevLoadZ.Group#', '12100006,22100006,32100006,42100006', 'Impedance', 'Minimum Reverse Load Impedance', 1, 6, '', 1),
+    ('_67NView_______:uiPosRevAngle', 3, '_67N.PosRevAngle.Group#', '12100007,22100007,32100007,42100007', 'Angle', 'Positive Reverse Angle', 1, 6, '', 1),
+    ('_67NView_______:uiNegRevAngle', 3, '_67N.NegRevAngle.Group#', '12100008,22100008,32100008,42100008', 'Angle', 'Negative Reverse Angle', 1, 6, '', 1),
     ('_79View________:uiMode', 2, '_79.Mode', '1300000', 'List', '79 Mode', 1, 6, '_79ModeList', 1),
     ('_79View________:uiRecloseTime1', 2, '_79.RecloseTime1', '1300001', 'Time', 'Reclose Time 1', 1, 6, '', 1),
     ('_79View________:uiRecloseTime2', 2, '_79.RecloseTime2', '1300002', 'Time', 'Reclose Time 2', 1, 6, '', 1),
@@ -291,12 +293,12 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_79View________:uiTrip3', 2, '_79.Trip3', '1300013', 'OnOff', 'Trip 3', 1, 6, 'OnOffList', 1),
     ('_79View________:uiTrip4', 2, '_79.Trip4', '1300014', 'OnOff', 'Trip 4', 1, 6, 'OnOffList', 1),
     ('_79View________:uiTrip5', 2, '_79.Trip5', '1300015', 'OnOff', 'Trip 5', 1, 6, 'OnOffList', 1),
-    ('_50BFView______:Mode', 3, '_50BF.Mode#', '12500000,22500000,32500000,42500000', 'List', '50BF Mode', 1, 6, 'OnOffList', 1),
-    ('_50BFView______:uiSource', 3, '_50BF.Source#', '12500001,22500001,32500001,42500001', 'List', 'Source', 1, 6, 'BusCTList', 1),
-    ('_50BFView______:uiPhasePickup', 3, '_50BF.PhasePickup#', '12500002,22500002,32500002,42500002', 'Pickup', 'Phase Pickup', 1, 6, '', 1),
-    ('_50BFView______:uiGroundPickup', 3, '_50BF.NeutralPickup#', '12500003,22500003,32500003,42500003', 'Pickup', 'Neutral Pickup', 1, 6, '', 1),
-    ('_50BFView______:uiDelayTimer', 3, '_50BF.DelayTimer#', '12500004,22500004,32500004,42500004', 'Time', 'Delay Timer', 1, 6, '', 1),
-    ('_50BFView______:uiControlTimer', 3, '_50BF.ControlTimer#', '12500005,22500005,32500005,42500005', 'Time', 'Control Timer', 1, 6, '', 1),
+    ('_50BFView______:Mode', 3, '_50BF.Mode.Group#', '12500000,22500000,32500000,42500000', 'List', '50BF Mode', 1, 6, 'OnOffList', 1),
+    ('_50BFView______:uiSource', 3, '_50BF.Source.Group#', '12500001,22500001,32500001,42500001', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50BFView______:uiPhasePickup', 3, '_50BF.PhasePickup.Group#', '12500002,22500002,32500002,42500002', 'Pickup', 'Phase Pickup', 1, 6, '', 1),
+    ('_50BFView______:uiGroundPickup', 3, '_50BF.NeutralPickup.Group#', '12500003,22500003,32500003,42500003', 'Pickup', 'Neutral Pickup', 1, 6, '', 1),
+    ('_50BFView______:uiDelayTimer', 3, '_50BF.DelayTimer.Group#', '12500004,22500004,32500004,42500004', 'Time', 'Delay Timer', 1, 6, '', 1),
+    ('_50BFView______:uiControlTimer', 3, '_50BF.ControlTimer.Group#', '12500005,22500005,32500005,42500005', 'Time', 'Control Timer', 1, 6, '', 1),
     ('DeviceInfoView_:DIGroupAppVerList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 1, 1, 'AppVersionList', 1),
     ('DeviceInfoView_:DIGroupAppVersion', 2, 'AppVersionInfo', '2147549220', 'Text', 'Application Version', 1, 0, '', 1),
     ('DeviceInfoView_:DIGroupAppBuild', 2, 'AppBuildInfo', '2147549221', 'Text', 'Application Build Date', 1, 0, '', 1),
@@ -312,23 +314,23 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('LineParameters.MTZ1Angle', '80'), ('LineParameters.MTZ2Angle', '80'), ('LineParameters.MTZ0Angle', '80'), ('LineParameters.MTZ1Angle2', '80'), ('LineParameters.MTZ2Angle2', '80'), ('LineParameters.MTZ0Angle2', '80'),
     ('ThreePhaseBus1.CtPrimary', '1'), ('System_Configure.GroundCT', '1'), ('PhaseCurrConfig1.Tap', '5'), ('PhaseCurrConfig1.Connection', '0'), ('PhaseCurrConfig2.Ratio', '1'), ('AuxCurrConfig2.Ratio', '1'),
     ('PhaseCurrConfig2.Tap', '5'), ('PhaseCurrConfig2.Connection', '0'), ('Bus1.PhaseCurrSource', '0'), ('ThreePhaseBus1.PtConnection', '8'), ('ThreePhaseBus1.PtPrimary', '1'), ('System_Configure.PHASE-TO_PHASE2759', '0'),
-    ('System_Configure.PHASE-TO_PHASE27R', '0'), ('ThreePhaseBus2.PtConnection', '3'), ('ThreePhaseBus2.PtPrimary', '1'), ('_55.Mode0', '0'), ('_55.Mode1', '0'), ('_55.Mode2', '0'),
-    ('_55.Mode3', '0'), ('_55.Lead0', '0'), ('_55.Lead1', '0'), ('_55.Lead2', '0'), ('_55.Lead3', '0'), ('_55.Lag0', '0'),
-    ('_55.Lag1', '0'), ('_55.Lag2', '0'), ('_55.Lag3', '0'), ('_55.TimeDelay0', '50'), ('_55.TimeDelay1', '50'), ('_55.TimeDelay2', '50'),
-    ('_55.TimeDelay3', '50'), ('_60FL.BlockVoltageControl', '0'), ('_60FL.BlockPhase', '0'), ('_60FL.Block3V0', '0'), ('_60FL.BlockV2', '0'), ('_60FL.BlockImpedance', '0'),
-    ('_60FL.BlockPowerPF', '0'), ('_60FL.IgnoreBreakerStatus', '0'), ('_67N.ZeroSequenceMode0', '0'), ('_67N.ZeroSequenceMode1', '0'), ('_67N.ZeroSequenceMode2', '0'), ('_67N.ZeroSequenceMode3', '0'),
-    ('_67N.Mode0', '0'), ('_67N.Mode1', '0'), ('_67N.Mode2', '0'), ('_67N.Mode3', '0'),
-    ('_67N.Source0', '0'), ('_67N.Source1', '0'), ('_67N.Source2', '0'), ('_67N.Source3', '0'), ('_67N.MinFwdLoadZ0', '10'), ('_67N.MinFwdLoadZ1', '10'),
-    ('_67N.MinFwdLoadZ2', '10'), ('_67N.MinFwdLoadZ3', '10'), ('_67N.PosFwdAngle0', '30'), ('_67N.PosFwdAngle1', '30'), ('_67N.PosFwdAngle2', '30'), ('_67N.PosFwdAngle3', '30'),
-    ('_67N.NegFwdAngle0', '-30'), ('_67N.NegFwdAngle1', '-30'), ('_67N.NegFwdAngle2', '-30'), ('_67N.NegFwdAngle3', '-30'), ('_67N.MinRevLoadZ0', '10'), ('_67N.MinRevLoadZ1', '10'),
-    ('_67N.MinRevLoadZ2', '10'), ('_67N.MinRevLoadZ3', '10'), ('_67N.PosRevAngle0', '150'), ('_67N.PosRevAngle1', '150'), ('_67N.PosRevAngle2', '150'), ('_67N.PosRevAngle3', '150'),
-    ('_67N.NegRevAngle0', '210'), ('_67N.NegRevAngle1', '210'), ('_67N.NegRevAngle2', '210'), ('_67N.NegRevAngle3', '210'), ('_79.Mode', '0'), ('_79.RecloseTime1', '500'),
+    ('System_Configure.PHASE-TO_PHASE27R', '0'), ('ThreePhaseBus2.PtConnection', '3'), ('ThreePhaseBus2.PtPrimary', '1'), ('_55.Mode.Group0', '0'), ('_55.Mode.Group1', '0'), ('_55.Mode.Group2', '0'),
+    ('_55.Mode.Group3', '0'), ('_55.Lead.Group0', '0'), ('_55.Lead.Group1', '0'), ('_55.Lead.Group2', '0'), ('_55.Lead.Group3', '0'), ('_55.Lag.Group0', '0'),
+    ('_55.Lag.Group1', '0'), ('_55.Lag.Group2', '0'), ('_55.Lag.Group3', '0'), ('_55.TimeDelay.Group0', '50'), ('_55.TimeDelay.Group1', '50'), ('_55.TimeDelay.Group2', '50'),
+    ('_55.TimeDelay.Group3', '50'), ('_60FL.BlockVoltageControl', '0'), ('_60FL.BlockPhase', '0'), ('_60FL.Block3V0', '0'), ('_60FL.BlockV2', '0'), ('_60FL.BlockImpedance', '0'),
+    ('_60FL.BlockPowerPF', '0'), ('_60FL.IgnoreBreakerStatus', '0'), ('_67N.ZeroSequenceMode.Group0', '0'), ('_67N.ZeroSequenceMode.Group1', '0'), ('_67N.ZeroSequenceMode.Group2', '0'), ('_67N.ZeroSequenceMode.Group3', '0'),
+    ('_67N.Mode.Group0', '0'), ('_67N.Mode.Group1', '0'), ('_67N.Mode.Group2', '0'), ('_67N.Mode.Group3', '0'),
+    ('_67N.Source.Group0', '0'), ('_67N.Source.Group1', '0'), ('_67N.Source.Group2', '0'), ('_67N.Source.Group3', '0'), ('_67N.MinFwdLoadZ.Group0', '10'), ('_67N.MinFwdLoadZ.Group1', '10'),
+    ('_67N.MinFwdLoadZ.Group2', '10'), ('_67N.MinFwdLoadZ.Group3', '10'), ('_67N.PosFwdAngle.Group0', '30'), ('_67N.PosFwdAngle.Group1', '30'), ('_67N.PosFwdAngle.Group2', '30'), ('_67N.PosFwdAngle.Group3', '30'),
+    ('_67N.NegFwdAngle.Group0', '-30'), ('_67N.NegFwdAngle.Group1', '-30'), ('_67N.NegFwdAngle.Group2', '-30'), ('_67N.NegFwdAngle.Group3', '-30'), ('_67N.MinRevLoadZ.Group0', '10'), ('_67N.MinRevLoadZ.Group1', '10'),
+    ('_67N.MinRevLoadZ.Group2', '10'), ('_67N.MinRevLoadZ.Group3', '10'), ('_67N.PosRevAngle.Group0', '150'), ('_67N.PosRevAngle.Group1', '150'), ('_67N.PosRevAngle.Group2', '150'), ('_67N.PosRevAngle.Group3', '150'),
+    ('_67N.NegRevAngle.Group0', '210'), ('_67N.NegRevAngle.Group1', '210'), ('_67N.NegRevAngle.Group2', '210'), ('_67N.NegRevAngle.Group3', '210'), ('_79.Mode', '0'), ('_79.RecloseTime1', '500'),
     ('_79.RecloseTime2', '1000'), ('_79.RecloseTime3', '2000'), ('_79.RecloseTime4', '5000'), ('_79.ResetTime', '10000'), ('_79.MaxTime', '60000'), ('_79.FailTime', '1000'),
-    ('_79.Trip1', '0'), ('_79.Trip2', '0'), ('_79.Trip3', '0'), ('_79.Trip4', '0'), ('_79.Trip5', '0'), ('_50BF.Mode0', '0'),
-    ('_50BF.Mode1', '0'), ('_50BF.Mode2', '0'), ('_50BF.Mode3', '0'), ('_50BF.Source0', '0'), ('_50BF.Source1', '0'), ('_50BF.Source2', '0'),
-    ('_50BF.Source3', '0'), ('_50BF.PhasePickup0', '0'), ('_50BF.PhasePickup1', '0'), ('_50BF.PhasePickup2', '0'), ('_50BF.PhasePickup3', '0'), ('_50BF.NeutralPickup0', '0'),
-    ('_50BF.NeutralPickup1', '0'), ('_50BF.NeutralPickup2', '0'), ('_50BF.NeutralPickup3', '0'), ('_50BF.DelayTimer0', '50'), ('_50BF.DelayTimer1', '50'), ('_50BF.DelayTimer2', '50'),
-    ('_50BF.DelayTimer3', '50'), ('_50BF.ControlTimer0', '50'), ('_50BF.ControlTimer1', '50'), ('_50BF.ControlTimer2', '50'), ('_50BF.ControlTimer3', '50');
+    ('_79.Trip1', '0'), ('_79.Trip2', '0'), ('_79.Trip3', '0'), ('_79.Trip4', '0'), ('_79.Trip5', '0'), ('_50BF.Mode.Group0', '0'),
+    ('_50BF.Mode.Group1', '0'), ('_50BF.Mode.Group2', '0'), ('_50BF.Mode.Group3', '0'), ('_50BF.Source.Group0', '0'), ('_50BF.Source.Group1', '0'), ('_50BF.Source.Group2', '0'),
+    ('_50BF.Source.Group3', '0'), ('_50BF.PhasePickup.Group0', '0'), ('_50BF.PhasePickup.Group1', '0'), ('_50BF.PhasePickup.Group2', '0'), ('_50BF.PhasePickup.Group3', '0'), ('_50BF.NeutralPickup.Group0', '0'),
+    ('_50BF.NeutralPickup.Group1', '0'), ('_50BF.NeutralPickup.Group2', '0'), ('_50BF.NeutralPickup.Group3', '0'), ('_50BF.DelayTimer.Group0', '50'), ('_50BF.DelayTimer.Group1', '50'), ('_50BF.DelayTimer.Group2', '50'),
+    ('_50BF.DelayTimer.Group3', '50'), ('_50BF.ControlTimer.Group0', '50'), ('_50BF.ControlTimer.Group1', '50'), ('_50BF.ControlTimer.Group2', '50'), ('_50BF.ControlTimer.Group3', '50');
 
 
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
@@ -689,67 +691,67 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_40ZView', 'Units.Primary', 'RadioControl', 18, 'Primary', -1, 'M', ''),
     ('_40ZView', 'ZedGraph', 'ZedGraph', 19, '', -1, 'M', 'Width=420, Height=320');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_40ZView_______:Mode', 3, '_40Z.Mode#', '10400000,20400000,30400000,40400000', 'List', 'Mode', 1, 6, '_40ZModeList', 1),
-    ('_40ZView_______:Blinder', 3, '_40Z.Blinder#', '10400001,20400001,30400001,40400001', 'Angle', 'Blinder Angle', 1, 6, '', 1),
-    ('_40ZView_______:Circle1Diameter', 3, '_40Z.Circle1Diameter#', '10400002,20400002,30400002,40400002', 'Impedance', 'Circle 1 Diameter', 1, 6, '', 1),
-    ('_40ZView_______:Circle1Offset', 3, '_40Z.Circle1Offset#', '10400003,20400003,30400003,40400003', 'Impedance', 'Circle 1 Offset', 1, 6, '', 1),
-    ('_40ZView_______:Circle1TimeDelay', 3, '_40Z.Circle1TimeDelay#', '10400004,20400004,30400004,40400004', 'Time', 'Circle 1 Time Delay', 1, 6, '', 1),
-    ('_40ZView_______:Circle1VoltPickup', 3, '_40Z.Circle1VoltPickup#', '10400005,20400005,30400005,40400005', 'Voltage', 'Circle 1 Voltage Pickup', 1, 6, '', 1),
-    ('_40ZView_______:Circle1VoltTimeDelay', 3, '_40Z.Circle1VoltTimeDelay#', '10400006,20400006,30400006,40400006', 'Time', 'Circle 1 Voltage Time Delay', 1, 6, '', 1),
-    ('_40ZView_______:Circle2Diameter', 3, '_40Z.Circle2Diameter#', '10400007,20400007,30400007,40400007', 'Impedance', 'Circle 2 Diameter', 1, 6, '', 1),
-    ('_40ZView_______:Circle2Offset', 3, '_40Z.Circle2Offset#', '10400008,20400008,30400008,40400008', 'Impedance', 'Circle 2 Offset', 1, 6, '', 1),
-    ('_40ZView_______:Circle2TimeDelay', 3, '_40Z.Circle2TimeDelay#', '10400009,20400009,30400009,40400009', 'Time', 'Circle 2 Time Delay', 1, 6, '', 1),
-    ('_40ZView_______:Circle2VoltPickup', 3, '_40Z.Circle2VoltPickup#', '10400010,20400010,30400010,40400010', 'Voltage', 'Circle 2 Voltage Pickup', 1, 6, '', 1),
-    ('_40ZView_______:Circle2VoltTimeDelay', 3, '_40Z.Circle2VoltTimeDelay#', '10400011,20400011,30400011,40400011', 'Time', 'Circle 2 Voltage Time Delay', 1, 6, '', 1);
+    ('_40ZView_______:Mode', 3, '_40Z.Mode.Group#', '10400000,20400000,30400000,40400000', 'List', 'Mode', 1, 6, '_40ZModeList', 1),
+    ('_40ZView_______:Blinder', 3, '_40Z.Blinder.Group#', '10400001,20400001,30400001,40400001', 'Angle', 'Blinder Angle', 1, 6, '', 1),
+    ('_40ZView_______:Circle1Diameter', 3, '_40Z.Circle1Diameter.Group#', '10400002,20400002,30400002,40400002', 'Impedance', 'Circle 1 Diameter', 1, 6, '', 1),
+    ('_40ZView_______:Circle1Offset', 3, '_40Z.Circle1Offset.Group#', '10400003,20400003,30400003,40400003', 'Impedance', 'Circle 1 Offset', 1, 6, '', 1),
+    ('_40ZView_______:Circle1TimeDelay', 3, '_40Z.Circle1TimeDelay.Group#', '10400004,20400004,30400004,40400004', 'Time', 'Circle 1 Time Delay', 1, 6, '', 1),
+    ('_40ZView_______:Circle1VoltPickup', 3, '_40Z.Circle1VoltPickup.Group#', '10400005,20400005,30400005,40400005', 'Voltage', 'Circle 1 Voltage Pickup', 1, 6, '', 1),
+    ('_40ZView_______:Circle1VoltTimeDelay', 3, '_40Z.Circle1VoltTimeDelay.Group#', '10400006,20400006,30400006,40400006', 'Time', 'Circle 1 Voltage Time Delay', 1, 6, '', 1),
+    ('_40ZView_______:Circle2Diameter', 3, '_40Z.Circle2Diameter.Group#', '10400007,20400007,30400007,40400007', 'Impedance', 'Circle 2 Diameter', 1, 6, '', 1),
+    ('_40ZView_______:Circle2Offset', 3, '_40Z.Circle2Offset.Group#', '10400008,20400008,30400008,40400008', 'Impedance', 'Circle 2 Offset', 1, 6, '', 1),
+    ('_40ZView_______:Circle2TimeDelay', 3, '_40Z.Circle2TimeDelay.Group#', '10400009,20400009,30400009,40400009', 'Time', 'Circle 2 Time Delay', 1, 6, '', 1),
+    ('_40ZView_______:Circle2VoltPickup', 3, '_40Z.Circle2VoltPickup.Group#', '10400010,20400010,30400010,40400010', 'Voltage', 'Circle 2 Voltage Pickup', 1, 6, '', 1),
+    ('_40ZView_______:Circle2VoltTimeDelay', 3, '_40Z.Circle2VoltTimeDelay.Group#', '10400011,20400011,30400011,40400011', 'Time', 'Circle 2 Voltage Time Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_40Z.Mode0', '0'),
-    ('_40Z.Mode1', '0'),
-    ('_40Z.Mode2', '0'),
-    ('_40Z.Mode3', '0'),
-    ('_40Z.Blinder0', '-13'),
-    ('_40Z.Blinder1', '-13'),
-    ('_40Z.Blinder2', '-13'),
-    ('_40Z.Blinder3', '-13'),
-    ('_40Z.Circle1Diameter0', '20'),
-    ('_40Z.Circle1Diameter1', '20'),
-    ('_40Z.Circle1Diameter2', '20'),
-    ('_40Z.Circle1Diameter3', '20'),
-    ('_40Z.Circle1Offset0', '2'),
-    ('_40Z.Circle1Offset1', '2'),
-    ('_40Z.Circle1Offset2', '2'),
-    ('_40Z.Circle1Offset3', '2'),
-    ('_40Z.Circle1TimeDelay0', '100'),
-    ('_40Z.Circle1TimeDelay1', '100'),
-    ('_40Z.Circle1TimeDelay2', '100'),
-    ('_40Z.Circle1TimeDelay3', '100'),
-    ('_40Z.Circle1VoltPickup0', '60'),
-    ('_40Z.Circle1VoltPickup1', '60'),
-    ('_40Z.Circle1VoltPickup2', '60'),
-    ('_40Z.Circle1VoltPickup3', '60'),
-    ('_40Z.Circle1VoltTimeDelay0', '100'),
-    ('_40Z.Circle1VoltTimeDelay1', '100'),
-    ('_40Z.Circle1VoltTimeDelay2', '100'),
-    ('_40Z.Circle1VoltTimeDelay3', '100'),
-    ('_40Z.Circle2Diameter0', '10'),
-    ('_40Z.Circle2Diameter1', '10'),
-    ('_40Z.Circle2Diameter2', '10'),
-    ('_40Z.Circle2Diameter3', '10'),
-    ('_40Z.Circle2Offset0', '2'),
-    ('_40Z.Circle2Offset1', '2'),
-    ('_40Z.Circle2Offset2', '2'),
-    ('_40Z.Circle2Offset3', '2'),
-    ('_40Z.Circle2TimeDelay0', '100'),
-    ('_40Z.Circle2TimeDelay1', '100'),
-    ('_40Z.Circle2TimeDelay2', '100'),
-    ('_40Z.Circle2TimeDelay3', '100'),
-    ('_40Z.Circle2VoltPickup0', '60'),
-    ('_40Z.Circle2VoltPickup1', '60'),
-    ('_40Z.Circle2VoltPickup2', '60'),
-    ('_40Z.Circle2VoltPickup3', '60'),
-    ('_40Z.Circle2VoltTimeDelay0', '100'),
-    ('_40Z.Circle2VoltTimeDelay1', '100'),
-    ('_40Z.Circle2VoltTimeDelay2', '100'),
-    ('_40Z.Circle2VoltTimeDelay3', '100');
+    ('_40Z.Mode.Group0', '0'),
+    ('_40Z.Mode.Group1', '0'),
+    ('_40Z.Mode.Group2', '0'),
+    ('_40Z.Mode.Group3', '0'),
+    ('_40Z.Blinder.Group0', '-13'),
+    ('_40Z.Blinder.Group1', '-13'),
+    ('_40Z.Blinder.Group2', '-13'),
+    ('_40Z.Blinder.Group3', '-13'),
+    ('_40Z.Circle1Diameter.Group0', '20'),
+    ('_40Z.Circle1Diameter.Group1', '20'),
+    ('_40Z.Circle1Diameter.Group2', '20'),
+    ('_40Z.Circle1Diameter.Group3', '20'),
+    ('_40Z.Circle1Offset.Group0', '2'),
+    ('_40Z.Circle1Offset.Group1', '2'),
+    ('_40Z.Circle1Offset.Group2', '2'),
+    ('_40Z.Circle1Offset.Group3', '2'),
+    ('_40Z.Circle1TimeDelay.Group0', '100'),
+    ('_40Z.Circle1TimeDelay.Group1', '100'),
+    ('_40Z.Circle1TimeDelay.Group2', '100'),
+    ('_40Z.Circle1TimeDelay.Group3', '100'),
+    ('_40Z.Circle1VoltPickup.Group0', '60'),
+    ('_40Z.Circle1VoltPickup.Group1', '60'),
+    ('_40Z.Circle1VoltPickup.Group2', '60'),
+    ('_40Z.Circle1VoltPickup.Group3', '60'),
+    ('_40Z.Circle1VoltTimeDelay.Group0', '100'),
+    ('_40Z.Circle1VoltTimeDelay.Group1', '100'),
+    ('_40Z.Circle1VoltTimeDelay.Group2', '100'),
+    ('_40Z.Circle1VoltTimeDelay.Group3', '100'),
+    ('_40Z.Circle2Diameter.Group0', '10'),
+    ('_40Z.Circle2Diameter.Group1', '10'),
+    ('_40Z.Circle2Diameter.Group2', '10'),
+    ('_40Z.Circle2Diameter.Group3', '10'),
+    ('_40Z.Circle2Offset.Group0', '2'),
+    ('_40Z.Circle2Offset.Group1', '2'),
+    ('_40Z.Circle2Offset.Group2', '2'),
+    ('_40Z.Circle2Offset.Group3', '2'),
+    ('_40Z.Circle2TimeDelay.Group0', '100'),
+    ('_40Z.Circle2TimeDelay.Group1', '100'),
+    ('_40Z.Circle2TimeDelay.Group2', '100'),
+    ('_40Z.Circle2TimeDelay.Group3', '100'),
+    ('_40Z.Circle2VoltPickup.Group0', '60'),
+    ('_40Z.Circle2VoltPickup.Group1', '60'),
+    ('_40Z.Circle2VoltPickup.Group2', '60'),
+    ('_40Z.Circle2VoltPickup.Group3', '60'),
+    ('_40Z.Circle2VoltTimeDelay.Group0', '100'),
+    ('_40Z.Circle2VoltTimeDelay.Group1', '100'),
+    ('_40Z.Circle2VoltTimeDelay.Group2', '100'),
+    ('_40Z.Circle2VoltTimeDelay.Group3', '100');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.7', 'Loss of Excitation (40Z)', '_40ZView', '_40ZController', 1);
 
@@ -769,57 +771,57 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_78OOSView', '_78OOSGroup._78OOSGroupReverseReach', 'NumericTextBox', 9, 'Reverse Reach', -1, 'M', ''),
     ('_78OOSView', '_78OOSGroup._78OOSGroupTripDelay', 'NumericTextBox', 10, 'Trip Delay', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_78OOSView_____:_78OOSGroupMode', 3, '_78OOS.Mode#', '10410000,20410000,30410000,40410000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_78OOSView_____:_78OOSGroupSource', 3, '_78OOS.Source#', '10410001,20410001,30410001,40410001', 'List', 'Source', 1, 6, 'BusCTList', 1),
-    ('_78OOSView_____:_78OOSGroupMinI1', 3, '_78OOS.MinI1#', '10410002,20410002,30410002,40410002', 'Current', 'Minimum Positive-Sequence Current', 1, 6, '', 1),
-    ('_78OOSView_____:_78OOSGroupBlinderAngle', 3, '_78OOS.BlinderAngle#', '10410003,20410003,30410003,40410003', 'Angle', 'Blinder Angle', 1, 6, '', 1),
-    ('_78OOSView_____:_78OOSGroupBlinderAOffset', 3, '_78OOS.BlinderAOffset#', '10410004,20410004,30410004,40410004', 'Impedance', 'Blinder A Offset', 1, 6, '', 1),
-    ('_78OOSView_____:_78OOSGroupBlinderBOffset', 3, '_78OOS.BlinderBOffset#', '10410005,20410005,30410005,40410005', 'Impedance', 'Blinder B Offset', 1, 6, '', 1),
-    ('_78OOSView_____:_78OOSGroupBlinderTraverseTimeDelay', 3, '_78OOS.BlinderTraverseTimeDelay#', '10410006,20410006,30410006,40410006', 'Time', 'Blinder Traverse Time Delay', 1, 6, '', 1),
-    ('_78OOSView_____:_78OOSGroupForwardReach', 3, '_78OOS.ForwardReach#', '10410007,20410007,30410007,40410007', 'Impedance', 'Forward Reach', 1, 6, '', 1),
-    ('_78OOSView_____:_78OOSGroupReverseReach', 3, '_78OOS.ReverseReach#', '10410008,20410008,30410008,40410008', 'Impedance', 'Reverse Reach', 1, 6, '', 1),
-    ('_78OOSView_____:_78OOSGroupTripDelay', 3, '_78OOS.TripDelay#', '10410009,20410009,30410009,40410009', 'Time', 'Trip Delay', 1, 6, '', 1);
+    ('_78OOSView_____:_78OOSGroupMode', 3, '_78OOS.Mode.Group#', '10410000,20410000,30410000,40410000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_78OOSView_____:_78OOSGroupSource', 3, '_78OOS.Source.Group#', '10410001,20410001,30410001,40410001', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_78OOSView_____:_78OOSGroupMinI1', 3, '_78OOS.MinI1.Group#', '10410002,20410002,30410002,40410002', 'Current', 'Minimum Positive-Sequence Current', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupBlinderAngle', 3, '_78OOS.BlinderAngle.Group#', '10410003,20410003,30410003,40410003', 'Angle', 'Blinder Angle', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupBlinderAOffset', 3, '_78OOS.BlinderAOffset.Group#', '10410004,20410004,30410004,40410004', 'Impedance', 'Blinder A Offset', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupBlinderBOffset', 3, '_78OOS.BlinderBOffset.Group#', '10410005,20410005,30410005,40410005', 'Impedance', 'Blinder B Offset', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupBlinderTraverseTimeDelay', 3, '_78OOS.BlinderTraverseTimeDelay.Group#', '10410006,20410006,30410006,40410006', 'Time', 'Blinder Traverse Time Delay', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupForwardReach', 3, '_78OOS.ForwardReach.Group#', '10410007,20410007,30410007,40410007', 'Impedance', 'Forward Reach', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupReverseReach', 3, '_78OOS.ReverseReach.Group#', '10410008,20410008,30410008,40410008', 'Impedance', 'Reverse Reach', 1, 6, '', 1),
+    ('_78OOSView_____:_78OOSGroupTripDelay', 3, '_78OOS.TripDelay.Group#', '10410009,20410009,30410009,40410009', 'Time', 'Trip Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_78OOS.Mode0', '0'),
-    ('_78OOS.Mode1', '0'),
-    ('_78OOS.Mode2', '0'),
-    ('_78OOS.Mode3', '0'),
-    ('_78OOS.Source0', '0'),
-    ('_78OOS.Source1', '0'),
-    ('_78OOS.Source2', '0'),
-    ('_78OOS.Source3', '0'),
-    ('_78OOS.MinI10', '1'),
-    ('_78OOS.MinI11', '1'),
-    ('_78OOS.MinI12', '1'),
-    ('_78OOS.MinI13', '1'),
-    ('_78OOS.BlinderAngle0', '80'),
-    ('_78OOS.BlinderAngle1', '80'),
-    ('_78OOS.BlinderAngle2', '80'),
-    ('_78OOS.BlinderAngle3', '80'),
-    ('_78OOS.BlinderAOffset0', '5'),
-    ('_78OOS.BlinderAOffset1', '5'),
-    ('_78OOS.BlinderAOffset2', '5'),
-    ('_78OOS.BlinderAOffset3', '5'),
-    ('_78OOS.BlinderBOffset0', '5'),
-    ('_78OOS.BlinderBOffset1', '5'),
-    ('_78OOS.BlinderBOffset2', '5'),
-    ('_78OOS.BlinderBOffset3', '5'),
-    ('_78OOS.BlinderTraverseTimeDelay0', '50'),
-    ('_78OOS.BlinderTraverseTimeDelay1', '50'),
-    ('_78OOS.BlinderTraverseTimeDelay2', '50'),
-    ('_78OOS.BlinderTraverseTimeDelay3', '50'),
-    ('_78OOS.ForwardReach0', '20'),
-    ('_78OOS.ForwardReach1', '20'),
-    ('_78OOS.ForwardReach2', '20'),
-    ('_78OOS.ForwardReach3', '20'),
-    ('_78OOS.ReverseReach0', '5'),
-    ('_78OOS.ReverseReach1', '5'),
-    ('_78OOS.ReverseReach2', '5'),
-    ('_78OOS.ReverseReach3', '5'),
-    ('_78OOS.TripDelay0', '100'),
-    ('_78OOS.TripDelay1', '100'),
-    ('_78OOS.TripDelay2', '100'),
-    ('_78OOS.TripDelay3', '100');
+    ('_78OOS.Mode.Group0', '0'),
+    ('_78OOS.Mode.Group1', '0'),
+    ('_78OOS.Mode.Group2', '0'),
+    ('_78OOS.Mode.Group3', '0'),
+    ('_78OOS.Source.Group0', '0'),
+    ('_78OOS.Source.Group1', '0'),
+    ('_78OOS.Source.Group2', '0'),
+    ('_78OOS.Source.Group3', '0'),
+    ('_78OOS.MinI1.Group0', '1'),
+    ('_78OOS.MinI1.Group1', '1'),
+    ('_78OOS.MinI1.Group2', '1'),
+    ('_78OOS.MinI1.Group3', '1'),
+    ('_78OOS.BlinderAngle.Group0', '80'),
+    ('_78OOS.BlinderAngle.Group1', '80'),
+    ('_78OOS.BlinderAngle.Group2', '80'),
+    ('_78OOS.BlinderAngle.Group3', '80'),
+    ('_78OOS.BlinderAOffset.Group0', '5'),
+    ('_78OOS.BlinderAOffset.Group1', '5'),
+    ('_78OOS.BlinderAOffset.Group2', '5'),
+    ('_78OOS.BlinderAOffset.Group3', '5'),
+    ('_78OOS.BlinderBOffset.Group0', '5'),
+    ('_78OOS.BlinderBOffset.Group1', '5'),
+    ('_78OOS.BlinderBOffset.Group2', '5'),
+    ('_78OOS.BlinderBOffset.Group3', '5'),
+    ('_78OOS.BlinderTraverseTimeDelay.Group0', '50'),
+    ('_78OOS.BlinderTraverseTimeDelay.Group1', '50'),
+    ('_78OOS.BlinderTraverseTimeDelay.Group2', '50'),
+    ('_78OOS.BlinderTraverseTimeDelay.Group3', '50'),
+    ('_78OOS.ForwardReach.Group0', '20'),
+    ('_78OOS.ForwardReach.Group1', '20'),
+    ('_78OOS.ForwardReach.Group2', '20'),
+    ('_78OOS.ForwardReach.Group3', '20'),
+    ('_78OOS.ReverseReach.Group0', '5'),
+    ('_78OOS.ReverseReach.Group1', '5'),
+    ('_78OOS.ReverseReach.Group2', '5'),
+    ('_78OOS.ReverseReach.Group3', '5'),
+    ('_78OOS.TripDelay.Group0', '100'),
+    ('_78OOS.TripDelay.Group1', '100'),
+    ('_78OOS.TripDelay.Group2', '100'),
+    ('_78OOS.TripDelay.Group3', '100');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.8', 'Out of Step (78OOS)', '_78OOSView', '_78OOSController', 1);
 
@@ -842,61 +844,61 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_21View', 'DeltaCompGroup.DeltaCompGroupAngle', 'NumericTextBox', 51, 'Delta Compensation Angle', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('_21View________:_21Group1Mode', 3, '_21_1.Mode.Group#', '10420000,20420000,30420000,40420000', 'List', 'Zone 1 Mode', 1, 6, 'OnOffList', 1),
-    ('_21View________:_21Group1Diameter', 3, '_21_1.Diameter#', '10420001,20420001,30420001,40420001', 'Impedance', 'Zone 1 Diameter', 1, 6, '', 1),
-    ('_21View________:_21Group1Offset', 3, '_21_1.Offset#', '10420002,20420002,30420002,40420002', 'Impedance', 'Zone 1 Offset', 1, 6, '', 1),
-    ('_21View________:_21Group1TorqueAngle', 3, '_21_1.TorqueAngle#', '10420003,20420003,30420003,40420003', 'Angle', 'Zone 1 Maximum Torque Angle', 1, 6, '', 1),
-    ('_21View________:_21Group1TimeDelay', 3, '_21_1.TimeDelay#', '10420004,20420004,30420004,40420004', 'Time', 'Zone 1 Time Delay', 1, 6, '', 1),
+    ('_21View________:_21Group1Diameter', 3, '_21_1.Diameter.Group#', '10420001,20420001,30420001,40420001', 'Impedance', 'Zone 1 Diameter', 1, 6, '', 1),
+    ('_21View________:_21Group1Offset', 3, '_21_1.Offset.Group#', '10420002,20420002,30420002,40420002', 'Impedance', 'Zone 1 Offset', 1, 6, '', 1),
+    ('_21View________:_21Group1TorqueAngle', 3, '_21_1.TorqueAngle.Group#', '10420003,20420003,30420003,40420003', 'Angle', 'Zone 1 Maximum Torque Angle', 1, 6, '', 1),
+    ('_21View________:_21Group1TimeDelay', 3, '_21_1.TimeDelay.Group#', '10420004,20420004,30420004,40420004', 'Time', 'Zone 1 Time Delay', 1, 6, '', 1),
     ('_21View________:_21Group2Mode', 3, '_21_2.Mode.Group#', '10420005,20420005,30420005,40420005', 'List', 'Zone 2 Mode', 1, 6, 'OnOffList', 1),
-    ('_21View________:_21Group2Diameter', 3, '_21_2.Diameter#', '10420006,20420006,30420006,40420006', 'Impedance', 'Zone 2 Diameter', 1, 6, '', 1),
-    ('_21View________:_21Group2Offset', 3, '_21_2.Offset#', '10420007,20420007,30420007,40420007', 'Impedance', 'Zone 2 Offset', 1, 6, '', 1),
-    ('_21View________:_21Group2TorqueAngle', 3, '_21_2.TorqueAngle#', '10420008,20420008,30420008,40420008', 'Angle', 'Zone 2 Maximum Torque Angle', 1, 6, '', 1),
-    ('_21View________:_21Group2TimeDelay', 3, '_21_2.TimeDelay#', '10420009,20420009,30420009,40420009', 'Time', 'Zone 2 Time Delay', 1, 6, '', 1),
-    ('_21View________:DeltaCompGroupAngle', 3, '_21.DeltaCompAngle#', '10420010,20420010,30420010,40420010', 'Angle', 'Delta Compensation Angle', 1, 6, '', 1);
+    ('_21View________:_21Group2Diameter', 3, '_21_2.Diameter.Group#', '10420006,20420006,30420006,40420006', 'Impedance', 'Zone 2 Diameter', 1, 6, '', 1),
+    ('_21View________:_21Group2Offset', 3, '_21_2.Offset.Group#', '10420007,20420007,30420007,40420007', 'Impedance', 'Zone 2 Offset', 1, 6, '', 1),
+    ('_21View________:_21Group2TorqueAngle', 3, '_21_2.TorqueAngle.Group#', '10420008,20420008,30420008,40420008', 'Angle', 'Zone 2 Maximum Torque Angle', 1, 6, '', 1),
+    ('_21View________:_21Group2TimeDelay', 3, '_21_2.TimeDelay.Group#', '10420009,20420009,30420009,40420009', 'Time', 'Zone 2 Time Delay', 1, 6, '', 1),
+    ('_21View________:DeltaCompGroupAngle', 3, '_21.DeltaCompAngle.Group#', '10420010,20420010,30420010,40420010', 'Angle', 'Delta Compensation Angle', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_21_1.Mode.Group0', '0'),
     ('_21_1.Mode.Group1', '0'),
     ('_21_1.Mode.Group2', '0'),
     ('_21_1.Mode.Group3', '0'),
-    ('_21_1.Diameter0', '10'),
-    ('_21_1.Diameter1', '10'),
-    ('_21_1.Diameter2', '10'),
-    ('_21_1.Diameter3', '10'),
-    ('_21_1.Offset0', '1'),
-    ('_21_1.Offset1', '1'),
-    ('_21_1.Offset2', '1'),
-    ('_21_1.Offset3', '1'),
-    ('_21_1.TorqueAngle0', '80'),
-    ('_21_1.TorqueAngle1', '80'),
-    ('_21_1.TorqueAngle2', '80'),
-    ('_21_1.TorqueAngle3', '80'),
-    ('_21_1.TimeDelay0', '0'),
-    ('_21_1.TimeDelay1', '0'),
-    ('_21_1.TimeDelay2', '0'),
-    ('_21_1.TimeDelay3', '0'),
+    ('_21_1.Diameter.Group0', '10'),
+    ('_21_1.Diameter.Group1', '10'),
+    ('_21_1.Diameter.Group2', '10'),
+    ('_21_1.Diameter.Group3', '10'),
+    ('_21_1.Offset.Group0', '1'),
+    ('_21_1.Offset.Group1', '1'),
+    ('_21_1.Offset.Group2', '1'),
+    ('_21_1.Offset.Group3', '1'),
+    ('_21_1.TorqueAngle.Group0', '80'),
+    ('_21_1.TorqueAngle.Group1', '80'),
+    ('_21_1.TorqueAngle.Group2', '80'),
+    ('_21_1.TorqueAngle.Group3', '80'),
+    ('_21_1.TimeDelay.Group0', '0'),
+    ('_21_1.TimeDelay.Group1', '0'),
+    ('_21_1.TimeDelay.Group2', '0'),
+    ('_21_1.TimeDelay.Group3', '0'),
     ('_21_2.Mode.Group0', '0'),
     ('_21_2.Mode.Group1', '0'),
     ('_21_2.Mode.Group2', '0'),
     ('_21_2.Mode.Group3', '0'),
-    ('_21_2.Diameter0', '10'),
-    ('_21_2.Diameter1', '10'),
-    ('_21_2.Diameter2', '10'),
-    ('_21_2.Diameter3', '10'),
-    ('_21_2.Offset0', '1'),
-    ('_21_2.Offset1', '1'),
-    ('_21_2.Offset2', '1'),
-    ('_21_2.Offset3', '1'),
-    ('_21_2.TorqueAngle0', '80'),
-    ('_21_2.TorqueAngle1', '80'),
-    ('_21_2.TorqueAngle2', '80'),
-    ('_21_2.TorqueAngle3', '80'),
-    ('_21_2.TimeDelay0', '0'),
-    ('_21_2.TimeDelay1', '0'),
-    ('_21_2.TimeDelay2', '0'),
-    ('_21_2.TimeDelay3', '0'),
-    ('_21.DeltaCompAngle0', '0'),
-    ('_21.DeltaCompAngle1', '0'),
-    ('_21.DeltaCompAngle2', '0'),
-    ('_21.DeltaCompAngle3', '0');
+    ('_21_2.Diameter.Group0', '10'),
+    ('_21_2.Diameter.Group1', '10'),
+    ('_21_2.Diameter.Group2', '10'),
+    ('_21_2.Diameter.Group3', '10'),
+    ('_21_2.Offset.Group0', '1'),
+    ('_21_2.Offset.Group1', '1'),
+    ('_21_2.Offset.Group2', '1'),
+    ('_21_2.Offset.Group3', '1'),
+    ('_21_2.TorqueAngle.Group0', '80'),
+    ('_21_2.TorqueAngle.Group1', '80'),
+    ('_21_2.TorqueAngle.Group2', '80'),
+    ('_21_2.TorqueAngle.Group3', '80'),
+    ('_21_2.TimeDelay.Group0', '0'),
+    ('_21_2.TimeDelay.Group1', '0'),
+    ('_21_2.TimeDelay.Group2', '0'),
+    ('_21_2.TimeDelay.Group3', '0'),
+    ('_21.DeltaCompAngle.Group0', '0'),
+    ('_21.DeltaCompAngle.Group1', '0'),
+    ('_21.DeltaCompAngle.Group2', '0'),
+    ('_21.DeltaCompAngle.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.9', 'Distance (21)', '_21View', '_21Controller', 1);
 
@@ -925,19 +927,19 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_50View', 'GroupBox.Direction', 'ComboBox', 5, 'Direction', -1, 'M', ''),
     ('_50View', 'GroupBox.DirectionSource', 'ComboBox', 6, 'Direction Source', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_50View________1:Mode', 3, '_501.Mode#', '10700000,20700000,30700000,40700000', 'List', 'Mode', 1, 6, '_50ModeList', 1),
-    ('_50View________1:Pickup', 3, '_501.Pickup#', '10700001,20700001,30700001,40700001', 'Pickup', 'Pickup', 1, 6, '', 1),
-    ('_50View________1:TimeDelay', 3, '_501.TimeDelay#', '10700002,20700002,30700002,40700002', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('_50View________1:Source', 3, '_501.Source#', '10700003,20700003,30700003,40700003', 'List', 'Source', 1, 6, 'BusCTList', 1),
-    ('_50View________1:Direction', 3, '_501.Direction#', '10700004,20700004,30700004,40700004', 'List', 'Direction', 1, 6, 'DirectionList', 1),
-    ('_50View________1:DirectionSource', 3, '_501.DirectionSource#', '10700005,20700005,30700005,40700005', 'List', 'Direction Source', 1, 6, '_67SourceList', 1);
+    ('_50View________1:Mode', 3, '_501.Mode.Group#', '10700000,20700000,30700000,40700000', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________1:Pickup', 3, '_501.Pickup.Group#', '10700001,20700001,30700001,40700001', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________1:TimeDelay', 3, '_501.TimeDelay.Group#', '10700002,20700002,30700002,40700002', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________1:Source', 3, '_501.Source.Group#', '10700003,20700003,30700003,40700003', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50View________1:Direction', 3, '_501.Direction.Group#', '10700004,20700004,30700004,40700004', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_50View________1:DirectionSource', 3, '_501.DirectionSource.Group#', '10700005,20700005,30700005,40700005', 'List', 'Direction Source', 1, 6, '_67SourceList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_501.Mode0', '0'), ('_501.Mode1', '0'), ('_501.Mode2', '0'), ('_501.Mode3', '0'),
-    ('_501.Pickup0', '0'), ('_501.Pickup1', '0'), ('_501.Pickup2', '0'), ('_501.Pickup3', '0'),
-    ('_501.TimeDelay0', '0'), ('_501.TimeDelay1', '0'), ('_501.TimeDelay2', '0'), ('_501.TimeDelay3', '0'),
-    ('_501.Source0', '0'), ('_501.Source1', '0'), ('_501.Source2', '0'), ('_501.Source3', '0'),
-    ('_501.Direction0', '2'), ('_501.Direction1', '2'), ('_501.Direction2', '2'), ('_501.Direction3', '2'),
-    ('_501.DirectionSource0', '0'), ('_501.DirectionSource1', '0'), ('_501.DirectionSource2', '0'), ('_501.DirectionSource3', '0');
+    ('_501.Mode.Group0', '0'), ('_501.Mode.Group1', '0'), ('_501.Mode.Group2', '0'), ('_501.Mode.Group3', '0'),
+    ('_501.Pickup.Group0', '0'), ('_501.Pickup.Group1', '0'), ('_501.Pickup.Group2', '0'), ('_501.Pickup.Group3', '0'),
+    ('_501.TimeDelay.Group0', '0'), ('_501.TimeDelay.Group1', '0'), ('_501.TimeDelay.Group2', '0'), ('_501.TimeDelay.Group3', '0'),
+    ('_501.Source.Group0', '0'), ('_501.Source.Group1', '0'), ('_501.Source.Group2', '0'), ('_501.Source.Group3', '0'),
+    ('_501.Direction.Group0', '2'), ('_501.Direction.Group1', '2'), ('_501.Direction.Group2', '2'), ('_501.Direction.Group3', '2'),
+    ('_501.DirectionSource.Group0', '0'), ('_501.DirectionSource.Group1', '0'), ('_501.DirectionSource.Group2', '0'), ('_501.DirectionSource.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.10', 'Instantaneous Overcurrent (50-1)', '_50View', '1', '_50Controller', 1);
 -- Directional power 32 (018 _32Controller: a 3W-D phase VT leaves the modes Disabled and Total; Over/Under opens while enabled without 61850; group settings, key G + 0500xxx, the Over/Under G + 0500005).
@@ -957,14 +959,14 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_32View', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', ''),
     ('_32View', 'GroupBox.OverUnder', 'ComboBox', 4, 'Over/Under', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_32View________1:Mode', 3, '_321.Mode#', '10500000,20500000,30500000,40500000', 'List', 'Mode', 1, 6, '_32ModeList', 1),
-    ('_32View________1:Pickup', 3, '_321.Pickup#', '10500001,20500001,30500001,40500001', 'Power', 'Pickup', 1, 6, '', 1),
-    ('_32View________1:TimeDelay', 3, '_321.TimeDelay#', '10500002,20500002,30500002,40500002', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_32View________1:Mode', 3, '_321.Mode.Group#', '10500000,20500000,30500000,40500000', 'List', 'Mode', 1, 6, '_32ModeList', 1),
+    ('_32View________1:Pickup', 3, '_321.Pickup.Group#', '10500001,20500001,30500001,40500001', 'Power', 'Pickup', 1, 6, '', 1),
+    ('_32View________1:TimeDelay', 3, '_321.TimeDelay.Group#', '10500002,20500002,30500002,40500002', 'Time', 'Time Delay', 1, 6, '', 1),
     ('_32View________1:OverUnder', 3, '_32.Over_Under.Group#', '10500005,20500005,30500005,40500005', 'List', 'Over/Under', 1, 6, 'OverUnderList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_321.Mode0', '0'), ('_321.Mode1', '0'), ('_321.Mode2', '0'), ('_321.Mode3', '0'),
-    ('_321.Pickup0', '0'), ('_321.Pickup1', '0'), ('_321.Pickup2', '0'), ('_321.Pickup3', '0'),
-    ('_321.TimeDelay0', '0'), ('_321.TimeDelay1', '0'), ('_321.TimeDelay2', '0'), ('_321.TimeDelay3', '0'),
+    ('_321.Mode.Group0', '0'), ('_321.Mode.Group1', '0'), ('_321.Mode.Group2', '0'), ('_321.Mode.Group3', '0'),
+    ('_321.Pickup.Group0', '0'), ('_321.Pickup.Group1', '0'), ('_321.Pickup.Group2', '0'), ('_321.Pickup.Group3', '0'),
+    ('_321.TimeDelay.Group0', '0'), ('_321.TimeDelay.Group1', '0'), ('_321.TimeDelay.Group2', '0'), ('_321.TimeDelay.Group3', '0'),
     ('_32.Over_Under.Group0', '0'), ('_32.Over_Under.Group1', '0'), ('_32.Over_Under.Group2', '0'), ('_32.Over_Under.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.11', 'Directional Power (32-1)', '_32View', '1', '_32Controller', 1);
@@ -988,31 +990,31 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_25View', 'VoltMonLogicGroup.VoltMonLogicGroupDPhase_LAux', 'CheckBox', 14, 'Dead Phase / Live Aux', -1, 'M', ''),
     ('_25View', 'VoltMonLogicGroup.VoltMonLogicGroupLPhase_DAux', 'CheckBox', 15, 'Live Phase / Dead Aux', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_25View________:MainGroupMode', 3, '_25.MainGroupMode#', '10200000,20200000,30200000,40200000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_25View________:MainGroupPhaseAngle', 3, '_25.MainGroupPhaseAngle#', '10200001,20200001,30200001,40200001', 'Angle', 'Phase Angle', 1, 6, '', 1),
-    ('_25View________:MainGroupSlipFreq', 3, '_25.MainGroupSlipFreq#', '10200002,20200002,30200002,40200002', 'Number', 'Slip Frequency', 1, 6, '', 1),
-    ('_25View________:MainGroupVoltageDiff', 3, '_25.MainGroupVoltageDiff#', '10200003,20200003,30200003,40200003', 'Number', 'Voltage Difference', 1, 6, '', 1),
+    ('_25View________:MainGroupMode', 3, '_25.MainGroupMode.Group#', '10200000,20200000,30200000,40200000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_25View________:MainGroupPhaseAngle', 3, '_25.MainGroupPhaseAngle.Group#', '10200001,20200001,30200001,40200001', 'Angle', 'Phase Angle', 1, 6, '', 1),
+    ('_25View________:MainGroupSlipFreq', 3, '_25.MainGroupSlipFreq.Group#', '10200002,20200002,30200002,40200002', 'Number', 'Slip Frequency', 1, 6, '', 1),
+    ('_25View________:MainGroupVoltageDiff', 3, '_25.MainGroupVoltageDiff.Group#', '10200003,20200003,30200003,40200003', 'Number', 'Voltage Difference', 1, 6, '', 1),
     ('_25View________:MainGroupVs>Vd', 3, '_25.MainGroupVs>Vd#', '10200004,20200004,30200004,40200004', 'OnOff', 'Phase Voltage > Aux Voltage', 1, 6, 'OnOffList', 1),
-    ('_25View________:SensingGroupAngleComp', 3, '_25.SensingGroupAngleComp#', '10200005,20200005,30200005,40200005', 'Angle', 'Angle Compensation', 1, 6, '', 1),
-    ('_25View________:VoltMonGroupLiveVolt', 3, '_25.VoltMonGroupLiveVolt#', '10200006,20200006,30200006,40200006', 'Voltage', 'Live Voltage', 1, 6, '', 1),
-    ('_25View________:VoltMonGroupDeadVolt', 3, '_25.VoltMonGroupDeadVolt#', '10200007,20200007,30200007,40200007', 'Voltage', 'Dead Voltage', 1, 6, '', 1),
-    ('_25View________:VoltMonGroupDropoutDelay', 3, '_25.VoltMonGroupDropoutDelay#', '10200008,20200008,30200008,40200008', 'Time', 'Dropout Delay', 1, 6, '', 1),
-    ('_25View________:VoltMonLogicGroupDPhase_DAux', 3, '_25.VoltMonLogicGroupDPhase_DAux#', '10200009,20200009,30200009,40200009', 'OnOff', 'Dead Phase / Dead Aux', 1, 6, 'OnOffList', 1),
-    ('_25View________:VoltMonLogicGroupDPhase_LAux', 3, '_25.VoltMonLogicGroupDPhase_LAux#', '10200010,20200010,30200010,40200010', 'OnOff', 'Dead Phase / Live Aux', 1, 6, 'OnOffList', 1),
-    ('_25View________:VoltMonLogicGroupLPhase_DAux', 3, '_25.VoltMonLogicGroupLPhase_DAux#', '10200011,20200011,30200011,40200011', 'OnOff', 'Live Phase / Dead Aux', 1, 6, 'OnOffList', 1);
+    ('_25View________:SensingGroupAngleComp', 3, '_25.SensingGroupAngleComp.Group#', '10200005,20200005,30200005,40200005', 'Angle', 'Angle Compensation', 1, 6, '', 1),
+    ('_25View________:VoltMonGroupLiveVolt', 3, '_25.VoltMonGroupLiveVolt.Group#', '10200006,20200006,30200006,40200006', 'Voltage', 'Live Voltage', 1, 6, '', 1),
+    ('_25View________:VoltMonGroupDeadVolt', 3, '_25.VoltMonGroupDeadVolt.Group#', '10200007,20200007,30200007,40200007', 'Voltage', 'Dead Voltage', 1, 6, '', 1),
+    ('_25View________:VoltMonGroupDropoutDelay', 3, '_25.VoltMonGroupDropoutDelay.Group#', '10200008,20200008,30200008,40200008', 'Time', 'Dropout Delay', 1, 6, '', 1),
+    ('_25View________:VoltMonLogicGroupDPhase_DAux', 3, '_25.VoltMonLogicGroupDPhase_DAux.Group#', '10200009,20200009,30200009,40200009', 'OnOff', 'Dead Phase / Dead Aux', 1, 6, 'OnOffList', 1),
+    ('_25View________:VoltMonLogicGroupDPhase_LAux', 3, '_25.VoltMonLogicGroupDPhase_LAux.Group#', '10200010,20200010,30200010,40200010', 'OnOff', 'Dead Phase / Live Aux', 1, 6, 'OnOffList', 1),
+    ('_25View________:VoltMonLogicGroupLPhase_DAux', 3, '_25.VoltMonLogicGroupLPhase_DAux.Group#', '10200011,20200011,30200011,40200011', 'OnOff', 'Live Phase / Dead Aux', 1, 6, 'OnOffList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_25.MainGroupMode0', '0'), ('_25.MainGroupMode1', '0'), ('_25.MainGroupMode2', '0'), ('_25.MainGroupMode3', '0'),
-    ('_25.MainGroupPhaseAngle0', '10'), ('_25.MainGroupPhaseAngle1', '10'), ('_25.MainGroupPhaseAngle2', '10'), ('_25.MainGroupPhaseAngle3', '10'),
-    ('_25.MainGroupSlipFreq0', '0.1'), ('_25.MainGroupSlipFreq1', '0.1'), ('_25.MainGroupSlipFreq2', '0.1'), ('_25.MainGroupSlipFreq3', '0.1'),
-    ('_25.MainGroupVoltageDiff0', '10'), ('_25.MainGroupVoltageDiff1', '10'), ('_25.MainGroupVoltageDiff2', '10'), ('_25.MainGroupVoltageDiff3', '10'),
+    ('_25.MainGroupMode.Group0', '0'), ('_25.MainGroupMode.Group1', '0'), ('_25.MainGroupMode.Group2', '0'), ('_25.MainGroupMode.Group3', '0'),
+    ('_25.MainGroupPhaseAngle.Group0', '10'), ('_25.MainGroupPhaseAngle.Group1', '10'), ('_25.MainGroupPhaseAngle.Group2', '10'), ('_25.MainGroupPhaseAngle.Group3', '10'),
+    ('_25.MainGroupSlipFreq.Group0', '0.1'), ('_25.MainGroupSlipFreq.Group1', '0.1'), ('_25.MainGroupSlipFreq.Group2', '0.1'), ('_25.MainGroupSlipFreq.Group3', '0.1'),
+    ('_25.MainGroupVoltageDiff.Group0', '10'), ('_25.MainGroupVoltageDiff.Group1', '10'), ('_25.MainGroupVoltageDiff.Group2', '10'), ('_25.MainGroupVoltageDiff.Group3', '10'),
     ('_25.MainGroupVs>Vd0', '0'), ('_25.MainGroupVs>Vd1', '0'), ('_25.MainGroupVs>Vd2', '0'), ('_25.MainGroupVs>Vd3', '0'),
-    ('_25.SensingGroupAngleComp0', '0'), ('_25.SensingGroupAngleComp1', '0'), ('_25.SensingGroupAngleComp2', '0'), ('_25.SensingGroupAngleComp3', '0'),
-    ('_25.VoltMonGroupLiveVolt0', '60'), ('_25.VoltMonGroupLiveVolt1', '60'), ('_25.VoltMonGroupLiveVolt2', '60'), ('_25.VoltMonGroupLiveVolt3', '60'),
-    ('_25.VoltMonGroupDeadVolt0', '20'), ('_25.VoltMonGroupDeadVolt1', '20'), ('_25.VoltMonGroupDeadVolt2', '20'), ('_25.VoltMonGroupDeadVolt3', '20'),
-    ('_25.VoltMonGroupDropoutDelay0', '50'), ('_25.VoltMonGroupDropoutDelay1', '50'), ('_25.VoltMonGroupDropoutDelay2', '50'), ('_25.VoltMonGroupDropoutDelay3', '50'),
-    ('_25.VoltMonLogicGroupDPhase_DAux0', '0'), ('_25.VoltMonLogicGroupDPhase_DAux1', '0'), ('_25.VoltMonLogicGroupDPhase_DAux2', '0'), ('_25.VoltMonLogicGroupDPhase_DAux3', '0'),
-    ('_25.VoltMonLogicGroupDPhase_LAux0', '0'), ('_25.VoltMonLogicGroupDPhase_LAux1', '0'), ('_25.VoltMonLogicGroupDPhase_LAux2', '0'), ('_25.VoltMonLogicGroupDPhase_LAux3', '0'),
-    ('_25.VoltMonLogicGroupLPhase_DAux0', '0'), ('_25.VoltMonLogicGroupLPhase_DAux1', '0'), ('_25.VoltMonLogicGroupLPhase_DAux2', '0'), ('_25.VoltMonLogicGroupLPhase_DAux3', '0');
+    ('_25.SensingGroupAngleComp.Group0', '0'), ('_25.SensingGroupAngleComp.Group1', '0'), ('_25.SensingGroupAngleComp.Group2', '0'), ('_25.SensingGroupAngleComp.Group3', '0'),
+    ('_25.VoltMonGroupLiveVolt.Group0', '60'), ('_25.VoltMonGroupLiveVolt.Group1', '60'), ('_25.VoltMonGroupLiveVolt.Group2', '60'), ('_25.VoltMonGroupLiveVolt.Group3', '60'),
+    ('_25.VoltMonGroupDeadVolt.Group0', '20'), ('_25.VoltMonGroupDeadVolt.Group1', '20'), ('_25.VoltMonGroupDeadVolt.Group2', '20'), ('_25.VoltMonGroupDeadVolt.Group3', '20'),
+    ('_25.VoltMonGroupDropoutDelay.Group0', '50'), ('_25.VoltMonGroupDropoutDelay.Group1', '50'), ('_25.VoltMonGroupDropoutDelay.Group2', '50'), ('_25.VoltMonGroupDropoutDelay.Group3', '50'),
+    ('_25.VoltMonLogicGroupDPhase_DAux.Group0', '0'), ('_25.VoltMonLogicGroupDPhase_DAux.Group1', '0'), ('_25.VoltMonLogicGroupDPhase_DAux.Group2', '0'), ('_25.VoltMonLogicGroupDPhase_DAux.Group3', '0'),
+    ('_25.VoltMonLogicGroupDPhase_LAux.Group0', '0'), ('_25.VoltMonLogicGroupDPhase_LAux.Group1', '0'), ('_25.VoltMonLogicGroupDPhase_LAux.Group2', '0'), ('_25.VoltMonLogicGroupDPhase_LAux.Group3', '0'),
+    ('_25.VoltMonLogicGroupLPhase_DAux.Group0', '0'), ('_25.VoltMonLogicGroupLPhase_DAux.Group1', '0'), ('_25.VoltMonLogicGroupLPhase_DAux.Group2', '0'), ('_25.VoltMonLogicGroupLPhase_DAux.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.12', 'Sync Check (25)', '_25View', '', '_25Controller', 1);
 -- Auxiliary undervoltage 27X (018 _27XController on 017's: definite or inverse timing, the programmable curve and its graph; the pickup reads Vpp for a Vx mode on a phase-to-phase aux VT; group settings, key G + 0300xxx).
@@ -1052,33 +1054,33 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_27XView', 'Display.DisplayReset', 'RadioControl', 17, 'Reset', -1, 'M', ''),
     ('_27XView', 'ZedGraph', 'ZedGraph', 18, '', -1, 'M', 'Width=420, Height=320');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_27XView_______1:Mode', 3, '_27X1.Mode#', '10300000,20300000,30300000,40300000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
-    ('_27XView_______1:TimingMode', 3, '_27X1.TimingMode#', '10300001,20300001,30300001,40300001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
-    ('_27XView_______1:Pickup', 3, '_27X1.Pickup#', '10300002,20300002,30300002,40300002', 'Voltage', 'Pickup', 1, 6, '', 1),
-    ('_27XView_______1:InhibitLevel', 3, '_27X1.InhibitLevel#', '10300003,20300003,30300003,40300003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
-    ('_27XView_______1:TimeDelay', 3, '_27X1.TimeDelay#', '10300004,20300004,30300004,40300004', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('_27XView_______1:CurveIndex', 3, '_27X1.CurveIndex#', '10300005,20300005,30300005,40300005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
-    ('_27XView_______1:UseInstReset', 3, '_27X1.UseInstReset#', '10300006,20300006,30300006,40300006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
-    ('_27XView_______1:TMS', 3, '_27X1.TMS#', '10300007,20300007,30300007,40300007', 'Number', 'Time Dial', 1, 6, '', 1),
-    ('_27XView_______1:PCurveGroupAConstant', 3, '_27X1.PCurveGroupAConstant#', '10300008,20300008,30300008,40300008', 'Number', 'A', 1, 6, '', 1),
-    ('_27XView_______1:PCurveGroupBConstant', 3, '_27X1.PCurveGroupBConstant#', '10300009,20300009,30300009,40300009', 'Number', 'B', 1, 6, '', 1),
-    ('_27XView_______1:PCurveGroupCConstant', 3, '_27X1.PCurveGroupCConstant#', '10300010,20300010,30300010,40300010', 'Number', 'C', 1, 6, '', 1),
-    ('_27XView_______1:PCurveGroupNConstant', 3, '_27X1.PCurveGroupNConstant#', '10300011,20300011,30300011,40300011', 'Number', 'N', 1, 6, '', 1),
-    ('_27XView_______1:PCurveGroupRConstant', 3, '_27X1.PCurveGroupRConstant#', '10300012,20300012,30300012,40300012', 'Number', 'R', 1, 6, '', 1);
+    ('_27XView_______1:Mode', 3, '_27X1.Mode.Group#', '10300000,20300000,30300000,40300000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______1:TimingMode', 3, '_27X1.TimingMode.Group#', '10300001,20300001,30300001,40300001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_27XView_______1:Pickup', 3, '_27X1.Pickup.Group#', '10300002,20300002,30300002,40300002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______1:InhibitLevel', 3, '_27X1.InhibitLevel.Group#', '10300003,20300003,30300003,40300003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27XView_______1:TimeDelay', 3, '_27X1.TimeDelay.Group#', '10300004,20300004,30300004,40300004', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27XView_______1:CurveIndex', 3, '_27X1.CurveIndex.Group#', '10300005,20300005,30300005,40300005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_27XView_______1:UseInstReset', 3, '_27X1.UseInstReset.Group#', '10300006,20300006,30300006,40300006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_27XView_______1:TMS', 3, '_27X1.TMS.Group#', '10300007,20300007,30300007,40300007', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_27XView_______1:PCurveGroupAConstant', 3, '_27X1.PCurveGroupAConstant.Group#', '10300008,20300008,30300008,40300008', 'Number', 'A', 1, 6, '', 1),
+    ('_27XView_______1:PCurveGroupBConstant', 3, '_27X1.PCurveGroupBConstant.Group#', '10300009,20300009,30300009,40300009', 'Number', 'B', 1, 6, '', 1),
+    ('_27XView_______1:PCurveGroupCConstant', 3, '_27X1.PCurveGroupCConstant.Group#', '10300010,20300010,30300010,40300010', 'Number', 'C', 1, 6, '', 1),
+    ('_27XView_______1:PCurveGroupNConstant', 3, '_27X1.PCurveGroupNConstant.Group#', '10300011,20300011,30300011,40300011', 'Number', 'N', 1, 6, '', 1),
+    ('_27XView_______1:PCurveGroupRConstant', 3, '_27X1.PCurveGroupRConstant.Group#', '10300012,20300012,30300012,40300012', 'Number', 'R', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_27X1.Mode0', '0'), ('_27X1.Mode1', '0'), ('_27X1.Mode2', '0'), ('_27X1.Mode3', '0'),
-    ('_27X1.TimingMode0', '0'), ('_27X1.TimingMode1', '0'), ('_27X1.TimingMode2', '0'), ('_27X1.TimingMode3', '0'),
-    ('_27X1.Pickup0', '100'), ('_27X1.Pickup1', '100'), ('_27X1.Pickup2', '100'), ('_27X1.Pickup3', '100'),
-    ('_27X1.InhibitLevel0', '40'), ('_27X1.InhibitLevel1', '40'), ('_27X1.InhibitLevel2', '40'), ('_27X1.InhibitLevel3', '40'),
-    ('_27X1.TimeDelay0', '50'), ('_27X1.TimeDelay1', '50'), ('_27X1.TimeDelay2', '50'), ('_27X1.TimeDelay3', '50'),
-    ('_27X1.CurveIndex0', '0'), ('_27X1.CurveIndex1', '0'), ('_27X1.CurveIndex2', '0'), ('_27X1.CurveIndex3', '0'),
-    ('_27X1.UseInstReset0', '0'), ('_27X1.UseInstReset1', '0'), ('_27X1.UseInstReset2', '0'), ('_27X1.UseInstReset3', '0'),
-    ('_27X1.TMS0', '1'), ('_27X1.TMS1', '1'), ('_27X1.TMS2', '1'), ('_27X1.TMS3', '1'),
-    ('_27X1.PCurveGroupAConstant0', '1'), ('_27X1.PCurveGroupAConstant1', '1'), ('_27X1.PCurveGroupAConstant2', '1'), ('_27X1.PCurveGroupAConstant3', '1'),
-    ('_27X1.PCurveGroupBConstant0', '0'), ('_27X1.PCurveGroupBConstant1', '0'), ('_27X1.PCurveGroupBConstant2', '0'), ('_27X1.PCurveGroupBConstant3', '0'),
-    ('_27X1.PCurveGroupCConstant0', '1'), ('_27X1.PCurveGroupCConstant1', '1'), ('_27X1.PCurveGroupCConstant2', '1'), ('_27X1.PCurveGroupCConstant3', '1'),
-    ('_27X1.PCurveGroupNConstant0', '1'), ('_27X1.PCurveGroupNConstant1', '1'), ('_27X1.PCurveGroupNConstant2', '1'), ('_27X1.PCurveGroupNConstant3', '1'),
-    ('_27X1.PCurveGroupRConstant0', '0'), ('_27X1.PCurveGroupRConstant1', '0'), ('_27X1.PCurveGroupRConstant2', '0'), ('_27X1.PCurveGroupRConstant3', '0');
+    ('_27X1.Mode.Group0', '0'), ('_27X1.Mode.Group1', '0'), ('_27X1.Mode.Group2', '0'), ('_27X1.Mode.Group3', '0'),
+    ('_27X1.TimingMode.Group0', '0'), ('_27X1.TimingMode.Group1', '0'), ('_27X1.TimingMode.Group2', '0'), ('_27X1.TimingMode.Group3', '0'),
+    ('_27X1.Pickup.Group0', '100'), ('_27X1.Pickup.Group1', '100'), ('_27X1.Pickup.Group2', '100'), ('_27X1.Pickup.Group3', '100'),
+    ('_27X1.InhibitLevel.Group0', '40'), ('_27X1.InhibitLevel.Group1', '40'), ('_27X1.InhibitLevel.Group2', '40'), ('_27X1.InhibitLevel.Group3', '40'),
+    ('_27X1.TimeDelay.Group0', '50'), ('_27X1.TimeDelay.Group1', '50'), ('_27X1.TimeDelay.Group2', '50'), ('_27X1.TimeDelay.Group3', '50'),
+    ('_27X1.CurveIndex.Group0', '0'), ('_27X1.CurveIndex.Group1', '0'), ('_27X1.CurveIndex.Group2', '0'), ('_27X1.CurveIndex.Group3', '0'),
+    ('_27X1.UseInstReset.Group0', '0'), ('_27X1.UseInstReset.Group1', '0'), ('_27X1.UseInstReset.Group2', '0'), ('_27X1.UseInstReset.Group3', '0'),
+    ('_27X1.TMS.Group0', '1'), ('_27X1.TMS.Group1', '1'), ('_27X1.TMS.Group2', '1'), ('_27X1.TMS.Group3', '1'),
+    ('_27X1.PCurveGroupAConstant.Group0', '1'), ('_27X1.PCurveGroupAConstant.Group1', '1'), ('_27X1.PCurveGroupAConstant.Group2', '1'), ('_27X1.PCurveGroupAConstant.Group3', '1'),
+    ('_27X1.PCurveGroupBConstant.Group0', '0'), ('_27X1.PCurveGroupBConstant.Group1', '0'), ('_27X1.PCurveGroupBConstant.Group2', '0'), ('_27X1.PCurveGroupBConstant.Group3', '0'),
+    ('_27X1.PCurveGroupCConstant.Group0', '1'), ('_27X1.PCurveGroupCConstant.Group1', '1'), ('_27X1.PCurveGroupCConstant.Group2', '1'), ('_27X1.PCurveGroupCConstant.Group3', '1'),
+    ('_27X1.PCurveGroupNConstant.Group0', '1'), ('_27X1.PCurveGroupNConstant.Group1', '1'), ('_27X1.PCurveGroupNConstant.Group2', '1'), ('_27X1.PCurveGroupNConstant.Group3', '1'),
+    ('_27X1.PCurveGroupRConstant.Group0', '0'), ('_27X1.PCurveGroupRConstant.Group1', '0'), ('_27X1.PCurveGroupRConstant.Group2', '0'), ('_27X1.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.13', 'Auxiliary Undervoltage (27X-1)', '_27XView', '1', '_27XController', 1);
 
@@ -1115,23 +1117,23 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_51View', '_27RGroup._27RGroup_27RThreshold', 'NumericTextBox', 9, '27R Threshold', -1, 'M', ''),
     ('_51View', 'ZedGraph', 'ZedGraph', 10, '', -1, 'M', 'Width=420, Height=320');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_51View________1:Mode', 3, '_511.Mode#', '10800000,20800000,30800000,40800000', 'List', 'Mode', 1, 6, '_50ModeList', 1),
-    ('_51View________1:Pickup', 3, '_511.Pickup#', '10800001,20800001,30800001,40800001', 'Pickup', 'Pickup', 1, 6, '', 1),
-    ('_51View________1:Curve', 3, '_511.Curve#', '10800002,20800002,30800002,40800002', 'List', 'Curve', 1, 6, '_51CurveList', 1),
-    ('_51View________1:TimeDial', 3, '_511.TimeDial#', '10800003,20800003,30800003,40800003', 'Number', 'Time Dial', 1, 6, '', 1),
-    ('_51View________1:Source', 3, '_511.Source#', '10800004,20800004,30800004,40800004', 'List', 'Source', 1, 6, 'BusCTList', 1),
-    ('_51View________1:DirectionalControl', 3, '_511.DirectionalControl#', '10800005,20800005,30800005,40800005', 'List', 'Direction', 1, 6, 'DirectionList', 1),
-    ('_51View________1:DirectionalSource', 3, '_511.DirectionalSource#', '10800006,20800006,30800006,40800006', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
-    ('_51View________1:_27RGroup_27RThreshold', 3, '_511._27RGroup_27RThreshold#', '10800007,20800007,30800007,40800007', 'Voltage', '27R Threshold', 1, 6, '', 1);
+    ('_51View________1:Mode', 3, '_511.Mode.Group#', '10800000,20800000,30800000,40800000', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________1:Pickup', 3, '_511.Pickup.Group#', '10800001,20800001,30800001,40800001', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________1:Curve', 3, '_511.Curve.Group#', '10800002,20800002,30800002,40800002', 'List', 'Curve', 1, 6, '_51CurveList', 1),
+    ('_51View________1:TimeDial', 3, '_511.TimeDial.Group#', '10800003,20800003,30800003,40800003', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_51View________1:Source', 3, '_511.Source.Group#', '10800004,20800004,30800004,40800004', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51View________1:DirectionalControl', 3, '_511.DirectionalControl.Group#', '10800005,20800005,30800005,40800005', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_51View________1:DirectionalSource', 3, '_511.DirectionalSource.Group#', '10800006,20800006,30800006,40800006', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_51View________1:_27RGroup_27RThreshold', 3, '_511._27RGroup_27RThreshold.Group#', '10800007,20800007,30800007,40800007', 'Voltage', '27R Threshold', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_511.Mode0', '0'), ('_511.Mode1', '0'), ('_511.Mode2', '0'), ('_511.Mode3', '0'),
-    ('_511.Pickup0', '1'), ('_511.Pickup1', '1'), ('_511.Pickup2', '1'), ('_511.Pickup3', '1'),
-    ('_511.Curve0', '0'), ('_511.Curve1', '0'), ('_511.Curve2', '0'), ('_511.Curve3', '0'),
-    ('_511.TimeDial0', '1'), ('_511.TimeDial1', '1'), ('_511.TimeDial2', '1'), ('_511.TimeDial3', '1'),
-    ('_511.Source0', '0'), ('_511.Source1', '0'), ('_511.Source2', '0'), ('_511.Source3', '0'),
-    ('_511.DirectionalControl0', '2'), ('_511.DirectionalControl1', '2'), ('_511.DirectionalControl2', '2'), ('_511.DirectionalControl3', '2'),
-    ('_511.DirectionalSource0', '0'), ('_511.DirectionalSource1', '0'), ('_511.DirectionalSource2', '0'), ('_511.DirectionalSource3', '0'),
-    ('_511._27RGroup_27RThreshold0', '60'), ('_511._27RGroup_27RThreshold1', '60'), ('_511._27RGroup_27RThreshold2', '60'), ('_511._27RGroup_27RThreshold3', '60');
+    ('_511.Mode.Group0', '0'), ('_511.Mode.Group1', '0'), ('_511.Mode.Group2', '0'), ('_511.Mode.Group3', '0'),
+    ('_511.Pickup.Group0', '1'), ('_511.Pickup.Group1', '1'), ('_511.Pickup.Group2', '1'), ('_511.Pickup.Group3', '1'),
+    ('_511.Curve.Group0', '0'), ('_511.Curve.Group1', '0'), ('_511.Curve.Group2', '0'), ('_511.Curve.Group3', '0'),
+    ('_511.TimeDial.Group0', '1'), ('_511.TimeDial.Group1', '1'), ('_511.TimeDial.Group2', '1'), ('_511.TimeDial.Group3', '1'),
+    ('_511.Source.Group0', '0'), ('_511.Source.Group1', '0'), ('_511.Source.Group2', '0'), ('_511.Source.Group3', '0'),
+    ('_511.DirectionalControl.Group0', '2'), ('_511.DirectionalControl.Group1', '2'), ('_511.DirectionalControl.Group2', '2'), ('_511.DirectionalControl.Group3', '2'),
+    ('_511.DirectionalSource.Group0', '0'), ('_511.DirectionalSource.Group1', '0'), ('_511.DirectionalSource.Group2', '0'), ('_511.DirectionalSource.Group3', '0'),
+    ('_511._27RGroup_27RThreshold.Group0', '60'), ('_511._27RGroup_27RThreshold.Group1', '60'), ('_511._27RGroup_27RThreshold.Group2', '60'), ('_511._27RGroup_27RThreshold.Group3', '60');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.14', 'Time Overcurrent (51-1)', '_51View', '1', '_51Controller', 1);
 -- Phase overvoltage 59 (018 _59Controller on 017's 27 screen: the 27X screen's timing, programmable curve and graph, an over curve; group settings, key G + 0450xxx).
@@ -1162,33 +1164,33 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_59View', 'Display.DisplayReset', 'RadioControl', 17, 'Reset', -1, 'M', ''),
     ('_59View', 'ZedGraph', 'ZedGraph', 18, '', -1, 'M', 'Width=420, Height=320');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_59View________1:Mode', 3, '_591.Mode#', '10450000,20450000,30450000,40450000', 'List', 'Mode', 1, 6, '_59ModeList', 1),
-    ('_59View________1:TimingMode', 3, '_591.TimingMode#', '10450001,20450001,30450001,40450001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
-    ('_59View________1:Pickup', 3, '_591.Pickup#', '10450002,20450002,30450002,40450002', 'Voltage', 'Pickup', 1, 6, '', 1),
-    ('_59View________1:InhibitLevel', 3, '_591.InhibitLevel#', '10450003,20450003,30450003,40450003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
-    ('_59View________1:TimeDelay', 3, '_591.TimeDelay#', '10450004,20450004,30450004,40450004', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('_59View________1:CurveIndex', 3, '_591.CurveIndex#', '10450005,20450005,30450005,40450005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
-    ('_59View________1:UseInstReset', 3, '_591.UseInstReset#', '10450006,20450006,30450006,40450006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
-    ('_59View________1:TMS', 3, '_591.TMS#', '10450007,20450007,30450007,40450007', 'Number', 'Time Dial', 1, 6, '', 1),
-    ('_59View________1:PCurveGroupAConstant', 3, '_591.PCurveGroupAConstant#', '10450008,20450008,30450008,40450008', 'Number', 'A', 1, 6, '', 1),
-    ('_59View________1:PCurveGroupBConstant', 3, '_591.PCurveGroupBConstant#', '10450009,20450009,30450009,40450009', 'Number', 'B', 1, 6, '', 1),
-    ('_59View________1:PCurveGroupCConstant', 3, '_591.PCurveGroupCConstant#', '10450010,20450010,30450010,40450010', 'Number', 'C', 1, 6, '', 1),
-    ('_59View________1:PCurveGroupNConstant', 3, '_591.PCurveGroupNConstant#', '10450011,20450011,30450011,40450011', 'Number', 'N', 1, 6, '', 1),
-    ('_59View________1:PCurveGroupRConstant', 3, '_591.PCurveGroupRConstant#', '10450012,20450012,30450012,40450012', 'Number', 'R', 1, 6, '', 1);
+    ('_59View________1:Mode', 3, '_591.Mode.Group#', '10450000,20450000,30450000,40450000', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________1:TimingMode', 3, '_591.TimingMode.Group#', '10450001,20450001,30450001,40450001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59View________1:Pickup', 3, '_591.Pickup.Group#', '10450002,20450002,30450002,40450002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________1:InhibitLevel', 3, '_591.InhibitLevel.Group#', '10450003,20450003,30450003,40450003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59View________1:TimeDelay', 3, '_591.TimeDelay.Group#', '10450004,20450004,30450004,40450004', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59View________1:CurveIndex', 3, '_591.CurveIndex.Group#', '10450005,20450005,30450005,40450005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59View________1:UseInstReset', 3, '_591.UseInstReset.Group#', '10450006,20450006,30450006,40450006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59View________1:TMS', 3, '_591.TMS.Group#', '10450007,20450007,30450007,40450007', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupAConstant', 3, '_591.PCurveGroupAConstant.Group#', '10450008,20450008,30450008,40450008', 'Number', 'A', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupBConstant', 3, '_591.PCurveGroupBConstant.Group#', '10450009,20450009,30450009,40450009', 'Number', 'B', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupCConstant', 3, '_591.PCurveGroupCConstant.Group#', '10450010,20450010,30450010,40450010', 'Number', 'C', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupNConstant', 3, '_591.PCurveGroupNConstant.Group#', '10450011,20450011,30450011,40450011', 'Number', 'N', 1, 6, '', 1),
+    ('_59View________1:PCurveGroupRConstant', 3, '_591.PCurveGroupRConstant.Group#', '10450012,20450012,30450012,40450012', 'Number', 'R', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_591.Mode0', '0'), ('_591.Mode1', '0'), ('_591.Mode2', '0'), ('_591.Mode3', '0'),
-    ('_591.TimingMode0', '0'), ('_591.TimingMode1', '0'), ('_591.TimingMode2', '0'), ('_591.TimingMode3', '0'),
-    ('_591.Pickup0', '100'), ('_591.Pickup1', '100'), ('_591.Pickup2', '100'), ('_591.Pickup3', '100'),
-    ('_591.InhibitLevel0', '40'), ('_591.InhibitLevel1', '40'), ('_591.InhibitLevel2', '40'), ('_591.InhibitLevel3', '40'),
-    ('_591.TimeDelay0', '50'), ('_591.TimeDelay1', '50'), ('_591.TimeDelay2', '50'), ('_591.TimeDelay3', '50'),
-    ('_591.CurveIndex0', '0'), ('_591.CurveIndex1', '0'), ('_591.CurveIndex2', '0'), ('_591.CurveIndex3', '0'),
-    ('_591.UseInstReset0', '0'), ('_591.UseInstReset1', '0'), ('_591.UseInstReset2', '0'), ('_591.UseInstReset3', '0'),
-    ('_591.TMS0', '1'), ('_591.TMS1', '1'), ('_591.TMS2', '1'), ('_591.TMS3', '1'),
-    ('_591.PCurveGroupAConstant0', '1'), ('_591.PCurveGroupAConstant1', '1'), ('_591.PCurveGroupAConstant2', '1'), ('_591.PCurveGroupAConstant3', '1'),
-    ('_591.PCurveGroupBConstant0', '0'), ('_591.PCurveGroupBConstant1', '0'), ('_591.PCurveGroupBConstant2', '0'), ('_591.PCurveGroupBConstant3', '0'),
-    ('_591.PCurveGroupCConstant0', '1'), ('_591.PCurveGroupCConstant1', '1'), ('_591.PCurveGroupCConstant2', '1'), ('_591.PCurveGroupCConstant3', '1'),
-    ('_591.PCurveGroupNConstant0', '1'), ('_591.PCurveGroupNConstant1', '1'), ('_591.PCurveGroupNConstant2', '1'), ('_591.PCurveGroupNConstant3', '1'),
-    ('_591.PCurveGroupRConstant0', '0'), ('_591.PCurveGroupRConstant1', '0'), ('_591.PCurveGroupRConstant2', '0'), ('_591.PCurveGroupRConstant3', '0');
+    ('_591.Mode.Group0', '0'), ('_591.Mode.Group1', '0'), ('_591.Mode.Group2', '0'), ('_591.Mode.Group3', '0'),
+    ('_591.TimingMode.Group0', '0'), ('_591.TimingMode.Group1', '0'), ('_591.TimingMode.Group2', '0'), ('_591.TimingMode.Group3', '0'),
+    ('_591.Pickup.Group0', '100'), ('_591.Pickup.Group1', '100'), ('_591.Pickup.Group2', '100'), ('_591.Pickup.Group3', '100'),
+    ('_591.InhibitLevel.Group0', '40'), ('_591.InhibitLevel.Group1', '40'), ('_591.InhibitLevel.Group2', '40'), ('_591.InhibitLevel.Group3', '40'),
+    ('_591.TimeDelay.Group0', '50'), ('_591.TimeDelay.Group1', '50'), ('_591.TimeDelay.Group2', '50'), ('_591.TimeDelay.Group3', '50'),
+    ('_591.CurveIndex.Group0', '0'), ('_591.CurveIndex.Group1', '0'), ('_591.CurveIndex.Group2', '0'), ('_591.CurveIndex.Group3', '0'),
+    ('_591.UseInstReset.Group0', '0'), ('_591.UseInstReset.Group1', '0'), ('_591.UseInstReset.Group2', '0'), ('_591.UseInstReset.Group3', '0'),
+    ('_591.TMS.Group0', '1'), ('_591.TMS.Group1', '1'), ('_591.TMS.Group2', '1'), ('_591.TMS.Group3', '1'),
+    ('_591.PCurveGroupAConstant.Group0', '1'), ('_591.PCurveGroupAConstant.Group1', '1'), ('_591.PCurveGroupAConstant.Group2', '1'), ('_591.PCurveGroupAConstant.Group3', '1'),
+    ('_591.PCurveGroupBConstant.Group0', '0'), ('_591.PCurveGroupBConstant.Group1', '0'), ('_591.PCurveGroupBConstant.Group2', '0'), ('_591.PCurveGroupBConstant.Group3', '0'),
+    ('_591.PCurveGroupCConstant.Group0', '1'), ('_591.PCurveGroupCConstant.Group1', '1'), ('_591.PCurveGroupCConstant.Group2', '1'), ('_591.PCurveGroupCConstant.Group3', '1'),
+    ('_591.PCurveGroupNConstant.Group0', '1'), ('_591.PCurveGroupNConstant.Group1', '1'), ('_591.PCurveGroupNConstant.Group2', '1'), ('_591.PCurveGroupNConstant.Group3', '1'),
+    ('_591.PCurveGroupRConstant.Group0', '0'), ('_591.PCurveGroupRConstant.Group1', '0'), ('_591.PCurveGroupRConstant.Group2', '0'), ('_591.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.15', 'Overvoltage (59-1)', '_59View', '1', '_59Controller', 1);
 -- Auxiliary overvoltage 59X (018 _59XController on 017's 27X screen; group settings, key G + 0900xxx).
@@ -1214,33 +1216,33 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_59XView', 'Display.DisplayReset', 'RadioControl', 17, 'Reset', -1, 'M', ''),
     ('_59XView', 'ZedGraph', 'ZedGraph', 18, '', -1, 'M', 'Width=420, Height=320');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_59XView_______1:Mode', 3, '_59X1.Mode#', '10900000,20900000,30900000,40900000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
-    ('_59XView_______1:TimingMode', 3, '_59X1.TimingMode#', '10900001,20900001,30900001,40900001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
-    ('_59XView_______1:Pickup', 3, '_59X1.Pickup#', '10900002,20900002,30900002,40900002', 'Voltage', 'Pickup', 1, 6, '', 1),
-    ('_59XView_______1:InhibitLevel', 3, '_59X1.InhibitLevel#', '10900003,20900003,30900003,40900003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
-    ('_59XView_______1:TimeDelay', 3, '_59X1.TimeDelay#', '10900004,20900004,30900004,40900004', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('_59XView_______1:CurveIndex', 3, '_59X1.CurveIndex#', '10900005,20900005,30900005,40900005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
-    ('_59XView_______1:UseInstReset', 3, '_59X1.UseInstReset#', '10900006,20900006,30900006,40900006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
-    ('_59XView_______1:TMS', 3, '_59X1.TMS#', '10900007,20900007,30900007,40900007', 'Number', 'Time Dial', 1, 6, '', 1),
-    ('_59XView_______1:PCurveGroupAConstant', 3, '_59X1.PCurveGroupAConstant#', '10900008,20900008,30900008,40900008', 'Number', 'A', 1, 6, '', 1),
-    ('_59XView_______1:PCurveGroupBConstant', 3, '_59X1.PCurveGroupBConstant#', '10900009,20900009,30900009,40900009', 'Number', 'B', 1, 6, '', 1),
-    ('_59XView_______1:PCurveGroupCConstant', 3, '_59X1.PCurveGroupCConstant#', '10900010,20900010,30900010,40900010', 'Number', 'C', 1, 6, '', 1),
-    ('_59XView_______1:PCurveGroupNConstant', 3, '_59X1.PCurveGroupNConstant#', '10900011,20900011,30900011,40900011', 'Number', 'N', 1, 6, '', 1),
-    ('_59XView_______1:PCurveGroupRConstant', 3, '_59X1.PCurveGroupRConstant#', '10900012,20900012,30900012,40900012', 'Number', 'R', 1, 6, '', 1);
+    ('_59XView_______1:Mode', 3, '_59X1.Mode.Group#', '10900000,20900000,30900000,40900000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59XView_______1:TimingMode', 3, '_59X1.TimingMode.Group#', '10900001,20900001,30900001,40900001', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59XView_______1:Pickup', 3, '_59X1.Pickup.Group#', '10900002,20900002,30900002,40900002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59XView_______1:InhibitLevel', 3, '_59X1.InhibitLevel.Group#', '10900003,20900003,30900003,40900003', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59XView_______1:TimeDelay', 3, '_59X1.TimeDelay.Group#', '10900004,20900004,30900004,40900004', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59XView_______1:CurveIndex', 3, '_59X1.CurveIndex.Group#', '10900005,20900005,30900005,40900005', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59XView_______1:UseInstReset', 3, '_59X1.UseInstReset.Group#', '10900006,20900006,30900006,40900006', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59XView_______1:TMS', 3, '_59X1.TMS.Group#', '10900007,20900007,30900007,40900007', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59XView_______1:PCurveGroupAConstant', 3, '_59X1.PCurveGroupAConstant.Group#', '10900008,20900008,30900008,40900008', 'Number', 'A', 1, 6, '', 1),
+    ('_59XView_______1:PCurveGroupBConstant', 3, '_59X1.PCurveGroupBConstant.Group#', '10900009,20900009,30900009,40900009', 'Number', 'B', 1, 6, '', 1),
+    ('_59XView_______1:PCurveGroupCConstant', 3, '_59X1.PCurveGroupCConstant.Group#', '10900010,20900010,30900010,40900010', 'Number', 'C', 1, 6, '', 1),
+    ('_59XView_______1:PCurveGroupNConstant', 3, '_59X1.PCurveGroupNConstant.Group#', '10900011,20900011,30900011,40900011', 'Number', 'N', 1, 6, '', 1),
+    ('_59XView_______1:PCurveGroupRConstant', 3, '_59X1.PCurveGroupRConstant.Group#', '10900012,20900012,30900012,40900012', 'Number', 'R', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_59X1.Mode0', '0'), ('_59X1.Mode1', '0'), ('_59X1.Mode2', '0'), ('_59X1.Mode3', '0'),
-    ('_59X1.TimingMode0', '0'), ('_59X1.TimingMode1', '0'), ('_59X1.TimingMode2', '0'), ('_59X1.TimingMode3', '0'),
-    ('_59X1.Pickup0', '100'), ('_59X1.Pickup1', '100'), ('_59X1.Pickup2', '100'), ('_59X1.Pickup3', '100'),
-    ('_59X1.InhibitLevel0', '40'), ('_59X1.InhibitLevel1', '40'), ('_59X1.InhibitLevel2', '40'), ('_59X1.InhibitLevel3', '40'),
-    ('_59X1.TimeDelay0', '50'), ('_59X1.TimeDelay1', '50'), ('_59X1.TimeDelay2', '50'), ('_59X1.TimeDelay3', '50'),
-    ('_59X1.CurveIndex0', '0'), ('_59X1.CurveIndex1', '0'), ('_59X1.CurveIndex2', '0'), ('_59X1.CurveIndex3', '0'),
-    ('_59X1.UseInstReset0', '0'), ('_59X1.UseInstReset1', '0'), ('_59X1.UseInstReset2', '0'), ('_59X1.UseInstReset3', '0'),
-    ('_59X1.TMS0', '1'), ('_59X1.TMS1', '1'), ('_59X1.TMS2', '1'), ('_59X1.TMS3', '1'),
-    ('_59X1.PCurveGroupAConstant0', '1'), ('_59X1.PCurveGroupAConstant1', '1'), ('_59X1.PCurveGroupAConstant2', '1'), ('_59X1.PCurveGroupAConstant3', '1'),
-    ('_59X1.PCurveGroupBConstant0', '0'), ('_59X1.PCurveGroupBConstant1', '0'), ('_59X1.PCurveGroupBConstant2', '0'), ('_59X1.PCurveGroupBConstant3', '0'),
-    ('_59X1.PCurveGroupCConstant0', '1'), ('_59X1.PCurveGroupCConstant1', '1'), ('_59X1.PCurveGroupCConstant2', '1'), ('_59X1.PCurveGroupCConstant3', '1'),
-    ('_59X1.PCurveGroupNConstant0', '1'), ('_59X1.PCurveGroupNConstant1', '1'), ('_59X1.PCurveGroupNConstant2', '1'), ('_59X1.PCurveGroupNConstant3', '1'),
-    ('_59X1.PCurveGroupRConstant0', '0'), ('_59X1.PCurveGroupRConstant1', '0'), ('_59X1.PCurveGroupRConstant2', '0'), ('_59X1.PCurveGroupRConstant3', '0');
+    ('_59X1.Mode.Group0', '0'), ('_59X1.Mode.Group1', '0'), ('_59X1.Mode.Group2', '0'), ('_59X1.Mode.Group3', '0'),
+    ('_59X1.TimingMode.Group0', '0'), ('_59X1.TimingMode.Group1', '0'), ('_59X1.TimingMode.Group2', '0'), ('_59X1.TimingMode.Group3', '0'),
+    ('_59X1.Pickup.Group0', '100'), ('_59X1.Pickup.Group1', '100'), ('_59X1.Pickup.Group2', '100'), ('_59X1.Pickup.Group3', '100'),
+    ('_59X1.InhibitLevel.Group0', '40'), ('_59X1.InhibitLevel.Group1', '40'), ('_59X1.InhibitLevel.Group2', '40'), ('_59X1.InhibitLevel.Group3', '40'),
+    ('_59X1.TimeDelay.Group0', '50'), ('_59X1.TimeDelay.Group1', '50'), ('_59X1.TimeDelay.Group2', '50'), ('_59X1.TimeDelay.Group3', '50'),
+    ('_59X1.CurveIndex.Group0', '0'), ('_59X1.CurveIndex.Group1', '0'), ('_59X1.CurveIndex.Group2', '0'), ('_59X1.CurveIndex.Group3', '0'),
+    ('_59X1.UseInstReset.Group0', '0'), ('_59X1.UseInstReset.Group1', '0'), ('_59X1.UseInstReset.Group2', '0'), ('_59X1.UseInstReset.Group3', '0'),
+    ('_59X1.TMS.Group0', '1'), ('_59X1.TMS.Group1', '1'), ('_59X1.TMS.Group2', '1'), ('_59X1.TMS.Group3', '1'),
+    ('_59X1.PCurveGroupAConstant.Group0', '1'), ('_59X1.PCurveGroupAConstant.Group1', '1'), ('_59X1.PCurveGroupAConstant.Group2', '1'), ('_59X1.PCurveGroupAConstant.Group3', '1'),
+    ('_59X1.PCurveGroupBConstant.Group0', '0'), ('_59X1.PCurveGroupBConstant.Group1', '0'), ('_59X1.PCurveGroupBConstant.Group2', '0'), ('_59X1.PCurveGroupBConstant.Group3', '0'),
+    ('_59X1.PCurveGroupCConstant.Group0', '1'), ('_59X1.PCurveGroupCConstant.Group1', '1'), ('_59X1.PCurveGroupCConstant.Group2', '1'), ('_59X1.PCurveGroupCConstant.Group3', '1'),
+    ('_59X1.PCurveGroupNConstant.Group0', '1'), ('_59X1.PCurveGroupNConstant.Group1', '1'), ('_59X1.PCurveGroupNConstant.Group2', '1'), ('_59X1.PCurveGroupNConstant.Group3', '1'),
+    ('_59X1.PCurveGroupRConstant.Group0', '0'), ('_59X1.PCurveGroupRConstant.Group1', '0'), ('_59X1.PCurveGroupRConstant.Group2', '0'), ('_59X1.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.16', 'Auxiliary Overvoltage (59X-1)', '_59XView', '1', '_59XController', 1);
 -- Frequency 81 (017 _81Controller: the element's settings open with its mode; group settings, key G + 1100xxx).
@@ -1259,15 +1261,15 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_81View', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', ''),
     ('_81View', 'GroupBox.InhibitVoltage', 'NumericTextBox', 4, 'Inhibit Voltage', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_81View________1:Mode', 3, '_811.Mode#', '11100000,21100000,31100000,41100000', 'List', 'Mode', 1, 6, '_81ModeList', 1),
-    ('_81View________1:Pickup', 3, '_811.Pickup#', '11100001,21100001,31100001,41100001', 'Frequency', 'Pickup', 1, 6, '', 1),
-    ('_81View________1:TimeDelay', 3, '_811.TimeDelay#', '11100002,21100002,31100002,41100002', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('_81View________1:InhibitVoltage', 3, '_811.InhibitVoltage#', '11100003,21100003,31100003,41100003', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1);
+    ('_81View________1:Mode', 3, '_811.Mode.Group#', '11100000,21100000,31100000,41100000', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________1:Pickup', 3, '_811.Pickup.Group#', '11100001,21100001,31100001,41100001', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________1:TimeDelay', 3, '_811.TimeDelay.Group#', '11100002,21100002,31100002,41100002', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________1:InhibitVoltage', 3, '_811.InhibitVoltage.Group#', '11100003,21100003,31100003,41100003', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_811.Mode0', '0'), ('_811.Mode1', '0'), ('_811.Mode2', '0'), ('_811.Mode3', '0'),
-    ('_811.Pickup0', '60'), ('_811.Pickup1', '60'), ('_811.Pickup2', '60'), ('_811.Pickup3', '60'),
-    ('_811.TimeDelay0', '50'), ('_811.TimeDelay1', '50'), ('_811.TimeDelay2', '50'), ('_811.TimeDelay3', '50'),
-    ('_811.InhibitVoltage0', '40'), ('_811.InhibitVoltage1', '40'), ('_811.InhibitVoltage2', '40'), ('_811.InhibitVoltage3', '40');
+    ('_811.Mode.Group0', '0'), ('_811.Mode.Group1', '0'), ('_811.Mode.Group2', '0'), ('_811.Mode.Group3', '0'),
+    ('_811.Pickup.Group0', '60'), ('_811.Pickup.Group1', '60'), ('_811.Pickup.Group2', '60'), ('_811.Pickup.Group3', '60'),
+    ('_811.TimeDelay.Group0', '50'), ('_811.TimeDelay.Group1', '50'), ('_811.TimeDelay.Group2', '50'), ('_811.TimeDelay.Group3', '50'),
+    ('_811.InhibitVoltage.Group0', '40'), ('_811.InhibitVoltage.Group1', '40'), ('_811.InhibitVoltage.Group2', '40'), ('_811.InhibitVoltage.Group3', '40');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.17', 'Frequency (81-1)', '_81View', '1', '_81Controller', 1);
 -- The settings the IEC 61850 check on upload reads and mends (018 AppRules.SetupSettingsFor61850, by key over the four
@@ -1285,13 +1287,13 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_651P.Voltage_Restraint_Mode.Group', 3, '_651P.Voltage_Restraint_Mode.Group#', '10800613,20800613,30800613,40800613', 'List', '51-7 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
     ('_751P.Voltage_Restraint_Mode.Group', 3, '_751P.Voltage_Restraint_Mode.Group#', '10800713,20800713,30800713,40800713', 'List', '51-8 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
     ('_851P.Voltage_Restraint_Mode.Group', 3, '_851P.Voltage_Restraint_Mode.Group#', '10800813,20800813,30800813,40800813', 'List', '51-9 Voltage Restraint Mode', 1, 6, 'VoltageControlList', 1),
-    ('_812.Mode', 3, '_812.Mode#', '11100100,21100100,31100100,41100100', 'List', '81-2 Mode', 1, 6, '_81ModeList', 1),
-    ('_813.Mode', 3, '_813.Mode#', '11100200,21100200,31100200,41100200', 'List', '81-3 Mode', 1, 6, '_81ModeList', 1),
-    ('_814.Mode', 3, '_814.Mode#', '11100300,21100300,31100300,41100300', 'List', '81-4 Mode', 1, 6, '_81ModeList', 1),
-    ('_815.Mode', 3, '_815.Mode#', '11100400,21100400,31100400,41100400', 'List', '81-5 Mode', 1, 6, '_81ModeList', 1),
-    ('_816.Mode', 3, '_816.Mode#', '11100500,21100500,31100500,41100500', 'List', '81-6 Mode', 1, 6, '_81ModeList', 1),
-    ('_817.Mode', 3, '_817.Mode#', '11100600,21100600,31100600,41100600', 'List', '81-7 Mode', 1, 6, '_81ModeList', 1),
-    ('_818.Mode', 3, '_818.Mode#', '11100700,21100700,31100700,41100700', 'List', '81-8 Mode', 1, 6, '_81ModeList', 1);
+    ('_812.Mode', 3, '_812.Mode.Group#', '11100100,21100100,31100100,41100100', 'List', '81-2 Mode', 1, 6, '_81ModeList', 1),
+    ('_813.Mode', 3, '_813.Mode.Group#', '11100200,21100200,31100200,41100200', 'List', '81-3 Mode', 1, 6, '_81ModeList', 1),
+    ('_814.Mode', 3, '_814.Mode.Group#', '11100300,21100300,31100300,41100300', 'List', '81-4 Mode', 1, 6, '_81ModeList', 1),
+    ('_815.Mode', 3, '_815.Mode.Group#', '11100400,21100400,31100400,41100400', 'List', '81-5 Mode', 1, 6, '_81ModeList', 1),
+    ('_816.Mode', 3, '_816.Mode.Group#', '11100500,21100500,31100500,41100500', 'List', '81-6 Mode', 1, 6, '_81ModeList', 1),
+    ('_817.Mode', 3, '_817.Mode.Group#', '11100600,21100600,31100600,41100600', 'List', '81-7 Mode', 1, 6, '_81ModeList', 1),
+    ('_818.Mode', 3, '_818.Mode.Group#', '11100700,21100700,31100700,41100700', 'List', '81-8 Mode', 1, 6, '_81ModeList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_132.Over_Under.Group0', '1'), ('_132.Over_Under.Group1', '1'), ('_132.Over_Under.Group2', '1'), ('_132.Over_Under.Group3', '1'),
     ('_51P.Voltage_Restraint_Mode.Group0', '0'), ('_51P.Voltage_Restraint_Mode.Group1', '0'), ('_51P.Voltage_Restraint_Mode.Group2', '0'), ('_51P.Voltage_Restraint_Mode.Group3', '0'),
@@ -1303,13 +1305,13 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_651P.Voltage_Restraint_Mode.Group0', '1'), ('_651P.Voltage_Restraint_Mode.Group1', '1'), ('_651P.Voltage_Restraint_Mode.Group2', '1'), ('_651P.Voltage_Restraint_Mode.Group3', '1'),
     ('_751P.Voltage_Restraint_Mode.Group0', '0'), ('_751P.Voltage_Restraint_Mode.Group1', '0'), ('_751P.Voltage_Restraint_Mode.Group2', '0'), ('_751P.Voltage_Restraint_Mode.Group3', '0'),
     ('_851P.Voltage_Restraint_Mode.Group0', '0'), ('_851P.Voltage_Restraint_Mode.Group1', '0'), ('_851P.Voltage_Restraint_Mode.Group2', '0'), ('_851P.Voltage_Restraint_Mode.Group3', '0'),
-    ('_812.Mode0', '0'), ('_812.Mode1', '0'), ('_812.Mode2', '0'), ('_812.Mode3', '0'),
-    ('_813.Mode0', '0'), ('_813.Mode1', '0'), ('_813.Mode2', '0'), ('_813.Mode3', '0'),
-    ('_814.Mode0', '0'), ('_814.Mode1', '0'), ('_814.Mode2', '0'), ('_814.Mode3', '0'),
-    ('_815.Mode0', '0'), ('_815.Mode1', '0'), ('_815.Mode2', '0'), ('_815.Mode3', '0'),
-    ('_816.Mode0', '0'), ('_816.Mode1', '0'), ('_816.Mode2', '0'), ('_816.Mode3', '0'),
-    ('_817.Mode0', '0'), ('_817.Mode1', '0'), ('_817.Mode2', '0'), ('_817.Mode3', '0'),
-    ('_818.Mode0', '0'), ('_818.Mode1', '0'), ('_818.Mode2', '0'), ('_818.Mode3', '0');
+    ('_812.Mode.Group0', '0'), ('_812.Mode.Group1', '0'), ('_812.Mode.Group2', '0'), ('_812.Mode.Group3', '0'),
+    ('_813.Mode.Group0', '0'), ('_813.Mode.Group1', '0'), ('_813.Mode.Group2', '0'), ('_813.Mode.Group3', '0'),
+    ('_814.Mode.Group0', '0'), ('_814.Mode.Group1', '0'), ('_814.Mode.Group2', '0'), ('_814.Mode.Group3', '0'),
+    ('_815.Mode.Group0', '0'), ('_815.Mode.Group1', '0'), ('_815.Mode.Group2', '0'), ('_815.Mode.Group3', '0'),
+    ('_816.Mode.Group0', '0'), ('_816.Mode.Group1', '0'), ('_816.Mode.Group2', '0'), ('_816.Mode.Group3', '0'),
+    ('_817.Mode.Group0', '0'), ('_817.Mode.Group1', '0'), ('_817.Mode.Group2', '0'), ('_817.Mode.Group3', '0'),
+    ('_818.Mode.Group0', '0'), ('_818.Mode.Group1', '0'), ('_818.Mode.Group2', '0'), ('_818.Mode.Group3', '0');
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Hertz', 'Hz', 'Hz');
 INSERT INTO Strings (Name, English) VALUES ('Hz', 'Hz');
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('Frequency', 'Frequency', 'Single', '15', '70', '0.01', 'Hertz');
@@ -1553,43 +1555,43 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_87View', 'TransientGroup.TransientGroupDelay', 'NumericTextBox', 23, 'Delay', -1, 'M', ''),
     ('_87View', 'TransientGroup.TransientGroupOperate', 'NumericTextBox', 24, 'Operate', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_87View________:_87GroupMode', 3, '_87._87GroupMode#', '10600000,20600000,30600000,40600000', 'List', 'Mode', 1, 6, '_87ModeList', 1),
-    ('_87View________:_87GroupMinRestrainedPickup', 3, '_87._87GroupMinRestrainedPickup#', '10600001,20600001,30600001,40600001', 'Number', 'Minimum Restrained Pickup', 1, 6, '', 1),
-    ('_87View________:_87GroupSlope1', 3, '_87._87GroupSlope1#', '10600002,20600002,30600002,40600002', 'Number', 'Slope 1', 1, 6, '', 1),
-    ('_87View________:_87Group_2ndRestrainedPickup', 3, '_87._87Group_2ndRestrainedPickup#', '10600003,20600003,30600003,40600003', 'Number', 'Slope 2 Restraint', 1, 6, '', 1),
-    ('_87View________:_87GroupSlope2', 3, '_87._87GroupSlope2#', '10600004,20600004,30600004,40600004', 'Number', 'Slope 2', 1, 6, '', 1),
-    ('_87View________:_87GroupSlopeMode', 3, '_87._87GroupSlopeMode#', '10600005,20600005,30600005,40600005', 'List', 'Slope Mode', 1, 6, '_87SlopeModeList', 1),
-    ('_87View________:_87GroupTimeDelay', 3, '_87._87GroupTimeDelay#', '10600006,20600006,30600006,40600006', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('_87View________:_87GroupFluxPickup', 3, '_87._87GroupFluxPickup#', '10600007,20600007,30600007,40600007', 'Pickup', 'Flux Balance Pickup', 1, 6, '', 1),
-    ('_87View________:_87GroupFluxSource', 3, '_87._87GroupFluxSource#', '10600008,20600008,30600008,40600008', 'List', 'Flux Balance Source', 1, 6, 'BusCTList', 1),
-    ('_87View________:AlarmGroupAlarmSlope', 3, '_87.AlarmGroupAlarmSlope#', '10600009,20600009,30600009,40600009', 'Number', 'Alarm Slope', 1, 6, '', 1),
-    ('_87View________:AlarmGroupAlarmFluxPickup', 3, '_87.AlarmGroupAlarmFluxPickup#', '10600010,20600010,30600010,40600010', 'Pickup', 'Alarm Flux Pickup', 1, 6, '', 1),
-    ('_87View________:UTripGroupMode', 3, '_87.UTripGroupMode#', '10600011,20600011,30600011,40600011', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_87View________:UTripGroupPickupValue', 3, '_87.UTripGroupPickupValue#', '10600012,20600012,30600012,40600012', 'Number', 'Pickup', 1, 6, '', 1),
-    ('_87View________:HarmonicGroupShared', 3, '_87.HarmonicGroupShared#', '10600013,20600013,30600013,40600013', 'List', 'Sharing', 1, 6, 'OnOffList', 1),
-    ('_87View________:HarmonicGroup_2nd', 3, '_87.HarmonicGroup_2nd#', '10600014,20600014,30600014,40600014', 'Number', '2nd Harmonic', 1, 6, '', 1),
-    ('_87View________:HarmonicGroup_5th', 3, '_87.HarmonicGroup_5th#', '10600015,20600015,30600015,40600015', 'Number', '5th Harmonic', 1, 6, '', 1),
-    ('_87View________:TransientGroupDelay', 3, '_87.TransientGroupDelay#', '10600016,20600016,30600016,40600016', 'Time', 'Delay', 1, 6, '', 1),
-    ('_87View________:TransientGroupOperate', 3, '_87.TransientGroupOperate#', '10600017,20600017,30600017,40600017', 'Number', 'Operate', 1, 6, '', 1);
+    ('_87View________:_87GroupMode', 3, '_87._87GroupMode.Group#', '10600000,20600000,30600000,40600000', 'List', 'Mode', 1, 6, '_87ModeList', 1),
+    ('_87View________:_87GroupMinRestrainedPickup', 3, '_87._87GroupMinRestrainedPickup.Group#', '10600001,20600001,30600001,40600001', 'Number', 'Minimum Restrained Pickup', 1, 6, '', 1),
+    ('_87View________:_87GroupSlope1', 3, '_87._87GroupSlope1.Group#', '10600002,20600002,30600002,40600002', 'Number', 'Slope 1', 1, 6, '', 1),
+    ('_87View________:_87Group_2ndRestrainedPickup', 3, '_87._87Group_2ndRestrainedPickup.Group#', '10600003,20600003,30600003,40600003', 'Number', 'Slope 2 Restraint', 1, 6, '', 1),
+    ('_87View________:_87GroupSlope2', 3, '_87._87GroupSlope2.Group#', '10600004,20600004,30600004,40600004', 'Number', 'Slope 2', 1, 6, '', 1),
+    ('_87View________:_87GroupSlopeMode', 3, '_87._87GroupSlopeMode.Group#', '10600005,20600005,30600005,40600005', 'List', 'Slope Mode', 1, 6, '_87SlopeModeList', 1),
+    ('_87View________:_87GroupTimeDelay', 3, '_87._87GroupTimeDelay.Group#', '10600006,20600006,30600006,40600006', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_87View________:_87GroupFluxPickup', 3, '_87._87GroupFluxPickup.Group#', '10600007,20600007,30600007,40600007', 'Pickup', 'Flux Balance Pickup', 1, 6, '', 1),
+    ('_87View________:_87GroupFluxSource', 3, '_87._87GroupFluxSource.Group#', '10600008,20600008,30600008,40600008', 'List', 'Flux Balance Source', 1, 6, 'BusCTList', 1),
+    ('_87View________:AlarmGroupAlarmSlope', 3, '_87.AlarmGroupAlarmSlope.Group#', '10600009,20600009,30600009,40600009', 'Number', 'Alarm Slope', 1, 6, '', 1),
+    ('_87View________:AlarmGroupAlarmFluxPickup', 3, '_87.AlarmGroupAlarmFluxPickup.Group#', '10600010,20600010,30600010,40600010', 'Pickup', 'Alarm Flux Pickup', 1, 6, '', 1),
+    ('_87View________:UTripGroupMode', 3, '_87.UTripGroupMode.Group#', '10600011,20600011,30600011,40600011', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_87View________:UTripGroupPickupValue', 3, '_87.UTripGroupPickupValue.Group#', '10600012,20600012,30600012,40600012', 'Number', 'Pickup', 1, 6, '', 1),
+    ('_87View________:HarmonicGroupShared', 3, '_87.HarmonicGroupShared.Group#', '10600013,20600013,30600013,40600013', 'List', 'Sharing', 1, 6, 'OnOffList', 1),
+    ('_87View________:HarmonicGroup_2nd', 3, '_87.HarmonicGroup_2nd.Group#', '10600014,20600014,30600014,40600014', 'Number', '2nd Harmonic', 1, 6, '', 1),
+    ('_87View________:HarmonicGroup_5th', 3, '_87.HarmonicGroup_5th.Group#', '10600015,20600015,30600015,40600015', 'Number', '5th Harmonic', 1, 6, '', 1),
+    ('_87View________:TransientGroupDelay', 3, '_87.TransientGroupDelay.Group#', '10600016,20600016,30600016,40600016', 'Time', 'Delay', 1, 6, '', 1),
+    ('_87View________:TransientGroupOperate', 3, '_87.TransientGroupOperate.Group#', '10600017,20600017,30600017,40600017', 'Number', 'Operate', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_87._87GroupMode0', '0'), ('_87._87GroupMode1', '0'), ('_87._87GroupMode2', '0'), ('_87._87GroupMode3', '0'),
-    ('_87._87GroupMinRestrainedPickup0', '0.35'), ('_87._87GroupMinRestrainedPickup1', '0.35'), ('_87._87GroupMinRestrainedPickup2', '0.35'), ('_87._87GroupMinRestrainedPickup3', '0.35'),
-    ('_87._87GroupSlope10', '25'), ('_87._87GroupSlope11', '25'), ('_87._87GroupSlope12', '25'), ('_87._87GroupSlope13', '25'),
-    ('_87._87Group_2ndRestrainedPickup0', '2'), ('_87._87Group_2ndRestrainedPickup1', '2'), ('_87._87Group_2ndRestrainedPickup2', '2'), ('_87._87Group_2ndRestrainedPickup3', '2'),
-    ('_87._87GroupSlope20', '50'), ('_87._87GroupSlope21', '50'), ('_87._87GroupSlope22', '50'), ('_87._87GroupSlope23', '50'),
-    ('_87._87GroupSlopeMode0', '0'), ('_87._87GroupSlopeMode1', '0'), ('_87._87GroupSlopeMode2', '0'), ('_87._87GroupSlopeMode3', '0'),
-    ('_87._87GroupTimeDelay0', '0'), ('_87._87GroupTimeDelay1', '0'), ('_87._87GroupTimeDelay2', '0'), ('_87._87GroupTimeDelay3', '0'),
-    ('_87._87GroupFluxPickup0', '0.5'), ('_87._87GroupFluxPickup1', '0.5'), ('_87._87GroupFluxPickup2', '0.5'), ('_87._87GroupFluxPickup3', '0.5'),
-    ('_87._87GroupFluxSource0', '0'), ('_87._87GroupFluxSource1', '0'), ('_87._87GroupFluxSource2', '0'), ('_87._87GroupFluxSource3', '0'),
-    ('_87.AlarmGroupAlarmSlope0', '50'), ('_87.AlarmGroupAlarmSlope1', '50'), ('_87.AlarmGroupAlarmSlope2', '50'), ('_87.AlarmGroupAlarmSlope3', '50'),
-    ('_87.AlarmGroupAlarmFluxPickup0', '0.5'), ('_87.AlarmGroupAlarmFluxPickup1', '0.5'), ('_87.AlarmGroupAlarmFluxPickup2', '0.5'), ('_87.AlarmGroupAlarmFluxPickup3', '0.5'),
-    ('_87.UTripGroupMode0', '0'), ('_87.UTripGroupMode1', '0'), ('_87.UTripGroupMode2', '0'), ('_87.UTripGroupMode3', '0'),
-    ('_87.UTripGroupPickupValue0', '6'), ('_87.UTripGroupPickupValue1', '6'), ('_87.UTripGroupPickupValue2', '6'), ('_87.UTripGroupPickupValue3', '6'),
-    ('_87.HarmonicGroupShared0', '0'), ('_87.HarmonicGroupShared1', '0'), ('_87.HarmonicGroupShared2', '0'), ('_87.HarmonicGroupShared3', '0'),
-    ('_87.HarmonicGroup_2nd0', '15'), ('_87.HarmonicGroup_2nd1', '15'), ('_87.HarmonicGroup_2nd2', '15'), ('_87.HarmonicGroup_2nd3', '15'),
-    ('_87.HarmonicGroup_5th0', '35'), ('_87.HarmonicGroup_5th1', '35'), ('_87.HarmonicGroup_5th2', '35'), ('_87.HarmonicGroup_5th3', '35'),
-    ('_87.TransientGroupDelay0', '0'), ('_87.TransientGroupDelay1', '0'), ('_87.TransientGroupDelay2', '0'), ('_87.TransientGroupDelay3', '0'),
-    ('_87.TransientGroupOperate0', '0'), ('_87.TransientGroupOperate1', '0'), ('_87.TransientGroupOperate2', '0'), ('_87.TransientGroupOperate3', '0');
+    ('_87._87GroupMode.Group0', '0'), ('_87._87GroupMode.Group1', '0'), ('_87._87GroupMode.Group2', '0'), ('_87._87GroupMode.Group3', '0'),
+    ('_87._87GroupMinRestrainedPickup.Group0', '0.35'), ('_87._87GroupMinRestrainedPickup.Group1', '0.35'), ('_87._87GroupMinRestrainedPickup.Group2', '0.35'), ('_87._87GroupMinRestrainedPickup.Group3', '0.35'),
+    ('_87._87GroupSlope1.Group0', '25'), ('_87._87GroupSlope1.Group1', '25'), ('_87._87GroupSlope1.Group2', '25'), ('_87._87GroupSlope1.Group3', '25'),
+    ('_87._87Group_2ndRestrainedPickup.Group0', '2'), ('_87._87Group_2ndRestrainedPickup.Group1', '2'), ('_87._87Group_2ndRestrainedPickup.Group2', '2'), ('_87._87Group_2ndRestrainedPickup.Group3', '2'),
+    ('_87._87GroupSlope2.Group0', '50'), ('_87._87GroupSlope2.Group1', '50'), ('_87._87GroupSlope2.Group2', '50'), ('_87._87GroupSlope2.Group3', '50'),
+    ('_87._87GroupSlopeMode.Group0', '0'), ('_87._87GroupSlopeMode.Group1', '0'), ('_87._87GroupSlopeMode.Group2', '0'), ('_87._87GroupSlopeMode.Group3', '0'),
+    ('_87._87GroupTimeDelay.Group0', '0'), ('_87._87GroupTimeDelay.Group1', '0'), ('_87._87GroupTimeDelay.Group2', '0'), ('_87._87GroupTimeDelay.Group3', '0'),
+    ('_87._87GroupFluxPickup.Group0', '0.5'), ('_87._87GroupFluxPickup.Group1', '0.5'), ('_87._87GroupFluxPickup.Group2', '0.5'), ('_87._87GroupFluxPickup.Group3', '0.5'),
+    ('_87._87GroupFluxSource.Group0', '0'), ('_87._87GroupFluxSource.Group1', '0'), ('_87._87GroupFluxSource.Group2', '0'), ('_87._87GroupFluxSource.Group3', '0'),
+    ('_87.AlarmGroupAlarmSlope.Group0', '50'), ('_87.AlarmGroupAlarmSlope.Group1', '50'), ('_87.AlarmGroupAlarmSlope.Group2', '50'), ('_87.AlarmGroupAlarmSlope.Group3', '50'),
+    ('_87.AlarmGroupAlarmFluxPickup.Group0', '0.5'), ('_87.AlarmGroupAlarmFluxPickup.Group1', '0.5'), ('_87.AlarmGroupAlarmFluxPickup.Group2', '0.5'), ('_87.AlarmGroupAlarmFluxPickup.Group3', '0.5'),
+    ('_87.UTripGroupMode.Group0', '0'), ('_87.UTripGroupMode.Group1', '0'), ('_87.UTripGroupMode.Group2', '0'), ('_87.UTripGroupMode.Group3', '0'),
+    ('_87.UTripGroupPickupValue.Group0', '6'), ('_87.UTripGroupPickupValue.Group1', '6'), ('_87.UTripGroupPickupValue.Group2', '6'), ('_87.UTripGroupPickupValue.Group3', '6'),
+    ('_87.HarmonicGroupShared.Group0', '0'), ('_87.HarmonicGroupShared.Group1', '0'), ('_87.HarmonicGroupShared.Group2', '0'), ('_87.HarmonicGroupShared.Group3', '0'),
+    ('_87.HarmonicGroup_2nd.Group0', '15'), ('_87.HarmonicGroup_2nd.Group1', '15'), ('_87.HarmonicGroup_2nd.Group2', '15'), ('_87.HarmonicGroup_2nd.Group3', '15'),
+    ('_87.HarmonicGroup_5th.Group0', '35'), ('_87.HarmonicGroup_5th.Group1', '35'), ('_87.HarmonicGroup_5th.Group2', '35'), ('_87.HarmonicGroup_5th.Group3', '35'),
+    ('_87.TransientGroupDelay.Group0', '0'), ('_87.TransientGroupDelay.Group1', '0'), ('_87.TransientGroupDelay.Group2', '0'), ('_87.TransientGroupDelay.Group3', '0'),
+    ('_87.TransientGroupOperate.Group0', '0'), ('_87.TransientGroupOperate.Group1', '0'), ('_87.TransientGroupOperate.Group2', '0'), ('_87.TransientGroupOperate.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.18', 'Phase Differential (87)', '_87View', '', '_87Controller', 1);
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -1612,17 +1614,17 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_37View', 'GroupBox.TimeDelay', 'NumericTextBox', 4, 'Time Delay', -1, 'M', ''),
     ('_37View', 'GroupBox.Source', 'ComboBox', 5, 'Source', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_37View________1:Mode', 3, '_371.Mode#', '11200000,21200000,31200000,41200000', 'List', 'Mode', 1, 6, '_37ModeList', 1),
-    ('_37View________1:Pickup', 3, '_371.Pickup#', '11200001,21200001,31200001,41200001', 'Pickup', 'Pickup', 1, 6, '', 1),
-    ('_37View________1:InhibitLevel', 3, '_371.InhibitLevel#', '11200002,21200002,31200002,41200002', 'Pickup', 'Inhibit Level', 1, 6, '', 1),
-    ('_37View________1:TimeDelay', 3, '_371.TimeDelay#', '11200003,21200003,31200003,41200003', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('_37View________1:Source', 3, '_371.Source#', '11200004,21200004,31200004,41200004', 'List', 'Source', 1, 6, 'BusCTList', 1);
+    ('_37View________1:Mode', 3, '_371.Mode.Group#', '11200000,21200000,31200000,41200000', 'List', 'Mode', 1, 6, '_37ModeList', 1),
+    ('_37View________1:Pickup', 3, '_371.Pickup.Group#', '11200001,21200001,31200001,41200001', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_37View________1:InhibitLevel', 3, '_371.InhibitLevel.Group#', '11200002,21200002,31200002,41200002', 'Pickup', 'Inhibit Level', 1, 6, '', 1),
+    ('_37View________1:TimeDelay', 3, '_371.TimeDelay.Group#', '11200003,21200003,31200003,41200003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_37View________1:Source', 3, '_371.Source.Group#', '11200004,21200004,31200004,41200004', 'List', 'Source', 1, 6, 'BusCTList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_371.Mode0', '0'), ('_371.Mode1', '0'), ('_371.Mode2', '0'), ('_371.Mode3', '0'),
-    ('_371.Pickup0', '0.5'), ('_371.Pickup1', '0.5'), ('_371.Pickup2', '0.5'), ('_371.Pickup3', '0.5'),
-    ('_371.InhibitLevel0', '0.1'), ('_371.InhibitLevel1', '0.1'), ('_371.InhibitLevel2', '0.1'), ('_371.InhibitLevel3', '0.1'),
-    ('_371.TimeDelay0', '50'), ('_371.TimeDelay1', '50'), ('_371.TimeDelay2', '50'), ('_371.TimeDelay3', '50'),
-    ('_371.Source0', '0'), ('_371.Source1', '0'), ('_371.Source2', '0'), ('_371.Source3', '0');
+    ('_371.Mode.Group0', '0'), ('_371.Mode.Group1', '0'), ('_371.Mode.Group2', '0'), ('_371.Mode.Group3', '0'),
+    ('_371.Pickup.Group0', '0.5'), ('_371.Pickup.Group1', '0.5'), ('_371.Pickup.Group2', '0.5'), ('_371.Pickup.Group3', '0.5'),
+    ('_371.InhibitLevel.Group0', '0.1'), ('_371.InhibitLevel.Group1', '0.1'), ('_371.InhibitLevel.Group2', '0.1'), ('_371.InhibitLevel.Group3', '0.1'),
+    ('_371.TimeDelay.Group0', '50'), ('_371.TimeDelay.Group1', '50'), ('_371.TimeDelay.Group2', '50'), ('_371.TimeDelay.Group3', '50'),
+    ('_371.Source.Group0', '0'), ('_371.Source.Group1', '0'), ('_371.Source.Group2', '0'), ('_371.Source.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.19', 'Undercurrent (37-1)', '_37View', '1', '_37Controller', 1);
 
@@ -2125,13 +2127,13 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_40QView', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M', ''),
     ('_40QView', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_40QView_______:Mode', 3, '_40Q.Mode#', '11300000,21300000,31300000,41300000', 'List', 'Mode', 1, 6, '_40QModeList', 1),
-    ('_40QView_______:Pickup', 3, '_40Q.Pickup#', '11300001,21300001,31300001,41300001', 'Power', 'Pickup', 1, 6, '', 1),
-    ('_40QView_______:TimeDelay', 3, '_40Q.TimeDelay#', '11300002,21300002,31300002,41300002', 'Time', 'Time Delay', 1, 6, '', 1);
+    ('_40QView_______:Mode', 3, '_40Q.Mode.Group#', '11300000,21300000,31300000,41300000', 'List', 'Mode', 1, 6, '_40QModeList', 1),
+    ('_40QView_______:Pickup', 3, '_40Q.Pickup.Group#', '11300001,21300001,31300001,41300001', 'Power', 'Pickup', 1, 6, '', 1),
+    ('_40QView_______:TimeDelay', 3, '_40Q.TimeDelay.Group#', '11300002,21300002,31300002,41300002', 'Time', 'Time Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_40Q.Mode0', '0'), ('_40Q.Mode1', '0'), ('_40Q.Mode2', '0'), ('_40Q.Mode3', '0'),
-    ('_40Q.Pickup0', '1000'), ('_40Q.Pickup1', '1000'), ('_40Q.Pickup2', '1000'), ('_40Q.Pickup3', '1000'),
-    ('_40Q.TimeDelay0', '500'), ('_40Q.TimeDelay1', '500'), ('_40Q.TimeDelay2', '500'), ('_40Q.TimeDelay3', '500');
+    ('_40Q.Mode.Group0', '0'), ('_40Q.Mode.Group1', '0'), ('_40Q.Mode.Group2', '0'), ('_40Q.Mode.Group3', '0'),
+    ('_40Q.Pickup.Group0', '1000'), ('_40Q.Pickup.Group1', '1000'), ('_40Q.Pickup.Group2', '1000'), ('_40Q.Pickup.Group3', '1000'),
+    ('_40Q.TimeDelay.Group0', '500'), ('_40Q.TimeDelay.Group1', '500'), ('_40Q.TimeDelay.Group2', '500'), ('_40Q.TimeDelay.Group3', '500');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.22', 'Loss of Excitation (40Q)', '_40QView', '', '_40QController', 1);
 
@@ -2146,13 +2148,13 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_78VView', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup Angle', -1, 'M', ''),
     ('_78VView', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_78VView_______:Mode', 3, '_78V.Mode#', '11400000,21400000,31400000,41400000', 'List', 'Mode', 1, 6, '_78VModeList', 1),
-    ('_78VView_______:Pickup', 3, '_78V.Pickup#', '11400001,21400001,31400001,41400001', 'Angle', 'Pickup Angle', 1, 6, '', 1),
-    ('_78VView_______:TimeDelay', 3, '_78V.TimeDelay#', '11400002,21400002,31400002,41400002', 'Time', 'Time Delay', 1, 6, '', 1);
+    ('_78VView_______:Mode', 3, '_78V.Mode.Group#', '11400000,21400000,31400000,41400000', 'List', 'Mode', 1, 6, '_78VModeList', 1),
+    ('_78VView_______:Pickup', 3, '_78V.Pickup.Group#', '11400001,21400001,31400001,41400001', 'Angle', 'Pickup Angle', 1, 6, '', 1),
+    ('_78VView_______:TimeDelay', 3, '_78V.TimeDelay.Group#', '11400002,21400002,31400002,41400002', 'Time', 'Time Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_78V.Mode0', '0'), ('_78V.Mode1', '0'), ('_78V.Mode2', '0'), ('_78V.Mode3', '0'),
-    ('_78V.Pickup0', '10'), ('_78V.Pickup1', '10'), ('_78V.Pickup2', '10'), ('_78V.Pickup3', '10'),
-    ('_78V.TimeDelay0', '0'), ('_78V.TimeDelay1', '0'), ('_78V.TimeDelay2', '0'), ('_78V.TimeDelay3', '0');
+    ('_78V.Mode.Group0', '0'), ('_78V.Mode.Group1', '0'), ('_78V.Mode.Group2', '0'), ('_78V.Mode.Group3', '0'),
+    ('_78V.Pickup.Group0', '10'), ('_78V.Pickup.Group1', '10'), ('_78V.Pickup.Group2', '10'), ('_78V.Pickup.Group3', '10'),
+    ('_78V.TimeDelay.Group0', '0'), ('_78V.TimeDelay.Group1', '0'), ('_78V.TimeDelay.Group2', '0'), ('_78V.TimeDelay.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.23', 'Vector Shift (78V)', '_78VView', '', '_78VController', 1);
 
@@ -2168,15 +2170,15 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_66View', 'GroupBox.TimePeriod', 'NumericTextBox', 3, 'Time Period', -1, 'M', ''),
     ('_66View', 'GroupBox.TimeBetweenStarts', 'NumericTextBox', 4, 'Time Between Starts', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_66View________:Mode', 3, '_66.Mode#', '11500000,21500000,31500000,41500000', 'List', 'Mode', 1, 6, '_66ModeList', 1),
-    ('_66View________:MaxStarts', 3, '_66.MaxStarts#', '11500001,21500001,31500001,41500001', 'Count', 'Maximum Starts', 1, 6, '', 1),
-    ('_66View________:TimePeriod', 3, '_66.TimePeriod#', '11500002,21500002,31500002,41500002', 'Minutes', 'Time Period', 1, 6, '', 1),
-    ('_66View________:TimeBetweenStarts', 3, '_66.TimeBetweenStarts#', '11500003,21500003,31500003,41500003', 'Minutes', 'Time Between Starts', 1, 6, '', 1);
+    ('_66View________:Mode', 3, '_66.Mode.Group#', '11500000,21500000,31500000,41500000', 'List', 'Mode', 1, 6, '_66ModeList', 1),
+    ('_66View________:MaxStarts', 3, '_66.MaxStarts.Group#', '11500001,21500001,31500001,41500001', 'Count', 'Maximum Starts', 1, 6, '', 1),
+    ('_66View________:TimePeriod', 3, '_66.TimePeriod.Group#', '11500002,21500002,31500002,41500002', 'Minutes', 'Time Period', 1, 6, '', 1),
+    ('_66View________:TimeBetweenStarts', 3, '_66.TimeBetweenStarts.Group#', '11500003,21500003,31500003,41500003', 'Minutes', 'Time Between Starts', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_66.Mode0', '0'), ('_66.Mode1', '0'), ('_66.Mode2', '0'), ('_66.Mode3', '0'),
-    ('_66.MaxStarts0', '2'), ('_66.MaxStarts1', '2'), ('_66.MaxStarts2', '2'), ('_66.MaxStarts3', '2'),
-    ('_66.TimePeriod0', '60'), ('_66.TimePeriod1', '60'), ('_66.TimePeriod2', '60'), ('_66.TimePeriod3', '60'),
-    ('_66.TimeBetweenStarts0', '10'), ('_66.TimeBetweenStarts1', '10'), ('_66.TimeBetweenStarts2', '10'), ('_66.TimeBetweenStarts3', '10');
+    ('_66.Mode.Group0', '0'), ('_66.Mode.Group1', '0'), ('_66.Mode.Group2', '0'), ('_66.Mode.Group3', '0'),
+    ('_66.MaxStarts.Group0', '2'), ('_66.MaxStarts.Group1', '2'), ('_66.MaxStarts.Group2', '2'), ('_66.MaxStarts.Group3', '2'),
+    ('_66.TimePeriod.Group0', '60'), ('_66.TimePeriod.Group1', '60'), ('_66.TimePeriod.Group2', '60'), ('_66.TimePeriod.Group3', '60'),
+    ('_66.TimeBetweenStarts.Group0', '10'), ('_66.TimeBetweenStarts.Group1', '10'), ('_66.TimeBetweenStarts.Group2', '10'), ('_66.TimeBetweenStarts.Group3', '10');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.24', 'Motor Starts (66)', '_66View', '', '_66Controller', 1);
 
@@ -2244,17 +2246,17 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_49RTDView', 'GroupBox.UnderPickup', 'NumericTextBox', 4, 'Under Pickup', -1, 'M', ''),
     ('_49RTDView', 'GroupBox.TimeDelay', 'NumericTextBox', 5, 'Time Delay', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_49RTDView_____1:Mode', 3, '_49RTD1.Mode#', '11600000,21600000,31600000,41600000', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
-    ('_49RTDView_____1:RTDConfigBlock', 3, '_49RTD1.RTDConfigBlock#', '11600001,21600001,31600001,41600001', 'List', 'RTD Block', 1, 6, '_49RTDBlockList', 1),
-    ('_49RTDView_____1:Pickup', 3, '_49RTD1.Pickup#', '11600002,21600002,31600002,41600002', 'Temperature', 'Over Pickup', 1, 6, '', 1),
-    ('_49RTDView_____1:UnderPickup', 3, '_49RTD1.UnderPickup#', '11600003,21600003,31600003,41600003', 'Temperature', 'Under Pickup', 1, 6, '', 1),
-    ('_49RTDView_____1:TimeDelay', 3, '_49RTD1.TimeDelay#', '11600004,21600004,31600004,41600004', 'Time', 'Time Delay', 1, 6, '', 1);
+    ('_49RTDView_____1:Mode', 3, '_49RTD1.Mode.Group#', '11600000,21600000,31600000,41600000', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____1:RTDConfigBlock', 3, '_49RTD1.RTDConfigBlock.Group#', '11600001,21600001,31600001,41600001', 'List', 'RTD Block', 1, 6, '_49RTDBlockList', 1),
+    ('_49RTDView_____1:Pickup', 3, '_49RTD1.Pickup.Group#', '11600002,21600002,31600002,41600002', 'Temperature', 'Over Pickup', 1, 6, '', 1),
+    ('_49RTDView_____1:UnderPickup', 3, '_49RTD1.UnderPickup.Group#', '11600003,21600003,31600003,41600003', 'Temperature', 'Under Pickup', 1, 6, '', 1),
+    ('_49RTDView_____1:TimeDelay', 3, '_49RTD1.TimeDelay.Group#', '11600004,21600004,31600004,41600004', 'Time', 'Time Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_49RTD1.Mode0', '0'), ('_49RTD1.Mode1', '0'), ('_49RTD1.Mode2', '0'), ('_49RTD1.Mode3', '0'),
-    ('_49RTD1.RTDConfigBlock0', '0'), ('_49RTD1.RTDConfigBlock1', '0'), ('_49RTD1.RTDConfigBlock2', '0'), ('_49RTD1.RTDConfigBlock3', '0'),
-    ('_49RTD1.Pickup0', '100'), ('_49RTD1.Pickup1', '100'), ('_49RTD1.Pickup2', '100'), ('_49RTD1.Pickup3', '100'),
-    ('_49RTD1.UnderPickup0', '0'), ('_49RTD1.UnderPickup1', '0'), ('_49RTD1.UnderPickup2', '0'), ('_49RTD1.UnderPickup3', '0'),
-    ('_49RTD1.TimeDelay0', '0'), ('_49RTD1.TimeDelay1', '0'), ('_49RTD1.TimeDelay2', '0'), ('_49RTD1.TimeDelay3', '0');
+    ('_49RTD1.Mode.Group0', '0'), ('_49RTD1.Mode.Group1', '0'), ('_49RTD1.Mode.Group2', '0'), ('_49RTD1.Mode.Group3', '0'),
+    ('_49RTD1.RTDConfigBlock.Group0', '0'), ('_49RTD1.RTDConfigBlock.Group1', '0'), ('_49RTD1.RTDConfigBlock.Group2', '0'), ('_49RTD1.RTDConfigBlock.Group3', '0'),
+    ('_49RTD1.Pickup.Group0', '100'), ('_49RTD1.Pickup.Group1', '100'), ('_49RTD1.Pickup.Group2', '100'), ('_49RTD1.Pickup.Group3', '100'),
+    ('_49RTD1.UnderPickup.Group0', '0'), ('_49RTD1.UnderPickup.Group1', '0'), ('_49RTD1.UnderPickup.Group2', '0'), ('_49RTD1.UnderPickup.Group3', '0'),
+    ('_49RTD1.TimeDelay.Group0', '0'), ('_49RTD1.TimeDelay.Group1', '0'), ('_49RTD1.TimeDelay.Group2', '0'), ('_49RTD1.TimeDelay.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.25', 'RTD Thermal (49RTD-1)', '_49RTDView', '1', '_49RTDController', 1);
 
@@ -2301,11 +2303,11 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_48View', 'GroupBox.Mode', 'ComboBox', 1, 'Mode', -1, 'M', ''),
     ('_48View', 'GroupBox.TimeDelay', 'NumericTextBox', 2, 'Time Delay', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_48View________:Mode', 3, '_48.Mode#', '11700000,21700000,31700000,41700000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_48View________:TimeDelay', 3, '_48.TimeDelay#', '11700001,21700001,31700001,41700001', 'Time', 'Time Delay', 1, 6, '', 1);
+    ('_48View________:Mode', 3, '_48.Mode.Group#', '11700000,21700000,31700000,41700000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_48View________:TimeDelay', 3, '_48.TimeDelay.Group#', '11700001,21700001,31700001,41700001', 'Time', 'Time Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_48.Mode0', '0'), ('_48.Mode1', '0'), ('_48.Mode2', '0'), ('_48.Mode3', '0'),
-    ('_48.TimeDelay0', '10000'), ('_48.TimeDelay1', '10000'), ('_48.TimeDelay2', '10000'), ('_48.TimeDelay3', '10000');
+    ('_48.Mode.Group0', '0'), ('_48.Mode.Group1', '0'), ('_48.Mode.Group2', '0'), ('_48.Mode.Group3', '0'),
+    ('_48.TimeDelay.Group0', '10000'), ('_48.TimeDelay.Group1', '10000'), ('_48.TimeDelay.Group2', '10000'), ('_48.TimeDelay.Group3', '10000');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.26', 'Incomplete Sequence (48)', '_48View', '', '_48Controller', 1);
 
@@ -2330,31 +2332,31 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_51TFView', 'CurveGroup3._51TFCurveGroup3KConstant', 'NumericTextBox', 15, 'K', -1, 'M', 'Tag=PLOT51TFGRAPH'),
     ('_51TFView', 'ZedGraph', 'ZedGraph', 16, '', -1, 'M', 'Width=420, Height=320');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_51TFView______:Mode', 3, '_51TF.Mode#', '11800000,21800000,31800000,41800000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_51TFView______:Source', 3, '_51TF.Source#', '11800001,21800001,31800001,41800001', 'List', 'Source', 1, 6, 'BusCTList', 1),
-    ('_51TFView______:BaseCurrent', 3, '_51TF.BaseCurrent#', '11800002,21800002,31800002,41800002', 'Current', 'Base Current', 1, 6, '', 1),
-    ('_51TFView______:_51TFCurveGroup1Threshold', 3, '_51TF.CurveGroup1Threshold#', '11800003,21800003,31800003,41800003', 'Number', 'Curve 1 Threshold', 1, 6, '', 1),
-    ('_51TFView______:_51TFCurveGroup1NConstant', 3, '_51TF.CurveGroup1NConstant#', '11800004,21800004,31800004,41800004', 'Number', 'Curve 1 N', 1, 6, '', 1),
-    ('_51TFView______:_51TFCurveGroup1KConstant', 3, '_51TF.CurveGroup1KConstant#', '11800005,21800005,31800005,41800005', 'Number', 'Curve 1 K', 1, 6, '', 1),
-    ('_51TFView______:_51TFCurveGroup2Threshold', 3, '_51TF.CurveGroup2Threshold#', '11800006,21800006,31800006,41800006', 'Number', 'Curve 2 Threshold', 1, 6, '', 1),
-    ('_51TFView______:_51TFCurveGroup2NConstant', 3, '_51TF.CurveGroup2NConstant#', '11800007,21800007,31800007,41800007', 'Number', 'Curve 2 N', 1, 6, '', 1),
-    ('_51TFView______:_51TFCurveGroup2KConstant', 3, '_51TF.CurveGroup2KConstant#', '11800008,21800008,31800008,41800008', 'Number', 'Curve 2 K', 1, 6, '', 1),
-    ('_51TFView______:_51TFCurveGroup3Threshold', 3, '_51TF.CurveGroup3Threshold#', '11800009,21800009,31800009,41800009', 'Number', 'Curve 3 Threshold', 1, 6, '', 1),
-    ('_51TFView______:_51TFCurveGroup3NConstant', 3, '_51TF.CurveGroup3NConstant#', '11800010,21800010,31800010,41800010', 'Number', 'Curve 3 N', 1, 6, '', 1),
-    ('_51TFView______:_51TFCurveGroup3KConstant', 3, '_51TF.CurveGroup3KConstant#', '11800011,21800011,31800011,41800011', 'Number', 'Curve 3 K', 1, 6, '', 1);
+    ('_51TFView______:Mode', 3, '_51TF.Mode.Group#', '11800000,21800000,31800000,41800000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_51TFView______:Source', 3, '_51TF.Source.Group#', '11800001,21800001,31800001,41800001', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51TFView______:BaseCurrent', 3, '_51TF.BaseCurrent.Group#', '11800002,21800002,31800002,41800002', 'Current', 'Base Current', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup1Threshold', 3, '_51TF.CurveGroup1Threshold.Group#', '11800003,21800003,31800003,41800003', 'Number', 'Curve 1 Threshold', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup1NConstant', 3, '_51TF.CurveGroup1NConstant.Group#', '11800004,21800004,31800004,41800004', 'Number', 'Curve 1 N', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup1KConstant', 3, '_51TF.CurveGroup1KConstant.Group#', '11800005,21800005,31800005,41800005', 'Number', 'Curve 1 K', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup2Threshold', 3, '_51TF.CurveGroup2Threshold.Group#', '11800006,21800006,31800006,41800006', 'Number', 'Curve 2 Threshold', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup2NConstant', 3, '_51TF.CurveGroup2NConstant.Group#', '11800007,21800007,31800007,41800007', 'Number', 'Curve 2 N', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup2KConstant', 3, '_51TF.CurveGroup2KConstant.Group#', '11800008,21800008,31800008,41800008', 'Number', 'Curve 2 K', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup3Threshold', 3, '_51TF.CurveGroup3Threshold.Group#', '11800009,21800009,31800009,41800009', 'Number', 'Curve 3 Threshold', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup3NConstant', 3, '_51TF.CurveGroup3NConstant.Group#', '11800010,21800010,31800010,41800010', 'Number', 'Curve 3 N', 1, 6, '', 1),
+    ('_51TFView______:_51TFCurveGroup3KConstant', 3, '_51TF.CurveGroup3KConstant.Group#', '11800011,21800011,31800011,41800011', 'Number', 'Curve 3 K', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_51TF.Mode0', '0'), ('_51TF.Mode1', '0'), ('_51TF.Mode2', '0'), ('_51TF.Mode3', '0'),
-    ('_51TF.Source0', '0'), ('_51TF.Source1', '0'), ('_51TF.Source2', '0'), ('_51TF.Source3', '0'),
-    ('_51TF.BaseCurrent0', '5'), ('_51TF.BaseCurrent1', '5'), ('_51TF.BaseCurrent2', '5'), ('_51TF.BaseCurrent3', '5'),
-    ('_51TF.CurveGroup1Threshold0', '2'), ('_51TF.CurveGroup1Threshold1', '2'), ('_51TF.CurveGroup1Threshold2', '2'), ('_51TF.CurveGroup1Threshold3', '2'),
-    ('_51TF.CurveGroup1NConstant0', '2'), ('_51TF.CurveGroup1NConstant1', '2'), ('_51TF.CurveGroup1NConstant2', '2'), ('_51TF.CurveGroup1NConstant3', '2'),
-    ('_51TF.CurveGroup1KConstant0', '1000'), ('_51TF.CurveGroup1KConstant1', '1000'), ('_51TF.CurveGroup1KConstant2', '1000'), ('_51TF.CurveGroup1KConstant3', '1000'),
-    ('_51TF.CurveGroup2Threshold0', '10'), ('_51TF.CurveGroup2Threshold1', '10'), ('_51TF.CurveGroup2Threshold2', '10'), ('_51TF.CurveGroup2Threshold3', '10'),
-    ('_51TF.CurveGroup2NConstant0', '1'), ('_51TF.CurveGroup2NConstant1', '1'), ('_51TF.CurveGroup2NConstant2', '1'), ('_51TF.CurveGroup2NConstant3', '1'),
-    ('_51TF.CurveGroup2KConstant0', '100'), ('_51TF.CurveGroup2KConstant1', '100'), ('_51TF.CurveGroup2KConstant2', '100'), ('_51TF.CurveGroup2KConstant3', '100'),
-    ('_51TF.CurveGroup3Threshold0', '0'), ('_51TF.CurveGroup3Threshold1', '0'), ('_51TF.CurveGroup3Threshold2', '0'), ('_51TF.CurveGroup3Threshold3', '0'),
-    ('_51TF.CurveGroup3NConstant0', '1'), ('_51TF.CurveGroup3NConstant1', '1'), ('_51TF.CurveGroup3NConstant2', '1'), ('_51TF.CurveGroup3NConstant3', '1'),
-    ('_51TF.CurveGroup3KConstant0', '1'), ('_51TF.CurveGroup3KConstant1', '1'), ('_51TF.CurveGroup3KConstant2', '1'), ('_51TF.CurveGroup3KConstant3', '1');
+    ('_51TF.Mode.Group0', '0'), ('_51TF.Mode.Group1', '0'), ('_51TF.Mode.Group2', '0'), ('_51TF.Mode.Group3', '0'),
+    ('_51TF.Source.Group0', '0'), ('_51TF.Source.Group1', '0'), ('_51TF.Source.Group2', '0'), ('_51TF.Source.Group3', '0'),
+    ('_51TF.BaseCurrent.Group0', '5'), ('_51TF.BaseCurrent.Group1', '5'), ('_51TF.BaseCurrent.Group2', '5'), ('_51TF.BaseCurrent.Group3', '5'),
+    ('_51TF.CurveGroup1Threshold.Group0', '2'), ('_51TF.CurveGroup1Threshold.Group1', '2'), ('_51TF.CurveGroup1Threshold.Group2', '2'), ('_51TF.CurveGroup1Threshold.Group3', '2'),
+    ('_51TF.CurveGroup1NConstant.Group0', '2'), ('_51TF.CurveGroup1NConstant.Group1', '2'), ('_51TF.CurveGroup1NConstant.Group2', '2'), ('_51TF.CurveGroup1NConstant.Group3', '2'),
+    ('_51TF.CurveGroup1KConstant.Group0', '1000'), ('_51TF.CurveGroup1KConstant.Group1', '1000'), ('_51TF.CurveGroup1KConstant.Group2', '1000'), ('_51TF.CurveGroup1KConstant.Group3', '1000'),
+    ('_51TF.CurveGroup2Threshold.Group0', '10'), ('_51TF.CurveGroup2Threshold.Group1', '10'), ('_51TF.CurveGroup2Threshold.Group2', '10'), ('_51TF.CurveGroup2Threshold.Group3', '10'),
+    ('_51TF.CurveGroup2NConstant.Group0', '1'), ('_51TF.CurveGroup2NConstant.Group1', '1'), ('_51TF.CurveGroup2NConstant.Group2', '1'), ('_51TF.CurveGroup2NConstant.Group3', '1'),
+    ('_51TF.CurveGroup2KConstant.Group0', '100'), ('_51TF.CurveGroup2KConstant.Group1', '100'), ('_51TF.CurveGroup2KConstant.Group2', '100'), ('_51TF.CurveGroup2KConstant.Group3', '100'),
+    ('_51TF.CurveGroup3Threshold.Group0', '0'), ('_51TF.CurveGroup3Threshold.Group1', '0'), ('_51TF.CurveGroup3Threshold.Group2', '0'), ('_51TF.CurveGroup3Threshold.Group3', '0'),
+    ('_51TF.CurveGroup3NConstant.Group0', '1'), ('_51TF.CurveGroup3NConstant.Group1', '1'), ('_51TF.CurveGroup3NConstant.Group2', '1'), ('_51TF.CurveGroup3NConstant.Group3', '1'),
+    ('_51TF.CurveGroup3KConstant.Group0', '1'), ('_51TF.CurveGroup3KConstant.Group1', '1'), ('_51TF.CurveGroup3KConstant.Group2', '1'), ('_51TF.CurveGroup3KConstant.Group3', '1');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.27', 'Through Fault (51TF)', '_51TFView', '', '_51TFController', 1);
 
@@ -2666,11 +2668,11 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('_87NView', 'GroupBox.Pickup', 'NumericTextBox', 2, 'Pickup', -1, 'M', ''),
     ('_87NView', 'GroupBox.TimeDelay', 'NumericTextBox', 3, 'Time Delay', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('_87NView_______1:Mode', 3, '_87N1.Mode#', '12000000,22000000,32000000,42000000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
-    ('_87NView_______1:Pickup', 3, '_87N1.Pickup#', '12000001,22000001,32000001,42000001', 'Pickup', 'Pickup', 1, 6, '', 1),
-    ('_87NView_______1:TimeDelay', 3, '_87N1.TimeDelay#', '12000002,22000002,32000002,42000002', 'Time', 'Time Delay', 1, 6, '', 1);
+    ('_87NView_______1:Mode', 3, '_87N1.Mode.Group#', '12000000,22000000,32000000,42000000', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_87NView_______1:Pickup', 3, '_87N1.Pickup.Group#', '12000001,22000001,32000001,42000001', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_87NView_______1:TimeDelay', 3, '_87N1.TimeDelay.Group#', '12000002,22000002,32000002,42000002', 'Time', 'Time Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('_87N1.Mode0', '0'), ('_87N1.Mode1', '0'), ('_87N1.Mode2', '0'), ('_87N1.Mode3', '0'), ('_87N1.Pickup0', '0.5'), ('_87N1.Pickup1', '0.5'), ('_87N1.Pickup2', '0.5'), ('_87N1.Pickup3', '0.5'), ('_87N1.TimeDelay0', '50'), ('_87N1.TimeDelay1', '50'), ('_87N1.TimeDelay2', '50'), ('_87N1.TimeDelay3', '50');
+    ('_87N1.Mode.Group0', '0'), ('_87N1.Mode.Group1', '0'), ('_87N1.Mode.Group2', '0'), ('_87N1.Mode.Group3', '0'), ('_87N1.Pickup.Group0', '0.5'), ('_87N1.Pickup.Group1', '0.5'), ('_87N1.Pickup.Group2', '0.5'), ('_87N1.Pickup.Group3', '0.5'), ('_87N1.TimeDelay.Group0', '50'), ('_87N1.TimeDelay.Group1', '50'), ('_87N1.TimeDelay.Group2', '50'), ('_87N1.TimeDelay.Group3', '50');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.33', 'Neutral Differential (87N-1)', '_87NView', '1', '_87NController', 1);
 
@@ -2710,19 +2712,19 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('AnalogInputProtView', 'GroupBox.InhibitMode', 'ComboBox', 5, 'Inhibit Mode', -1, 'M', ''),
     ('AnalogInputProtView', 'GroupBox.InhibitLevel', 'NumericTextBox', 6, 'Inhibit Level', -1, 'M', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('AnalogInputProt1:Mode', 3, 'AnalogInputProt1.Mode#', '12700000,22700000,32700000,42700000', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
-    ('AnalogInputProt1:Source', 3, 'AnalogInputProt1.Source#', '12700001,22700001,32700001,42700001', 'List', 'Source', 1, 6, 'AnalogInputSourceList', 1),
-    ('AnalogInputProt1:Pickup', 3, 'AnalogInputProt1.Pickup#', '12700002,22700002,32700002,42700002', 'Number', 'Pickup', 1, 6, '', 1),
-    ('AnalogInputProt1:TimeDelay', 3, 'AnalogInputProt1.TimeDelay#', '12700003,22700003,32700003,42700003', 'Time', 'Time Delay', 1, 6, '', 1),
-    ('AnalogInputProt1:InhibitMode', 3, 'AnalogInputProt1.InhibitMode#', '12700004,22700004,32700004,42700004', 'List', 'Inhibit Mode', 1, 6, 'AnalogInputProtModeList', 1),
-    ('AnalogInputProt1:InhibitLevel', 3, 'AnalogInputProt1.InhibitLevel#', '12700005,22700005,32700005,42700005', 'Number', 'Inhibit Level', 1, 6, '', 1);
+    ('AnalogInputProt1:Mode', 3, 'AnalogInputProt1.Mode.Group#', '12700000,22700000,32700000,42700000', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt1:Source', 3, 'AnalogInputProt1.Source.Group#', '12700001,22700001,32700001,42700001', 'List', 'Source', 1, 6, 'AnalogInputSourceList', 1),
+    ('AnalogInputProt1:Pickup', 3, 'AnalogInputProt1.Pickup.Group#', '12700002,22700002,32700002,42700002', 'Number', 'Pickup', 1, 6, '', 1),
+    ('AnalogInputProt1:TimeDelay', 3, 'AnalogInputProt1.TimeDelay.Group#', '12700003,22700003,32700003,42700003', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('AnalogInputProt1:InhibitMode', 3, 'AnalogInputProt1.InhibitMode.Group#', '12700004,22700004,32700004,42700004', 'List', 'Inhibit Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt1:InhibitLevel', 3, 'AnalogInputProt1.InhibitLevel.Group#', '12700005,22700005,32700005,42700005', 'Number', 'Inhibit Level', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('AnalogInputProt1.Mode0', '0'), ('AnalogInputProt1.Mode1', '0'), ('AnalogInputProt1.Mode2', '0'), ('AnalogInputProt1.Mode3', '0'),
-    ('AnalogInputProt1.Source0', '0'), ('AnalogInputProt1.Source1', '0'), ('AnalogInputProt1.Source2', '0'), ('AnalogInputProt1.Source3', '0'),
-    ('AnalogInputProt1.Pickup0', '0'), ('AnalogInputProt1.Pickup1', '0'), ('AnalogInputProt1.Pickup2', '0'), ('AnalogInputProt1.Pickup3', '0'),
-    ('AnalogInputProt1.TimeDelay0', '50'), ('AnalogInputProt1.TimeDelay1', '50'), ('AnalogInputProt1.TimeDelay2', '50'), ('AnalogInputProt1.TimeDelay3', '50'),
-    ('AnalogInputProt1.InhibitMode0', '0'), ('AnalogInputProt1.InhibitMode1', '0'), ('AnalogInputProt1.InhibitMode2', '0'), ('AnalogInputProt1.InhibitMode3', '0'),
-    ('AnalogInputProt1.InhibitLevel0', '0'), ('AnalogInputProt1.InhibitLevel1', '0'), ('AnalogInputProt1.InhibitLevel2', '0'), ('AnalogInputProt1.InhibitLevel3', '0');
+    ('AnalogInputProt1.Mode.Group0', '0'), ('AnalogInputProt1.Mode.Group1', '0'), ('AnalogInputProt1.Mode.Group2', '0'), ('AnalogInputProt1.Mode.Group3', '0'),
+    ('AnalogInputProt1.Source.Group0', '0'), ('AnalogInputProt1.Source.Group1', '0'), ('AnalogInputProt1.Source.Group2', '0'), ('AnalogInputProt1.Source.Group3', '0'),
+    ('AnalogInputProt1.Pickup.Group0', '0'), ('AnalogInputProt1.Pickup.Group1', '0'), ('AnalogInputProt1.Pickup.Group2', '0'), ('AnalogInputProt1.Pickup.Group3', '0'),
+    ('AnalogInputProt1.TimeDelay.Group0', '50'), ('AnalogInputProt1.TimeDelay.Group1', '50'), ('AnalogInputProt1.TimeDelay.Group2', '50'), ('AnalogInputProt1.TimeDelay.Group3', '50'),
+    ('AnalogInputProt1.InhibitMode.Group0', '0'), ('AnalogInputProt1.InhibitMode.Group1', '0'), ('AnalogInputProt1.InhibitMode.Group2', '0'), ('AnalogInputProt1.InhibitMode.Group3', '0'),
+    ('AnalogInputProt1.InhibitLevel.Group0', '0'), ('AnalogInputProt1.InhibitLevel.Group1', '0'), ('AnalogInputProt1.InhibitLevel.Group2', '0'), ('AnalogInputProt1.InhibitLevel.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.35', 'Analog Input Protection (AIP-1)', 'AnalogInputProtView', '1', 'AnalogInputProtController', 1);
 

@@ -54,6 +54,25 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub CopySettingsGroup_CopiesGroup0ToTheChosenGroup()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            domain.SaveSetting("_511.Mode.Group0", "1")
+            domain.SaveSetting("_511.Pickup.Group0", "25")
+            closer.Handle("CopySettingsGroupView", Sub(f)
+                                                       Find(Of RadioButton)(f, "uiGroup2").Checked = True
+                                                       f.BeginInvoke(New Action(Sub() Find(Of Button)(f, "uiOK").PerformClick()))
+                                                   End Sub)
+            domain.ProcessShellCommand(ShellCommands.Command.CopySettingsGroup)
+            Assert.Contains(closer.Texts, Function(t) t.Contains("Settings copied from Group 0 to Group 2 is complete."))
+            Assert.Equal("1", domain.GetSettingValue("_511.Mode.Group2"))
+            Assert.Equal("25", domain.GetSettingValue("_511.Pickup.Group2"))
+            Assert.Equal("0", domain.GetSettingValue("_511.Mode.Group1"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EachTreeScreen_Opens()
         Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
@@ -189,8 +208,8 @@ Public Class JobTests
             Assert.Equal(0, zones())
             DirectCast(controller.View, Form).Close()
 
-            domain.SaveSetting("_55.Lead0", "0.8")
-            domain.SaveSetting("_55.Lag0", "0.9")
+            domain.SaveSetting("_55.Lead.Group0", "0.8")
+            domain.SaveSetting("_55.Lag.Group0", "0.9")
             controller = OpenScreen(domain, "Power Factor (55)")
             graph = Find(Of ZedGraph.ZedGraphControl)(controller, "uiGraph")
             ' Both set: a leading and a lagging zone (grey, the element being disabled).
@@ -226,8 +245,8 @@ Public Class JobTests
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
             Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
-            domain.SaveSetting("_811.Mode1", "1")
-            domain.SaveSetting("_817.Mode3", "2")
+            domain.SaveSetting("_811.Mode.Group1", "1")
+            domain.SaveSetting("_817.Mode.Group3", "2")
             domain.SaveSetting("_551P.Voltage_Restraint_Mode.Group0", "0")
             domain.SaveSetting("_32.Over_Under.Group2", "1")
             domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
@@ -282,7 +301,7 @@ Public Class JobTests
             DirectCast(controller.View, Form).Close()
 
             ' Enabled: circles and graph open, drawn from the diameters and offsets; the voltage pickups stay shut.
-            domain.SaveSetting("_40Z.Mode0", "1")
+            domain.SaveSetting("_40Z.Mode.Group0", "1")
             controller = OpenScreen(domain, "Loss of Excitation (40Z)")
             Dim graph As ZedGraph.ZedGraphControl = Find(Of ZedGraph.ZedGraphControl)(controller, "ZedGraph")
             Assert.True(Find(Of Control)(controller, "Circle1").Enabled)
@@ -292,7 +311,7 @@ Public Class JobTests
             DirectCast(controller.View, Form).Close()
 
             ' Voltage controlled: the pickups open too.
-            domain.SaveSetting("_40Z.Mode0", "2")
+            domain.SaveSetting("_40Z.Mode.Group0", "2")
             controller = OpenScreen(domain, "Loss of Excitation (40Z)")
             Assert.True(Find(Of Control)(controller, "Circle1VoltPickup").Enabled)
             DirectCast(controller.View, Form).Close()
@@ -314,7 +333,7 @@ Public Class JobTests
             DirectCast(controller.View, Form).Close()
 
             ' Enabled on a four-wire VT connection: settings open, the circle (black) and blinders in colour.
-            domain.SaveSetting("_78OOS.Mode0", "1")
+            domain.SaveSetting("_78OOS.Mode.Group0", "1")
             controller = OpenScreen(domain, "Out of Step (78OOS)")
             graph = Find(Of ZedGraph.ZedGraphControl)(controller, "uiGph")
             Assert.True(Find(Of Control)(controller, "_78OOSGroupForwardReach").Enabled)

@@ -36,7 +36,7 @@ Public Class ProtectionTests
             Close(controller)
 
             ' Enabled on a single CT set: the pickup opens, the CT source stays shut.
-            domain.SaveSetting("_501.Mode0", "1")
+            domain.SaveSetting("_501.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Instantaneous Overcurrent (50-1)")
             Assert.True(Enabled(controller, "Pickup"))
             Assert.False(Enabled(controller, "Source"))
@@ -44,8 +44,8 @@ Public Class ProtectionTests
 
             ' Two phase CT sets (style option 2) in the ground mode: Source opens and names the ground CTs.
             domain.SaveSetting("StyleNumber.StyleNumber", "BE1-11fF2E1N1P0A0N000")
-            domain.SaveSetting("_501.Mode0", "7")
-            domain.SaveSetting("_501.Direction0", "0")
+            domain.SaveSetting("_501.Mode.Group0", "7")
+            domain.SaveSetting("_501.Direction.Group0", "0")
             controller = JobTests.OpenScreen(domain, "Instantaneous Overcurrent (50-1)")
             Assert.True(Enabled(controller, "Source"))
             Assert.Equal({"IG1", "IG2"}, Combo(controller, "Source").Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray())
@@ -59,7 +59,7 @@ Public Class ProtectionTests
     Public Sub DirectionalPower32_AThreeWireDeltaVtLeavesDisabledAndTotal_AndOverUnderOpensWithTheMode()
         Using New DialogCloser()
             Dim domain As Domain = NewStarted()
-            domain.SaveSetting("_321.Mode0", "4")
+            domain.SaveSetting("_321.Mode.Group0", "4")
             Dim controller = JobTests.OpenScreen(domain, "Directional Power (32-1)")
             ' 4W-Y (the default): all five modes; Total enabled opens Over/Under.
             Assert.Equal(5, Combo(controller, "Mode").Items.Count)
@@ -73,7 +73,7 @@ Public Class ProtectionTests
             Assert.Equal(1, Combo(controller, "Mode").SelectedIndex)
             Close(controller)
 
-            domain.SaveSetting("_321.Mode0", "0")
+            domain.SaveSetting("_321.Mode.Group0", "0")
             controller = JobTests.OpenScreen(domain, "Directional Power (32-1)")
             Assert.False(Enabled(controller, "OverUnder"))
             Close(controller)
@@ -89,7 +89,7 @@ Public Class ProtectionTests
             Assert.False(Enabled(controller, "VoltMonGroupLiveVolt"))
             Close(controller)
 
-            domain.SaveSetting("_25.MainGroupMode0", "1")
+            domain.SaveSetting("_25.MainGroupMode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Sync Check (25)")
             Assert.True(Enabled(controller, "MainGroupPhaseAngle"))
             Assert.True(Enabled(controller, "VoltMonGroupLiveVolt"))
@@ -102,7 +102,7 @@ Public Class ProtectionTests
     Public Sub AuxUndervoltage27X_DefiniteTimingOpensTheDelay_InverseTheTimeDialAndCurve()
         Using New DialogCloser()
             Dim domain As Domain = NewStarted()
-            domain.SaveSetting("_27X1.Mode0", "1")
+            domain.SaveSetting("_27X1.Mode.Group0", "1")
             Dim controller = JobTests.OpenScreen(domain, "Auxiliary Undervoltage (27X-1)")
             Assert.Equal("27X-1 Element", Find(Of Control)(controller, "GroupBox").Text)
             ' Definite (the default): the delay, no time dial or curve choice.
@@ -111,7 +111,7 @@ Public Class ProtectionTests
             Assert.False(Enabled(controller, "CurveIndex"))
             Close(controller)
 
-            domain.SaveSetting("_27X1.TimingMode0", "1")
+            domain.SaveSetting("_27X1.TimingMode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Auxiliary Undervoltage (27X-1)")
             Assert.False(Enabled(controller, "TimeDelay"))
             Assert.True(Enabled(controller, "TMS"))
@@ -127,7 +127,7 @@ Public Class ProtectionTests
     Public Sub TimeOvercurrent51_TheDirectionIsShutInTheMotorApplication()
         Using New DialogCloser()
             Dim domain As Domain = NewStarted()
-            domain.SaveSetting("_511.Mode0", "1")
+            domain.SaveSetting("_511.Mode.Group0", "1")
             Dim controller = JobTests.OpenScreen(domain, "Time Overcurrent (51-1)")
             Assert.True(Enabled(controller, "Pickup"))
             Assert.True(Enabled(controller, "DirectionalControl"))
@@ -145,8 +145,8 @@ Public Class ProtectionTests
     Public Sub Overvoltage59And59X_InverseTimingDrawsTheCurve_ATableCurveShutsTheProgrammableOne()
         Using New DialogCloser()
             Dim domain As Domain = NewStarted()
-            domain.SaveSetting("_591.Mode0", "1")
-            domain.SaveSetting("_591.TimingMode0", "1")
+            domain.SaveSetting("_591.Mode.Group0", "1")
+            domain.SaveSetting("_591.TimingMode.Group0", "1")
             Dim controller = JobTests.OpenScreen(domain, "Overvoltage (59-1)")
             Assert.Equal("59-1 Element", Find(Of Control)(controller, "GroupBox").Text)
             Assert.True(Enabled(controller, "PCurveGroup"))
@@ -155,9 +155,9 @@ Public Class ProtectionTests
             Close(controller)
 
             ' 59X on table curve 1 (its pickup curve shown): the curve choice stays open, the programmable curve and time dial shut.
-            domain.SaveSetting("_59X1.Mode0", "1")
-            domain.SaveSetting("_59X1.TimingMode0", "1")
-            domain.SaveSetting("_59X1.CurveIndex0", "1")
+            domain.SaveSetting("_59X1.Mode.Group0", "1")
+            domain.SaveSetting("_59X1.TimingMode.Group0", "1")
+            domain.SaveSetting("_59X1.CurveIndex.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Auxiliary Overvoltage (59X-1)")
             Assert.True(Enabled(controller, "CurveIndex"))
             Assert.False(Enabled(controller, "PCurveGroup"))
@@ -175,7 +175,7 @@ Public Class ProtectionTests
             Assert.True(Enabled(controller, "Mode"))
             Close(controller)
 
-            domain.SaveSetting("_811.Mode0", "2")
+            domain.SaveSetting("_811.Mode.Group0", "2")
             controller = JobTests.OpenScreen(domain, "Frequency (81-1)")
             Assert.True(Enabled(controller, "Pickup"))
             Assert.True(Enabled(controller, "InhibitVoltage"))
@@ -233,7 +233,7 @@ Public Class ProtectionTests
             Dim domain As Domain = NewStarted()
             ' Transformer: no flux balance mode; harmonic restraint but no transient group; the characteristic drawn.
             domain.SaveSetting("StyleNumber.StyleNumber", "BE1-11tT1E1N1P0B0N000")
-            domain.SaveSetting("_87._87GroupMode0", "1")
+            domain.SaveSetting("_87._87GroupMode.Group0", "1")
             Dim controller = JobTests.OpenScreen(domain, "Phase Differential (87)")
             Assert.Equal(2, Combo(controller, "_87GroupMode").Items.Count)
             Assert.False(Find(Of Control)(controller, "_87GroupFluxPickup").Visible)
@@ -247,7 +247,7 @@ Public Class ProtectionTests
 
             ' Generator: all three modes and the transient group; no minimum pickup leaves the slopes and unrestrained trip shut.
             domain.SaveSetting("StyleNumber.StyleNumber", "BE1-11gG1E1N1P0A0N000")
-            domain.SaveSetting("_87._87GroupMinRestrainedPickup0", "0")
+            domain.SaveSetting("_87._87GroupMinRestrainedPickup.Group0", "0")
             controller = JobTests.OpenScreen(domain, "Phase Differential (87)")
             Assert.Equal(3, Combo(controller, "_87GroupMode").Items.Count)
             Assert.True(Find(Of Control)(controller, "TransientGroup").Visible)
@@ -261,7 +261,7 @@ Public Class ProtectionTests
     Public Sub Undercurrent37_TheCtSourceOpensOnlyWithASecondCtSet()
         Using New DialogCloser()
             Dim domain As Domain = NewStarted()
-            domain.SaveSetting("_371.Mode0", "1")
+            domain.SaveSetting("_371.Mode.Group0", "1")
             Dim controller = JobTests.OpenScreen(domain, "Undercurrent (37-1)")
             Assert.True(Enabled(controller, "InhibitLevel"))
             Assert.False(Enabled(controller, "Source"))
@@ -320,7 +320,7 @@ Public Class ProtectionTests
             Assert.False(Enabled(controller, "TimeDelay"))
             Close(controller)
 
-            domain.SaveSetting("_40Q.Mode0", "1")
+            domain.SaveSetting("_40Q.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Loss of Excitation (40Q)")
             Assert.True(Enabled(controller, "TimeDelay"))
             Assert.Equal("500", Find(Of Control)(controller, "TimeDelay").Text)
@@ -338,7 +338,7 @@ Public Class ProtectionTests
             Assert.False(Enabled(controller, "Pickup"))
             Close(controller)
 
-            domain.SaveSetting("_78V.Mode0", "1")
+            domain.SaveSetting("_78V.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Vector Shift (78V)")
             Assert.True(Enabled(controller, "Pickup"))
             Assert.Equal("10", Find(Of Control)(controller, "Pickup").Text)
@@ -356,7 +356,7 @@ Public Class ProtectionTests
             Assert.False(Enabled(controller, "MaxStarts"))
             Close(controller)
 
-            domain.SaveSetting("_66.Mode0", "1")
+            domain.SaveSetting("_66.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Motor Starts (66)")
             Assert.True(Enabled(controller, "MaxStarts"))
             Assert.Equal("2", Find(Of Control)(controller, "MaxStarts").Text)
@@ -376,13 +376,13 @@ Public Class ProtectionTests
             Assert.Equal(2, Combo(controller, "RTDConfigBlock").Items.Count)
             Close(controller)
 
-            domain.SaveSetting("_49RTD1.Mode0", "1")
+            domain.SaveSetting("_49RTD1.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "RTD Thermal (49RTD-1)")
             Assert.True(Enabled(controller, "Pickup"))
             Assert.False(Enabled(controller, "UnderPickup"))
             Close(controller)
 
-            domain.SaveSetting("_49RTD1.Mode0", "2")
+            domain.SaveSetting("_49RTD1.Mode.Group0", "2")
             controller = JobTests.OpenScreen(domain, "RTD Thermal (49RTD-1)")
             Assert.False(Enabled(controller, "Pickup"))
             Assert.True(Enabled(controller, "UnderPickup"))

@@ -30,7 +30,7 @@ Public Class ScreenTests
             Assert.Equal(105, Val(Find(Of NumericTextBoxAndLabel)(controller, "uiAlarmThreshold").AltText))
             Close(controller)
 
-            domain.SaveSetting("_24.Mode0", "1")
+            domain.SaveSetting("_24.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Volts per Hertz (24)")
             Assert.True(Find(Of Control)(controller, "uiITPickup").Enabled)
             Assert.True(Find(Of Control)(controller, "uiDTTime2").Enabled)
@@ -72,7 +72,7 @@ Public Class ScreenTests
             Close(controller)
 
             ' Enabled: its settings open and the forward and reverse load lines are drawn.
-            domain.SaveSetting("_67N.Mode0", "1")
+            domain.SaveSetting("_67N.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Directional Ground (67-1)")
             Assert.True(Find(Of Control)(controller, "uiMinFwdLoadZ").Enabled)
             Dim graph = Find(Of ZedGraph.ZedGraphControl)(controller, "ui51LEGraph")
@@ -96,7 +96,7 @@ Public Class ScreenTests
             Assert.True(Find(Of Control)(controller, "uiModePanel").Enabled)
             Close(controller)
 
-            domain.SaveSetting("_50BF.Mode0", "1")
+            domain.SaveSetting("_50BF.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Breaker Failure (50BF)")
             Assert.True(Find(Of Control)(controller, "uiPhasePickupGroup").Enabled)
             Assert.False(Find(Of Control)(controller, "uiSource").Enabled)
@@ -115,15 +115,15 @@ Public Class ScreenTests
             Dim domain As Domain = NewStarted()
             domain.SaveSetting("ThreePhaseBus1.CtPrimary", "80")
             domain.SaveSetting("System_Configure.GroundCT", "20")
-            domain.SaveSetting("_501.Mode0", "1")
-            domain.SaveSetting("_501.Pickup0", "2")
+            domain.SaveSetting("_501.Mode.Group0", "1")
+            domain.SaveSetting("_501.Pickup.Group0", "2")
             ' A phase mode: circuit 1's phase CT (IA).
             Dim controller = JobTests.OpenScreen(domain, "Instantaneous Overcurrent (50-1)")
             Assert.Equal(160, Val(Find(Of NumericTextBoxAndLabel)(controller, "Pickup").AltText))
             Close(controller)
 
             ' The ground mode: circuit 1's ground CT (IGT1).
-            domain.SaveSetting("_501.Mode0", "7")
+            domain.SaveSetting("_501.Mode.Group0", "7")
             controller = JobTests.OpenScreen(domain, "Instantaneous Overcurrent (50-1)")
             Assert.Equal(40, Val(Find(Of NumericTextBoxAndLabel)(controller, "Pickup").AltText))
             Close(controller)
@@ -168,7 +168,7 @@ Public Class ScreenTests
             Close(controller)
 
             ' Enabled: K/(M-1)^N with piece 1 (threshold 2, N 2, K 1000) up to piece 2's threshold 10 (N 1, K 100); piece 3 is off.
-            domain.SaveSetting("_51TF.Mode0", "1")
+            domain.SaveSetting("_51TF.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Through Fault (51TF)")
             Dim graph = Find(Of ZedGraph.ZedGraphControl)(controller, "ZedGraph")
             Assert.True(graph.Enabled)
@@ -190,7 +190,7 @@ Public Class ScreenTests
             Dim controller = JobTests.OpenScreen(domain, "Incomplete Sequence (48)")
             Assert.False(Find(Of Control)(controller, "TimeDelay").Enabled)
             Close(controller)
-            domain.SaveSetting("_48.Mode0", "1")
+            domain.SaveSetting("_48.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Incomplete Sequence (48)")
             Assert.True(Find(Of Control)(controller, "TimeDelay").Enabled)
             Close(controller)
@@ -326,7 +326,7 @@ Public Class ScreenTests
 
             ' A 61850 style fixes each 81 element's kind: 81-1 of a feeder is under frequency only.
             domain.SaveSetting("StyleNumber.StyleNumber", "BE1-11fF1E1N5P0A0N000")
-            domain.SaveSetting("_811.Mode0", "2")
+            domain.SaveSetting("_811.Mode.Group0", "2")
             controller = JobTests.OpenScreen(domain, "Frequency (81-1)")
             Dim mode = Find(Of BaslerComboBoxAndLabel)(controller, "Mode")
             Assert.Equal({"Disabled", "Under"}, mode.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray())
@@ -344,7 +344,7 @@ Public Class ScreenTests
             Assert.Equal(SummaryLEDState.SummaryLEDStates.Unused, Find(Of SummaryLEDAndLabel)(controller, "ui24LED").SummaryLEDState)
             Close(controller)
 
-            domain.SaveSetting("_24.Mode0", "1")
+            domain.SaveSetting("_24.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Protection Summary")
             Assert.Equal(SummaryLEDState.SummaryLEDStates.Green, Find(Of SummaryLEDAndLabel)(controller, "ui24LED").SummaryLEDState)
             Close(controller)
@@ -440,7 +440,7 @@ Public Class ScreenTests
 
             ' Module 2 alone: only its four inputs are sources; an enabled mode with the inhibit disabled shuts the inhibit level.
             domain.SaveSetting("Remote_Module_2.Enable_Module", "1")
-            domain.SaveSetting("AnalogInputProt1.Mode0", "1")
+            domain.SaveSetting("AnalogInputProt1.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Analog Input Protection (AIP-1)")
             Dim source = DirectCast(Find(Of Control)(controller, "Source"), IComboBox)
             Assert.Equal({"Module 2 Analog Input 1", "Module 2 Analog Input 4"}, {source.Items(0).ToString(), source.Items(3).ToString()})
@@ -458,7 +458,7 @@ Public Class ScreenTests
             Assert.False(Find(Of Control)(controller, "ConfigGroupGroup1RTD1").Enabled)
             Close(controller)
 
-            domain.SaveSetting("AnalogInputProt1.InhibitMode0", "2")
+            domain.SaveSetting("AnalogInputProt1.InhibitMode.Group0", "2")
             controller = JobTests.OpenScreen(domain, "Analog Input Protection (AIP-1)")
             Assert.True(Find(Of Control)(controller, "InhibitLevel").Enabled)
             Close(controller)
