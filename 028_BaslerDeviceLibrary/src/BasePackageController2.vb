@@ -1173,6 +1173,9 @@ Public Class BasePackageController2
 					Next pkg
 				End If
 			End If
+			' The check images follow the Checked values set above (Mono's tree raises no
+			' AfterCheck for a value left as it was, so the tree set none).
+			treeView.UpdateNodeStates()
 			treeView.SelectedNode = treeView.TopNode
 			treeView.EndUpdate()
 		Catch ex As System.Exception

@@ -88,6 +88,32 @@ Public Class PackageTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A listed file shows its check box, and a click on the box selects the file for upload.
+    ''' </summary>
+    <Fact>
+    Public Sub AListedFileIsSelectedByAClickOnItsCheckBox()
+        Dim appName As String = "DeviceLibraryTests_" & Guid.NewGuid().ToString("N")
+        Dim package As String = MakePackage(appName, New Byte() {1, 2, 3}, Text.Encoding.ASCII.GetBytes("bonjour"))
+        Try
+            Using uploader As New TestPackageController(appName), owner As New Form, list As New HMICheckedTreeView With {.Dock = DockStyle.Fill}
+                owner.Controls.Add(list)
+                owner.Show()
+                Assert.True(uploader.Open(package, list))
+                Application.DoEvents()
+                Dim node As TreeNode = list.Nodes(0)
+                Dim x As Integer = node.Bounds.Left - list.StateImageList.ImageSize.Width \ 2, y As Integer = node.Bounds.Top + node.Bounds.Height \ 2
+                Assert.Equal(TreeViewHitTestLocations.StateImage, list.HitTest(x, y).Location)
+                GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                    Invoke(list, {New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, x, y)})
+                Assert.True(node.Checked)
+                Assert.Equal({node}, list.CheckedItems().ToArray())
+            End Using
+        Finally
+            File.Delete(package)
+        End Try
+    End Sub
+
     Private Shared Function Hex(ByVal value As String) As String
         Return BitConverter.ToString(Text.Encoding.ASCII.GetBytes(value)).Replace("-", "")
     End Function
