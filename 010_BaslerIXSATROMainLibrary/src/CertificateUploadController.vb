@@ -41,7 +41,7 @@ Partial Public Class CertificateUploadController
         _connection = _app.ServiceManager.Comm.Connection
         _view = New CertificateUpload()
 
-        ' This one instance is reused; each import resets it and loads into it again.
+        ' Each import resets it and loads the chosen file into a new one.
         Cert = New X509Certificate2()
         InitCertTypeSelection()
         UpdateGui(state.None)
@@ -394,7 +394,9 @@ Partial Public Class CertificateUploadController
             Cert.Reset()
             ' Exportable is needed because Upload later exports the certificate and reads its
             ' private key.
-            Cert.Import(_view.uiCertificateFileName.Text, _securePassword, X509KeyStorageFlags.Exportable)
+            ' Mono's certificates cannot be changed once made (Import throws), so the file is loaded
+            ' into a new one.
+            Cert = New X509Certificate2(_view.uiCertificateFileName.Text, _securePassword, X509KeyStorageFlags.Exportable)
 
             If Cert IsNot Nothing Then
                 ' Only the device's own certificate needs a private key; trusted certificates are
@@ -457,7 +459,7 @@ Partial Public Class CertificateUploadController
             Dim rsaKey As Parameters.RsaPrivateCrtKeyParameters = TryCast(privateKey, Parameters.RsaPrivateCrtKeyParameters)
             If rsaKey Is Nothing Then Throw New InvalidDataException("The file holds no RSA private key.")
 
-            Cert.PrivateKey = DotNetUtilities.ToRSA(rsaKey)
+            Cert = Cert.CopyWithPrivateKey(DotNetUtilities.ToRSA(rsaKey))
             UpdateGui(state.CertComplete)
             Return True
         Catch ex As Exception

@@ -401,4 +401,57 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>A self-signed certificate and its key as PEM files, as a user brings them to Certificate Upload.</summary>
+    Private Shared Sub WriteCertificateAndKey(certificateFile As String, keyFile As String)
+        Dim generator As New Org.BouncyCastle.Crypto.Generators.RsaKeyPairGenerator()
+        generator.Init(New Org.BouncyCastle.Crypto.KeyGenerationParameters(New Org.BouncyCastle.Security.SecureRandom(), 1024))
+        Dim pair = generator.GenerateKeyPair()
+        Dim name As New Org.BouncyCastle.Asn1.X509.X509Name("CN=BE1-11")
+        Dim certificate As New Org.BouncyCastle.X509.X509V3CertificateGenerator()
+        certificate.SetSerialNumber(Org.BouncyCastle.Math.BigInteger.One)
+        certificate.SetIssuerDN(name)
+        certificate.SetSubjectDN(name)
+        certificate.SetNotBefore(DateTime.UtcNow.AddDays(-1))
+        certificate.SetNotAfter(DateTime.UtcNow.AddYears(1))
+        certificate.SetPublicKey(pair.Public)
+        Using writer As New StreamWriter(certificateFile)
+            Call New Org.BouncyCastle.OpenSsl.PemWriter(writer).WriteObject(certificate.Generate(New Org.BouncyCastle.Crypto.Operators.Asn1SignatureFactory("SHA256WITHRSA", pair.Private)))
+        End Using
+        Using writer As New StreamWriter(keyFile)
+            Call New Org.BouncyCastle.OpenSsl.PemWriter(writer).WriteObject(pair.Private)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CertificateUpload_ThePemCertificateAndItsKeyLoad()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "be111-cert-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim certificateFile As String = Path.Combine(folder, "device.pem"), keyFile As String = Path.Combine(folder, "device.key")
+        WriteCertificateAndKey(certificateFile, keyFile)
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Try
+                Assert.True(Connect(domain, sim))
+                Dim askedForKey As Boolean
+                ' The device's own certificate (the first type): the certificate file, then its key file, then Upload.
+                closer.Handle("CertificateUpload", Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                                       closer.FileName = certificateFile
+                                                                                       Find(Of Button)(f, "uiCertificateFileOpen").PerformClick()
+                                                                                       askedForKey = Find(Of Control)(f, "uiPrivateKeyGroupBox").Visible
+                                                                                       closer.FileName = keyFile
+                                                                                       Find(Of Button)(f, "uiPrivateKeyFileOpen").PerformClick()
+                                                                                       Find(Of Button)(f, "uiUpload").PerformClick()
+                                                                                       f.Close()
+                                                                                   End Sub)))
+                domain.ProcessShellCommand(ShellCommands.Command.CommCertificateUpload)
+                Assert.True(askedForKey)
+                Assert.DoesNotContain(closer.Texts, Function(t) t.Contains("Failed To load"))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                Directory.Delete(folder, True)
+            End Try
+        End Using
+    End Sub
+
 End Class
