@@ -401,6 +401,23 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AutoExportMetering_Opens()
+        Using New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                domain.ProcessShellCommand(ShellCommands.Command.ToolsAutoExportMetering)
+                Pump()
+                Dim form As Form = Application.OpenForms.OfType(Of AutoExportMetering)().Single()
+                Assert.True(form.Visible)
+                form.Close()
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>A self-signed certificate and its key as PEM files, as a user brings them to Certificate Upload.</summary>
     Private Shared Sub WriteCertificateAndKey(certificateFile As String, keyFile As String)
         Dim generator As New Org.BouncyCastle.Crypto.Generators.RsaKeyPairGenerator()

@@ -431,13 +431,14 @@ namespace DevExpress.XtraEditors
     }
 
     /// <summary>Progress bar drawn by a plain control: the filled share of EditValue between Minimum and Maximum, and with
-    /// ShowTitle the value's display text (the percentage, or what CustomDisplayText makes of it) over it.</summary>
+    /// ShowTitle the value's display text (the percentage, or what CustomDisplayText makes of it) over it, asked for when the
+    /// bar is drawn, as DevExpress raises CustomDisplayText when it shows the text.</summary>
     public class ProgressBarControl : BaseEdit
     {
         sealed class Bar : Control
         {
             internal double fraction;
-            internal string title = "";
+            internal Func<string> title = () => "";
             internal bool solid;
             public Bar() { SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.UserPaint | ControlStyles.ResizeRedraw, true); }
             protected override void OnPaint(PaintEventArgs e)
@@ -448,10 +449,11 @@ namespace DevExpress.XtraEditors
                 if (solid) e.Graphics.FillRectangle(SystemBrushes.Highlight, 1, 1, w, r.Height - 2);
                 else for (int x = 1; x < w; x += 10) e.Graphics.FillRectangle(SystemBrushes.Highlight, x, 2, Math.Min(8, w - x), r.Height - 4);
                 ControlPaint.DrawBorder(e.Graphics, r, SystemColors.ControlDark, ButtonBorderStyle.Solid);
-                if (title.Length > 0) TextRenderer.DrawText(e.Graphics, title, Font, r, ForeColor, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+                string text = title();
+                if (text.Length > 0) TextRenderer.DrawText(e.Graphics, text, Font, r, ForeColor, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
             }
         }
-        protected override Control CreateInner() => new Bar();
+        protected override Control CreateInner() => new Bar { title = () => Properties.ShowTitle ? DisplayText(EditValue) ?? "" : "" };
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemProgressBar();
         public new RepositoryItemProgressBar Properties => (RepositoryItemProgressBar)base.Properties;
         Bar Drawn => (Bar)Inner;
@@ -459,7 +461,6 @@ namespace DevExpress.XtraEditors
         protected override void ShowValueCore(object value)
         {
             Drawn.fraction = Properties.Fraction(value);
-            Drawn.title = Properties.ShowTitle ? DisplayText(value) ?? "" : "";
             Drawn.Invalidate();
         }
         protected override void ApplyProperties()
