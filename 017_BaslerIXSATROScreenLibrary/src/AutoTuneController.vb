@@ -670,11 +670,10 @@ Public Class AutoTuneController
         Basler.Utilities.ZGphUtils.Line.AddPoints(zGph, pts, GphCurveName, GphCurveColor, GphSymbolType, GphMovingWindowSize)
         ' In all cases the color needs to be refreshed.
         Basler.Utilities.ZGphUtils.Line.SetColor(zGph, GphCurveName, GphCurveColor)
-        ' When GphAutoScroll is set, pts must hold at least one point, since the last point's X is
-        ' read.
         Basler.Utilities.ZGphUtils.Refresh(zGph)
-        ' If auto-scroll is flagged then auto-scroll to the last data points on the curve.
-        If GphAutoScroll Then Basler.Utilities.ZGphUtils.AutoScrollX(zGph, pts.Item(pts.Count - 1).X)
+        ' If auto-scroll is flagged then auto-scroll to the last data points on the curve (a read
+        ' that brought no samples leaves the curve where it is).
+        If GphAutoScroll AndAlso pts.Count > 0 Then Basler.Utilities.ZGphUtils.AutoScrollX(zGph, pts.Item(pts.Count - 1).X)
         Basler.Utilities.ZGphUtils.Refresh(zGph)
     End Sub
 

@@ -491,6 +491,30 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub AutoTune_ReadsThatBringNoSamples_KeepItsProgressMoving()
+        ' The stand-in follows the loop-gain mode the auto-tune writes; its data streams hold no samples.
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Dim c As New AppAutoTuneController()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                c.Initialize(domain, "", "Auto Tune", "AutoTuneView", "AppAutoTuneController")
+                DirectCast(c.View, Form).Show()
+                Pump()
+                Find(Of Button)(c, "uibtnAutoTune").PerformClick()
+                Dim progress As ProgressBar = Find(Of ProgressBar)(c, "uiStatusProgressBar")
+                Assert.True(WaitFor(Function() progress.Value > 2), "progress " & progress.Value)
+                Assert.Equal("Retrieving Gain", Find(Of Control)(c, "uiStatus").Text)
+            Finally
+                DirectCast(c.View, Form).Close()
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FcrFvrGains_RecommendedKaShown_DerivativeLockedForTheMainField()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()
