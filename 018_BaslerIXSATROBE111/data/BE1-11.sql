@@ -1747,6 +1747,23 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('OscReportReadHeader', 0, 'OscReportReadHeader', '401200005', 'File', 'Oscillography Header', 1, 0, '', 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Oscillography.SampleResolution', '32'), ('Oscillography.NumRecords', '8'),
     ('Oscillography.RecordLength', '64');
+-- The device's one fault record, as the Fault Records screen reads it (the device stand-in answers with these; file
+-- keys hold the hex of their text): the list (FaultRecordProcessor's semicolon header), the record's report, its SER
+-- and its one oscillography set (COMTRADE configuration, data and header).
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('FaultReportReadAll', hex('FAULT RECORDS' || char(13, 10) || '-#-;---DATE---;----TIME----;--EVENT TYPE--;--OSC--' || char(13, 10) ||
+        '1;01/15/26;10:15:00.000;PHASE TRIP;1' || char(13, 10))),
+    ('FaultReportReadNew', hex('FAULT RECORDS' || char(13, 10) || '-#-;---DATE---;----TIME----;--EVENT TYPE--;--OSC--' || char(13, 10) ||
+        '1;01/15/26;10:15:00.000;PHASE TRIP;1' || char(13, 10))),
+    ('FaultReportReadSelected', hex('FAULT RECORD 1' || char(13, 10) || 'DATE 01/15/26  TIME 10:15:00.000' || char(13, 10) ||
+        'EVENT PHASE TRIP (51-1)' || char(13, 10) || 'IA 1250 A  IB 1238 A  IC 1261 A' || char(13, 10))),
+    ('FaultReportReadLatestFaultID', '1'),
+    ('SoeReadFault', hex('01/15/26 10:15:00.000  51-1 PICKUP' || char(13, 10) || '01/15/26 10:15:00.250  51-1 TRIP' || char(13, 10))),
+    ('OscReportReadConfig', hex('BE1-11,1,1999' || char(13, 10) || '1,1A,0D' || char(13, 10) || '1,IA,A,,A,1,0,0,-32767,32767,1,1,P' || char(13, 10) ||
+        '60' || char(13, 10) || '1' || char(13, 10) || '1920,4' || char(13, 10) || '15/01/2026,10:14:59.998000' || char(13, 10) ||
+        '15/01/2026,10:15:00.000000' || char(13, 10) || 'ASCII' || char(13, 10))),
+    ('OscReportReadData', hex('1,0,0' || char(13, 10) || '2,521,1250' || char(13, 10) || '3,1042,0' || char(13, 10) || '4,1563,-1250' || char(13, 10))),
+    ('OscReportReadHeader', hex('BE1-11 OSCILLOGRAPHY RECORD 1, FAULT 1 PHASE TRIP' || char(13, 10)));
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('1.7', 'Fault Recording', 'FaultRecordView', 'FaultRecordController', 0);
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES

@@ -2091,6 +2091,19 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('DataLog.ComtradeConfig', 0, 'DataLog.ComtradeConfig', '401800008', 'File', 'Data Log COMTRADE Configuration', 1, 0, '', 0),
     ('DataLog.ComtradeData', 0, 'DataLog.ComtradeData', '401800009', 'File', 'Data Log COMTRADE Data', 1, 0, '', 0),
     ('DataLog.AsciiRecord', 0, 'DataLog.AsciiRecord', '401800010', 'File', 'Data Log ASCII Record', 1, 0, '', 0);
+-- The device's one data log record, as the Data Log screen reads it (the device stand-in answers with these; file keys
+-- hold the hex of their text): the summary report (the summary, a blank line, then a header line and one line a record
+-- with its fields two spaces apart) and the record as COMTRADE configuration and data, and as ASCII.
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('DataLog.RecordSummary', hex('DATA LOG SUMMARY' || char(13, 10) || 'NEW RECORDS: 1' || char(13, 10) || 'TOTAL RECORDS: 1' || char(13, 10) ||
+        char(13, 10) || 'LOG  POINTS  DATE  TIME  TYPE' || char(10) || '1  4  01/15/26  10:15:00.000  Manual' || char(10))),
+    ('DataLog.ComtradeConfig', hex('DECS-250,1,1999' || char(13, 10) || '1,1A,0D' || char(13, 10) || '1,VAB,,,V,1,0,0,-32767,32767,1,1,P' || char(13, 10) ||
+        '60' || char(13, 10) || '1' || char(13, 10) || '20,4' || char(13, 10) || '15/01/2026,10:15:00.000000' || char(13, 10) ||
+        '15/01/2026,10:15:00.000000' || char(13, 10) || 'ASCII' || char(13, 10))),
+    ('DataLog.ComtradeData', hex('1,0,120' || char(13, 10) || '2,50000,121' || char(13, 10) || '3,100000,119' || char(13, 10) || '4,150000,120' || char(13, 10))),
+    ('DataLog.AsciiRecord', hex('DATA LOG RECORD 1' || char(13, 10) || 'TYPE: Manual' || char(13, 10) ||
+        'POINT  TIME  GENERATOR VAB' || char(13, 10) || '1  0.00  120.0' || char(13, 10) || '2  0.05  121.0' || char(13, 10) ||
+        '3  0.10  119.0' || char(13, 10) || '4  0.15  120.0' || char(13, 10)));
 
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('6', 'Summary', -1, 'MeterSummary', 'MeterSummaryController'),
