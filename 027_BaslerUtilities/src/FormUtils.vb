@@ -23,7 +23,9 @@ Public Class FormUtils
     ''' of closing the screen.  Use pOnViewClosing() in the form itself to accomplish that.</remarks>
     Public Shared Sub RemoveXButton(ByVal form As Form)
         ' Reading Handle creates the window if it does not exist yet. MF_BYCOMMAND makes SC_CLOSE
-        ' a command id, not a menu position.
+        ' a command id, not a menu position. Without user32 (Mono on X11) the close box goes with
+        ' the control box.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then form.ControlBox = False : Return
         RemoveMenu(GetSystemMenu(form.Handle.ToInt32, 0), SC_CLOSE, MF_BYCOMMAND)
     End Sub
 

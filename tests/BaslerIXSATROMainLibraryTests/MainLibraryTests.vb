@@ -43,7 +43,7 @@ Public Class CCFieldTests
 
 End Class
 
-''' <summary>Export and compare of settings through a domain on a small main database.</summary>
+''' <summary>Export, compare and file properties of settings through a domain on a small main database.</summary>
 Public Class SettingsTests
     Implements IDisposable
 
@@ -111,6 +111,22 @@ Public Class SettingsTests
         Assert.Equal(SettingsCompareController.EQUALS_SIGN, settingRows.Single(Function(r) r.LeftSetting.StartsWith("AppVersionList")).Sign)
         ' A program setting is no device setting and is not compared.
         Assert.DoesNotContain(settingRows, Function(r) r.LeftSetting.StartsWith("Program.Note"))
+    End Sub
+
+    <Fact>
+    Public Sub FileProperties_OpensAndKeepsTheCommentsTypedIn()
+        Using answer As New Timer With {.Interval = 200}
+            AddHandler answer.Tick, Sub()
+                                        For Each view As Form In Application.OpenForms.OfType(Of FilePropertiesView)().Where(Function(f) f.Visible).ToList()
+                                            view.Controls.Find("uiFileComments", True).Single().Text = "Checked on site"
+                                            CType(view.Controls.Find("uiOK", True).Single(), Button).PerformClick()
+                                        Next
+                                    End Sub
+            answer.Start()
+            _domain.ProcessShellCommand(ShellCommands.Command.FileProperties)
+        End Using
+
+        Assert.Equal("Checked on site", _domain.Dac.SettingsFileData.SettingsFileInfo.FileComments)
     End Sub
 
 End Class
