@@ -46,6 +46,7 @@ Public Class CertificateController
 
         'open cert view
         _view.ShowDialog()
+        Dispose()
     End Sub
 
     Private Sub Generate() Handles _view.Generate
@@ -175,8 +176,8 @@ Public Class CertificateController
             ' again, because the user can edit them between steps.
             If _password.Length = _confirm.Length And _password.Length = 0 Then
                 File.WriteAllBytes(fdlg.FileName, _cert.Export(X509ContentType.Pfx))
-                ' Close disposes the view and the SecureStrings. A cancelled save dialog skips
-                ' this, so the user can try again.
+                ' Close ends the dialog; New then disposes the view and the SecureStrings. A
+                ' cancelled save dialog skips this, so the user can try again.
                 Close()
             ElseIf _password.IsEqualTo(_confirm) Then
                 File.WriteAllBytes(fdlg.FileName, _cert.Export(X509ContentType.Pfx, _password))
@@ -288,11 +289,11 @@ Public Class CertificateController
     End Function
 
     ''' <summary>
-    ''' Cancel and a successful save both end here. Afterwards the SecureStrings are Nothing, so
-    ''' Generate must not run again.
+    ''' Cancel and a successful save both end here: the dialog closes, and New disposes what it
+    ''' showed once ShowDialog has returned.
     ''' </summary>
     Private Sub Close() Handles _view.Cancel
-        Dispose()
+        _view.Close()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -44,6 +44,20 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub GenerateCertificate_Cancel_GivesTheMainWindowBack()
+        Using shell As MainShell = NewShell(FindTestPlugins())
+            shell.Show()
+            WithDialogs(
+                Sub(f)
+                    If TypeOf f Is CertificateView Then f.BeginInvoke(Sub() Find(Of Button)(f, "uiCancel").PerformClick())
+                End Sub,
+                Sub() shell.uiToolsGenerateCertificate.PerformClick())
+
+            Assert.True(shell.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ToolsActivate_RefusesAWrongKey()
         Dim plugins As PluginCollection = FindTestPlugins()
         Using shell As MainShell = NewShell(plugins)
