@@ -76,6 +76,7 @@ Public Class SelectLanguage
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub LoadSettingsAndShow(Optional ByVal ForceShow As Boolean = False)
+        Dim defaultCulture As CultureInfo = Thread.CurrentThread.CurrentUICulture
         LoadSettings()
 
         ' ForceShow opens the dialog even when the saved mode would skip it.
@@ -112,6 +113,11 @@ Public Class SelectLanguage
                     String.Format(ml_string(74, "{0} Select Language"), "IXSATROPlus®"), MessageBoxButtons.OK)
             End If
 
+        Else
+            ' The list previews the culture it selects; the default language keeps the culture the
+            ' thread had, and the saved culture is not made the program's.
+            Thread.CurrentThread.CurrentUICulture = defaultCulture
+            SelectedCulture = defaultCulture
         End If
 
         ' This line enables the culture globally once the UI culture has been changed. 

@@ -29,11 +29,11 @@ Public Class NoTranslationsView
     End Sub
 
     ''' <summary>
-    ''' Hide leaves the form undisposed, so showing it again reuses this instance and Load does not
-    ''' run a second time.
+    ''' Closing a dialog shown modally ends ShowDialog and gives its owner back (Mono's Hide ends it
+    ''' but leaves the owner disabled); the form stays undisposed for its caller.
     ''' </summary>
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uiClose.Click, uiCloseTrans.Click
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub NoTranslationsView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -1,12 +1,14 @@
 Imports System.IO
+Imports System.Globalization
 Imports System.Runtime.Serialization
 Imports System.Security
 Imports System.Security.Cryptography
 Imports System.Security.Cryptography.X509Certificates
+Imports System.Threading
 
 ''' <summary>
-''' Tools jobs: the self-signed certificate the shell generates, and the activation dialog refusing
-''' a wrong key.
+''' Tools jobs: the self-signed certificate the shell generates, the activation dialog refusing
+''' a wrong key, and the language choice.
 ''' </summary>
 Public Class ToolsTests
 
@@ -55,6 +57,56 @@ Public Class ToolsTests
 
             Assert.True(shell.Enabled)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub SelectLanguage_TheDefaultLanguageUndoesDeutsch_NowAndAtTheNextStart()
+        Dim before As CultureInfo = Thread.CurrentThread.CurrentUICulture
+        Try
+            WithDialogs(
+                Sub(f)
+                    Dim dialog = TryCast(f, SelectLanguage)
+                    If dialog Is Nothing OrElse dialog.Tag IsNot Nothing Then Return
+                    dialog.Tag = "answered"
+                    dialog.uiCulturesList.SelectedItem = dialog.uiCulturesList.Items.Cast(Of CultureInfo)().First(Function(c) c.Name = "de")
+                    dialog.uiDefault.Checked = True
+                    dialog.BeginInvoke(Sub() dialog.uiOK.PerformClick())
+                End Sub,
+                Sub() Call New SelectLanguage().LoadSettingsAndShow(True))
+            Assert.Equal(before, Thread.CurrentThread.CurrentUICulture)
+
+            ' The next start reads the saved choice and shows no dialog.
+            Call New SelectLanguage().LoadSettingsAndShow(False)
+            Assert.Equal(before, Basler.Utilities.SelectedLanguage.SelectedCulture)
+        Finally
+            Thread.CurrentThread.CurrentUICulture = before
+            Basler.Utilities.SelectedLanguage.SelectedCulture = before
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub APluginWithoutTheChosenLanguage_IsRefused_AndTheShellComesBack()
+        Dim before As CultureInfo = Thread.CurrentThread.CurrentUICulture
+        Dim refusals As Integer = 0
+        Try
+            Using shell As MainShell = NewShell(FindTestPlugins())
+                shell.Show()
+                Thread.CurrentThread.CurrentUICulture = New CultureInfo("de")
+                WithDialogs(
+                    Sub(f)
+                        If TypeOf f IsNot NoTranslationsView OrElse f.Tag IsNot Nothing Then Return
+                        f.Tag = "closed"
+                        refusals += 1
+                        f.BeginInvoke(Sub() Find(Of Button)(f, "uiClose").PerformClick())
+                    End Sub,
+                    Sub() Assert.False(shell.LaunchPlugin(TEST_DEVICE)))
+
+                Assert.Equal(1, refusals)
+                Assert.True(shell.Enabled)
+            End Using
+        Finally
+            Thread.CurrentThread.CurrentUICulture = before
+        End Try
     End Sub
 
     <Fact>
