@@ -436,6 +436,8 @@ Public Class SettingsCompareController
     End Sub
 
     Private Function CreateCommunicationSettingsCompareList(settings As SettingsCollection) As SettingsCollection
+        ' Only DNP and Modbus devices have communication settings (and a style number) to compare.
+        If Not (TypeOf _app Is IDnpApp OrElse TypeOf _app Is IModbusMappingApp) Then Return New SettingsCollection
         ' Both StyleNumber and AppVersionList are read from the file. AppVersionList must hold
         ' integer text for CInt.
         Dim styleNumber As String = settings.Item(STYLE_NUMBER_SETTING_NAME).Data
@@ -511,7 +513,8 @@ Public Class SettingsCompareController
     End Function
 
     Private Function CreateSettingsCompareList(settings As SettingsCollection, ByRef CC As DeviceCCData) As SettingsCollection
-        Dim styleNumber As String = settings.Item(STYLE_NUMBER_SETTING_NAME).Data
+        ' A device without a style number setting (RTD Module, Load Share Module) has the one its domain gives.
+        Dim styleNumber As String = If(settings.ContainsKey(STYLE_NUMBER_SETTING_NAME), settings.Item(STYLE_NUMBER_SETTING_NAME).Data, _app.StyleNumber)
         Dim theCurrentCC As New DeviceCCData(CInt(settings.Item("AppVersionList").Data))
         ' The control code is returned ByRef so that CompareSettings can resolve screen objects
         ' against each file's own control code.

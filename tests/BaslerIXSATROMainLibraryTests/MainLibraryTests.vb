@@ -83,19 +83,7 @@ Public Class SettingsTests
         Next
         right.Settings.SaveSetting("General.Mode", "0")
 
-        Dim rows As SettingsCompareController.SettingComparison() = Nothing
-        Using closer As New Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                            Dim grid As Control = open.Controls.Find("uiSettingsList", True).FirstOrDefault()
-                                            If grid IsNot Nothing Then rows = CType(CObj(grid).DataSource, SettingsCompareController.SettingComparison())
-                                            open.Close()
-                                        Next
-                                    End Sub
-            closer.Start()
-            Call New SettingsCompareController().Initialize(left, right, "Left", "Right", Nothing, False, _domain)
-            closer.Stop()
-        End Using
+        Dim rows As SettingsCompareController.SettingComparison() = CompareRows(left, right, _domain)
 
         Assert.NotNull(rows)
         Dim settingRows = rows.Where(Function(r) r.Type = SettingsCompareController.SettingType.Setting).ToList()
@@ -112,6 +100,36 @@ Public Class SettingsTests
         ' A program setting is no device setting and is not compared.
         Assert.DoesNotContain(settingRows, Function(r) r.LeftSetting.StartsWith("Program.Note"))
     End Sub
+
+    <Fact>
+    Public Sub Compare_OfADeviceWithoutAStyleNumber_ShowsItsSettings()
+        Dim database As String = Path.Combine(_folder, "NoStyle.dat")
+        TestDomain.CreateDatabase(database, {{"General________Mode", "2", "General.Mode", "K2", "Modes", "1"},
+                                             {"General________Ver", "2", "AppVersionList", "K3", "", "3"}})
+        Dim file As SettingsFileData = New TestDomain(database).Dac.SettingsFileData
+
+        Dim rows As SettingsCompareController.SettingComparison() = CompareRows(file, file, _domain)
+
+        Assert.Equal("General.Mode = On", rows.Single(Function(r) r.LeftSetting.StartsWith("General.Mode")).RightSetting)
+    End Sub
+
+    ''' <summary>The rows the compare dialog shows for two files; the dialog is closed once it shows.</summary>
+    Private Shared Function CompareRows(left As SettingsFileData, right As SettingsFileData, domain As TestDomain) As SettingsCompareController.SettingComparison()
+        Dim rows As SettingsCompareController.SettingComparison() = Nothing
+        Using closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                            Dim grid As Control = open.Controls.Find("uiSettingsList", True).FirstOrDefault()
+                                            If grid IsNot Nothing Then rows = CType(CObj(grid).DataSource, SettingsCompareController.SettingComparison())
+                                            open.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            Call New SettingsCompareController().Initialize(left, right, "Left", "Right", Nothing, False, domain)
+            closer.Stop()
+        End Using
+        Return rows
+    End Function
 
     <Fact>
     Public Sub FileProperties_OpensAndKeepsTheCommentsTypedIn()
