@@ -7,8 +7,8 @@ Imports System.Security.Cryptography.X509Certificates
 Imports System.Threading
 
 ''' <summary>
-''' Tools jobs: the self-signed certificate the shell generates, the activation dialog refusing
-''' a wrong key, and the language choice.
+''' Tools and Help jobs: the self-signed certificate the shell generates, the activation dialog
+''' refusing a wrong key, the language choice, and the versions About lists.
 ''' </summary>
 Public Class ToolsTests
 
@@ -107,6 +107,29 @@ Public Class ToolsTests
         Finally
             Thread.CurrentThread.CurrentUICulture = before
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub HelpAbout_ListsThePluginVersion_ShortAndFull()
+        Using shell As MainShell = NewShell(FindTestPlugins())
+            shell.ProcessCommandLine(Args("-testmode"))
+            Dim shown As New List(Of String)
+            WithDialogs(
+                Sub(f)
+                    Dim about = TryCast(f, AboutView)
+                    If about Is Nothing OrElse about.Tag IsNot Nothing Then Return
+                    about.Tag = "read"
+                    shown.Add(about.uiBuildInfo.Text)
+                    about.uiShowFullVersions.Checked = True
+                    shown.Add(about.uiBuildInfo.Text)
+                    about.BeginInvoke(Sub() about.Close())
+                End Sub,
+                Sub() shell.uiHelpAbout.PerformClick())
+
+            ' The build's version 1.0.0, read part by part in both forms.
+            Assert.Equal(2, shown.Count)
+            Assert.All(shown, Sub(text) Assert.Contains(TEST_DEVICE & " Version 1.00.00 (Not Activated)", text))
+        End Using
     End Sub
 
     <Fact>
