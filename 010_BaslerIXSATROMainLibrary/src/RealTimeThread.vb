@@ -369,12 +369,14 @@ Public Class RealTimeThread
             ' A custom read goes out on the first unpaused cycle.
             Interlocked.Exchange(_doCustomRead, 1)
         Else
-            ' With no timer there are no periodic custom reads. A read then follows only a
-            ' PauseTask or DisableCustomReads change that sets the flag to 1. Every timer use
-            ' checks for Nothing.
+            ' With no timer there are no periodic custom reads. Custom reads stay disabled until
+            ' lists are handed (UpdateCustomRealTimeKeys) and DisableCustomReads is turned off,
+            ' as RegisteredMeteringController.Connect does; unpausing alone arms no read. Every
+            ' timer use checks for Nothing.
             _customReadTimer.Dispose()
             _customReadTimer = Nothing
             Interlocked.Exchange(_doCustomRead, 0)
+            _disableCustomReads = True
         End If
 
         ' Started last, so every field is set before DoTask runs.

@@ -133,6 +133,24 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Connected_TheDeviceIsPolledOnPastTheFirstCycle()
+        Using sim As DeviceSimulator.Simulator = StartDevice()
+            Using New DialogCloser()
+                Dim domain As Domain = OpenNew()
+                Try
+                    Assert.True(Connect(domain, sim))
+                    Dim afterConnect As Integer = sim.Server.Requests
+                    ' A cycle polls four punts, each followed by 250 ms: two more cycles are eight requests.
+                    Assert.True(WaitFor(Function() sim.Server.Requests >= afterConnect + 8, 8000), "requests after connect: " & (sim.Server.Requests - afterConnect))
+                Finally
+                    domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                    domain.MainView.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Upload_RemovesCommasFromTheDeviceId_AndSaysWhich()
         Using sim As DeviceSimulator.Simulator = StartDevice()
             Using closer As New DialogCloser()
