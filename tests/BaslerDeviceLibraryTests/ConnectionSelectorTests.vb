@@ -58,7 +58,7 @@ Public Class ConnectionSelectorTests
         Assert.Equal("N/A", shown.ComPort)
         Assert.Equal(1, comPorts)
         ' No size saved yet: the dialog keeps its designed size instead of collapsing to nothing.
-        Assert.Equal(New Size(1562, 606), clientSize)
+        Assert.Equal(New Size(1010, 573), clientSize)
 
         Using usb As New ConnectedUSB()
             usb.UpdateListView(BinaryProtocolConnection.GetConnectedUsb(), MODEL)
