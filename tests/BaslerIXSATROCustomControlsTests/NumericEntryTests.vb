@@ -1,3 +1,6 @@
+' The tests make forms; Mono's Windows Forms takes them on one thread at a time only.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Numeric entry as a settings screen uses it: the device value shown as text, the typed text
 ''' checked against the setting's range and step when the control validates.
