@@ -14,6 +14,7 @@ Public Class MainMDIView
     Private _controller As BaseMainMDIViewController
 
     Private Const WM_MOUSEACTIVATE As Integer = &H21
+    Private Const WM_SETFOCUS As Integer = &H7
 
     ''' <summary>
     ''' Both explorers are created with the form. They are disposed explicitly in Dispose, because
@@ -181,6 +182,10 @@ Public Class MainMDIView
         Select Case m.Msg
             Case WM_MOUSEACTIVATE
                 Me.Activate()
+            Case WM_SETFOCUS
+                ' Mono focuses an MDI child whenever it brings it to the front (a click in it or on its title bar,
+                ' the Window menu), but raises Activated only until another child has been in front.
+                OnActivated(EventArgs.Empty)
         End Select
         MyBase.WndProc(m)
     End Sub

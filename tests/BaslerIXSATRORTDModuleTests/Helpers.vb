@@ -7,12 +7,12 @@ Imports Basler.IXSATRO.Communications
 ''' </summary>
 Friend Module Rtd
 
-    Friend Function OpenNew(Optional file As DataFile = Nothing) As Domain
+    Friend Function OpenNew(Optional file As DataFile = Nothing, Optional owner As Form = Nothing) As Domain
         Dim startup As New Startup
         startup.Initialize(Nothing, "RTD", "RTD Module")
         Dim domain As Domain = DirectCast(startup.Domain, Domain)
         domain.DefaultDatabasePath = DataFolder
-        If file Is Nothing Then startup.ShowChildForm(Nothing) Else startup.ShowChildForm(Nothing, file)
+        If file Is Nothing Then startup.ShowChildForm(owner) Else startup.ShowChildForm(owner, file)
         Pump()
         Return domain
     End Function

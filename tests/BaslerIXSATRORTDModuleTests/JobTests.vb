@@ -57,6 +57,35 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub WindowBroughtToTheFront_TellsTheShellItIsTheActiveOne()
+        Using closer As New DialogCloser(), shell As New Form With {.IsMdiContainer = True}
+            shell.Show()
+            ' Two plug-in windows in the shell, as File > New opens them.
+            Dim windows As Domain() = {OpenNew(owner:=shell), OpenNew(owner:=shell)}
+            Try
+                ' BaseStartup hands this event to the shell's ChildFormActivated, which picks the plug-in its File and
+                ' Communications menus act on.
+                Dim told As New List(Of Domain)
+                For Each window As Domain In windows
+                    Dim w As Domain = window
+                    AddHandler w.MainFormActivated, Sub(connected, logic, groups) told.Add(w)
+                Next
+                For Each window As Domain In {windows(0), windows(1), windows(0)}
+                    told.Clear()
+                    ' As the shell's Window menu brings a window to the front.
+                    window.MainView.Activate()
+                    Pump()
+                    Assert.Same(window, told.LastOrDefault())
+                Next
+            Finally
+                For Each window As Domain In windows
+                    window.MainView.Close()
+                Next
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Settings_SavedExportedAndReopened()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "rtd-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
