@@ -481,4 +481,8 @@ Public Class BaslerComboBoxAndLabel
         Me.Width = Math.Max(labelTopX, uiComboBox.Right + 40)
     End Sub
 
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If Not ControlHelpers.SelectOwnControlOnFocus(Me, m) Then MyBase.WndProc(m)
+    End Sub
+
 End Class

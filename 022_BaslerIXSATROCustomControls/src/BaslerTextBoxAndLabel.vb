@@ -591,4 +591,8 @@ Public Class BaslerTextBoxAndLabel
         uiTextBox.Margin = New Padding(uiTextBox.Margin.Left, uiTextBox.Margin.Top, errHeight, uiTextBox.Margin.Bottom)
     End Sub
 
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If Not ControlHelpers.SelectOwnControlOnFocus(Me, m) Then MyBase.WndProc(m)
+    End Sub
+
 End Class

@@ -737,6 +737,22 @@ Public Class ControlHelpers
         End If
     End Sub
 
+    Private Const WM_SETFOCUS As Integer = &H7
+
+    '''******************************************************************
+    ''' <summary>
+    ''' Mono, when a box refuses its value as the focus moves into another box, makes the refused box's
+    ''' text box the ActiveControl of the box the focus was moving into. When that box later gets the
+    ''' focus, Mono selects that control, which the box does not hold, and throws "Cannot activate
+    ''' invisible or disabled control", which ends the program. The box selects its own first control
+    ''' instead; True when it did.
+    ''' </summary>
+    '''******************************************************************
+    Friend Shared Function SelectOwnControlOnFocus(ByVal box As ContainerControl, ByVal m As Message) As Boolean
+        Return m.Msg = WM_SETFOCUS AndAlso box.ActiveControl IsNot Nothing AndAlso Not box.Contains(box.ActiveControl) AndAlso
+               box.SelectNextControl(Nothing, True, True, True, False)
+    End Function
+
     Private Delegate Sub SetControlEnabledStateDelegate( _
         ByVal control As Control, ByVal state As Boolean)
 

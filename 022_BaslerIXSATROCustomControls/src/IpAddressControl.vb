@@ -842,4 +842,9 @@ Public Class IpAddressControl
         uiDash3.Height = uiDash1.Height
     End Sub
 #End Region
+
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If Not ControlHelpers.SelectOwnControlOnFocus(Me, m) Then MyBase.WndProc(m)
+    End Sub
+
 End Class

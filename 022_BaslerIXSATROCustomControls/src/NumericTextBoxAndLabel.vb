@@ -1408,4 +1408,9 @@ defaultcheck:
     Public Sub SetDeviceScalingFactor(ByVal value As Double)
         _deviceScalingFactor = value
     End Sub
+
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If Not ControlHelpers.SelectOwnControlOnFocus(Me, m) Then MyBase.WndProc(m)
+    End Sub
+
 End Class

@@ -27,6 +27,39 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub Clock_RefusedUtcOffsetCorrected_FocusGoesOnToTheNextBox()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            Dim controller = OpenScreen(domain, "Clock")
+            Dim view As Form = DirectCast(controller.View, Form)
+            Dim hours As TextBox = Find(Of TextBox)(Find(Of NumericTextBoxAndLabel)(controller, "uiUtcOffsetHour"), "uiTextBox")
+            Dim minutes As NumericTextBoxAndLabel = Find(Of NumericTextBoxAndLabel)(controller, "uiUtcOffsetMinute")
+            Dim faults As New List(Of Exception)
+            Dim onFault As Threading.ThreadExceptionEventHandler = Sub(o, a) faults.Add(a.Exception)
+            AddHandler Application.ThreadException, onFault
+            Try
+                hours.Focus()
+                hours.Text = "99"
+                ' Tab: the range (-12 to 14) refuses the value, which keeps the focus.
+                view.SelectNextControl(view.ActiveControl, True, True, True, True)
+                Pump()
+                Assert.True(hours.Focused)
+
+                hours.Text = "5"
+                ' The next box takes the focus, as a Tab or a click gives it.
+                minutes.Focus()
+                Pump()
+                Assert.Empty(faults)
+                Assert.True(minutes.ContainsFocus)
+                Assert.Equal("5", domain.GetSettingValue("Clock.UtcOffsetHour"))
+            Finally
+                RemoveHandler Application.ThreadException, onFault
+                view.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub VoltsPerHertz24_DisabledModeDisablesItsSettings()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()
