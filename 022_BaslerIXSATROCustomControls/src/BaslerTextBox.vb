@@ -302,6 +302,18 @@ Public Class BaslerTextBox
         BaslerTextBox_Validating(Me, e)
     End Sub
 
+    ''' <summary>
+    ''' Mono validates a box whose focus goes to another container (the settings tree, a dialog) only
+    ''' when the focus comes back, and its ContainerControl.Validate does nothing, so the text is
+    ''' validated, and so committed, as the box loses the focus.
+    ''' </summary>
+    Private Sub BaslerTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
+        If Me.Text = _oldControlData Then Return
+        Dim args As New CancelEventArgs()
+        OnValidating(args)
+        If Not args.Cancel Then OnValidated(EventArgs.Empty)
+    End Sub
+
     Private Sub BaslerTextBox_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Validating
         If _isValidObject Then
             'check the length of the bytes using the 

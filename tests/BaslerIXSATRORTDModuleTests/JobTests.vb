@@ -86,6 +86,24 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub DeviceId_TypedAndLeftForTheSettingsTree_IsKept()
+        Using New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim deviceId As TextBox = Find(Of TextBox)(OpenScreen(domain, "Device Info").View, "uiDeviceID")
+                deviceId.Focus()
+                deviceId.Text = "Pump House 7"
+                ' The user clicks the settings tree: the focus goes to another dock window.
+                domain.MainView.uiSettingsExplorer.uiTreeView.Focus()
+                Pump()
+                Assert.Equal("Pump House 7", domain.GetSettingValue("UnitNameData"))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Settings_SavedExportedAndReopened()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "rtd-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
