@@ -18,6 +18,8 @@ Public Class UsbDeviceController
     Private _writer As UsbIoDeviceInstance
     Private _isOpen As Boolean
     Private _pending() As Byte = New Byte() {}
+    ''' <summary>Set as bytes are written, cleared as bytes come: while set, the device owes an answer.</summary>
+    Private _answerOwed As Boolean
 
     ''' <summary>
     ''' The interface class GUID the driver registers the devices under. The code does not name
@@ -25,7 +27,7 @@ Public Class UsbDeviceController
     ''' </summary>
     Public Shared Property InterfaceGuid() As String = String.Empty
 
-    ''' <summary>Milliseconds a read waits for data before it gives up.</summary>
+    ''' <summary>Milliseconds a read waits for an answer the device owes before it gives up.</summary>
     Public Property ReadTimeoutMs() As Integer = 5000
 
     Public ReadOnly Property IsOpen() As Boolean
@@ -115,8 +117,10 @@ Public Class UsbDeviceController
     End Function
 
     ''' <summary>
-    ''' Fills data from offset with size bytes. Returns size, or -1 when the device failed or no
-    ''' data came within ReadTimeoutMs. Bytes of a transfer beyond size are kept for the next read.
+    ''' Fills data from offset with size bytes. Returns size, or -1 when the device failed or, owing
+    ''' an answer, sent none within ReadTimeoutMs. A device that owes none is idle, not failed: the
+    ''' packet layer's receive loop waits here for the next packet, as on a socket. Bytes of a
+    ''' transfer beyond size are kept for the next read.
     ''' </summary>
     Public Function ReadUntilSize(ByRef data() As Byte, ByVal offset As Integer, ByVal size As Integer) As Integer
         Dim waited As Integer = 0
@@ -130,11 +134,12 @@ Public Class UsbDeviceController
                 Array.Copy(_pending, joined, _pending.Length)
                 Array.Copy(buffer, 0, joined, _pending.Length, count)
                 _pending = joined
+                _answerOwed = False
                 waited = 0
             Else
-                If waited >= ReadTimeoutMs Then Return -1
+                If _answerOwed AndAlso waited >= ReadTimeoutMs Then Return -1
                 Threading.Thread.Sleep(READ_POLL_MS)
-                waited += READ_POLL_MS
+                If _answerOwed Then waited += READ_POLL_MS
             End If
         End While
         Array.Copy(_pending, 0, data, offset, size)
@@ -158,6 +163,7 @@ Public Class UsbDeviceController
             If _writer.WriteData(chunk, 0) <> SUCCESS Then Return -1
             written += chunk.Length
         End While
+        _answerOwed = True
         If _metrics IsNot Nothing Then _metrics.ConnSizeOfLastLLWrite = written
         Return written
     End Function

@@ -2979,15 +2979,16 @@ Public MustInherit Class BaseDomain
         Dim args As RequestEventArgs = sm.GetNewRequestArgs(rp, True)
         Dim saveArgs As BaseBEProtocol.RequestSaveArgs = Nothing
 
-        ' Outside live mode requestSave is passed straight through. In live mode only AutoSave
-        ' and ActivateOnly build save arguments; any other LiveModeOperations value leaves
-        ' saveArgs as Nothing when it is passed on.
+        ' Outside live mode requestSave is passed straight through. In live mode AutoSave saves,
+        ' ActivateOnly activates, and any other LiveModeOperations value (SendOnly) only sends.
         If _isLiveMode Then
             Select Case ProgramData.LiveModeOperation()
                 Case IApplication.LiveModeOperations.AutoSave
                     saveArgs = New BaseBEProtocol.RequestSaveArgs(False, False, requestSave, False)
                 Case IApplication.LiveModeOperations.ActivateOnly
                     saveArgs = New BaseBEProtocol.RequestSaveArgs(False, True, False, False)
+                Case Else
+                    saveArgs = New BaseBEProtocol.RequestSaveArgs(False, False, False, False)
             End Select
         Else
             saveArgs = New BaseBEProtocol.RequestSaveArgs(False, False, requestSave, False)

@@ -215,6 +215,34 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
     ('UploadFirmware', 0, 'UploadFirmware', '', 'Command', 'Application Firmware', 0, 6, 0);
 
+-- Registered (fast) metering commands of the USB and serial ports (Domain IRegisteredMetering keys, 6002401xx over USB,
+-- 6002402xx over serial; no setting of the file): a connected window registers its meters' keys through them.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('FastMetering.UsbReset', 0, 'FastMetering.UsbReset', '600240100', 'Command', 'Usb fast metering Reset', 0, 1, 0),
+    ('FastMetering.UsbClear', 0, 'FastMetering.UsbClear', '600240104', 'Command', 'Usb fast metering Clear', 0, 1, 0),
+    ('FastMetering.UsbAdd', 0, 'FastMetering.UsbAdd', '600240108', 'Text', 'Usb fast metering Add', 0, 1, 0),
+    ('FastMetering.UsbAddHigh', 0, 'FastMetering.UsbAddHigh', '600240109', 'Text', 'Usb fast metering AddHigh', 0, 1, 0),
+    ('FastMetering.UsbAddMed', 0, 'FastMetering.UsbAddMed', '600240110', 'Text', 'Usb fast metering AddMed', 0, 1, 0),
+    ('FastMetering.UsbAddLow', 0, 'FastMetering.UsbAddLow', '600240111', 'Text', 'Usb fast metering AddLow', 0, 1, 0),
+    ('FastMetering.UsbRemove', 0, 'FastMetering.UsbRemove', '600240112', 'Text', 'Usb fast metering Remove', 0, 1, 0),
+    ('FastMetering.UsbRemoveHigh', 0, 'FastMetering.UsbRemoveHigh', '600240113', 'Text', 'Usb fast metering RemoveHigh', 0, 1, 0),
+    ('FastMetering.UsbRemoveMed', 0, 'FastMetering.UsbRemoveMed', '600240114', 'Text', 'Usb fast metering RemoveMed', 0, 1, 0),
+    ('FastMetering.UsbRemoveLow', 0, 'FastMetering.UsbRemoveLow', '600240115', 'Text', 'Usb fast metering RemoveLow', 0, 1, 0),
+    ('FastMetering.UsbSetBinaryPointMap', 0, 'FastMetering.UsbSetBinaryPointMap', '600240116', 'Text', 'Usb fast metering SetBinaryPointMap', 0, 1, 0),
+    ('FastMetering.UsbClearBinaryPointMap', 0, 'FastMetering.UsbClearBinaryPointMap', '600240117', 'Command', 'Usb fast metering ClearBinaryPointMap', 0, 1, 0),
+    ('FastMetering.SerialReset', 0, 'FastMetering.SerialReset', '600240200', 'Command', 'Serial fast metering Reset', 0, 1, 0),
+    ('FastMetering.SerialClear', 0, 'FastMetering.SerialClear', '600240204', 'Command', 'Serial fast metering Clear', 0, 1, 0),
+    ('FastMetering.SerialAdd', 0, 'FastMetering.SerialAdd', '600240208', 'Text', 'Serial fast metering Add', 0, 1, 0),
+    ('FastMetering.SerialAddHigh', 0, 'FastMetering.SerialAddHigh', '600240209', 'Text', 'Serial fast metering AddHigh', 0, 1, 0),
+    ('FastMetering.SerialAddMed', 0, 'FastMetering.SerialAddMed', '600240210', 'Text', 'Serial fast metering AddMed', 0, 1, 0),
+    ('FastMetering.SerialAddLow', 0, 'FastMetering.SerialAddLow', '600240211', 'Text', 'Serial fast metering AddLow', 0, 1, 0),
+    ('FastMetering.SerialRemove', 0, 'FastMetering.SerialRemove', '600240212', 'Text', 'Serial fast metering Remove', 0, 1, 0),
+    ('FastMetering.SerialRemoveHigh', 0, 'FastMetering.SerialRemoveHigh', '600240213', 'Text', 'Serial fast metering RemoveHigh', 0, 1, 0),
+    ('FastMetering.SerialRemoveMed', 0, 'FastMetering.SerialRemoveMed', '600240214', 'Text', 'Serial fast metering RemoveMed', 0, 1, 0),
+    ('FastMetering.SerialRemoveLow', 0, 'FastMetering.SerialRemoveLow', '600240215', 'Text', 'Serial fast metering RemoveLow', 0, 1, 0),
+    ('FastMetering.SerialSetBinaryPointMap', 0, 'FastMetering.SerialSetBinaryPointMap', '600240216', 'Text', 'Serial fast metering SetBinaryPointMap', 0, 1, 0),
+    ('FastMetering.SerialClearBinaryPointMap', 0, 'FastMetering.SerialClearBinaryPointMap', '600240217', 'Command', 'Serial fast metering ClearBinaryPointMap', 0, 1, 0);
+
 -- Live settings (program RT settings: the real-time monitor sample time the graphs read).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
     ('RealTimeMonitor.RealTimeMonitorSampleTime_GG', 2, 'RealTimeMonitor.RealTimeMonitorSampleTime_GG', '432100200', 'SampleTime', 'RTM Sample Time', 1, 6, 0),

@@ -1,10 +1,13 @@
 // Stand-in for the USB driver's COM interop assembly (USBIOCOMInterOp). No USB driver exists on this machine.
 // By default device enumeration finds none and every call on a device reports that no device is open.
 // When the environment variable USBIO_STANDIN_IMAGE_BYTES holds a byte count, one device is present: a boot
-// loader (BootLoaderStandIn) waiting for a firmware image of that many bytes. Only the members that 003's
-// UsbIoDeviceInstance calls are here, plus BootLoaderStandIn.Received for a test to read back.
+// loader (BootLoaderStandIn) waiting for a firmware image of that many bytes. Otherwise, when USBIO_STANDIN_DEVICE
+// names the device stand-in as address:port, one device is present that hands its bulk transfers on to it
+// (DeviceLinkStandIn). Only the members that 003's UsbIoDeviceInstance calls are here, plus BootLoaderStandIn.Received
+// for a test to read back.
 using System;
 using System.Collections.Generic;
+using System.Net.Sockets;
 
 namespace USBIOCOMInterOp
 {
@@ -130,8 +133,96 @@ namespace USBIOCOMInterOp
     }
 
     /// <summary>
+    /// The device offered when USBIO_STANDIN_DEVICE names the device stand-in as address:port (and no boot loader is
+    /// offered): configuring the device connects to it over TCP; what the host writes to the bulk OUT endpoint is sent
+    /// to it, and what it answers is read from the bulk IN endpoint, as the packets travel over Ethernet. The endpoints
+    /// keep the connection made when they were bound, and unbinding them (closing the device) closes it, so an earlier
+    /// link still closing reads nothing of a later one.
+    /// </summary>
+    public static class DeviceLinkStandIn
+    {
+        public const string AddressVariable = "USBIO_STANDIN_DEVICE";
+
+        private static readonly object Sync = new object();
+
+        /// <summary>The connection made when the device was last configured.</summary>
+        internal static TcpClient Current { get; private set; }
+
+        /// <summary>Whether the setting names a device stand-in, and its address and port.</summary>
+        internal static bool Present(out string host, out int port)
+        {
+            host = null;
+            port = 0;
+            string value = Environment.GetEnvironmentVariable(AddressVariable);
+            int colon = value == null ? -1 : value.LastIndexOf(':');
+            if (colon <= 0) return false;
+            host = value.Substring(0, colon);
+            return int.TryParse(value.Substring(colon + 1), out port) && port > 0;
+        }
+
+        /// <summary>Connects anew; false when no device stand-in answers there.</summary>
+        internal static bool Open()
+        {
+            lock (Sync)
+            {
+                Current = null;
+                string host;
+                int port;
+                if (!Present(out host, out port)) return false;
+                var client = new TcpClient { NoDelay = true };
+                try
+                {
+                    client.Connect(host, port);
+                    Current = client;
+                    return true;
+                }
+                catch (SocketException)
+                {
+                    client.Close();
+                    return false;
+                }
+            }
+        }
+
+        internal static void Close(TcpClient client)
+        {
+            if (client != null) client.Close();
+        }
+
+        internal static bool Send(TcpClient client, byte[] data)
+        {
+            if (client == null) return false;
+            try
+            {
+                client.GetStream().Write(data, 0, data.Length);
+                return true;
+            }
+            catch (Exception e) when (e is System.IO.IOException || e is ObjectDisposedException || e is InvalidOperationException)
+            {
+                return false;
+            }
+        }
+
+        /// <summary>Moves waiting answer bytes into buffer; returns how many, -1 when the connection is closed.</summary>
+        internal static int Give(TcpClient client, byte[] buffer, int max)
+        {
+            if (client == null) return -1;
+            try
+            {
+                int waiting = client.Available;
+                if (waiting == 0) return client.Client.Poll(0, SelectMode.SelectRead) ? -1 : 0;
+                return client.GetStream().Read(buffer, 0, Math.Min(waiting, Math.Min(max, buffer.Length)));
+            }
+            catch (Exception e) when (e is System.IO.IOException || e is ObjectDisposedException || e is SocketException || e is InvalidOperationException)
+            {
+                return -1;
+            }
+        }
+    }
+
+    /// <summary>
     /// One driver interface object. With no device offered every call fails with DEVICE_NOT_OPEN; with the boot
-    /// loader offered it opens as device 0 with a bulk IN endpoint 0x81 and a bulk OUT endpoint 0x01.
+    /// loader or the device link offered it opens as device 0 with a bulk IN endpoint 0x81 and a bulk OUT endpoint 0x01.
     /// </summary>
     public class USBIOInterface3Class
     {
@@ -142,6 +233,7 @@ namespace USBIOCOMInterOp
 
         private bool _open;
         private byte _bound;
+        private TcpClient _link;
 
         // Transfers are polled by ReadData and the device never leaves, so these are never raised.
 #pragma warning disable 67
@@ -158,27 +250,27 @@ namespace USBIOCOMInterOp
         /// <summary>0: only read at high speed, which this device never runs at.</summary>
         public int EndpointFifoSize { get { return 0; } }
 
-        /// <summary>Counts the devices of the interface class: one when the boot loader is offered.</summary>
+        /// <summary>Counts the devices of the interface class: one when the boot loader or the device link is offered.</summary>
         public void EnumerateDevices(string guid, ref int numberOfDevices)
         {
-            int size;
-            numberOfDevices = BootLoaderStandIn.Present(out size) ? 1 : 0;
+            numberOfDevices = Offered() ? 1 : 0;
         }
 
         public void OpenDevice(int index, ref int err)
         {
-            int size;
-            _open = index == 0 && BootLoaderStandIn.Present(out size);
+            _open = index == 0 && Offered();
             err = _open ? Ok : (int)USBIOCOM_ERR_CODES.USBIO_ERR_DEVICE_NOT_PRESENT;
         }
 
-        public void CloseDevice() { _open = false; _bound = 0; }
+        public void CloseDevice() { DeviceLinkStandIn.Close(_link); _link = null; _open = false; _bound = 0; }
         public void AddInterface(int interfaceIndex, int alternateSetting, int maxTransferSize, ref int err) { err = _open ? Ok : NotOpen; }
 
         public void SetConfiguration(int configIndex, ref int err)
         {
             err = _open ? Ok : NotOpen;
-            if (_open) BootLoaderStandIn.StartSession();
+            if (!_open) return;
+            if (BootLoader()) BootLoaderStandIn.StartSession();
+            else if (!DeviceLinkStandIn.Open()) err = (int)USBIOCOM_ERR_CODES.USBIO_ERR_DEVICE_NOT_PRESENT;
         }
 
         public void GetConfiguration(ref byte configValue, ref int err) { err = NotOpen; }
@@ -200,28 +292,58 @@ namespace USBIOCOMInterOp
         }
 
         public void GetStringDescriptor(ref byte[] descriptor, ref int size, byte index, int languageId, ref int err) { size = 0; err = NotOpen; }
-        public void Bind(byte endpointAddress, ref int err) { err = _open ? Ok : NotOpen; if (_open) _bound = endpointAddress; }
-        public void Unbind(ref int err) { err = _bound != 0 ? Ok : NotOpen; _bound = 0; }
+        public void Bind(byte endpointAddress, ref int err)
+        {
+            err = _open ? Ok : NotOpen;
+            if (!_open) return;
+            _bound = endpointAddress;
+            if (!BootLoader()) _link = DeviceLinkStandIn.Current;
+        }
+
+        public void Unbind(ref int err)
+        {
+            err = _bound != 0 ? Ok : NotOpen;
+            DeviceLinkStandIn.Close(_link);
+            _link = null;
+            _bound = 0;
+        }
+
         public void AbortPipe(ref int err) { err = _bound != 0 ? Ok : NotOpen; }
         public void StartReading(int fifoSize, int numberOfBuffers, int maxErrorCount, ref int err) { err = _bound == InEndpoint ? Ok : NotOpen; }
         public void StartWriting(int fifoSize, int numberOfBuffers, int maxErrorCount, int checkWriteStatus, ref int err) { err = _bound == OutEndpoint ? Ok : NotOpen; }
 
-        /// <summary>Hands over the boot loader's waiting answer bytes, none when it has nothing to say.</summary>
+        /// <summary>Hands over the device's waiting answer bytes, none when it has nothing to say.</summary>
         public void ReadData(ref byte[] buffer, ref int byteCount, ref int err)
         {
             if (_bound != InEndpoint) { byteCount = 0; err = NotOpen; return; }
-            byteCount = BootLoaderStandIn.Give(buffer, byteCount);
-            err = Ok;
+            int given = BootLoader() ? BootLoaderStandIn.Give(buffer, byteCount) : DeviceLinkStandIn.Give(_link, buffer, byteCount);
+            byteCount = Math.Max(given, 0);
+            err = given >= 0 ? Ok : (int)USBIOCOM_ERR_CODES.USBIO_ERR_DEVICE_NOT_PRESENT;
         }
 
         public void WriteData(ref byte[] buffer, int userId, ref int err)
         {
             if (_bound != OutEndpoint) { err = NotOpen; return; }
-            BootLoaderStandIn.Take(buffer);
-            err = Ok;
+            bool taken = true;
+            if (BootLoader()) BootLoaderStandIn.Take(buffer);
+            else taken = DeviceLinkStandIn.Send(_link, buffer);
+            err = taken ? Ok : (int)USBIOCOM_ERR_CODES.USBIO_ERR_DEVICE_NOT_PRESENT;
         }
 
         public void ResetDevice(ref int err) { err = NotOpen; }
+
+        private static bool BootLoader()
+        {
+            int size;
+            return BootLoaderStandIn.Present(out size);
+        }
+
+        private static bool Offered()
+        {
+            string host;
+            int port;
+            return BootLoader() || DeviceLinkStandIn.Present(out host, out port);
+        }
         public void ResetPipe(ref int err) { err = _bound != 0 ? Ok : NotOpen; }
     }
 }

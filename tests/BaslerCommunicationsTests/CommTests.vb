@@ -175,6 +175,28 @@ Public Class CommTests
     End Sub
 
     <Fact>
+    Public Sub UsbLinkToTheDevice_StaysOpenWhileIdle_AndCarriesRequests()
+        Using sim As Simulator = StartSimulator()
+            ' The USB driver stand-in offers one device, which hands its transfers on to the device stand-in named here.
+            Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, "127.0.0.1:" & sim.Server.Port)
+            Try
+                Using conn As New Comm(IConnection.ConnectionMethod.USB, New DeviceDirectory())
+                    conn.Initialize(New CommMetrics(), 1024)
+                    conn.Connect()
+                    Assert.True(conn.IsOpen)
+                    ' Longer than a read waits for an answer the device owes (UsbDeviceController.ReadTimeoutMs): the packet
+                    ' layer's receive loop reads on while nothing is asked.
+                    Thread.Sleep(5500)
+                    Assert.True(conn.IsOpen)
+                    Assert.Equal("PCS-250", conn.GetModelName())
+                End Using
+            Finally
+                Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, Nothing)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LostLinkIsReportedAndLaterRequestsFail()
         Dim sim As Simulator = StartSimulator()
         Using conn As Comm = Connect(sim)

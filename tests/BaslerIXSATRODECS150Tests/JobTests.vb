@@ -1,5 +1,6 @@
 Imports System.IO
 Imports Basler.IXSATRO.CustomControls
+Imports Basler.IXSATRO.Communications
 
 ''' <summary>
 ''' The DECS-150's jobs, each through the plug-in's own domain, rules and controllers as the shell starts them
@@ -242,6 +243,45 @@ Public Class JobTests
             Assert.Equal(BitConverter.GetBytes(125.0F).Reverse().ToArray(), sim.Device.GetValue(505000002UI))
             Assert.Equal(1, sim.Device.SaveCount)
             domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>The DECS-150 connected over USB: the USB driver stand-in hands the transfers on to the device stand-in.</summary>
+Public Class UsbConnectionTests
+
+    <Fact>
+    Public Sub UsbConnection_ReachesTheDeviceStandIn_MetersRegistered_SettingsUploaded()
+        Using sim = StartDevice("--value", "2147549225=" & Ascii("D0000043"), "--meter-key", "300000000"), closer As New DialogCloser()
+            ' The USB driver stand-in offers one device, which hands its transfers on to the device stand-in named here.
+            Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, "127.0.0.1:" & sim.Server.Port)
+            Try
+                Dim domain As Domain = StartDomain()
+                Dim device As DeviceDirectory = DeviceAt(sim)
+                device.DefaultConnectMethod = IConnection.ConnectionMethod.USB
+                domain.SetDeviceDirectory(device)
+                Assert.True(DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.USB, device), String.Join(" | ", closer.Texts))
+                Assert.Equal("D0000043", domain.GetSettingValue("SerialNum"))
+                ' As the main window turns live mode on once the connect's download is done; the DECS-150 only sends in it.
+                domain.IsLiveMode = True
+
+                ' Over USB a meter screen registers its keys with the device (fast metering, 6002401xx).
+                Dim meter = OpenMeter(domain, "Generator Primary")
+                Dim shown As BaslerMeterValue = Find(Of BaslerMeterValue)(meter, "GenVab")
+                Assert.True(WaitFor(Function() Val(shown.Value) > 0), "shown: " & shown.Value)
+                DirectCast(meter.View, Form).Close()
+
+                domain.SaveSetting("GenBusConfig.RatedKVA", "150")
+                domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
+                Pump()
+                Assert.Equal(BitConverter.GetBytes(150.0F).Reverse().ToArray(), sim.Device.GetValue(505000002UI))
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                Assert.False(domain.IsConnected)
+                Assert.DoesNotContain(closer.Texts, Function(text) text.Contains("Unable to register"))
+            Finally
+                Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, Nothing)
+            End Try
         End Using
     End Sub
 
