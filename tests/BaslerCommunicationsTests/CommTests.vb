@@ -90,6 +90,17 @@ Public Class CommTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptyTextReadsBackEmpty_NotAsANul()
+        Using sim As Simulator = StartSimulator(), conn As Comm = Connect(sim)
+            ' A device with nothing stored for a text setting answers it with no bytes.
+            sim.Device.SetValue(3004, New Byte() {})
+            Dim request As RequestParameters = Nothing
+            Assert.False(Execute(conn, CommandPacket.Commands.Read, request, Pair("3004", "", DeviceDataType.String)).ResponseHadError)
+            Assert.Equal(String.Empty, request.KVPairs(0).Value)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ErrorRepliesReachTheCallerWithTheirCodes()
         Using sim As Simulator = StartSimulator(), conn As Comm = Connect(sim)
             Dim request As RequestParameters = Nothing

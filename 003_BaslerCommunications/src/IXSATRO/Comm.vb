@@ -729,7 +729,8 @@ Namespace Global.Basler.IXSATRO.Communications
                 If bytes.Count = 0 AndAlso Not answersByKey.Contains(key) Then Continue For
                 data.Buffer = bytes.ToArray()
                 Try
-                    data.Value = BinaryUtils.ConvertHexToAscii(BinaryUtils.ByteArrayToHex(data.Buffer, False), data.Type, True)
+                    ' An empty value stays empty: ByteArrayToHex gives "00" for no bytes, which reads as a NUL.
+                    data.Value = If(data.Buffer.Length = 0, String.Empty, BinaryUtils.ConvertHexToAscii(BinaryUtils.ByteArrayToHex(data.Buffer, False), data.Type, True))
                 Catch ex As Exception
                     CommUtils.AddEventToEventLog(String.Format("{0}: value of key {1} does not convert to {2}", request.Description, data.Key, data.Type))
                 End Try
