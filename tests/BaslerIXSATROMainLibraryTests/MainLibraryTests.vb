@@ -1,6 +1,9 @@
 Imports System.IO
 Imports System.Windows.Forms
 
+' The tests make forms; Mono's Windows Forms takes them on one thread at a time only.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>The CC field rules of BaseRules.</summary>
 Public Class CCFieldTests
 

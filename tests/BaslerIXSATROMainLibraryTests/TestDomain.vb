@@ -5,9 +5,6 @@ Imports Basler.DeviceLibrary
 Imports Basler.IXSATRO.Communications
 Imports Basler.Utilities
 
-' The tests make forms; Mono's Windows Forms takes them on one thread at a time only.
-<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>Device rules with no style number handling of their own.</summary>
 Friend Class TestRules
     Inherits BaseRules
