@@ -38,8 +38,11 @@ Friend Module Pcs
         GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
             Invoke(tree, {New KeyEventArgs(Keys.Enter)})
         Pump(300)
-        ' A view opened from the tree is tagged with the node's tree address.
-        Return domain.SettingControllers.Controllers.FirstOrDefault(Function(c) c.View IsNot Nothing AndAlso Equals(c.View.Tag, node.Tag))
+        ' A view opened from the tree is tagged with the node's tree address. On a busy machine the 100 ms pick can
+        ' still be pending after the pump (a later Enter is then ignored), so the view is waited for.
+        Dim isOpen As Func(Of BaseController, Boolean) = Function(c) c.View IsNot Nothing AndAlso Equals(c.View.Tag, node.Tag)
+        WaitFor(Function() domain.SettingControllers.Controllers.Any(isOpen))
+        Return domain.SettingControllers.Controllers.FirstOrDefault(isOpen)
     End Function
 
     ''' <summary>The device stand-in as model "PCS-250", its keys and defaults from the database.</summary>
