@@ -32,6 +32,8 @@ Friend Module Dgc
         tree.SelectedNode = AllNodes(tree.Nodes).First(Function(n) n.Text = text)
         GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {New KeyEventArgs(Keys.Enter)})
         Pump(300)
+        ' The tree picks the node from a 100 ms timer, which a busy machine may hold back past the pump.
+        WaitFor(Function() domain.SettingControllers.Controllers.Any(Function(c) c.View.Text = text))
         Dim found As BaseController = domain.SettingControllers.Controllers.FirstOrDefault(Function(c) c.View.Text = text)
         If found Is Nothing Then Throw New Exception(text & " did not open")
         Return found

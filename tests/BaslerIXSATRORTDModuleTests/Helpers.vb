@@ -23,6 +23,8 @@ Friend Module Rtd
         ' The explorer opens a screen on a click or on Enter (010 MainMDITreeView): Enter is pressed here.
         GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {New KeyEventArgs(Keys.Enter)})
         Pump(500)
+        ' The tree picks the node from a 100 ms timer, which a busy machine may hold back past the pump.
+        WaitFor(Function() domain.SettingControllers.Controllers.Any(Function(c) c.View.TabText.StartsWith(text)))
         Dim found As BaseController = domain.SettingControllers.Controllers.FirstOrDefault(Function(c) c.View.TabText.StartsWith(text))
         If found Is Nothing Then Throw New Exception(text & " did not open; open: " & String.Join(", ", domain.SettingControllers.Controllers.Select(Function(c) c.GetType().Name & "/" & c.View.TabText)))
         Return found
