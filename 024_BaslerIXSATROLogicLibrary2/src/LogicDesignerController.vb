@@ -104,8 +104,8 @@ Public Class LogicDesignerController
         _databaseFileHandler = databaseFileHandler
         _databaseStrings = databaseStrings
         _deviceLogicRules = deviceLogicRules
-        ' SynchronizingObject makes Elapsed run on the view's UI thread, so the handlers may touch
-        ' controls directly. Both timers start disabled; the first delays setup after activation
+        ' SynchronizingObject makes Elapsed run on the view's UI thread once the view has its window,
+        ' so the handlers may touch controls directly. Both timers start disabled; the first delays setup after activation
         ' by 500 ms, the second drives simulation every 250 ms until the user's delay replaces it.
         _viewActivatedTimer = New Timers.Timer(500) With {.Enabled = False, .SynchronizingObject = view}
         _logicSimulatorTimer = New Timers.Timer(250) With {.Enabled = False, .SynchronizingObject = view}
@@ -127,6 +127,12 @@ Public Class LogicDesignerController
         ' System.Timers.Timer repeats by default, so it is stopped at once to make each
         ' ViewActivated call run this handler one time.
         _viewActivatedTimer.Stop()
+        ' Before the view has its window the timer runs Elapsed on a pool thread, where the set-up fails and
+        ' the timer drops the exception (the designer stayed on "Initializing..."): it waits for the window.
+        If Not _view.IsHandleCreated OrElse _view.InvokeRequired Then
+            _viewActivatedTimer.Start()
+            Return
+        End If
         Using log.DebugCall
             If (_diagramController Is Nothing) Then
                 ' Only the first activation waits 500 ms; later activations reuse the timer at 100

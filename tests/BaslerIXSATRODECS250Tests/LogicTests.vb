@@ -62,4 +62,27 @@ Public Class LogicTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Logic_ActivatedBeforeItsWindowExists_LoadsOnceShown()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim item As TreeViewCollection.TreeViewItem = domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = "Programmable Logic")
+                Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Settings), BaseSettingsController)
+                controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.UsesSettingGroups, item.ViewName, item.ControllerName)
+                ' Activated while the view has no window yet: the designer's set-up timer fired on a pool thread,
+                ' failed there unseen and the designer stayed on "Initializing...".
+                controller.ViewActivated()
+                Pump(1000)
+                DirectCast(controller.View, Form).Show()
+                Dim dock = Find(Of WeifenLuo.WinFormsUI.Docking.DockPanel)(controller, "uiDockPanel")
+                Assert.True(WaitFor(Function() dock.Visible, 10000), Find(Of Control)(controller, "uiBusyLabel").Text)
+                Assert.Equal(2, dock.Documents.Count())
+            Finally
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
 End Class
