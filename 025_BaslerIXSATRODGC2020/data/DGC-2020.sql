@@ -267,7 +267,9 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_81Group.overPickup', '62'), ('_81Group.overDelay', '10'), ('_81Group.overAlarmConfig', '0'), ('_81Group.overHysteresis', '1'),
     ('_81Group.inhibitVolts', '70'), ('_81Group.altFreqScaleFactor', '100'),
     ('statusGroup.statusLeds', '0'),
-    ('EngineerPassword', 'ENG'), ('OEMPassword', 'OEM'), ('SettingsPassword', 'SET'), ('OperatorPassword', 'OP');
+    ('EngineerPassword', 'ENG'), ('OEMPassword', 'OEM'), ('SettingsPassword', 'SET'), ('OperatorPassword', 'OP'),
+    -- The device's logic picture until one is uploaded: the text DEFAULT (as the device stand-in's file key holds it).
+    ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54');
 
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
 -- Also the values Domain reads from the live collection (style number, input functions, status bitmap).

@@ -41,12 +41,9 @@ Friend Module Dgc
         Return OpenScreen(domain, domain.Dac.SettingsTreeView.Values.Single(Function(t) t.TreeNodeName = treeNodeName))
     End Function
 
-    ''' <summary>
-    ''' The device stand-in as model "DGC-2020", its keys and defaults from the database; its logic file holds a logic
-    ''' text and its logic picture file an empty compressed picture, as a read of all settings and logic expects.
-    ''' </summary>
+    ''' <summary>The device stand-in as model "DGC-2020", its keys and defaults from the database.</summary>
     Friend Function StartDevice(ParamArray extra() As String) As DeviceSimulator.Simulator
-        Return StartSimulator("DGC-2020", "DGC-2020.dat", {"--value", "34603009=" & Ascii("LOGIC"), "--value", "34603010=78DA030000000001"}.Concat(extra).ToArray())
+        Return StartSimulator("DGC-2020", "DGC-2020.dat", extra)
     End Function
 
     Friend Function Connect(domain As Domain, sim As DeviceSimulator.Simulator) As Boolean

@@ -617,11 +617,12 @@ Public Class DeviceJobTests
 
     <Fact>
     Public Sub Device_InfoReadOnConnect_SettingsAndLogicDownloaded_SettingsUploaded()
-        Using sim = StartDevice("--value", "13369349=" & Ascii("H00000042"), "--value", "263427=" & "3F4CCCCD"), closer As New DialogCloser()
+        Using sim = StartDevice("--value", "13369349=" & Ascii("H00000042"), "--value", "263427=" & "3F4CCCCD", "--value", "34603009=" & Ascii("LOGIC")), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
             Try
-                ' Connecting reads the device info and all settings and logic.
+                ' Connecting reads the device info and all settings and logic (the logic picture as the database's default).
                 Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.DoesNotContain(closer.Texts, Function(t) t.Contains("Failed"))
                 Assert.True(WaitFor(Function() domain.GetSettingValue("SerialNum") = "H00000042"))
                 Assert.Equal("0.8", domain.GetSettingValue("govBiasGroup.PulseWidth"))
                 Assert.Equal("LOGIC", domain.Dac.SettingsFileData.LogicData(0).PLCCode)
