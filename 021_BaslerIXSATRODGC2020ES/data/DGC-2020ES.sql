@@ -62,12 +62,12 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
     ('Command', 'Command', 'Byte', '0', '255', '1', ''),
     ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
     ('File', 'File', 'FileStream', '', '', '', ''),
-    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', ''),
+    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'None'),
     ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'Volts'),
-    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', ''),
-    ('Power', 'Power', 'UINT32', '5', '9999', '1', ''),
-    ('PF', 'PF', 'Single', '0.5', '1', '0.01', ''),
-    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', ''),
+    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', 'None'),
+    ('Power', 'Power', 'UINT32', '5', '9999', '1', 'None'),
+    ('PF', 'PF', 'Single', '0.5', '1', '0.01', 'None'),
+    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', 'None'),
     ('Delay', 'Delay', 'Single', '0', '30', '0.1', 'Seconds'),
     ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'Volts'),
     ('Percent', 'Percent', 'UINT16', '0', '100', '1', 'Percent');
@@ -311,55 +311,57 @@ INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
 INSERT INTO LogicElements (ElementName, PalettePosition, Version, Description) VALUES
     ('PRESTARTOUT', 1, 1, 'Pre-Start Output'), ('STARTOUTPUT', 2, 1, 'Start Output'), ('RUNOUTPUT', 3, 1, 'Run Output'),
     ('GENBRK', 4, 1, 'Generator Breaker'), ('MAINSBRK', 5, 1, 'Mains Breaker'), ('MTUSPDDMDSW', 6, 1, 'Speed Demand Switch');
-INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, IsLogicVariable) VALUES
-    ('9', 'Status', 'Status', 'STATUS', 'False'),
-    ('9.1', 'Gen Breaker Status', 'Gen Breaker Status', 'GENBRKSTA', 'True'),
-    ('9.2', 'Mains Breaker Status', 'Mains Breaker Status', 'MAINSBRKSTA', 'True'),
-    ('9.3', 'Input 1', 'Input 1', 'IN1', 'True'),
-    ('9.4', 'Input 2', 'Input 2', 'IN2', 'True'),
-    ('9.5', 'Input 3', 'Input 3', 'IN3', 'True'),
-    ('9.6', 'Input 4', 'Input 4', 'IN4', 'True'),
-    ('9.7', 'Input 5', 'Input 5', 'IN5', 'True'),
-    ('9.8', 'Input 6', 'Input 6', 'IN6', 'True'),
-    ('9.9', 'Input 7', 'Input 7', 'IN7', 'True'),
-    ('9.10', 'Input 8', 'Input 8', 'IN8', 'True'),
-    ('9.11', 'Input 9', 'Input 9', 'IN9', 'True'),
-    ('9.12', 'Input 10', 'Input 10', 'IN10', 'True'),
-    ('9.13', 'Input 11', 'Input 11', 'IN11', 'True'),
-    ('9.14', 'Input 12', 'Input 12', 'IN12', 'True'),
-    ('9.15', 'Input 13', 'Input 13', 'IN13', 'True'),
-    ('9.16', 'Input 14', 'Input 14', 'IN14', 'True'),
-    ('9.17', 'Input 15', 'Input 15', 'IN15', 'True'),
-    ('9.18', 'Input 16', 'Input 16', 'IN16', 'True'),
-    ('9.19', 'Input 17', 'Input 17', 'IN17', 'True'),
-    ('9.20', 'Output 1', 'Output 1', 'OUT1', 'True'),
-    ('9.21', 'Output 2', 'Output 2', 'OUT2', 'True'),
-    ('9.22', 'Output 3', 'Output 3', 'OUT3', 'True'),
-    ('9.23', 'Output 4', 'Output 4', 'OUT4', 'True'),
-    ('9.24', 'Output 5', 'Output 5', 'OUT5', 'True'),
-    ('9.25', 'Output 6', 'Output 6', 'OUT6', 'True'),
-    ('9.26', 'Output 7', 'Output 7', 'OUT7', 'True'),
-    ('9.27', 'Output 8', 'Output 8', 'OUT8', 'True'),
-    ('9.28', 'Output 9', 'Output 9', 'OUT9', 'True'),
-    ('9.29', 'Output 10', 'Output 10', 'OUT10', 'True'),
-    ('9.30', 'Output 11', 'Output 11', 'OUT11', 'True'),
-    ('9.31', 'Output 12', 'Output 12', 'OUT12', 'True'),
-    ('9.32', 'Output 13', 'Output 13', 'OUT13', 'True'),
-    ('9.33', 'Output 14', 'Output 14', 'OUT14', 'True'),
-    ('9.34', 'Output 15', 'Output 15', 'OUT15', 'True'),
-    ('9.35', 'Output 16', 'Output 16', 'OUT16', 'True'),
-    ('9.36', 'Output 17', 'Output 17', 'OUT17', 'True'),
-    ('9.37', 'Output 18', 'Output 18', 'OUT18', 'True'),
-    ('9.38', 'Output 19', 'Output 19', 'OUT19', 'True'),
-    ('9.39', 'Output 20', 'Output 20', 'OUT20', 'True'),
-    ('9.40', 'Output 21', 'Output 21', 'OUT21', 'True'),
-    ('9.41', 'Output 22', 'Output 22', 'OUT22', 'True'),
-    ('9.42', 'Output 23', 'Output 23', 'OUT23', 'True'),
-    ('9.43', 'Output 24', 'Output 24', 'OUT24', 'True'),
-    ('9.44', 'Output 25', 'Output 25', 'OUT25', 'True'),
-    ('9.45', 'Output 26', 'Output 26', 'OUT26', 'True'),
-    ('9.46', 'Output 27', 'Output 27', 'OUT27', 'True'),
-    ('9.47', 'Output 28', 'Output 28', 'OUT28', 'True');
+INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
+    ('1', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
+    ('1.1', 'Input 1', 'Input 1', 'IN1', 'IN1', 'PhysicalInput', 1, 'True'),
+    ('1.2', 'Input 2', 'Input 2', 'IN2', 'IN2', 'PhysicalInput', 2, 'True'),
+    ('1.3', 'Input 3', 'Input 3', 'IN3', 'IN3', 'PhysicalInput', 3, 'True'),
+    ('1.4', 'Input 4', 'Input 4', 'IN4', 'IN4', 'PhysicalInput', 4, 'True'),
+    ('1.5', 'Input 5', 'Input 5', 'IN5', 'IN5', 'PhysicalInput', 5, 'True'),
+    ('1.6', 'Input 6', 'Input 6', 'IN6', 'IN6', 'PhysicalInput', 6, 'True'),
+    ('1.7', 'Input 7', 'Input 7', 'IN7', 'IN7', 'PhysicalInput', 7, 'True'),
+    ('1.8', 'Input 8', 'Input 8', 'IN8', 'IN8', 'PhysicalInput', 8, 'True'),
+    ('1.9', 'Input 9', 'Input 9', 'IN9', 'IN9', 'PhysicalInput', 9, 'True'),
+    ('1.10', 'Input 10', 'Input 10', 'IN10', 'IN10', 'PhysicalInput', 10, 'True'),
+    ('1.11', 'Input 11', 'Input 11', 'IN11', 'IN11', 'PhysicalInput', 11, 'True'),
+    ('1.12', 'Input 12', 'Input 12', 'IN12', 'IN12', 'PhysicalInput', 12, 'True'),
+    ('1.13', 'Input 13', 'Input 13', 'IN13', 'IN13', 'PhysicalInput', 13, 'True'),
+    ('1.14', 'Input 14', 'Input 14', 'IN14', 'IN14', 'PhysicalInput', 14, 'True'),
+    ('1.15', 'Input 15', 'Input 15', 'IN15', 'IN15', 'PhysicalInput', 15, 'True'),
+    ('1.16', 'Input 16', 'Input 16', 'IN16', 'IN16', 'PhysicalInput', 16, 'True'),
+    ('1.17', 'Input 17', 'Input 17', 'IN17', 'IN17', 'PhysicalInput', 17, 'True'),
+    ('2', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
+    ('2.1', 'Output 1', 'Output 1', 'OUT1', 'OUT1', 'PhysicalOutput', 101, 'True'),
+    ('2.2', 'Output 2', 'Output 2', 'OUT2', 'OUT2', 'PhysicalOutput', 102, 'True'),
+    ('2.3', 'Output 3', 'Output 3', 'OUT3', 'OUT3', 'PhysicalOutput', 103, 'True'),
+    ('2.4', 'Output 4', 'Output 4', 'OUT4', 'OUT4', 'PhysicalOutput', 104, 'True'),
+    ('2.5', 'Output 5', 'Output 5', 'OUT5', 'OUT5', 'PhysicalOutput', 105, 'True'),
+    ('2.6', 'Output 6', 'Output 6', 'OUT6', 'OUT6', 'PhysicalOutput', 106, 'True'),
+    ('2.7', 'Output 7', 'Output 7', 'OUT7', 'OUT7', 'PhysicalOutput', 107, 'True'),
+    ('2.8', 'Output 8', 'Output 8', 'OUT8', 'OUT8', 'PhysicalOutput', 108, 'True'),
+    ('2.9', 'Output 9', 'Output 9', 'OUT9', 'OUT9', 'PhysicalOutput', 109, 'True'),
+    ('2.10', 'Output 10', 'Output 10', 'OUT10', 'OUT10', 'PhysicalOutput', 110, 'True'),
+    ('2.11', 'Output 11', 'Output 11', 'OUT11', 'OUT11', 'PhysicalOutput', 111, 'True'),
+    ('2.12', 'Output 12', 'Output 12', 'OUT12', 'OUT12', 'PhysicalOutput', 112, 'True'),
+    ('2.13', 'Output 13', 'Output 13', 'OUT13', 'OUT13', 'PhysicalOutput', 113, 'True'),
+    ('2.14', 'Output 14', 'Output 14', 'OUT14', 'OUT14', 'PhysicalOutput', 114, 'True'),
+    ('2.15', 'Output 15', 'Output 15', 'OUT15', 'OUT15', 'PhysicalOutput', 115, 'True'),
+    ('2.16', 'Output 16', 'Output 16', 'OUT16', 'OUT16', 'PhysicalOutput', 116, 'True'),
+    ('2.17', 'Output 17', 'Output 17', 'OUT17', 'OUT17', 'PhysicalOutput', 117, 'True'),
+    ('2.18', 'Output 18', 'Output 18', 'OUT18', 'OUT18', 'PhysicalOutput', 118, 'True'),
+    ('2.19', 'Output 19', 'Output 19', 'OUT19', 'OUT19', 'PhysicalOutput', 119, 'True'),
+    ('2.20', 'Output 20', 'Output 20', 'OUT20', 'OUT20', 'PhysicalOutput', 120, 'True'),
+    ('2.21', 'Output 21', 'Output 21', 'OUT21', 'OUT21', 'PhysicalOutput', 121, 'True'),
+    ('2.22', 'Output 22', 'Output 22', 'OUT22', 'OUT22', 'PhysicalOutput', 122, 'True'),
+    ('2.23', 'Output 23', 'Output 23', 'OUT23', 'OUT23', 'PhysicalOutput', 123, 'True'),
+    ('2.24', 'Output 24', 'Output 24', 'OUT24', 'OUT24', 'PhysicalOutput', 124, 'True'),
+    ('2.25', 'Output 25', 'Output 25', 'OUT25', 'OUT25', 'PhysicalOutput', 125, 'True'),
+    ('2.26', 'Output 26', 'Output 26', 'OUT26', 'OUT26', 'PhysicalOutput', 126, 'True'),
+    ('2.27', 'Output 27', 'Output 27', 'OUT27', 'OUT27', 'PhysicalOutput', 127, 'True'),
+    ('2.28', 'Output 28', 'Output 28', 'OUT28', 'OUT28', 'PhysicalOutput', 128, 'True'),
+    ('3', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False'),
+    ('3.1', 'Gen Breaker Status', 'Gen Breaker Status', 'GENBRKSTA', 'GENBRKSTA', 'PhysicalInput', 201, 'True'),
+    ('3.2', 'Mains Breaker Status', 'Mains Breaker Status', 'MAINSBRKSTA', 'MAINSBRKSTA', 'PhysicalInput', 202, 'True');
 -- The relay functions of the pre-start, start and run outputs (0 = no function: DeviceLogicRules disables the element).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -417,7 +419,7 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
     ('PickupPhaseImbalance', 'PickupPhaseImbalance', 'UINT16', '5', '100', '1', 'Volts'),
     ('PickupAmps', 'PickupAmps', 'Single', '0.18', '7.75', '0.01', 'Amps'),
     ('InhibitFreq', 'InhibitFreq', 'UINT16', '20', '400', '1', 'Hertz'),
-    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', '');
+    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', 'None');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
     ('_27View', '', 1, 1, 0), ('_47View', '', 1, 1, 0), ('_50View', '', 1, 1, 0), ('_59View', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -738,7 +740,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- (CrankSettingsController on 017's BaseCrankSettingsController: an NFPA level locks the cranking style's times)
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('Address', 'Address', 'Byte', '1', '253', '1', ''),
+    ('Address', 'Address', 'Byte', '0', '253', '1', 'None'),
     ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'Seconds');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemoteSetupView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -855,7 +857,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
     ('BattVolts', 'BattVolts', 'Single', '6', '32', '0.1', 'Volts'),
-    ('CoolTemp', 'CoolTemp', 'UINT16', '35', '150', '1', '');
+    ('CoolTemp', 'CoolTemp', 'UINT16', '35', '150', '1', 'None');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('PrealarmSettingsView', '', 1, 1, 0);
 WITH p(name, text, ord, attr) AS (VALUES
         ('LoBattVoltThreshold', 'Low Battery Voltage', 0, 'BattVolts'), ('WeakBattVoltThreshold', 'Weak Battery Voltage', 1, 'BattVolts'),
@@ -1010,7 +1012,7 @@ UPDATE ObjectDefinitions SET SettingKey = '458845' WHERE SettingName = 'crankGro
 UPDATE ObjectDefinitions SET SettingKey = '458779' WHERE SettingName = 'crankGroup.ContinuousCrankTime';
 UPDATE ObjectDefinitions SET SettingKey = '720915' WHERE SettingName = 'prealarmGroup.LoCoolTemp';
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('CrankCycles', 'CrankCycles', 'Byte', '1', '7', '1', ''), ('FlyWheelTeeth', 'FlyWheelTeeth', 'UINT16', '1', '50', '1', '');
+    ('CrankCycles', 'CrankCycles', 'Byte', '1', '7', '1', 'None'), ('FlyWheelTeeth', 'FlyWheelTeeth', 'UINT16', '1', '50', '1', 'None');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SystemSettingsView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('SystemSettingsView', 'SystemUnits', 'GroupBox', 0, 'System Units', -1, 'M', ''),
@@ -1079,7 +1081,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- Alarms (AlarmSettingsController: the low fuel level alarm only for the fuel level function, the low coolant level
 -- alarm only with ECU support)
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('AlarmTemp', 'AlarmTemp', 'UINT16', '100', '280', '1', '');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('AlarmTemp', 'AlarmTemp', 'UINT16', '100', '280', '1', 'None');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('AlarmSettingsView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('AlarmSettingsView', 'HighCoolTemp', 'GroupBox', 0, 'High Coolant Temperature', -1, 'M', ''),

@@ -96,6 +96,10 @@ Public Class JobTests
                 ' The designer sets itself up on its own timer, then lays out the file's diagram on its pages.
                 Dim view As Control = DirectCast(controller.View, Control)
                 Assert.True(WaitFor(Function() Flatten(view).Any(Function(c) c.GetType().Name = "LogicLayerView" AndAlso c.Text = "Main Logic")))
+                ' Its inputs and outputs panel lists the device's inputs, outputs and breaker status points.
+                Dim io = Flatten(view).OfType(Of TreeView)().First(Function(tv) tv.Parent.GetType().Name = "LogicTreeView")
+                Assert.Equal({"Inputs", "Outputs", "Status"}, io.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+                Assert.Equal(28, io.Nodes("2").Nodes.Count)
                 Assert.Empty(closer.Texts)
             Finally
                 domain.MainView.Close()

@@ -32,6 +32,24 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub SystemSettings_AUnitlessNumericBoxShowsItsValue_AndRefusesOneOutOfRange()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            Try
+                Dim controller As BaseController = OpenScreen(domain, "System Settings")
+                ' Its element attribute's unit is the database's None: with none, its limits never loaded (the box
+                ' stayed empty and took any value).
+                Dim teeth = Find(Of NumericTextBoxAndLabel)(DirectCast(controller.View, Control), "Panel2NumFlyWheelTeethx10")
+                Assert.Equal("12", teeth.Text)
+                TypeInto(teeth, "99")
+                Assert.Equal("12", domain.GetSettingValue("systemGroup.numFlyWheelTeeth"))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RatedData_ItsDialogShowsTheWorkedOutRatings_AndOkPutsTheCtIntoTheStyleNumber()
         Dim domain As Domain = OpenNew()
         Using New DialogCloser()
