@@ -135,7 +135,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('StyleNum', 2, 'StyleNum', '13369382', 'Text', 'Style Number', 1, 0, '', 0),
     -- Style number: the whole number and its parts (file, with the StyleChart lists; Domain.UpdateStyleParts)
     ('StyleNumber.StyleNumber', 1, 'StyleNumber.StyleNumber', '', 'Text', 'Style Number', 1, 1, '', 1),
-    ('StyleNumber.CT', 1, 'StyleNumber.CT', '', 'List', 'Current Sensing Input', 1, 1, 'StyleNumber.CT', 0),
+    ('StyleNumber.CT;0+', 1, 'StyleNumber.CT', '', 'List', 'Current Sensing Input', 1, 1, 'StyleNumber.CT', 0),
     ('StyleNumber.EngineSensing', 1, 'StyleNumber.EngineSensing', '', 'List', 'Engine Sensing', 1, 1, 'StyleNumber.EngineSensing', 0),
     ('StyleNumber.MainsFailure', 1, 'StyleNumber.MainsFailure', '', 'List', 'Mains Failure', 1, 1, 'StyleNumber.MainsFailure', 0),
     ('StyleNumber.CustomerCode', 1, 'StyleNumber.CustomerCode', '', 'Text', 'Customer Code', 1, 1, 'StyleNumber.CustomerCode', 0),
@@ -504,7 +504,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 
 -- ===================================================================================================
 -- Rated data (RatedDataController, a 010 BaseRelationController): the generator's ratings, its transformers and
--- CT style (StyleNumber.CT, answered through ObjectCompatibility), and the values worked out from them.
+-- CT style (StyleNumber.CT, answered through ObjectCompatibility, whose object IDs end in ';' and their CC field), and
+-- the values worked out from them.
 -- ===================================================================================================
 CREATE TABLE ControlRelations (ControlRelationName TEXT NOT NULL PRIMARY KEY, ControlDependencies TEXT NOT NULL DEFAULT '');
 CREATE TABLE ControlSettingRelations (ControlSettingRelationID INTEGER NOT NULL PRIMARY KEY, ControlRelationName TEXT NOT NULL,
@@ -531,7 +532,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('RatedDataView', 'Calc.RatedKvar', 'NumericTextBox', 17, 'Rated kvar', -1, 'M', ''),
     ('RatedDataView', 'Calc.RatedSecondaryPhaseAmps', 'NumericTextBox', 18, 'Rated Secondary Phase Amps', -1, 'M', ''),
     ('RatedDataView', 'Calc.RatedSecondaryVolts', 'NumericTextBox', 19, 'Rated Secondary Volts', -1, 'M', '');
-INSERT INTO ObjectCompatibility (ControlID, ObjectID) VALUES ('RatedDataView__:STGenCtType', 'StyleNumber.CT');
+INSERT INTO ObjectCompatibility (ControlID, ObjectID) VALUES ('RatedDataView__:STGenCtType', 'StyleNumber.CT;0+');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1.3', 'Rated Data', 'RatedDataView', 'RatedDataController');
 

@@ -177,8 +177,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('FontModulePartNum', 2, 'FontModulePartNum', '13369354', 'Text', 'Font Part Number', 1, 0, '', 0),
     -- Style number: the whole number and its parts (file, with the StyleChart lists; Domain.UpdateStyleParts)
     ('StyleNumber.StyleNumber', 1, 'StyleNumber.StyleNumber', '', 'Text', 'Style Number', 1, 1, '', 1),
-    ('StyleNumber.CT', 1, 'StyleNumber.CT', '', 'List', 'Current Sensing Input', 1, 1, 'StyleNumber.CT', 0),
-    ('StyleNumber.GenFrequency', 1, 'StyleNumber.GenFrequency', '', 'List', 'Generator Frequency', 1, 1, 'StyleNumber.GenFrequency', 0),
+    ('StyleNumber.CT;0+', 1, 'StyleNumber.CT', '', 'List', 'Current Sensing Input', 1, 1, 'StyleNumber.CT', 0),
+    ('StyleNumber.GenFrequency;0+', 1, 'StyleNumber.GenFrequency', '', 'List', 'Generator Frequency', 1, 1, 'StyleNumber.GenFrequency', 0),
     ('StyleNumber.RelayOutputs', 1, 'StyleNumber.RelayOutputs', '', 'List', 'Output Contacts', 1, 1, 'StyleNumber.RelayOutputs', 0),
     ('StyleNumber.RS485', 1, 'StyleNumber.RS485', '', 'List', 'Internal RS-485 Port', 1, 1, 'StyleNumber.RS485', 0),
     ('StyleNumber.BatteryBackup', 1, 'StyleNumber.BatteryBackup', '', 'List', 'Battery Backup for RTC', 1, 1, 'StyleNumber.BatteryBackup', 0),
@@ -1171,7 +1171,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 
 -- ===================================================================================================
 -- Rated data (RatedDataController, a 010 BaseRelationController): the generator's ratings, its CT and frequency
--- style (the style-number settings, answered through ObjectCompatibility) and the values worked out from them.
+-- style (the style-number settings, answered through ObjectCompatibility, whose object IDs end in ';' and their CC
+-- field) and the values worked out from them.
 -- ===================================================================================================
 -- 010 BaseRelationController: settings another control's value sets (columns in the reader's order; none listed).
 CREATE TABLE IF NOT EXISTS ControlRelations (ControlRelationName TEXT NOT NULL PRIMARY KEY, ControlDependencies TEXT NOT NULL DEFAULT '');
@@ -1197,7 +1198,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('RatedDataView', 'Calc.RatedSecondaryPhaseAmps', 'NumericTextBox', 15, 'Rated Secondary Phase Amps', -1, 'M', ''),
     ('RatedDataView', 'Calc.RatedSecondaryVolts', 'NumericTextBox', 16, 'Rated Secondary Volts', -1, 'M', '');
 INSERT INTO ObjectCompatibility (ControlID, ObjectID) VALUES
-    ('RatedDataView__:STGenCtType', 'StyleNumber.CT'), ('RatedDataView__:FreqGenenerator', 'StyleNumber.GenFrequency');
+    ('RatedDataView__:STGenCtType', 'StyleNumber.CT;0+'), ('RatedDataView__:FreqGenenerator', 'StyleNumber.GenFrequency;0+');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.91', 'Rated Data', 'RatedDataView', '', 'RatedDataController');
 

@@ -280,6 +280,19 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub RatedData_CtSecondaryAndGeneratorFrequencyShowTheStyleNumbersChoices()
+        Using New DialogCloser()
+            Dim domain As Domain = Started()
+            ' Both lists are style-number settings that the database's compatibility objects give these controls.
+            Dim controller = OpenScreen(domain, "Rated Data")
+            Dim shown = Function(name As String) Flatten(Find(Of Control)(controller, name)).OfType(Of ComboBox)().Single().Text
+            Assert.Equal("5A CTs", shown("STGenCtType"))
+            Assert.Equal("50/60 Hz", shown("FreqGenenerator"))
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SensingTransformers_RatedDataButton_OpensTheRatedDataDialogWithTheWorkedOutRatings()
         Using New DialogCloser()
             Dim domain As Domain = Started("ratedGroup.ratedKw", "400", "ratedGroup.ratedPf", "0.8", "ratedGroup.ratedVolts", "480")
