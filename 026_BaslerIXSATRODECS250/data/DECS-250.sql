@@ -1007,21 +1007,22 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewNam
     ('4.3', 'Frequency (81)', -1, '_81View', '_81Controller');
 
 -- Style number screen (017 StyleNumber view, the plug-in's StyleNumberController): the style chart's parts, their
--- options the ListMapping lists named in SettingAndListMapping (Abbreviation = the option's characters).
+-- options the ListMapping lists named in SettingAndListMapping (Abbreviation = the option's characters); an option's
+-- StyleIndex is its place, from 1, in the number's third field, where StyleNumberController writes a choice.
 CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
     OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
     AlwaysDisabled TEXT NOT NULL DEFAULT 'False', Editable TEXT NOT NULL DEFAULT 'True', SettingAndListMapping TEXT NOT NULL);
 INSERT INTO StyleChart (ID, OptionName, OptionText, StyleIndex, PartLength, SettingAndListMapping) VALUES
     (1, 'DeviceType', 'Device Type', 5, 3, 'StyleNumber.DeviceType'),
-    (2, 'PowerSupply', 'Power Supply', 9, 1, 'StyleNumber.PowerSupply'),
-    (3, 'PSS', 'Power System Stabilizer', 10, 1, 'StyleNumber.PSS'),
-    (4, 'Autotracking', 'Autotracking', 11, 1, 'StyleNumber.Autotracking'),
-    (5, 'PowerInputFreq', 'Power Input', 11, 1, 'StyleNumber.PowerInputFreq'),
-    (6, 'Terminals', 'Terminals', 12, 1, 'StyleNumber.Terminals'),
-    (7, 'AutoSync', 'Auto Synchronizer', 13, 1, 'StyleNumber.AutoSync'),
-    (8, 'Ethernet', 'Ethernet', 14, 1, 'StyleNumber.Ethernet'),
-    (9, 'CommProtocol', 'Communication Protocol', 15, 1, 'StyleNumber.CommProtocol'),
-    (10, 'ExcitationCurrent', 'Excitation Current', 16, 1, 'StyleNumber.ExcitationCurrent');
+    (2, 'PowerSupply', 'Power Supply', 1, 1, 'StyleNumber.PowerSupply'),
+    (3, 'PSS', 'Power System Stabilizer', 2, 1, 'StyleNumber.PSS'),
+    (4, 'Autotracking', 'Autotracking', 3, 1, 'StyleNumber.Autotracking'),
+    (5, 'PowerInputFreq', 'Power Input', 3, 1, 'StyleNumber.PowerInputFreq'),
+    (6, 'Terminals', 'Terminals', 4, 1, 'StyleNumber.Terminals'),
+    (7, 'AutoSync', 'Auto Synchronizer', 5, 1, 'StyleNumber.AutoSync'),
+    (8, 'Ethernet', 'Ethernet', 6, 1, 'StyleNumber.Ethernet'),
+    (9, 'CommProtocol', 'Communication Protocol', 7, 1, 'StyleNumber.CommProtocol'),
+    (10, 'ExcitationCurrent', 'Excitation Current', 8, 1, 'StyleNumber.ExcitationCurrent');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('StyleNumber.PowerSupply', 0, 'L', 'L', '24 Vdc'), ('StyleNumber.PowerSupply', 1, 'C', 'C', '125 Vdc'),
     ('StyleNumber.Autotracking', 0, '1', '1', 'Internal only'), ('StyleNumber.Autotracking', 1, '2', '2', 'Internal and external'),

@@ -261,6 +261,25 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub StyleNumber_ChoosingNoPss_WritesItIntoTheStyleNumber()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            Try
+                Dim controller = OpenScreen(domain, "Style Number")
+                ' The PSS is the second character of the number's options (DECS-250-LP2SA1N); asked to keep the
+                ' settings, the closer answers Yes.
+                Dim pss = Find(Of ComboBox)(controller, "PSS_1")
+                pss.SelectedIndex = pss.Items.Cast(Of Object)().ToList().FindIndex(Function(i) i.ToString() = "N")
+                Pump()
+                Assert.Equal("DECS-250-LN2SA1N", domain.GetSettingValue("StyleNumber.StyleNumber"))
+                Assert.Equal("N", domain.GetSettingValue("StyleNumber.PSS"))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Takeover_DrawsThePickupCurve_AndLimitsTheHighLevel()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()
