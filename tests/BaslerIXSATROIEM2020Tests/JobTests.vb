@@ -106,6 +106,11 @@ Public Class ScreenJobTests
             Assert.Equal("1", domain.GetSettingValue("crankGroup.crankStyle"))
             Assert.False(Find(Of Control)(controller, "Cycle").Enabled)
             Assert.True(Find(Of Control)(controller, "Continuous").Enabled)
+            ' The disconnect pressure follows the oil pressure crank disconnect as soon as it is enabled.
+            Assert.False(Find(Of Control)(controller, "OilPresCrankDiscPressure").Enabled)
+            Click(Radio(controller, "OilPresCrankDiscEnable"))
+            Assert.Equal("1", domain.GetSettingValue("crankGroup.oilPressureCrankDisconnect"))
+            Assert.True(Find(Of Control)(controller, "OilPresCrankDiscPressure").Enabled)
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub
