@@ -1091,7 +1091,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('_25View________:Mode', 2, 'Prot25.Mode', '201250000', 'List', '25 Mode', 1, 6, 'EnableList', 1),
     ('_25View________:SlipFrequency', 2, 'Prot25.SlipFrequency', '201250001', 'SlipFreq', '25 Slip Frequency', 1, 6, '', 1),
-    ('_25View________:GenF>BusF', 2, 'Prot25.GenFreqAboveBus', '201250002', 'OnOff', '25 Frequency Above Bus', 1, 6, '', 1);
+    ('_25View________:GenF>BusF', 2, 'Prot25.GenFreqAboveBus', '201250002', 'OnOff', '25 Frequency Above Bus', 1, 6, 'EnableList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Prot25.Mode', '0'), ('Prot25.SlipFrequency', '0.2'), ('Prot25.GenFreqAboveBus', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('4.6', 'Sync Check (25)', -1, '_25View', '_25Controller');

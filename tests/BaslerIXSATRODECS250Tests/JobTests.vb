@@ -409,8 +409,12 @@ Public Class JobTests
             DirectCast(controller.View, Form).Close()
 
             domain.SaveSetting("SystemConfig.OperatingMode", "0")
+            ' The check box shows its setting through its Disabled/Enabled list (without one, setting it up threw and
+            ' the box stayed clear).
+            domain.SaveSetting("Prot25.GenFreqAboveBus", "1")
             controller = OpenScreen(domain, "Sync Check (25)")
             Assert.Equal("Gen Freq > Bus Freq", Find(Of Control)(controller, "GenF>BusF").Text)
+            Assert.True(Find(Of CheckBox)(controller, "GenF>BusF").Checked)
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub
