@@ -340,6 +340,24 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Device_LiveMetering_ItsCustomReadTakesTheLiveSettingGroupMode()
+        ' The custom read asks for the status bitmap and the setting group mode together; the stand-in knows the bitmap
+        ' from the database's live defaults (it answered INVALID KEY, and the read failed on every poll).
+        Using sim As DeviceSimulator.Simulator = StartDevice("--value", "330000000=01")
+            Dim domain As Domain = OpenNew()
+            Using closer As New DialogCloser()
+                Try
+                    Connect(domain, sim, closer)
+                    Assert.True(WaitFor(Function() domain.GetRTSettingValue("SettingsGroup.Mode") = "1"), "mode: " & domain.GetRTSettingValue("SettingsGroup.Mode"))
+                Finally
+                    domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                    domain.MainView.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Device_LiveMetering_ShownOnTheInverterOperationScreen()
         ' The inverter's active power in the metering punts (the stand-in's changing readings).
         Using sim As DeviceSimulator.Simulator = StartDevice("--meter-key", "700600001")
