@@ -683,12 +683,12 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('RemoteSetupView:Lsm', 2, 'remoteGroup.Lsm', '589849', 'List', 'LSM', 1, 6, 'OnOffList', 1),
     ('RemoteSetupView:LsmJ1939Addr', 2, 'remoteGroup.LsmJ1939Addr', '589880', 'Address', 'J1939 Address', 1, 6, '', 1),
     ('RemoteSetupView:LsmAuxInSrc', 2, 'remoteGroup.LsmAuxInSrc', '589881', 'List', 'Aux Input Source', 1, 6, 'OnOffList', 1),
-    ('RemoteSetupView:Cem', 2, 'remoteGroup.Cem', '589854', 'List', 'CEM', 1, 6, 'OnOffList', 1),
+    ('RemoteSetupView:Cem', 2, 'CEMEnabled', '589854', 'List', 'CEM', 1, 6, 'OnOffList', 1),
     ('RemoteSetupView:CemJ1939Addr', 2, 'remoteGroup.CemJ1939Addr', '589882', 'Address', 'J1939 Address', 1, 6, '', 1),
     ('RemoteSetupView:CemOutputs', 2, 'communicationConfigGroup.cem1OutputsData', '589883', 'List', 'Outputs', 1, 6, 'CemOutputsList', 1),
     ('RemoteSetupView:Aem', 2, 'remoteGroup.Aem', '589856', 'List', 'AEM', 1, 6, 'OnOffList', 1),
     ('RemoteSetupView:AemJ1939Addr', 2, 'remoteGroup.AemJ1939Addr', '589884', 'Address', 'J1939 Address', 1, 6, '', 1);
-INSERT INTO DefaultSettings (SettingName, Data) VALUES ('remoteGroup.Lsm', '0'), ('remoteGroup.LsmJ1939Addr', '236'), ('remoteGroup.LsmAuxInSrc', '0'), ('remoteGroup.Cem', '0'), ('remoteGroup.CemJ1939Addr', '235'), ('communicationConfigGroup.cem1OutputsData', '0'), ('remoteGroup.Aem', '0'), ('remoteGroup.AemJ1939Addr', '237');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('remoteGroup.Lsm', '0'), ('remoteGroup.LsmJ1939Addr', '236'), ('remoteGroup.LsmAuxInSrc', '0'), ('CEMEnabled', '0'), ('remoteGroup.CemJ1939Addr', '235'), ('communicationConfigGroup.cem1OutputsData', '0'), ('remoteGroup.Aem', '0'), ('remoteGroup.AemJ1939Addr', '237');
 
 -- _27View (_27Controller): 3-phase and single-phase elements; pickups shown also per unit of rated secondary volts,
 -- inhibit frequencies per unit of rated frequency; the low line scale factor editable only with low line on.
@@ -1012,18 +1012,61 @@ INSERT INTO LogicComponents (ID, Component, ClassName) VALUES
     (8, 'Set Priority Latch', 'SetPriorityLatch'), (9, 'Reset Priority Latch', 'ResetPriorityLatch'),
     (10, 'Rising Edge', 'RisingEdge'), (11, 'Falling Edge', 'FallingEdge'), (12, 'Pick Up Timer', 'PickUpTimer'),
     (13, 'Drop Out Timer', 'DropOutTimer');
--- Inputs, outputs and the status points DeviceLogicRules switches by style and settings.
+-- Inputs, outputs (the relay outputs 5-12 of a style with more, the CEM's inputs 17-26 and outputs 13-36) and the
+-- status points DeviceLogicRules switches by style and settings.
 INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable) VALUES
     ('1', 'Inputs', 'Inputs', 'INPUTS', 'INPUTS', 'NA', -1, 'False'),
     ('1.1', 'IN1', 'Input 1', 'IN1', 'IN1', 'PhysicalInput', 1, 'True'),
     ('1.2', 'IN2', 'Input 2', 'IN2', 'IN2', 'PhysicalInput', 2, 'True'),
     ('1.3', 'IN3', 'Input 3', 'IN3', 'IN3', 'PhysicalInput', 3, 'True'),
     ('1.4', 'IN4', 'Input 4', 'IN4', 'IN4', 'PhysicalInput', 4, 'True'),
+    ('1.17', 'IN17', 'Input 17', 'IN17', 'IN17', 'PhysicalInput', 17, 'True'),
+    ('1.18', 'IN18', 'Input 18', 'IN18', 'IN18', 'PhysicalInput', 18, 'True'),
+    ('1.19', 'IN19', 'Input 19', 'IN19', 'IN19', 'PhysicalInput', 19, 'True'),
+    ('1.20', 'IN20', 'Input 20', 'IN20', 'IN20', 'PhysicalInput', 20, 'True'),
+    ('1.21', 'IN21', 'Input 21', 'IN21', 'IN21', 'PhysicalInput', 21, 'True'),
+    ('1.22', 'IN22', 'Input 22', 'IN22', 'IN22', 'PhysicalInput', 22, 'True'),
+    ('1.23', 'IN23', 'Input 23', 'IN23', 'IN23', 'PhysicalInput', 23, 'True'),
+    ('1.24', 'IN24', 'Input 24', 'IN24', 'IN24', 'PhysicalInput', 24, 'True'),
+    ('1.25', 'IN25', 'Input 25', 'IN25', 'IN25', 'PhysicalInput', 25, 'True'),
+    ('1.26', 'IN26', 'Input 26', 'IN26', 'IN26', 'PhysicalInput', 26, 'True'),
     ('2', 'Outputs', 'Outputs', 'OUTPUTS', 'OUTPUTS', 'NA', -1, 'False'),
     ('2.1', 'OUT1', 'Output 1', 'OUT1', 'OUT1', 'PhysicalOutput', 101, 'True'),
     ('2.2', 'OUT2', 'Output 2', 'OUT2', 'OUT2', 'PhysicalOutput', 102, 'True'),
     ('2.3', 'OUT3', 'Output 3', 'OUT3', 'OUT3', 'PhysicalOutput', 103, 'True'),
     ('2.4', 'OUT4', 'Output 4', 'OUT4', 'OUT4', 'PhysicalOutput', 104, 'True'),
+    ('2.5', 'OUT5', 'Output 5', 'OUT5', 'OUT5', 'PhysicalOutput', 105, 'True'),
+    ('2.6', 'OUT6', 'Output 6', 'OUT6', 'OUT6', 'PhysicalOutput', 106, 'True'),
+    ('2.7', 'OUT7', 'Output 7', 'OUT7', 'OUT7', 'PhysicalOutput', 107, 'True'),
+    ('2.8', 'OUT8', 'Output 8', 'OUT8', 'OUT8', 'PhysicalOutput', 108, 'True'),
+    ('2.9', 'OUT9', 'Output 9', 'OUT9', 'OUT9', 'PhysicalOutput', 109, 'True'),
+    ('2.10', 'OUT10', 'Output 10', 'OUT10', 'OUT10', 'PhysicalOutput', 110, 'True'),
+    ('2.11', 'OUT11', 'Output 11', 'OUT11', 'OUT11', 'PhysicalOutput', 111, 'True'),
+    ('2.12', 'OUT12', 'Output 12', 'OUT12', 'OUT12', 'PhysicalOutput', 112, 'True'),
+    ('2.13', 'OUT13', 'Output 13', 'OUT13', 'OUT13', 'PhysicalOutput', 113, 'True'),
+    ('2.14', 'OUT14', 'Output 14', 'OUT14', 'OUT14', 'PhysicalOutput', 114, 'True'),
+    ('2.15', 'OUT15', 'Output 15', 'OUT15', 'OUT15', 'PhysicalOutput', 115, 'True'),
+    ('2.16', 'OUT16', 'Output 16', 'OUT16', 'OUT16', 'PhysicalOutput', 116, 'True'),
+    ('2.17', 'OUT17', 'Output 17', 'OUT17', 'OUT17', 'PhysicalOutput', 117, 'True'),
+    ('2.18', 'OUT18', 'Output 18', 'OUT18', 'OUT18', 'PhysicalOutput', 118, 'True'),
+    ('2.19', 'OUT19', 'Output 19', 'OUT19', 'OUT19', 'PhysicalOutput', 119, 'True'),
+    ('2.20', 'OUT20', 'Output 20', 'OUT20', 'OUT20', 'PhysicalOutput', 120, 'True'),
+    ('2.21', 'OUT21', 'Output 21', 'OUT21', 'OUT21', 'PhysicalOutput', 121, 'True'),
+    ('2.22', 'OUT22', 'Output 22', 'OUT22', 'OUT22', 'PhysicalOutput', 122, 'True'),
+    ('2.23', 'OUT23', 'Output 23', 'OUT23', 'OUT23', 'PhysicalOutput', 123, 'True'),
+    ('2.24', 'OUT24', 'Output 24', 'OUT24', 'OUT24', 'PhysicalOutput', 124, 'True'),
+    ('2.25', 'OUT25', 'Output 25', 'OUT25', 'OUT25', 'PhysicalOutput', 125, 'True'),
+    ('2.26', 'OUT26', 'Output 26', 'OUT26', 'OUT26', 'PhysicalOutput', 126, 'True'),
+    ('2.27', 'OUT27', 'Output 27', 'OUT27', 'OUT27', 'PhysicalOutput', 127, 'True'),
+    ('2.28', 'OUT28', 'Output 28', 'OUT28', 'OUT28', 'PhysicalOutput', 128, 'True'),
+    ('2.29', 'OUT29', 'Output 29', 'OUT29', 'OUT29', 'PhysicalOutput', 129, 'True'),
+    ('2.30', 'OUT30', 'Output 30', 'OUT30', 'OUT30', 'PhysicalOutput', 130, 'True'),
+    ('2.31', 'OUT31', 'Output 31', 'OUT31', 'OUT31', 'PhysicalOutput', 131, 'True'),
+    ('2.32', 'OUT32', 'Output 32', 'OUT32', 'OUT32', 'PhysicalOutput', 132, 'True'),
+    ('2.33', 'OUT33', 'Output 33', 'OUT33', 'OUT33', 'PhysicalOutput', 133, 'True'),
+    ('2.34', 'OUT34', 'Output 34', 'OUT34', 'OUT34', 'PhysicalOutput', 134, 'True'),
+    ('2.35', 'OUT35', 'Output 35', 'OUT35', 'OUT35', 'PhysicalOutput', 135, 'True'),
+    ('2.36', 'OUT36', 'Output 36', 'OUT36', 'OUT36', 'PhysicalOutput', 136, 'True'),
     ('3', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False'),
     ('3.1', 'Gen Breaker Status', 'Gen Breaker Status', 'GENBRKSTA', 'GENBRKSTA', 'PhysicalInput', 201, 'True'),
     ('3.2', 'Mains Breaker Status', 'Mains Breaker Status', 'MAINSBRKSTA', 'MAINSBRKSTA', 'PhysicalInput', 202, 'True'),
@@ -1039,7 +1082,20 @@ INSERT INTO LogicElements (ElementName, PalettePosition, Version, Description, V
     ('47TRIP', 5, 1, '47 Phase Imbalance', '0'), ('51-1TRIP', 6, 1, '51-1 Overcurrent', '0'),
     ('51-2TRIP', 7, 1, '51-2 Overcurrent', '0'), ('51-3TRIP', 8, 1, '51-3 Overcurrent', '0'),
     ('59-1TRIP', 9, 1, '59-1 Overvoltage', '0'), ('59-2TRIP', 10, 1, '59-2 Overvoltage', '0'),
-    ('78TRIP', 11, 1, '78 Vector Shift', '0'), ('81ROCOFTRIP', 12, 1, '81 ROCOF', '0'), ('81TRIP', 13, 1, '81 Frequency', '0');
+    ('78TRIP', 11, 1, '78 Vector Shift', '0'), ('81ROCOFTRIP', 12, 1, '81 ROCOF', '0'), ('81TRIP', 13, 1, '81 Frequency', '0'),
+    -- The elements DeviceLogicRules switches by the breakers' configuration, the style (modem, auto sync) and settings.
+    ('GENBRK', 17, 1, 'Generator Breaker', '0'), ('MAINSBRK', 18, 1, 'Mains Breaker', '0'), ('MODEM', 19, 1, 'Modem Dial-Out', '0'),
+    ('AVR', 20, 1, 'AVR Bias', '0'), ('GOVR', 21, 1, 'Governor Bias', '0'), ('MTUSPDDMDSW', 22, 1, 'Speed Demand Switch', '0'),
+    ('ALTVOLT1OVR', 23, 1, 'Alternate Voltage 1 Override', '0'), ('ALTVOLT2OVR', 24, 1, 'Alternate Voltage 2 Override', '0'),
+    ('ALTVOLT3OVR', 25, 1, 'Alternate Voltage 3 Override', '0'), ('ALTVOLT4OVR', 26, 1, 'Alternate Voltage 4 Override', '0');
+-- The relay functions of the pre-start, start and run outputs (0 = no function: DeviceLogicRules disables the element).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('systemConfigGroup.prestartRelayControlData', 2, 'systemConfigGroup.prestartRelayControlData', '458870', 'List', 'Pre-Start Relay Control', 1, 6, '', 1),
+    ('systemConfigGroup.startRelayControlData', 2, 'systemConfigGroup.startRelayControlData', '458871', 'List', 'Start Relay Control', 1, 6, '', 1),
+    ('systemConfigGroup.runRelayControlData', 2, 'systemConfigGroup.runRelayControlData', '458872', 'List', 'Run Relay Control', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('systemConfigGroup.prestartRelayControlData', '1'),
+    ('systemConfigGroup.startRelayControlData', '1'), ('systemConfigGroup.runRelayControlData', '1');
 
 -- ===================================================================================================
 -- More tree screens (generated views the plug-in's controllers drive)
@@ -1632,7 +1688,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('statusGroup.genConnection', '8'), ('statusGroup.busConnection', '1');
 INSERT INTO DefaultRTSettings (SettingName, Data)
     SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('systemGroup.loadShedding', 'ecuConfigGroup.Can1IfaceEnableECU',
-        'breakerGroup.GenBkrConfigured', 'breakerGroup.MainsBkrConfigured', 'remoteGroup.Lsm', 'remoteGroup.Cem', 'remoteGroup.Aem')
+        'breakerGroup.GenBkrConfigured', 'breakerGroup.MainsBkrConfigured', 'remoteGroup.Lsm', 'CEMEnabled', 'remoteGroup.Aem')
       AND SettingName NOT IN (SELECT SettingName FROM DefaultRTSettings);
 
 -- ===================================================================================================
@@ -1663,7 +1719,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterStatus____:uiAEMConnected', 5, 'RMConnected', '983084', 'Bitmap', 'AEM Connected', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT 'RMConnected', '0' WHERE NOT EXISTS (SELECT 1 FROM DefaultRTSettings WHERE SettingName = 'RMConnected');
 -- The module enables those LEDs follow are read live with the metering (custom read items).
-UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+' WHERE SettingName IN ('remoteGroup.Lsm', 'remoteGroup.Cem', 'remoteGroup.Aem');
+UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+' WHERE SettingName IN ('remoteGroup.Lsm', 'CEMEnabled', 'remoteGroup.Aem');
 
 -- ===================================================================================================
 -- Generator sequencing and generator network metering (generated views MeterSequencing, MeterGenNetwork;

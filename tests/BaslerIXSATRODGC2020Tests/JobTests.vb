@@ -536,7 +536,7 @@ Public Class JobTests
             Close(pre)
 
             domain.SaveSetting("systemGroup.fuelLevelFunction", "1")
-            domain.SaveSetting("remoteGroup.Cem", "1")
+            domain.SaveSetting("CEMEnabled", "1")
             fail = OpenScreen(domain, "Sender Fail")
             Assert.True(Find(Of Control)(fail, "FuelLevel").Enabled)
             Close(fail)

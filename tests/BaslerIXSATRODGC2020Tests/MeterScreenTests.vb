@@ -77,7 +77,7 @@ Public Class MeterScreenTests
                     Concat({"AnalogOutput1", "OutOfRangeAlarmOutput4"}.Select(Function(n) Find(Of Control)(outputs, n).Enabled)).ToArray()
                 Dim check As Action(Of String, String, Boolean()) =
                     Sub(modulesOn, cemOutputs, expected)
-                        domain.SaveSetting("remoteGroup.Cem", modulesOn)
+                        domain.SaveSetting("CEMEnabled", modulesOn)
                         domain.SaveSetting("remoteGroup.Aem", modulesOn)
                         domain.SaveSetting("communicationConfigGroup.cem1OutputsData", cemOutputs)
                         cem.UpdateViewControls()

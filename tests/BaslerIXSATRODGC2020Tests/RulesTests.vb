@@ -40,4 +40,30 @@ Public Class RulesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LogicRules_SwitchTheElementsPointsAndSettingsTheyName()
+        Const Off = Basler.IXSATRO.LogicLibrary2.LogicHelpers.EnabledStatusEnum.AllConfigurations
+        Const CCRev1 = Basler.IXSATRO.LogicLibrary2.LogicHelpers.EnabledStatusEnum.CCRev1
+        Dim domain As Domain = NewDomain()
+        Using New DialogCloser()
+            ' The designer's device data as LogicDiagramController loads it, with the plug-in's rules applied.
+            Dim data = Function() As Basler.IXSATRO.LogicLibrary2.LogicDeviceData
+                           Dim loaded = DirectCast(Activator.CreateInstance(GetType(Basler.IXSATRO.LogicLibrary2.LogicDeviceData), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing,
+                                                                           New Object() {domain.MainDatabaseFileHandler, domain.DatabaseStrings, "DGC-2020"}, Nothing), Basler.IXSATRO.LogicLibrary2.LogicDeviceData)
+                           domain.GetDeviceLogicRules().UpdateDeviceLogic(loaded)
+                           Return loaded
+                       End Function
+            ' A new file: no speed demand switch, no modem, the mains breaker not configured, four relay outputs, no CEM.
+            Dim rules = data()
+            Assert.Equal({Off, CCRev1, Off, CCRev1, Off, Off},
+                         {rules.LogicElements("MTUSPDDMDSW", 1).EnabledStatus, rules.LogicElements("MODEM", 1).EnabledStatus, rules.LogicElements("MAINSBRK", 1).EnabledStatus,
+                          rules.DeviceLogicVariables("OUT5").EnabledStatus, rules.DeviceLogicVariables("IN17").EnabledStatus, rules.DeviceLogicVariables("OUT13").EnabledStatus})
+            ' The CEM on: its inputs and outputs are kept.
+            domain.SaveSetting("CEMEnabled", "1")
+            rules = data()
+            Assert.NotEqual(Off, rules.DeviceLogicVariables("IN17").EnabledStatus)
+            Assert.NotEqual(Off, rules.DeviceLogicVariables("OUT13").EnabledStatus)
+        End Using
+    End Sub
+
 End Class
