@@ -178,8 +178,9 @@ namespace DeviceSimulator
                 foreach (var row in Rows(conn, "SELECT e.\"Group\", t.EnumValue FROM ElementAttributes e JOIN Types t ON t.Name = e.DataType"))
                     if (!types.ContainsKey(row[0])) types[row[0]] = int.Parse(row[1]);
                 foreach (var row in Rows(conn, "SELECT SettingName, Data FROM DefaultSettings")) defaults[row[0]] = row[1];
-                // A live value that no file setting holds (a status bitmap) starts from the live collection's default.
-                foreach (var row in Rows(conn, "SELECT SettingName, Data FROM DefaultRTSettings"))
+                // A live value the metering custom read asks for that no file setting holds (a status bitmap) starts
+                // from the live collection's default; the metered values stay with the punts.
+                foreach (var row in Rows(conn, "SELECT SettingName, Data FROM DefaultRTSettings WHERE CustomReadItem = 1"))
                     if (!defaults.ContainsKey(row[0])) defaults[row[0]] = row[1];
                 foreach (var row in Rows(conn, "SELECT Code, Name FROM ErrorCodes")) ErrorCodes[row[1]] = int.Parse(row[0]);
                 foreach (var row in Rows(conn, "SELECT SettingName, SettingKey, ElementAttribute FROM ObjectDefinitions"))
