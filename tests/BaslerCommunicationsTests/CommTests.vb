@@ -188,6 +188,7 @@ Public Class CommTests
     <Fact>
     Public Sub UsbLinkToTheDevice_StaysOpenWhileIdle_AndCarriesRequests()
         Using sim As Simulator = StartSimulator()
+            sim.Device.AnswersModelName = True
             ' The USB driver stand-in offers one device, which hands its transfers on to the device stand-in named here.
             Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, "127.0.0.1:" & sim.Server.Port)
             Try
