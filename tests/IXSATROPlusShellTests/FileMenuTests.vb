@@ -18,8 +18,6 @@ Public Class FileMenuTests
         Dim saved As String = Path.Combine(Path.GetDirectoryName(PluginCollection.ActivationStoreFile), "Saved.bstx")
 
         Using data As New ProgramDataLink(), shell As MainShell = NewShell(plugins), closer As New DialogCloser With {.FileName = saved}
-            ' Save As first shows the file's properties, OK only.
-            closer.Handle("FilePropertiesView", Sub(f) f.BeginInvoke(Sub() Find(Of Button)(f, "uiOK").PerformClick()))
             shell.Show()
             Assert.True(shell.LaunchPlugin(DEVICE))
 

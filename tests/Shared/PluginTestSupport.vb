@@ -123,7 +123,8 @@ End Class
 ''' Answers every message box that opens while it is active (Yes where offered, else OK) and keeps its texts, so a job
 ''' that shows a message runs to its end. A log-in prompt gets UserName and Password typed in and Log On pressed, as a
 ''' user would, and is cancelled when no Password is set; a file dialog gets FileName; a form whose type name is given
-''' to Handle is passed to its action once it shows. Other dialogs (wait views) are left to close themselves.
+''' to Handle is passed to its action once it shows; a file's properties get OK. Other dialogs (wait views) are left to
+''' close themselves.
 ''' </summary>
 Friend NotInheritable Class DialogCloser
     Implements IDisposable
@@ -181,9 +182,16 @@ Friend NotInheritable Class DialogCloser
                     f.DialogResult = DialogResult.OK
                 End If
                 If f.Visible Then f.Close()
-            ElseIf f.Modal AndAlso FileName IsNot Nothing AndAlso f.GetType().Name = "DialogForm" Then
-                ' Mono's file dialog: its editable name box, then its Save/Open button.
+            ElseIf f.Modal AndAlso f.Visible AndAlso f.GetType().Name = "FilePropertiesView" AndAlso _handled.Add(f) Then
+                ' Save As (also a close's "save changes") shows the file's properties first.
+                f.BeginInvoke(Sub() Find(Of Button)(f, "uiOK").PerformClick())
+            ElseIf f.Modal AndAlso f.GetType().Name = "DialogForm" Then
+                ' Mono's file dialog: its editable name box, then its Save/Open button; with no FileName, Cancel.
                 Dim all As List(Of Control) = Flatten(f).ToList()
+                If FileName Is Nothing Then
+                    all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick()
+                    Continue For
+                End If
                 Dim name As ComboBox = all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
                 name.Text = FileName
                 FileName = Nothing
