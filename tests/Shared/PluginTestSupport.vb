@@ -122,7 +122,7 @@ End Class
 ''' <summary>
 ''' Answers every message box that opens while it is active (Yes where offered, else OK) and keeps its texts, so a job
 ''' that shows a message runs to its end. A log-in prompt gets UserName and Password typed in and Log On pressed, as a
-''' user would, and is cancelled when no Password is set; a file dialog gets FileName; a form whose type name is given
+''' user would, and is cancelled when no Password is set; a file dialog gets FileName (or, with none, Cancel after a while); a form whose type name is given
 ''' to Handle is passed to its action once it shows; a file's properties get OK. Other dialogs (wait views) are left to
 ''' close themselves.
 ''' </summary>
@@ -132,6 +132,7 @@ Friend NotInheritable Class DialogCloser
     Private ReadOnly _timer As New Timer With {.Interval = 100}
     Private ReadOnly _handlers As New Dictionary(Of String, Action(Of Form))
     Private ReadOnly _handled As New HashSet(Of Form)
+    Private ReadOnly _unnamed As New Dictionary(Of Form, DateTime)
     Public ReadOnly Texts As New List(Of String)
     Public Property Password As String
     Public Property UserName As String
@@ -185,11 +186,14 @@ Friend NotInheritable Class DialogCloser
             ElseIf f.Modal AndAlso f.Visible AndAlso f.GetType().Name = "FilePropertiesView" AndAlso _handled.Add(f) Then
                 ' Save As (also a close's "save changes") shows the file's properties first.
                 f.BeginInvoke(Sub() Find(Of Button)(f, "uiOK").PerformClick())
-            ElseIf f.Modal AndAlso f.GetType().Name = "DialogForm" Then
-                ' Mono's file dialog: its editable name box, then its Save/Open button; with no FileName, Cancel.
+            ElseIf f.Modal AndAlso f.GetType().Name = "DialogForm" AndAlso
+                   TypeOf f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f) Is FileDialog Then
+                ' Mono's file dialog: its editable name box, then its Save/Open button. With no FileName it is left a
+                ' while to a test's own answer, then cancelled.
                 Dim all As List(Of Control) = Flatten(f).ToList()
                 If FileName Is Nothing Then
-                    all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick()
+                    If Not _unnamed.ContainsKey(f) Then _unnamed(f) = DateTime.Now
+                    If DateTime.Now > _unnamed(f).AddSeconds(2) Then all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick()
                     Continue For
                 End If
                 Dim name As ComboBox = all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
