@@ -15,6 +15,8 @@ Public Interface IStatusView
         Success
         Successful
         Done
+        ''' <summary>A file sent whole: the uploader counts a file done (BasePackageController2.ProcessFirmwareUpload).</summary>
+        FirmwareSendSuccess = Done
         Completed
         UpgradeComplete
         InProgress
@@ -64,7 +66,6 @@ Public Interface IStatusView
         expDevNotConnected
         wrongDevConnected
         SystemError
-        FirmwareSendSuccess
         WrongDevice
         UnknownDevice
     End Enum

@@ -59,6 +59,13 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', -1, 0, 1, '', 0),
     ('Reboot', 0, 'Reboot', '2147549187', 'Command', 'Reboot', -1, 0, 1, '', 0);
 
+-- The firmware file of a device package (manifest id UploadFirmware, the name 010 CommonKeys.UploadFirmware reads),
+-- looked up by the uploader (028 PackageUploadManager.SetFMArgsKeys): ControlSpecificData = file key, post-upload
+-- reboot and status requests (none), their keys; no pre-upload version key (the application version is read). Nothing
+-- in the code names the file key: a free number beside the command keys.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting) VALUES
+    ('UploadFirmware', 0, 'UploadFirmware', '', 'Command', 'Application Firmware', 0, 6, '2147549188,0,0,,', 0);
+
 -- A new file's settings. The device stand-in (--dat) also starts its keys from these values.
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('AppVersionList', '1'),

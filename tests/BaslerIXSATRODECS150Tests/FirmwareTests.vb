@@ -1,33 +1,14 @@
 Imports System.IO
-Imports ICSharpCode.SharpZipLib.GZip
-Imports ICSharpCode.SharpZipLib.Tar
 Imports USBIOCOMInterOp
 
 ''' <summary>Comm > Upload Device Files with a DECS-150 firmware package, to the USB boot loader stand-in.</summary>
 Public Class FirmwareTests
 
-    Private Shared Sub AddEntry(tar As TarOutputStream, name As String, data() As Byte)
-        Dim entry As TarEntry = TarEntry.CreateTarEntry(name)
-        entry.Size = data.Length
-        tar.PutNextEntry(entry)
-        tar.Write(data, 0, data.Length)
-        tar.CloseEntry()
-    End Sub
-
-    ''' <summary>A device package (manifest and image, tar in gzip) holding one first-generation application image.</summary>
+    ''' <summary>A device package holding one first-generation application image.</summary>
     Private Shared Function MakePackage(image() As Byte) As String
-        Dim package As String = Path.Combine(Path.GetTempPath(), "DECS150Tests_" & Guid.NewGuid().ToString("N") & BasePackageController2.PACKAGE_FILE_EXT)
-        Dim manifest As String = String.Join(vbCrLf,
-            "<package>",
-            "  <metadata><product>DECS-150</product><package_version>1.01.00.00.01</package_version></metadata>",
-            "  <file name=""app.shx"" text=""DECS-150 Application""><type>Firmware</type><id>UploadFirmware</id>" &
-            "<firmware_type>" & CInt(IDeviceData.ProductTypes.ColdFireGenI) & "</firmware_type><version>1.01.00.00.01</version></file>",
-            "</package>")
-        Using output As New GZipOutputStream(File.Create(package)), tar As New TarOutputStream(output, Text.Encoding.ASCII)
-            AddEntry(tar, BasePackageController2.MANIFEST_FILENAME, Text.Encoding.ASCII.GetBytes(manifest))
-            AddEntry(tar, "app.shx", image)
-        End Using
-        Return package
+        Return DevicePackage.MakePackage("DECS-150", "app.shx", "DECS-150 Application",
+            "<type>Firmware</type><id>UploadFirmware</id><firmware_type>" & CInt(IDeviceData.ProductTypes.ColdFireGenI) &
+            "</firmware_type><version>1.01.00.00.01</version>", image)
     End Function
 
     ''' <summary>

@@ -1,6 +1,4 @@
 Imports System.IO
-Imports ICSharpCode.SharpZipLib.GZip
-Imports ICSharpCode.SharpZipLib.Tar
 
 ''' <summary>The multi-unit device loader's upload (test menu "Device Firmware Loader"), against the device stand-in.</summary>
 Public Class DeviceLoaderTests
@@ -25,28 +23,11 @@ Public Class DeviceLoaderTests
     ''' <summary>The unit's firmware file key (the UploadFirmware row of the database).</summary>
     Private Const FirmwareKey As UInteger = 600000100UI
 
-    Private Shared Sub AddEntry(tar As TarOutputStream, name As String, data() As Byte)
-        Dim entry As TarEntry = TarEntry.CreateTarEntry(name)
-        entry.Size = data.Length
-        tar.PutNextEntry(entry)
-        tar.Write(data, 0, data.Length)
-        tar.CloseEntry()
-    End Sub
-
-    ''' <summary>A device package (manifest and image, tar in gzip) holding one second-generation application image.</summary>
+    ''' <summary>A device package holding one second-generation application image.</summary>
     Private Shared Function MakePackage(image() As Byte) As String
-        Dim package As String = Path.Combine(Path.GetTempPath(), "DGC2020HDTests_" & Guid.NewGuid().ToString("N") & BasePackageController2.PACKAGE_FILE_EXT)
-        Dim manifest As String = String.Join(vbCrLf,
-            "<package>",
-            "  <metadata><product>DGC-2020HD</product><package_version>1.01.00.00.01</package_version></metadata>",
-            "  <file name=""app.bin"" text=""DGC-2020HD Application""><type>EXE</type><id>UploadFirmware</id>" &
-            "<firmware_type>" & CInt(Basler.DeviceDataLibrary.IDeviceData.ProductTypes.ColdFireGenII) & "</firmware_type><version>2.01.00.00.8</version></file>",
-            "</package>")
-        Using output As New GZipOutputStream(File.Create(package)), tar As New TarOutputStream(output, Text.Encoding.ASCII)
-            AddEntry(tar, BasePackageController2.MANIFEST_FILENAME, Text.Encoding.ASCII.GetBytes(manifest))
-            AddEntry(tar, "app.bin", image)
-        End Using
-        Return package
+        Return DevicePackage.MakePackage("DGC-2020HD", "app.bin", "DGC-2020HD Application",
+            "<type>EXE</type><id>UploadFirmware</id><firmware_type>" & CInt(Basler.DeviceDataLibrary.IDeviceData.ProductTypes.ColdFireGenII) &
+            "</firmware_type><version>2.01.00.00.8</version>", image)
     End Function
 
     ''' <summary>

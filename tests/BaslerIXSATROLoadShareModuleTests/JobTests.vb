@@ -230,6 +230,46 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Comm > Upload Device Files while connected: the user opens an LSM firmware package, ticks its file, uploads
+    ''' and confirms; the file arrives whole at the device's firmware file key and the uploader reports success.
+    ''' </summary>
+    <Fact>
+    Public Sub UploadDeviceFiles_SendsTheFirmwareToTheDevice()
+        Dim image(2999) As Byte
+        Dim random As New Random(31)
+        random.NextBytes(image)
+        Dim package As String = MakePackage("Load Share Module", "lsm.bin", "LSM Firmware",
+            "<type>Firmware</type><id>UploadFirmware</id><firmware_type>" & CInt(IDeviceData.ProductTypes.ColdFireGenII) & "</firmware_type><version>1.01.00.00.01</version>", image)
+        Dim status As New List(Of String), shownAsFailed As Boolean
+        Dim firmwareKey As String = "2147549188"
+        Using sim = StartDevice("--file-key", firmwareKey), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Try
+                Assert.True(Connect(domain, sim))
+                closer.Handle("DevicePackageView", Sub(f) f.BeginInvoke(New MethodInvoker(
+                    Sub()
+                        closer.FileName = package
+                        Click(Find(Of Control)(f, "uiOpenPackage"))
+                        Find(Of Basler.IXSATRO.CustomControls.HMICheckedTreeView)(f, "uiPackageFiles").Nodes(0).Checked = True
+                        Click(Find(Of Control)(f, "uiUploadButton"))
+                        Dim list As ListBox = Find(Of ListBox)(f, "uiStatusList")
+                        status.AddRange(list.Items.Cast(Of Object)().Select(Function(i) i.ToString()))
+                        shownAsFailed = list.BackColor = Drawing.Color.Red
+                        Click(Find(Of Control)(f, "uiClose"))
+                    End Sub)))
+                domain.ProcessShellCommand(ShellCommands.Command.CommUploadDeviceFiles)
+                Console.WriteLine("device files: " & String.Join(" | ", closer.Texts.Concat(status)))
+                Assert.Equal(image, sim.Device.GetValue(UInteger.Parse(firmwareKey)))
+                Assert.Contains(StatusUtils.GetStatusMessageString(IStatusView.StatusMessages.FirmwareSendSuccess), status.Single())
+                Assert.False(shownAsFailed)
+            Finally
+                File.Delete(package)
+            End Try
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>The firmware rule the upload job rests on (AppRules.PreFirmwareUploadRules).</summary>
