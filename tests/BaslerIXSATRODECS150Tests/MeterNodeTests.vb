@@ -13,6 +13,9 @@ Public Class MeterNodeTests
             Dim domain As Domain = StartDomain()
             Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
             Try
+                ' Shown outside the main window's dock panel, a meter is filled once, when it opens (BaseMeterController
+                ' refreshes the active content of a pane only): the punts' reading is awaited first.
+                Assert.True(WaitFor(Function() Val(domain.GetRTSettingValue("ControlPanel.AvrSetpointPU")) > 0), "no live value")
                 Dim panel = OpenMeter(domain, "Control Panel (Per Unit)")
                 Assert.IsType(Of ControlViewPUController)(panel)
                 Dim avr = Find(Of BaslerMeterValue)(panel, "uiAVRSetpoint")
