@@ -266,10 +266,10 @@ Public Class UsbConnectionTests
                 ' As the main window turns live mode on once the connect's download is done; the DECS-150 only sends in it.
                 domain.IsLiveMode = True
 
-                ' Over USB a meter screen registers its keys with the device (fast metering, 6002401xx).
+                ' Over USB a meter screen registers its keys with the device (fast metering, 6002401xx); the punts then
+                ' bring its live values (shown outside a dock pane, the screen itself is filled only when it opens).
                 Dim meter = OpenMeter(domain, "Generator Primary")
-                Dim shown As BaslerMeterValue = Find(Of BaslerMeterValue)(meter, "GenVab")
-                Assert.True(WaitFor(Function() Val(shown.Value) > 0), "shown: " & shown.Value)
+                Assert.True(WaitFor(Function() Val(domain.GetRTSettingValue("GenMetering.Vab")) > 0), "no live value")
                 DirectCast(meter.View, Form).Close()
 
                 domain.SaveSetting("GenBusConfig.RatedKVA", "150")
