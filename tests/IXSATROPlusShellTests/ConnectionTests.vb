@@ -53,6 +53,7 @@ Public Class ConnectionTests
             Dim plugin = DirectCast(shell.ActivePlugins.GetActivePlugin, BaseStartup)
             Assert.Equal("RTD Module", plugin.Name)
             Assert.True(WaitFor(Function() plugin.Domain.IsConnected))
+            plugin.Domain.ProcessShellCommand(Basler.IXSATRO.MainLibrary.ShellCommands.Command.CommCloseConnection)
         End Using
     End Sub
 
