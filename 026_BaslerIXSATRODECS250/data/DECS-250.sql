@@ -450,6 +450,10 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewNam
     ('1.2', 'Generator Per Unit', 7409, 'MeterGeneratorPU', 'MeterGeneratorPUController'),
     ('2', 'Control Panel', -1, 'ControlView', 'ControlViewController'),
     ('3', 'Control Panel (Per Unit)', -1, 'ControlViewPU', 'ControlViewPUController');
+-- The control panel the main window docks at its right at start (MainMDIViewController.CONTROL_VIEW_TREE_ADDR); its CC
+-- field '-1' includes no CC, so the explorer leaves it out (TreeItemEnabled) and lists the panel under '2' only.
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES
+    ('00.09.00', 'Control Panel', 'ControlView', 'ControlViewController', '-1');
 
 -- The binary points the plug-in names (AppCommonBinaryPoints, controllers), numbered in name order.
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES

@@ -21,7 +21,8 @@ Public Class MainMDIViewController
     Public Overrides Sub AppSpecificLayout()
         ' DockPanel Suite treats portions below 1 as fractions of the window. Here the metering
         ' panel takes 48% of the width and the settings panel 33% of the height.
-        OpenNewView(CONTROL_VIEW_TREE_ADDR, TreeViewCollection.TreeViewLoadType.Defined, WeifenLuo.WinFormsUI.Docking.DockState.DockRight)
+        ' The control panel is a metering screen (Defined names the settings tree, see InitTreeView).
+        OpenNewView(CONTROL_VIEW_TREE_ADDR, TreeViewCollection.TreeViewLoadType.Metering, WeifenLuo.WinFormsUI.Docking.DockState.DockRight)
         SettingInfo.View.DockState = WeifenLuo.WinFormsUI.Docking.DockState.DockBottomAutoHide
         View.uiMeteringDockPanel.DockRightPortion = 0.48
         View.uiSettingsDockPanel.DockBottomPortion = 0.33

@@ -63,7 +63,8 @@ Friend Module Decs
 
     ''' <summary>Opens a screen of the metering tree as the main window's tree does (BaseMainMDIViewController.OpenNewView).</summary>
     Friend Function OpenMeter(domain As Domain, text As String) As BaseMeterController
-        Dim item As TreeViewCollection.TreeViewItem = domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = text)
+        ' The control panel stands twice: in the explorer and at the address the main window docks at start.
+        Dim item As TreeViewCollection.TreeViewItem = domain.Dac.MeteringTreeView.Values.First(Function(t) t.TreeNodeName = text)
         Dim controller = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering), BaseMeterController)
         controller.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.ViewName, item.ControllerName)
         DirectCast(controller.View, Form).Show()

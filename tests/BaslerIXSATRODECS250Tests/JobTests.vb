@@ -39,6 +39,20 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub FileNew_DocksTheControlPanelAtTheRight()
+        Using New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim panel = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is Basler.IXSATRO.DECS_250.ControlViewController)
+                Assert.Equal(MainMDIViewController.CONTROL_VIEW_TREE_ADDR, panel.View.Tag.ToString())
+                Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.DockRight, DirectCast(panel.View, WeifenLuo.WinFormsUI.Docking.DockContent).DockState)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RatedData_ShowsRatedCurrentKwAndKvarFromKvaAndPf()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()
