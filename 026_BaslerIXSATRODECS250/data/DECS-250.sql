@@ -359,8 +359,9 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 
 -- The default logic picture: the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated
 -- as 027 ZipTools.CompressByteArray stores it: <LogicGraph Device="DECS-250 Logic" Version="VER=03" />
--- Its logic version is the one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (8 -> 5).
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 5,
+-- Its logic version is the one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (8 -> 5), and its application
+-- option the default style's (Domain.ApplicationOption: characters 5-8), else the designer loads it as changed.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, PLCCodeApplicationOption, LogicPicFile) VALUES (0, '', 5, '250-',
     X'78DAB3F1C94FCF4C762F4A2CC85070492DCB4C4EB5557271750ED63532355000CB292984A5161567E6E7D92A85B906D91A182B29E8DB0100EFE110A0');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES

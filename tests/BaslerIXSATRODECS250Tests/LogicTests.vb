@@ -78,6 +78,8 @@ Public Class LogicTests
                 Dim dock = Find(Of WeifenLuo.WinFormsUI.Docking.DockPanel)(controller, "uiDockPanel")
                 Assert.True(WaitFor(Function() dock.Visible, 10000), Find(Of Control)(controller, "uiBusyLabel").Text)
                 Assert.Equal(2, dock.Documents.Count())
+                ' The new file's default logic, once loaded, is no change of the file (Connect asked to save it).
+                Assert.False(controller.IsDirty)
             Finally
                 domain.MainView.Close()
                 Pump()
