@@ -20,7 +20,7 @@ Public Class TreeViewCollection
         Defined = Settings
         Edit = Metering ' 012 opens its control panel (a metering screen) from the metering tree at start
         FunctionBlockLogic = Settings
-        LiveMode = Settings
+        LiveMode = Metering ' 014 opens its control panel (a metering screen) from the metering tree at start
         Protection = Settings
         UserTree = Metering ' 025 opens its control view (a metering screen) from the metering tree at start
     End Enum

@@ -4672,6 +4672,10 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('MainsFail.Powerup', '1'
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MainsFail.Powerup', '1');
 -- The control panel (designer ControlView, ControlViewController).
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('11', 'Control Panel', 'ControlView', 'ControlViewController');
+-- The same panel docked at the right at start (MainMDIViewController.CONTROL_VIEW_TREE_ADDR); its CC field '-1' includes
+-- no CC, so the explorer leaves it out (TreeItemEnabled) and lists the panel under '11' only.
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES
+    ('00.23.00', 'Control Panel', 'ControlView', 'ControlViewController', '-1');
 -- The modules' device info screens (MeterRemoteDeviceInfo by suffix AEM/CEM/VRM) show the modules' device info settings.
 WITH m(Name, Sfx) AS (VALUES ('AEM1', 'AEM'), ('AEM2', 'AEM'), ('AEM3', 'AEM'), ('AEM4', 'AEM'), ('CEM1', 'CEM'), ('CEM2', 'CEM'),
                              ('CEM3', 'CEM'), ('CEM4', 'CEM'), ('VRM1', 'VRM')),

@@ -26,6 +26,21 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub FileNew_DocksTheControlPanelAtTheRight()
+        Using New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                Dim panel = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020HD.ControlViewController)
+                Assert.Equal(MainMDIViewController.CONTROL_VIEW_TREE_ADDR, panel.View.Tag.ToString())
+                Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.DockRight, DirectCast(panel.View, WeifenLuo.WinFormsUI.Docking.DockContent).DockState)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EachScreenOfTheTree_Opens()
         ' The security screen asks for a log-on: the file's administrator gives it.
         Using closer As New DialogCloser() With {.UserName = "ADMIN", .Password = "ADMIN1"}
