@@ -945,9 +945,9 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('2', 'Control Panel', 'ControlView', 'ControlViewController'),
     ('3', 'Control Panel (Per Unit)', 'ControlViewPU', 'ControlViewPUController');
 -- The main window docks the control panel at the right when it opens (MainMDIViewController.CONTROL_VIEW_TREE_ADDR);
--- that address has no parent node, so the explorer lists the panel under '2' only.
-INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
-    ('00.09.00', 'Control Panel', 'ControlView', 'ControlViewController');
+-- its CC field '-1' includes no CC, so the explorer leaves it out (TreeItemEnabled) and lists the panel under '2' only.
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES
+    ('00.09.00', 'Control Panel', 'ControlView', 'ControlViewController', '-1');
 
 -- Data log setup (generated DataLogConfigView, the plug-in's DataLogConfigController): pre-trigger points of the
 -- 600 a record holds, the sample interval a multiple of the 60 Hz (4.166 ms) or 50 Hz (5 ms) base (CUSTOMCOMBODATA,

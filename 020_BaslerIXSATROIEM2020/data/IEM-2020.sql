@@ -784,7 +784,6 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('5', 'Status', 'MeterStatus', '', 'MeterStatusController'),
     ('6', 'Run Statistics', 'MeterRunStatistics', '', 'MeterRunStatisticsController'),
     ('7', 'Engine Configuration', 'MeterEngineConfig', '', 'MeterEngineConfigController'),
-    ('00.12', 'Control', 'ControlView', '', 'ControlViewController'),
     ('85', 'LCR Status', 'MeterLCR', '', 'MeterLCRController'),
     ('9', 'Reports', '', '', ''),
     ('9.1', 'Active DTC', 'ReportView', 'DTA', 'ReportController'),
@@ -792,6 +791,8 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('9.3', 'MDEC Fault Codes', 'ReportView', 'MDC', 'ReportController'),
     ('9.4', 'Event Log', 'ReportView', 'EVL', 'ReportController'),
     ('9.5', 'System Table', 'ReportView', 'ST', 'ReportController');
+-- The Control screen's CC field '-1' includes no CC: the explorer leaves it out (TreeItemEnabled), the start opens it by address.
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES ('00.12', 'Control', 'ControlView', 'ControlViewController', '-1');
 -- The meters the plug-in's own controllers drive: generated views (the LSM status is the plug-in's form MeterLSM),
 -- control names as the controllers and their 017 bases look them up.
 INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES

@@ -1554,8 +1554,9 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('3.5', 'Breaker Management Configuration', 'BrkrMngmtConfigSettingsView', '', 'BrkrMngmtConfigSettingsController');
 
 -- The control view the main window docks at its right at start (MainMDIViewController.CONTROL_VIEW_TREE_ADDR, the user
--- tree = the metering tree); no '00' parent, so the metering explorer does not list it (its Control node is '8').
-INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('00.17', 'Control', 'ControlView', 'ControlViewController');
+-- tree = the metering tree); its CC field '-1' includes no CC, so the metering explorer does not list it (TreeItemEnabled;
+-- its Control node is '8').
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES ('00.17', 'Control', 'ControlView', 'ControlViewController', '-1');
 -- Device security (017 SecurityViewGen1; SecurityController names the four password keys). Not in the settings
 -- report: the screen asks for a log-on and its passwords are not printed (PrintSetting 0).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, PrintScreen) VALUES
