@@ -105,7 +105,7 @@ Public Class WindowWorkspaceSetDefault
         End If
         ' The path is saved even when the default is chosen, so it survives switching back.
         RegistryUtils.SaveSetting(_pluginName + "\WorkSpaceDefault", "WorkspaceFile", _fileName)
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub uiUseDefault_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _

@@ -284,7 +284,7 @@ Public Class WindowWorkspaceView
     ' On failure the dialog stays open, so the user can retry Save with the same selections.
     If df.SaveDataFile(sfd, _mainMDIController.App.ProgramData.WindowWorkspaceFileVersion, DataFileInfo.DataFileDataType.WorkSpace, False) Then
       MessageBox.Show(String.Format(ml_string(4752, "The Workspace file '{0}' was saved successfully."), fname), ml_string(4753, "Workspace File Saved"), MessageBoxButtons.OK, MessageBoxIcon.Information)
-      Me.Hide()
+      Me.Close()
     Else
       MessageBox.Show(ml_string(4754, "There was an error saving the Workspace file.  Please try again."), ml_string(4755, "Workspace File Save Error"), MessageBoxButtons.OK, MessageBoxIcon.Error)
     End If

@@ -65,7 +65,7 @@ Friend Class LogicLayerNameEditor
         End If
 
         ' Only Validating handlers are detached, so no duplicate check runs while values are
-        ' written and the form hides.
+        ' written and the form closes.
         RemoveEventHandlers()
         For Each textBoxName As String In _textBoxNames
             Dim editBox As TextEdit = CType(Me.Controls(textBoxName), TextEdit)
@@ -78,7 +78,7 @@ Friend Class LogicLayerNameEditor
                 _layerData(textBoxName).UserDisplayName = editBox.Text
             End If
         Next
-        Me.Hide()
+        Me.Close()
     End Sub
     Private Sub AddControls(ByVal layerMarker As BaslerMarkers.LayerMarker)
         Dim currentLabel As New Label()

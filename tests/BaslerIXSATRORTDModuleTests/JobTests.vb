@@ -285,4 +285,31 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Workspace_SavedAndSetAsDefault_FromTheViewMenu_GiveTheWindowBack()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "rtd-" & Guid.NewGuid().ToString("N") & ".bswx")
+        Using closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            ' The items of the window's View > View Workspace menu (designer fields of the main window).
+            Dim menuItem = Function(name As String) GetType(MainMDIView).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain.MainView)
+            Try
+                ' Save asks for the file, says it is saved and closes the dialog.
+                closer.Handle("WindowWorkspaceView", Sub(f) f.BeginInvoke(Sub() Find(Of Button)(f, "uiSaveLoad").PerformClick()))
+                closer.FileName = file
+                menuItem("uiViewWorksapceSave").PerformClick()
+                Assert.True(System.IO.File.Exists(file))
+                Assert.True(domain.MainView.Enabled)
+
+                ' Set keeps the choice (the default workspace) and closes the dialog.
+                closer.Handle("WindowWorkspaceSetDefault", Sub(f) f.BeginInvoke(Sub() Find(Of Button)(f, "uiSet").PerformClick()))
+                menuItem("uiViewWorkspaceSetDefault").PerformClick()
+                Assert.Equal("1", RegistryUtils.GetSetting("RTD Module\WorkSpaceDefault", "UseDefaultWorkspace"))
+                Assert.True(domain.MainView.Enabled)
+            Finally
+                domain.MainView.Close()
+                System.IO.File.Delete(file)
+            End Try
+        End Using
+    End Sub
+
 End Class
