@@ -98,8 +98,9 @@ Public Class ConnectionView
         uiDeviceDirectoryButtonGroup.Visible = isEth
 
         ' When USB is carried over serial, USB is offered through the serial group, so the
-        ' separate USB option and USB discovery stay hidden.
-        Dim isUsb As Boolean = CBool(connList And IConnection.ConnectionMethod.Usb) And Not commSettings.IsUsbViaSerial
+        ' separate USB option and USB discovery stay hidden; a list without the serial method
+        ' (USB alone) keeps the USB option.
+        Dim isUsb As Boolean = CBool(connList And IConnection.ConnectionMethod.Usb) And Not (commSettings.IsUsbViaSerial AndAlso CBool(connList And IConnection.ConnectionMethod.SerialRS232))
         uiUsbDirectGroup.Visible = isUsb
 
         uiUSBDiscovery.Visible = isUsb

@@ -84,6 +84,34 @@ Public Class FileDeviceTests
     End Sub
 
     <Fact>
+    Public Sub Connect_TheDialogOffersUsb_WhichReachesTheDevice()
+        Using sim As DeviceSimulator.Simulator = StartDevice(), closer As New DialogCloser()
+            ' The USB driver stand-in offers one device, which hands its transfers on to the device stand-in named here.
+            Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, "127.0.0.1:" & sim.Server.Port)
+            Dim domain As Domain = OpenNew()
+            ' The shell hands each plug-in the list of device types it knows (MainShell.AvailableDevices).
+            domain.AvailableDevices = New AvailableDevices()
+            domain.AvailableDevices.Add(domain.ProgramData.DeviceName, domain.ProgramData.ConnIPPort)
+            Dim usbOffered As Boolean
+            closer.Handle("ConnectionView", Sub(f)
+                                                 Dim usb As RadioButton = Find(Of RadioButton)(f, "uiUsbDirect")
+                                                 usbOffered = usb.Visible AndAlso usb.Checked
+                                                 f.BeginInvoke(Sub() Find(Of Button)(f, "uiConnect").PerformClick())
+                                             End Sub)
+            Try
+                ' The window's Connect: the plug-in's connection list holds USB alone, which it takes over serial.
+                domain.ProcessShellCommand(ShellCommands.Command.CommNewSpecificConnection)
+                Assert.True(usbOffered)
+                Assert.True(WaitFor(Function() domain.IsConnected), String.Join(" | ", closer.Texts))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, Nothing)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LiveMetering_TheSessionKwhFromThePuntsIsShownOnTheRunStatisticsScreen()
         Using sim As DeviceSimulator.Simulator = StartDevice("--meter-key", "786530"), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
