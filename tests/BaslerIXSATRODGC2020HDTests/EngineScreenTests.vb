@@ -18,7 +18,12 @@ Public Class EngineScreenTests
             Dim domain As Domain = OpenNew(startup)
             Try
                 Dim listed As String() = Nothing
+                Dim boxesInReach As Boolean
                 closer.Handle("AddDeviceDialog", Sub(f)
+                                                     ' The address's four numbers and its port lie within the address control.
+                                                     Dim address As Control = Find(Of Control)(f, "uiAddress")
+                                                     boxesInReach = Flatten(address).OfType(Of DevExpress.XtraEditors.TextEdit)().Count() = 5 AndAlso
+                                                         Flatten(address).OfType(Of DevExpress.XtraEditors.TextEdit)().All(Function(box) address.ClientRectangle.Contains(address.RectangleToClient(box.RectangleToScreen(box.ClientRectangle))))
                                                      Find(Of TextBox)(f, "uiDevice").Text = "Unit 7"
                                                      Find(Of Control)(f, "uiAddress").Text = "127.0.0.1:2102"
                                                      f.BeginInvoke(New Action(Sub() Click(Find(Of Button)(f, "uiOK"))))
@@ -41,6 +46,7 @@ Public Class EngineScreenTests
                 Dim menuItem = domain.TestMethods.Single(Function(t) t.Name = "Device Firmware Loader")
                 menuItem.Test.Invoke(Nothing, Nothing)
 
+                Assert.True(boxesInReach)
                 Assert.Equal({"Unit 7@127.0.0.1:2102"}, listed)
                 Dim again As New DeviceLoaderController()
                 Assert.Equal({"Unit 7@127.0.0.1:2102"}, again.Devices.Select(Function(d) d.Name & "@" & d.IPAddress).ToArray())
