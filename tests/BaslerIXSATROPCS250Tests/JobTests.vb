@@ -227,6 +227,31 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub CopySettingsGroup_CopiesGroup0ToTheGroupChosenByItsCaption()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            Try
+                domain.SaveSetting("_24.Mode.Group0", "1")
+                domain.SaveSetting("_811.Pickup.Group0", "59.5")
+                ' Tools > Copy Settings Group: the user picks the option captioned Group 2.
+                closer.Handle("CopySettingsGroupView", Sub(f)
+                                                           Flatten(f).OfType(Of RadioButton)().Single(Function(r) r.Text = "Group 2").Checked = True
+                                                           f.BeginInvoke(New Action(Sub() Find(Of Button)(f, "uiOK").PerformClick()))
+                                                       End Sub)
+                domain.ProcessShellCommand(ShellCommands.Command.CopySettingsGroup)
+                Assert.Contains(closer.Texts, Function(t) t.Contains("Settings copied from Group 0 to Group 2 is complete."))
+                Assert.Equal("1", domain.GetSettingValue("_24.Mode.Group2"))
+                Assert.Equal("59.5", domain.GetSettingValue("_811.Pickup.Group2"))
+                Assert.Equal("0", domain.GetSettingValue("_24.Mode.Group1"))
+            Finally
+                ' The copied settings are not saved: closing asks nothing.
+                domain.Dac.SettingsFileData.Settings.DataDirty = False
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Settings_SavedExportedAndReopened()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "pcs-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)

@@ -8,7 +8,7 @@ Public Class ProtectionTests
         Dim domain As Domain = OpenNew()
         Using closer As New DialogCloser()
             Try
-                domain.SaveSetting("_24.DTTime10", "750")
+                domain.SaveSetting("_24.DTTime1.Group0", "750")
                 Dim controller = OpenScreen(domain, "24 Volts/Hertz")
                 Assert.IsType(Of Basler.IXSATRO.PCS_250._24Controller)(controller)
                 Assert.Empty(closer.Texts)
@@ -22,7 +22,7 @@ Public Class ProtectionTests
                 controller.UpdateViewControls()
                 Assert.Equal(ProgramData.PrimaryUnitFormat, Find(Of NumericTextBoxAndLabel)(controller, "uiAlarmThreshold").UnitFormat)
                 Assert.Equal(ProgramData.SecondaryUnitFormat, Find(Of NumericTextBoxAndLabel)(controller, "uiITPickup").UnitFormat)
-                domain.SaveSetting("_24.Mode0", "1")
+                domain.SaveSetting("_24.Mode.Group0", "1")
                 controller.UpdateViewControls()
                 Assert.Equal(ProgramData.PrimaryUnitFormat, Find(Of NumericTextBoxAndLabel)(controller, "uiITPickup").UnitFormat)
             Finally
@@ -51,9 +51,9 @@ Public Class ProtectionTests
                 domain.SaveSetting("ThresholdDisplayMode", "1")
                 For Each element In {"27P-1:_27P1", "27X-1:_27XX1", "59P-1:_59P1", "59X-1:_59XX1"}
                     Dim node As String = element.Split(":"c)(0), prefix As String = element.Split(":"c)(1)
-                    domain.SaveSetting(prefix & ".Pickup0", "100")
-                    domain.SaveSetting(prefix & ".TimingMode0", "1")
-                    domain.SaveSetting(prefix & ".TMS0", "1")
+                    domain.SaveSetting(prefix & ".Pickup.Group0", "100")
+                    domain.SaveSetting(prefix & ".TimingMode.Group0", "1")
+                    domain.SaveSetting(prefix & ".TMS.Group0", "1")
                     Dim controller = OpenScreen(domain, node)
                     Dim graph = Find(Of ZedGraph.ZedGraphControl)(controller, "ZedGraph")
                     ' Disabled: no timing input, a grey graph, the pickup in secondary volts.
@@ -61,7 +61,7 @@ Public Class ProtectionTests
                     Assert.Equal(100.0, Shown(controller, "Pickup"))
 
                     ' On with inverse timing: the time multiplier, the computed curve, the pickup in primary volts.
-                    domain.SaveSetting(prefix & ".Mode0", "1")
+                    domain.SaveSetting(prefix & ".Mode.Group0", "1")
                     controller.UpdateViewControls()
                     Assert.True(IsEnabled(controller, "TMS") AndAlso graph.Enabled, node)
                     Assert.False(IsEnabled(controller, "TimeDelay"), node)
@@ -69,8 +69,8 @@ Public Class ProtectionTests
                     Assert.Equal(6000.0, Shown(controller, "Pickup"))
 
                     ' Definite timing: the delay, drawn flat at its seconds.
-                    domain.SaveSetting(prefix & ".TimingMode0", "0")
-                    domain.SaveSetting(prefix & ".TimeDelay0", "2500")
+                    domain.SaveSetting(prefix & ".TimingMode.Group0", "0")
+                    domain.SaveSetting(prefix & ".TimeDelay.Group0", "2500")
                     controller.UpdateViewControls()
                     Assert.True(IsEnabled(controller, "TimeDelay") AndAlso Not IsEnabled(controller, "TMS"), node)
                     Dim curve = graph.GraphPane.CurveList(0).Points
@@ -78,7 +78,7 @@ Public Class ProtectionTests
 
                     ' 27X and 59X on a Vx mode (4, 5) take the auxiliary VT.
                     If prefix.Contains("X") Then
-                        domain.SaveSetting(prefix & ".Mode0", "4")
+                        domain.SaveSetting(prefix & ".Mode.Group0", "4")
                         controller.UpdateViewControls()
                         Assert.Equal(3500.0, Shown(controller, "Pickup"))
                     End If
@@ -86,10 +86,10 @@ Public Class ProtectionTests
 
                 ' 81: the inhibit voltage takes the phase VT, or the auxiliary VT with source Vx (1).
                 For Each element In {"1", "2"}
-                    domain.SaveSetting("_81" & element & ".InhibitVoltage0", "20")
-                    domain.SaveSetting("_81" & element & ".Mode0", "1")
+                    domain.SaveSetting("_81" & element & ".InhibitVoltage.Group0", "20")
+                    domain.SaveSetting("_81" & element & ".Mode.Group0", "1")
                 Next
-                domain.SaveSetting("_812.Source0", "1")
+                domain.SaveSetting("_812.Source.Group0", "1")
                 Assert.Equal(1200.0, Shown(OpenScreen(domain, "81-1"), "InhibitVoltage"))
                 Assert.Equal(700.0, Shown(OpenScreen(domain, "81-2"), "InhibitVoltage"))
                 Assert.Empty(closer.Texts)
@@ -112,8 +112,8 @@ Public Class ProtectionTests
                 domain.SaveSetting("ThresholdDisplayMode", "1")
                 For Each element In {"50-1:_501", "51-1:_511"}
                     Dim node As String = element.Split(":"c)(0), prefix As String = element.Split(":"c)(1)
-                    domain.SaveSetting(prefix & ".Pickup0", "2")
-                    domain.SaveSetting(prefix & ".Mode0", "1")
+                    domain.SaveSetting(prefix & ".Pickup.Group0", "2")
+                    domain.SaveSetting(prefix & ".Mode.Group0", "1")
                     Dim controller = OpenScreen(domain, node)
                     Dim source = Find(Of BaslerComboBoxAndLabel)(controller, "Source")
                     ' A phase mode: the phase CT, the CT circuit names; the source is never chosen here.
@@ -121,23 +121,23 @@ Public Class ProtectionTests
                     Assert.Equal("CT Circuit 1", source.Items(0).ToString())
                     Assert.False(source.Enabled, node)
                     ' Ground (IG, mode 7): the ground CT, the ground inputs' names.
-                    domain.SaveSetting(prefix & ".Mode0", "7")
+                    domain.SaveSetting(prefix & ".Mode.Group0", "7")
                     controller.UpdateViewControls()
                     Assert.Equal(100.0, Shown(controller, "Pickup"))
                     Assert.Equal({"IG1", "IG2"}, {source.Items(0).ToString(), source.Items(1).ToString()})
                     Assert.False(source.Enabled, node)
                 Next
                 ' 51's 27R threshold in primary volts.
-                domain.SaveSetting("_511._27RGroup_27RThreshold0", "10")
+                domain.SaveSetting("_511._27RGroup_27RThreshold.Group0", "10")
                 Dim timed = OpenScreen(domain, "51-1")
                 timed.UpdateViewControls()
                 Assert.Equal(600.0, Shown(timed, "_27RGroup_27RThreshold"))
 
                 ' 32: over/under only while the element is on; the pickup in primary watts (ground CT x phase VT).
-                domain.SaveSetting("_321.Pickup0", "10")
+                domain.SaveSetting("_321.Pickup.Group0", "10")
                 Dim power = OpenScreen(domain, "32-1")
                 Assert.False(IsEnabled(power, "OverUnder"))
-                domain.SaveSetting("_321.Mode0", "1")
+                domain.SaveSetting("_321.Mode.Group0", "1")
                 power.UpdateViewControls()
                 Assert.True(IsEnabled(power, "OverUnder"))
                 Assert.Equal(30000.0, Shown(power, "Pickup"))
@@ -207,10 +207,10 @@ Public Class ProtectionTests
                 Dim timers = OpenScreen(domain, "62 Logic Timers")
                 Dim times = Function() {IsEnabled(timers, "62_1TimerTimer1"), IsEnabled(timers, "62_1TimerTimer2")}
                 Assert.Equal({False, False}, times())
-                domain.SaveSetting("_62_1.Mode0", "1")
+                domain.SaveSetting("_62_1.Mode.Group0", "1")
                 timers.UpdateViewControls()
                 Assert.Equal({True, True}, times())
-                domain.SaveSetting("_62_1.Mode0", "6")
+                domain.SaveSetting("_62_1.Mode.Group0", "6")
                 timers.UpdateViewControls()
                 Assert.Equal({True, False}, times())
 

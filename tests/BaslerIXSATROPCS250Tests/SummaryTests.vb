@@ -71,11 +71,11 @@ Public Class SummaryTests
             Try
                 Dim controller = OpenScreen(domain, "Voltage Protection Summary")
                 ' 59X-1 on (mode 1, 3V0) without a pickup: in use but not set.
-                domain.SaveSetting("_59XX1.Mode0", "1")
+                domain.SaveSetting("_59XX1.Mode.Group0", "1")
                 Refresh(controller)
                 Assert.Equal(SummaryLEDState.SummaryLEDStates.Red, Led(controller, "ui59X_1LED"))
                 Assert.Equal("3V0", Find(Of Control)(controller, "ui59X_1Mode").Text)
-                domain.SaveSetting("_59XX1.Pickup0", "130")
+                domain.SaveSetting("_59XX1.Pickup.Group0", "130")
                 Refresh(controller)
                 Assert.Equal(SummaryLEDState.SummaryLEDStates.Green, Led(controller, "ui59X_1LED"))
                 ' The 59P-1 element's settings are not the 59X-1 ones.
