@@ -658,13 +658,16 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('DeviceInfoView', 'DeviceInfo.CtrlAppVersion', 'ReadOnlyTextBox', 9, 'Control Application Version', -1, 'M'),
     ('DeviceInfoView', 'DeviceInfo.HmiAppVersion', 'ReadOnlyTextBox', 10, 'HMI Application Version', -1, 'M');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EthernetView', '', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EthernetView', '', 1, 1, 1);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('EthernetView', 'Ethernet', 'GroupBox', 0, 'IP Settings', -1, 'M'),
     ('EthernetView', 'Ethernet.UseDHCP', 'CheckBox', 1, 'Use DHCP', -1, 'M'),
-    ('EthernetView', 'Ethernet.IP', 'IpAddressControl', 2, 'IP Address', -1, 'M'),
-    ('EthernetView', 'Ethernet.Subnet', 'IpAddressControl', 3, 'Subnet Mask', -1, 'M'),
-    ('EthernetView', 'Ethernet.Gateway', 'IpAddressControl', 4, 'Default Gateway', -1, 'M');
+    ('EthernetView', 'Ethernet.IPLabel', 'Label', 2, 'IP Address', -1, 'M'),
+    ('EthernetView', 'Ethernet.IP', 'IpAddressControl', 3, 'IP Address', -1, 'M'),
+    ('EthernetView', 'Ethernet.SubnetLabel', 'Label', 4, 'Subnet Mask', -1, 'M'),
+    ('EthernetView', 'Ethernet.Subnet', 'IpAddressControl', 5, 'Subnet Mask', -1, 'M'),
+    ('EthernetView', 'Ethernet.GatewayLabel', 'Label', 6, 'Default Gateway', -1, 'M'),
+    ('EthernetView', 'Ethernet.Gateway', 'IpAddressControl', 7, 'Default Gateway', -1, 'M');
 
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('PviPfView', '', 1, 3, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES

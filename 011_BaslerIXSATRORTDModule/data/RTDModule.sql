@@ -100,13 +100,16 @@ INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (6, 'OPERATION NOT PERMITTED', 'The operation is not permitted.'),
     (7, 'OTHER RESTRICTED USER ONLINE', 'Another user with restricted access is online.');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EthernetView', '', 1, 4, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EthernetView', '', 1, 4, 1);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('EthernetView', 'Ethernet', 'GroupBox', 0, 'IP Settings', -1, 'M'),
     ('EthernetView', 'Ethernet.UseDHCP', 'CheckBox', 1, 'Use DHCP', -1, 'M'),
-    ('EthernetView', 'Ethernet.IP', 'IpAddressControl', 2, 'IP Address', -1, 'M'),
-    ('EthernetView', 'Ethernet.Subnet', 'IpAddressControl', 3, 'Subnet Mask', -1, 'M'),
-    ('EthernetView', 'Ethernet.Gateway', 'IpAddressControl', 4, 'Default Gateway', -1, 'M');
+    ('EthernetView', 'Ethernet.IPLabel', 'Label', 2, 'IP Address', -1, 'M'),
+    ('EthernetView', 'Ethernet.IP', 'IpAddressControl', 3, 'IP Address', -1, 'M'),
+    ('EthernetView', 'Ethernet.SubnetLabel', 'Label', 4, 'Subnet Mask', -1, 'M'),
+    ('EthernetView', 'Ethernet.Subnet', 'IpAddressControl', 5, 'Subnet Mask', -1, 'M'),
+    ('EthernetView', 'Ethernet.GatewayLabel', 'Label', 6, 'Default Gateway', -1, 'M'),
+    ('EthernetView', 'Ethernet.Gateway', 'IpAddressControl', 7, 'Default Gateway', -1, 'M');
 
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1', 'General Settings', '', ''),

@@ -2879,13 +2879,16 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('EthernetView___:Gateway', 2, 'Network.Gateway', '600110001', 'IPAddress', 'Default Gateway', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Network.EnableDHCP', '0'), ('Network.IP', '167815360'),
     ('Network.Subnet', '16777215'), ('Network.Gateway', '16820416');
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EthernetView', '', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EthernetView', '', 1, 1, 1);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('EthernetView', 'Ethernet', 'GroupBox', 0, 'IP Settings', -1, 'M'),
     ('EthernetView', 'Ethernet.UseDHCP', 'CheckBox', 1, 'Use DHCP', -1, 'M'),
-    ('EthernetView', 'Ethernet.IP', 'IpAddressControl', 2, 'IP Address', -1, 'M'),
-    ('EthernetView', 'Ethernet.Subnet', 'IpAddressControl', 3, 'Subnet Mask', -1, 'M'),
-    ('EthernetView', 'Ethernet.Gateway', 'IpAddressControl', 4, 'Default Gateway', -1, 'M');
+    ('EthernetView', 'Ethernet.IPLabel', 'Label', 2, 'IP Address', -1, 'M'),
+    ('EthernetView', 'Ethernet.IP', 'IpAddressControl', 3, 'IP Address', -1, 'M'),
+    ('EthernetView', 'Ethernet.SubnetLabel', 'Label', 4, 'Subnet Mask', -1, 'M'),
+    ('EthernetView', 'Ethernet.Subnet', 'IpAddressControl', 5, 'Subnet Mask', -1, 'M'),
+    ('EthernetView', 'Ethernet.GatewayLabel', 'Label', 6, 'Default Gateway', -1, 'M'),
+    ('EthernetView', 'Ethernet.Gateway', 'IpAddressControl', 7, 'Default Gateway', -1, 'M');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.20', 'IP Settings', 'EthernetView', '', 'EthernetController', 0);
 

@@ -46,6 +46,13 @@ Public Class JobTests
                 Dim ip As BaseView = OpenScreen(domain, "IP Settings").View
                 Dim dhcp As CheckBox = DirectCast(ip.Controls.Find("UseDHCP", True).Single(), CheckBox)
                 Assert.Equal("192.168.0.251", DirectCast(ip.Controls.Find("IP", True).Single(), IpAddressControl).IPAddressText)
+                ' Each address box has its caption right above it (the address control shows none of its own).
+                For Each box In {"IP:IP Address", "Subnet:Subnet Mask", "Gateway:Default Gateway"}
+                    Dim name As String = box.Split(":"c)(0)
+                    Dim caption As Control = ip.Controls.Find(name & "Label", True).Single(), address As Control = ip.Controls.Find(name, True).Single()
+                    Assert.Equal(box.Split(":"c)(1), caption.Text)
+                    Assert.True(caption.Visible AndAlso caption.Bottom <= address.Top AndAlso caption.Left = address.Left, name)
+                Next
                 dhcp.Checked = True
                 Pump()
                 Assert.False(ip.Controls.Find("IP", True).Single().Enabled)
