@@ -603,6 +603,9 @@ Public MustInherit Class BaseDomain
             StartProcessShellCommand()
 
             If Me.ActiveView IsNot Nothing Then
+                ' Mono's ContainerControl.Validate does nothing, so the view takes the focus first:
+                ' the box being edited commits as the focus leaves it, as when the user leaves it.
+                Me.ActiveView.Focus()
                 ' If the active view fails validation, the command is dropped. The Finally
                 ' still restores the cursor.
                 If Not Me.ActiveView.Validate() Then Return

@@ -111,6 +111,28 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub DeviceId_TypedAndExportedStraightFromTheFileMenu_IsKept()
+        Dim csv As String = Path.Combine(Path.GetTempPath(), "rtd-" & Guid.NewGuid().ToString("N") & ".csv")
+        Using closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim deviceId As TextBox = Find(Of TextBox)(OpenScreen(domain, "Device Info").View, "uiDeviceID")
+                deviceId.Focus()
+                deviceId.Text = "Pump House 8"
+                ' File > Export while the box still has the focus (a menu takes none): the shell hands the plug-in the command.
+                closer.FileName = csv
+                domain.ProcessShellCommand(ShellCommands.Command.ExportTo)
+                Assert.Contains("UnitNameData,Pump House 8", System.IO.File.ReadAllLines(csv))
+            Finally
+                ' The edit is not to be saved: closing asks nothing.
+                domain.Dac.SettingsFileData.Settings.DataDirty = False
+                domain.MainView.Close()
+                System.IO.File.Delete(csv)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Settings_SavedExportedAndReopened()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "rtd-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
