@@ -247,7 +247,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('StyleNumber.NumDcInputs', '0'), ('StyleNumber.Output', '0'), ('StyleNumber.HMI', '0'), ('StyleNumber.Communication', '1'),
     ('StyleNumber.Language', '0'),
     ('DeviceName', 'PCS-250'), ('UserProgrammableLabels.StationNameLabel', 'STATION'), ('UserProgrammableLabels.UserID', 'USER'),
-    ('UseDHCP', '0'), ('IPAddress', '192.168.0.250'), ('SubnetMask', '255.255.255.0'), ('Gateway', '192.168.0.1'),
+    ('UseDHCP', '0'), ('IPAddress', '3232235770'), ('SubnetMask', '4294967040'), ('Gateway', '3232235521'),
     ('System_Configure.NOM_FREQ_SEL', '60'), ('System_Configure.NOM_FREQ', '60'), ('ThreePhaseBus1.Vrated', '120'),
     ('ThreePhaseBus1.Irated', '5'), ('ThreePhaseBus2.Vrated', '120'), ('System_Configure.PhaseRotation', '0'),
     ('LineParameters.Z1Mag', '8'), ('LineParameters.Z1Angle', '80'), ('LineParameters.Z0Mag', '24'), ('LineParameters.Z0Angle', '80'),

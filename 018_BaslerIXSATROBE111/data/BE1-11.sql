@@ -2869,7 +2869,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('1.18', 'DNP Analog Input Scaling', 'DnpScalingView', '', 'DnpAnalogInputScalingController', 0);
 
 -- IP settings (generated EthernetView, the plug-in's EthernetController; Domain IEthernetApp keys). An address is kept
--- as the number System.Net.IPAddress takes (192.168.0.10 = 167815360).
+-- as the number IpAddressControl.DeviceData takes, its first part the high byte (192.168.0.10 = 3232235530).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
     ('IPAddress', 'IPAddress', 'IPAddress', '', '', '', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -2877,8 +2877,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('EthernetView___:IP', 2, 'Network.IP', '600110000', 'IPAddress', 'IP Address', 1, 6, '', 1),
     ('EthernetView___:Subnet', 2, 'Network.Subnet', '600110002', 'IPAddress', 'Subnet Mask', 1, 6, '', 1),
     ('EthernetView___:Gateway', 2, 'Network.Gateway', '600110001', 'IPAddress', 'Default Gateway', 1, 6, '', 1);
-INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Network.EnableDHCP', '0'), ('Network.IP', '167815360'),
-    ('Network.Subnet', '16777215'), ('Network.Gateway', '16820416');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Network.EnableDHCP', '0'), ('Network.IP', '3232235530'),
+    ('Network.Subnet', '4294967040'), ('Network.Gateway', '3232235521');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('EthernetView', '', 1, 1, 1);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('EthernetView', 'Ethernet', 'GroupBox', 0, 'IP Settings', -1, 'M'),

@@ -102,6 +102,18 @@ Public Class SetupScreenTests
     End Sub
 
     <Fact>
+    Public Sub IPSettings_ShowTheNewFileAddressesFirstPartFirst()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            Dim controller = JobTests.OpenScreen(domain, "IP Settings")
+            For Each box In {"IP:192.168.0.10", "Subnet:255.255.255.0", "Gateway:192.168.0.1"}
+                Assert.Equal(box.Split(":"c)(1), Find(Of IpAddressControl)(controller, box.Split(":"c)(0)).IPAddressText)
+            Next
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Clock_OffersTheIrigStandardAndThreeNtpServers()
         Using New DialogCloser()
             Dim domain As Domain = NewStarted()

@@ -163,6 +163,22 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub IPSettings_ShowTheNewFileAddresses()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                Dim view As Control = DirectCast(OpenScreen(domain, "IP Settings").View, Control)
+                For Each box In {"IP:192.168.0.250", "Subnet:255.255.255.0", "Gateway:192.168.0.1"}
+                    Dim address = DirectCast(view.Controls.Find(box.Split(":"c)(0), True).Single(), Basler.IXSATRO.CustomControls.IpAddressControl)
+                    Assert.Equal(box.Split(":"c)(1), address.IPAddressText)
+                Next
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StyleNumber_GatesModbusDnpAndTheULScreens()
         Dim domain As Domain = OpenNew()
         Using New DialogCloser()
