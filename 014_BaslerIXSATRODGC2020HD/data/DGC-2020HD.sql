@@ -296,7 +296,9 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '8')
     ('SystemSettings.SystemBreakerConfig', '0'), ('SystemSettings.SwapBus1Bus2', '0');
 
 -- An empty diagram, compressed as ZipTools.CompressByteArray stores it: <LogicGraph Device="DGC-2020HD Logic" Version="VER=02" />.
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 8,
+-- Its logic version is the one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (8 -> 5), else the
+-- designer loads it as changed.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 5,
     X'789CB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555727177D635323032F0705100CB2A2984A5161567E6E7D92A85B906D91A182929E8DB01000C651107');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES

@@ -395,8 +395,9 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '14'
 -- DefaultLogicData): no PLC code yet.
 -- Its picture is the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated as 027
 -- ZipTools.CompressByteArray stores it: <LogicGraph Device="BE1-11 Logic" Version="VER=05" />; its logic version is the
--- one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (14 -> 8).
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 8,
+-- one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (14 -> 8), and its application option the default
+-- style's (Domain.ApplicationOption: the eighth character, 'F'), else the designer loads it as changed.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, PLCCodeApplicationOption, LogicPicFile) VALUES (0, '', 8, 'F',
     X'789CB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555727235D435345400CB282984A5161567E6E7D92A85B906D91A982A29E8DB0100CD4A1006');
 INSERT INTO DefaultLogicData_M_V1 (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 1,
     X'789CB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555727235D435345400CB282984A5161567E6E7D92A85B906D91A982A29E8DB0100CD4A1006');

@@ -509,7 +509,9 @@ INSERT OR IGNORE INTO DefaultRTSettings (SettingName, Data)
 -- The default logic: empty PLC code and an empty diagram as the logic designer stores it (zlib-compressed XML:
 -- <LogicGraph Device="IEM-2020 Logic" Version="VER=01" PLCVerification="NA" LastPartID="-1" LastOutputID="0" />).
 -- A device answers its logic picture key with "DEFAULT" when it holds this default (BEProtocol.SaveLogicValue).
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 4,
+-- Its logic version is the one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (4 -> 2), else the
+-- designer loads it as changed.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 2,
     X'78DAB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555F274F5D5353230325000CB292984A5161567E6E7D92A85B906D91A182A2904F83803C532D33293134BC0127E8E4A0A3E89C525018945259E2EB64ABA8610BE7F6949412958C4404941DF0E00650621B3');
 
 -- The logic designer's tables (024 DeviceData readers; columns as they read them).

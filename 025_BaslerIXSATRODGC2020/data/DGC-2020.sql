@@ -282,7 +282,9 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '27'
 
 -- A new file's logic: an empty diagram as the logic designer stores it (zlib-compressed XML: <LogicGraph
 -- Device="DGC-2020 Logic" Version="VER=08" PLCVerification="NA" LastPartID="-1" LastOutputID="0" />).
-INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 27,
+-- Its logic version is the one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (27 -> 21), and its
+-- application option the hardware version 3's (Domain.ApplicationOption: 'I'), else the designer loads it as changed.
+INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, PLCCodeApplicationOption, LogicPicFile) VALUES (0, '', 21, 'I',
     X'78DAB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555727177D6353230325000CB292984A5161567E6E7D92A85B906D91A58282904F83803C532D33293134BC0127E8E4A0A3E89C525018945259E2EB64ABA8610BE7F6949412958C4404941DF0E00623021AD');
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES

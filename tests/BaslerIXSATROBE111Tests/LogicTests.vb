@@ -32,9 +32,9 @@ Public Class LogicTests
         Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
-            ' A new file's default diagram (the database's DefaultLogicData) opens with its pages.
+            ' A new file's default diagram (the database's DefaultLogicData) opens with its pages, as no change of the file.
             Dim controller = OpenDesigner(domain, closer)
-            ' Closing it asks whether to keep the diagram (answered by the closer).
+            Assert.False(controller.IsDirty)
             DirectCast(controller.View, Form).Close()
             Pump()
             closer.Texts.Clear()

@@ -326,6 +326,10 @@ Public Class JobTests
             Dim domain As Domain = OpenNew(startup)
             Try
                 domain.EnableRegisteredMetering = False
+                ' The new file's default logic carries the logic version and application option the designer compares it
+                ' with (LogicDesignerController.CheckLogicPLCCodeVersions), so loading it is no change (Save As asked to save it).
+                Assert.Equal({domain.LogicPLCCodeCCValue.ToString(), domain.ApplicationOption()},
+                             {domain.Dac.SettingsFileData.LogicData(0).LogicPLCCodeCCValue.ToString(), domain.Dac.SettingsFileData.LogicData(0).LogicPLCCodeApplicationOption})
                 Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
                 closer.Texts.Clear()
                 domain.Dac.SettingsFileData.LogicData(0).LogicPicFile = ZipTools.CompressByteArray(Text.Encoding.UTF8.GetBytes(In1ToOut1))

@@ -31,6 +31,10 @@ Public Class LogicTests
         Using sim = StartDevice(), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
             Try
+                ' The new file's default logic carries the logic version and application option the designer compares it
+                ' with (LogicDesignerController.CheckLogicPLCCodeVersions), so loading it is no change (Save As asked to save it).
+                Assert.Equal({domain.LogicPLCCodeCCValue.ToString(), domain.ApplicationOption()},
+                             {domain.Dac.SettingsFileData.LogicData(0).LogicPLCCodeCCValue.ToString(), domain.Dac.SettingsFileData.LogicData(0).LogicPLCCodeApplicationOption})
                 ' Connected first: the connection reads the device's settings and logic into the file.
                 Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
                 closer.Texts.Clear()
