@@ -37,7 +37,7 @@ ENUMS = {"RightToLeft": "No", "ImeMode": "NoControl", "AnchorStyles": "Top, Left
 INTS = {"ImageIndex": -1, "MaxLength": 32767, "MaxDropDownItems": 8, "ItemHeight": 13, "Width": 100}
 BOOLS = {"Visible": True, "Enabled": True, "WordWrap": True, "IntegralHeight": True}
 SIZES = [(r"BarDockControl", (0, 0)), (r"TabControl$", (360, 240)), (r"IpAddress", (224, 26)), (r"(Menu|Tool|Status)Strip$", (400, 24)),
-         (r"AndLabel|LEDAndLabel|Container$", (260, 24)), (r"Title$", (300, 24)),
+         (r"LEDAndLabel|Container$", (260, 24)), (r"AndLabel", (260, 42)), (r"Title$", (300, 24)),
          (r"CheckBox$|RadioButton$|CheckEdit$|LED$", (160, 20)), (r"(Button|ButtonItem)$", (90, 23)),
          (r"(Line|Spacer)$", (300, 6)), (r"PictureBox$", (32, 32)), (r"ProgressBar$", (250, 20)),
          (r"ListView|ListBox|TreeView|TreeList|Grid|RichTextBox|Graph|Chart|MeterList|RadioGroup", (320, 150)),
@@ -49,6 +49,8 @@ GENERIC = r"^(?:ui)?(?:Basler)?(?:Enhanced)?(?:Resizing)?(Label|LabelControl|Gro
           r"TableLayoutPanel|TabPage|XtraTabPage|SplitContainer)\d*$"  # names that say nothing
 COMPOSITE = r"AndLabel$|MeterValue$"  # their caption is their Description (Text is the value)
 BIG_FONT = r"^Basler\w*(GroupBox|Container)$"  # containers whose font (9.75 pt) their children take
+COLUMNS = r"^Basler\w*(GroupBox|Panel|Container)$"  # containers that stack their controls in the columns they name
+ROWS = r"AlignInRows|Horizontal|TopRightAligned|None|Dock|NO_CONTAINER"  # layouts that keep them in rows (or as placed)
 CONTROLLESS = r"(Item|Column|ColumnHeader|ToolTip|ToolTipController|Timer|ImageList|Bar|BarManager|Container|" \
               r"DataColumn|DataTable|DataSet|Menu|Provider|Dialog|Document|Category)$"
 
@@ -60,12 +62,22 @@ def words(name):
 def caption(name, form=False):
     s = name.lstrip("_")
     if form:
-        s = re.sub(r"(View|Form|Dialog)$", "", s) or s
+        s = re.sub(r"(View|Form|Dialog)(_\d+)?$", "", s) or s
         return words(s)
     s = re.sub(r"^(m_)?[a-z]+(?=[A-Z0-9])", "", s) or s
     t = re.sub(r"(Button|Btn|Label|Lbl|TextBox|Text|Txt|CheckBox|Chk|Check|ComboBox|Combo|Cbo|GroupBox|Group|"
                r"RadioButton|Radio|MenuItem|Menu|Item|Caption|Title|Tab|Page|Led|LED|Value)$", "", s)
     return words(t or s)
+
+
+def shared(names):
+    """The words that the captions of the named controls begin with alike."""
+    common = []
+    for ws in zip(*[caption(k).split() for k in names]) if names else []:
+        if len(set(ws)) > 1:
+            break
+        common.append(ws[0])
+    return " ".join(common)
 
 
 def item_text(obj, prop):
@@ -80,7 +92,9 @@ def short(t):
 
 
 def default_size(typ, text, big=False):
-    """A control's size; one with a caption holds it (`big`: in a 9.75 pt font, a button then 26 px high)."""
+    """A control's size; one with a caption holds it (`big`: in a 9.75 pt font, a button then 26 px high; a Basler
+    button may be given that font by its screen, and Mono draws no caption in a button too low for it)."""
+    big = big or short(typ) == "BaslerButton"
     per = 8 if big else 7
     for pat, wh in SIZES:
         if re.search(pat, short(typ)):
@@ -202,6 +216,8 @@ class Form:
         self.applied = re.findall(r"resources\.ApplyResources\(Me(?:\.\w+)?\s*,\s*\"([^\"]+)\"\)", self.src)
         self.coded_dock = set(re.findall(r"Me\.(\w+)\.Dock\s*=\s*(?!CType\(resources)", self.src))
         self.column = {n: int(c) for n, c in re.findall(r"Me\.(\w+)\.ColumnNumber\s*=\s*(\d+)", self.src)}
+        self.rowwise = {n for n, v in re.findall(r"Me\.(\w+)\.(?:Container)?LayoutType\s*=\s*[\w.]*?(\w+)\s*$", self.src, re.M)
+                        if re.search(ROWS, v)}
         self.screen = re.search(r"(View|DockContent)$", self.base) is not None  # a settings or meter screen: it scrolls
         self.dock = {}
         self.pos, self.size = {}, {}
@@ -224,29 +240,30 @@ class Form:
         return self.labelled(n) if re.match(GENERIC, n.lstrip("_")) else caption(n)
 
     def labelled(self, n):
-        """The caption of a control whose name says nothing, from what it labels: a title its screen or group, a group
-        what its controls' captions share, a label the control beside it (next in its table row, else next in order)."""
+        """The caption of a control whose name says nothing, from what it labels: a title its group, else its screen; a
+        group what its controls' captions share; a label the control beside it (next in its table row, else next in
+        order, else next in its container), or what a row of options it stands before shares."""
         p, kind = self.parent.get(n, "$this"), re.match(GENERIC, n.lstrip("_")).group(1)
+        generic = lambda k: re.match(GENERIC, k.lstrip("_")) is not None
         if kind == "Title":
-            return self.text(p) if p == "$this" or not re.match(GENERIC, p.lstrip("_")) else ""
+            return self.text(p if re.search(r"Group", self.typ(p)) and not generic(p) else "$this")
         if kind not in ("Label", "LabelControl"):
-            inner = lambda c: [d for k in self.kids.get(c, []) for d in (inner(k) if re.match(GENERIC, k.lstrip("_")) else [k])]
-            named = [caption(k).split() for k in inner(n)]
-            common = []
-            for ws in zip(*named) if named else []:
-                if len(set(ws)) > 1:
-                    break
-                common.append(ws[0])
-            return " ".join(common or (named[0] if named and "Page" in kind else []))  # a tab needs a caption
+            inner = lambda c: [d for k in self.kids.get(c, []) for d in (inner(k) if generic(k) else [k])]
+            named = inner(n)
+            return shared(named) or (caption(named[0]) if named and "Page" in kind else "")  # a tab needs a caption
         sibs = sorted(self.kids.get(p, []), key=lambda k: self.order.get(k, 0))
         if n in self.cell:
             c, r = self.cell[n]
             sibs = [k for k in sibs if self.cell.get(k, (-1, -1))[1] == r and self.cell[k][0] > c]
             sibs.sort(key=lambda k: self.cell[k][0])
         else:
-            sibs = sibs[sibs.index(n) + 1:] if n in sibs else []
+            added = self.kids.get(p, [])
+            sibs = (sibs[sibs.index(n) + 1:] or added[added.index(n) + 1:]) if n in sibs else []
         after = [k for k in sibs if not re.search(r"Label|Title", self.typ(k))][:1]
-        return caption(after[0]) if after and not re.match(GENERIC, after[0].lstrip("_")) else ""
+        options = [k for k in self.kids.get(p, []) if re.search(r"Radio(Button|Control)$", self.typ(k))]
+        if after and after[0] in options and len(options) > 1:
+            return shared(options)
+        return caption(after[0]) if after and not generic(after[0]) else ""
 
     def big_font(self, n):
         p = self.parent.get(n)
@@ -298,6 +315,7 @@ class Form:
             self.split[n] = w1
             return (w1 + 4 + sizes.get(n + ".Panel2", (100, 100))[0], max(h for w, h in sizes.values()))
         free = self.paired([k for k in kids if not re.search(r"Strip$|DockControl", self.typ(k))])
+        free.sort(key=lambda k: re.search(r"Title$", self.typ(k)) is None)  # a title heads what it stands in
         top = 28 if len(free) < len(kids) else 0
         top += 14 if re.search(r"Group", t) else 0
         if n == "$this" and not self.screen:  # a dialog: a panel of buttons alone docks at the bottom, the one
@@ -308,8 +326,8 @@ class Form:
                 self.dock = {bars[0]: "Bottom", rest[0]: "Fill"}
                 w = max(sizes[bars[0]][0], sizes[rest[0]][0])
                 return (w, sizes[bars[0]][1] + sizes[rest[0]][1])
-        if any(self.column.get(k, 1) > 1 for k in free):  # the controls stand in the columns they name, each
-            cols, x, bottom = {}, PAD, PAD + top     # column's controls one under another
+        if re.match(COLUMNS, t) and n not in self.rowwise or any(self.column.get(k, 1) > 1 for k in free):
+            cols, x, bottom = {}, PAD, PAD + top  # the controls stand in the columns they name, one under another
             for k in free:
                 cols.setdefault(self.column.get(k, 1), []).append(k)
             for c in sorted(cols):
@@ -342,6 +360,16 @@ class Form:
                 self.pos[k] = (x, y)
                 x += sizes[k][0] + GAP
             col_w, right, bottom, y = max(col_w, rw), max(right, col_x + rw), max(bottom, y + rh), y + rh + GAP
+        if re.search(r"FlowLayoutPanel$", t):  # it flows its controls itself, each with a 3 px margin: as high as that
+            if re.search(r"Me\.%s\.FlowDirection\s*=\s*[\w.]*TopDown" % n, self.src):
+                return (max(sizes[k][0] for k in free) + 6, sum(sizes[k][1] + 6 for k in free))
+            wide, x, row, high = max(width, right + PAD), 0, 0, 0
+            for k in free:
+                w, h = sizes[k][0] + 6, sizes[k][1] + 6
+                if x and x + w > wide:
+                    high, x, row = high + row, 0, 0
+                x, row = x + w, max(row, h)
+            return (wide, high + row)
         return (max(width, right + PAD), bottom + PAD + (4 if top else 0))
 
     def fills(self, n):
@@ -427,7 +455,7 @@ def entries(f, stubs):
                 out["$this.AutoScroll"] = ("System.Boolean, mscorlib", "True")
             continue
         cap = f.text(n)
-        if cap:
+        if cap or re.match(GENERIC, n.lstrip("_")) and re.search(r"Label|Title", t):  # not the class's own "Basler Label"
             prop = "Caption" if re.search(r"Bar\w*Item$|TreeListColumn$|GridColumn$", t) else \
                 "HeaderText" if re.search(r"DataGridView\w*Column$", t) else \
                 "Description" if re.search(COMPOSITE, t) else "Text"
@@ -435,10 +463,15 @@ def entries(f, stubs):
         if re.search(CONTROLLESS, t) and n not in f.parent:
             continue
         out[n + ".Size"] = ("System.Drawing.Size, System.Drawing", "%d, %d" % (f.size.get(n) or default_size(t, cap)))
-        if re.search(r"Button$", t) and f.big_font(n):  # a button that sizes itself to its caption keeps room for it
-            out[n + ".MinimumSize"] = ("System.Drawing.Size, System.Drawing", "0, 26")
+        if t == "BaslerButton":  # it sizes itself to its caption as measured, which Mono draws wider and (9.75 pt) lower
+            if re.search(r"Me\.%s\.MinimumSize\s*=" % n, f.src):  # its code sets the minimum: room around the caption
+                out[n + ".Padding"] = ("System.Windows.Forms.Padding, System.Windows.Forms", "12, 5, 12, 5")
+            else:  # else at least its size
+                out[n + ".MinimumSize"] = ("System.Drawing.Size, System.Drawing", "%d, %d" % (f.size.get(n) or default_size(t, cap)))
         if f.fills(n) or f.dock.get(n):
             out[n + ".Dock"] = ("System.Windows.Forms.DockStyle, System.Windows.Forms", f.dock.get(n, "Fill"))
+            if re.search(r"FlowLayoutPanel$", t):  # what it wraps below the pane scrolls
+                out[n + ".AutoScroll"] = ("System.Boolean, mscorlib", "True")
         elif n in f.pos and n not in f.coded_dock:
             out[n + ".Location"] = ("System.Drawing.Point, System.Drawing", "%d, %d" % f.pos[n])
         if n in getattr(f, "grid", {}):
@@ -450,7 +483,8 @@ def entries(f, stubs):
     for key in re.findall(r"resources\.GetString\(\"([^\"]+)\"\)", f.src):
         obj, _, prop = key.rpartition(".")
         val = item_text(obj, prop) if re.match(r"Items\d*$", prop) else \
-            (f.text(obj) or caption(obj.split(".")[0])) if prop in ("Text", "Caption", "TabText", "HeaderText") else ""
+            (f.text(obj) if re.match(GENERIC, obj.lstrip("_")) else f.text(obj) or caption(obj.split(".")[0])) \
+            if prop in ("Text", "Caption", "TabText", "HeaderText") else ""
         out.setdefault(key, (None, val))
     for m in re.finditer(r"(CType|DirectCast|TryCast)?\(?resources\.GetObject\(\"([^\"]+)\"\)(?:\s*,\s*([\w.]+)\))?", f.src):
         key, cast = m.group(2), m.group(3) if m.group(1) else None
