@@ -744,7 +744,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('SettingsGroupVi:SG3ReturnThreshold', 2, 'SettingsGroup.SG3ReturnThreshold', '330000020', 'Pickup', 'SG3 Return Threshold', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SettingsGroup.Mode', '0'), ('SettingsGroup.AlarmTimer', '0'), ('SettingsGroup.SG1Monitor', '0'), ('SettingsGroup.SG1SwitchTime', '0'), ('SettingsGroup.SG1SwitchThreshold', '0'), ('SettingsGroup.SG1ReturnTime', '0'), ('SettingsGroup.SG1ReturnThreshold', '0'), ('SettingsGroup.SG2Monitor', '0'), ('SettingsGroup.SG2SwitchTime', '0'), ('SettingsGroup.SG2SwitchThreshold', '0'), ('SettingsGroup.SG2ReturnTime', '0'), ('SettingsGroup.SG2ReturnThreshold', '0'), ('SettingsGroup.SG3Monitor', '0'), ('SettingsGroup.SG3SwitchTime', '0'), ('SettingsGroup.SG3SwitchThreshold', '0'), ('SettingsGroup.SG3ReturnTime', '0'), ('SettingsGroup.SG3ReturnThreshold', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDeviceInfoView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDeviceInfoView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterDeviceInfoView', 'MeterDeviceInfoView', 'GroupBox', 0, 'Device Info', -1, 'M'),
     ('MeterDeviceInfoView', 'MeterDeviceInfoView.StyleNumber', 'MeterValue', 1, 'Style Number', -1, 'M'),
@@ -766,7 +766,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterDeviceInfo:HMIAppVersion', 2, 'MeterDeviceInfoView.HMIAppVersion', '700000008', 'MeterText', 'HMI Application Version', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '1'), ('MeterDeviceInfoView.StyleNumber', '0'), ('MeterDeviceInfoView.DeviceID', '0'), ('MeterDeviceInfoView.StationID', '0'), ('MeterDeviceInfoView.UserID', '0'), ('MeterDeviceInfoView.AppVersion', '0'), ('MeterDeviceInfoView.BootCodeVersion', '0'), ('MeterDeviceInfoView.ControlAppVersion', '0'), ('MeterDeviceInfoView.HMIAppVersion', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandCurrentView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandCurrentView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterDemandCurrentView', 'MeterDemandCurrentView', 'GroupBox', 0, 'Demand Current', -1, 'M'),
     ('MeterDemandCurrentView', 'MeterDemandCurrentView.Present', 'MeterValue', 1, 'Present (A)', -1, 'M'),
@@ -777,7 +777,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterDemandCurr:Peak', 2, 'MeterDemandCurrentView.Peak', '700100002', 'MeterText', 'Peak (A)', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandCurrentView.Present', '0'), ('MeterDemandCurrentView.Peak', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandWattView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandWattView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterDemandWattView', 'MeterDemandWattView', 'GroupBox', 0, 'Demand Real Power', -1, 'M'),
     ('MeterDemandWattView', 'MeterDemandWattView.Present', 'MeterValue', 1, 'Present (W)', -1, 'M'),
@@ -788,7 +788,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterDemandWatt:Peak', 2, 'MeterDemandWattView.Peak', '700101002', 'MeterText', 'Peak (W)', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandWattView.Present', '0'), ('MeterDemandWattView.Peak', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandVarView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandVarView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterDemandVarView', 'MeterDemandVarView', 'GroupBox', 0, 'Demand Reactive Power', -1, 'M'),
     ('MeterDemandVarView', 'MeterDemandVarView.Present', 'MeterValue', 1, 'Present (var)', -1, 'M'),
@@ -799,7 +799,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterDemandVarV:Peak', 2, 'MeterDemandVarView.Peak', '700102002', 'MeterText', 'Peak (var)', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandVarView.Present', '0'), ('MeterDemandVarView.Peak', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandVAView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDemandVAView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterDemandVAView', 'MeterDemandVAView', 'GroupBox', 0, 'Demand Apparent Power', -1, 'M'),
     ('MeterDemandVAView', 'MeterDemandVAView.Present', 'MeterValue', 1, 'Present (VA)', -1, 'M'),
@@ -810,7 +810,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterDemandVAVi:Peak', 2, 'MeterDemandVAView.Peak', '700103002', 'MeterText', 'Peak (VA)', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterDemandVAView.Present', '0'), ('MeterDemandVAView.Peak', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterEnergyView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterEnergyView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterEnergyView', 'MeterEnergyView', 'GroupBox', 0, 'Energy', -1, 'M'),
     ('MeterEnergyView', 'MeterEnergyView.WattHours', 'MeterValue', 1, 'kWh', -1, 'M'),
@@ -823,7 +823,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterEnergyView:VAHours', 2, 'MeterEnergyView.VAHours', '700200003', 'MeterText', 'kVAh', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterEnergyView.WattHours', '0'), ('MeterEnergyView.VarHours', '0'), ('MeterEnergyView.VAHours', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPQDipSwellView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPQDipSwellView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterPQDipSwellView', 'MeterPQDipSwellView', 'GroupBox', 0, 'Power Quality', -1, 'M'),
     ('MeterPQDipSwellView', 'MeterPQDipSwellView.DipCount', 'MeterValue', 1, 'Dip Count', -1, 'M'),
@@ -835,7 +835,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterPQDipSwell:SwellCount', 2, 'MeterPQDipSwellView.SwellCount', '700300002', 'MeterText', 'Swell Count', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterPQDipSwellView.DipCount', '0'), ('MeterPQDipSwellView.SwellCount', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRecloserView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRecloserView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterRecloserView', 'MeterRecloserView', 'GroupBox', 0, 'Recloser', -1, 'M'),
     ('MeterRecloserView', 'MeterRecloserView.ShotCount', 'MeterValue', 1, 'Shot Count', -1, 'M'),
@@ -845,7 +845,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterRecloserVi:State', 2, 'MeterRecloserView.State', '700400002', 'MeterText', 'State', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterRecloserView.ShotCount', '0'), ('MeterRecloserView.State', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterSyncView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterSyncView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterSyncView', 'MeterSyncView', 'GroupBox', 0, 'Sync', -1, 'M'),
     ('MeterSyncView', 'MeterSyncView.SlipFreq', 'MeterValue', 1, 'Slip Frequency', -1, 'M'),
@@ -857,7 +857,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterSyncView__:VoltageDiff', 2, 'MeterSyncView.VoltageDiff', '700500003', 'MeterText', 'Voltage Difference', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterSyncView.SlipFreq', '0'), ('MeterSyncView.PhaseAngle', '0'), ('MeterSyncView.VoltageDiff', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPviOperationView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPviOperationView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterPviOperationView', 'MeterPviOperationView', 'GroupBox', 0, 'Inverter Operation', -1, 'M'),
     ('MeterPviOperationView', 'MeterPviOperationView.ActivePower', 'MeterValue', 1, 'Active Power', -1, 'M'),
@@ -871,7 +871,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterPviOperati:PowerFactor', 2, 'MeterPviOperationView.PowerFactor', '700600003', 'MeterValue', 'Power Factor', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterPviOperationView.ActivePower', '0'), ('MeterPviOperationView.ReactivePower', '0'), ('MeterPviOperationView.PowerFactor', '0');
 
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterBreakerStatusView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterBreakerStatusView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterBreakerStatusView', 'MeterBreakerStatusView', 'GroupBox', 0, 'Breaker Status', -1, 'M'),
     ('MeterBreakerStatusView', 'MeterBreakerStatusView.BreakerState', 'MeterValue', 1, 'Breaker', -1, 'M'),
@@ -933,7 +933,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('OutputLabels.OutA', '
 
 -- Setting Group Control (SettingGroupControlController): the active group, and buttons that force the relay into a
 -- group (or back to logic selection); enabled only while connected and SettingsGroup.Mode (read live) is not 0.
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SettingGroupControlView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SettingGroupControlView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('SettingGroupControlView', 'SettingGroupControl', 'GroupBox', 0, 'Setting Group Control', -1, 'M'),
     ('SettingGroupControlView', 'SettingGroupControl.ActiveSettingsGroup', 'MeterValue', 1, 'Active Setting Group', -1, 'M'),
@@ -1469,7 +1469,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RTDInputEditor.RTD1', '
 -- Outputs meter (PviMeterOutputsController over 017 MeterOutputsController): each output's name, label, state light
 -- (its binary point) and on/off label; the outputs after OUTA show only in diagnostics mode.
 -- ===================================================================================================
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterOutputsView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterOutputsView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterOutputsView', 'MeterOutputs', 'GroupBox', 0, 'Outputs', -1, 'M'),
     ('MeterOutputsView', 'MeterOutputs.HeaderStaticLabel', 'Label', 1, 'Physical Output', -1, 'M'),
@@ -1529,7 +1529,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
     ('OutputOnLabels.Out5', 'ENERGIZED'), ('OutputOffLabels.Out5', 'DE-ENERGIZED');
 
 -- Lockout status meter (MeterLockoutStatusController, a plain 010 BaseMeterController): the relay's lockout state.
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterLockoutStatusView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterLockoutStatusView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterLockoutStatusView', 'MeterLockoutStatusView', 'GroupBox', 0, 'Lockout Status', -1, 'M'),
     ('MeterLockoutStatusView', 'MeterLockoutStatusView.Lockout', 'MeterValue', 1, 'Lockout', -1, 'M');

@@ -1298,34 +1298,36 @@ INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) 
     ('LogSampleList', 0, '', '1', '1 ms'), ('LogSampleList', 1, '', '10', '10 ms'), ('LogSampleList', 2, '', '100', '100 ms'),
     ('AnalogParamList', 0, '', '0', 'None'), ('AnalogParamList', 1, '', '1', 'Gen VAB'), ('AnalogParamList', 2, '', '2', 'Gen IA'),
     ('AnalogParamList', 3, '', '3', 'Gen kW Total');
-CREATE TEMP TABLE r (View TEXT, Grp TEXT, Ctl TEXT, Setting TEXT, Type INTEGER, Key TEXT, EA TEXT, List TEXT, Def TEXT);
+CREATE TEMP TABLE r (View TEXT, Grp TEXT, Ctl TEXT, Setting TEXT, Type INTEGER, Key TEXT, EA TEXT, List TEXT, Def TEXT, Txt TEXT);
 INSERT INTO r VALUES
-    ('TrendingView', 'Trending', 'Enable', 'DataLogSettings.trendSelectTrendEnable', 2, '600985000', 'List', 'OnOffList', '0'),
-    ('TrendingView', 'Trending', 'Duration', 'DataLogSettings.trendSelectTrendSampleTime', 2, '600985001', 'List', 'TrendDurationList', '24'),
-    ('TrendingView', 'Trending', 'Points', 'Trending.Points', 1, '', 'TrigPoints', '', '1200'),
-    ('TrendingView', 'Trending', 'SampleInterval', 'Trending.SampleInterval', 1, '', 'Seconds', '', '72'),
-    ('DataLogView', 'DataLog', 'DataLogEnabled', 'DataLogSettings.logselectEnable', 2, '401600000', 'List', 'OnOffList', '1'),
-    ('DataLogView', 'DataLog', 'SampleInterval', 'DataLogSettings.logselectSampTime', 2, '600986001', 'List', 'LogSampleList', '10'),
-    ('DataLogView', 'DataLog', 'PreTrigPoints', 'DataLogSettings.logselectPreTrigPts', 2, '600986002', 'TrigPoints', '', '200'),
-    ('DataLogView', 'DataLog', 'PostTrigPoints', 'DataLog.PostTrigPoints', 1, '', 'TrigPoints', '', '1000'),
-    ('DataLogView', 'DataLog', 'PreTrigDuration', 'DataLog.PreTrigDuration', 1, '', 'Seconds', '', '2'),
-    ('DataLogView', 'DataLog', 'PostTrigDuration', 'DataLog.PostTrigDuration', 1, '', 'Seconds', '', '10'),
-    ('DataLogView', 'DataLog', 'TotalDuration', 'DataLog.TotalDuration', 1, '', 'Seconds', '', '12');
-INSERT INTO r SELECT 'TrendingView', 'TrendingParams', 'TrendingParamsParam' || n, 'DataLogSettings.trendParam' || n, 2, CAST(600985010 + n AS TEXT), 'List', 'AnalogParamList', '0'
+    ('TrendingView', 'Trending', 'Enable', 'DataLogSettings.trendSelectTrendEnable', 2, '600985000', 'List', 'OnOffList', '0', 'Trending Enable'),
+    ('TrendingView', 'Trending', 'Duration', 'DataLogSettings.trendSelectTrendSampleTime', 2, '600985001', 'List', 'TrendDurationList', '24', 'Trending Duration'),
+    ('TrendingView', 'Trending', 'Points', 'Trending.Points', 1, '', 'TrigPoints', '', '1200', 'Trending Points'),
+    ('TrendingView', 'Trending', 'SampleInterval', 'Trending.SampleInterval', 1, '', 'Seconds', '', '72', 'Sample Interval'),
+    ('DataLogView', 'DataLog', 'DataLogEnabled', 'DataLogSettings.logselectEnable', 2, '401600000', 'List', 'OnOffList', '1', 'Data Log Enable'),
+    ('DataLogView', 'DataLog', 'SampleInterval', 'DataLogSettings.logselectSampTime', 2, '600986001', 'List', 'LogSampleList', '10', 'Sample Interval'),
+    ('DataLogView', 'DataLog', 'PreTrigPoints', 'DataLogSettings.logselectPreTrigPts', 2, '600986002', 'TrigPoints', '', '200', 'Pre-Trigger Points'),
+    ('DataLogView', 'DataLog', 'PostTrigPoints', 'DataLog.PostTrigPoints', 1, '', 'TrigPoints', '', '1000', 'Post-Trigger Points'),
+    ('DataLogView', 'DataLog', 'PreTrigDuration', 'DataLog.PreTrigDuration', 1, '', 'Seconds', '', '2', 'Pre-Trigger Duration'),
+    ('DataLogView', 'DataLog', 'PostTrigDuration', 'DataLog.PostTrigDuration', 1, '', 'Seconds', '', '10', 'Post-Trigger Duration'),
+    ('DataLogView', 'DataLog', 'TotalDuration', 'DataLog.TotalDuration', 1, '', 'Seconds', '', '12', 'Total Duration');
+INSERT INTO r SELECT 'TrendingView', 'TrendingParams', 'TrendingParamsParam' || n, 'DataLogSettings.trendParam' || n, 2, CAST(600985010 + n AS TEXT), 'List', 'AnalogParamList', '0', 'Trend Parameter ' || n
     FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4 UNION ALL SELECT 5 UNION ALL SELECT 6);
-INSERT INTO r SELECT 'DataLogView', 'DataLogConfigParams', 'DataLogConfigParamsParam' || n, 'DataLogSettings.logParam' || n, 2, CAST(600986010 + n AS TEXT), 'List', 'AnalogParamList', '0'
+INSERT INTO r SELECT 'DataLogView', 'DataLogConfigParams', 'DataLogConfigParamsParam' || n, 'DataLogSettings.logParam' || n, 2, CAST(600986010 + n AS TEXT), 'List', 'AnalogParamList', '0', 'Log Parameter ' || n
     FROM (SELECT 1 n UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4 UNION ALL SELECT 5 UNION ALL SELECT 6);
-INSERT INTO r SELECT v, 'InputSetup', c, p || '.' || c, 2, CAST(k + o AS TEXT), ea, l, d
+INSERT INTO r SELECT v, 'InputSetup', c, p || '.' || c, 2, CAST(k + o AS TEXT), ea, l, d, t
     FROM (SELECT 'RemoteRtdView' v, 'RemoteRtd1' p, 600987000 k UNION ALL SELECT 'RemoteThermoView', 'RemoteThermo1', 600988000),
-         (SELECT 'InputSetupThreshold' c, 0 o, 'RtdThreshold' ea, '' l, '100' d UNION ALL SELECT 'InputSetupAlarmConfig', 1, 'List', 'AlarmConfigList', '0'
-          UNION ALL SELECT 'InputSetupArmingDelay', 2, 'ArmingDelay', '', '0');
+         (SELECT 'InputSetupThreshold' c, 0 o, 'RtdThreshold' ea, '' l, '100' d, 'Threshold' t
+          UNION ALL SELECT 'InputSetupAlarmConfig', 1, 'List', 'AlarmConfigList', '0', 'Alarm Configuration'
+          UNION ALL SELECT 'InputSetupArmingDelay', 2, 'ArmingDelay', '', '0', 'Arming Delay');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
     SELECT substr(View || '_______________', 1, 15) || CASE WHEN View LIKE 'Remote%' THEN '11' ELSE '' END || ':' || Ctl,
-           Type, Setting, Key, EA, Setting, 1, 6, List, 1 FROM r;
+           Type, Setting, Key, EA, Txt, 1, 6, List, 1 FROM r;
 INSERT INTO DefaultSettings (SettingName, Data) SELECT Setting, Def FROM r;
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) SELECT DISTINCT View, '', 2, 1, 1 FROM r;
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
-    SELECT View, Grp, 'GroupBox', MIN(rowid) * 2, Grp, -1, 'M' FROM r GROUP BY View, Grp
+    SELECT View, Grp, 'GroupBox', MIN(rowid) * 2, CASE Grp WHEN 'TrendingParams' THEN 'Trending Parameters' WHEN 'DataLog' THEN 'Data Log'
+        WHEN 'DataLogConfigParams' THEN 'Data Log Parameters' WHEN 'InputSetup' THEN 'Input Setup' ELSE Grp END, -1, 'M' FROM r GROUP BY View, Grp
     UNION ALL SELECT View, Grp || '.' || Ctl, CASE WHEN List <> '' THEN 'ComboBox' ELSE 'NumericTextBox' END, rowid * 2 + 1, Ctl, -1, 'M' FROM r;
 DROP TABLE r;
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
@@ -3416,7 +3418,10 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     SELECT substr(View || '_______________', 1, 15) || ':' || Ctl, 2, Setting, Key, EA, Txt, 1, 6, List, 1 FROM sys_r WHERE Setting <> '';
 INSERT INTO DefaultSettings (SettingName, Data) SELECT Setting, Def FROM sys_r WHERE Setting <> '';
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) SELECT substr(View || '_______________', 1, 15) || ':' || Ctl, o.ObjectType, o.SettingName, o.SettingKey, o.ElementAttribute, o.Description, o.ReadAccess, o.WriteAccess, o.ListMapping, o.PrintSetting FROM sys_r JOIN ObjectDefinitions o ON o.ObjectID = sys_r.Compat;
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) SELECT DISTINCT View, '', 2, 1, 1 FROM sys_r;
+-- System Settings' groups stand one under another (X_Max/Y_Max are pixels, 0 no limit): in a row, Point Names, which
+-- widens after the next group is placed, ran into Breaker Configuration.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment)
+    SELECT DISTINCT View, '', 2, 1, 1 FROM sys_r WHERE View <> 'SystemSettings' UNION ALL SELECT 'SystemSettings', '', 0, 0, 0;
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties)
     SELECT View, CASE WHEN Parent = '' THEN Ctl ELSE Parent || '.' || Ctl END, CtlType, CASE WHEN Parent = '' THEN rowid ELSE rowid + 1000 END, Txt, -1, 'M', Props FROM sys_r;
 DROP TABLE sys_r;

@@ -3081,10 +3081,10 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterDeviceInfo:BootCodeVersion', 2, 'BootVersionInfo', '2147549222', 'MeterText', 'Boot Code Version', 1, 0, '', 0),
     ('MeterDeviceInfo:LangModuleVersion', 2, 'LanguageModuleVersion', '2147549227', 'MeterText', 'Language Module Version', 1, 0, '', 0);
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
-    ('MeterDeviceInfo', 'meter', 1, 1, 0), ('MeterDemandCurrent', 'meter', 1, 1, 0), ('MeterDemandWatt', 'meter', 1, 1, 0),
-    ('MeterDemandVar', 'meter', 1, 1, 0), ('MeterDemandVA', 'meter', 1, 1, 0), ('MeterEnergy', 'meter', 1, 1, 0),
-    ('MeterPQDipSwell', 'meter', 1, 1, 0), ('MeterPQHarmCur', 'meter', 1, 1, 0), ('MeterRecloser', 'meter', 1, 1, 0),
-    ('MeterSync', 'meter', 1, 1, 0), ('MeterBreakerStatus', 'meter', 1, 1, 0), ('MeterLockoutStatus', 'meter', 1, 1, 0);
+    ('MeterDeviceInfo', '', 0, 0, 0), ('MeterDemandCurrent', '', 0, 0, 0), ('MeterDemandWatt', '', 0, 0, 0),
+    ('MeterDemandVar', '', 0, 0, 0), ('MeterDemandVA', '', 0, 0, 0), ('MeterEnergy', '', 0, 0, 0),
+    ('MeterPQDipSwell', '', 0, 0, 0), ('MeterPQHarmCur', '', 0, 0, 0), ('MeterRecloser', '', 0, 0, 0),
+    ('MeterSync', '', 0, 0, 0), ('MeterBreakerStatus', '', 0, 0, 0), ('MeterLockoutStatus', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterDeviceInfo', 'DeviceInfo', 'GroupBox', 0, 'Device Info', -1, 'M'),
     ('MeterDeviceInfo', 'DeviceInfo.StyleNumber', 'MeterValue', 1, 'Style Number', -1, 'M'),
@@ -3173,8 +3173,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterMotorRunTi:Minutes', 2, 'MotorRunTime.Minutes', '409100031', 'MeterText', 'Running Minutes', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4091%';
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
-    ('MeterMotor', 'meter', 2, 1, 1), ('MeterMotorStartData', 'meter', 1, 1, 0), ('MeterMotorTotalStarts', 'meter', 1, 1, 0),
-    ('MeterMotorRunTime', 'meter', 1, 1, 0);
+    ('MeterMotor', '', 0, 0, 0), ('MeterMotorStartData', '', 0, 0, 0), ('MeterMotorTotalStarts', '', 0, 0, 0),
+    ('MeterMotorRunTime', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterMotor', 'MotorGroup', 'GroupBox', 0, 'Motor', -1, 'M'),
     ('MeterMotor', 'MotorGroup.ThermalCapacity', 'MeterValue', 1, 'Thermal Capacity Used', -1, 'M'),
@@ -3213,8 +3213,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('TransformerDama:DamageA', 2, 'TransformerDamage.DamageA', '409200030', 'MeterText', 'Phase A Damage', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4092%';
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
-    ('MeterDiff', 'meter', 2, 1, 1), ('MeterDifferential', 'meter', 1, 1, 0), ('MeterDiffMStyle', 'meter', 1, 1, 0),
-    ('TransformerDamage', 'meter', 1, 1, 0);
+    ('MeterDiff', '', 0, 0, 0), ('MeterDifferential', '', 0, 0, 0), ('MeterDiffMStyle', '', 0, 0, 0),
+    ('TransformerDamage', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterDiff', 'PhaseGroup', 'GroupBox', 0, 'Phase Differential', -1, 'M'),
     ('MeterDiff', 'PhaseGroup.IopA', 'MeterValue', 1, 'Iop A', -1, 'M'),
@@ -3253,7 +3253,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SettingsGroup.Mode', '0');
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES
     ('SettingGroupControl.ActiveSettingsGroup', '0', 0, ''), ('SettingGroupControl.Force', '0', 0, ''), ('SettingsGroup.Mode', '0', 1, '0+');
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SettingGroupControlView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SettingGroupControlView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('SettingGroupControlView', 'SettingGroupControl', 'GroupBox', 0, 'Setting Group Control', -1, 'M'),
     ('SettingGroupControlView', 'SettingGroupControl.ActiveSettingsGroup', 'MeterValue', 1, 'Active Setting Group', -1, 'M'),
@@ -3273,7 +3273,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterRTDInputs_:RTD2_1', 2, 'RTDMetering.Module2RTD1', '409400010', 'MeterText', 'Module 2 RTD 1', 1, 0, '', 0),
     ('MeterRTDInputs_:RTD2_2', 2, 'RTDMetering.Module2RTD2', '409400011', 'MeterText', 'Module 2 RTD 2', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4094%';
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRTDInputs', 'meter', 1, 2, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRTDInputs', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterRTDInputs', 'RTDGRP1', 'GroupBox', 0, 'Remote RTD Module 1', -1, 'M'),
     ('MeterRTDInputs', 'RTDGRP1.RTD1_1', 'MeterValue', 1, 'RTD 1', -1, 'M'),
@@ -3301,7 +3301,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('LearnedMotorData.AvgStartDurSec', 2, 'LearnedMotorData.AvgStartDurSec', '409500021', 'MeterText', 'Average Start Seconds', 1, 0, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4095%';
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
-    ('LearnedMotorData', 'meter', 1, 1, 0), ('MeterMotorRTDData', 'meter', 1, 1, 0);
+    ('LearnedMotorData', '', 0, 0, 0), ('MeterMotorRTDData', '', 0, 0, 0);
 WITH RECURSIVE g(n) AS (SELECT 1 UNION ALL SELECT n + 1 FROM g WHERE n < 7)
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
     SELECT 'LearnedMotorData', 'Learned', 'GroupBox', 0, 'Learned Motor Data', -1, 'M'
@@ -3322,7 +3322,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     SELECT 'MeterPower_____:Pf' || ph, 2, 'PowerMetering.Pf' || ph, CAST(409600000 + nr AS TEXT), 'MeterText', 'PF ' || ph, 1, 0, '', 0 FROM p
     UNION ALL SELECT 'MeterPower_____:VarPM' || ph, 2, 'PowerMetering.Var' || ph, CAST(409600010 + nr AS TEXT), 'MeterText', 'var ' || ph, 1, 0, '', 0 FROM p;
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingKey LIKE '4096%';
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPower', 'meter', 2, 1, 1);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterPower', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
     SELECT 'MeterPower', 'PfGroup', 'GroupBox', 0, 'Power Factor', -1, 'M'
     UNION ALL SELECT 'MeterPower', 'VarGroup', 'GroupBox', 10, 'Reactive Power', -1, 'M'
@@ -3358,7 +3358,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRa
     SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'IndicatorLabels.%'
     UNION ALL SELECT 'AllBitsBitmap', hex(zeroblob(600)), 0, '';
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
-    ('MeterIndicatorStatus', 'meter', 1, 1, 0), ('MeterMotorStatus', 'meter', 1, 1, 0);
+    ('MeterIndicatorStatus', 'meter', 0, 0, 0), ('MeterMotorStatus', 'meter', 0, 0, 0);
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 7)
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
     SELECT 'MeterIndicatorStatus', 'IndicatorStatusLEDs', 'LEDcontainer', 0, 'Indicator Status', -1, 'M'
@@ -3387,7 +3387,7 @@ INSERT INTO DefaultSettings (SettingName, Data)
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
     SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'AnalogInputLabels.Label%'
     UNION ALL SELECT SettingName, '0', 0, '' FROM ObjectDefinitions WHERE SettingKey LIKE '4098%';
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterAnalogInputs', 'meter', 2, 1, 1);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterAnalogInputs', '', 0, 0, 0);
 WITH RECURSIVE c(n) AS (SELECT 0 UNION ALL SELECT n + 1 FROM c WHERE n < 7)
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
     SELECT 'MeterAnalogInputs', 'Module' || m, 'GroupBox', 10 * m, 'Remote Module ' || m, -1, 'M' FROM (SELECT 1 AS m UNION ALL SELECT 2)
@@ -3411,7 +3411,7 @@ INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '0' FROM Obj
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
     SELECT SettingName, '0', 1, '0+' FROM ObjectDefinitions WHERE SettingName LIKE 'AnalogOutputConfig%.ParamSelection'
     UNION ALL SELECT SettingName, '0', 0, '' FROM ObjectDefinitions WHERE SettingKey LIKE '4099%';
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterAnalogOutputs', 'meter', 2, 1, 1);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterAnalogOutputs', '', 0, 0, 0);
 WITH RECURSIVE c(n) AS (SELECT 0 UNION ALL SELECT n + 1 FROM c WHERE n < 7)
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
     SELECT 'MeterAnalogOutputs', 'Module' || m, 'GroupBox', 10 * m, 'Remote Module ' || m, -1, 'M' FROM (SELECT 1 AS m UNION ALL SELECT 2)
@@ -3446,7 +3446,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRa
 -- container on the live bit field. Case J shuts inputs 5-7, and 8-10 too with contact I/O option 3 or 4.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('MeterInputs____:LedContainer', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Inputs', 1, 0, '', 0);
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterInputs', 'meter', 4, 11, 1);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterInputs', 'meter', 0, 0, 0);
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
     SELECT 'MeterInputs', 'HeaderStaticLabel', 'Label', 0, 'Physical Input', -1, 'M'

@@ -884,7 +884,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('crankGroup.CrankStyle',
 
 
 -- Timer exercise (generated meter screen; TimerExerciseController shows the session times as h:mm:ss)
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('TimerExerciseView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('TimerExerciseView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('TimerExerciseView', 'Exercise', 'GroupBox', 0, 'Generator Exerciser', -1, 'M'),
     ('TimerExerciseView', 'Exercise.ExerciseSessionDuration', 'MeterValue', 1, 'Session Duration', -1, 'M'),
@@ -1776,7 +1776,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('powerMeterGroup.kvarA
 -- Device info metering (generated view MeterDeviceInfoView, MeterDeviceInfoController): the unit's style number
 -- and name, its versions and those of each remote module, whose group the controller enables with that module.
 -- ===================================================================================================
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDeviceInfoView', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterDeviceInfoView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
     ('MeterDeviceInfoView', 'Main', 'GroupBox', 0, 'Device Info'),
     ('MeterDeviceInfoView', 'Main.StyleNumber', 'MeterValue', 1, 'Style Number'), ('MeterDeviceInfoView', 'Main.DeviceID', 'DataLabel', 2, 'Device ID'),
@@ -1806,7 +1806,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- CAN battery charger metering (generated view MeterBatteryCharger, MeterBatteryChargerController): each charger's
 -- values are enabled when its CAN bus type (ecuConfigGroup.BattCharger1/2) is not None.
 -- ===================================================================================================
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterBatteryCharger', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterBatteryCharger', '', 0, 0, 0);
 WITH c(n) AS (VALUES (1), (2))
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
     SELECT 'MeterBatteryCharger', 'Charger' || n, 'GroupBox', 10 * n, 'Battery Charger ' || n FROM c
@@ -1827,7 +1827,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- ECU lamps (generated view MeterEcuData, MeterEcuDataController): from CC 12 on the controller lights and blinks
 -- each lamp LED itself from its J1939 lamp status (0 off, 1 on, 2 slow, 3 fast blink).
 -- ===================================================================================================
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterEcuData', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterEcuData', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
     ('MeterEcuData', 'Lamps', 'GroupBox', 0, 'ECU Lamp Status'),
     ('MeterEcuData', 'Lamps.EcuLmpStatusProtect', 'LED', 1, 'Protect'), ('MeterEcuData', 'Lamps.EcuLmpStatusWarning', 'LED', 2, 'Amber Warning'),
@@ -2005,7 +2005,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 
 -- LSM input metering (generated view MeterLsmInputs, MeterLsmInputsController): the LSM analog input in volts or in
 -- milliamps, each shown only for its LSM input type and with load sharing on.
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterLsmInputs', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterLsmInputs', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
     ('MeterLsmInputs', 'Input1', 'GroupBox', 0, 'LSM Analog Input'),
     ('MeterLsmInputs', 'Input1.Input1Volts', 'MeterValue', 1, 'Voltage'), ('MeterLsmInputs', 'Input1.Input1Current', 'MeterValue', 2, 'Current (mA)');
@@ -2092,7 +2092,7 @@ INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) 
     ('AemOutputParameterList', 0, '', '0', 'Oil Pressure'), ('AemOutputParameterList', 1, '', '1', 'Coolant Temperature'),
     ('AemOutputParameterList', 2, '', '2', 'Battery Volts'), ('AemOutputParameterList', 3, '', '3', 'Engine RPM'),
     ('AemOutputParameterList', 4, '', '4', 'Fuel Level');
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterAnalogOutputs', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterAnalogOutputs', '', 0, 0, 0);
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 4)
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText)
     SELECT 'MeterAnalogOutputs', 'Output' || i, 'GroupBox', 10 * i, 'Analog Output ' || i FROM n
@@ -2120,7 +2120,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- (no out-of-range LED; input 1 from bit 21, input 2 from bit 26 of the AEM's words), named by the input's label
 -- read live (AppCommonKeys.AEMThermoLabels); all greyed with the AEM off.
 -- ===================================================================================================
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterThermoInputs', 'meter', 1, 1, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterThermoInputs', '', 0, 0, 0);
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 2),
     g(name, text, ord) AS (VALUES ('Status', 'Status', 1), ('PreAlarm', 'Pre-Alarm', 2), ('Alarm', 'Alarm', 3)),
     b(name, text, ord) AS (VALUES ('Over1', 'Over 1', 1), ('Over2', 'Over 2', 2), ('Under1', 'Under 1', 3), ('Under2', 'Under 2', 4))
@@ -2149,7 +2149,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- The RTD values are AppCommonKeys.AEMRTDMeterInputs.
 -- ===================================================================================================
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
-    ('MeterRTDInputs', 'meter', 2, 4, 0), ('MeterAnalogInputs', 'meter', 2, 4, 0);
+    ('MeterRTDInputs', '', 0, 0, 0), ('MeterAnalogInputs', '', 0, 0, 0);
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
     v(view, text) AS (VALUES ('MeterRTDInputs', 'RTD Input '), ('MeterAnalogInputs', 'Analog Input ')),
     g(name, text, ord) AS (VALUES ('Status', 'Status', 1), ('PreAlarm', 'Pre-Alarm', 2), ('Alarm', 'Alarm', 3)),
@@ -2179,7 +2179,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- (four bits from the element's start bit, elements four bits apart), the element named by its label read live
 -- (AppCommonKeys.ConfigProtectionLabels).
 -- ===================================================================================================
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterConfigProtection', 'meter', 2, 4, 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterConfigProtection', '', 0, 0, 0);
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8),
     g(name, text, ord) AS (VALUES ('Status', 'Status', 1), ('PreAlarm', 'Pre-Alarm', 2), ('Alarm', 'Alarm', 3)),
     b(name, text, ord) AS (VALUES ('Over1', 'Over 1', 1), ('Over2', 'Over 2', 2), ('Under1', 'Under 1', 3), ('Under2', 'Under 2', 4))
@@ -2201,7 +2201,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- decimal separator.
 -- ===================================================================================================
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
-    ('MeterDraleriaStatus', 'meter', 1, 1, 0), ('MeterDraleriaEngStatus', 'meter', 1, 1, 0);
+    ('MeterDraleriaStatus', '', 0, 0, 0), ('MeterDraleriaEngStatus', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText) VALUES
     ('MeterDraleriaStatus', 'Limits', 'GroupBox', 0, 'Limits'),
     ('MeterDraleriaStatus', 'Limits.LimitsOilPressure', 'MeterValue', 1, 'Oil Pressure'),
