@@ -603,9 +603,9 @@ Public MustInherit Class BaseDomain
             StartProcessShellCommand()
 
             If Me.ActiveView IsNot Nothing Then
-                ' Mono's ContainerControl.Validate does nothing, so the view takes the focus first:
-                ' the box being edited commits as the focus leaves it, as when the user leaves it.
-                Me.ActiveView.Focus()
+                ' Mono's ContainerControl.Validate does nothing, so the view's boxes are validated first:
+                ' the box being edited commits (also inside an address control) as when the user leaves it.
+                If Not Me.ActiveView.ValidateChildren() Then Return
                 ' If the active view fails validation, the command is dropped. The Finally
                 ' still restores the cursor.
                 If Not Me.ActiveView.Validate() Then Return

@@ -522,6 +522,8 @@ Public Class IpAddressControl
     ''' <remarks></remarks>
     Private Sub uiIP_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles uiIP1.Validating, _
     uiIP2.Validating, uiIP3.Validating, uiIP4.Validating, uiIPPort.Validating
+        ' A hidden port section holds no port to check (Mono's Form.Close validates hidden boxes too).
+        If sender Is uiIPPort AndAlso Not ShowIpPort Then Return
         ' This validation succeded.
         If ValidateSection(CType(sender, IpNumericTextBox)) Then
             RaiseEvent SectionValidated(Me, e)

@@ -133,6 +133,33 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub IpAddress_EditedThenExportedAndClosedFromTheFileMenu_GoesThrough()
+        Dim csv As String = Path.Combine(Path.GetTempPath(), "rtd-" & Guid.NewGuid().ToString("N") & ".csv")
+        Using closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Dim window As Form = domain.MainView
+            Try
+                ' The address control holds a hidden, empty port box beside its four parts.
+                Dim address As IpAddressControl = Find(Of IpAddressControl)(OpenScreen(domain, "IP Settings").View, "IP")
+                Dim lastPart As Control = address.Controls.Find("uiIP4", True).Single()
+                lastPart.Focus()
+                lastPart.Text = "252"
+                closer.FileName = csv
+                domain.ProcessShellCommand(ShellCommands.Command.ExportTo)
+                Assert.Contains("IPAddress,3232235772", System.IO.File.ReadAllLines(csv))
+                ' The edit is not to be saved: closing asks nothing.
+                domain.Dac.SettingsFileData.Settings.DataDirty = False
+                domain.ProcessShellCommand(ShellCommands.Command.Close)
+                Pump()
+                Assert.True(window.IsDisposed)
+            Finally
+                If Not window.IsDisposed Then window.Close()
+                System.IO.File.Delete(csv)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Settings_SavedExportedAndReopened()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "rtd-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
