@@ -451,9 +451,16 @@ Partial Public Class CertificateUploadController
     Private Function ImportPrivateKey() As Boolean
         Try
             Dim keyObject As Object
-            Using reader As New StreamReader(_view.uiPrivateKeyFileName.Text)
-                keyObject = New PemReader(reader, New KeyFilePassword(_view.uiPassword2.Text)).ReadObject()
-            End Using
+            ' The box shows only asterisks: the typed key password is in _securePassword.
+            Dim finder As New PasswordFinder()
+            Try
+                finder.SetPassword(_securePassword)
+                Using reader As New StreamReader(_view.uiPrivateKeyFileName.Text)
+                    keyObject = New PemReader(reader, finder).ReadObject()
+                End Using
+            Finally
+                finder.ClearPassword()
+            End Try
             Dim privateKey As AsymmetricKeyParameter = TryCast(keyObject, AsymmetricKeyParameter)
             If TypeOf keyObject Is AsymmetricCipherKeyPair Then privateKey = DirectCast(keyObject, AsymmetricCipherKeyPair).Private
             Dim rsaKey As Parameters.RsaPrivateCrtKeyParameters = TryCast(privateKey, Parameters.RsaPrivateCrtKeyParameters)
@@ -472,18 +479,6 @@ Partial Public Class CertificateUploadController
             Return False
         End Try
     End Function
-
-    ''' <summary>The password of an encrypted PEM key file.</summary>
-    Private Class KeyFilePassword
-        Implements IPasswordFinder
-        Private ReadOnly _password As String
-        Public Sub New(ByVal password As String)
-            _password = If(password, String.Empty)
-        End Sub
-        Public Function GetPassword() As Char() Implements IPasswordFinder.GetPassword
-            Return _password.ToCharArray()
-        End Function
-    End Class
 
 #End Region
 

@@ -74,6 +74,13 @@ namespace DeviceSimulator
         public int WriteAccessLevel = 1;
         public int SaveCount, ActivateCount, MeterPunts;
 
+        /// <summary>The key whose read names the certificate pages (the transport's Comm.SECURITY_KEYS_KEY).</summary>
+        public const uint SecurityKeysKey = 0x80010040;
+        private static readonly string[] CertTypes = { "None", "PKI_PCKS12", "PKI_PCKS12_CERTIFICATE", "PKI_X509_CERTIFICATE" };
+        /// <summary>The certificate type (IConnection.CertType's name) and pages: private key, certificate, trusted ones.</summary>
+        public string CertType = "PKI_PCKS12";
+        public uint[] CertPages = { 0x80010041, 0x80010042, 0x80010043, 0x80010044 };
+
         private readonly Dictionary<uint, byte[]> _values = new Dictionary<uint, byte[]>();
         private readonly object _lock = new object();
 
@@ -152,11 +159,26 @@ namespace DeviceSimulator
                 else if (session.AccessLevel < WriteAccessLevel) reply.Errors.Add(new ErrorEntry(Code("ACCESS ERROR"), pair.Key));
                 else
                 {
-                    SetValue(pair.Key, pair.Value);
+                    // One zero byte written to a certificate page clears it.
+                    bool clear = Array.IndexOf(CertPages, pair.Key) >= 0 && pair.Value.Length == 1 && pair.Value[0] == 0;
+                    SetValue(pair.Key, clear ? new byte[0] : pair.Value);
                     if (Is("Save", pair.Key)) SaveCount++;
                     if (Is("Activate", pair.Key)) ActivateCount++;
                 }
             }
+        }
+
+        /// <summary>
+        /// Answers the read of SecurityKeysKey with big-endian u32s: the certificate type, then the pages; the pages
+        /// are file keys, empty until written. Type None leaves the key out, so the read is refused (INVALID KEY).
+        /// </summary>
+        public void NameCertificatePages()
+        {
+            int type = Array.FindIndex(CertTypes, t => t.Equals(CertType, StringComparison.OrdinalIgnoreCase));
+            if (type < 0 || CertPages.Length < 2) throw new ArgumentException("Bad --cert-type or --cert-pages");
+            if (type == 0) return;
+            SetValue(SecurityKeysKey, new[] { (uint)type }.Concat(CertPages).SelectMany(w => new[] { (byte)(w >> 24), (byte)(w >> 16), (byte)(w >> 8), (byte)w }).ToArray());
+            foreach (uint page in CertPages) { FileKeys.Add(page); if (GetValue(page) == null) SetValue(page, new byte[0]); }
         }
 
         /// <summary>

@@ -10,9 +10,12 @@
 //        [--discovery-port 7021] [--key ROLE=KEY]... [--login TEXT=LEVEL]... [--file-key KEY]...
 //        [--meter-key KEY]... [--value KEY=HEX]... [--error-code NAME=CODE]...
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
+//        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save or Activate. --discovery-port -1 turns
-// discovery off; port 0 takes a free port.
+// discovery off; port 0 takes a free port. The certificate pages (file keys) are named by the read of key
+// 2147549248 (Device.SecurityKeysKey): TYPE is None (the read is refused), PKI_PCKS12 (the default),
+// PKI_PCKS12_CERTIFICATE or PKI_X509_CERTIFICATE; the pages default to 2147549249,2147549250,2147549251,2147549252.
 using System;
 using System.Globalization;
 using System.Net;
@@ -63,10 +66,13 @@ namespace DeviceSimulator
                     case "--max-packet": maxPacket = int.Parse(value); break;
                     case "--serial": serial = value; break;
                     case "--mac": mac = value; break;
+                    case "--cert-type": device.CertType = value; break;
+                    case "--cert-pages": device.CertPages = Array.ConvertAll(value.Split(','), uint.Parse); break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }
             if (dat != null) Simulator.Log.WriteLine(device.LoadDatabase(dat));
+            device.NameCertificatePages();
 
             var sim = new Simulator { Device = device, Server = new Server(device, address, port) { MaxReplyPacket = maxPacket } };
             sim.Server.Start();

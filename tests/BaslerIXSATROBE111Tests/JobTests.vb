@@ -418,8 +418,11 @@ Public Class JobTests
         End Using
     End Sub
 
-    ''' <summary>A self-signed certificate and its key as PEM files, as a user brings them to Certificate Upload.</summary>
-    Private Shared Sub WriteCertificateAndKey(certificateFile As String, keyFile As String)
+    ''' <summary>
+    ''' A self-signed certificate and its key as PEM files, as a user brings them to Certificate Upload, the key file
+    ''' encrypted with the password; returns the key's plain PEM.
+    ''' </summary>
+    Private Shared Function WriteCertificateAndKey(certificateFile As String, keyFile As String, password As String) As String
         Dim generator As New Org.BouncyCastle.Crypto.Generators.RsaKeyPairGenerator()
         generator.Init(New Org.BouncyCastle.Crypto.KeyGenerationParameters(New Org.BouncyCastle.Security.SecureRandom(), 1024))
         Dim pair = generator.GenerateKeyPair()
@@ -435,38 +438,84 @@ Public Class JobTests
             Call New Org.BouncyCastle.OpenSsl.PemWriter(writer).WriteObject(certificate.Generate(New Org.BouncyCastle.Crypto.Operators.Asn1SignatureFactory("SHA256WITHRSA", pair.Private)))
         End Using
         Using writer As New StreamWriter(keyFile)
+            Call New Org.BouncyCastle.OpenSsl.PemWriter(writer).WriteObject(pair.Private, "AES-256-CBC", password.ToCharArray(), New Org.BouncyCastle.Security.SecureRandom())
+        End Using
+        Using writer As New StringWriter()
             Call New Org.BouncyCastle.OpenSsl.PemWriter(writer).WriteObject(pair.Private)
+            Return writer.ToString()
+        End Using
+    End Function
+
+    ''' <summary>Types into a box as the keyboard does: its KeyPress handlers, then the character they leave.</summary>
+    Private Shared Sub TypeKeys(box As TextBox, text As String)
+        For Each c As Char In text
+            Dim e As New KeyPressEventArgs(c)
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {e})
+            If Not e.Handled Then box.AppendText(e.KeyChar)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CertificateUpload_ThePemKeyAndCertificateGoToTheirPages_ThenTheConnectionCloses()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "be111-cert-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim certificateFile As String = Path.Combine(folder, "device.pem"), keyFile As String = Path.Combine(folder, "device.key")
+        Dim plainKey As String = WriteCertificateAndKey(certificateFile, keyFile, "secret")
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim page = Function(i As Integer) Text.Encoding.ASCII.GetString(sim.Device.GetValue(sim.Device.CertPages(i))).TrimEnd(ChrW(0))
+            Try
+                Assert.True(Connect(domain, sim))
+                Dim askedForKey As Boolean
+                ' The device's own certificate (the first type): the certificate file, then its key file and the key's password, then Upload.
+                Dim upload = Sub(password As String)
+                                 closer.Handle("CertificateUpload", Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                                                        closer.FileName = certificateFile
+                                                                                                        Find(Of Button)(f, "uiCertificateFileOpen").PerformClick()
+                                                                                                        askedForKey = Find(Of Control)(f, "uiPrivateKeyGroupBox").Visible
+                                                                                                        closer.FileName = keyFile
+                                                                                                        Find(Of Button)(f, "uiPrivateKeyFileOpen").PerformClick()
+                                                                                                        TypeKeys(Find(Of TextBox)(f, "uiPassword2"), password)
+                                                                                                        Find(Of Button)(f, "uiUpload").PerformClick()
+                                                                                                        If f.Visible Then f.Close()
+                                                                                                    End Sub)))
+                                 domain.ProcessShellCommand(ShellCommands.Command.CommCertificateUpload)
+                             End Sub
+                ' A wrong key password is refused and nothing is sent.
+                upload("wrong")
+                Assert.True(askedForKey)
+                Assert.Contains(closer.Texts, Function(t) t.Contains("Failed To load the private key."))
+                Assert.Equal("", page(0))
+                upload("secret")
+                Assert.Contains(closer.Texts, Function(t) t.Contains("Certificate Uploaded Successfully!  Ixsatro will disconnect"))
+                ' The stand-in's pages (PKI_PCKS12): the key in PEM, then the certificate in PEM.
+                Assert.Equal(plainKey, page(0))
+                Assert.Equal(File.ReadAllText(certificateFile), page(1))
+                Assert.False(domain.IsConnected)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                Directory.Delete(folder, True)
+            End Try
         End Using
     End Sub
 
     <Fact>
-    Public Sub CertificateUpload_ThePemCertificateAndItsKeyLoad()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "be111-cert-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Dim certificateFile As String = Path.Combine(folder, "device.pem"), keyFile As String = Path.Combine(folder, "device.key")
-        WriteCertificateAndKey(certificateFile, keyFile)
+    Public Sub CertificateRemove_ClearsEveryCertificatePage()
         Using sim = StartDevice(), closer As New DialogCloser()
+            For Each page As UInteger In sim.Device.CertPages
+                sim.Device.SetValue(page, Text.Encoding.ASCII.GetBytes("-----BEGIN CERTIFICATE-----"))
+            Next
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
             Try
                 Assert.True(Connect(domain, sim))
-                Dim askedForKey As Boolean
-                ' The device's own certificate (the first type): the certificate file, then its key file, then Upload.
-                closer.Handle("CertificateUpload", Sub(f) f.BeginInvoke(New Action(Sub()
-                                                                                       closer.FileName = certificateFile
-                                                                                       Find(Of Button)(f, "uiCertificateFileOpen").PerformClick()
-                                                                                       askedForKey = Find(Of Control)(f, "uiPrivateKeyGroupBox").Visible
-                                                                                       closer.FileName = keyFile
-                                                                                       Find(Of Button)(f, "uiPrivateKeyFileOpen").PerformClick()
-                                                                                       Find(Of Button)(f, "uiUpload").PerformClick()
-                                                                                       f.Close()
-                                                                                   End Sub)))
-                domain.ProcessShellCommand(ShellCommands.Command.CommCertificateUpload)
-                Assert.True(askedForKey)
-                Assert.DoesNotContain(closer.Texts, Function(t) t.Contains("Failed To load"))
+                domain.ProcessShellCommand(ShellCommands.Command.CommCertificateRemove)
+                Assert.Contains(closer.Texts, Function(t) t.Contains("Certificate Removed Successfully."))
+                Assert.All(sim.Device.CertPages, Sub(page) Assert.Empty(sim.Device.GetValue(page)))
+                Assert.False(domain.IsConnected)
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
-                Directory.Delete(folder, True)
             End Try
         End Using
     End Sub

@@ -28,6 +28,8 @@ Namespace Global.Basler.IXSATRO.Communications
         Private Const PACKET_HEADER_SIZE As Integer = CommandPacket.NumOfBytes.COMMAND_HEADER
         Private Const NO_USB_DEVICE As String = "USBNoDevicePresent"
         Private Const WAIT_SLICE_MS As Integer = 250
+        ''' <summary>The key GetSecurityKeys reads (&amp;H80010040).</summary>
+        Public Const SECURITY_KEYS_KEY As String = "2147549248"
 
         ''' <summary>Writes every packet sent and received to the testing event list.</summary>
         Public Shared Property LogTxRxEvents() As Boolean
@@ -617,13 +619,27 @@ Namespace Global.Basler.IXSATRO.Communications
         End Function
 
         ''' <summary>
-        ''' This link has no TLS, so the device has no certificate pages to name.
+        ''' Asks the device where it keeps its certificates: one Read of SECURITY_KEYS_KEY, whose value is
+        ''' big-endian u32s: the certificate type (IConnection.CertType), the private key page, the
+        ''' certificate page, then the trusted-certificate pages (each page a file key). False when the
+        ''' device refuses the read or the link is down.
         ''' </summary>
         Public Function GetSecurityKeys(ByRef certType As IConnection.CertType, ByRef privateKeyPage As UInteger, ByRef certificatePage As UInteger, ByRef certPages As List(Of UInteger)) As Boolean Implements IConnection.GetSecurityKeys
             certType = IConnection.CertType.None
             certPages = New List(Of UInteger)
-            CommUtils.AddEventToEventLog("Security keys requested on a connection without TLS")
-            Return False
+            Dim request As New RequestParameters("Request Security Keys", New SendDataEventArgs.DeviceData("", SECURITY_KEYS_KEY, DeviceDataType.File)) With {
+                .Command = CommandPacket.Commands.Read}
+            Dim value() As Byte = If(ExecuteRequest(request, Nothing).ResponseHadError, Nothing, request.KVPairs(0).Buffer)
+            If value Is Nothing OrElse value.Length < 12 OrElse value.Length Mod 4 <> 0 Then
+                CommUtils.AddEventToEventLog("The device named no certificate pages")
+                Return False
+            End If
+            Dim words As List(Of UInteger) = Enumerable.Range(0, value.Length \ 4).Select(Function(i) CUInt(value(4 * i)) << 24 Or CUInt(value(4 * i + 1)) << 16 Or CUInt(value(4 * i + 2)) << 8 Or value(4 * i + 3)).ToList()
+            certType = CType(words(0), IConnection.CertType)
+            privateKeyPage = words(1)
+            certificatePage = words(2)
+            certPages = words.Skip(3).ToList()
+            Return True
         End Function
 
         ''' <summary>
