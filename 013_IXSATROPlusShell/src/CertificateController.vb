@@ -72,7 +72,7 @@ Public Class CertificateController
                     MessageBox.Show(MLString.ml_string(1040, "Country contains invalid ,"), _msgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 Else
-                    subj.AppendFormat("C={0}, ", v.uiC.Text.Split(""))
+                    subj.AppendFormat("C={0}, ", v.uiC.Text.Split(" "c)(0))
                 End If
             End If
             If v.uiST.Text IsNot Nothing Then

@@ -53,6 +53,8 @@ Public Class MainShell
     Private _launchPluginName As String
     Private ReadOnly _mainShellData As New MainShellData
     Private _mruMenu As MRUMenuDX
+    ''' <summary>Set once every plug-in agreed to close (see WndProc).</summary>
+    Private _exiting As Boolean
     ''' <summary>
     ''' True only while a Comm &gt; New Connection list item is being handled.
     ''' </summary>
@@ -1558,10 +1560,11 @@ Public Class MainShell
     ''' <summary>
     ''' Intercepts WM_CLOSE, which also arrives when File &gt; Exit calls Me.Close. MyBase.WndProc
     ''' is not called for this message. The shell therefore ends through Application.Exit instead of
-    ''' the normal form close, and only after every plug-in has agreed to close.
+    ''' the normal form close, and only after every plug-in has agreed to close; the WM_CLOSE that
+    ''' Application.Exit then sends (Mono closes each form with Close) goes to MyBase.WndProc.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
-        If m.Msg = WM_CLOSE Then
+        If m.Msg = WM_CLOSE AndAlso Not _exiting Then
             ' Each pass asks the active plug-in to close. The loop ends when no MDI child or no
             ' tracked plug-in is left.
             Do While (Not ActiveMdiChild Is Nothing) AndAlso (Me.ActivePlugins.Count > 0)
@@ -1582,6 +1585,7 @@ Public Class MainShell
             _mruMenu.SaveMRUToRegistry()
             _mruMenu.Dispose()
             'shutdown process
+            _exiting = True
             Application.Exit()
         Else
             MyBase.WndProc(m)

@@ -114,7 +114,7 @@ Public Class PluginActivation
 		Dim email As String = String.Empty
 		Dim key As String = String.Empty
 
-		If data.GetDataPresent(DataFormats.Text) Then
+		If data IsNot Nothing AndAlso data.GetDataPresent(DataFormats.Text) Then
 
 			Dim text As String = data.GetData(DataFormats.Text).ToString
 

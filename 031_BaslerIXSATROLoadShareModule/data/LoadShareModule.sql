@@ -15,6 +15,7 @@ INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32'
 
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment) VALUES
     ('Text', 'Text', 'String', '', '', ''),
+    ('DeviceID', 'DeviceID', 'String', '0', '32', ''),
     ('Password', 'Password', 'String', '', '', ''),
     ('IPAddress', 'IPAddress', 'IPAddress', '', '', ''),
     ('OnOff', 'OnOff', 'Byte', '0', '1', '1'),
@@ -39,6 +40,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('DeviceInfoView_:uiModelNo', 2, 'ModelNum', '2147549224', 'Text', 'Model Number', 8, 1, 0, '', 1),
     ('DeviceInfoView_:uiSN', 2, 'SerialNum', '2147549225', 'Text', 'Serial Number', 9, 1, 0, '', 1),
     ('StyleNum', 2, 'StyleNum', '2147549226', 'Text', 'Style Number', -1, 1, 0, '', 0),
+    -- Identification (Domain.DeviceIDSettingName): written by OEM, commas removed when a file opens (DataFileUpdate)
+    ('UnitNameData', 2, 'UnitNameData', '2147549227', 'DeviceID', 'Device ID', -1, 1, 6, '', 1),
     -- The file's application version (CC), a program setting shown by both version lists
     ('DeviceInfoView_:uiAppVerList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 6, 1, 1, 'AppVersionList', 1),
     ('DeviceInfoView_:uiAppVerListTestMode', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 6, 1, 1, 'AppVersionListTestMode', 0),
@@ -76,6 +79,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('ModelNum', 'LSM'),
     ('SerialNum', 'L0000001'),
     ('StyleNum', ''),
+    ('UnitNameData', 'Load Share Module'),
     ('UseDHCP', '0'),
     -- An address is kept as IpAddressControl.DeviceData holds it: the number whose bytes, high first, are its parts.
     ('IPAddress', '3232235770'),   -- 192.168.0.250
@@ -86,6 +90,10 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '1');
+
+-- Run when a settings file opens (BaseDomain -> SettingsCollection.ProcessSpecialOperations): the text settings
+-- whose commas are removed.
+INSERT INTO DataFileUpdate (SettingName, Data, Operation, OldVersion) VALUES ('UnitNameData', '', 'COMMACHECK', -1);
 
 INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (1, 'ACCESS ERROR', 'The access level does not allow this operation.'),

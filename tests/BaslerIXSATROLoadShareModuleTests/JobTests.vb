@@ -169,12 +169,21 @@ Public Class JobTests
         Dim folder As String = Path.Combine(Path.GetTempPath(), "lsm-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim file As String = Path.Combine(folder, "lsm.bstx")
-        Using New DialogCloser()
+        Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
             domain.SaveSetting("Gateway", "167838211") ' 10.1.2.3
             domain.Dac.SettingsFileData.SettingsFileInfo.SetupSaveFile(file, False)
             Assert.True(ShellCommands.SaveSettingsFile(domain.Dac.SettingsFileData, domain.ProgramData.DataFileVersion))
+
+            ' File > Properties (which Save As shows first) shows the file's device ID.
+            Dim deviceID As String = Nothing
+            closer.Handle("FilePropertiesView", Sub(f)
+                                                    deviceID = Find(Of Control)(f, "uiDeviceID").Text
+                                                    f.BeginInvoke(Sub() Find(Of Button)(f, "uiOK").PerformClick())
+                                                End Sub)
+            domain.ProcessShellCommand(ShellCommands.Command.FileProperties)
+            Assert.Equal("Load Share Module", deviceID)
 
             Dim csv As String = Path.Combine(folder, "lsm.csv")
             Assert.True(domain.ExportToFileCommand(csv, True))

@@ -86,9 +86,12 @@ Public Class SettingsTests
         Next
         right.Settings.SaveSetting("General.Mode", "0")
 
-        Dim rows As SettingsCompareController.SettingComparison() = CompareRows(left, right, _domain)
+        Dim shown As New List(Of String)
+        Dim rows As SettingsCompareController.SettingComparison() = CompareRows(left, right, _domain, shown)
 
         Assert.NotNull(rows)
+        ' The window opens showing the differing and the missing settings (the filter set before the rows came).
+        Assert.Equal({"General.Mode = On", "General.Name = Unit, One"}, shown.OrderBy(Function(t) t))
         Dim settingRows = rows.Where(Function(r) r.Type = SettingsCompareController.SettingType.Setting).ToList()
         ' The mode differs and is shown with its list text; the name is missing on the right; the
         ' CC version is the same on both sides.
@@ -116,14 +119,15 @@ Public Class SettingsTests
         Assert.Equal("General.Mode = On", rows.Single(Function(r) r.LeftSetting.StartsWith("General.Mode")).RightSetting)
     End Sub
 
-    ''' <summary>The rows the compare dialog shows for two files; the dialog is closed once it shows.</summary>
-    Private Shared Function CompareRows(left As SettingsFileData, right As SettingsFileData, domain As TestDomain) As SettingsCompareController.SettingComparison()
+    ''' <summary>The rows the compare dialog shows for two files, and the first cells of the rows its list shows; the dialog is closed once it shows.</summary>
+    Private Shared Function CompareRows(left As SettingsFileData, right As SettingsFileData, domain As TestDomain, Optional shown As List(Of String) = Nothing) As SettingsCompareController.SettingComparison()
         Dim rows As SettingsCompareController.SettingComparison() = Nothing
         Using closer As New Timer With {.Interval = 200}
             AddHandler closer.Tick, Sub()
                                         For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                             Dim grid As Control = open.Controls.Find("uiSettingsList", True).FirstOrDefault()
                                             If grid IsNot Nothing Then rows = CType(CObj(grid).DataSource, SettingsCompareController.SettingComparison())
+                                            If grid IsNot Nothing AndAlso shown IsNot Nothing Then shown.AddRange(grid.Controls.OfType(Of TreeView)().Single().Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
                                             open.Close()
                                         Next
                                     End Sub

@@ -93,4 +93,25 @@ Public Class PluginTests
         Assert.False(plugins("Test Device").PluginActive)
     End Sub
 
+    <Fact>
+    Public Sub GetData_AnEmptyClipboardLeavesTheFields_AndTheThreeLinesFillThem()
+        Dim plugins As PluginCollection = ShellPlugins.FindPlugins(_folder, 1)
+        Using form As New PluginActivation(PluginActivation.ActivationFormMode.ActivateCustom, "Test Device", plugins)
+            form.Show()
+            Dim getData As Button = DirectCast(form.Controls.Find("uiGetData", True)(0), Button)
+            Dim email As Control = form.Controls.Find("uiEmailAddress", True)(0)
+            Dim key As Control = form.Controls.Find("uiActivationKey", True)(0)
+
+            Clipboard.Clear()
+            getData.PerformClick()
+            Assert.Equal("", email.Text)
+
+            Clipboard.SetText("DEVICE = Test Device" & vbCrLf & "EMAIL = user@example.com" & vbCrLf & "KEY = WRONG-KEY-0000")
+            getData.PerformClick()
+            Assert.Equal("user@example.com", email.Text)
+            Assert.Equal("WRONG-KEY-0000", key.Text)
+        End Using
+        Assert.False(plugins("Test Device").PluginActive)
+    End Sub
+
 End Class

@@ -32,4 +32,26 @@ Public Class FileMenuTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FileExit_ClosesTheShellOnce_AndKeepsTheRecentFiles()
+        Dim recent As String = Path.Combine(NewPluginFolder(), "Recent.bstx")
+        Dim closings As Integer = 0
+        Using shell As MainShell = NewShell(FindTestPlugins())
+            shell.Show()
+            AddHandler shell.FormClosing, Sub() closings += 1
+            shell.AddMRUFile(recent)
+            shell.uiFileExit.PerformClick()
+            Assert.True(shell.IsDisposed)
+            Application.DoEvents() ' takes the quit message Application.Exit posts, which would end the next test's dialog
+        End Using
+        Assert.Equal(1, closings)
+
+        ' The next start reads the list back (the entry is then taken out of the user's list again).
+        Using mru As New Basler.Utilities.MRUMenuDX(New DevExpress.XtraBars.BarListItem(), Nothing, "Software\Basler Electric\IXSATRO Shell\MRU", True, 10, False)
+            Assert.Equal(0, mru.FindFilenameNumber(recent))
+            mru.RemoveFile(recent, False)
+            mru.SaveMRUToRegistry()
+        End Using
+    End Sub
+
 End Class

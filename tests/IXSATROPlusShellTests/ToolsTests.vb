@@ -60,6 +60,33 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub GenerateCertificate_TheChosenCountrysCodeIsTheSubjectsC()
+        Dim pfx As String = Path.Combine(Path.GetDirectoryName(NewPluginFolder()), Guid.NewGuid().ToString("N") & ".pfx")
+        Using shell As MainShell = NewShell(FindTestPlugins()), closer As New DialogCloser With {.FileName = pfx}
+            shell.Show()
+            WithDialogs(
+                Sub(f)
+                    Dim view = TryCast(f, CertificateView)
+                    If view Is Nothing OrElse view.Tag IsNot Nothing Then Return
+                    view.Tag = "filled"
+                    view.uiC.SelectedItem = "AL - Albania"
+                    view.uiCN.Text = "device.local"
+                    ' The password boxes keep what is typed in the controller's secure strings (their Tags).
+                    For Each box As TextBox In {view.uiPassword, view.uiConfirm}
+                        Dim typed As SecureString = DirectCast(box.Tag, SecureString)
+                        For Each c As Char In "secret"
+                            typed.AppendChar(c)
+                        Next
+                    Next
+                    view.BeginInvoke(Sub() view.uiSave.PerformClick())
+                End Sub,
+                Sub() shell.uiToolsGenerateCertificate.PerformClick())
+        End Using
+
+        Assert.Contains("C=AL", New X509Certificate2(pfx, "secret").Subject.Split({", "}, StringSplitOptions.None))
+    End Sub
+
+    <Fact>
     Public Sub SelectLanguage_TheDefaultLanguageUndoesDeutsch_NowAndAtTheNextStart()
         Dim before As CultureInfo = Thread.CurrentThread.CurrentUICulture
         Try

@@ -298,7 +298,7 @@ namespace DevExpress.XtraTreeList
                 else owner.Nodes.AddInternal(p.Key);
             }
             if (focusedNode != null && focusedNode.TreeList == null) focusedNode = null;
-            Rebuild();
+            ApplyFilter(); // a filter set before the data applies to the rows that came
         }
 
         /// <summary>The data row (list item) behind a node, or its values when the node was appended.</summary>
