@@ -467,10 +467,13 @@ Public Class JobTests
             Dim page = Function(i As Integer) Text.Encoding.ASCII.GetString(sim.Device.GetValue(sim.Device.CertPages(i))).TrimEnd(ChrW(0))
             Try
                 Assert.True(Connect(domain, sim))
-                Dim askedForKey As Boolean
+                Dim askedForKey, typeShown As Boolean
                 ' The device's own certificate (the first type): the certificate file, then its key file and the key's password, then Upload.
                 Dim upload = Sub(password As String)
                                  closer.Handle("CertificateUpload", Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                                                        ' The certificate type's group lies in the dialog and holds its box whole.
+                                                                                                        Dim group As Control = Find(Of Control)(f, "uiCertFileSelectionGroupBox")
+                                                                                                        typeShown = f.ClientRectangle.Contains(group.Bounds) AndAlso group.ClientRectangle.Contains(Find(Of Control)(f, "uiCertType").Bounds)
                                                                                                         closer.FileName = certificateFile
                                                                                                         Find(Of Button)(f, "uiCertificateFileOpen").PerformClick()
                                                                                                         askedForKey = Find(Of Control)(f, "uiPrivateKeyGroupBox").Visible
@@ -485,6 +488,7 @@ Public Class JobTests
                 ' A wrong key password is refused and nothing is sent.
                 upload("wrong")
                 Assert.True(askedForKey)
+                Assert.True(typeShown)
                 Assert.Contains(closer.Texts, Function(t) t.Contains("Failed To load the private key."))
                 Assert.Equal("", page(0))
                 upload("secret")
