@@ -275,9 +275,9 @@ Public MustInherit Class ReportController
 
                 ' Headers are built from row 0 only when the list has no columns. Existing
                 ' columns are reused, so the columns must be cleared (UpdateDisplay with empty
-                ' data, ClearEvents, Clear) whenever the header may change. Building columns
-                ' from data with no rows throws on rows(0), and the exception is logged below.
-                If listControl.Columns.Count <= 0 Then
+                ' data, ClearEvents, Clear) whenever the header may change. Data with no rows
+                ' builds no columns and only clears the items.
+                If listControl.Columns.Count <= 0 AndAlso rows.Length > 0 Then
                     'Take the first row and grab the .Text property, then tell the listview what columns will
                     'need to be added
                     ParseColumnHeader(listControl, rows(0), columnDelimiter, columnFilter)
@@ -294,16 +294,16 @@ Public MustInherit Class ReportController
                     ParseDelimitedRow(listControl, rows(row), columnDelimiter, columnFilter, deviceIDColumn)
                 Next
                 listControl.AutoResizeColumns()
-                If listControl.Columns.Count > 0 Then
-                    ' Columns start 30 wide in ParseColumnHeader. After auto-sizing to
-                    ' content, the first column gets 10 more.
-                    listControl.Columns(0).Width += 10
-                End If
             Catch ex As Exception
                 TracerX.Logger.GetLogger("Basler.IXSATRO.ScreenLibrary.ReportController").Error(ex)
             Finally
                 listControl.EndUpdate()
             End Try
+            If listControl.Columns.Count > 0 Then
+                ' Columns start 30 wide in ParseColumnHeader. After auto-sizing to
+                ' content, the first column gets 10 more (after EndUpdate: Mono sizes them only then).
+                listControl.Columns(0).Width += 10
+            End If
         End If
     End Sub
 

@@ -1750,7 +1750,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Oscillography.SampleRes
     ('Oscillography.RecordLength', '64');
 -- The device's one fault record, as the Fault Records screen reads it (the device stand-in answers with these; file
 -- keys hold the hex of their text): the list (FaultRecordProcessor's semicolon header), the record's report, its SER
--- and its one oscillography set (COMTRADE configuration, data and header).
+-- (a header row, then one row an event, comma-separated: ReportController.UpdateListViewDisplay) and its one
+-- oscillography set (COMTRADE configuration, data and header).
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('FaultReportReadAll', hex('FAULT RECORDS' || char(13, 10) || '-#-;---DATE---;----TIME----;--EVENT TYPE--;--OSC--' || char(13, 10) ||
         '1;01/15/26;10:15:00.000;PHASE TRIP;1' || char(13, 10))),
@@ -1759,7 +1760,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('FaultReportReadSelected', hex('FAULT RECORD 1' || char(13, 10) || 'DATE 01/15/26  TIME 10:15:00.000' || char(13, 10) ||
         'EVENT PHASE TRIP (51-1)' || char(13, 10) || 'IA 1250 A  IB 1238 A  IC 1261 A' || char(13, 10))),
     ('FaultReportReadLatestFaultID', '1'),
-    ('SoeReadFault', hex('01/15/26 10:15:00.000  51-1 PICKUP' || char(13, 10) || '01/15/26 10:15:00.250  51-1 TRIP' || char(13, 10))),
+    ('SoeReadFault', hex('DATE,TIME,EVENT' || char(13, 10) || '01/15/26,10:15:00.000,51-1 PICKUP' || char(13, 10) ||
+        '01/15/26,10:15:00.250,51-1 TRIP' || char(13, 10))),
     ('OscReportReadConfig', hex('BE1-11,1,1999' || char(13, 10) || '1,1A,0D' || char(13, 10) || '1,IA,A,,A,1,0,0,-32767,32767,1,1,P' || char(13, 10) ||
         '60' || char(13, 10) || '1' || char(13, 10) || '1920,4' || char(13, 10) || '15/01/2026,10:14:59.998000' || char(13, 10) ||
         '15/01/2026,10:15:00.000000' || char(13, 10) || 'ASCII' || char(13, 10))),

@@ -54,8 +54,8 @@ Public Class FaultRecordTests
         Dim report As String = "FAULT 2: GROUND TRIP, IG 1250 A"
         Using sim = StartDevice("--value", "401100002=" & Ascii(list), "--value", "401100003=" & Ascii(report),
                                 "--value", "401100004=00000002",
-                                "--value", "401200001=" & Ascii("CFG"), "--value", "401200002=" & Ascii("DAT"), "--value", "401200005=" & Ascii("HDR"),
-                                "--value", "401100009=" & Ascii("1,TRIP")), closer As New DialogCloser()
+                                "--value", "401200001=" & Ascii("CFG"), "--value", "401200002=" & Ascii("DAT"),
+                                "--value", "401200005=" & Ascii("HDR")), closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
             Dim device As DeviceDirectory = DeviceAt(sim)
@@ -75,6 +75,15 @@ Public Class FaultRecordTests
             Assert.True(WaitFor(Function() text.Text = report), "report: " & text.Text)
             Assert.Equal(DeviceSimulator.Device.Encode("2", 4), sim.Device.GetValue(401100005UI))
             Assert.True(Find(Of Control)(meter, "uiDownload").Enabled)
+
+            ' View SER shows the record's events as the stand-in's database gives them: a header row, then a row each.
+            Find(Of RadioButton)(meter, "uiViewSER").Checked = True
+            Dim ser = Find(Of ListView)(meter, "uiSerListView")
+            Assert.True(WaitFor(Function() ser.Items.Count = 2), "events: " & ser.Items.Count)
+            Assert.Equal({"DATE", "TIME", "EVENT"}, ser.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToArray())
+            Assert.True(ser.Columns(0).Width >= TextRenderer.MeasureText("01/15/26", ser.Font).Width, "date column: " & ser.Columns(0).Width)
+            Assert.Equal({"01/15/26,10:15:00.250,51-1 TRIP", "01/15/26,10:15:00.000,51-1 PICKUP"},
+                         ser.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join(",", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text))).ToArray())
 
             ' Download: a folder is chosen, the file names are taken as offered (RO-2), and the record's
             ' oscillography set (one, from the list), its header, summary and SER are saved there.

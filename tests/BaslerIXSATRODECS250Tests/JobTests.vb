@@ -146,6 +146,33 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub DataLog_OpenedConnected_ListsTheDevicesRecordInView()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                ' The metering explorer opens it in the main window, which reads the stand-in's summary report on opening.
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("18", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim meter = domain.MeterControllers.Controllers.Single(Function(c) TypeOf c Is MeterDataLogController)
+                Dim records = Find(Of ListView)(meter, "uiRecords")
+                Assert.True(WaitFor(Function() records.Items.Count = 1), "records: " & records.Items.Count)
+                Assert.Equal({"1", "4", "01/15/26", "10:15:00.000", "Manual"},
+                             records.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text).ToArray())
+                Assert.StartsWith("DATA LOG SUMMARY", Find(Of Control)(meter, "uiSummary").Text)
+                ' The window stands at its left edge, the list's columns in view (it scrolled to its first control, once the
+                ' right-hand Print Summary button, showing the list's empty right end).
+                Dim view = DirectCast(meter.View, Control)
+                Assert.InRange(view.PointToClient(records.PointToScreen(Point.Empty)).X, 0, view.ClientSize.Width)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Device_SettingsUploaded_AfterTheDefaultLogicChecksOut()
         Using sim = StartDevice(), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
