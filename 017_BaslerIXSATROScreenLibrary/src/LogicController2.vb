@@ -131,8 +131,9 @@ Public Class LogicController2
         ' elements lose their current locations.
         If logicDataChanged Then
 
-            'check if we have the logic active
-            If App.ActiveView Is View Then
+            'check if we have the logic active (and its designer set up: a connection opened with the document
+            'refreshes before the designer's set-up, 500 ms after the view's activation, which loads the reloaded data)
+            If App.ActiveView Is View AndAlso _designerController.DeviceData IsNot Nothing Then
 
                 'Need to copy graphics properties (current location, thumbnail)
                 'from existing diagram elements to new ones.  Copy from active 
@@ -156,7 +157,7 @@ Public Class LogicController2
         If settingsGroupChanged Then
 
             'check if we have the logic active
-            If App.ActiveView Is View Then
+            If App.ActiveView Is View AndAlso _designerController.DeviceData IsNot Nothing Then
 
                 'active diagram is out of date.  Copy current data to logic
                 '  objects, update the user descriptions, and save to control

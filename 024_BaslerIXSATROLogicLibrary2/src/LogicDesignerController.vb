@@ -47,11 +47,11 @@ Public Class LogicDesignerController
     End Property
 
     ''' <summary>
-    ' '''Returns the logic deviceData
+    ' '''Returns the logic deviceData; Nothing until the set-up after the view's activation has made the diagram
     ' '''</summary> 
     Public ReadOnly Property DeviceData() As LogicDeviceData
         Get
-            Return _diagramController.DeviceData
+            Return If(_diagramController Is Nothing, Nothing, _diagramController.DeviceData)
         End Get
     End Property
 
@@ -198,6 +198,8 @@ Public Class LogicDesignerController
     ' '''Loads the data into the logic designer
     ' '''</summary>
     Public Function LoadLogicData(ByVal redrawPalette As Boolean) As Boolean
+        ' Before the set-up there is no diagram to load into: the set-up loads the rules' logic data itself.
+        If _diagramController Is Nothing Then Return False
         SetBusyPanelStatus(True, ml_string(367, "Loading Diagram..."))
         With _deviceLogicRules
             Dim loadStatus = LoadLogicData(.XMLPicFile_FileName, .PLCCode, redrawPalette)

@@ -329,8 +329,8 @@ Public Class JobTests
 
     Friend Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator, closer As DialogCloser) As Boolean
         ' File > New opens the logic view, whose designer builds its diagram 500 ms after activation (024
-        ' LogicDesignerController.ViewActivated); the read after connecting refreshes that diagram, so, as a user
-        ' does, the connection waits for it.
+        ' LogicDesignerController.ViewActivated); as a user does, the connection waits for it, so the jobs after it
+        ' find the diagram built.
         Dim logic = domain.SettingControllers.Controllers.OfType(Of LogicController2)().First()
         Assert.True(WaitFor(Function() Find(Of Control)(logic, "uiDockPanel").Visible), "logic designer not ready")
         Dim device As DeviceDirectory = DeviceAt(sim)
@@ -357,6 +357,30 @@ Public Class JobTests
                     domain.MainView.Close()
                 End Try
             End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Device_ConnectedAsTheDocumentOpens_ItsLogicLoadsAfter()
+        ' Communications > New Connection > PCS-250 opens the document and connects at once (013 MainShell.LaunchPlugin),
+        ' before the logic view's designer sets itself up (500 ms after its activation): the refresh after the read threw
+        ' in LogicController2.RefreshLogicDiagram and the connection failed ("Failed to initialize connection with device").
+        Using sim As DeviceSimulator.Simulator = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            ' Started without the shell's "testmode" argument (test mode asks whether to read all first).
+            domain.ProgramData.InTestMode = False
+            Try
+                Dim device As DeviceDirectory = DeviceAt(sim)
+                domain.SetDeviceDirectory(device)
+                Assert.True(DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.Tcp, device), String.Join(" | ", closer.Texts))
+                Assert.Empty(closer.Texts)
+                Dim logic = domain.SettingControllers.Controllers.OfType(Of LogicController2)().First()
+                Assert.True(WaitFor(Function() Find(Of Control)(logic, "uiDockPanel").Visible), "logic designer not set up")
+            Finally
+                domain.ProgramData.InTestMode = True
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+            End Try
         End Using
     End Sub
 
