@@ -1601,11 +1601,13 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewNam
 -- Auto-tune (017 AutoTuneController through the plug-in's AppAutoTuneController, opened from AVR Gains): the
 -- device's self-tune mode, its Vt and Vr sample streams (hex text, IEEE 754 big-endian singles), the loop gain
 -- estimate, where the step starts counted back from the end, the step's voltage reference, the rising time and
--- the PID design method the gains are worked out with.
+-- the PID design method the gains are worked out with, the field type (IRegulation.FieldSelection) and power input
+-- of the system tuned, and the AVR gains Save Gains writes.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('SampleCount', 'SampleCount', 'UINT16', '0', '65535', '1', 'NoUnit', 'NoUnit');
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
-    ('PIDDesignList', 0, '0', 'Rising Time'), ('PIDDesignList', 1, '1', 'Pole Placement');
+    ('PIDDesignList', 0, '0', 'Rising Time'), ('PIDDesignList', 1, '1', 'Pole Placement'),
+    ('PowerInputTypeList', 0, '0', 'Shunt'), ('PowerInputTypeList', 1, '1', 'PMG');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('SelfTuningData.Vt_Data_Stream', 0, 'SelfTuningData.Vt_Data_Stream', '432100120', 'Text', 'Auto-Tune Vt Data', 1, 0, '', 0),
@@ -1614,10 +1616,16 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('AutoTuneView___:StepOffsetFromEnd', 2, 'SelfTuningParams.StepOffsetFromEnd', '432100114', 'SampleCount', 'Auto-Tune Step Offset', 1, 0, '', 0),
     ('AutoTuneView___:VrefForStep', 2, 'SelfTuningParams.VrefForStep', '432100115', 'Gain', 'Auto-Tune Step Reference', 1, 0, '', 0),
     ('AutoTuneView___:RisingTime', 2, 'SelfTuningParams.RisingTime', '432100116', 'LimiterTime', 'Auto-Tune Rising Time', 1, 6, '', 1),
-    ('AutoTuneView___:uiConfigDesignMethod', 2, 'SelfTuningParams.DesignMethod', '432100117', 'List', 'Auto-Tune Design Method', 1, 6, 'PIDDesignList', 1);
+    ('AutoTuneView___:uiConfigDesignMethod', 2, 'SelfTuningParams.DesignMethod', '432100117', 'List', 'Auto-Tune Design Method', 1, 6, 'PIDDesignList', 1),
+    ('AutoTuneView___:uiConfigGeneratorExciter', 2, 'DecsGains.FieldType', '200010050', 'List', 'Field Type', 1, 6, 'FieldTypeList', 1),
+    ('AutoTuneView___:uiConfigPowerInputType', 2, 'SelfTuningParams.PowerInputType', '432100118', 'List', 'Power Input Type', 1, 6, 'PowerInputTypeList', 1),
+    ('AutoTuneView___:AvrKgPri', 2, 'DecsGains.AvrKaPri', '200010003', 'Gain', 'AVR Primary Ka', 1, 6, '', 0),
+    ('AutoTuneView___:AvrKpPri', 2, 'DecsGains.AvrKpPri', '200010001', 'Gain', 'AVR Primary Kp', 1, 6, '', 0),
+    ('AutoTuneView___:AvrKiPri', 2, 'DecsGains.AvrKiPri', '200010002', 'Gain', 'AVR Primary Ki', 1, 6, '', 0),
+    ('AutoTuneView___:AvrKdPri', 2, 'DecsGains.AvrKdPri', '200010004', 'Gain', 'AVR Primary Kd', 1, 6, '', 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SelfTuningData.Vt_Data_Stream', ''), ('SelfTuningData.Vr_Data_Stream', ''),
     ('SelfTuningParams.KgEstimate', '0'), ('SelfTuningParams.StepOffsetFromEnd', '0'), ('SelfTuningParams.VrefForStep', '0'),
-    ('SelfTuningParams.RisingTime', '0.2'), ('SelfTuningParams.DesignMethod', '0');
+    ('SelfTuningParams.RisingTime', '0.2'), ('SelfTuningParams.DesignMethod', '0'), ('SelfTuningParams.PowerInputType', '0');
 
 -- FCR and FVR gains (generated FCRGainView, the plug-in's FCRGainController): the recommended Ka of each is the
 -- no-load field voltage over 1.35 x the power input voltage; Kd and Td are locked for the main field (SerIEEEtfdv).

@@ -74,6 +74,18 @@ namespace DeviceSimulator
         public int WriteAccessLevel = 1;
         public int SaveCount, ActivateCount, MeterPunts;
 
+        /// <summary>
+        /// The self-tune: a run starts when FindSystemLoopGain (6) is written to the SelfTuneMode key; each read of the
+        /// VtDataStream or VrDataStream key takes that stream's next 120 samples (hex IEEE 754 big-endian singles): three
+        /// reads of a steady 1.0, then StepResponse (2): 480 samples of 1.0, then SelfTuneStepOffset samples of a step to
+        /// 1.1 (Vr) and of the first-order response to it with a time constant of 240 samples (Vt); then the mode goes
+        /// back to InitializeParameters (0), which ends the run. Its KgEstimate is SelfTuneKg, its StepOffsetFromEnd
+        /// SelfTuneStepOffset, and its VrefForStep (the reference the step goes to) 1.2.
+        /// </summary>
+        public string SelfTuneKg = "0.5";
+        public int SelfTuneStepOffset = 480;
+        private int[] _tuneRead;
+
         private readonly Dictionary<uint, byte[]> _values = new Dictionary<uint, byte[]>();
         private readonly object _lock = new object();
 
@@ -97,7 +109,7 @@ namespace DeviceSimulator
                 case Read:
                     foreach (var pair in pairs)
                     {
-                        byte[] value = Is("PortAccess", pair.Key) ? new[] { (byte)session.AccessLevel } : GetValue(pair.Key);
+                        byte[] value = Is("PortAccess", pair.Key) ? new[] { (byte)session.AccessLevel } : SelfTuneRead(pair.Key);
                         if (value == null) reply.Errors.Add(new ErrorEntry(Code("INVALID KEY"), pair.Key));
                         else reply.Pairs.Add(new Pair(pair.Key, value));
                     }
@@ -153,16 +165,39 @@ namespace DeviceSimulator
                 else
                 {
                     SetValue(pair.Key, pair.Value);
+                    if (Is("SelfTuneMode", pair.Key)) _tuneRead = pair.Value.LastOrDefault() == 6 ? new int[2] : null;
                     if (Is("Save", pair.Key)) SaveCount++;
                     if (Is("Activate", pair.Key)) ActivateCount++;
                 }
             }
         }
 
+        private byte[] SelfTuneRead(uint key)
+        {
+            int stream = Is("VtDataStream", key) ? 0 : Is("VrDataStream", key) ? 1 : -1;
+            if (stream < 0 || _tuneRead == null) return GetValue(key);
+            const int gain = 3 * 120;
+            int end = gain + 480 + SelfTuneStepOffset, start = _tuneRead[stream];
+            var text = new StringBuilder();
+            for (int i = start; i < Math.Min(end, start + 120); i++, _tuneRead[stream]++)
+            {
+                int after = i - gain - 480;
+                double sample = after < 0 ? 1.0 : stream == 1 ? 1.1 : 1.1 - 0.1 * Math.Exp(-after / 240.0);
+                text.Append(BitConverter.ToString(Encode(sample.ToString("R", CultureInfo.InvariantCulture), 6)).Replace("-", ""));
+            }
+            int read = Math.Min(_tuneRead[0], _tuneRead[1]);
+            byte[] mode = (byte[])GetValue(RoleKeys["SelfTuneMode"]).Clone();
+            mode[mode.Length - 1] = (byte)(read >= end ? 0 : read >= gain ? 2 : 6);
+            SetValue(RoleKeys["SelfTuneMode"], mode);
+            if (read >= end) _tuneRead = null;
+            return Encoding.ASCII.GetBytes(text.ToString());
+        }
+
         /// <summary>
         /// Loads a plug-in's Data/&lt;Device&gt;.dat (README.md, "Device databases"): every key of
         /// ObjectDefinitions starts from its DefaultSettings value, encoded by its type (ElementAttributes
-        /// -> Types); keys named Login, Logout, PortAccess, PortConnection, Save or Activate take that role,
+        /// -> Types); a key whose setting name (its last part, without '_' and spaces) is a role takes it, and the
+        /// self-tune's answers start from its own values,
         /// FileStream keys are file keys, and the ErrorCodes table gives the codes. Keys, roles and values
         /// given on the command line are kept.
         /// </summary>
@@ -183,6 +218,8 @@ namespace DeviceSimulator
                 foreach (var row in Rows(conn, "SELECT SettingName, Data FROM DefaultRTSettings WHERE CustomReadItem = 1"))
                     if (!defaults.ContainsKey(row[0])) defaults[row[0]] = row[1];
                 foreach (var row in Rows(conn, "SELECT Code, Name FROM ErrorCodes")) ErrorCodes[row[1]] = int.Parse(row[0]);
+                var tune = new Dictionary<string, string> { { "KgEstimate", SelfTuneKg }, { "VrefForStep", "1.2" },
+                    { "StepOffsetFromEnd", SelfTuneStepOffset.ToString(CultureInfo.InvariantCulture) } };
                 foreach (var row in Rows(conn, "SELECT SettingName, SettingKey, ElementAttribute FROM ObjectDefinitions"))
                 {
                     int type;
@@ -194,17 +231,19 @@ namespace DeviceSimulator
                         if (!uint.TryParse(parts[i].Trim(), out key)) continue;
                         string name = row[0].Replace("#", i.ToString(CultureInfo.InvariantCulture));
                         keys++;
-                        if (Array.IndexOf(Roles, name) >= 0 && !RoleKeys.ContainsKey(name)) RoleKeys[name] = key;
+                        string role = name.Substring(name.LastIndexOf('.') + 1).Replace("_", "").Replace(" ", "");
+                        if (Array.IndexOf(Roles, role) >= 0 && !RoleKeys.ContainsKey(role)) RoleKeys[role] = key;
                         if (type == 9) FileKeys.Add(key);
                         string data;
-                        if (defaults.TryGetValue(name, out data) && GetValue(key) == null) { SetValue(key, Encode(data, type)); values++; }
+                        if ((tune.TryGetValue(role, out data) || defaults.TryGetValue(name, out data)) && GetValue(key) == null) { SetValue(key, Encode(data, type)); values++; }
                     }
                 }
             }
             return string.Format("{0}: {1} keys, {2} default values, {3} roles, {4} error codes", path, keys, values, RoleKeys.Count, ErrorCodes.Count);
         }
 
-        private static readonly string[] Roles = { "Login", "Logout", "PortAccess", "PortConnection", "Save", "Activate" };
+        private static readonly string[] Roles = { "Login", "Logout", "PortAccess", "PortConnection", "Save", "Activate",
+            "SelfTuneMode", "VtDataStream", "VrDataStream" };
 
         private static List<string[]> Rows(System.Data.IDbConnection conn, string sql)
         {

@@ -2,17 +2,20 @@
 // address (127.0.0.1 by default) at the plug-in's TCP port and answers the packet protocol:
 // model name (refused unless a test sets Device.AnswersModelName), read and edit of 32-bit keys
 // (values kept per key), save and activate, port
-// connection, login, port access and logout, file keys, metering punts with changing values, and
-// error replies with codes. Discovery and the network configure request are answered over UDP
-// on the same address.
+// connection, login, port access and logout, file keys, metering punts with changing values, a
+// self-tune run (auto-tune samples), and error replies with codes. Discovery and the network
+// configure request are answered over UDP on the same address.
 //
 //   mono DeviceSimulator.exe --model NAME [--port 2102] [--address 127.0.0.1] [--dat FILE]
 //        [--discovery-port 7021] [--key ROLE=KEY]... [--login TEXT=LEVEL]... [--file-key KEY]...
 //        [--meter-key KEY]... [--value KEY=HEX]... [--error-code NAME=CODE]...
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
+//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
 //
-// ROLE is Login, Logout, PortAccess, PortConnection, Save or Activate. --discovery-port -1 turns
-// discovery off; port 0 takes a free port.
+// ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
+// VrDataStream (the self-tune: Device.cs). --discovery-port -1 turns discovery off; port 0 takes a
+// free port. The self-tune answers KgEstimate with --self-tune-kg (0.5) and StepOffsetFromEnd with
+// --self-tune-step-offset (480), the samples of its step.
 using System;
 using System.Globalization;
 using System.Net;
@@ -63,6 +66,8 @@ namespace DeviceSimulator
                     case "--max-packet": maxPacket = int.Parse(value); break;
                     case "--serial": serial = value; break;
                     case "--mac": mac = value; break;
+                    case "--self-tune-kg": device.SelfTuneKg = value; break;
+                    case "--self-tune-step-offset": device.SelfTuneStepOffset = int.Parse(value); break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }

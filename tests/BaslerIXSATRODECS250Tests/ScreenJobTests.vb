@@ -444,100 +444,47 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub AutoTune_RunsToPidGains_WithTheDeviceAnswering()
-        ' The stand-in holds the self-tune keys; this test plays its firmware: it follows the mode the auto-tune
-        ' writes, serves a loop-gain stage, then a step (Vr 1.0 to 1.1 at 1 s, Vt rising with a 1 s time constant;
-        ' 240 samples a second at 60 Hz) and ends it.
-        Const Mode As UInteger = 432100112UI, Vt As UInteger = 432100120UI, Vr As UInteger = 432100121UI
-        Dim hex = Function(values As IEnumerable(Of Double)) Text.Encoding.ASCII.GetBytes(String.Concat(values.Select(
-                      Function(v) String.Concat(BitConverter.GetBytes(CSng(v)).Reverse().Select(Function(b) b.ToString("X2"))))))
-        Dim stepVr = Enumerable.Range(0, 720).Select(Function(i) If(i < 240, 1.0, 1.1))
-        Dim stepVt = Enumerable.Range(0, 720).Select(Function(i) If(i < 240, 1.0, 1.0 + 0.1 * (1 - Math.Exp(-(i - 240) / 240.0))))
-        Using sim = StartDevice("--max-packet", "65000",
-                                "--value", "432100113=" & String.Concat(BitConverter.GetBytes(1.25F).Reverse().Select(Function(b) b.ToString("X2"))),
-                                "--value", "432100114=01E0", "--value", "432100115=" & String.Concat(BitConverter.GetBytes(1.1F).Reverse().Select(Function(b) b.ToString("X2")))),
-              closer As New DialogCloser()
-            Dim domain As Domain = OpenNew()
-            Dim c As New AppAutoTuneController()
-            Using firmware As New Timer With {.Interval = 20}
-                Try
-                    Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
-                    closer.Texts.Clear()
-                    ' As the AVR Gains screen's Auto Tune button opens it.
-                    c.Initialize(domain, "", "Auto Tune", "AutoTuneView", "AppAutoTuneController")
-                    DirectCast(c.View, Form).Show()
-                    Pump()
-                    Dim stage As Integer = 0
-                    Dim since As DateTime = DateTime.Now
-                    Dim status As Control = Find(Of Control)(c, "uiStatus")
-                    AddHandler firmware.Tick,
-                        Sub()
-                            Dim m As Byte() = sim.Device.GetValue(Mode)
-                            Select Case stage
-                                Case 0 ' loop gain asked for: a few flat samples, then the step
-                                    If m IsNot Nothing AndAlso m.Length > 0 AndAlso m(0) = 6 Then
-                                        sim.Device.SetValue(Vt, hex(Enumerable.Repeat(1.0, 24)))
-                                        sim.Device.SetValue(Vr, hex(Enumerable.Repeat(1.0, 24)))
-                                        stage = 1 : since = DateTime.Now
-                                    End If
-                                Case 1
-                                    If (DateTime.Now - since).TotalMilliseconds > 400 Then
-                                        sim.Device.SetValue(Mode, {2})
-                                        stage = 2
-                                    End If
-                                Case 2 ' the step, once the auto-tune follows it
-                                    If status.Text = "Performing Step" Then
-                                        sim.Device.SetValue(Vt, hex(stepVt)) : sim.Device.SetValue(Vr, hex(stepVr))
-                                        stage = 3 : since = DateTime.Now
-                                    End If
-                                Case 3 ' step done
-                                    If (DateTime.Now - since).TotalMilliseconds > 400 Then
-                                        sim.Device.SetValue(Mode, {0})
-                                        stage = 4
-                                    End If
-                            End Select
-                        End Sub
-                    firmware.Start()
-                    Find(Of Button)(c, "uibtnAutoTune").PerformClick()
-                    Dim kp As Control = Find(Of Control)(c, "uiATResultsKp")
-                    Assert.True(WaitFor(Function() kp.Text <> "", 60000), "stage " & stage & ": " & status.Text & " | " & String.Join(" | ", closer.Texts))
-                    firmware.Stop()
-                    ' Kg from the device; Kp, Ki and Kd by the rising-time design (0.2 s) from the fitted T'do and Te.
-                    Assert.Equal("1.250", Find(Of Control)(c, "uiATResultsKg").Text)
-                    Dim tdo As Double = CDbl(Find(Of Control)(c, "uiResultsTdo").Text)
-                    Dim te As Double = CDbl(Find(Of Control)(c, "uiResultsTe").Text)
-                    Assert.True(tdo > 0 AndAlso te > 0, tdo & " " & te)
-                    Dim kd As Double = 2.1972 * tdo * te / 0.2
-                    Assert.Equal(Math.Round(kd, 2), CDbl(Find(Of Control)(c, "uiATResultsKd").Text), 1)
-                    Assert.Equal(Math.Round(kd * (tdo + te) / (tdo * te), 2), CDbl(kp.Text), 1)
-                    Assert.Equal(Math.Round(kd / (tdo * te), 2), CDbl(Find(Of Control)(c, "uiATResultsKi").Text), 1)
-                    Assert.True(Find(Of Button)(c, "uiSavePIDSettings").Enabled)
-                Finally
-                    firmware.Stop()
-                    DirectCast(c.View, Form).Close()
-                    domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
-                    domain.MainView.Close()
-                    Pump()
-                End Try
-            End Using
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub AutoTune_ReadsThatBringNoSamples_KeepItsProgressMoving()
-        ' The stand-in follows the loop-gain mode the auto-tune writes; its data streams hold no samples.
+    Public Sub AutoTune_RunsThroughTheDeviceSelfTune_ToGainsSavedToTheDevice()
+        ' The stand-in plays the device's self-tune: a loop-gain stage, then a step (Vr 1.0 to 1.1, Vt rising with a
+        ' time constant of 240 samples, 1 s at 60 Hz), then the end of the run; Kg 0.5.
         Using sim = StartDevice(), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
             Dim c As New AppAutoTuneController()
             Try
                 Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                closer.Texts.Clear()
+                ' As the AVR Gains screen's Auto Tune button opens it.
                 c.Initialize(domain, "", "Auto Tune", "AutoTuneView", "AppAutoTuneController")
                 DirectCast(c.View, Form).Show()
                 Pump()
+                Dim status As Control = Find(Of Control)(c, "uiStatus")
+                Dim stages As New List(Of String)
+                AddHandler status.TextChanged, Sub() stages.Add(status.Text)
                 Find(Of Button)(c, "uibtnAutoTune").PerformClick()
-                Dim progress As ProgressBar = Find(Of ProgressBar)(c, "uiStatusProgressBar")
-                Assert.True(WaitFor(Function() progress.Value > 2), "progress " & progress.Value)
-                Assert.Equal("Retrieving Gain", Find(Of Control)(c, "uiStatus").Text)
+                Dim kp As Control = Find(Of Control)(c, "uiATResultsKp")
+                Assert.True(WaitFor(Function() kp.Text <> "", 60000), String.Join(" > ", stages) & " | " & String.Join(" | ", closer.Texts))
+                Assert.Equal({"Retrieving Gain", "Performing Step", "Estimating Time Contants"}, stages)
+                ' Kg from the device; Kp, Ki and Kd by the rising-time design (0.2 s) from the fitted T'do and Te.
+                Assert.Equal("0.500", Find(Of Control)(c, "uiATResultsKg").Text)
+                Dim tdo As Double = CDbl(Find(Of Control)(c, "uiResultsTdo").Text)
+                Dim te As Double = CDbl(Find(Of Control)(c, "uiResultsTe").Text)
+                ' A fit inside the search's bounds (T'do 0.1 to 9.9 s), not pinned at them.
+                Assert.True(tdo > 1 AndAlso tdo < 9.9 AndAlso te > 0 AndAlso te < 1, tdo & " " & te)
+                Dim kd As Double = 2.1972 * tdo * te / 0.2
+                Assert.Equal(Math.Round(kd, 2), CDbl(Find(Of Control)(c, "uiATResultsKd").Text), 1)
+                Assert.Equal(Math.Round(kd * (tdo + te) / (tdo * te), 2), CDbl(kp.Text), 1)
+                Assert.Equal(Math.Round(kd / (tdo * te), 2), CDbl(Find(Of Control)(c, "uiATResultsKi").Text), 1)
+                ' Save Gains writes them to the device's AVR primary Ka, Kp, Ki and Kd.
+                Dim save As Button = Find(Of Button)(c, "uiSavePIDSettings")
+                Assert.True(WaitFor(Function() save.Enabled))
+                save.PerformClick()
+                Pump()
+                Dim gain = Function(key As UInteger) BitConverter.ToSingle(sim.Device.GetValue(key).Reverse().ToArray(), 0)
+                Assert.Equal(0.5, gain(200010003UI), 3)
+                Assert.Equal(CDbl(kp.Text), gain(200010001UI), 2)
+                Assert.Equal(CDbl(Find(Of Control)(c, "uiATResultsKi").Text), gain(200010002UI), 2)
+                Assert.Equal(CDbl(Find(Of Control)(c, "uiATResultsKd").Text), gain(200010004UI), 2)
+                Assert.Empty(closer.Texts)
             Finally
                 DirectCast(c.View, Form).Close()
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
