@@ -22,34 +22,44 @@ INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32'
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('V', 'V', 'V'), ('Hz', 'Hz', 'Hz'), ('s', 's', 's'),
     ('%', '%', '%'), ('A', 'A', 'A'), ('kV', 'kV', 'kV'), ('Number', '', '');
 INSERT INTO Strings (Name, English) VALUES ('', ''), ('V', 'V'), ('Hz', 'Hz'), ('s', 's'), ('%', '%'), ('A', 'A'), ('kV', 'kV');
+-- A setting with a fractional step names the display range of its unit (ElementAttributes.DisplayRangeAttribute):
+-- shown with up to 7 significant digits and the decimals of its step, and the decimal point taken (FormatUtils "R7");
+-- volts take the metering's Volts, plain numbers its MtaReading.
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('kV', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'kV'),
+    ('s', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 's'),
+    ('%', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', '%'),
+    ('Hz', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Hz'),
+    ('A', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'A');
 
 -- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute).
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('Text', 'Text', 'String', '', '', '', ''),
-    ('Password', 'Password', 'String', '', '', '', ''),
-    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', ''),
-    ('List', 'List', 'Byte', '0', '255', '1', ''),
-    ('Command', 'Command', 'Byte', '0', '255', '1', ''),
-    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
-    ('File', 'File', 'FileStream', '', '', '', ''),
-    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'Number'),
-    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'V'),
-    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', 'Number'),
-    ('KiloVolts', 'KiloVolts', 'Single', '0.1', '100', '0.01', 'kV'),
-    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 's'),
-    ('CurvePoint', 'CurvePoint', 'Single', '0', '999', '0.001', 'Number'),
-    ('Power', 'Power', 'UINT32', '5', '9999', '1', 'Number'),
-    ('PF', 'PF', 'Single', '0.5', '1', '0.01', 'Number'),
-    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', 'Number'),
-    ('Tap', 'Tap', 'Single', '0', '40', '0.01', 'Number'),
-    ('VoltPickup', 'VoltPickup', 'Single', '70', '576', '1', 'V'),
-    ('Hysteresis', 'Hysteresis', 'Single', '0.1', '5', '0.1', '%'),
-    ('InhibitFreq', 'InhibitFreq', 'Single', '20', '400', '0.1', 'Hz'),
-    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Text', 'Text', 'String', '', '', '', '', ''),
+    ('Password', 'Password', 'String', '', '', '', '', ''),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', '', ''),
+    ('List', 'List', 'Byte', '0', '255', '1', '', ''),
+    ('Command', 'Command', 'Byte', '0', '255', '1', '', ''),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', '', ''),
+    ('File', 'File', 'FileStream', '', '', '', '', ''),
+    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'Number', ''),
+    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'V', ''),
+    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', 'Number', ''),
+    ('KiloVolts', 'KiloVolts', 'Single', '0.1', '100', '0.01', 'kV', 'kV'),
+    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 's', 's'),
+    ('CurvePoint', 'CurvePoint', 'Single', '0', '999', '0.001', 'Number', 'MtaReading'),
+    ('Power', 'Power', 'UINT32', '5', '9999', '1', 'Number', ''),
+    ('PF', 'PF', 'Single', '0.5', '1', '0.01', 'Number', 'MtaReading'),
+    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', 'Number', ''),
+    ('Tap', 'Tap', 'Single', '0', '40', '0.01', 'Number', 'MtaReading'),
+    ('VoltPickup', 'VoltPickup', 'Single', '70', '576', '1', 'V', ''),
+    ('Hysteresis', 'Hysteresis', 'Single', '0.1', '5', '0.1', '%', '%'),
+    ('InhibitFreq', 'InhibitFreq', 'Single', '20', '400', '0.1', 'Hz', 'Hz'),
+    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', 'Number', 'MtaReading');
 -- The 87 tap range by CT secondary (Domain.CalculateTaps reads Minimum and Maximum of the 1A or 5A row).
-INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
-    ('PhaseCurrConfig_Tap_ATTR', 'PhaseCurrConfig_Tap_1A', 'Single', '1A', '0.4', '4', '0.01', 'Number'),
-    ('PhaseCurrConfig_Tap_ATTR', 'PhaseCurrConfig_Tap_5A', 'Single', '5A', '2', '20', '0.01', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('PhaseCurrConfig_Tap_ATTR', 'PhaseCurrConfig_Tap_1A', 'Single', '1A', '0.4', '4', '0.01', 'Number', 'MtaReading'),
+    ('PhaseCurrConfig_Tap_ATTR', 'PhaseCurrConfig_Tap_5A', 'Single', '5A', '2', '20', '0.01', 'Number', 'MtaReading');
 
 -- The application versions this plug-in knows (CC value -> version), shown on Device Info; the test-mode list
 -- gives the full version.
@@ -423,11 +433,11 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- configuration (My/Images). SyncView (SyncSettingsController): slip and closing angle only for the anticipatory
 -- type, the Fgen > Fbus choice only for phase lock loop.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('PulseTime', 'PulseTime', 'Single', '0.01', '0.8', '0.01', 's'),
-    ('Slip', 'Slip', 'Single', '-2', '2', '0.01', 'Hz'),
-    ('Angle', 'Angle', 'Single', '3', '20', '0.1', 'Number'),
-    ('Gain', 'Gain', 'Single', '0', '1000', '0.001', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('PulseTime', 'PulseTime', 'Single', '0.01', '0.8', '0.01', 's', 's'),
+    ('Slip', 'Slip', 'Single', '-2', '2', '0.01', 'Hz', 'Hz'),
+    ('Angle', 'Angle', 'Single', '3', '20', '0.1', 'Number', 'MtaReading'),
+    ('Gain', 'Gain', 'Single', '0', '1000', '0.001', 'Number', 'MtaReading');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('ContactTypeList', 0, '', '0', 'Pulse'), ('ContactTypeList', 1, '', '1', 'Continuous'),
     ('SyncTypeList', 0, '', '0', 'Phase Lock Loop'), ('SyncTypeList', 1, '', '1', 'Anticipatory');
@@ -479,11 +489,11 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 -- minimum pickup; the unrestrained pickup only with its mode on; the pickup characteristic (PhaseDiffLineCalulator)
 -- drawn beside the alarm group. ShowUnrestrainedGraph is the chart's own file setting.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('DiffPickup', 'DiffPickup', 'Single', '0', '1', '0.01', 'Number'),
-    ('DiffSecondPickup', 'DiffSecondPickup', 'Single', '1', '4', '0.01', 'Number'),
-    ('DiffUnrestrained', 'DiffUnrestrained', 'Single', '1', '20', '0.1', 'Number'),
-    ('DiffSlope', 'DiffSlope', 'Single', '15', '100', '1', '%');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('DiffPickup', 'DiffPickup', 'Single', '0', '1', '0.01', 'Number', 'MtaReading'),
+    ('DiffSecondPickup', 'DiffSecondPickup', 'Single', '1', '4', '0.01', 'Number', 'MtaReading'),
+    ('DiffUnrestrained', 'DiffUnrestrained', 'Single', '1', '20', '0.1', 'Number', 'MtaReading'),
+    ('DiffSlope', 'DiffSlope', 'Single', '15', '100', '1', '%', '');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('DiffModeList', 0, '', '0', 'Disabled'), ('DiffModeList', 1, '', '1', 'Phase Differential'),
     ('SlopeModeList', 0, '', '0', 'Maximum Restraint'), ('SlopeModeList', 1, '', '1', 'Average Restraint');
@@ -538,11 +548,11 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- configuration, scale factor and the programmable curve's constants; the curve of the element the display
 -- buttons pick is drawn (017 TimeCurve; T1-T4 from the TableCurve settings).
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('Pickup51', 'Pickup51', 'Single', '0', '16', '0.01', 'A'),
-    ('TimeDial51', 'TimeDial51', 'Single', '0', '30', '0.1', 'Number'),
-    ('Constant51', 'Constant51', 'Single', '0', '600', '0.0001', 'Number'),
-    ('RestraintSetpoint', 'RestraintSetpoint', 'Single', '0', '576', '1', 'V');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Pickup51', 'Pickup51', 'Single', '0', '16', '0.01', 'A', 'A'),
+    ('TimeDial51', 'TimeDial51', 'Single', '0', '30', '0.1', 'Number', 'MtaReading'),
+    ('Constant51', 'Constant51', 'Single', '0', '600', '0.00001', 'Number', 'MtaReading'), -- the S1 curve's B is 0.03393
+    ('RestraintSetpoint', 'RestraintSetpoint', 'Single', '0', '576', '1', 'V', '');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('CurveList51', 0, 'S1', '0', 'S1 - Short Inverse'),
     ('CurveList51', 1, 'S2', '1', 'S2 - Short Inverse'),
@@ -729,10 +739,10 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 -- the cranking style chooses its times, the oil pressure disconnect its pressure; an NFPA level (600810030)
 -- locks the style and cool-down in Off mode. The disconnect pressure shows in the pressure units (500000002).
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('CrankTime', 'CrankTime', 'Single', '1', '15', '1', 'None'),
-    ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'None'),
-    ('CrankDiscPressure', 'CrankDiscPressure', 'Single', '0', '1000', '0.1', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('CrankTime', 'CrankTime', 'Single', '1', '15', '1', 'None', ''),
+    ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'None', ''),
+    ('CrankDiscPressure', 'CrankDiscPressure', 'Single', '0', '1000', '0.1', 'Number', 'MtaReading');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('CrankStyleList', 0, '', '0', 'Cycle'), ('CrankStyleList', 1, '', '1', 'Continuous'),
     ('NfpaLevelList', 0, '', '0', 'None'), ('NfpaLevelList', 1, '', '1', 'Level 1'), ('NfpaLevelList', 2, '', '2', 'Level 2'),
@@ -1074,11 +1084,11 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('Ethernet.Eth0ActiveIp
 -- (hysteresis, alternate scale factor) or rate-of-change ones (breaker trips), and the standard protection style
 -- hides the rate-of-change modes.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('PowerPickup', 'PowerPickup', 'Single', '-150', '150', '0.1', '%'),
-    ('VarPickup', 'VarPickup', 'Single', '0', '150', '0.1', '%'),
-    ('VectorShift', 'VectorShift', 'Single', '2', '20', '1', 'Number'),
-    ('FreqPickup', 'FreqPickup', 'Single', '0', '70', '0.01', 'Hz');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('PowerPickup', 'PowerPickup', 'Single', '-150', '150', '0.1', '%', '%'),
+    ('VarPickup', 'VarPickup', 'Single', '0', '150', '0.1', '%', '%'),
+    ('VectorShift', 'VectorShift', 'Single', '2', '20', '1', 'Number', ''),
+    ('FreqPickup', 'FreqPickup', 'Single', '0', '70', '0.01', 'Hz', 'Hz');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('DirectionList', 0, '', '0', 'Forward'), ('DirectionList', 1, '', '1', 'Reverse'),
     ('OverUnderList', 0, '', '0', 'Over'), ('OverUnderList', 1, '', '1', 'Under'),
@@ -1151,12 +1161,12 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- (BiasVoltageController) reads the AVR output type (600910044): its trim settings only for a continuous output,
 -- the trim setpoint table only for the setpoint source.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('BiasPulseTime', 'BiasPulseTime', 'Single', '0.1', '10', '0.1', 's'),
-    ('BiasGain', 'BiasGain', 'Single', '0', '1000', '0.001', 'Number'),
-    ('BiasPercent', 'BiasPercent', 'Single', '0', '100', '0.1', '%'),
-    ('DemandLevel', 'DemandLevel', 'Single', '0', '1.5', '0.01', 'Number'),
-    ('SeqDelay', 'SeqDelay', 'UINT16', '0', '7200', '1', 's');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('BiasPulseTime', 'BiasPulseTime', 'Single', '0.1', '10', '0.1', 's', 's'),
+    ('BiasGain', 'BiasGain', 'Single', '0', '1000', '0.001', 'Number', 'MtaReading'),
+    ('BiasPercent', 'BiasPercent', 'Single', '0', '100', '0.1', '%', '%'),
+    ('DemandLevel', 'DemandLevel', 'Single', '0', '1.5', '0.01', 'Number', 'MtaReading'),
+    ('SeqDelay', 'SeqDelay', 'UINT16', '0', '7200', '1', 's', '');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('BiasOutputTypeList', 0, '', '0', 'Contact'), ('BiasOutputTypeList', 1, '', '1', 'Continuous'),
     ('BiasContactTypeList', 0, '', '0', 'Momentary'), ('BiasContactTypeList', 1, '', '1', 'Proportional'),
@@ -1244,8 +1254,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- source's rated volts (Bus PT 5010001xx / 5010002xx), frequencies per unit of rated frequency; Bus 2 needs the
 -- enhanced bus inputs style.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('BusFreq', 'BusFreq', 'Single', '20', '400', '0.05', 'Hz');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('BusFreq', 'BusFreq', 'Single', '20', '400', '0.05', 'Hz', 'Hz');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
     SELECT b || 'PT.' || f, 2, b || 'PT.' || f, CAST(k + o AS TEXT), 'Voltage', b || ' VT ' || f, 1, 6, '', 1
     FROM (SELECT 'Bus1' b, 501000100 k UNION ALL SELECT 'Bus2', 501000200),
@@ -1288,11 +1298,11 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- Remote RTD and thermocouple inputs (generated RemoteRtdView / RemoteThermoView, ViewNameSuffix = module and
 -- input): no arming delay for a tie breaker controller.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('TrigPoints', 'TrigPoints', 'UINT16', '0', '1200', '1', 'Number'),
-    ('Seconds', 'Seconds', 'Single', '0', '100000', '0.001', 's'),
-    ('RtdThreshold', 'RtdThreshold', 'Single', '-50', '250', '1', 'Number'),
-    ('ArmingDelay', 'ArmingDelay', 'UINT16', '0', '300', '1', 's');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('TrigPoints', 'TrigPoints', 'UINT16', '0', '1200', '1', 'Number', ''),
+    ('Seconds', 'Seconds', 'Single', '0', '100000', '0.001', 's', 's'),
+    ('RtdThreshold', 'RtdThreshold', 'Single', '-50', '250', '1', 'Number', ''),
+    ('ArmingDelay', 'ArmingDelay', 'UINT16', '0', '300', '1', 's', '');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('TrendDurationList', 0, '', '1', '1 Hour'), ('TrendDurationList', 1, '', '24', '24 Hours'), ('TrendDurationList', 2, '', '720', '30 Days'),
     ('LogSampleList', 0, '', '1', '1 ms'), ('LogSampleList', 1, '', '10', '10 ms'), ('LogSampleList', 2, '', '100', '100 ms'),
@@ -1357,8 +1367,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- first parameter (IDGC2020HD.ConfigProtectionParams) picks the thresholds' per-unit conversion; a power-factor
 -- parameter has no scale factor or offset; no arming delay for a tie breaker controller.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('ConfigThreshold', 'ConfigThreshold', 'Single', '-10000', '10000', '0.01', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('ConfigThreshold', 'ConfigThreshold', 'Single', '-10000', '10000', '0.01', 'Number', 'MtaReading');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('ConfigParamList', 0, '', '0', 'None'), ('ConfigParamList', 1, '', '3', 'Battery Voltage'), ('ConfigParamList', 2, '', '6', 'Gen Hz'),
     ('ConfigParamList', 3, '', '7', 'Gen VAB'), ('ConfigParamList', 4, '', '33', 'Gen PF');
@@ -1983,15 +1993,15 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- custom kW/kvar points) and the VRM style number (017 StyleNumber view over VRM_StyleChart). Keys: AppCommonKeys
 -- (VRM setup 1920000-1920106, VRM RTD labels 604740015-22), others 1920200 on.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('VrmGain', 'VrmGain', 'Single', '0', '1000', '0.001', 'Number'),
-    ('VrmVolts', 'VrmVolts', 'Single', '0', '600', '0.1', 'V'),
-    ('VrmPercent', 'VrmPercent', 'Single', '0', '200', '0.1', '%'),
-    ('VrmAmps', 'VrmAmps', 'Single', '0', '30', '0.01', 'A'),
-    ('VrmFreq', 'VrmFreq', 'Single', '15', '90', '0.01', 'Hz'),
-    ('VrmVoltsPerHz', 'VrmVoltsPerHz', 'Single', '0', '3', '0.01', 'Number'),
-    ('VrmPower', 'VrmPower', 'Single', '0', '100000', '0.1', 'Number'),
-    ('VrmRatio', 'VrmRatio', 'Single', '0', '10', '0.01', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('VrmGain', 'VrmGain', 'Single', '0', '1000', '0.001', 'Number', 'MtaReading'),
+    ('VrmVolts', 'VrmVolts', 'Single', '0', '600', '0.1', 'V', 'Volts'),
+    ('VrmPercent', 'VrmPercent', 'Single', '0', '200', '0.1', '%', '%'),
+    ('VrmAmps', 'VrmAmps', 'Single', '0', '30', '0.01', 'A', 'A'),
+    ('VrmFreq', 'VrmFreq', 'Single', '15', '90', '0.01', 'Hz', 'Hz'),
+    ('VrmVoltsPerHz', 'VrmVoltsPerHz', 'Single', '0', '3', '0.01', 'Number', 'MtaReading'),
+    ('VrmPower', 'VrmPower', 'Single', '0', '100000', '0.1', 'Number', 'MtaReading'),
+    ('VrmRatio', 'VrmRatio', 'Single', '0', '10', '0.01', 'Number', 'MtaReading');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('VrmOperatingModeList', 0, '', '0', 'AVR'), ('VrmOperatingModeList', 1, '', '1', 'FCR'),
     ('VrmUfModeList', 0, '', '0', 'Disabled'), ('VrmUfModeList', 1, '', '1', 'Underfrequency'), ('VrmUfModeList', 2, '', '2', 'Volts per Hertz'),
@@ -2649,16 +2659,16 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('BiasControl.AVROutput
 -- (a charger's pre-alarms with its CAN bus type); Startup, Speed, Relay Control and Redundant Ethernet screens are
 -- gated by the style (FDApp.IsFunctionDisabledbyStyle).
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('SysHours', 'SysHours', 'Byte', '0', '23', '1', 'Number'),
-    ('SysMinutes', 'SysMinutes', 'Byte', '0', '59', '1', 'Number'),
-    ('SysDayOfMonth', 'SysDayOfMonth', 'Byte', '1', '31', '1', 'Number'),
-    ('SysAttempts', 'SysAttempts', 'Byte', '1', '10', '1', 'Number'),
-    ('SysLongDelay', 'SysLongDelay', 'UINT16', '1', '3600', '1', 's'),
-    ('SysTimerDelay', 'SysTimerDelay', 'Single', '0', '1800', '0.1', 's'),
-    ('SysTeeth', 'SysTeeth', 'UINT16', '50', '500', '1', 'Number'),
-    ('SysKw', 'SysKw', 'Single', '0', '30000', '1', 'Number'),
-    ('SysPf', 'SysPf', 'Single', '-1', '1', '0.01', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('SysHours', 'SysHours', 'Byte', '0', '23', '1', 'Number', ''),
+    ('SysMinutes', 'SysMinutes', 'Byte', '0', '59', '1', 'Number', ''),
+    ('SysDayOfMonth', 'SysDayOfMonth', 'Byte', '1', '31', '1', 'Number', ''),
+    ('SysAttempts', 'SysAttempts', 'Byte', '1', '10', '1', 'Number', ''),
+    ('SysLongDelay', 'SysLongDelay', 'UINT16', '1', '3600', '1', 's', ''),
+    ('SysTimerDelay', 'SysTimerDelay', 'Single', '0', '1800', '0.1', 's', 's'),
+    ('SysTeeth', 'SysTeeth', 'UINT16', '50', '500', '1', 'Number', ''),
+    ('SysKw', 'SysKw', 'Single', '0', '30000', '1', 'Number', ''),
+    ('SysPf', 'SysPf', 'Single', '-1', '1', '0.01', 'Number', 'MtaReading');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('SysNoYesList', 0, '', '0', 'No'), ('SysNoYesList', 1, '', '1', 'Yes'),
     ('SysExerciseModeList', 0, '', '0', 'Disable'), ('SysExerciseModeList', 1, '', '1', 'Daily'), ('SysExerciseModeList', 2, '', '2', 'Weekly'),
@@ -2809,18 +2819,18 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- its mode, the minimum operate current per unit of the CT secondary. The AVR and governor bias screens of firmware
 -- before CC 6 (AvrBiasController, GovernorBiasController) share the output settings of the later screens.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('BrkSegNumber', 'BrkSegNumber', 'UINT16', '1', '32', '1', 'Number'),
-    ('BrkAnalogVolts', 'BrkAnalogVolts', 'Single', '-10', '10', '0.01', 'V'),
-    ('BrkAnalogCurrent', 'BrkAnalogCurrent', 'Single', '0', '20', '0.01', 'Number'),
-    ('BrkParamRange', 'BrkParamRange', 'Single', '-99999', '99999', '0.01', 'Number'),
-    ('BrkPwm', 'BrkPwm', 'Single', '0', '100', '0.1', '%'),
-    ('BrkCoefficient', 'BrkCoefficient', 'Single', '0', '1', '0.01', 'Number'),
-    ('BrkPfCode', 'BrkPfCode', 'Single', '100', '300', '1', 'Number'),
-    ('BrkParamList', 'BrkParamList', 'UINT16', '0', '65535', '1', '');
-INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
-    ('_87N_Iop_Min_ATTR', '_87N_Iop_Min_1A', 'Single', '1A', '0.02', '0.4', '0.01', 'A'),
-    ('_87N_Iop_Min_ATTR', '_87N_Iop_Min_5A', 'Single', '5A', '0.1', '2', '0.01', 'A');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('BrkSegNumber', 'BrkSegNumber', 'UINT16', '1', '32', '1', 'Number', ''),
+    ('BrkAnalogVolts', 'BrkAnalogVolts', 'Single', '-10', '10', '0.01', 'V', 'Volts'),
+    ('BrkAnalogCurrent', 'BrkAnalogCurrent', 'Single', '0', '20', '0.01', 'Number', 'MtaReading'),
+    ('BrkParamRange', 'BrkParamRange', 'Single', '-99999', '99999', '0.01', 'Number', 'MtaReading'),
+    ('BrkPwm', 'BrkPwm', 'Single', '0', '100', '0.1', '%', '%'),
+    ('BrkCoefficient', 'BrkCoefficient', 'Single', '0', '1', '0.01', 'Number', 'MtaReading'),
+    ('BrkPfCode', 'BrkPfCode', 'Single', '100', '300', '1', 'Number', ''),
+    ('BrkParamList', 'BrkParamList', 'UINT16', '0', '65535', '1', '', '');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('_87N_Iop_Min_ATTR', '_87N_Iop_Min_1A', 'Single', '1A', '0.02', '0.4', '0.01', 'A', 'A'),
+    ('_87N_Iop_Min_ATTR', '_87N_Iop_Min_5A', 'Single', '5A', '0.1', '2', '0.01', 'A', 'A');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('BrkContactTypeList', 0, '', '0', 'Pulse'), ('BrkContactTypeList', 1, '', '1', 'Continuous'),
     ('BrkTieSideList', 0, '', '0', 'None'), ('BrkTieSideList', 1, '', '1', 'Bus 1'), ('BrkTieSideList', 2, '', '2', 'Bus 2'),
@@ -3322,10 +3332,10 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- The bus ratings and transformers use the keys of AppCommonKeys. The breaker configuration and the coolant and oil
 -- pressure sender sources are shown through objects of their own with the lists the controller checks against.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('SysBattVolts', 'SysBattVolts', 'Single', '6', '32', '0.1', 'V'),
-    ('SysComputed', 'SysComputed', 'Single', '0', '10000000', '0.01', 'Number'),
-    ('SysCoolTemp', 'SysCoolTemp', 'UINT16', '35', '150', '1', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('SysBattVolts', 'SysBattVolts', 'Single', '6', '32', '0.1', 'V', 'Volts'),
+    ('SysComputed', 'SysComputed', 'Single', '0', '10000000', '0.01', 'Number', 'MtaReading'),
+    ('SysCoolTemp', 'SysCoolTemp', 'UINT16', '35', '150', '1', 'Number', '');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('SysSenderSourceList', 0, '', '0', 'Resistive Sender'), ('SysSenderSourceList', 1, '', '1', 'AEM 1 Input 1'),
     ('SysSenderSourceList', 2, '', '35', 'Analog Input 3'), ('SysSenderSourceList', 3, '', '36', 'Analog Input 4'),
@@ -3659,19 +3669,19 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
 -- breaker), the fuel level sender (017 SenderCurveView, PercentFuelController: AppCommonKeys.PercentFuelSenders*,
 -- source 1908803) and the diagnostics meter (DiagnosticsController: the load share contacts LED on its binary point).
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('SysTakeoverLevel', 'SysTakeoverLevel', 'Single', '0', '30', '0.01', 'A'),
-    ('SysTimeDial', 'SysTimeDial', 'Single', '0.1', '20', '0.1', 'Number'),
-    ('SysResetCoeff', 'SysResetCoeff', 'Single', '0.01', '100', '0.01', 'Number'),
-    ('SysTimeConst', 'SysTimeConst', 'Single', '0', '100', '0.01', 's'),
-    ('SysUtcHour', 'SysUtcHour', 'Single', '-12', '14', '1', 'Number'),
-    ('SysUtcMinute', 'SysUtcMinute', 'Single', '-59', '59', '1', 'Number'),
-    ('SysPriority', 'SysPriority', 'Byte', '0', '9', '1', 'Number'),
-    ('SysAnalogVolts', 'SysAnalogVolts', 'Single', '0', '10', '0.01', 'V'),
-    ('SysAnalogMilliAmps', 'SysAnalogMilliAmps', 'Single', '4', '20', '0.01', 'Number'),
-    ('SysTrackDelay', 'SysTrackDelay', 'Single', '0', '8', '0.1', 's'),
-    ('SysTraverseRate', 'SysTraverseRate', 'Single', '1', '80', '0.1', 's'),
-    ('SysSeconds', 'SysSeconds', 'UINT16', '0', '3600', '1', 's');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('SysTakeoverLevel', 'SysTakeoverLevel', 'Single', '0', '30', '0.01', 'A', 'A'),
+    ('SysTimeDial', 'SysTimeDial', 'Single', '0.1', '20', '0.1', 'Number', 'MtaReading'),
+    ('SysResetCoeff', 'SysResetCoeff', 'Single', '0.01', '100', '0.01', 'Number', 'MtaReading'),
+    ('SysTimeConst', 'SysTimeConst', 'Single', '0', '100', '0.01', 's', 's'),
+    ('SysUtcHour', 'SysUtcHour', 'Single', '-12', '14', '1', 'Number', ''),
+    ('SysUtcMinute', 'SysUtcMinute', 'Single', '-59', '59', '1', 'Number', ''),
+    ('SysPriority', 'SysPriority', 'Byte', '0', '9', '1', 'Number', ''),
+    ('SysAnalogVolts', 'SysAnalogVolts', 'Single', '0', '10', '0.01', 'V', 'Volts'),
+    ('SysAnalogMilliAmps', 'SysAnalogMilliAmps', 'Single', '4', '20', '0.01', 'Number', 'MtaReading'),
+    ('SysTrackDelay', 'SysTrackDelay', 'Single', '0', '8', '0.1', 's', 's'),
+    ('SysTraverseRate', 'SysTraverseRate', 'Single', '1', '80', '0.1', 's', 's'),
+    ('SysSeconds', 'SysSeconds', 'UINT16', '0', '3600', '1', 's', '');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('SysResetMethodList', 0, '', '0', 'Inverse'), ('SysResetMethodList', 1, '', '1', 'Integrating'), ('SysResetMethodList', 2, '', '2', 'Instantaneous'),
     ('SysTimeFormatList', 0, '', '0', '12 Hour'), ('SysTimeFormatList', 1, '', '1', '24 Hour'),
@@ -4259,11 +4269,11 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 
 -- sys (5): the mains power setpoints' ranges by configuration membership (MainsPowerController.GetConfigurationMembership:
 -- a setting named after its setpoint handler takes that setpoint's row).
-INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
-    ('SysMainsKw', 'SysMainsKw_Baseload', 'Single', 'BaseloadSetpoint', '0', '30000', '1', 'Number'),
-    ('SysMainsKw', 'SysMainsKw_PeakShave', 'Single', 'PeakShaveSetpoint', '0', '30000', '1', 'Number'),
-    ('SysMainsKw', 'SysMainsKw_ImportExport', 'Single', 'ImportExportSetpoint', '-30000', '30000', '1', 'Number'),
-    ('SysMainsPf', 'SysMainsPf_ImportExport', 'Single', 'ImportExportSetpoint', '-1', '1', '0.01', 'Number');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('SysMainsKw', 'SysMainsKw_Baseload', 'Single', 'BaseloadSetpoint', '0', '30000', '1', 'Number', ''),
+    ('SysMainsKw', 'SysMainsKw_PeakShave', 'Single', 'PeakShaveSetpoint', '0', '30000', '1', 'Number', ''),
+    ('SysMainsKw', 'SysMainsKw_ImportExport', 'Single', 'ImportExportSetpoint', '-30000', '30000', '1', 'Number', ''),
+    ('SysMainsPf', 'SysMainsPf_ImportExport', 'Single', 'ImportExportSetpoint', '-1', '1', '0.01', 'Number', 'MtaReading');
 -- (mta) The programmable inputs' functions as the live collection holds them (Domain.BattleInput ... read by key).
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('ProgFunc.ATSInput',
     'ProgFunc.GDOInput', 'ProgFunc.BOInput', 'ProgFunc.LLOInput', 'ProgFunc.SPOInput', 'ProgFunc.SPACOInput', 'ProgFunc.BattChargeInput',

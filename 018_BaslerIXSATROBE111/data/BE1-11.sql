@@ -45,32 +45,42 @@ INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('None', '', ''), ('Volt
     ('Degrees', 'deg', 'deg'), ('Milliseconds', 'ms', 's'), ('Ohms', 'Ohms', 'Ohms'), ('Miles', 'mi', 'mi'),
     ('Minutes', 'min', 'min'), ('Watts', 'W', 'W');
 INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('A', 'A'), ('deg', 'deg'), ('ms', 'ms'), ('Ohms', 'Ohms'), ('mi', 'mi'), ('min', 'min'), ('W', 'W');
+-- A setting with a fractional step names the display range of its unit (ElementAttributes.DisplayRangeAttribute):
+-- shown with up to 7 significant digits and the decimals of its step, and the decimal point taken (FormatUtils "R7");
+-- amps take the metering's MeterAmps.
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('None', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'None'),
+    ('Volts', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Volts'),
+    ('Degrees', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Degrees'),
+    ('Ohms', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Ohms'),
+    ('Miles', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Miles');
 
 -- Types, ranges and units of the settings (Group = ObjectDefinitions.ElementAttribute; a number needs a Units row).
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('Text', 'Text', 'String', '', '', '', ''),
-    ('Password', 'Password', 'String', '', '', '', ''),
-    ('Command', 'Command', 'Byte', '0', '255', '1', ''),
-    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
-    ('StyleChar', 'StyleChar', 'String', '', '', '', ''),
-    ('PtConnection', 'PtConnection', 'Byte', '0', '8', '1', ''),
-    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', ''),
-    ('List', 'List', 'Byte', '0', '255', '1', ''),
-    ('Ratio', 'Ratio', 'Single', '1', '50000', '0.01', 'None'),
-    ('Tap', 'Tap', 'Single', '0.5', '20', '0.01', 'Amps'),
-    ('Voltage', 'Voltage', 'Single', '1', '600', '0.1', 'Volts'),
-    ('Current', 'Current', 'Single', '0.5', '10', '0.01', 'Amps'),
-    ('Pickup', 'Pickup', 'Single', '0', '150', '0.01', 'Amps'),
-    ('Angle', 'Angle', 'Single', '-360', '360', '0.1', 'Degrees'),
-    ('Impedance', 'Impedance', 'Single', '0', '200', '0.01', 'Ohms'),
-    ('Length', 'Length', 'Single', '0.01', '600', '0.01', 'Miles'),
-    ('PF', 'PF', 'Single', '0', '1', '0.01', 'None'),
-    ('Time', 'Time', 'UINT32', '0', '600000', '1', 'Milliseconds'),
-    ('VoltsPerHertz', 'VoltsPerHertz', 'Single', '0.5', '6', '0.01', 'None'),
-    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'None'),
-    ('Number', 'Number', 'Single', '0', '100000', '0.01', 'None'),
-    ('Minutes', 'Minutes', 'UINT16', '0', '60', '1', 'Minutes'),
-    ('Power', 'Power', 'Single', '0', '100000', '1', 'Watts');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Text', 'Text', 'String', '', '', '', '', ''),
+    ('Password', 'Password', 'String', '', '', '', '', ''),
+    ('Command', 'Command', 'Byte', '0', '255', '1', '', ''),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', '', ''),
+    ('StyleChar', 'StyleChar', 'String', '', '', '', '', ''),
+    ('PtConnection', 'PtConnection', 'Byte', '0', '8', '1', '', ''),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', '', ''),
+    ('List', 'List', 'Byte', '0', '255', '1', '', ''),
+    ('Ratio', 'Ratio', 'Single', '1', '50000', '0.01', 'None', 'None'),
+    ('Tap', 'Tap', 'Single', '0.5', '20', '0.01', 'Amps', 'MeterAmps'),
+    ('Voltage', 'Voltage', 'Single', '1', '600', '0.1', 'Volts', 'Volts'),
+    ('Current', 'Current', 'Single', '0.5', '10', '0.01', 'Amps', 'MeterAmps'),
+    ('Pickup', 'Pickup', 'Single', '0', '150', '0.01', 'Amps', 'MeterAmps'),
+    ('Angle', 'Angle', 'Single', '-360', '360', '0.1', 'Degrees', 'Degrees'),
+    ('Impedance', 'Impedance', 'Single', '0', '200', '0.01', 'Ohms', 'Ohms'),
+    ('Length', 'Length', 'Single', '0.01', '600', '0.01', 'Miles', 'Miles'),
+    ('PF', 'PF', 'Single', '0', '1', '0.01', 'None', 'None'),
+    ('Time', 'Time', 'UINT32', '0', '600000', '1', 'Milliseconds', ''),
+    ('VoltsPerHertz', 'VoltsPerHertz', 'Single', '0.5', '6', '0.01', 'None', 'None'),
+    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'None', ''),
+    ('Number', 'Number', 'Single', '0', '100000', '0.01', 'None', 'None'),
+    ('Minutes', 'Minutes', 'UINT16', '0', '60', '1', 'Minutes', ''),
+    ('Power', 'Power', 'Single', '0', '100000', '1', 'Watts', '');
 
 -- The application versions this plug-in knows (CC value -> version).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -533,8 +543,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DynamicAlarms.IN1', '0,
 
 -- 51 table curves and thermal curves (AppRules: 017 _51CurveRules / ThermalCurveRules): start-transmission keys, then
 -- 40 point pairs a curve read from / written to one key each; the file keeps each axis as 40 comma-separated values.
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('CurvePoint', 'CurvePoint', 'Single', '0', '100000', '0.001', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('CurvePoint', 'CurvePoint', 'Single', '0', '100000', '0.001', 'None', 'None');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('TableCurve.StartInput', 0, 'TableCurve.StartInput', '810004', 'Count', 'Start Curve Input', 0, 1, '', 0),
     ('TableCurve.StartOutput', 0, 'TableCurve.StartOutput', '810005', 'Count', 'Start Curve Output', 0, 1, '', 0),
@@ -1315,7 +1325,10 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_818.Mode.Group0', '0'), ('_818.Mode.Group1', '0'), ('_818.Mode.Group2', '0'), ('_818.Mode.Group3', '0');
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Hertz', 'Hz', 'Hz');
 INSERT INTO Strings (Name, English) VALUES ('Hz', 'Hz');
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('Frequency', 'Frequency', 'Single', '15', '70', '0.01', 'Hertz');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('Hertz', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Hertz');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES ('Frequency', 'Frequency', 'Single', '15', '70', '0.01', 'Hertz', 'Hertz');
 
 -- 59/59X and 27/27X table curves (017 _51CurveRules with the OverVoltTableCurve / UnderVoltTableCurve headers, read by the
 -- voltage screens' graphs): each axis as 40 comma-separated values, as the 51 table curves; five points of a new file's
@@ -1773,7 +1786,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- Differential check record (018 DiffReportController, a metering screen: its MySettings names are the screen's
 -- objects, read from the device when connected, else from the file; 323000003 is the device's active-group flag,
 -- 323000001 the record's validity, read with the live values).
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('DiffValue', 'DiffValue', 'Single', '-100000', '100000', '0.001', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES ('DiffValue', 'DiffValue', 'Single', '-100000', '100000', '0.001', 'None', 'None');
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('DiffCTConnList', 0, '0', 'Wye'), ('DiffCTConnList', 1, '1', 'Delta AB'), ('DiffCTConnList', 2, '2', 'Delta AC'),
     ('DiffTXConnList', 0, '0', 'Wye'), ('DiffTXConnList', 1, '1', 'Delta AB'), ('DiffTXConnList', 2, '2', 'Delta AC'),
@@ -2202,7 +2215,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 
 -- Motor records (018 MotorDataRecordingController on 017 FaultRecordingController with MotorRecordProcessor: the list,
 -- the selected record's values at the domain's IMotorReportApp keys (their wire types there), its oscillography set).
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('MotorRecordSingle', 'MotorRecordSingle', 'Single', '-1000000', '1000000', '0.01', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES ('MotorRecordSingle', 'MotorRecordSingle', 'Single', '-1000000', '1000000', '0.01', 'None', 'None');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('MotorReportReadAll', 0, 'MotorReportReadAll', '401300001', 'File', 'All Motor Records', 1, 0, '', 0),
     ('MotorReportReadNew', 0, 'MotorReportReadNew', '401300002', 'File', 'New Motor Records', 1, 0, '', 0),
@@ -2429,10 +2442,10 @@ INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('RemoteModuleCommList', 1, '1', 'RS-485'),
     ('AnalogInputTypeList', 0, '0', 'Voltage'),
     ('AnalogInputTypeList', 1, '1', 'Current');
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('Address', 'Address', 'Byte', '1', '247', '1', 'None'),
-    ('AnalogVolts', 'AnalogVolts', 'Single', '-10', '10', '0.01', 'Volts'),
-    ('AnalogMilliamps', 'AnalogMilliamps', 'Single', '4', '20', '0.01', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Address', 'Address', 'Byte', '1', '247', '1', 'None', ''),
+    ('AnalogVolts', 'AnalogVolts', 'Single', '-10', '10', '0.01', 'Volts', 'Volts'),
+    ('AnalogMilliamps', 'AnalogMilliamps', 'Single', '4', '20', '0.01', 'None', 'None');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemoteModulesSetupView', '', 1, 1, 0),
     ('RemAnalogInputsView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -2988,10 +3001,14 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- set; the phase and ground current bases and the line-to-neutral bases follow from them on screen.
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('MVA', 'MVA', 'MVA'), ('KiloVolts', 'kV', 'kV');
 INSERT INTO Strings (Name, English) VALUES ('MVA', 'MVA'), ('kV', 'kV');
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('MvaBase', 'MvaBase', 'Single', '0', '1000', '0.1', 'MVA'),
-    ('KvBase', 'KvBase', 'Single', '0', '1000', '0.01', 'KiloVolts'),
-    ('IBase', 'IBase', 'Single', '0', '100000', '0.1', 'Amps');
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('MVA', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'MVA'),
+    ('KiloVolts', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'KiloVolts');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MvaBase', 'MvaBase', 'Single', '0', '1000', '0.1', 'MVA', 'MVA'),
+    ('KvBase', 'KvBase', 'Single', '0', '1000', '0.01', 'KiloVolts', 'KiloVolts'),
+    ('IBase', 'IBase', 'Single', '0', '100000', '0.1', 'Amps', 'MeterAmps');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('ConversionsView:MvaBase', 2, 'Conversions.MvaBase', '600194000', 'MvaBase', 'MVA Base', 1, 6, '', 1),
     ('ConversionsView:_3PhaseKvllBase', 2, 'Conversions.PhaseKvllBase', '600194001', 'KvBase', 'Phase kV L-L Base', 1, 6, '', 1),

@@ -52,28 +52,34 @@ INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32'
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Volts', 'V', 'V'), ('Hertz', 'Hz', 'Hz'), ('Seconds', 's', 's'),
     ('Percent', '%', '%'), ('Amps', 'A', 'A');
 INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('Hz', 'Hz'), ('s', 's'), ('%', '%'), ('A', 'A');
+-- A setting with a fractional step names the display range of its unit (ElementAttributes.DisplayRangeAttribute):
+-- shown with up to 7 significant digits and the decimals of its step, and the decimal point taken (FormatUtils "R7");
+-- volts, amps, hertz and plain numbers take the metering's ranges (MeterVolts ... MeterNumber).
+INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
+                                    DisplayFormats, IxsatroEncoding, Unit) VALUES
+    ('Seconds', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Seconds');
 
 -- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute).
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('Text', 'Text', 'String', '', '', '', ''),
-    ('Password', 'Password', 'String', '', '', '', ''),
-    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', ''),
-    ('List', 'List', 'Byte', '0', '255', '1', ''),
-    ('Command', 'Command', 'Byte', '0', '255', '1', ''),
-    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', ''),
-    ('File', 'File', 'FileStream', '', '', '', ''),
-    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'None'),
-    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'Volts'),
-    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', 'None'),
-    ('Power', 'Power', 'UINT32', '5', '9999', '1', 'None'),
-    ('PF', 'PF', 'Single', '0.5', '1', '0.01', 'None'),
-    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', 'None'),
-    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 'Seconds'),
-    ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'Volts'),
-    ('Percent', 'Percent', 'UINT16', '0', '100', '1', 'Percent');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Text', 'Text', 'String', '', '', '', '', ''),
+    ('Password', 'Password', 'String', '', '', '', '', ''),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', '', ''),
+    ('List', 'List', 'Byte', '0', '255', '1', '', ''),
+    ('Command', 'Command', 'Byte', '0', '255', '1', '', ''),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', '', ''),
+    ('File', 'File', 'FileStream', '', '', '', '', ''),
+    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'None', ''),
+    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'Volts', ''),
+    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', 'None', ''),
+    ('Power', 'Power', 'UINT32', '5', '9999', '1', 'None', ''),
+    ('PF', 'PF', 'Single', '0.5', '1', '0.01', 'None', 'MeterNumber'),
+    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', 'None', ''),
+    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 'Seconds', 'Seconds'),
+    ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'Volts', ''),
+    ('Percent', 'Percent', 'UINT16', '0', '100', '1', 'Percent', '');
 -- The DGC-2020ES is 50/60 Hz only (ElementAttributesHelper: the frequency groups are always 50Hz:60Hz).
-INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
-    ('FrequencyPU', 'FrequencyPU5060', 'Single', '50Hz:60Hz', '45', '66', '0.1', 'Hertz');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('FrequencyPU', 'FrequencyPU5060', 'Single', '50Hz:60Hz', '45', '66', '0.1', 'Hertz', 'MeterHz');
 
 -- The application versions this plug-in knows (CC value -> version), shown on Device Info; the test-mode list
 -- gives the full version.
@@ -414,12 +420,12 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- Generator protection 27, 47, 50, 59 (generated views; _27/_47/_50/_59Controller show the pickups in per unit of
 -- the rated data and enable the low-line scale factor only when low line is on: Domain.IsLowLineEnabled)
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('PickupVolts', 'PickupVolts', 'UINT16', '70', '576', '1', 'Volts'),
-    ('PickupPhaseImbalance', 'PickupPhaseImbalance', 'UINT16', '5', '100', '1', 'Volts'),
-    ('PickupAmps', 'PickupAmps', 'Single', '0.18', '7.75', '0.01', 'Amps'),
-    ('InhibitFreq', 'InhibitFreq', 'UINT16', '20', '400', '1', 'Hertz'),
-    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('PickupVolts', 'PickupVolts', 'UINT16', '70', '576', '1', 'Volts', ''),
+    ('PickupPhaseImbalance', 'PickupPhaseImbalance', 'UINT16', '5', '100', '1', 'Volts', ''),
+    ('PickupAmps', 'PickupAmps', 'Single', '0.18', '7.75', '0.01', 'Amps', 'MeterAmps'),
+    ('InhibitFreq', 'InhibitFreq', 'UINT16', '20', '400', '1', 'Hertz', ''),
+    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', 'None', 'MeterNumber');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
     ('_27View', '', 1, 1, 0), ('_47View', '', 1, 1, 0), ('_50View', '', 1, 1, 0), ('_59View', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -628,7 +634,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genBreak
 -- Bus status detection (BusStatusDetectionSettingsController: thresholds in per unit of the rated volts and frequency,
 -- the scale factors only with low line on)
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('FreqHz', 'FreqHz', 'Single', '40', '70', '0.05', 'Hertz');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES ('FreqHz', 'FreqHz', 'Single', '40', '70', '0.05', 'Hertz', 'MeterHz');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BusStatusDetectionView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('BusStatusDetectionView', 'GenCondition', 'GroupBox', 0, 'Generator Condition Settings', -1, 'M', ''),
@@ -689,9 +695,9 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- ===================================================================================================
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('BreakerContactList', 0, '0', 'Pulse'), ('BreakerContactList', 1, '1', 'Continuous');
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('PulseTime', 'PulseTime', 'Single', '0.01', '0.8', '0.01', 'Seconds'),
-    ('TransferDelay', 'TransferDelay', 'Single', '0', '300', '0.1', 'Seconds');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('PulseTime', 'PulseTime', 'Single', '0.01', '0.8', '0.01', 'Seconds', 'Seconds'),
+    ('TransferDelay', 'TransferDelay', 'Single', '0', '300', '0.1', 'Seconds', 'Seconds');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BreakerHardwareView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('BreakerHardwareView', 'GenBreaker', 'GroupBox', 0, 'Generator Breaker', -1, 'M', ''),
@@ -778,7 +784,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('CrankSettingsVi:CoolDownOffModeCoolEnable', 2, 'crankGroup.CoolDownOffModeCoolEnable', '266262', 'OnOff', 'Cool Down in Off Mode', 1, 6, 'OnOffList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('crankGroup.CrankStyle', '0'), ('crankGroup.CycleCrankTime', '10'), ('crankGroup.CycleRestTime', '10'), ('crankGroup.ContinuousCrankTime', '60'), ('crankGroup.OilPresCrankDisc', '0'), ('crankGroup.OilPresCrankDiscPressure', '1'), ('crankGroup.CoolDownOffModeCoolEnable', '0');
 
-INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES ('CrankSettingsDisconnectPres', 'CrankDiscPresBar', 'Single', 'ConfigProtectBar', '0.1', '10', '0.1', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES ('CrankSettingsDisconnectPres', 'CrankDiscPresBar', 'Single', 'ConfigProtectBar', '0.1', '10', '0.1', 'None', 'MeterNumber');
 INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES ('CrankSettingsDisconnectPres', 'CrankDiscPreskPa', 'Single', 'ConfigProtectkPa', '10', '1000', '1', 'None');
 INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES ('CrankSettingsDisconnectPres', 'CrankDiscPresPSI', 'Single', 'ConfigProtectPSI', '1', '150', '1', 'None');
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('CrankStyleList', 0, '0', 'Cycle'), ('CrankStyleList', 1, '1', 'Continuous');
@@ -856,9 +862,9 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- only with ECU support, active DTC with DTC support, fuel levels for the fuel level function, low coolant
 -- temperature without an NFPA level, CEM coms fail with the CEM; breaker fail times only when enabled.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('BattVolts', 'BattVolts', 'Single', '6', '32', '0.1', 'Volts'),
-    ('CoolTemp', 'CoolTemp', 'UINT16', '35', '150', '1', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('BattVolts', 'BattVolts', 'Single', '6', '32', '0.1', 'Volts', 'MeterVolts'),
+    ('CoolTemp', 'CoolTemp', 'UINT16', '35', '150', '1', 'None', '');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('PrealarmSettingsView', '', 1, 1, 0);
 WITH p(name, text, ord, attr) AS (VALUES
         ('LoBattVoltThreshold', 'Low Battery Voltage', 0, 'BattVolts'), ('WeakBattVoltThreshold', 'Weak Battery Voltage', 1, 'BattVolts'),

@@ -29,38 +29,40 @@ INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('Volts', 'V', 'V'), ('H
     ('Percent', '%', '%'), ('Degrees', 'deg', 'deg'), ('Amps', 'A', 'A'), ('None', '', '');
 INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('Hz', 'Hz'), ('s', 's'), ('%', '%'), ('deg', 'deg'), ('A', 'A');
 
--- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute).
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('Text', 'Text', 'String', '', '', '', 'None'),
-    ('Password', 'Password', 'String', '', '', '', 'None'),
-    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', 'None'),
-    ('List', 'List', 'Byte', '0', '255', '1', 'None'),
-    ('Command', 'Command', 'Byte', '0', '255', '1', 'None'),
-    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', 'None'),
-    ('File', 'File', 'FileStream', '', '', '', 'None'),
-    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'None'),
-    ('Bitmap', 'Bitmap', 'Byte', '0', '255', '1', 'None'),
-    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'Volts'),
-    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', 'None'),
-    ('Power', 'Power', 'UINT32', '5', '9999', '1', 'None'),
-    ('PF', 'PF', 'Single', '0.5', '1', '0.01', 'None'),
-    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', 'None'),
-    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 'Seconds'),
-    ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'Volts'),
-    ('Percent', 'Percent', 'UINT16', '0', '100', '1', 'Percent'),
-    ('Angle', 'Angle', 'Single', '3', '20', '0.1', 'Degrees'),
-    ('SlipFreq', 'SlipFreq', 'Single', '0.01', '0.5', '0.01', 'Hertz'),
-    ('Gain', 'Gain', 'Single', '0.001', '1000', '0.001', 'None'),
-    ('Pickup51', 'Pickup51', 'Single', '0.18', '1.18', '0.01', 'Amps'),
-    ('TimeDial', 'TimeDial', 'Single', '0', '30', '0.1', 'None'),
-    ('CurveConst', 'CurveConst', 'Single', '0', '600', '0.0001', 'None'),
-    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', 'None'),
-    ('Pickup59', 'Pickup59', 'UINT16', '70', '576', '1', 'Volts'),
+-- Types and ranges of the settings (Group = ObjectDefinitions.ElementAttribute). A setting with a fractional step names
+-- the metering's display range of its unit (MeterVolts ... MeterNumber): shown with up to 7 significant digits and the
+-- decimals of its step, and the decimal point taken (FormatUtils "R7").
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('Text', 'Text', 'String', '', '', '', 'None', ''),
+    ('Password', 'Password', 'String', '', '', '', 'None', ''),
+    ('OnOff', 'OnOff', 'Byte', '0', '1', '1', 'None', ''),
+    ('List', 'List', 'Byte', '0', '255', '1', 'None', ''),
+    ('Command', 'Command', 'Byte', '0', '255', '1', 'None', ''),
+    ('AccessLevel', 'AccessLevel', 'Byte', '0', '8', '1', 'None', ''),
+    ('File', 'File', 'FileStream', '', '', '', 'None', ''),
+    ('Count', 'Count', 'UINT32', '0', '4294967295', '1', 'None', ''),
+    ('Bitmap', 'Bitmap', 'Byte', '0', '255', '1', 'None', ''),
+    ('Voltage', 'Voltage', 'UINT16', '1', '64000', '1', 'Volts', ''),
+    ('Ratio', 'Ratio', 'UINT16', '1', '64000', '1', 'None', ''),
+    ('Power', 'Power', 'UINT32', '5', '9999', '1', 'None', ''),
+    ('PF', 'PF', 'Single', '0.5', '1', '0.01', 'None', 'MeterNumber'),
+    ('Rpm', 'Rpm', 'UINT16', '750', '3600', '1', 'None', ''),
+    ('Delay', 'Delay', 'Single', '0', '30', '0.1', 'Seconds', 'MeterSeconds'),
+    ('InhibitVolts', 'InhibitVolts', 'UINT16', '70', '576', '1', 'Volts', ''),
+    ('Percent', 'Percent', 'UINT16', '0', '100', '1', 'Percent', ''),
+    ('Angle', 'Angle', 'Single', '3', '20', '0.1', 'Degrees', 'MeterDegrees'),
+    ('SlipFreq', 'SlipFreq', 'Single', '0.01', '0.5', '0.01', 'Hertz', 'MeterHertz'),
+    ('Gain', 'Gain', 'Single', '0.001', '1000', '0.001', 'None', 'MeterNumber'),
+    ('Pickup51', 'Pickup51', 'Single', '0.18', '1.18', '0.01', 'Amps', 'MeterAmps'),
+    ('TimeDial', 'TimeDial', 'Single', '0', '30', '0.1', 'None', 'MeterNumber'),
+    ('CurveConst', 'CurveConst', 'Single', '0', '600', '0.00001', 'None', 'MeterNumber'), -- the S1 curve's B is 0.03393
+    ('ScaleFactor', 'ScaleFactor', 'Single', '0', '3', '0.001', 'None', 'MeterNumber'),
+    ('Pickup59', 'Pickup59', 'UINT16', '70', '576', '1', 'Volts', ''),
     -- A power factor as the device holds it: 200 is 1.00, 180 is 0.80 lagging, 220 is 0.80 leading (AvrBiasController.DoPFConversion).
-    ('PfBias', 'PfBias', 'UINT16', '160', '240', '1', 'None'),
-    ('Address', 'Address', 'Byte', '0', '253', '1', 'None'),
-    ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'Seconds'),
-    ('Rings', 'Rings', 'Byte', '1', '9', '1', 'None');
+    ('PfBias', 'PfBias', 'UINT16', '160', '240', '1', 'None', ''),
+    ('Address', 'Address', 'Byte', '0', '253', '1', 'None', ''),
+    ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'Seconds', ''),
+    ('Rings', 'Rings', 'Byte', '1', '9', '1', 'None', '');
 -- Metered values: shown in their unit with up to 7 significant digits (BaslerMeterValue needs a display range).
 INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('R7', 'Up to 7 significant digits', 'R7');
 INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
@@ -76,16 +78,16 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, DisplayRangeAttribute, U
 -- Attributes with one range per option (ConfigurationMembership = an AppConfigOptions value, as ElementAttributesHelper
 -- picks it): the 81 pickups per generator frequency style, in ProtectFreqViewController.OverFreqRanges order; the 51
 -- pickup per CT style; the 51 time dial for curve F (fixed) and the others.
-INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit) VALUES
-    ('FrequencyPU', 'FrequencyPU400', 'Single', '400Hz', '360', '440', '0.1', 'Hertz'),
-    ('FrequencyPU', 'FrequencyPU5060', 'Single', '50Hz:60Hz', '45', '66', '0.1', 'Hertz'),
-    ('51_Pickup', '51_Pickup1A', 'Single', '1A', '0.18', '1.18', '0.01', 'Amps'),
-    ('51_Pickup', '51_Pickup5A', 'Single', '5A', '0.9', '7.75', '0.01', 'Amps'),
-    ('51_TimeDial', '51_TimeDialF', 'Single', 'F', '0', '1', '0.1', 'None'),
-    ('51_TimeDial', '51_TimeDialNF', 'Single', 'NF', '0', '30', '0.1', 'None'),
-    ('CrankSettingsDisconnectPres', 'CrankDiscPresBar', 'Single', 'ConfigProtectBar', '0.1', '10', '0.1', 'None'),
-    ('CrankSettingsDisconnectPres', 'CrankDiscPreskPa', 'Single', 'ConfigProtectkPa', '10', '1000', '1', 'None'),
-    ('CrankSettingsDisconnectPres', 'CrankDiscPresPSI', 'Single', 'ConfigProtectPSI', '1', '150', '1', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('FrequencyPU', 'FrequencyPU400', 'Single', '400Hz', '360', '440', '0.1', 'Hertz', 'MeterHertz'),
+    ('FrequencyPU', 'FrequencyPU5060', 'Single', '50Hz:60Hz', '45', '66', '0.1', 'Hertz', 'MeterHertz'),
+    ('51_Pickup', '51_Pickup1A', 'Single', '1A', '0.18', '1.18', '0.01', 'Amps', 'MeterAmps'),
+    ('51_Pickup', '51_Pickup5A', 'Single', '5A', '0.9', '7.75', '0.01', 'Amps', 'MeterAmps'),
+    ('51_TimeDial', '51_TimeDialF', 'Single', 'F', '0', '1', '0.1', 'None', 'MeterNumber'),
+    ('51_TimeDial', '51_TimeDialNF', 'Single', 'NF', '0', '30', '0.1', 'None', 'MeterNumber'),
+    ('CrankSettingsDisconnectPres', 'CrankDiscPresBar', 'Single', 'ConfigProtectBar', '0.1', '10', '0.1', 'None', 'MeterNumber'),
+    ('CrankSettingsDisconnectPres', 'CrankDiscPreskPa', 'Single', 'ConfigProtectkPa', '10', '1000', '1', 'None', ''),
+    ('CrankSettingsDisconnectPres', 'CrankDiscPresPSI', 'Single', 'ConfigProtectPSI', '1', '150', '1', 'None', '');
 
 -- The application versions this plug-in knows (CC value -> version), shown on Device Info; the test-mode list
 -- gives the full version.
@@ -1198,8 +1200,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('BusStatusDetect:BusStableScaleFreqPanelScaleFactor', 2, 'busStatusGroup.BusStableScaleFactor', '458919', 'ScaleFactor', 'Low Line Scale Factor', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('busStatusGroup.GenConditionDeadThreshold', '50'), ('busStatusGroup.GenStableOverVoltPickup', '500'), ('busStatusGroup.GenStableOverVoltDropout', '490'), ('busStatusGroup.GenStableUnderVoltPickup', '400'), ('busStatusGroup.GenStableUnderVoltDropout', '410'), ('busStatusGroup.GenStableOverFreqPickup', '62'), ('busStatusGroup.GenStableOverFreqDropout', '61.5'), ('busStatusGroup.GenStableUnderFreqPickup', '58'), ('busStatusGroup.GenStableUnderFreqDropout', '58.5'), ('busStatusGroup.GenStableScaleFactor', '1'), ('busStatusGroup.BusConditionDeadThreshold', '50'), ('busStatusGroup.BusStableOverVoltPickup', '500'), ('busStatusGroup.BusStableOverVoltDropout', '490'), ('busStatusGroup.BusStableUnderVoltPickup', '400'), ('busStatusGroup.BusStableUnderVoltDropout', '410'), ('busStatusGroup.BusStableOverFreqPickup', '62'), ('busStatusGroup.BusStableOverFreqDropout', '61.5'), ('busStatusGroup.BusStableUnderFreqPickup', '58'), ('busStatusGroup.BusStableUnderFreqDropout', '58.5'), ('busStatusGroup.BusStableScaleFactor', '1');
 
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('TempF', 'TempF', 'UINT16', '100', '280', '1', 'None'), ('FreqHz', 'FreqHz', 'Single', '45', '480', '0.05', 'Hertz');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('TempF', 'TempF', 'UINT16', '100', '280', '1', 'None', ''), ('FreqHz', 'FreqHz', 'Single', '45', '480', '0.05', 'Hertz', 'MeterHertz');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.8', 'Sensing Transformers', 'SensingTransformersView', '', 'SensingTransformersController'),
     ('1.9', 'Alarm Settings', 'AlarmSettingsView', '', 'AlarmSettingsController'),
@@ -1414,8 +1416,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- function) and pre-alarms (PrealarmSettingsView, PrealarmSettingsController: each pre-alarm follows the function,
 -- module or support it needs; battery thresholds in volts, per unit of the battery voltage).
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('BattVolts', 'BattVolts', 'Single', '6', '32', '0.1', 'Volts');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('BattVolts', 'BattVolts', 'Single', '6', '32', '0.1', 'Volts', 'MeterVolts');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SenderFailView', '', 1, 1, 0), ('PrealarmSettingsView', '', 1, 1, 0);
 WITH s(name, text, ord) AS (VALUES ('Coolant', 'Coolant Temperature Sender', 0), ('OilPressure', 'Oil Pressure Sender', 1),
         ('FuelLevel', 'Fuel Level Sender', 2), ('VoltSense', 'Voltage Sensing', 3), ('Speed', 'Speed Sender', 4))
@@ -1884,8 +1886,8 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- RemoteAnalogInputsController over AnalogInputsController): the screen is there only with the AEM enabled; the input
 -- mode (voltage or current) enables its own range.
 -- ===================================================================================================
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('AnalogVolts', 'AnalogVolts', 'Single', '0', '10', '0.1', 'Volts'), ('AnalogMilliamps', 'AnalogMilliamps', 'Single', '4', '20', '0.1', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('AnalogVolts', 'AnalogVolts', 'Single', '0', '10', '0.1', 'Volts', 'MeterVolts'), ('AnalogMilliamps', 'AnalogMilliamps', 'Single', '4', '20', '0.1', 'None', 'MeterNumber');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('AnalogInputModeList', 0, '', '0', 'Voltage'), ('AnalogInputModeList', 1, '', '1', 'Current');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('RemoteAnalogInputsView', '', 1, 1, 0);

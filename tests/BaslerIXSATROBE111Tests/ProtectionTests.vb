@@ -341,7 +341,7 @@ Public Class ProtectionTests
             domain.SaveSetting("_78V.Mode.Group0", "1")
             controller = JobTests.OpenScreen(domain, "Vector Shift (78V)")
             Assert.True(Enabled(controller, "Pickup"))
-            Assert.Equal("10", Find(Of Control)(controller, "Pickup").Text)
+            Assert.Equal("10.0", Find(Of Control)(controller, "Pickup").Text)
             Close(controller)
         End Using
     End Sub

@@ -99,6 +99,10 @@ Public Class JobTests
             Pump()
             Assert.Equal("1", domain.GetSettingValue("_59.SinglePhaseMode"))
             Assert.True(Find(Of Control)(controller, "SinglePhasePickup").Enabled)
+            ' A time delay between two whole seconds (step 0.1) is typed and kept.
+            Dim delay = Find(Of NumericTextBoxAndLabel)(controller, "ThreePhaseActDelay")
+            TypeKeys(delay, "7.5")
+            Assert.Equal({"7.5", "7.5"}, {domain.GetSettingValue("_59.ThreePhaseActDelay"), delay.Text})
             DirectCast(controller.View, Form).Close()
             Assert.Empty(closer.Texts)
         End Using
@@ -868,7 +872,7 @@ Public Class JobTests
             Find(Of BaslerComboBoxAndLabel)(trend, "Enable").SelectedIndex = 1
             Pump()
             Assert.True(Find(Of Control)(trend, "TrendingParamsParam1").Enabled)
-            Assert.Equal("72", Find(Of Control)(trend, "SampleInterval").Text)
+            Assert.Equal("72.000", Find(Of Control)(trend, "SampleInterval").Text)
             Find(Of BaslerComboBoxAndLabel)(trend, "Duration").SelectedIndex = 0
             Pump()
             Assert.Equal("1", domain.GetSettingValue("DataLogSettings.trendSelectTrendSampleTime"))

@@ -188,3 +188,32 @@ Public Class PackageKeyTests
     End Sub
 
 End Class
+
+''' <summary>The plug-ins' device databases the build made (bin/Data/*.dat), read as the program reads them.</summary>
+Public Class DeviceDatabaseTests
+
+    ''' <summary>
+    ''' A numeric box takes a decimal point and shows decimals only as its setting's display format allows: every
+    ''' setting the device keeps as a float with a fractional step names a format that shows its step.
+    ''' </summary>
+    <Fact>
+    Public Sub EveryFloatSettingWithAFractionalStep_HasAFormatShowingItsDecimals()
+        Dim files As String() = Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data"), "*.dat")
+        Assert.NotEmpty(files)
+        Dim lacking As New List(Of String)
+        For Each file As String In files
+            Dim objects As New ScreenObjectCollection
+            Using database As New MainDatabase(file)
+                objects.LoadScreenObjects(database, New SettingKeyCollection, New SettingNameCollection, Nothing, Nothing)
+            End Using
+            For Each attr In objects.ElementAttributes.Where(Function(a) a.DataType = Basler.Utilities.DeviceDataType.Single AndAlso a.Increment.GetValueOrDefault() Mod 1 <> 0)
+                Dim [step] As Double = attr.Increment.Value
+                If attr.NumFormat = "" OrElse CDbl(Basler.Utilities.FormatUtils.Format([step], attr.NumFormat, [step].ToString())) <> [step] Then
+                    lacking.Add(Path.GetFileName(file) & " " & attr.AttributeName)
+                End If
+            Next
+        Next
+        Assert.Empty(lacking)
+    End Sub
+
+End Class

@@ -67,6 +67,18 @@ Friend Module PluginTestSupport
         Pump()
     End Sub
 
+    ''' <summary>Types a value key by key into a numeric box, as the keyboard does (a key its filter refuses is not typed), then tabs out.</summary>
+    Friend Sub TypeKeys(box As Basler.IXSATRO.CustomControls.NumericTextBoxAndLabel, text As String)
+        Dim inner As TextBox = Find(Of TextBox)(box, "uiTextBox")
+        inner.Text = ""
+        For Each key As Char In text
+            Dim press As New KeyPressEventArgs(key)
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(inner, {press})
+            If Not press.Handled Then inner.Text &= key
+        Next
+        TypeInto(box, inner.Text)
+    End Sub
+
     ''' <summary>A text as the hex of its ASCII bytes (the stand-in's --value form).</summary>
     Friend Function Ascii(value As String) As String
         Return String.Concat(System.Text.Encoding.ASCII.GetBytes(value).Select(Function(b) b.ToString("X2")))
