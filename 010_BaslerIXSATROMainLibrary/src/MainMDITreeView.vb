@@ -57,6 +57,8 @@ Partial Public Class MainMDITreeView
     ''' </summary>
     Private Sub clickTimer_Tick(sender As Object, e As EventArgs) Handles _clickTimer.Tick
         _clickTimer.Enabled = False
+        ' A tree rebuilt meanwhile (BaseMainMDIViewController.UpdateTreeView, as a connect does) holds new nodes under the same names.
+        If _node IsNot Nothing AndAlso _node.TreeView Is Nothing Then _node = uiTreeView.Nodes.Find(_node.Name, True).FirstOrDefault()
         If _node IsNot Nothing Then
             Dim treviewArgs = New TreeViewEventArgs(_node, _action)
             RaiseEvent TreeItemSelected(uiTreeView, treviewArgs)

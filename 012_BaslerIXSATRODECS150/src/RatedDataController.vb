@@ -282,14 +282,14 @@ Public Class RatedDataController
   ''' </summary>
   Private Sub ComputeAndUpdateRatedCurrent()
     Dim rCtl As INumericControl = CType(View.ControlTable("GenDataCurrent"), INumericControl)
-    Dim rCurrrent As String = FormatUtils.Format(_app.GetRatedCurrent(IRegulation.RatingType.Generator), rCtl.DeviceFormat, "0")
+    Dim rCurrrent As String = FormatUtils.Format(_app.GetRatedCurrent(IRegulation.RatingType.Generator), rCtl.DeviceFormat, rCtl.DeviceNumIncrement)
     rCtl.Text = rCurrrent
   End Sub
 
   Private Sub ComputeAndUpdateRealPower()
     Dim pwr As INumericControl = CType(View.ControlTable("GenDataRealPower"), INumericControl)
     ' Real power is 505000002 times 505000003, for example 100 * 0.8 = 80.
-    Dim watts As String = FormatUtils.Format(CDbl(App.GetSettingValueByKey("505000002")) * CDbl(App.GetSettingValueByKey("505000003")), pwr.DeviceFormat, "0")
+    Dim watts As String = FormatUtils.Format(CDbl(App.GetSettingValueByKey("505000002")) * CDbl(App.GetSettingValueByKey("505000003")), pwr.DeviceFormat, pwr.DeviceNumIncrement)
 
     pwr.Text = watts
   End Sub
@@ -301,7 +301,7 @@ Public Class RatedDataController
     ' Reactive power is the square root of S squared minus P squared, with P = S * factor. For
     ' example, 100 and 0.8 give the square root of 10000 - 6400, which is 60. A negative factor
     ' gives the same result as its magnitude, because P is squared.
-    Dim kVars As String = FormatUtils.Format(Math.Sqrt((Math.Pow(kVarSetting, 2)) - (Math.Pow(rPwr, 2))), pwr.DeviceFormat, "0")
+    Dim kVars As String = FormatUtils.Format(Math.Sqrt((Math.Pow(kVarSetting, 2)) - (Math.Pow(rPwr, 2))), pwr.DeviceFormat, pwr.DeviceNumIncrement)
 
     pwr.Text = kVars
   End Sub

@@ -19,10 +19,8 @@ Public Class Startup
 
     Public Overrides ReadOnly Property ConnectionList() As ConnectionMethod
         Get
-            ' Only the methods ORed into this flag set are offered for this device; add a flag
-            ' here to offer another.
-            Return ConnectionMethod.None Or ConnectionMethod.Serial_RJ10 Or _
-                   ConnectionMethod.Serial_Fiber Or ConnectionMethod.USB
+            ' The methods the plug-in names in ProgramData, as the document's own connection offers them.
+            Return ProgramData.CONN_LIST
         End Get
     End Property
 

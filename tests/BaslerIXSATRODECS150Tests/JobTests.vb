@@ -52,9 +52,9 @@ Public Class JobTests
             Dim controller = OpenScreen(domain, "Rated Data")
             Assert.IsType(Of RatedDataController)(controller)
             ' 100 kVA, PF 0.8 at 480 V: 120.3 A, 80 kW, 60 kvar.
-            Assert.Equal("120.2813", Find(Of NumericTextBoxAndLabel)(controller, "GenDataCurrent").Text)
-            Assert.Equal("80.00000", Find(Of NumericTextBoxAndLabel)(controller, "GenDataRealPower").Text)
-            Assert.Equal("60.00000", Find(Of NumericTextBoxAndLabel)(controller, "GenDataReactivePower").Text)
+            Assert.Equal("120.3", Find(Of NumericTextBoxAndLabel)(controller, "GenDataCurrent").Text)
+            Assert.Equal("80.0", Find(Of NumericTextBoxAndLabel)(controller, "GenDataRealPower").Text)
+            Assert.Equal("60.0", Find(Of NumericTextBoxAndLabel)(controller, "GenDataReactivePower").Text)
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub
@@ -280,6 +280,40 @@ Public Class UsbConnectionTests
                 Assert.False(domain.IsConnected)
                 Assert.DoesNotContain(closer.Texts, Function(text) text.Contains("Unable to register"))
             Finally
+                Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, Nothing)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UsbConnection_RatedDataOpen_LeavingTheCalculatedCurrent_UploadDisconnectAndConnectAgain()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, "127.0.0.1:" & sim.Server.Port)
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim device As DeviceDirectory = DeviceAt(sim)
+                device.DefaultConnectMethod = IConnection.ConnectionMethod.USB
+                domain.SetDeviceDirectory(device)
+                Assert.True(DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.USB, device), String.Join(" | ", closer.Texts))
+                ' Rated Data from the settings tree; the user clicks into Generator Rated Current (calculated), then into kVA.
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("2.1", TreeViewCollection.TreeViewLoadType.Settings)
+                Pump()
+                Dim current = Find(Of NumericTextBoxAndLabel)(DirectCast(domain.ActiveView, Control), "GenDataCurrent")
+                Dim kva = Find(Of TextBox)(Find(Of NumericTextBoxAndLabel)(DirectCast(domain.ActiveView, Control), "GenDataRating"), "uiTextBox")
+                Assert.True(Find(Of TextBox)(current, "uiTextBox").Focus())
+                Pump()
+                Assert.True(kva.Focus(), "leaving Generator Rated Current (" & current.Text & ") was refused")
+                Pump()
+                domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
+                Pump()
+                Assert.Equal(1, sim.Device.SaveCount)
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                Assert.False(domain.IsConnected)
+                Assert.True(DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.USB, device), String.Join(" | ", closer.Texts))
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            Finally
+                domain.MainView.Close()
                 Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, Nothing)
             End Try
         End Using

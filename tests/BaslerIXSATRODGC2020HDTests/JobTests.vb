@@ -196,6 +196,32 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Online_AMeteringEntryClickedAsTheTreesAreRebuilt_OpensItsScreenWithLiveValues()
+        ' Generator Vab in the metering punts (the stand-in's changing readings, 0 to 200).
+        Using sim = StartDevice("--meter-key", "408100000"), closer As New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                ' The mouse pressed on Generator in the metering explorer; before the click is handed on (100 ms later)
+                ' the document rebuilds its trees, as its connect does after reading the device.
+                Dim tree As TreeView = domain.MainView.uiMeteringExplorer.uiTreeView
+                Dim node As TreeNode = tree.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Generator")
+                GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                    Invoke(tree, {New MouseEventArgs(MouseButtons.Left, 1, node.Bounds.X + 2, node.Bounds.Y + 2, 0)})
+                domain.UpdateTreeViews()
+                Dim opened As Func(Of BaseMeterController) = Function() domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().FirstOrDefault(Function(c) c.View.Text = "Generator")
+                Assert.True(WaitFor(Function() opened() IsNot Nothing), String.Join(" | ", closer.Texts))
+                Dim shown As BaslerMeterValue = Find(Of BaslerMeterValue)(opened(), "VABMagnitude")
+                Assert.True(WaitFor(Function() Val(shown.Value) > 0), "shown: " & shown.Value)
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PhaseDifferential87_DrawsItsCharacteristic_AndTheModesEnableTheirSettings()
         Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()

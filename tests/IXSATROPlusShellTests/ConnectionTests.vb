@@ -57,4 +57,38 @@ Public Class ConnectionTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Communications &gt; New Connection &gt; DGC-2020HD (this test sets the plug-in active on its in-memory item, and
+    ''' the stand-in answers its model): the dialog offers the methods the plug-in names (ProgramData.CONN_LIST: serial,
+    ''' TCP/IP, modem), and over Ethernet to the stand-in the DGC-2020HD opens online.
+    ''' </summary>
+    <Fact>
+    Public Sub PluginConnection_OffersThePluginsMethods_AndOpensItOnlineOverEthernet()
+        PluginCollection.ActivationStoreFile = Path.Combine(NewPluginFolder(), "Activation.dat")
+        Dim plugins As PluginCollection = ShellPlugins.FindPlugins(AppDomain.CurrentDomain.BaseDirectory, 1)
+        plugins("DGC-2020HD").PluginActive = True
+        Using data As New ProgramDataLink(), sim = StartSimulator("DGC-2020HD", "DGC-2020HD.dat", {}), shell As MainShell = NewShell(plugins),
+              closer As New DialogCloser()
+            shell.Show()
+            Dim offered As String() = Nothing
+            closer.Handle("ConnectionView", Sub(f) f.BeginInvoke(New MethodInvoker(
+                Sub()
+                    offered = {"uiEthernetDirect", "uiUsbDirect", "uiSerialModemDirect"}.Where(Function(n) Find(Of Control)(f, n).Visible).ToArray()
+                    Dim address As Object = Find(Of Control)(f, "uiIpAddress")
+                    address.IPAddressText = "127.0.0.1"
+                    address.IpPortValue = sim.Server.Port.ToString()
+                    Click(Find(Of Control)(f, "uiConnect"))
+                End Sub)))
+            ' Its item in the Communications > New Connection list.
+            Dim list = shell.uiPluginConnectionList
+            GetType(MainShell).GetMethod("uiPluginConnectionList_ListItemClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                Invoke(shell, {list, New DevExpress.XtraBars.ListItemClickEventArgs(list.Strings.IndexOf("DGC-2020HD"))})
+            Assert.Equal({"uiEthernetDirect", "uiSerialModemDirect"}, offered)
+            Dim plugin = DirectCast(shell.ActivePlugins.GetActivePlugin, BaseStartup)
+            Assert.Equal("DGC-2020HD", plugin.Name)
+            Assert.True(WaitFor(Function() plugin.Domain.IsConnected), String.Join(" | ", closer.Texts))
+            plugin.Domain.ProcessShellCommand(Basler.IXSATRO.MainLibrary.ShellCommands.Command.CommCloseConnection)
+        End Using
+    End Sub
+
 End Class
