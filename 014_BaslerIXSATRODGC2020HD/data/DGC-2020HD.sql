@@ -2826,7 +2826,7 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
     ('BrkParamRange', 'BrkParamRange', 'Single', '-99999', '99999', '0.01', 'Number', 'MtaReading'),
     ('BrkPwm', 'BrkPwm', 'Single', '0', '100', '0.1', '%', '%'),
     ('BrkCoefficient', 'BrkCoefficient', 'Single', '0', '1', '0.01', 'Number', 'MtaReading'),
-    ('BrkPfCode', 'BrkPfCode', 'Single', '100', '300', '1', 'Number', ''),
+    ('BrkPfCode', 'BrkPfCode', 'Single', '100', '299', '1', 'Number', ''), -- 100-200 PF 0 to 1, 201-299 PF -0.99 to -0.01 (300 is PF 0 again, a limit that hides the minus sign)
     ('BrkParamList', 'BrkParamList', 'UINT16', '0', '65535', '1', '', '');
 INSERT INTO ElementAttributes ("Group", Name, DataType, ConfigurationMembership, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('_87N_Iop_Min_ATTR', '_87N_Iop_Min_1A', 'Single', '1A', '0.02', '0.4', '0.01', 'A', 'A'),

@@ -344,11 +344,11 @@ Public Class BreakerModuleScreenTests
             Assert.False(Enabled(avr, "VoltageTrimSPAltVoltage1"))
             SelectIndex(avr, "VoltagePanelTrimSPSource", 1)
             Assert.True(Enabled(avr, "VoltageTrimSPAltVoltage1"))
-            ' Power factor: 100-200 lagging-to-unity, 200-300 leading.
+            ' Power factor: 100-200 lagging-to-unity, 201-299 leading, typed key by key.
             Dim pfText = Function(name As String) Find(Of TextBox)(Find(Of Control)(avr, name), "uiTextBox").Text
             Assert.Equal(1.0, CDbl(pfText("pfSetpoint")), 6)
             Assert.Equal(0.8, CDbl(pfText("pfAnalogMin")), 6)
-            TypeInto(Find(Of NumericTextBoxAndLabel)(avr, "pfSetpoint"), "-0.9")
+            TypeKeys(Find(Of NumericTextBoxAndLabel)(avr, "pfSetpoint"), "-0.9")
             Assert.Equal(210.0, CDbl(domain.GetSettingValue("AvrBias.PfSetpoint")), 6)
             Close(avr)
 
