@@ -163,11 +163,11 @@ Public Class ReportController
                     ParseDelimitedRow(listControl, rows(i), columnDelimiter, columnFilter)
                 Next
                 listControl.AutoResizeColumns()
+                listControl.EndUpdate()
                 If listControl.Columns.Count > 0 Then
-                    ' Widens the first column by 10 pixels beyond its auto-resized width.
+                    ' Widens the first column by 10 pixels beyond its auto-resized width (after EndUpdate: Mono sizes them only then).
                     listControl.Columns(0).Width += 10
                 End If
-                listControl.EndUpdate()
             Catch ex As Exception
                 Log.Error(ex)
             End Try

@@ -393,10 +393,10 @@ Public Class FaultRecordingController
       Return ControlStateEnum.Enabled
     End If
 
-    ' Handle additional controls for fault recording
+    ' Handle additional controls for fault recording: the report display shows one of them at a time
     If ctl.Name = _view.uiSerListView.Name OrElse
        ctl.Name = _view.uiFaultReport.Name Then
-      Return ControlStateEnum.Enabled
+      Return ControlStateEnum.HandledOnController
     End If
 
     Return MyBase.GetControlState(ctl)
@@ -407,10 +407,10 @@ Public Class FaultRecordingController
       Return ControlStateEnum.Enabled
     End If
 
-    ' Handle additional controls for fault recording
+    ' Handle additional controls for fault recording: the report display shows one of them at a time
     If ctl.Name = _view.uiSerListView.Name OrElse
        ctl.Name = _view.uiFaultReport.Name Then
-      Return ControlStateEnum.Enabled
+      Return ControlStateEnum.HandledOnController
     End If
 
     Return MyBase.GetOfflineControlState(ctl)

@@ -103,6 +103,9 @@ Public Class FaultRecordTests
             Finally
                 IO.Directory.Delete(folder, True)
             End Try
+            ' Refresh reloads the list and the screen's controls; the SER list stays the one view shown.
+            Find(Of Button)(meter, "uiRefresh").PerformClick()
+            Assert.True(ser.Visible AndAlso Not text.Visible, "SER shown: " & ser.Visible & ", report shown: " & text.Visible)
             DirectCast(meter.View, Form).Close()
             domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
         End Using

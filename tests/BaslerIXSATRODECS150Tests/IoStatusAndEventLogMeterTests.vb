@@ -146,6 +146,7 @@ Public Class IoStatusAndEventLogMeterTests
                 Assert.True(WaitFor(Function() list.Items.Count = 2, 10000), String.Join(" | ", closer.Texts))
                 Assert.Equal({"Contactinputs Input3", "Contactoutputs Watchdogoutput"},
                              list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).OrderBy(Function(t) t).ToArray())
+                Assert.True(list.Columns(0).Width >= TextRenderer.MeasureText("12/01/2026 10:00:00", list.Font).Width, "time column: " & list.Columns(0).Width)
                 ' This program runs in English: the unit is told so.
                 Assert.Equal(New Byte() {0}, sim.Device.GetValue(600191303UI))
                 DirectCast(report.View, Form).Close()
