@@ -247,9 +247,11 @@ Public Class ViewGenerator
             agl.UpdateCurrentXYBasedOnContainer(newControl)
             Dim column As Integer = 1
             If IsSpecificColumnNumber(ctl, column) = True Then
-                ' The column number is applied only to column controls. When the property is
-                ' absent, or not numeric, nothing is assigned.
+                ' The column number is applied only to column controls, and the container keeps at least that
+                ' many columns (its layout leaves a control numbered past them where it was placed). When the
+                ' property is absent, or not numeric, nothing is assigned.
                 If TypeOf newControl Is IColumnControl Then TryCast(newControl, IColumnControl).ColumnNumber = column
+                If TypeOf parent Is IColumnContainer Then CType(parent, IColumnContainer).NumberOfColumns = Math.Max(column, CType(parent, IColumnContainer).NumberOfColumns)
             End If
         End If
 

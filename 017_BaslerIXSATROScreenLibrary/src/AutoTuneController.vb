@@ -102,6 +102,9 @@ Public Class AutoTuneController
         TryEnableAutoTuneButton(True)
         TryEnableSavePIDGainsButton(False)
         EnableSettings(Me._app.IsConnected)
+        ' The tab control shows its selected page; the base refresh, which shows every control it passes, leaves it
+        ' alone, or a refresh during a run (a mode written to the device) put the Loop Gain page over Step Response.
+        IgnoredRefreshControls.Add(_view.uiTabAutoTune.Name)
 
         ' Graphs and control states are set up before the base initialization runs.
         MyBase.Initialize(app, viewNameSuffix, viewText)

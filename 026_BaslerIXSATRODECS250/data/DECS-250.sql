@@ -1660,6 +1660,9 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DecsGains.FCRKp', '5'),
     ('DecsGains.RecommendedKaFvr', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('3.16', 'FCR/FVR Gains', -1, 'FCRGainView', 'FCRGainController');
+-- Each recommended Ka stands in a second column of its group: the controllers (AFGainController, FCRGainController)
+-- align its top with its Ka's, which in one column laid the two over each other.
+UPDATE AutoGenControls SET Properties = 'ColumnNumber=2' WHERE ViewName IN ('AFGainView', 'FCRGainView') AND ControlName LIKE '%RecommendedKa';
 
 -- ===================================================================================================
 -- The rest of the plug-in's settings screens (generated views; the controllers named in each tree row).

@@ -838,9 +838,11 @@ Optional curveName As String = "curve") As Boolean
             'Setting pane legend fill to match the pane fill (which matches the FORM BACKGROUND FILL)
             newPane.Legend.Fill = fill
 
-            ' Needs zGph.Parent to be set. Any failure in this method is swallowed and leaves the
-            ' old pane in place if it happens before the assignment below.
-            Using g As System.Drawing.Graphics = zGph.Parent.CreateGraphics()
+            ' Measured on the graph's own window (ZedGraph makes it in its constructor): making the parent's
+            ' here, before its form shows, left a hidden tab page under Mono without its graphs' windows. Any
+            ' failure in this method is swallowed and leaves the old pane in place if it happens before the
+            ' assignment below.
+            Using g As System.Drawing.Graphics = zGph.CreateGraphics()
                 newPane.AxisChange(g)
             End Using
 

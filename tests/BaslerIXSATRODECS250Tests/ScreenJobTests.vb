@@ -464,6 +464,10 @@ Public Class ScreenJobTests
                 Dim kp As Control = Find(Of Control)(c, "uiATResultsKp")
                 Assert.True(WaitFor(Function() kp.Text <> "", 60000), String.Join(" > ", stages) & " | " & String.Join(" | ", closer.Texts))
                 Assert.Equal({"Retrieving Gain", "Performing Step", "Estimating Time Contants"}, stages)
+                ' The Loop Gain graphs stand in their tab page, and that page stays hidden behind Step Response.
+                Dim loopGain As Control = Find(Of Control)(c, "TabPage3")
+                Assert.Equal(loopGain.PointToScreen(Drawing.Point.Empty), Find(Of Control)(c, "uiATGphLG1").PointToScreen(Drawing.Point.Empty))
+                Assert.False(loopGain.Visible)
                 ' Kg from the device; Kp, Ki and Kd by the rising-time design (0.2 s) from the fitted T'do and Te.
                 Assert.Equal("0.500", Find(Of Control)(c, "uiATResultsKg").Text)
                 Dim tdo As Double = CDbl(Find(Of Control)(c, "uiResultsTdo").Text)
