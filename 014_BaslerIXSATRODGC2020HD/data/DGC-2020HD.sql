@@ -4656,12 +4656,13 @@ WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
     SELECT 'VrmMetering.RTDCalibration' || i, 0, 'VrmMetering.RTDCalibration' || i, CAST(604700001 + 100 * (i - 1) AS TEXT), 'Count', 'VRM RTD ' || i || ' Calibration', 1, 6, '', 0 FROM n;
 -- The real-time monitor's parameter picker (metering tree 7.6, designer AnalysisConfigurationView with
--- AnalysisConfigurationController over the RTMParmsTreeList table; the selections are the monitor's).
+-- AnalysisConfigurationController over the RTMParmsTreeList table; the selections are the monitor's; a group's EnumValue
+-- -1, as the view has nothing to plot on a negative one).
 CREATE TABLE RTMParmsTreeList (SortOrder INTEGER NOT NULL, ParentID TEXT NOT NULL DEFAULT '', Name TEXT NOT NULL DEFAULT '',
     CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '',
     EnumValue TEXT NOT NULL DEFAULT '', Description TEXT NOT NULL, DescriptionID INTEGER NOT NULL DEFAULT -1);
 INSERT INTO RTMParmsTreeList (SortOrder, ParentID, Name, EnumValue, Description) VALUES
-    (1, '', 'Generator', '', 'Generator'), (2, '', 'Bus', '', 'Bus'), (3, '', 'System', '', 'System'),
+    (1, '', 'Generator', '-1', 'Generator'), (2, '', 'Bus', '-1', 'Bus'), (3, '', 'System', '-1', 'System'),
     (1, 'Generator', '', '7', 'Gen VAB'), (2, 'Generator', '', '6', 'Gen Hz'), (3, 'Generator', '', '33', 'Generator Power Factor'),
     (1, 'Bus', '', '34', 'Bus 1 Power Factor'), (2, 'Bus', '', '35', 'Bus 2 Power Factor'),
     (1, 'System', '', '3', 'Battery Voltage');

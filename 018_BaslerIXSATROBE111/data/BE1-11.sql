@@ -3034,11 +3034,9 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('UserLED.LED1Label', 'US
     ('LogicLabels.Input1', 'INPUT 1'), ('LogicLabels.Output1', 'OUTPUT 1');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('UserLEDView', '', 1, 1, 0), ('LogicLabelView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
-    ('UserLEDView', 'Title', 'Title', 0, 'User LEDs', -1, 'M'),
     ('UserLEDView', 'LEDs', 'GroupBox', 1, 'LED Labels', -1, 'M'),
     ('UserLEDView', 'LEDs.LED1Label', 'TextBox', 2, 'LED 1', -1, 'M'),
     ('UserLEDView', 'LEDs.LED2Label', 'TextBox', 3, 'LED 2', -1, 'M'),
-    ('LogicLabelView', 'Title', 'Title', 0, 'Logic Labels', -1, 'M'),
     ('LogicLabelView', 'Labels', 'GroupBox', 1, 'Labels', -1, 'M'),
     ('LogicLabelView', 'Labels.Input1Label', 'TextBox', 2, 'Input 1', -1, 'M'),
     ('LogicLabelView', 'Labels.Output1Label', 'TextBox', 3, 'Output 1', -1, 'M');

@@ -493,14 +493,6 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
     (33, 'CEM_OUTPUT_7', 'Cem Output 7', 'CEM'),
     (34, 'CEM_OUTPUT_8', 'Cem Output 8', 'CEM'),
     (35, 'CEM_OUTPUT_9', 'Cem Output 9', 'CEM'),
-    (36, 'CONFIGPROT1_CONFPROTTHRESH1TRIP', 'Configprot1 Confprotthresh1Trip', 'CONFIGPROT1'),
-    (37, 'CONFIGPROT2_CONFPROTTHRESH1TRIP', 'Configprot2 Confprotthresh1Trip', 'CONFIGPROT2'),
-    (38, 'CONFIGPROT3_CONFPROTTHRESH1TRIP', 'Configprot3 Confprotthresh1Trip', 'CONFIGPROT3'),
-    (39, 'CONFIGPROT4_CONFPROTTHRESH1TRIP', 'Configprot4 Confprotthresh1Trip', 'CONFIGPROT4'),
-    (40, 'CONFIGPROT5_CONFPROTTHRESH1TRIP', 'Configprot5 Confprotthresh1Trip', 'CONFIGPROT5'),
-    (41, 'CONFIGPROT6_CONFPROTTHRESH1TRIP', 'Configprot6 Confprotthresh1Trip', 'CONFIGPROT6'),
-    (42, 'CONFIGPROT7_CONFPROTTHRESH1TRIP', 'Configprot7 Confprotthresh1Trip', 'CONFIGPROT7'),
-    (43, 'CONFIGPROT8_CONFPROTTHRESH1TRIP', 'Configprot8 Confprotthresh1Trip', 'CONFIGPROT8'),
     (44, 'CONTACTINPUTS_INPUT1', 'Contactinputs Input1', 'CONTACTINPUTS'),
     (45, 'CONTACTINPUTS_INPUT10', 'Contactinputs Input10', 'CONTACTINPUTS'),
     (46, 'CONTACTINPUTS_INPUT11', 'Contactinputs Input11', 'CONTACTINPUTS'),
@@ -2012,17 +2004,29 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 
 -- Contact inputs and outputs, system status and configurable protection (generated MeterInputs, MeterOutputs,
 -- MeterSystemStatus, MeterConfigProtection; their controllers): LED containers on the live bit field
--- (AllBitsBitmap), each LED given its binary point by its controller; inputs and outputs the style hides (the
--- 250E has 10 and 9) and the 250E's own status lights (LED27-29) shown by model.
+-- (AllBitsBitmap), each LED given its binary point by its controller (the status lights by their Bit) and named by
+-- the point's description among all points (**ALLBINARYPOINTS**); inputs and outputs the style hides (the 250E has 10
+-- and 9) and the 250E's own status lights (LED27-29) shown by model.
 INSERT INTO Types (Name, EnumValue) VALUES ('ByteArray', 10);
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('Bitmap', 'Bitmap', 'ByteArray', '', '', '', '', '');
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
-INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
-    SELECT 'MeterInputs____:Inputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Inputs', 1, 0, 0
-    UNION ALL SELECT 'MeterOutputs___:Outputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Outputs', 1, 0, 0
-    UNION ALL SELECT 'MeterSystemStat:SystemStatus', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'System Status', 1, 0, 0
-    UNION ALL SELECT 'MeterConfigProt:Element' || i, 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Configurable Protection ' || i, 1, 0, 0 FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting)
+    SELECT 'MeterInputs____:Inputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Inputs', 1, 0, '**ALLBINARYPOINTS**', 0
+    UNION ALL SELECT 'MeterOutputs___:Outputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Outputs', 1, 0, '**ALLBINARYPOINTS**', 0
+    UNION ALL SELECT 'MeterSystemStat:SystemStatus', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'System Status', 1, 0, '**ALLBINARYPOINTS**', 0
+    UNION ALL SELECT 'MeterConfigProt:Element' || i, 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Configurable Protection ' || i, 1, 0, '**ALLBINARYPOINTS**', 0 FROM n;
+-- The points' names: a contact by its live label; a protection element's threshold n trip two points after
+-- threshold n - 1's (MeterConfigProtectionController); the 250E's status lights (its own logic points).
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8), t(j) AS (VALUES (1), (2), (3), (4))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT 120 + 8 * (i - 1) + 2 * (j - 1), 'CONFIGPROT' || i || '_CONFPROTTHRESH' || j || 'TRIP', 'Threshold ' || j || ' Trip', 'CONFIGPROT' || i FROM n, t
+    UNION ALL VALUES (184, 'BRIDGE_OVER_TEMP_WARNING', 'Bridge Over Temp Warning', 'SYSTEMSTATUS'),
+        (185, 'BRIDGE_OVER_TEMP_ALARM', 'Bridge Over Temp Alarm', 'SYSTEMSTATUS'), (186, 'POLE_SLIP_ALARM', 'Pole Slip Alarm', 'SYSTEMSTATUS');
+UPDATE AllBinaryPoints SET Description = CASE Name WHEN 'CONTACTINPUTS_STARTINPUT' THEN 'Start' WHEN 'CONTACTINPUTS_STOPINPUT' THEN 'Stop'
+    WHEN 'CONTACTOUTPUTS_WATCHDOGOUTPUT' THEN 'Watchdog'
+    ELSE replace(replace(Name, 'CONTACTINPUTS_INPUT', '**ContactInput.Label'), 'CONTACTOUTPUTS_OUTPUT', '**ContactOutput.Label') || '**' END
+WHERE Name GLOB 'CONTACT*';
 -- Each protection element's label, read live (AppCommonKeys.ConfigProtectionLabels).
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
@@ -2045,6 +2049,9 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     UNION ALL SELECT 'MeterConfigProtection', 'Element' || i, 'LEDcontainer', 10 * i, 'Configurable Protection ' || i FROM n WHERE i <= 8
     UNION ALL SELECT 'MeterConfigProtection', 'Element' || i || '.Element' || i || 'Threshold' || t, 'LED', 10 * i + t, 'Threshold ' || t
         FROM n, (SELECT 1 AS t UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4) WHERE i <= 8;
+UPDATE AutoGenControls SET Properties = 'Bit=' || (157 + substr(ControlName, 17)) WHERE ViewName = 'MeterSystemStatus' AND ControlType = 'LED';
+-- The lights follow the device: the metering's custom read asks it for the bit field.
+UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+' WHERE SettingName = 'AllBitsBitmap';
 
 -- Device info metering (generated MeterDeviceInfo, MeterDeviceInfoController): the live style number and device ID,
 -- and the firmware versions, in full in test mode, else major.minor.build.

@@ -17,6 +17,26 @@ Public Class LogonTests
         End Using
     End Function
 
+    ''' <summary>The logon dialog hides the typed password, and Tab from the user name goes on to the password.</summary>
+    <Fact>
+    Public Sub DialogHidesThePassword_AndTabsFromUserNameToPassword()
+        Using view As New LogonView(True), typing As New Timer With {.Interval = 200}
+            Dim afterUserName As Control = Nothing
+            AddHandler typing.Tick, Sub()
+                                        If Not view.Visible Then Return
+                                        typing.Stop()
+                                        view.uiUsername.Focus()
+                                        view.SelectNextControl(view.uiUsername, True, True, True, True)
+                                        afterUserName = view.ActiveControl
+                                        view.uiCancel.PerformClick()
+                                    End Sub
+            typing.Start()
+            view.ShowDialog()
+            Assert.Same(view.uiPassword, afterUserName)
+            Assert.Equal("*"c, view.uiPassword.PasswordChar)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' A logon typed with a wrong password is refused with the device's LOGIN FAILED code; the
     ''' right one is taken.

@@ -79,6 +79,8 @@ Public Class SetupScreenTests
                 Dim note = view.Controls.OfType(Of Label)().Single(Function(l) l.Text.StartsWith("**NOTE"))
                 Assert.Contains("Upload Settings", note.Text)
                 Assert.Equal(title.Bottom + 10, note.Top)
+                ' Nothing else (a second caption of the screen) lies over it.
+                Assert.Empty(view.Controls.Cast(Of Control)().Where(Function(c) c IsNot note AndAlso c.Visible AndAlso c.Bounds.IntersectsWith(note.Bounds)))
                 ' The settings below were moved down to make room for it.
                 Assert.True(view.Controls.OfType(Of GroupBox)().Single().Top >= note.Bottom, item)
                 DirectCast(controller.View, Form).Close()

@@ -259,12 +259,12 @@ Public Class SettingsAndMeterNodeTests
 
     <Fact>
     Public Sub StatusMeters_TrackingNullBalanceAndStabilizerShownOnOrOffFromTheirPoints()
-        Using sim = StartDevice(), closer As New DialogCloser()
+        ' External tracking (point 83) and the stabilizer (82) active in the device; internal tracking and null balance not.
+        Using sim = StartDevice("--value", "600160007=" & Bits(83, 82)), closer As New DialogCloser()
             Dim domain As Domain = StartDomain()
             Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
             Try
-                ' External tracking (point 83) and the stabilizer (82) active; internal tracking and null balance not.
-                domain.SaveSetting("AllBitsBitmap", Bits(83, 82), SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                Assert.True(WaitFor(Function() domain.GetRTSettingValue("AllBitsBitmap") = Bits(83, 82)), "the device's points not read")
                 Dim value = Function(meter As BaseMeterController, name As String) Find(Of BaslerMeterValue)(meter, name).Value
                 For Each name As String In {"Summary", "Summary (Per Unit)", "Tracking"}
                     Dim meter = OpenMeter(domain, name)
@@ -284,6 +284,34 @@ Public Class SettingsAndMeterNodeTests
     End Sub
 
     <Fact>
+    Public Sub ContactAndProtectionLights_NamedByTheirPoints_AndFollowTheDevice()
+        ' The device's bit field has input 1 (point 44) and element 2's threshold 2 trip (130) on.
+        Using sim = StartDevice("--value", "600160007=" & Bits(44, 130)), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                ' The metering explorer opens the screens in the main window (BaseMainMDIViewController.OpenNewView).
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                Dim led = Function(address As String, name As String)
+                              main.OpenNewView(address, TreeViewCollection.TreeViewLoadType.Metering)
+                              Return Find(Of BaslerLEDAndLabel)(domain.MainView, name)
+                          End Function
+                Dim input1 = led("12", "Input1")
+                Assert.True(WaitFor(Function() input1.LEDState = 1, 10000), "input 1 off")
+                Assert.Equal({"Start", "INPUT 1"}, {Find(Of BaslerLEDAndLabel)(domain.MainView, "Start").Description, input1.Description})
+                Dim trip2 = led("15", "Element2Threshold2")
+                Assert.True(WaitFor(Function() trip2.LEDState = 1, 10000), "threshold 2 off")
+                Assert.Equal(0, Find(Of BaslerLEDAndLabel)(domain.MainView, "Element2Threshold1").LEDState)
+                Assert.Equal("Threshold 2 Trip", trip2.Description)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MotorMode_WordsTheSynchronizerAndLoadShareMeters_ProtectionLightsTwoPointsApart()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()
@@ -296,9 +324,9 @@ Public Class SettingsAndMeterNodeTests
             Assert.Equal("Motors Online", Find(Of BaslerMeterValue)(nls, "NLSStatusNumGen").Description)
             Close(nls)
 
-            ' Element 2's threshold 1 trip is point 37; thresholds 2-4 follow two points apart.
+            ' Element 2's threshold 1 trip is point 128; thresholds 2-4 follow two points apart.
             Dim protection = OpenMeter(domain, "Configurable Protection")
-            Assert.Equal({37, 39, 41, 43}, {1, 2, 3, 4}.Select(Function(t) Find(Of BaslerLEDAndLabel)(protection, "Element2Threshold" & t).Bit))
+            Assert.Equal({128, 130, 132, 134}, {1, 2, 3, 4}.Select(Function(t) Find(Of BaslerLEDAndLabel)(protection, "Element2Threshold" & t).Bit))
             Close(protection)
         End Using
     End Sub

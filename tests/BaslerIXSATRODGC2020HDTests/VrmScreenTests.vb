@@ -240,6 +240,28 @@ Public Class VrmScreenTests
     End Sub
 
     <Fact>
+    Public Sub RealTimeMonitorParameters_DrawsItsParameterGroups()
+        ' The groups (Generator, Bus, System) have no parameter to plot, so their rows are drawn without plot boxes.
+        Dim faults As New List(Of Exception)
+        Dim fault As Threading.ThreadExceptionEventHandler = Sub(o, a) faults.Add(a.Exception)
+        Using closer As New DialogCloser()
+            AddHandler Application.ThreadException, fault
+            Try
+                Dim domain As Domain = NewDomain()
+                domain.BaseStartup()
+                Dim meter = OpenMeter(domain, domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = "Real Time Monitor Parameters"))
+                DirectCast(meter.View, Form).Refresh()
+                Pump()
+                Close(meter)
+            Finally
+                RemoveHandler Application.ThreadException, fault
+            End Try
+            Assert.Empty(faults)
+            Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub VrmRtdValues_ShowTheInputLabels_AndCalibrateOpensTheVrmTemperatureCalibration()
         Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
