@@ -544,6 +544,9 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('AFGainView', 'AVRSec.AVRSecTd', 'NumericTextBox', 18, 'Td', -1, 'M'),
     ('AFGainView', 'AVRSec.AVRSecKa', 'NumericTextBox', 19, 'Ka', -1, 'M'),
     ('AFGainView', 'AVRSec.AVRSecRecommendedKa', 'NumericTextBox', 20, 'Recommended Ka', -1, 'M');
+-- Each recommended Ka stands in a fourth column, beside its Ka (the group wraps its gains into three columns of two):
+-- the controller (AFGainController) aligns its top with its Ka's, which in the Ka's column laid the two over each other.
+UPDATE AutoGenControls SET Properties = 'ColumnNumber=4' WHERE ViewName = 'AFGainView' AND ControlName LIKE '%RecommendedKa';
 
 -- Transient boost (generated TransientBoostView, TransientBoostController): its six settings are editable only
 -- while it is enabled (a check box's off/on values are the first two of its ListMapping).

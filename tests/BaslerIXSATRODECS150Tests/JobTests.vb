@@ -85,6 +85,8 @@ Public Class JobTests
             Dim controller = OpenScreen(domain, "AF Gains")
             ' No-load field voltage 10 V, power input 20 V: Ka = 10 / (1.35 * 20) = 0.37037.
             Assert.Equal(10 / 27, CDbl(Find(Of NumericTextBoxAndLabel)(controller, "AVRPriRecommendedKa").DeviceData), 5)
+            ' It stands beside its Ka, not over it.
+            Assert.False(Find(Of Control)(controller, "AVRPriKa").Bounds.IntersectsWith(Find(Of Control)(controller, "AVRPriRecommendedKa").Bounds))
             ' Custom (the last option) leaves the gains editable; a preset writes its gains and locks them.
             Assert.True(Find(Of Control)(controller, "AVRPriKp").Enabled)
             Find(Of BaslerComboBoxAndLabel)(controller, "PIDPriGain").SelectedIndex = 1
