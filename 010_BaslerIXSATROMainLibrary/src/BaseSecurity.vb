@@ -512,6 +512,9 @@ Public MustInherit Class BaseSecurity
     Public Function PromptAndRequestLogOn(ByVal promptText As String, Optional ByVal e As RequestEventArgs = Nothing,
         Optional ByVal owner As System.Windows.Forms.ContainerControl = Nothing, Optional ByVal userInfo As ISecurity.UserInformation = Nothing
     ) As Boolean Implements ISecurity.PromptAndRequestLogOn
+        ' With no owner (e.g. the log off as a connection closes) the document's window marshals a call from another thread:
+        ' a dialog run on that thread takes the UI thread's window events (Mono), and a screen then opened never paints.
+        If owner Is Nothing Then owner = App.MainView
         If owner IsNot Nothing AndAlso owner.InvokeRequired Then
             Return owner.Invoke(New PromptAndRequestLogOnDelgate(AddressOf PromptAndRequestLogOn),
                 promptText, e, owner)

@@ -254,8 +254,8 @@ Public Class RatedDataController
 
     Private Sub ComputeAndUpdateRatedCurrent()
         Dim Control As INumericControl = CType(View.ControlTable("GenDataCurrent"), INumericControl)
-        ' Text is formatted with the control's own DeviceFormat.
-        Dim New_Text As String = FormatUtils.Format(_app.GetRatedCurrent(IRegulation.RatingType.Generator), Control.DeviceFormat)
+        ' Text is formatted with the control's own DeviceFormat and increment, as the control formats its values.
+        Dim New_Text As String = FormatUtils.Format(_app.GetRatedCurrent(IRegulation.RatingType.Generator), Control.DeviceFormat, Control.DeviceNumIncrement)
 
         Control.Text = New_Text
     End Sub
@@ -264,7 +264,7 @@ Public Class RatedDataController
         Dim Control As INumericControl = CType(View.ControlTable("GenDataRealPower"), INumericControl)
         ' Real power is the 505000002 value times the 505000003 value, e.g. 1000 × 0.8 = 800.
         ' CDbl throws if either value is not numeric.
-        Dim New_Text As String = FormatUtils.Format(CDbl(App.GetSettingValueByKey("505000002")) * CDbl(App.GetSettingValueByKey("505000003")), Control.DeviceFormat)
+        Dim New_Text As String = FormatUtils.Format(CDbl(App.GetSettingValueByKey("505000002")) * CDbl(App.GetSettingValueByKey("505000003")), Control.DeviceFormat, Control.DeviceNumIncrement)
         Control.Text = New_Text
     End Sub
 
@@ -274,7 +274,7 @@ Public Class RatedDataController
         Dim Real As Double = VA * CDbl(App.GetSettingValueByKey("505000003"))
         ' Reactive power is √(VA² − P²), e.g. √(1000² − 800²) = 600. Squaring drops the sign,
         ' so PF 0.8 and -0.8 give the same result.
-        Dim New_Text As String = FormatUtils.Format(Math.Sqrt(Math.Pow(VA, 2) - Math.Pow(Real, 2)), Control.DeviceFormat)
+        Dim New_Text As String = FormatUtils.Format(Math.Sqrt(Math.Pow(VA, 2) - Math.Pow(Real, 2)), Control.DeviceFormat, Control.DeviceNumIncrement)
 
         Control.Text = New_Text
     End Sub

@@ -62,6 +62,8 @@ Public Class JobTests
             Assert.Equal(1202.8, CDbl(Find(Of Control)(controller, "GenDataCurrent").Text), 1)
             Assert.Equal(800.0, CDbl(Find(Of Control)(controller, "GenDataRealPower").Text), 3)
             Assert.Equal(600.0, CDbl(Find(Of Control)(controller, "GenDataReactivePower").Text), 3)
+            ' At their boxes' step (0.1): a box marks a value off its step invalid, its own calculated one too.
+            Assert.Equal({"1202.8", "800.0", "600.0"}, {"GenDataCurrent", "GenDataRealPower", "GenDataReactivePower"}.Select(Function(n) Find(Of Control)(controller, n).Text))
             ' The field type is shown only on the 250E.
             Assert.False(Find(Of Control)(controller, "FieldDataFieldType").Visible)
             DirectCast(controller.View, Form).Close()

@@ -226,6 +226,33 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Online_TheLogOnAskedByTheConnectsRead_ShowsOnTheDocumentsThread()
+        ' At read access the device refuses the table curves' edit the connect's read (a worker thread) makes, and the
+        ' document asks for a log-on. Before: its dialog ran on that worker, where it took the UI thread's window events,
+        ' so a screen opened meanwhile stayed an empty grey area.
+        Using sim = StartDevice("--access", "0", "--login", "ENG|ENG=7"), closer As New DialogCloser()
+            Dim onUiThread As New List(Of Boolean)
+            closer.Handle("LogonView", Sub(f)
+                                           onUiThread.Add(Not f.InvokeRequired)
+                                           f.BeginInvoke(Sub()
+                                                             Find(Of Control)(f, "uiUsername").Text = "ENG"
+                                                             Find(Of Control)(f, "uiPassword").Text = "ENG"
+                                                             Find(Of Button)(f, "uiLogOn").PerformClick()
+                                                         End Sub)
+                                       End Sub)
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.Equal({True}, onUiThread)
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PhaseDifferential87_DrawsItsCharacteristic_AndTheModesEnableTheirSettings()
         Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
