@@ -341,14 +341,6 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DecsLimiters.UelPriCurv
 
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
     (1, 'ALARMREPORT_ALARMOUTPUT', 'Alarmreport Alarmoutput', 'ALARMREPORT'),
-    (2, 'CONFIGPROT1_CONFPROTTHRESH1TRIP', 'Configprot1 Confprotthresh1trip', 'CONFIGPROT1'),
-    (3, 'CONFIGPROT2_CONFPROTTHRESH1TRIP', 'Configprot2 Confprotthresh1trip', 'CONFIGPROT2'),
-    (4, 'CONFIGPROT3_CONFPROTTHRESH1TRIP', 'Configprot3 Confprotthresh1trip', 'CONFIGPROT3'),
-    (5, 'CONFIGPROT4_CONFPROTTHRESH1TRIP', 'Configprot4 Confprotthresh1trip', 'CONFIGPROT4'),
-    (6, 'CONFIGPROT5_CONFPROTTHRESH1TRIP', 'Configprot5 Confprotthresh1trip', 'CONFIGPROT5'),
-    (7, 'CONFIGPROT6_CONFPROTTHRESH1TRIP', 'Configprot6 Confprotthresh1trip', 'CONFIGPROT6'),
-    (8, 'CONFIGPROT7_CONFPROTTHRESH1TRIP', 'Configprot7 Confprotthresh1trip', 'CONFIGPROT7'),
-    (9, 'CONFIGPROT8_CONFPROTTHRESH1TRIP', 'Configprot8 Confprotthresh1trip', 'CONFIGPROT8'),
     (10, 'CONTACTINPUTS_INPUT1', 'Contactinputs Input1', 'CONTACTINPUTS'),
     (11, 'CONTACTINPUTS_INPUT2', 'Contactinputs Input2', 'CONTACTINPUTS'),
     (12, 'CONTACTINPUTS_INPUT3', 'Contactinputs Input3', 'CONTACTINPUTS'),
@@ -357,10 +349,10 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
     (15, 'CONTACTINPUTS_INPUT6', 'Contactinputs Input6', 'CONTACTINPUTS'),
     (16, 'CONTACTINPUTS_INPUT7', 'Contactinputs Input7', 'CONTACTINPUTS'),
     (17, 'CONTACTINPUTS_INPUT8', 'Contactinputs Input8', 'CONTACTINPUTS'),
-    (18, 'CONTACTOUTPUTS_BREAKERSHUNTTRIPOUTPUT', 'Contactoutputs Breakershunttripoutput', 'CONTACTOUTPUTS'),
-    (19, 'CONTACTOUTPUTS_OUTPUT1', 'Contactoutputs Output1', 'CONTACTOUTPUTS'),
-    (20, 'CONTACTOUTPUTS_OUTPUT2', 'Contactoutputs Output2', 'CONTACTOUTPUTS'),
-    (21, 'CONTACTOUTPUTS_WATCHDOGOUTPUT', 'Contactoutputs Watchdogoutput', 'CONTACTOUTPUTS'),
+    (18, 'CONTACTOUTPUTS_BREAKERSHUNTTRIPOUTPUT', 'Breaker Shunt Trip', 'CONTACTOUTPUTS'),
+    (19, 'CONTACTOUTPUTS_OUTPUT1', '**OutputLabels.Output1**', 'CONTACTOUTPUTS'),
+    (20, 'CONTACTOUTPUTS_OUTPUT2', '**OutputLabels.Output2**', 'CONTACTOUTPUTS'),
+    (21, 'CONTACTOUTPUTS_WATCHDOGOUTPUT', 'Watchdog', 'CONTACTOUTPUTS'),
     (22, 'DECSCONTROL_DECS_AUTO_MODE_ENABLE', 'Decscontrol Decs Auto Mode Enable', 'DECSCONTROL'),
     (23, 'DECSCONTROL_DECS_FCR_CONTROLLER_ACTIVE', 'Decscontrol Decs Fcr Controller Active', 'DECSCONTROL'),
     (24, 'DECSCONTROL_DECS_FVR_CONTROLLER_ACTIVE', 'Decscontrol Decs Fvr Controller Active', 'DECSCONTROL'),
@@ -376,8 +368,8 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
     (34, 'DECSPSSMETER_DECS_PSS_ACTIVE', 'Decspssmeter Decs Pss Active', 'DECSPSSMETER'),
     (35, 'DECSREGULATORMETER_DECS_EXTERNAL_TRACKING_ACTIVE', 'Decsregulatormeter Decs External Tracking Active', 'DECSREGULATORMETER'),
     (36, 'DECSREGULATORMETER_DECS_INTERNAL_TRACKING_ACTIVE', 'Decsregulatormeter Decs Internal Tracking Active', 'DECSREGULATORMETER'),
-    (37, 'DECSREGULATORMETER_SETPOINT_AT_LOWER_LIMIT', 'Decsregulatormeter Setpoint At Lower Limit', 'DECSREGULATORMETER'),
-    (38, 'DECSREGULATORMETER_SETPOINT_AT_UPPER_LIMIT', 'Decsregulatormeter Setpoint At Upper Limit', 'DECSREGULATORMETER'),
+    (37, 'DECSREGULATORMETER_SETPOINT_AT_LOWER_LIMIT', 'Setpoint At Lower Limit', 'DECSREGULATORMETER'),
+    (38, 'DECSREGULATORMETER_SETPOINT_AT_UPPER_LIMIT', 'Setpoint At Upper Limit', 'DECSREGULATORMETER'),
     (39, 'VIRTUALSWITCH_VIRTUALSWITCH1', 'Virtualswitch Virtualswitch1', 'VIRTUALSWITCH'),
     (40, 'VIRTUALSWITCH_VIRTUALSWITCH2', 'Virtualswitch Virtualswitch2', 'VIRTUALSWITCH'),
     (41, 'VIRTUALSWITCH_VIRTUALSWITCH3', 'Virtualswitch Virtualswitch3', 'VIRTUALSWITCH'),
@@ -390,7 +382,7 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('BPI', 'BPI', 'UINT16', '0', '65535', '1', 'None', '');
 INSERT INTO AlarmSettings (NodeAddress, Name, BinaryPoint) VALUES
-    ('1', 'ConfigProt1Trip', 2), ('2', 'ConfigProt2Trip', 3), ('3', 'Watchdog', 21);
+    ('1', 'ConfigProt1Trip', 64), ('2', 'ConfigProt2Trip', 72), ('3', 'Watchdog', 21);
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('DynamicAlarms.Bpi', 0, 'DynamicAlarms.Bpi', '600290002', 'BPI', 'Alarm Binary Point', 1, 6, '', 0),
@@ -998,7 +990,7 @@ INSERT INTO SOEFilterList (ID, ParentID, Name, Description) VALUES
     (3, 1, 'CONFIGPROT2_CONFPROTTHRESH1TRIP', 'Configurable Protection 2 Trip');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
     ('SOEConfigView__:uiSOEPoints', 2, 'SOE.RecordMask', '600320000', 'File', 'Sequence of Events Record Mask', 1, 6, 1);
-INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SOE.RecordMask', '2000000000000000000000000000000000000000000000000000000000000000');
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SOE.RecordMask', '0000000000000000800000000000000000000000000000000000000000000000');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.4', 'Sequence of Events', 'SOEConfigView', '', 'SOEConfigController', 0);
 
@@ -1552,7 +1544,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterPowerPU___:PowerKvarPU', 2, 'PowerMetering.KvarPU', '300001001', 'MeterPU', 'kvar', 1, 0, '', 1),
     ('MeterSyncPU____:SlipFrequency', 2, 'SyncMetering.SlipFrequency', '300000300', 'MeterFrequency', 'Slip Frequency', 1, 0, '', 1),
     ('MeterSyncPU____:VoltageDiffPU', 2, 'SyncMetering.VoltageDiffPU', '300001100', 'MeterPU', 'Voltage Difference', 1, 0, '', 1),
-    ('MeterSystemStat:SystemStatus', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'System Status', 1, 0, '', 0);
+    ('MeterSystemStat:SystemStatus', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'System Status', 1, 0, '**ALLBINARYPOINTS**', 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('BusMetering.Vab', '0'), ('BusMetering.Frequency', '0'), ('BusMetering.VabPU', '0'),
     ('AuxMetering.Voltage', '0'), ('OutputMetering.FieldVoltage', '0'), ('OutputMetering.FieldCurrent', '0'),
     ('OutputMetering.FieldVoltagePU', '0'), ('OutputMetering.FieldCurrentPU', '0'), ('PowerMetering.KWPU', '0'),
@@ -1616,13 +1608,15 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 -- Contact inputs and outputs, configurable elements and configurable protection metering (generated MeterInputs,
 -- MeterOutputs, MeterConfigElements, MeterConfigProtection; the plug-in's controllers over 017's): LED containers
 -- on the live bit field (AllBitsBitmap), each LED given its binary point by its controller (inputs, outputs,
--- CONFIGELEMENTn_OUTPUT/_ALARM, each protection element's threshold 1 trip point and the three after it two apart)
--- and its label: inputs, outputs and protection elements read live (AppCommonKeys.InputLabels, OutputLabels,
--- ConfigProtectionLabels), the configurable elements from the settings (ConfigurableElementLabels).
+-- CONFIGELEMENTn_OUTPUT/_ALARM, each protection element's threshold n trip two points after threshold n - 1's, on
+-- the element's own eight points from 64) and its label: inputs, outputs and protection elements read live
+-- (AppCommonKeys.InputLabels, OutputLabels, ConfigProtectionLabels), the configurable elements from the settings
+-- (ConfigurableElementLabels); the outputs and protection lights named by their points (**ALLBINARYPOINTS**).
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
-    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8), t(j) AS (VALUES (1), (2), (3), (4))
     SELECT 44 + i, 'CONFIGELEMENT' || i || '_OUTPUT', 'Configelement' || i || ' Output', 'CONFIGELEMENT' || i FROM n
-    UNION ALL SELECT 52 + i, 'CONFIGELEMENT' || i || '_ALARM', 'Configelement' || i || ' Alarm', 'CONFIGELEMENT' || i FROM n;
+    UNION ALL SELECT 52 + i, 'CONFIGELEMENT' || i || '_ALARM', 'Configelement' || i || ' Alarm', 'CONFIGELEMENT' || i FROM n
+    UNION ALL SELECT 64 + 8 * (i - 1) + 2 * (j - 1), 'CONFIGPROT' || i || '_CONFPROTTHRESH' || j || 'TRIP', 'Threshold ' || j || ' Trip', 'CONFIGPROT' || i FROM n, t;
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
     ('MeterInputs____:Inputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Inputs', 1, 0, 0),
     ('MeterOutputs___:Outputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Outputs', 1, 0, 0),
@@ -1634,6 +1628,11 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     UNION ALL SELECT 'ConfigElement' || i || '.Label', 2, 'ConfigElement' || i || '.Label', CAST(1902700 + i - 1 AS TEXT), 'Text', 'Configurable Element ' || i || ' Label', 1, 6, 1 FROM n
     UNION ALL SELECT 'ConfigProt' || i || '.Label', 2, 'ConfigProt' || i || '.Label', CAST(700020016 + 100 * (i - 1) AS TEXT), 'Text', 'Config Protection ' || i || ' Label', 1, 6, 1 FROM n
     UNION ALL SELECT 'OutputLabels.Output' || i, 2, 'OutputLabels.Output' || i, CAST(600600000 + i - 1 AS TEXT), 'Text', 'Output ' || i || ' Label', 1, 6, 1 FROM n WHERE i <= 2;
+UPDATE ObjectDefinitions SET ControlSpecificData = '**ALLBINARYPOINTS**' WHERE ObjectID GLOB 'MeterOutputs___:Outputs' OR ObjectID GLOB 'MeterConfigProt:Element*';
+-- Read with the all-points field: the states of the points registered with the unit (Domain.ReadBinaryPointsKey).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('FastMetering.BinaryPoints', 5, 'FastMetering.BinaryPoints', '600240000', 'Bitmap', 'Registered Binary Points', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('FastMetering.BinaryPoints', '');
 INSERT INTO DefaultSettings (SettingName, Data)
     SELECT SettingName, 'IN' || substr(SettingName, 18) FROM ObjectDefinitions WHERE SettingName LIKE 'InputLabels.Input%'
     UNION ALL SELECT SettingName, 'OUT' || substr(SettingName, 20) FROM ObjectDefinitions WHERE SettingName LIKE 'OutputLabels.Output%'

@@ -438,13 +438,15 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('systemConfigGroup.prestartRelayControlData', '1'),
     ('systemConfigGroup.startRelayControlData', '1'), ('systemConfigGroup.runRelayControlData', '1');
 
--- Live metering on the Engine screen: battery volts and engine speed, metering punt values (Single) shown by their
--- BaslerMeterValue boxes.
+-- Live metering on the Engine and Summary screens: battery volts and engine speed, metering punt values (Single) shown
+-- by their BaslerMeterValue boxes.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Unit, DisplayRangeAttribute) VALUES
     ('MeterVolts', 'MeterVolts', 'Single', 'Volts', 'Volts'), ('MeterRpm', 'MeterRpm', 'Single', 'Rpm', 'Rpm');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
     ('MeterEngine____:uiBatteryVolts', 5, 'engineMeterGroup.batteryVolts', '983100', 'MeterVolts', 'Battery Volts', 1, 0, 0),
-    ('MeterEngine____:uiEngSpeed', 5, 'engineMeterGroup.engineSpeed', '983101', 'MeterRpm', 'Engine Speed', 1, 0, 0);
+    ('MeterEngine____:uiEngSpeed', 5, 'engineMeterGroup.engineSpeed', '983101', 'MeterRpm', 'Engine Speed', 1, 0, 0),
+    ('MeterSummary___:uiBatteryVolts', 5, 'engineMeterGroup.batteryVolts', '983100', 'MeterVolts', 'Battery Volts', 1, 0, 0),
+    ('MeterSummary___:uiEngSpeed', 5, 'engineMeterGroup.engineSpeed', '983101', 'MeterRpm', 'Engine Speed', 1, 0, 0);
 -- ECU metering (the ECU Data screen): the ECU's readings arrive as text with their unit ("185 F", "45.5"), read on
 -- each metering pass (CustomReadItem); AppMeterController shows " F"/" C" as degrees.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Unit) VALUES ('MeterText', 'MeterText', 'String', 'None');

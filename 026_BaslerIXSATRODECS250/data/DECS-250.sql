@@ -333,7 +333,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
 -- AllBitsBitmap: the device's binary points as hex bits (BaseController.GetBpiValue; the control panel's LEDs).
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '8'), ('SystemConfig.OperatingMode', '0'),
-    ('AllBitsBitmap', '0000000000000000000000000000000000000000000000000000000000000000'),
+    ('AllBitsBitmap', '00000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000'),
     ('StyleNum', 'DECS-250-LP2SA1N'), ('StyleNumber.StyleNumber', 'DECS-250-LP2SA1N'), ('StyleNumber.DeviceType', '250'),
     ('StyleNumber.PowerSupply', 'L'), ('StyleNumber.PSS', 'P'), ('StyleNumber.Autotracking', '2'),
     ('StyleNumber.PowerInputFreq', '1'), ('StyleNumber.Terminals', 'S'), ('StyleNumber.AutoSync', 'A'),
@@ -2217,17 +2217,18 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewNam
 
 -- Expansion module meters (generated MeterAnalogInputs, MeterRTDInputs, MeterAnalogOutputs, MeterRemoteInputs,
 -- MeterRemoteOutputs; their controllers over 017's): per AEM input its value and a status container of the
--- out-of-range light and the four threshold lights of its protection (two points apart), labelled by the input's
--- label setting (AppCommonKeys.AEMInputLabels, AEMRTDLabels); per AEM output its value, raw value and out-of-range
--- light, labelled by its parameter (AEMOutputParameters); the CEM's inputs and outputs numbered after the unit's
--- own 14 and 11, each on its CEM point and labelled by RemoteInputLabels/RemoteOutputLabels.
+-- out-of-range light and the four threshold lights of its protection (threshold n two points after n - 1, each
+-- protection on eight points of its own from 256 of the 512-point field), named by their points (**ALLBINARYPOINTS**)
+-- and labelled by the input's label setting (AppCommonKeys.AEMInputLabels, AEMRTDLabels); per AEM output its value,
+-- raw value and out-of-range light, labelled by its parameter (AEMOutputParameters); the CEM's inputs and outputs
+-- numbered after the unit's own 14 and 11, each on its CEM point and labelled by RemoteInputLabels/RemoteOutputLabels.
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
-    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8)
+    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8), t(j) AS (VALUES (1), (2), (3), (4)),
+        p(k, name) AS (VALUES (0, 'AEMPROTECTION'), (1, 'RTDPROTECTION'))
     SELECT 201 + i, 'AEMCONFIG_AEM_INPUT_' || i || '_OUT_OF_RANGE', 'AEM Input ' || i || ' Out Of Range', 'AEMCONFIG' FROM n
     UNION ALL SELECT 209 + i, 'AEMCONFIG_RTD_INPUT_' || i || '_OUT_OF_RANGE', 'RTD Input ' || i || ' Out Of Range', 'AEMCONFIG' FROM n
     UNION ALL SELECT 217 + i, 'AEMCONFIG_AEM_OUTPUT_' || i || '_OUT_OF_RANGE', 'AEM Output ' || i || ' Out Of Range', 'AEMCONFIG' FROM n WHERE i <= 4
-    UNION ALL SELECT 222 + i, 'AEMPROTECTION' || i || '_THRESH1_TRIP', 'AEM Protection ' || i || ' Threshold 1 Trip', 'AEMPROTECTION' || i FROM n
-    UNION ALL SELECT 230 + i, 'RTDPROTECTION' || i || '_THRESH1_TRIP', 'RTD Protection ' || i || ' Threshold 1 Trip', 'RTDPROTECTION' || i FROM n;
+    UNION ALL SELECT 256 + 64 * k + 8 * (i - 1) + 2 * (j - 1), name || i || '_THRESH' || j || '_TRIP', 'Threshold ' || j || ' Trip', name || i FROM n, t, p;
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('MeterAnalog', 'MeterAnalog', 'Single', '-99999', '99999', '0.01', 'NoUnit', 'NoUnit');
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -2249,6 +2250,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     UNION ALL SELECT 'MeterAnalogOutp:OutOfRange', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'AEM Outputs Out Of Range', 1, 0, '', 0
     UNION ALL SELECT 'MeterRemoteInpu:StatusInputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'CEM Inputs', 1, 0, '', 0
     UNION ALL SELECT 'MeterRemoteOutp:Outputs', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'CEM Outputs', 1, 0, '', 0;
+UPDATE ObjectDefinitions SET ControlSpecificData = '**ALLBINARYPOINTS**' WHERE ObjectID GLOB 'Meter[AR][nT]*:Input*Status';
 INSERT INTO DefaultSettings (SettingName, Data)
     SELECT SettingName, CASE WHEN SettingName LIKE '%.Parameter' THEN '0' ELSE upper(replace(substr(SettingName, 1, instr(SettingName, '.') - 1), 'AEM', 'AEM ')) END
     FROM ObjectDefinitions WHERE SettingName LIKE 'AEMInput%.Label' OR SettingName LIKE 'AEMRtd%.Label' OR SettingName LIKE 'AEMOutput%.Parameter'

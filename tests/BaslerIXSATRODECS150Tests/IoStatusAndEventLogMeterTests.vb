@@ -45,7 +45,11 @@ Public Class IoStatusAndEventLogMeterTests
             Assert.Equal(LEDState.ColorScheme.RedGreen, Led(outputs, "Watchdog").LEDState1ColorScheme)
             Assert.Equal(LEDState.ColorScheme.GreenRed, Led(outputs, "Watchdog").LEDState2ColorScheme)
             Assert.True(WaitFor(Function() Led(outputs, "Output2").Description = "OUT2"), Led(outputs, "Output2").Description)
+            Assert.Equal({"Watchdog", "Breaker Shunt Trip"}, {Led(outputs, "Watchdog").Description, Led(outputs, "BreakerShunt").Description})
             DirectCast(outputs.View, Form).Close()
+            Dim status = OpenMeter(domain, "System Status")
+            Assert.Equal("Setpoint At Lower Limit", Led(status, "SetpointAtLowerLimit").Description)
+            DirectCast(status.View, Form).Close()
         End Using
     End Sub
 
@@ -65,12 +69,14 @@ Public Class IoStatusAndEventLogMeterTests
             Assert.True(WaitFor(Function() names().SequenceEqual({"LOW FUEL", "LOW FUEL", "CONFIG ELEMENT 4"})), String.Join(",", names()))
             DirectCast(elements.View, Form).Close()
 
-            ' Element 2's thresholds start at its threshold 1 trip point (CONFIGPROT2_CONFPROTTHRESH1TRIP, 3), two apart;
-            ' the element is titled by its label on the unit.
+            ' Element 2's thresholds start at its threshold 1 trip point (CONFIGPROT2_CONFPROTTHRESH1TRIP, 72), two apart, each
+            ' named by its point, and no two elements' lights share a point; the element is titled by its label on the unit.
             domain.SaveSetting("ConfigProt2.Label", "EXC TEMP", SettingsCollection.SettingCollectionTypeEnum.RealTime)
             Dim protection = OpenMeter(domain, "Configurable Protection")
             Assert.IsType(Of MeterConfigProtectionController)(protection)
-            Assert.Equal({3, 5, 7, 9}, Enumerable.Range(1, 4).Select(Function(t) Led(protection, "Element2Threshold" & t).Bit))
+            Assert.Equal({72, 74, 76, 78}, Enumerable.Range(1, 4).Select(Function(t) Led(protection, "Element2Threshold" & t).Bit))
+            Assert.Equal("Threshold 2 Trip", Led(protection, "Element2Threshold2").Description)
+            Assert.Equal(32, (From i In Enumerable.Range(1, 8), t In Enumerable.Range(1, 4) Select Led(protection, "Element" & i & "Threshold" & t).Bit).Distinct().Count())
             Assert.True(WaitFor(Function() Find(Of Control)(protection, "Element2").Text = "EXC TEMP"), Find(Of Control)(protection, "Element2").Text)
             Assert.Equal("CONFIG PROT 1", Find(Of Control)(protection, "Element1").Text)
             DirectCast(protection.View, Form).Close()
@@ -144,7 +150,7 @@ Public Class IoStatusAndEventLogMeterTests
                 Assert.IsType(Of Basler.IXSATRO.DECS_150.ReportController)(report)
                 Dim list = Find(Of ListView)(report, "uiSoeList")
                 Assert.True(WaitFor(Function() list.Items.Count = 2, 10000), String.Join(" | ", closer.Texts))
-                Assert.Equal({"Contactinputs Input3", "Contactoutputs Watchdogoutput"},
+                Assert.Equal({"Contactinputs Input3", "Watchdog"},
                              list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).OrderBy(Function(t) t).ToArray())
                 Assert.True(list.Columns(0).Width >= TextRenderer.MeasureText("12/01/2026 10:00:00", list.Font).Width, "time column: " & list.Columns(0).Width)
                 ' This program runs in English: the unit is told so.

@@ -130,7 +130,7 @@ Public Class ScreenJobTests
             Dim controller = OpenScreen(domain, "Sequence of Events")
             Dim tree As TreeView = Find(Of TreeView)(controller, "uiSOEPoints")
             Dim header As TreeNode = tree.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Configurable Protection")
-            ' The default mask has the bit of binary point 2 set, not that of 3.
+            ' The default mask has the bit of binary point 64 set, not that of 72.
             Assert.True(header.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Configurable Protection 1 Trip").Checked)
             Assert.False(header.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Configurable Protection 2 Trip").Checked)
             DirectCast(controller.View, Form).Close()

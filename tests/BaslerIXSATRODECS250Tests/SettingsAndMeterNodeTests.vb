@@ -337,14 +337,19 @@ Public Class SettingsAndMeterNodeTests
         Using New DialogCloser()
             Dim led = Function(meter As BaseMeterController, name As String) Find(Of BaslerLEDAndLabel)(meter, name)
             domain.SaveSetting("AEMInput2.Label", "OIL TEMP")
-            ' AEM input 2: out of range on point 203, its protection's threshold 1 trip on 224 and thresholds 2-4 after it.
+            ' AEM input 2: out of range on point 203, its protection's threshold 1 trip on 264 and thresholds 2-4 two apart,
+            ' each named by its point; no two of the AEM and RTD inputs' threshold lights share a point.
+            Dim trips = Function(meter As BaseMeterController) From i In Enumerable.Range(1, 8), t In Enumerable.Range(1, 4) Select led(meter, "Input" & i & "StatusThreshold" & t).Bit
             Dim analog = OpenMeter(domain, "AEM Analog Inputs")
-            Assert.Equal({203, 224, 226, 228, 230}, {"OutOfRange", "Threshold1", "Threshold2", "Threshold3", "Threshold4"}.Select(Function(n) led(analog, "Input2Status" & n).Bit))
+            Assert.Equal({203, 264, 266, 268, 270}, {"OutOfRange", "Threshold1", "Threshold2", "Threshold3", "Threshold4"}.Select(Function(n) led(analog, "Input2Status" & n).Bit))
+            Assert.Equal("Threshold 2 Trip", led(analog, "Input2StatusThreshold2").Description)
             Assert.Equal("OIL TEMP", Find(Of Control)(analog, "Input2").Text)
             Assert.Equal("OIL TEMP", Find(Of BaslerMeterValue)(analog, "Input2Value").Description)
+            Dim analogTrips = trips(analog).ToArray()
             Close(analog)
             Dim rtd = OpenMeter(domain, "AEM RTD Inputs")
-            Assert.Equal({210, 231}, {"OutOfRange", "Threshold1"}.Select(Function(n) led(rtd, "Input1Status" & n).Bit))
+            Assert.Equal({210, 320}, {"OutOfRange", "Threshold1"}.Select(Function(n) led(rtd, "Input1Status" & n).Bit))
+            Assert.Equal(64, analogTrips.Concat(trips(rtd)).Distinct().Count())
             Close(rtd)
 
             ' Output 1 follows generator VAB, worded for the live operating mode.

@@ -399,7 +399,7 @@ Public Class DeviceJobTests
     End Sub
 
     <Fact>
-    Public Sub LiveMetering_BatteryVoltsFromThePuntsAreShownOnTheEngineScreen()
+    Public Sub LiveMetering_BatteryVoltsFromThePuntsAreShownOnTheEngineAndSummaryScreens()
         Using sim = StartDevice("--meter-key", "983100"), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
             Try
@@ -414,6 +414,11 @@ Public Class DeviceJobTests
                     Pump(50)
                 End While
                 Assert.True(Val(volts.Value) > 0, "shown: " & volts.Value & ", live: " & domain.GetRTSettingValue("engineMeterGroup.batteryVolts"))
+                ' The summary shows the same value.
+                main.OpenNewView("1", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim summary = domain.MeterControllers.Controllers.Single(Function(c) TypeOf c Is Basler.IXSATRO.IEM_2020.MeterSummaryController)
+                Dim summaryVolts = Find(Of Basler.IXSATRO.CustomControls.BaslerMeterValue)(summary, "uiBatteryVolts")
+                Assert.True(WaitFor(Function() Val(summaryVolts.Value) > 0, 10000), "summary shown: " & summaryVolts.Value)
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()
