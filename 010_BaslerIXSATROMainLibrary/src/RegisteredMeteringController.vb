@@ -291,7 +291,12 @@ Partial Public Class RegisteredMeteringController
             If scrObj IsNot Nothing AndAlso scrObj.HasValidSettingItem AndAlso scrObj.SettingKey = _regMtrApp.AllBinaryPointsKey AndAlso
                 Not String.IsNullOrWhiteSpace(scrObj.ControlSpecificData) Then
                 Try
-                    points.Add(_app.Dac.BinaryPoints.GetBPI(scrObj.ControlSpecificData.Trim()))
+                    If scrObj.ControlSpecificData.Trim() = BinaryPointCollection.DB_ALL_BITS_CONTROL_SPECIFIC_DATA Then
+                        ' A container on the whole field: its LEDs' points (BaseMeterController lights them from it).
+                        points.AddRange(ctl.Controls.OfType(Of BaslerLEDAndLabel)().Select(Function(led) led.Bit))
+                    Else
+                        points.Add(_app.Dac.BinaryPoints.GetBPI(scrObj.ControlSpecificData.Trim()))
+                    End If
                 Catch ex As Exception
                     log.Warn(ex.Message)
                 End Try

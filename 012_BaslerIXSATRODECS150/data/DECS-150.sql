@@ -1614,7 +1614,9 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 -- CONFIGELEMENTn_OUTPUT/_ALARM, each protection element's threshold n trip two points after threshold n - 1's, on
 -- the element's own eight points from 64) and its label: inputs, outputs and protection elements read live
 -- (AppCommonKeys.InputLabels, OutputLabels, ConfigProtectionLabels), the configurable elements from the settings
--- (ConfigurableElementLabels); the outputs and protection lights named by their points (**ALLBINARYPOINTS**).
+-- (ConfigurableElementLabels); the inputs, outputs and protection containers stand on the whole field
+-- (**ALLBINARYPOINTS**: the registered metering registers their lights' points), the outputs and protection lights
+-- named by their points.
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
     WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 8), t(j) AS (VALUES (1), (2), (3), (4))
     SELECT 44 + i, 'CONFIGELEMENT' || i || '_OUTPUT', 'Configelement' || i || ' Output', 'CONFIGELEMENT' || i FROM n
@@ -1631,7 +1633,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     UNION ALL SELECT 'ConfigElement' || i || '.Label', 2, 'ConfigElement' || i || '.Label', CAST(1902700 + i - 1 AS TEXT), 'Text', 'Configurable Element ' || i || ' Label', 1, 6, 1 FROM n
     UNION ALL SELECT 'ConfigProt' || i || '.Label', 2, 'ConfigProt' || i || '.Label', CAST(700020016 + 100 * (i - 1) AS TEXT), 'Text', 'Config Protection ' || i || ' Label', 1, 6, 1 FROM n
     UNION ALL SELECT 'OutputLabels.Output' || i, 2, 'OutputLabels.Output' || i, CAST(600600000 + i - 1 AS TEXT), 'Text', 'Output ' || i || ' Label', 1, 6, 1 FROM n WHERE i <= 2;
-UPDATE ObjectDefinitions SET ControlSpecificData = '**ALLBINARYPOINTS**' WHERE ObjectID GLOB 'MeterOutputs___:Outputs' OR ObjectID GLOB 'MeterConfigProt:Element*';
+UPDATE ObjectDefinitions SET ControlSpecificData = '**ALLBINARYPOINTS**' WHERE ObjectID GLOB 'MeterInputs____:Inputs' OR ObjectID GLOB 'MeterOutputs___:Outputs' OR ObjectID GLOB 'MeterConfigProt:Element*';
 -- Read with the all-points field: the states of the points registered with the unit (Domain.ReadBinaryPointsKey).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
     ('FastMetering.BinaryPoints', 5, 'FastMetering.BinaryPoints', '600240000', 'Bitmap', 'Registered Binary Points', 1, 0, 0);

@@ -49,7 +49,8 @@ namespace DeviceSimulator
             { "SAVING IN PROGRESS", 5 }, { "OPERATION NOT PERMITTED", 6 }, { "OTHER RESTRICTED USER ONLINE", 7 },
         };
 
-        /// <summary>Keys with a role: Login, Logout, PortAccess, PortConnection, Save, Activate.</summary>
+        /// <summary>Keys with a role: Login, Logout, PortAccess, PortConnection, Save, Activate, the self-tune's and the
+        /// registered binary points' (UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap: RegisteredPointStates).</summary>
         public readonly Dictionary<string, uint> RoleKeys = new Dictionary<string, uint>(StringComparer.OrdinalIgnoreCase);
 
         /// <summary>Login strings as the suite sends them (e.g. "user|password") and the level each grants.</summary>
@@ -115,7 +116,8 @@ namespace DeviceSimulator
                 case Read:
                     foreach (var pair in pairs)
                     {
-                        byte[] value = Is("PortAccess", pair.Key) ? new[] { (byte)session.AccessLevel } : SelfTuneRead(pair.Key);
+                        byte[] value = Is("PortAccess", pair.Key) ? new[] { (byte)session.AccessLevel }
+                            : Is("BinaryPoints", pair.Key) ? RegisteredPointStates() ?? GetValue(pair.Key) : SelfTuneRead(pair.Key);
                         if (value == null) reply.Errors.Add(new ErrorEntry(Code("INVALID KEY"), pair.Key));
                         else reply.Pairs.Add(new Pair(pair.Key, value));
                     }
@@ -134,6 +136,8 @@ namespace DeviceSimulator
                         if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
                         reply.Pairs.Add(new Pair(MeterKeys[i], bytes));
                     }
+                    byte[] states = RegisteredPointStates();
+                    if (states != null && RoleKeys.ContainsKey("BinaryPoints")) reply.Pairs.Add(new Pair(RoleKeys["BinaryPoints"], states));
                     break;
                 case ProtoEcho:
                     reply.Pairs.AddRange(pairs);
@@ -178,6 +182,26 @@ namespace DeviceSimulator
                     if (Is("Activate", pair.Key)) ActivateCount++;
                 }
             }
+        }
+
+        /// <summary>
+        /// The registered binary points' states, or null while none are registered: the points last written to the
+        /// UsbSetBinaryPointMap key (text, eight hex digits a point, kept as written), one bit each in that order (bit i
+        /// is bit i % 8 of byte i / 8), taken from the AllBitsBitmap field (point n is bit n % 8 of byte n / 8).
+        /// </summary>
+        private byte[] RegisteredPointStates()
+        {
+            uint map, field;
+            byte[] list = RoleKeys.TryGetValue("UsbSetBinaryPointMap", out map) ? GetValue(map) : null;
+            if (list == null || !RoleKeys.TryGetValue("AllBitsBitmap", out field)) return null;
+            string text = Encoding.ASCII.GetString(list).TrimEnd('\0');
+            byte[] bits = GetValue(field) ?? new byte[0], states = new byte[(text.Length / 8 + 7) / 8];
+            for (int i = 0; i < text.Length / 8; i++)
+            {
+                int point = int.Parse(text.Substring(8 * i, 8), NumberStyles.HexNumber);
+                if (point / 8 < bits.Length && (bits[point / 8] >> point % 8 & 1) == 1) states[i / 8] |= (byte)(1 << i % 8);
+            }
+            return states;
         }
 
         private byte[] SelfTuneRead(uint key)
@@ -264,7 +288,7 @@ namespace DeviceSimulator
         }
 
         private static readonly string[] Roles = { "Login", "Logout", "PortAccess", "PortConnection", "Save", "Activate",
-            "SelfTuneMode", "VtDataStream", "VrDataStream" };
+            "SelfTuneMode", "VtDataStream", "VrDataStream", "UsbSetBinaryPointMap", "BinaryPoints", "AllBitsBitmap" };
 
         private static List<string[]> Rows(System.Data.IDbConnection conn, string sql)
         {

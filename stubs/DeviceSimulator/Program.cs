@@ -14,7 +14,10 @@
 //        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
-// VrDataStream (the self-tune: Device.cs). --discovery-port -1 turns discovery off; port 0 takes a
+// VrDataStream (the self-tune: Device.cs), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
+// binary points: the point list written to the first is kept as written; the punts, and a read of BinaryPoints,
+// answer with one bit for each listed point in that order, its bit in the AllBitsBitmap field, e.g.
+// --value 600160007=HEX). --discovery-port -1 turns discovery off; port 0 takes a
 // free port. The certificate pages (file keys) are named by the read of key
 // 2147549248 (Device.SecurityKeysKey): TYPE is None (the read is refused), PKI_PCKS12 (the default),
 // PKI_PCKS12_CERTIFICATE or PKI_X509_CERTIFICATE; the pages default to 2147549249,2147549250,2147549251,2147549252.

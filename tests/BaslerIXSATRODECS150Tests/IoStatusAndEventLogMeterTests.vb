@@ -1,4 +1,5 @@
 Imports Basler.IXSATRO.CustomControls
+Imports Basler.IXSATRO.Communications
 
 ''' <summary>
 ''' The metering screens given tree nodes for the contact inputs and outputs, configurable elements and protection,
@@ -54,7 +55,7 @@ Public Class IoStatusAndEventLogMeterTests
     End Sub
 
     <Fact>
-    Public Sub ConfigurableElementsAndProtection_LedsTakeTheirPoints_ElementsNamedFromTheFile_ProtectionFromTheUnit()
+    Public Sub ConfigurableElementsAndProtection_LedsTakeTheirPoints_ElementsNamedFromTheFile_ProtectionFromTheUnit_LitOverUsb()
         Using New DialogCloser()
             Dim domain As Domain = StartDomain()
             domain.SaveSetting("ConfigElement3.Label", "LOW FUEL")
@@ -80,6 +81,31 @@ Public Class IoStatusAndEventLogMeterTests
             Assert.True(WaitFor(Function() Find(Of Control)(protection, "Element2").Text = "EXC TEMP"), Find(Of Control)(protection, "Element2").Text)
             Assert.Equal("CONFIG PROT 1", Find(Of Control)(protection, "Element1").Text)
             DirectCast(protection.View, Form).Close()
+        End Using
+
+        ' Over USB the screens register their lights' points with the unit, which answers their states in that order:
+        ' input 3 (point 12) and element 2's threshold 2 trip (74) are on in the unit's bit field.
+        Using sim = StartDevice("--value", "600160007=" & Bits(12, 74)), closer As New DialogCloser()
+            Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, "127.0.0.1:" & sim.Server.Port)
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim device As DeviceDirectory = DeviceAt(sim)
+                device.DefaultConnectMethod = IConnection.ConnectionMethod.USB
+                domain.SetDeviceDirectory(device)
+                Assert.True(DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.USB, device), String.Join(" | ", closer.Texts))
+                domain.IsLiveMode = True
+                ' The metering explorer opens the screens in the main window (BaseMainMDIViewController.OpenNewView).
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("21", TreeViewCollection.TreeViewLoadType.Metering)
+                Assert.True(WaitFor(Function() Find(Of BaslerLEDAndLabel)(domain.MainView, "Input3").LEDState = 1, 10000), "input 3 off")
+                main.OpenNewView("24", TreeViewCollection.TreeViewLoadType.Metering)
+                Assert.True(WaitFor(Function() Find(Of BaslerLEDAndLabel)(domain.MainView, "Element2Threshold2").LEDState = 1, 10000), "threshold 2 off")
+                Assert.Equal(0, Find(Of BaslerLEDAndLabel)(domain.MainView, "Element2Threshold1").LEDState)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, Nothing)
+            End Try
         End Using
     End Sub
 
