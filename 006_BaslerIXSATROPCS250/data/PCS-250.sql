@@ -275,6 +275,16 @@ INSERT INTO DefaultSettings (SettingName, Data)
     UNION ALL SELECT 'Access_Control.UnsecuredAccess' || (i + 1), '1' FROM n WHERE i < 15
     UNION ALL SELECT 'Access_Control.SecuredAccess' || (i + 1), '7' FROM n WHERE i < 15;
 
+-- The device's inverter log, as the Inverter Log screen's download reads it (InverterLogController.Download saves each
+-- file key into the log directory; the device stand-in answers with these, file keys holding the hex of their text):
+-- log.dat one energy record a line, "yyyy-MM-dd HH:mm:ss,energy in kWh,error code" (0 no error), as ParseLog reads it.
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('InverterLog.Config', hex('PCS-250 INVERTER LOG' || char(13, 10) || 'TIME,ENERGY (kWh),ERROR' || char(13, 10))),
+    ('InverterLog.Data', hex('2026-01-14 09:00:00,1.5,0' || char(13, 10) || '2026-01-14 12:00:00,3.0,0' || char(13, 10) ||
+        '2026-01-14 15:00:00,2.0,0' || char(13, 10) || '2026-01-15 09:00:00,1.0,0' || char(13, 10) ||
+        '2026-01-15 12:00:00,3.5,0' || char(13, 10) || '2026-01-15 15:00:00,2.5,4' || char(13, 10))),
+    ('InverterLog.Debug', hex('PCS-250 INVERTER DEBUG LOG' || char(13, 10)));
+
 -- The default logic picture: the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated
 -- as 027 ZipTools.CompressByteArray stores it: <LogicGraph Device="PCS-250 Logic" Version="VER=01" />
 -- (ProgramData.LOGIC_XML_FILE_VERSION); logic CC 1 is the one AppVersionRules.GetCompatibleLogicCCValue gives, and

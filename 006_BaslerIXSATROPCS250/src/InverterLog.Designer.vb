@@ -220,7 +220,7 @@ Partial Class InverterLog
       Me.uiExport.ImeMode = System.Windows.Forms.ImeMode.NoControl
       Me.uiExport.Initialized = False
       Me.uiExport.Location = New System.Drawing.Point(3, 284)
-      Me.uiExport.MinimumSize = New System.Drawing.Size(63, 23)
+      Me.uiExport.MinimumSize = New System.Drawing.Size(63, 26)
       Me.uiExport.Name = "uiExport"
       Me.uiExport.PromptAcceptResult = System.Windows.Forms.DialogResult.Yes
       Me.uiExport.PromptButtons = System.Windows.Forms.MessageBoxButtons.YesNo
@@ -236,7 +236,7 @@ Partial Class InverterLog
       Me.uiImport.ImeMode = System.Windows.Forms.ImeMode.NoControl
       Me.uiImport.Initialized = False
       Me.uiImport.Location = New System.Drawing.Point(3, 255)
-      Me.uiImport.MinimumSize = New System.Drawing.Size(63, 23)
+      Me.uiImport.MinimumSize = New System.Drawing.Size(63, 26)
       Me.uiImport.Name = "uiImport"
       Me.uiImport.PromptAcceptResult = System.Windows.Forms.DialogResult.Yes
       Me.uiImport.PromptButtons = System.Windows.Forms.MessageBoxButtons.YesNo
@@ -252,7 +252,7 @@ Partial Class InverterLog
       Me.uiRefresh.ImeMode = System.Windows.Forms.ImeMode.NoControl
       Me.uiRefresh.Initialized = False
       Me.uiRefresh.Location = New System.Drawing.Point(3, 226)
-      Me.uiRefresh.MinimumSize = New System.Drawing.Size(63, 23)
+      Me.uiRefresh.MinimumSize = New System.Drawing.Size(63, 26)
       Me.uiRefresh.Name = "uiRefresh"
       Me.uiRefresh.PromptAcceptResult = System.Windows.Forms.DialogResult.Yes
       Me.uiRefresh.PromptButtons = System.Windows.Forms.MessageBoxButtons.YesNo

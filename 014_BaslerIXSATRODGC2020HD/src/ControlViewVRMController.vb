@@ -110,9 +110,9 @@ Public Class ControlViewVRMController
     Protected Overrides Function GetControlState(ctl As System.Windows.Forms.Control) As ControlStateEnum
         Dim retControlState = ControlStateEnum.Visible
 
-        ' Hidden controls stay hidden regardless of mode.
+        ' Controls not shown (every control before the view shows) are left as they are, whatever the mode.
         If Not ctl.Visible Then
-            retControlState = ControlStateEnum.Hidden
+            retControlState = ControlStateEnum.HandledOnController
         ElseIf ctl.Name = "uiReturnBtn" Then
             ' Outside live mode the return button is disabled rather than hidden.
             If App.IsLiveMode Then
@@ -137,7 +137,7 @@ Public Class ControlViewVRMController
         Dim retControlState = ControlStateEnum.Visible
 
         If Not ctl.Visible Then
-            retControlState = ControlStateEnum.Hidden
+            retControlState = ControlStateEnum.HandledOnController
         Else
             ' Unlike GetControlState, the return button gets no special case offline.
             retControlState = MyBase.GetOfflineControlState(ctl)

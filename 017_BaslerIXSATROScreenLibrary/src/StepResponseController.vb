@@ -893,13 +893,14 @@ Friend Class StepResponseController
     End Function
 
     ''' <summary>
-    ''' Controls on the hidden panel always report Invisible, whatever the base would return.
+    ''' Controls not shown (the hidden panel of each pair, the tab pages not selected, and every control
+    ''' before the window shows) are left as the controller set them, whatever the base would return.
     ''' </summary>
     Protected Overrides Function GetControlState(ByVal ctl As System.Windows.Forms.Control) As BaseMeterController.ControlStateEnum
         If ctl.Visible = True Then
             Return MyBase.GetControlState(ctl)
         Else
-            Return BaseMeterController.ControlStateEnum.Invisible
+            Return BaseMeterController.ControlStateEnum.HandledOnController
         End If
     End Function
 
@@ -907,7 +908,7 @@ Friend Class StepResponseController
         If ctl.Visible = True Then
             Return MyBase.GetOfflineControlState(ctl)
         Else
-            Return BaseMeterController.ControlStateEnum.Invisible
+            Return BaseMeterController.ControlStateEnum.HandledOnController
         End If
     End Function
 

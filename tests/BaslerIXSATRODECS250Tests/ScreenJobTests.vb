@@ -237,6 +237,39 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub RealTimeMonitor_StepResponseOpensFromItsToolbar_ShowingItsPages()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Dim meter As BaseMeterController = Nothing
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                meter = OpenMeter(domain, "Real Time Monitor")
+                ' The monitor scrolls to its whole toolbar, so Step Resp stands on it (a strip narrower than its items
+                ' leaves the last ones out).
+                Dim bar As MenuStrip = Flatten(meter.View).OfType(Of MenuStrip)().Single()
+                Dim stepResp As ToolStripItem = bar.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Step Resp")
+                Assert.True(stepResp.Visible)
+                stepResp.PerformClick()
+                Pump()
+                Dim stepView As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Name = "StepResponseView")
+                Try
+                    ' Its first page's boxes and its status bar show.
+                    Assert.True(Find(Of TabControl)(stepView, "uiTabControl").SelectedTab.Visible)
+                    Assert.True(Find(Of Control)(stepView, "uiAVRRaiseValue").Visible)
+                    Assert.True(Find(Of Control)(stepView, "uiStatusBar").Visible)
+                Finally
+                    stepView.Close()
+                End Try
+            Finally
+                If meter IsNot Nothing Then DirectCast(meter.View, Form).Close()
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SequenceOfEvents_PointsListedUnderTheirHeaders_CheckedByTheRecordMask()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()

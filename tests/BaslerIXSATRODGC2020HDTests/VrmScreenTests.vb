@@ -204,6 +204,8 @@ Public Class VrmScreenTests
                 Dim panel = OpenMeter(domain, domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = "VRM Control Panel"))
                 DirectCast(panel, BaseController).ViewActive = True
                 Dim stopBtn = Find(Of Button)(panel, "uiStopBtn")
+                ' The panel shows its buttons (the refresh before the view shows leaves them as they are).
+                Assert.True(stopBtn.Visible)
                 Assert.True(stopBtn.Enabled)
                 Click(stopBtn)
                 Assert.Equal(DeviceSimulator.Device.Encode("0", 0), sim.Device.GetValue(432100112UI))

@@ -219,24 +219,40 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub InverterLog_ChartsTheLoggedEnergyOfTheLatestDay()
-        Dim domain As Domain = OpenNew()
-        Directory.CreateDirectory(domain.LogDirectory)
-        File.WriteAllLines(domain.DatFile, {"2026-06-01 09:15:00,2.5,0", "2026-06-02 10:15:00,1.5,0", "2026-06-02 10:45:00,1,2"})
-        Using New DialogCloser()
+    Public Sub InverterLog_RefreshDownloadsTheDeviceLog_AndChartsItsLatestDay()
+        ' The stand-in answers the log's file keys from the database (records on 14 and 15 January 2026).
+        Using sim As DeviceSimulator.Simulator = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Directory.CreateDirectory(domain.LogDirectory)
+            Dim controller As New InverterLogController
             Try
-                Dim controller As New InverterLogController
+                Connect(domain, sim, closer)
+                closer.Texts.Clear()
+                File.Delete(domain.DatFile)
                 controller.Initialize(domain, "", "Inverter Log", "InverterLog", "InverterLogController")
                 Dim view = DirectCast(controller.View, InverterLog)
+                view.Show()
+                Pump()
+                ' Each button draws its caption (Mono draws none in a button too low for its font's line).
+                For Each button As Control In {view.uiRefresh, view.uiImport, view.uiExport}
+                    Using picture As New Bitmap(button.Width, button.Height)
+                        button.DrawToBitmap(picture, New Rectangle(Point.Empty, button.Size))
+                        Assert.True(Enumerable.Range(6, button.Width - 12).Any(Function(x) Enumerable.Range(4, button.Height - 8).Any(
+                            Function(y) Math.Abs(picture.GetPixel(x, y).GetBrightness() - button.BackColor.GetBrightness()) > 0.2)), button.Text)
+                    End Using
+                Next
+                view.uiRefresh.PerformClick()
+                Pump()
+                Assert.Empty(closer.Texts)
                 Assert.True(controller.ChartInitialized)
-                Assert.Equal(#6/2/2026#.ToShortDateString, view.uiTabControl.TabPages(1).Text)
-                Dim points = view.uiChart.Series(0).Points
-                Assert.Equal(1, points.Count)
-                Assert.Equal(2.5, points(0).Values(0))
+                Assert.Equal(#1/15/2026#.ToShortDateString, view.uiTabControl.TabPages(1).Text)
+                Assert.Equal({1.0, 3.5, 2.5}, view.uiChart.Series(0).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint)().Select(Function(p) p.Values(0)).ToArray())
                 controller.ScrollFarLeft()
-                Assert.Equal(2.5, view.uiChart.Series(0).Points(0).Values(0))
+                Assert.Equal(1.5, view.uiChart.Series(0).Points(0).Values(0))
             Finally
+                DirectCast(controller.View, Form)?.Close()
                 File.Delete(domain.DatFile)
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()
             End Try
         End Using
