@@ -414,8 +414,10 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
            'Text', m.Name || ' ' || f.Field, 1, 0, '', 0
     FROM m, f WHERE f.Field <> 'StyleNumber' OR m.Name = 'VRM1';
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('GenMetering.VAB', '0'), ('GenMetering.VBC', '0'), ('GenMetering.VCA', '0');
+-- The control task rate (us) stands for the device's until it meters its own: the real-time monitor's sample rate
+-- follows it (Domain.GetSampleRateInSec), and one of 0 leaves the monitor unopened.
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('GenMetering.VAB', '0'), ('GenMetering.VBC', '0'), ('GenMetering.VCA', '0'),
-    ('GenMetering.Connection', '8'), ('SystemData.ControlTaskRate', '0'),
+    ('GenMetering.Connection', '8'), ('SystemData.ControlTaskRate', '10000'),
     ('StyleNum', 'DGC-2020HD-5NE2DLSEA'), ('SystemSettings.GenName', 'Gen');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterGenerator', '', 1, 1, 1);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES

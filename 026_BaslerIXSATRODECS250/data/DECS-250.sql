@@ -1421,6 +1421,73 @@ INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('RTMTi
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RealTimeMonitor.ParameterSelection0', '1'), ('RealTimeMonitor.ParameterSelection1', '4'), ('RealTimeMonitor.ParameterSelection2', '7'), ('RealTimeMonitor.ParameterSelection3', '8'), ('RealTimeMonitor.ParameterSelection4', '10'), ('RealTimeMonitor.ParameterSelection5', '17'), ('RealTimeMonitor.TimeDiv', '1');
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('4', 'Real Time Monitor', -1, 'AnalysisView', 'AnalysisViewController');
+-- Its Step Response (017 StepResponseView, StepResponseController): a page a regulation mode steps the device's
+-- setpoint (ranges from Domain.UpdateSetpointRange) to its raise or lower value, the setpoint plus or minus a percent
+-- of the rating (kept in the file), or (var, PF) to one of two step points; the PF bands from the PF limits; Trigger
+-- Data Log first starts a data log record (uiStartLogging). Meters: the generator's average voltage, var and PF and the
+-- field's voltage and current (primary, per unit), and the setpoints as the device meters them (their own keys).
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterVar', 'MeterVar', 'Single', '', '', '', 'kvar', 'kvar');
+WITH c(Ctl, Name, Key, Attr, Descr) AS (VALUES
+    ('uiAVRSetPoint', 'AVR.Setpoint', '200000008', 'SetpointVoltage', 'AVR Setpoint'),
+    ('uiFCRSetPoint', 'FCR.Setpoint', '200000000', 'SetpointCurrent', 'FCR Setpoint'),
+    ('uiFVRSetPoint', 'FVR.Setpoint', '200000032', 'SetpointFieldVoltage', 'FVR Setpoint'),
+    ('uiVarSetPoint', 'VAR.Setpoint', '200000016', 'SetpointVar', 'Var Setpoint'),
+    ('uiPFSetPoint', 'PF.Setpoint', '200000024', 'PF', 'PF Setpoint'),
+    ('PFSettingsPFLag', 'PF.Lag', '200000030', 'PF', 'PF Lagging Limit'),
+    ('PFSettingsPFLead', 'PF.Lead', '200000031', 'PF', 'PF Leading Limit'),
+    ('uiStartLogging', 'DataLog.ManualStart', '401800002', 'Command', 'Trigger Data Log Record'),
+    ('uiAVRRaisePercent', 'StepResponse.AVRRaisePercent', '', 'Percent', 'AVR Raise Percent'),
+    ('uiAVRLowerPercent', 'StepResponse.AVRLowerPercent', '', 'Percent', 'AVR Lower Percent'),
+    ('uiFCRRaisePercent', 'StepResponse.FCRRaisePercent', '', 'Percent', 'FCR Raise Percent'),
+    ('uiFCRLowerPercent', 'StepResponse.FCRLowerPercent', '', 'Percent', 'FCR Lower Percent'),
+    ('uiFVRRaisePercent', 'StepResponse.FVRRaisePercent', '', 'Percent', 'FVR Raise Percent'),
+    ('uiFVRLowerPercent', 'StepResponse.FVRLowerPercent', '', 'Percent', 'FVR Lower Percent'),
+    ('uiVARPoint1', 'StepResponse.VarPoint1', '', 'SetpointVar', 'Var Step Point 1'),
+    ('uiVARPoint2', 'StepResponse.VarPoint2', '', 'SetpointVar', 'Var Step Point 2'),
+    ('uiPFPoint1', 'StepResponse.PFPoint1', '', 'PF', 'PF Step Point 1'),
+    ('uiPFPoint2', 'StepResponse.PFPoint2', '', 'PF', 'PF Step Point 2'),
+    ('uiMeterVave', 'GenMetering.Vavg', '300000006', 'MeterVoltage', 'Vavg'),
+    ('uiMeterkVar', 'GenMetering.Kvar', '300000012', 'MeterVar', 'kvar'),
+    ('uiMeterPF', 'GenMetering.PF', '300000016', 'MeterPU', 'PF'),
+    ('uiMeterVfd', 'FieldMetering.Vfd', '300000020', 'MeterVoltage', 'Field Voltage'),
+    ('uiMeterIfd', 'FieldMetering.Ifd', '300000021', 'MeterCurrent', 'Field Current'),
+    ('uiMeterVavePU', 'GenMetering.VavgPU', '300000106', 'MeterPU', 'Vavg'),
+    ('uiMeterkVarPU', 'GenMetering.KvarPU', '300000112', 'MeterPU', 'kvar'),
+    ('uiMeterPFPU', 'GenMetering.PF', '300000016', 'MeterPU', 'PF'),
+    ('uiMeterVfdPU', 'FieldMetering.VfdPU', '300000120', 'MeterPU', 'Field Voltage'),
+    ('uiMeterIfdPU', 'FieldMetering.IfdPU', '300000121', 'MeterPU', 'Field Current'),
+    ('uiAVRSetPointMetered', 'AVR.Setpoint', '200000008', 'SetpointVoltage', 'AVR Setpoint'),
+    ('uiFCRSetPointMetered', 'FCR.Setpoint', '200000000', 'SetpointCurrent', 'FCR Setpoint'),
+    ('uiFVRSetPointMetered', 'FVR.Setpoint', '200000032', 'SetpointFieldVoltage', 'FVR Setpoint'),
+    ('uiVarSetPointMetered', 'VAR.Setpoint', '200000016', 'SetpointVar', 'Var Setpoint'),
+    ('uiPFSetPointMetered', 'PF.Setpoint', '200000024', 'PF', 'PF Setpoint'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'StepResponseVie:' || Ctl, CASE WHEN Key = '' THEN 1 WHEN Ctl LIKE 'uiMeter%' THEN 5 ELSE 2 END, Name, Key, Attr, Descr, 1,
+        CASE WHEN Key = '' THEN 1 WHEN Ctl LIKE 'uiMeter%' OR Ctl LIKE '%Metered' THEN 0 ELSE 6 END, 0 FROM c;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('StepResponse.AVRRaisePercent', '5'), ('StepResponse.AVRLowerPercent', '5'),
+    ('StepResponse.FCRRaisePercent', '5'), ('StepResponse.FCRLowerPercent', '5'), ('StepResponse.FVRRaisePercent', '5'),
+    ('StepResponse.FVRLowerPercent', '5'), ('StepResponse.VarPoint1', '0'), ('StepResponse.VarPoint2', '0'),
+    ('StepResponse.PFPoint1', '1'), ('StepResponse.PFPoint2', '-1');
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE ObjectID LIKE 'StepResponseVie:uiMeter%' AND ObjectID NOT LIKE '%PFPU'
+    UNION ALL SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('AVR.Setpoint', 'FCR.Setpoint', 'FVR.Setpoint', 'VAR.Setpoint', 'PF.Setpoint');
+-- Its Frequency Response (017 FrequencyResponseView, FrequencyResponseController): the test's mode and the frequencies
+-- it tests (kept in the file; the auto test steps down from the highest to the lowest), and where the device injects
+-- the test signal and the transfer function's signals (the quantities the monitor plots).
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('FRModeList', 0, '0', 'Manual'), ('FRModeList', 1, '1', 'Auto'),
+    ('FRSignalLocationList', 0, '0', 'AVR'), ('FRSignalLocationList', 1, '1', 'FCR'), ('FRSignalLocationList', 2, '2', 'FVR'),
+    ('FRFrequencyList', 0, '0', '0.1'), ('FRFrequencyList', 1, '1', '0.2'), ('FRFrequencyList', 2, '2', '0.5'),
+    ('FRFrequencyList', 3, '3', '1'), ('FRFrequencyList', 4, '4', '2'), ('FRFrequencyList', 5, '5', '5'), ('FRFrequencyList', 6, '6', '10');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('FrequencyRespon:uiFRMode', 1, 'FreqResponse.Mode', '', 'List', 'Mode', 1, 1, 'FRModeList', 0),
+    ('FrequencyRespon:uiTestFreqManual', 1, 'FreqResponse.TestFreq', '', 'List', 'Test Frequency (Hz)', 1, 1, 'FRFrequencyList', 0),
+    ('FrequencyRespon:uiAutoMinFreq', 1, 'FreqResponse.MinFreq', '', 'List', 'Minimum Frequency (Hz)', 1, 1, 'FRFrequencyList', 0),
+    ('FrequencyRespon:uiAutoMaxFreq', 1, 'FreqResponse.MaxFreq', '', 'List', 'Maximum Frequency (Hz)', 1, 1, 'FRFrequencyList', 0),
+    ('FrequencyRespon:uiSignalLocation', 2, 'FreqResponse.SignalLocation', '432100320', 'List', 'Test Signal Location', 1, 6, 'FRSignalLocationList', 1),
+    ('FrequencyRespon:uiOutputSignal', 2, 'FreqResponse.OutputSignal', '432100321', 'List', 'Output Signal', 1, 6, 'RTMParameterList', 1),
+    ('FrequencyRespon:uiInputSignal', 2, 'FreqResponse.InputSignal', '432100322', 'List', 'Input Signal', 1, 6, 'RTMParameterList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('FreqResponse.Mode', '0'), ('FreqResponse.TestFreq', '3'), ('FreqResponse.MinFreq', '0'),
+    ('FreqResponse.MaxFreq', '6'), ('FreqResponse.SignalLocation', '0'), ('FreqResponse.OutputSignal', '1'), ('FreqResponse.InputSignal', '15');
 
 -- Sequence of events (017 SOEConfigView, the plug-in's SOEConfigController over 017 BaseSOEConfigController): the
 -- points it may record, headers and their binary points (SOEFilterList), checked by the bits of the record mask

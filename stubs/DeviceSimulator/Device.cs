@@ -62,6 +62,9 @@ namespace DeviceSimulator
         /// <summary>Keys returned by the metering punts, with values that change on every punt.</summary>
         public readonly List<uint> MeterKeys = new List<uint>();
 
+        /// <summary>Keys returned by the metering punts with their kept values (settings the device meters, e.g. its setpoints).</summary>
+        public readonly List<uint> MeterSettings = new List<uint>();
+
         public string Model = "DEVICE";
 
         /// <summary>
@@ -136,6 +139,8 @@ namespace DeviceSimulator
                         if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
                         reply.Pairs.Add(new Pair(MeterKeys[i], bytes));
                     }
+                    foreach (uint key in MeterSettings)
+                        if (GetValue(key) != null) reply.Pairs.Add(new Pair(key, GetValue(key)));
                     byte[] states = RegisteredPointStates();
                     if (states != null && RoleKeys.ContainsKey("BinaryPoints")) reply.Pairs.Add(new Pair(RoleKeys["BinaryPoints"], states));
                     break;

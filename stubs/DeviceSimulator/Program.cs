@@ -8,7 +8,7 @@
 //
 //   mono DeviceSimulator.exe --model NAME [--port 2102] [--address 127.0.0.1] [--dat FILE]
 //        [--discovery-port 7021] [--key ROLE=KEY]... [--login TEXT=LEVEL]... [--file-key KEY]...
-//        [--meter-key KEY]... [--value KEY=HEX]... [--error-code NAME=CODE]...
+//        [--meter-key KEY]... [--meter-setting KEY]... [--value KEY=HEX]... [--error-code NAME=CODE]...
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
 //        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
 //        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
@@ -22,7 +22,8 @@
 // 2147549248 (Device.SecurityKeysKey): TYPE is None (the read is refused), PKI_PCKS12 (the default),
 // PKI_PCKS12_CERTIFICATE or PKI_X509_CERTIFICATE; the pages default to 2147549249,2147549250,2147549251,2147549252.
 // The self-tune answers KgEstimate with --self-tune-kg (0.5) and StepOffsetFromEnd with
-// --self-tune-step-offset (480), the samples of its step.
+// --self-tune-step-offset (480), the samples of its step. The punts return each --meter-key with a changing value and
+// each --meter-setting (a setting the device meters, e.g. a regulation setpoint) with its value as it stands.
 using System;
 using System.Globalization;
 using System.Net;
@@ -66,6 +67,7 @@ namespace DeviceSimulator
                     case "--login": device.Logins[left] = int.Parse(right); break;
                     case "--file-key": device.FileKeys.Add(uint.Parse(value)); break;
                     case "--meter-key": device.MeterKeys.Add(uint.Parse(value)); break;
+                    case "--meter-setting": device.MeterSettings.Add(uint.Parse(value)); break;
                     case "--value": device.SetValue(uint.Parse(left), Hex(right)); break;
                     case "--error-code": device.ErrorCodes[left] = int.Parse(right); break;
                     case "--access": device.InitialAccessLevel = int.Parse(value); break;

@@ -237,8 +237,9 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub RealTimeMonitor_StepResponseOpensFromItsToolbar_ShowingItsPages()
-        Using sim = StartDevice(), closer As New DialogCloser()
+    Public Sub RealTimeMonitor_StepResponseOpensFromItsToolbar_ShowingItsPages_AndStepsTheAvrSetpoint()
+        ' The device meters its AVR setpoint, as the screen's metered setpoint shows it.
+        Using sim = StartDevice("--meter-setting", "200000008"), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
             Dim meter As BaseMeterController = Nothing
             Try
@@ -257,11 +258,50 @@ Public Class ScreenJobTests
                     Assert.True(Find(Of TabControl)(stepView, "uiTabControl").SelectedTab.Visible)
                     Assert.True(Find(Of Control)(stepView, "uiAVRRaiseValue").Visible)
                     Assert.True(Find(Of Control)(stepView, "uiStatusBar").Visible)
+                    ' Its boxes show the device's AVR setpoint and, once it takes the metered setpoint (every 0.75 s), the
+                    ' value 5 % of the 480 V rating above it; Send Raise steps the device's setpoint there, and the screen
+                    ' follows it, the next step up beside it.
+                    Dim setpoint As Control = Find(Of Control)(stepView, "uiAVRSetPoint"), raise As Control = Find(Of Control)(stepView, "uiAVRRaiseValue")
+                    Assert.True(WaitFor(Function() IsNumeric(raise.Text)), raise.Text)
+                    Assert.Equal({480.0, 504.0}, {CDbl(setpoint.Text), CDbl(raise.Text)})
+                    Find(Of Button)(stepView, "uiAVRSendRaise").PerformClick()
+                    Assert.Equal(BitConverter.GetBytes(504.0F).Reverse().ToArray(), sim.Device.GetValue(200000008UI))
+                    Pump(1500)
+                    Assert.True(WaitFor(Function() Val(setpoint.Text) = 504.0 AndAlso Val(raise.Text) = 528.0), setpoint.Text & " / " & raise.Text)
                 Finally
                     stepView.Close()
                 End Try
             Finally
                 If meter IsNot Nothing Then DirectCast(meter.View, Form).Close()
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RealTimeMonitor_FrequencyResponseListsItsChoices()
+        ' The monitor offers its tests connected to a device.
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim meter = OpenMeter(domain, "Real Time Monitor")
+                Flatten(meter.View).OfType(Of MenuStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Freq Resp").PerformClick()
+                Pump()
+                Dim view As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Name = "FrequencyResponseView")
+                Dim combo = Function(name As String) DirectCast(Find(Of Control)(view, name), IComboBox)
+                ' The test's mode, where its signal goes in, the transfer function's signals and its frequency; the auto
+                ' test's lowest frequency is offered up to the highest chosen.
+                Assert.Equal({"Manual", "AVR", "Gen Vab", "AVR Setpoint", "1"},
+                             {"uiFRMode", "uiSignalLocation", "uiOutputSignal", "uiInputSignal", "uiTestFreqManual"}.Select(Function(n) combo(n).Text))
+                combo("uiAutoMaxFreq").SelectedIndex = 4
+                Pump()
+                Assert.Equal({"0.1", "0.2", "0.5", "1", "2"}, combo("uiAutoMinFreq").Items.Cast(Of Object)().Select(Function(i) i.ToString()))
+                view.Close()
+                DirectCast(meter.View, Form).Close()
+            Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()
                 Pump()

@@ -287,8 +287,8 @@ Public Class VrmScreenTests
         Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
-            ' The real-time monitor samples at the device's task rate, known once connected (its own test).
-            Dim items = domain.Dac.MeteringTreeView.Values.Where(Function(t) t.ViewName <> "" AndAlso t.TreeAddress.StartsWith("7.") AndAlso t.ViewName <> "AnalysisView").ToList()
+            ' The real-time monitor too: it samples at the task rate the device stands for until it meters its own.
+            Dim items = domain.Dac.MeteringTreeView.Values.Where(Function(t) t.ViewName <> "" AndAlso t.TreeAddress.StartsWith("7.")).ToList()
             Assert.NotEmpty(items)
             For Each item In items
                 Dim meter = OpenMeter(domain, item)
