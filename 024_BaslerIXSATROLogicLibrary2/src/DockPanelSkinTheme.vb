@@ -29,7 +29,7 @@ Public Class DockPanelSkinTheme
             .FloatWindowFactory = builtIn.FloatWindowFactory
             .PaneIndicatorFactory = builtIn.PaneIndicatorFactory
             .PanelIndicatorFactory = builtIn.PanelIndicatorFactory
-            .WindowSplitterControlFactory = builtIn.WindowSplitterControlFactory
+            .WindowSplitterControlFactory = New SkinWindowSplitterControlFactory()
         End With
         Skin = panelSkin
     End Sub
@@ -78,6 +78,38 @@ Public Class DockPanelSkinTheme
                 pane.Bounds = If(pane Is ActivePane, DisplayingRectangle, Rectangle.Empty)
             Next
             MyBase.OnLayout(levent)
+        End Sub
+    End Class
+
+    Private Class SkinWindowSplitterControlFactory
+        Implements DockPanelExtender.IWindowSplitterControlFactory
+
+        Public Function CreateSplitterControl(ByVal host As ISplitterHost) As SplitterBase Implements DockPanelExtender.IWindowSplitterControlFactory.CreateSplitterControl
+            Return New SkinWindowSplitter(host)
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The splitter on the inner edge of a dock window (or auto-hide window): as wide as the theme's
+    ''' measures and dragged to resize it (the built-in splitter is 0 px wide and starts no drag).
+    ''' </summary>
+    Private Class SkinWindowSplitter
+        Inherits SplitterBase
+
+        Private ReadOnly _host As ISplitterHost
+
+        Public Sub New(ByVal host As ISplitterHost)
+            _host = host
+        End Sub
+
+        Protected Overrides ReadOnly Property SplitterSize As Integer
+            Get
+                Return If(_host.IsDockWindow, _host.DockPanel.Theme.Measures.SplitterSize, _host.DockPanel.Theme.Measures.AutoHideSplitterSize)
+            End Get
+        End Property
+
+        Protected Overrides Sub StartDrag()
+            _host.DockPanel.BeginDrag(CType(_host, ISplitterDragSource), CType(_host, Control).RectangleToScreen(Bounds))
         End Sub
     End Class
 

@@ -237,6 +237,38 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub RealTimeMonitor_WidensAsTheUserDragsTheSplitterOfTheControlPanelBesideIt()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                ' The metering explorer opens the monitor in the main window (BaseMainMDIViewController.OpenNewView), the
+                ' control panel docked at its right.
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("4", TreeViewCollection.TreeViewLoadType.Metering)
+                Pump()
+                Dim monitor As Control = domain.MeterControllers.Controllers.OfType(Of AnalysisViewController)().Single().View, before As Integer = monitor.Width
+                ' The user presses the button on the splitter at the control panel's inner edge, moves the pointer 60 px
+                ' to the right and lets go (the dock panel's drag ends at the button's release, where the pointer is).
+                Dim panel As WeifenLuo.WinFormsUI.Docking.DockPanel = domain.MainView.uiMeteringDockPanel
+                Dim splitter As Control = panel.DockWindows(WeifenLuo.WinFormsUI.Docking.DockState.DockRight).Controls.OfType(Of WeifenLuo.WinFormsUI.Docking.SplitterBase)().Single()
+                Dim grip As New Point(splitter.Width \ 2, splitter.Height \ 2)
+                Cursor.Position = splitter.PointToScreen(grip)
+                GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(splitter, {New MouseEventArgs(MouseButtons.Left, 1, grip.X, grip.Y, 0)})
+                Cursor.Position += New Size(60, 0)
+                Dim drag = DirectCast(GetType(WeifenLuo.WinFormsUI.Docking.DockPanel).GetMethod("GetSplitterDragHandler", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(panel, Nothing), IMessageFilter)
+                drag.PreFilterMessage(Message.Create(splitter.Handle, &H202, IntPtr.Zero, IntPtr.Zero))
+                Pump()
+                Assert.InRange(monitor.Width - before, 55, 65)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RealTimeMonitor_StepResponseOpensFromItsToolbar_ShowingItsPages_AndStepsTheAvrSetpoint()
         ' The device meters its AVR setpoint, as the screen's metered setpoint shows it.
         Using sim = StartDevice("--meter-setting", "200000008"), closer As New DialogCloser()
