@@ -277,7 +277,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('TableCurve.StartInput', '0'), ('TableCurve.StartOutput', '0'), ('TableCurve.TripMop', '0'), ('TableCurve.TripTime', '0'),
     ('TableCurve.ResetMop', '0'), ('TableCurve.ResetTime', '0'),
     ('TableCurve1.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve1.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve1.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve1.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve2.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve2.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve2.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve2.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve3.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve3.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve3.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve3.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve4.Pickup.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve4.Pickup.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve4.Reset.X', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'), ('TableCurve4.Reset.Y', '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
-    ('SystemSettings.SystemBreakerConfig', '0'), ('SystemSettings.SwapBus1Bus2', '0'), ('Ethernet.RedundantEthernet', '0'),
+    ('SystemSettings.SystemBreakerConfig', '0'), ('SystemSettings.ActiveSysBreakerConfig', '0'), ('SystemSettings.SwapBus1Bus2', '0'), ('Ethernet.RedundantEthernet', '0'),
     ('SystemSettings.GenName', 'Gen'), ('SystemSettings.Bus1Name', 'Bus 1'), ('SystemSettings.Bus2Name', 'Bus 2'),
     ('StyleNumber.CT', '5'), ('StyleNumber.LCD', 'N'), ('StyleNumber.GenProtection', 'E'), ('StyleNumber.AutoSync', '2'),
     ('StyleNumber.EthernetType', 'D'), ('StyleNumber.LoadAnticipation', 'L'), ('StyleNumber.TerminalType', 'S'),
@@ -3490,9 +3490,10 @@ CREATE TABLE IF NOT EXISTS RatedDataSettings (SettingsGroup TEXT NOT NULL, Setti
 CREATE TABLE IF NOT EXISTS RatedDataFilters (SettingsGroup TEXT NOT NULL, FilterGroup TEXT NOT NULL DEFAULT '', SettingName TEXT NOT NULL DEFAULT '',
     FilterID INTEGER NOT NULL DEFAULT 0, FilterType TEXT NOT NULL DEFAULT '', FilterLeft TEXT NOT NULL DEFAULT '', FilterRight TEXT NOT NULL DEFAULT '',
     CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '');
--- vrm: the VRM's self-tuning mode (IAutoTune.GetSelfTuneModeKey; the control panel's Stop writes it off), a key only.
+-- vrm: the VRM's self-tuning mode (IAutoTune.GetSelfTuneModeKey; the control panel's Stop writes it off); the device holds it, 0 (off) at first.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('SelfTuningParams.Self_Tune_Mode', 0, 'SelfTuningParams.Self_Tune_Mode', '432100112', 'Command', 'Self Tuning Mode', 1, 6, '', 0);
+    ('SelfTuningParams.Self_Tune_Mode', 2, 'SelfTuningParams.Self_Tune_Mode', '432100112', 'Command', 'Self Tuning Mode', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SelfTuningParams.Self_Tune_Mode', '0');
 -- mtb: expansion module meters (suffix = module): CEM contact inputs (MeterRemoteInputs, MeterRemoteInputsController),
 -- AEM analog inputs (MeterRemoteAnalogInputs), RTD inputs (MeterAemRTDInputs, suffix RTDn), thermocouple inputs
 -- (MeterThermoInputs), analog outputs (MeterRemoteAnalogOutputs), the modules' device info (MeterRemoteDeviceInfo,
@@ -4634,10 +4635,24 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('GenCT.PhaseConnection
     ('Bus2Metering.Connection', '8');
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('EcuConfig.EcuSupport',
     'AuxCT1.Connection', 'AuxCT2.Connection', 'AuxCT3.Connection', 'AuxCT4.Connection');
--- vrm: the VRM control panel's regulator start and stop commands (its Stop then turns self-tuning off).
-INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('ControlViewVRM_:uiStartBtn', 0, 'VrmControllerSettings.RegulatorStart', '1920280', 'Command', 'Start Regulator', 0, 1, '', 0),
-    ('ControlViewVRM_:uiStopBtn', 0, 'VrmControllerSettings.RegulatorStop', '1920281', 'Command', 'Stop Regulator', 0, 1, '', 0);
+-- vrm: the VRM control panel's commands, each a button that writes 1 to its key (its list's one value): regulator
+-- start and stop (its Stop then turns self-tuning off), AVR or FCR mode, the five pre-positions, setpoint raise and
+-- lower; and the control panel's generator breaker open and close (its group enabled while the Auto Mode light is lit).
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES ('CommandList', 0, '', '1', 'Send');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting) VALUES
+    ('ControlViewVRM_:uiStartBtn', 0, 'VrmControllerSettings.RegulatorStart', '1920280', 'Command', 'Start Regulator', 0, 1, 'CommandList', '1', 0),
+    ('ControlViewVRM_:uiStopBtn', 0, 'VrmControllerSettings.RegulatorStop', '1920281', 'Command', 'Stop Regulator', 0, 1, 'CommandList', '1', 0),
+    ('ControlViewVRM_:uiAVRBtn', 0, 'VrmControllerSettings.AvrModeSelect', '1920282', 'Command', 'AVR Mode', 0, 1, 'CommandList', '1', 0),
+    ('ControlViewVRM_:uiFCRBtn', 0, 'VrmControllerSettings.FcrModeSelect', '1920283', 'Command', 'FCR Mode', 0, 1, 'CommandList', '1', 0),
+    ('ControlViewVRM_:uiSetPP1Btn', 0, 'VrmControllerSettings.Preposition1Select', '1920284', 'Command', 'Set Pre-Position 1', 0, 1, 'CommandList', '1', 0),
+    ('ControlViewVRM_:uiSetPP2Btn', 0, 'VrmControllerSettings.Preposition2Select', '1920285', 'Command', 'Set Pre-Position 2', 0, 1, 'CommandList', '1', 0),
+    ('ControlViewVRM_:uiSetPP3Btn', 0, 'VrmControllerSettings.Preposition3Select', '1920286', 'Command', 'Set Pre-Position 3', 0, 1, 'CommandList', '1', 0),
+    ('ControlViewVRM_:uiSetPP4Btn', 0, 'VrmControllerSettings.Preposition4Select', '1920287', 'Command', 'Set Pre-Position 4', 0, 1, 'CommandList', '1', 0),
+    ('ControlViewVRM_:uiSetPP5Btn', 0, 'VrmControllerSettings.Preposition5Select', '1920288', 'Command', 'Set Pre-Position 5', 0, 1, 'CommandList', '1', 0),
+    ('ControlViewVRM_:uiRaiseBtn', 0, 'VrmControllerSettings.SetpointRaise', '1920289', 'Command', 'Raise Setpoint', 0, 1, 'CommandList', '1', 0),
+    ('ControlViewVRM_:uiLowerBtn', 0, 'VrmControllerSettings.SetpointLower', '1920290', 'Command', 'Lower Setpoint', 0, 1, 'CommandList', '1', 0),
+    ('ControlView____:uiGenBrkrOpnBtn', 0, 'GenBreaker.OpenCommand', '600880010', 'Command', 'Open Generator Breaker', 0, 1, 'CommandList', '1', 0),
+    ('ControlView____:uiGenBrkrClsBtn', 0, 'GenBreaker.CloseCommand', '600880011', 'Command', 'Close Generator Breaker', 0, 1, 'CommandList', '1', 0);
 -- (mta) The buses' names as the live collection holds them (the meters title their groups by them when connected).
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('SystemSettings.Bus1Name',
     'SystemSettings.Bus2Name');
@@ -4728,14 +4743,16 @@ INSERT INTO DefaultSettings (SettingName, Data)
 
 -- alarms: the AVR screen's auto-tune (017 AutoTuneController through AppAutoTuneController): the VRM's self-tune mode
 -- under the dialog's name, its Vt and Vr sample streams, loop gain estimate, step offset and reference, rising time
--- and PID design method (the VRM's keys 4321001nn), and the gains "Apply Gain Parameters" writes: the AVR gains
+-- and PID design method, the generator's exciter (the VRM's field: its exciter's, as Domain.FieldSelection) and power
+-- input type (the VRM's keys 4321001nn), and the gains "Apply Gain Parameters" writes: the AVR gains
 -- (Kg is the loop gain Ka).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
     ('SampleCount', 'SampleCount', 'UINT16', '0', '65535', '1', 'Number');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
-    ('PIDDesignList', 0, '', '0', 'Rising Time'), ('PIDDesignList', 1, '', '1', 'Pole Placement');
+    ('PIDDesignList', 0, '', '0', 'Rising Time'), ('PIDDesignList', 1, '', '1', 'Pole Placement'),
+    ('VrmFieldTypeList', 0, '', '0', 'Exciter Field'), ('PowerInputTypeList', 0, '', '0', 'Shunt'), ('PowerInputTypeList', 1, '', '1', 'PMG');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('AutoTuneView___:SelfTuneMode', 0, 'SelfTuningParams.Self_Tune_Mode', '432100112', 'Command', 'Self Tuning Mode', 1, 6, '', 0),
+    ('AutoTuneView___:SelfTuneMode', 2, 'SelfTuningParams.Self_Tune_Mode', '432100112', 'Command', 'Self Tuning Mode', 1, 6, '', 0),
     ('SelfTuningData.Vt_Data_Stream', 0, 'SelfTuningData.Vt_Data_Stream', '432100120', 'Text', 'Auto-Tune Vt Data', 1, 0, '', 0),
     ('SelfTuningData.Vr_Data_Stream', 0, 'SelfTuningData.Vr_Data_Stream', '432100121', 'Text', 'Auto-Tune Vr Data', 1, 0, '', 0),
     ('AutoTuneView___:KgEstimate', 2, 'SelfTuningParams.KgEstimate', '432100113', 'Gain', 'Auto-Tune Kg Estimate', 1, 0, '', 0),
@@ -4743,13 +4760,15 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('AutoTuneView___:VrefForStep', 2, 'SelfTuningParams.VrefForStep', '432100115', 'Gain', 'Auto-Tune Step Reference', 1, 0, '', 0),
     ('AutoTuneView___:RisingTime', 2, 'SelfTuningParams.RisingTime', '432100116', 'Delay', 'Auto-Tune Rising Time', 1, 6, '', 1),
     ('AutoTuneView___:uiConfigDesignMethod', 2, 'SelfTuningParams.DesignMethod', '432100117', 'List', 'Auto-Tune Design Method', 1, 6, 'PIDDesignList', 1),
+    ('AutoTuneView___:uiConfigGeneratorExciter', 2, 'SelfTuningParams.FieldType', '432100119', 'List', 'Field Type', 1, 6, 'VrmFieldTypeList', 1),
+    ('AutoTuneView___:uiConfigPowerInputType', 2, 'SelfTuningParams.PowerInputType', '432100118', 'List', 'Power Input Type', 1, 6, 'PowerInputTypeList', 1),
     ('AutoTuneView___:AvrKgPri', 2, 'VrmControllerSettings.AvrKa', '1920204', 'VrmGain', 'Ka', 1, 6, '', 0),
     ('AutoTuneView___:AvrKpPri', 2, 'VrmControllerSettings.AvrKp', '1920201', 'VrmGain', 'Kp', 1, 6, '', 0),
     ('AutoTuneView___:AvrKiPri', 2, 'VrmControllerSettings.AvrKi', '1920202', 'VrmGain', 'Ki', 1, 6, '', 0),
     ('AutoTuneView___:AvrKdPri', 2, 'VrmControllerSettings.AvrKd', '1920203', 'VrmGain', 'Kd', 1, 6, '', 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SelfTuningData.Vt_Data_Stream', ''), ('SelfTuningData.Vr_Data_Stream', ''),
     ('SelfTuningParams.KgEstimate', '0'), ('SelfTuningParams.StepOffsetFromEnd', '0'), ('SelfTuningParams.VrefForStep', '0'),
-    ('SelfTuningParams.RisingTime', '0.2'), ('SelfTuningParams.DesignMethod', '0');
+    ('SelfTuningParams.RisingTime', '0.2'), ('SelfTuningParams.DesignMethod', '0'), ('SelfTuningParams.FieldType', '0'), ('SelfTuningParams.PowerInputType', '0');
 
 -- Device loader: the unit's firmware file of a device package (manifest id UploadFirmware), looked up by the uploader
 -- (028 PackageUploadManager.SetFMArgsKeys): ControlSpecificData = file key, post-upload reboot and status requests

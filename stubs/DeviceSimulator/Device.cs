@@ -65,6 +65,11 @@ namespace DeviceSimulator
         /// <summary>Keys returned by the metering punts with their kept values (settings the device meters, e.g. its setpoints).</summary>
         public readonly List<uint> MeterSettings = new List<uint>();
 
+        /// <summary>What a command does to the device's state: a write to the key sets (true) or clears (false) each
+        /// point in the AllBitsBitmap field (point n is bit n % 8 of byte n / 8), e.g. a breaker's close command its
+        /// status point.</summary>
+        public readonly Dictionary<uint, List<KeyValuePair<int, bool>>> CommandPoints = new Dictionary<uint, List<KeyValuePair<int, bool>>>();
+
         public string Model = "DEVICE";
 
         /// <summary>
@@ -184,6 +189,16 @@ namespace DeviceSimulator
                     SetValue(pair.Key, clear ? new byte[0] : pair.Value);
                     if (Is("SelfTuneMode", pair.Key)) _tuneRead = pair.Value.LastOrDefault() == 6 ? new int[2] : null;
                     if (Is("Save", pair.Key)) SaveCount++;
+                    List<KeyValuePair<int, bool>> points;
+                    uint field;
+                    if (CommandPoints.TryGetValue(pair.Key, out points) && RoleKeys.TryGetValue("AllBitsBitmap", out field))
+                        foreach (var point in points)
+                        {
+                            byte[] bits = (byte[])(GetValue(field) ?? new byte[0]).Clone();
+                            if (bits.Length <= point.Key / 8) Array.Resize(ref bits, point.Key / 8 + 1);
+                            bits[point.Key / 8] = (byte)(point.Value ? bits[point.Key / 8] | 1 << point.Key % 8 : bits[point.Key / 8] & ~(1 << point.Key % 8));
+                            SetValue(field, bits);
+                        }
                     if (Is("Activate", pair.Key)) ActivateCount++;
                 }
             }

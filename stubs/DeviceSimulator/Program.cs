@@ -11,7 +11,7 @@
 //        [--meter-key KEY]... [--meter-setting KEY]... [--value KEY=HEX]... [--error-code NAME=CODE]...
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
 //        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
-//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
+//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES] [--command-point KEY=+POINT|KEY=-POINT]...
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
 // VrDataStream (the self-tune: Device.cs), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
@@ -24,7 +24,10 @@
 // The self-tune answers KgEstimate with --self-tune-kg (0.5) and StepOffsetFromEnd with
 // --self-tune-step-offset (480), the samples of its step. The punts return each --meter-key with a changing value and
 // each --meter-setting (a setting the device meters, e.g. a regulation setpoint) with its value as it stands.
+// --command-point makes a write to KEY (a command) set (+) or clear (-) POINT in the AllBitsBitmap field, as the device
+// does (e.g. a breaker's close command lights its status point); a key may have several.
 using System;
+using System.Collections.Generic;
 using System.Globalization;
 using System.Net;
 using System.Threading;
@@ -68,6 +71,10 @@ namespace DeviceSimulator
                     case "--file-key": device.FileKeys.Add(uint.Parse(value)); break;
                     case "--meter-key": device.MeterKeys.Add(uint.Parse(value)); break;
                     case "--meter-setting": device.MeterSettings.Add(uint.Parse(value)); break;
+                    case "--command-point":
+                        if (!device.CommandPoints.ContainsKey(uint.Parse(left))) device.CommandPoints[uint.Parse(left)] = new List<KeyValuePair<int, bool>>();
+                        device.CommandPoints[uint.Parse(left)].Add(new KeyValuePair<int, bool>(Math.Abs(int.Parse(right)), !right.StartsWith("-")));
+                        break;
                     case "--value": device.SetValue(uint.Parse(left), Hex(right)); break;
                     case "--error-code": device.ErrorCodes[left] = int.Parse(right); break;
                     case "--access": device.InitialAccessLevel = int.Parse(value); break;

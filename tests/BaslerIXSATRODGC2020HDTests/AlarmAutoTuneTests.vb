@@ -109,4 +109,48 @@ Public Class AlarmAutoTuneTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AutoTune_RunsThroughTheDeviceSelfTune_ToGainsSavedToTheDevice()
+        ' A VRM drives the unit's regulator (VRM 1 enabled) and its engine runs (point 1619 in the punted bit field); the
+        ' stand-in plays the self-tune: a loop-gain stage (Kg 0.5), then a step, then the end of the run.
+        Using sim = StartDevice("--value", "604740000=01", "--meter-setting", "600160007",
+                                "--value", "600160007=" & New String("0"c, 404) & "08" & New String("0"c, 106)), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim c As New AppAutoTuneController()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                closer.Texts.Clear()
+                Assert.True(WaitFor(Function() domain.GetRTSettingValue("AllBitsBitmap").Substring(404, 2) = "08"), "the device's points not punted")
+                c.Initialize(domain, "", "Auto Tuning", "AutoTuneView", "AppAutoTuneController")
+                DirectCast(c.View, Form).Show()
+                Pump()
+                Assert.Equal({"Exciter Field"}, Find(Of BaslerComboBoxAndLabel)(c, "uiConfigGeneratorExciter").ComboBox.Items.Cast(Of Object)().Select(Function(i) i.ToString()))
+                Assert.Equal({"Shunt", "PMG"}, Find(Of BaslerComboBoxAndLabel)(c, "uiConfigPowerInputType").ComboBox.Items.Cast(Of Object)().Select(Function(i) i.ToString()))
+                Dim status As Control = Find(Of Control)(c, "uiStatus")
+                Dim stages As New List(Of String)
+                AddHandler status.TextChanged, Sub() stages.Add(status.Text)
+                Find(Of Button)(c, "uibtnAutoTune").PerformClick()
+                Dim kp As Control = Find(Of Control)(c, "uiATResultsKp")
+                Assert.True(WaitFor(Function() kp.Text <> "", 60000), String.Join(" > ", stages) & " | " & String.Join(" | ", closer.Texts))
+                Assert.Equal({"Retrieving Gain", "Performing Step", "Estimating Time Contants"}, stages)
+                Assert.Equal("0.500", Find(Of Control)(c, "uiATResultsKg").Text)
+                ' Save Gains writes them to the VRM's AVR Ka, Kp, Ki and Kd.
+                Dim save As Button = Find(Of Button)(c, "uiSavePIDSettings")
+                Assert.True(WaitFor(Function() save.Enabled))
+                save.PerformClick()
+                Pump()
+                Dim gain = Function(key As UInteger) BitConverter.ToSingle(sim.Device.GetValue(key).Reverse().ToArray(), 0)
+                Assert.Equal(0.5, gain(1920204UI), 3)
+                Assert.Equal(CDbl(kp.Text), gain(1920201UI), 2)
+                Assert.Equal(CDbl(Find(Of Control)(c, "uiATResultsKi").Text), gain(1920202UI), 2)
+                Assert.Equal(CDbl(Find(Of Control)(c, "uiATResultsKd").Text), gain(1920203UI), 2)
+                Assert.Empty(closer.Texts)
+            Finally
+                DirectCast(c.View, Form).Close()
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -1,3 +1,5 @@
+Imports Basler.IXSATRO.Communications
+
 ''' <summary>
 ''' The breaker, system and I/O module screens (settings tree 2.20-2.21, 3.20-3.32, 6.10-6.15), each opened as the
 ''' settings explorer opens it, on the built database: the rules their controllers apply to their settings.
@@ -394,6 +396,47 @@ Public Class BreakerModuleScreenTests
             Assert.Equal("Emergency Stop", Find(Of Control)(panel, "uiEmergencyStopButton").Text)
             Close(panel)
             Assert.Empty(closer.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlPanel_OpensFromTheMeteringTree_AndInAutoModeGenBreakerCloseClosesTheDevicesBreaker()
+        ' The device runs generator breaker control (its configuration sent and loaded) in Auto mode (point 463 lit); its
+        ' close command closes the breaker (status point 464).
+        Using sim = StartDevice("--value", "600870309=00000001", "--value", "600870314=01", "--meter-setting", "600160007",
+                                "--value", "600160007=" & New String("0"c, 114) & "80" & New String("0"c, 396), "--command-point", "600880011=+464"),
+              closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim item = domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeAddress = "11")
+                Dim panel = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering), BaseMeterController)
+                panel.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.ViewName, item.ControllerName)
+                DirectCast(panel.View, Form).Show()
+                DirectCast(panel, BaseController).ViewActive = True
+                Assert.Equal("Generator Breaker Control", Find(Of Control)(panel, "uiBreakerConfig").Text)
+                ' The metering reads the device's points: the Auto Mode light comes on, and with it the breaker's group.
+                Dim autoLed = Find(Of BaslerLEDAndLabel)(panel, "uiAutoModeLed")
+                Assert.True(WaitFor(Function()
+                                        panel.UpdateViewControls()
+                                        Return autoLed.LEDState = 1
+                                    End Function), "Auto Mode light off")
+                Assert.True(Find(Of Control)(panel, "uiGenBrkrGroup").Enabled)
+                Dim clsBtn = Find(Of Button)(panel, "uiGenBrkrClsBtn")
+                Click(clsBtn)
+                Assert.Equal({CByte(1)}, sim.Device.GetValue(600880011UI))
+                Dim breakerLed = Find(Of BaslerLEDAndLabel)(panel, "uiGenBrkrStatusLed")
+                Assert.True(WaitFor(Function()
+                                        panel.UpdateViewControls()
+                                        Return breakerLed.LEDState = 1
+                                    End Function), "breaker light off")
+                Close(panel)
+                Assert.Equal(2, closer.Texts.Count) ' the read-all prompt and the button's own
+                Assert.Equal("Close Generator Breaker: Yes No Are you sure you want to close the generator breaker?", closer.Texts(1))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
         End Using
     End Sub
 

@@ -196,9 +196,8 @@ Public Class VrmScreenTests
     End Function
 
     <Fact>
-    Public Sub VrmControlPanel_StopTurnsTheDevicesSelfTuningOff()
-        ' The device is auto-tuning (self-tune mode 4, stop operation pending).
-        Using sim = StartDevice("--value", "432100112=04"), closer As New DialogCloser()
+    Public Sub VrmControlPanel_StopAsksThenStopsTheRegulator_AndTurnsTheDevicesSelfTuningOff()
+        Using sim = StartDevice(), closer As New DialogCloser()
             Dim domain As Domain = Connected(sim, closer)
             Try
                 Dim panel = OpenMeter(domain, domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = "VRM Control Panel"))
@@ -207,10 +206,36 @@ Public Class VrmScreenTests
                 ' The panel shows its buttons (the refresh before the view shows leaves them as they are).
                 Assert.True(stopBtn.Visible)
                 Assert.True(stopBtn.Enabled)
+                ' The device holds its self-tune mode (off); it is auto-tuning (mode 4, stop operation pending).
+                Assert.Equal(DeviceSimulator.Device.Encode("0", 0), sim.Device.GetValue(432100112UI))
+                sim.Device.SetValue(432100112UI, DeviceSimulator.Device.Encode("4", 0))
                 Click(stopBtn)
+                Assert.Equal(DeviceSimulator.Device.Encode("1", 0), sim.Device.GetValue(1920281UI))
                 Assert.Equal(DeviceSimulator.Device.Encode("0", 0), sim.Device.GetValue(432100112UI))
                 Close(panel)
                 Assert.Equal(2, closer.Texts.Count) ' the read-all prompt and the Stop button's own
+                Assert.Equal("Stop Regulator: Yes No Are you sure you want to stop the regulator?", closer.Texts(1))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VrmControlPanel_EachCommandButtonWritesItsCommand()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = Connected(sim, closer)
+            Try
+                Dim panel = OpenMeter(domain, domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = "VRM Control Panel"))
+                DirectCast(panel, BaseController).ViewActive = True
+                ' Each writes 1 to its command key (1920282-1920290, in this order).
+                Dim buttons = {"uiAVRBtn", "uiFCRBtn", "uiSetPP1Btn", "uiSetPP2Btn", "uiSetPP3Btn", "uiSetPP4Btn", "uiSetPP5Btn", "uiRaiseBtn", "uiLowerBtn"}
+                For i = 0 To buttons.Length - 1
+                    Click(Find(Of Button)(panel, buttons(i)))
+                    Assert.True(If(sim.Device.GetValue(CUInt(1920282 + i)), {}).SequenceEqual({CByte(1)}), buttons(i))
+                Next
+                Close(panel)
+                Assert.Equal(1, closer.Texts.Count) ' the read-all prompt only
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
             End Try
