@@ -285,7 +285,7 @@ Partial Public Class RegisteredMeteringController
     ''' </summary>
     Private Sub RegisterBinaryPoints(ByVal controller As BaseMeterController, ByVal settings As ArrayList, ByVal values As ArrayList)
         Dim points As New List(Of Integer)
-        controller.RegisterAdditionalBinaryPoints(points)
+        controller.RegisterAdditionalBinaryPointsStart(points)
         For Each ctl As Control In controller.View.ControlTable.Items
             Dim scrObj As ScreenObjectCollection.ScreenObjectItem = _app.GetScreenObject(controller.View, ctl, SettingsCollection.SettingCollectionTypeEnum.EditCopy)
             If scrObj IsNot Nothing AndAlso scrObj.HasValidSettingItem AndAlso scrObj.SettingKey = _regMtrApp.AllBinaryPointsKey AndAlso

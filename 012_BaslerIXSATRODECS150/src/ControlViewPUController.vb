@@ -136,6 +136,10 @@ Public Class ControlViewPUController
     binaryPoints.Add(App.Dac.BinaryPoints.GetBPI("DECSCONTROL_DECS_FCR_CONTROLLER_ACTIVE"))
     binaryPoints.Add(App.Dac.BinaryPoints.GetBPI("DECSCONTROL_DECS_VAR_CONTROLLER_ACTIVE"))
     binaryPoints.Add(App.Dac.BinaryPoints.GetBPI("DECSCONTROL_DECS_PF_CONTROLLER_ACTIVE"))
+    ' The lights' own points (InitLeds), so the unit answers their states too.
+    For Each led As BaslerLEDAndLabel In View.ControlTable.Items.OfType(Of BaslerLEDAndLabel)()
+      binaryPoints.Add(led.Bit)
+    Next
 
     MyBase.RegisterAdditionalBinaryPoints(binaryPoints)
   End Sub

@@ -455,6 +455,40 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewNam
 -- field '-1' includes no CC, so the explorer leaves it out (TreeItemEnabled) and lists the panel under '2' only.
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES
     ('00.09.00', 'Control Panel', 'ControlView', 'ControlViewController', '-1');
+-- Its command buttons (010 BaseController.SendButton): each writes its list value (SelectedListMapping) to its command
+-- key (free numbers, those the DECS-150's AppCommonKeys names where it names one), the device then showing it in the binary points the lights read: start/stop, AVR/manual, off/var/PF,
+-- preposition 1-3, raise/lower of the active setpoint, virtual switches 1-6 open/close; the setpoints it shows as the
+-- device meters them.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('StartStopList', 0, '0', 'Stop'), ('StartStopList', 1, '1', 'Start'), ('AvrManualList', 0, '0', 'AVR'),
+    ('AvrManualList', 1, '1', 'Manual'), ('PfVarModeList', 0, '0', 'Off'), ('PfVarModeList', 1, '1', 'Var'),
+    ('PfVarModeList', 2, '2', 'PF'), ('PrepositionList', 0, '1', 'Preposition 1'), ('PrepositionList', 1, '2', 'Preposition 2'),
+    ('PrepositionList', 2, '3', 'Preposition 3'), ('RaiseLowerList', 0, '1', 'Raise'), ('RaiseLowerList', 1, '2', 'Lower'),
+    ('VirtualSwitchList', 0, '0', 'Open'), ('VirtualSwitchList', 1, '1', 'Close');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting)
+    WITH v(View) AS (VALUES ('ControlView____'), ('ControlViewPU__')), s(i) AS (VALUES (1), (2), (3), (4), (5), (6)),
+    b(Ctl, Name, Key, List, Value) AS (VALUES ('uiStartBtn', 'DecsControl.StartStopRequest', '200050000', 'StartStopList', '1'),
+        ('uiStopBtn', 'DecsControl.StartStopRequest', '200050000', 'StartStopList', '0'),
+        ('uiAvrBtn', 'DecsControl.ManualEnabled', '200050002', 'AvrManualList', '0'),
+        ('uiManualBtn', 'DecsControl.ManualEnabled', '200050002', 'AvrManualList', '1'),
+        ('uiOffBtn', 'DecsControl.PfVarEnabled', '200050004', 'PfVarModeList', '0'),
+        ('uiVarBtn', 'DecsControl.PfVarEnabled', '200050004', 'PfVarModeList', '1'),
+        ('uiPfBtn', 'DecsControl.PfVarEnabled', '200050004', 'PfVarModeList', '2'),
+        ('uiSetPP1Btn', 'DecsControl.PrepositionRequest', '200050005', 'PrepositionList', '1'),
+        ('uiSetPP2Btn', 'DecsControl.PrepositionRequest', '200050005', 'PrepositionList', '2'),
+        ('uiSetPP3Btn', 'DecsControl.PrepositionRequest', '200050005', 'PrepositionList', '3'),
+        ('uiRaiseBtn', 'DecsControl.RaiseLowerRequest', '200050006', 'RaiseLowerList', '1'),
+        ('uiLowerBtn', 'DecsControl.RaiseLowerRequest', '200050006', 'RaiseLowerList', '2')
+        UNION ALL SELECT 'uiSw' || i || 'OpenBtn', 'VirtualSwitch.Switch' || i, CAST(200050039 + i AS TEXT), 'VirtualSwitchList', '0' FROM s
+        UNION ALL SELECT 'uiSw' || i || 'CloseBtn', 'VirtualSwitch.Switch' || i, CAST(200050039 + i AS TEXT), 'VirtualSwitchList', '1' FROM s),
+    sp(Ctl, Name, Key, Attr) AS (VALUES ('uiAVRSetpoint', 'AVR.Setpoint', '200000008', 'SetpointVoltage'),
+        ('uiFCRSetpoint', 'FCR.Setpoint', '200000000', 'SetpointCurrent'), ('uiFVRSetpoint', 'FVR.Setpoint', '200000032', 'SetpointFieldVoltage'),
+        ('uiVARSetpoint', 'VAR.Setpoint', '200000016', 'SetpointVar'), ('uiPFSetpoint', 'PF.Setpoint', '200000024', 'PF'))
+    SELECT View || ':' || Ctl, 2, Name, Key, 'List', (SELECT Description FROM ListMapping l WHERE l.Name = List AND EnumValue = Value)
+        || CASE WHEN Name LIKE 'VirtualSwitch%' THEN ' Virtual Switch ' || substr(Name, -1) ELSE '' END, 1, 6, List, Value, 0 FROM v, b
+    UNION ALL SELECT 'ControlView____:' || Ctl, 2, Name, Key, Attr, replace(Name, '.', ' '), 1, 0, '', '', 0 FROM sp;
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT DISTINCT SettingName, '0' FROM ObjectDefinitions
+    WHERE ObjectID LIKE 'ControlView____:ui%Btn' AND SettingName NOT IN (SELECT SettingName FROM DefaultRTSettings);
 
 -- The binary points the plug-in names (AppCommonBinaryPoints, controllers), numbered in name order.
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES

@@ -65,6 +65,10 @@ namespace DeviceSimulator
         /// <summary>Keys returned by the metering punts with their kept values (settings the device meters, e.g. its setpoints).</summary>
         public readonly List<uint> MeterSettings = new List<uint>();
 
+        /// <summary>Commands' effects (Program.cs): key -> "VALUE:POINT,..." (bits of the AllBitsBitmap field) or
+        /// "SETPOINT:STEP" (raise on 1, lower on 2).</summary>
+        public readonly Dictionary<uint, string> CommandBits = new Dictionary<uint, string>(), RaiseLower = new Dictionary<uint, string>();
+
         public string Model = "DEVICE";
 
         /// <summary>
@@ -184,8 +188,36 @@ namespace DeviceSimulator
                     SetValue(pair.Key, clear ? new byte[0] : pair.Value);
                     if (Is("SelfTuneMode", pair.Key)) _tuneRead = pair.Value.LastOrDefault() == 6 ? new int[2] : null;
                     if (Is("Save", pair.Key)) SaveCount++;
+                    PlayCommand(pair.Key, pair.Value.Aggregate(0L, (n, b) => n << 8 | b));
                     if (Is("Activate", pair.Key)) ActivateCount++;
                 }
+            }
+        }
+
+        /// <summary>A command's effect: the AllBitsBitmap points it sets or clears, the setpoint it raises or lowers.</summary>
+        private void PlayCommand(uint key, long value)
+        {
+            string effect;
+            uint field;
+            if (CommandBits.TryGetValue(key, out effect) && RoleKeys.TryGetValue("AllBitsBitmap", out field))
+                foreach (string[] vp in effect.Split(',').Select(e => e.Split(':')))
+                {
+                    int point = int.Parse(vp[1]);
+                    byte[] bits = GetValue(field) ?? new byte[0];
+                    if (bits.Length <= point / 8) Array.Resize(ref bits, point / 8 + 1);
+                    bits[point / 8] = (byte)(long.Parse(vp[0]) == value ? bits[point / 8] | 1 << point % 8 : bits[point / 8] & ~(1 << point % 8));
+                    SetValue(field, bits);
+                }
+            if (RaiseLower.TryGetValue(key, out effect) && (value == 1 || value == 2))
+            {
+                string[] sp = effect.Split(':');
+                uint setpoint = uint.Parse(sp[0]);
+                byte[] bytes = (byte[])(GetValue(setpoint) ?? new byte[4]).Clone();
+                if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
+                float step = float.Parse(sp[1], CultureInfo.InvariantCulture) * (value == 1 ? 1 : -1);
+                bytes = BitConverter.GetBytes(BitConverter.ToSingle(bytes, 0) + step);
+                if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
+                SetValue(setpoint, bytes);
             }
         }
 

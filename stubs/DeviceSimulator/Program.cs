@@ -12,6 +12,7 @@
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
 //        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
 //        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
+//        [--command-bits KEY=VALUE:POINT[,VALUE:POINT]...]... [--raise-lower KEY=SETPOINT:STEP]...
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
 // VrDataStream (the self-tune: Device.cs), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
@@ -24,6 +25,9 @@
 // The self-tune answers KgEstimate with --self-tune-kg (0.5) and StepOffsetFromEnd with
 // --self-tune-step-offset (480), the samples of its step. The punts return each --meter-key with a changing value and
 // each --meter-setting (a setting the device meters, e.g. a regulation setpoint) with its value as it stands.
+// A command plays its effect (none by default): a write to a --command-bits KEY sets each POINT of the AllBitsBitmap
+// field whose VALUE it wrote and clears the others (e.g. a mode command lights its mode); a write of 1 to a
+// --raise-lower KEY raises the SETPOINT key's value (a single) by STEP, a write of 2 lowers it.
 using System;
 using System.Globalization;
 using System.Net;
@@ -79,6 +83,8 @@ namespace DeviceSimulator
                     case "--cert-pages": device.CertPages = Array.ConvertAll(value.Split(','), uint.Parse); break;
                     case "--self-tune-kg": device.SelfTuneKg = value; break;
                     case "--self-tune-step-offset": device.SelfTuneStepOffset = int.Parse(value); break;
+                    case "--command-bits": device.CommandBits[uint.Parse(left)] = right; break;
+                    case "--raise-lower": device.RaiseLower[uint.Parse(left)] = right; break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }

@@ -1,4 +1,5 @@
 Imports Basler.IXSATRO.CustomControls
+Imports Basler.IXSATRO.Communications
 
 ''' <summary>The control panel of the metering explorer against the device stand-in.</summary>
 Public Class ControlPanelTests
@@ -34,6 +35,37 @@ Public Class ControlPanelTests
                 DirectCast(panel.View, Form).Close()
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlPanel_OverUsb_StartAndStopReachTheUnit_ItsLightsFollowTheUnit()
+        ' The unit plays start (DECS_START_STOP, point 32); manual (25) and preposition 1 (29) are on in its bit field.
+        Using sim = StartDevice("--value", "600160007=" & Bits(25, 29), "--command-bits", "200050000=1:32"), closer As New DialogCloser()
+            Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, "127.0.0.1:" & sim.Server.Port)
+            Dim domain As Domain = OpenNew()
+            Try
+                Dim device As DeviceDirectory = DeviceAt(sim)
+                device.DefaultConnectMethod = IConnection.ConnectionMethod.USB
+                domain.SetDeviceDirectory(device)
+                Assert.True(DirectCast(domain, IDeviceConnection).CreateConnection(IConnection.ConnectionMethod.USB, device), String.Join(" | ", closer.Texts))
+                domain.IsLiveMode = True
+                ' The panel the main window docks.
+                Dim led = Function(name As String) Find(Of BaslerLEDAndLabel)(domain.MainView, name).LEDState
+                Assert.True(WaitFor(Function() led("uiManualLed") = 1 AndAlso led("uiPP1Led") = 1, 10000), "manual/preposition 1 off")
+                Assert.Equal({0, 1}, {led("uiAvrLed"), led("uiStopLed")})
+                Find(Of Button)(domain.MainView, "uiStartBtn").PerformClick()
+                Assert.Equal(New Byte() {1}, sim.Device.GetValue(200050000UI))
+                Assert.True(WaitFor(Function() led("uiStartLed") = 1 AndAlso led("uiStopLed") = 0, 10000), "start light off")
+                ' Stop (asked first) stops the unit, after reading whether a self-tune runs.
+                Find(Of Button)(domain.MainView, "uiStopBtn").PerformClick()
+                Assert.Equal(New Byte() {0}, sim.Device.GetValue(200050000UI))
+                Assert.True(WaitFor(Function() led("uiStopLed") = 1, 10000), "stop light off")
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, Nothing)
             End Try
         End Using
     End Sub

@@ -281,6 +281,30 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub ControlPanel_ManualAndRaiseReachTheDevice_ItsLightAndSetpointFollow()
+        ' The device plays the commands: manual mode sets its MANUAL_AUTO point (74), raise steps its AVR setpoint 1 V.
+        Using sim = StartDevice("--command-bits", "200050002=1:74", "--raise-lower", "200050006=200000008:1", "--meter-setting", "200000008"),
+              closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                ' The panel the main window docks.
+                Dim manual = Find(Of BaslerLEDAndLabel)(domain.MainView, "uiManualLed"), avr = Find(Of BaslerLEDAndLabel)(domain.MainView, "uiAvrLed")
+                Dim setpoint = Find(Of BaslerMeterValue)(domain.MainView, "uiAVRSetpoint")
+                Assert.True(WaitFor(Function() Val(setpoint.Value) = 480.0 AndAlso avr.LEDState = 1, 10000), setpoint.Value)
+                Find(Of Button)(domain.MainView, "uiManualBtn").PerformClick()
+                Assert.Equal(New Byte() {1}, sim.Device.GetValue(200050002UI))
+                Assert.True(WaitFor(Function() manual.LEDState = 1 AndAlso avr.LEDState = 0, 10000), "manual light off")
+                Find(Of Button)(domain.MainView, "uiRaiseBtn").PerformClick()
+                Assert.True(WaitFor(Function() Val(setpoint.Value) = 481.0, 10000), setpoint.Value)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RealTimeMonitor_FrequencyResponseListsItsChoices()
         ' The monitor offers its tests connected to a device.
         Using sim = StartDevice(), closer As New DialogCloser()
