@@ -11,7 +11,8 @@
 //        [--meter-key KEY]... [--meter-setting KEY]... [--value KEY=HEX]... [--error-code NAME=CODE]...
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
 //        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
-//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES] [--command-point KEY=+POINT|KEY=-POINT]...
+//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
+//        [--command-bits KEY=VALUE:POINT[,VALUE:POINT]...]... [--raise-lower KEY=SETPOINT:STEP]...
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
 // VrDataStream (the self-tune: Device.cs), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
@@ -24,10 +25,10 @@
 // The self-tune answers KgEstimate with --self-tune-kg (0.5) and StepOffsetFromEnd with
 // --self-tune-step-offset (480), the samples of its step. The punts return each --meter-key with a changing value and
 // each --meter-setting (a setting the device meters, e.g. a regulation setpoint) with its value as it stands.
-// --command-point makes a write to KEY (a command) set (+) or clear (-) POINT in the AllBitsBitmap field, as the device
-// does (e.g. a breaker's close command lights its status point); a key may have several.
+// A command plays its effect (none by default): a write to a --command-bits KEY sets each POINT of the AllBitsBitmap
+// field whose VALUE it wrote and clears the others (e.g. a mode command lights its mode); a write of 1 to a
+// --raise-lower KEY raises the SETPOINT key's value (a single) by STEP, a write of 2 lowers it.
 using System;
-using System.Collections.Generic;
 using System.Globalization;
 using System.Net;
 using System.Threading;
@@ -71,10 +72,6 @@ namespace DeviceSimulator
                     case "--file-key": device.FileKeys.Add(uint.Parse(value)); break;
                     case "--meter-key": device.MeterKeys.Add(uint.Parse(value)); break;
                     case "--meter-setting": device.MeterSettings.Add(uint.Parse(value)); break;
-                    case "--command-point":
-                        if (!device.CommandPoints.ContainsKey(uint.Parse(left))) device.CommandPoints[uint.Parse(left)] = new List<KeyValuePair<int, bool>>();
-                        device.CommandPoints[uint.Parse(left)].Add(new KeyValuePair<int, bool>(Math.Abs(int.Parse(right)), !right.StartsWith("-")));
-                        break;
                     case "--value": device.SetValue(uint.Parse(left), Hex(right)); break;
                     case "--error-code": device.ErrorCodes[left] = int.Parse(right); break;
                     case "--access": device.InitialAccessLevel = int.Parse(value); break;
@@ -86,6 +83,8 @@ namespace DeviceSimulator
                     case "--cert-pages": device.CertPages = Array.ConvertAll(value.Split(','), uint.Parse); break;
                     case "--self-tune-kg": device.SelfTuneKg = value; break;
                     case "--self-tune-step-offset": device.SelfTuneStepOffset = int.Parse(value); break;
+                    case "--command-bits": device.CommandBits[uint.Parse(left)] = right; break;
+                    case "--raise-lower": device.RaiseLower[uint.Parse(left)] = right; break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }

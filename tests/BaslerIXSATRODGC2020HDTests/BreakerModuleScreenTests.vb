@@ -404,7 +404,7 @@ Public Class BreakerModuleScreenTests
         ' The device runs generator breaker control (its configuration sent and loaded) in Auto mode (point 463 lit); its
         ' close command closes the breaker (status point 464).
         Using sim = StartDevice("--value", "600870309=00000001", "--value", "600870314=01", "--meter-setting", "600160007",
-                                "--value", "600160007=" & New String("0"c, 114) & "80" & New String("0"c, 396), "--command-point", "600880011=+464"),
+                                "--value", "600160007=" & New String("0"c, 114) & "80" & New String("0"c, 396), "--command-bits", "600880011=1:464"),
               closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
