@@ -49,8 +49,9 @@ namespace DeviceSimulator
             { "SAVING IN PROGRESS", 5 }, { "OPERATION NOT PERMITTED", 6 }, { "OTHER RESTRICTED USER ONLINE", 7 },
         };
 
-        /// <summary>Keys with a role: Login, Logout, PortAccess, PortConnection, Save, Activate, the self-tune's and the
-        /// registered binary points' (UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap: RegisteredPointStates).</summary>
+        /// <summary>Keys with a role: Login, Logout, PortAccess, PortConnection, Save, Activate, the self-tune's, the
+        /// registered binary points' (UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap: RegisteredPointStates) and the
+        /// real-time monitor's ReadBuffer (MonitorRead).</summary>
         public readonly Dictionary<string, uint> RoleKeys = new Dictionary<string, uint>(StringComparer.OrdinalIgnoreCase);
 
         /// <summary>Login strings as the suite sends them (e.g. "user|password") and the level each grants.</summary>
@@ -96,6 +97,16 @@ namespace DeviceSimulator
         public int SelfTuneStepOffset = 480;
         private int[] _tuneRead;
 
+        /// <summary>
+        /// The real-time monitor (MonitorRead): the keys the suite writes each graph's channel to, in graph order (from
+        /// the database's ParameterSelection settings unless --monitor-selection names them), the meter key a channel
+        /// follows (--monitor-channel CHANNEL=KEY), and the samples of each graph a read takes (--monitor-samples, 24).
+        /// </summary>
+        public readonly List<uint> MonitorSelectionKeys = new List<uint>();
+        public readonly Dictionary<int, uint> MonitorChannels = new Dictionary<int, uint>();
+        public int MonitorSamples = 24;
+        private long _monitorSample;
+
         private readonly Dictionary<uint, byte[]> _values = new Dictionary<uint, byte[]>();
         private readonly object _lock = new object();
 
@@ -120,7 +131,8 @@ namespace DeviceSimulator
                     foreach (var pair in pairs)
                     {
                         byte[] value = Is("PortAccess", pair.Key) ? new[] { (byte)session.AccessLevel }
-                            : Is("BinaryPoints", pair.Key) ? RegisteredPointStates() ?? GetValue(pair.Key) : SelfTuneRead(pair.Key);
+                            : Is("BinaryPoints", pair.Key) ? RegisteredPointStates() ?? GetValue(pair.Key)
+                            : Is("ReadBuffer", pair.Key) ? MonitorRead() : SelfTuneRead(pair.Key);
                         if (value == null) reply.Errors.Add(new ErrorEntry(Code("INVALID KEY"), pair.Key));
                         else reply.Pairs.Add(new Pair(pair.Key, value));
                     }
@@ -133,12 +145,7 @@ namespace DeviceSimulator
                 case MeterHiLow:
                     MeterPunts++;
                     for (int i = 0; i < MeterKeys.Count; i++)
-                    {
-                        float reading = (float)(100.0 * Math.Sin(MeterPunts / 10.0 + i) + 100.0 * (i + 1));
-                        byte[] bytes = BitConverter.GetBytes(reading);
-                        if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
-                        reply.Pairs.Add(new Pair(MeterKeys[i], bytes));
-                    }
+                        reply.Pairs.Add(new Pair(MeterKeys[i], Single(MeterWave(i, MeterPunts))));
                     foreach (uint key in MeterSettings)
                         if (GetValue(key) != null) reply.Pairs.Add(new Pair(key, GetValue(key)));
                     byte[] states = RegisteredPointStates();
@@ -209,6 +216,46 @@ namespace DeviceSimulator
             return states;
         }
 
+        /// <summary>The value of the i-th meter key at punt t (a fraction between punts lies between their values).</summary>
+        private static double MeterWave(int i, double t) { return 100.0 * Math.Sin(t / 10.0 + i) + 100.0 * (i + 1); }
+
+        private static byte[] Single(double value)
+        {
+            byte[] bytes = BitConverter.GetBytes((float)value);
+            if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
+            return bytes;
+        }
+
+        /// <summary>
+        /// The real-time monitor's sampler: a read of the ReadBuffer key takes the next MonitorSamples samples of each
+        /// graph, a sample the big-endian single of each graph's channel in turn (graph 0, 1, ... as MonitorSelectionKeys
+        /// name them); a read spans one punt.
+        /// </summary>
+        private byte[] MonitorRead()
+        {
+            var samples = new List<byte>();
+            lock (_lock)
+                for (int n = 0; n < MonitorSamples; n++, _monitorSample++)
+                    foreach (uint key in MonitorSelectionKeys)
+                    {
+                        byte[] selected = GetValue(key) ?? new byte[0];
+                        samples.AddRange(Single(ChannelValue((int)selected.Aggregate(0u, (v, b) => v << 8 | b), (double)_monitorSample / MonitorSamples)));
+                    }
+            return samples.ToArray();
+        }
+
+        /// <summary>
+        /// A monitor channel's value at punt t: a channel that --monitor-channel joins to a meter key follows that key's
+        /// value in the punts; another channel c follows the wave of the c-th meter key; channel 0 (none) is 0.
+        /// </summary>
+        public double ChannelValue(int channel, double t)
+        {
+            uint key;
+            if (channel == 0) return 0.0;
+            int i = MonitorChannels.TryGetValue(channel, out key) && MeterKeys.Contains(key) ? MeterKeys.IndexOf(key) : channel - 1;
+            return MeterWave(i, t);
+        }
+
         private byte[] SelfTuneRead(uint key)
         {
             int stream = Is("VtDataStream", key) ? 0 : Is("VrDataStream", key) ? 1 : -1;
@@ -256,6 +303,7 @@ namespace DeviceSimulator
             if (!System.IO.File.Exists(path)) throw new System.IO.FileNotFoundException("Device database not found", path);
             var types = new Dictionary<string, int>(StringComparer.Ordinal);
             var defaults = new Dictionary<string, string>(StringComparer.Ordinal);
+            var selections = new SortedDictionary<string, uint>(StringComparer.Ordinal);
             int keys = 0, values = 0;
             using (var conn = new Mono.Data.Sqlite.SqliteConnection("Data Source=" + path + ";Read Only=True"))
             {
@@ -283,17 +331,19 @@ namespace DeviceSimulator
                         keys++;
                         string role = name.Substring(name.LastIndexOf('.') + 1).Replace("_", "").Replace(" ", "");
                         if (Array.IndexOf(Roles, role) >= 0 && !RoleKeys.ContainsKey(role)) RoleKeys[role] = key;
+                        if (role.StartsWith("ParameterSelection", StringComparison.Ordinal)) selections[name] = key;
                         if (type == 9) FileKeys.Add(key);
                         string data;
                         if ((tune.TryGetValue(role, out data) || defaults.TryGetValue(name, out data)) && GetValue(key) == null) { SetValue(key, Encode(data, type)); values++; }
                     }
                 }
             }
+            if (MonitorSelectionKeys.Count == 0) MonitorSelectionKeys.AddRange(selections.Values);
             return string.Format("{0}: {1} keys, {2} default values, {3} roles, {4} error codes", path, keys, values, RoleKeys.Count, ErrorCodes.Count);
         }
 
         private static readonly string[] Roles = { "Login", "Logout", "PortAccess", "PortConnection", "Save", "Activate",
-            "SelfTuneMode", "VtDataStream", "VrDataStream", "UsbSetBinaryPointMap", "BinaryPoints", "AllBitsBitmap" };
+            "SelfTuneMode", "VtDataStream", "VrDataStream", "UsbSetBinaryPointMap", "BinaryPoints", "AllBitsBitmap", "ReadBuffer" };
 
         private static List<string[]> Rows(System.Data.IDbConnection conn, string sql)
         {

@@ -12,9 +12,10 @@
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
 //        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
 //        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
+//        [--monitor-selection KEY]... [--monitor-channel CHANNEL=KEY]... [--monitor-samples N]
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
-// VrDataStream (the self-tune: Device.cs), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
+// VrDataStream (the self-tune: Device.cs), ReadBuffer (the real-time monitor's samples), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
 // binary points: the point list written to the first is kept as written; the punts, and a read of BinaryPoints,
 // answer with one bit for each listed point in that order, its bit in the AllBitsBitmap field, e.g.
 // --value 600160007=HEX). --discovery-port -1 turns discovery off; port 0 takes a
@@ -24,6 +25,11 @@
 // The self-tune answers KgEstimate with --self-tune-kg (0.5) and StepOffsetFromEnd with
 // --self-tune-step-offset (480), the samples of its step. The punts return each --meter-key with a changing value and
 // each --meter-setting (a setting the device meters, e.g. a regulation setpoint) with its value as it stands.
+// The real-time monitor: a read of the ReadBuffer key (the database's RealTimeMonitor.ReadBuffer, or --key ReadBuffer=K)
+// answers --monitor-samples (24) samples of each graph, a big-endian single per graph in turn, each graph's channel the
+// value last written to its selection key (--monitor-selection KEY in graph order; by default the database's
+// ParameterSelection settings in name order); --monitor-channel CHANNEL=KEY makes a channel follow a --meter-key's
+// value in the punts (a read spans one punt), another channel c follows the c-th meter key's wave, channel 0 is 0.
 using System;
 using System.Globalization;
 using System.Net;
@@ -79,6 +85,9 @@ namespace DeviceSimulator
                     case "--cert-pages": device.CertPages = Array.ConvertAll(value.Split(','), uint.Parse); break;
                     case "--self-tune-kg": device.SelfTuneKg = value; break;
                     case "--self-tune-step-offset": device.SelfTuneStepOffset = int.Parse(value); break;
+                    case "--monitor-selection": device.MonitorSelectionKeys.Add(uint.Parse(value)); break;
+                    case "--monitor-channel": device.MonitorChannels[int.Parse(left)] = uint.Parse(right); break;
+                    case "--monitor-samples": device.MonitorSamples = int.Parse(value); break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }
