@@ -1363,27 +1363,12 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewNam
 
 -- Real-time monitor (017 AnalysisView and AnalysisViewController on the Domain's IRTM, from the metering explorer):
 -- its time-per-division list (uiTimePerDivValue); six graphs, each plotting the parameter its uiParameterN selects (RTMParameterList, the ID the device streams);
--- power factor (17) is plotted on the folded axis (Domain.SpecialPointsProcessing / GetSpecialScaleLabel).
+-- power factor (17) is plotted on the folded axis (Domain.SpecialPointsProcessing / GetSpecialScaleLabel), on its fixed
+-- Y range; a parameter without a row here auto-scales (AnalysisViewController.GraphParameterChangeHandler: a row's
+-- limits are set even when blank, 0 to 0, which leaves the plot empty).
 CREATE TABLE RTMParameterMappingItems (ParameterDeviceData INTEGER NOT NULL PRIMARY KEY, Parameter TEXT NOT NULL,
     YAxisMax TEXT NOT NULL DEFAULT '', YAxisMin TEXT NOT NULL DEFAULT '');
 INSERT INTO RTMParameterMappingItems (ParameterDeviceData, Parameter, YAxisMax, YAxisMin) VALUES
-    (0, 'None', '', ''),
-    (1, 'Gen Vab', '', ''),
-    (2, 'Gen Vbc', '', ''),
-    (3, 'Gen Vca', '', ''),
-    (4, 'Gen Ia', '', ''),
-    (5, 'Gen Ib', '', ''),
-    (6, 'Gen Ic', '', ''),
-    (7, 'Field Voltage', '', ''),
-    (8, 'Field Current', '', ''),
-    (9, 'Bus Voltage', '', ''),
-    (10, 'Frequency', '', ''),
-    (11, 'kW', '', ''),
-    (12, 'kvar', '', ''),
-    (13, 'kVA', '', ''),
-    (14, 'Aux Input', '', ''),
-    (15, 'AVR Setpoint', '', ''),
-    (16, 'Control Output', '', ''),
     (17, 'Power Factor', '1', '-1');
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('RTMParameterList', 0, '0', 'None'),

@@ -72,6 +72,21 @@ Public Class ScreenControlTests
     End Sub
 
     <Fact>
+    Public Sub ParameterGraph_PlotFillsTheGraphsPlace_BelowItsHeader()
+        Using form As New Form With {.ClientSize = New Size(600, 400)}
+            Dim graph As New ParamGraphUC With {.Dock = DockStyle.Fill}
+            form.Controls.Add(graph)
+            form.Show()
+            Application.DoEvents()
+            ' The plot stands inside the graph below the parameter header and takes most of its height.
+            Dim within = Function(c As Control) graph.RectangleToClient(c.RectangleToScreen(c.ClientRectangle))
+            Dim plot As Rectangle = within(graph.ucZGph.uiGph)
+            Assert.True(graph.ClientRectangle.Contains(plot), $"{plot} in {graph.ClientRectangle}")
+            Assert.True(plot.Top >= within(graph.uiParameter).Bottom AndAlso plot.Height > 250 AndAlso plot.Width > 550, plot.ToString())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GroupBox_PlacesControlsInTheirColumns()
         Using form As New Form
             Dim box As New BaslerGroupBox With {.LayoutType = ContainerLayoutType.Columns, .NumberOfColumns = 2}

@@ -237,6 +237,90 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub RealTimeMonitor_StartDrawsTheChosenChannelAsTheDeviceSamplesIt()
+        ' Gen Ia (channel 4) follows the device's metered Ia.
+        Using sim = StartDevice("--meter-key", "300000003", "--monitor-channel", "4=300000003"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Dim meter As BaseMeterController = Nothing
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                meter = OpenMeter(domain, "Real Time Monitor")
+                ' The pane as a user widens it.
+                DirectCast(meter.View, Form).Size = New Size(800, 500)
+                Dim table As Control = Find(Of Control)(meter, "uiGraphTable")
+                ' The first graph's channel is chosen on its parameter list and goes to the device.
+                Dim parameter As ComboBox = Flatten(table.Controls(0)).OfType(Of ComboBox)().First(Function(c) c.Name = "uiParameter0")
+                parameter.SelectedIndex = parameter.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToList().IndexOf("Gen Ia")
+                Pump()
+                Assert.Equal(4, sim.Device.GetValue(432100300UI).Last())
+                Dim bar As MenuStrip = Flatten(meter.View).OfType(Of MenuStrip)().Single()
+                bar.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Start").PerformClick()
+                ' The graph draws the device's samples (1/240 s apart), as they move.
+                Dim graph As ZedGraph.ZedGraphControl = Flatten(table.Controls(0)).OfType(Of ZedGraph.ZedGraphControl)().First()
+                Assert.True(WaitFor(Function() graph.GraphPane.CurveList.Count > 0 AndAlso graph.GraphPane.CurveList(0).Points.Count >= 48))
+                Dim points As ZedGraph.IPointList = graph.GraphPane.CurveList(0).Points
+                Assert.Equal(1 / 240.0, points(0).X, 5)
+                Assert.Equal(sim.Device.ChannelValue(4, 0), points(0).Y, 3)
+                Assert.Equal(sim.Device.ChannelValue(4, 47 / 24.0), points(47).Y, 3)
+                Assert.NotEqual(points(0).Y, points(47).Y)
+                ' Its Y axis spans them.
+                Dim y As Double = points(47).Y
+                Assert.True(WaitFor(Function() graph.GraphPane.YAxis.Scale.Min <= y AndAlso y <= graph.GraphPane.YAxis.Scale.Max),
+                            $"{y} off {graph.GraphPane.YAxis.Scale.Min} - {graph.GraphPane.YAxis.Scale.Max}")
+            Finally
+                If meter IsNot Nothing Then
+                    ' The reader ends before the view closes.
+                    Flatten(meter.View).OfType(Of MenuStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Stop").PerformClick()
+                    Pump(1500)
+                    DirectCast(meter.View, Form).Close()
+                End If
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RealTimeMonitor_StoppedTracesSaved_OpenBringsThemBack()
+        Using sim = StartDevice("--meter-key", "300000000", "--monitor-channel", "1=300000000"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Dim meter As BaseMeterController = Nothing
+            Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "rtm-" & Guid.NewGuid().ToString("N") & ".gph")
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                meter = OpenMeter(domain, "Real Time Monitor")
+                Dim bar As MenuStrip = Flatten(meter.View).OfType(Of MenuStrip)().Single()
+                Dim press = Sub(text As String) bar.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = text).PerformClick()
+                Dim graph As ZedGraph.ZedGraphControl = Flatten(Find(Of Control)(meter, "uiGraphTable")).OfType(Of ZedGraph.ZedGraphControl)().First()
+                Dim trace = Function() If(graph.GraphPane.CurveList.Count = 0, New Double() {}, Enumerable.Range(0, graph.GraphPane.CurveList(0).Points.Count).Select(Function(i) graph.GraphPane.CurveList(0).Points(i).Y).ToArray())
+                press("Start")
+                Assert.True(WaitFor(Function() trace().Length >= 48))
+                press("Stop")
+                Dim save As ToolStripItem = bar.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Save")
+                Assert.True(WaitFor(Function() save.Enabled))
+                Dim saved As Double() = trace()
+                closer.FileName = file
+                press("Save")
+                Assert.True(WaitFor(Function() IO.File.Exists(file)), "saved " & String.Join(" | ", closer.Texts))
+                press("Clear")
+                Pump()
+                closer.FileName = file
+                press("Open")
+                graph = Flatten(Find(Of Control)(meter, "uiGraphTable")).OfType(Of ZedGraph.ZedGraphControl)().First()
+                Assert.True(WaitFor(Function() trace().Length > 0), String.Join(" | ", closer.Texts))
+                Assert.Equal(saved, trace())
+            Finally
+                If meter IsNot Nothing Then DirectCast(meter.View, Form).Close()
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+                IO.File.Delete(file)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RealTimeMonitor_StepResponseOpensFromItsToolbar_ShowingItsPages_AndStepsTheAvrSetpoint()
         ' The device meters its AVR setpoint, as the screen's metered setpoint shows it.
         Using sim = StartDevice("--meter-setting", "200000008"), closer As New DialogCloser()
