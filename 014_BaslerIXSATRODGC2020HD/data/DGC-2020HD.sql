@@ -3597,6 +3597,8 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- Six graphs, each plotting the parameter its selection names (the device data IDs of
 -- IDGC2020HD.ConfigProtectionParams; the power factors 33-35 on the folded axis, Domain.GetSpecialScaleLabel);
 -- data points read from 401900002 (GetReadDataPointsKey), time per division 401900003 (GetTimeDivisionKey).
+-- A sample every control task: Domain.GetSampleRateInSec takes the task rate (10000 us) times the sample time in
+-- thousandths (1000), 0.01 s, so a graph keeps 1800 s of 180000 samples.
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('RTMParameterList', 0, '', '0', 'None'), ('RTMParameterList', 1, '', '3', 'Battery Voltage'), ('RTMParameterList', 2, '', '6', 'Gen Hz'),
     ('RTMParameterList', 3, '', '7', 'Gen VAB'), ('RTMParameterList', 4, '', '33', 'Generator Power Factor'),
@@ -3617,7 +3619,7 @@ INSERT INTO DefaultSettings (SettingName, Data) SELECT 'RealTimeMonitor.Paramete
     UNION ALL SELECT 'RealTimeMonitor.TimeDiv', '1';
 WITH n(i, d) AS (VALUES (0, '7'), (1, '33'), (2, '6'), (3, '34'), (4, '3'), (5, '0'))
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT 'RealTimeMonitor.ParameterSelection' || i, d FROM n
-    UNION ALL SELECT 'RealTimeMonitor.TimeDiv', '1' UNION ALL SELECT 'RealTimeMonitor.RealTimeMonitorSampleTime', '10';
+    UNION ALL SELECT 'RealTimeMonitor.TimeDiv', '1' UNION ALL SELECT 'RealTimeMonitor.RealTimeMonitorSampleTime', '1000';
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('7.5', 'Real Time Monitor', 'AnalysisView', 'AppAnalysisViewController');
 -- (mta) The energy editor (designer MeterEnergyEditor, by the source's suffix) edits the totals its source's meter shows.

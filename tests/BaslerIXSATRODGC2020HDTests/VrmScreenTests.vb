@@ -242,6 +242,34 @@ Public Class VrmScreenTests
     End Sub
 
     <Fact>
+    Public Sub RealTimeMonitor_SamplesEveryControlTask_ARunDrawsTheDevicesSamples()
+        ' Gen VAB (7, the first graph's channel) follows the device's metered Vab.
+        Using sim = StartDevice("--meter-key", "408100000", "--monitor-channel", "7=408100000"), closer As New DialogCloser()
+            Dim domain As Domain = Connected(sim, closer)
+            Dim rtm As BaseMeterController = Nothing
+            Try
+                ' A sample each 10 ms control task: a graph keeps 1800 s of 180000 samples.
+                Assert.Equal(0.01, domain.GetSampleRateInSec(), 6)
+                rtm = OpenMeter(domain, domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeNodeName = "Real Time Monitor"))
+                Dim bar As MenuStrip = Flatten(rtm.View).OfType(Of MenuStrip)().Single()
+                bar.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Start").PerformClick()
+                Dim graph = Find(Of Control)(rtm, "uiGraphTable").Controls.OfType(Of ParamGraphUC)().First().ucZGph.uiGph
+                Assert.True(WaitFor(Function() graph.GraphPane.CurveList.Count > 0 AndAlso graph.GraphPane.CurveList(0).Points.Count >= 48))
+                Dim points As ZedGraph.IPointList = graph.GraphPane.CurveList(0).Points
+                Assert.Equal({0.01, 0.48}, {points(0).X, points(47).X}.Select(Function(x) Math.Round(x, 4)))
+                Assert.Equal(sim.Device.ChannelValue(7, 47 / 24.0), points(47).Y, 3)
+            Finally
+                If rtm IsNot Nothing Then
+                    Flatten(rtm.View).OfType(Of MenuStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Stop").PerformClick()
+                    Pump(1500)
+                    Close(rtm)
+                End If
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RealTimeMonitorParameters_DrawsItsParameterGroups()
         ' The groups (Generator, Bus, System) have no parameter to plot, so their rows are drawn without plot boxes.
         Dim faults As New List(Of Exception)
