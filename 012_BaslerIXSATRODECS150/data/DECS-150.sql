@@ -1732,3 +1732,32 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('StartupView', 'SoftStartSecondary.SoftStartSecondaryTime', 'NumericTextBox', 5, 'Time', -1, 'M', '');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('3.20', 'Startup', 'StartupView', '', 'StartupController', 0);
+
+-- Real-time monitor (017 AnalysisView and AnalysisViewController on the Domain's IRTM, from the metering explorer), as
+-- the DECS-250's: its time-per-division list (uiTimePerDivValue); four graphs, graph n plotting the parameter its
+-- uiParameter(n-1) selects (ParameterSelection1-4, Domain.GetRTMParamSettingValue; RTMParameterList, the ID the device
+-- streams), power factor (17) on the folded axis on its fixed Y range (the others auto-scale); the samples read from
+-- ReadBuffer.
+CREATE TABLE RTMParameterMappingItems (ParameterDeviceData INTEGER NOT NULL PRIMARY KEY, Parameter TEXT NOT NULL,
+    YAxisMax TEXT NOT NULL DEFAULT '', YAxisMin TEXT NOT NULL DEFAULT '');
+INSERT INTO RTMParameterMappingItems (ParameterDeviceData, Parameter, YAxisMax, YAxisMin) VALUES (17, 'Power Factor', '1', '-1');
+WITH p(i, Name) AS (VALUES (0, 'None'), (1, 'Gen Vab'), (2, 'Gen Vbc'), (3, 'Gen Vca'), (4, 'Gen Ia'), (5, 'Gen Ib'),
+    (6, 'Gen Ic'), (7, 'Field Voltage'), (8, 'Field Current'), (9, 'Bus Voltage'), (10, 'Frequency'), (11, 'kW'),
+    (12, 'kvar'), (13, 'kVA'), (14, 'Aux Input'), (15, 'AVR Setpoint'), (16, 'Control Output'), (17, 'Power Factor'))
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) SELECT 'RTMParameterList', i, CAST(i AS TEXT), Name FROM p;
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('RTMTimeDivList', 0, '1', '1 s'), ('RTMTimeDivList', 1, '2', '2 s'),
+    ('RTMTimeDivList', 2, '5', '5 s'), ('RTMTimeDivList', 3, '10', '10 s'), ('RTMTimeDivList', 4, '30', '30 s'), ('RTMTimeDivList', 5, '60', '60 s');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('RTMBuffer', 'RTMBuffer', 'FileStream', '', '', '', '', '');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
+                               ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AnalysisView___:uiParameter0', 2, 'RealTimeMonitor.ParameterSelection1', '432100301', 'List', 'RTM Graph 1 Parameter', 1, 6, 'RTMParameterList', 0),
+    ('AnalysisView___:uiParameter1', 2, 'RealTimeMonitor.ParameterSelection2', '432100302', 'List', 'RTM Graph 2 Parameter', 1, 6, 'RTMParameterList', 0),
+    ('AnalysisView___:uiParameter2', 2, 'RealTimeMonitor.ParameterSelection3', '432100303', 'List', 'RTM Graph 3 Parameter', 1, 6, 'RTMParameterList', 0),
+    ('AnalysisView___:uiParameter3', 2, 'RealTimeMonitor.ParameterSelection4', '432100304', 'List', 'RTM Graph 4 Parameter', 1, 6, 'RTMParameterList', 0),
+    ('RealTimeMonitor.ReadBuffer', 0, 'RealTimeMonitor.ReadBuffer', '432100310', 'RTMBuffer', 'RTM Data Points', 1, 6, '', 0),
+    ('AnalysisView___:uiTimePerDivValue', 2, 'RealTimeMonitor.TimeDiv', '432100311', 'List', 'RTM Time Division', 1, 6, 'RTMTimeDivList', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RealTimeMonitor.ParameterSelection1', '1'), ('RealTimeMonitor.ParameterSelection2', '4'),
+    ('RealTimeMonitor.ParameterSelection3', '7'), ('RealTimeMonitor.ParameterSelection4', '10'), ('RealTimeMonitor.TimeDiv', '1');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('27', 'Real Time Monitor', 'AnalysisView', 'AnalysisViewController');

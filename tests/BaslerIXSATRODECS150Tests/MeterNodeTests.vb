@@ -36,6 +36,49 @@ Public Class MeterNodeTests
     End Sub
 
     <Fact>
+    Public Sub RealTimeMonitor_OverUsb_DrawsTheChosenChannelAsTheDeviceSamplesIt()
+        ' Frequency (channel 10) follows the device's metered frequency.
+        Using sim = StartDevice("--meter-key", "300000010", "--monitor-channel", "10=300000010"), closer As New DialogCloser()
+            Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, "127.0.0.1:" & sim.Server.Port)
+            Dim domain As Domain = OpenNew()
+            Dim meter As BaseMeterController = Nothing
+            Try
+                Dim device As Basler.IXSATRO.Communications.DeviceDirectory = DeviceAt(sim)
+                device.DefaultConnectMethod = Basler.IXSATRO.Communications.IConnection.ConnectionMethod.USB
+                domain.SetDeviceDirectory(device)
+                Assert.True(DirectCast(domain, IDeviceConnection).CreateConnection(Basler.IXSATRO.Communications.IConnection.ConnectionMethod.USB, device), String.Join(" | ", closer.Texts))
+                ' The metering explorer's Real Time Monitor, in a pane as a user widens it.
+                meter = OpenMeter(domain, "Real Time Monitor")
+                DirectCast(meter.View, Form).Size = New Size(800, 500)
+                Dim table As Control = Find(Of Control)(meter, "uiGraphTable")
+                ' The first graph's channel is chosen on its list and goes to the device.
+                Dim parameter As ComboBox = Flatten(table.Controls(0)).OfType(Of ComboBox)().First(Function(c) c.Name = "uiParameter0")
+                parameter.SelectedIndex = parameter.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToList().IndexOf("Frequency")
+                Pump()
+                Assert.Equal(10, sim.Device.GetValue(432100301UI).Last())
+                Dim bar As MenuStrip = Flatten(meter.View).OfType(Of MenuStrip)().Single()
+                bar.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Start").PerformClick()
+                ' The graph draws the device's samples, 1/240 s apart.
+                Dim graph As ZedGraph.ZedGraphControl = Flatten(table.Controls(0)).OfType(Of ZedGraph.ZedGraphControl)().First()
+                Assert.True(WaitFor(Function() graph.GraphPane.CurveList.Count > 0 AndAlso graph.GraphPane.CurveList(0).Points.Count >= 48))
+                Dim points As ZedGraph.IPointList = graph.GraphPane.CurveList(0).Points
+                Assert.Equal(48 / 240.0, points(47).X, 5)
+                Assert.Equal(sim.Device.ChannelValue(10, 47 / 24.0), points(47).Y, 3)
+            Finally
+                If meter IsNot Nothing Then
+                    ' The reader ends before the view closes.
+                    Flatten(meter.View).OfType(Of MenuStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Stop").PerformClick()
+                    Pump(1500)
+                    DirectCast(meter.View, Form).Close()
+                End If
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Environment.SetEnvironmentVariable(USBIOCOMInterOp.DeviceLinkStandIn.AddressVariable, Nothing)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MeterNodes_DeviceInfoShortVersionOutsideTestMode_PowerBlankInUsbPowerOnlyMode()
         Using sim = StartDevice(), closer As New DialogCloser()
             Dim domain As Domain = StartDomain()
