@@ -13,9 +13,10 @@
 //        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
 //        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
 //        [--command-bits KEY=VALUE:POINT[,VALUE:POINT]...]... [--raise-lower KEY=SETPOINT:STEP]...
+//        [--monitor-selection KEY]... [--monitor-channel CHANNEL=KEY]... [--monitor-samples N]
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
-// VrDataStream (the self-tune: Device.cs), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
+// VrDataStream (the self-tune: Device.cs), ReadBuffer (the real-time monitor's samples), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
 // binary points: the point list written to the first is kept as written; the punts, and a read of BinaryPoints,
 // answer with one bit for each listed point in that order, its bit in the AllBitsBitmap field, e.g.
 // --value 600160007=HEX). --discovery-port -1 turns discovery off; port 0 takes a
@@ -28,6 +29,11 @@
 // A command plays its effect (none by default): a write to a --command-bits KEY sets each POINT of the AllBitsBitmap
 // field whose VALUE it wrote and clears the others (e.g. a mode command lights its mode); a write of 1 to a
 // --raise-lower KEY raises the SETPOINT key's value (a single) by STEP, a write of 2 lowers it.
+// The real-time monitor: a read of the ReadBuffer key (the database's RealTimeMonitor.ReadBuffer, or --key ReadBuffer=K)
+// answers --monitor-samples (24) samples of each graph, a big-endian single per graph in turn, each graph's channel the
+// value last written to its selection key (--monitor-selection KEY in graph order; by default the database's
+// ParameterSelection settings in name order); --monitor-channel CHANNEL=KEY makes a channel follow a --meter-key's
+// value in the punts (a read spans one punt), another channel c follows the c-th meter key's wave, channel 0 is 0.
 using System;
 using System.Globalization;
 using System.Net;
@@ -85,6 +91,9 @@ namespace DeviceSimulator
                     case "--self-tune-step-offset": device.SelfTuneStepOffset = int.Parse(value); break;
                     case "--command-bits": device.CommandBits[uint.Parse(left)] = right; break;
                     case "--raise-lower": device.RaiseLower[uint.Parse(left)] = right; break;
+                    case "--monitor-selection": device.MonitorSelectionKeys.Add(uint.Parse(value)); break;
+                    case "--monitor-channel": device.MonitorChannels[int.Parse(left)] = uint.Parse(right); break;
+                    case "--monitor-samples": device.MonitorSamples = int.Parse(value); break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }
