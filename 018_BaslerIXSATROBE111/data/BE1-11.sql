@@ -382,6 +382,13 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('BuildConfig', 2, 'BuildConfig', '600230011', 'Count', 'Build Configuration', 1, 0, '', 0),
     ('BuildConfig.MOverlayStyle', 1, 'BuildConfig.MOverlayStyle', '', 'OnOff', 'Motor Overlay Style', 1, 1, '', 0);
 
+-- The firmware file of a device package (manifest id UploadFirmware, AppRules.DeviceFirmware), looked up by the uploader
+-- (028 PackageUploadManager.SetFMArgsKeys): ControlSpecificData = file key, post-upload reboot and status requests
+-- (none), their keys; no pre-upload version key. Nothing in the code names the file key: a free number beside the
+-- command keys.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting) VALUES
+    ('UploadFirmware', 0, 'UploadFirmware', '', 'Command', 'Application Firmware', 0, 6, '2147549188,0,0,,', 0);
+
 -- A new file's settings (a feeder: the application letter is the eighth character, StyleParser reads the parts
 -- from there on). The device stand-in (--dat) also starts its keys from these.
 INSERT INTO DefaultSettings (SettingName, Data) VALUES

@@ -455,6 +455,53 @@ Public Class JobTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Comm > Upload Device Files while connected: a file that is no device package is refused; then the user opens a
+    ''' BE1-11 firmware package, ticks its file, uploads and confirms; the file arrives whole at the device's firmware file
+    ''' key and the uploader reports success.
+    ''' </summary>
+    <Fact>
+    Public Sub UploadDeviceFiles_SendsTheFirmwareToTheDevice()
+        Dim image(2999) As Byte
+        Call New Random(11).NextBytes(image)
+        Dim package As String = MakePackage("BE1-11", "be111.bin", "BE1-11 Firmware",
+            "<type>Firmware</type><id>UploadFirmware</id><firmware_type>" & CInt(Basler.DeviceDataLibrary.IDeviceData.ProductTypes.ColdFireGenII) & "</firmware_type><version>1.14.00.00.01</version><boot_version>1.00.00.00.1</boot_version>", image)
+        Dim notAPackage As String = Path.GetTempFileName()
+        File.WriteAllText(notAPackage, "BE1-11 settings")
+        Dim status As New List(Of String), shownAsFailed As Boolean
+        Const firmwareKey As UInteger = 2147549188UI
+        Using sim = StartDevice("--file-key", firmwareKey.ToString()), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Try
+                Assert.True(Connect(domain, sim))
+                closer.Handle("DevicePackageView", Sub(f) f.BeginInvoke(New MethodInvoker(
+                    Sub()
+                        closer.FileName = notAPackage
+                        Click(Find(Of Control)(f, "uiOpenPackage"))
+                        closer.FileName = package
+                        Click(Find(Of Control)(f, "uiOpenPackage"))
+                        Find(Of HMICheckedTreeView)(f, "uiPackageFiles").Nodes(0).Checked = True
+                        Click(Find(Of Control)(f, "uiUploadButton"))
+                        Dim list As ListBox = Find(Of ListBox)(f, "uiStatusList")
+                        status.AddRange(list.Items.Cast(Of Object)().Select(Function(i) i.ToString()))
+                        shownAsFailed = list.BackColor = Color.Red
+                        Click(Find(Of Control)(f, "uiClose"))
+                    End Sub)))
+                domain.ProcessShellCommand(ShellCommands.Command.CommUploadDeviceFiles)
+                Console.WriteLine("device files: " & String.Join(" | ", closer.Texts.Concat(status)))
+                Assert.Contains(closer.Texts, Function(t) t.Contains("Failed to extract files from device package!"))
+                Assert.Equal(image, sim.Device.GetValue(firmwareKey))
+                Assert.Contains(StatusUtils.GetStatusMessageString(IStatusView.StatusMessages.FirmwareSendSuccess), status.Single())
+                Assert.False(shownAsFailed)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                File.Delete(package)
+                File.Delete(notAPackage)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CertificateUpload_ThePemKeyAndCertificateGoToTheirPages_ThenTheConnectionCloses()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "be111-cert-" & Guid.NewGuid().ToString("N"))
