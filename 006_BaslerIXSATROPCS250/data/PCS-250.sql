@@ -235,6 +235,11 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     UNION ALL SELECT 'Access_Control.UnsecuredAccess' || (i + 1), 4, 'Access_Control.UnsecuredAccess' || (i + 1), CAST(600070081 + 2 * i AS TEXT), 'AccessLevel', 'Unsecured Access ' || (i + 1), 6, 6, 0 FROM n WHERE i < 15
     UNION ALL SELECT 'Access_Control.SecuredAccess' || (i + 1), 4, 'Access_Control.SecuredAccess' || (i + 1), CAST(600070082 + 2 * i AS TEXT), 'AccessLevel', 'Secured Access ' || (i + 1), 6, 6, 0 FROM n WHERE i < 15;
 
+-- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- kept from the device by the live custom read.
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('AppVersionInfo', '', 1, '0+'),
+    ('BootVersionInfo', '', 1, '0+'), ('AppBuildInfo', '', 1, '0+'), ('SerialNum', '', 1, '0+'), ('AppPartNum', '', 1, '0+');
+
 -- A new file's settings. The device stand-in (--dat) also starts its keys from these values.
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('AppVersionList', '1'), ('AppVersionInfo', '1.00.01.00.1'), ('AppBuildInfo', '2026-01-15'),

@@ -507,6 +507,10 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '4')
 INSERT OR IGNORE INTO DefaultRTSettings (SettingName, Data)
     SELECT SettingName, CASE WHEN ElementAttribute IN ('Text', 'Password', 'File') THEN '' ELSE '0' END
     FROM ObjectDefinitions WHERE ObjectType IN (2, 5);
+-- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- kept from the device by the live custom read.
+UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+' WHERE SettingName IN ('AppVersionInfo', 'BootVersionInfo',
+    'AppBuildInfo', 'SerialNum', 'AppPartNum', 'LanguageModuleVersion', 'LanguageModulePartNum');
 
 -- The default logic: empty PLC code and an empty diagram as the logic designer stores it (zlib-compressed XML:
 -- <LogicGraph Device="IEM-2020 Logic" Version="VER=01" PLCVerification="NA" LastPartID="-1" LastOutputID="0" />).

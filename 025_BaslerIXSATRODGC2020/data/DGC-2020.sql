@@ -273,6 +273,12 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     -- The device's logic picture until one is uploaded: the text DEFAULT (as the device stand-in's file key holds it).
     ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54');
 
+-- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- kept from the device by the live custom read.
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('AppVersionInfo', '', 1, '0+'),
+    ('BootVersionInfo', '', 1, '0+'), ('AppBuildInfo', '', 1, '0+'), ('SerialNum', '', 1, '0+'), ('AppPartNum', '', 1, '0+'),
+    ('LanguageModuleVersion', '', 1, '0+'), ('LanguageModulePartNum', '', 1, '0+');
+
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
 -- Also the values Domain reads from the live collection (style number, input functions, status bitmap).
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '27'), ('HardwareVersionList', '3'),

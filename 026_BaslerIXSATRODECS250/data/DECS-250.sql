@@ -342,6 +342,10 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '8')
     ('SystemConfig.SystemUnits', '0'), ('SystemConfig.NOM_FREQ', '60'),
     ('GenMetering.Vab', '0'), ('GenMetering.Ia', '0'), ('GenMetering.Frequency', '0'),
     ('GenMetering.VabPU', '0'), ('GenMetering.IaPU', '0'), ('GenMetering.FrequencyPU', '0');
+-- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- kept from the device by the live custom read.
+UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+'
+    WHERE SettingName IN ('AppVersionInfo', 'BootVersionInfo', 'AppBuildInfo', 'SerialNum', 'AppPartNum');
 
 -- Live metering values (MeterGeneratorView, MeterGeneratorPUView): read from the device, never written.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES

@@ -90,6 +90,10 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '1');
+-- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- kept from the device by the live custom read.
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('AppVersionInfo', '', 1, '0+'),
+    ('BootVersionInfo', '', 1, '0+'), ('AppBuildInfo', '', 1, '0+'), ('SerialNum', '', 1, '0+'), ('AppPartNum', '', 1, '0+');
 
 -- Run when a settings file opens (BaseDomain -> SettingsCollection.ProcessSpecialOperations): the text settings
 -- whose commas are removed.

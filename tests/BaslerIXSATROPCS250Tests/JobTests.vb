@@ -343,6 +343,41 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' File > Print while connected: the preview opens, its header giving the device's application version and serial
+    ''' number, which it reads from the live collection (Report.AddHeaderData).
+    ''' </summary>
+    <Fact>
+    Public Sub Settings_PrintPreviewOpensConnected_ItsHeaderGivingTheDevicesInfo()
+        Using sim As DeviceSimulator.Simulator = StartDevice("--value", "2147549225=" & Ascii("P0000042"), "--value", "2147549220=" & Ascii("1.02.03.00.1"))
+            Dim domain As Domain = OpenNew()
+            Dim csv As String = Path.GetTempFileName()
+            Using closer As New DialogCloser(), timer As New Timer With {.Interval = 200}
+                ' The preview is modal: once shown, its document is exported and it is closed.
+                AddHandler timer.Tick, Sub()
+                                           Dim preview = Application.OpenForms.OfType(Of SettingsPrintPreview)().FirstOrDefault(Function(f) f.Visible)
+                                           If preview Is Nothing Then Return
+                                           timer.Stop()
+                                           Flatten(preview).OfType(Of DevExpress.XtraPrinting.Control.PrintControl)().Single().PrintingSystem.ExportToCsv(csv)
+                                           preview.Close()
+                                       End Sub
+                Try
+                    Connect(domain, sim, closer)
+                    Assert.True(WaitFor(Function() domain.GetRTSettingValue("SerialNum") = "P0000042"), "no serial number read live")
+                    timer.Start()
+                    domain.ProcessShellCommand(ShellCommands.Command.Print)
+                    Dim header As String = File.ReadAllText(csv)
+                    Assert.Matches("Application Version :  ,+1\.02\.03", header)
+                    Assert.Matches("Serial Number :  ,+P0000042", header)
+                Finally
+                    domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                    domain.MainView.Close()
+                    File.Delete(csv)
+                End Try
+            End Using
+        End Using
+    End Sub
+
     Friend Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator, closer As DialogCloser) As Boolean
         ' File > New opens the logic view, whose designer builds its diagram 500 ms after activation (024
         ' LogicDesignerController.ViewActivated); as a user does, the connection waits for it, so the jobs after it
