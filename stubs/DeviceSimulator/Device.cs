@@ -49,8 +49,9 @@ namespace DeviceSimulator
             { "SAVING IN PROGRESS", 5 }, { "OPERATION NOT PERMITTED", 6 }, { "OTHER RESTRICTED USER ONLINE", 7 },
         };
 
-        /// <summary>Keys with a role: Login, Logout, PortAccess, PortConnection, Save, Activate, the self-tune's and the
-        /// registered binary points' (UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap: RegisteredPointStates).</summary>
+        /// <summary>Keys with a role: Login, Logout, PortAccess, PortConnection, Save, Activate, the self-tune's, the
+        /// registered binary points' (UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap: RegisteredPointStates) and the
+        /// registered metering's (EthernetAddHigh, EthernetAddMed, EthernetAddLow, EthernetClear: Registered).</summary>
         public readonly Dictionary<string, uint> RoleKeys = new Dictionary<string, uint>(StringComparer.OrdinalIgnoreCase);
 
         /// <summary>Login strings as the suite sends them (e.g. "user|password") and the level each grants.</summary>
@@ -64,6 +65,16 @@ namespace DeviceSimulator
 
         /// <summary>Keys returned by the metering punts with their kept values (settings the device meters, e.g. its setpoints).</summary>
         public readonly List<uint> MeterSettings = new List<uint>();
+
+        /// <summary>
+        /// Registered metering: the keys written to the EthernetAddHigh, EthernetAddMed and EthernetAddLow keys (text,
+        /// eight hex digits a key), added to what they hold until a write to EthernetClear; the high rate punt returns
+        /// the high ones, the others the high ones and their own, each with its kept value.
+        /// </summary>
+        public readonly Dictionary<string, List<uint>> Registered = new Dictionary<string, List<uint>>
+        {
+            { "EthernetAddHigh", new List<uint>() }, { "EthernetAddMed", new List<uint>() }, { "EthernetAddLow", new List<uint>() },
+        };
 
         public string Model = "DEVICE";
 
@@ -141,6 +152,10 @@ namespace DeviceSimulator
                     }
                     foreach (uint key in MeterSettings)
                         if (GetValue(key) != null) reply.Pairs.Add(new Pair(key, GetValue(key)));
+                    string rate = command == MeterHiMed ? "EthernetAddMed" : command == MeterHiLow ? "EthernetAddLow" : null;
+                    lock (Registered)
+                        foreach (uint key in Registered["EthernetAddHigh"].Concat(rate == null ? new List<uint>() : Registered[rate]))
+                            if (GetValue(key) != null && !MeterKeys.Contains(key) && !MeterSettings.Contains(key)) reply.Pairs.Add(new Pair(key, GetValue(key)));
                     byte[] states = RegisteredPointStates();
                     if (states != null && RoleKeys.ContainsKey("BinaryPoints")) reply.Pairs.Add(new Pair(RoleKeys["BinaryPoints"], states));
                     break;
@@ -183,6 +198,17 @@ namespace DeviceSimulator
                     bool clear = Array.IndexOf(CertPages, pair.Key) >= 0 && pair.Value.Length == 1 && pair.Value[0] == 0;
                     SetValue(pair.Key, clear ? new byte[0] : pair.Value);
                     if (Is("SelfTuneMode", pair.Key)) _tuneRead = pair.Value.LastOrDefault() == 6 ? new int[2] : null;
+                    lock (Registered)
+                    {
+                        foreach (var list in Registered)
+                            if (Is(list.Key, pair.Key))
+                                for (int i = 0; i + 8 <= text.Length; i += 8)
+                                {
+                                    uint key = uint.Parse(text.Substring(i, 8), NumberStyles.HexNumber);
+                                    if (!list.Value.Contains(key)) list.Value.Add(key);
+                                }
+                        if (Is("EthernetClear", pair.Key)) foreach (var list in Registered.Values) list.Clear();
+                    }
                     if (Is("Save", pair.Key)) SaveCount++;
                     if (Is("Activate", pair.Key)) ActivateCount++;
                 }
@@ -293,7 +319,8 @@ namespace DeviceSimulator
         }
 
         private static readonly string[] Roles = { "Login", "Logout", "PortAccess", "PortConnection", "Save", "Activate",
-            "SelfTuneMode", "VtDataStream", "VrDataStream", "UsbSetBinaryPointMap", "BinaryPoints", "AllBitsBitmap" };
+            "SelfTuneMode", "VtDataStream", "VrDataStream", "UsbSetBinaryPointMap", "BinaryPoints", "AllBitsBitmap",
+            "EthernetAddHigh", "EthernetAddMed", "EthernetAddLow", "EthernetClear" };
 
         private static List<string[]> Rows(System.Data.IDbConnection conn, string sql)
         {

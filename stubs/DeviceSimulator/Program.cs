@@ -17,7 +17,9 @@
 // VrDataStream (the self-tune: Device.cs), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
 // binary points: the point list written to the first is kept as written; the punts, and a read of BinaryPoints,
 // answer with one bit for each listed point in that order, its bit in the AllBitsBitmap field, e.g.
-// --value 600160007=HEX). --discovery-port -1 turns discovery off; port 0 takes a
+// --value 600160007=HEX), or EthernetAddHigh, EthernetAddMed, EthernetAddLow, EthernetClear (registered metering: the keys
+// written to the first three, eight hex digits a key, are added to the punts with their kept values, the high ones to
+// every punt, the others to their own rate's, until a write to EthernetClear). --discovery-port -1 turns discovery off; port 0 takes a
 // free port. The certificate pages (file keys) are named by the read of key
 // 2147549248 (Device.SecurityKeysKey): TYPE is None (the read is refused), PKI_PCKS12 (the default),
 // PKI_PCKS12_CERTIFICATE or PKI_X509_CERTIFICATE; the pages default to 2147549249,2147549250,2147549251,2147549252.
