@@ -50,7 +50,8 @@ namespace DeviceSimulator
         };
 
         /// <summary>Keys with a role: Login, Logout, PortAccess, PortConnection, Save, Activate, the self-tune's, the
-        /// registered binary points' (UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap: RegisteredPointStates) and the
+        /// registered binary points' (UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap: RegisteredPointStates), the
+        /// registered metering's (EthernetAddHigh, EthernetAddMed, EthernetAddLow, EthernetClear: Registered) and the
         /// real-time monitor's ReadBuffer (MonitorRead).</summary>
         public readonly Dictionary<string, uint> RoleKeys = new Dictionary<string, uint>(StringComparer.OrdinalIgnoreCase);
 
@@ -69,6 +70,16 @@ namespace DeviceSimulator
         /// <summary>Commands' effects (Program.cs): key -> "VALUE:POINT,..." (bits of the AllBitsBitmap field) or
         /// "SETPOINT:STEP" (raise on 1, lower on 2).</summary>
         public readonly Dictionary<uint, string> CommandBits = new Dictionary<uint, string>(), RaiseLower = new Dictionary<uint, string>();
+
+        /// <summary>
+        /// Registered metering: the keys written to the EthernetAddHigh, EthernetAddMed and EthernetAddLow keys (text,
+        /// eight hex digits a key), added to what they hold until a write to EthernetClear; the high rate punt returns
+        /// the high ones, the others the high ones and their own, each with its kept value.
+        /// </summary>
+        public readonly Dictionary<string, List<uint>> Registered = new Dictionary<string, List<uint>>
+        {
+            { "EthernetAddHigh", new List<uint>() }, { "EthernetAddMed", new List<uint>() }, { "EthernetAddLow", new List<uint>() },
+        };
 
         public string Model = "DEVICE";
 
@@ -152,6 +163,10 @@ namespace DeviceSimulator
                         reply.Pairs.Add(new Pair(MeterKeys[i], Single(MeterWave(i, MeterPunts))));
                     foreach (uint key in MeterSettings)
                         if (GetValue(key) != null) reply.Pairs.Add(new Pair(key, GetValue(key)));
+                    string rate = command == MeterHiMed ? "EthernetAddMed" : command == MeterHiLow ? "EthernetAddLow" : null;
+                    lock (Registered)
+                        foreach (uint key in Registered["EthernetAddHigh"].Concat(rate == null ? new List<uint>() : Registered[rate]))
+                            if (GetValue(key) != null && !MeterKeys.Contains(key) && !MeterSettings.Contains(key)) reply.Pairs.Add(new Pair(key, GetValue(key)));
                     byte[] states = RegisteredPointStates();
                     if (states != null && RoleKeys.ContainsKey("BinaryPoints")) reply.Pairs.Add(new Pair(RoleKeys["BinaryPoints"], states));
                     break;
@@ -194,6 +209,17 @@ namespace DeviceSimulator
                     bool clear = Array.IndexOf(CertPages, pair.Key) >= 0 && pair.Value.Length == 1 && pair.Value[0] == 0;
                     SetValue(pair.Key, clear ? new byte[0] : pair.Value);
                     if (Is("SelfTuneMode", pair.Key)) _tuneRead = pair.Value.LastOrDefault() == 6 ? new int[2] : null;
+                    lock (Registered)
+                    {
+                        foreach (var list in Registered)
+                            if (Is(list.Key, pair.Key))
+                                for (int i = 0; i + 8 <= text.Length; i += 8)
+                                {
+                                    uint key = uint.Parse(text.Substring(i, 8), NumberStyles.HexNumber);
+                                    if (!list.Value.Contains(key)) list.Value.Add(key);
+                                }
+                        if (Is("EthernetClear", pair.Key)) foreach (var list in Registered.Values) list.Clear();
+                    }
                     if (Is("Save", pair.Key)) SaveCount++;
                     PlayCommand(pair.Key, pair.Value.Aggregate(0L, (n, b) => n << 8 | b));
                     if (Is("Activate", pair.Key)) ActivateCount++;
@@ -375,7 +401,8 @@ namespace DeviceSimulator
         }
 
         private static readonly string[] Roles = { "Login", "Logout", "PortAccess", "PortConnection", "Save", "Activate",
-            "SelfTuneMode", "VtDataStream", "VrDataStream", "UsbSetBinaryPointMap", "BinaryPoints", "AllBitsBitmap", "ReadBuffer" };
+            "SelfTuneMode", "VtDataStream", "VrDataStream", "UsbSetBinaryPointMap", "BinaryPoints", "AllBitsBitmap",
+            "EthernetAddHigh", "EthernetAddMed", "EthernetAddLow", "EthernetClear", "ReadBuffer" };
 
         private static List<string[]> Rows(System.Data.IDbConnection conn, string sql)
         {
