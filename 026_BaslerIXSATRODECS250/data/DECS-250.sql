@@ -1488,6 +1488,63 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('FrequencyRespon:uiInputSignal', 2, 'FreqResponse.InputSignal', '432100322', 'List', 'Input Signal', 1, 6, 'RTMParameterList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('FreqResponse.Mode', '0'), ('FreqResponse.TestFreq', '3'), ('FreqResponse.MinFreq', '0'),
     ('FreqResponse.MaxFreq', '6'), ('FreqResponse.SignalLocation', '0'), ('FreqResponse.OutputSignal', '1'), ('FreqResponse.InputSignal', '15');
+-- The device's system test (the monitor's uiSysTestEnable and uiTestMode, which Frequency and Time Response write:
+-- 2 time response, 3 frequency response, 0 ends the test). A frequency response point: the test frequency written, the
+-- device sets its ready flag and holds ten measurements of the gain (output over input) and the phase (degrees) at that
+-- frequency; the last result stays in the file.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('TestFrequency', 'TestFrequency', 'Single', '0', '100', '0.01', 'Hz', 'Hz'),
+    ('ResponseGain', 'ResponseGain', 'Single', '0', '1000', '0.001', 'NoUnit', 'NoUnit'),
+    ('ResponsePhase', 'ResponsePhase', 'Single', '-360', '360', '0.1', 'deg', 'deg');
+WITH n(i) AS (VALUES (1), (2), (3), (4), (5), (6), (7), (8), (9), (10))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting)
+    SELECT 'AnalysisView___:uiSysTestEnable', 2, 'SystemTest.SysTestEnable', '432100330', 'OnOff', 'System Test Enable', 1, 6, 0
+    UNION ALL SELECT 'AnalysisView___:uiTestMode', 2, 'SystemTest.TestMode', '432100331', 'Command', 'System Test Mode', 1, 6, 0
+    UNION ALL SELECT 'FrequencyRespon:uiTestFreq', 2, 'FreqResponse.TestFrequency', '432100332', 'TestFrequency', 'Test Frequency', 1, 6, 0
+    UNION ALL SELECT 'FrequencyRespon:FreqRespCalMagAndPhaseReady', 2, 'FreqResponse.FreqRespCalMagAndPhaseReady', '432100333', 'OnOff', 'Response Ready', 1, 6, 0
+    UNION ALL SELECT 'FrequencyRespon:FreqRespCalMag' || i, 2, 'FreqResponse.FreqRespCalMag' || i, CAST(432100339 + i AS TEXT), 'ResponseGain', 'Response Gain ' || i, 1, 6, 0 FROM n
+    UNION ALL SELECT 'FrequencyRespon:FreqRespCalPhase' || i, 2, 'FreqResponse.FreqRespCalPhase' || i, CAST(432100349 + i AS TEXT), 'ResponsePhase', 'Response Phase ' || i, 1, 6, 0 FROM n
+    UNION ALL SELECT 'FrequencyRespon:uiResponseMag', 1, 'FreqResponse.ResultMag', '', 'ResponseGain', 'Response Magnitude', 1, 1, 0
+    UNION ALL SELECT 'FrequencyRespon:uiResponsePhase', 1, 'FreqResponse.ResultPhase', '', 'ResponsePhase', 'Response Phase', 1, 1, 0
+    UNION ALL SELECT 'FrequencyRespon:uiResponseFreq', 1, 'FreqResponse.ResultFreq', '', 'TestFrequency', 'Response Frequency', 1, 1, 0;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SystemTest.SysTestEnable', '0'), ('SystemTest.TestMode', '0'),
+    ('FreqResponse.TestFrequency', '1'), ('FreqResponse.FreqRespCalMagAndPhaseReady', '0'), ('FreqResponse.ResultMag', '0'),
+    ('FreqResponse.ResultPhase', '0'), ('FreqResponse.ResultFreq', '0');
+-- Its Time Response (017 TimeResponseView, TimeResponseController): where the test signal goes in, the signal (none,
+-- step, sine, swept sine), its magnitude (per unit, shown in percent), frequency, offset (V), duration, the sweep, and
+-- the delay before it; the device applies it until the test ends. uiTriggerStepEnabled 2 first starts a data log record.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('TestMagnitude', 'TestMagnitude', 'Single', '0', '1', '0.001', 'NoUnit', 'NoUnit'),
+    ('TestOffset', 'TestOffset', 'Single', '-1000', '1000', '0.1', 'V', 'V');
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('TestSignalList', 0, '0', 'None'), ('TestSignalList', 1, '1', 'Step'),
+    ('TestSignalList', 2, '2', 'Sine'), ('TestSignalList', 3, '3', 'Swept Sine'), ('SweepTypeList', 0, '0', 'Linear'), ('SweepTypeList', 1, '1', 'Logarithmic');
+WITH c(Ctl, Name, Key, Attr, Descr, List) AS (VALUES
+    ('uiSIAVRSumming', 'TimeResponse.InputAVRSumming', '432100370', 'OnOff', 'AVR Summing Point', 'EnableList'),
+    ('uiSIPSSCompFreq', 'TimeResponse.InputPSSCompFreq', '432100371', 'OnOff', 'PSS Compensated Frequency', 'EnableList'),
+    ('uiSIPSSElectPwr', 'TimeResponse.InputPSSElectPwr', '432100372', 'OnOff', 'PSS Electrical Power', 'EnableList'),
+    ('usSIPSSDerivedSpeed', 'TimeResponse.InputPSSDerivedSpeed', '432100373', 'OnOff', 'PSS Derived Speed', 'EnableList'),
+    ('uiSIPSSManualSum', 'TimeResponse.InputPSSManualSum', '432100374', 'OnOff', 'PSS Manual Summing', 'EnableList'),
+    ('uiSIVarPF', 'TimeResponse.InputVarPF', '432100375', 'OnOff', 'Var/PF Summing Point', 'EnableList'),
+    ('uiSTSSignal', 'TimeResponse.TestSignal', '432100376', 'List', 'Test Signal', 'TestSignalList'),
+    ('uiSTSMagnitude', 'TimeResponse.TestMagnitude', '432100377', 'TestMagnitude', 'Magnitude', ''),
+    ('uiSTSFrequency', 'TimeResponse.TestSignalFrequency', '432100378', 'TestFrequency', 'Frequency', ''),
+    ('uiSTSOffset', 'TimeResponse.TestOffset', '432100379', 'TestOffset', 'Offset', ''),
+    ('uiSTSDuration', 'TimeResponse.TestDuration', '432100380', 'Delay', 'Duration', ''),
+    ('uiSSFSweepType', 'TimeResponse.SweepType', '432100381', 'List', 'Sweep Type', 'SweepTypeList'),
+    ('uiSSFStartFreq', 'TimeResponse.SweepStartFreq', '432100382', 'TestFrequency', 'Start Frequency', ''),
+    ('uiSSFStopFreq', 'TimeResponse.SweepStopFreq', '432100383', 'TestFrequency', 'Stop Frequency', ''),
+    ('uiSSFFreqStep', 'TimeResponse.SweepFreqStep', '432100384', 'TestFrequency', 'Frequency Step', ''),
+    ('uiTRTimeDelay', 'TimeResponse.TestTimeDelay', '432100385', 'Delay', 'Time Delay', ''),
+    ('uiTriggerStepEnabled', 'TimeResponse.TriggerStepEnabled', '432100386', 'Command', 'Trigger Data Log', ''),
+    ('uiStartLogging', 'DataLog.ManualStart', '401800002', 'Command', 'Trigger Data Log Record', ''))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'TimeResponseVie:' || Ctl, 2, Name, Key, Attr, Descr, 1, 6, List, 0 FROM c;
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('TimeResponse.InputAVRSumming', '1'), ('TimeResponse.InputPSSCompFreq', '0'),
+    ('TimeResponse.InputPSSElectPwr', '0'), ('TimeResponse.InputPSSDerivedSpeed', '0'), ('TimeResponse.InputPSSManualSum', '0'),
+    ('TimeResponse.InputVarPF', '0'), ('TimeResponse.TestSignal', '1'), ('TimeResponse.TestMagnitude', '0.05'),
+    ('TimeResponse.TestSignalFrequency', '0'), ('TimeResponse.TestOffset', '0'), ('TimeResponse.TestDuration', '5'),
+    ('TimeResponse.SweepType', '0'), ('TimeResponse.SweepStartFreq', '1'), ('TimeResponse.SweepStopFreq', '10'),
+    ('TimeResponse.SweepFreqStep', '0.5'), ('TimeResponse.TestTimeDelay', '2'), ('TimeResponse.TriggerStepEnabled', '0');
 
 -- Sequence of events (017 SOEConfigView, the plug-in's SOEConfigController over 017 BaseSOEConfigController): the
 -- points it may record, headers and their binary points (SOEFilterList), checked by the bits of the record mask

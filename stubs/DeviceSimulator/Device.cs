@@ -96,6 +96,16 @@ namespace DeviceSimulator
         public int SelfTuneStepOffset = 480;
         private int[] _tuneRead;
 
+        /// <summary>
+        /// The system test (SystemTest), which Frequency and Time Response start by writing the TestMode key: mode 3
+        /// measures the response at TestFrequency of a first-order lag with its corner at TestCornerFreq
+        /// (--test-corner-freq, 1 Hz): the gain 1/sqrt(1+(f/fc)^2) to FreqRespCalMag1..10, the phase -atan(f/fc) in
+        /// degrees to FreqRespCalPhase1..10, and sets FreqRespCalMagAndPhaseReady; mode 2 applies the test signal to
+        /// what the monitor samples (TimeResponseSignal); another mode (0) ends the test and clears the ready flag.
+        /// </summary>
+        public double TestCornerFreq = 1.0;
+        private DateTime? _timeResponseStart;
+
         private readonly Dictionary<uint, byte[]> _values = new Dictionary<uint, byte[]>();
         private readonly object _lock = new object();
 
@@ -183,6 +193,7 @@ namespace DeviceSimulator
                     bool clear = Array.IndexOf(CertPages, pair.Key) >= 0 && pair.Value.Length == 1 && pair.Value[0] == 0;
                     SetValue(pair.Key, clear ? new byte[0] : pair.Value);
                     if (Is("SelfTuneMode", pair.Key)) _tuneRead = pair.Value.LastOrDefault() == 6 ? new int[2] : null;
+                    if (Is("TestMode", pair.Key)) SystemTest(pair.Value.LastOrDefault());
                     if (Is("Save", pair.Key)) SaveCount++;
                     if (Is("Activate", pair.Key)) ActivateCount++;
                 }
@@ -208,6 +219,55 @@ namespace DeviceSimulator
             }
             return states;
         }
+
+        private void SystemTest(byte mode)
+        {
+            _timeResponseStart = mode == 2 ? DateTime.UtcNow : (DateTime?)null;
+            double f = Number("TestFrequency") / TestCornerFreq;
+            for (int i = 1; i <= 10 && mode == 3; i++)
+            {
+                SetRole("FreqRespCalMag" + i, Encode((1.0 / Math.Sqrt(1 + f * f)).ToString("R", CultureInfo.InvariantCulture), 6));
+                SetRole("FreqRespCalPhase" + i, Encode((-Math.Atan(f) * 180 / Math.PI).ToString("R", CultureInfo.InvariantCulture), 6));
+            }
+            SetRole("FreqRespCalMagAndPhaseReady", new[] { (byte)(mode == 3 ? 1 : 0) });
+        }
+
+        /// <summary>
+        /// A sampled value under the time response's test signal while test mode 2 runs: from TestTimeDelay seconds after
+        /// the start, for TestDuration seconds, value * (1 + TestMagnitude * w) + TestOffset, w by TestSignal: 1 a step
+        /// (1, or a square wave of 1 and 0 at TestSignalFrequency when that is not 0), 2 a sine at TestSignalFrequency,
+        /// 3 a sine swept from SweepStartFreq to SweepStopFreq in steps of SweepFreqStep spread over the duration; 0
+        /// (none) leaves the value as it is.
+        /// </summary>
+        public double TimeResponseSignal(double value)
+        {
+            DateTime? start = _timeResponseStart;
+            double t = start == null ? -1 : (DateTime.UtcNow - start.Value).TotalSeconds - Number("TestTimeDelay");
+            int signal = (int)Number("TestSignal");
+            double duration = Number("TestDuration"), f = Number("TestSignalFrequency");
+            if (t < 0 || t >= duration || signal < 1 || signal > 3) return value;
+            if (signal == 3)
+            {
+                double from = Number("SweepStartFreq"), step = Number("SweepFreqStep");
+                int steps = step > 0 ? (int)Math.Floor((Number("SweepStopFreq") - from) / step) + 1 : 1;
+                f = from + step * Math.Floor(t / duration * Math.Max(steps, 1));
+            }
+            double sine = Math.Sin(2 * Math.PI * f * t);
+            double w = signal == 1 ? (f == 0 || sine >= 0 ? 1 : 0) : sine;
+            return value * (1 + Number("TestMagnitude") * w) + Number("TestOffset");
+        }
+
+        /// <summary>A role's kept value as a number: one byte as it is, four a big-endian single; 0 if it has none.</summary>
+        private double Number(string role)
+        {
+            uint key;
+            byte[] v = RoleKeys.TryGetValue(role, out key) ? GetValue(key) : null;
+            if (v == null || (v.Length != 1 && v.Length != 4)) return 0;
+            if (v.Length == 1) return v[0];
+            return BitConverter.ToSingle(BitConverter.IsLittleEndian ? v.Reverse().ToArray() : v, 0);
+        }
+
+        private void SetRole(string role, byte[] value) { uint key; if (RoleKeys.TryGetValue(role, out key)) SetValue(key, value); }
 
         private byte[] SelfTuneRead(uint key)
         {
@@ -292,8 +352,11 @@ namespace DeviceSimulator
             return string.Format("{0}: {1} keys, {2} default values, {3} roles, {4} error codes", path, keys, values, RoleKeys.Count, ErrorCodes.Count);
         }
 
-        private static readonly string[] Roles = { "Login", "Logout", "PortAccess", "PortConnection", "Save", "Activate",
-            "SelfTuneMode", "VtDataStream", "VrDataStream", "UsbSetBinaryPointMap", "BinaryPoints", "AllBitsBitmap" };
+        private static readonly string[] Roles = new[] { "Login", "Logout", "PortAccess", "PortConnection", "Save", "Activate",
+            "SelfTuneMode", "VtDataStream", "VrDataStream", "UsbSetBinaryPointMap", "BinaryPoints", "AllBitsBitmap",
+            "TestMode", "TestFrequency", "FreqRespCalMagAndPhaseReady", "TestSignal", "TestMagnitude", "TestSignalFrequency",
+            "TestOffset", "TestDuration", "SweepStartFreq", "SweepStopFreq", "SweepFreqStep", "TestTimeDelay" }
+            .Concat(Enumerable.Range(1, 10).SelectMany(i => new[] { "FreqRespCalMag" + i, "FreqRespCalPhase" + i })).ToArray();
 
         private static List<string[]> Rows(System.Data.IDbConnection conn, string sql)
         {

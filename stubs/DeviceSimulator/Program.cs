@@ -11,7 +11,7 @@
 //        [--meter-key KEY]... [--meter-setting KEY]... [--value KEY=HEX]... [--error-code NAME=CODE]...
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
 //        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
-//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
+//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES] [--test-corner-freq HZ]
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
 // VrDataStream (the self-tune: Device.cs), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
@@ -24,6 +24,10 @@
 // The self-tune answers KgEstimate with --self-tune-kg (0.5) and StepOffsetFromEnd with
 // --self-tune-step-offset (480), the samples of its step. The punts return each --meter-key with a changing value and
 // each --meter-setting (a setting the device meters, e.g. a regulation setpoint) with its value as it stands.
+// The system test (test mode key TestMode): mode 3 answers the frequency response at TestFrequency of a first-order lag
+// whose corner is --test-corner-freq (1 Hz) and sets the ready flag; mode 2 applies the time response's test signal
+// (TestSignal and its magnitude, frequency, offset, duration, sweep and delay, as the suite wrote them) to what the
+// real-time monitor samples until the test ends (mode 0).
 using System;
 using System.Globalization;
 using System.Net;
@@ -79,6 +83,7 @@ namespace DeviceSimulator
                     case "--cert-pages": device.CertPages = Array.ConvertAll(value.Split(','), uint.Parse); break;
                     case "--self-tune-kg": device.SelfTuneKg = value; break;
                     case "--self-tune-step-offset": device.SelfTuneStepOffset = int.Parse(value); break;
+                    case "--test-corner-freq": device.TestCornerFreq = double.Parse(value, CultureInfo.InvariantCulture); break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }

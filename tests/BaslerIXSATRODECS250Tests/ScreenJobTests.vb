@@ -310,6 +310,67 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub RealTimeMonitor_FrequencyResponsePointLandsOnTheBodePlot()
+        ' The device measures a first-order lag with its corner at 1 Hz: at the manual test's 1 Hz, a gain of 0.707
+        ' (-3 dB) and -45 degrees.
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim meter = OpenMeter(domain, "Real Time Monitor")
+                Flatten(meter.View).OfType(Of MenuStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Freq Resp").PerformClick()
+                Pump()
+                Dim view As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Name = "FrequencyResponseView")
+                Find(Of Button)(view, "uiBodePlot").PerformClick()
+                Find(Of Button)(view, "uiStart").PerformClick()
+                Dim bode As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Name = "BodePlotView")
+                Dim point = Function(graph As String) Find(Of ZedGraph.ZedGraphControl)(bode, graph).GraphPane.CurveList.
+                    SelectMany(Function(c) Enumerable.Range(0, c.Points.Count).Select(Function(i) c.Points(i))).FirstOrDefault()
+                Assert.True(WaitFor(Function() point("uiPhaseGraph") IsNot Nothing AndAlso Find(Of Button)(view, "uiStart").Enabled, 10000), String.Join(" | ", closer.Texts))
+                Assert.Equal({1.0, -3.01, -45.0}, {point("uiMagnitudeGraph").X, Math.Round(point("uiMagnitudeGraph").Y, 2), Math.Round(point("uiPhaseGraph").Y, 1)})
+                Assert.Equal({"1.00", "-45.0", "0.707"}, {"uiResponseFreq", "uiResponsePhase", "uiResponseMag"}.Select(Function(n) Find(Of Control)(view, n).Text))
+                ' The test ended on the device.
+                Assert.Equal(New Byte() {0}, sim.Device.GetValue(432100331UI))
+                bode.Close()
+                view.Close()
+                DirectCast(meter.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RealTimeMonitor_TimeResponseReachesTheDevice()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim meter = OpenMeter(domain, "Real Time Monitor")
+                Flatten(meter.View).OfType(Of MenuStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Time Resp").PerformClick()
+                Pump()
+                Dim view As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Name = "TimeResponseView")
+                ' Its test signal, a 5 % step, is the device's; Start puts the device in test mode 2 (time response) and
+                ' Stop ends it.
+                Assert.Equal({"Step", "5.000"}, {"uiSTSSignal", "uiSTSMagnitude"}.Select(Function(n) Find(Of Control)(view, n).Text))
+                Dim start As Button = Find(Of Button)(view, "uiStart")
+                start.PerformClick()
+                Assert.Equal(New Byte() {1, 2, 1}, {432100330UI, 432100331UI, 432100376UI}.Select(Function(k) sim.Device.GetValue(k).Single()))
+                start.PerformClick()
+                Assert.Equal(New Byte() {0, 0}, {432100330UI, 432100331UI}.Select(Function(k) sim.Device.GetValue(k).Single()))
+                view.Close()
+                DirectCast(meter.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SequenceOfEvents_PointsListedUnderTheirHeaders_CheckedByTheRecordMask()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()
