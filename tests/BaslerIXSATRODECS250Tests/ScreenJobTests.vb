@@ -332,7 +332,9 @@ Public Class ScreenJobTests
                 ' The test ended on the device.
                 Assert.Equal(New Byte() {0}, sim.Device.GetValue(432100331UI))
                 bode.Close()
+                ' A window whose run is still ending closes once it has ended.
                 view.Close()
+                Assert.True(WaitFor(Function() view.IsDisposed))
                 DirectCast(meter.View, Form).Close()
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
