@@ -11,7 +11,7 @@
 //        [--meter-key KEY]... [--meter-setting KEY]... [--value KEY=HEX]... [--error-code NAME=CODE]...
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
 //        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
-//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
+//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES] [--test-corner-freq HZ]
 //        [--command-bits KEY=VALUE:POINT[,VALUE:POINT]...]... [--raise-lower KEY=SETPOINT:STEP]...
 //        [--monitor-selection KEY]... [--monitor-channel CHANNEL=KEY]... [--monitor-samples N]
 //
@@ -36,6 +36,10 @@
 // value last written to its selection key (--monitor-selection KEY in graph order; by default the database's
 // ParameterSelection settings in name order); --monitor-channel CHANNEL=KEY makes a channel follow a --meter-key's
 // value in the punts (a read spans one punt), another channel c follows the c-th meter key's wave, channel 0 is 0.
+// The system test (test mode key TestMode): mode 3 answers the frequency response at TestFrequency of a first-order lag
+// whose corner is --test-corner-freq (1 Hz) and sets the ready flag; mode 2 applies the time response's test signal
+// (TestSignal and its magnitude, frequency, offset, duration, sweep and delay, as the suite wrote them) to what the
+// real-time monitor samples until the test ends (mode 0).
 using System;
 using System.Globalization;
 using System.Net;
@@ -93,6 +97,7 @@ namespace DeviceSimulator
                     case "--self-tune-step-offset": device.SelfTuneStepOffset = int.Parse(value); break;
                     case "--command-bits": device.CommandBits[uint.Parse(left)] = right; break;
                     case "--raise-lower": device.RaiseLower[uint.Parse(left)] = right; break;
+                    case "--test-corner-freq": device.TestCornerFreq = double.Parse(value, CultureInfo.InvariantCulture); break;
                     case "--monitor-selection": device.MonitorSelectionKeys.Add(uint.Parse(value)); break;
                     case "--monitor-channel": device.MonitorChannels[int.Parse(left)] = uint.Parse(right); break;
                     case "--monitor-samples": device.MonitorSamples = int.Parse(value); break;
