@@ -1649,6 +1649,11 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('EventLog.ReadAll', 0, 'EventLog.ReadAll', '401000001', 'File', 'Event Log', 1, 0, '', 0),
     ('EventLog.Reset', 0, 'EventLog.Reset', '401000006', 'Command', 'Reset Event Log', 0, 6, '', 0);
+-- The device's event log, as the Event Log screen reads it (the device stand-in answers with it; a file key holds the hex
+-- of its text): a header row, then one row an event, comma-separated (ReportController.UpdateListViewDisplay).
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('EventLog.ReadAll', hex('DATE,TIME,EVENT' || char(13, 10) || '01/15/26,09:00:00.000,INVERTER ONLINE' || char(13, 10) ||
+        '01/15/26,12:30:00.000,51 TRIP' || char(13, 10) || '01/15/26,12:30:05.000,79 LOCKOUT' || char(13, 10)));
 
 -- ===================================================================================================
 -- Protection mode lists the controllers' rules index: 27X/59X modes 4 and 5 (Vx) take the auxiliary VT ratio

@@ -1472,6 +1472,15 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('Report.SoeReset', 0, 'Report.SoeReset', '401000006', 'Command', 'Reset Sequence of Events', 0, 6, '', 0),
     ('Report.SecurityLogReadAll', 0, 'Report.SecurityLogReadAll', '600200000', 'File', 'Security Log', 1, 0, '', 0),
     ('Report.SecurityLogReset', 0, 'Report.SecurityLogReset', '600200001', 'Command', 'Reset Security Log', 0, 6, '', 0);
+-- The device's event log and sequence of events, as their screens read them (the device stand-in answers with them; a
+-- file key holds the hex of its text): a header row, then one row an event, comma-separated
+-- (ReportController.UpdateListViewDisplay); an event log row starts with its number (Clear Selected sends the numbers).
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('Report.EventLogReadLog', hex('NUM,DATE,TIME,EVENT' || char(13, 10) || '1,01/15/26,08:00:00,ENGINE START' || char(13, 10) ||
+        '2,01/15/26,08:30:00,LOW FUEL ALARM' || char(13, 10) || '3,01/15/26,09:00:00,ENGINE STOP' || char(13, 10))),
+    ('Report.SoeReadNew', hex('DATE,TIME,EVENT' || char(13, 10) || '01/15/26,08:00:00.000,RUN INPUT CLOSED' || char(13, 10) ||
+        '01/15/26,08:00:05.000,GEN BREAKER CLOSED' || char(13, 10) ||
+        '01/15/26,09:00:00.000,GEN BREAKER OPEN' || char(13, 10)));
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('3', 'Reports', '', '', ''),
     ('3.1', 'Active DTC', 'ReportView', 'DTA', 'ReportController'),

@@ -287,6 +287,13 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('PortConnection', 0, 'PortConnection', '2147483652', 'Command', 'Port Connection', 0, 1, '', 0),
     ('Save', 0, 'Save', '2147549185', 'Command', 'Save', 0, 1, '', 0),
     ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', 0, 1, '', 0);
+-- The device's event log, as the Event Log screen reads it (the device stand-in answers with it; a file key holds the hex
+-- of its text): a header row, then one row an event, comma-separated (ReportController.UpdateListViewDisplay), the
+-- event's number first (Clear Selected sends the numbers of the rows chosen).
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('SoeReadAll', hex('NUM,DATE,TIME,EVENT' || char(13, 10) || '1,01/15/26,08:00:00,ENGINE START' || char(13, 10) ||
+        '2,01/15/26,08:30:00,LOW OIL PRESSURE ALARM' || char(13, 10) ||
+        '3,01/15/26,09:00:00,ENGINE STOP' || char(13, 10)));
 
 -- Check boxes take their unchecked and checked values from the on/off list.
 UPDATE ObjectDefinitions SET ListMapping = 'OnOffList' WHERE ElementAttribute = 'OnOff' AND ListMapping = '';

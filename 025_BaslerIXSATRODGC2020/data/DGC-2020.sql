@@ -2232,6 +2232,12 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('reportGroup.eventLogReset', 0, 'reportGroup.eventLogReset', '36175872', 'Command', 'Reset Event Log', 0, 6, '', 0),
     ('reportGroup.eventLogResetSelected', 0, 'reportGroup.eventLogResetSelected', '37486596', 'Command', 'Reset Selected Events', 0, 6, '', 0),
     ('reportGroup.systemTableSetup', 0, 'reportGroup.systemTableSetup', '8585217', 'Command', 'System Table Setup', 0, 1, '', 0);
+-- The device's event log, as the Event Log screen reads it (the device stand-in answers with it; a file key holds the hex
+-- of its text): a header row, then one row an event, comma-separated (ReportController.UpdateListViewDisplay), the
+-- event's number first (Clear Selected sends the numbers of the rows chosen).
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('SoeReadAll', hex('NUM,DATE,TIME,EVENT' || char(13, 10) || '1,01/15/26,08:00:00,ENGINE START' || char(13, 10) ||
+        '2,01/15/26,08:30:00,LOW FUEL ALARM' || char(13, 10) || '3,01/15/26,09:00:00,ENGINE STOP' || char(13, 10)));
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('ecuConfigGroup.Can1IfaceEnableDTC', '0');
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('32', 'Reports', '', '', ''),

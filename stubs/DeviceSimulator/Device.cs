@@ -65,6 +65,9 @@ namespace DeviceSimulator
         /// <summary>Keys returned by the metering punts with their kept values (settings the device meters, e.g. its setpoints).</summary>
         public readonly List<uint> MeterSettings = new List<uint>();
 
+        /// <summary>Keys whose write empties a log (reset key -> log key) or takes the written event's rows out of it.</summary>
+        public readonly Dictionary<uint, uint> LogResets = new Dictionary<uint, uint>(), LogRemoves = new Dictionary<uint, uint>();
+
         public string Model = "DEVICE";
 
         /// <summary>
@@ -184,9 +187,23 @@ namespace DeviceSimulator
                     SetValue(pair.Key, clear ? new byte[0] : pair.Value);
                     if (Is("SelfTuneMode", pair.Key)) _tuneRead = pair.Value.LastOrDefault() == 6 ? new int[2] : null;
                     if (Is("Save", pair.Key)) SaveCount++;
+                    if (LogResets.ContainsKey(pair.Key) || LogRemoves.ContainsKey(pair.Key)) EditLog(pair);
                     if (Is("Activate", pair.Key)) ActivateCount++;
                 }
             }
+        }
+
+        /// <summary>
+        /// A log's reset (its rows after the header go) or one event's removal (the rows whose first field is the
+        /// written number, a big-endian unsigned value, go).
+        /// </summary>
+        private void EditLog(Pair pair)
+        {
+            uint log = LogResets.ContainsKey(pair.Key) ? LogResets[pair.Key] : LogRemoves[pair.Key];
+            string number = pair.Value.Aggregate(0UL, (n, b) => n << 8 | b).ToString(CultureInfo.InvariantCulture);
+            string[] rows = Encoding.ASCII.GetString(GetValue(log) ?? new byte[0]).Split(new[] { "\r\n" }, StringSplitOptions.RemoveEmptyEntries);
+            var kept = rows.Where((row, i) => i == 0 || !LogResets.ContainsKey(pair.Key) && row.Split(',')[0].Trim() != number);
+            SetValue(log, Encoding.ASCII.GetBytes(string.Concat(kept.Select(row => row + "\r\n"))));
         }
 
         /// <summary>

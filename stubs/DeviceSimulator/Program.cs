@@ -11,7 +11,7 @@
 //        [--meter-key KEY]... [--meter-setting KEY]... [--value KEY=HEX]... [--error-code NAME=CODE]...
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
 //        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
-//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
+//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES] [--log-reset KEY=LOG]... [--log-remove KEY=LOG]...
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
 // VrDataStream (the self-tune: Device.cs), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
@@ -24,6 +24,9 @@
 // The self-tune answers KgEstimate with --self-tune-kg (0.5) and StepOffsetFromEnd with
 // --self-tune-step-offset (480), the samples of its step. The punts return each --meter-key with a changing value and
 // each --meter-setting (a setting the device meters, e.g. a regulation setpoint) with its value as it stands.
+// A log (an event log: text, a header row, then one row an event, its number first, comma-separated) is a key's value;
+// a write to a --log-reset KEY empties the LOG key's log to its header row, a write of an event number to a
+// --log-remove KEY takes that event's rows out of it (none by default).
 using System;
 using System.Globalization;
 using System.Net;
@@ -79,6 +82,8 @@ namespace DeviceSimulator
                     case "--cert-pages": device.CertPages = Array.ConvertAll(value.Split(','), uint.Parse); break;
                     case "--self-tune-kg": device.SelfTuneKg = value; break;
                     case "--self-tune-step-offset": device.SelfTuneStepOffset = int.Parse(value); break;
+                    case "--log-reset": device.LogResets[uint.Parse(left)] = uint.Parse(right); break;
+                    case "--log-remove": device.LogRemoves[uint.Parse(left)] = uint.Parse(right); break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }

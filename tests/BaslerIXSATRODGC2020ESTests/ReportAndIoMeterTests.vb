@@ -112,8 +112,8 @@ Public Class ReportAndIoMeterTests
 
     <Fact>
     Public Sub Reports_TheDtcReportsNeedTheDevicesDtcSupport_TheEventLogIsReadFromTheDevicesFile()
-        ' The device has no DTC support and holds two events in its event log file (CSV rows, a header first).
-        Using sim = StartDevice("--value", "14745601=" & Ascii("Num,Event" & vbCrLf & "1,Start" & vbCrLf & "2,Stop" & vbCrLf)), closer As New DialogCloser()
+        ' The device has no DTC support and holds its database's three events in its event log file (CSV rows, a header first).
+        Using sim = StartDevice(), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
             Try
                 Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
@@ -123,9 +123,9 @@ Public Class ReportAndIoMeterTests
                 Dim log = OpenMeter(domain, "Event Log")
                 Assert.False(disabled(log))
                 Dim list = Find(Of ListView)(log, "uiSoeList")
-                Assert.True(WaitFor(Function() list.Items.Count >= 2), String.Join(" | ", closer.Texts))
-                Assert.Equal({"Num", "Event"}, list.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToArray())
-                Assert.Equal({"1", "2"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
+                Assert.True(WaitFor(Function() list.Items.Count >= 3), String.Join(" | ", closer.Texts))
+                Assert.Equal({"NUM", "DATE", "TIME", "EVENT"}, list.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToArray())
+                Assert.Equal({"1", "2", "3"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
                 ' DTC support read live: the active DTC report is there.
                 Live(domain, "ecuConfigGroup.dtcSupport", "1")
                 Dim dtc = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().First(Function(c) c.View.Text = "Active DTC")

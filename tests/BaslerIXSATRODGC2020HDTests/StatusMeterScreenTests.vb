@@ -76,6 +76,27 @@ Public Class StatusMeterScreenTests
         End Using
     End Sub
 
+    ''' <summary>The event log and the sequence of events list the device's own logs (its database's), one row an event.</summary>
+    <Fact>
+    Public Sub EventLogAndSequenceOfEvents_ListTheDevicesEvents()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Try
+                For Each log In {"Event Log|ENGINE START,ENGINE STOP,LOW FUEL ALARM", "Sequence of Events|GEN BREAKER CLOSED,GEN BREAKER OPEN,RUN INPUT CLOSED"}
+                    Dim meter = OpenMeter(domain, log.Split("|"c)(0))
+                    Dim list = Find(Of ListView)(meter, "uiSoeList")
+                    Assert.True(WaitFor(Function() list.Items.Count = 3), log & ": " & String.Join(" | ", closer.Texts))
+                    Assert.Equal(log.Split("|"c)(1), String.Join(",", list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(list.Columns.Count - 1).Text).OrderBy(Function(t) t)))
+                    Close(meter)
+                Next
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SystemBreakers_ShowTheFilesBreakerConfiguration_AndFollowItsChange()
         Using closer As New DialogCloser()

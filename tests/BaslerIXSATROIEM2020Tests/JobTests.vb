@@ -520,9 +520,36 @@ Public Class DeviceJobTests
         Assert.Equal({"31", "47"}, ReadReport("9.3", 2, "14745602=" & Ascii("Code,Description" & vbCrLf & "31,Low Oil" & vbCrLf & "47,Overspeed" & vbCrLf)))
     End Sub
 
+    ''' <summary>
+    ''' The event log lists the device's own log (its database's), one row an event; Clear Selected takes the chosen
+    ''' event out of the device's log and Clear All empties it, the list following each.
+    ''' </summary>
     <Fact>
-    Public Sub EventLogReport_IsReadFromTheDevice_OneRowPerEvent()
-        Assert.Equal({"1", "2"}, ReadReport("9.4", 2, "14745601=" & Ascii("Num,Event" & vbCrLf & "1,Start" & vbCrLf & "2,Stop" & vbCrLf)))
+    Public Sub EventLogReport_ListsTheDevicesEvents_ClearSelectedAndClearAllEmptyTheLog()
+        Using sim = StartDevice("--log-reset", "36175872=14745601", "--log-remove", "37486596=14745601"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("9.4", TreeViewCollection.TreeViewLoadType.Metering)
+                Dim report = domain.MeterControllers.Controllers.OfType(Of Basler.IXSATRO.IEM_2020.ReportController)().Single()
+                Dim list = Find(Of ListView)(report, "uiSoeList")
+                Dim events = Function() String.Join(",", list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(3).Text).OrderBy(Function(t) t))
+                Dim press = Sub(item As String) report.View.GetType().GetProperty(item, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(report.View).PerformClick()
+                Assert.True(WaitFor(Function() list.Items.Count = 3), String.Join(" | ", closer.Texts))
+                Assert.Equal("ENGINE START,ENGINE STOP,LOW OIL PRESSURE ALARM", events())
+                list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "2").Selected = True
+                press("uiClearSelected")
+                Assert.True(WaitFor(Function() list.Items.Count = 2), String.Join(" | ", closer.Texts))
+                Assert.Equal("ENGINE START,ENGINE STOP", events())
+                press("uiClearAll")
+                Assert.True(WaitFor(Function() list.Items.Count = 0 AndAlso list.Columns.Count = 4), String.Join(" | ", closer.Texts))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
     End Sub
 
     Private Shared Function CheckFirmware(domain As Domain, fileId As String, packageVersion As String) As Boolean

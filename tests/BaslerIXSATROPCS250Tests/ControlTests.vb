@@ -172,9 +172,8 @@ Public Class ControlTests
     End Sub
 
     <Fact>
-    Public Sub EventLog_IsReadFromTheDevicesReportFile()
-        Dim log As String = "Date,Event,ID" & vbCrLf & "12/01/2026 10:00:00,51 Trip,1" & vbCrLf & "12/02/2026 11:00:00,79 Lockout,2" & vbCrLf
-        Using sim As DeviceSimulator.Simulator = StartDevice("--value", "401000001=" & String.Concat(Text.Encoding.ASCII.GetBytes(log).Select(Function(b) b.ToString("X2"))))
+    Public Sub EventLog_IsReadFromTheDevicesReportFile_AndClearEmptiesIt()
+        Using sim As DeviceSimulator.Simulator = StartDevice("--log-reset", "401000006=401000001")
             Dim domain As Domain = OpenNew()
             Dim report As Basler.IXSATRO.PCS_250.ReportController = Nothing
             Using closer As New DialogCloser()
@@ -186,8 +185,11 @@ Public Class ControlTests
                     report = domain.MeterControllers.Controllers.OfType(Of Basler.IXSATRO.PCS_250.ReportController)().SingleOrDefault()
                     Assert.True(report IsNot Nothing, String.Join(" | ", closer.Texts))
                     Dim list = Find(Of ListView)(report, "uiSoeList")
-                    Assert.True(WaitFor(Function() list.Items.Count >= 2, 10000), String.Join(" | ", closer.Texts))
-                    Assert.Equal({"51 Trip", "79 Lockout"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).OrderBy(Function(t) t).ToArray())
+                    Assert.True(WaitFor(Function() list.Items.Count >= 3, 10000), String.Join(" | ", closer.Texts))
+                    Assert.Equal({"51 TRIP", "79 LOCKOUT", "INVERTER ONLINE"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).OrderBy(Function(t) t).ToArray())
+                    ' Clear resets the device's log, and the list read again is empty under its header.
+                    Click(Find(Of Control)(report, "uiClear"))
+                    Assert.True(WaitFor(Function() list.Items.Count = 0 AndAlso list.Columns.Count = 3, 10000), String.Join(" | ", closer.Texts))
                 Finally
                     ' Its metering thread stopped (closing the main window leaves it running into the test domain's unload).
                     If report IsNot Nothing Then StopMeter(report)
