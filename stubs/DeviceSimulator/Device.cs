@@ -80,6 +80,8 @@ namespace DeviceSimulator
         {
             { "EthernetAddHigh", new List<uint>() }, { "EthernetAddMed", new List<uint>() }, { "EthernetAddLow", new List<uint>() },
         };
+        /// <summary>Keys whose write empties a log (reset key -> log key) or takes the written event's rows out of it.</summary>
+        public readonly Dictionary<uint, uint> LogResets = new Dictionary<uint, uint>(), LogRemoves = new Dictionary<uint, uint>();
 
         public string Model = "DEVICE";
 
@@ -233,6 +235,7 @@ namespace DeviceSimulator
                     if (Is("TestMode", pair.Key)) SystemTest(pair.Value.LastOrDefault());
                     if (Is("Save", pair.Key)) SaveCount++;
                     PlayCommand(pair.Key, pair.Value.Aggregate(0L, (n, b) => n << 8 | b));
+                    if (LogResets.ContainsKey(pair.Key) || LogRemoves.ContainsKey(pair.Key)) EditLog(pair);
                     if (Is("Activate", pair.Key)) ActivateCount++;
                 }
             }
@@ -263,6 +266,19 @@ namespace DeviceSimulator
                 if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
                 SetValue(setpoint, bytes);
             }
+        }
+
+        /// <summary>
+        /// A log's reset (its rows after the header go) or one event's removal (the rows whose first field is the
+        /// written number, a big-endian unsigned value, go).
+        /// </summary>
+        private void EditLog(Pair pair)
+        {
+            uint log = LogResets.ContainsKey(pair.Key) ? LogResets[pair.Key] : LogRemoves[pair.Key];
+            string number = pair.Value.Aggregate(0UL, (n, b) => n << 8 | b).ToString(CultureInfo.InvariantCulture);
+            string[] rows = Encoding.ASCII.GetString(GetValue(log) ?? new byte[0]).Split(new[] { "\r\n" }, StringSplitOptions.RemoveEmptyEntries);
+            var kept = rows.Where((row, i) => i == 0 || !LogResets.ContainsKey(pair.Key) && row.Split(',')[0].Trim() != number);
+            SetValue(log, Encoding.ASCII.GetBytes(string.Concat(kept.Select(row => row + "\r\n"))));
         }
 
         /// <summary>

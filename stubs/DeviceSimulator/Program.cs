@@ -14,6 +14,7 @@
 //        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES] [--test-corner-freq HZ]
 //        [--command-bits KEY=VALUE:POINT[,VALUE:POINT]...]... [--raise-lower KEY=SETPOINT:STEP]...
 //        [--monitor-selection KEY]... [--monitor-channel CHANNEL=KEY]... [--monitor-samples N]
+//        [--log-reset KEY=LOG]... [--log-remove KEY=LOG]...
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
 // VrDataStream (the self-tune: Device.cs), ReadBuffer (the real-time monitor's samples), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
@@ -40,6 +41,9 @@
 // whose corner is --test-corner-freq (1 Hz) and sets the ready flag; mode 2 applies the time response's test signal
 // (TestSignal and its magnitude, frequency, offset, duration, sweep and delay, as the suite wrote them) to what the
 // real-time monitor samples until the test ends (mode 0).
+// A log (an event log: text, a header row, then one row an event, its number first, comma-separated) is a key's value;
+// a write to a --log-reset KEY empties the LOG key's log to its header row, a write of an event number to a
+// --log-remove KEY takes that event's rows out of it (none by default).
 using System;
 using System.Globalization;
 using System.Net;
@@ -101,6 +105,8 @@ namespace DeviceSimulator
                     case "--monitor-selection": device.MonitorSelectionKeys.Add(uint.Parse(value)); break;
                     case "--monitor-channel": device.MonitorChannels[int.Parse(left)] = uint.Parse(right); break;
                     case "--monitor-samples": device.MonitorSamples = int.Parse(value); break;
+                    case "--log-reset": device.LogResets[uint.Parse(left)] = uint.Parse(right); break;
+                    case "--log-remove": device.LogRemoves[uint.Parse(left)] = uint.Parse(right); break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }
