@@ -797,6 +797,35 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('9.5', 'System Table', 'ReportView', 'ST', 'ReportController');
 -- The Control screen's CC field '-1' includes no CC: the explorer leaves it out (TreeItemEnabled), the start opens it by address.
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES ('00.12', 'Control', 'ControlView', 'ControlViewController', '-1');
+-- The control view's lights (each its own live on/off value, which the device meters) and command buttons (010
+-- BaseController SendButton writes the button's key; the device acts on it and its lights follow).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ControlView____:uiOffModeLed', 5, 'controlGroup.offModeStatus', '983120', 'OnOff', 'Off Mode', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiRunModeLed', 5, 'controlGroup.runModeStatus', '983121', 'OnOff', 'Run Mode', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiAutoModeLed', 5, 'controlGroup.autoModeStatus', '983122', 'OnOff', 'Auto Mode', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiEmergencyStopLed', 5, 'controlGroup.emergencyStopStatus', '983123', 'OnOff', 'Emergency Stop', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiSwitch1StatusLed', 5, 'controlGroup.switch1Status', '983124', 'OnOff', 'Switch 1', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiSwitch2StatusLed', 5, 'controlGroup.switch2Status', '983125', 'OnOff', 'Switch 2', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiSwitch3StatusLed', 5, 'controlGroup.switch3Status', '983126', 'OnOff', 'Switch 3', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiSwitch4StatusLed', 5, 'controlGroup.switch4Status', '983127', 'OnOff', 'Switch 4', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiOffModeButton', 0, 'controlGroup.offMode', '983130', 'Command', 'Off Mode', 0, 6, '', 0),
+    ('ControlView____:uiRunModeButton', 0, 'controlGroup.runMode', '983131', 'Command', 'Run Mode', 0, 6, '', 0),
+    ('ControlView____:uiAutoModeButton', 0, 'controlGroup.autoMode', '983132', 'Command', 'Auto Mode', 0, 6, '', 0),
+    ('ControlView____:uiEmergencyStopButton', 0, 'controlGroup.emergencyStop', '983133', 'Command', 'Emergency Stop', 0, 6, '', 0),
+    ('ControlView____:uiRemoteStart', 0, 'controlGroup.remoteStart', '983134', 'Command', 'Remote Start', 0, 6, '', 0),
+    ('ControlView____:uiRemoteStop', 0, 'controlGroup.remoteStop', '983135', 'Command', 'Remote Stop', 0, 6, '', 0),
+    ('ControlView____:uiSwitch1Open', 0, 'controlGroup.switch1Open', '983136', 'Command', 'Switch 1 Open', 0, 6, '', 0),
+    ('ControlView____:uiSwitch1Closed', 0, 'controlGroup.switch1Close', '983137', 'Command', 'Switch 1 Closed', 0, 6, '', 0),
+    ('ControlView____:uiSwitch2Open', 0, 'controlGroup.switch2Open', '983138', 'Command', 'Switch 2 Open', 0, 6, '', 0),
+    ('ControlView____:uiSwitch2Closed', 0, 'controlGroup.switch2Close', '983139', 'Command', 'Switch 2 Closed', 0, 6, '', 0),
+    ('ControlView____:uiSwitch3Open', 0, 'controlGroup.switch3Open', '983140', 'Command', 'Switch 3 Open', 0, 6, '', 0),
+    ('ControlView____:uiSwitch3Closed', 0, 'controlGroup.switch3Close', '983141', 'Command', 'Switch 3 Closed', 0, 6, '', 0),
+    ('ControlView____:uiSwitch4Open', 0, 'controlGroup.switch4Open', '983142', 'Command', 'Switch 4 Open', 0, 6, '', 0),
+    ('ControlView____:uiSwitch4Closed', 0, 'controlGroup.switch4Close', '983143', 'Command', 'Switch 4 Closed', 0, 6, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
+    ('controlGroup.offModeStatus', '1'), ('controlGroup.runModeStatus', '0'), ('controlGroup.autoModeStatus', '0'),
+    ('controlGroup.emergencyStopStatus', '0'), ('controlGroup.switch1Status', '0'), ('controlGroup.switch2Status', '0'),
+    ('controlGroup.switch3Status', '0'), ('controlGroup.switch4Status', '0');
 -- The meters the plug-in's own controllers drive: generated views (the LSM status is the plug-in's form MeterLSM),
 -- control names as the controllers and their 017 bases look them up.
 INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES

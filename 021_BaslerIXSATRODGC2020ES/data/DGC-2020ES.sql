@@ -629,6 +629,25 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('ControlView____:uiGenBrkrGroup', 5, 'controlGroup.genBreakerStatus', '852100', 'BreakerStatus', 'Generator Breaker Status', 1, 0, 0),
     ('ControlView____:uiMainsBrkrGroup', 5, 'controlGroup.mainsBreakerStatus', '852101', 'BreakerStatus', 'Mains Breaker Status', 1, 0, 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genBreakerStatus', '0000'), ('controlGroup.mainsBreakerStatus', '0000');
+-- The mode and emergency stop lights (each its own live on/off value, which the device meters) and the command buttons
+-- (010 BaseController SendButton writes the button's key; the device acts on it and its lights follow).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ControlView____:uiOffModeLed', 5, 'controlGroup.offModeStatus', '852120', 'OnOff', 'Off Mode', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiRunModeLed', 5, 'controlGroup.runModeStatus', '852121', 'OnOff', 'Run Mode', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiAutoModeLed', 5, 'controlGroup.autoModeStatus', '852122', 'OnOff', 'Auto Mode', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiEmergencyStopLed', 5, 'controlGroup.emergencyStopStatus', '852123', 'OnOff', 'Emergency Stop', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiOffModeButton', 0, 'controlGroup.offMode', '852124', 'Command', 'Off Mode', 0, 6, '', 0),
+    ('ControlView____:uiRunModeButton', 0, 'controlGroup.runMode', '852125', 'Command', 'Run Mode', 0, 6, '', 0),
+    ('ControlView____:uiAutoModeButton', 0, 'controlGroup.autoMode', '852126', 'Command', 'Auto Mode', 0, 6, '', 0),
+    ('ControlView____:uiEmergencyStopButton', 0, 'controlGroup.emergencyStop', '852127', 'Command', 'Emergency Stop', 0, 6, '', 0),
+    ('ControlView____:uiRemoteStart', 0, 'controlGroup.remoteStart', '852128', 'Command', 'Remote Start', 0, 6, '', 0),
+    ('ControlView____:uiRemoteStop', 0, 'controlGroup.remoteStop', '852129', 'Command', 'Remote Stop', 0, 6, '', 0),
+    ('ControlView____:uiGenBrkrOpnBtn', 0, 'controlGroup.genBreakerOpen', '852130', 'Command', 'Gen Brkr Opn', 0, 6, '', 0),
+    ('ControlView____:uiGenBrkrClsBtn', 0, 'controlGroup.genBreakerClose', '852131', 'Command', 'Gen Brkr Cls', 0, 6, '', 0),
+    ('ControlView____:uiMainsBrkrOpnBtn', 0, 'controlGroup.mainsBreakerOpen', '852132', 'Command', 'Mains Brkr Opn', 0, 6, '', 0),
+    ('ControlView____:uiMainsBrkrClsBtn', 0, 'controlGroup.mainsBreakerClose', '852133', 'Command', 'Mains Brkr Cls', 0, 6, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.offModeStatus', '1'),
+    ('controlGroup.runModeStatus', '0'), ('controlGroup.autoModeStatus', '0'), ('controlGroup.emergencyStopStatus', '0');
 
 -- ===================================================================================================
 -- Bus status detection (BusStatusDetectionSettingsController: thresholds in per unit of the rated volts and frequency,

@@ -1,17 +1,17 @@
 ''' <summary>
-''' Names of the LED states of BaslerLEDAndLabel.LEDState: 0 shows the LEDState1 colours (gray,
-''' disabled), 1 the LEDState2 colours and 2 the LEDState3 colours.
+''' Names of the LED states of BaslerLEDAndLabel.LEDState: DLED1 (0) shows the LEDState1 colours (dark),
+''' DLED2 (1) the LEDState2 colours (lit) and DLED_DISABLED (2) the LEDState3 colours.
 ''' </summary>
 Public NotInheritable Class BaslerLed
     Public Enum LEDStates
-        DLED_DISABLED = 0
-        DLED1 = 1
-        DLED2 = 2
+        DLED1 = 0
+        DLED2 = 1
+        DLED_DISABLED = 2
     End Enum
 End Class
 
 ''' <summary>
-''' States of the auto-mode LED of the control screens: AutoModeOff is the lit state (LEDState 1)
+''' States of the auto-mode LED of the control screens: AutoModeOff is the dark state (LEDState 0)
 ''' in which the breaker and engine controls are locked.
 ''' </summary>
 Public Enum BaslerModeControlBinary

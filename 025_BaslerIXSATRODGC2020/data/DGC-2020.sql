@@ -1561,6 +1561,48 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- tree = the metering tree); its CC field '-1' includes no CC, so the metering explorer does not list it (TreeItemEnabled;
 -- its Control node is '8').
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES ('00.17', 'Control', 'ControlView', 'ControlViewController', '-1');
+-- Each breaker group (a 022 BaslerLedAndLabelContainer) reads its status bits from a live binary value (hex text; the
+-- generator breaker's LED is bit 8, the mains breaker's bit 7); ControlViewController keeps an unconfigured breaker's
+-- light in its disabled state.
+INSERT INTO Types (Name, EnumValue) VALUES ('ByteArray', 10);
+INSERT INTO ElementAttributes ("Group", Name, DataType) VALUES ('BreakerStatus', 'BreakerStatus', 'ByteArray');
+-- The control view's lights (each its own live on/off value, which the device meters) and command buttons (010
+-- BaseController SendButton writes the button's key; the device acts on it and its lights follow).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ControlView____:uiGenBrkrGroup', 5, 'controlGroup.genBreakerStatus', '786718', 'BreakerStatus', 'Generator Breaker Status', 1, 0, '', 0),
+    ('ControlView____:uiMainsBrkrGroup', 5, 'controlGroup.mainsBreakerStatus', '786719', 'BreakerStatus', 'Mains Breaker Status', 1, 0, '', 0),
+    ('ControlView____:uiOffModeLed', 5, 'controlGroup.offModeStatus', '786710', 'OnOff', 'Off Mode', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiRunModeLed', 5, 'controlGroup.runModeStatus', '786711', 'OnOff', 'Run Mode', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiAutoModeLed', 5, 'controlGroup.autoModeStatus', '786712', 'OnOff', 'Auto Mode', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiEmergencyStopLed', 5, 'controlGroup.emergencyStopStatus', '786713', 'OnOff', 'Emergency Stop', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiSwitch1StatusLed', 5, 'controlGroup.switch1Status', '786714', 'OnOff', 'Switch 1', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiSwitch2StatusLed', 5, 'controlGroup.switch2Status', '786715', 'OnOff', 'Switch 2', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiSwitch3StatusLed', 5, 'controlGroup.switch3Status', '786716', 'OnOff', 'Switch 3', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiSwitch4StatusLed', 5, 'controlGroup.switch4Status', '786717', 'OnOff', 'Switch 4', 1, 0, 'OnOffList', 0),
+    ('ControlView____:uiOffModeButton', 0, 'controlGroup.offMode', '786720', 'Command', 'Off Mode', 0, 6, '', 0),
+    ('ControlView____:uiRunModeButton', 0, 'controlGroup.runMode', '786721', 'Command', 'Run Mode', 0, 6, '', 0),
+    ('ControlView____:uiAutoModeButton', 0, 'controlGroup.autoMode', '786722', 'Command', 'Auto Mode', 0, 6, '', 0),
+    ('ControlView____:uiEmergencyStopButton', 0, 'controlGroup.emergencyStop', '786723', 'Command', 'Emergency Stop', 0, 6, '', 0),
+    ('ControlView____:uiRemoteStart', 0, 'controlGroup.remoteStart', '786724', 'Command', 'Remote Start', 0, 6, '', 0),
+    ('ControlView____:uiRemoteStop', 0, 'controlGroup.remoteStop', '786725', 'Command', 'Remote Stop', 0, 6, '', 0),
+    ('ControlView____:uiGenBrkrOpnBtn', 0, 'controlGroup.genBreakerOpen', '786726', 'Command', 'Gen Brkr Opn', 0, 6, '', 0),
+    ('ControlView____:uiGenBrkrClsBtn', 0, 'controlGroup.genBreakerClose', '786727', 'Command', 'Gen Brkr Cls', 0, 6, '', 0),
+    ('ControlView____:uiMainsBrkrOpnBtn', 0, 'controlGroup.mainsBreakerOpen', '786728', 'Command', 'Mains Brkr Opn', 0, 6, '', 0),
+    ('ControlView____:uiMainsBrkrClsBtn', 0, 'controlGroup.mainsBreakerClose', '786729', 'Command', 'Mains Brkr Cls', 0, 6, '', 0),
+    ('ControlView____:uiSwitch1Open', 0, 'controlGroup.switch1Open', '786730', 'Command', 'Switch 1 Open', 0, 6, '', 0),
+    ('ControlView____:uiSwitch1Closed', 0, 'controlGroup.switch1Close', '786731', 'Command', 'Switch 1 Closed', 0, 6, '', 0),
+    ('ControlView____:uiSwitch2Open', 0, 'controlGroup.switch2Open', '786732', 'Command', 'Switch 2 Open', 0, 6, '', 0),
+    ('ControlView____:uiSwitch2Closed', 0, 'controlGroup.switch2Close', '786733', 'Command', 'Switch 2 Closed', 0, 6, '', 0),
+    ('ControlView____:uiSwitch3Open', 0, 'controlGroup.switch3Open', '786734', 'Command', 'Switch 3 Open', 0, 6, '', 0),
+    ('ControlView____:uiSwitch3Closed', 0, 'controlGroup.switch3Close', '786735', 'Command', 'Switch 3 Closed', 0, 6, '', 0),
+    ('ControlView____:uiSwitch4Open', 0, 'controlGroup.switch4Open', '786736', 'Command', 'Switch 4 Open', 0, 6, '', 0),
+    ('ControlView____:uiSwitch4Closed', 0, 'controlGroup.switch4Close', '786737', 'Command', 'Switch 4 Closed', 0, 6, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
+    ('controlGroup.offModeStatus', '1'), ('controlGroup.runModeStatus', '0'), ('controlGroup.autoModeStatus', '0'),
+    ('controlGroup.emergencyStopStatus', '0'), ('controlGroup.switch1Status', '0'), ('controlGroup.switch2Status', '0'),
+    ('controlGroup.switch3Status', '0'), ('controlGroup.switch4Status', '0');
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genBreakerStatus', '0000'),
+    ('controlGroup.mainsBreakerStatus', '0000');
 -- Device security (017 SecurityViewGen1; SecurityController names the four password keys). Not in the settings
 -- report: the screen asks for a log-on and its passwords are not printed (PrintSetting 0).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, PrintScreen) VALUES

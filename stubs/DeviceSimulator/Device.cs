@@ -65,6 +65,9 @@ namespace DeviceSimulator
         /// <summary>Keys returned by the metering punts with their kept values (settings the device meters, e.g. its setpoints).</summary>
         public readonly List<uint> MeterSettings = new List<uint>();
 
+        /// <summary>Command keys and their effects (--command): each TARGET:HEX sets TARGET to HEX, each TARGET:^HEX flips those bits.</summary>
+        public readonly Dictionary<uint, string[]> Commands = new Dictionary<uint, string[]>();
+
         public string Model = "DEVICE";
 
         /// <summary>
@@ -185,8 +188,30 @@ namespace DeviceSimulator
                     if (Is("SelfTuneMode", pair.Key)) _tuneRead = pair.Value.LastOrDefault() == 6 ? new int[2] : null;
                     if (Is("Save", pair.Key)) SaveCount++;
                     if (Is("Activate", pair.Key)) ActivateCount++;
+                    string[] effects;
+                    if (Commands.TryGetValue(pair.Key, out effects)) foreach (string effect in effects) Command(effect);
                 }
             }
+        }
+
+        /// <summary>Adds a command key (--command): its effects, whose target keys the punts return as meter settings.</summary>
+        public void AddCommand(uint key, string effects)
+        {
+            Commands[key] = effects.Split(',');
+            foreach (string effect in Commands[key])
+            {
+                uint target = uint.Parse(effect.Substring(0, effect.IndexOf(':')));
+                if (!MeterSettings.Contains(target)) MeterSettings.Add(target);
+            }
+        }
+
+        private void Command(string effect)
+        {
+            uint target = uint.Parse(effect.Substring(0, effect.IndexOf(':')));
+            string hex = effect.Substring(effect.IndexOf(':') + 1);
+            byte[] value = Encode(hex.TrimStart('^'), 10), held = GetValue(target) ?? new byte[value.Length];
+            if (hex.StartsWith("^")) for (int i = 0; i < value.Length && i < held.Length; i++) value[i] ^= held[i];
+            SetValue(target, value);
         }
 
         /// <summary>

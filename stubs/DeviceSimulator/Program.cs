@@ -11,7 +11,7 @@
 //        [--meter-key KEY]... [--meter-setting KEY]... [--value KEY=HEX]... [--error-code NAME=CODE]...
 //        [--access LEVEL] [--write-access LEVEL] [--max-packet BYTES] [--serial TEXT] [--mac TEXT] [--quiet]
 //        [--cert-type TYPE] [--cert-pages KEYPAGE,CERTPAGE,TRUSTEDPAGE...]
-//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES]
+//        [--self-tune-kg VALUE] [--self-tune-step-offset SAMPLES] [--command KEY=TARGET:HEX[,TARGET:HEX]...]...
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
 // VrDataStream (the self-tune: Device.cs), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
@@ -24,6 +24,9 @@
 // The self-tune answers KgEstimate with --self-tune-kg (0.5) and StepOffsetFromEnd with
 // --self-tune-step-offset (480), the samples of its step. The punts return each --meter-key with a changing value and
 // each --meter-setting (a setting the device meters, e.g. a regulation setpoint) with its value as it stands.
+// --command plays a command key (a control panel's button): each write to KEY sets each TARGET key to HEX, or with ^HEX
+// flips those bits of the value TARGET holds (e.g. an emergency stop that a second press resets); the targets are metered
+// (the punts return them as --meter-setting keys, once they hold a value); none by default.
 using System;
 using System.Globalization;
 using System.Net;
@@ -79,6 +82,7 @@ namespace DeviceSimulator
                     case "--cert-pages": device.CertPages = Array.ConvertAll(value.Split(','), uint.Parse); break;
                     case "--self-tune-kg": device.SelfTuneKg = value; break;
                     case "--self-tune-step-offset": device.SelfTuneStepOffset = int.Parse(value); break;
+                    case "--command": device.AddCommand(uint.Parse(left), right); break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }

@@ -498,21 +498,46 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub ControlView_TheGeneratorBreakerLightFollowsItsStatusBit_AnUnconfiguredMainsBreakerStaysDisabled()
-        Using sim As DeviceSimulator.Simulator = StartDevice(), closer As New DialogCloser()
+    Public Sub ControlView_TheGeneratorBreakerLightFollowsTheDevice_AnUnconfiguredMainsBreakerStaysDisabled()
+        ' The device meters its auto mode (852122) and its generator breaker closed (852100, bit 8).
+        Using sim As DeviceSimulator.Simulator = StartDevice("--value", "852122=01", "--meter-setting", "852122", "--value", "852100=0001",
+                                                             "--meter-setting", "852100"), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
             Try
                 Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
                 ' The control view opens beside the tree at start (MainMDIViewController.AppSpecificLayout).
                 Dim control = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020ES.ControlViewController)
                 Dim view As Control = DirectCast(control.View, Control)
-                ' Generator breaker closed (bit 8), mains breaker closed (bit 7).
-                domain.SaveSetting("controlGroup.genBreakerStatus", "0001", SettingsCollection.SettingCollectionTypeEnum.RealTime)
-                domain.SaveSetting("controlGroup.mainsBreakerStatus", "8000", SettingsCollection.SettingCollectionTypeEnum.RealTime)
                 Dim genLed As BaslerLEDAndLabel = Find(Of BaslerLEDAndLabel)(view, "uiGenBrkrStatusLed")
                 Assert.True(WaitFor(Function() genLed.LEDState = 1), "generator breaker light: " & genLed.LEDState)
+                sim.Device.SetValue(852100, {0, 0})
+                Assert.True(WaitFor(Function() genLed.LEDState = 0), "generator breaker light: " & genLed.LEDState)
                 Assert.Equal(2, Find(Of BaslerLEDAndLabel)(view, "uiMainsBrkrStatusLed").LEDState)
                 Assert.False(Find(Of Control)(view, "uiMainsBrkrGroup").Enabled)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlView_AutoModeButtonWritesItsCommand_TheModeLightsFollowTheDevice()
+        Using sim As DeviceSimulator.Simulator = StartDevice("--command", "852126=852120:00,852121:00,852122:01"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim control = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020ES.ControlViewController)
+                Dim view As Control = DirectCast(control.View, Control)
+                ' The device starts in off mode: the generator breaker's controls are locked.
+                Assert.True(WaitFor(Function() Find(Of BaslerLEDAndLabel)(view, "uiOffModeLed").LEDState = 1), "off light")
+                Assert.False(Find(Of Control)(view, "uiGenBrkrGroup").Enabled)
+                Click(Find(Of BaslerButton)(view, "uiAutoModeButton"))
+                Assert.NotNull(sim.Device.GetValue(852126))
+                Assert.True(WaitFor(Function() Find(Of BaslerLEDAndLabel)(view, "uiAutoModeLed").LEDState = 1), "auto light")
+                Assert.Equal(0, Find(Of BaslerLEDAndLabel)(view, "uiOffModeLed").LEDState)
+                Assert.True(WaitFor(Function() Find(Of Control)(view, "uiGenBrkrGroup").Enabled), "generator breaker controls")
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()

@@ -586,6 +586,32 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub ControlView_AutoThenGenBreakerCloseWriteTheirCommands_TheLightsFollowTheDevice()
+        Using sim = StartDevice("--command", "786722=786710:00,786711:00,786712:01", "--command", "786727=786718:0001"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim control = domain.MeterControllers.Controllers.Cast(Of BaseMeterController)().Single(Function(c) TypeOf c Is Basler.IXSATRO.DGC_2020.ControlViewController)
+                Dim view As Control = DirectCast(control.View, Control)
+                ' Off mode: the breaker controls are locked and the breaker light shows its disabled state.
+                Assert.False(Find(Of Control)(view, "uiGenBrkrGroup").Enabled)
+                Assert.Equal(2, Find(Of BaslerLEDAndLabel)(view, "uiGenBrkrStatusLed").LEDState)
+                Click(Find(Of BaslerButton)(view, "uiAutoModeButton"))
+                Assert.True(WaitFor(Function() Find(Of BaslerLEDAndLabel)(view, "uiAutoModeLed").LEDState = 1), "auto light")
+                Assert.True(WaitFor(Function() Find(Of Control)(view, "uiGenBrkrGroup").Enabled), "generator breaker controls")
+                Assert.Equal(0, Find(Of BaslerLEDAndLabel)(view, "uiGenBrkrStatusLed").LEDState)
+                Click(Find(Of BaslerButton)(view, "uiGenBrkrClsBtn"))
+                Assert.NotNull(sim.Device.GetValue(786727))
+                Assert.True(WaitFor(Function() Find(Of BaslerLEDAndLabel)(view, "uiGenBrkrStatusLed").LEDState = 1), "generator breaker light")
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NfpaLevel1_ForcesTheCrankHornCoolantAndChargerSettings_AndTheirScreensShowIt()
         Using closer As New DialogCloser()
             Dim domain As Domain = Started()

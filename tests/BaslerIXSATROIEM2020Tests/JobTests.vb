@@ -622,7 +622,7 @@ Public Class MeteringJobTests
 
 End Class
 
-''' <summary>The main window's start: the Control screen (metering tree 00.12) opens docked right.</summary>
+''' <summary>The main window's start: the Control screen (metering tree 00.12) opens docked right; its buttons command the device.</summary>
 Public Class ControlScreenJobTests
 
     <Fact>
@@ -636,6 +636,33 @@ Public Class ControlScreenJobTests
                 Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.DockRight, view.DockState)
             Finally
                 domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlScreen_AutoUnlocksRemoteStart_ButtonsWriteTheirCommands_TheLightsFollowTheDevice()
+        Using sim = StartDevice("--command", "983132=983120:00,983121:00,983122:01", "--command", "983137=983124:01"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim control = domain.MeterControllers.Controllers.Single(Function(c) TypeOf c Is Basler.IXSATRO.IEM_2020.ControlViewController)
+                Dim view As Control = DirectCast(control.View, Control)
+                ' Off mode: the engine controls are locked.
+                Assert.False(Find(Of Control)(view, "uiEngineControlGroup").Enabled)
+                Click(Find(Of Control)(view, "uiAutoModeButton"))
+                Assert.True(WaitFor(Function() Find(Of Control)(view, "uiEngineControlGroup").Enabled), "engine controls")
+                ' The lights stand beside their buttons (Off, Run, Auto).
+                Assert.True(Find(Of Control)(view, "uiAutoModeLed").Top > Find(Of Control)(view, "uiRunModeLed").Top)
+                Click(Find(Of Control)(view, "uiRemoteStart"))
+                Assert.NotNull(sim.Device.GetValue(983134))
+                Click(Find(Of Control)(view, "uiSwitch1Closed"))
+                Dim switch1 = Find(Of Basler.IXSATRO.CustomControls.BaslerLEDAndLabel)(view, "uiSwitch1StatusLed")
+                Assert.True(WaitFor(Function() switch1.LEDState = 1), "switch 1 light: " & switch1.LEDState)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
             End Try
         End Using
     End Sub
