@@ -82,6 +82,8 @@ namespace DeviceSimulator
         };
         /// <summary>Keys whose write empties a log (reset key -> log key) or takes the written event's rows out of it.</summary>
         public readonly Dictionary<uint, uint> LogResets = new Dictionary<uint, uint>(), LogRemoves = new Dictionary<uint, uint>();
+        /// <summary>Command keys and their effects (--command): each TARGET:HEX sets TARGET to HEX, each TARGET:^HEX flips those bits.</summary>
+        public readonly Dictionary<uint, string[]> Commands = new Dictionary<uint, string[]>();
 
         public string Model = "DEVICE";
 
@@ -237,6 +239,8 @@ namespace DeviceSimulator
                     PlayCommand(pair.Key, pair.Value.Aggregate(0L, (n, b) => n << 8 | b));
                     if (LogResets.ContainsKey(pair.Key) || LogRemoves.ContainsKey(pair.Key)) EditLog(pair);
                     if (Is("Activate", pair.Key)) ActivateCount++;
+                    string[] effects;
+                    if (Commands.TryGetValue(pair.Key, out effects)) foreach (string effect in effects) Command(effect);
                 }
             }
         }
@@ -279,6 +283,26 @@ namespace DeviceSimulator
             string[] rows = Encoding.ASCII.GetString(GetValue(log) ?? new byte[0]).Split(new[] { "\r\n" }, StringSplitOptions.RemoveEmptyEntries);
             var kept = rows.Where((row, i) => i == 0 || !LogResets.ContainsKey(pair.Key) && row.Split(',')[0].Trim() != number);
             SetValue(log, Encoding.ASCII.GetBytes(string.Concat(kept.Select(row => row + "\r\n"))));
+        }
+
+        /// <summary>Adds a command key (--command): its effects, whose target keys the punts return as meter settings.</summary>
+        public void AddCommand(uint key, string effects)
+        {
+            Commands[key] = effects.Split(',');
+            foreach (string effect in Commands[key])
+            {
+                uint target = uint.Parse(effect.Substring(0, effect.IndexOf(':')));
+                if (!MeterSettings.Contains(target)) MeterSettings.Add(target);
+            }
+        }
+
+        private void Command(string effect)
+        {
+            uint target = uint.Parse(effect.Substring(0, effect.IndexOf(':')));
+            string hex = effect.Substring(effect.IndexOf(':') + 1);
+            byte[] value = Encode(hex.TrimStart('^'), 10), held = GetValue(target) ?? new byte[value.Length];
+            if (hex.StartsWith("^")) for (int i = 0; i < value.Length && i < held.Length; i++) value[i] ^= held[i];
+            SetValue(target, value);
         }
 
         /// <summary>

@@ -15,6 +15,7 @@
 //        [--command-bits KEY=VALUE:POINT[,VALUE:POINT]...]... [--raise-lower KEY=SETPOINT:STEP]...
 //        [--monitor-selection KEY]... [--monitor-channel CHANNEL=KEY]... [--monitor-samples N]
 //        [--log-reset KEY=LOG]... [--log-remove KEY=LOG]...
+//        [--command KEY=TARGET:HEX[,TARGET:HEX]...]...
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
 // VrDataStream (the self-tune: Device.cs), ReadBuffer (the real-time monitor's samples), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
@@ -44,6 +45,9 @@
 // A log (an event log: text, a header row, then one row an event, its number first, comma-separated) is a key's value;
 // a write to a --log-reset KEY empties the LOG key's log to its header row, a write of an event number to a
 // --log-remove KEY takes that event's rows out of it (none by default).
+// --command plays a command key (a control panel's button): each write to KEY sets each TARGET key to HEX, or with ^HEX
+// flips those bits of the value TARGET holds (e.g. an emergency stop that a second press resets); the targets are metered
+// (the punts return them as --meter-setting keys, once they hold a value); none by default.
 using System;
 using System.Globalization;
 using System.Net;
@@ -107,6 +111,7 @@ namespace DeviceSimulator
                     case "--monitor-samples": device.MonitorSamples = int.Parse(value); break;
                     case "--log-reset": device.LogResets[uint.Parse(left)] = uint.Parse(right); break;
                     case "--log-remove": device.LogRemoves[uint.Parse(left)] = uint.Parse(right); break;
+                    case "--command": device.AddCommand(uint.Parse(left), right); break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }
