@@ -4653,6 +4653,41 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('ControlViewVRM_:uiLowerBtn', 0, 'VrmControllerSettings.SetpointLower', '1920290', 'Command', 'Lower Setpoint', 0, 1, 'CommandList', '1', 0),
     ('ControlView____:uiGenBrkrOpnBtn', 0, 'GenBreaker.OpenCommand', '600880010', 'Command', 'Open Generator Breaker', 0, 1, 'CommandList', '1', 0),
     ('ControlView____:uiGenBrkrClsBtn', 0, 'GenBreaker.CloseCommand', '600880011', 'Command', 'Close Generator Breaker', 0, 1, 'CommandList', '1', 0);
+-- The control panel's other commands (free keys after each breaker's, the unit's after the breakers'): the other
+-- breakers' open and close (each group enabled as the controller's breaker configuration and Auto Mode light allow),
+-- Run, Off and Auto mode (the device then lights the mode's light), remote start and stop, emergency stop (the same
+-- command stops and resets; the button names it by the light), and virtual switches 1-6 open (0) or closed (1).
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('VirtualSwitchList', 0, '', '0', 'Open'), ('VirtualSwitchList', 1, '', '1', 'Closed');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting)
+    WITH b(Ctl, Name, Key, Descr) AS (VALUES
+        ('uiMainsBrkrOpnBtn', 'MainsBreaker.OpenCommand', '600880110', 'Open Mains Breaker'),
+        ('uiMainsBrkrClsBtn', 'MainsBreaker.CloseCommand', '600880111', 'Close Mains Breaker'),
+        ('uiGroupBrkrOpnBtn', 'GroupBreaker.OpenCommand', '600880210', 'Open Group Breaker'),
+        ('uiGroupBrkrClsBtn', 'GroupBreaker.CloseCommand', '600880211', 'Close Group Breaker'),
+        ('uiTieBrkrOpnBtn', 'TieBreaker1.OpenCommand', '600880310', 'Open Tie Breaker'),
+        ('uiTieBrkrClsBtn', 'TieBreaker1.CloseCommand', '600880311', 'Close Tie Breaker'),
+        ('uiTieBrkr2OpnBtn', 'TieBreaker2.OpenCommand', '600880410', 'Open Tie Breaker 2'),
+        ('uiTieBrkr2ClsBtn', 'TieBreaker2.CloseCommand', '600880411', 'Close Tie Breaker 2'),
+        ('uiRunModeButton', 'GensetController.RunModeCommand', '600880800', 'Run Mode'),
+        ('uiOffModeButton', 'GensetController.OffModeCommand', '600880801', 'Off Mode'),
+        ('uiAutoModeButton', 'GensetController.AutoModeCommand', '600880802', 'Auto Mode'),
+        ('uiRemoteStart', 'GensetController.RemoteStart', '600880803', 'Remote Start'),
+        ('uiRemoteStop', 'GensetController.RemoteStop', '600880804', 'Remote Stop'),
+        ('uiEmergencyStopButton', 'GensetController.EmergencyStop', '600880805', 'Emergency Stop')),
+    s(i) AS (VALUES (1), (2), (3), (4), (5), (6))
+    SELECT 'ControlView____:' || Ctl, 0, Name, Key, 'Command', Descr, 0, 1, 'CommandList', '1', 0 FROM b
+    UNION ALL SELECT 'ControlView____:uiSwitch' || i || 'Open', 0, 'VirtualSwitch.Switch' || i, CAST(600880900 + i AS TEXT), 'Command',
+        'Open Switch ' || i, 0, 1, 'VirtualSwitchList', '0', 0 FROM s
+    UNION ALL SELECT 'ControlView____:uiSwitch' || i || 'Closed', 0, 'VirtualSwitch.Switch' || i, CAST(600880900 + i AS TEXT), 'Command',
+        'Close Switch ' || i, 0, 1, 'VirtualSwitchList', '1', 0 FROM s;
+-- The VRM control panel's setpoints as the device holds them (the keys its Return Setpoint sends), read live through
+-- the metering punts: Raise and Lower move the active one.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('ControlViewVRM_:uiAVRSetpoint', 2, 'VrmControllerSettings.AvrSetpoint', '1920005', 'VrmVolts', 'AVR Setpoint', 1, 0, '', 0),
+    ('ControlViewVRM_:uiFCRSetpoint', 2, 'VrmControllerSettings.FcrSetpoint', '1920028', 'VrmAmps', 'FCR Setpoint', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings
+    WHERE SettingName IN ('VrmControllerSettings.AvrSetpoint', 'VrmControllerSettings.FcrSetpoint');
 -- (mta) The buses' names as the live collection holds them (the meters title their groups by them when connected).
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('SystemSettings.Bus1Name',
     'SystemSettings.Bus2Name');

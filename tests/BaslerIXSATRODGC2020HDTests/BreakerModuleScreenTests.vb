@@ -440,4 +440,39 @@ Public Class BreakerModuleScreenTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ControlPanel_RunModeReachesTheDevice_AndItsLightFollows()
+        ' The device in Auto mode (point 463 lit) goes to Run mode (point 461) on the Run Mode command.
+        Using sim = StartDevice("--meter-setting", "600160007", "--value", "600160007=" & New String("0"c, 114) & "80" & New String("0"c, 396),
+                                "--command-bits", "600880800=1:461,0:462,0:463"),
+              closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim item = domain.Dac.MeteringTreeView.Values.Single(Function(t) t.TreeAddress = "11")
+                Dim panel = DirectCast(domain.CreateController(item.ControllerName, TreeViewCollection.TreeViewLoadType.Metering), BaseMeterController)
+                panel.Initialize(domain, item.ViewNameSuffix, item.TreeNodeName, item.ViewName, item.ControllerName)
+                DirectCast(panel.View, Form).Show()
+                DirectCast(panel, BaseController).ViewActive = True
+                Dim runLed = Find(Of BaslerLEDAndLabel)(panel, "uiRunModeLed")
+                Dim autoLed = Find(Of BaslerLEDAndLabel)(panel, "uiAutoModeLed")
+                Assert.True(WaitFor(Function()
+                                        panel.UpdateViewControls()
+                                        Return autoLed.LEDState = 1
+                                    End Function), "Auto Mode light off")
+                Click(Find(Of Button)(panel, "uiRunModeButton"))
+                Assert.Equal({CByte(1)}, sim.Device.GetValue(600880800UI))
+                Assert.True(WaitFor(Function()
+                                        panel.UpdateViewControls()
+                                        Return runLed.LEDState = 1 AndAlso autoLed.LEDState = 0
+                                    End Function), "Run Mode light off or Auto Mode light on")
+                Close(panel)
+                Assert.Equal("Run Mode: Yes No Are you sure you want to put the unit in Run mode?", closer.Texts.Last())
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
 End Class
