@@ -489,6 +489,21 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     UNION ALL SELECT 'ControlView____:' || Ctl, 2, Name, Key, Attr, replace(Name, '.', ' '), 1, 0, '', '', 0 FROM sp;
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT DISTINCT SettingName, '0' FROM ObjectDefinitions
     WHERE ObjectID LIKE 'ControlView____:ui%Btn' AND SettingName NOT IN (SELECT SettingName FROM DefaultRTSettings);
+-- The per-unit panel's setpoints (per unit of the rated generator voltage, field current, field voltage and kvar; the
+-- power factor as is) and both panels' raise/lower step size (percent, the PF's plain) as the device holds them
+-- (free keys), read live each metering pass.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('ControlViewPU__:uiAVRSetpoint', 2, 'ControlPanel.AvrSetpointPU', '300000400', 'MeterPU', 'AVR Setpoint', 1, 0, 0),
+    ('ControlViewPU__:uiFCRSetpoint', 2, 'ControlPanel.FcrSetpointPU', '300000401', 'MeterPU', 'FCR Setpoint', 1, 0, 0),
+    ('ControlViewPU__:uiFVRSetpoint', 2, 'ControlPanel.FvrSetpointPU', '300000402', 'MeterPU', 'FVR Setpoint', 1, 0, 0),
+    ('ControlViewPU__:uiVARSetpoint', 2, 'ControlPanel.VarSetpointPU', '300000403', 'MeterPU', 'Var Setpoint', 1, 0, 0),
+    ('ControlViewPU__:uiPFSetpoint', 2, 'ControlPanel.PfSetpoint', '300000404', 'PF', 'PF Setpoint', 1, 0, 0),
+    ('ControlView____:uiStepSize', 2, 'DecsControl.StepSize', '200050007', 'Percent', 'Step Size', 1, 0, 0),
+    ('ControlViewPU__:uiStepSize', 2, 'DecsControl.StepSize', '200050007', 'Percent', 'Step Size', 1, 0, 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ControlPanel.AvrSetpointPU', '1'), ('ControlPanel.FcrSetpointPU', '1'),
+    ('ControlPanel.FvrSetpointPU', '1'), ('ControlPanel.VarSetpointPU', '0'), ('ControlPanel.PfSetpoint', '1'), ('DecsControl.StepSize', '0.2');
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) SELECT SettingName, '0', 1, '0+' FROM DefaultSettings
+    WHERE SettingName LIKE 'ControlPanel.%' OR SettingName = 'DecsControl.StepSize';
 
 -- The binary points the plug-in names (AppCommonBinaryPoints, controllers), numbered in name order.
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES

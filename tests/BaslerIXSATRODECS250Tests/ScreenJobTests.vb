@@ -314,16 +314,19 @@ Public Class ScreenJobTests
 
     <Fact>
     Public Sub ControlPanel_ManualAndRaiseReachTheDevice_ItsLightAndSetpointFollow()
-        ' The device plays the commands: manual mode sets its MANUAL_AUTO point (74), raise steps its AVR setpoint 1 V.
-        Using sim = StartDevice("--command-bits", "200050002=1:74", "--raise-lower", "200050006=200000008:1", "--meter-setting", "200000008"),
+        ' The device plays the commands: manual mode sets its MANUAL_AUTO point (74), raise steps its AVR setpoint 1 V; its
+        ' step size is 0.5 %.
+        Using sim = StartDevice("--command-bits", "200050002=1:74", "--raise-lower", "200050006=200000008:1", "--meter-setting", "200000008",
+                                "--value", "200050007=3F000000"),
               closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
             Try
                 Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
                 ' The panel the main window docks.
                 Dim manual = Find(Of BaslerLEDAndLabel)(domain.MainView, "uiManualLed"), avr = Find(Of BaslerLEDAndLabel)(domain.MainView, "uiAvrLed")
-                Dim setpoint = Find(Of BaslerMeterValue)(domain.MainView, "uiAVRSetpoint")
-                Assert.True(WaitFor(Function() Val(setpoint.Value) = 480.0 AndAlso avr.LEDState = 1, 10000), setpoint.Value)
+                Dim setpoint = Find(Of BaslerMeterValue)(domain.MainView, "uiAVRSetpoint"), stepSize = Find(Of BaslerMeterValue)(domain.MainView, "uiStepSize")
+                Assert.True(WaitFor(Function() Val(setpoint.Value) = 480.0 AndAlso avr.LEDState = 1 AndAlso stepSize.Value.StartsWith("0.5"), 10000),
+                            setpoint.Value & " " & stepSize.Value)
                 Find(Of Button)(domain.MainView, "uiManualBtn").PerformClick()
                 Assert.Equal(New Byte() {1}, sim.Device.GetValue(200050002UI))
                 Assert.True(WaitFor(Function() manual.LEDState = 1 AndAlso avr.LEDState = 0, 10000), "manual light off")
