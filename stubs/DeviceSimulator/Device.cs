@@ -263,12 +263,8 @@ namespace DeviceSimulator
             {
                 string[] sp = effect.Split(':');
                 uint setpoint = uint.Parse(sp[0]);
-                byte[] bytes = (byte[])(GetValue(setpoint) ?? new byte[4]).Clone();
-                if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
                 float step = float.Parse(sp[1], CultureInfo.InvariantCulture) * (value == 1 ? 1 : -1);
-                bytes = BitConverter.GetBytes(BitConverter.ToSingle(bytes, 0) + step);
-                if (BitConverter.IsLittleEndian) Array.Reverse(bytes);
-                SetValue(setpoint, bytes);
+                SetValue(setpoint, Single(ToSingle(GetValue(setpoint) ?? new byte[4]) + step));
             }
         }
 
@@ -368,9 +364,11 @@ namespace DeviceSimulator
             uint key;
             byte[] v = RoleKeys.TryGetValue(role, out key) ? GetValue(key) : null;
             if (v == null || (v.Length != 1 && v.Length != 4)) return 0;
-            if (v.Length == 1) return v[0];
-            return BitConverter.ToSingle(BitConverter.IsLittleEndian ? v.Reverse().ToArray() : v, 0);
+            return v.Length == 1 ? v[0] : ToSingle(v);
         }
+
+        /// <summary>A big-endian single.</summary>
+        private static float ToSingle(byte[] v) { return BitConverter.ToSingle(BitConverter.IsLittleEndian ? v.Reverse().ToArray() : v, 0); }
 
         private void SetRole(string role, byte[] value) { uint key; if (RoleKeys.TryGetValue(role, out key)) SetValue(key, value); }
 
