@@ -1511,7 +1511,8 @@ INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM O
     UNION ALL SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('AVR.Setpoint', 'FCR.Setpoint', 'FVR.Setpoint', 'VAR.Setpoint', 'PF.Setpoint');
 -- Its Frequency Response (017 FrequencyResponseView, FrequencyResponseController): the test's mode and the frequencies
 -- it tests (kept in the file; the auto test steps down from the highest to the lowest), and where the device injects
--- the test signal and the transfer function's signals (the quantities the monitor plots).
+-- the test signal and the transfer function's signals (the quantities the monitor plots), the test signal's magnitude
+-- (per unit, shown in volts in primary display) and the manual test's delay, written to the device as typed.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('FRModeList', 0, '0', 'Manual'), ('FRModeList', 1, '1', 'Auto'),
     ('FRSignalLocationList', 0, '0', 'AVR'), ('FRSignalLocationList', 1, '1', 'FCR'), ('FRSignalLocationList', 2, '2', 'FVR'),
     ('FRFrequencyList', 0, '0', '0.1'), ('FRFrequencyList', 1, '1', '0.2'), ('FRFrequencyList', 2, '2', '0.5'),
@@ -1523,9 +1524,13 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('FrequencyRespon:uiAutoMaxFreq', 1, 'FreqResponse.MaxFreq', '', 'List', 'Maximum Frequency (Hz)', 1, 1, 'FRFrequencyList', 0),
     ('FrequencyRespon:uiSignalLocation', 2, 'FreqResponse.SignalLocation', '432100320', 'List', 'Test Signal Location', 1, 6, 'FRSignalLocationList', 1),
     ('FrequencyRespon:uiOutputSignal', 2, 'FreqResponse.OutputSignal', '432100321', 'List', 'Output Signal', 1, 6, 'RTMParameterList', 1),
-    ('FrequencyRespon:uiInputSignal', 2, 'FreqResponse.InputSignal', '432100322', 'List', 'Input Signal', 1, 6, 'RTMParameterList', 1);
+    ('FrequencyRespon:uiInputSignal', 2, 'FreqResponse.InputSignal', '432100322', 'List', 'Input Signal', 1, 6, 'RTMParameterList', 1),
+    ('FrequencyRespon:uiTestMagnitudeManual', 2, 'FreqResponse.TestMagnitudeManual', '432100323', 'TestMagnitude', 'Test Magnitude', 1, 6, '', 1),
+    ('FrequencyRespon:uiTestMagnitudeAuto', 2, 'FreqResponse.TestMagnitudeAuto', '432100324', 'TestMagnitude', 'Test Magnitude', 1, 6, '', 1),
+    ('FrequencyRespon:uiTestDelayManual', 2, 'FreqResponse.TestDelayManual', '432100325', 'Delay', 'Test Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('FreqResponse.Mode', '0'), ('FreqResponse.TestFreq', '3'), ('FreqResponse.MinFreq', '0'),
-    ('FreqResponse.MaxFreq', '6'), ('FreqResponse.SignalLocation', '0'), ('FreqResponse.OutputSignal', '1'), ('FreqResponse.InputSignal', '15');
+    ('FreqResponse.MaxFreq', '6'), ('FreqResponse.SignalLocation', '0'), ('FreqResponse.OutputSignal', '1'), ('FreqResponse.InputSignal', '15'),
+    ('FreqResponse.TestMagnitudeManual', '0.05'), ('FreqResponse.TestMagnitudeAuto', '0.05'), ('FreqResponse.TestDelayManual', '2');
 -- The device's system test (the monitor's uiSysTestEnable and uiTestMode, which Frequency and Time Response write:
 -- 2 time response, 3 frequency response, 0 ends the test). A frequency response point: the test frequency written, the
 -- device sets its ready flag and holds ten measurements of the gain (output over input) and the phase (degrees) at that

@@ -516,6 +516,38 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub RealTimeMonitor_FrequencyResponseMagnitudeCheckedAndSentToTheDevice()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim meter = OpenMeter(domain, "Real Time Monitor")
+                Flatten(meter.View).OfType(Of MenuStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Freq Resp").PerformClick()
+                Pump()
+                Dim view As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Name = "FrequencyResponseView")
+                Dim magnitude As TextBox = Find(Of TextBox)(Find(Of NumericTextBoxAndLabel)(view, "uiTestMagnitudeManual"), "uiTextBox")
+                ' Shown in volts of the 480 V rating, sent in per unit (0 to 1): 9999 V is refused, 48 V is 0.1.
+                magnitude.Focus()
+                magnitude.Text = "9999"
+                view.SelectNextControl(view.ActiveControl, True, True, True, True)
+                Pump()
+                Assert.True(magnitude.Focused)
+                magnitude.Text = "48"
+                view.SelectNextControl(view.ActiveControl, True, True, True, True)
+                Pump()
+                Assert.False(magnitude.Focused)
+                Assert.Equal(0.1F, BitConverter.ToSingle(sim.Device.GetValue(432100323UI).Reverse().ToArray(), 0), 3)
+                view.Close()
+                DirectCast(meter.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SequenceOfEvents_PointsListedUnderTheirHeaders_CheckedByTheRecordMask()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()
