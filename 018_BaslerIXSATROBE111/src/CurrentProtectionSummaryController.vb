@@ -85,10 +85,6 @@ Public Class CurrentProtectionSummaryController
             Set51(v.ui51_8LED, v.ui51_8Mode, v.uiToolTip, "8", App)
             Set51(v.ui51_9LED, v.ui51_9Mode, v.uiToolTip, "9", App)
 
-            'set 87(i)
-            Set51(v.ui51_8LED, v.ui51_7Mode, v.uiToolTip, "7", App)
-            Set51(v.ui51_9LED, v.ui51_7Mode, v.uiToolTip, "7", App)
-
             'set 87
             Set87(v.ui87_1LED, v.ui87_1Mode, v.uiToolTip, "", App)
 
