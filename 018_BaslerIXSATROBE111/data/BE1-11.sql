@@ -1092,6 +1092,15 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_32.Over_Under.Group0', '0'), ('_32.Over_Under.Group1', '0'), ('_32.Over_Under.Group2', '0'), ('_32.Over_Under.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.11', 'Directional Power (32-1)', '_32View', '1', '_32Controller', 1);
+-- 32-2, as 32-1 (the summaries read its mode and pickup; its keys 100 after 32-1's, as its Over/Under's).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_32View________2:Mode', 3, '_322.Mode.Group#', '10500100,20500100,30500100,40500100', 'List', 'Mode', 1, 6, '_32ModeList', 1),
+    ('_32View________2:Pickup', 3, '_322.Pickup.Group#', '10500101,20500101,30500101,40500101', 'Power', 'Pickup', 1, 6, '', 1),
+    ('_32View________2:TimeDelay', 3, '_322.TimeDelay.Group#', '10500102,20500102,30500102,40500102', 'Time', 'Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_322.Mode.Group0', '0'), ('_322.Mode.Group1', '0'), ('_322.Mode.Group2', '0'), ('_322.Mode.Group3', '0'),
+    ('_322.Pickup.Group0', '0'), ('_322.Pickup.Group1', '0'), ('_322.Pickup.Group2', '0'), ('_322.Pickup.Group3', '0'),
+    ('_322.TimeDelay.Group0', '0'), ('_322.TimeDelay.Group1', '0'), ('_322.TimeDelay.Group2', '0'), ('_322.TimeDelay.Group3', '0');
 -- Sync check 25 (018 _25Controller on 017's: the settings of the domain's 25 enable list open with the mode; group settings, key G + 0200xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_25View', '', 2, 2, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -1205,6 +1214,24 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_27X1.PCurveGroupRConstant.Group0', '0'), ('_27X1.PCurveGroupRConstant.Group1', '0'), ('_27X1.PCurveGroupRConstant.Group2', '0'), ('_27X1.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.13', 'Auxiliary Undervoltage (27X-1)', '_27XView', '1', '_27XController', 1);
+-- 27X-1 to 27X-4 as the summaries name them (X1-X4): their modes and pickups, 27X-1's the screen's, element n's keys
+-- 100 x (n - 1) after 27X-1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27XView_______X1:Mode', 3, '_27X1.Mode.Group#', '10300000,20300000,30300000,40300000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X1:Pickup', 3, '_27X1.Pickup.Group#', '10300002,20300002,30300002,40300002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______X2:Mode', 3, '_27X2.Mode.Group#', '10300100,20300100,30300100,40300100', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X2:Pickup', 3, '_27X2.Pickup.Group#', '10300102,20300102,30300102,40300102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______X3:Mode', 3, '_27X3.Mode.Group#', '10300200,20300200,30300200,40300200', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X3:Pickup', 3, '_27X3.Pickup.Group#', '10300202,20300202,30300202,40300202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______X4:Mode', 3, '_27X4.Mode.Group#', '10300300,20300300,30300300,40300300', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X4:Pickup', 3, '_27X4.Pickup.Group#', '10300302,20300302,30300302,40300302', 'Voltage', 'Pickup', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_27X2.Mode.Group0', '0'), ('_27X2.Mode.Group1', '0'), ('_27X2.Mode.Group2', '0'), ('_27X2.Mode.Group3', '0'),
+    ('_27X2.Pickup.Group0', '100'), ('_27X2.Pickup.Group1', '100'), ('_27X2.Pickup.Group2', '100'), ('_27X2.Pickup.Group3', '100'),
+    ('_27X3.Mode.Group0', '0'), ('_27X3.Mode.Group1', '0'), ('_27X3.Mode.Group2', '0'), ('_27X3.Mode.Group3', '0'),
+    ('_27X3.Pickup.Group0', '100'), ('_27X3.Pickup.Group1', '100'), ('_27X3.Pickup.Group2', '100'), ('_27X3.Pickup.Group3', '100'),
+    ('_27X4.Mode.Group0', '0'), ('_27X4.Mode.Group1', '0'), ('_27X4.Mode.Group2', '0'), ('_27X4.Mode.Group3', '0'),
+    ('_27X4.Pickup.Group0', '100'), ('_27X4.Pickup.Group1', '100'), ('_27X4.Pickup.Group2', '100'), ('_27X4.Pickup.Group3', '100');
 
 -- Time overcurrent 51 (018 _51Controller on 017's: as the 50 screen, with its direction shut in the motor application; group settings, key G + 0800xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -1447,6 +1474,48 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_591.PCurveGroupRConstant.Group0', '0'), ('_591.PCurveGroupRConstant.Group1', '0'), ('_591.PCurveGroupRConstant.Group2', '0'), ('_591.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.15', 'Overvoltage (59-1)', '_59View', '1', '_59Controller', 1);
+-- 27P-1 to 27P-5 (the summaries read their modes and pickups; no screen of the tree shows them): the free block
+-- G + 1000xxx, element n's keys 100 x (n - 1) after 27P-1's; their modes 1 of 3 to 3 of 3 as the 59's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27View________P1:Mode', 3, '_27P1.Mode.Group#', '11000000,21000000,31000000,41000000', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_27View________P1:Pickup', 3, '_27P1.Pickup.Group#', '11000002,21000002,31000002,41000002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P2:Mode', 3, '_27P2.Mode.Group#', '11000100,21000100,31000100,41000100', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_27View________P2:Pickup', 3, '_27P2.Pickup.Group#', '11000102,21000102,31000102,41000102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P3:Mode', 3, '_27P3.Mode.Group#', '11000200,21000200,31000200,41000200', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_27View________P3:Pickup', 3, '_27P3.Pickup.Group#', '11000202,21000202,31000202,41000202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P4:Mode', 3, '_27P4.Mode.Group#', '11000300,21000300,31000300,41000300', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_27View________P4:Pickup', 3, '_27P4.Pickup.Group#', '11000302,21000302,31000302,41000302', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P5:Mode', 3, '_27P5.Mode.Group#', '11000400,21000400,31000400,41000400', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_27View________P5:Pickup', 3, '_27P5.Pickup.Group#', '11000402,21000402,31000402,41000402', 'Voltage', 'Pickup', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_27P1.Mode.Group0', '0'), ('_27P1.Mode.Group1', '0'), ('_27P1.Mode.Group2', '0'), ('_27P1.Mode.Group3', '0'),
+    ('_27P1.Pickup.Group0', '100'), ('_27P1.Pickup.Group1', '100'), ('_27P1.Pickup.Group2', '100'), ('_27P1.Pickup.Group3', '100'),
+    ('_27P2.Mode.Group0', '0'), ('_27P2.Mode.Group1', '0'), ('_27P2.Mode.Group2', '0'), ('_27P2.Mode.Group3', '0'),
+    ('_27P2.Pickup.Group0', '100'), ('_27P2.Pickup.Group1', '100'), ('_27P2.Pickup.Group2', '100'), ('_27P2.Pickup.Group3', '100'),
+    ('_27P3.Mode.Group0', '0'), ('_27P3.Mode.Group1', '0'), ('_27P3.Mode.Group2', '0'), ('_27P3.Mode.Group3', '0'),
+    ('_27P3.Pickup.Group0', '100'), ('_27P3.Pickup.Group1', '100'), ('_27P3.Pickup.Group2', '100'), ('_27P3.Pickup.Group3', '100'),
+    ('_27P4.Mode.Group0', '0'), ('_27P4.Mode.Group1', '0'), ('_27P4.Mode.Group2', '0'), ('_27P4.Mode.Group3', '0'),
+    ('_27P4.Pickup.Group0', '100'), ('_27P4.Pickup.Group1', '100'), ('_27P4.Pickup.Group2', '100'), ('_27P4.Pickup.Group3', '100'),
+    ('_27P5.Mode.Group0', '0'), ('_27P5.Mode.Group1', '0'), ('_27P5.Mode.Group2', '0'), ('_27P5.Mode.Group3', '0'),
+    ('_27P5.Pickup.Group0', '100'), ('_27P5.Pickup.Group1', '100'), ('_27P5.Pickup.Group2', '100'), ('_27P5.Pickup.Group3', '100');
+-- 59P-1 to 59P-4 as the summaries name them (P1-P4): their modes and pickups, 59-1's the screen's, element n's keys
+-- 100 x (n - 1) after 59-1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59View________P1:Mode', 3, '_591.Mode.Group#', '10450000,20450000,30450000,40450000', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________P1:Pickup', 3, '_591.Pickup.Group#', '10450002,20450002,30450002,40450002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________P2:Mode', 3, '_592.Mode.Group#', '10450100,20450100,30450100,40450100', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________P2:Pickup', 3, '_592.Pickup.Group#', '10450102,20450102,30450102,40450102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________P3:Mode', 3, '_593.Mode.Group#', '10450200,20450200,30450200,40450200', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________P3:Pickup', 3, '_593.Pickup.Group#', '10450202,20450202,30450202,40450202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________P4:Mode', 3, '_594.Mode.Group#', '10450300,20450300,30450300,40450300', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________P4:Pickup', 3, '_594.Pickup.Group#', '10450302,20450302,30450302,40450302', 'Voltage', 'Pickup', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_592.Mode.Group0', '0'), ('_592.Mode.Group1', '0'), ('_592.Mode.Group2', '0'), ('_592.Mode.Group3', '0'),
+    ('_592.Pickup.Group0', '100'), ('_592.Pickup.Group1', '100'), ('_592.Pickup.Group2', '100'), ('_592.Pickup.Group3', '100'),
+    ('_593.Mode.Group0', '0'), ('_593.Mode.Group1', '0'), ('_593.Mode.Group2', '0'), ('_593.Mode.Group3', '0'),
+    ('_593.Pickup.Group0', '100'), ('_593.Pickup.Group1', '100'), ('_593.Pickup.Group2', '100'), ('_593.Pickup.Group3', '100'),
+    ('_594.Mode.Group0', '0'), ('_594.Mode.Group1', '0'), ('_594.Mode.Group2', '0'), ('_594.Mode.Group3', '0'),
+    ('_594.Pickup.Group0', '100'), ('_594.Pickup.Group1', '100'), ('_594.Pickup.Group2', '100'), ('_594.Pickup.Group3', '100');
 -- Auxiliary overvoltage 59X (018 _59XController on 017's 27X screen; group settings, key G + 0900xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59XView', '', 2, 3, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -1499,6 +1568,24 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_59X1.PCurveGroupRConstant.Group0', '0'), ('_59X1.PCurveGroupRConstant.Group1', '0'), ('_59X1.PCurveGroupRConstant.Group2', '0'), ('_59X1.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.16', 'Auxiliary Overvoltage (59X-1)', '_59XView', '1', '_59XController', 1);
+-- 59X-1 to 59X-4 as the summaries name them (the 59 screen's name, X1-X4): their modes and pickups, 59X-1's the
+-- 59X screen's, element n's keys 100 x (n - 1) after 59X-1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59View________X1:Mode', 3, '_59X1.Mode.Group#', '10900000,20900000,30900000,40900000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59View________X1:Pickup', 3, '_59X1.Pickup.Group#', '10900002,20900002,30900002,40900002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________X2:Mode', 3, '_59X2.Mode.Group#', '10900100,20900100,30900100,40900100', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59View________X2:Pickup', 3, '_59X2.Pickup.Group#', '10900102,20900102,30900102,40900102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________X3:Mode', 3, '_59X3.Mode.Group#', '10900200,20900200,30900200,40900200', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59View________X3:Pickup', 3, '_59X3.Pickup.Group#', '10900202,20900202,30900202,40900202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________X4:Mode', 3, '_59X4.Mode.Group#', '10900300,20900300,30900300,40900300', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59View________X4:Pickup', 3, '_59X4.Pickup.Group#', '10900302,20900302,30900302,40900302', 'Voltage', 'Pickup', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_59X2.Mode.Group0', '0'), ('_59X2.Mode.Group1', '0'), ('_59X2.Mode.Group2', '0'), ('_59X2.Mode.Group3', '0'),
+    ('_59X2.Pickup.Group0', '100'), ('_59X2.Pickup.Group1', '100'), ('_59X2.Pickup.Group2', '100'), ('_59X2.Pickup.Group3', '100'),
+    ('_59X3.Mode.Group0', '0'), ('_59X3.Mode.Group1', '0'), ('_59X3.Mode.Group2', '0'), ('_59X3.Mode.Group3', '0'),
+    ('_59X3.Pickup.Group0', '100'), ('_59X3.Pickup.Group1', '100'), ('_59X3.Pickup.Group2', '100'), ('_59X3.Pickup.Group3', '100'),
+    ('_59X4.Mode.Group0', '0'), ('_59X4.Mode.Group1', '0'), ('_59X4.Mode.Group2', '0'), ('_59X4.Mode.Group3', '0'),
+    ('_59X4.Pickup.Group0', '100'), ('_59X4.Pickup.Group1', '100'), ('_59X4.Pickup.Group2', '100'), ('_59X4.Pickup.Group3', '100');
 -- Frequency 81 (017 _81Controller: the element's settings open with its mode; group settings, key G + 1100xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_81ModeList', 0, '0', 'Disabled'),
@@ -1526,6 +1613,59 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_811.InhibitVoltage.Group0', '40'), ('_811.InhibitVoltage.Group1', '40'), ('_811.InhibitVoltage.Group2', '40'), ('_811.InhibitVoltage.Group3', '40');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.17', 'Frequency (81-1)', '_81View', '1', '_81Controller', 1);
+-- 81-2 to 81-8, as 81-1 (the summaries read each element's mode and pickup; element n's keys 100 x (n - 1) after 81-1's, as
+-- the modes' below).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_81View________2:Mode', 3, '_812.Mode.Group#', '11100100,21100100,31100100,41100100', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________2:Pickup', 3, '_812.Pickup.Group#', '11100101,21100101,31100101,41100101', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________2:TimeDelay', 3, '_812.TimeDelay.Group#', '11100102,21100102,31100102,41100102', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________2:InhibitVoltage', 3, '_812.InhibitVoltage.Group#', '11100103,21100103,31100103,41100103', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________3:Mode', 3, '_813.Mode.Group#', '11100200,21100200,31100200,41100200', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________3:Pickup', 3, '_813.Pickup.Group#', '11100201,21100201,31100201,41100201', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________3:TimeDelay', 3, '_813.TimeDelay.Group#', '11100202,21100202,31100202,41100202', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________3:InhibitVoltage', 3, '_813.InhibitVoltage.Group#', '11100203,21100203,31100203,41100203', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________4:Mode', 3, '_814.Mode.Group#', '11100300,21100300,31100300,41100300', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________4:Pickup', 3, '_814.Pickup.Group#', '11100301,21100301,31100301,41100301', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________4:TimeDelay', 3, '_814.TimeDelay.Group#', '11100302,21100302,31100302,41100302', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________4:InhibitVoltage', 3, '_814.InhibitVoltage.Group#', '11100303,21100303,31100303,41100303', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________5:Mode', 3, '_815.Mode.Group#', '11100400,21100400,31100400,41100400', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________5:Pickup', 3, '_815.Pickup.Group#', '11100401,21100401,31100401,41100401', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________5:TimeDelay', 3, '_815.TimeDelay.Group#', '11100402,21100402,31100402,41100402', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________5:InhibitVoltage', 3, '_815.InhibitVoltage.Group#', '11100403,21100403,31100403,41100403', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________6:Mode', 3, '_816.Mode.Group#', '11100500,21100500,31100500,41100500', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________6:Pickup', 3, '_816.Pickup.Group#', '11100501,21100501,31100501,41100501', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________6:TimeDelay', 3, '_816.TimeDelay.Group#', '11100502,21100502,31100502,41100502', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________6:InhibitVoltage', 3, '_816.InhibitVoltage.Group#', '11100503,21100503,31100503,41100503', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________7:Mode', 3, '_817.Mode.Group#', '11100600,21100600,31100600,41100600', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________7:Pickup', 3, '_817.Pickup.Group#', '11100601,21100601,31100601,41100601', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________7:TimeDelay', 3, '_817.TimeDelay.Group#', '11100602,21100602,31100602,41100602', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________7:InhibitVoltage', 3, '_817.InhibitVoltage.Group#', '11100603,21100603,31100603,41100603', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________8:Mode', 3, '_818.Mode.Group#', '11100700,21100700,31100700,41100700', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________8:Pickup', 3, '_818.Pickup.Group#', '11100701,21100701,31100701,41100701', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________8:TimeDelay', 3, '_818.TimeDelay.Group#', '11100702,21100702,31100702,41100702', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________8:InhibitVoltage', 3, '_818.InhibitVoltage.Group#', '11100703,21100703,31100703,41100703', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_812.Pickup.Group0', '60'), ('_812.Pickup.Group1', '60'), ('_812.Pickup.Group2', '60'), ('_812.Pickup.Group3', '60'),
+    ('_812.TimeDelay.Group0', '50'), ('_812.TimeDelay.Group1', '50'), ('_812.TimeDelay.Group2', '50'), ('_812.TimeDelay.Group3', '50'),
+    ('_812.InhibitVoltage.Group0', '40'), ('_812.InhibitVoltage.Group1', '40'), ('_812.InhibitVoltage.Group2', '40'), ('_812.InhibitVoltage.Group3', '40'),
+    ('_813.Pickup.Group0', '60'), ('_813.Pickup.Group1', '60'), ('_813.Pickup.Group2', '60'), ('_813.Pickup.Group3', '60'),
+    ('_813.TimeDelay.Group0', '50'), ('_813.TimeDelay.Group1', '50'), ('_813.TimeDelay.Group2', '50'), ('_813.TimeDelay.Group3', '50'),
+    ('_813.InhibitVoltage.Group0', '40'), ('_813.InhibitVoltage.Group1', '40'), ('_813.InhibitVoltage.Group2', '40'), ('_813.InhibitVoltage.Group3', '40'),
+    ('_814.Pickup.Group0', '60'), ('_814.Pickup.Group1', '60'), ('_814.Pickup.Group2', '60'), ('_814.Pickup.Group3', '60'),
+    ('_814.TimeDelay.Group0', '50'), ('_814.TimeDelay.Group1', '50'), ('_814.TimeDelay.Group2', '50'), ('_814.TimeDelay.Group3', '50'),
+    ('_814.InhibitVoltage.Group0', '40'), ('_814.InhibitVoltage.Group1', '40'), ('_814.InhibitVoltage.Group2', '40'), ('_814.InhibitVoltage.Group3', '40'),
+    ('_815.Pickup.Group0', '60'), ('_815.Pickup.Group1', '60'), ('_815.Pickup.Group2', '60'), ('_815.Pickup.Group3', '60'),
+    ('_815.TimeDelay.Group0', '50'), ('_815.TimeDelay.Group1', '50'), ('_815.TimeDelay.Group2', '50'), ('_815.TimeDelay.Group3', '50'),
+    ('_815.InhibitVoltage.Group0', '40'), ('_815.InhibitVoltage.Group1', '40'), ('_815.InhibitVoltage.Group2', '40'), ('_815.InhibitVoltage.Group3', '40'),
+    ('_816.Pickup.Group0', '60'), ('_816.Pickup.Group1', '60'), ('_816.Pickup.Group2', '60'), ('_816.Pickup.Group3', '60'),
+    ('_816.TimeDelay.Group0', '50'), ('_816.TimeDelay.Group1', '50'), ('_816.TimeDelay.Group2', '50'), ('_816.TimeDelay.Group3', '50'),
+    ('_816.InhibitVoltage.Group0', '40'), ('_816.InhibitVoltage.Group1', '40'), ('_816.InhibitVoltage.Group2', '40'), ('_816.InhibitVoltage.Group3', '40'),
+    ('_817.Pickup.Group0', '60'), ('_817.Pickup.Group1', '60'), ('_817.Pickup.Group2', '60'), ('_817.Pickup.Group3', '60'),
+    ('_817.TimeDelay.Group0', '50'), ('_817.TimeDelay.Group1', '50'), ('_817.TimeDelay.Group2', '50'), ('_817.TimeDelay.Group3', '50'),
+    ('_817.InhibitVoltage.Group0', '40'), ('_817.InhibitVoltage.Group1', '40'), ('_817.InhibitVoltage.Group2', '40'), ('_817.InhibitVoltage.Group3', '40'),
+    ('_818.Pickup.Group0', '60'), ('_818.Pickup.Group1', '60'), ('_818.Pickup.Group2', '60'), ('_818.Pickup.Group3', '60'),
+    ('_818.TimeDelay.Group0', '50'), ('_818.TimeDelay.Group1', '50'), ('_818.TimeDelay.Group2', '50'), ('_818.TimeDelay.Group3', '50'),
+    ('_818.InhibitVoltage.Group0', '40'), ('_818.InhibitVoltage.Group1', '40'), ('_818.InhibitVoltage.Group2', '40'), ('_818.InhibitVoltage.Group3', '40');
 -- The settings the IEC 61850 check on upload reads and mends (018 AppRules.SetupSettingsFor61850, by key over the four
 -- groups) that no screen of the tree shows: 32-2 Over/Under, the 51-1 to 51-9 voltage restraint modes and the 81-2 to 81-8 modes.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -2223,6 +2363,13 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_443.Mode', '0'), ('_443.Name', '443 SWITCH'), ('_443.Off', 'OFF'), ('_443.On', 'ON');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.21', 'Virtual Control Switches (43)', '_43SetupView', '_43SetupController', 0);
+-- Lockouts 86-1 and 86-2 and the 101 control switch (the control protection summary reads their modes; no screen of the
+-- tree shows them): device settings as the 43's, key 6ennnn00x (e = element, nn = its number).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_86View________:86_1GroupMode', 2, '_86_1.Mode', '608601000', 'List', '86-1 Mode', 1, 6, 'OnOffList', 1),
+    ('_86View________:86_2GroupMode', 2, '_86_2.Mode', '608602000', 'List', '86-2 Mode', 1, 6, 'OnOffList', 1),
+    ('_101View_______:Mode', 2, '_101.Mode', '610101000', 'List', '101 Mode', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_86_1.Mode', '0'), ('_86_2.Mode', '0'), ('_101.Mode', '0');
 
 -- Modbus register mapping (017 ModbusMappingController on 010 ModbusMappingRules, the domain's IModbusMappingApp; the
 -- style's communication characters enable it): the registers a user may map (ModbusMappingItems, 010 ModbusCollection)
@@ -2535,6 +2682,37 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_49RTD1.TimeDelay.Group0', '0'), ('_49RTD1.TimeDelay.Group1', '0'), ('_49RTD1.TimeDelay.Group2', '0'), ('_49RTD1.TimeDelay.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.25', 'RTD Thermal (49RTD-1)', '_49RTDView', '1', '_49RTDController', 1);
+-- 49RTD-1 to 49RTD-14 as the summaries name them (RTD1-RTD9, RTDA-RTDE): their modes, 49RTD-1's the screen's, element
+-- n's keys 100 x (n - 1) after 49RTD-1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_49RTDView_____RTD1:Mode', 3, '_49RTD1.Mode.Group#', '11600000,21600000,31600000,41600000', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD2:Mode', 3, '_49RTD2.Mode.Group#', '11600100,21600100,31600100,41600100', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD3:Mode', 3, '_49RTD3.Mode.Group#', '11600200,21600200,31600200,41600200', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD4:Mode', 3, '_49RTD4.Mode.Group#', '11600300,21600300,31600300,41600300', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD5:Mode', 3, '_49RTD5.Mode.Group#', '11600400,21600400,31600400,41600400', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD6:Mode', 3, '_49RTD6.Mode.Group#', '11600500,21600500,31600500,41600500', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD7:Mode', 3, '_49RTD7.Mode.Group#', '11600600,21600600,31600600,41600600', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD8:Mode', 3, '_49RTD8.Mode.Group#', '11600700,21600700,31600700,41600700', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD9:Mode', 3, '_49RTD9.Mode.Group#', '11600800,21600800,31600800,41600800', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTDA:Mode', 3, '_49RTD10.Mode.Group#', '11600900,21600900,31600900,41600900', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTDB:Mode', 3, '_49RTD11.Mode.Group#', '11601000,21601000,31601000,41601000', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTDC:Mode', 3, '_49RTD12.Mode.Group#', '11601100,21601100,31601100,41601100', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTDD:Mode', 3, '_49RTD13.Mode.Group#', '11601200,21601200,31601200,41601200', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTDE:Mode', 3, '_49RTD14.Mode.Group#', '11601300,21601300,31601300,41601300', 'List', 'Mode', 1, 6, '_49RTDModeList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_49RTD2.Mode.Group0', '0'), ('_49RTD2.Mode.Group1', '0'), ('_49RTD2.Mode.Group2', '0'), ('_49RTD2.Mode.Group3', '0'),
+    ('_49RTD3.Mode.Group0', '0'), ('_49RTD3.Mode.Group1', '0'), ('_49RTD3.Mode.Group2', '0'), ('_49RTD3.Mode.Group3', '0'),
+    ('_49RTD4.Mode.Group0', '0'), ('_49RTD4.Mode.Group1', '0'), ('_49RTD4.Mode.Group2', '0'), ('_49RTD4.Mode.Group3', '0'),
+    ('_49RTD5.Mode.Group0', '0'), ('_49RTD5.Mode.Group1', '0'), ('_49RTD5.Mode.Group2', '0'), ('_49RTD5.Mode.Group3', '0'),
+    ('_49RTD6.Mode.Group0', '0'), ('_49RTD6.Mode.Group1', '0'), ('_49RTD6.Mode.Group2', '0'), ('_49RTD6.Mode.Group3', '0'),
+    ('_49RTD7.Mode.Group0', '0'), ('_49RTD7.Mode.Group1', '0'), ('_49RTD7.Mode.Group2', '0'), ('_49RTD7.Mode.Group3', '0'),
+    ('_49RTD8.Mode.Group0', '0'), ('_49RTD8.Mode.Group1', '0'), ('_49RTD8.Mode.Group2', '0'), ('_49RTD8.Mode.Group3', '0'),
+    ('_49RTD9.Mode.Group0', '0'), ('_49RTD9.Mode.Group1', '0'), ('_49RTD9.Mode.Group2', '0'), ('_49RTD9.Mode.Group3', '0'),
+    ('_49RTD10.Mode.Group0', '0'), ('_49RTD10.Mode.Group1', '0'), ('_49RTD10.Mode.Group2', '0'), ('_49RTD10.Mode.Group3', '0'),
+    ('_49RTD11.Mode.Group0', '0'), ('_49RTD11.Mode.Group1', '0'), ('_49RTD11.Mode.Group2', '0'), ('_49RTD11.Mode.Group3', '0'),
+    ('_49RTD12.Mode.Group0', '0'), ('_49RTD12.Mode.Group1', '0'), ('_49RTD12.Mode.Group2', '0'), ('_49RTD12.Mode.Group3', '0'),
+    ('_49RTD13.Mode.Group0', '0'), ('_49RTD13.Mode.Group1', '0'), ('_49RTD13.Mode.Group2', '0'), ('_49RTD13.Mode.Group3', '0'),
+    ('_49RTD14.Mode.Group0', '0'), ('_49RTD14.Mode.Group1', '0'), ('_49RTD14.Mode.Group2', '0'), ('_49RTD14.Mode.Group3', '0');
 
 -- Motor configuration (018 MotorConfigController: the second nominal current opens only with two CT sets, the aux
 -- voltage is named by the aux VT connection; device settings, key 5000002xx).
@@ -2934,6 +3112,10 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_25A.Mode', '0'), ('_25A.MaxSlip', '0.3'), ('_25A.MinSlip', '0.05'), ('_25A.BreakerCloseAng', '10'), ('_25A.BreakerCloseTime', '50'), ('_25A.BreakerClosePulseTime', '100'), ('_25A.FreqSrcGTVoltDest', '0'), ('_25A.FreqOutputMode', '0'), ('_25A.FreqPulseWidth', '500'), ('_25A.FreqPulseInterval', '5000'), ('_25A.VoltOutputMode', '0'), ('_25A.VoltPulseWidth', '500'), ('_25A.VoltPulseInterval', '5000');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.32', 'Auto Synchronizer (25A)', '_25AView', '', '_25AController', 0);
+-- The 25A summary LED's pickup: the maximum voltage difference in percent, the key after 25A's others.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_25AView_______:SettingsGroupVoltMaxErrPer', 2, '_25A.VoltMaxErrPer', '600450013', 'Number', 'Maximum Voltage Difference', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_25A.VoltMaxErrPer', '0');
 
 -- Neutral differential 87N (018 _87NController on 017 ProtectionController: the element's settings open with its mode;
 -- group settings, key G + 2000xxx).
@@ -3014,6 +3196,23 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('AnalogInputProt1.InhibitLevel.Group0', '0'), ('AnalogInputProt1.InhibitLevel.Group1', '0'), ('AnalogInputProt1.InhibitLevel.Group2', '0'), ('AnalogInputProt1.InhibitLevel.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.35', 'Analog Input Protection (AIP-1)', 'AnalogInputProtView', '1', 'AnalogInputProtController', 1);
+-- AIP-2 to AIP-8 (the summaries read their modes): element n's keys 100 x (n - 1) after AIP-1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AnalogInputProt2:Mode', 3, 'AnalogInputProt2.Mode.Group#', '12700100,22700100,32700100,42700100', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt3:Mode', 3, 'AnalogInputProt3.Mode.Group#', '12700200,22700200,32700200,42700200', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt4:Mode', 3, 'AnalogInputProt4.Mode.Group#', '12700300,22700300,32700300,42700300', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt5:Mode', 3, 'AnalogInputProt5.Mode.Group#', '12700400,22700400,32700400,42700400', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt6:Mode', 3, 'AnalogInputProt6.Mode.Group#', '12700500,22700500,32700500,42700500', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt7:Mode', 3, 'AnalogInputProt7.Mode.Group#', '12700600,22700600,32700600,42700600', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt8:Mode', 3, 'AnalogInputProt8.Mode.Group#', '12700700,22700700,32700700,42700700', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('AnalogInputProt2.Mode.Group0', '0'), ('AnalogInputProt2.Mode.Group1', '0'), ('AnalogInputProt2.Mode.Group2', '0'), ('AnalogInputProt2.Mode.Group3', '0'),
+    ('AnalogInputProt3.Mode.Group0', '0'), ('AnalogInputProt3.Mode.Group1', '0'), ('AnalogInputProt3.Mode.Group2', '0'), ('AnalogInputProt3.Mode.Group3', '0'),
+    ('AnalogInputProt4.Mode.Group0', '0'), ('AnalogInputProt4.Mode.Group1', '0'), ('AnalogInputProt4.Mode.Group2', '0'), ('AnalogInputProt4.Mode.Group3', '0'),
+    ('AnalogInputProt5.Mode.Group0', '0'), ('AnalogInputProt5.Mode.Group1', '0'), ('AnalogInputProt5.Mode.Group2', '0'), ('AnalogInputProt5.Mode.Group3', '0'),
+    ('AnalogInputProt6.Mode.Group0', '0'), ('AnalogInputProt6.Mode.Group1', '0'), ('AnalogInputProt6.Mode.Group2', '0'), ('AnalogInputProt6.Mode.Group3', '0'),
+    ('AnalogInputProt7.Mode.Group0', '0'), ('AnalogInputProt7.Mode.Group1', '0'), ('AnalogInputProt7.Mode.Group2', '0'), ('AnalogInputProt7.Mode.Group3', '0'),
+    ('AnalogInputProt8.Mode.Group0', '0'), ('AnalogInputProt8.Mode.Group1', '0'), ('AnalogInputProt8.Mode.Group2', '0'), ('AnalogInputProt8.Mode.Group3', '0');
 
 -- RTD input editor (018 RTDInputEditorController, a 017 BaseEditController: its group takes the dialog's caption; each of
 -- the twelve RTD inputs has an English (degrees F, first) and a metric (degrees C) range, picked by the system units; an edit dialog, opened by its controller as the meters open theirs, no tree screen).

@@ -53,7 +53,7 @@ Public Class RemAnalogInputsSummaryController
     End Sub
 
     Public Shared Sub SetAnalog(led As SummaryLEDAndLabel, modeLabel As BaslerResizingLabel, toolTipControl As ToolTip, viewNamesuffix As String, app As IApplication)
-        BaseSummaryController.SetLED(led, _ANALOGINPUTVIEWNAME, viewNamesuffix, "Mode", "", app)
+        BaseSummaryController.SetLED(led, _ANALOGINPUTVIEWNAME, viewNamesuffix, "Mode", "", app, BaseSummaryController.CheckingType.NoCheck)
         BaseSummaryController.SetModeLabel(modeLabel, toolTipControl, _ANALOGINPUTVIEWNAME, viewNamesuffix, "Mode", app, AddressOf GetAnalogModeShortDesciption)
     End Sub
 

@@ -118,12 +118,12 @@ Public Class ThermalProtectionSummaryController
     End Sub
 
     Public Shared Sub Set49RTD(led As SummaryLEDAndLabel, modeLabel As BaslerResizingLabel, toolTipControl As ToolTip, viewNamesuffix As String, app As IApplication)
-        BaseSummaryController.SetLED(led, _49RTDVIEWNAME, viewNamesuffix, "Mode", "", app)
+        BaseSummaryController.SetLED(led, _49RTDVIEWNAME, viewNamesuffix, "Mode", "", app, BaseSummaryController.CheckingType.NoCheck)
         BaseSummaryController.SetModeLabel(modeLabel, toolTipControl, _49RTDVIEWNAME, viewNamesuffix, "Mode", app, AddressOf Get49RTDModeShortDesciption)
     End Sub
 
     Public Shared Sub Set49TC(led As SummaryLEDAndLabel, modeLabel As BaslerResizingLabel, toolTipControl As ToolTip, viewNamesuffix As String, app As IApplication)
-        BaseSummaryController.SetLED(led, _49TCVIEWNAME, viewNamesuffix, "Mode", "", app)
+        BaseSummaryController.SetLED(led, _49TCVIEWNAME, viewNamesuffix, "Mode", "", app, BaseSummaryController.CheckingType.NoCheck)
         BaseSummaryController.SetModeLabel(modeLabel, toolTipControl, _49TCVIEWNAME, viewNamesuffix, "Mode", app, AddressOf Get49TCModeShortDesciption)
     End Sub
 
