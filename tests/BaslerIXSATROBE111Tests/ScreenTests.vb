@@ -361,6 +361,21 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub Summaries_EverySummaryShowsEachElementsLed_NoneInError()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            ' Each summary of the tree with a controller: an element whose rows are missing paints its LED red or its mode "**ERROR**".
+            Dim inError As New List(Of String)
+            For Each item In domain.Dac.SettingsTreeView.Values.Where(Function(t) t.TreeAddress.StartsWith("3.") AndAlso t.ControllerName <> "")
+                Dim controller = JobTests.OpenScreen(domain, item)
+                inError.AddRange(Flatten(DirectCast(controller.View, Control)).Where(Function(c) (TypeOf c Is SummaryLEDAndLabel AndAlso c.BackColor = Color.Red) OrElse c.Text = "**ERROR**").Select(Function(c) item.TreeNodeName & ": " & c.Name))
+                Close(controller)
+            Next
+            Assert.Empty(inError)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MotorCurves_LockedRotorLogTimes_RtdBiasInTheSystemUnits_UserCurvesBAndCWithTheirVoltages()
         Using New DialogCloser()
             Dim domain As Domain = NewStarted()
