@@ -341,6 +341,11 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_50BF.Source.Group3', '0'), ('_50BF.PhasePickup.Group0', '0'), ('_50BF.PhasePickup.Group1', '0'), ('_50BF.PhasePickup.Group2', '0'), ('_50BF.PhasePickup.Group3', '0'), ('_50BF.NeutralPickup.Group0', '0'),
     ('_50BF.NeutralPickup.Group1', '0'), ('_50BF.NeutralPickup.Group2', '0'), ('_50BF.NeutralPickup.Group3', '0'), ('_50BF.DelayTimer.Group0', '50'), ('_50BF.DelayTimer.Group1', '50'), ('_50BF.DelayTimer.Group2', '50'),
     ('_50BF.DelayTimer.Group3', '50'), ('_50BF.ControlTimer.Group0', '50'), ('_50BF.ControlTimer.Group1', '50'), ('_50BF.ControlTimer.Group2', '50'), ('_50BF.ControlTimer.Group3', '50');
+-- The summaries read 50BF as its element 1 (suffix 1): its mode and pickups, the settings of the 50BF screen.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_50BFView______1:Mode', 3, '_50BF.Mode.Group#', '12500000,22500000,32500000,42500000', 'List', '50BF Mode', 1, 6, 'OnOffList', 1),
+    ('_50BFView______1:uiPhasePickup', 3, '_50BF.PhasePickup.Group#', '12500002,22500002,32500002,42500002', 'Pickup', 'Phase Pickup', 1, 6, '', 1),
+    ('_50BFView______1:uiGroundPickup', 3, '_50BF.NeutralPickup.Group#', '12500003,22500003,32500003,42500003', 'Pickup', 'Neutral Pickup', 1, 6, '', 1);
 
 
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
@@ -960,6 +965,105 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_501.DirectionSource.Group0', '0'), ('_501.DirectionSource.Group1', '0'), ('_501.DirectionSource.Group2', '0'), ('_501.DirectionSource.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.10', 'Instantaneous Overcurrent (50-1)', '_50View', '1', '_50Controller', 1);
+-- 50-2 to 50-9, as 50-1 (the summaries read each element's mode and pickup; element n's keys 100 x (n - 1) after 50-1's).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_50View________2:Mode', 3, '_502.Mode.Group#', '10700100,20700100,30700100,40700100', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________2:Pickup', 3, '_502.Pickup.Group#', '10700101,20700101,30700101,40700101', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________2:TimeDelay', 3, '_502.TimeDelay.Group#', '10700102,20700102,30700102,40700102', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________2:Source', 3, '_502.Source.Group#', '10700103,20700103,30700103,40700103', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50View________2:Direction', 3, '_502.Direction.Group#', '10700104,20700104,30700104,40700104', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_50View________2:DirectionSource', 3, '_502.DirectionSource.Group#', '10700105,20700105,30700105,40700105', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_50View________3:Mode', 3, '_503.Mode.Group#', '10700200,20700200,30700200,40700200', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________3:Pickup', 3, '_503.Pickup.Group#', '10700201,20700201,30700201,40700201', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________3:TimeDelay', 3, '_503.TimeDelay.Group#', '10700202,20700202,30700202,40700202', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________3:Source', 3, '_503.Source.Group#', '10700203,20700203,30700203,40700203', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50View________3:Direction', 3, '_503.Direction.Group#', '10700204,20700204,30700204,40700204', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_50View________3:DirectionSource', 3, '_503.DirectionSource.Group#', '10700205,20700205,30700205,40700205', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_50View________4:Mode', 3, '_504.Mode.Group#', '10700300,20700300,30700300,40700300', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________4:Pickup', 3, '_504.Pickup.Group#', '10700301,20700301,30700301,40700301', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________4:TimeDelay', 3, '_504.TimeDelay.Group#', '10700302,20700302,30700302,40700302', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________4:Source', 3, '_504.Source.Group#', '10700303,20700303,30700303,40700303', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50View________4:Direction', 3, '_504.Direction.Group#', '10700304,20700304,30700304,40700304', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_50View________4:DirectionSource', 3, '_504.DirectionSource.Group#', '10700305,20700305,30700305,40700305', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_50View________5:Mode', 3, '_505.Mode.Group#', '10700400,20700400,30700400,40700400', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________5:Pickup', 3, '_505.Pickup.Group#', '10700401,20700401,30700401,40700401', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________5:TimeDelay', 3, '_505.TimeDelay.Group#', '10700402,20700402,30700402,40700402', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________5:Source', 3, '_505.Source.Group#', '10700403,20700403,30700403,40700403', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50View________5:Direction', 3, '_505.Direction.Group#', '10700404,20700404,30700404,40700404', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_50View________5:DirectionSource', 3, '_505.DirectionSource.Group#', '10700405,20700405,30700405,40700405', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_50View________6:Mode', 3, '_506.Mode.Group#', '10700500,20700500,30700500,40700500', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________6:Pickup', 3, '_506.Pickup.Group#', '10700501,20700501,30700501,40700501', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________6:TimeDelay', 3, '_506.TimeDelay.Group#', '10700502,20700502,30700502,40700502', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________6:Source', 3, '_506.Source.Group#', '10700503,20700503,30700503,40700503', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50View________6:Direction', 3, '_506.Direction.Group#', '10700504,20700504,30700504,40700504', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_50View________6:DirectionSource', 3, '_506.DirectionSource.Group#', '10700505,20700505,30700505,40700505', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_50View________7:Mode', 3, '_507.Mode.Group#', '10700600,20700600,30700600,40700600', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________7:Pickup', 3, '_507.Pickup.Group#', '10700601,20700601,30700601,40700601', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________7:TimeDelay', 3, '_507.TimeDelay.Group#', '10700602,20700602,30700602,40700602', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________7:Source', 3, '_507.Source.Group#', '10700603,20700603,30700603,40700603', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50View________7:Direction', 3, '_507.Direction.Group#', '10700604,20700604,30700604,40700604', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_50View________7:DirectionSource', 3, '_507.DirectionSource.Group#', '10700605,20700605,30700605,40700605', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_50View________8:Mode', 3, '_508.Mode.Group#', '10700700,20700700,30700700,40700700', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________8:Pickup', 3, '_508.Pickup.Group#', '10700701,20700701,30700701,40700701', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________8:TimeDelay', 3, '_508.TimeDelay.Group#', '10700702,20700702,30700702,40700702', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________8:Source', 3, '_508.Source.Group#', '10700703,20700703,30700703,40700703', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50View________8:Direction', 3, '_508.Direction.Group#', '10700704,20700704,30700704,40700704', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_50View________8:DirectionSource', 3, '_508.DirectionSource.Group#', '10700705,20700705,30700705,40700705', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_50View________9:Mode', 3, '_509.Mode.Group#', '10700800,20700800,30700800,40700800', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_50View________9:Pickup', 3, '_509.Pickup.Group#', '10700801,20700801,30700801,40700801', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_50View________9:TimeDelay', 3, '_509.TimeDelay.Group#', '10700802,20700802,30700802,40700802', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_50View________9:Source', 3, '_509.Source.Group#', '10700803,20700803,30700803,40700803', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_50View________9:Direction', 3, '_509.Direction.Group#', '10700804,20700804,30700804,40700804', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_50View________9:DirectionSource', 3, '_509.DirectionSource.Group#', '10700805,20700805,30700805,40700805', 'List', 'Direction Source', 1, 6, '_67SourceList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_502.Mode.Group0', '0'), ('_502.Mode.Group1', '0'), ('_502.Mode.Group2', '0'), ('_502.Mode.Group3', '0'),
+    ('_502.Pickup.Group0', '0'), ('_502.Pickup.Group1', '0'), ('_502.Pickup.Group2', '0'), ('_502.Pickup.Group3', '0'),
+    ('_502.TimeDelay.Group0', '0'), ('_502.TimeDelay.Group1', '0'), ('_502.TimeDelay.Group2', '0'), ('_502.TimeDelay.Group3', '0'),
+    ('_502.Source.Group0', '0'), ('_502.Source.Group1', '0'), ('_502.Source.Group2', '0'), ('_502.Source.Group3', '0'),
+    ('_502.Direction.Group0', '2'), ('_502.Direction.Group1', '2'), ('_502.Direction.Group2', '2'), ('_502.Direction.Group3', '2'),
+    ('_502.DirectionSource.Group0', '0'), ('_502.DirectionSource.Group1', '0'), ('_502.DirectionSource.Group2', '0'), ('_502.DirectionSource.Group3', '0'),
+    ('_503.Mode.Group0', '0'), ('_503.Mode.Group1', '0'), ('_503.Mode.Group2', '0'), ('_503.Mode.Group3', '0'),
+    ('_503.Pickup.Group0', '0'), ('_503.Pickup.Group1', '0'), ('_503.Pickup.Group2', '0'), ('_503.Pickup.Group3', '0'),
+    ('_503.TimeDelay.Group0', '0'), ('_503.TimeDelay.Group1', '0'), ('_503.TimeDelay.Group2', '0'), ('_503.TimeDelay.Group3', '0'),
+    ('_503.Source.Group0', '0'), ('_503.Source.Group1', '0'), ('_503.Source.Group2', '0'), ('_503.Source.Group3', '0'),
+    ('_503.Direction.Group0', '2'), ('_503.Direction.Group1', '2'), ('_503.Direction.Group2', '2'), ('_503.Direction.Group3', '2'),
+    ('_503.DirectionSource.Group0', '0'), ('_503.DirectionSource.Group1', '0'), ('_503.DirectionSource.Group2', '0'), ('_503.DirectionSource.Group3', '0'),
+    ('_504.Mode.Group0', '0'), ('_504.Mode.Group1', '0'), ('_504.Mode.Group2', '0'), ('_504.Mode.Group3', '0'),
+    ('_504.Pickup.Group0', '0'), ('_504.Pickup.Group1', '0'), ('_504.Pickup.Group2', '0'), ('_504.Pickup.Group3', '0'),
+    ('_504.TimeDelay.Group0', '0'), ('_504.TimeDelay.Group1', '0'), ('_504.TimeDelay.Group2', '0'), ('_504.TimeDelay.Group3', '0'),
+    ('_504.Source.Group0', '0'), ('_504.Source.Group1', '0'), ('_504.Source.Group2', '0'), ('_504.Source.Group3', '0'),
+    ('_504.Direction.Group0', '2'), ('_504.Direction.Group1', '2'), ('_504.Direction.Group2', '2'), ('_504.Direction.Group3', '2'),
+    ('_504.DirectionSource.Group0', '0'), ('_504.DirectionSource.Group1', '0'), ('_504.DirectionSource.Group2', '0'), ('_504.DirectionSource.Group3', '0'),
+    ('_505.Mode.Group0', '0'), ('_505.Mode.Group1', '0'), ('_505.Mode.Group2', '0'), ('_505.Mode.Group3', '0'),
+    ('_505.Pickup.Group0', '0'), ('_505.Pickup.Group1', '0'), ('_505.Pickup.Group2', '0'), ('_505.Pickup.Group3', '0'),
+    ('_505.TimeDelay.Group0', '0'), ('_505.TimeDelay.Group1', '0'), ('_505.TimeDelay.Group2', '0'), ('_505.TimeDelay.Group3', '0'),
+    ('_505.Source.Group0', '0'), ('_505.Source.Group1', '0'), ('_505.Source.Group2', '0'), ('_505.Source.Group3', '0'),
+    ('_505.Direction.Group0', '2'), ('_505.Direction.Group1', '2'), ('_505.Direction.Group2', '2'), ('_505.Direction.Group3', '2'),
+    ('_505.DirectionSource.Group0', '0'), ('_505.DirectionSource.Group1', '0'), ('_505.DirectionSource.Group2', '0'), ('_505.DirectionSource.Group3', '0'),
+    ('_506.Mode.Group0', '0'), ('_506.Mode.Group1', '0'), ('_506.Mode.Group2', '0'), ('_506.Mode.Group3', '0'),
+    ('_506.Pickup.Group0', '0'), ('_506.Pickup.Group1', '0'), ('_506.Pickup.Group2', '0'), ('_506.Pickup.Group3', '0'),
+    ('_506.TimeDelay.Group0', '0'), ('_506.TimeDelay.Group1', '0'), ('_506.TimeDelay.Group2', '0'), ('_506.TimeDelay.Group3', '0'),
+    ('_506.Source.Group0', '0'), ('_506.Source.Group1', '0'), ('_506.Source.Group2', '0'), ('_506.Source.Group3', '0'),
+    ('_506.Direction.Group0', '2'), ('_506.Direction.Group1', '2'), ('_506.Direction.Group2', '2'), ('_506.Direction.Group3', '2'),
+    ('_506.DirectionSource.Group0', '0'), ('_506.DirectionSource.Group1', '0'), ('_506.DirectionSource.Group2', '0'), ('_506.DirectionSource.Group3', '0'),
+    ('_507.Mode.Group0', '0'), ('_507.Mode.Group1', '0'), ('_507.Mode.Group2', '0'), ('_507.Mode.Group3', '0'),
+    ('_507.Pickup.Group0', '0'), ('_507.Pickup.Group1', '0'), ('_507.Pickup.Group2', '0'), ('_507.Pickup.Group3', '0'),
+    ('_507.TimeDelay.Group0', '0'), ('_507.TimeDelay.Group1', '0'), ('_507.TimeDelay.Group2', '0'), ('_507.TimeDelay.Group3', '0'),
+    ('_507.Source.Group0', '0'), ('_507.Source.Group1', '0'), ('_507.Source.Group2', '0'), ('_507.Source.Group3', '0'),
+    ('_507.Direction.Group0', '2'), ('_507.Direction.Group1', '2'), ('_507.Direction.Group2', '2'), ('_507.Direction.Group3', '2'),
+    ('_507.DirectionSource.Group0', '0'), ('_507.DirectionSource.Group1', '0'), ('_507.DirectionSource.Group2', '0'), ('_507.DirectionSource.Group3', '0'),
+    ('_508.Mode.Group0', '0'), ('_508.Mode.Group1', '0'), ('_508.Mode.Group2', '0'), ('_508.Mode.Group3', '0'),
+    ('_508.Pickup.Group0', '0'), ('_508.Pickup.Group1', '0'), ('_508.Pickup.Group2', '0'), ('_508.Pickup.Group3', '0'),
+    ('_508.TimeDelay.Group0', '0'), ('_508.TimeDelay.Group1', '0'), ('_508.TimeDelay.Group2', '0'), ('_508.TimeDelay.Group3', '0'),
+    ('_508.Source.Group0', '0'), ('_508.Source.Group1', '0'), ('_508.Source.Group2', '0'), ('_508.Source.Group3', '0'),
+    ('_508.Direction.Group0', '2'), ('_508.Direction.Group1', '2'), ('_508.Direction.Group2', '2'), ('_508.Direction.Group3', '2'),
+    ('_508.DirectionSource.Group0', '0'), ('_508.DirectionSource.Group1', '0'), ('_508.DirectionSource.Group2', '0'), ('_508.DirectionSource.Group3', '0'),
+    ('_509.Mode.Group0', '0'), ('_509.Mode.Group1', '0'), ('_509.Mode.Group2', '0'), ('_509.Mode.Group3', '0'),
+    ('_509.Pickup.Group0', '0'), ('_509.Pickup.Group1', '0'), ('_509.Pickup.Group2', '0'), ('_509.Pickup.Group3', '0'),
+    ('_509.TimeDelay.Group0', '0'), ('_509.TimeDelay.Group1', '0'), ('_509.TimeDelay.Group2', '0'), ('_509.TimeDelay.Group3', '0'),
+    ('_509.Source.Group0', '0'), ('_509.Source.Group1', '0'), ('_509.Source.Group2', '0'), ('_509.Source.Group3', '0'),
+    ('_509.Direction.Group0', '2'), ('_509.Direction.Group1', '2'), ('_509.Direction.Group2', '2'), ('_509.Direction.Group3', '2'),
+    ('_509.DirectionSource.Group0', '0'), ('_509.DirectionSource.Group1', '0'), ('_509.DirectionSource.Group2', '0'), ('_509.DirectionSource.Group3', '0');
 -- Directional power 32 (018 _32Controller: a 3W-D phase VT leaves the modes Disabled and Total; Over/Under opens while enabled without 61850; group settings, key G + 0500xxx, the Over/Under G + 0500005).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_32ModeList', 0, '0', 'Disabled'),
@@ -988,6 +1092,15 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_32.Over_Under.Group0', '0'), ('_32.Over_Under.Group1', '0'), ('_32.Over_Under.Group2', '0'), ('_32.Over_Under.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.11', 'Directional Power (32-1)', '_32View', '1', '_32Controller', 1);
+-- 32-2, as 32-1 (the summaries read its mode and pickup; its keys 100 after 32-1's, as its Over/Under's).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_32View________2:Mode', 3, '_322.Mode.Group#', '10500100,20500100,30500100,40500100', 'List', 'Mode', 1, 6, '_32ModeList', 1),
+    ('_32View________2:Pickup', 3, '_322.Pickup.Group#', '10500101,20500101,30500101,40500101', 'Power', 'Pickup', 1, 6, '', 1),
+    ('_32View________2:TimeDelay', 3, '_322.TimeDelay.Group#', '10500102,20500102,30500102,40500102', 'Time', 'Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_322.Mode.Group0', '0'), ('_322.Mode.Group1', '0'), ('_322.Mode.Group2', '0'), ('_322.Mode.Group3', '0'),
+    ('_322.Pickup.Group0', '0'), ('_322.Pickup.Group1', '0'), ('_322.Pickup.Group2', '0'), ('_322.Pickup.Group3', '0'),
+    ('_322.TimeDelay.Group0', '0'), ('_322.TimeDelay.Group1', '0'), ('_322.TimeDelay.Group2', '0'), ('_322.TimeDelay.Group3', '0');
 -- Sync check 25 (018 _25Controller on 017's: the settings of the domain's 25 enable list open with the mode; group settings, key G + 0200xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_25View', '', 2, 2, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -1101,6 +1214,24 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_27X1.PCurveGroupRConstant.Group0', '0'), ('_27X1.PCurveGroupRConstant.Group1', '0'), ('_27X1.PCurveGroupRConstant.Group2', '0'), ('_27X1.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.13', 'Auxiliary Undervoltage (27X-1)', '_27XView', '1', '_27XController', 1);
+-- 27X-1 to 27X-4 as the summaries name them (X1-X4): their modes and pickups, 27X-1's the screen's, element n's keys
+-- 100 x (n - 1) after 27X-1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27XView_______X1:Mode', 3, '_27X1.Mode.Group#', '10300000,20300000,30300000,40300000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X1:Pickup', 3, '_27X1.Pickup.Group#', '10300002,20300002,30300002,40300002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______X2:Mode', 3, '_27X2.Mode.Group#', '10300100,20300100,30300100,40300100', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X2:Pickup', 3, '_27X2.Pickup.Group#', '10300102,20300102,30300102,40300102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______X3:Mode', 3, '_27X3.Mode.Group#', '10300200,20300200,30300200,40300200', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X3:Pickup', 3, '_27X3.Pickup.Group#', '10300202,20300202,30300202,40300202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______X4:Mode', 3, '_27X4.Mode.Group#', '10300300,20300300,30300300,40300300', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______X4:Pickup', 3, '_27X4.Pickup.Group#', '10300302,20300302,30300302,40300302', 'Voltage', 'Pickup', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_27X2.Mode.Group0', '0'), ('_27X2.Mode.Group1', '0'), ('_27X2.Mode.Group2', '0'), ('_27X2.Mode.Group3', '0'),
+    ('_27X2.Pickup.Group0', '100'), ('_27X2.Pickup.Group1', '100'), ('_27X2.Pickup.Group2', '100'), ('_27X2.Pickup.Group3', '100'),
+    ('_27X3.Mode.Group0', '0'), ('_27X3.Mode.Group1', '0'), ('_27X3.Mode.Group2', '0'), ('_27X3.Mode.Group3', '0'),
+    ('_27X3.Pickup.Group0', '100'), ('_27X3.Pickup.Group1', '100'), ('_27X3.Pickup.Group2', '100'), ('_27X3.Pickup.Group3', '100'),
+    ('_27X4.Mode.Group0', '0'), ('_27X4.Mode.Group1', '0'), ('_27X4.Mode.Group2', '0'), ('_27X4.Mode.Group3', '0'),
+    ('_27X4.Pickup.Group0', '100'), ('_27X4.Pickup.Group1', '100'), ('_27X4.Pickup.Group2', '100'), ('_27X4.Pickup.Group3', '100');
 
 -- Time overcurrent 51 (018 _51Controller on 017's: as the 50 screen, with its direction shut in the motor application; group settings, key G + 0800xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -1154,6 +1285,138 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_511._27RGroup_27RThreshold.Group0', '60'), ('_511._27RGroup_27RThreshold.Group1', '60'), ('_511._27RGroup_27RThreshold.Group2', '60'), ('_511._27RGroup_27RThreshold.Group3', '60');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.14', 'Time Overcurrent (51-1)', '_51View', '1', '_51Controller', 1);
+-- 51-2 to 51-9, as 51-1 (the summaries read each element's mode and pickup; element n's keys 100 x (n - 1) after 51-1's,
+-- as the voltage restraint modes' keys below).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_51View________2:Mode', 3, '_512.Mode.Group#', '10800100,20800100,30800100,40800100', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________2:Pickup', 3, '_512.Pickup.Group#', '10800101,20800101,30800101,40800101', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________2:Curve', 3, '_512.Curve.Group#', '10800102,20800102,30800102,40800102', 'List', 'Curve', 1, 6, '_51CurveList', 1),
+    ('_51View________2:TimeDial', 3, '_512.TimeDial.Group#', '10800103,20800103,30800103,40800103', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_51View________2:Source', 3, '_512.Source.Group#', '10800104,20800104,30800104,40800104', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51View________2:DirectionalControl', 3, '_512.DirectionalControl.Group#', '10800105,20800105,30800105,40800105', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_51View________2:DirectionalSource', 3, '_512.DirectionalSource.Group#', '10800106,20800106,30800106,40800106', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_51View________2:_27RGroup_27RThreshold', 3, '_512._27RGroup_27RThreshold.Group#', '10800107,20800107,30800107,40800107', 'Voltage', '27R Threshold', 1, 6, '', 1),
+    ('_51View________3:Mode', 3, '_513.Mode.Group#', '10800200,20800200,30800200,40800200', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________3:Pickup', 3, '_513.Pickup.Group#', '10800201,20800201,30800201,40800201', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________3:Curve', 3, '_513.Curve.Group#', '10800202,20800202,30800202,40800202', 'List', 'Curve', 1, 6, '_51CurveList', 1),
+    ('_51View________3:TimeDial', 3, '_513.TimeDial.Group#', '10800203,20800203,30800203,40800203', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_51View________3:Source', 3, '_513.Source.Group#', '10800204,20800204,30800204,40800204', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51View________3:DirectionalControl', 3, '_513.DirectionalControl.Group#', '10800205,20800205,30800205,40800205', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_51View________3:DirectionalSource', 3, '_513.DirectionalSource.Group#', '10800206,20800206,30800206,40800206', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_51View________3:_27RGroup_27RThreshold', 3, '_513._27RGroup_27RThreshold.Group#', '10800207,20800207,30800207,40800207', 'Voltage', '27R Threshold', 1, 6, '', 1),
+    ('_51View________4:Mode', 3, '_514.Mode.Group#', '10800300,20800300,30800300,40800300', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________4:Pickup', 3, '_514.Pickup.Group#', '10800301,20800301,30800301,40800301', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________4:Curve', 3, '_514.Curve.Group#', '10800302,20800302,30800302,40800302', 'List', 'Curve', 1, 6, '_51CurveList', 1),
+    ('_51View________4:TimeDial', 3, '_514.TimeDial.Group#', '10800303,20800303,30800303,40800303', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_51View________4:Source', 3, '_514.Source.Group#', '10800304,20800304,30800304,40800304', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51View________4:DirectionalControl', 3, '_514.DirectionalControl.Group#', '10800305,20800305,30800305,40800305', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_51View________4:DirectionalSource', 3, '_514.DirectionalSource.Group#', '10800306,20800306,30800306,40800306', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_51View________4:_27RGroup_27RThreshold', 3, '_514._27RGroup_27RThreshold.Group#', '10800307,20800307,30800307,40800307', 'Voltage', '27R Threshold', 1, 6, '', 1),
+    ('_51View________5:Mode', 3, '_515.Mode.Group#', '10800400,20800400,30800400,40800400', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________5:Pickup', 3, '_515.Pickup.Group#', '10800401,20800401,30800401,40800401', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________5:Curve', 3, '_515.Curve.Group#', '10800402,20800402,30800402,40800402', 'List', 'Curve', 1, 6, '_51CurveList', 1),
+    ('_51View________5:TimeDial', 3, '_515.TimeDial.Group#', '10800403,20800403,30800403,40800403', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_51View________5:Source', 3, '_515.Source.Group#', '10800404,20800404,30800404,40800404', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51View________5:DirectionalControl', 3, '_515.DirectionalControl.Group#', '10800405,20800405,30800405,40800405', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_51View________5:DirectionalSource', 3, '_515.DirectionalSource.Group#', '10800406,20800406,30800406,40800406', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_51View________5:_27RGroup_27RThreshold', 3, '_515._27RGroup_27RThreshold.Group#', '10800407,20800407,30800407,40800407', 'Voltage', '27R Threshold', 1, 6, '', 1),
+    ('_51View________6:Mode', 3, '_516.Mode.Group#', '10800500,20800500,30800500,40800500', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________6:Pickup', 3, '_516.Pickup.Group#', '10800501,20800501,30800501,40800501', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________6:Curve', 3, '_516.Curve.Group#', '10800502,20800502,30800502,40800502', 'List', 'Curve', 1, 6, '_51CurveList', 1),
+    ('_51View________6:TimeDial', 3, '_516.TimeDial.Group#', '10800503,20800503,30800503,40800503', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_51View________6:Source', 3, '_516.Source.Group#', '10800504,20800504,30800504,40800504', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51View________6:DirectionalControl', 3, '_516.DirectionalControl.Group#', '10800505,20800505,30800505,40800505', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_51View________6:DirectionalSource', 3, '_516.DirectionalSource.Group#', '10800506,20800506,30800506,40800506', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_51View________6:_27RGroup_27RThreshold', 3, '_516._27RGroup_27RThreshold.Group#', '10800507,20800507,30800507,40800507', 'Voltage', '27R Threshold', 1, 6, '', 1),
+    ('_51View________7:Mode', 3, '_517.Mode.Group#', '10800600,20800600,30800600,40800600', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________7:Pickup', 3, '_517.Pickup.Group#', '10800601,20800601,30800601,40800601', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________7:Curve', 3, '_517.Curve.Group#', '10800602,20800602,30800602,40800602', 'List', 'Curve', 1, 6, '_51CurveList', 1),
+    ('_51View________7:TimeDial', 3, '_517.TimeDial.Group#', '10800603,20800603,30800603,40800603', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_51View________7:Source', 3, '_517.Source.Group#', '10800604,20800604,30800604,40800604', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51View________7:DirectionalControl', 3, '_517.DirectionalControl.Group#', '10800605,20800605,30800605,40800605', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_51View________7:DirectionalSource', 3, '_517.DirectionalSource.Group#', '10800606,20800606,30800606,40800606', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_51View________7:_27RGroup_27RThreshold', 3, '_517._27RGroup_27RThreshold.Group#', '10800607,20800607,30800607,40800607', 'Voltage', '27R Threshold', 1, 6, '', 1),
+    ('_51View________8:Mode', 3, '_518.Mode.Group#', '10800700,20800700,30800700,40800700', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________8:Pickup', 3, '_518.Pickup.Group#', '10800701,20800701,30800701,40800701', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________8:Curve', 3, '_518.Curve.Group#', '10800702,20800702,30800702,40800702', 'List', 'Curve', 1, 6, '_51CurveList', 1),
+    ('_51View________8:TimeDial', 3, '_518.TimeDial.Group#', '10800703,20800703,30800703,40800703', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_51View________8:Source', 3, '_518.Source.Group#', '10800704,20800704,30800704,40800704', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51View________8:DirectionalControl', 3, '_518.DirectionalControl.Group#', '10800705,20800705,30800705,40800705', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_51View________8:DirectionalSource', 3, '_518.DirectionalSource.Group#', '10800706,20800706,30800706,40800706', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_51View________8:_27RGroup_27RThreshold', 3, '_518._27RGroup_27RThreshold.Group#', '10800707,20800707,30800707,40800707', 'Voltage', '27R Threshold', 1, 6, '', 1),
+    ('_51View________9:Mode', 3, '_519.Mode.Group#', '10800800,20800800,30800800,40800800', 'List', 'Mode', 1, 6, '_50ModeList', 1),
+    ('_51View________9:Pickup', 3, '_519.Pickup.Group#', '10800801,20800801,30800801,40800801', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_51View________9:Curve', 3, '_519.Curve.Group#', '10800802,20800802,30800802,40800802', 'List', 'Curve', 1, 6, '_51CurveList', 1),
+    ('_51View________9:TimeDial', 3, '_519.TimeDial.Group#', '10800803,20800803,30800803,40800803', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_51View________9:Source', 3, '_519.Source.Group#', '10800804,20800804,30800804,40800804', 'List', 'Source', 1, 6, 'BusCTList', 1),
+    ('_51View________9:DirectionalControl', 3, '_519.DirectionalControl.Group#', '10800805,20800805,30800805,40800805', 'List', 'Direction', 1, 6, 'DirectionList', 1),
+    ('_51View________9:DirectionalSource', 3, '_519.DirectionalSource.Group#', '10800806,20800806,30800806,40800806', 'List', 'Direction Source', 1, 6, '_67SourceList', 1),
+    ('_51View________9:_27RGroup_27RThreshold', 3, '_519._27RGroup_27RThreshold.Group#', '10800807,20800807,30800807,40800807', 'Voltage', '27R Threshold', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_512.Mode.Group0', '0'), ('_512.Mode.Group1', '0'), ('_512.Mode.Group2', '0'), ('_512.Mode.Group3', '0'),
+    ('_512.Pickup.Group0', '1'), ('_512.Pickup.Group1', '1'), ('_512.Pickup.Group2', '1'), ('_512.Pickup.Group3', '1'),
+    ('_512.Curve.Group0', '0'), ('_512.Curve.Group1', '0'), ('_512.Curve.Group2', '0'), ('_512.Curve.Group3', '0'),
+    ('_512.TimeDial.Group0', '1'), ('_512.TimeDial.Group1', '1'), ('_512.TimeDial.Group2', '1'), ('_512.TimeDial.Group3', '1'),
+    ('_512.Source.Group0', '0'), ('_512.Source.Group1', '0'), ('_512.Source.Group2', '0'), ('_512.Source.Group3', '0'),
+    ('_512.DirectionalControl.Group0', '2'), ('_512.DirectionalControl.Group1', '2'), ('_512.DirectionalControl.Group2', '2'), ('_512.DirectionalControl.Group3', '2'),
+    ('_512.DirectionalSource.Group0', '0'), ('_512.DirectionalSource.Group1', '0'), ('_512.DirectionalSource.Group2', '0'), ('_512.DirectionalSource.Group3', '0'),
+    ('_512._27RGroup_27RThreshold.Group0', '60'), ('_512._27RGroup_27RThreshold.Group1', '60'), ('_512._27RGroup_27RThreshold.Group2', '60'), ('_512._27RGroup_27RThreshold.Group3', '60'),
+    ('_513.Mode.Group0', '0'), ('_513.Mode.Group1', '0'), ('_513.Mode.Group2', '0'), ('_513.Mode.Group3', '0'),
+    ('_513.Pickup.Group0', '1'), ('_513.Pickup.Group1', '1'), ('_513.Pickup.Group2', '1'), ('_513.Pickup.Group3', '1'),
+    ('_513.Curve.Group0', '0'), ('_513.Curve.Group1', '0'), ('_513.Curve.Group2', '0'), ('_513.Curve.Group3', '0'),
+    ('_513.TimeDial.Group0', '1'), ('_513.TimeDial.Group1', '1'), ('_513.TimeDial.Group2', '1'), ('_513.TimeDial.Group3', '1'),
+    ('_513.Source.Group0', '0'), ('_513.Source.Group1', '0'), ('_513.Source.Group2', '0'), ('_513.Source.Group3', '0'),
+    ('_513.DirectionalControl.Group0', '2'), ('_513.DirectionalControl.Group1', '2'), ('_513.DirectionalControl.Group2', '2'), ('_513.DirectionalControl.Group3', '2'),
+    ('_513.DirectionalSource.Group0', '0'), ('_513.DirectionalSource.Group1', '0'), ('_513.DirectionalSource.Group2', '0'), ('_513.DirectionalSource.Group3', '0'),
+    ('_513._27RGroup_27RThreshold.Group0', '60'), ('_513._27RGroup_27RThreshold.Group1', '60'), ('_513._27RGroup_27RThreshold.Group2', '60'), ('_513._27RGroup_27RThreshold.Group3', '60'),
+    ('_514.Mode.Group0', '0'), ('_514.Mode.Group1', '0'), ('_514.Mode.Group2', '0'), ('_514.Mode.Group3', '0'),
+    ('_514.Pickup.Group0', '1'), ('_514.Pickup.Group1', '1'), ('_514.Pickup.Group2', '1'), ('_514.Pickup.Group3', '1'),
+    ('_514.Curve.Group0', '0'), ('_514.Curve.Group1', '0'), ('_514.Curve.Group2', '0'), ('_514.Curve.Group3', '0'),
+    ('_514.TimeDial.Group0', '1'), ('_514.TimeDial.Group1', '1'), ('_514.TimeDial.Group2', '1'), ('_514.TimeDial.Group3', '1'),
+    ('_514.Source.Group0', '0'), ('_514.Source.Group1', '0'), ('_514.Source.Group2', '0'), ('_514.Source.Group3', '0'),
+    ('_514.DirectionalControl.Group0', '2'), ('_514.DirectionalControl.Group1', '2'), ('_514.DirectionalControl.Group2', '2'), ('_514.DirectionalControl.Group3', '2'),
+    ('_514.DirectionalSource.Group0', '0'), ('_514.DirectionalSource.Group1', '0'), ('_514.DirectionalSource.Group2', '0'), ('_514.DirectionalSource.Group3', '0'),
+    ('_514._27RGroup_27RThreshold.Group0', '60'), ('_514._27RGroup_27RThreshold.Group1', '60'), ('_514._27RGroup_27RThreshold.Group2', '60'), ('_514._27RGroup_27RThreshold.Group3', '60'),
+    ('_515.Mode.Group0', '0'), ('_515.Mode.Group1', '0'), ('_515.Mode.Group2', '0'), ('_515.Mode.Group3', '0'),
+    ('_515.Pickup.Group0', '1'), ('_515.Pickup.Group1', '1'), ('_515.Pickup.Group2', '1'), ('_515.Pickup.Group3', '1'),
+    ('_515.Curve.Group0', '0'), ('_515.Curve.Group1', '0'), ('_515.Curve.Group2', '0'), ('_515.Curve.Group3', '0'),
+    ('_515.TimeDial.Group0', '1'), ('_515.TimeDial.Group1', '1'), ('_515.TimeDial.Group2', '1'), ('_515.TimeDial.Group3', '1'),
+    ('_515.Source.Group0', '0'), ('_515.Source.Group1', '0'), ('_515.Source.Group2', '0'), ('_515.Source.Group3', '0'),
+    ('_515.DirectionalControl.Group0', '2'), ('_515.DirectionalControl.Group1', '2'), ('_515.DirectionalControl.Group2', '2'), ('_515.DirectionalControl.Group3', '2'),
+    ('_515.DirectionalSource.Group0', '0'), ('_515.DirectionalSource.Group1', '0'), ('_515.DirectionalSource.Group2', '0'), ('_515.DirectionalSource.Group3', '0'),
+    ('_515._27RGroup_27RThreshold.Group0', '60'), ('_515._27RGroup_27RThreshold.Group1', '60'), ('_515._27RGroup_27RThreshold.Group2', '60'), ('_515._27RGroup_27RThreshold.Group3', '60'),
+    ('_516.Mode.Group0', '0'), ('_516.Mode.Group1', '0'), ('_516.Mode.Group2', '0'), ('_516.Mode.Group3', '0'),
+    ('_516.Pickup.Group0', '1'), ('_516.Pickup.Group1', '1'), ('_516.Pickup.Group2', '1'), ('_516.Pickup.Group3', '1'),
+    ('_516.Curve.Group0', '0'), ('_516.Curve.Group1', '0'), ('_516.Curve.Group2', '0'), ('_516.Curve.Group3', '0'),
+    ('_516.TimeDial.Group0', '1'), ('_516.TimeDial.Group1', '1'), ('_516.TimeDial.Group2', '1'), ('_516.TimeDial.Group3', '1'),
+    ('_516.Source.Group0', '0'), ('_516.Source.Group1', '0'), ('_516.Source.Group2', '0'), ('_516.Source.Group3', '0'),
+    ('_516.DirectionalControl.Group0', '2'), ('_516.DirectionalControl.Group1', '2'), ('_516.DirectionalControl.Group2', '2'), ('_516.DirectionalControl.Group3', '2'),
+    ('_516.DirectionalSource.Group0', '0'), ('_516.DirectionalSource.Group1', '0'), ('_516.DirectionalSource.Group2', '0'), ('_516.DirectionalSource.Group3', '0'),
+    ('_516._27RGroup_27RThreshold.Group0', '60'), ('_516._27RGroup_27RThreshold.Group1', '60'), ('_516._27RGroup_27RThreshold.Group2', '60'), ('_516._27RGroup_27RThreshold.Group3', '60'),
+    ('_517.Mode.Group0', '0'), ('_517.Mode.Group1', '0'), ('_517.Mode.Group2', '0'), ('_517.Mode.Group3', '0'),
+    ('_517.Pickup.Group0', '1'), ('_517.Pickup.Group1', '1'), ('_517.Pickup.Group2', '1'), ('_517.Pickup.Group3', '1'),
+    ('_517.Curve.Group0', '0'), ('_517.Curve.Group1', '0'), ('_517.Curve.Group2', '0'), ('_517.Curve.Group3', '0'),
+    ('_517.TimeDial.Group0', '1'), ('_517.TimeDial.Group1', '1'), ('_517.TimeDial.Group2', '1'), ('_517.TimeDial.Group3', '1'),
+    ('_517.Source.Group0', '0'), ('_517.Source.Group1', '0'), ('_517.Source.Group2', '0'), ('_517.Source.Group3', '0'),
+    ('_517.DirectionalControl.Group0', '2'), ('_517.DirectionalControl.Group1', '2'), ('_517.DirectionalControl.Group2', '2'), ('_517.DirectionalControl.Group3', '2'),
+    ('_517.DirectionalSource.Group0', '0'), ('_517.DirectionalSource.Group1', '0'), ('_517.DirectionalSource.Group2', '0'), ('_517.DirectionalSource.Group3', '0'),
+    ('_517._27RGroup_27RThreshold.Group0', '60'), ('_517._27RGroup_27RThreshold.Group1', '60'), ('_517._27RGroup_27RThreshold.Group2', '60'), ('_517._27RGroup_27RThreshold.Group3', '60'),
+    ('_518.Mode.Group0', '0'), ('_518.Mode.Group1', '0'), ('_518.Mode.Group2', '0'), ('_518.Mode.Group3', '0'),
+    ('_518.Pickup.Group0', '1'), ('_518.Pickup.Group1', '1'), ('_518.Pickup.Group2', '1'), ('_518.Pickup.Group3', '1'),
+    ('_518.Curve.Group0', '0'), ('_518.Curve.Group1', '0'), ('_518.Curve.Group2', '0'), ('_518.Curve.Group3', '0'),
+    ('_518.TimeDial.Group0', '1'), ('_518.TimeDial.Group1', '1'), ('_518.TimeDial.Group2', '1'), ('_518.TimeDial.Group3', '1'),
+    ('_518.Source.Group0', '0'), ('_518.Source.Group1', '0'), ('_518.Source.Group2', '0'), ('_518.Source.Group3', '0'),
+    ('_518.DirectionalControl.Group0', '2'), ('_518.DirectionalControl.Group1', '2'), ('_518.DirectionalControl.Group2', '2'), ('_518.DirectionalControl.Group3', '2'),
+    ('_518.DirectionalSource.Group0', '0'), ('_518.DirectionalSource.Group1', '0'), ('_518.DirectionalSource.Group2', '0'), ('_518.DirectionalSource.Group3', '0'),
+    ('_518._27RGroup_27RThreshold.Group0', '60'), ('_518._27RGroup_27RThreshold.Group1', '60'), ('_518._27RGroup_27RThreshold.Group2', '60'), ('_518._27RGroup_27RThreshold.Group3', '60'),
+    ('_519.Mode.Group0', '0'), ('_519.Mode.Group1', '0'), ('_519.Mode.Group2', '0'), ('_519.Mode.Group3', '0'),
+    ('_519.Pickup.Group0', '1'), ('_519.Pickup.Group1', '1'), ('_519.Pickup.Group2', '1'), ('_519.Pickup.Group3', '1'),
+    ('_519.Curve.Group0', '0'), ('_519.Curve.Group1', '0'), ('_519.Curve.Group2', '0'), ('_519.Curve.Group3', '0'),
+    ('_519.TimeDial.Group0', '1'), ('_519.TimeDial.Group1', '1'), ('_519.TimeDial.Group2', '1'), ('_519.TimeDial.Group3', '1'),
+    ('_519.Source.Group0', '0'), ('_519.Source.Group1', '0'), ('_519.Source.Group2', '0'), ('_519.Source.Group3', '0'),
+    ('_519.DirectionalControl.Group0', '2'), ('_519.DirectionalControl.Group1', '2'), ('_519.DirectionalControl.Group2', '2'), ('_519.DirectionalControl.Group3', '2'),
+    ('_519.DirectionalSource.Group0', '0'), ('_519.DirectionalSource.Group1', '0'), ('_519.DirectionalSource.Group2', '0'), ('_519.DirectionalSource.Group3', '0'),
+    ('_519._27RGroup_27RThreshold.Group0', '60'), ('_519._27RGroup_27RThreshold.Group1', '60'), ('_519._27RGroup_27RThreshold.Group2', '60'), ('_519._27RGroup_27RThreshold.Group3', '60');
 -- Phase overvoltage 59 (018 _59Controller on 017's 27 screen: the 27X screen's timing, programmable curve and graph, an over curve; group settings, key G + 0450xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_59ModeList', 0, '0', 'Disabled'),
@@ -1211,6 +1474,48 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_591.PCurveGroupRConstant.Group0', '0'), ('_591.PCurveGroupRConstant.Group1', '0'), ('_591.PCurveGroupRConstant.Group2', '0'), ('_591.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.15', 'Overvoltage (59-1)', '_59View', '1', '_59Controller', 1);
+-- 27P-1 to 27P-5 (the summaries read their modes and pickups; no screen of the tree shows them): the free block
+-- G + 1000xxx, element n's keys 100 x (n - 1) after 27P-1's; their modes 1 of 3 to 3 of 3 as the 59's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27View________P1:Mode', 3, '_27P1.Mode.Group#', '11000000,21000000,31000000,41000000', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_27View________P1:Pickup', 3, '_27P1.Pickup.Group#', '11000002,21000002,31000002,41000002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P2:Mode', 3, '_27P2.Mode.Group#', '11000100,21000100,31000100,41000100', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_27View________P2:Pickup', 3, '_27P2.Pickup.Group#', '11000102,21000102,31000102,41000102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P3:Mode', 3, '_27P3.Mode.Group#', '11000200,21000200,31000200,41000200', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_27View________P3:Pickup', 3, '_27P3.Pickup.Group#', '11000202,21000202,31000202,41000202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P4:Mode', 3, '_27P4.Mode.Group#', '11000300,21000300,31000300,41000300', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_27View________P4:Pickup', 3, '_27P4.Pickup.Group#', '11000302,21000302,31000302,41000302', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27View________P5:Mode', 3, '_27P5.Mode.Group#', '11000400,21000400,31000400,41000400', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_27View________P5:Pickup', 3, '_27P5.Pickup.Group#', '11000402,21000402,31000402,41000402', 'Voltage', 'Pickup', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_27P1.Mode.Group0', '0'), ('_27P1.Mode.Group1', '0'), ('_27P1.Mode.Group2', '0'), ('_27P1.Mode.Group3', '0'),
+    ('_27P1.Pickup.Group0', '100'), ('_27P1.Pickup.Group1', '100'), ('_27P1.Pickup.Group2', '100'), ('_27P1.Pickup.Group3', '100'),
+    ('_27P2.Mode.Group0', '0'), ('_27P2.Mode.Group1', '0'), ('_27P2.Mode.Group2', '0'), ('_27P2.Mode.Group3', '0'),
+    ('_27P2.Pickup.Group0', '100'), ('_27P2.Pickup.Group1', '100'), ('_27P2.Pickup.Group2', '100'), ('_27P2.Pickup.Group3', '100'),
+    ('_27P3.Mode.Group0', '0'), ('_27P3.Mode.Group1', '0'), ('_27P3.Mode.Group2', '0'), ('_27P3.Mode.Group3', '0'),
+    ('_27P3.Pickup.Group0', '100'), ('_27P3.Pickup.Group1', '100'), ('_27P3.Pickup.Group2', '100'), ('_27P3.Pickup.Group3', '100'),
+    ('_27P4.Mode.Group0', '0'), ('_27P4.Mode.Group1', '0'), ('_27P4.Mode.Group2', '0'), ('_27P4.Mode.Group3', '0'),
+    ('_27P4.Pickup.Group0', '100'), ('_27P4.Pickup.Group1', '100'), ('_27P4.Pickup.Group2', '100'), ('_27P4.Pickup.Group3', '100'),
+    ('_27P5.Mode.Group0', '0'), ('_27P5.Mode.Group1', '0'), ('_27P5.Mode.Group2', '0'), ('_27P5.Mode.Group3', '0'),
+    ('_27P5.Pickup.Group0', '100'), ('_27P5.Pickup.Group1', '100'), ('_27P5.Pickup.Group2', '100'), ('_27P5.Pickup.Group3', '100');
+-- 59P-1 to 59P-4 as the summaries name them (P1-P4): their modes and pickups, 59-1's the screen's, element n's keys
+-- 100 x (n - 1) after 59-1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59View________P1:Mode', 3, '_591.Mode.Group#', '10450000,20450000,30450000,40450000', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________P1:Pickup', 3, '_591.Pickup.Group#', '10450002,20450002,30450002,40450002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________P2:Mode', 3, '_592.Mode.Group#', '10450100,20450100,30450100,40450100', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________P2:Pickup', 3, '_592.Pickup.Group#', '10450102,20450102,30450102,40450102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________P3:Mode', 3, '_593.Mode.Group#', '10450200,20450200,30450200,40450200', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________P3:Pickup', 3, '_593.Pickup.Group#', '10450202,20450202,30450202,40450202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________P4:Mode', 3, '_594.Mode.Group#', '10450300,20450300,30450300,40450300', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________P4:Pickup', 3, '_594.Pickup.Group#', '10450302,20450302,30450302,40450302', 'Voltage', 'Pickup', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_592.Mode.Group0', '0'), ('_592.Mode.Group1', '0'), ('_592.Mode.Group2', '0'), ('_592.Mode.Group3', '0'),
+    ('_592.Pickup.Group0', '100'), ('_592.Pickup.Group1', '100'), ('_592.Pickup.Group2', '100'), ('_592.Pickup.Group3', '100'),
+    ('_593.Mode.Group0', '0'), ('_593.Mode.Group1', '0'), ('_593.Mode.Group2', '0'), ('_593.Mode.Group3', '0'),
+    ('_593.Pickup.Group0', '100'), ('_593.Pickup.Group1', '100'), ('_593.Pickup.Group2', '100'), ('_593.Pickup.Group3', '100'),
+    ('_594.Mode.Group0', '0'), ('_594.Mode.Group1', '0'), ('_594.Mode.Group2', '0'), ('_594.Mode.Group3', '0'),
+    ('_594.Pickup.Group0', '100'), ('_594.Pickup.Group1', '100'), ('_594.Pickup.Group2', '100'), ('_594.Pickup.Group3', '100');
 -- Auxiliary overvoltage 59X (018 _59XController on 017's 27X screen; group settings, key G + 0900xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59XView', '', 2, 3, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -1263,6 +1568,24 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_59X1.PCurveGroupRConstant.Group0', '0'), ('_59X1.PCurveGroupRConstant.Group1', '0'), ('_59X1.PCurveGroupRConstant.Group2', '0'), ('_59X1.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.16', 'Auxiliary Overvoltage (59X-1)', '_59XView', '1', '_59XController', 1);
+-- 59X-1 to 59X-4 as the summaries name them (the 59 screen's name, X1-X4): their modes and pickups, 59X-1's the
+-- 59X screen's, element n's keys 100 x (n - 1) after 59X-1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59View________X1:Mode', 3, '_59X1.Mode.Group#', '10900000,20900000,30900000,40900000', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59View________X1:Pickup', 3, '_59X1.Pickup.Group#', '10900002,20900002,30900002,40900002', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________X2:Mode', 3, '_59X2.Mode.Group#', '10900100,20900100,30900100,40900100', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59View________X2:Pickup', 3, '_59X2.Pickup.Group#', '10900102,20900102,30900102,40900102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________X3:Mode', 3, '_59X3.Mode.Group#', '10900200,20900200,30900200,40900200', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59View________X3:Pickup', 3, '_59X3.Pickup.Group#', '10900202,20900202,30900202,40900202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________X4:Mode', 3, '_59X4.Mode.Group#', '10900300,20900300,30900300,40900300', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59View________X4:Pickup', 3, '_59X4.Pickup.Group#', '10900302,20900302,30900302,40900302', 'Voltage', 'Pickup', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_59X2.Mode.Group0', '0'), ('_59X2.Mode.Group1', '0'), ('_59X2.Mode.Group2', '0'), ('_59X2.Mode.Group3', '0'),
+    ('_59X2.Pickup.Group0', '100'), ('_59X2.Pickup.Group1', '100'), ('_59X2.Pickup.Group2', '100'), ('_59X2.Pickup.Group3', '100'),
+    ('_59X3.Mode.Group0', '0'), ('_59X3.Mode.Group1', '0'), ('_59X3.Mode.Group2', '0'), ('_59X3.Mode.Group3', '0'),
+    ('_59X3.Pickup.Group0', '100'), ('_59X3.Pickup.Group1', '100'), ('_59X3.Pickup.Group2', '100'), ('_59X3.Pickup.Group3', '100'),
+    ('_59X4.Mode.Group0', '0'), ('_59X4.Mode.Group1', '0'), ('_59X4.Mode.Group2', '0'), ('_59X4.Mode.Group3', '0'),
+    ('_59X4.Pickup.Group0', '100'), ('_59X4.Pickup.Group1', '100'), ('_59X4.Pickup.Group2', '100'), ('_59X4.Pickup.Group3', '100');
 -- Frequency 81 (017 _81Controller: the element's settings open with its mode; group settings, key G + 1100xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_81ModeList', 0, '0', 'Disabled'),
@@ -1290,6 +1613,59 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_811.InhibitVoltage.Group0', '40'), ('_811.InhibitVoltage.Group1', '40'), ('_811.InhibitVoltage.Group2', '40'), ('_811.InhibitVoltage.Group3', '40');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.17', 'Frequency (81-1)', '_81View', '1', '_81Controller', 1);
+-- 81-2 to 81-8, as 81-1 (the summaries read each element's mode and pickup; element n's keys 100 x (n - 1) after 81-1's, as
+-- the modes' below).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_81View________2:Mode', 3, '_812.Mode.Group#', '11100100,21100100,31100100,41100100', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________2:Pickup', 3, '_812.Pickup.Group#', '11100101,21100101,31100101,41100101', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________2:TimeDelay', 3, '_812.TimeDelay.Group#', '11100102,21100102,31100102,41100102', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________2:InhibitVoltage', 3, '_812.InhibitVoltage.Group#', '11100103,21100103,31100103,41100103', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________3:Mode', 3, '_813.Mode.Group#', '11100200,21100200,31100200,41100200', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________3:Pickup', 3, '_813.Pickup.Group#', '11100201,21100201,31100201,41100201', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________3:TimeDelay', 3, '_813.TimeDelay.Group#', '11100202,21100202,31100202,41100202', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________3:InhibitVoltage', 3, '_813.InhibitVoltage.Group#', '11100203,21100203,31100203,41100203', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________4:Mode', 3, '_814.Mode.Group#', '11100300,21100300,31100300,41100300', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________4:Pickup', 3, '_814.Pickup.Group#', '11100301,21100301,31100301,41100301', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________4:TimeDelay', 3, '_814.TimeDelay.Group#', '11100302,21100302,31100302,41100302', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________4:InhibitVoltage', 3, '_814.InhibitVoltage.Group#', '11100303,21100303,31100303,41100303', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________5:Mode', 3, '_815.Mode.Group#', '11100400,21100400,31100400,41100400', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________5:Pickup', 3, '_815.Pickup.Group#', '11100401,21100401,31100401,41100401', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________5:TimeDelay', 3, '_815.TimeDelay.Group#', '11100402,21100402,31100402,41100402', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________5:InhibitVoltage', 3, '_815.InhibitVoltage.Group#', '11100403,21100403,31100403,41100403', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________6:Mode', 3, '_816.Mode.Group#', '11100500,21100500,31100500,41100500', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________6:Pickup', 3, '_816.Pickup.Group#', '11100501,21100501,31100501,41100501', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________6:TimeDelay', 3, '_816.TimeDelay.Group#', '11100502,21100502,31100502,41100502', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________6:InhibitVoltage', 3, '_816.InhibitVoltage.Group#', '11100503,21100503,31100503,41100503', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________7:Mode', 3, '_817.Mode.Group#', '11100600,21100600,31100600,41100600', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________7:Pickup', 3, '_817.Pickup.Group#', '11100601,21100601,31100601,41100601', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________7:TimeDelay', 3, '_817.TimeDelay.Group#', '11100602,21100602,31100602,41100602', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________7:InhibitVoltage', 3, '_817.InhibitVoltage.Group#', '11100603,21100603,31100603,41100603', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1),
+    ('_81View________8:Mode', 3, '_818.Mode.Group#', '11100700,21100700,31100700,41100700', 'List', 'Mode', 1, 6, '_81ModeList', 1),
+    ('_81View________8:Pickup', 3, '_818.Pickup.Group#', '11100701,21100701,31100701,41100701', 'Frequency', 'Pickup', 1, 6, '', 1),
+    ('_81View________8:TimeDelay', 3, '_818.TimeDelay.Group#', '11100702,21100702,31100702,41100702', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_81View________8:InhibitVoltage', 3, '_818.InhibitVoltage.Group#', '11100703,21100703,31100703,41100703', 'Voltage', 'Inhibit Voltage', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_812.Pickup.Group0', '60'), ('_812.Pickup.Group1', '60'), ('_812.Pickup.Group2', '60'), ('_812.Pickup.Group3', '60'),
+    ('_812.TimeDelay.Group0', '50'), ('_812.TimeDelay.Group1', '50'), ('_812.TimeDelay.Group2', '50'), ('_812.TimeDelay.Group3', '50'),
+    ('_812.InhibitVoltage.Group0', '40'), ('_812.InhibitVoltage.Group1', '40'), ('_812.InhibitVoltage.Group2', '40'), ('_812.InhibitVoltage.Group3', '40'),
+    ('_813.Pickup.Group0', '60'), ('_813.Pickup.Group1', '60'), ('_813.Pickup.Group2', '60'), ('_813.Pickup.Group3', '60'),
+    ('_813.TimeDelay.Group0', '50'), ('_813.TimeDelay.Group1', '50'), ('_813.TimeDelay.Group2', '50'), ('_813.TimeDelay.Group3', '50'),
+    ('_813.InhibitVoltage.Group0', '40'), ('_813.InhibitVoltage.Group1', '40'), ('_813.InhibitVoltage.Group2', '40'), ('_813.InhibitVoltage.Group3', '40'),
+    ('_814.Pickup.Group0', '60'), ('_814.Pickup.Group1', '60'), ('_814.Pickup.Group2', '60'), ('_814.Pickup.Group3', '60'),
+    ('_814.TimeDelay.Group0', '50'), ('_814.TimeDelay.Group1', '50'), ('_814.TimeDelay.Group2', '50'), ('_814.TimeDelay.Group3', '50'),
+    ('_814.InhibitVoltage.Group0', '40'), ('_814.InhibitVoltage.Group1', '40'), ('_814.InhibitVoltage.Group2', '40'), ('_814.InhibitVoltage.Group3', '40'),
+    ('_815.Pickup.Group0', '60'), ('_815.Pickup.Group1', '60'), ('_815.Pickup.Group2', '60'), ('_815.Pickup.Group3', '60'),
+    ('_815.TimeDelay.Group0', '50'), ('_815.TimeDelay.Group1', '50'), ('_815.TimeDelay.Group2', '50'), ('_815.TimeDelay.Group3', '50'),
+    ('_815.InhibitVoltage.Group0', '40'), ('_815.InhibitVoltage.Group1', '40'), ('_815.InhibitVoltage.Group2', '40'), ('_815.InhibitVoltage.Group3', '40'),
+    ('_816.Pickup.Group0', '60'), ('_816.Pickup.Group1', '60'), ('_816.Pickup.Group2', '60'), ('_816.Pickup.Group3', '60'),
+    ('_816.TimeDelay.Group0', '50'), ('_816.TimeDelay.Group1', '50'), ('_816.TimeDelay.Group2', '50'), ('_816.TimeDelay.Group3', '50'),
+    ('_816.InhibitVoltage.Group0', '40'), ('_816.InhibitVoltage.Group1', '40'), ('_816.InhibitVoltage.Group2', '40'), ('_816.InhibitVoltage.Group3', '40'),
+    ('_817.Pickup.Group0', '60'), ('_817.Pickup.Group1', '60'), ('_817.Pickup.Group2', '60'), ('_817.Pickup.Group3', '60'),
+    ('_817.TimeDelay.Group0', '50'), ('_817.TimeDelay.Group1', '50'), ('_817.TimeDelay.Group2', '50'), ('_817.TimeDelay.Group3', '50'),
+    ('_817.InhibitVoltage.Group0', '40'), ('_817.InhibitVoltage.Group1', '40'), ('_817.InhibitVoltage.Group2', '40'), ('_817.InhibitVoltage.Group3', '40'),
+    ('_818.Pickup.Group0', '60'), ('_818.Pickup.Group1', '60'), ('_818.Pickup.Group2', '60'), ('_818.Pickup.Group3', '60'),
+    ('_818.TimeDelay.Group0', '50'), ('_818.TimeDelay.Group1', '50'), ('_818.TimeDelay.Group2', '50'), ('_818.TimeDelay.Group3', '50'),
+    ('_818.InhibitVoltage.Group0', '40'), ('_818.InhibitVoltage.Group1', '40'), ('_818.InhibitVoltage.Group2', '40'), ('_818.InhibitVoltage.Group3', '40');
 -- The settings the IEC 61850 check on upload reads and mends (018 AppRules.SetupSettingsFor61850, by key over the four
 -- groups) that no screen of the tree shows: 32-2 Over/Under, the 51-1 to 51-9 voltage restraint modes and the 81-2 to 81-8 modes.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -1987,6 +2363,13 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_443.Mode', '0'), ('_443.Name', '443 SWITCH'), ('_443.Off', 'OFF'), ('_443.On', 'ON');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.21', 'Virtual Control Switches (43)', '_43SetupView', '_43SetupController', 0);
+-- Lockouts 86-1 and 86-2 and the 101 control switch (the control protection summary reads their modes; no screen of the
+-- tree shows them): device settings as the 43's, key 6ennnn00x (e = element, nn = its number).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_86View________:86_1GroupMode', 2, '_86_1.Mode', '608601000', 'List', '86-1 Mode', 1, 6, 'OnOffList', 1),
+    ('_86View________:86_2GroupMode', 2, '_86_2.Mode', '608602000', 'List', '86-2 Mode', 1, 6, 'OnOffList', 1),
+    ('_101View_______:Mode', 2, '_101.Mode', '610101000', 'List', '101 Mode', 1, 6, 'OnOffList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_86_1.Mode', '0'), ('_86_2.Mode', '0'), ('_101.Mode', '0');
 
 -- Modbus register mapping (017 ModbusMappingController on 010 ModbusMappingRules, the domain's IModbusMappingApp; the
 -- style's communication characters enable it): the registers a user may map (ModbusMappingItems, 010 ModbusCollection)
@@ -2299,6 +2682,37 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_49RTD1.TimeDelay.Group0', '0'), ('_49RTD1.TimeDelay.Group1', '0'), ('_49RTD1.TimeDelay.Group2', '0'), ('_49RTD1.TimeDelay.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.25', 'RTD Thermal (49RTD-1)', '_49RTDView', '1', '_49RTDController', 1);
+-- 49RTD-1 to 49RTD-14 as the summaries name them (RTD1-RTD9, RTDA-RTDE): their modes, 49RTD-1's the screen's, element
+-- n's keys 100 x (n - 1) after 49RTD-1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_49RTDView_____RTD1:Mode', 3, '_49RTD1.Mode.Group#', '11600000,21600000,31600000,41600000', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD2:Mode', 3, '_49RTD2.Mode.Group#', '11600100,21600100,31600100,41600100', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD3:Mode', 3, '_49RTD3.Mode.Group#', '11600200,21600200,31600200,41600200', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD4:Mode', 3, '_49RTD4.Mode.Group#', '11600300,21600300,31600300,41600300', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD5:Mode', 3, '_49RTD5.Mode.Group#', '11600400,21600400,31600400,41600400', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD6:Mode', 3, '_49RTD6.Mode.Group#', '11600500,21600500,31600500,41600500', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD7:Mode', 3, '_49RTD7.Mode.Group#', '11600600,21600600,31600600,41600600', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD8:Mode', 3, '_49RTD8.Mode.Group#', '11600700,21600700,31600700,41600700', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTD9:Mode', 3, '_49RTD9.Mode.Group#', '11600800,21600800,31600800,41600800', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTDA:Mode', 3, '_49RTD10.Mode.Group#', '11600900,21600900,31600900,41600900', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTDB:Mode', 3, '_49RTD11.Mode.Group#', '11601000,21601000,31601000,41601000', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTDC:Mode', 3, '_49RTD12.Mode.Group#', '11601100,21601100,31601100,41601100', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTDD:Mode', 3, '_49RTD13.Mode.Group#', '11601200,21601200,31601200,41601200', 'List', 'Mode', 1, 6, '_49RTDModeList', 1),
+    ('_49RTDView_____RTDE:Mode', 3, '_49RTD14.Mode.Group#', '11601300,21601300,31601300,41601300', 'List', 'Mode', 1, 6, '_49RTDModeList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_49RTD2.Mode.Group0', '0'), ('_49RTD2.Mode.Group1', '0'), ('_49RTD2.Mode.Group2', '0'), ('_49RTD2.Mode.Group3', '0'),
+    ('_49RTD3.Mode.Group0', '0'), ('_49RTD3.Mode.Group1', '0'), ('_49RTD3.Mode.Group2', '0'), ('_49RTD3.Mode.Group3', '0'),
+    ('_49RTD4.Mode.Group0', '0'), ('_49RTD4.Mode.Group1', '0'), ('_49RTD4.Mode.Group2', '0'), ('_49RTD4.Mode.Group3', '0'),
+    ('_49RTD5.Mode.Group0', '0'), ('_49RTD5.Mode.Group1', '0'), ('_49RTD5.Mode.Group2', '0'), ('_49RTD5.Mode.Group3', '0'),
+    ('_49RTD6.Mode.Group0', '0'), ('_49RTD6.Mode.Group1', '0'), ('_49RTD6.Mode.Group2', '0'), ('_49RTD6.Mode.Group3', '0'),
+    ('_49RTD7.Mode.Group0', '0'), ('_49RTD7.Mode.Group1', '0'), ('_49RTD7.Mode.Group2', '0'), ('_49RTD7.Mode.Group3', '0'),
+    ('_49RTD8.Mode.Group0', '0'), ('_49RTD8.Mode.Group1', '0'), ('_49RTD8.Mode.Group2', '0'), ('_49RTD8.Mode.Group3', '0'),
+    ('_49RTD9.Mode.Group0', '0'), ('_49RTD9.Mode.Group1', '0'), ('_49RTD9.Mode.Group2', '0'), ('_49RTD9.Mode.Group3', '0'),
+    ('_49RTD10.Mode.Group0', '0'), ('_49RTD10.Mode.Group1', '0'), ('_49RTD10.Mode.Group2', '0'), ('_49RTD10.Mode.Group3', '0'),
+    ('_49RTD11.Mode.Group0', '0'), ('_49RTD11.Mode.Group1', '0'), ('_49RTD11.Mode.Group2', '0'), ('_49RTD11.Mode.Group3', '0'),
+    ('_49RTD12.Mode.Group0', '0'), ('_49RTD12.Mode.Group1', '0'), ('_49RTD12.Mode.Group2', '0'), ('_49RTD12.Mode.Group3', '0'),
+    ('_49RTD13.Mode.Group0', '0'), ('_49RTD13.Mode.Group1', '0'), ('_49RTD13.Mode.Group2', '0'), ('_49RTD13.Mode.Group3', '0'),
+    ('_49RTD14.Mode.Group0', '0'), ('_49RTD14.Mode.Group1', '0'), ('_49RTD14.Mode.Group2', '0'), ('_49RTD14.Mode.Group3', '0');
 
 -- Motor configuration (018 MotorConfigController: the second nominal current opens only with two CT sets, the aux
 -- voltage is named by the aux VT connection; device settings, key 5000002xx).
@@ -2698,6 +3112,10 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_25A.Mode', '0'), ('_25A.MaxSlip', '0.3'), ('_25A.MinSlip', '0.05'), ('_25A.BreakerCloseAng', '10'), ('_25A.BreakerCloseTime', '50'), ('_25A.BreakerClosePulseTime', '100'), ('_25A.FreqSrcGTVoltDest', '0'), ('_25A.FreqOutputMode', '0'), ('_25A.FreqPulseWidth', '500'), ('_25A.FreqPulseInterval', '5000'), ('_25A.VoltOutputMode', '0'), ('_25A.VoltPulseWidth', '500'), ('_25A.VoltPulseInterval', '5000');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.32', 'Auto Synchronizer (25A)', '_25AView', '', '_25AController', 0);
+-- The 25A summary LED's pickup: the maximum voltage difference in percent, the key after 25A's others.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_25AView_______:SettingsGroupVoltMaxErrPer', 2, '_25A.VoltMaxErrPer', '600450013', 'Number', 'Maximum Voltage Difference', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_25A.VoltMaxErrPer', '0');
 
 -- Neutral differential 87N (018 _87NController on 017 ProtectionController: the element's settings open with its mode;
 -- group settings, key G + 2000xxx).
@@ -2715,6 +3133,17 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_87N1.Mode.Group0', '0'), ('_87N1.Mode.Group1', '0'), ('_87N1.Mode.Group2', '0'), ('_87N1.Mode.Group3', '0'), ('_87N1.Pickup.Group0', '0.5'), ('_87N1.Pickup.Group1', '0.5'), ('_87N1.Pickup.Group2', '0.5'), ('_87N1.Pickup.Group3', '0.5'), ('_87N1.TimeDelay.Group0', '50'), ('_87N1.TimeDelay.Group1', '50'), ('_87N1.TimeDelay.Group2', '50'), ('_87N1.TimeDelay.Group3', '50');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.33', 'Neutral Differential (87N-1)', '_87NView', '1', '_87NController', 1);
+-- 87N-2, as 87N-1 (the summaries read its mode and pickup; its keys 100 after 87N-1's).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_87NView_______2:Mode', 3, '_87N2.Mode.Group#', '12000100,22000100,32000100,42000100', 'List', 'Mode', 1, 6, 'OnOffList', 1),
+    ('_87NView_______2:Pickup', 3, '_87N2.Pickup.Group#', '12000101,22000101,32000101,42000101', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_87NView_______2:TimeDelay', 3, '_87N2.TimeDelay.Group#', '12000102,22000102,32000102,42000102', 'Time', 'Time Delay', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_87N2.Mode.Group0', '0'), ('_87N2.Mode.Group1', '0'), ('_87N2.Mode.Group2', '0'), ('_87N2.Mode.Group3', '0'), ('_87N2.Pickup.Group0', '0.5'), ('_87N2.Pickup.Group1', '0.5'), ('_87N2.Pickup.Group2', '0.5'), ('_87N2.Pickup.Group3', '0.5'), ('_87N2.TimeDelay.Group0', '50'), ('_87N2.TimeDelay.Group1', '50'), ('_87N2.TimeDelay.Group2', '50'), ('_87N2.TimeDelay.Group3', '50');
+-- The summaries read an 87N element's pickup as Iop_Minimum.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_87NView_______1:Iop_Minimum', 3, '_87N1.Pickup.Group#', '12000001,22000001,32000001,42000001', 'Pickup', 'Pickup', 1, 6, '', 1),
+    ('_87NView_______2:Iop_Minimum', 3, '_87N2.Pickup.Group#', '12000101,22000101,32000101,42000101', 'Pickup', 'Pickup', 1, 6, '', 1);
 
 -- 49TC configuration (018 _49TCConfigController: a screen the style never shuts; device settings): the voltages that
 -- open the user curves B and C of the 49TC user curve screen (the ThermalTableCurveConfig1 settings above).
@@ -2767,6 +3196,23 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('AnalogInputProt1.InhibitLevel.Group0', '0'), ('AnalogInputProt1.InhibitLevel.Group1', '0'), ('AnalogInputProt1.InhibitLevel.Group2', '0'), ('AnalogInputProt1.InhibitLevel.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.35', 'Analog Input Protection (AIP-1)', 'AnalogInputProtView', '1', 'AnalogInputProtController', 1);
+-- AIP-2 to AIP-8 (the summaries read their modes): element n's keys 100 x (n - 1) after AIP-1's.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AnalogInputProt2:Mode', 3, 'AnalogInputProt2.Mode.Group#', '12700100,22700100,32700100,42700100', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt3:Mode', 3, 'AnalogInputProt3.Mode.Group#', '12700200,22700200,32700200,42700200', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt4:Mode', 3, 'AnalogInputProt4.Mode.Group#', '12700300,22700300,32700300,42700300', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt5:Mode', 3, 'AnalogInputProt5.Mode.Group#', '12700400,22700400,32700400,42700400', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt6:Mode', 3, 'AnalogInputProt6.Mode.Group#', '12700500,22700500,32700500,42700500', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt7:Mode', 3, 'AnalogInputProt7.Mode.Group#', '12700600,22700600,32700600,42700600', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt8:Mode', 3, 'AnalogInputProt8.Mode.Group#', '12700700,22700700,32700700,42700700', 'List', 'Mode', 1, 6, 'AnalogInputProtModeList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('AnalogInputProt2.Mode.Group0', '0'), ('AnalogInputProt2.Mode.Group1', '0'), ('AnalogInputProt2.Mode.Group2', '0'), ('AnalogInputProt2.Mode.Group3', '0'),
+    ('AnalogInputProt3.Mode.Group0', '0'), ('AnalogInputProt3.Mode.Group1', '0'), ('AnalogInputProt3.Mode.Group2', '0'), ('AnalogInputProt3.Mode.Group3', '0'),
+    ('AnalogInputProt4.Mode.Group0', '0'), ('AnalogInputProt4.Mode.Group1', '0'), ('AnalogInputProt4.Mode.Group2', '0'), ('AnalogInputProt4.Mode.Group3', '0'),
+    ('AnalogInputProt5.Mode.Group0', '0'), ('AnalogInputProt5.Mode.Group1', '0'), ('AnalogInputProt5.Mode.Group2', '0'), ('AnalogInputProt5.Mode.Group3', '0'),
+    ('AnalogInputProt6.Mode.Group0', '0'), ('AnalogInputProt6.Mode.Group1', '0'), ('AnalogInputProt6.Mode.Group2', '0'), ('AnalogInputProt6.Mode.Group3', '0'),
+    ('AnalogInputProt7.Mode.Group0', '0'), ('AnalogInputProt7.Mode.Group1', '0'), ('AnalogInputProt7.Mode.Group2', '0'), ('AnalogInputProt7.Mode.Group3', '0'),
+    ('AnalogInputProt8.Mode.Group0', '0'), ('AnalogInputProt8.Mode.Group1', '0'), ('AnalogInputProt8.Mode.Group2', '0'), ('AnalogInputProt8.Mode.Group3', '0');
 
 -- RTD input editor (018 RTDInputEditorController, a 017 BaseEditController: its group takes the dialog's caption; each of
 -- the twelve RTD inputs has an English (degrees F, first) and a metric (degrees C) range, picked by the system units; an edit dialog, opened by its controller as the meters open theirs, no tree screen).
