@@ -489,6 +489,8 @@ Partial Public Class AnalysisViewController
 
     Private Sub GraphPointProcessingTerminated_Handler() Handles _graphPoints.GraphPointProcessingTerminated
         _graphPoints = Nothing
+        ' A view closed while its reader ran is gone (its handle too) when the reader ends.
+        If Not _view.IsHandleCreated Then Return
         _view.EnableOfflineMenuButtons(True)
         EnableTestMenuButtons()
     End Sub
