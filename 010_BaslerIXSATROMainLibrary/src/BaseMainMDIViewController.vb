@@ -1398,7 +1398,7 @@ Public MustInherit Class BaseMainMDIViewController
     ''' Closing a metering view removes its controller through ViewClosed_Handler, so the count
     ''' and the key list are taken before any view closes and the loop walks that snapshot. The
     ''' real-time service is paused while the views close, then put back to its prior state
-    ''' rather than forced off. Status dialogs stay suppressed until the wait dialog returns.
+    ''' rather than forced off. Status dialogs stay suppressed until the views have closed.
     ''' </summary>
     Private Sub CloseMeteringViewsHandler()
         Using log.VerboseCall()
@@ -1412,26 +1412,23 @@ Public MustInherit Class BaseMainMDIViewController
                     Try
                         _app.RegisteredMeterController.SuppressStatusDialogs = True
                         Dim textToDisplay As String = MLString.ml_string(4722, "Close All Open Views")
-                        w.Initialize(textToDisplay, textToDisplay, "*EMPTY*", False, 100, 1, True,
-                            Sub(closeFormDelegate, waitview, statusArgs)
-                                Dim priorState As Boolean = _app.ServiceManager.PauseRealTimeService
-                                Try
-                                    _app.ServiceManager.PauseRealTimeService = True
-                                    Dim keyNameList As List(Of String) = MeteringControllers.GetKeys()
-                                    For controllerIndex As Integer = 0 To (controllerCount - 1)
-                                        MeteringControllers(keyNameList(controllerIndex)).View.Close()
-                                    Next
-                                Finally
-                                    _app.ServiceManager.PauseRealTimeService = priorState
-                                    ' This runs in the Finally so the wait dialog is dismissed
-                                    ' even when closing a view throws; otherwise ShowDialog
-                                    ' would never return.
-                                    closeFormDelegate()
-                                End Try
-                            End Sub, View, False)
+                        w.Initialize(textToDisplay, textToDisplay, "*EMPTY*", False, 100, 1, True)
 
                         w.UseWaitCursor = True
-                        w.ShowDialog(Nothing)
+                        ' Shown modeless while the views close on the UI thread: Mono ignores a view's close from another
+                        ' thread or while a modal dialog is up.
+                        w.Show()
+                        w.Refresh()
+                        Dim priorState As Boolean = _app.ServiceManager.PauseRealTimeService
+                        Try
+                            _app.ServiceManager.PauseRealTimeService = True
+                            Dim keyNameList As List(Of String) = MeteringControllers.GetKeys()
+                            For controllerIndex As Integer = 0 To (controllerCount - 1)
+                                MeteringControllers(keyNameList(controllerIndex)).View.Close()
+                            Next
+                        Finally
+                            _app.ServiceManager.PauseRealTimeService = priorState
+                        End Try
 
                     Finally
                         'Must reset the value when the action is completed
