@@ -157,6 +157,17 @@ Public Class DockPanelSkinTheme
         Protected Overrides Sub EnsureTabVisible(ByVal content As IDockContent)
         End Sub
 
+        ' A middle click closes its tab at the button's release: closed at the press, a pane's last tab takes the
+        ' strip's window away before the release, and Mono's mouse state stays Middle.
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            If e.Button <> MouseButtons.Middle Then MyBase.OnMouseDown(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            If e.Button = MouseButtons.Middle AndAlso HitTest(e.Location) <> -1 Then TryCloseTab(HitTest(e.Location))
+        End Sub
+
         Public Overrides Function GetOutline(ByVal index As Integer) As GraphicsPath
             Return New GraphicsPath()
         End Function
