@@ -353,6 +353,49 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub RealTimeMonitor_ClosedWhileRunning_ItsReadsStopWithoutEndingTheProgram()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim meter = OpenMeter(domain, "Real Time Monitor")
+                Flatten(meter.View).OfType(Of MenuStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Start").PerformClick()
+                Dim graph As ZedGraph.ZedGraphControl = Flatten(Find(Of Control)(meter, "uiGraphTable")).OfType(Of ZedGraph.ZedGraphControl)().First()
+                Assert.True(WaitFor(Function() graph.GraphPane.CurveList.Count > 0))
+                ' Closed running, its reader ends on its own thread, where an exception ends the program.
+                DirectCast(meter.View, Form).Close()
+                Dim reader = GetType(AnalysisViewController).GetProperty("_graphPoints", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Assert.True(WaitFor(Function() reader.GetValue(meter) Is Nothing))
+                Pump(1000)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MeteringPanelCloseViews_ClosesTheMeteringViews()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("4", TreeViewCollection.TreeViewLoadType.Metering)
+                Pump()
+                Dim monitor As Form = main.MeteringControllers.Controllers.OfType(Of AnalysisViewController)().Single().View
+                ' View > Metering Panel > Close Views.
+                DirectCast(GetType(MainMDIView).GetProperty("uiViewMeteringPanelCloseViews", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain.MainView), DevExpress.XtraBars.BarItem).PerformClick()
+                Assert.True(WaitFor(Function() monitor.IsDisposed))
+                Assert.Equal(0, main.MeteringControllers.Count())
+            Finally
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RealTimeMonitor_StepResponseOpensFromItsToolbar_ShowingItsPages_AndStepsTheAvrSetpoint()
         ' The device meters its AVR setpoint, as the screen's metered setpoint shows it.
         Using sim = StartDevice("--meter-setting", "200000008"), closer As New DialogCloser()
