@@ -654,6 +654,10 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('ControlView____:uiMainsBrkrClsBtn', 0, 'controlGroup.mainsBreakerClose', '852133', 'Command', 'Mains Brkr Cls', 0, 6, '', 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.offModeStatus', '1'),
     ('controlGroup.runModeStatus', '0'), ('controlGroup.autoModeStatus', '0'), ('controlGroup.emergencyStopStatus', '0');
+-- Its Gen Status box: the generator status the device meters (text).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('ControlView____:uiGenStatus', 5, 'controlGroup.genStatus', '852102', 'MeterText', 'Gen Status', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genStatus', '');
 
 -- ===================================================================================================
 -- Bus status detection (BusStatusDetectionSettingsController: thresholds in per unit of the rated volts and frequency,
@@ -1162,9 +1166,11 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT 'statusGroup.' || Control, '0' FROM s;
 DROP TABLE s;
 
-
+-- Read live from the device: the input functions, the metered connections and the breakers' configuration (the control
+-- panel's breaker groups, ControlViewController).
 UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+' WHERE SettingName LIKE 'inputFunctionGroup.%'
-    OR SettingName IN ('modbusMetering2Group.genConnectionForMeteringData', 'modbusMetering2Group.busConnectionForMeteringData');
+    OR SettingName IN ('modbusMetering2Group.genConnectionForMeteringData', 'modbusMetering2Group.busConnectionForMeteringData',
+        'breakerGroup.genBreakerConfigured', 'breakerGroup.mainsBreakerConfigured');
 -- The metered connections are read-only device values: the device stand-in starts them from DefaultSettings.
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('modbusMetering2Group.genConnectionForMeteringData', '8'),
     ('modbusMetering2Group.busConnectionForMeteringData', '1');

@@ -498,10 +498,12 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub ControlView_TheGeneratorBreakerLightFollowsTheDevice_AnUnconfiguredMainsBreakerStaysDisabled()
-        ' The device meters its auto mode (852122) and its generator breaker closed (852100, bit 8).
+    Public Sub ControlView_TheBreakerLightsFollowTheDevice_AMainsBreakerConfiguredOnTheDeviceTakesItsCommand_GenStatusAsMetered()
+        ' The device meters its auto mode (852122), its generator breaker closed (852100, bit 8) and its generator status
+        ' (852102, "READY"); it has its mains breaker configured (65543), which Mains Brkr Cls (852133) closes (852101, bit 7).
         Using sim As DeviceSimulator.Simulator = StartDevice("--value", "852122=01", "--meter-setting", "852122", "--value", "852100=0001",
-                                                             "--meter-setting", "852100"), closer As New DialogCloser()
+                                                             "--meter-setting", "852100", "--value", "852102=5245414459", "--meter-setting", "852102",
+                                                             "--value", "65543=01", "--command", "852133=852101:8000"), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
             Try
                 Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
@@ -512,8 +514,12 @@ Public Class ScreenTests
                 Assert.True(WaitFor(Function() genLed.LEDState = 1), "generator breaker light: " & genLed.LEDState)
                 sim.Device.SetValue(852100, {0, 0})
                 Assert.True(WaitFor(Function() genLed.LEDState = 0), "generator breaker light: " & genLed.LEDState)
-                Assert.Equal(2, Find(Of BaslerLEDAndLabel)(view, "uiMainsBrkrStatusLed").LEDState)
-                Assert.False(Find(Of Control)(view, "uiMainsBrkrGroup").Enabled)
+                Assert.Equal("READY", Find(Of BaslerMeterValue)(view, "uiGenStatus").Value)
+                Dim mainsLed As BaslerLEDAndLabel = Find(Of BaslerLEDAndLabel)(view, "uiMainsBrkrStatusLed")
+                Assert.True(WaitFor(Function() Find(Of Control)(view, "uiMainsBrkrGroup").Enabled), "mains breaker controls")
+                Click(Find(Of BaslerButton)(view, "uiMainsBrkrClsBtn"))
+                Assert.NotNull(sim.Device.GetValue(852133))
+                Assert.True(WaitFor(Function() mainsLed.LEDState = 1), "mains breaker light: " & mainsLed.LEDState)
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()
@@ -538,6 +544,8 @@ Public Class ScreenTests
                 Assert.True(WaitFor(Function() Find(Of BaslerLEDAndLabel)(view, "uiAutoModeLed").LEDState = 1), "auto light")
                 Assert.Equal(0, Find(Of BaslerLEDAndLabel)(view, "uiOffModeLed").LEDState)
                 Assert.True(WaitFor(Function() Find(Of Control)(view, "uiGenBrkrGroup").Enabled), "generator breaker controls")
+                ' The device has no mains breaker configured: its controls stay disabled.
+                Assert.False(Find(Of Control)(view, "uiMainsBrkrGroup").Enabled)
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()
