@@ -1419,6 +1419,12 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ControlPanel.AvrSetpoin
     ('ControlPanel.VarSetpointPU', '0'), ('ControlPanel.PfSetpoint', '1');
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('ControlPanel.AvrSetpointPU', '0'), ('ControlPanel.FcrSetpointPU', '0'),
     ('ControlPanel.VarSetpointPU', '0'), ('ControlPanel.PfSetpoint', '0');
+-- Both panels' raise/lower step size as the device holds it (a free key), read live each metering pass.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('ControlView____:uiStepSize', 2, 'DecsControl.StepSize', '200050009', 'Percent', 'Step Size', 1, 0, 0),
+    ('ControlViewPU__:uiStepSize', 2, 'DecsControl.StepSize', '200050009', 'Percent', 'Step Size', 1, 0, 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DecsControl.StepSize', '0.2');
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('DecsControl.StepSize', '0', 1, '0+');
 
 -- Power metering (generated MeterPower, MeterPowerController: an AppMeterController, blank in USB-power-only mode).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES

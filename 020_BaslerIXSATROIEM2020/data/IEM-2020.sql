@@ -837,6 +837,10 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
     ('controlGroup.offModeStatus', '1'), ('controlGroup.runModeStatus', '0'), ('controlGroup.autoModeStatus', '0'),
     ('controlGroup.emergencyStopStatus', '0'), ('controlGroup.switch1Status', '0'), ('controlGroup.switch2Status', '0'),
     ('controlGroup.switch3Status', '0'), ('controlGroup.switch4Status', '0');
+-- Its Gen Status box: the generator status the device meters (text).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('ControlView____:uiGenStatus', 5, 'controlGroup.genStatus', '983128', 'MeterText', 'Gen Status', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genStatus', '');
 -- The meters the plug-in's own controllers drive: generated views (the LSM status is the plug-in's form MeterLSM),
 -- control names as the controllers and their 017 bases look them up.
 INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES

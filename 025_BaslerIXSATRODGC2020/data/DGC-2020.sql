@@ -1607,6 +1607,10 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
     ('controlGroup.offModeStatus', '1'), ('controlGroup.runModeStatus', '0'), ('controlGroup.autoModeStatus', '0'),
     ('controlGroup.emergencyStopStatus', '0'), ('controlGroup.switch1Status', '0'), ('controlGroup.switch2Status', '0'),
     ('controlGroup.switch3Status', '0'), ('controlGroup.switch4Status', '0');
+-- Its Gen Status box: the generator status the device meters (text).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
+    ('ControlView____:uiGenStatus', 5, 'controlGroup.genStatus', '786738', 'Text', 'Gen Status', 1, 0, 0);
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genStatus', '');
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genBreakerStatus', '0000'),
     ('controlGroup.mainsBreakerStatus', '0000');
 -- Device security (017 SecurityViewGen1; SecurityController names the four password keys). Not in the settings
