@@ -506,7 +506,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('2.5', 'Breaker Failure (50BF)', '_50BFView', '_50BFController', 1),
     ('2.6', 'Volts per Hertz (24)', '_24View', '_24Controller', 1),
     ('3', 'Summaries', '', '', 0),
-    ('3.1', 'General Summary', 'GeneralSummary', '', 0),
+    ('3.1', 'General Summary', 'GeneralSummary', 'GeneralSummaryController', 0),
     ('3.2', 'Protection Summary', 'ProtectionSummary', 'ProtectionSummaryController', 0),
     ('3.3', 'Current Protection Summary', 'CurrentProtectionSummary', 'CurrentProtectionSummaryController', 0),
     ('3.4', 'Voltage Protection Summary', 'VoltageProtectionSummary', 'VoltageProtectionSummaryController', 0),
@@ -517,7 +517,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('3.9', 'Motor Protection Summary', 'MotorProtectionSummary', 'MotorProtectionSummaryController', 0),
     ('3.10', 'Control Protection Summary', 'ControlProtectionSummary', 'ControlProtectionSummaryController', 0),
     ('3.11', 'Alarm Summary', 'AlarmSummary', 'AlarmSummaryController', 0),
-    ('3.12', 'System Summary', 'SystemSummary', '', 0),
+    ('3.12', 'System Summary', 'SystemSummary', 'SystemSummaryController', 0),
     ('3.13', 'Remote Analog Inputs Summary', 'RemAnalogInputsSummary', 'RemAnalogInputsSummaryController', 0);
 
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
@@ -3721,6 +3721,27 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('SettingGroupCon:SG2Button', 2, 'SettingGroupControl.Force', '409300002', 'List', 'Force SG2', 1, 7, 'ForceGroupList', '3', 0),
     ('SettingGroupCon:SG3Button', 2, 'SettingGroupControl.Force', '409300002', 'List', 'Force SG3', 1, 7, 'ForceGroupList', '4', 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SettingsGroup.Mode', '0');
+-- Groups 1 to 3's monitors, switch times and thresholds (the general and system summaries' setting group LEDs read
+-- them with the mode; no screen of the tree shows them): keys as the PCS-250's at 4093000xx, the monitors' numbers as
+-- the summaries' short names.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('SGMonitorList', 0, '0', 'Manual'), ('SGMonitorList', 1, '1', '791'), ('SGMonitorList', 2, '2', '792'),
+    ('SGMonitorList', 3, '3', '793'), ('SGMonitorList', 4, '4', '794'), ('SGMonitorList', 5, '5', 'IG'),
+    ('SGMonitorList', 6, '6', 'IP'), ('SGMonitorList', 7, '7', 'IN'), ('SGMonitorList', 8, '8', 'IQ'), ('SGMonitorList', 9, '9', '60FL');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('SettingsGroupVi:SG1Monitor', 2, 'SettingsGroup.SG1Monitor', '409300006', 'List', 'SG1 Monitor', 1, 6, 'SGMonitorList', 1),
+    ('SettingsGroupVi:SG1SwitchTime', 2, 'SettingsGroup.SG1SwitchTime', '409300007', 'Time', 'SG1 Switch Time', 1, 6, '', 1),
+    ('SettingsGroupVi:SG1SwitchThreshold', 2, 'SettingsGroup.SG1SwitchThreshold', '409300008', 'Pickup', 'SG1 Switch Threshold', 1, 6, '', 1),
+    ('SettingsGroupVi:SG2Monitor', 2, 'SettingsGroup.SG2Monitor', '409300011', 'List', 'SG2 Monitor', 1, 6, 'SGMonitorList', 1),
+    ('SettingsGroupVi:SG2SwitchTime', 2, 'SettingsGroup.SG2SwitchTime', '409300012', 'Time', 'SG2 Switch Time', 1, 6, '', 1),
+    ('SettingsGroupVi:SG2SwitchThreshold', 2, 'SettingsGroup.SG2SwitchThreshold', '409300013', 'Pickup', 'SG2 Switch Threshold', 1, 6, '', 1),
+    ('SettingsGroupVi:SG3Monitor', 2, 'SettingsGroup.SG3Monitor', '409300016', 'List', 'SG3 Monitor', 1, 6, 'SGMonitorList', 1),
+    ('SettingsGroupVi:SG3SwitchTime', 2, 'SettingsGroup.SG3SwitchTime', '409300017', 'Time', 'SG3 Switch Time', 1, 6, '', 1),
+    ('SettingsGroupVi:SG3SwitchThreshold', 2, 'SettingsGroup.SG3SwitchThreshold', '409300018', 'Pickup', 'SG3 Switch Threshold', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('SettingsGroup.SG1Monitor', '0'), ('SettingsGroup.SG1SwitchTime', '0'), ('SettingsGroup.SG1SwitchThreshold', '0'),
+    ('SettingsGroup.SG2Monitor', '0'), ('SettingsGroup.SG2SwitchTime', '0'), ('SettingsGroup.SG2SwitchThreshold', '0'),
+    ('SettingsGroup.SG3Monitor', '0'), ('SettingsGroup.SG3SwitchTime', '0'), ('SettingsGroup.SG3SwitchThreshold', '0');
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES
     ('SettingGroupControl.ActiveSettingsGroup', '0', 0, ''), ('SettingGroupControl.Force', '0', 0, ''), ('SettingsGroup.Mode', '0', 1, '0+');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('SettingGroupControlView', '', 0, 0, 0);
