@@ -364,10 +364,12 @@ Public Class ScreenTests
     Public Sub Summaries_EverySummaryShowsEachElementsLed_NoneInError()
         Using New DialogCloser()
             Dim domain As Domain = NewStarted()
-            ' Each summary of the tree with a controller: an element whose rows are missing paints its LED red or its mode "**ERROR**".
+            ' Each summary of the tree through its controller: an element whose rows are missing paints its LED red or its mode "**ERROR**".
             Dim inError As New List(Of String)
-            For Each item In domain.Dac.SettingsTreeView.Values.Where(Function(t) t.TreeAddress.StartsWith("3.") AndAlso t.ControllerName <> "")
+            For Each item In domain.Dac.SettingsTreeView.Values.Where(Function(t) t.TreeAddress.StartsWith("3."))
                 Dim controller = JobTests.OpenScreen(domain, item)
+                ' Without a summary controller the LEDs keep the designer's states, whatever the settings.
+                If TypeOf controller IsNot BaseSummaryController Then inError.Add(item.TreeNodeName & ": no summary controller")
                 inError.AddRange(Flatten(DirectCast(controller.View, Control)).Where(Function(c) (TypeOf c Is SummaryLEDAndLabel AndAlso c.BackColor = Color.Red) OrElse c.Text = "**ERROR**").Select(Function(c) item.TreeNodeName & ": " & c.Name))
                 Close(controller)
             Next
