@@ -717,7 +717,12 @@ Public Class BaseMeterController
           Exit While
         End If
 
-        UpdateMeterControls()
+        ' Under Mono View.InvokeRequired is False on every thread while the view's handle is being
+        ' made (its owner thread not yet known): this thread then waits for the next pass, so no
+        ' control is updated, or gets its window, here.
+        If (View IsNot Nothing AndAlso View.InvokeRequired) Then
+          UpdateMeterControls()
+        End If
 
         ' While the function is disabled or comms are not valid, the poll slows to
         ' DISABLED_UPDATE_TIME (5000 ms) instead of UPDATE_TIME (500 ms). UpdateMeterControls

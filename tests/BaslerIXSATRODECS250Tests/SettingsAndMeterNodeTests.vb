@@ -312,6 +312,50 @@ Public Class SettingsAndMeterNodeTests
     End Sub
 
     <Fact>
+    Public Sub SystemStatus_OpenedConnected_KeepsUpdating()
+        ' Run on a thread of its own, so a frozen screen fails the test after 90 s instead of hanging it.
+        Dim failure As Exception = Nothing, domain As Domain = Nothing
+        Dim job As New Threading.Thread(
+            Sub()
+                Try
+                    Using sim = StartDevice(), closer As New DialogCloser()
+                        domain = OpenNew()
+                        Try
+                            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                            Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                            ' Opened several times (each open races its meter thread); LED27 follows point 184 of the bit field, on, then off.
+                            For i As Integer = 1 To 3
+                                main.OpenNewView("14", TreeViewCollection.TreeViewLoadType.Metering)
+                                Dim led = Find(Of BaslerLEDAndLabel)(domain.MainView, "LED27")
+                                domain.SaveSetting("AllBitsBitmap", Bits(184), SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                                Assert.True(WaitFor(Function() led.LEDState = 1, 10000), "LED27 off")
+                                domain.SaveSetting("AllBitsBitmap", Bits(), SettingsCollection.SettingCollectionTypeEnum.RealTime)
+                                Assert.True(WaitFor(Function() led.LEDState = 0, 10000), "LED27 still on")
+                                led.FindForm().Close()
+                                Pump()
+                            Next
+                        Finally
+                            domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                            domain.MainView.Close()
+                            Pump()
+                        End Try
+                    End Using
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub) With {.IsBackground = True}
+        job.Start()
+        If Not job.Join(90000) Then
+            ' The frozen screen's meter thread and the test's thread are stopped, so the run can end.
+            domain.MeterControllers.Controllers.OfType(Of BaseMeterController)().ToList().ForEach(Sub(c) c.StopMetering())
+            job.Abort()
+            job.Join(30000)
+            Assert.True(False, "System Status froze")
+        End If
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    <Fact>
     Public Sub MotorMode_WordsTheSynchronizerAndLoadShareMeters_ProtectionLightsTwoPointsApart()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()
