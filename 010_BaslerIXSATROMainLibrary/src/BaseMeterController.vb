@@ -726,7 +726,7 @@ Public Class BaseMeterController
 
         ' While the function is disabled or comms are not valid, the poll slows to
         ' DISABLED_UPDATE_TIME (5000 ms) instead of UPDATE_TIME (500 ms). UpdateMeterControls
-        ' still runs on every pass.
+        ' still runs on every pass the view has its owner thread.
         If (FunctionDisabled = True _
           OrElse App.ServiceManager.IsValidComms() = False) Then
           Threading.Thread.Sleep(DISABLED_UPDATE_TIME)
