@@ -11,7 +11,7 @@ Public Enum FunctionListEnum
     AEM4
     AEMX1
     AEMX2
-    AEMX3
+    SYS_CONFIG ' 8: the PCS-250 matches its list by number (006 Domain.IsFunctionDisabledbyStyle)
     AEMX4
     ALARM_SETTINGS
     ANALOG_EXPANSION_MODULE
@@ -226,7 +226,7 @@ Public Enum FunctionListEnum
     Reverse_Power
     SCADA
     SER
-    SYS_CONFIG
+    AEMX3
     SecondAutoRegulation
     SecondStageRegulation
     SensingTransformerConnection

@@ -163,6 +163,20 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub PowerSystem_IsEditable_ItsFunctionInThePcs250sStyleList()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                Dim view = DirectCast(OpenScreen(domain, "Power System").View, BaseView)
+                Assert.Null(view.FunctionDisabledMessage)
+                Assert.True(view.Controls.Find("uiNomPhaseVoltage", True).Single().Enabled)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub IPSettings_ShowTheNewFileAddresses()
         Dim domain As Domain = OpenNew()
         Using New DialogCloser()
