@@ -928,13 +928,15 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- Instantaneous overcurrent 50 (018 _50Controller on 017's: Source and Direction Source follow the CT sets the style gives; the ground mode names Source IG1/IG2; group settings, key G + 0700xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_50ModeList', 0, '0', 'Disabled'),
-    ('_50ModeList', 1, '1', '3 Phase'),
-    ('_50ModeList', 2, '2', '1 of 3'),
-    ('_50ModeList', 3, '3', '2 of 3'),
-    ('_50ModeList', 4, '4', '3 of 3'),
+    ('_50ModeList', 1, '1', 'Phase A (IA)'),
+    ('_50ModeList', 2, '2', 'Phase B (IB)'),
+    ('_50ModeList', 3, '3', 'Phase C (IC)'),
+    ('_50ModeList', 4, '4', '3 Phase'),
     ('_50ModeList', 5, '5', 'Neutral (3I0)'),
     ('_50ModeList', 6, '6', 'Negative Sequence (I2)'),
     ('_50ModeList', 7, '7', 'Ground (IG)'),
+    ('_50ModeList', 8, '8', 'Positive Sequence (I1)'),
+    ('_50ModeList', 9, '9', 'Unbalance (Unb)'),
     ('DirectionList', 0, '0', 'Forward'),
     ('DirectionList', 1, '1', 'Reverse'),
     ('DirectionList', 2, '2', 'Non-Directional'),
@@ -1064,6 +1066,15 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_509.Source.Group0', '0'), ('_509.Source.Group1', '0'), ('_509.Source.Group2', '0'), ('_509.Source.Group3', '0'),
     ('_509.Direction.Group0', '2'), ('_509.Direction.Group1', '2'), ('_509.Direction.Group2', '2'), ('_509.Direction.Group3', '2'),
     ('_509.DirectionSource.Group0', '0'), ('_509.DirectionSource.Group1', '0'), ('_509.DirectionSource.Group2', '0'), ('_509.DirectionSource.Group3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.37', 'Instantaneous Overcurrent (50-2)', '_50View', '2', '_50Controller', 1),
+    ('2.38', 'Instantaneous Overcurrent (50-3)', '_50View', '3', '_50Controller', 1),
+    ('2.39', 'Instantaneous Overcurrent (50-4)', '_50View', '4', '_50Controller', 1),
+    ('2.40', 'Instantaneous Overcurrent (50-5)', '_50View', '5', '_50Controller', 1),
+    ('2.41', 'Instantaneous Overcurrent (50-6)', '_50View', '6', '_50Controller', 1),
+    ('2.42', 'Instantaneous Overcurrent (50-7)', '_50View', '7', '_50Controller', 1),
+    ('2.43', 'Instantaneous Overcurrent (50-8)', '_50View', '8', '_50Controller', 1),
+    ('2.44', 'Instantaneous Overcurrent (50-9)', '_50View', '9', '_50Controller', 1);
 -- Directional power 32 (018 _32Controller: a 3W-D phase VT leaves the modes Disabled and Total; Over/Under opens while enabled without 61850; group settings, key G + 0500xxx, the Over/Under G + 0500005).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_32ModeList', 0, '0', 'Disabled'),
@@ -1101,6 +1112,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_322.Mode.Group0', '0'), ('_322.Mode.Group1', '0'), ('_322.Mode.Group2', '0'), ('_322.Mode.Group3', '0'),
     ('_322.Pickup.Group0', '0'), ('_322.Pickup.Group1', '0'), ('_322.Pickup.Group2', '0'), ('_322.Pickup.Group3', '0'),
     ('_322.TimeDelay.Group0', '0'), ('_322.TimeDelay.Group1', '0'), ('_322.TimeDelay.Group2', '0'), ('_322.TimeDelay.Group3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.45', 'Directional Power (32-2)', '_32View', '2', '_32Controller', 1);
 -- Sync check 25 (018 _25Controller on 017's: the settings of the domain's 25 enable list open with the mode; group settings, key G + 0200xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_25View', '', 2, 2, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -1417,6 +1430,15 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_519.DirectionalControl.Group0', '2'), ('_519.DirectionalControl.Group1', '2'), ('_519.DirectionalControl.Group2', '2'), ('_519.DirectionalControl.Group3', '2'),
     ('_519.DirectionalSource.Group0', '0'), ('_519.DirectionalSource.Group1', '0'), ('_519.DirectionalSource.Group2', '0'), ('_519.DirectionalSource.Group3', '0'),
     ('_519._27RGroup_27RThreshold.Group0', '60'), ('_519._27RGroup_27RThreshold.Group1', '60'), ('_519._27RGroup_27RThreshold.Group2', '60'), ('_519._27RGroup_27RThreshold.Group3', '60');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.46', 'Time Overcurrent (51-2)', '_51View', '2', '_51Controller', 1),
+    ('2.47', 'Time Overcurrent (51-3)', '_51View', '3', '_51Controller', 1),
+    ('2.48', 'Time Overcurrent (51-4)', '_51View', '4', '_51Controller', 1),
+    ('2.49', 'Time Overcurrent (51-5)', '_51View', '5', '_51Controller', 1),
+    ('2.50', 'Time Overcurrent (51-6)', '_51View', '6', '_51Controller', 1),
+    ('2.51', 'Time Overcurrent (51-7)', '_51View', '7', '_51Controller', 1),
+    ('2.52', 'Time Overcurrent (51-8)', '_51View', '8', '_51Controller', 1),
+    ('2.53', 'Time Overcurrent (51-9)', '_51View', '9', '_51Controller', 1);
 -- Phase overvoltage 59 (018 _59Controller on 017's 27 screen: the 27X screen's timing, programmable curve and graph, an over curve; group settings, key G + 0450xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_59ModeList', 0, '0', 'Disabled'),
@@ -1666,6 +1688,14 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_818.Pickup.Group0', '60'), ('_818.Pickup.Group1', '60'), ('_818.Pickup.Group2', '60'), ('_818.Pickup.Group3', '60'),
     ('_818.TimeDelay.Group0', '50'), ('_818.TimeDelay.Group1', '50'), ('_818.TimeDelay.Group2', '50'), ('_818.TimeDelay.Group3', '50'),
     ('_818.InhibitVoltage.Group0', '40'), ('_818.InhibitVoltage.Group1', '40'), ('_818.InhibitVoltage.Group2', '40'), ('_818.InhibitVoltage.Group3', '40');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.54', 'Frequency (81-2)', '_81View', '2', '_81Controller', 1),
+    ('2.55', 'Frequency (81-3)', '_81View', '3', '_81Controller', 1),
+    ('2.56', 'Frequency (81-4)', '_81View', '4', '_81Controller', 1),
+    ('2.57', 'Frequency (81-5)', '_81View', '5', '_81Controller', 1),
+    ('2.58', 'Frequency (81-6)', '_81View', '6', '_81Controller', 1),
+    ('2.59', 'Frequency (81-7)', '_81View', '7', '_81Controller', 1),
+    ('2.60', 'Frequency (81-8)', '_81View', '8', '_81Controller', 1);
 -- The settings the IEC 61850 check on upload reads and mends (018 AppRules.SetupSettingsFor61850, by key over the four
 -- groups) that no screen of the tree shows: 32-2 Over/Under, the 51-1 to 51-9 voltage restraint modes and the 81-2 to 81-8 modes.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -3140,6 +3170,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_87NView_______2:TimeDelay', 3, '_87N2.TimeDelay.Group#', '12000102,22000102,32000102,42000102', 'Time', 'Time Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_87N2.Mode.Group0', '0'), ('_87N2.Mode.Group1', '0'), ('_87N2.Mode.Group2', '0'), ('_87N2.Mode.Group3', '0'), ('_87N2.Pickup.Group0', '0.5'), ('_87N2.Pickup.Group1', '0.5'), ('_87N2.Pickup.Group2', '0.5'), ('_87N2.Pickup.Group3', '0.5'), ('_87N2.TimeDelay.Group0', '50'), ('_87N2.TimeDelay.Group1', '50'), ('_87N2.TimeDelay.Group2', '50'), ('_87N2.TimeDelay.Group3', '50');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.61', 'Neutral Differential (87N-2)', '_87NView', '2', '_87NController', 1);
 -- The summaries read an 87N element's pickup as Iop_Minimum.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('_87NView_______1:Iop_Minimum', 3, '_87N1.Pickup.Group#', '12000001,22000001,32000001,42000001', 'Pickup', 'Pickup', 1, 6, '', 1),

@@ -31,7 +31,6 @@ Public Class SummaryLEDState
       SummaryState_DISABLED = Disabled
       SUMMARY_STATE_GRAY = Disabled
       None = Disabled
-      Unused = Disabled
       SummaryLEDNotUsed = Disabled
       UnDefined = Disabled
       NoConfig = Disabled
@@ -59,6 +58,7 @@ Public Class SummaryLEDState
       TripAlarm = SettingDisabled_ModeEnabled
       ' ... blue (a mode that disables, a pickup) ...
       DisabledByMode = ModeDisabled_SettingEnabled
+      Unused = ModeDisabled_SettingEnabled
       Pickup_Flash_Blue = ModeDisabled_SettingEnabled
       Assert_Blue = ModeDisabled_SettingEnabled
       Output_and_report = ModeDisabled_SettingEnabled

@@ -361,6 +361,33 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub Overcurrent50_2_SetOnItsOwnScreen_LightsItsSummaryLedWithTheModesShortName_BlueWithTheModeOff()
+        Using New DialogCloser()
+            Dim domain As Domain = NewStarted()
+            ' 50-2 from its tree row, as the settings tree opens it: 3 Phase and a pickup go to 50-2's settings.
+            Dim controller = JobTests.OpenScreen(domain, "Instantaneous Overcurrent (50-2)")
+            controller.ViewActive = True
+            Dim mode = Find(Of BaslerComboBoxAndLabel)(controller, "Mode")
+            mode.SelectedIndex = mode.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToList().IndexOf("3 Phase")
+            Pump()
+            TypeInto(Find(Of NumericTextBoxAndLabel)(controller, "Pickup"), "5")
+            Assert.Equal("5", domain.GetSettingValue("_502.Pickup.Group0"))
+            Dim summary = JobTests.OpenScreen(domain, "Current Protection Summary")
+            Assert.Equal(SummaryLEDState.SummaryLEDStates.Enabled, Find(Of SummaryLEDAndLabel)(summary, "ui50_2LED").SummaryLEDState)
+            Assert.Equal("3ph", Find(Of Control)(summary, "ui50_2Mode").Text)
+            Close(summary)
+
+            ' The mode off, its pickup still set: blue, as the legend's "Disabled by Mode, Setting Enabled".
+            mode.SelectedIndex = 0
+            Pump()
+            summary = JobTests.OpenScreen(domain, "Current Protection Summary")
+            Assert.Equal(SummaryLEDState.SummaryLEDStates.ModeDisabled_SettingEnabled, Find(Of SummaryLEDAndLabel)(summary, "ui50_2LED").SummaryLEDState)
+            Close(summary)
+            Close(controller)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Summaries_EverySummaryShowsEachElementsLed_NoneInError()
         Using New DialogCloser()
             Dim domain As Domain = NewStarted()
