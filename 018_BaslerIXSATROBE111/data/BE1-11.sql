@@ -928,13 +928,15 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- Instantaneous overcurrent 50 (018 _50Controller on 017's: Source and Direction Source follow the CT sets the style gives; the ground mode names Source IG1/IG2; group settings, key G + 0700xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_50ModeList', 0, '0', 'Disabled'),
-    ('_50ModeList', 1, '1', '3 Phase'),
-    ('_50ModeList', 2, '2', '1 of 3'),
-    ('_50ModeList', 3, '3', '2 of 3'),
-    ('_50ModeList', 4, '4', '3 of 3'),
+    ('_50ModeList', 1, '1', 'Phase A (IA)'),
+    ('_50ModeList', 2, '2', 'Phase B (IB)'),
+    ('_50ModeList', 3, '3', 'Phase C (IC)'),
+    ('_50ModeList', 4, '4', '3 Phase'),
     ('_50ModeList', 5, '5', 'Neutral (3I0)'),
     ('_50ModeList', 6, '6', 'Negative Sequence (I2)'),
     ('_50ModeList', 7, '7', 'Ground (IG)'),
+    ('_50ModeList', 8, '8', 'Positive Sequence (I1)'),
+    ('_50ModeList', 9, '9', 'Unbalance (Unb)'),
     ('DirectionList', 0, '0', 'Forward'),
     ('DirectionList', 1, '1', 'Reverse'),
     ('DirectionList', 2, '2', 'Non-Directional'),
@@ -1064,6 +1066,15 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_509.Source.Group0', '0'), ('_509.Source.Group1', '0'), ('_509.Source.Group2', '0'), ('_509.Source.Group3', '0'),
     ('_509.Direction.Group0', '2'), ('_509.Direction.Group1', '2'), ('_509.Direction.Group2', '2'), ('_509.Direction.Group3', '2'),
     ('_509.DirectionSource.Group0', '0'), ('_509.DirectionSource.Group1', '0'), ('_509.DirectionSource.Group2', '0'), ('_509.DirectionSource.Group3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.37', 'Instantaneous Overcurrent (50-2)', '_50View', '2', '_50Controller', 1),
+    ('2.38', 'Instantaneous Overcurrent (50-3)', '_50View', '3', '_50Controller', 1),
+    ('2.39', 'Instantaneous Overcurrent (50-4)', '_50View', '4', '_50Controller', 1),
+    ('2.40', 'Instantaneous Overcurrent (50-5)', '_50View', '5', '_50Controller', 1),
+    ('2.41', 'Instantaneous Overcurrent (50-6)', '_50View', '6', '_50Controller', 1),
+    ('2.42', 'Instantaneous Overcurrent (50-7)', '_50View', '7', '_50Controller', 1),
+    ('2.43', 'Instantaneous Overcurrent (50-8)', '_50View', '8', '_50Controller', 1),
+    ('2.44', 'Instantaneous Overcurrent (50-9)', '_50View', '9', '_50Controller', 1);
 -- Directional power 32 (018 _32Controller: a 3W-D phase VT leaves the modes Disabled and Total; Over/Under opens while enabled without 61850; group settings, key G + 0500xxx, the Over/Under G + 0500005).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_32ModeList', 0, '0', 'Disabled'),
@@ -1101,6 +1112,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_322.Mode.Group0', '0'), ('_322.Mode.Group1', '0'), ('_322.Mode.Group2', '0'), ('_322.Mode.Group3', '0'),
     ('_322.Pickup.Group0', '0'), ('_322.Pickup.Group1', '0'), ('_322.Pickup.Group2', '0'), ('_322.Pickup.Group3', '0'),
     ('_322.TimeDelay.Group0', '0'), ('_322.TimeDelay.Group1', '0'), ('_322.TimeDelay.Group2', '0'), ('_322.TimeDelay.Group3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.45', 'Directional Power (32-2)', '_32View', '2', '_32Controller', 1);
 -- Sync check 25 (018 _25Controller on 017's: the settings of the domain's 25 enable list open with the mode; group settings, key G + 0200xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_25View', '', 2, 2, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -1214,6 +1227,86 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_27X1.PCurveGroupRConstant.Group0', '0'), ('_27X1.PCurveGroupRConstant.Group1', '0'), ('_27X1.PCurveGroupRConstant.Group2', '0'), ('_27X1.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.13', 'Auxiliary Undervoltage (27X-1)', '_27XView', '1', '_27XController', 1);
+-- 27X-2 to 27X-4 on their screens, as 27X-1 (their modes and pickups the summaries' rows above, the other settings' keys
+-- likewise 100 x (n - 1) after 27X-1's).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_27XView_______2:Mode', 3, '_27X2.Mode.Group#', '10300100,20300100,30300100,40300100', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______2:TimingMode', 3, '_27X2.TimingMode.Group#', '10300101,20300101,30300101,40300101', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_27XView_______2:Pickup', 3, '_27X2.Pickup.Group#', '10300102,20300102,30300102,40300102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______2:InhibitLevel', 3, '_27X2.InhibitLevel.Group#', '10300103,20300103,30300103,40300103', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27XView_______2:TimeDelay', 3, '_27X2.TimeDelay.Group#', '10300104,20300104,30300104,40300104', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27XView_______2:CurveIndex', 3, '_27X2.CurveIndex.Group#', '10300105,20300105,30300105,40300105', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_27XView_______2:UseInstReset', 3, '_27X2.UseInstReset.Group#', '10300106,20300106,30300106,40300106', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_27XView_______2:TMS', 3, '_27X2.TMS.Group#', '10300107,20300107,30300107,40300107', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_27XView_______2:PCurveGroupAConstant', 3, '_27X2.PCurveGroupAConstant.Group#', '10300108,20300108,30300108,40300108', 'Number', 'A', 1, 6, '', 1),
+    ('_27XView_______2:PCurveGroupBConstant', 3, '_27X2.PCurveGroupBConstant.Group#', '10300109,20300109,30300109,40300109', 'Number', 'B', 1, 6, '', 1),
+    ('_27XView_______2:PCurveGroupCConstant', 3, '_27X2.PCurveGroupCConstant.Group#', '10300110,20300110,30300110,40300110', 'Number', 'C', 1, 6, '', 1),
+    ('_27XView_______2:PCurveGroupNConstant', 3, '_27X2.PCurveGroupNConstant.Group#', '10300111,20300111,30300111,40300111', 'Number', 'N', 1, 6, '', 1),
+    ('_27XView_______2:PCurveGroupRConstant', 3, '_27X2.PCurveGroupRConstant.Group#', '10300112,20300112,30300112,40300112', 'Number', 'R', 1, 6, '', 1),
+    ('_27XView_______3:Mode', 3, '_27X3.Mode.Group#', '10300200,20300200,30300200,40300200', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______3:TimingMode', 3, '_27X3.TimingMode.Group#', '10300201,20300201,30300201,40300201', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_27XView_______3:Pickup', 3, '_27X3.Pickup.Group#', '10300202,20300202,30300202,40300202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______3:InhibitLevel', 3, '_27X3.InhibitLevel.Group#', '10300203,20300203,30300203,40300203', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27XView_______3:TimeDelay', 3, '_27X3.TimeDelay.Group#', '10300204,20300204,30300204,40300204', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27XView_______3:CurveIndex', 3, '_27X3.CurveIndex.Group#', '10300205,20300205,30300205,40300205', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_27XView_______3:UseInstReset', 3, '_27X3.UseInstReset.Group#', '10300206,20300206,30300206,40300206', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_27XView_______3:TMS', 3, '_27X3.TMS.Group#', '10300207,20300207,30300207,40300207', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_27XView_______3:PCurveGroupAConstant', 3, '_27X3.PCurveGroupAConstant.Group#', '10300208,20300208,30300208,40300208', 'Number', 'A', 1, 6, '', 1),
+    ('_27XView_______3:PCurveGroupBConstant', 3, '_27X3.PCurveGroupBConstant.Group#', '10300209,20300209,30300209,40300209', 'Number', 'B', 1, 6, '', 1),
+    ('_27XView_______3:PCurveGroupCConstant', 3, '_27X3.PCurveGroupCConstant.Group#', '10300210,20300210,30300210,40300210', 'Number', 'C', 1, 6, '', 1),
+    ('_27XView_______3:PCurveGroupNConstant', 3, '_27X3.PCurveGroupNConstant.Group#', '10300211,20300211,30300211,40300211', 'Number', 'N', 1, 6, '', 1),
+    ('_27XView_______3:PCurveGroupRConstant', 3, '_27X3.PCurveGroupRConstant.Group#', '10300212,20300212,30300212,40300212', 'Number', 'R', 1, 6, '', 1),
+    ('_27XView_______4:Mode', 3, '_27X4.Mode.Group#', '10300300,20300300,30300300,40300300', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_27XView_______4:TimingMode', 3, '_27X4.TimingMode.Group#', '10300301,20300301,30300301,40300301', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_27XView_______4:Pickup', 3, '_27X4.Pickup.Group#', '10300302,20300302,30300302,40300302', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_27XView_______4:InhibitLevel', 3, '_27X4.InhibitLevel.Group#', '10300303,20300303,30300303,40300303', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_27XView_______4:TimeDelay', 3, '_27X4.TimeDelay.Group#', '10300304,20300304,30300304,40300304', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_27XView_______4:CurveIndex', 3, '_27X4.CurveIndex.Group#', '10300305,20300305,30300305,40300305', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_27XView_______4:UseInstReset', 3, '_27X4.UseInstReset.Group#', '10300306,20300306,30300306,40300306', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_27XView_______4:TMS', 3, '_27X4.TMS.Group#', '10300307,20300307,30300307,40300307', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_27XView_______4:PCurveGroupAConstant', 3, '_27X4.PCurveGroupAConstant.Group#', '10300308,20300308,30300308,40300308', 'Number', 'A', 1, 6, '', 1),
+    ('_27XView_______4:PCurveGroupBConstant', 3, '_27X4.PCurveGroupBConstant.Group#', '10300309,20300309,30300309,40300309', 'Number', 'B', 1, 6, '', 1),
+    ('_27XView_______4:PCurveGroupCConstant', 3, '_27X4.PCurveGroupCConstant.Group#', '10300310,20300310,30300310,40300310', 'Number', 'C', 1, 6, '', 1),
+    ('_27XView_______4:PCurveGroupNConstant', 3, '_27X4.PCurveGroupNConstant.Group#', '10300311,20300311,30300311,40300311', 'Number', 'N', 1, 6, '', 1),
+    ('_27XView_______4:PCurveGroupRConstant', 3, '_27X4.PCurveGroupRConstant.Group#', '10300312,20300312,30300312,40300312', 'Number', 'R', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_27X2.TimingMode.Group0', '0'), ('_27X2.TimingMode.Group1', '0'), ('_27X2.TimingMode.Group2', '0'), ('_27X2.TimingMode.Group3', '0'),
+    ('_27X2.InhibitLevel.Group0', '40'), ('_27X2.InhibitLevel.Group1', '40'), ('_27X2.InhibitLevel.Group2', '40'), ('_27X2.InhibitLevel.Group3', '40'),
+    ('_27X2.TimeDelay.Group0', '50'), ('_27X2.TimeDelay.Group1', '50'), ('_27X2.TimeDelay.Group2', '50'), ('_27X2.TimeDelay.Group3', '50'),
+    ('_27X2.CurveIndex.Group0', '0'), ('_27X2.CurveIndex.Group1', '0'), ('_27X2.CurveIndex.Group2', '0'), ('_27X2.CurveIndex.Group3', '0'),
+    ('_27X2.UseInstReset.Group0', '0'), ('_27X2.UseInstReset.Group1', '0'), ('_27X2.UseInstReset.Group2', '0'), ('_27X2.UseInstReset.Group3', '0'),
+    ('_27X2.TMS.Group0', '1'), ('_27X2.TMS.Group1', '1'), ('_27X2.TMS.Group2', '1'), ('_27X2.TMS.Group3', '1'),
+    ('_27X2.PCurveGroupAConstant.Group0', '1'), ('_27X2.PCurveGroupAConstant.Group1', '1'), ('_27X2.PCurveGroupAConstant.Group2', '1'), ('_27X2.PCurveGroupAConstant.Group3', '1'),
+    ('_27X2.PCurveGroupBConstant.Group0', '0'), ('_27X2.PCurveGroupBConstant.Group1', '0'), ('_27X2.PCurveGroupBConstant.Group2', '0'), ('_27X2.PCurveGroupBConstant.Group3', '0'),
+    ('_27X2.PCurveGroupCConstant.Group0', '1'), ('_27X2.PCurveGroupCConstant.Group1', '1'), ('_27X2.PCurveGroupCConstant.Group2', '1'), ('_27X2.PCurveGroupCConstant.Group3', '1'),
+    ('_27X2.PCurveGroupNConstant.Group0', '1'), ('_27X2.PCurveGroupNConstant.Group1', '1'), ('_27X2.PCurveGroupNConstant.Group2', '1'), ('_27X2.PCurveGroupNConstant.Group3', '1'),
+    ('_27X2.PCurveGroupRConstant.Group0', '0'), ('_27X2.PCurveGroupRConstant.Group1', '0'), ('_27X2.PCurveGroupRConstant.Group2', '0'), ('_27X2.PCurveGroupRConstant.Group3', '0'),
+    ('_27X3.TimingMode.Group0', '0'), ('_27X3.TimingMode.Group1', '0'), ('_27X3.TimingMode.Group2', '0'), ('_27X3.TimingMode.Group3', '0'),
+    ('_27X3.InhibitLevel.Group0', '40'), ('_27X3.InhibitLevel.Group1', '40'), ('_27X3.InhibitLevel.Group2', '40'), ('_27X3.InhibitLevel.Group3', '40'),
+    ('_27X3.TimeDelay.Group0', '50'), ('_27X3.TimeDelay.Group1', '50'), ('_27X3.TimeDelay.Group2', '50'), ('_27X3.TimeDelay.Group3', '50'),
+    ('_27X3.CurveIndex.Group0', '0'), ('_27X3.CurveIndex.Group1', '0'), ('_27X3.CurveIndex.Group2', '0'), ('_27X3.CurveIndex.Group3', '0'),
+    ('_27X3.UseInstReset.Group0', '0'), ('_27X3.UseInstReset.Group1', '0'), ('_27X3.UseInstReset.Group2', '0'), ('_27X3.UseInstReset.Group3', '0'),
+    ('_27X3.TMS.Group0', '1'), ('_27X3.TMS.Group1', '1'), ('_27X3.TMS.Group2', '1'), ('_27X3.TMS.Group3', '1'),
+    ('_27X3.PCurveGroupAConstant.Group0', '1'), ('_27X3.PCurveGroupAConstant.Group1', '1'), ('_27X3.PCurveGroupAConstant.Group2', '1'), ('_27X3.PCurveGroupAConstant.Group3', '1'),
+    ('_27X3.PCurveGroupBConstant.Group0', '0'), ('_27X3.PCurveGroupBConstant.Group1', '0'), ('_27X3.PCurveGroupBConstant.Group2', '0'), ('_27X3.PCurveGroupBConstant.Group3', '0'),
+    ('_27X3.PCurveGroupCConstant.Group0', '1'), ('_27X3.PCurveGroupCConstant.Group1', '1'), ('_27X3.PCurveGroupCConstant.Group2', '1'), ('_27X3.PCurveGroupCConstant.Group3', '1'),
+    ('_27X3.PCurveGroupNConstant.Group0', '1'), ('_27X3.PCurveGroupNConstant.Group1', '1'), ('_27X3.PCurveGroupNConstant.Group2', '1'), ('_27X3.PCurveGroupNConstant.Group3', '1'),
+    ('_27X3.PCurveGroupRConstant.Group0', '0'), ('_27X3.PCurveGroupRConstant.Group1', '0'), ('_27X3.PCurveGroupRConstant.Group2', '0'), ('_27X3.PCurveGroupRConstant.Group3', '0'),
+    ('_27X4.TimingMode.Group0', '0'), ('_27X4.TimingMode.Group1', '0'), ('_27X4.TimingMode.Group2', '0'), ('_27X4.TimingMode.Group3', '0'),
+    ('_27X4.InhibitLevel.Group0', '40'), ('_27X4.InhibitLevel.Group1', '40'), ('_27X4.InhibitLevel.Group2', '40'), ('_27X4.InhibitLevel.Group3', '40'),
+    ('_27X4.TimeDelay.Group0', '50'), ('_27X4.TimeDelay.Group1', '50'), ('_27X4.TimeDelay.Group2', '50'), ('_27X4.TimeDelay.Group3', '50'),
+    ('_27X4.CurveIndex.Group0', '0'), ('_27X4.CurveIndex.Group1', '0'), ('_27X4.CurveIndex.Group2', '0'), ('_27X4.CurveIndex.Group3', '0'),
+    ('_27X4.UseInstReset.Group0', '0'), ('_27X4.UseInstReset.Group1', '0'), ('_27X4.UseInstReset.Group2', '0'), ('_27X4.UseInstReset.Group3', '0'),
+    ('_27X4.TMS.Group0', '1'), ('_27X4.TMS.Group1', '1'), ('_27X4.TMS.Group2', '1'), ('_27X4.TMS.Group3', '1'),
+    ('_27X4.PCurveGroupAConstant.Group0', '1'), ('_27X4.PCurveGroupAConstant.Group1', '1'), ('_27X4.PCurveGroupAConstant.Group2', '1'), ('_27X4.PCurveGroupAConstant.Group3', '1'),
+    ('_27X4.PCurveGroupBConstant.Group0', '0'), ('_27X4.PCurveGroupBConstant.Group1', '0'), ('_27X4.PCurveGroupBConstant.Group2', '0'), ('_27X4.PCurveGroupBConstant.Group3', '0'),
+    ('_27X4.PCurveGroupCConstant.Group0', '1'), ('_27X4.PCurveGroupCConstant.Group1', '1'), ('_27X4.PCurveGroupCConstant.Group2', '1'), ('_27X4.PCurveGroupCConstant.Group3', '1'),
+    ('_27X4.PCurveGroupNConstant.Group0', '1'), ('_27X4.PCurveGroupNConstant.Group1', '1'), ('_27X4.PCurveGroupNConstant.Group2', '1'), ('_27X4.PCurveGroupNConstant.Group3', '1'),
+    ('_27X4.PCurveGroupRConstant.Group0', '0'), ('_27X4.PCurveGroupRConstant.Group1', '0'), ('_27X4.PCurveGroupRConstant.Group2', '0'), ('_27X4.PCurveGroupRConstant.Group3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.62', 'Auxiliary Undervoltage (27X-2)', '_27XView', '2', '_27XController', 1),
+    ('2.63', 'Auxiliary Undervoltage (27X-3)', '_27XView', '3', '_27XController', 1),
+    ('2.64', 'Auxiliary Undervoltage (27X-4)', '_27XView', '4', '_27XController', 1);
 -- 27X-1 to 27X-4 as the summaries name them (X1-X4): their modes and pickups, 27X-1's the screen's, element n's keys
 -- 100 x (n - 1) after 27X-1's.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -1417,6 +1510,15 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_519.DirectionalControl.Group0', '2'), ('_519.DirectionalControl.Group1', '2'), ('_519.DirectionalControl.Group2', '2'), ('_519.DirectionalControl.Group3', '2'),
     ('_519.DirectionalSource.Group0', '0'), ('_519.DirectionalSource.Group1', '0'), ('_519.DirectionalSource.Group2', '0'), ('_519.DirectionalSource.Group3', '0'),
     ('_519._27RGroup_27RThreshold.Group0', '60'), ('_519._27RGroup_27RThreshold.Group1', '60'), ('_519._27RGroup_27RThreshold.Group2', '60'), ('_519._27RGroup_27RThreshold.Group3', '60');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.46', 'Time Overcurrent (51-2)', '_51View', '2', '_51Controller', 1),
+    ('2.47', 'Time Overcurrent (51-3)', '_51View', '3', '_51Controller', 1),
+    ('2.48', 'Time Overcurrent (51-4)', '_51View', '4', '_51Controller', 1),
+    ('2.49', 'Time Overcurrent (51-5)', '_51View', '5', '_51Controller', 1),
+    ('2.50', 'Time Overcurrent (51-6)', '_51View', '6', '_51Controller', 1),
+    ('2.51', 'Time Overcurrent (51-7)', '_51View', '7', '_51Controller', 1),
+    ('2.52', 'Time Overcurrent (51-8)', '_51View', '8', '_51Controller', 1),
+    ('2.53', 'Time Overcurrent (51-9)', '_51View', '9', '_51Controller', 1);
 -- Phase overvoltage 59 (018 _59Controller on 017's 27 screen: the 27X screen's timing, programmable curve and graph, an over curve; group settings, key G + 0450xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_59ModeList', 0, '0', 'Disabled'),
@@ -1474,6 +1576,86 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_591.PCurveGroupRConstant.Group0', '0'), ('_591.PCurveGroupRConstant.Group1', '0'), ('_591.PCurveGroupRConstant.Group2', '0'), ('_591.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.15', 'Overvoltage (59-1)', '_59View', '1', '_59Controller', 1);
+-- 59-2 to 59-4 on their screens, as 59-1 (their modes and pickups the summaries' rows above, the other settings' keys
+-- likewise 100 x (n - 1) after 59-1's).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59View________2:Mode', 3, '_592.Mode.Group#', '10450100,20450100,30450100,40450100', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________2:TimingMode', 3, '_592.TimingMode.Group#', '10450101,20450101,30450101,40450101', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59View________2:Pickup', 3, '_592.Pickup.Group#', '10450102,20450102,30450102,40450102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________2:InhibitLevel', 3, '_592.InhibitLevel.Group#', '10450103,20450103,30450103,40450103', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59View________2:TimeDelay', 3, '_592.TimeDelay.Group#', '10450104,20450104,30450104,40450104', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59View________2:CurveIndex', 3, '_592.CurveIndex.Group#', '10450105,20450105,30450105,40450105', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59View________2:UseInstReset', 3, '_592.UseInstReset.Group#', '10450106,20450106,30450106,40450106', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59View________2:TMS', 3, '_592.TMS.Group#', '10450107,20450107,30450107,40450107', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59View________2:PCurveGroupAConstant', 3, '_592.PCurveGroupAConstant.Group#', '10450108,20450108,30450108,40450108', 'Number', 'A', 1, 6, '', 1),
+    ('_59View________2:PCurveGroupBConstant', 3, '_592.PCurveGroupBConstant.Group#', '10450109,20450109,30450109,40450109', 'Number', 'B', 1, 6, '', 1),
+    ('_59View________2:PCurveGroupCConstant', 3, '_592.PCurveGroupCConstant.Group#', '10450110,20450110,30450110,40450110', 'Number', 'C', 1, 6, '', 1),
+    ('_59View________2:PCurveGroupNConstant', 3, '_592.PCurveGroupNConstant.Group#', '10450111,20450111,30450111,40450111', 'Number', 'N', 1, 6, '', 1),
+    ('_59View________2:PCurveGroupRConstant', 3, '_592.PCurveGroupRConstant.Group#', '10450112,20450112,30450112,40450112', 'Number', 'R', 1, 6, '', 1),
+    ('_59View________3:Mode', 3, '_593.Mode.Group#', '10450200,20450200,30450200,40450200', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________3:TimingMode', 3, '_593.TimingMode.Group#', '10450201,20450201,30450201,40450201', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59View________3:Pickup', 3, '_593.Pickup.Group#', '10450202,20450202,30450202,40450202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________3:InhibitLevel', 3, '_593.InhibitLevel.Group#', '10450203,20450203,30450203,40450203', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59View________3:TimeDelay', 3, '_593.TimeDelay.Group#', '10450204,20450204,30450204,40450204', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59View________3:CurveIndex', 3, '_593.CurveIndex.Group#', '10450205,20450205,30450205,40450205', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59View________3:UseInstReset', 3, '_593.UseInstReset.Group#', '10450206,20450206,30450206,40450206', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59View________3:TMS', 3, '_593.TMS.Group#', '10450207,20450207,30450207,40450207', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59View________3:PCurveGroupAConstant', 3, '_593.PCurveGroupAConstant.Group#', '10450208,20450208,30450208,40450208', 'Number', 'A', 1, 6, '', 1),
+    ('_59View________3:PCurveGroupBConstant', 3, '_593.PCurveGroupBConstant.Group#', '10450209,20450209,30450209,40450209', 'Number', 'B', 1, 6, '', 1),
+    ('_59View________3:PCurveGroupCConstant', 3, '_593.PCurveGroupCConstant.Group#', '10450210,20450210,30450210,40450210', 'Number', 'C', 1, 6, '', 1),
+    ('_59View________3:PCurveGroupNConstant', 3, '_593.PCurveGroupNConstant.Group#', '10450211,20450211,30450211,40450211', 'Number', 'N', 1, 6, '', 1),
+    ('_59View________3:PCurveGroupRConstant', 3, '_593.PCurveGroupRConstant.Group#', '10450212,20450212,30450212,40450212', 'Number', 'R', 1, 6, '', 1),
+    ('_59View________4:Mode', 3, '_594.Mode.Group#', '10450300,20450300,30450300,40450300', 'List', 'Mode', 1, 6, '_59ModeList', 1),
+    ('_59View________4:TimingMode', 3, '_594.TimingMode.Group#', '10450301,20450301,30450301,40450301', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59View________4:Pickup', 3, '_594.Pickup.Group#', '10450302,20450302,30450302,40450302', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59View________4:InhibitLevel', 3, '_594.InhibitLevel.Group#', '10450303,20450303,30450303,40450303', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59View________4:TimeDelay', 3, '_594.TimeDelay.Group#', '10450304,20450304,30450304,40450304', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59View________4:CurveIndex', 3, '_594.CurveIndex.Group#', '10450305,20450305,30450305,40450305', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59View________4:UseInstReset', 3, '_594.UseInstReset.Group#', '10450306,20450306,30450306,40450306', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59View________4:TMS', 3, '_594.TMS.Group#', '10450307,20450307,30450307,40450307', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59View________4:PCurveGroupAConstant', 3, '_594.PCurveGroupAConstant.Group#', '10450308,20450308,30450308,40450308', 'Number', 'A', 1, 6, '', 1),
+    ('_59View________4:PCurveGroupBConstant', 3, '_594.PCurveGroupBConstant.Group#', '10450309,20450309,30450309,40450309', 'Number', 'B', 1, 6, '', 1),
+    ('_59View________4:PCurveGroupCConstant', 3, '_594.PCurveGroupCConstant.Group#', '10450310,20450310,30450310,40450310', 'Number', 'C', 1, 6, '', 1),
+    ('_59View________4:PCurveGroupNConstant', 3, '_594.PCurveGroupNConstant.Group#', '10450311,20450311,30450311,40450311', 'Number', 'N', 1, 6, '', 1),
+    ('_59View________4:PCurveGroupRConstant', 3, '_594.PCurveGroupRConstant.Group#', '10450312,20450312,30450312,40450312', 'Number', 'R', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_592.TimingMode.Group0', '0'), ('_592.TimingMode.Group1', '0'), ('_592.TimingMode.Group2', '0'), ('_592.TimingMode.Group3', '0'),
+    ('_592.InhibitLevel.Group0', '40'), ('_592.InhibitLevel.Group1', '40'), ('_592.InhibitLevel.Group2', '40'), ('_592.InhibitLevel.Group3', '40'),
+    ('_592.TimeDelay.Group0', '50'), ('_592.TimeDelay.Group1', '50'), ('_592.TimeDelay.Group2', '50'), ('_592.TimeDelay.Group3', '50'),
+    ('_592.CurveIndex.Group0', '0'), ('_592.CurveIndex.Group1', '0'), ('_592.CurveIndex.Group2', '0'), ('_592.CurveIndex.Group3', '0'),
+    ('_592.UseInstReset.Group0', '0'), ('_592.UseInstReset.Group1', '0'), ('_592.UseInstReset.Group2', '0'), ('_592.UseInstReset.Group3', '0'),
+    ('_592.TMS.Group0', '1'), ('_592.TMS.Group1', '1'), ('_592.TMS.Group2', '1'), ('_592.TMS.Group3', '1'),
+    ('_592.PCurveGroupAConstant.Group0', '1'), ('_592.PCurveGroupAConstant.Group1', '1'), ('_592.PCurveGroupAConstant.Group2', '1'), ('_592.PCurveGroupAConstant.Group3', '1'),
+    ('_592.PCurveGroupBConstant.Group0', '0'), ('_592.PCurveGroupBConstant.Group1', '0'), ('_592.PCurveGroupBConstant.Group2', '0'), ('_592.PCurveGroupBConstant.Group3', '0'),
+    ('_592.PCurveGroupCConstant.Group0', '1'), ('_592.PCurveGroupCConstant.Group1', '1'), ('_592.PCurveGroupCConstant.Group2', '1'), ('_592.PCurveGroupCConstant.Group3', '1'),
+    ('_592.PCurveGroupNConstant.Group0', '1'), ('_592.PCurveGroupNConstant.Group1', '1'), ('_592.PCurveGroupNConstant.Group2', '1'), ('_592.PCurveGroupNConstant.Group3', '1'),
+    ('_592.PCurveGroupRConstant.Group0', '0'), ('_592.PCurveGroupRConstant.Group1', '0'), ('_592.PCurveGroupRConstant.Group2', '0'), ('_592.PCurveGroupRConstant.Group3', '0'),
+    ('_593.TimingMode.Group0', '0'), ('_593.TimingMode.Group1', '0'), ('_593.TimingMode.Group2', '0'), ('_593.TimingMode.Group3', '0'),
+    ('_593.InhibitLevel.Group0', '40'), ('_593.InhibitLevel.Group1', '40'), ('_593.InhibitLevel.Group2', '40'), ('_593.InhibitLevel.Group3', '40'),
+    ('_593.TimeDelay.Group0', '50'), ('_593.TimeDelay.Group1', '50'), ('_593.TimeDelay.Group2', '50'), ('_593.TimeDelay.Group3', '50'),
+    ('_593.CurveIndex.Group0', '0'), ('_593.CurveIndex.Group1', '0'), ('_593.CurveIndex.Group2', '0'), ('_593.CurveIndex.Group3', '0'),
+    ('_593.UseInstReset.Group0', '0'), ('_593.UseInstReset.Group1', '0'), ('_593.UseInstReset.Group2', '0'), ('_593.UseInstReset.Group3', '0'),
+    ('_593.TMS.Group0', '1'), ('_593.TMS.Group1', '1'), ('_593.TMS.Group2', '1'), ('_593.TMS.Group3', '1'),
+    ('_593.PCurveGroupAConstant.Group0', '1'), ('_593.PCurveGroupAConstant.Group1', '1'), ('_593.PCurveGroupAConstant.Group2', '1'), ('_593.PCurveGroupAConstant.Group3', '1'),
+    ('_593.PCurveGroupBConstant.Group0', '0'), ('_593.PCurveGroupBConstant.Group1', '0'), ('_593.PCurveGroupBConstant.Group2', '0'), ('_593.PCurveGroupBConstant.Group3', '0'),
+    ('_593.PCurveGroupCConstant.Group0', '1'), ('_593.PCurveGroupCConstant.Group1', '1'), ('_593.PCurveGroupCConstant.Group2', '1'), ('_593.PCurveGroupCConstant.Group3', '1'),
+    ('_593.PCurveGroupNConstant.Group0', '1'), ('_593.PCurveGroupNConstant.Group1', '1'), ('_593.PCurveGroupNConstant.Group2', '1'), ('_593.PCurveGroupNConstant.Group3', '1'),
+    ('_593.PCurveGroupRConstant.Group0', '0'), ('_593.PCurveGroupRConstant.Group1', '0'), ('_593.PCurveGroupRConstant.Group2', '0'), ('_593.PCurveGroupRConstant.Group3', '0'),
+    ('_594.TimingMode.Group0', '0'), ('_594.TimingMode.Group1', '0'), ('_594.TimingMode.Group2', '0'), ('_594.TimingMode.Group3', '0'),
+    ('_594.InhibitLevel.Group0', '40'), ('_594.InhibitLevel.Group1', '40'), ('_594.InhibitLevel.Group2', '40'), ('_594.InhibitLevel.Group3', '40'),
+    ('_594.TimeDelay.Group0', '50'), ('_594.TimeDelay.Group1', '50'), ('_594.TimeDelay.Group2', '50'), ('_594.TimeDelay.Group3', '50'),
+    ('_594.CurveIndex.Group0', '0'), ('_594.CurveIndex.Group1', '0'), ('_594.CurveIndex.Group2', '0'), ('_594.CurveIndex.Group3', '0'),
+    ('_594.UseInstReset.Group0', '0'), ('_594.UseInstReset.Group1', '0'), ('_594.UseInstReset.Group2', '0'), ('_594.UseInstReset.Group3', '0'),
+    ('_594.TMS.Group0', '1'), ('_594.TMS.Group1', '1'), ('_594.TMS.Group2', '1'), ('_594.TMS.Group3', '1'),
+    ('_594.PCurveGroupAConstant.Group0', '1'), ('_594.PCurveGroupAConstant.Group1', '1'), ('_594.PCurveGroupAConstant.Group2', '1'), ('_594.PCurveGroupAConstant.Group3', '1'),
+    ('_594.PCurveGroupBConstant.Group0', '0'), ('_594.PCurveGroupBConstant.Group1', '0'), ('_594.PCurveGroupBConstant.Group2', '0'), ('_594.PCurveGroupBConstant.Group3', '0'),
+    ('_594.PCurveGroupCConstant.Group0', '1'), ('_594.PCurveGroupCConstant.Group1', '1'), ('_594.PCurveGroupCConstant.Group2', '1'), ('_594.PCurveGroupCConstant.Group3', '1'),
+    ('_594.PCurveGroupNConstant.Group0', '1'), ('_594.PCurveGroupNConstant.Group1', '1'), ('_594.PCurveGroupNConstant.Group2', '1'), ('_594.PCurveGroupNConstant.Group3', '1'),
+    ('_594.PCurveGroupRConstant.Group0', '0'), ('_594.PCurveGroupRConstant.Group1', '0'), ('_594.PCurveGroupRConstant.Group2', '0'), ('_594.PCurveGroupRConstant.Group3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.65', 'Overvoltage (59-2)', '_59View', '2', '_59Controller', 1),
+    ('2.66', 'Overvoltage (59-3)', '_59View', '3', '_59Controller', 1),
+    ('2.67', 'Overvoltage (59-4)', '_59View', '4', '_59Controller', 1);
 -- 27P-1 to 27P-5 (the summaries read their modes and pickups; no screen of the tree shows them): the free block
 -- G + 1000xxx, element n's keys 100 x (n - 1) after 27P-1's; their modes 1 of 3 to 3 of 3 as the 59's.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -1568,6 +1750,86 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_59X1.PCurveGroupRConstant.Group0', '0'), ('_59X1.PCurveGroupRConstant.Group1', '0'), ('_59X1.PCurveGroupRConstant.Group2', '0'), ('_59X1.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.16', 'Auxiliary Overvoltage (59X-1)', '_59XView', '1', '_59XController', 1);
+-- 59X-2 to 59X-4 on their screens, as 59X-1 (their modes and pickups the summaries' rows above, the other settings' keys
+-- likewise 100 x (n - 1) after 59X-1's).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('_59XView_______2:Mode', 3, '_59X2.Mode.Group#', '10900100,20900100,30900100,40900100', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59XView_______2:TimingMode', 3, '_59X2.TimingMode.Group#', '10900101,20900101,30900101,40900101', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59XView_______2:Pickup', 3, '_59X2.Pickup.Group#', '10900102,20900102,30900102,40900102', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59XView_______2:InhibitLevel', 3, '_59X2.InhibitLevel.Group#', '10900103,20900103,30900103,40900103', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59XView_______2:TimeDelay', 3, '_59X2.TimeDelay.Group#', '10900104,20900104,30900104,40900104', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59XView_______2:CurveIndex', 3, '_59X2.CurveIndex.Group#', '10900105,20900105,30900105,40900105', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59XView_______2:UseInstReset', 3, '_59X2.UseInstReset.Group#', '10900106,20900106,30900106,40900106', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59XView_______2:TMS', 3, '_59X2.TMS.Group#', '10900107,20900107,30900107,40900107', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59XView_______2:PCurveGroupAConstant', 3, '_59X2.PCurveGroupAConstant.Group#', '10900108,20900108,30900108,40900108', 'Number', 'A', 1, 6, '', 1),
+    ('_59XView_______2:PCurveGroupBConstant', 3, '_59X2.PCurveGroupBConstant.Group#', '10900109,20900109,30900109,40900109', 'Number', 'B', 1, 6, '', 1),
+    ('_59XView_______2:PCurveGroupCConstant', 3, '_59X2.PCurveGroupCConstant.Group#', '10900110,20900110,30900110,40900110', 'Number', 'C', 1, 6, '', 1),
+    ('_59XView_______2:PCurveGroupNConstant', 3, '_59X2.PCurveGroupNConstant.Group#', '10900111,20900111,30900111,40900111', 'Number', 'N', 1, 6, '', 1),
+    ('_59XView_______2:PCurveGroupRConstant', 3, '_59X2.PCurveGroupRConstant.Group#', '10900112,20900112,30900112,40900112', 'Number', 'R', 1, 6, '', 1),
+    ('_59XView_______3:Mode', 3, '_59X3.Mode.Group#', '10900200,20900200,30900200,40900200', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59XView_______3:TimingMode', 3, '_59X3.TimingMode.Group#', '10900201,20900201,30900201,40900201', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59XView_______3:Pickup', 3, '_59X3.Pickup.Group#', '10900202,20900202,30900202,40900202', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59XView_______3:InhibitLevel', 3, '_59X3.InhibitLevel.Group#', '10900203,20900203,30900203,40900203', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59XView_______3:TimeDelay', 3, '_59X3.TimeDelay.Group#', '10900204,20900204,30900204,40900204', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59XView_______3:CurveIndex', 3, '_59X3.CurveIndex.Group#', '10900205,20900205,30900205,40900205', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59XView_______3:UseInstReset', 3, '_59X3.UseInstReset.Group#', '10900206,20900206,30900206,40900206', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59XView_______3:TMS', 3, '_59X3.TMS.Group#', '10900207,20900207,30900207,40900207', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59XView_______3:PCurveGroupAConstant', 3, '_59X3.PCurveGroupAConstant.Group#', '10900208,20900208,30900208,40900208', 'Number', 'A', 1, 6, '', 1),
+    ('_59XView_______3:PCurveGroupBConstant', 3, '_59X3.PCurveGroupBConstant.Group#', '10900209,20900209,30900209,40900209', 'Number', 'B', 1, 6, '', 1),
+    ('_59XView_______3:PCurveGroupCConstant', 3, '_59X3.PCurveGroupCConstant.Group#', '10900210,20900210,30900210,40900210', 'Number', 'C', 1, 6, '', 1),
+    ('_59XView_______3:PCurveGroupNConstant', 3, '_59X3.PCurveGroupNConstant.Group#', '10900211,20900211,30900211,40900211', 'Number', 'N', 1, 6, '', 1),
+    ('_59XView_______3:PCurveGroupRConstant', 3, '_59X3.PCurveGroupRConstant.Group#', '10900212,20900212,30900212,40900212', 'Number', 'R', 1, 6, '', 1),
+    ('_59XView_______4:Mode', 3, '_59X4.Mode.Group#', '10900300,20900300,30900300,40900300', 'List', 'Mode', 1, 6, '_27XModeList', 1),
+    ('_59XView_______4:TimingMode', 3, '_59X4.TimingMode.Group#', '10900301,20900301,30900301,40900301', 'List', 'Timing Mode', 1, 6, 'TimingModeList', 1),
+    ('_59XView_______4:Pickup', 3, '_59X4.Pickup.Group#', '10900302,20900302,30900302,40900302', 'Voltage', 'Pickup', 1, 6, '', 1),
+    ('_59XView_______4:InhibitLevel', 3, '_59X4.InhibitLevel.Group#', '10900303,20900303,30900303,40900303', 'Voltage', 'Inhibit Level', 1, 6, '', 1),
+    ('_59XView_______4:TimeDelay', 3, '_59X4.TimeDelay.Group#', '10900304,20900304,30900304,40900304', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_59XView_______4:CurveIndex', 3, '_59X4.CurveIndex.Group#', '10900305,20900305,30900305,40900305', 'List', 'Curve', 1, 6, 'VoltageCurveList', 1),
+    ('_59XView_______4:UseInstReset', 3, '_59X4.UseInstReset.Group#', '10900306,20900306,30900306,40900306', 'List', 'Instantaneous Reset', 1, 6, 'OnOffList', 1),
+    ('_59XView_______4:TMS', 3, '_59X4.TMS.Group#', '10900307,20900307,30900307,40900307', 'Number', 'Time Dial', 1, 6, '', 1),
+    ('_59XView_______4:PCurveGroupAConstant', 3, '_59X4.PCurveGroupAConstant.Group#', '10900308,20900308,30900308,40900308', 'Number', 'A', 1, 6, '', 1),
+    ('_59XView_______4:PCurveGroupBConstant', 3, '_59X4.PCurveGroupBConstant.Group#', '10900309,20900309,30900309,40900309', 'Number', 'B', 1, 6, '', 1),
+    ('_59XView_______4:PCurveGroupCConstant', 3, '_59X4.PCurveGroupCConstant.Group#', '10900310,20900310,30900310,40900310', 'Number', 'C', 1, 6, '', 1),
+    ('_59XView_______4:PCurveGroupNConstant', 3, '_59X4.PCurveGroupNConstant.Group#', '10900311,20900311,30900311,40900311', 'Number', 'N', 1, 6, '', 1),
+    ('_59XView_______4:PCurveGroupRConstant', 3, '_59X4.PCurveGroupRConstant.Group#', '10900312,20900312,30900312,40900312', 'Number', 'R', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('_59X2.TimingMode.Group0', '0'), ('_59X2.TimingMode.Group1', '0'), ('_59X2.TimingMode.Group2', '0'), ('_59X2.TimingMode.Group3', '0'),
+    ('_59X2.InhibitLevel.Group0', '40'), ('_59X2.InhibitLevel.Group1', '40'), ('_59X2.InhibitLevel.Group2', '40'), ('_59X2.InhibitLevel.Group3', '40'),
+    ('_59X2.TimeDelay.Group0', '50'), ('_59X2.TimeDelay.Group1', '50'), ('_59X2.TimeDelay.Group2', '50'), ('_59X2.TimeDelay.Group3', '50'),
+    ('_59X2.CurveIndex.Group0', '0'), ('_59X2.CurveIndex.Group1', '0'), ('_59X2.CurveIndex.Group2', '0'), ('_59X2.CurveIndex.Group3', '0'),
+    ('_59X2.UseInstReset.Group0', '0'), ('_59X2.UseInstReset.Group1', '0'), ('_59X2.UseInstReset.Group2', '0'), ('_59X2.UseInstReset.Group3', '0'),
+    ('_59X2.TMS.Group0', '1'), ('_59X2.TMS.Group1', '1'), ('_59X2.TMS.Group2', '1'), ('_59X2.TMS.Group3', '1'),
+    ('_59X2.PCurveGroupAConstant.Group0', '1'), ('_59X2.PCurveGroupAConstant.Group1', '1'), ('_59X2.PCurveGroupAConstant.Group2', '1'), ('_59X2.PCurveGroupAConstant.Group3', '1'),
+    ('_59X2.PCurveGroupBConstant.Group0', '0'), ('_59X2.PCurveGroupBConstant.Group1', '0'), ('_59X2.PCurveGroupBConstant.Group2', '0'), ('_59X2.PCurveGroupBConstant.Group3', '0'),
+    ('_59X2.PCurveGroupCConstant.Group0', '1'), ('_59X2.PCurveGroupCConstant.Group1', '1'), ('_59X2.PCurveGroupCConstant.Group2', '1'), ('_59X2.PCurveGroupCConstant.Group3', '1'),
+    ('_59X2.PCurveGroupNConstant.Group0', '1'), ('_59X2.PCurveGroupNConstant.Group1', '1'), ('_59X2.PCurveGroupNConstant.Group2', '1'), ('_59X2.PCurveGroupNConstant.Group3', '1'),
+    ('_59X2.PCurveGroupRConstant.Group0', '0'), ('_59X2.PCurveGroupRConstant.Group1', '0'), ('_59X2.PCurveGroupRConstant.Group2', '0'), ('_59X2.PCurveGroupRConstant.Group3', '0'),
+    ('_59X3.TimingMode.Group0', '0'), ('_59X3.TimingMode.Group1', '0'), ('_59X3.TimingMode.Group2', '0'), ('_59X3.TimingMode.Group3', '0'),
+    ('_59X3.InhibitLevel.Group0', '40'), ('_59X3.InhibitLevel.Group1', '40'), ('_59X3.InhibitLevel.Group2', '40'), ('_59X3.InhibitLevel.Group3', '40'),
+    ('_59X3.TimeDelay.Group0', '50'), ('_59X3.TimeDelay.Group1', '50'), ('_59X3.TimeDelay.Group2', '50'), ('_59X3.TimeDelay.Group3', '50'),
+    ('_59X3.CurveIndex.Group0', '0'), ('_59X3.CurveIndex.Group1', '0'), ('_59X3.CurveIndex.Group2', '0'), ('_59X3.CurveIndex.Group3', '0'),
+    ('_59X3.UseInstReset.Group0', '0'), ('_59X3.UseInstReset.Group1', '0'), ('_59X3.UseInstReset.Group2', '0'), ('_59X3.UseInstReset.Group3', '0'),
+    ('_59X3.TMS.Group0', '1'), ('_59X3.TMS.Group1', '1'), ('_59X3.TMS.Group2', '1'), ('_59X3.TMS.Group3', '1'),
+    ('_59X3.PCurveGroupAConstant.Group0', '1'), ('_59X3.PCurveGroupAConstant.Group1', '1'), ('_59X3.PCurveGroupAConstant.Group2', '1'), ('_59X3.PCurveGroupAConstant.Group3', '1'),
+    ('_59X3.PCurveGroupBConstant.Group0', '0'), ('_59X3.PCurveGroupBConstant.Group1', '0'), ('_59X3.PCurveGroupBConstant.Group2', '0'), ('_59X3.PCurveGroupBConstant.Group3', '0'),
+    ('_59X3.PCurveGroupCConstant.Group0', '1'), ('_59X3.PCurveGroupCConstant.Group1', '1'), ('_59X3.PCurveGroupCConstant.Group2', '1'), ('_59X3.PCurveGroupCConstant.Group3', '1'),
+    ('_59X3.PCurveGroupNConstant.Group0', '1'), ('_59X3.PCurveGroupNConstant.Group1', '1'), ('_59X3.PCurveGroupNConstant.Group2', '1'), ('_59X3.PCurveGroupNConstant.Group3', '1'),
+    ('_59X3.PCurveGroupRConstant.Group0', '0'), ('_59X3.PCurveGroupRConstant.Group1', '0'), ('_59X3.PCurveGroupRConstant.Group2', '0'), ('_59X3.PCurveGroupRConstant.Group3', '0'),
+    ('_59X4.TimingMode.Group0', '0'), ('_59X4.TimingMode.Group1', '0'), ('_59X4.TimingMode.Group2', '0'), ('_59X4.TimingMode.Group3', '0'),
+    ('_59X4.InhibitLevel.Group0', '40'), ('_59X4.InhibitLevel.Group1', '40'), ('_59X4.InhibitLevel.Group2', '40'), ('_59X4.InhibitLevel.Group3', '40'),
+    ('_59X4.TimeDelay.Group0', '50'), ('_59X4.TimeDelay.Group1', '50'), ('_59X4.TimeDelay.Group2', '50'), ('_59X4.TimeDelay.Group3', '50'),
+    ('_59X4.CurveIndex.Group0', '0'), ('_59X4.CurveIndex.Group1', '0'), ('_59X4.CurveIndex.Group2', '0'), ('_59X4.CurveIndex.Group3', '0'),
+    ('_59X4.UseInstReset.Group0', '0'), ('_59X4.UseInstReset.Group1', '0'), ('_59X4.UseInstReset.Group2', '0'), ('_59X4.UseInstReset.Group3', '0'),
+    ('_59X4.TMS.Group0', '1'), ('_59X4.TMS.Group1', '1'), ('_59X4.TMS.Group2', '1'), ('_59X4.TMS.Group3', '1'),
+    ('_59X4.PCurveGroupAConstant.Group0', '1'), ('_59X4.PCurveGroupAConstant.Group1', '1'), ('_59X4.PCurveGroupAConstant.Group2', '1'), ('_59X4.PCurveGroupAConstant.Group3', '1'),
+    ('_59X4.PCurveGroupBConstant.Group0', '0'), ('_59X4.PCurveGroupBConstant.Group1', '0'), ('_59X4.PCurveGroupBConstant.Group2', '0'), ('_59X4.PCurveGroupBConstant.Group3', '0'),
+    ('_59X4.PCurveGroupCConstant.Group0', '1'), ('_59X4.PCurveGroupCConstant.Group1', '1'), ('_59X4.PCurveGroupCConstant.Group2', '1'), ('_59X4.PCurveGroupCConstant.Group3', '1'),
+    ('_59X4.PCurveGroupNConstant.Group0', '1'), ('_59X4.PCurveGroupNConstant.Group1', '1'), ('_59X4.PCurveGroupNConstant.Group2', '1'), ('_59X4.PCurveGroupNConstant.Group3', '1'),
+    ('_59X4.PCurveGroupRConstant.Group0', '0'), ('_59X4.PCurveGroupRConstant.Group1', '0'), ('_59X4.PCurveGroupRConstant.Group2', '0'), ('_59X4.PCurveGroupRConstant.Group3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.68', 'Auxiliary Overvoltage (59X-2)', '_59XView', '2', '_59XController', 1),
+    ('2.69', 'Auxiliary Overvoltage (59X-3)', '_59XView', '3', '_59XController', 1),
+    ('2.70', 'Auxiliary Overvoltage (59X-4)', '_59XView', '4', '_59XController', 1);
 -- 59X-1 to 59X-4 as the summaries name them (the 59 screen's name, X1-X4): their modes and pickups, 59X-1's the
 -- 59X screen's, element n's keys 100 x (n - 1) after 59X-1's.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -1666,6 +1928,14 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_818.Pickup.Group0', '60'), ('_818.Pickup.Group1', '60'), ('_818.Pickup.Group2', '60'), ('_818.Pickup.Group3', '60'),
     ('_818.TimeDelay.Group0', '50'), ('_818.TimeDelay.Group1', '50'), ('_818.TimeDelay.Group2', '50'), ('_818.TimeDelay.Group3', '50'),
     ('_818.InhibitVoltage.Group0', '40'), ('_818.InhibitVoltage.Group1', '40'), ('_818.InhibitVoltage.Group2', '40'), ('_818.InhibitVoltage.Group3', '40');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.54', 'Frequency (81-2)', '_81View', '2', '_81Controller', 1),
+    ('2.55', 'Frequency (81-3)', '_81View', '3', '_81Controller', 1),
+    ('2.56', 'Frequency (81-4)', '_81View', '4', '_81Controller', 1),
+    ('2.57', 'Frequency (81-5)', '_81View', '5', '_81Controller', 1),
+    ('2.58', 'Frequency (81-6)', '_81View', '6', '_81Controller', 1),
+    ('2.59', 'Frequency (81-7)', '_81View', '7', '_81Controller', 1),
+    ('2.60', 'Frequency (81-8)', '_81View', '8', '_81Controller', 1);
 -- The settings the IEC 61850 check on upload reads and mends (018 AppRules.SetupSettingsFor61850, by key over the four
 -- groups) that no screen of the tree shows: 32-2 Over/Under, the 51-1 to 51-9 voltage restraint modes and the 81-2 to 81-8 modes.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -3140,6 +3410,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_87NView_______2:TimeDelay', 3, '_87N2.TimeDelay.Group#', '12000102,22000102,32000102,42000102', 'Time', 'Time Delay', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_87N2.Mode.Group0', '0'), ('_87N2.Mode.Group1', '0'), ('_87N2.Mode.Group2', '0'), ('_87N2.Mode.Group3', '0'), ('_87N2.Pickup.Group0', '0.5'), ('_87N2.Pickup.Group1', '0.5'), ('_87N2.Pickup.Group2', '0.5'), ('_87N2.Pickup.Group3', '0.5'), ('_87N2.TimeDelay.Group0', '50'), ('_87N2.TimeDelay.Group1', '50'), ('_87N2.TimeDelay.Group2', '50'), ('_87N2.TimeDelay.Group3', '50');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.61', 'Neutral Differential (87N-2)', '_87NView', '2', '_87NController', 1);
 -- The summaries read an 87N element's pickup as Iop_Minimum.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('_87NView_______1:Iop_Minimum', 3, '_87N1.Pickup.Group#', '12000001,22000001,32000001,42000001', 'Pickup', 'Pickup', 1, 6, '', 1),
