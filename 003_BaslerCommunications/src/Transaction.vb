@@ -212,7 +212,9 @@ Public Class Transaction
             ' Runs every 25 passes. For example, waitTimeMs 1000 pumps messages at 250, 500, 750
             ' and 1000 ms. It also runs on a finishing pass whose timeWaited is a multiple of 250,
             ' including 0.
-            If timeWaited Mod 250 = 0 Then
+            ' Only a thread that owns windows (the UI thread) pumps: on a worker thread Mono's DoEvents
+            ' would handle the UI thread's window events there, which Windows never does.
+            If timeWaited Mod 250 = 0 AndAlso TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
                 'allows socket message loop to be processed and thus notifiers to be called before the transaction times out  
                 Application.DoEvents()
             End If

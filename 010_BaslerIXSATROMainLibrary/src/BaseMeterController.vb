@@ -718,10 +718,13 @@ Public Class BaseMeterController
         End If
 
         ' Under Mono View.InvokeRequired is False on every thread while the view's handle is being
-        ' made (its owner thread not yet known): this thread then waits for the next pass, so no
-        ' control is updated, or gets its window, here.
+        ' made (its owner thread not yet known): this thread then tries again after UPDATE_TIME, so
+        ' no control is updated, or gets its window, here.
         If (View IsNot Nothing AndAlso View.InvokeRequired) Then
           UpdateMeterControls()
+        Else
+          Threading.Thread.Sleep(UPDATE_TIME)
+          Continue While
         End If
 
         ' While the function is disabled or comms are not valid, the poll slows to

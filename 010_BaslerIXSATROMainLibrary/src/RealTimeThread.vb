@@ -260,9 +260,10 @@ Public Class RealTimeThread
                     Interlocked.Exchange(_pauseMe, 1)
                     ' The worker may be mid-request, so this waits for that request and its
                     ' post-request sleep to finish. DoEvents keeps the calling thread's
-                    ' messages moving meanwhile, in 10 ms steps.
+                    ' messages moving meanwhile, in 10 ms steps, when that thread owns windows
+                    ' (under Mono a worker's DoEvents would handle the UI thread's).
                     While _subTaskInProgress ' Wait until current thread subtask is done.
-                        Application.DoEvents()
+                        If TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then Application.DoEvents()
                         Threading.Thread.Sleep(MAX_EXCEPTIONS)
                     End While
                 Else

@@ -290,8 +290,9 @@ Public MustInherit Class BaseConnectionHandler
             ' clearing _openConnectionInProcess once the comm raises StartConnectionTimer.
             While brdr.IsAlive
                 ' With 50 ms sleeps, messages are pumped every fifth pass (250 ms), keeping
-                ' the waiting UI responsive.
-                If elapsedMs Mod 250 = 0 Then
+                ' the waiting UI responsive; only on a thread that owns windows (see
+                ' Transaction.WaitForRxParams), as the wait dialog's worker owns none.
+                If elapsedMs Mod 250 = 0 AndAlso TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
                     Application.DoEvents()
                 End If
                 Thread.Sleep(sleepMS)
