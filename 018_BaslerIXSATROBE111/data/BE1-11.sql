@@ -1067,14 +1067,14 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_509.Direction.Group0', '2'), ('_509.Direction.Group1', '2'), ('_509.Direction.Group2', '2'), ('_509.Direction.Group3', '2'),
     ('_509.DirectionSource.Group0', '0'), ('_509.DirectionSource.Group1', '0'), ('_509.DirectionSource.Group2', '0'), ('_509.DirectionSource.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
-    ('2.37', 'Instantaneous Overcurrent (50-2)', '_50View', '2', '_50Controller', 1),
-    ('2.38', 'Instantaneous Overcurrent (50-3)', '_50View', '3', '_50Controller', 1),
-    ('2.39', 'Instantaneous Overcurrent (50-4)', '_50View', '4', '_50Controller', 1),
-    ('2.40', 'Instantaneous Overcurrent (50-5)', '_50View', '5', '_50Controller', 1),
-    ('2.41', 'Instantaneous Overcurrent (50-6)', '_50View', '6', '_50Controller', 1),
-    ('2.42', 'Instantaneous Overcurrent (50-7)', '_50View', '7', '_50Controller', 1),
-    ('2.43', 'Instantaneous Overcurrent (50-8)', '_50View', '8', '_50Controller', 1),
-    ('2.44', 'Instantaneous Overcurrent (50-9)', '_50View', '9', '_50Controller', 1);
+    ('2.41', 'Instantaneous Overcurrent (50-2)', '_50View', '2', '_50Controller', 1),
+    ('2.42', 'Instantaneous Overcurrent (50-3)', '_50View', '3', '_50Controller', 1),
+    ('2.43', 'Instantaneous Overcurrent (50-4)', '_50View', '4', '_50Controller', 1),
+    ('2.44', 'Instantaneous Overcurrent (50-5)', '_50View', '5', '_50Controller', 1),
+    ('2.45', 'Instantaneous Overcurrent (50-6)', '_50View', '6', '_50Controller', 1),
+    ('2.46', 'Instantaneous Overcurrent (50-7)', '_50View', '7', '_50Controller', 1),
+    ('2.47', 'Instantaneous Overcurrent (50-8)', '_50View', '8', '_50Controller', 1),
+    ('2.48', 'Instantaneous Overcurrent (50-9)', '_50View', '9', '_50Controller', 1);
 -- Directional power 32 (018 _32Controller: a 3W-D phase VT leaves the modes Disabled and Total; Over/Under opens while enabled without 61850; group settings, key G + 0500xxx, the Over/Under G + 0500005).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_32ModeList', 0, '0', 'Disabled'),
@@ -1107,13 +1107,14 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('_32View________2:Mode', 3, '_322.Mode.Group#', '10500100,20500100,30500100,40500100', 'List', 'Mode', 1, 6, '_32ModeList', 1),
     ('_32View________2:Pickup', 3, '_322.Pickup.Group#', '10500101,20500101,30500101,40500101', 'Power', 'Pickup', 1, 6, '', 1),
-    ('_32View________2:TimeDelay', 3, '_322.TimeDelay.Group#', '10500102,20500102,30500102,40500102', 'Time', 'Time Delay', 1, 6, '', 1);
+    ('_32View________2:TimeDelay', 3, '_322.TimeDelay.Group#', '10500102,20500102,30500102,40500102', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('_32View________2:OverUnder', 3, '_132.Over_Under.Group#', '10500105,20500105,30500105,40500105', 'List', 'Over/Under', 1, 6, 'OverUnderList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_322.Mode.Group0', '0'), ('_322.Mode.Group1', '0'), ('_322.Mode.Group2', '0'), ('_322.Mode.Group3', '0'),
     ('_322.Pickup.Group0', '0'), ('_322.Pickup.Group1', '0'), ('_322.Pickup.Group2', '0'), ('_322.Pickup.Group3', '0'),
     ('_322.TimeDelay.Group0', '0'), ('_322.TimeDelay.Group1', '0'), ('_322.TimeDelay.Group2', '0'), ('_322.TimeDelay.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
-    ('2.45', 'Directional Power (32-2)', '_32View', '2', '_32Controller', 1);
+    ('2.37', 'Directional Power (32-2)', '_32View', '2', '_32Controller', 1);
 -- Sync check 25 (018 _25Controller on 017's: the settings of the domain's 25 enable list open with the mode; group settings, key G + 0200xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_25View', '', 2, 2, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -1304,9 +1305,9 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_27X4.PCurveGroupNConstant.Group0', '1'), ('_27X4.PCurveGroupNConstant.Group1', '1'), ('_27X4.PCurveGroupNConstant.Group2', '1'), ('_27X4.PCurveGroupNConstant.Group3', '1'),
     ('_27X4.PCurveGroupRConstant.Group0', '0'), ('_27X4.PCurveGroupRConstant.Group1', '0'), ('_27X4.PCurveGroupRConstant.Group2', '0'), ('_27X4.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
-    ('2.62', 'Auxiliary Undervoltage (27X-2)', '_27XView', '2', '_27XController', 1),
-    ('2.63', 'Auxiliary Undervoltage (27X-3)', '_27XView', '3', '_27XController', 1),
-    ('2.64', 'Auxiliary Undervoltage (27X-4)', '_27XView', '4', '_27XController', 1);
+    ('2.71', 'Auxiliary Undervoltage (27X-2)', '_27XView', '2', '_27XController', 1),
+    ('2.72', 'Auxiliary Undervoltage (27X-3)', '_27XView', '3', '_27XController', 1),
+    ('2.73', 'Auxiliary Undervoltage (27X-4)', '_27XView', '4', '_27XController', 1);
 -- 27X-1 to 27X-4 as the summaries name them (X1-X4): their modes and pickups, 27X-1's the screen's, element n's keys
 -- 100 x (n - 1) after 27X-1's.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -1511,14 +1512,14 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_519.DirectionalSource.Group0', '0'), ('_519.DirectionalSource.Group1', '0'), ('_519.DirectionalSource.Group2', '0'), ('_519.DirectionalSource.Group3', '0'),
     ('_519._27RGroup_27RThreshold.Group0', '60'), ('_519._27RGroup_27RThreshold.Group1', '60'), ('_519._27RGroup_27RThreshold.Group2', '60'), ('_519._27RGroup_27RThreshold.Group3', '60');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
-    ('2.46', 'Time Overcurrent (51-2)', '_51View', '2', '_51Controller', 1),
-    ('2.47', 'Time Overcurrent (51-3)', '_51View', '3', '_51Controller', 1),
-    ('2.48', 'Time Overcurrent (51-4)', '_51View', '4', '_51Controller', 1),
-    ('2.49', 'Time Overcurrent (51-5)', '_51View', '5', '_51Controller', 1),
-    ('2.50', 'Time Overcurrent (51-6)', '_51View', '6', '_51Controller', 1),
-    ('2.51', 'Time Overcurrent (51-7)', '_51View', '7', '_51Controller', 1),
-    ('2.52', 'Time Overcurrent (51-8)', '_51View', '8', '_51Controller', 1),
-    ('2.53', 'Time Overcurrent (51-9)', '_51View', '9', '_51Controller', 1);
+    ('2.51', 'Time Overcurrent (51-2)', '_51View', '2', '_51Controller', 1),
+    ('2.52', 'Time Overcurrent (51-3)', '_51View', '3', '_51Controller', 1),
+    ('2.53', 'Time Overcurrent (51-4)', '_51View', '4', '_51Controller', 1),
+    ('2.54', 'Time Overcurrent (51-5)', '_51View', '5', '_51Controller', 1),
+    ('2.55', 'Time Overcurrent (51-6)', '_51View', '6', '_51Controller', 1),
+    ('2.56', 'Time Overcurrent (51-7)', '_51View', '7', '_51Controller', 1),
+    ('2.57', 'Time Overcurrent (51-8)', '_51View', '8', '_51Controller', 1),
+    ('2.58', 'Time Overcurrent (51-9)', '_51View', '9', '_51Controller', 1);
 -- Phase overvoltage 59 (018 _59Controller on 017's 27 screen: the 27X screen's timing, programmable curve and graph, an over curve; group settings, key G + 0450xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_59ModeList', 0, '0', 'Disabled'),
@@ -1653,9 +1654,9 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_594.PCurveGroupNConstant.Group0', '1'), ('_594.PCurveGroupNConstant.Group1', '1'), ('_594.PCurveGroupNConstant.Group2', '1'), ('_594.PCurveGroupNConstant.Group3', '1'),
     ('_594.PCurveGroupRConstant.Group0', '0'), ('_594.PCurveGroupRConstant.Group1', '0'), ('_594.PCurveGroupRConstant.Group2', '0'), ('_594.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
-    ('2.65', 'Overvoltage (59-2)', '_59View', '2', '_59Controller', 1),
-    ('2.66', 'Overvoltage (59-3)', '_59View', '3', '_59Controller', 1),
-    ('2.67', 'Overvoltage (59-4)', '_59View', '4', '_59Controller', 1);
+    ('2.74', 'Overvoltage (59-2)', '_59View', '2', '_59Controller', 1),
+    ('2.75', 'Overvoltage (59-3)', '_59View', '3', '_59Controller', 1),
+    ('2.76', 'Overvoltage (59-4)', '_59View', '4', '_59Controller', 1);
 -- 27P-1 to 27P-5 (the summaries read their modes and pickups; no screen of the tree shows them): the free block
 -- G + 1000xxx, element n's keys 100 x (n - 1) after 27P-1's; their modes 1 of 3 to 3 of 3 as the 59's.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -1827,9 +1828,9 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_59X4.PCurveGroupNConstant.Group0', '1'), ('_59X4.PCurveGroupNConstant.Group1', '1'), ('_59X4.PCurveGroupNConstant.Group2', '1'), ('_59X4.PCurveGroupNConstant.Group3', '1'),
     ('_59X4.PCurveGroupRConstant.Group0', '0'), ('_59X4.PCurveGroupRConstant.Group1', '0'), ('_59X4.PCurveGroupRConstant.Group2', '0'), ('_59X4.PCurveGroupRConstant.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
-    ('2.68', 'Auxiliary Overvoltage (59X-2)', '_59XView', '2', '_59XController', 1),
-    ('2.69', 'Auxiliary Overvoltage (59X-3)', '_59XView', '3', '_59XController', 1),
-    ('2.70', 'Auxiliary Overvoltage (59X-4)', '_59XView', '4', '_59XController', 1);
+    ('2.77', 'Auxiliary Overvoltage (59X-2)', '_59XView', '2', '_59XController', 1),
+    ('2.78', 'Auxiliary Overvoltage (59X-3)', '_59XView', '3', '_59XController', 1),
+    ('2.79', 'Auxiliary Overvoltage (59X-4)', '_59XView', '4', '_59XController', 1);
 -- 59X-1 to 59X-4 as the summaries name them (the 59 screen's name, X1-X4): their modes and pickups, 59X-1's the
 -- 59X screen's, element n's keys 100 x (n - 1) after 59X-1's.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -1929,13 +1930,13 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_818.TimeDelay.Group0', '50'), ('_818.TimeDelay.Group1', '50'), ('_818.TimeDelay.Group2', '50'), ('_818.TimeDelay.Group3', '50'),
     ('_818.InhibitVoltage.Group0', '40'), ('_818.InhibitVoltage.Group1', '40'), ('_818.InhibitVoltage.Group2', '40'), ('_818.InhibitVoltage.Group3', '40');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
-    ('2.54', 'Frequency (81-2)', '_81View', '2', '_81Controller', 1),
-    ('2.55', 'Frequency (81-3)', '_81View', '3', '_81Controller', 1),
-    ('2.56', 'Frequency (81-4)', '_81View', '4', '_81Controller', 1),
-    ('2.57', 'Frequency (81-5)', '_81View', '5', '_81Controller', 1),
-    ('2.58', 'Frequency (81-6)', '_81View', '6', '_81Controller', 1),
-    ('2.59', 'Frequency (81-7)', '_81View', '7', '_81Controller', 1),
-    ('2.60', 'Frequency (81-8)', '_81View', '8', '_81Controller', 1);
+    ('2.61', 'Frequency (81-2)', '_81View', '2', '_81Controller', 1),
+    ('2.62', 'Frequency (81-3)', '_81View', '3', '_81Controller', 1),
+    ('2.63', 'Frequency (81-4)', '_81View', '4', '_81Controller', 1),
+    ('2.64', 'Frequency (81-5)', '_81View', '5', '_81Controller', 1),
+    ('2.65', 'Frequency (81-6)', '_81View', '6', '_81Controller', 1),
+    ('2.66', 'Frequency (81-7)', '_81View', '7', '_81Controller', 1),
+    ('2.67', 'Frequency (81-8)', '_81View', '8', '_81Controller', 1);
 -- The settings the IEC 61850 check on upload reads and mends (018 AppRules.SetupSettingsFor61850, by key over the four
 -- groups) that no screen of the tree shows: 32-2 Over/Under, the 51-1 to 51-9 voltage restraint modes and the 81-2 to 81-8 modes.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -3411,7 +3412,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_87N2.Mode.Group0', '0'), ('_87N2.Mode.Group1', '0'), ('_87N2.Mode.Group2', '0'), ('_87N2.Mode.Group3', '0'), ('_87N2.Pickup.Group0', '0.5'), ('_87N2.Pickup.Group1', '0.5'), ('_87N2.Pickup.Group2', '0.5'), ('_87N2.Pickup.Group3', '0.5'), ('_87N2.TimeDelay.Group0', '50'), ('_87N2.TimeDelay.Group1', '50'), ('_87N2.TimeDelay.Group2', '50'), ('_87N2.TimeDelay.Group3', '50');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
-    ('2.61', 'Neutral Differential (87N-2)', '_87NView', '2', '_87NController', 1);
+    ('2.38', 'Neutral Differential (87N-2)', '_87NView', '2', '_87NController', 1);
 -- The summaries read an 87N element's pickup as Iop_Minimum.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('_87NView_______1:Iop_Minimum', 3, '_87N1.Pickup.Group#', '12000001,22000001,32000001,42000001', 'Pickup', 'Pickup', 1, 6, '', 1),
@@ -3485,6 +3486,87 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('AnalogInputProt6.Mode.Group0', '0'), ('AnalogInputProt6.Mode.Group1', '0'), ('AnalogInputProt6.Mode.Group2', '0'), ('AnalogInputProt6.Mode.Group3', '0'),
     ('AnalogInputProt7.Mode.Group0', '0'), ('AnalogInputProt7.Mode.Group1', '0'), ('AnalogInputProt7.Mode.Group2', '0'), ('AnalogInputProt7.Mode.Group3', '0'),
     ('AnalogInputProt8.Mode.Group0', '0'), ('AnalogInputProt8.Mode.Group1', '0'), ('AnalogInputProt8.Mode.Group2', '0'), ('AnalogInputProt8.Mode.Group3', '0');
+-- AIP-2 to AIP-8 on their screens, as AIP-1 (their other settings' keys likewise 100 x (n - 1) after AIP-1's).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('AnalogInputProt2:Source', 3, 'AnalogInputProt2.Source.Group#', '12700101,22700101,32700101,42700101', 'List', 'Source', 1, 6, 'AnalogInputSourceList', 1),
+    ('AnalogInputProt2:Pickup', 3, 'AnalogInputProt2.Pickup.Group#', '12700102,22700102,32700102,42700102', 'Number', 'Pickup', 1, 6, '', 1),
+    ('AnalogInputProt2:TimeDelay', 3, 'AnalogInputProt2.TimeDelay.Group#', '12700103,22700103,32700103,42700103', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('AnalogInputProt2:InhibitMode', 3, 'AnalogInputProt2.InhibitMode.Group#', '12700104,22700104,32700104,42700104', 'List', 'Inhibit Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt2:InhibitLevel', 3, 'AnalogInputProt2.InhibitLevel.Group#', '12700105,22700105,32700105,42700105', 'Number', 'Inhibit Level', 1, 6, '', 1),
+    ('AnalogInputProt3:Source', 3, 'AnalogInputProt3.Source.Group#', '12700201,22700201,32700201,42700201', 'List', 'Source', 1, 6, 'AnalogInputSourceList', 1),
+    ('AnalogInputProt3:Pickup', 3, 'AnalogInputProt3.Pickup.Group#', '12700202,22700202,32700202,42700202', 'Number', 'Pickup', 1, 6, '', 1),
+    ('AnalogInputProt3:TimeDelay', 3, 'AnalogInputProt3.TimeDelay.Group#', '12700203,22700203,32700203,42700203', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('AnalogInputProt3:InhibitMode', 3, 'AnalogInputProt3.InhibitMode.Group#', '12700204,22700204,32700204,42700204', 'List', 'Inhibit Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt3:InhibitLevel', 3, 'AnalogInputProt3.InhibitLevel.Group#', '12700205,22700205,32700205,42700205', 'Number', 'Inhibit Level', 1, 6, '', 1),
+    ('AnalogInputProt4:Source', 3, 'AnalogInputProt4.Source.Group#', '12700301,22700301,32700301,42700301', 'List', 'Source', 1, 6, 'AnalogInputSourceList', 1),
+    ('AnalogInputProt4:Pickup', 3, 'AnalogInputProt4.Pickup.Group#', '12700302,22700302,32700302,42700302', 'Number', 'Pickup', 1, 6, '', 1),
+    ('AnalogInputProt4:TimeDelay', 3, 'AnalogInputProt4.TimeDelay.Group#', '12700303,22700303,32700303,42700303', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('AnalogInputProt4:InhibitMode', 3, 'AnalogInputProt4.InhibitMode.Group#', '12700304,22700304,32700304,42700304', 'List', 'Inhibit Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt4:InhibitLevel', 3, 'AnalogInputProt4.InhibitLevel.Group#', '12700305,22700305,32700305,42700305', 'Number', 'Inhibit Level', 1, 6, '', 1),
+    ('AnalogInputProt5:Source', 3, 'AnalogInputProt5.Source.Group#', '12700401,22700401,32700401,42700401', 'List', 'Source', 1, 6, 'AnalogInputSourceList', 1),
+    ('AnalogInputProt5:Pickup', 3, 'AnalogInputProt5.Pickup.Group#', '12700402,22700402,32700402,42700402', 'Number', 'Pickup', 1, 6, '', 1),
+    ('AnalogInputProt5:TimeDelay', 3, 'AnalogInputProt5.TimeDelay.Group#', '12700403,22700403,32700403,42700403', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('AnalogInputProt5:InhibitMode', 3, 'AnalogInputProt5.InhibitMode.Group#', '12700404,22700404,32700404,42700404', 'List', 'Inhibit Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt5:InhibitLevel', 3, 'AnalogInputProt5.InhibitLevel.Group#', '12700405,22700405,32700405,42700405', 'Number', 'Inhibit Level', 1, 6, '', 1),
+    ('AnalogInputProt6:Source', 3, 'AnalogInputProt6.Source.Group#', '12700501,22700501,32700501,42700501', 'List', 'Source', 1, 6, 'AnalogInputSourceList', 1),
+    ('AnalogInputProt6:Pickup', 3, 'AnalogInputProt6.Pickup.Group#', '12700502,22700502,32700502,42700502', 'Number', 'Pickup', 1, 6, '', 1),
+    ('AnalogInputProt6:TimeDelay', 3, 'AnalogInputProt6.TimeDelay.Group#', '12700503,22700503,32700503,42700503', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('AnalogInputProt6:InhibitMode', 3, 'AnalogInputProt6.InhibitMode.Group#', '12700504,22700504,32700504,42700504', 'List', 'Inhibit Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt6:InhibitLevel', 3, 'AnalogInputProt6.InhibitLevel.Group#', '12700505,22700505,32700505,42700505', 'Number', 'Inhibit Level', 1, 6, '', 1),
+    ('AnalogInputProt7:Source', 3, 'AnalogInputProt7.Source.Group#', '12700601,22700601,32700601,42700601', 'List', 'Source', 1, 6, 'AnalogInputSourceList', 1),
+    ('AnalogInputProt7:Pickup', 3, 'AnalogInputProt7.Pickup.Group#', '12700602,22700602,32700602,42700602', 'Number', 'Pickup', 1, 6, '', 1),
+    ('AnalogInputProt7:TimeDelay', 3, 'AnalogInputProt7.TimeDelay.Group#', '12700603,22700603,32700603,42700603', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('AnalogInputProt7:InhibitMode', 3, 'AnalogInputProt7.InhibitMode.Group#', '12700604,22700604,32700604,42700604', 'List', 'Inhibit Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt7:InhibitLevel', 3, 'AnalogInputProt7.InhibitLevel.Group#', '12700605,22700605,32700605,42700605', 'Number', 'Inhibit Level', 1, 6, '', 1),
+    ('AnalogInputProt8:Source', 3, 'AnalogInputProt8.Source.Group#', '12700701,22700701,32700701,42700701', 'List', 'Source', 1, 6, 'AnalogInputSourceList', 1),
+    ('AnalogInputProt8:Pickup', 3, 'AnalogInputProt8.Pickup.Group#', '12700702,22700702,32700702,42700702', 'Number', 'Pickup', 1, 6, '', 1),
+    ('AnalogInputProt8:TimeDelay', 3, 'AnalogInputProt8.TimeDelay.Group#', '12700703,22700703,32700703,42700703', 'Time', 'Time Delay', 1, 6, '', 1),
+    ('AnalogInputProt8:InhibitMode', 3, 'AnalogInputProt8.InhibitMode.Group#', '12700704,22700704,32700704,42700704', 'List', 'Inhibit Mode', 1, 6, 'AnalogInputProtModeList', 1),
+    ('AnalogInputProt8:InhibitLevel', 3, 'AnalogInputProt8.InhibitLevel.Group#', '12700705,22700705,32700705,42700705', 'Number', 'Inhibit Level', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('AnalogInputProt2.Source.Group0', '0'), ('AnalogInputProt2.Source.Group1', '0'), ('AnalogInputProt2.Source.Group2', '0'), ('AnalogInputProt2.Source.Group3', '0'),
+    ('AnalogInputProt2.Pickup.Group0', '0'), ('AnalogInputProt2.Pickup.Group1', '0'), ('AnalogInputProt2.Pickup.Group2', '0'), ('AnalogInputProt2.Pickup.Group3', '0'),
+    ('AnalogInputProt2.TimeDelay.Group0', '50'), ('AnalogInputProt2.TimeDelay.Group1', '50'), ('AnalogInputProt2.TimeDelay.Group2', '50'), ('AnalogInputProt2.TimeDelay.Group3', '50'),
+    ('AnalogInputProt2.InhibitMode.Group0', '0'), ('AnalogInputProt2.InhibitMode.Group1', '0'), ('AnalogInputProt2.InhibitMode.Group2', '0'), ('AnalogInputProt2.InhibitMode.Group3', '0'),
+    ('AnalogInputProt2.InhibitLevel.Group0', '0'), ('AnalogInputProt2.InhibitLevel.Group1', '0'), ('AnalogInputProt2.InhibitLevel.Group2', '0'), ('AnalogInputProt2.InhibitLevel.Group3', '0'),
+    ('AnalogInputProt3.Source.Group0', '0'), ('AnalogInputProt3.Source.Group1', '0'), ('AnalogInputProt3.Source.Group2', '0'), ('AnalogInputProt3.Source.Group3', '0'),
+    ('AnalogInputProt3.Pickup.Group0', '0'), ('AnalogInputProt3.Pickup.Group1', '0'), ('AnalogInputProt3.Pickup.Group2', '0'), ('AnalogInputProt3.Pickup.Group3', '0'),
+    ('AnalogInputProt3.TimeDelay.Group0', '50'), ('AnalogInputProt3.TimeDelay.Group1', '50'), ('AnalogInputProt3.TimeDelay.Group2', '50'), ('AnalogInputProt3.TimeDelay.Group3', '50'),
+    ('AnalogInputProt3.InhibitMode.Group0', '0'), ('AnalogInputProt3.InhibitMode.Group1', '0'), ('AnalogInputProt3.InhibitMode.Group2', '0'), ('AnalogInputProt3.InhibitMode.Group3', '0'),
+    ('AnalogInputProt3.InhibitLevel.Group0', '0'), ('AnalogInputProt3.InhibitLevel.Group1', '0'), ('AnalogInputProt3.InhibitLevel.Group2', '0'), ('AnalogInputProt3.InhibitLevel.Group3', '0'),
+    ('AnalogInputProt4.Source.Group0', '0'), ('AnalogInputProt4.Source.Group1', '0'), ('AnalogInputProt4.Source.Group2', '0'), ('AnalogInputProt4.Source.Group3', '0'),
+    ('AnalogInputProt4.Pickup.Group0', '0'), ('AnalogInputProt4.Pickup.Group1', '0'), ('AnalogInputProt4.Pickup.Group2', '0'), ('AnalogInputProt4.Pickup.Group3', '0'),
+    ('AnalogInputProt4.TimeDelay.Group0', '50'), ('AnalogInputProt4.TimeDelay.Group1', '50'), ('AnalogInputProt4.TimeDelay.Group2', '50'), ('AnalogInputProt4.TimeDelay.Group3', '50'),
+    ('AnalogInputProt4.InhibitMode.Group0', '0'), ('AnalogInputProt4.InhibitMode.Group1', '0'), ('AnalogInputProt4.InhibitMode.Group2', '0'), ('AnalogInputProt4.InhibitMode.Group3', '0'),
+    ('AnalogInputProt4.InhibitLevel.Group0', '0'), ('AnalogInputProt4.InhibitLevel.Group1', '0'), ('AnalogInputProt4.InhibitLevel.Group2', '0'), ('AnalogInputProt4.InhibitLevel.Group3', '0'),
+    ('AnalogInputProt5.Source.Group0', '0'), ('AnalogInputProt5.Source.Group1', '0'), ('AnalogInputProt5.Source.Group2', '0'), ('AnalogInputProt5.Source.Group3', '0'),
+    ('AnalogInputProt5.Pickup.Group0', '0'), ('AnalogInputProt5.Pickup.Group1', '0'), ('AnalogInputProt5.Pickup.Group2', '0'), ('AnalogInputProt5.Pickup.Group3', '0'),
+    ('AnalogInputProt5.TimeDelay.Group0', '50'), ('AnalogInputProt5.TimeDelay.Group1', '50'), ('AnalogInputProt5.TimeDelay.Group2', '50'), ('AnalogInputProt5.TimeDelay.Group3', '50'),
+    ('AnalogInputProt5.InhibitMode.Group0', '0'), ('AnalogInputProt5.InhibitMode.Group1', '0'), ('AnalogInputProt5.InhibitMode.Group2', '0'), ('AnalogInputProt5.InhibitMode.Group3', '0'),
+    ('AnalogInputProt5.InhibitLevel.Group0', '0'), ('AnalogInputProt5.InhibitLevel.Group1', '0'), ('AnalogInputProt5.InhibitLevel.Group2', '0'), ('AnalogInputProt5.InhibitLevel.Group3', '0'),
+    ('AnalogInputProt6.Source.Group0', '0'), ('AnalogInputProt6.Source.Group1', '0'), ('AnalogInputProt6.Source.Group2', '0'), ('AnalogInputProt6.Source.Group3', '0'),
+    ('AnalogInputProt6.Pickup.Group0', '0'), ('AnalogInputProt6.Pickup.Group1', '0'), ('AnalogInputProt6.Pickup.Group2', '0'), ('AnalogInputProt6.Pickup.Group3', '0'),
+    ('AnalogInputProt6.TimeDelay.Group0', '50'), ('AnalogInputProt6.TimeDelay.Group1', '50'), ('AnalogInputProt6.TimeDelay.Group2', '50'), ('AnalogInputProt6.TimeDelay.Group3', '50'),
+    ('AnalogInputProt6.InhibitMode.Group0', '0'), ('AnalogInputProt6.InhibitMode.Group1', '0'), ('AnalogInputProt6.InhibitMode.Group2', '0'), ('AnalogInputProt6.InhibitMode.Group3', '0'),
+    ('AnalogInputProt6.InhibitLevel.Group0', '0'), ('AnalogInputProt6.InhibitLevel.Group1', '0'), ('AnalogInputProt6.InhibitLevel.Group2', '0'), ('AnalogInputProt6.InhibitLevel.Group3', '0'),
+    ('AnalogInputProt7.Source.Group0', '0'), ('AnalogInputProt7.Source.Group1', '0'), ('AnalogInputProt7.Source.Group2', '0'), ('AnalogInputProt7.Source.Group3', '0'),
+    ('AnalogInputProt7.Pickup.Group0', '0'), ('AnalogInputProt7.Pickup.Group1', '0'), ('AnalogInputProt7.Pickup.Group2', '0'), ('AnalogInputProt7.Pickup.Group3', '0'),
+    ('AnalogInputProt7.TimeDelay.Group0', '50'), ('AnalogInputProt7.TimeDelay.Group1', '50'), ('AnalogInputProt7.TimeDelay.Group2', '50'), ('AnalogInputProt7.TimeDelay.Group3', '50'),
+    ('AnalogInputProt7.InhibitMode.Group0', '0'), ('AnalogInputProt7.InhibitMode.Group1', '0'), ('AnalogInputProt7.InhibitMode.Group2', '0'), ('AnalogInputProt7.InhibitMode.Group3', '0'),
+    ('AnalogInputProt7.InhibitLevel.Group0', '0'), ('AnalogInputProt7.InhibitLevel.Group1', '0'), ('AnalogInputProt7.InhibitLevel.Group2', '0'), ('AnalogInputProt7.InhibitLevel.Group3', '0'),
+    ('AnalogInputProt8.Source.Group0', '0'), ('AnalogInputProt8.Source.Group1', '0'), ('AnalogInputProt8.Source.Group2', '0'), ('AnalogInputProt8.Source.Group3', '0'),
+    ('AnalogInputProt8.Pickup.Group0', '0'), ('AnalogInputProt8.Pickup.Group1', '0'), ('AnalogInputProt8.Pickup.Group2', '0'), ('AnalogInputProt8.Pickup.Group3', '0'),
+    ('AnalogInputProt8.TimeDelay.Group0', '50'), ('AnalogInputProt8.TimeDelay.Group1', '50'), ('AnalogInputProt8.TimeDelay.Group2', '50'), ('AnalogInputProt8.TimeDelay.Group3', '50'),
+    ('AnalogInputProt8.InhibitMode.Group0', '0'), ('AnalogInputProt8.InhibitMode.Group1', '0'), ('AnalogInputProt8.InhibitMode.Group2', '0'), ('AnalogInputProt8.InhibitMode.Group3', '0'),
+    ('AnalogInputProt8.InhibitLevel.Group0', '0'), ('AnalogInputProt8.InhibitLevel.Group1', '0'), ('AnalogInputProt8.InhibitLevel.Group2', '0'), ('AnalogInputProt8.InhibitLevel.Group3', '0');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.81', 'Analog Input Protection (AIP-2)', 'AnalogInputProtView', '2', 'AnalogInputProtController', 1),
+    ('2.82', 'Analog Input Protection (AIP-3)', 'AnalogInputProtView', '3', 'AnalogInputProtController', 1),
+    ('2.83', 'Analog Input Protection (AIP-4)', 'AnalogInputProtView', '4', 'AnalogInputProtController', 1),
+    ('2.84', 'Analog Input Protection (AIP-5)', 'AnalogInputProtView', '5', 'AnalogInputProtController', 1),
+    ('2.85', 'Analog Input Protection (AIP-6)', 'AnalogInputProtView', '6', 'AnalogInputProtController', 1),
+    ('2.86', 'Analog Input Protection (AIP-7)', 'AnalogInputProtView', '7', 'AnalogInputProtController', 1),
+    ('2.87', 'Analog Input Protection (AIP-8)', 'AnalogInputProtView', '8', 'AnalogInputProtController', 1);
 
 -- RTD input editor (018 RTDInputEditorController, a 017 BaseEditController: its group takes the dialog's caption; each of
 -- the twelve RTD inputs has an English (degrees F, first) and a metric (degrees C) range, picked by the system units; an edit dialog, opened by its controller as the meters open theirs, no tree screen).
