@@ -28,7 +28,8 @@ Public Class ComboBox_wScrollOption
         If DisableMouseWheelScrool AndAlso DroppedDown = False Then
 
             'Overriding for Mouse wheel scroll generates the Mouse wheel Scroll code, hence need to return the code.
-            DirectCast(e, Windows.Forms.HandledMouseEventArgs).Handled = True
+            ' (Mono passes a plain MouseEventArgs, which has no Handled to set.)
+            If TypeOf e Is Windows.Forms.HandledMouseEventArgs Then DirectCast(e, Windows.Forms.HandledMouseEventArgs).Handled = True
 
             Dim parentForm As Form = Me.FindForm
             Dim newValue As Integer

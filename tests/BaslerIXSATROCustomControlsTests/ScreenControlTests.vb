@@ -110,4 +110,23 @@ Public Class ScreenControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ComboBox_WheelScrollsItsFormAndKeepsItsItem()
+        Using form As New Form With {.AutoScroll = True, .Size = New Size(300, 200)}
+            Dim combo As New ComboBox_wScrollOption With {.DisableMouseWheelScrool = True}
+            combo.Items.AddRange({"One", "Two"})
+            combo.SelectedIndex = 0
+            form.Controls.Add(combo)
+            form.Controls.Add(New Label With {.Location = New Point(0, 1000)})
+            form.Show()
+
+            ' Mono hands OnMouseWheel a plain MouseEventArgs, as its window procedure makes it.
+            GetType(Control).GetMethod("OnMouseWheel", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Invoke(combo, {New MouseEventArgs(MouseButtons.None, 0, 5, 5, -120)})
+
+            Assert.Equal(120, form.VerticalScroll.Value)
+            Assert.Equal(0, combo.SelectedIndex)
+        End Using
+    End Sub
+
 End Class
