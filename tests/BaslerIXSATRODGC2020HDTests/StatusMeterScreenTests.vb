@@ -76,6 +76,39 @@ Public Class StatusMeterScreenTests
         End Using
     End Sub
 
+    ''' <summary>A re-read (Refresh) re-binds the tree to the device's new rows; its print has the columns the tree shows.</summary>
+    <Fact>
+    Public Sub BusStatusReport_RefreshShowsTheDevicesNewRows_AndPrintsTheColumnsItShows()
+        Using sim = StartDevice("--value", "1913102=" & Ascii("Segment,Breaker" & vbCrLf & "1,GB1" & vbCrLf)), closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+            Try
+                Dim meter = OpenMeter(domain, "Bus Status")
+                Dim tree = Find(Of DevExpress.XtraTreeList.TreeList)(meter, "uiStatus")
+                Assert.Equal(1, tree.Nodes.Count)
+                sim.Device.SetValue(1913102UI, Text.Encoding.ASCII.GetBytes("Segment,Breaker" & vbCrLf & "1,GB1" & vbCrLf & "2,GB2" & vbCrLf))
+                Click(Find(Of Button)(meter, "uiRefresh"))
+                Assert.Equal({"1|GB1", "2|GB2"}, tree.Nodes.Select(Function(n) n(0).ToString() & "|" & n(1).ToString()).ToArray())
+                Dim file As String = IO.Path.GetTempFileName()
+                Try
+                    Using ps As New DevExpress.XtraPrinting.PrintingSystem(), link = DirectCast(meter.View, ISystemStatusView).AddToReport()
+                        link.CreateDocument(ps)
+                        link.ExportToText(file)
+                    End Using
+                    Dim printed As String = IO.File.ReadAllText(file)
+                    Assert.Contains("GB2", printed)
+                    Assert.DoesNotContain("ParentID", printed)
+                Finally
+                    IO.File.Delete(file)
+                End Try
+                Close(meter)
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>The event log and the sequence of events list the device's own logs (its database's), one row an event.</summary>
     <Fact>
     Public Sub EventLogAndSequenceOfEvents_ListTheDevicesEvents()

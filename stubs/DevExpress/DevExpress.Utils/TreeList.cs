@@ -248,9 +248,10 @@ namespace DevExpress.XtraTreeList
                 list = value is DataTable t ? t.DefaultView : value is IListSource ls ? ls.GetList() : value as IList;
                 if (list is IBindingList bl) bl.ListChanged += SourceListChanged;
                 props = list == null ? null : ListBindingHelper.GetListItemProperties(list);
+                // The new rows replace the old before the columns change, as the columns re-read the rows' texts.
+                LoadFromSource();
                 // Columns made from an earlier source are made again from the new one; columns the caller made stay.
                 if (list != null && (Columns.Count == 0 || autoColumns)) { PopulateColumns(); autoColumns = true; }
-                LoadFromSource();
             }
         }
         void SourceListChanged(object sender, ListChangedEventArgs e)

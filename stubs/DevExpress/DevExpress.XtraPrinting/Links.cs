@@ -125,8 +125,9 @@ namespace DevExpress.XtraPrinting
                 var list = Find<ListView>(control);
                 if (list != null) { TablePrinter.DrawListView(graph, list); return; }
             }
-            // A tree's nodes show one text each, so its bound table (all columns) is printed rather than the tree.
+            // A tree's nodes show one text each, so its bound table is printed rather than the tree, in the columns the tree shows.
             var table = TablePrinter.TableOf(Component?.GetType().GetProperty("DataSource")?.GetValue(Component, null));
+            if (table != null && Component is DevExpress.XtraTreeList.TreeList treeList) table = new DataView(table).ToTable(false, treeList.VisibleColumns.Select(c => c.FieldName).ToArray());
             if (table != null) { TablePrinter.DrawTable(graph, table); return; }
             var tree = control == null ? null : Find<TreeView>(control);
             if (tree != null) { TablePrinter.DrawTree(graph, tree); return; }
