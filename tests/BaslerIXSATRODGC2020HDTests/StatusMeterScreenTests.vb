@@ -76,6 +76,19 @@ Public Class StatusMeterScreenTests
         End Using
     End Sub
 
+    ''' <summary>A status report's button row (Options, Refresh, Auto Refresh) stands above the report, not under it.</summary>
+    <Fact>
+    Public Sub StatusReport_ShowsItsButtonRowAboveTheReport()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim meter = OpenMeter(domain, "Generator Status")
+            Dim row As Control = Find(Of Control)(meter, "Panel1")
+            Assert.True(Find(Of Control)(meter, "uiStatus").Top >= row.Bottom, "the report covers the button row")
+            Close(meter)
+        End Using
+    End Sub
+
     ''' <summary>A re-read (Refresh) re-binds the tree to the device's new rows; its print has the columns the tree shows.</summary>
     <Fact>
     Public Sub BusStatusReport_RefreshShowsTheDevicesNewRows_AndPrintsTheColumnsItShows()
