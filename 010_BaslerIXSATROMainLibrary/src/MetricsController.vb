@@ -101,7 +101,8 @@ Public Class MetricsController
                 End Select
 
                 Me._commState = CInt(newState)
-                CType(Me._view.uiCommState, Label).Text = (CType(Me._commState, Communications.CommMetrics.CommState)).ToString()
+                ' A window with no handle is never seen; the timer fills the label once it is shown.
+                If Me._view.IsHandleCreated Then Me._view.BeginInvoke(New MethodInvoker(Sub() CType(Me._view.uiCommState, Label).Text = (CType(Me._commState, Communications.CommMetrics.CommState)).ToString()))
             End SyncLock ' (Me._syncCommStateObj)
 
         Catch ex As Exception
@@ -110,7 +111,9 @@ Public Class MetricsController
 
     Private Sub UpdateViewControls()
         ' Invoke blocks the timer thread until the UI thread has finished the update. The
-        ' re-entered call on the UI thread takes the Else branch.
+        ' re-entered call on the UI thread takes the Else branch. A window never shown has no
+        ' handle (and no UI thread to update it on): its labels are filled once it is shown.
+        If Not Me._view.IsHandleCreated Then Exit Sub
         If (Me._view.InvokeRequired = True) Then
             Me._view.Invoke(New MethodInvoker(AddressOf UpdateViewControls))
         Else

@@ -491,6 +491,10 @@ Partial Public Class AnalysisViewController
         _graphPoints = Nothing
         ' A view closed while its reader ran is gone (its handle too) when the reader ends.
         If Not _view.IsHandleCreated Then Return
+        If _view.InvokeRequired Then
+            _view.Invoke(New MethodInvoker(AddressOf GraphPointProcessingTerminated_Handler))
+            Return
+        End If
         _view.EnableOfflineMenuButtons(True)
         EnableTestMenuButtons()
     End Sub

@@ -669,6 +669,11 @@ Public Class AutoTuneController
     End Function
 
     Private Sub DrawGraphPoints(ByVal zGph As ZedGraphControl, ByVal pts As List(Of ZGphPoint))
+        ' Called from the reader thread: the graph is measured and drawn on the UI thread.
+        If Me._view.InvokeRequired Then
+            Me._view.Invoke(New MethodInvoker(Sub() DrawGraphPoints(zGph, pts)))
+            Exit Sub
+        End If
         ' If the append is flagged then add the new points to the GraphLine.
         Basler.Utilities.ZGphUtils.Line.AddPoints(zGph, pts, GphCurveName, GphCurveColor, GphSymbolType, GphMovingWindowSize)
         ' In all cases the color needs to be refreshed.

@@ -376,6 +376,32 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub RealTimeMonitor_Stopped_ItsMenuComesBackOnTheUIThread()
+        ' The reader ends on its own thread; the menu it gives back is changed on the UI thread, where Mono measures text.
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim meter = OpenMeter(domain, "Real Time Monitor")
+                Dim items = Flatten(meter.View).OfType(Of MenuStrip)().Single().Items.Cast(Of ToolStripItem)()
+                Dim save As ToolStripItem = items.Single(Function(i) i.Text = "Save"), threads As New List(Of Integer)
+                AddHandler save.EnabledChanged, Sub() threads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+                items.Single(Function(i) i.Text = "Start").PerformClick()
+                Dim graph As ZedGraph.ZedGraphControl = Flatten(Find(Of Control)(meter, "uiGraphTable")).OfType(Of ZedGraph.ZedGraphControl)().First()
+                Assert.True(WaitFor(Function() graph.GraphPane.CurveList.Count > 0))
+                items.Single(Function(i) i.Text = "Stop").PerformClick()
+                Assert.True(WaitFor(Function() save.Enabled))
+                Assert.All(threads, Sub(t) Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, t))
+                DirectCast(meter.View, Form).Close()
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MeteringPanelCloseViews_ClosesTheMeteringViews()
         Dim domain As Domain = OpenNew()
         Using New DialogCloser()
