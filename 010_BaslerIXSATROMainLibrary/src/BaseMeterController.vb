@@ -1438,13 +1438,12 @@ Public Class BaseMeterController
       Dim strValue As String
       If (workObject.ControlSpecificData.Equals("**ALLBINARYPOINTS**")) Then ' BCS-3579
         ' The shared snapshot is reused and is replaced at the start of each metering cycle. If
-        ' nothing has filled it yet, it is read once here and kept for later calls.
+        ' nothing has filled it yet, it is read once here as the cycle reads it (covering every
+        ' point) and kept for later calls.
         If (_binaryPoints IsNot Nothing) Then
           Return _binaryPoints
         End If
-        strValue = App.GetRTSettingValue(workObject.SettingName)
-        Dim startIndex As Integer = 0
-        _binaryPoints = BinaryUtils.HexToByteArray(strValue, startIndex)
+        _binaryPoints = App.RegisteredMeterController.UpdateBinaryPoints(workObject.SettingName, _binaryPointsMaxBPI)
         Return _binaryPoints
       Else
         ' A control with its own binary setting reads and converts it on every call, with no

@@ -3270,8 +3270,8 @@ WITH n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 4),
         ('PROTECTION_THRESH4_TRIP', 12), ('PROTECTION_THRESH4_ALARM', 13), ('PROTECTION_THRESH4_PREALARM', 14))
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
     SELECT 1340 + 15 * (i - 1) + Offset, 'AI' || i || f.Name, 'Analog Input ' || i || ' ' || f.Name, 'Analog Inputs' FROM n, f;
--- Configurable protection: 16 bits per element (threshold n's trip, alarm and pre-alarm at THRESH1 + 4(n - 1)), past
--- the live AllBitsBitmap's 2000 bits: no screen object reads them.
+-- Configurable protection: 16 bits per element (threshold n's trip, alarm and pre-alarm at THRESH1 + 4(n - 1)), bits
+-- of the live AllBitsBitmap past its first 2000.
 WITH n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 32),
      f(Field, Offset) AS (VALUES ('TRIP', 0), ('ALARM', 1), ('PREALARM', 2))
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
@@ -3310,7 +3310,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     UNION ALL SELECT 'MeterOutputs', 'Relays.StatusRun', 'LED', 22, 'Run', -1, 'M'
     UNION ALL SELECT 'MeterOutputs', 'Relays.StatusStart', 'LED', 23, 'Start', -1, 'M'
     UNION ALL SELECT 'MeterConfigProtection', 'Element' || i, 'GroupBox', 20 * i, 'Element ' || i, -1, 'M' FROM n;
-WITH n(i) AS (VALUES (1), (2)), t(j) AS (VALUES (1), (2), (3), (4)),
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 32), t(j) AS (VALUES (1), (2), (3), (4)),
      g(Grp, Ord, Text) AS (VALUES ('Status', 0, 'Status'), ('Alarm', 1, 'Alarm'), ('PreAlarm', 2, 'Pre-Alarm'))
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
     SELECT 'MeterConfigProtection', 'Element' || i || '.Element' || i || Grp || 'Threshold' || j, 'LED', 20 * i + 1 + 4 * Ord + j,
@@ -3506,8 +3506,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SelfTuningParams.Self_T
 -- mtb: expansion module meters (suffix = module): CEM contact inputs (MeterRemoteInputs, MeterRemoteInputsController),
 -- AEM analog inputs (MeterRemoteAnalogInputs), RTD inputs (MeterAemRTDInputs, suffix RTDn), thermocouple inputs
 -- (MeterThermoInputs), analog outputs (MeterRemoteAnalogOutputs), the modules' device info (MeterRemoteDeviceInfo,
--- suffix AEM/CEM/VRM). Their binary points sit past the live AllBitsBitmap (BPI 6600-9099): no screen object reads
--- them. Each module's labels are device settings with live copies; the live enables (AEMn/CEMn.Enabled) start off.
+-- suffix AEM/CEM/VRM). Their binary points: bits 6600-9099 of the live AllBitsBitmap. Each module's labels are device
+-- settings with live copies; the live enables (AEMn/CEMn.Enabled) start off.
 WITH m(i) AS (VALUES (1), (2), (3), (4)),
      n(j) AS (SELECT 1 UNION ALL SELECT j + 1 FROM n WHERE j < 24)
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
@@ -4885,3 +4885,20 @@ WITH RECURSIVE n(k) AS (SELECT 1 UNION ALL SELECT k + 1 FROM n WHERE k < 24),
 INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointName, EmbeddedPointName, GoObjectName, BinaryPointIndex, IsLogicVariable)
     SELECT printf('3.9%04d', i), r.Name, coalesce(b.Description, r.Name), r.Name, coalesce(b.Name, r.Name), 'StatusInput', coalesce(b.BPI, 10000 + i), 'True'
     FROM r LEFT JOIN AllBinaryPoints b ON replace(b.Name, '_', '') = r.Name;
+
+-- The bit-field LED views (metering; each LED given its binary point by its controller, not the ECU data lamps, which
+-- follow their settings): each group of LEDs is a container on the live bit field, a screen object a view, suffix and
+-- group (**ALLBINARYPOINTS**, as the DECS-150's), its LEDs keeping their captions. The thresholds 2-4 their controllers
+-- light four points apart from threshold 1's (configurable protection, the VRM's and AEMs' protections) are points too.
+UPDATE AutoGenControls SET ControlType = 'LEDcontainer' WHERE ControlType = 'GroupBox' AND ViewName <> 'MeterEcuData'
+    AND ViewName || ':' || ControlName IN (SELECT ViewName || ':' || substr(ControlName, 1, instr(ControlName, '.') - 1) FROM AutoGenControls WHERE ControlType = 'LED');
+UPDATE AutoGenControls SET Properties = 'UpdateDescription=False' WHERE ControlType = 'LED'
+    AND ViewName || ':' || substr(ControlName, 1, instr(ControlName, '.') - 1) IN (SELECT ViewName || ':' || ControlName FROM AutoGenControls WHERE ControlType = 'LEDcontainer');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting)
+    SELECT substr(c.ViewName || '_______________', 1, 15) || t.ViewNameSuffix || ':' || c.ControlName, 5, 'AllBitsBitmap', '600160007', 'MtaBitmap',
+           t.TreeNodeName || ' ' || c.ControlText, 1, 0, '**ALLBINARYPOINTS**', 0
+    FROM AutoGenControls c JOIN MeteringTreeView t ON t.ViewName = c.ViewName WHERE c.ControlType = 'LEDcontainer';
+WITH t(j) AS (VALUES (2), (3), (4))
+INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
+    SELECT BPI + 4 * (j - 1), replace(Name, 'THRESH1', 'THRESH' || j), replace(replace(Description, 'THRESH1', 'THRESH' || j), 'Threshold 1 ', 'Threshold ' || j || ' '),
+           CategoryName FROM AllBinaryPoints, t WHERE Name GLOB '*THRESH1*' AND Name NOT GLOB 'AI[0-9]*';

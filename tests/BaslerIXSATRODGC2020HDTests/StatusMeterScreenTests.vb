@@ -206,4 +206,29 @@ Public Class StatusMeterScreenTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ConfigurableProtection_Element8LightsFromTheDevicesBitField()
+        Using closer As New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            ' The device's bit field (bit n = point n) up to element 8's threshold 1 trip point, on.
+            Dim trip As Integer = domain.Dac.BinaryPoints.GetBPI("CONFIGPROT8_CONFPROTTHRESH1TRIP")
+            Using sim = StartDevice("--meter-setting", "600160007", "--value", "600160007=" & New String("0"c, 2 * (trip \ 8)) & (1 << (trip Mod 8)).ToString("X2"))
+                Try
+                    Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                    ' The metering explorer opens the screen in the main window (BaseMainMDIViewController.OpenNewView).
+                    Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                    main.OpenNewView("9.4", TreeViewCollection.TreeViewLoadType.Metering)
+                    Assert.True(WaitFor(Function() Find(Of BaslerLEDAndLabel)(domain.MainView, "Element8StatusThreshold1").LEDState = 1, 10000), "element 8 off")
+                    Assert.Equal(0, Find(Of BaslerLEDAndLabel)(domain.MainView, "Element8StatusThreshold2").LEDState)
+                    ' Threshold 4's point lies past the end of the device's field: off, not in error.
+                    Assert.NotEqual(Drawing.Color.OrangeRed, Find(Of BaslerLEDAndLabel)(domain.MainView, "Element8StatusThreshold4").BackColor)
+                Finally
+                    domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                    domain.MainView.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
 End Class
