@@ -85,6 +85,8 @@ Public Class JobTests
                 Select(Function(i) i.SubItems(0).Text & "=" & i.SubItems(1).Text).ToArray()
             ' OEM access sees its own password; the engineer level above it is left out.
             Assert.Equal({"OEM=OEM"}, rows)
+            ' No message is given, so no message box stands under the list.
+            Assert.False(Find(Of Control)(controller, "FunctionDisabledMessageControl").Visible)
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub
