@@ -61,16 +61,17 @@ Public Class ValidatingDockPanel
 
     ''' <summary>
     ''' The panel learns that another document got the focus from a Windows message hook, which Mono lacks: there a
-    ''' second document shown or its tab clicked never became ActiveDocument. So the panel re-reads it (its focus
-    ''' tracking resumed) whenever one of its documents is brought to the front.
+    ''' second document shown or its tab clicked never became ActiveDocument. The pane takes a document brought to the
+    ''' front as its ActiveContent before it shows that document and hides the one in front before it (under Mono a
+    ''' document whose window already exists raises no VisibleChanged when shown), so the panel re-reads the active
+    ''' document (its focus tracking resumed) whenever one of its documents is shown or hidden.
     ''' </summary>
     Protected Overrides Sub OnContentAdded(ByVal e As DockContentEventArgs)
         MyBase.OnContentAdded(e)
-        AddHandler e.Content.DockHandler.Form.VisibleChanged, AddressOf ContentShown
+        AddHandler e.Content.DockHandler.Form.VisibleChanged, AddressOf ContentVisibleChanged
     End Sub
 
-    Private Sub ContentShown(ByVal sender As Object, ByVal e As EventArgs)
-        If Not DirectCast(sender, Form).Visible Then Return
+    Private Sub ContentVisibleChanged(ByVal sender As Object, ByVal e As EventArgs)
         SuspendLayout(True)
         ResumeLayout(True, True)
     End Sub

@@ -54,6 +54,34 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub SettingsTree_AScreenOpenedSecondIsTheActiveDocument_ItsComboChangeIsStored()
+        Using New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                ' Each screen picked in the settings tree with Enter (the tree opens it 100 ms later).
+                Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
+                For Each name As String In {"Power Factor (55)", "Overvoltage (59-1)"}
+                    tree.SelectedNode = AllNodes(tree.Nodes).Single(Function(n) n.Text = name)
+                    GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                        Invoke(tree, {New KeyEventArgs(Keys.Enter)})
+                    Pump(300)
+                Next
+                Dim controller = domain.SettingControllers.Controllers.Single(Function(c) c.View.TabText.StartsWith("Overvoltage (59-1)"))
+                Assert.Same(controller.View, domain.MainView.uiSettingsDockPanel.ActiveDocument)
+                ' Mode "2 of 3" is stored at once and opens the timing mode.
+                Dim mode As BaslerComboBoxAndLabel = Find(Of BaslerComboBoxAndLabel)(controller, "Mode")
+                mode.SelectedIndex = mode.Items.Cast(Of Object)().ToList().FindIndex(Function(i) i.ToString() = "2 of 3")
+                Pump()
+                Assert.Equal("2", domain.GetSettingValue("_591.Mode.Group0"))
+                Assert.True(Find(Of Control)(controller, "TimingMode").Enabled)
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CopySettingsGroup_CopiesGroup0ToTheChosenGroup()
         Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
