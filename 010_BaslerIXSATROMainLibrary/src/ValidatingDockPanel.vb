@@ -61,10 +61,10 @@ Public Class ValidatingDockPanel
 
     ''' <summary>
     ''' The panel learns that another document got the focus from a Windows message hook, which Mono lacks: there a
-    ''' second document shown or its tab clicked never became ActiveDocument. The pane takes a document brought to the
-    ''' front as its ActiveContent before it shows that document and hides the one in front before it (under Mono a
-    ''' document whose window already exists raises no VisibleChanged when shown), so the panel re-reads the active
-    ''' document (its focus tracking resumed) whenever one of its documents is shown or hidden.
+    ''' second document shown or its tab clicked never became ActiveDocument. The pane makes a document brought to the
+    ''' front its ActiveContent first, then shows it and hides the one that was in front (under Mono a document whose
+    ''' window already exists raises no VisibleChanged when shown), so the panel re-reads the active document (its
+    ''' focus tracking resumed) whenever one of its documents is shown or hidden.
     ''' </summary>
     Protected Overrides Sub OnContentAdded(ByVal e As DockContentEventArgs)
         MyBase.OnContentAdded(e)
