@@ -1863,9 +1863,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ShowUnrestrainedGraph',
 -- Undercurrent 37 (018 _37Controller on 017's: the element's settings open with its mode, the CT source with the style's second CT set; group settings, key G + 1200xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_37ModeList', 0, '0', 'Disabled'),
-    ('_37ModeList', 1, '1', '1 of 3'),
-    ('_37ModeList', 2, '2', '2 of 3'),
-    ('_37ModeList', 3, '3', '3 of 3');
+    ('_37ModeList', 1, '4', '3 Phase');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_37View', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('_37View', 'GroupBox', 'GroupBox', 0, '37 Element', -1, 'M', ''),

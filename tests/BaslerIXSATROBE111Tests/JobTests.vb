@@ -249,6 +249,25 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Undercurrent37_EachModeOfTheListIsStored_AndTheSummaryShowsIt()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim controller = OpenScreen(domain, "Undercurrent (37-1)")
+            controller.ViewActive = True
+            ' The list's last mode, as the user picks it: the screen takes it and the summary reads it.
+            Dim mode = Find(Of BaslerComboBoxAndLabel)(controller, "Mode")
+            mode.SelectedIndex = mode.Items.Count - 1
+            Pump()
+            Dim summary = OpenScreen(domain, "Current Protection Summary")
+            Assert.Equal("3ph", Find(Of Control)(summary, "ui37_1Mode").Text)
+            Assert.Equal(SummaryLEDState.SummaryLEDStates.Enabled, Find(Of SummaryLEDAndLabel)(summary, "ui37_1LED").SummaryLEDState)
+            DirectCast(summary.View, Form).Close()
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Device_InfoReadOnConnect_SettingsDownloadedAndUploaded()
         Using sim = StartDevice("--value", "2147549225=" & Ascii("B0000042")), closer As New DialogCloser()
             Dim domain As Domain = NewDomain()

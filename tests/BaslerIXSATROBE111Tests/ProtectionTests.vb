@@ -261,7 +261,7 @@ Public Class ProtectionTests
     Public Sub Undercurrent37_TheCtSourceOpensOnlyWithASecondCtSet()
         Using New DialogCloser()
             Dim domain As Domain = NewStarted()
-            domain.SaveSetting("_371.Mode.Group0", "1")
+            domain.SaveSetting("_371.Mode.Group0", "4")
             Dim controller = JobTests.OpenScreen(domain, "Undercurrent (37-1)")
             Assert.True(Enabled(controller, "InhibitLevel"))
             Assert.False(Enabled(controller, "Source"))
