@@ -742,8 +742,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 -- locks the style and cool-down in Off mode. The disconnect pressure shows in the pressure units (500000002).
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
-    ('CrankTime', 'CrankTime', 'Single', '1', '15', '1', 'None', ''),
-    ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'None', ''),
+    ('CrankTime', 'CrankTime', 'Single', '1', '15', '1', 'Number', ''),
+    ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'Number', ''),
     ('CrankDiscPressure', 'CrankDiscPressure', 'Single', '0', '1000', '0.1', 'Number', 'MtaReading');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('CrankStyleList', 0, '', '0', 'Cycle'), ('CrankStyleList', 1, '', '1', 'Continuous'),
@@ -804,7 +804,7 @@ INSERT INTO DefaultSenderCurves (CurveType, CurveName, XValues, YValues, IsSlope
 INSERT INTO CustomComboData (ID, ComboKey, Name, Value, Description, SortOrder) VALUES
     (1, 'SenderSource', 'Resistive Sender', 0, 'Resistive Sender', 0);
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('SenderDegrees', 'SenderDegrees', 'UINT16', '32', '400', '1', 'None'), ('SenderOhms', 'SenderOhms', 'UINT16', '10', '2750', '1', 'None');
+    ('SenderDegrees', 'SenderDegrees', 'UINT16', '32', '400', '1', 'Number'), ('SenderOhms', 'SenderOhms', 'UINT16', '10', '2750', '1', 'Number');
 WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
     SELECT 'Sender.CoolantDegrees' || (i + 1), 2, 'Sender.CoolantDegrees' || (i + 1), CAST(1904500 + 2 * i AS TEXT), 'SenderDegrees', 'Coolant Point ' || (i + 1) || ' Temperature', 1, 6, '', 1 FROM n
@@ -823,7 +823,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- Load shedding (generated LoadShedView, LoadShedController): Enable switches the screen's other settings.
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('LoadShedPercent', 'LoadShedPercent', 'UINT16', '0', '150', '1', 'None');
+    ('LoadShedPercent', 'LoadShedPercent', 'UINT16', '0', '150', '1', 'Number');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('LoadShedView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('LoadShedView', 'Enable', 'CheckBox', 0, 'Enable Load Shedding', -1, 'M', ''),
@@ -847,8 +847,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- device settings; starts, hours to maintenance, kWh and run minutes as live values.
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('RunCount', 'RunCount', 'UINT32', '0', '999999999', '1', 'None'),
-    ('RunMinutes', 'RunMinutes', 'UINT32', '0', '60000000', '1', 'None');
+    ('RunCount', 'RunCount', 'UINT32', '0', '999999999', '1', 'Number'),
+    ('RunMinutes', 'RunMinutes', 'UINT32', '0', '60000000', '1', 'Number');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('RunStats.CommissionDay', 2, 'RunStats.CommissionDay', '600900000', 'Count', 'Commission Day', 1, 6, '', 0),
@@ -909,7 +909,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 INSERT INTO DefaultSenderCurves (CurveType, CurveName, XValues, YValues, IsSlopePositive) VALUES
     ('Oil Pressure', 'Default', '0,10,20,30,40,50,60,70,80,90,100', '240,210,180,155,130,110,90,70,55,40,33', 0);
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('SenderPsi', 'SenderPsi', 'UINT16', '0', '145', '1', 'None');
+    ('SenderPsi', 'SenderPsi', 'UINT16', '0', '145', '1', 'Number');
 WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 10)
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
     SELECT 'Sender.OilPsi' || (i + 1), 2, 'Sender.OilPsi' || (i + 1), CAST(1904600 + 2 * i AS TEXT), 'SenderPsi', 'Oil Pressure Point ' || (i + 1) || ' Pressure', 1, 6, '', 1 FROM n
@@ -930,7 +930,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- disables the whole CAN bus 1 group. The baud rate (CanBus1BaudRate) is Domain.CANBusBaudRate.
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
-    ('CanAddress', 'CanAddress', 'Byte', '0', '253', '1', 'None'),
+    ('CanAddress', 'CanAddress', 'Byte', '0', '253', '1', 'Number'),
     ('EcuTimeout', 'EcuTimeout', 'UINT16', '1', '60', '1', 's');
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
     ('CanBaudRateList', 0, '', '0', '125 kbps'), ('CanBaudRateList', 1, '', '1', '250 kbps'),

@@ -448,6 +448,21 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub CrankSettings_InANewFile_ShowsTheCrankAndRestTimes()
+        Using New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                ' Their number format comes from their unit (ElementAttributes.Unit, a Units row).
+                Dim controller = OpenScreen(domain, "Crank Settings")
+                Assert.Equal({"10", "10", "30"}, {"CycleCrankTime", "CycleRestTime", "ContinuousCrankTime"}.Select(Function(n) Find(Of NumericTextBoxAndLabel)(controller, n).Text).ToArray())
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CoolantSender_ShowsTheFilesElevenPointsAsOhmsAndDegrees()
         Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
