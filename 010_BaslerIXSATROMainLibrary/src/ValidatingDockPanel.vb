@@ -46,12 +46,16 @@ Public Class ValidatingDockPanel
         End If
 
         If args.Cancel Then
-            _restoring = True
-            Try
-                _lastActive.DockHandler.Activate()
-            Finally
-                _restoring = False
-            End Try
+            ' Asked while the pane is still showing the refused document and hiding the kept one: the kept one is
+            ' activated again once the pane is done, so the panel sees it shown and takes it as ActiveDocument again.
+            BeginInvoke(New MethodInvoker(Sub()
+                                              _restoring = True
+                                              Try
+                                                  _lastActive.DockHandler.Activate()
+                                              Finally
+                                                  _restoring = False
+                                              End Try
+                                          End Sub))
             Return
         End If
 

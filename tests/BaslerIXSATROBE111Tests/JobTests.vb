@@ -82,6 +82,46 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub SettingsTabs_AChangeRefusedForADirtyScreen_IsAskedAgainOnTheNextClick()
+        Using closer As New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Dim asked As Integer = 0
+            Dim rotor As BaseView = Nothing
+            ' "Save the changes now?" answered Cancel.
+            closer.Handle("MessageBoxForm", Sub(f)
+                                                asked += 1
+                                                f.BeginInvoke(Sub() Flatten(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick())
+                                            End Sub)
+            Try
+                ' The shell's size: a main window too small for its panels lays them out again on every change.
+                domain.MainView.Size = New Size(1400, 1000)
+                Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
+                For Each name As String In {"Power Factor (55)", "Locked Rotor Curve (49TC)"}
+                    tree.SelectedNode = AllNodes(tree.Nodes).Single(Function(n) n.Text = name)
+                    GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                        Invoke(tree, {New KeyEventArgs(Keys.Enter)})
+                    Pump(300)
+                Next
+                Dim pf = DirectCast(domain.SettingControllers.Controllers.Single(Function(c) c.View.TabText.StartsWith("Power Factor")).View, WeifenLuo.WinFormsUI.Docking.DockContent)
+                rotor = DirectCast(domain.MainView.uiSettingsDockPanel.ActiveDocument, BaseView)
+                DirectCast(rotor.Controller, BaseSettingsController).IsDirty = True
+                For Each attempt As Integer In {1, 2}
+                    ' The Power Factor tab clicked, each time: asked, and Locked Rotor kept in front and active.
+                    pf.Pane.ActiveContent = pf
+                    Pump(300)
+                    Assert.Equal(attempt, asked)
+                    Assert.Same(rotor, domain.MainView.uiSettingsDockPanel.ActiveDocument)
+                    Assert.Same(rotor, pf.Pane.ActiveContent)
+                Next
+            Finally
+                If rotor IsNot Nothing Then DirectCast(rotor.Controller, BaseSettingsController).IsDirty = False
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CopySettingsGroup_CopiesGroup0ToTheChosenGroup()
         Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
