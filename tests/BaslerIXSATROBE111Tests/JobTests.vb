@@ -249,6 +249,21 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub UserCurves49TC_ANewFileShowsTheCurvesPoints_AndAddPointAddsOne()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim controller = OpenScreen(domain, "User Curves (49TC)")
+            Dim grid As DataGridView = Find(Of DataGridView)(controller, "uiDataGrid")
+            Dim points As Integer = grid.Rows.Count
+            Assert.True(points >= 2)
+            Click(Find(Of Button)(controller, "uiAddPoint"))
+            Assert.Equal(points + 1, grid.Rows.Count)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Device_InfoReadOnConnect_SettingsDownloadedAndUploaded()
         Using sim = StartDevice("--value", "2147549225=" & Ascii("B0000042")), closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
