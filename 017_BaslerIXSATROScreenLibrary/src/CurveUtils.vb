@@ -1116,7 +1116,11 @@ Partial Public NotInheritable Class CurveUtils
 			'Clear any old messages
 			curveInfo.ChangeMsgLbl("", False)
 
+			' The row is inserted before the current one when that is the last, which moves the current cell
+			' while the table is changing: the grid must not validate rows then.
+			grid.DataChangeInProcess = True
 			AddPointHelper(curveInfo, grid.CurrentRow.Index, resizeDataGrid)
+			grid.DataChangeInProcess = False
 
 			curveInfo.RefreshGraph()
 

@@ -249,7 +249,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub UserCurves49TC_ANewFileShowsTheCurvesPoints_AndAddPointAddsOne()
+    Public Sub UserCurves49TC_ANewFileShowsTheCurvesPoints_AndAddPointAddsOneAfterTheLast()
         Using New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
@@ -257,8 +257,11 @@ Public Class JobTests
             Dim grid As DataGridView = Find(Of DataGridView)(controller, "uiDataGrid")
             Dim points As Integer = grid.Rows.Count
             Assert.True(points >= 2)
+            ' Added with the last point current: half way (on the log scale) to the one before it.
+            grid.CurrentCell = grid.Rows(points - 1).Cells(1)
             Click(Find(Of Button)(controller, "uiAddPoint"))
             Assert.Equal(points + 1, grid.Rows.Count)
+            Assert.Equal({4, 5.657, 8}, grid.Rows.Cast(Of DataGridViewRow)().Skip(points - 2).Select(Function(r) CDbl(r.Cells(1).Value)))
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub
