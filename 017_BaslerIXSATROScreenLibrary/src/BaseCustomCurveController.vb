@@ -332,10 +332,11 @@ Public MustInherit Class BaseCustomCurveController
         ' Disabled while the curve is being sent so it cannot be started a second time.
         _curveView.SaveCurveButton.Enabled = False
         Try
-            ' Subclasses convert display units to device units here before sending; the base
+            ' Subclasses convert display units to device units here before sending, and back after it; the base
             ' implementation leaves the points unchanged.
             ConvertToBaseUnits(_curveInfo.PointPairList)
             success = _customCurveApp.SendAndSaveCurve(TableType, TableNumber, _curveInfo.PointPairList, AddressOf SaveAndSendDataToDevice, MAX_NUM_POINTS, "0")
+            ConvertToSystemUnits(_curveInfo.PointPairList)
             If success Then
                 ' DataDirty is cleared only on a successful send, so a failed save or an exception
                 ' leaves the changes marked unsaved.

@@ -326,6 +326,24 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub RtdBiasCurve_SavedInEnglishUnits_ItsPointsStayInFahrenheit()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.BaseStartup()
+            Dim controller = OpenScreen(domain, "RTD Bias Curve (49TC)")
+            Dim grid As DataGridView = Find(Of DataGridView)(controller, "uiDataGrid")
+            Dim temperatures = Function() grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CDbl(r.Cells(1).Value)).ToArray()
+            Dim shown = temperatures()
+            ' Sent in Celsius; the points edited after it are still the Fahrenheit ones shown.
+            controller.Save()
+            grid.CurrentCell = grid.Rows(1).Cells(1)
+            Click(Find(Of Button)(controller, "uiAddPoint"))
+            Assert.Equal(shown.Last(), temperatures().Last())
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Device_InfoReadOnConnect_SettingsDownloadedAndUploaded()
         Using sim = StartDevice("--value", "2147549225=" & Ascii("B0000042")), closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
