@@ -584,7 +584,7 @@ Public MustInherit Class ReportController
             If Not _canResetSingleEvents AndAlso _canResetEvents Then
                 Return MyBase.GetControlState(ctl)
             Else
-                Return ControlStateEnum.Disable
+                Return ControlStateEnum.Hidden
             End If
 
         ElseIf ctl.Name = _view.uiClearOptions.Name Then
@@ -592,7 +592,7 @@ Public MustInherit Class ReportController
             If _canResetSingleEvents Then
                 Return MyBase.GetControlState(ctl)
             Else
-                Return ControlStateEnum.Disable
+                Return ControlStateEnum.Hidden
             End If
 
         ElseIf ctl.Name = _view.uiNoDataLabel.Name Then
@@ -601,7 +601,7 @@ Public MustInherit Class ReportController
             If _view.uiSoeList.Items.Count = 0 Then
                 interimResult = ControlStateEnum.Visible
             Else
-                interimResult = ControlStateEnum.Disable
+                interimResult = ControlStateEnum.Hidden
             End If
             Return interimResult
         Else
@@ -616,7 +616,7 @@ Public MustInherit Class ReportController
             If Not _canResetSingleEvents AndAlso _canResetEvents Then
                 Return MyBase.GetOfflineControlState(ctl)
             Else
-                Return ControlStateEnum.Disable
+                Return ControlStateEnum.Hidden
             End If
 
         ElseIf ctl.Name = _view.uiClearOptions.Name Then
@@ -624,7 +624,7 @@ Public MustInherit Class ReportController
             If _canResetSingleEvents Then
                 Return MyBase.GetOfflineControlState(ctl)
             Else
-                Return ControlStateEnum.Disable
+                Return ControlStateEnum.Hidden
             End If
 
         ElseIf ctl.Name = _view.uiNoDataLabel.Name Then

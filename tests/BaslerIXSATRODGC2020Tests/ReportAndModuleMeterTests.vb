@@ -126,6 +126,30 @@ Public Class ReportAndModuleMeterTests
         End Using
     End Sub
 
+    ''' <summary>With the event log's rows listed, only the clear button it uses shows, and no "No Data" under them.</summary>
+    <Fact>
+    Public Sub EventLogReport_WithRows_ShowsNeitherTheUnusedClearButtonNorNoData()
+        Using sim = StartDevice(), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Dim report As Basler.IXSATRO.DGC_2020.ReportController = Nothing
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
+                main.OpenNewView("32.4", TreeViewCollection.TreeViewLoadType.Metering)
+                report = domain.MeterControllers.Controllers.OfType(Of Basler.IXSATRO.DGC_2020.ReportController)().Single()
+                Dim list = Find(Of ListView)(report, "uiSoeList")
+                Assert.True(WaitFor(Function() list.Items.Count = 3), String.Join(" | ", closer.Texts))
+                Pump(2000)
+                Assert.Equal({True, False, False}, {"uiClearOptions", "uiClear", "uiNoDataLabel"}.Select(Function(n) Find(Of Control)(report, n).Visible).ToArray())
+            Finally
+                If report IsNot Nothing Then report.StopMetering()
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The system table is read from the device only while its LSM is enabled and communicating: with the LSM off the
     ''' report stays empty, with it on the device's rows are listed.
