@@ -197,7 +197,7 @@ Public Class UELCustomCurveController
 #Region " Window events "
 
   Private Sub CurveSelectionChange() Handles _curveView.CurveSelectionChange
-    If _curveView.IsActivated Then
+    If Initialized Then
       ' SelectedIndex is compared directly with CurveType, so the enum order must match the
       ' selector's item order: Custom is 0 and Internal is 1.
       If _curveType <> _curveView.uiCurveSelection.SelectedIndex Then

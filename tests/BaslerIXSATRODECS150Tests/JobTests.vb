@@ -173,6 +173,18 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub UelCurve_NewFile_SwitchedToCustom_ShowsItsPoints()
+        Using New DialogCloser()
+            Dim primary = OpenScreen(StartDomain(), "UEL Custom Curve")
+            ' The main window marks a screen it opened as initialized (BaseMainMDIViewController.ViewActivated_Handler).
+            primary.Initialized = True
+            Find(Of ComboBox)(primary, "uiCurveSelection").SelectedIndex = UELCustomCurveController.CurveType.Custom
+            Assert.Equal(5, DirectCast(primary.View, ICustomCurveView).CurveDataTable.Rows.Count)
+            DirectCast(primary.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Settings_SavedExportedAndReopened()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "decs150-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
