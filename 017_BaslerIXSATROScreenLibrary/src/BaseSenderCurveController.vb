@@ -1668,11 +1668,13 @@ Public MustInherit Class BaseSenderCurveController
 		Return newList
 	End Function
 
-	Private Sub InitializeDataGrid()
+	Friend Sub InitializeDataGrid()
 		If _view.uiDataGrid.Columns.Count < 3 Then
 			Return
 		End If
 		With _view.uiDataGrid
+			.Columns(1).HeaderText = _yColumnName
+			.Columns(2).HeaderText = _xColumnName
 			.Columns(0).MinimumWidth = PT_COL_MIN_WIDTH
 			.Columns(1).MinimumWidth = Y_COL_MIN_WIDTH
 			.Columns(2).MinimumWidth = X_COL_MIN_WIDTH

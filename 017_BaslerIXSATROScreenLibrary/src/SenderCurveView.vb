@@ -12,11 +12,11 @@ Public Class SenderCurveView
     Private _controller As BaseSenderCurveController
 
     Public Overrides Sub Initialize(ByVal controller As BaseController)
-        _controller = CType(controller, BaseSenderCurveController)
         ' Bound now, so the grid has its columns and rows before the controller fills them.
         uiDataGrid.BindingContext = Me.BindingContext
         ' The grid shows the controller's points only: no new row may be added through it.
         CType(CType(Me.BindingContext(Me.uiDataGrid.DataSource), CurrencyManager).List, DataView).AllowNew = False
+        _controller = CType(controller, BaseSenderCurveController)
         MyBase.Initialize(controller)
     End Sub
 
@@ -61,6 +61,13 @@ Public Class SenderCurveView
     ''' </summary>
     Private Sub uiDataGrid_TabPressed() Handles uiDataGrid.TabPressed
         _controller.uiDataGrid_TabPressed()
+    End Sub
+
+    ''' <summary>
+    ''' The grid makes its columns again when its handle is made: their headers and widths are set again.
+    ''' </summary>
+    Private Sub uiDataGrid_DataBindingComplete(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles uiDataGrid.DataBindingComplete
+        If _controller IsNot Nothing Then _controller.InitializeDataGrid()
     End Sub
 
     Private Sub uiDataGrid_Validated(ByVal sender As Object, ByVal e As EventArgs) Handles uiDataGrid.Validated

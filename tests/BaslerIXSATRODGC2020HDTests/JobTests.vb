@@ -474,6 +474,7 @@ Public Class JobTests
             Assert.Equal(11, rows.Count)
             ' The resistive sender source: the points are shown as resistance against temperature.
             Assert.Equal({"1", "45", "300"}, rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)).ToArray())
+            Assert.Equal({"Pt.", "Resistance", "Degrees F"}, grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText).ToArray())
             DirectCast(controller.View, Form).Close()
             Assert.Empty(closer.Texts)
         End Using
