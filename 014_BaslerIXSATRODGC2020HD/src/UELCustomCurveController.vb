@@ -248,9 +248,9 @@ Public Class UELCustomCurveController
     End Sub
 
     Private Sub CurveSelectionChange() Handles _curveView.CurveSelectionChange
-        ' Selection events before activation are ignored, because Initialize loads the points
+        ' Selection events before the screen is initialized are ignored, because Initialize loads the points
         ' itself.
-        If _curveView.IsActivated Then
+        If Initialized Then
             UpdateGraphPoints()
         End If
     End Sub

@@ -180,6 +180,11 @@ Public Class VrmScreenTests
             Assert.True(view.uiDataGrid.Enabled)
             Assert.Equal(5, view.CurveDataTable.Rows.Count)
             Assert.Equal({100.0, 280.0}, {CDbl(view.CurveDataTable.Rows(1)(1)), CDbl(view.CurveDataTable.Rows(1)(2))})
+            ' Switched back on the open screen, marked initialized as the main window does: the internal curve again.
+            uel.Initialized = True
+            view.uiCurveSelection.SelectedIndex = UELCustomCurveController.CurveType.Internal
+            Assert.True(view.uiKVar.Enabled)
+            Assert.False(view.uiDataGrid.Enabled)
             Close(uel)
             Assert.Empty(closer.Texts)
         End Using
