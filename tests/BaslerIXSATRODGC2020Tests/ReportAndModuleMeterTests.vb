@@ -104,7 +104,7 @@ Public Class ReportAndModuleMeterTests
 
     ''' <summary>The event log lists the device's own log (its database's), one row an event.</summary>
     <Fact>
-    Public Sub EventLogReport_ListsTheDevicesEvents()
+    Public Sub EventLogReport_ListsTheDevicesEvents_WithOnlyItsOwnClearButtonAndNoNoData()
         Using sim = StartDevice(), closer As New DialogCloser()
             Dim domain As Domain = OpenNew()
             Dim report As Basler.IXSATRO.DGC_2020.ReportController = Nothing
@@ -116,32 +116,11 @@ Public Class ReportAndModuleMeterTests
                 Dim list = Find(Of ListView)(report, "uiSoeList")
                 Assert.True(WaitFor(Function() list.Items.Count = 3), String.Join(" | ", closer.Texts))
                 Assert.Equal({"ENGINE START", "ENGINE STOP", "LOW FUEL ALARM"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(3).Text).OrderBy(Function(t) t).ToArray())
-            Finally
-                ' Its metering thread stopped (closing the main window leaves it running into the next test).
-                If report IsNot Nothing Then report.StopMetering()
-                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
-                domain.MainView.Close()
-                Pump()
-            End Try
-        End Using
-    End Sub
-
-    ''' <summary>With the event log's rows listed, only the clear button it uses shows, and no "No Data" under them.</summary>
-    <Fact>
-    Public Sub EventLogReport_WithRows_ShowsNeitherTheUnusedClearButtonNorNoData()
-        Using sim = StartDevice(), closer As New DialogCloser()
-            Dim domain As Domain = OpenNew()
-            Dim report As Basler.IXSATRO.DGC_2020.ReportController = Nothing
-            Try
-                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
-                Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
-                main.OpenNewView("32.4", TreeViewCollection.TreeViewLoadType.Metering)
-                report = domain.MeterControllers.Controllers.OfType(Of Basler.IXSATRO.DGC_2020.ReportController)().Single()
-                Dim list = Find(Of ListView)(report, "uiSoeList")
-                Assert.True(WaitFor(Function() list.Items.Count = 3), String.Join(" | ", closer.Texts))
+                ' Only the clear button it uses shows, and no "No Data" under the rows.
                 Pump(2000)
                 Assert.Equal({True, False, False}, {"uiClearOptions", "uiClear", "uiNoDataLabel"}.Select(Function(n) Find(Of Control)(report, n).Visible).ToArray())
             Finally
+                ' Its metering thread stopped (closing the main window leaves it running into the next test).
                 If report IsNot Nothing Then report.StopMetering()
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()
