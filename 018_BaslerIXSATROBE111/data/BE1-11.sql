@@ -2813,6 +2813,13 @@ INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('Syste
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('System_Configure.SystemUnits', 2, 'System_Configure.SystemUnits', '500200009', 'List', 'System Units', 1, 6, 'SystemUnitsList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('System_Configure.SystemUnits', '0');
+-- The user curves' Edit Curve radios choose the curve shown and edited, kept in the file as _49TCCustomCurve.uiCurve.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('UserCurveList', 0, '1', 'Curve 1'), ('UserCurveList', 1, '2', 'Curve 2'), ('UserCurveList', 2, '3', 'Curve 3');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting) VALUES
+    ('_49TCCustomCurv:uiCurve1', 1, '_49TCCustomCurve.uiCurve', '', 'List', 'Curve 1', 1, 1, 'UserCurveList', '1', 0),
+    ('_49TCCustomCurv:uiCurve2', 1, '_49TCCustomCurve.uiCurve', '', 'List', 'Curve 2', 1, 1, 'UserCurveList', '2', 0),
+    ('_49TCCustomCurv:uiCurve3', 1, '_49TCCustomCurve.uiCurve', '', 'List', 'Curve 3', 1, 1, 'UserCurveList', '3', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_49TCCustomCurve.uiCurve', '1');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.29', 'Locked Rotor Curve (49TC)', 'CustomCurve', '', 'LockedRotorCurveController', 0),
     ('2.30', 'RTD Bias Curve (49TC)', 'CustomCurve', '', 'RTDBiasCurveController', 0),

@@ -308,11 +308,13 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub UserCurves49TC_ANewFileShowsTheCurvesPoints_AndAddPointAddsOneAfterTheLast()
-        Using New DialogCloser()
+    Public Sub UserCurves49TC_ANewFileShowsTheCurvesPoints_AddPointAddsOneAfterTheLast_AndCurve2IsShownAndEdited()
+        Using closer As New DialogCloser()
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
+            domain.SaveSetting("ThermalTableCurveConfig1.CurveBVoltage", "480")
             Dim controller = OpenScreen(domain, "User Curves (49TC)")
+            controller.ViewActive = True
             Dim grid As DataGridView = Find(Of DataGridView)(controller, "uiDataGrid")
             Dim points As Integer = grid.Rows.Count
             Assert.True(points >= 2)
@@ -321,6 +323,16 @@ Public Class JobTests
             Click(Find(Of Button)(controller, "uiAddPoint"))
             Assert.Equal(points + 1, grid.Rows.Count)
             Assert.Equal({4, 5.657, 8}, grid.Rows.Cast(Of DataGridViewRow)().Skip(points - 2).Select(Function(r) CDbl(r.Cells(1).Value)))
+            ' Curve 2 chosen with curve 1's point unsaved: asked first (Yes saves it), then curve 2's own points are shown,
+            ' and a point deleted and saved there goes into curve 2.
+            Click(Find(Of RadioButton)(controller, "uiCurve2"))
+            Assert.Contains(closer.Texts, Function(t) t.Contains("changes made to curve 1"))
+            Assert.Equal(points, grid.Rows.Count)
+            grid.CurrentCell = grid.Rows(points - 1).Cells(1)
+            Click(Find(Of Button)(controller, "uiDeletePoint"))
+            controller.Save()
+            Dim count = Function(name As String) domain.GetSettingValue(name).Split(","c).Count(Function(v) Val(v) <> 0)
+            Assert.Equal({points + 1, points - 1}, {count("ThermalCurve.CurveA.X"), count("ThermalCurve.CurveB.X")})
             DirectCast(controller.View, Form).Close()
         End Using
     End Sub
