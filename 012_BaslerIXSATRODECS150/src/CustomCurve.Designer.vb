@@ -152,7 +152,7 @@ Partial Class CustomCurve
         'BaslerEnhancedPanel1
         '
         resources.ApplyResources(Me.BaslerEnhancedPanel1, "BaslerEnhancedPanel1")
-        Me.BaslerEnhancedPanel1.ContainerIgnoreInvisibleControlSize = Basler.IXSATRO.CustomControls.ContainerIgnoreInvisibleControlSizeType.DefaultSettingIsIgnoreControlSize
+        Me.BaslerEnhancedPanel1.ContainerIgnoreInvisibleControlSize = Basler.IXSATRO.CustomControls.ContainerIgnoreInvisibleControlSizeType.None
         Me.BaslerEnhancedPanel1.Controls.Add(Me.uiInstructions)
         Me.BaslerEnhancedPanel1.Controls.Add(Me.uiMsgLabel)
         Me.BaslerEnhancedPanel1.Controls.Add(Me.BaslerEnhancedPanel2)

@@ -100,7 +100,7 @@ Partial Class SenderCurveView
         Me.uiMsgLabel.ForeColor = System.Drawing.Color.Red
         Me.uiMsgLabel.Location = New System.Drawing.Point(270, 486)
         Me.uiMsgLabel.Name = "uiMsgLabel"
-        Me.uiMsgLabel.Size = New System.Drawing.Size(460, 36)
+        Me.uiMsgLabel.Size = New System.Drawing.Size(460, 48)
         Me.uiMsgLabel.Visible = False
         '
         'uiZedGraphControl

@@ -150,7 +150,7 @@ Partial Class UELCustomCurve
         'BaslerEnhancedPanel1
         '
         resources.ApplyResources(Me.BaslerEnhancedPanel1, "BaslerEnhancedPanel1")
-        Me.BaslerEnhancedPanel1.ContainerIgnoreInvisibleControlSize = Basler.IXSATRO.CustomControls.ContainerIgnoreInvisibleControlSizeType.BothHeightAndWidth
+        Me.BaslerEnhancedPanel1.ContainerIgnoreInvisibleControlSize = Basler.IXSATRO.CustomControls.ContainerIgnoreInvisibleControlSizeType.None
         Me.BaslerEnhancedPanel1.Controls.Add(Me.uiInstructions)
         Me.BaslerEnhancedPanel1.Controls.Add(Me.uiMsgLabel)
         Me.BaslerEnhancedPanel1.Controls.Add(Me.BaslerEnhancedPanel2)
