@@ -189,9 +189,11 @@ Public Class UELCustomCurveController
     _viewName = String.Format("CustomCurve{0}.uiCurveSelection", viewNameSuffix)
     _ratedKVA = _app.GetRatedKVA
     MyBase.Initialize(app, viewNameSuffix, viewText)
-    ' The first update drew the curve before the stored points were read: read them and draw again.
+    ' The first update ran before the stored points were read and the screen initialized: read them,
+    ' update as on a re-activation (range, kvar box, options of the chosen curve) and draw them.
     InitializeCurveDataFromMemory()
-    LoadCurveFromMemory()
+    BaseCustomCurveController_ControlsUpdated(True)
+    RefreshGraph(False)
   End Sub
 
 #Region " Window events "
@@ -254,9 +256,9 @@ Public Class UELCustomCurveController
   Protected Overrides Sub ControlValidating(ByVal sender As Object, ByVal e As MainLibrary.ValidatingEventArgs)
     Select Case CType(sender, Control).Name
       Case "uiKVar"
-        If ValidateInternalCurveValue(sender, e) Then
+        If ValidateInternalCurveValue(sender, e) AndAlso _curveView.uiKVar.ControlDataDirty Then
           ' Point 0's Y holds the kvar entry for the internal curve. It is what gets recalculated
-          ' from and shown in uiKVar.
+          ' from and shown in uiKVar; only a changed entry marks the curve changed.
           _internalCurvePoints(0).Y = _curveView.uiKVar.Text
           CalculateInternalCurveParams(_internalCurvePoints(0).Y)
 
@@ -319,10 +321,10 @@ Public Class UELCustomCurveController
       _curveInfo.PointPairList.AddRange(_customCurvePoints)
 
       SetCurves(_customCurvePoints)
-      SetSaveState()
 
       ValidateGrid()
     End If
+    SetSaveState()
   End Sub
 
 #End Region

@@ -156,11 +156,15 @@ Public Class JobTests
             Dim domain As Domain = StartDomain()
             Dim primary = OpenScreen(domain, "UEL Custom Curve")
             Assert.Equal(UELCustomCurveController.CurveType.Internal, CType(Find(Of ComboBox)(primary, "uiCurveSelection").SelectedIndex, UELCustomCurveController.CurveType))
-            Assert.Equal("50.0", Find(Of NumericTextBoxAndLabel)(primary, "uiKVar").Text)
+            Assert.Equal("50", Find(Of NumericTextBoxAndLabel)(primary, "uiKVar").Text)
             ' The internal curve from 50 kvar at 100 kVA: at 100 kW (r = 1) the limit is 50 * (1 - 0.49) = 25.5 kvar.
             Dim curve = DirectCast(primary.View, ICustomCurveView).ZedGraphControl.GraphPane.CurveList(0)
             Dim atRated = Enumerable.Range(0, curve.Points.Count).Select(Function(i) curve.Points(i)).First(Function(p) Math.Abs(p.X - 100) < 0.001)
             Assert.Equal(25.5, atRated.Y, 3)
+            ' Untouched, its Save Curve is off and it passes the validation of a closing form unchanged.
+            Assert.False(DirectCast(primary.View, ICustomCurveView).SaveCurveButton.Enabled)
+            Assert.True(DirectCast(primary.View, Form).ValidateChildren())
+            Assert.False(primary.IsDirty)
             DirectCast(primary.View, Form).Close()
 
             Dim secondary = OpenScreen(domain, "UEL Custom Curve 2")
@@ -168,7 +172,19 @@ Public Class JobTests
             curve = DirectCast(secondary.View, ICustomCurveView).ZedGraphControl.GraphPane.CurveList(0)
             Assert.Equal({"0:40", "25:38", "50:33", "75:25", "100:15"},
                          Enumerable.Range(0, curve.Points.Count).Select(Function(i) curve.Points(i).X & ":" & curve.Points(i).Y).ToArray())
-            DirectCast(secondary.View, Form).Close()
+            Assert.False(Find(Of NumericTextBoxAndLabel)(secondary, "uiKVar").Enabled)
+            ' As the main window marks it on its first activation: untouched it stays unchanged; point 2 typed as 10 kW is taken.
+            secondary.Initialized = True
+            Dim form = DirectCast(secondary.View, Form)
+            Assert.True(form.ValidateChildren())
+            Assert.False(secondary.IsDirty)
+            Dim grid As DataGridView = Find(Of DataGridView)(secondary, "uiDataGrid")
+            grid.CurrentCell = grid.Rows(1).Cells(1)
+            DirectCast(secondary.View, ICustomCurveView).CurveDataTable.Rows(1)(1) = "10"
+            grid.CurrentCell = grid.Rows(2).Cells(1)
+            Assert.False(DirectCast(secondary.View, ICustomCurveView).MessageLabel.Visible)
+            Assert.Equal(10.0, DirectCast(secondary.View, ICustomCurveView).ZedGraphControl.GraphPane.CurveList(0).Points(1).X)
+            form.Close()
         End Using
     End Sub
 
