@@ -36,7 +36,8 @@ Public Class ValidatingDockPanel
         End If
 
         Dim args As New CancelEventArgs()
-        If _lastActive IsNot Nothing AndAlso Contents.Contains(_lastActive) Then
+        ' A document being disposed (closed; its close or the file's close has asked already) is not asked about again.
+        If _lastActive IsNot Nothing AndAlso Contents.Contains(_lastActive) AndAlso Not _lastActive.DockHandler.Form.IsDisposed Then
             _asking = True
             Try
                 RaiseEvent BeforeActiveDocumentChange(Me, args)

@@ -31,6 +31,30 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FileClose_AChangedScreen_IsAskedAboutOnce()
+        Dim domain As Domain = OpenNew()
+        Using closer As New DialogCloser()
+            Dim asked As New List(Of String)
+            ' The file close's question and the screen's own, each answered No.
+            For Each box As String In {"CustomMessageBox", "MessageBoxForm"}
+                closer.Handle(box, Sub(f)
+                                       asked.Add(box)
+                                       f.BeginInvoke(Sub() Flatten(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "No").PerformClick())
+                                   End Sub)
+            Next
+            Dim main As Form = domain.MainView
+            Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
+            tree.ExpandAll()
+            ClickNode(AllNodes(tree.Nodes).First(Function(n) n.Text = "Fuel Level"))
+            DirectCast(DirectCast(domain.MainView.uiSettingsDockPanel.ActiveDocument, BaseView).Controller, BaseSettingsController).IsDirty = True
+            domain.ProcessShellCommand(ShellCommands.Command.Close)
+            Pump(500)
+            Assert.Equal({"CustomMessageBox"}, asked)
+            Assert.True(main.IsDisposed)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>The plug-in's own screens and jobs, each through its controllers and domain on a new settings file.</summary>
