@@ -668,7 +668,6 @@ Public Class UELCustomCurveController
       Dim i As Integer
 
       CurveView.DataGridControl.DataChangeInProcess = True
-      _curveView.CurveDataTable.Rows.Clear()
 
       While _curveView.CurveDataTable.Rows.Count < .Count
         _curveView.CurveDataTable.Rows.Add(New Object() {0, 0, 0})

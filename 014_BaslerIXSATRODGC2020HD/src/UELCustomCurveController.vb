@@ -691,7 +691,6 @@ Public Class UELCustomCurveController
         ' The rebuild runs inside the DataChangeInProcess window, so keep all row changes
         ' between the two assignments.
         CurveView.DataGridControl.DataChangeInProcess = True
-        _curveView.CurveDataTable.Rows.Clear()
         While _curveView.CurveDataTable.Rows.Count < ppl.Count
             _curveView.CurveDataTable.Rows.Add(0, 0, 0)
         End While

@@ -184,6 +184,12 @@ Public Class JobTests
             grid.CurrentCell = grid.Rows(2).Cells(1)
             Assert.False(DirectCast(secondary.View, ICustomCurveView).MessageLabel.Visible)
             Assert.Equal(10.0, DirectCast(secondary.View, ICustomCurveView).ZedGraphControl.GraphPane.CurveList(0).Points(1).X)
+            ' Point 2 typed as 1000 kW and left by the Down key: the grid moves on and shows the point held at 150 (1.5 x 100 kVA).
+            grid.CurrentCell = grid.Rows(1).Cells(1)
+            DirectCast(secondary.View, ICustomCurveView).CurveDataTable.Rows(1)(1) = "1000"
+            GetType(DataGridView).GetMethod("ProcessDataGridViewKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Down)})
+            Assert.Equal(2, grid.CurrentCell.RowIndex)
+            Assert.Equal("150", DirectCast(secondary.View, ICustomCurveView).CurveDataTable.Rows(1)(1).ToString())
             form.Close()
         End Using
     End Sub
