@@ -139,6 +139,18 @@ namespace DeviceSimulator
         private readonly Dictionary<uint, byte[]> _values = new Dictionary<uint, byte[]>();
         private readonly object _lock = new object();
 
+        /// <summary>
+        /// Curve transfers, by the setting names of the database (LoadDatabase): a curve's number written to its group's
+        /// start-input key (TableCurve.StartInput, ThermalCurve.StartInput, TableCurve.InputCurve) chooses it, and the
+        /// values then written to each of the group's point keys (element attribute CurvePoint) replace, in order, what
+        /// that curve kept for the key; after a number is written to the start-output key (StartOutput, OutputCurve) the reads of each point key
+        /// give that curve's values in the order written. A curve never sent, or read past its end, reads as any key.
+        /// </summary>
+        private readonly Dictionary<uint, string> _curveInputs = new Dictionary<uint, string>(), _curveOutputs = new Dictionary<uint, string>(), _curvePoints = new Dictionary<uint, string>();
+        private readonly Dictionary<string, long> _curveIn = new Dictionary<string, long>(), _curveOut = new Dictionary<string, long>();
+        private readonly Dictionary<string, List<byte[]>> _curveValues = new Dictionary<string, List<byte[]>>();
+        private readonly Dictionary<uint, int> _curveWrites = new Dictionary<uint, int>(), _curveReads = new Dictionary<uint, int>();
+
         public byte[] GetValue(uint key) { lock (_lock) { byte[] v; return _values.TryGetValue(key, out v) ? v : null; } }
         public void SetValue(uint key, byte[] value) { lock (_lock) { _values[key] = value; } }
 
@@ -161,7 +173,7 @@ namespace DeviceSimulator
                     {
                         byte[] value = Is("PortAccess", pair.Key) ? new[] { (byte)session.AccessLevel }
                             : Is("BinaryPoints", pair.Key) ? RegisteredPointStates() ?? GetValue(pair.Key)
-                            : Is("ReadBuffer", pair.Key) ? MonitorRead() : SelfTuneRead(pair.Key);
+                            : Is("ReadBuffer", pair.Key) ? MonitorRead() : CurveRead(pair.Key) ?? SelfTuneRead(pair.Key);
                         if (value == null) reply.Errors.Add(new ErrorEntry(Code("INVALID KEY"), pair.Key));
                         else reply.Pairs.Add(new Pair(pair.Key, value));
                     }
@@ -236,12 +248,48 @@ namespace DeviceSimulator
                     }
                     if (Is("TestMode", pair.Key)) SystemTest(pair.Value.LastOrDefault());
                     if (Is("Save", pair.Key)) SaveCount++;
+                    CurveEdit(pair);
                     PlayCommand(pair.Key, pair.Value.Aggregate(0L, (n, b) => n << 8 | b));
                     if (LogResets.ContainsKey(pair.Key) || LogRemoves.ContainsKey(pair.Key)) EditLog(pair);
                     if (Is("Activate", pair.Key)) ActivateCount++;
                     string[] effects;
                     if (Commands.TryGetValue(pair.Key, out effects)) foreach (string effect in effects) Command(effect);
                 }
+            }
+        }
+
+        /// <summary>A write to a curve transfer's start-input, start-output or point key (_curveInputs).</summary>
+        private void CurveEdit(Pair pair)
+        {
+            string group;
+            long number = pair.Value.Aggregate(0L, (n, b) => n << 8 | b);
+            lock (_curveValues)
+                if (_curveInputs.TryGetValue(pair.Key, out group) || _curveOutputs.TryGetValue(pair.Key, out group))
+                {
+                    bool input = _curveInputs.ContainsKey(pair.Key);
+                    (input ? _curveIn : _curveOut)[group] = number;
+                    foreach (var point in _curvePoints.Where(p => p.Value == group)) (input ? _curveWrites : _curveReads)[point.Key] = 0;
+                }
+                else if (_curvePoints.TryGetValue(pair.Key, out group) && _curveWrites.ContainsKey(pair.Key))
+                {
+                    string name = _curveIn[group] + ":" + pair.Key;
+                    if (_curveWrites[pair.Key]++ == 0) _curveValues[name] = new List<byte[]>();
+                    _curveValues[name].Add(pair.Value);
+                }
+        }
+
+        /// <summary>The next value of the curve chosen by the start-output key at this point key, or null.</summary>
+        private byte[] CurveRead(uint key)
+        {
+            string group;
+            long number;
+            List<byte[]> values;
+            lock (_curveValues)
+            {
+                if (!_curvePoints.TryGetValue(key, out group) || !_curveOut.TryGetValue(group, out number)
+                    || !_curveValues.TryGetValue(number + ":" + key, out values) || !_curveReads.ContainsKey(key)) return null;
+                int i = _curveReads[key]++;
+                return i < values.Count ? values[i] : null;
             }
         }
 
@@ -490,6 +538,10 @@ namespace DeviceSimulator
                         if (Array.IndexOf(Roles, role) >= 0 && !RoleKeys.ContainsKey(role)) RoleKeys[role] = key;
                         if (role.StartsWith("ParameterSelection", StringComparison.Ordinal)) selections[name] = key;
                         if (type == 9) FileKeys.Add(key);
+                        string group = name.Substring(0, Math.Max(name.LastIndexOf('.'), 0));
+                        if (role == "StartInput" || role == "InputCurve") _curveInputs[key] = group;
+                        if (role == "StartOutput" || role == "OutputCurve") _curveOutputs[key] = group;
+                        if (row[2] == "CurvePoint") _curvePoints[key] = group;
                         string data;
                         if ((tune.TryGetValue(role, out data) || defaults.TryGetValue(name, out data)) && GetValue(key) == null) { SetValue(key, Encode(data, type)); values++; }
                     }

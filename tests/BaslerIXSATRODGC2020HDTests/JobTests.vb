@@ -165,12 +165,21 @@ Public Class JobTests
             Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
             Assert.Equal("H00000042", domain.GetSettingValue("SerialNum"))
 
-            ' The download gave the 51 table curves their 40 points each (40 reads of one key), which the upload sends back.
+            ' The download gave the 51 table curves their 40 points each, which the upload sends back.
             Assert.Equal(40, domain.GetSettingValue("TableCurve1.Pickup.X").Split(","c).Length)
             domain.SaveSetting("GenRated.Kw", "640")
+            ' Table curve 2's own points go with the upload and come back, in order, with the next download.
+            Dim curveX As String = "1.5,2,4" & String.Concat(Enumerable.Repeat(",0", 37))
+            Dim curveY As String = "9,5,0.5" & String.Concat(Enumerable.Repeat(",0", 37))
+            domain.SaveSetting("TableCurve2.Pickup.X", curveX)
+            domain.SaveSetting("TableCurve2.Pickup.Y", curveY)
             domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
             Pump()
             Assert.Equal(DeviceSimulator.Device.Encode("640", 4), sim.Device.GetValue(503000004UI))
+            domain.SaveSetting("TableCurve2.Pickup.X", String.Join(",", Enumerable.Repeat("0", 40)))
+            domain.ProcessShellCommand(ShellCommands.Command.CommDownloadSettings)
+            Pump()
+            Assert.Equal({curveX, curveY}, {domain.GetSettingValue("TableCurve2.Pickup.X"), domain.GetSettingValue("TableCurve2.Pickup.Y")})
             domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
         End Using
     End Sub
