@@ -248,8 +248,9 @@ namespace DeviceSimulator
                     }
                     if (Is("TestMode", pair.Key)) SystemTest(pair.Value.LastOrDefault());
                     if (Is("Save", pair.Key)) SaveCount++;
-                    CurveEdit(pair);
-                    PlayCommand(pair.Key, pair.Value.Aggregate(0L, (n, b) => n << 8 | b));
+                    long number = pair.Value.Aggregate(0L, (n, b) => n << 8 | b);
+                    CurveEdit(pair, number);
+                    PlayCommand(pair.Key, number);
                     if (LogResets.ContainsKey(pair.Key) || LogRemoves.ContainsKey(pair.Key)) EditLog(pair);
                     if (Is("Activate", pair.Key)) ActivateCount++;
                     string[] effects;
@@ -259,10 +260,9 @@ namespace DeviceSimulator
         }
 
         /// <summary>A write to a curve transfer's start-input, start-output or point key (_curveInputs).</summary>
-        private void CurveEdit(Pair pair)
+        private void CurveEdit(Pair pair, long number)
         {
             string group;
-            long number = pair.Value.Aggregate(0L, (n, b) => n << 8 | b);
             lock (_curveValues)
                 if (_curveInputs.TryGetValue(pair.Key, out group) || _curveOutputs.TryGetValue(pair.Key, out group))
                 {
@@ -287,7 +287,7 @@ namespace DeviceSimulator
             lock (_curveValues)
             {
                 if (!_curvePoints.TryGetValue(key, out group) || !_curveOut.TryGetValue(group, out number)
-                    || !_curveValues.TryGetValue(number + ":" + key, out values) || !_curveReads.ContainsKey(key)) return null;
+                    || !_curveValues.TryGetValue(number + ":" + key, out values)) return null;
                 int i = _curveReads[key]++;
                 return i < values.Count ? values[i] : null;
             }
