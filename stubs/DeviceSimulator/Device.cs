@@ -151,6 +151,17 @@ namespace DeviceSimulator
         private readonly Dictionary<string, List<byte[]>> _curveValues = new Dictionary<string, List<byte[]>>();
         private readonly Dictionary<uint, int> _curveWrites = new Dictionary<uint, int>(), _curveReads = new Dictionary<uint, int>();
 
+        /// <summary>
+        /// Grid settings (--grid BPI,STATE,QUEUEBPI,QUEUESTATE: a column of an alarm or target list): a state written to
+        /// STATE after a binary point written to BPI is kept for that point; the points written to QUEUEBPI are queued
+        /// (0 empties the queue), and the reads of QUEUESTATE give their kept states in that order (a point never set
+        /// reads as QUEUESTATE itself).
+        /// </summary>
+        public readonly List<uint[]> Grids = new List<uint[]>();
+        private readonly Dictionary<string, byte[]> _gridStates = new Dictionary<string, byte[]>();
+        private readonly Dictionary<uint, long> _gridPoints = new Dictionary<uint, long>();
+        private readonly Dictionary<uint, List<long>> _gridQueues = new Dictionary<uint, List<long>>();
+
         public byte[] GetValue(uint key) { lock (_lock) { byte[] v; return _values.TryGetValue(key, out v) ? v : null; } }
         public void SetValue(uint key, byte[] value) { lock (_lock) { _values[key] = value; } }
 
@@ -173,7 +184,7 @@ namespace DeviceSimulator
                     {
                         byte[] value = Is("PortAccess", pair.Key) ? new[] { (byte)session.AccessLevel }
                             : Is("BinaryPoints", pair.Key) ? RegisteredPointStates() ?? GetValue(pair.Key)
-                            : Is("ReadBuffer", pair.Key) ? MonitorRead() : CurveRead(pair.Key) ?? SelfTuneRead(pair.Key);
+                            : Is("ReadBuffer", pair.Key) ? MonitorRead() : CurveRead(pair.Key) ?? GridRead(pair.Key) ?? SelfTuneRead(pair.Key);
                         if (value == null) reply.Errors.Add(new ErrorEntry(Code("INVALID KEY"), pair.Key));
                         else reply.Pairs.Add(new Pair(pair.Key, value));
                     }
@@ -250,6 +261,7 @@ namespace DeviceSimulator
                     if (Is("Save", pair.Key)) SaveCount++;
                     long number = pair.Value.Aggregate(0L, (n, b) => n << 8 | b);
                     CurveEdit(pair, number);
+                    GridEdit(pair, number);
                     PlayCommand(pair.Key, number);
                     if (LogResets.ContainsKey(pair.Key) || LogRemoves.ContainsKey(pair.Key)) EditLog(pair);
                     if (Is("Activate", pair.Key)) ActivateCount++;
@@ -291,6 +303,36 @@ namespace DeviceSimulator
                 int i = _curveReads[key]++;
                 return i < values.Count ? values[i] : null;
             }
+        }
+
+        /// <summary>A write to a grid's binary point, state or queue key (Grids).</summary>
+        private void GridEdit(Pair pair, long number)
+        {
+            lock (_gridStates)
+                foreach (uint[] grid in Grids)
+                    if (pair.Key == grid[0]) _gridPoints[grid[0]] = number;
+                    else if (pair.Key == grid[1] && _gridPoints.ContainsKey(grid[0])) _gridStates[grid[1] + ":" + _gridPoints[grid[0]]] = pair.Value;
+                    else if (pair.Key == grid[2])
+                    {
+                        if (number == 0 || !_gridQueues.ContainsKey(grid[2])) _gridQueues[grid[2]] = new List<long>();
+                        if (number != 0) _gridQueues[grid[2]].Add(number);
+                    }
+        }
+
+        /// <summary>The kept state of the next queued binary point at a grid's queue state key, or null.</summary>
+        private byte[] GridRead(uint key)
+        {
+            List<long> queue;
+            byte[] state;
+            lock (_gridStates)
+                foreach (uint[] grid in Grids)
+                    if (key == grid[3] && _gridQueues.TryGetValue(grid[2], out queue) && queue.Count > 0)
+                    {
+                        long point = queue[0];
+                        queue.RemoveAt(0);
+                        return _gridStates.TryGetValue(grid[1] + ":" + point, out state) ? state : GetValue(key);
+                    }
+            return null;
         }
 
         /// <summary>A command's effect: the AllBitsBitmap points it sets or clears, the setpoint it raises or lowers.</summary>

@@ -16,6 +16,7 @@
 //        [--monitor-selection KEY]... [--monitor-channel CHANNEL=KEY]... [--monitor-samples N]
 //        [--log-reset KEY=LOG]... [--log-remove KEY=LOG]...
 //        [--command KEY=TARGET:HEX[,TARGET:HEX]...]...
+//        [--grid BPIKEY,STATEKEY,QUEUEBPIKEY,QUEUESTATEKEY]...
 //
 // ROLE is Login, Logout, PortAccess, PortConnection, Save, Activate, or SelfTuneMode, VtDataStream,
 // VrDataStream (the self-tune: Device.cs), ReadBuffer (the real-time monitor's samples), or UsbSetBinaryPointMap, BinaryPoints, AllBitsBitmap (registered
@@ -48,6 +49,9 @@
 // --command plays a command key (a control panel's button): each write to KEY sets each TARGET key to HEX, or with ^HEX
 // flips those bits of the value TARGET holds (e.g. an emergency stop that a second press resets); the targets are metered
 // (the punts return them as --meter-setting keys, once they hold a value); none by default.
+// --grid holds a column of an alarm or target list: the state written to STATEKEY after a binary point written to
+// BPIKEY is kept for that point, and the reads of QUEUESTATEKEY answer the kept states of the points written to
+// QUEUEBPIKEY, in order (a write of 0 empties that queue).
 using System;
 using System.Globalization;
 using System.Net;
@@ -112,6 +116,7 @@ namespace DeviceSimulator
                     case "--log-reset": device.LogResets[uint.Parse(left)] = uint.Parse(right); break;
                     case "--log-remove": device.LogRemoves[uint.Parse(left)] = uint.Parse(right); break;
                     case "--command": device.AddCommand(uint.Parse(left), right); break;
+                    case "--grid": device.Grids.Add(Array.ConvertAll(value.Split(','), uint.Parse)); break;
                     default: throw new ArgumentException("Unknown option " + name);
                 }
             }
