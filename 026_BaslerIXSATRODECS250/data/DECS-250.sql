@@ -1638,6 +1638,33 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DataLogSettings.trendSe
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('5', 'Trending', -1, 'MeterTrendingView', 'MeterTrendingController');
 
+-- Trending setup (generated TrendingView, the plug-in's TrendingConfigController): the enable the Trending download
+-- asks for and the six trended parameters; outside test mode the controller takes the programmable diagnostics out
+-- of each parameter's list.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('TrendParamList', 0, '0', 'None'), ('TrendParamList', 1, '1', 'Generator Vab'), ('TrendParamList', 2, '2', 'Generator Ia'),
+    ('TrendParamList', 3, '3', 'Generator Frequency'), ('TrendParamList', 4, '4', 'Field Voltage'), ('TrendParamList', 5, '5', 'Field Current'),
+    ('TrendParamList', 6, '6', 'ProgrammableDiagnostic1'), ('TrendParamList', 7, '7', 'ProgrammableDiagnostic2'),
+    ('TrendParamList', 8, '8', 'ProgrammableDiagnostic3'), ('TrendParamList', 9, '9', 'ProgrammableDiagnostic4'),
+    ('TrendParamList', 10, '10', 'ProgrammableDiagnostic5'), ('TrendParamList', 11, '11', 'ProgrammableDiagnostic6');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('TrendingView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('TrendingView', 'Trending', 'GroupBox', 0, 'Trending', -1, 'M'),
+    ('TrendingView', 'Trending.Enable', 'ComboBox', 1, 'Trending', -1, 'M'),
+    ('TrendingView', 'TrendingParams', 'GroupBox', 2, 'Trended Parameters', -1, 'M');
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 6)
+    SELECT 'TrendingView', 'TrendingParams.TrendingParamsParam' || i, 'ComboBox', 2 + i, 'Parameter ' || i, -1, 'M' FROM n;
+UPDATE ObjectDefinitions SET ObjectID = 'TrendingView___:Enable' WHERE ObjectID = 'DataLogSettings.trendSelectTrendEnable';
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 6)
+    SELECT 'TrendingView___:TrendingParamsParam' || i, 2, 'DataLogSettings.trendParam' || i, CAST(600400020 + i AS TEXT), 'List',
+           'Trending Parameter ' || i, 1, 6, 'TrendParamList', 1 FROM n;
+INSERT INTO DefaultSettings (SettingName, Data)
+    WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 6) SELECT 'DataLogSettings.trendParam' || i, '0' FROM n;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('1.17', 'Trending', -1, 'TrendingView', 'TrendingConfigController');
+
 -- Field overvoltage (generated FieldOVView, the plug-in's FieldOVController): a Mode of Disabled disables its
 -- group's settings; pickups in per unit of the rated field voltage when ThresholdDisplayMode is Per Unit.
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FieldOVView', '', 2, 1, 1);
@@ -2143,6 +2170,20 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewNam
     ('3.19', 'Governor Bias Control', -1, 'GovernorBiasView', '', 'GovernorBiasController'),
     ('3.20', 'PSS Output Limiter', -1, 'PSSOutputView', '', 'PSSOutputController'),
     ('4.11', 'Configurable Protection 1', -1, 'ConfigProtectionView', '1', 'ConfigProtectionController');
+
+-- Voltage matching (generated VMView, the plug-in's VMController): the matching band, whose minimum is the
+-- synchronizer's voltage window while auto-sync is on, and the generator (motor) to bus PT match level the
+-- Synchronizer screen shows too.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('VMView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('VMView', 'VoltageMatching', 'GroupBox', 0, 'Voltage Matching', -1, 'M'),
+    ('VMView', 'VoltageMatching.Band', 'NumericTextBox', 1, 'Band', -1, 'M'),
+    ('VMView', 'VoltageMatching.GentoBusPT', 'NumericTextBox', 2, 'Gen to Bus PT Match Level', -1, 'M');
+UPDATE ObjectDefinitions SET ObjectID = 'VMView_________:Band' WHERE ObjectID = 'DecsControl.SysOptionVolMatchBand';
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('VMView_________:GentoBusPT', 2, 'Synchronizer.GenToBusPTMatch', '300010005', 'Percent', 'Gen to Bus PT Match Level', 1, 6, '', 1);
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
+    ('3.21', 'Voltage Matching', -1, 'VMView', 'VMController');
 
 -- ===================================================================================================
 -- The rest of the metering explorer (generated meter views; the plug-in's meter controllers).
