@@ -1099,20 +1099,25 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
 -- any logic is sent (no PLC code; picture "DEFAULT" = the DefaultLogicData one).
 INSERT INTO AlarmSettings (NodeAddress, Name, BinaryPoint) SELECT '1', Name, BPI FROM AllBinaryPoints WHERE Name = 'LOCAL_CONTACTS_IN1';
 INSERT INTO TargetSettings (NodeAddress, Name, BinaryPoint) SELECT '1', Name, BPI FROM AllBinaryPoints WHERE Name = 'LOCAL_CONTACTS_IN1';
+-- Their screens (017 GridSettingsView with TargetSettingsController / AlarmListSettingsController): a row a binary
+-- point, each cell a state of the column's state key list (OnOffList).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.10', 'Target Settings', 'GridSettingsView', '', 'TargetSettingsController', 0),
+    ('1.11', 'Alarm Settings', 'GridSettingsView', '', 'AlarmListSettingsController', 0);
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('BPI', 'BPI', 'UINT16', '0', '65535', '1', 'NoUnit', 'NoUnit'),
     ('CurvePoint', 'CurvePoint', 'Single', '0', '1000', '0.001', 'NoUnit', 'NoUnit');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
-    ('MinorAlarm.Bpi', 0, 'MinorAlarm.Bpi', '600300000', 'BPI', 'Minor Alarm BPI', 1, 6, '', 0),
-    ('MinorAlarm.State', 0, 'MinorAlarm.State', '600300002', 'List', 'Minor Alarm State', 1, 6, '', 0),
+    ('MinorAlarm.Bpi', 0, 'MinorAlarm.Bpi', '600300002', 'BPI', 'Minor Alarm BPI', 1, 6, '', 0),
+    ('MinorAlarm.State', 0, 'MinorAlarm.State', '600300000', 'List', 'Minor Alarm State', 1, 6, 'OnOffList', 0),
     ('MinorAlarm.QueueBpi', 0, 'MinorAlarm.QueueBpi', '600300005', 'BPI', 'Minor Alarm Queue BPI', 1, 6, '', 0),
     ('MinorAlarm.QueueState', 0, 'MinorAlarm.QueueState', '600300006', 'List', 'Minor Alarm Queue State', 1, 6, '', 0),
-    ('MajorAlarm.Bpi', 0, 'MajorAlarm.Bpi', '600290000', 'BPI', 'Major Alarm BPI', 1, 6, '', 0),
-    ('MajorAlarm.State', 0, 'MajorAlarm.State', '600290002', 'List', 'Major Alarm State', 1, 6, '', 0),
+    ('MajorAlarm.Bpi', 0, 'MajorAlarm.Bpi', '600290002', 'BPI', 'Major Alarm BPI', 1, 6, '', 0),
+    ('MajorAlarm.State', 0, 'MajorAlarm.State', '600290000', 'List', 'Major Alarm State', 1, 6, 'OnOffList', 0),
     ('MajorAlarm.QueueBpi', 0, 'MajorAlarm.QueueBpi', '600290005', 'BPI', 'Major Alarm Queue BPI', 1, 6, '', 0),
     ('MajorAlarm.QueueState', 0, 'MajorAlarm.QueueState', '600290006', 'List', 'Major Alarm Queue State', 1, 6, '', 0),
-    ('Target.Bpi', 0, 'Target.Bpi', '600310000', 'BPI', 'Target BPI', 1, 6, '', 0),
-    ('Target.State', 0, 'Target.State', '600310002', 'List', 'Target State', 1, 6, '', 0),
+    ('Target.Bpi', 0, 'Target.Bpi', '600310002', 'BPI', 'Target BPI', 1, 6, '', 0),
+    ('Target.State', 0, 'Target.State', '600310000', 'List', 'Target State', 1, 6, 'OnOffList', 0),
     ('Target.QueueBpi', 0, 'Target.QueueBpi', '600310005', 'BPI', 'Target Queue BPI', 1, 6, '', 0),
     ('Target.QueueState', 0, 'Target.QueueState', '600310006', 'List', 'Target Queue State', 1, 6, '', 0),
     ('DynamicAlarms.LOCAL_CONTACTS_IN1', 1, 'DynamicAlarms.LOCAL_CONTACTS_IN1', '', 'Text', 'Alarm LOCAL_CONTACTS_IN1', 1, 6, '', 0),

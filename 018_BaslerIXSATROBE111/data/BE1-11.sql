@@ -552,6 +552,13 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DynamicAlarms.IN1', '0,0,0'), ('DynamicAlarms.IN2', '0,0,0'),
     ('DynamicTargets.OUT1', '0'), ('AlarmMinor.QueueState', '0'), ('AlarmMajor.QueueState', '0'), ('AlarmLogic.QueueState', '0'),
     ('Target.QueueState', '0');
+-- Their screens (017 GridSettingsView with TargetSettingsController / AlarmListSettingsController): each cell a state
+-- of the column's state key list, as DECS-250's alarm grid.
+UPDATE ObjectDefinitions SET ListMapping = 'OnOffList' WHERE SettingKey IN ('600300000', '600290000', '600330000', '600310000');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
+    ('1.32', 'Target Settings', 'GridSettingsView', 'TargetSettingsController', 0),
+    ('1.33', 'Alarm Settings', 'GridSettingsView', 'AlarmListSettingsController', 0);
+
 
 -- 51 table curves and thermal curves (AppRules: 017 _51CurveRules / ThermalCurveRules): start-transmission keys, then
 -- 40 point pairs a curve read from / written to one key each; the file keeps each axis as 40 comma-separated values.
