@@ -238,10 +238,10 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 -- The settings the tree's screens show (ObjectID = view name padded to 15 with '_' + suffix + ':' + control).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('PowerSystemView:uiNomFrequency', 2, 'System_Configure.NOM_FREQ', '500200000', 'List', 'Nominal Frequency', 1, 6, 'NomFrequencyList', 1),
-    ('PowerSystemView:uiNomPhaseVoltage', 2, 'RatedValues.NP_V', '500000010', 'Voltage', 'Nominal Phase Voltage', 1, 6, '', 1),
+    ('PowerSystemView:uiNomPhaseVoltage', 2, 'ThreePhaseBus1.Vrated', '500000010', 'Voltage', 'Nominal Phase Voltage', 1, 6, '', 1),
     ('PowerSystemView:uiNomPhaseCurrent1', 2, 'ThreePhaseBus1.Irated', '500000011', 'Current', 'Nominal Phase Current', 1, 6, '', 1),
     ('PowerSystemView:uiNomPhaseCurrent2', 2, 'PhaseCurrConfig2.Rated', '500000012', 'Current', 'Nominal Phase Current 2', 1, 6, '', 1),
-    ('PowerSystemView:uiNomAuxVoltage', 2, 'RatedValues.NVA', '500000110', 'Voltage', 'Nominal Aux Voltage', 1, 6, '', 1),
+    ('PowerSystemView:uiNomAuxVoltage', 2, 'ThreePhaseBus2.Vrated', '500000110', 'Voltage', 'Nominal Aux Voltage', 1, 6, '', 1),
     ('PowerSystemView:uiPhaseRotation', 2, 'System_Configure.PhaseRotation', '500200001', 'List', 'Phase Rotation', 1, 6, 'PhaseRotationList', 1),
     ('PowerSystemView:uiPowerPolarity', 2, 'System_Configure.PowerPolarity', '500200002', 'List', 'Power Direction', 1, 6, 'PowerPolarityList', 1),
     ('PowerSystemView:uiZ1Magnitude', 2, 'LineParameters.Z1Mag', '500300000', 'Impedance', 'Z1 Magnitude', 1, 6, '', 1),
@@ -319,7 +319,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('DeviceInfoView_:DIGroupLangVersion', 2, 'LanguageModuleVersion', '2147549227', 'Text', 'Language Version', 1, 0, '', 1),
     ('DeviceInfoView_:DIGroupLangPartNo', 2, 'LanguageModulePartNum', '2147549228', 'Text', 'Language Part Number', 1, 0, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
-    ('System_Configure.NOM_FREQ', '60'), ('RatedValues.NP_V', '120'), ('ThreePhaseBus1.Irated', '5'), ('PhaseCurrConfig2.Rated', '5'), ('RatedValues.NVA', '120'), ('System_Configure.PhaseRotation', '0'),
+    ('System_Configure.NOM_FREQ', '60'), ('ThreePhaseBus1.Vrated', '120'), ('ThreePhaseBus1.Irated', '5'), ('PhaseCurrConfig2.Rated', '5'), ('ThreePhaseBus2.Vrated', '120'), ('System_Configure.PhaseRotation', '0'),
     ('System_Configure.PowerPolarity', '0'), ('LineParameters.Z1Mag', '8'), ('LineParameters.Z1Angle', '80'), ('LineParameters.Z0Mag', '24'), ('LineParameters.Z0Angle', '80'), ('LineParameters.Length', '100'),
     ('LineParameters.MTZ1Angle', '80'), ('LineParameters.MTZ2Angle', '80'), ('LineParameters.MTZ0Angle', '80'), ('LineParameters.MTZ1Angle2', '80'), ('LineParameters.MTZ2Angle2', '80'), ('LineParameters.MTZ0Angle2', '80'),
     ('ThreePhaseBus1.CtPrimary', '1'), ('System_Configure.GroundCT', '1'), ('PhaseCurrConfig1.Tap', '5'), ('PhaseCurrConfig1.Connection', '0'), ('PhaseCurrConfig2.Ratio', '1'), ('AuxCurrConfig2.Ratio', '1'),
@@ -2030,6 +2030,34 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1.4', 'Fault Records', 'FaultRecordingView', 'FaultRecordingController');
 
+-- Load profile (017's LoadProfileController and MeterLoadProfileController on the domain's ILoadProfileApp; generated
+-- LoadProfileView and MeterLoadProfile): its mode and logging interval (keys not named by the code), the log period
+-- worked out from them (the interval times the device's 4000 records, in days; kept in the file only), and the
+-- download of the device's log as a COMTRADE configuration and data file (file keys 401200003 and 401200004).
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('LoadProfileView:Mode', 2, 'LoadProfile.Mode', '600210002', 'OnOff', 'Load Profile Mode', 1, 6, 'OnOffList', 1),
+    ('LoadProfileView:Interval', 2, 'LoadProfile.Interval', '600210003', 'Minutes', 'Logging Interval', 1, 6, '', 1),
+    ('LoadProfileView:LogPeriod', 1, 'LoadProfile.LogPeriod', '', 'Text', 'Log Period (Days)', 1, 1, '', 0),
+    ('LoadProfileReadConfig', 0, 'LoadProfileReadConfig', '401200003', 'File', 'Load Profile CFG', 1, 0, '', 0),
+    ('LoadProfileReadData', 0, 'LoadProfileReadData', '401200004', 'File', 'Load Profile DAT', 1, 0, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('LoadProfile.Mode', '0'), ('LoadProfile.Interval', '15'), ('LoadProfile.LogPeriod', '41.67'),
+    ('LoadProfileReadConfig', hex('BE1-11,1,1999' || char(13, 10) || '1,1A,0D' || char(13, 10) || '1,IA DEMAND,A,,A,1,0,0,0,65535,1,1,P' || char(13, 10) ||
+        '60' || char(13, 10) || '0' || char(13, 10) || '0,3' || char(13, 10) || '15/01/2026,00:00:00.000000' || char(13, 10) ||
+        '15/01/2026,00:30:00.000000' || char(13, 10) || 'ASCII' || char(13, 10))),
+    ('LoadProfileReadData', hex('1,0,250' || char(13, 10) || '2,900000000,262' || char(13, 10) || '3,1800000000,248' || char(13, 10)));
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('LoadProfileView', '', 1, 1, 0), ('MeterLoadProfile', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('LoadProfileView', 'LoadProfile', 'GroupBox', 0, 'Load Profile', -1, 'M'),
+    ('LoadProfileView', 'LoadProfile.Mode', 'ComboBox', 1, 'Mode', -1, 'M'),
+    ('LoadProfileView', 'LoadProfile.Interval', 'NumericTextBox', 2, 'Logging Interval', -1, 'M'),
+    ('LoadProfileView', 'LoadProfile.LogPeriod', 'ReadOnlyTextBox', 3, 'Log Period (Days)', -1, 'M'),
+    ('MeterLoadProfile', 'LoadProfile', 'GroupBox', 0, 'Load Profile', -1, 'M'),
+    ('MeterLoadProfile', 'LoadProfile.Download', 'Button', 1, 'Download...', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.33', 'Load Profile', 'LoadProfileView', '', 'LoadProfileController', 0);
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.30', 'Load Profile', 'MeterLoadProfile', '', 'MeterLoadProfileController');
+
 -- Differential check record (018 DiffReportController, a metering screen: its MySettings names are the screen's
 -- objects, read from the device when connected, else from the file; 323000003 is the device's active-group flag,
 -- 323000001 the record's validity, read with the live values).
@@ -2232,6 +2260,36 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_86View________:86_2GroupMode', 2, '_86_2.Mode', '608602000', 'List', '86-2 Mode', 1, 6, 'OnOffList', 1),
     ('_101View_______:Mode', 2, '_101.Mode', '610101000', 'List', '101 Mode', 1, 6, 'OnOffList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_86_1.Mode', '0'), ('_86_2.Mode', '0'), ('_101.Mode', '0');
+
+-- Breaker control and virtual switches (metering: the plug-in's designer _101MeteringView and _43View, _101Controller
+-- and _43Controller): select, then operate (101: 1 trip, 2 close; 43: 1 set, 2 reset, 3 pulse), tag and untag
+-- (1 informational, 2 blocking), written to the keys AppCommonKeys names (101: 140000k; 43-n: 120nn0k with nn = 0-4;
+-- k = 1 operate, 2 untag, 3 tag, 4 select). A screen is live only while its mode, read at connect with the 43s'
+-- labels, is on. Its lights are binary points of the live bit field: the 101's trip and close and the tags (each
+-- container's LEDs), and each 43's own state (its button's point).
+INSERT INTO AllBinaryPoints (BPI, Name, Description, DescriptionID, CategoryName, AttributeNames, IMApplicationField) VALUES
+    (53, '_43_1_STATUS', '43 1 STATUS', -1, 'Status', '', ''), (54, '_43_2_STATUS', '43 2 STATUS', -1, 'Status', '', ''),
+    (55, '_43_3_STATUS', '43 3 STATUS', -1, 'Status', '', ''), (56, '_43_4_STATUS', '43 4 STATUS', -1, 'Status', '', ''),
+    (57, '_43_5_STATUS', '43 5 STATUS', -1, 'Status', '', '');
+WITH s(n, sw) AS (VALUES (0, '_43'), (1, '_143'), (2, '_243'), (3, '_343'), (4, '_443'), (-1, '_101')),
+     k(k, cmd) AS (VALUES (1, 'Operate'), (2, 'Untag'), (3, 'Tag'), (4, 'Select'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT sw || '.' || cmd, 0, sw || '.' || cmd, CAST(CASE WHEN n < 0 THEN 1400000 ELSE 1200000 + 100 * n END + k AS TEXT), 'Command',
+        substr(sw, 2) || ' ' || cmd, 0, 6, '', 0 FROM s, k;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 5)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting)
+    SELECT '_43View________:ui' || CASE i WHEN 1 THEN '' ELSE i - 1 END || '43Button', 5, 'AllBitsBitmap', '600160007', 'Bitmap',
+        '43-' || i, 1, 0, '_43_' || i || '_STATUS', 0 FROM n
+    UNION ALL SELECT '_43View________:uiInfoContainer' || i, 5, 'AllBitsBitmap', '600160007', 'Bitmap', '43-' || i || ' Informational Tag', 1, 0, '', 0 FROM n
+    UNION ALL SELECT '_43View________:uiBlockContainer' || i, 5, 'AllBitsBitmap', '600160007', 'Bitmap', '43-' || i || ' Blocking Tag', 1, 0, '', 0 FROM n
+    UNION ALL VALUES ('_101MeteringVie:_101Container', 5, 'AllBitsBitmap', '600160007', 'Bitmap', '101 Trip/Close Status', 1, 0, '', 0),
+        ('_101MeteringVie:uiInfoContainer1', 5, 'AllBitsBitmap', '600160007', 'Bitmap', '101 Informational Tag', 1, 0, '', 0),
+        ('_101MeteringVie:uiBlockContainer1', 5, 'AllBitsBitmap', '600160007', 'Bitmap', '101 Blocking Tag', 1, 0, '', 0);
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName = '_101.Mode' OR SettingName GLOB '_[1-4]43.*' OR SettingName GLOB '_43.*';
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.27', 'Breaker Control', '_101MeteringView', '', '_101Controller'),
+    ('1.28', 'Virtual Switches', '_43View', '', '_43Controller');
 
 -- Modbus register mapping (017 ModbusMappingController on 010 ModbusMappingRules, the domain's IModbusMappingApp; the
 -- style's communication characters enable it): the registers a user may map (ModbusMappingItems, 010 ModbusCollection)
@@ -3896,6 +3954,37 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('1.23.2', 'Current Phasors CT 1 Secondary', 'MeterPhasorView', 'SecC', 'MeterCurrentPhasorController'),
     ('1.23.3', 'Current Phasors CT 2 Primary', 'MeterPhasorView', 'Pr2C', 'MeterCurrentPhasorController'),
     ('1.23.4', 'Current Phasors CT 2 Secondary', 'MeterPhasorView', 'Se2C', 'MeterCurrentPhasorController');
+
+-- Voltage and power phasors (017's designer MeterPhasorView with its MeterPriVoltagePhasorController,
+-- MeterSecVoltagePhasorController and MeterPowerPhasorController; Domain's IMeterPhasorApp names the keys): the phase,
+-- line and sequence voltages of the phase VT, primary (_Pri) and secondary (_Mag), with their angles, the auxiliary
+-- voltage (bus meter 2, phase A), and each phase's and the total watts and vars; full scale from the nominal voltages,
+-- VT ratios and nominal current read live at connect.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
+    ('MeterVoltage', 'MeterVoltage', 'Single', '', '', '', 'Volts', 'Volts'),
+    ('MeterAngle', 'MeterAngle', 'Single', '', '', '', 'Degrees', 'Degrees'),
+    ('MeterPower', 'MeterPower', 'Single', '', '', '', 'Watts', 'None');
+WITH q(nr, q) AS (VALUES (0, 'VA'), (1, 'VB'), (2, 'VC'), (3, 'VAB'), (4, 'VBC'), (5, 'VCA'), (6, 'V1'), (7, 'V2'), (8, '3V0')),
+     p(nr, p) AS (VALUES (0, 'WATTA_AVG'), (1, 'VARA_AVG'), (2, 'WATTB_AVG'), (3, 'VARB_AVG'), (4, 'WATTC_AVG'), (5, 'VARC_AVG'),
+        (6, 'TOTAL_WATTS_METER'), (7, 'TOTAL_VARS_METER')),
+     m(SettingName, SettingKey, ElementAttribute, Description) AS (
+        SELECT 'ThreePhaseBusMeter1.' || q || '_Pri', 410100030 + nr, 'MeterVoltage', q || ' Primary' FROM q
+        UNION ALL SELECT 'ThreePhaseBusMeter1.' || q || '_Mag', 410100040 + nr, 'MeterVoltage', q || ' Secondary' FROM q
+        UNION ALL SELECT 'ThreePhaseBusMeter1.' || q || '_Angle', 410100050 + nr, 'MeterAngle', q || ' Angle' FROM q
+        UNION ALL VALUES ('ThreePhaseBusMeter2.VA_Pri', 410300000, 'MeterVoltage', 'Vx Primary'),
+            ('ThreePhaseBusMeter2.VA_Mag', 410300010, 'MeterVoltage', 'Vx Secondary'), ('ThreePhaseBusMeter2.VA_Angle', 410300020, 'MeterAngle', 'Vx Angle')
+        UNION ALL SELECT 'ThreePhaseBusMeter1.' || p, 410100060 + nr, 'MeterPower', replace(replace(p, '_AVG', ''), '_METER', '') FROM p)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT SettingName, 2, SettingName, CAST(SettingKey AS TEXT), ElementAttribute, Description, 1, 0, '', 0 FROM m;
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, '0', 0, '' FROM ObjectDefinitions WHERE SettingKey GLOB '4101000[3-6]?' OR SettingKey GLOB '4103000?0'
+    UNION ALL SELECT SettingName, Data, 1, '0+' FROM DefaultSettings
+        WHERE SettingName IN ('ThreePhaseBus1.Vrated', 'ThreePhaseBus1.PtPrimary', 'ThreePhaseBus2.Vrated', 'ThreePhaseBus2.PtPrimary');
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.29', 'Voltage and Power Phasors', '', '', ''),
+    ('1.29.1', 'Voltage Phasors Primary', 'MeterPhasorView', 'PriV', 'MeterPriVoltagePhasorController'),
+    ('1.29.2', 'Voltage Phasors Secondary', 'MeterPhasorView', 'SecV', 'MeterSecVoltagePhasorController'),
+    ('1.29.3', 'Power Phasors', 'MeterPhasorView', 'Pwr', 'MeterPowerPhasorController');
 
 -- BESTsrvr status meter (the plug-in's designer MeterBestsrvrView, MeterBestsrvrController): the certificate and key
 -- statuses (valid when the device answers a single NUL) and the two servers' tunnel lights, read live by the names the

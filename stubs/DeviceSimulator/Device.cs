@@ -301,10 +301,13 @@ namespace DeviceSimulator
             if (CommandBits.TryGetValue(key, out effect) && RoleKeys.TryGetValue("AllBitsBitmap", out field))
                 foreach (string[] vp in effect.Split(',').Select(e => e.Split(':')))
                 {
-                    int point = int.Parse(vp[1]);
+                    // A point marked + is only set, one marked - only cleared, by a write of its value (a tag, an untag).
+                    bool match = long.Parse(vp[0]) == value, only = vp[1][0] == '+' || vp[1][0] == '-';
+                    if (only && !match) continue;
+                    int point = int.Parse(vp[1].TrimStart('+', '-'));
                     byte[] bits = GetValue(field) ?? new byte[0];
                     if (bits.Length <= point / 8) Array.Resize(ref bits, point / 8 + 1);
-                    bits[point / 8] = (byte)(long.Parse(vp[0]) == value ? bits[point / 8] | 1 << point % 8 : bits[point / 8] & ~(1 << point % 8));
+                    bits[point / 8] = (byte)(match && vp[1][0] != '-' ? bits[point / 8] | 1 << point % 8 : bits[point / 8] & ~(1 << point % 8));
                     SetValue(field, bits);
                 }
             if (RaiseLower.TryGetValue(key, out effect) && (value == 1 || value == 2))

@@ -31,7 +31,8 @@
 // --self-tune-step-offset (480), the samples of its step. The punts return each --meter-key with a changing value and
 // each --meter-setting (a setting the device meters, e.g. a regulation setpoint) with its value as it stands.
 // A command plays its effect (none by default): a write to a --command-bits KEY sets each POINT of the AllBitsBitmap
-// field whose VALUE it wrote and clears the others (e.g. a mode command lights its mode); a write of 1 to a
+// field whose VALUE it wrote and clears the others (e.g. a mode command lights its mode), a +POINT is only set and a
+// -POINT only cleared by a write of its VALUE (a tag and an untag); a write of 1 to a
 // --raise-lower KEY raises the SETPOINT key's value (a single) by STEP, a write of 2 lowers it.
 // The real-time monitor: a read of the ReadBuffer key (the database's RealTimeMonitor.ReadBuffer, or --key ReadBuffer=K)
 // answers --monitor-samples (24) samples of each graph, a big-endian single per graph in turn, each graph's channel the

@@ -14,7 +14,7 @@ Public Class FaultRecordTests
     End Function
 
     ''' <summary>Picks the folder in the folder dialog and accepts the offered file names, as a user would.</summary>
-    Private Shared Sub AnswerDownloadDialogs(folder As String)
+    Friend Shared Sub AnswerDownloadDialogs(folder As String)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Modal OrElse Not f.Visible Then Continue For
             If f.GetType().Name = "FaultFileNamesView" Then
