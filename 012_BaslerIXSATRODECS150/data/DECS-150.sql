@@ -1022,6 +1022,65 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DataLogSettings.logEnab
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.3', 'Data Log', 'DataLogConfigView', '', 'DataLogConfigController', 0);
 
+-- Data log triggers (generated DataLogLevelTrigView, DataLogLogicTrigView, DataLogModeTrigView; the plug-in's
+-- DataLogLevelTrigController, DataLogLogicTrigController, DataLogModeTrigController), as the DECS-250's: every control
+-- locked while the data logger (401600000) is disabled; the level triggers on the generator quantities, in one group
+-- (this controller words none of them), the logic triggers on the contact inputs and outputs, the mode triggers' combos
+-- in DataLogModeTrigGroup. Beside the setup in the tree's text order.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('ModeTrigList', 0, '0', 'Disabled'), ('ModeTrigList', 1, '1', 'Start'), ('ModeTrigList', 2, '2', 'Stop');
+WITH q(i, txt) AS (VALUES (19, 'Generator Apparent Power'), (20, 'Generator Average Current'), (21, 'Generator Average Voltage'),
+    (22, 'Generator Current Ia'), (23, 'Generator Current Ib'), (24, 'Generator Current Ic'), (25, 'Generator Frequency'),
+    (26, 'Generator Power Factor'), (27, 'Generator Reactive Power'), (28, 'Generator Real Power'), (29, 'Generator Voltage Vab'),
+    (30, 'Generator Voltage Vbc'), (31, 'Generator Voltage Vca'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'DataLogLevelTri:LevelTrigger' || i || 'Enable', 2, 'DataLogLevelTrig.Enable' || i, CAST(710000100 + i AS TEXT), 'OnOff', txt || ' Level Trigger', 1, 6, 'EnableList', 1 FROM q;
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'DataLogLevelTrigView', 'LevelTriggers', 'GroupBox', 0, 'Level Triggers', -1, 'M'
+    UNION ALL SELECT 'DataLogLevelTrigView', 'LevelTriggers.' || substr(ObjectID, 17), 'CheckBox', CAST(SettingKey AS INTEGER) - 710000100, Description, -1, 'M'
+    FROM ObjectDefinitions WHERE ObjectID LIKE 'DataLogLevelTri:%';
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('DataLogModeTrig:DataLogModeTrigAVR', 2, 'DataLogModeTrig.AVR', '710000000', 'List', 'AVR Mode Trigger', 1, 6, 'ModeTrigList', 1),
+    ('DataLogModeTrig:DataLogModeTrigFCR', 2, 'DataLogModeTrig.FCR', '710000001', 'List', 'FCR Mode Trigger', 1, 6, 'ModeTrigList', 1),
+    ('DataLogLogicTri:DataLogLogicInputsInput1', 2, 'DataLogLogicTrig.Input1', '710003101', 'OnOff', 'Logic Trigger Input 1', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicInputsInput2', 2, 'DataLogLogicTrig.Input2', '710003102', 'OnOff', 'Logic Trigger Input 2', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicInputsInput3', 2, 'DataLogLogicTrig.Input3', '710003103', 'OnOff', 'Logic Trigger Input 3', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicInputsInput4', 2, 'DataLogLogicTrig.Input4', '710003104', 'OnOff', 'Logic Trigger Input 4', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicInputsInput5', 2, 'DataLogLogicTrig.Input5', '710003105', 'OnOff', 'Logic Trigger Input 5', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicInputsInput6', 2, 'DataLogLogicTrig.Input6', '710003106', 'OnOff', 'Logic Trigger Input 6', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicInputsInput7', 2, 'DataLogLogicTrig.Input7', '710003107', 'OnOff', 'Logic Trigger Input 7', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicInputsInput8', 2, 'DataLogLogicTrig.Input8', '710003108', 'OnOff', 'Logic Trigger Input 8', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicOutputsOutput1', 2, 'DataLogLogicTrig.Output1', '710003201', 'OnOff', 'Logic Trigger Output 1', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicOutputsOutput2', 2, 'DataLogLogicTrig.Output2', '710003202', 'OnOff', 'Logic Trigger Output 2', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicOutputsWatchdog', 2, 'DataLogLogicTrig.Watchdog', '710003203', 'OnOff', 'Logic Trigger Watchdog', 1, 6, 'EnableList', 1),
+    ('DataLogLogicTri:DataLogLogicOutputsBreakerShunt', 2, 'DataLogLogicTrig.BreakerShunt', '710003204', 'OnOff', 'Logic Trigger Breaker Shunt Trip', 1, 6, 'EnableList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions
+    WHERE ObjectID LIKE 'DataLogLevelTri:%' OR ObjectID LIKE 'DataLogLogicTri:%' OR ObjectID LIKE 'DataLogModeTrig:%';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('DataLogLevelTrigView', '', 1, 1, 1), ('DataLogLogicTrigView', '', 2, 1, 1), ('DataLogModeTrigView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('DataLogLogicTrigView', 'DataLogLogicInputs', 'GroupBox', 100, 'Inputs', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicInputs.DataLogLogicInputsInput1', 'CheckBox', 101, 'Input 1', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicInputs.DataLogLogicInputsInput2', 'CheckBox', 102, 'Input 2', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicInputs.DataLogLogicInputsInput3', 'CheckBox', 103, 'Input 3', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicInputs.DataLogLogicInputsInput4', 'CheckBox', 104, 'Input 4', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicInputs.DataLogLogicInputsInput5', 'CheckBox', 105, 'Input 5', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicInputs.DataLogLogicInputsInput6', 'CheckBox', 106, 'Input 6', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicInputs.DataLogLogicInputsInput7', 'CheckBox', 107, 'Input 7', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicInputs.DataLogLogicInputsInput8', 'CheckBox', 108, 'Input 8', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicOutputs', 'GroupBox', 200, 'Outputs', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicOutputs.DataLogLogicOutputsOutput1', 'CheckBox', 201, 'Output 1', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicOutputs.DataLogLogicOutputsOutput2', 'CheckBox', 202, 'Output 2', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicOutputs.DataLogLogicOutputsWatchdog', 'CheckBox', 203, 'Watchdog', -1, 'M'),
+    ('DataLogLogicTrigView', 'DataLogLogicOutputs.DataLogLogicOutputsBreakerShunt', 'CheckBox', 204, 'Breaker Shunt Trip', -1, 'M'),
+    ('DataLogModeTrigView', 'DataLogModeTrigGroup', 'GroupBox', 0, 'Mode Triggers', -1, 'M'),
+    ('DataLogModeTrigView', 'DataLogModeTrigGroup.DataLogModeTrigAVR', 'ComboBox', 1, 'AVR', -1, 'M'),
+    ('DataLogModeTrigView', 'DataLogModeTrigGroup.DataLogModeTrigFCR', 'ComboBox', 2, 'FCR', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.31', 'Data Log Level Triggers', 'DataLogLevelTrigView', '', 'DataLogLevelTrigController', 0),
+    ('1.32', 'Data Log Logic Triggers', 'DataLogLogicTrigView', '', 'DataLogLogicTrigController', 0),
+    ('1.33', 'Data Log Mode Triggers', 'DataLogModeTrigView', '', 'DataLogModeTrigController', 0);
+
 -- Sequence of events (017 SOEConfigView, the plug-in's SOEConfigController over 017 BaseSOEConfigController): the
 -- points it may record under their headers (SOEFilterList, names of AllBinaryPoints), checked by the bits of the
 -- record mask (bit n = binary point n, the most significant bit of each byte first).
@@ -1071,6 +1130,20 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('3.15', 'PSS Configuration', 'PSSConfigView', '', 'PSSConfigController', 0),
     ('3.16', 'PSS Control', 'PSSControlView', '', 'PSSControlController', 0),
     ('3.17', 'PSS Parameters', 'PSSParaView', '', 'PSSParaController', 0);
+
+-- PSS output limiter (generated PSSOutputView, the plug-in's PSSOutputController, with the PSS parameters' style
+-- check), as the DECS-250's; beside the PSS screens in the tree's text order.
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('PSSOutputView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('PSSOutputView', 'PSSOutputLimit', 'GroupBox', 0, 'Output Limiter', -1, 'M'),
+    ('PSSOutputView', 'PSSOutputLimit.PSSOutputLimitUpper', 'NumericTextBox', 1, 'Upper Limit', -1, 'M'),
+    ('PSSOutputView', 'PSSOutputLimit.PSSOutputLimitLower', 'NumericTextBox', 2, 'Lower Limit', -1, 'M');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('PSSOutputView__:PSSOutputLimitUpper', 2, 'PSSOutput.LimitUpper', '710000810', 'Percent', 'PSS Output Upper Limit', 1, 6, '', 1),
+    ('PSSOutputView__:PSSOutputLimitLower', 2, 'PSSOutput.LimitLower', '710000811', 'Percent', 'PSS Output Lower Limit', 1, 6, '', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PSSOutput.LimitUpper', '10'), ('PSSOutput.LimitLower', '10');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('3.171', 'PSS Output Limiter', 'PSSOutputView', '', 'PSSOutputController', 0);
 
 -- Sync check (25) (generated _25View, the plug-in's _25Controller; 017's over I25App._25EnableList is not used):
 -- Mode Disabled disables the other settings of its group (AppController.ModeChanged).
