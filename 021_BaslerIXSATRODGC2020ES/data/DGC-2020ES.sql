@@ -1084,6 +1084,32 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('1.8', 'System Settings', 'SystemSettingsView', 'SystemSettingsController');
 
 -- ===================================================================================================
+-- Horn and front panel (generated HornConfigurationView, FrontPanelSettingsView; HornConfigurationController, editable
+-- only at NFPA level 0, and FrontPanelSettingsController, the language selection clearing the language module's
+-- version and part number offline, reading them from the device live), as the DGC-2020's. The horn settings are the
+-- system settings' keys above, now on their screen; the language selection a free key of the system range.
+-- ===================================================================================================
+UPDATE ObjectDefinitions SET ObjectID = 'HornConfigurati:HornEnable' WHERE SettingName = 'systemGroup.hornEnable';
+UPDATE ObjectDefinitions SET ObjectID = 'HornConfigurati:NotInAutoHorn' WHERE SettingName = 'systemGroup.notInAutoHorn';
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('LanguageList', 0, '', '0', 'English'), ('LanguageList', 1, '', '1', 'Spanish'), ('LanguageList', 2, '', '2', 'French'),
+    ('LanguageList', 3, '', '3', 'German'), ('LanguageList', 4, '', '4', 'Chinese');
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('FrontPanelSetti:PanelLangSelection', 2, 'frontPanelGroup.languageSelection', '458870', 'List', 'Language Selection', 1, 6, 'LanguageList', 1);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('frontPanelGroup.languageSelection', '0');
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES
+    ('HornConfigurationView', '', 1, 1, 0), ('FrontPanelSettingsView', '', 1, 1, 0);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
+    ('HornConfigurationView', 'Horn', 'GroupBox', 0, 'Horn', -1, 'M', ''),
+    ('HornConfigurationView', 'Horn.HornEnable', 'CheckBox', 1, 'Horn', -1, 'M', ''),
+    ('HornConfigurationView', 'Horn.NotInAutoHorn', 'CheckBox', 2, 'Not In Auto Horn', -1, 'M', ''),
+    ('FrontPanelSettingsView', 'Panel', 'GroupBox', 0, 'Front Panel', -1, 'M', ''),
+    ('FrontPanelSettingsView', 'Panel.PanelLangSelection', 'ComboBox', 1, 'Language Selection', -1, 'M', '');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('1.12', 'Horn Configuration', 'HornConfigurationView', 'HornConfigurationController'),
+    ('1.13', 'Front Panel', 'FrontPanelSettingsView', 'FrontPanelSettingsController');
+
+-- ===================================================================================================
 -- ECU data metering (MeterEcuDataController): the J1939 lamps (0 off, 1 on, 2 slow blink, 3 fast blink), read live
 -- from the device as custom read items (read-only device values, so the device stand-in starts them from
 -- DefaultSettings), and the ECU's oil pressure from the metering punts.
