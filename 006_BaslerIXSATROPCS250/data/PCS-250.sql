@@ -1133,6 +1133,23 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     SELECT 'TableCurve' || i || '.' || c.Part, 1, 'TableCurve' || i || '.' || c.Part, '', 'Text', 'Table Curve ' || i || ' ' || c.Part, 1, 6, 0
     FROM n, (SELECT 'Pickup.X' AS Part UNION ALL SELECT 'Pickup.Y' UNION ALL SELECT 'Reset.X' UNION ALL SELECT 'Reset.Y') c;
 INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' FROM ObjectDefinitions WHERE SettingName GLOB 'TableCurve[0-9].*';
+-- The table curve screens (017 CustomCurve with 017 CustomCurveControllerPickup/Reset, the table number from the
+-- suffix "nP"/"nR"), in a folder beside the 51 elements that draw them; a new file's tables start from five points
+-- inside the domain's ranges (the screens add, move and delete points from there), the unused points 0.
+UPDATE DefaultSettings SET Data = '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' WHERE SettingName GLOB 'TableCurve[1-4].Pickup.X';
+UPDATE DefaultSettings SET Data = '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' WHERE SettingName GLOB 'TableCurve[1-4].Pickup.Y';
+UPDATE DefaultSettings SET Data = '0.1,0.3,0.5,0.7,0.9,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' WHERE SettingName GLOB 'TableCurve[1-4].Reset.X';
+UPDATE DefaultSettings SET Data = '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' WHERE SettingName GLOB 'TableCurve[1-4].Reset.Y';
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('3.7.8', 'Table Curves', '', '', '', 0),
+    ('3.7.8.1', 'Table Curve 1 Pickup', 'CustomCurve', '1P', 'CustomCurveControllerPickup', 0),
+    ('3.7.8.2', 'Table Curve 1 Reset', 'CustomCurve', '1R', 'CustomCurveControllerReset', 0),
+    ('3.7.8.3', 'Table Curve 2 Pickup', 'CustomCurve', '2P', 'CustomCurveControllerPickup', 0),
+    ('3.7.8.4', 'Table Curve 2 Reset', 'CustomCurve', '2R', 'CustomCurveControllerReset', 0),
+    ('3.7.8.5', 'Table Curve 3 Pickup', 'CustomCurve', '3P', 'CustomCurveControllerPickup', 0),
+    ('3.7.8.6', 'Table Curve 3 Reset', 'CustomCurve', '3R', 'CustomCurveControllerReset', 0),
+    ('3.7.8.7', 'Table Curve 4 Pickup', 'CustomCurve', '4P', 'CustomCurveControllerPickup', 0),
+    ('3.7.8.8', 'Table Curve 4 Reset', 'CustomCurve', '4R', 'CustomCurveControllerReset', 0);
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('UINT16Port', 'UINT16Port', 'UINT16', '0', '65535', '1', 'NoUnit', 'NoUnit');
 INSERT INTO DefaultSettings (SettingName, Data) VALUES

@@ -635,6 +635,22 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_51.CConstant1P', '1'), ('_51.NConstant1P', '1.2969'), ('_51.RConstant1P', '0.5'), ('_51.QConstant1P', '0.028');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('2.4', 'Time Overcurrent (51)', '_51View', '_51Controller');
+-- The table curve screens beside it (017 CustomCurve with the plug-in's CustomCurveControllerPickup/Reset, the table
+-- number from the suffix "nP"/"nR"); a new file's tables start from five points inside the domain's ranges (the screens
+-- add, move and delete points from there), the unused points 0.
+UPDATE DefaultSettings SET Data = '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' WHERE SettingName GLOB 'TableCurve[1-4].Pickup.X';
+UPDATE DefaultSettings SET Data = '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' WHERE SettingName GLOB 'TableCurve[1-4].Pickup.Y';
+UPDATE DefaultSettings SET Data = '0.1,0.3,0.5,0.7,0.9,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' WHERE SettingName GLOB 'TableCurve[1-4].Reset.X';
+UPDATE DefaultSettings SET Data = '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' WHERE SettingName GLOB 'TableCurve[1-4].Reset.Y';
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('2.41', 'Table Curve 1 Pickup (51)', 'CustomCurve', '1P', 'CustomCurveControllerPickup'),
+    ('2.42', 'Table Curve 1 Reset (51)', 'CustomCurve', '1R', 'CustomCurveControllerReset'),
+    ('2.43', 'Table Curve 2 Pickup (51)', 'CustomCurve', '2P', 'CustomCurveControllerPickup'),
+    ('2.44', 'Table Curve 2 Reset (51)', 'CustomCurve', '2R', 'CustomCurveControllerReset'),
+    ('2.45', 'Table Curve 3 Pickup (51)', 'CustomCurve', '3P', 'CustomCurveControllerPickup'),
+    ('2.46', 'Table Curve 3 Reset (51)', 'CustomCurve', '3R', 'CustomCurveControllerReset'),
+    ('2.47', 'Table Curve 4 Pickup (51)', 'CustomCurve', '4P', 'CustomCurveControllerPickup'),
+    ('2.48', 'Table Curve 4 Reset (51)', 'CustomCurve', '4R', 'CustomCurveControllerReset');
 
 -- ===================================================================================================
 -- Programmable logic data for 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic

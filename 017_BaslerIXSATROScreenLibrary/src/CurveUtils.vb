@@ -1171,7 +1171,7 @@ Partial Public NotInheritable Class CurveUtils
 	''' message.    
 	''' </summary>
 	''' <remarks></remarks>
-	Public Shared Sub ValidateGrid(ByVal curveInfo As CurveArgs, ByVal previousRowIndex As Integer, ByVal dataGridCurrentRowIndex As Integer)
+	Public Shared Sub ValidateGrid(ByVal curveInfo As CurveArgs, ByRef previousRowIndex As Integer, ByVal dataGridCurrentRowIndex As Integer)
 		With curveInfo
 
 			If curveInfo.IsDeleting = False Then

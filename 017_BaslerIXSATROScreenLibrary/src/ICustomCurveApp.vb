@@ -51,8 +51,8 @@ Public Interface ICustomCurveApp
     OverVoltResetCurve
     UnderVoltPickupCurve
     UnderVoltResetCurve
-    ' 018's ground 51 table, and its names for the tables above (its auxiliary voltage curves are the reset tables).
-    Ground51Curve
+    ' 018's names for the tables above (its ground 51 table and auxiliary voltage curves are the reset tables).
+    Ground51Curve = _51ResetCurve
     OverVoltageAuxiliaryCurve = OverVoltResetCurve
     UnderVoltageAuxiliaryCurve = UnderVoltResetCurve
     Phase51Curve = _51PickupCurve

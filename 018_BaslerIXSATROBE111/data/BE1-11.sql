@@ -624,6 +624,17 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 -- The device's point keys start at 0 (the stand-in starts a key from its default).
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('TableCurve.TripMop', '0'), ('TableCurve.TripTime', '0'), ('TableCurve.ResetMop', '0'),
     ('TableCurve.ResetTime', '0'), ('ThermalCurve.XPoint', '0'), ('ThermalCurve.YPoint', '0');
+-- The 51 table curve screens (017 CustomCurve with the plug-in's CustomCurveControllerPickup/Reset, the table number
+-- from the suffix "nP"/"nR"), after Time Overcurrent (51-9).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.581', 'Table Curve 1 Pickup (51)', 'CustomCurve', '1P', 'CustomCurveControllerPickup', 0),
+    ('2.582', 'Table Curve 1 Reset (51)', 'CustomCurve', '1R', 'CustomCurveControllerReset', 0),
+    ('2.583', 'Table Curve 2 Pickup (51)', 'CustomCurve', '2P', 'CustomCurveControllerPickup', 0),
+    ('2.584', 'Table Curve 2 Reset (51)', 'CustomCurve', '2R', 'CustomCurveControllerReset', 0),
+    ('2.585', 'Table Curve 3 Pickup (51)', 'CustomCurve', '3P', 'CustomCurveControllerPickup', 0),
+    ('2.586', 'Table Curve 3 Reset (51)', 'CustomCurve', '3R', 'CustomCurveControllerReset', 0),
+    ('2.587', 'Table Curve 4 Pickup (51)', 'CustomCurve', '4P', 'CustomCurveControllerPickup', 0),
+    ('2.588', 'Table Curve 4 Reset (51)', 'CustomCurve', '4R', 'CustomCurveControllerReset', 0);
 
 -- Logic (010 CommonKeys.LogicSettings / LogicSettingsPic): the PLC code and its picture as file keys.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('File', 'File', 'FileStream', '', '', '', '');
@@ -1646,6 +1657,27 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('UnderVoltTableCurve4.Pickup.Y', '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
     ('UnderVoltTableCurve4.Reset.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
     ('UnderVoltTableCurve4.Reset.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0');
+-- Their screens (017 CustomCurve; suffix "nUVP"/"nUVR" after Auxiliary Undervoltage (27X-4), "nOVP"/"nOVR" after
+-- Overvoltage (59-4)). The device takes and gives them only from CC 15 (AppRules.AccessSettings); the CC 14 this
+-- database knows keeps them in the settings file.
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.731', 'Table Curve 1 Pickup (27)', 'CustomCurve', '1UVP', 'CustomUnderVoltageCurveControllerPickup', 0),
+    ('2.732', 'Table Curve 1 Reset (27)', 'CustomCurve', '1UVR', 'CustomUnderVoltageCurveControllerReset', 0),
+    ('2.733', 'Table Curve 2 Pickup (27)', 'CustomCurve', '2UVP', 'CustomUnderVoltageCurveControllerPickup', 0),
+    ('2.734', 'Table Curve 2 Reset (27)', 'CustomCurve', '2UVR', 'CustomUnderVoltageCurveControllerReset', 0),
+    ('2.735', 'Table Curve 3 Pickup (27)', 'CustomCurve', '3UVP', 'CustomUnderVoltageCurveControllerPickup', 0),
+    ('2.736', 'Table Curve 3 Reset (27)', 'CustomCurve', '3UVR', 'CustomUnderVoltageCurveControllerReset', 0),
+    ('2.737', 'Table Curve 4 Pickup (27)', 'CustomCurve', '4UVP', 'CustomUnderVoltageCurveControllerPickup', 0),
+    ('2.738', 'Table Curve 4 Reset (27)', 'CustomCurve', '4UVR', 'CustomUnderVoltageCurveControllerReset', 0);
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('2.761', 'Table Curve 1 Pickup (59)', 'CustomCurve', '1OVP', 'CustomOverVoltageCurveControllerPickup', 0),
+    ('2.762', 'Table Curve 1 Reset (59)', 'CustomCurve', '1OVR', 'CustomOverVoltageCurveControllerReset', 0),
+    ('2.763', 'Table Curve 2 Pickup (59)', 'CustomCurve', '2OVP', 'CustomOverVoltageCurveControllerPickup', 0),
+    ('2.764', 'Table Curve 2 Reset (59)', 'CustomCurve', '2OVR', 'CustomOverVoltageCurveControllerReset', 0),
+    ('2.765', 'Table Curve 3 Pickup (59)', 'CustomCurve', '3OVP', 'CustomOverVoltageCurveControllerPickup', 0),
+    ('2.766', 'Table Curve 3 Reset (59)', 'CustomCurve', '3OVR', 'CustomOverVoltageCurveControllerReset', 0),
+    ('2.767', 'Table Curve 4 Pickup (59)', 'CustomCurve', '4OVP', 'CustomOverVoltageCurveControllerPickup', 0),
+    ('2.768', 'Table Curve 4 Reset (59)', 'CustomCurve', '4OVR', 'CustomOverVoltageCurveControllerReset', 0);
 
 -- Transformer setup (018 TransSetupController: winding connections with their IEC vector group, taps entered or
 -- calculated by Domain.CalculateTaps from the rating, the circuits' kV, CT ratios and connections; AppCommonKeys
