@@ -1658,8 +1658,25 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('UnderVoltTableCurve4.Reset.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
     ('UnderVoltTableCurve4.Reset.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0');
 -- Their screens (017 CustomCurve; suffix "nUVP"/"nUVR" after Auxiliary Undervoltage (27X-4), "nOVP"/"nOVR" after
--- Overvoltage (59-4)). The device takes and gives them only from CC 15 (AppRules.AccessSettings); the CC 14 this
--- database knows keeps them in the settings file.
+-- Overvoltage (59-4)), and the keys of their transfers (AppRules: 59 810200-810205, 27 810100-810105; Save Curve sends
+-- through them as the 51 tables do). Upload and Download carry them only from CC 15 (AppRules.AccessSettings); the CC 14
+-- this database knows leaves them to the settings file.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('OverVoltTableCurve.StartInput', 0, 'OverVoltTableCurve.StartInput', '810204', 'Count', 'Overvoltage Start Curve Input', 0, 1, '', 0),
+    ('OverVoltTableCurve.StartOutput', 0, 'OverVoltTableCurve.StartOutput', '810205', 'Count', 'Overvoltage Start Curve Output', 0, 1, '', 0),
+    ('OverVoltTableCurve.TripMop', 0, 'OverVoltTableCurve.TripMop', '810200', 'CurvePoint', 'Overvoltage Pickup Curve Multiple of Pickup', 1, 6, '', 0),
+    ('OverVoltTableCurve.TripTime', 0, 'OverVoltTableCurve.TripTime', '810201', 'CurvePoint', 'Overvoltage Pickup Curve Time', 1, 6, '', 0),
+    ('OverVoltTableCurve.ResetMop', 0, 'OverVoltTableCurve.ResetMop', '810202', 'CurvePoint', 'Overvoltage Reset Curve Multiple of Pickup', 1, 6, '', 0),
+    ('OverVoltTableCurve.ResetTime', 0, 'OverVoltTableCurve.ResetTime', '810203', 'CurvePoint', 'Overvoltage Reset Curve Time', 1, 6, '', 0),
+    ('UnderVoltTableCurve.StartInput', 0, 'UnderVoltTableCurve.StartInput', '810104', 'Count', 'Undervoltage Start Curve Input', 0, 1, '', 0),
+    ('UnderVoltTableCurve.StartOutput', 0, 'UnderVoltTableCurve.StartOutput', '810105', 'Count', 'Undervoltage Start Curve Output', 0, 1, '', 0),
+    ('UnderVoltTableCurve.TripMop', 0, 'UnderVoltTableCurve.TripMop', '810100', 'CurvePoint', 'Undervoltage Pickup Curve Multiple of Pickup', 1, 6, '', 0),
+    ('UnderVoltTableCurve.TripTime', 0, 'UnderVoltTableCurve.TripTime', '810101', 'CurvePoint', 'Undervoltage Pickup Curve Time', 1, 6, '', 0),
+    ('UnderVoltTableCurve.ResetMop', 0, 'UnderVoltTableCurve.ResetMop', '810102', 'CurvePoint', 'Undervoltage Reset Curve Multiple of Pickup', 1, 6, '', 0),
+    ('UnderVoltTableCurve.ResetTime', 0, 'UnderVoltTableCurve.ResetTime', '810103', 'CurvePoint', 'Undervoltage Reset Curve Time', 1, 6, '', 0);
+INSERT INTO DefaultSettings (SettingName, Data) VALUES ('OverVoltTableCurve.TripMop', '0'), ('OverVoltTableCurve.TripTime', '0'),
+    ('OverVoltTableCurve.ResetMop', '0'), ('OverVoltTableCurve.ResetTime', '0'), ('UnderVoltTableCurve.TripMop', '0'),
+    ('UnderVoltTableCurve.TripTime', '0'), ('UnderVoltTableCurve.ResetMop', '0'), ('UnderVoltTableCurve.ResetTime', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.731', 'Table Curve 1 Pickup (27)', 'CustomCurve', '1UVP', 'CustomUnderVoltageCurveControllerPickup', 0),
     ('2.732', 'Table Curve 1 Reset (27)', 'CustomCurve', '1UVR', 'CustomUnderVoltageCurveControllerReset', 0),
