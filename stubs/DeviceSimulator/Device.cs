@@ -144,7 +144,8 @@ namespace DeviceSimulator
         /// start-input key (TableCurve.StartInput, ThermalCurve.StartInput, TableCurve.InputCurve) chooses it, and the
         /// values then written to each of the group's point keys (element attribute CurvePoint) replace, in order, what
         /// that curve kept for the key; after a number is written to the start-output key (StartOutput, OutputCurve) the reads of each point key
-        /// give that curve's values in the order written. A curve never sent, or read past its end, reads as any key.
+        /// give that curve's values in the order written. A table curve never sent gives the database's default of that curve
+        /// (LoadDatabase); any other, or one read past its end, reads as any key.
         /// </summary>
         private readonly Dictionary<uint, string> _curveInputs = new Dictionary<uint, string>(), _curveOutputs = new Dictionary<uint, string>(), _curvePoints = new Dictionary<uint, string>();
         private readonly Dictionary<string, long> _curveIn = new Dictionary<string, long>(), _curveOut = new Dictionary<string, long>();
@@ -543,6 +544,12 @@ namespace DeviceSimulator
                         if (role == "StartOutput" || role == "OutputCurve") _curveOutputs[key] = group;
                         if (row[2] == "CurvePoint") _curvePoints[key] = group;
                         string data;
+                        // A table curve not yet sent holds the file's default of its number (TableCurve.TripMop of curve 2:
+                        // TableCurve2.Pickup.X), as a device holds its curves before any is sent.
+                        int part = row[2] == "CurvePoint" ? Array.IndexOf(CurveRoles, role) : -1;
+                        for (int n = 1; part >= 0 && n <= 9; n++)
+                            if (defaults.TryGetValue(group + n + CurveParts[part], out data))
+                                _curveValues[n + ":" + key] = data.Split(',').Select(v => Encode(v, type)).ToList();
                         if ((tune.TryGetValue(role, out data) || defaults.TryGetValue(name, out data)) && GetValue(key) == null) { SetValue(key, Encode(data, type)); values++; }
                     }
                 }
@@ -551,6 +558,8 @@ namespace DeviceSimulator
             return string.Format("{0}: {1} keys, {2} default values, {3} roles, {4} error codes", path, keys, values, RoleKeys.Count, ErrorCodes.Count);
         }
 
+        private static readonly string[] CurveRoles = { "TripMop", "TripTime", "ResetMop", "ResetTime" },
+            CurveParts = { ".Pickup.X", ".Pickup.Y", ".Reset.X", ".Reset.Y" };
         private static readonly string[] Roles = new[] { "Login", "Logout", "PortAccess", "PortConnection", "Save", "Activate",
             "SelfTuneMode", "VtDataStream", "VrDataStream", "UsbSetBinaryPointMap", "BinaryPoints", "AllBitsBitmap", "ReadBuffer",
             "EthernetAddHigh", "EthernetAddMed", "EthernetAddLow", "EthernetClear",
