@@ -399,17 +399,17 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('AppVersionList', '14'), ('AppVersionInfo', '1.14.00.00.14'), ('AppBuildInfo', '2026-01-15'),
     ('BootVersionInfo', '1.00.00.00.1'), ('AppPartNum', '9424200996'), ('ModelNum', 'BE1-11'),
-    ('SerialNum', 'B0000001'), ('StyleNum', 'BE1-11fF1E1N1P0A0N000'), ('DeviceName', 'BE1-11'),
-    ('StyleNumber.StyleNumber', 'BE1-11fF1E1N1P0A0N000'),
+    ('SerialNum', 'B0000001'), ('StyleNum', 'BE1-11fF1E1N1P1A0E000'), ('DeviceName', 'BE1-11'),
+    ('StyleNumber.StyleNumber', 'BE1-11fF1E1N1P1A0E000'),
     ('StyleNumber.Application', 'F'), ('StyleNumber.PhaseCurrent', '1'), ('StyleNumber.GroundCurrent', 'E'),
     ('StyleNumber.PowerSupply', '1'), ('StyleNumber.RS485', 'N'), ('StyleNumber.Ethernet', '1'), ('StyleNumber.Case', 'P'),
-    ('StyleNumber.AlarmContact', '0'), ('StyleNumber.Option1', 'A'), ('StyleNumber.NetworkConnection', '0'),
-    ('StyleNumber.Option3', 'N'), ('StyleNumber.Option2', '0'), ('StyleNumber.Firmware', '00'),
+    ('StyleNumber.AlarmContact', '1'), ('StyleNumber.Option1', 'A'), ('StyleNumber.NetworkConnection', '0'),
+    ('StyleNumber.Option3', 'E'), ('StyleNumber.Option2', '0'), ('StyleNumber.Firmware', '00'),
     ('BuildConfig', '0'), ('BuildConfig.MOverlayStyle', '0'), ('LanguageModuleVersion', '1.00.00.00.1'), ('LanguageModulePartNum', '9424200997'),
     ('OEMPassword', 'OEM'), ('EngineerPassword', 'ENG');
 
 -- The live collection: the device info read on connect (BaseRules.SaveDeviceInfo writes it here too).
-INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '14'), ('StyleNumber.StyleNumber', 'BE1-11fF1E1N1P0A0N000'),
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '14'), ('StyleNumber.StyleNumber', 'BE1-11fF1E1N1P1A0E000'),
     ('AppVersionInfo', ''), ('AppBuildInfo', ''), ('BootVersionInfo', ''), ('AppPartNum', ''), ('ModelNum', ''), ('SerialNum', ''),
     ('StyleNum', ''), ('LanguageModuleVersion', ''), ('LanguageModulePartNum', '');
 
@@ -494,7 +494,7 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, DescriptionID, CategoryName
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('1', 'General Settings', '', '', 0),
     ('1.1', 'Device Info', 'DeviceInfoView', 'DeviceInfoController', 0),
-    ('1.2', 'Power System', 'PowerSystemView', '', 0),
+    ('1.2', 'Power System', 'PowerSystemView', 'PowerSystemController', 0),
     ('1.3', 'CT/VT Setup', 'CTVTView', 'CTVTController', 0),
     ('1.4', 'Breaker Monitoring', 'BreakerMonitoringView', 'BreakerMonitoringController', 0),
     ('1.5', 'Demands', 'DemandsView', 'DemandsController', 0),
@@ -3914,3 +3914,192 @@ INSERT INTO DefaultRTSettings (SettingName, Data)
     SELECT SettingName, CASE ElementAttribute WHEN 'MeterText' THEN '' ELSE '0' END FROM ObjectDefinitions WHERE ObjectID LIKE 'MeterBestsrvrVi:%';
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.24', 'BESTsrvr', 'MeterBestsrvrView', '', 'MeterBestsrvrController');
+
+-- Security settings (AppSecurity.GetSettingNames, AppCommonKeys; sent and read by Upload/Download Security, the access
+-- levels of the serial port set from USB's before an upload, AppRules.PreAccessSecurityRules): 26 users (name
+-- 600070000+3i, password +1, max access level +2), expiration days 600070120+i, unsecured/secured access levels per port
+-- 600070081+2i / +1, access control 600070119 and 600070147-149, HMI log-in 600070150-151. A new file's first user is A
+-- (password A, administrator), as the device stand-in's log-in.
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
+    ('ExpirationDays', 'ExpirationDays', 'UINT16', '0', '999', '1', 'None');
+WITH RECURSIVE n(i) AS (SELECT 0 UNION ALL SELECT i + 1 FROM n WHERE i < 25)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'Access_Control.UserName' || (i + 1), 4, 'Access_Control.UserName' || (i + 1), CAST(600070000 + 3 * i AS TEXT), 'Text', 'User Name ' || (i + 1), 6, 6, '', 0 FROM n
+    UNION ALL SELECT 'Access_Control.Password' || (i + 1), 4, 'Access_Control.Password' || (i + 1), CAST(600070001 + 3 * i AS TEXT), 'Password', 'Password ' || (i + 1), 6, 6, '', 0 FROM n
+    UNION ALL SELECT 'Access_Control.MaxAccessLevel' || (i + 1), 4, 'Access_Control.MaxAccessLevel' || (i + 1), CAST(600070002 + 3 * i AS TEXT), 'AccessLevel', 'Max Access Level ' || (i + 1), 6, 6, '', 0 FROM n
+    UNION ALL SELECT 'Access_Control.ExpirationDays' || (i + 1), 4, 'Access_Control.ExpirationDays' || (i + 1), CAST(600070120 + i AS TEXT), 'ExpirationDays', 'Expiration Days ' || (i + 1), 6, 6, '', 0 FROM n
+    UNION ALL SELECT 'Access_Control.UnsecuredAccess' || (i + 1), 4, 'Access_Control.UnsecuredAccess' || (i + 1), CAST(600070081 + 2 * i AS TEXT), 'AccessLevel', 'Unsecured Access ' || (i + 1), 6, 6, '', 0 FROM n WHERE i < 15
+    UNION ALL SELECT 'Access_Control.SecuredAccess' || (i + 1), 4, 'Access_Control.SecuredAccess' || (i + 1), CAST(600070082 + 2 * i AS TEXT), 'AccessLevel', 'Secured Access ' || (i + 1), 6, 6, '', 0 FROM n WHERE i < 15
+    UNION ALL SELECT 'Access_Control.AccessControl' || (i + 1), 4, 'Access_Control.AccessControl' || (i + 1),
+        CAST(CASE WHEN i = 0 THEN 600070119 ELSE 600070146 + i END AS TEXT), 'OnOff', 'Access Control ' || (i + 1), 6, 6, 'OnOffList', 0 FROM n WHERE i < 4
+    UNION ALL SELECT 'Access_Control.HMILoginRequired' || (i + 1), 4, 'Access_Control.HMILoginRequired' || (i + 1), CAST(600070150 + i AS TEXT), 'OnOff', 'HMI Log-in Required ' || (i + 1), 6, 6, 'OnOffList', 0 FROM n WHERE i < 2;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, CASE SettingName WHEN 'Access_Control.UserName1' THEN 'A' WHEN 'Access_Control.Password1' THEN 'A'
+        WHEN 'Access_Control.MaxAccessLevel1' THEN '6' ELSE CASE WHEN ElementAttribute IN ('Text', 'Password') THEN '' ELSE '0' END END
+    FROM ObjectDefinitions WHERE SettingName LIKE 'Access_Control.%';
+-- The serial port's access levels, set in the live collection before a security upload.
+INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('Access_Control.UnsecuredAccess2', '0'), ('Access_Control.SecuredAccess2', '0');
+
+-- BESTsrvr remote access (generated BestsrvrView, the plug-in's BestsrvrController): central log-in through the
+-- BESTsrvr servers, their addresses and ports, the time-out, the cached log-in and its time (open only with a cached
+-- log-in), and the server role name of each access level. Security settings (AppCommonKeys.BestsrvrKeys, read and
+-- sent by Download/Upload Security from CC 14, AppSecurity.GetSettingNames), editable only by an administrator off line.
+INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
+    ('BestsrvrLoginList', 0, '0', 'Disabled'), ('BestsrvrLoginList', 1, '1', 'Enabled');
+WITH s(ctl, n, k, e, l, d) AS (VALUES
+        ('AuthEnable', 'AuthEnable', '600070152', 'OnOff', 'OnOffList', 'BESTsrvr Authentication'),
+        ('Server1GroupIp', 'Server1Ip', '600070153', 'IPAddress', '', 'Server 1 IP Address'),
+        ('Server1GroupPort', 'Server1Port', '600070154', 'Port', '', 'Server 1 Port'),
+        ('Server2GroupIp', 'Server2Ip', '600070155', 'IPAddress', '', 'Server 2 IP Address'),
+        ('Server2GroupPort', 'Server2Port', '600070156', 'Port', '', 'Server 2 Port'),
+        ('Timeout', 'Timeout', '600070157', 'AccessTimeout', '', 'Server Time-out'),
+        ('Login', 'CachedLogin', '600070158', 'OnOff', 'BestsrvrLoginList', 'Cached Log-in'),
+        ('Time', 'CachedLoginTime', '600070159', 'Minutes', '', 'Cached Log-in Time'),
+        ('Read', 'ReadRole', '600070160', 'Text', '', 'Read Access Role'),
+        ('Control', 'ControlRole', '600070161', 'Text', '', 'Control Access Role'),
+        ('Operator', 'OperatorRole', '600070162', 'Text', '', 'Operator Access Role'),
+        ('Setting', 'SettingRole', '600070163', 'Text', '', 'Setting Access Role'),
+        ('Design', 'DesignRole', '600070164', 'Text', '', 'Design Access Role'),
+        ('Administrator', 'AdministratorRole', '600240603', 'Text', '', 'Administrator Access Role'))
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'BestsrvrView___:' || ctl, 4, 'Bestsrvr.' || n, k, e, d, 6, 6, l, 0 FROM s;
+WITH s(n, v) AS (VALUES ('AuthEnable', '0'), ('Server1Ip', '0'), ('Server1Port', '0'), ('Server2Ip', '0'), ('Server2Port', '0'),
+        ('Timeout', '30'), ('CachedLogin', '0'), ('CachedLoginTime', '10'), ('ReadRole', 'READ'), ('ControlRole', 'CONTROL'),
+        ('OperatorRole', 'OPERATOR'), ('SettingRole', 'SETTING'), ('DesignRole', 'DESIGN'), ('AdministratorRole', 'ADMINISTRATOR'))
+INSERT INTO DefaultSettings (SettingName, Data) SELECT 'Bestsrvr.' || n, v FROM s;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BestsrvrView', '', 2, 1, 1);
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
+    ('BestsrvrView', 'EnableGroup', 'GroupBox', 0, 'BESTsrvr Remote Access', -1, 'M'),
+    ('BestsrvrView', 'EnableGroup.AuthEnable', 'ComboBox', 1, 'Authentication', -1, 'M'),
+    ('BestsrvrView', 'EnableGroup.Server1GroupIpLabel', 'Label', 2, 'Server 1 IP Address', -1, 'M'),
+    ('BestsrvrView', 'EnableGroup.Server1GroupIp', 'IpAddressControl', 3, 'Server 1 IP Address', -1, 'M'),
+    ('BestsrvrView', 'EnableGroup.Server1GroupPort', 'NumericTextBox', 4, 'Server 1 Port', -1, 'M'),
+    ('BestsrvrView', 'EnableGroup.Server2GroupIpLabel', 'Label', 5, 'Server 2 IP Address', -1, 'M'),
+    ('BestsrvrView', 'EnableGroup.Server2GroupIp', 'IpAddressControl', 6, 'Server 2 IP Address', -1, 'M'),
+    ('BestsrvrView', 'EnableGroup.Server2GroupPort', 'NumericTextBox', 7, 'Server 2 Port', -1, 'M'),
+    ('BestsrvrView', 'EnableGroup.Timeout', 'NumericTextBox', 8, 'Time-out (s)', -1, 'M'),
+    ('BestsrvrView', 'EnableGroup.Login', 'ComboBox', 9, 'Cached Log-in', -1, 'M'),
+    ('BestsrvrView', 'EnableGroup.Time', 'NumericTextBox', 10, 'Cached Log-in Time', -1, 'M'),
+    ('BestsrvrView', 'AccessGroup', 'GroupBox', 11, 'Access Level Roles', -1, 'M'),
+    ('BestsrvrView', 'AccessGroup.Read', 'TextBox', 12, 'Read', -1, 'M'),
+    ('BestsrvrView', 'AccessGroup.Control', 'TextBox', 13, 'Control', -1, 'M'),
+    ('BestsrvrView', 'AccessGroup.Operator', 'TextBox', 14, 'Operator', -1, 'M'),
+    ('BestsrvrView', 'AccessGroup.Setting', 'TextBox', 15, 'Setting', -1, 'M'),
+    ('BestsrvrView', 'AccessGroup.Design', 'TextBox', 16, 'Design', -1, 'M'),
+    ('BestsrvrView', 'AccessGroup.Administrator', 'TextBox', 17, 'Administrator', -1, 'M');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups, PrintScreen) VALUES
+    ('1.29', 'BESTsrvr', 'BestsrvrView', '', 'BestsrvrController', 0, 0);
+
+-- Style number (017's designer StyleNumber, the plug-in's StyleNumberController): a part a character of the style after
+-- "BE1-11" and its family letter (StyleIndex counts from character 7, StyleNumberController.StyleNumberFirstIndex); the
+-- parts are the categories of BE1_11StyleCategory, their options the members of BE1_11Style (Category_Identifier); an
+-- option marked hidden there has its identifier after "*" (kept in the style, not offered).
+INSERT INTO StyleChart (ID, OptionName, OptionText, StyleIndex, PartLength, SettingAndListMapping) VALUES
+    (1, 'Application', 'Application', 0, 1, 'StyleNumber.Application'),
+    (2, 'PhaseCT', 'Phase Current Inputs', 1, 1, 'StyleNumber.PhaseCurrent'),
+    (3, 'GroundCT', 'Ground Current Inputs', 2, 1, 'StyleNumber.GroundCurrent'),
+    (4, 'PowerSupply', 'Power Supply', 3, 1, 'StyleNumber.PowerSupply'),
+    (5, 'RS485Port', 'RS-485 Port Protocol', 4, 1, 'StyleNumber.RS485'),
+    (6, 'Ethernet', 'Ethernet Protocol', 5, 1, 'StyleNumber.Ethernet'),
+    (7, 'Case', 'Case', 6, 1, 'StyleNumber.Case'),
+    (8, 'AlarmContact', 'Contact I/O', 7, 1, 'StyleNumber.AlarmContact'),
+    (9, 'Option1', 'Option 1', 8, 1, 'StyleNumber.Option1'),
+    (10, 'NetworkConn', 'Network Connection', 9, 1, 'StyleNumber.NetworkConnection'),
+    (11, 'Option3', 'Language', 10, 1, 'StyleNumber.Option3'),
+    (12, 'Option2', 'Option 2', 11, 1, 'StyleNumber.Option2'),
+    (13, 'Firmware', 'Firmware', 12, 2, 'StyleNumber.Firmware');
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('StyleNumber.Application', 0, 'F', 'F', 'Feeder'), ('StyleNumber.Application', 1, 'I', 'I', 'Intertie'),
+    ('StyleNumber.Application', 2, 'G', 'G', 'Generator'), ('StyleNumber.Application', 3, 'T', 'T', 'Transformer'),
+    ('StyleNumber.Application', 4, 'M', 'M', 'Motor'),
+    ('StyleNumber.PhaseCurrent', 0, '5', '5', 'CT 1: 5 A Nominal, CT 2: N/A'),
+    ('StyleNumber.PhaseCurrent', 1, '6', '6', 'CT 1: 5 A Nominal, CT 2: 5 A Nominal'),
+    ('StyleNumber.PhaseCurrent', 2, '1', '1', 'CT 1: 1 A Nominal, CT 2: N/A'),
+    ('StyleNumber.PhaseCurrent', 3, '2', '2', 'CT 1: 1 A Nominal, CT 2: 1 A Nominal'),
+    ('StyleNumber.GroundCurrent', 0, 'A', 'A', 'CT 1: 5 A Nominal, CT 2: N/A'),
+    ('StyleNumber.GroundCurrent', 1, 'B', 'B', 'CT 1: 1 A Nominal, CT 2: N/A'),
+    ('StyleNumber.GroundCurrent', 2, 'C', 'C', 'CT 1: 0.175 A SEF, CT 2: N/A'),
+    ('StyleNumber.GroundCurrent', 3, 'D', 'D', 'CT 1: 5 A Nominal, CT 2: Nominal'),
+    ('StyleNumber.GroundCurrent', 4, 'E', 'E', 'CT 1: 1 A Nominal, CT 2: 1 A Nominal'),
+    ('StyleNumber.GroundCurrent', 5, 'F', 'F', 'CT 1: 0.175 A SEF, CT 2: 5 A Nominal'),
+    ('StyleNumber.GroundCurrent', 6, 'G', 'G', 'CT 1: 0.175 A SEF, CT 2: 1 A Nominal'),
+    ('StyleNumber.PowerSupply', 0, '1', '1', '48/125 V'), ('StyleNumber.PowerSupply', 1, '2', '2', '125/250 V'),
+    ('StyleNumber.PowerSupply', 2, '3', '3', '24 Vdc'),
+    ('StyleNumber.RS485', 0, 'N', 'N', 'None'), ('StyleNumber.RS485', 1, 'M', 'M', 'Modbus'), ('StyleNumber.RS485', 2, 'D', 'D', 'DNP 3.0'),
+    ('StyleNumber.Ethernet', 0, '0', '0', 'No Ethernet'), ('StyleNumber.Ethernet', 1, '1', '1', 'BESTNet Only'),
+    ('StyleNumber.Ethernet', 2, '2', '2', 'Modbus TCP with BESTNet Plus'), ('StyleNumber.Ethernet', 3, '3', '3', 'DNP 3.0 with BESTNet Plus'),
+    ('StyleNumber.Ethernet', 4, '4', '4', 'Modbus TCP and DNP 3.0 with BESTNet Plus'), ('StyleNumber.Ethernet', 5, '5', '5', 'IEC 61850'),
+    ('StyleNumber.Ethernet', 6, '*6', '6', 'DNP and IEC 61850'),
+    ('StyleNumber.Case', 0, 'H', 'H', 'Rack Mount'), ('StyleNumber.Case', 1, 'P', 'P', 'Panel Mount'),
+    ('StyleNumber.Case', 2, 'J', 'J', 'Vertical Mount'),
+    ('StyleNumber.AlarmContact', 0, '1', '1', 'Normally Open'), ('StyleNumber.AlarmContact', 1, '2', '2', 'Normally Closed'),
+    ('StyleNumber.AlarmContact', 2, '3', '3', 'Normally Open, 10 Inputs'), ('StyleNumber.AlarmContact', 3, '4', '4', 'Normally Closed, 10 Inputs'),
+    ('StyleNumber.Option1', 0, 'N', 'N', 'None'), ('StyleNumber.Option1', 1, 'D', 'D', 'Directional Power'),
+    ('StyleNumber.Option1', 2, 'P', 'P', 'Phase Differential'), ('StyleNumber.Option1', 3, 'S', 'S', 'Synchronizer'),
+    ('StyleNumber.Option1', 4, 'T', 'T', 'Synchronizer and Differential'),
+    ('StyleNumber.Option1', 5, 'E', 'E', 'Loss of Excitation (Reverse Var Based)'),
+    ('StyleNumber.Option1', 6, 'U', 'U', 'Phase Differential and Loss of Excitation (Reverse Var Based)'),
+    ('StyleNumber.Option1', 7, 'A', 'A', 'Enhanced Feeder'), ('StyleNumber.Option1', 8, 'B', 'B', 'Enhanced Transformer'),
+    ('StyleNumber.NetworkConnection', 0, '0', '0', 'Copper'), ('StyleNumber.NetworkConnection', 1, '1', '1', 'Fiber'),
+    ('StyleNumber.Option3', 0, '*E', 'E', 'English'),
+    ('StyleNumber.Option2', 0, '0', '0', 'None'), ('StyleNumber.Option2', 1, '*A', 'A', 'A'), ('StyleNumber.Option2', 2, '*B', 'B', 'B'),
+    ('StyleNumber.Option2', 3, 'C', 'C', 'Conformal Coating'), ('StyleNumber.Option2', 4, '*D', 'D', 'D'),
+    ('StyleNumber.Option2', 5, '*E', 'E', 'E'), ('StyleNumber.Option2', 6, '*F', 'F', 'F'),
+    ('StyleNumber.Firmware', 0, '00', '00', 'Latest Release'), ('StyleNumber.Firmware', 1, '*02', '02', 'Factory Debugging');
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
+    ('1.30', 'Style Number', 'StyleNumber', '', 'StyleNumberController', 0);
+
+-- Contact outputs meter (generated MeterOutputs, the plug-in's MeterOutputsController over 017's): a row per output (OUTA,
+-- then OUT1-OUT8: its name, live label, LED on its binary point from AppCommonBinaryPoints.OutputBits, on/off label), the
+-- LEDs on the live bit field; the expansion outputs (rows 7-9) shown blank and shut. The on and off labels
+-- (AppCommonKeys.OutputOnLabels/OutputOffLabels) are device settings read live at connect.
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 9),
+     k(SettingName, SettingKey, Description) AS (
+        SELECT 'ContactOutputs.OnLabel' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END,
+            CAST(CASE WHEN i = 1 THEN 600390036 WHEN i <= 6 THEN 600390029 + i ELSE 600390100 + i END AS TEXT),
+            'Output ' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END || ' Energized Label' FROM n
+        UNION ALL SELECT 'ContactOutputs.OffLabel' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END,
+            CAST(CASE WHEN i = 1 THEN 600390046 WHEN i <= 6 THEN 600390039 + i ELSE 600390112 + i END AS TEXT),
+            'Output ' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END || ' De-Energized Label' FROM n)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT SettingName, 2, SettingName, SettingKey, 'Text', Description, 1, 6, '', 1 FROM k;
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 9)
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT 'ContactOutputs.OnLabel' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END, 'CLOSED' FROM n
+    UNION ALL SELECT 'ContactOutputs.OffLabel' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END, 'OPEN' FROM n;
+INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
+    SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'ContactOutputs.O%Label%';
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('MeterOutputs___:LedContainer', 5, 'AllBitsBitmap', '600160007', 'Bitmap', 'Contact Outputs', 1, 0, '', 0);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterOutputs', 'meter', 0, 0, 0);
+WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 9)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterOutputs', 'HeaderStaticLabel', 'Label', 0, 'Physical Output', -1, 'M'
+    UNION ALL SELECT 'MeterOutputs', 'HeaderLabel', 'Label', 1, 'Output Label', -1, 'M'
+    UNION ALL SELECT 'MeterOutputs', 'HeaderStatus', 'Label', 2, '', -1, 'M'
+    UNION ALL SELECT 'MeterOutputs', 'HeaderStateLabel', 'Label', 3, 'Status', -1, 'M'
+    UNION ALL SELECT 'MeterOutputs', 'Output' || i || 'StaticLabel', 'Label', 4 * i, 'Output ' || CASE WHEN i = 1 THEN 'A' ELSE i - 1 END, -1, 'M' FROM n
+    UNION ALL SELECT 'MeterOutputs', 'Output' || i || 'Label', 'Label', 4 * i + 1, '', -1, 'M' FROM n
+    UNION ALL SELECT 'MeterOutputs', 'Output' || i || 'Status', 'LED', 4 * i + 2, '', -1, 'M' FROM n
+    UNION ALL SELECT 'MeterOutputs', 'Output' || i || 'StateLabel', 'Label', 4 * i + 3, '', -1, 'M' FROM n;
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.1.8', 'Contact Outputs', 'MeterOutputs', '', 'MeterOutputsController');
+
+-- Event log and security log (017's designer ReportView, the plug-in's ReportController by suffix: SOE the event log, SL
+-- the security log, an administrator's): each read from the device's report file, cleared with its reset command.
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
+    ('EventLog.ReadAll', 0, 'EventLog.ReadAll', '401000001', 'File', 'Event Log', 1, 0, '', 0),
+    ('EventLog.Reset', 0, 'EventLog.Reset', '401000006', 'Command', 'Reset Event Log', 0, 6, '', 0),
+    ('SecurityLog.ReadAll', 0, 'SecurityLog.ReadAll', '600200000', 'File', 'Security Log', 1, 0, '', 0),
+    ('SecurityLog.Reset', 0, 'SecurityLog.Reset', '600200001', 'Command', 'Reset Security Log', 0, 6, '', 0);
+-- The device's logs, as their screens read them (the device stand-in answers with them; a file key holds the hex of its
+-- text): a header row, then one row an event, comma-separated (ReportController.UpdateListViewDisplay); the event log's
+-- date first and its device ID third, the security log's date fourth (ReportController.InitReportSettings).
+INSERT INTO DefaultSettings (SettingName, Data) VALUES
+    ('EventLog.ReadAll', hex('DATE,TIME,DEVICE ID,EVENT' || char(13, 10) || '01/15/26,08:00:00.000,BE1-11,52 CLOSED' || char(13, 10) ||
+        '01/15/26,12:30:00.000,BE1-11,51-1 TRIP' || char(13, 10) || '01/15/26,12:30:00.050,BE1-11,52 OPEN' || char(13, 10))),
+    ('SecurityLog.ReadAll', hex('NUM,USER,PORT,DATE,TIME,EVENT' || char(13, 10) || '1,A,ETHERNET,01/15/26,07:55:00,LOGIN' || char(13, 10) ||
+        '2,A,ETHERNET,01/15/26,07:58:00,SETTINGS CHANGED' || char(13, 10) || '3,A,ETHERNET,01/15/26,08:05:00,LOGOUT' || char(13, 10)));
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
+    ('1.25', 'Event Log', 'ReportView', 'SOE', 'ReportController'),
+    ('1.26', 'Security Log', 'ReportView', 'SL', 'ReportController');

@@ -51,8 +51,8 @@ Public Class PowerSystemController
     End Sub
 
     Protected Overrides Function FunctionDisabledCheck() As Boolean
-        ' this is required to get the Three Phase Sensing part of the screen if there is no 2nd set of CTs.
-        Return Not FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.eThreePhaseSensing)
+        ' The screen is shut only when the style disables three-phase sensing.
+        Return FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.eThreePhaseSensing)
     End Function
 
 
