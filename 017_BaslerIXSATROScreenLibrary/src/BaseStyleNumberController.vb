@@ -766,7 +766,7 @@ Public MustInherit Class BaseStyleNumberController
             _view.uiStyleOptionsPanel.Controls.Add(labelDisplay, 1, rowNumber)
 
             Dim optionPanelName As String = String.Format("{0}_Panel", styleItem.OptionName)
-            Dim pnlOptions As New FlowLayoutPanel() With {.Name = optionPanelName, .FlowDirection = FlowDirection.TopDown, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink, .Padding = New Padding(0), .Margin = New Padding(0, 3, 0, 0)}
+            Dim pnlOptions As New FlowLayoutPanel() With {.Name = optionPanelName, .FlowDirection = FlowDirection.TopDown, .WrapContents = False, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink, .Padding = New Padding(0), .Margin = New Padding(0, 3, 0, 0)}
             For Each [option] As StyleChartOptionsItem In styleItem.Options
                 InsertOptionItem([option], styleItem.OptionName, pnlOptions)
             Next

@@ -3967,7 +3967,7 @@ WITH s(n, v) AS (VALUES ('AuthEnable', '0'), ('Server1Ip', '0'), ('Server1Port',
         ('Timeout', '30'), ('CachedLogin', '0'), ('CachedLoginTime', '10'), ('ReadRole', 'READ'), ('ControlRole', 'CONTROL'),
         ('OperatorRole', 'OPERATOR'), ('SettingRole', 'SETTING'), ('DesignRole', 'DESIGN'), ('AdministratorRole', 'ADMINISTRATOR'))
 INSERT INTO DefaultSettings (SettingName, Data) SELECT 'Bestsrvr.' || n, v FROM s;
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BestsrvrView', '', 2, 1, 1);
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('BestsrvrView', '', 1000, 420, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('BestsrvrView', 'EnableGroup', 'GroupBox', 0, 'BESTsrvr Remote Access', -1, 'M'),
     ('BestsrvrView', 'EnableGroup.AuthEnable', 'ComboBox', 1, 'Authentication', -1, 'M'),
