@@ -3943,7 +3943,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('Access_Control.Unsecu
 -- BESTsrvr remote access (generated BestsrvrView, the plug-in's BestsrvrController): central log-in through the
 -- BESTsrvr servers, their addresses and ports, the time-out, the cached log-in and its time (open only with a cached
 -- log-in), and the server role name of each access level. Security settings (AppCommonKeys.BestsrvrKeys, read and
--- sent by Download/Upload Security from CC 14, AppSecurity.GetSettingNames), editable only by an administrator off line.
+-- sent by Download/Upload Security from CC 14, AppSecurity.GetSettingNames), editable by an administrator when not live.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('BestsrvrLoginList', 0, '0', 'Disabled'), ('BestsrvrLoginList', 1, '1', 'Enabled');
 WITH s(ctl, n, k, e, l, d) AS (VALUES
