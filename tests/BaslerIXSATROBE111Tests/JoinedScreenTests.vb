@@ -155,6 +155,7 @@ Public Class JoinedScreenTests
                     Dim report = FaultRecordTests.OpenMeter(domain, item.Item1)
                     Assert.IsType(Of ReportController)(report)
                     Dim list = Find(Of ListView)(report, "uiSoeList")
+                    ' The security log is not read as it opens: Refresh reads it, after an administrator's log-in.
                     If list.Items.Count = 0 Then Click(Find(Of Control)(report, "uiRefresh"))
                     Assert.True(WaitFor(Function() list.Items.Count = 3), item.Item1 & ": " & String.Join(" | ", closer.Texts))
                     Assert.Contains(item.Item2, list.Items.Cast(Of ListViewItem)().SelectMany(Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem)()).Select(Function(c) c.Text))
