@@ -1250,6 +1250,97 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('3.4', 'Demand Start/Stop', 'DemandStartView', 'DemandStartStopController'),
     ('3.5', 'Generator Sequencing', 'GenSeqView', 'GenSeqController');
 
+-- The other bias screens of CC >= 6 (BiasGenerator.vb; generated views, one container per group of the code, a nested
+-- container where the code enables one as a whole). The var/PF controller selection (600910078, 0 var, 1 PF) sits on
+-- the AVR output panel beside the output type (AppCommonKeys "Generator Panel"): the PF screen is live for 1, the var
+-- screen for 0, each setpoint or analog group by its source. The var/PF and speed loop gains and the kW gains follow
+-- the output type (continuous), load anticipation its enable. Settings the CC <= 5 screens hold keep their keys.
+CREATE TEMP TABLE bias (V TEXT, Grp TEXT, Ctl TEXT, T TEXT, S TEXT, K TEXT, EA TEXT, L TEXT, D TEXT, Txt TEXT);
+INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES
+    ('VarPfModeList', 0, '', '0', 'Var Control'), ('VarPfModeList', 1, '', '1', 'Power Factor Control');
+INSERT INTO bias VALUES
+    ('AvrOutputView', 'Panel', 'PanelVarPfControlMode', '', 'AvrOutput.VarPfControlMode', '600910078', 'List', 'VarPfModeList', '0', 'Var/PF Controller'),
+    ('AvrPfBiasView', 'Pf', 'PfSource', '', 'AvrBias.PfSource', '600913013', 'List', 'BrkBaseLoadSourceList', '0', 'Setpoint Source'),
+    ('AvrPfBiasView', 'Pf', 'PfSetpoint_', 'GroupBox', NULL, NULL, NULL, '', NULL, 'Setpoint'),
+    ('AvrPfBiasView', 'PfSetpoint_', 'PfSetpoint_Pnl_Setpoint', '', 'AvrBias.PfSetpoint', '600913010', 'BrkPfCode', '', NULL, 'PF Setpoint'),
+    ('AvrPfBiasView', 'PfSetpoint_', 'PfSetpoint_Pnl_SetpointMin', '', 'AvrBias.PfSetpointMin', '600913014', 'BrkPfCode', '', '180', 'Minimum Setpoint'),
+    ('AvrPfBiasView', 'PfSetpoint_', 'PfSetpoint_Pnl_SetpointMax', '', 'AvrBias.PfSetpointMax', '600913015', 'BrkPfCode', '', '220', 'Maximum Setpoint'),
+    ('AvrPfBiasView', 'Pf', 'PfAnalog', 'GroupBox', NULL, NULL, NULL, '', NULL, 'Analog Input'),
+    ('AvrPfBiasView', 'PfAnalog', 'PfAnalogMax', '', 'AvrBias.PfAnalogMax', '600913011', 'BrkPfCode', '', NULL, 'Analog Maximum PF'),
+    ('AvrPfBiasView', 'PfAnalog', 'PfAnalogMin', '', 'AvrBias.PfAnalogMin', '600913012', 'BrkPfCode', '', NULL, 'Analog Minimum PF'),
+    ('AvrVarBiasView', 'Var', 'VarSource', '', 'AvrBias.VarSource', '600913021', 'List', 'BrkBaseLoadSourceList', '0', 'Setpoint Source'),
+    ('AvrVarBiasView', 'Var', 'VarSetpoint_', 'GroupBox', NULL, NULL, NULL, '', NULL, 'Setpoint'),
+    ('AvrVarBiasView', 'VarSetpoint_', 'VarSetpoint_Pnl_Setpoint', '', 'AvrBias.VarSetpoint', '600913022', 'BiasPercent', '', '0', 'Var Setpoint (% of rated)'),
+    ('AvrVarBiasView', 'Var', 'VarAnalog', 'GroupBox', NULL, NULL, NULL, '', NULL, 'Analog Input'),
+    ('AvrVarBiasView', 'VarAnalog', 'VarAnalogMax', '', 'AvrBias.VarAnalogMax', '600913023', 'BiasPercent', '', '100', 'Analog Maximum Var'),
+    ('AvrVarBiasView', 'VarAnalog', 'VarAnalogMin', '', 'AvrBias.VarAnalogMin', '600913024', 'BiasPercent', '', '0', 'Analog Minimum Var'),
+    ('AvrVarPfView', 'Gains', 'Ki', '', 'AvrBias.kVarKi', '600913000', 'BiasGain', '', NULL, 'Integral Gain (Ki)'),
+    ('AvrVarPfView', 'Gains', 'Kd', '', 'AvrBias.kVarKd', '600913001', 'BiasGain', '', NULL, 'Derivative Gain (Kd)'),
+    ('AvrVarPfView', 'Gains', 'Td', '', 'AvrBias.kVarTd', '600913002', 'BiasGain', '', NULL, 'Derivative Filter (Td)'),
+    ('AvrVarPfView', 'Gains', 'Kg', '', 'AvrBias.kVarKg', '600913003', 'BiasGain', '', NULL, 'Loop Gain (Kg)'),
+    ('AvrVarPfView', 'Gains', 'ParToMainsGain', '', 'AvrBias.KvarParToMainsGain', '600913004', 'BiasGain', '', NULL, 'Parallel to Mains Gain'),
+    ('GovSpeedView', 'Loop', 'LoopSpeedTrim', '', 'GovBias.SpeedTrim', '600914000', 'List', 'OnOffList', NULL, 'Speed Trim'),
+    ('GovSpeedView', 'Loop', 'LoopKi', '', 'GovBias.Ki', '600914001', 'BiasGain', '', NULL, 'Integral Gain (Ki)'),
+    ('GovSpeedView', 'Loop', 'LoopKd', '', 'GovBias.Kd', '600914002', 'BiasGain', '', NULL, 'Derivative Gain (Kd)'),
+    ('GovSpeedView', 'Loop', 'LoopTd', '', 'GovBias.Td', '600914003', 'BiasGain', '', NULL, 'Derivative Filter (Td)'),
+    ('GovSpeedView', 'Loop', 'LoopLoopGain', '', 'GovBias.LoopGain', '600914004', 'BiasGain', '', NULL, 'Loop Gain'),
+    ('GovSpeedView', 'Loop', 'LoopSpeedTrimSetPt', '', 'GovBias.SpeedTrimSetPt', '600914005', 'Rpm', '', NULL, 'Speed Trim Setpoint (rpm)'),
+    ('GovSpeedView', 'Loop', 'LoopSpeedTrimAutoSave', '', 'GovBias.SpeedTrimAutoSave', '600914050', 'List', 'OnOffList', '0', 'Auto Save'),
+    ('GovSpeedView', 'Loop', 'LoopSpeedTrimDeadband', '', 'GovBias.SpeedTrimDeadband', '600914006', 'BiasPercent', '', NULL, 'Speed Trim Deadband'),
+    ('GovSpeedView', 'Loop', 'LoopRemoteSpeedBias', '', 'GovBias.RemoteSpeedBias', '600914007', 'List', 'OnOffList', NULL, 'Remote Speed Bias'),
+    ('GovSpeedView', 'Loop', 'LoopRemoteSpdBiasPercent', '', 'GovBias.RemoteSpdBiasPercent', '600914008', 'BiasPercent', '', NULL, 'Remote Speed Bias Range'),
+    ('GovSpeedView', 'Loop', 'LoopSpeedTrimDroopOffset', '', 'GovBias.SpeedTrimDroopOffset', '600914051', 'BiasPercent', '', '0', 'Droop Offset'),
+    ('GovSpeedView', 'Loop', 'LoopSpeedTrimDroopPercent', '', 'GovBias.SpeedTrimDroopPercent', '600914052', 'BiasPercent', '', '0', 'Droop Percent'),
+    ('GovSpeedView', 'Setpoint', 'SetpointSetpointMax', '', 'GovBias.SpeedSetpointMax', '600914053', 'Rpm', '', '1890', 'Maximum Setpoint (rpm)'),
+    ('GovSpeedView', 'Setpoint', 'SetpointSetpointMin', '', 'GovBias.SpeedSetpointMin', '600914054', 'Rpm', '', '1710', 'Minimum Setpoint (rpm)'),
+    ('GovSpeedView', 'Setpoint', 'SetpointAdjustRate', '', 'GovBias.SpeedAdjustRate', '600914055', 'BiasPercent', '', '1', 'Adjust Rate (%/s)'),
+    ('GovKwGainsView', 'kWGains', 'kWGainsKi', '', 'GovBias.kWKi', '600914010', 'BiasGain', '', NULL, 'Integral Gain (Ki)'),
+    ('GovKwGainsView', 'kWGains', 'kWGainsKd', '', 'GovBias.kWKd', '600914011', 'BiasGain', '', NULL, 'Derivative Gain (Kd)'),
+    ('GovKwGainsView', 'kWGains', 'kWGainsTd', '', 'GovBias.kWTd', '600914012', 'BiasGain', '', NULL, 'Derivative Filter (Td)'),
+    ('GovKwGainsView', 'kWGains', 'kWGainsLoopGain', '', 'GovBias.kWLoopGain', '600914013', 'BiasGain', '', NULL, 'Loop Gain'),
+    ('GovKwGainsView', 'kWGains', 'kWGainsKwParToMainsGain', '', 'GovBias.KwParToMainsGain', '600914014', 'BiasGain', '', NULL, 'Parallel to Mains Gain'),
+    ('GovKwGainsView', 'kWGains', 'kWGainsSyncGain', '', 'GovBias.SyncGain', '600914015', 'BiasGain', '', NULL, 'Synchronizer Gain'),
+    ('GovLoadAntView', 'LoadAnticipate', 'LoadAnticipateEnable', 'CheckBox', 'GovBias.LoadAnticipateEnable', '600914020', 'OnOff', 'OnOffList', NULL, 'Load Anticipation Enable'),
+    ('GovLoadAntView', 'LoadAnticipate', 'LoadAnticipatePanel', 'Panel', NULL, NULL, NULL, '', NULL, ''),
+    ('GovLoadAntView', 'LoadAnticipatePanel', 'LoadAnticipateGain', '', 'GovBias.LoadAnticipateGain', '600914021', 'BiasGain', '', NULL, 'Load Anticipation Gain'),
+    ('GovKwIslandView', 'kW_Island_Control', 'kW_Island_ControlkWSetPointSource', '', 'GovBias.IslandBaseLoadSource', '600914030', 'List', 'BrkBaseLoadSourceList', NULL, 'kW Setpoint Source'),
+    ('GovKwIslandView', 'kW_Island_Setpoint', 'kW_Island_SetpointkWSetpoint', '', 'GovBias.IslandBaseLoadLevel', '600914031', 'BiasPercent', '', NULL, 'kW Setpoint (% of rated)'),
+    ('GovKwIslandView', 'kW_Island_Analog', 'kW_Island_AnalogMax', '', 'GovBias.IslandBaseLoadAnalogMax', '600914032', 'BiasPercent', '', NULL, 'Analog Maximum kW'),
+    ('GovKwIslandView', 'kW_Island_Analog', 'kW_Island_AnalogMin', '', 'GovBias.IslandBaseLoadAnalogMin', '600914033', 'BiasPercent', '', NULL, 'Analog Minimum kW'),
+    ('GovKwMainsView', 'kW_MainsParallel_Control', 'kW_MainsParallel_ControlBaseLoadLevelSource', '', 'GovBias.MainsBaseLoadSource', '600914040', 'List', 'BrkBaseLoadSourceList', NULL, 'Base Load Level Source'),
+    ('GovKwMainsView', 'kW_MainsParallel_Setpoint', 'kW_MainsParallel_SetpointBaseLoadLevel', '', 'GovBias.MainsBaseLoadLevel', '600914041', 'BiasPercent', '', NULL, 'Base Load Level (% of rated)'),
+    ('GovKwMainsView', 'kW_MainsParallel_Analog', 'kW_MainsParallel_AnalogMax', '', 'GovBias.MainsBaseLoadAnalogMax', '600914042', 'BiasPercent', '', NULL, 'Analog Maximum Level'),
+    ('GovKwMainsView', 'kW_MainsParallel_Analog', 'kW_MainsParallel_AnalogMin', '', 'GovBias.MainsBaseLoadAnalogMin', '600914043', 'BiasPercent', '', NULL, 'Analog Minimum Level');
+-- The five setpoint points of the PF table (signed PF, coded as the setpoint) and of the speed table (setpoint, ramp rate).
+WITH n(j) AS (VALUES (1), (2), (3), (4), (5))
+INSERT INTO bias
+    SELECT 'AvrPfBiasView', 'PfSetpoint_', 'PfSetpoint_PP' || j || '_Setpoint', '', 'AvrBias.PfPP' || j || 'Setpoint', CAST(600913015 + j AS TEXT), 'BrkPfCode', '', '200', 'Point ' || j || ' PF' FROM n
+    UNION ALL SELECT 'GovSpeedView', 'Setpoint', 'SpeedPP' || j || '_Setpoint', '', 'GovBias.SpeedPP' || j || 'Setpoint', CAST(600914060 + j AS TEXT), 'Rpm', '', '1800', 'Point ' || j || ' Speed (rpm)' FROM n
+    UNION ALL SELECT 'GovSpeedView', 'Setpoint', 'SpeedPP' || j || '_RampRate', '', 'GovBias.SpeedPP' || j || 'RampRate', CAST(600914070 + j AS TEXT), 'BiasPercent', '', '1', 'Point ' || j || ' Ramp Rate (%/s)' FROM n;
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT substr(V || '_______________', 1, 15) || ':' || Ctl, 2, S, K, EA, Txt, 1, 6, L, 1 FROM bias WHERE S IS NOT NULL;
+INSERT INTO DefaultSettings (SettingName, Data) SELECT S, D FROM bias WHERE D IS NOT NULL;
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) SELECT DISTINCT V, '', 2, 1, 1 FROM bias WHERE V <> 'AvrOutputView';
+-- A container before its controls; a container that is a control of another container is made there.
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT V, Grp, 'GroupBox', MIN(rowid) * 2, CASE Grp WHEN 'Pf' THEN 'Power Factor Control' WHEN 'Var' THEN 'Var Control'
+        WHEN 'Gains' THEN 'Var/PF Loop Gains' WHEN 'Loop' THEN 'Speed Loop' WHEN 'Setpoint' THEN 'Speed Setpoint Table' WHEN 'kWGains' THEN 'kW Loop Gains'
+        WHEN 'LoadAnticipate' THEN 'Load Anticipation' WHEN 'kW_Island_Control' THEN 'Islanded kW Control' WHEN 'kW_MainsParallel_Control' THEN 'Mains Parallel kW Control'
+        WHEN 'kW_Island_Setpoint' THEN 'Setpoint' WHEN 'kW_MainsParallel_Setpoint' THEN 'Setpoint' ELSE 'Analog Input' END, -1, 'M' FROM bias b
+        WHERE V <> 'AvrOutputView' AND NOT EXISTS (SELECT 1 FROM bias c WHERE c.V = b.V AND c.Ctl = b.Grp) GROUP BY V, Grp
+    UNION ALL SELECT V, Grp || '.' || Ctl, CASE WHEN T <> '' THEN T WHEN L <> '' THEN 'ComboBox' ELSE 'NumericTextBox' END,
+        CASE WHEN V = 'AvrOutputView' THEN 11 ELSE rowid * 2 + 1 END, Txt, -1, 'L' FROM bias;
+DROP TABLE bias;
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
+    ('3.12', 'AVR Power Factor Bias', 'AvrPfBiasView', 'BiasPowerFactorController'),
+    ('3.13', 'AVR Var Bias', 'AvrVarBiasView', 'BiasVarController'),
+    ('3.14', 'AVR Var/PF Gains', 'AvrVarPfView', 'BiasVarPfController'),
+    ('3.15', 'Governor Speed Bias', 'GovSpeedView', 'GovBiasSpeedController'),
+    ('3.16', 'Governor kW Gains', 'GovKwGainsView', 'KWController'),
+    ('3.17', 'Governor Load Anticipation', 'GovLoadAntView', 'LoadAnticipationController'),
+    ('3.18', 'Governor kW Islanded', 'GovKwIslandView', 'IslandedModeController'),
+    ('3.19', 'Governor kW Mains Parallel', 'GovKwMainsView', 'MainsParallelController');
+
 -- ===================================================================================================
 -- Bus condition detection (generated BusStatusView, BusStatusDetectionSettingsController), one screen per source
 -- (ViewNameSuffix Gen, Bus1, Bus2): the title names the source (600330000-2), voltages are shown per unit of the
@@ -1425,6 +1516,10 @@ INSERT INTO DefaultSettings (SettingName, Data)
 -- Not in the settings report (it would ask for a log-on, and holds the passwords).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, PrintScreen) VALUES
     ('6.5', 'Device Security Setup', 'SecurityView', 'SecurityController', 0);
+-- Port access (017 PortAccessView, PortAccessController over 010 PortAccessConfigRules): each port's unsecured and
+-- secured access level, the Security.UnsecuredAccess/SecuredAccess settings above (AppSecurity.GetUnsecuredAccessKey).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, PrintScreen) VALUES
+    ('6.7', 'Port Access', 'PortAccessView', 'PortAccessController', 0);
 
 -- ===================================================================================================
 -- Splash screen (designer SplashScreen, SplashScreenController): the front panel's start-up image (1911390), a
@@ -2935,13 +3030,14 @@ INSERT INTO brk (V, Sfx, Grp, Ctl, T, S, K, EA, L, D)
           UNION ALL SELECT 'AlmConfig', 6, 'List', 'AlarmConfigList', '0' UNION ALL SELECT 'TransientDelayTime', 7, 'Delay', '', '0'
           UNION ALL SELECT 'LowLineScale', 8, 'ScaleFactor', '', '1');
 -- Engine-run-only recognition of the configurable inputs and elements and of a CEM's inputs; a CEM's output labels
--- (the outputs screen's ViewNameSuffix is the ICEMex.CemModules value: 0 for CEM 1).
+-- (the outputs screen's ViewNameSuffix is the ICEMex.CemModules value: 0 for CEM 1), on the label keys the CEM outputs
+-- meter reads (AppCommonKeys.CEM1OutputLabels).
 INSERT INTO brk (V, Sfx, Grp, Ctl, T, S, K, EA, L, D)
     WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 24)
     SELECT 'ConfigInputsView', '', 'Inputs', printf('Input%02dEngRunOnly', i), 'CheckBox', printf('ConfigInput%d.EngRunOnly', i), CAST(600881100 + i AS TEXT), 'OnOff', 'OnOffList', '0' FROM n WHERE i <= 16
     UNION ALL SELECT 'ConfigElementsView', '', 'Elements', 'Element' || i || 'EngRunOnly', 'CheckBox', 'ConfigElement' || i || '.EngRunOnly', CAST(600881000 + i AS TEXT), 'OnOff', 'OnOffList', '0' FROM n WHERE i <= 8
     UNION ALL SELECT 'RemoteContactInputsView', '1', 'Inputs', printf('Input%02dEngRunOnly', i), 'CheckBox', printf('CEM1Input%d.EngRunOnly', i), CAST(600742000 + i AS TEXT), 'OnOff', 'OnOffList', '0' FROM n WHERE i <= 10
-    UNION ALL SELECT 'RemoteContactOutputsView', '0', 'Outputs', 'Output' || i, 'TextBox', 'CEM1Output' || i || '.Label', CAST(600743000 + i AS TEXT), 'Text', '', 'Output ' || i FROM n;
+    UNION ALL SELECT 'RemoteContactOutputsView', '0', 'Outputs', 'Output' || i, 'TextBox', 'CEM1Output' || i || '.Label', CAST(600750009 + i AS TEXT), 'Text', '', 'Output ' || i FROM n;
 -- An AEM's first analog input and output (ViewNameSuffix module and point).
 INSERT INTO brk (V, Sfx, Grp, Ctl, T, S, K, EA, L, D) VALUES
     ('RemoteAnalogInputsView', '11', 'InputSetup', 'InputSetupMode', '', 'AEM1Input1.Mode', '600682000', 'List', 'BrkAnalogModeList', '0'),
@@ -3603,6 +3699,26 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     UNION ALL SELECT '9.' || (25 + i), 'AEM ' || i || ' Analog Outputs', 'MeterRemoteAnalogOutputs', CAST(i AS TEXT), 'MeterRemoteAnalogOutputsController' FROM m
     UNION ALL SELECT '9.' || (29 + i), Name || ' Device Info', 'MeterRemoteDeviceInfo', Name, 'MeterRemoteDeviceInfoController'
         FROM (SELECT 1 k, 'AEM' Name UNION ALL SELECT 2, 'CEM' UNION ALL SELECT 3, 'VRM') JOIN m ON i = k;
+-- CEM contact outputs (MeterRemoteOutputs, MeterRemoteOutputsController, suffix = module): 24 LEDs on the module's
+-- output points, each captioned by its output's label (AppCommonKeys.CEMnOutputLabels, 60n750010-33; CEM 1's are
+-- those its contact outputs settings screen writes), outputs 19-24 off for the 18-output style. CEM 2-4's labels are
+-- device settings too; every module's labels have live copies.
+WITH m(i) AS (VALUES (2), (3), (4)),
+     n(j) AS (SELECT 1 UNION ALL SELECT j + 1 FROM n WHERE j < 24)
+INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
+    SELECT 'CEM' || i || 'Output' || j || '.Label', 2, 'CEM' || i || 'Output' || j || '.Label', CAST(600750009 + 1000000 * (i - 1) + j AS TEXT), 'Text',
+           'CEM ' || i || ' Output ' || j || ' Label', 1, 6, '', 0 FROM m, n;
+INSERT INTO DefaultSettings (SettingName, Data)
+    SELECT SettingName, 'Output ' || substr(SettingName, 11, length(SettingName) - 16) FROM ObjectDefinitions WHERE SettingName GLOB 'CEM[2-4]Output*.Label';
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName GLOB 'CEM[1-4]Output*.Label';
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRemoteOutputs', '', 2, 1, 1);
+WITH n(j) AS (SELECT 1 UNION ALL SELECT j + 1 FROM n WHERE j < 24)
+INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
+    SELECT 'MeterRemoteOutputs', 'Status', 'GroupBox', 0, 'Outputs', -1, 'M'
+    UNION ALL SELECT 'MeterRemoteOutputs', 'Status.StatusOutput' || j, 'LED', j, 'Output ' || j, -1, 'M' FROM n;
+WITH m(i) AS (VALUES (1), (2), (3), (4))
+INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName)
+    SELECT '9.' || (5 + i), 'CEM ' || i || ' Outputs', 'MeterRemoteOutputs', CAST(i AS TEXT), 'MeterRemoteOutputsController' FROM m;
 -- vrm: real-time monitor (metering tree 7.5, 017 AnalysisView with AppAnalysisViewController on the Domain's IRTM).
 -- Six graphs, each plotting the parameter its selection names (the device data IDs of
 -- IDGC2020HD.ConfigProtectionParams; the power factors 33-35 on the folded axis, Domain.GetSpecialScaleLabel);
