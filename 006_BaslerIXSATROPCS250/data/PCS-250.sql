@@ -1451,6 +1451,10 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DemandCurrentEditor.IA'
 -- Device security setup (017 SecurityView/SecurityController over AppSecurity's 26 users; the Access_Control settings above).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.7', 'Device Security Setup', 'SecurityView', '', 'SecurityController', 0);
+-- Port access (017 PortAccessView, PortAccessController over 010 PortAccessConfigRules): each port's unsecured and
+-- secured access level, the Access_Control.UnsecuredAccess/SecuredAccess settings above (AppSecurity.GetUnsecuredAccessKey).
+INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, PrintScreen) VALUES
+    ('1.9', 'Port Access', 'PortAccessView', '', 'PortAccessController', 0);
 
 
 -- ===================================================================================================

@@ -127,8 +127,9 @@ Public Class PortAccessController
     _view.uiUnsecuredAccess.Items.Clear()
     _view.uiSecuredAccess.Items.Clear()
 
-    For Each accessLevel As DeviceLibrary.ISecurity.AccessLevels In System.Enum.GetValues(accessLevelsType)
-      ' Diagnostic is never offered, so both combos have one item fewer than the enum.
+    ' Each level once (several names share a level).
+    For Each accessLevel As DeviceLibrary.ISecurity.AccessLevels In System.Enum.GetValues(accessLevelsType).Cast(Of DeviceLibrary.ISecurity.AccessLevels)().Distinct()
+      ' Diagnostic is never offered, so both combos have one item fewer than the enum's levels.
       If accessLevel <> DeviceLibrary.ISecurity.AccessLevels.Diagnostic Then
         Dim accessString As String = App.Security.ConvertEnumToString(accessLevel)
         _view.uiUnsecuredAccess.Items.Add(accessString)

@@ -27,9 +27,7 @@ Public Interface ISecurity
         Level1 = 1
         LevelOne = 1
         Control = 2
-        Diagnostic = 2
         Diagnostics = 2
-        DiagnosticOnly = 2
         RemoteUser = 2
         [Operator] = 3
         Maintain = 3
@@ -50,6 +48,9 @@ Public Interface ISecurity
         AccessEngineer = 7
         Manufacture = 7
         ReleaseBoot = 7
+        ' Above every level a device numbers: port access offers the levels below it (017 PortAccessController).
+        Diagnostic = 8
+        DiagnosticOnly = 8
     End Enum
 
     ''' <summary>What a request does with a key, as the security rules and the app rules see it.</summary>
