@@ -1270,7 +1270,7 @@ INSERT INTO bias VALUES
     ('AvrPfBiasView', 'PfAnalog', 'PfAnalogMin', '', 'AvrBias.PfAnalogMin', '600913012', 'BrkPfCode', '', NULL, 'Analog Minimum PF'),
     ('AvrVarBiasView', 'Var', 'VarSource', '', 'AvrBias.VarSource', '600913021', 'List', 'BrkBaseLoadSourceList', '0', 'Setpoint Source'),
     ('AvrVarBiasView', 'Var', 'VarSetpoint_', 'GroupBox', NULL, NULL, NULL, '', NULL, 'Setpoint'),
-    ('AvrVarBiasView', 'VarSetpoint_', 'VarSetpoint_Pnl_Setpoint', '', 'AvrBias.VarSetpoint', '600913022', 'BiasPercent', '', '0', 'Var Setpoint (% of rated)'),
+    ('AvrVarBiasView', 'VarSetpoint_', 'VarSetpoint_Pnl_Setpoint', '', 'AvrBias.VarSetpoint', '600913022', 'BiasPercent', '', '0', 'Var Setpoint of Rated'),
     ('AvrVarBiasView', 'Var', 'VarAnalog', 'GroupBox', NULL, NULL, NULL, '', NULL, 'Analog Input'),
     ('AvrVarBiasView', 'VarAnalog', 'VarAnalogMax', '', 'AvrBias.VarAnalogMax', '600913023', 'BiasPercent', '', '100', 'Analog Maximum Var'),
     ('AvrVarBiasView', 'VarAnalog', 'VarAnalogMin', '', 'AvrBias.VarAnalogMin', '600913024', 'BiasPercent', '', '0', 'Analog Minimum Var'),
@@ -1293,7 +1293,7 @@ INSERT INTO bias VALUES
     ('GovSpeedView', 'Loop', 'LoopSpeedTrimDroopPercent', '', 'GovBias.SpeedTrimDroopPercent', '600914052', 'BiasPercent', '', '0', 'Droop Percent'),
     ('GovSpeedView', 'Setpoint', 'SetpointSetpointMax', '', 'GovBias.SpeedSetpointMax', '600914053', 'Rpm', '', '1890', 'Maximum Setpoint (rpm)'),
     ('GovSpeedView', 'Setpoint', 'SetpointSetpointMin', '', 'GovBias.SpeedSetpointMin', '600914054', 'Rpm', '', '1710', 'Minimum Setpoint (rpm)'),
-    ('GovSpeedView', 'Setpoint', 'SetpointAdjustRate', '', 'GovBias.SpeedAdjustRate', '600914055', 'BiasPercent', '', '1', 'Adjust Rate (%/s)'),
+    ('GovSpeedView', 'Setpoint', 'SetpointAdjustRate', '', 'GovBias.SpeedAdjustRate', '600914055', 'BiasPercent', '', '1', 'Adjust Rate per Second'),
     ('GovKwGainsView', 'kWGains', 'kWGainsKi', '', 'GovBias.kWKi', '600914010', 'BiasGain', '', NULL, 'Integral Gain (Ki)'),
     ('GovKwGainsView', 'kWGains', 'kWGainsKd', '', 'GovBias.kWKd', '600914011', 'BiasGain', '', NULL, 'Derivative Gain (Kd)'),
     ('GovKwGainsView', 'kWGains', 'kWGainsTd', '', 'GovBias.kWTd', '600914012', 'BiasGain', '', NULL, 'Derivative Filter (Td)'),
@@ -1304,11 +1304,11 @@ INSERT INTO bias VALUES
     ('GovLoadAntView', 'LoadAnticipate', 'LoadAnticipatePanel', 'Panel', NULL, NULL, NULL, '', NULL, ''),
     ('GovLoadAntView', 'LoadAnticipatePanel', 'LoadAnticipateGain', '', 'GovBias.LoadAnticipateGain', '600914021', 'BiasGain', '', NULL, 'Load Anticipation Gain'),
     ('GovKwIslandView', 'kW_Island_Control', 'kW_Island_ControlkWSetPointSource', '', 'GovBias.IslandBaseLoadSource', '600914030', 'List', 'BrkBaseLoadSourceList', NULL, 'kW Setpoint Source'),
-    ('GovKwIslandView', 'kW_Island_Setpoint', 'kW_Island_SetpointkWSetpoint', '', 'GovBias.IslandBaseLoadLevel', '600914031', 'BiasPercent', '', NULL, 'kW Setpoint (% of rated)'),
+    ('GovKwIslandView', 'kW_Island_Setpoint', 'kW_Island_SetpointkWSetpoint', '', 'GovBias.IslandBaseLoadLevel', '600914031', 'BiasPercent', '', NULL, 'kW Setpoint of Rated'),
     ('GovKwIslandView', 'kW_Island_Analog', 'kW_Island_AnalogMax', '', 'GovBias.IslandBaseLoadAnalogMax', '600914032', 'BiasPercent', '', NULL, 'Analog Maximum kW'),
     ('GovKwIslandView', 'kW_Island_Analog', 'kW_Island_AnalogMin', '', 'GovBias.IslandBaseLoadAnalogMin', '600914033', 'BiasPercent', '', NULL, 'Analog Minimum kW'),
     ('GovKwMainsView', 'kW_MainsParallel_Control', 'kW_MainsParallel_ControlBaseLoadLevelSource', '', 'GovBias.MainsBaseLoadSource', '600914040', 'List', 'BrkBaseLoadSourceList', NULL, 'Base Load Level Source'),
-    ('GovKwMainsView', 'kW_MainsParallel_Setpoint', 'kW_MainsParallel_SetpointBaseLoadLevel', '', 'GovBias.MainsBaseLoadLevel', '600914041', 'BiasPercent', '', NULL, 'Base Load Level (% of rated)'),
+    ('GovKwMainsView', 'kW_MainsParallel_Setpoint', 'kW_MainsParallel_SetpointBaseLoadLevel', '', 'GovBias.MainsBaseLoadLevel', '600914041', 'BiasPercent', '', NULL, 'Base Load Level of Rated'),
     ('GovKwMainsView', 'kW_MainsParallel_Analog', 'kW_MainsParallel_AnalogMax', '', 'GovBias.MainsBaseLoadAnalogMax', '600914042', 'BiasPercent', '', NULL, 'Analog Maximum Level'),
     ('GovKwMainsView', 'kW_MainsParallel_Analog', 'kW_MainsParallel_AnalogMin', '', 'GovBias.MainsBaseLoadAnalogMin', '600914043', 'BiasPercent', '', NULL, 'Analog Minimum Level');
 -- The five setpoint points of the PF table (signed PF, coded as the setpoint) and of the speed table (setpoint, ramp rate).
@@ -1316,7 +1316,7 @@ WITH n(j) AS (VALUES (1), (2), (3), (4), (5))
 INSERT INTO bias
     SELECT 'AvrPfBiasView', 'PfSetpoint_', 'PfSetpoint_PP' || j || '_Setpoint', '', 'AvrBias.PfPP' || j || 'Setpoint', CAST(600913015 + j AS TEXT), 'BrkPfCode', '', '200', 'Point ' || j || ' PF' FROM n
     UNION ALL SELECT 'GovSpeedView', 'Setpoint', 'SpeedPP' || j || '_Setpoint', '', 'GovBias.SpeedPP' || j || 'Setpoint', CAST(600914060 + j AS TEXT), 'Rpm', '', '1800', 'Point ' || j || ' Speed (rpm)' FROM n
-    UNION ALL SELECT 'GovSpeedView', 'Setpoint', 'SpeedPP' || j || '_RampRate', '', 'GovBias.SpeedPP' || j || 'RampRate', CAST(600914070 + j AS TEXT), 'BiasPercent', '', '1', 'Point ' || j || ' Ramp Rate (%/s)' FROM n;
+    UNION ALL SELECT 'GovSpeedView', 'Setpoint', 'SpeedPP' || j || '_RampRate', '', 'GovBias.SpeedPP' || j || 'RampRate', CAST(600914070 + j AS TEXT), 'BiasPercent', '', '1', 'Point ' || j || ' Ramp Rate per Second' FROM n;
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
     SELECT substr(V || '_______________', 1, 15) || ':' || Ctl, 2, S, K, EA, Txt, 1, 6, L, 1 FROM bias WHERE S IS NOT NULL;
 INSERT INTO DefaultSettings (SettingName, Data) SELECT S, D FROM bias WHERE D IS NOT NULL;
@@ -3702,7 +3702,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- CEM contact outputs (MeterRemoteOutputs, MeterRemoteOutputsController, suffix = module): 24 LEDs on the module's
 -- output points, each captioned by its output's label (AppCommonKeys.CEMnOutputLabels, 60n750010-33; CEM 1's are
 -- those its contact outputs settings screen writes), outputs 19-24 off for the 18-output style. CEM 2-4's labels are
--- device settings too; every module's labels have live copies.
+-- device settings too; every module's labels and output style have live copies (the meter reads them as it opens).
 WITH m(i) AS (VALUES (2), (3), (4)),
      n(j) AS (SELECT 1 UNION ALL SELECT j + 1 FROM n WHERE j < 24)
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
@@ -3710,15 +3710,17 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
            'CEM ' || i || ' Output ' || j || ' Label', 1, 6, '', 0 FROM m, n;
 INSERT INTO DefaultSettings (SettingName, Data)
     SELECT SettingName, 'Output ' || substr(SettingName, 11, length(SettingName) - 16) FROM ObjectDefinitions WHERE SettingName GLOB 'CEM[2-4]Output*.Label';
-INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName GLOB 'CEM[1-4]Output*.Label';
-INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRemoteOutputs', '', 2, 1, 1);
+INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, Data FROM DefaultSettings WHERE SettingName GLOB 'CEM[1-4]Output*.Label'
+    UNION ALL SELECT 'CEM' || i || '.OutputStyle', '0' FROM (SELECT 1 i UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4);
+-- Eight LEDs a group; the rows sort after the CEM inputs rows (the explorer orders addresses as text).
+INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRemoteOutputs', '', 3, 1, 1);
 WITH n(j) AS (SELECT 1 UNION ALL SELECT j + 1 FROM n WHERE j < 24)
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength)
-    SELECT 'MeterRemoteOutputs', 'Status', 'GroupBox', 0, 'Outputs', -1, 'M'
-    UNION ALL SELECT 'MeterRemoteOutputs', 'Status.StatusOutput' || j, 'LED', j, 'Output ' || j, -1, 'M' FROM n;
+    SELECT 'MeterRemoteOutputs', 'Outputs' || j, 'GroupBox', 10 * j, 'Outputs ' || j || '-' || (j + 7), -1, 'M' FROM n WHERE j % 8 = 1
+    UNION ALL SELECT 'MeterRemoteOutputs', 'Outputs' || ((j - 1) / 8 * 8 + 1) || '.StatusOutput' || j, 'LED', 10 * j + 1, 'Output ' || j, -1, 'M' FROM n;
 WITH m(i) AS (VALUES (1), (2), (3), (4))
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName)
-    SELECT '9.' || (5 + i), 'CEM ' || i || ' Outputs', 'MeterRemoteOutputs', CAST(i AS TEXT), 'MeterRemoteOutputsController' FROM m;
+    SELECT '9.13' || i, 'CEM ' || i || ' Outputs', 'MeterRemoteOutputs', CAST(i AS TEXT), 'MeterRemoteOutputsController' FROM m;
 -- vrm: real-time monitor (metering tree 7.5, 017 AnalysisView with AppAnalysisViewController on the Domain's IRTM).
 -- Six graphs, each plotting the parameter its selection names (the device data IDs of
 -- IDGC2020HD.ConfigProtectionParams; the power factors 33-35 on the folded axis, Domain.GetSpecialScaleLabel);

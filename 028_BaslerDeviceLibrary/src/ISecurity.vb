@@ -28,7 +28,6 @@ Public Interface ISecurity
         LevelOne = 1
         Control = 2
         Diagnostics = 2
-        RemoteUser = 2
         [Operator] = 3
         Maintain = 3
         LevelThree = 3
@@ -48,9 +47,11 @@ Public Interface ISecurity
         AccessEngineer = 7
         Manufacture = 7
         ReleaseBoot = 7
-        ' Above every level a device numbers: port access offers the levels below it (017 PortAccessController).
+        ' Above every level a device numbers: port access offers the levels below it (017 PortAccessController) and
+        ' shows a port without access as the remote user's (010 PortAccessConfigRules), which has no name of its own.
         Diagnostic = 8
         DiagnosticOnly = 8
+        RemoteUser = 8
     End Enum
 
     ''' <summary>What a request does with a key, as the security rules and the app rules see it.</summary>

@@ -86,6 +86,8 @@ Public Class BiasOutputsPortScreenTests
                 domain.ProcessShellCommand(ShellCommands.Command.CommUploadSettings)
                 Pump()
                 ' The meter captions its LEDs with the device's labels (their live copies) as it opens; its keys bring them.
+                ' The device's CEM 1 is known to be on (its inputs meter reads that too) before the device's output style.
+                domain.SaveRTSetting("CEM1.Enabled", "1")
                 Dim meter = OpenMeter(domain, "CEM 1 Outputs")
                 Assert.True(WaitFor(Function() domain.GetRTSettingValue("CEM1Output3.Label") = "FUEL PUMP", 10000), String.Join(" | ", closer.Texts))
                 meter.StopMetering()
@@ -116,8 +118,11 @@ Public Class BiasOutputsPortScreenTests
             Dim ports = Find(Of BaslerListView)(screen, "uiPorts")
             Assert.Equal(6, ports.Items.Count)
             Dim row = ports.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "HMI")
+            ' The file's level: none, in the list as in the box.
+            Assert.Equal("None", row.SubItems(1).Text)
             row.Selected = True
             Pump()
+            Assert.Equal("None", Find(Of ComboBox)(screen, "uiUnsecuredAccess").Text)
             Find(Of ComboBox)(screen, "uiUnsecuredAccess").SelectedIndex = 4
             Find(Of Button)(screen, "uiSavePortInfo").PerformClick()
             Pump()

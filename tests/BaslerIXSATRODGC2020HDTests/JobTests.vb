@@ -42,7 +42,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub EachScreenOfTheTree_Opens()
-        ' The security screen asks for a log-on: the file's administrator gives it.
+        ' The security and port access screens ask for a log-on: the file's administrator gives it.
         Using closer As New DialogCloser() With {.UserName = "ADMIN", .Password = "ADMIN1"}
             Dim domain As Domain = NewDomain()
             domain.BaseStartup()
@@ -51,7 +51,7 @@ Public Class JobTests
                 Assert.True(DirectCast(controller.View, Form).Visible, item.TreeNodeName)
                 DirectCast(controller.View, Form).Close()
             Next
-            Assert.Equal({"Log in"}, closer.Texts)
+            Assert.Equal({"Log in", "Log in"}, closer.Texts)
         End Using
     End Sub
 
