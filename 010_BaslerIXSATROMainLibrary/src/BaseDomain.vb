@@ -603,9 +603,9 @@ Public MustInherit Class BaseDomain
             StartProcessShellCommand()
 
             If Me.ActiveView IsNot Nothing Then
-                ' Mono's ContainerControl.Validate does nothing, so the view's boxes are validated first:
-                ' the box being edited commits (also inside an address control) as when the user leaves it.
-                If Not Me.ActiveView.ValidateChildren() Then Return
+                ' Mono's ContainerControl.Validate does nothing, so the box being edited is validated first:
+                ' it commits (also inside an address control) as when the user leaves it.
+                If Not ValidateActiveControl(Me.ActiveView) Then Return
                 ' If the active view fails validation, the command is dropped. The Finally
                 ' still restores the cursor.
                 If Not Me.ActiveView.Validate() Then Return
@@ -2857,6 +2857,34 @@ Public MustInherit Class BaseDomain
             DestroyObjects()
         End If
     End Sub
+
+    ''' <summary>
+    ''' Validates the box being edited, the view's most deeply nested active control, and the controls holding it
+    ''' up to the view, as ContainerControl.Validate does where it is implemented (not on Mono, whose Control
+    ''' raises the events through FireValidating and FireValidated; elsewhere Validate does it). Greyed and
+    ''' untouched boxes are not checked. False when a Validating handler refuses the value.
+    ''' </summary>
+    Private Shared Function ValidateActiveControl(ByVal view As ContainerControl) As Boolean
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim fireValidating As Reflection.MethodInfo = GetType(Control).GetMethod("FireValidating", flags)
+        Dim fireValidated As Reflection.MethodInfo = GetType(Control).GetMethod("FireValidated", flags)
+        If fireValidating Is Nothing OrElse fireValidated Is Nothing Then Return True
+
+        Dim box As Control = view.ActiveControl
+        While TypeOf box Is ContainerControl AndAlso DirectCast(box, ContainerControl).ActiveControl IsNot Nothing
+            box = DirectCast(box, ContainerControl).ActiveControl
+        End While
+        While box IsNot Nothing AndAlso box IsNot view
+            If box.CausesValidation Then
+                Dim args As New CancelEventArgs()
+                fireValidating.Invoke(box, New Object() {args})
+                If args.Cancel Then Return False
+                fireValidated.Invoke(box, Nothing)
+            End If
+            box = box.Parent
+        End While
+        Return True
+    End Function
 
     Private Sub StartProcessShellCommand()
         If Not Me.MainMDIViewController Is Nothing AndAlso Not Me.MainMDIViewController.View Is Nothing Then

@@ -1130,7 +1130,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     SELECT View || ':' || Ctl, 2, Name || '.' || Ctl, CAST(Base + Idx AS TEXT), A, Name || ' ' || Text, 1, 6, L, 1 FROM c;
 INSERT INTO DefaultSettings (SettingName, Data)
     SELECT SettingName, CASE WHEN SettingName IN ('_47.Mode', '_78.Mode') THEN '1' WHEN SettingName = '_81.Mode' THEN '2'
-        WHEN SettingName = '_47.Pickup' THEN '12' WHEN SettingName = '_78.Pickup' THEN '10' WHEN SettingName = '_81.Pickup' THEN '57'
+        WHEN SettingName = '_47.Pickup' THEN '70' WHEN SettingName = '_78.Pickup' THEN '10' WHEN SettingName = '_81.Pickup' THEN '57'
         WHEN SettingName = '_81.InhibitVoltage' THEN '70' WHEN SettingName LIKE '%Delay' THEN '2' WHEN SettingName LIKE '%Hysteresis' THEN '1'
         WHEN SettingName LIKE '%ScaleFactor' THEN '1' ELSE '0' END
     FROM ObjectDefinitions WHERE SettingName LIKE '\_47.%' ESCAPE '\' OR SettingName LIKE '\_78.%' ESCAPE '\' OR SettingName LIKE '\_81.%' ESCAPE '\';

@@ -2469,7 +2469,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 
 -- Motor records (018 MotorDataRecordingController on 017 FaultRecordingController with MotorRecordProcessor: the list,
 -- the selected record's values at the domain's IMotorReportApp keys (their wire types there), its oscillography set).
-INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES ('MotorRecordSingle', 'MotorRecordSingle', 'Single', '-1000000', '1000000', '0.01', 'None', 'None');
+INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES ('MotorRecordSingle', 'MotorRecordSingle', 'Single', '-1000000', '1000000', '0.01', 'None', 'None'),
+    ('MotorRecordSeconds', 'MotorRecordSeconds', 'UINT16', '0', '59', '1', 'None', 'None');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('MotorReportReadAll', 0, 'MotorReportReadAll', '401300001', 'File', 'All Motor Records', 1, 0, '', 0),
     ('MotorReportReadNew', 0, 'MotorReportReadNew', '401300002', 'File', 'New Motor Records', 1, 0, '', 0),
@@ -2483,8 +2484,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MotorRecord.UserID', 0, 'MotorRecord.UserID', '341000011', 'MotorRecordSingle', 'Motor Record UserID', 1, 0, '', 0),
     ('MotorRecord.StartTime', 0, 'MotorRecord.StartTime', '341000022', 'MotorRecordSingle', 'Motor Record StartTime', 1, 0, '', 0),
     ('MotorRecord.StartNumber', 0, 'MotorRecord.StartNumber', '341000006', 'List', 'Motor Record StartNumber', 1, 0, '', 0),
-    ('MotorRecord.DurationMin', 0, 'MotorRecord.DurationMin', '341000033', 'OscRecords', 'Motor Record DurationMin', 1, 0, '', 0),
-    ('MotorRecord.DurationSec', 0, 'MotorRecord.DurationSec', '341000034', 'OscRecords', 'Motor Record DurationSec', 1, 0, '', 0),
+    ('MotorRecord.DurationMin', 0, 'MotorRecord.DurationMin', '341000033', 'Minutes', 'Motor Record DurationMin', 1, 0, '', 0),
+    ('MotorRecord.DurationSec', 0, 'MotorRecord.DurationSec', '341000034', 'MotorRecordSeconds', 'Motor Record DurationSec', 1, 0, '', 0),
     ('MotorRecord.MaxCurrent', 0, 'MotorRecord.MaxCurrent', '341000024', 'Count', 'Motor Record MaxCurrent', 1, 0, '', 0),
     ('MotorRecord.MinVoltage', 0, 'MotorRecord.MinVoltage', '341000025', 'Count', 'Motor Record MinVoltage', 1, 0, '', 0),
     ('MotorRecord.MaxThermalCapacity', 0, 'MotorRecord.MaxThermalCapacity', '341000028', 'Count', 'Motor Record MaxThermalCapacity', 1, 0, '', 0),
