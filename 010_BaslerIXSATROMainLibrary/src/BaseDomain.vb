@@ -2859,10 +2859,10 @@ Public MustInherit Class BaseDomain
     End Sub
 
     ''' <summary>
-    ''' Validates the box being edited, the view's most deeply nested active control, and the controls holding it
-    ''' up to the view, as ContainerControl.Validate does where it is implemented (not on Mono, whose Control
-    ''' raises the events through FireValidating and FireValidated; elsewhere Validate does it). Greyed and
-    ''' untouched boxes are not checked. False when a Validating handler refuses the value.
+    ''' Validates the box being edited (the view's most deeply nested active control) and the controls holding it up
+    ''' to the view, as ContainerControl.Validate does; Mono leaves Validate undone, so their Validating and Validated
+    ''' are raised through Mono's Control.FireValidating and FireValidated (elsewhere the Validate call after this does
+    ''' it). Greyed and untouched boxes are not checked. False when a Validating handler refuses the value.
     ''' </summary>
     Private Shared Function ValidateActiveControl(ByVal view As ContainerControl) As Boolean
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic

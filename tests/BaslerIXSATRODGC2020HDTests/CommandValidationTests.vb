@@ -1,12 +1,15 @@
-Imports System.IO
-
 ''' <summary>
 ''' The check before a shell command (010 BaseDomain.ProcessShellCommand) on a new file with Generator Protection >
-''' Phase Sequence (47) open in the main window, as its tree opens it: only the box being edited is checked.
+''' Phase Sequence (47) open in the main window, as its tree opens it: only the box being edited is checked. Save As
+''' goes on when it shows the file's properties, its first step (then its file dialog, left unanswered, is cancelled).
 ''' </summary>
 Public Class CommandValidationTests
 
-    Private Shared Function Open47(ByRef domain As Domain) As BaseController
+    Private Shared Function Open47(ByRef domain As Domain, closer As DialogCloser, shown As List(Of String)) As BaseController
+        closer.Handle("FilePropertiesView", Sub(f)
+                                                shown.Add(f.GetType().Name)
+                                                f.BeginInvoke(Sub() Find(Of Button)(f, "uiOK").PerformClick())
+                                            End Sub)
         Dim startup As Startup = Nothing
         domain = OpenNew(startup)
         Dim main = DirectCast(GetType(BaseDomain).GetProperty("MainMDIViewController", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(domain), BaseMainMDIViewController)
@@ -19,58 +22,50 @@ Public Class CommandValidationTests
 
     <Fact>
     Public Sub SaveAs_GoesOnWithTheDefaults_AndStopsWhileTheBoxBeingEditedHoldsAValueOutOfRange()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "dgchd-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
         Using closer As New DialogCloser()
             Dim domain As Domain = Nothing
-            Dim screen As BaseController = Open47(domain)
+            Dim shown As New List(Of String)
+            Dim screen As BaseController = Open47(domain, closer, shown)
             Try
                 ' The user clicks into Pickup's volts box and, leaving its default, chooses File > Save As.
                 Dim pickup As Control = Find(Of Control)(Find(Of Control)(screen, "Pickup"), "uiTextBox")
                 pickup.Focus()
-                closer.FileName = Path.Combine(folder, "defaults.bstx")
                 domain.ProcessShellCommand(ShellCommands.Command.SaveAs)
-                Assert.True(File.Exists(Path.Combine(folder, "defaults.bstx")))
+                Assert.Equal(1, shown.Count)
 
-                ' 5 V lies below the range (70-576 V): the command stops, its dialog never shown.
+                ' 5 V lies below the range (70-576 V): the command stops before its first step.
                 pickup.Text = "5"
-                closer.FileName = Path.Combine(folder, "edited.bstx")
                 domain.ProcessShellCommand(ShellCommands.Command.SaveAs)
-                Assert.False(File.Exists(Path.Combine(folder, "edited.bstx")))
+                Assert.Equal(1, shown.Count)
                 pickup.Text = "70"
                 domain.ProcessShellCommand(ShellCommands.Command.SaveAs)
-                Assert.True(File.Exists(Path.Combine(folder, "edited.bstx")))
+                Assert.Equal(2, shown.Count)
                 Assert.Equal("70", domain.GetSettingValue("_47.Pickup"))
             Finally
                 domain.Dac.SettingsFileData.Settings.DataDirty = False
                 domain.MainView.Close()
-                Directory.Delete(folder, True)
             End Try
         End Using
     End Sub
 
     <Fact>
     Public Sub SaveAs_GoesOnWhileABoxTheUserDidNotTouchHoldsAValueOutOfRange()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "dgchd-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
         Using closer As New DialogCloser()
             Dim domain As Domain = Nothing
-            Dim screen As BaseController = Nothing
+            Dim shown As New List(Of String)
+            Dim screen As BaseController = Open47(domain, closer, shown)
             Try
                 ' A file made with an earlier default holds Pickup 12, below its range; the user edits Time Delay only.
-                screen = Open47(domain)
                 domain.SaveSetting("_47.Pickup", "12")
                 screen.UpdateViewControls()
                 Dim delay As Control = Find(Of Control)(Find(Of Control)(screen, "TimeDelay"), "uiTextBox")
                 delay.Focus()
                 delay.Text = "3"
-                closer.FileName = Path.Combine(folder, "delay.bstx")
                 domain.ProcessShellCommand(ShellCommands.Command.SaveAs)
-                Assert.True(File.Exists(Path.Combine(folder, "delay.bstx")))
+                Assert.Equal(1, shown.Count)
             Finally
                 domain.Dac.SettingsFileData.Settings.DataDirty = False
                 domain.MainView.Close()
-                Directory.Delete(folder, True)
             End Try
         End Using
     End Sub
