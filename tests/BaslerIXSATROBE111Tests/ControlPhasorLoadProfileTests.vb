@@ -70,6 +70,11 @@ Public Class ControlPhasorLoadProfileTests
 
                 Dim switches = OpenFromTree(domain, "Virtual Switches")
                 Dim switch1 = Find(Of _43Button)(switches, "ui43Button")
+                ' Its button is named and holds a line of the screen's font within its frame and padding (3 a side), or no
+                ' caption is drawn.
+                Dim switchButton = Find(Of Control)(switch1, "Button")
+                Assert.Equal("43-1", switchButton.Text)
+                Assert.True(switchButton.Height >= switchButton.Font.Height + 10, switchButton.Height & " px high")
                 Assert.True(WaitFor(Function() switch1.Enabled), "43-1 not live")
                 Assert.False(Find(Of _43Button)(switches, "ui143Button").Enabled)
                 ' 43-1 set: selected, then operated; the device energizes it and its button shows it.
