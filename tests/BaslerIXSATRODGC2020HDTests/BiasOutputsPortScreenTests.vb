@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' The CC 6 bias screens (settings tree 3.12-3.19), the CEM contact outputs meters (metering tree 9.6-9.9) and the
+''' The CC 6 bias screens (settings tree 3.12-3.19), the CEM contact outputs meters (metering tree 9.131-9.134) and the
 ''' port access screen (6.7), each opened from its tree row on the built database.
 ''' </summary>
 Public Class BiasOutputsPortScreenTests
