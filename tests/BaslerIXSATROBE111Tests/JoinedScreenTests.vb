@@ -40,13 +40,13 @@ Public Class JoinedScreenTests
                 Assert.False(Find(Of Control)(controller, "uiNomPhaseCurrent2").Enabled)
                 ' The aux VT is connected phase to neutral (AN): its nominal voltage is Vpn.
                 Assert.Equal("Vpn", Find(Of NumericTextBoxAndLabel)(controller, "uiNomAuxVoltage").SideDescription)
-                TypeInto(Find(Of NumericTextBoxAndLabel)(controller, "uiNomPhaseVoltage"), "120")
-                Assert.Equal("120", domain.GetSettingValue("RatedValues.NP_V"))
+                TypeInto(Find(Of NumericTextBoxAndLabel)(controller, "uiNomPhaseVoltage"), "115")
+                Assert.Equal("115", domain.GetSettingValue("ThreePhaseBus1.Vrated"))
                 DirectCast(controller.View, Form).Close()
 
                 Dim again As Domain = SavedAndReopened(domain, Path.Combine(folder, "ps.bstx"))
                 controller = JobTests.OpenScreen(again, "Power System")
-                Assert.Equal(120.0, Val(Find(Of NumericTextBoxAndLabel)(controller, "uiNomPhaseVoltage").Text))
+                Assert.Equal(115.0, Val(Find(Of NumericTextBoxAndLabel)(controller, "uiNomPhaseVoltage").Text))
                 DirectCast(controller.View, Form).Close()
             End Using
         Finally
