@@ -219,8 +219,8 @@ Public MustInherit Class BaseMainMDIViewController
     ''' <summary>
     ''' The close proceeds in order: block re-entry, close the setting views, validate the
     ''' active document, and prompt for an unsaved settings file. Only after all of that are the
-    ''' meter timers stopped and the app notified. Each cancel before the timers leaves the form
-    ''' open and clears ClosingMainMDI again.
+    ''' meter timers stopped and the app notified. Each cancel before the timers, and a close
+    ''' that arrives cancelled, leaves the form open and clears ClosingMainMDI again.
     ''' </summary>
     Public Overridable Sub MainMDIViewClosing_Handler(sender As Object, e As CancelEventArgs) Handles _mainMDIView.Closing
         ' Once a close has passed the checks below the flag stays set. Any later Closing of
@@ -276,9 +276,9 @@ Public MustInherit Class BaseMainMDIViewController
             End Select
         End If
 
-        ' From here e.Cancel has only been set together with userCancelSaveDialog, so this
-        ' branch is reached only when nothing has cancelled the close.
-        If userCancelSaveDialog = False Then
+        ' A close that arrives already cancelled (a box of the form failed its validation) is
+        ' refused as a cancelled save dialog is, so a later close is not stopped by the guard.
+        If userCancelSaveDialog = False AndAlso e.Cancel = False Then
             ' turn off client/server timers now. - no cancel possible after this.
             ' to prevent leaky errors occurring.
             For Each c As BaseMeterController In MeteringControllers.Controllers

@@ -70,4 +70,41 @@ Public Class CommandValidationTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A close the form's own validation refuses (Mono validates every box of the form on close and raises Closing
+    ''' already cancelled) leaves the document closable: once the box holds a value in range, File > Close closes it
+    ''' (asked to save the change, the user saves it).
+    ''' </summary>
+    <Fact>
+    Public Sub Close_RefusedForAValueOutOfRange_GoesOnOnceTheValueIsMended()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = Nothing
+            Dim screen As BaseController = Open47(domain, closer, New List(Of String))
+            Dim main As Form = domain.MainView
+            Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "close47.bstx")
+            Try
+                ' A file made with an earlier default holds Pickup 12, below its range.
+                domain.SaveSetting("_47.Pickup", "12")
+                screen.UpdateViewControls()
+                domain.Dac.SettingsFileData.Settings.DataDirty = False
+                domain.ProcessShellCommand(ShellCommands.Command.Close)
+                Pump(500)
+                Assert.False(main.IsDisposed)
+
+                Dim pickup As Control = Find(Of Control)(Find(Of Control)(screen, "Pickup"), "uiTextBox")
+                pickup.Focus()
+                pickup.Text = "70"
+                closer.FileName = file
+                domain.ProcessShellCommand(ShellCommands.Command.Close)
+                Assert.True(WaitFor(Function() main.IsDisposed))
+            Finally
+                If Not main.IsDisposed Then
+                    domain.Dac.SettingsFileData.Settings.DataDirty = False
+                    main.Close()
+                End If
+                IO.File.Delete(file)
+            End Try
+        End Using
+    End Sub
+
 End Class
