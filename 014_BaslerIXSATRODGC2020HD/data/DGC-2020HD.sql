@@ -625,7 +625,12 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_51View________:uiCConstant1P', 2, '_51.CConstant1P', '440000113', 'Constant51', '51 1P CConstant', 1, 6, '', 1),
     ('_51View________:uiNConstant1P', 2, '_51.NConstant1P', '440000114', 'Constant51', '51 1P NConstant', 1, 6, '', 1),
     ('_51View________:uiRConstant1P', 2, '_51.RConstant1P', '440000115', 'Constant51', '51 1P RConstant', 1, 6, '', 1),
-    ('_51View________:uiQConstant1P', 2, '_51.QConstant1P', '440000116', 'Constant51', '51 1P QConstant', 1, 6, '', 1);
+    ('_51View________:uiQConstant1P', 2, '_51.QConstant1P', '440000116', 'Constant51', '51 1P QConstant', 1, 6, '', 1),
+    -- The curve display buttons hold no setting (ObjectType 0): a click on one raises ControlSaved, which redraws the graph.
+    ('_51View________:uiDisplayPickup3P', 0, '', '', 'Text', '51 3P Display Pickup', 1, 0, '', 0),
+    ('_51View________:uiDisplayReset3P', 0, '', '', 'Text', '51 3P Display Reset', 1, 0, '', 0),
+    ('_51View________:uiDisplayPickup1P', 0, '', '', 'Text', '51 1P Display Pickup', 1, 0, '', 0),
+    ('_51View________:uiDisplayReset1P', 0, '', '', 'Text', '51 1P Display Reset', 1, 0, '', 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_51.Mode3P', '4'), ('_51.Source3P', '0'), ('_51.Pickup3P', '5'), ('_51.TimeDial3P', '1'), ('_51.CurveIndex3P', '0'), ('_51.ResetType3P', '0'),
     ('_51.VoltRestraintMode3P', '0'), ('_51.VoltRestraintSource3P', '0'), ('_51.VoltRestraintSetpoint3P', '120'), ('_51.AlmConfig3P', '0'), ('_51.ScaleFactor3P', '1'), ('_51.AConstant3P', '0.2663'),
