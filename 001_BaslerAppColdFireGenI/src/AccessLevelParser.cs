@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 using System.IO;
 using System.Text;
 
@@ -1230,10 +1231,10 @@ namespace Basler.AppColdFireGenI
                     ThrowFieldEmptyError(HdrIndex.MinimumValue);
                 }
 
-                // Single.Parse uses the current culture, so a decimal separator in the file that
-                // differs from the machine's either fails or is read differently. A bad value
-                // throws FormatException instead of a CSV field error.
-                displayRangeAttribute.MinimumValue = Single.Parse(str);
+                // Single.Parse uses the invariant culture, so the decimal separator does not depend
+                // on the machine's locale. A bad value throws FormatException instead of a CSV
+                // field error.
+                displayRangeAttribute.MinimumValue = Single.Parse(str, CultureInfo.InvariantCulture);
 
                 // get the actual value from the csv
                 str = row[(int)HdrIndex.MinimumInclusive].Trim();
@@ -1257,7 +1258,7 @@ namespace Basler.AppColdFireGenI
                     ThrowFieldEmptyError(HdrIndex.MaximumValue);
                 }
 
-                displayRangeAttribute.MaximumValue= Single.Parse(str);
+                displayRangeAttribute.MaximumValue= Single.Parse(str, CultureInfo.InvariantCulture);
 
                 // get the actual value from the csv
                 str = row[(int)HdrIndex.MaximumInclusive].Trim();

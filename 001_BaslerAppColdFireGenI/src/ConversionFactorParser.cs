@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 using System.IO;
 
 namespace Basler.AppColdFireGenI
@@ -85,9 +86,9 @@ namespace Basler.AppColdFireGenI
 				{
 					ThrowFieldEmptyError(HdrIndex.A_Numerator);
 				}
-				// float.Parse uses the current culture, so the decimal separator depends on the
-				// machine's locale.
-				fval = float.Parse(val);
+				// float.Parse uses the invariant culture, so the decimal separator does not depend
+				// on the machine's locale.
+				fval = float.Parse(val, CultureInfo.InvariantCulture);
 				cf.A_Numerator = fval;
 
 				val = fields[(int)HdrIndex.A_Denominator].Trim ();
@@ -95,7 +96,7 @@ namespace Basler.AppColdFireGenI
 				{
 					ThrowFieldEmptyError(HdrIndex.A_Denominator);
 				}
-				fval = float.Parse(val);
+				fval = float.Parse(val, CultureInfo.InvariantCulture);
 				// Rejects a zero denominator at load time, so later divisions by A_Denominator
 				// never see 0. Negative values are accepted.
 				if(fval == 0.0f)
@@ -109,7 +110,7 @@ namespace Basler.AppColdFireGenI
 				{
 					ThrowFieldEmptyError(HdrIndex.B_Numerator);
 				}
-				fval = float.Parse(val);
+				fval = float.Parse(val, CultureInfo.InvariantCulture);
 				cf.B_Numerator = fval;
 
 				val = fields[(int)HdrIndex.B_Denominator].Trim ();
@@ -117,7 +118,7 @@ namespace Basler.AppColdFireGenI
 				{
 					ThrowFieldEmptyError(HdrIndex.B_Denominator);
 				}
-				fval = float.Parse(val);
+				fval = float.Parse(val, CultureInfo.InvariantCulture);
 				if(fval == 0.0f)
 				{
 					ThrowInvalidFieldError(HdrIndex.B_Denominator, val);

@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Globalization;
 using System.IO;
 using System.Text;
 using Basler.AppColdFireGenI;
@@ -72,6 +73,26 @@ namespace AppColdFireGenITests
             Assert.Equal(2, p.Units.Count);
             Assert.Same(p.Units["Volt"], p.Units["Kilovolt"].BaseUnit);
             Assert.Equal("kV", p.Units["Kilovolt"].Abbreviation);
+        }
+
+        [Fact]
+        public void CreateProduct_ReadsDecimalsWithAPeriodWhateverTheLocale()
+        {
+            var files = GoodFiles();
+            files["./config/config.xml"] = Config.Replace("<Unit>", "<ConversionFactor><Source>conversions.csv</Source></ConversionFactor><Unit>");
+            files["./config/conversions.csv"] = "Name,Description,A Numerator,A Denominator,B Numerator,B Denominator\nCtoF,Celsius to Fahrenheit,1.8,1,32.5,1\n";
+            CultureInfo culture = CultureInfo.CurrentCulture;
+            CultureInfo.CurrentCulture = new CultureInfo("de-DE");
+            try
+            {
+                ConversionFactor cf = Product.CreateProduct(WriteArchive(files)).Conversions["CtoF"];
+                Assert.Equal(1.8f, cf.A_Numerator);
+                Assert.Equal(32.5f, cf.B_Numerator);
+            }
+            finally
+            {
+                CultureInfo.CurrentCulture = culture;
+            }
         }
 
         [Fact]
