@@ -19,8 +19,8 @@ namespace Basler.AppColdFireGenI
 		#region IComparable Members
 
 		/// <summary>
-		/// Orders by minimum, then by maximum. A range flagged OutOfRange always reports itself as
-		/// smaller without checking the other side.
+		/// Orders by minimum, then by maximum. A range flagged OutOfRange always sorts before
+		/// ranges that are not flagged.
 		/// </summary>
 		public int CompareTo(object o)
 		{
@@ -29,6 +29,10 @@ namespace Basler.AppColdFireGenI
 			if(this.OutOfRange)
 			{
 				return -99999999;
+			}
+			if(dra.OutOfRange)
+			{
+				return 99999999;
 			}
 
 			// Two ranges with equal minimum and maximum compare as 0, so adding the second one to
