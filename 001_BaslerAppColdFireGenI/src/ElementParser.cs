@@ -93,9 +93,9 @@ namespace Basler.AppColdFireGenI
                 }
                 elem.Name = s;
 
-                // This value is not trimmed, unlike the other columns, so surrounding spaces go
-                // into the element type lookup unchanged.
-                s = row[(int)HdrIndex.Type];
+                // This value is trimmed, like the other columns, so surrounding spaces do not go
+                // into the element type lookup.
+                s = row[(int)HdrIndex.Type].Trim();
                 if(s == string.Empty)
                 {
                     ThrowFieldEmptyError(HdrIndex.Type, filename, stats.CurrentLine);
@@ -207,7 +207,7 @@ namespace Basler.AppColdFireGenI
                         ModbusAttribute attrib = Product.ModbusAttributes[a];
                         if(attrib == null)
                         {
-                            ThrowInvalidFieldError(HdrIndex.ModbusAttribute, string.Format("Illegal Modbus Attribute '{0}'", s), filename, stats.CurrentLine);
+                            ThrowInvalidFieldError(HdrIndex.ModbusAttribute, string.Format("Illegal Modbus Attribute '{0}'", a), filename, stats.CurrentLine);
                         }
                         elem.ModbusAttributes.Add(attrib);
                         attrib.ModbusCategory.Elements.Add(elem);
