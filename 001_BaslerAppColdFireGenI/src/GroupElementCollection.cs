@@ -28,7 +28,7 @@ namespace Basler.AppColdFireGenI
 		{
 			ElementCollection ec;
 
-			ec = (ElementCollection)col[e.Group];
+			ec = e.Group == null ? null : (ElementCollection)col[e.Group];
 			// Hashtable returns null for a missing key, so this check is what drops elements whose
 			// group is unknown.
 			if(ec != null)
