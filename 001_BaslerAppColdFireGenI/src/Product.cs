@@ -101,29 +101,39 @@ namespace Basler.AppColdFireGenI
 		{
 			// Open the archive file
 			FileStream fstrm = File.Open(filename, FileMode.Open, FileAccess.Read);
-			// Decompress to tar stream
-			GZipInputStream gzipIn = new GZipInputStream(fstrm);
-			TarInputStream tarIn = new TarInputStream(gzipIn);
-			TarEntry entry;
-			ProductConfigArchive pca = new ProductConfigArchive();
-			// The whole archive is read into memory, one MemoryStream per file, and directory
-			// entries are skipped.
-			while( (entry = tarIn.GetNextEntry()) != null)
+			TarInputStream tarIn = null;
+			try
 			{
-				if(entry.IsDirectory == false)
+				// Decompress to tar stream
+				GZipInputStream gzipIn = new GZipInputStream(fstrm);
+				tarIn = new TarInputStream(gzipIn);
+				TarEntry entry;
+				ProductConfigArchive pca = new ProductConfigArchive();
+				// The whole archive is read into memory, one MemoryStream per file, and directory
+				// entries are skipped.
+				while( (entry = tarIn.GetNextEntry()) != null)
 				{
-					ProductConfigEntry pce = new ProductConfigEntry();
-					// Entry sizes above int range cannot be handled by the (int) cast.
-					byte[] buffer = new byte[entry.Size];
-					tarIn.Read(buffer, 0, (int)entry.Size);
-                    // This removes every "./" in the name, not just a leading one.
-                    pce.Name = entry.Name.Replace("./", string.Empty);
-					pce.Contents = new MemoryStream(buffer);
-					pca.Entries.Add(pce);
+					if(entry.IsDirectory == false)
+					{
+						ProductConfigEntry pce = new ProductConfigEntry();
+						// Entry sizes above int range cannot be handled by the (int) cast.
+						byte[] buffer = new byte[entry.Size];
+						tarIn.Read(buffer, 0, (int)entry.Size);
+						// This removes every "./" in the name, not just a leading one.
+						pce.Name = entry.Name.Replace("./", string.Empty);
+						pce.Contents = new MemoryStream(buffer);
+						pca.Entries.Add(pce);
+					}
 				}
+				return pca;
 			}
-			tarIn.Close();
-			return pca;
+			finally
+			{
+				if(tarIn != null)
+					tarIn.Close();
+				else
+					fstrm.Close();
+			}
 		}
 
 		/// <summary>
