@@ -46,7 +46,7 @@ namespace IXSATROPlusConsole
 				try
 				{
 					string path = Path.GetDirectoryName(outputFile);
-					if (!Directory.Exists(path))
+					if (path != string.Empty && !Directory.Exists(path))
 					{
 						Console.WriteLine();
 						Console.WriteLine("The output path '{0}' does not exist.", path);
