@@ -158,6 +158,7 @@ Public Class BPICollection
 	Public Sub Clear()
 		_dictionary.Clear()
 		_IXSATROPointNames.Clear()
+		_deviceFileDataLoaded = False
 		' The duplicate lists are only created when a duplicate is found. Callers must expect
 		' Nothing, not an empty list, from the duplicate properties.
 		_duplicateIXSATROPointNames = Nothing
@@ -409,13 +410,15 @@ Public Class BPICollection
 				bpiDataItem.DataBaseData = bpiItem
 				' A second row with an already-registered point name still fills this item's
 				' database side, but the name map keeps its first embedded name.
-				' GetByPointName therefore resolves to the earlier item, and the new pairing
-				' is only listed in the duplicate point names.
+				' GetByPointName therefore resolves to the earlier item, and the first such
+				' pairing is only listed in the duplicate point names.
 				If _IXSATROPointNames.ContainsKey(pointName) Then
 					If _duplicateIXSATROPointNames Is Nothing Then
 						_duplicateIXSATROPointNames = New SortedList(Of String, PointNameType)
 					End If
-					_duplicateIXSATROPointNames.Add(pointName, New PointNameType(pointName, embeddedPointName))
+					If Not _duplicateIXSATROPointNames.ContainsKey(pointName) Then
+						_duplicateIXSATROPointNames.Add(pointName, New PointNameType(pointName, embeddedPointName))
+					End If
 				Else
 					Dim pointNameType As New PointNameType(pointName, embeddedPointName)
 					_IXSATROPointNames.Add(pointName, pointNameType)
@@ -435,8 +438,17 @@ Public Class BPICollection
 		Else
 			Dim item As New BPIDataItem(pointName, embeddedPointName, bpiItem, Nothing)
 			_dictionary.Add(embeddedPointName, item)
-			Dim pointNameType As New PointNameType(pointName, embeddedPointName)
-			_IXSATROPointNames.Add(pointName, pointNameType)
+			If _IXSATROPointNames.ContainsKey(pointName) Then
+				If _duplicateIXSATROPointNames Is Nothing Then
+					_duplicateIXSATROPointNames = New SortedList(Of String, PointNameType)
+				End If
+				If Not _duplicateIXSATROPointNames.ContainsKey(pointName) Then
+					_duplicateIXSATROPointNames.Add(pointName, New PointNameType(pointName, embeddedPointName))
+				End If
+			Else
+				Dim pointNameType As New PointNameType(pointName, embeddedPointName)
+				_IXSATROPointNames.Add(pointName, pointNameType)
+			End If
 		End If
 	End Sub
 

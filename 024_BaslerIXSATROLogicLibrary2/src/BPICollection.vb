@@ -125,6 +125,7 @@ Public Class BPICollection
   Public Sub Clear()
     _dictionary.Clear()
     _IXSATROPointNames.Clear()
+    _deviceFileDataLoaded = False
 
     ' Duplicate lists are created on the first duplicate, so Nothing means none were found since
     ' construction or the last Clear.
@@ -202,7 +203,9 @@ Public Class BPICollection
             _duplicateIXSATROPointNames = New SortedList(Of String, PointNameType)
           End If
 
-          _duplicateIXSATROPointNames.Add(pointName, New PointNameType(pointName, embeddedPointName))
+          If Not _duplicateIXSATROPointNames.ContainsKey(pointName) Then
+            _duplicateIXSATROPointNames.Add(pointName, New PointNameType(pointName, embeddedPointName))
+          End If
         Else
           Dim pointNameItem As New PointNameType(pointName, embeddedPointName)
           _IXSATROPointNames.Add(pointName, pointNameItem)
@@ -224,8 +227,17 @@ Public Class BPICollection
       Dim dataItem As New BPIDataItem(pointName, embeddedPointName, BPIItem, Nothing)
       _dictionary.Add(embeddedPointName, dataItem)
 
-      Dim pointNameItem As New PointNameType(pointName, embeddedPointName)
-      _IXSATROPointNames.Add(pointName, pointNameItem)
+      If _IXSATROPointNames.ContainsKey(pointName) Then
+        If _duplicateIXSATROPointNames Is Nothing Then
+          _duplicateIXSATROPointNames = New SortedList(Of String, PointNameType)
+        End If
+        If Not _duplicateIXSATROPointNames.ContainsKey(pointName) Then
+          _duplicateIXSATROPointNames.Add(pointName, New PointNameType(pointName, embeddedPointName))
+        End If
+      Else
+        Dim pointNameItem As New PointNameType(pointName, embeddedPointName)
+        _IXSATROPointNames.Add(pointName, pointNameItem)
+      End If
     End If
   End Sub
 
