@@ -302,6 +302,8 @@ Namespace BaslerGoObjects
                                 If elementStatus = LogicHelpers.LogicElementEnabledStatusEnum.DisabledByPLCCCValue Or elementStatus = LogicHelpers.LogicElementEnabledStatusEnum.DisabledByDeviceStyleNumber Or elementStatus = LogicHelpers.LogicElementEnabledStatusEnum.Disabled Then
                                     error_Message = String.Format(MLString.ml_string(274, "This device does not support the verison of the '{0}' logic function that you are pasting in."), functionName)
                                 End If
+                            Else
+                                error_Message = String.Format(MLString.ml_string(274, "This device does not support the verison of the '{0}' logic function that you are pasting in."), functionName)
                             End If
                         End If
                         If error_Message = String.Empty Then

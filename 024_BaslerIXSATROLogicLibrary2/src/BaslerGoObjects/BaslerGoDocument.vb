@@ -490,6 +490,8 @@ Namespace BaslerGoObjects
                                    status = 0 Then
                                     errorMessage = String.Format(MLString.ml_string(204, "This device does not support the version of the '{0}' logic function that you are pasting in."), componentName)
                                 End If
+                            Else
+                                errorMessage = String.Format(MLString.ml_string(204, "This device does not support the version of the '{0}' logic function that you are pasting in."), componentName)
                             End If
                         End If
 
