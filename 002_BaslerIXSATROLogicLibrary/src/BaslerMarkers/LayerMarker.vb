@@ -131,9 +131,9 @@ Public Class LayerMarker : Inherits BaseMarker
         Public Function GetDisplayName() As String
             Dim nameToShow As String = String.Empty
 
-            ' UserDisplayName is returned only when HasUserChangeableName and
-            ' UseDefaultDisplayName are both True; any other combination gives DisplayName.
-            If Me._hasUserChangeableName = True AndAlso Me._useDefaultDisplayName = True Then
+            ' UserDisplayName is returned only when HasUserChangeableName is True and
+            ' UseDefaultDisplayName is False; any other combination gives DisplayName.
+            If Me._hasUserChangeableName = True AndAlso Me._useDefaultDisplayName = False Then
                 nameToShow = _userDisplayName
             Else
                 nameToShow = _displayName

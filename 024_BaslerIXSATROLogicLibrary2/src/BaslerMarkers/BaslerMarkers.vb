@@ -65,9 +65,9 @@ Namespace BaslerMarkers
         Public Function GetDisplayName() As String
             Dim strDisplayName As String = String.Empty
 
-            ' UserDisplayName is returned only when both flags are set. In every other case
-            ' DisplayName is returned. UserDisplayName has no default and may be Nothing.
-            If Me.HasUserChangeableName AndAlso Me.UseDefaultDisplayName Then
+            ' UserDisplayName is returned only when HasUserChangeableName is set and
+            ' UseDefaultDisplayName is not. In every other case DisplayName is returned.
+            If Me.HasUserChangeableName AndAlso Not Me.UseDefaultDisplayName Then
                 strDisplayName = Me.UserDisplayName
             Else
                 strDisplayName = Me.DisplayName
