@@ -217,7 +217,9 @@ Public Class CompareSettings
         Catch ex As Exception
             Beep()
             errorstream.WriteLine("Duplicate Point Name sorted list key!" & ex.Message)
-            errorstream.WriteLine(String.Format("BPI # = {0} {1} key not added.", allIO(0).ToString, allIO(2).ToString))
+            If allIO IsNot Nothing Then
+                errorstream.WriteLine(String.Format("BPI # = {0} {1} key not added.", allIO(0).ToString, allIO(2).ToString))
+            End If
             Throw ex
         End Try
 
@@ -334,7 +336,7 @@ Public Class CompareSettings
                     ElseIf tmp.nodeType = LogicComponentMnemonics.Buffer And levelNo = _totalNodes.Count - 1 Then
                         ComputePaths(tmpLink & "->" + getPort.ToString, tmpPort.BPI, getPort, levelNo, pathList)
                     ElseIf (tmp.nodeType = LogicComponentMnemonics.AndGate) Or (tmp.nodeType = LogicComponentMnemonics.OrGate) Or (tmp.nodeType = LogicComponentMnemonics.XOrGate) _
-                    Or (tmp.nodeType = LogicComponentMnemonics.XNOrGate) Or (tmp.nodeType <> LogicComponentMnemonics.NAndGate) And (tmp.nodeType <> LogicComponentMnemonics.NOrGate) And (tmp.nodeType = LogicComponentMnemonics.NotGate) Then
+                    Or (tmp.nodeType = LogicComponentMnemonics.XNOrGate) Or (tmp.nodeType = LogicComponentMnemonics.NAndGate) Or (tmp.nodeType = LogicComponentMnemonics.NOrGate) Or (tmp.nodeType = LogicComponentMnemonics.NotGate) Then
                         ComputePaths(tmpLink & "->" + tmp.nodeType.ToString, tmpPort.BPI, getPort, levelNo, pathList)
                     Else
 
@@ -396,6 +398,8 @@ Public Class CompareSettings
                     Return "Reset"
                 End If
             Case LogicComponentMnemonics.FallingEdge, LogicComponentMnemonics.RisingEdge
+                Return "Initiate"
+            Case LogicComponentMnemonics.PickupTimer, LogicComponentMnemonics.DropOutTimer
                 Return "Initiate"
             Case LogicComponentMnemonics.SetPriorityLatch
                 If portNo = 0 Then
@@ -889,6 +893,9 @@ Public Class CompareSettings
     , ByVal visitedNodes As ArrayList, ByVal layerName As String, ByVal nodesList As SortedList, ByVal linksList As SortedList)
         Dim allLinks As LinkDetails = CType(linksList.Item(fromPartId), LinkDetails)
         Dim toPartIds As ArrayList = allLinks.toPartId
+        If toPartIds Is Nothing Then
+            Return
+        End If
         Dim tmp As NodeDetails
 
         For i As Integer = 0 To toPartIds.Count - 1

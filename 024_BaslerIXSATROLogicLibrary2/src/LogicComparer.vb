@@ -593,6 +593,9 @@ Public Class LogicComparer
             Case LogicComponentMnemonics.FallingEdge, LogicComponentMnemonics.RisingEdge
                 Return ("Initiate")
 
+            Case LogicComponentMnemonics.PickupTimer, LogicComponentMnemonics.DropOutTimer
+                Return ("Initiate")
+
             Case LogicComponentMnemonics.SetPriorityLatch
                 If portNo = 0 Then
                     Return ("Set")
@@ -601,7 +604,7 @@ Public Class LogicComparer
                 End If
 
 
-            ' Mnemonics not listed here, including both timers, beep and return NotDefined. A
+            ' Mnemonics not listed here beep and return NotDefined. A
             ' listed mnemonic with an unknown index returns NotDefined without a beep.
             Case Else
                 Beep()
@@ -1329,6 +1332,9 @@ Public Class LogicComparer
                             ByVal layerName As String, ByVal nodesList As SortedList, ByVal linksList As SortedList)
         'Get the links assoc with the available ID...this can contain multiple fanouts
         Dim toID As ArrayList = CType(linksList(fromPartId), LinkDetails).toPartId
+        If toID Is Nothing Then
+            Return
+        End If
         'For every ToId in the node get the linked node and check if the node is an output/CtrlRelay/RemoteOutput etc...else call this function again with the valid link
         'EXCEPTION: NO path will be built out from the output node.
         For toIDCtr As Int32 = 0 To toID.Count - 1

@@ -134,6 +134,33 @@ Public Class DiagramTests
     End Sub
 
     <Fact>
+    Public Sub Compare_GateWhoseOutputIsNotWired_IsCompared()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "LogicCompare_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            Dim diagrams As New List(Of Tuple(Of String, String))
+            For Each name As String In {"not.xml", "not2.xml"}
+                Using device As New LogicTestDevice()
+                    ' IN1 into a NOT gate whose output is not wired yet.
+                    Dim in1 = device.PlaceInput("IN1", 10, 10)
+                    Dim gate = device.Place(New NotGate(), 150, 10)
+                    device.Link(LogicTestDevice.OutPort(in1), LogicTestDevice.InPort(gate))
+                    device.Controller.SaveLogicDiagram(Nothing, False)
+                    Dim copy As String = Path.Combine(folder, name)
+                    File.Copy(device.XMLPicFile_FileName, copy)
+                    diagrams.Add(Tuple.Create(device.SavedCode, copy))
+                End Using
+            Next
+
+            Dim result = New LogicComparer().Compare2Files(diagrams(0).Item1, diagrams(1).Item1, diagrams(0).Item2, diagrams(1).Item2, True)
+
+            Assert.True(result.isEqual)
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LogicLibrary_SavedAndReopened_IsUnchanged()
         Using device As New LogicTestDevice()
             ' A page of logic not yet wired to an output (such a diagram is kept, with no code).
