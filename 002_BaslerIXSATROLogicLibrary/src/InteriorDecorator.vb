@@ -144,7 +144,7 @@ Public Class InteriorDecorator
     Private Class LayerInfo
         Private _names As New SortedList
         Private _wayFarLowerRight As Single
-        Private _wayFarLowerRightPoint As PointF
+        Private _wayFarLowerRightPoint As New PointF(Single.MaxValue, Single.MaxValue)
         Private _name As String
         Private _upperLeft As PointF
         Public Property Name() As String
@@ -302,8 +302,8 @@ Public Class InteriorDecorator
                                     increment = xPlaneIncrement
                                     point.X = point.X + increment
                                     route1.SetPoint(eachMiddlePoint, point)
-                                    ' From here on, point holds the shifted previous point,
-                                    ' not the current one.
+                                    ' Until it is read back below, point holds the shifted
+                                    ' previous point, not the current one.
                                     point = route1.GetPoint(eachMiddlePoint - 1)
                                     point.X = point.X + increment
                                     route1.SetPoint(eachMiddlePoint - 1, point)
@@ -316,6 +316,7 @@ Public Class InteriorDecorator
                                     ' After a shift, the carried flag compares against
                                     ' route1's own next point, not route2.
                                     test1 = point.X - normalNextPoint.X = 0
+                                    point = route1.GetPoint(eachMiddlePoint)
                                 Else
                                     test1 = point.X - previousPoint.X = 0
                                 End If
@@ -426,7 +427,7 @@ Public Class InteriorDecorator
                 link = go
                 Select Case link.LinkType
                     Case GraphLink.GraphLinkType.Invisible, GraphLink.GraphLinkType.AutoLogic
-                        _network.DeleteNode(go)
+                        _network.DeleteLink(go)
                 End Select
 
             Else

@@ -253,6 +253,7 @@ Class InteriorDecorator
                                     nextPoint.X = Math.Round(nextPoint.X)
                                     nextPoint.Y = Math.Round(nextPoint.Y)
                                     xFirstLoopFlip = (p.X - nextPoint.X = 0.0)
+                                    p = v.GetPoint(ndx)
                                 Else
                                     xFirstLoopFlip = (p.X - p2.X = 0.0)
                                 End If
@@ -317,7 +318,7 @@ Class InteriorDecorator
                 Case LinkLayer
                     Dim link As BaslerGoObjects.GraphLink = DirectCast(goObj, BaslerGoObjects.GraphLink)
                     If link.LinkType = BaslerGoObjects.GraphLink.GraphLinkType.Invisible OrElse link.LinkType = BaslerGoObjects.GraphLink.GraphLinkType.AutoLogic Then
-                        _network.DeleteNode(goObj)
+                        _network.DeleteLink(goObj)
                     End If
                 Case Else
                     _network.DeleteNode(goObj)

@@ -39,6 +39,13 @@ namespace Northwoods.Go.Layout
             myLinks.RemoveAll(k => NodeOf(k.FromPort) == obj || NodeOf(k.ToPort) == obj);
         }
 
+        /// <summary>Takes a link out of the network; the document is untouched.</summary>
+        public void DeleteLink(GoObject obj)
+        {
+            IGoLink l = obj as IGoLink;
+            if (l != null) myLinks.Remove(l);
+        }
+
         internal static GoObject NodeOf(IGoPort p)
         {
             if (p == null || p.GoObject == null) return null;
