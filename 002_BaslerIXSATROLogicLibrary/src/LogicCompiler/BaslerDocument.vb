@@ -215,10 +215,11 @@ Namespace LogicCompiler
           _bpiChanged = True
           ' Stored before recursing so that when a neighbour walks back over its links to this
           ' port, it already finds the same value and stops.
+          _previousBPI = _bpi
           _bpi = Value
-          ' Integer division, e.g. BPI 70 with bin size 32 gives bin 2. PreviousBPI is set to the
-          ' new value, so after any set it equals BPI.
-          _bin = Value \ _binSize : _previousBPI = Value
+          ' Integer division, e.g. BPI 70 with bin size 32 gives bin 2. PreviousBPI keeps the
+          ' value held before this set.
+          _bin = Value \ _binSize
           ' this recursively goes down the destination links as well
           ' as back up the source links.  Any ending links stop the recursion.
 
