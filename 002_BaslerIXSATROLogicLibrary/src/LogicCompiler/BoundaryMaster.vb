@@ -102,8 +102,8 @@ Namespace LogicCompiler
         End Property
 
         ''' <summary>
-        ''' Starts True. ReportSuccessesAndFailures only ever writes True here; failure reports add
-        ''' a reason and beep but leave this field as it is.
+        ''' Starts True. ReportSuccessesAndFailures sets it False on any failure report, and a later
+        ''' success report does not set it back.
         ''' </summary>
         Public Success As Boolean = True
 
@@ -234,6 +234,7 @@ Namespace LogicCompiler
                         ' A restart result matches neither branch, so SetBoundariesOnThisLevel is
                         ' called again for the same level. Only done or abort move on to the next
                         ' level.
+                        ThisLevel = levelNum
                         status = SetBoundariesOnThisLevel()
 
                         If status = triState.done Then
@@ -458,6 +459,7 @@ Namespace LogicCompiler
                                             ' result, so the level is given up instead.
                                             If virtNode.Inputs = newVNode.Inputs Then
                                                 abort = True
+                                                triStateStatus = triState.abort
                                             Else
                                                 virtNode = newVNode
                                                 If virtNode.CheckInputs Then
@@ -498,7 +500,7 @@ Namespace LogicCompiler
                     ' Done only when this pass found no node below the threshold.
                     done = allNodesBinned
                     If abort Then
-                        ReportSuccessesAndFailures(abort, thisMethodName, String.Format("could not set boundaries successfully on level {0}.", ThisLevel), "no exception.")
+                        ReportSuccessesAndFailures(False, thisMethodName, String.Format("could not set boundaries successfully on level {0}.", ThisLevel), "no exception.")
                         abort = True
                     End If
 
@@ -667,7 +669,7 @@ Namespace LogicCompiler
                             DecoupleThisNode(node)
                         End If
                     Else
-                        ReportSuccessesAndFailures(success, thisMethodName, "Node's Check Inputs FAILED!!!!!", "no exception.")
+                        ReportSuccessesAndFailures(False, thisMethodName, "Node's Check Inputs FAILED!!!!!", "no exception.")
                     End If
 
                 Next
@@ -711,7 +713,7 @@ Namespace LogicCompiler
                                     For Each otherLink As PLCgraphLink In otherLinksFromThisOutput
                                         Dim otherNode As PLCnode = CType(otherLink.ToNode, PLCnode)
                                         Dim otherPort As PLCnodePort = CType(otherLink.ToPort, PLCnodePort)
-                                        If otherPort.MarkAsNodeLinking Then
+                                        If otherPort.MarkAsNodeLinking AndAlso otherLink IsNot inputLink Then
                                             ' Checked before each removal, so the original output
                                             ' never loses its last link.
                                             If bufferOutput.LinksCount > 1 Then
@@ -1624,7 +1626,7 @@ Namespace LogicCompiler
 
                 For Each port As PLCnodePort In .Ports
 
-                    For Each link As PLCgraphLink In port.Links
+                    For Each link As PLCgraphLink In GetLinksFromThisPortExceptThisOne(port)
 
                         If port.Kind = PLCnodePort.portType.input Then
 
@@ -1657,6 +1659,7 @@ Namespace LogicCompiler
                                 End With
 
                                 port.BPI = bufferOutput.BPI
+                                _goDoc.Add(newLink)
                             End With
 
                         ElseIf port.Kind = PLCnodePort.portType.output Then
@@ -1783,7 +1786,7 @@ Namespace LogicCompiler
 
                     If port.Kind = PLCnodePort.portType.output Then
 
-                        For Each link As PLCgraphLink In port.Links
+                        For Each link As PLCgraphLink In GetLinksFromThisPortExceptThisOne(port)
 
                             Dim node As PLCnode = CType(link.ToNode, PLCnode)
                             Dim targetPort As PLCnodePort = CType(link.ToPort, PLCnodePort)
@@ -1798,7 +1801,6 @@ Namespace LogicCompiler
                                     If RealignStealthBuffer(lastBufferNode.Level) Then
                                         With lastBufferNode
                                             .Level = node.Level + 1
-                                            .Level = ThisLevel
                                             .Stealth = False
 
                                             Dim bpiFromStealth As Integer = StealPortFromStealthNode(portType.input, lastBufferNode.Level)
@@ -1854,7 +1856,7 @@ Namespace LogicCompiler
                                     For Each goodLink As PLCgraphLink In port.Links
                                         newLink = goodLink
                                     Next
-                                    newLink.Remove()
+                                    link.Remove()
                                     port.BPI = internBufInputFromOldPort.BPI
                                     ChangeLinksSources(internBufInputFromOldPort, port)
                                     success = True
@@ -2070,7 +2072,7 @@ Namespace LogicCompiler
 
             Try
 
-                For Each link As PLCgraphLink In FromOutput.Links
+                For Each link As PLCgraphLink In GetLinksFromThisPortExceptThisOne(FromOutput)
                     link.FromPort = ToOutput
                     Dim toPort As PLCnodePort = CType(link.ToPort, PLCnodePort)
                     toPort.BPI = ToOutput.BPI
@@ -2534,9 +2536,10 @@ Namespace LogicCompiler
 
             Dim reasonNumber As Integer = _reasonForSuccessOrFailure.Count + 1
             If SuccessReported Then
-                Me.Success = SuccessReported
+                Me.Success = Me.Success And SuccessReported
                 _reasonForSuccessOrFailure.Add(String.Format("Succes Reason # {0} {1},{2}", reasonNumber, InternalMessage, ExceptionMessage))
             Else
+                Me.Success = False
                 Beep()
                 _reasonForSuccessOrFailure.Add(String.Format("Failure Reason # {0} {1},{2}", reasonNumber, InternalMessage, ExceptionMessage))
             End If
