@@ -170,8 +170,8 @@ Public Class Broker
                 End If
             End While
         Catch ex As Exception
-            ' Exceptions are only written to the console; the caller gets whatever BPIToSell held
-            ' at that moment.
+            ' Exceptions are only written to the console; the caller gets -1, as when none is left.
+            BPIToSell = -1
             Console.WriteLine("{0} exception {1}", MethodName, ex.Message)
         End Try
         Return BPIToSell
