@@ -112,6 +112,7 @@ Public Class Compiler
                 If Phase1(graphDoc) Then
                     _lastPhaseCompleted += 1
                 Else
+                    _myFileHandler.CloseTextFiles()
                     Return False
                 End If
                 _myFileHandler.CloseTextFiles()
