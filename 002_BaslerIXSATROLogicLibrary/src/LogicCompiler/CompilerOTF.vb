@@ -357,13 +357,12 @@ Public Class CompilerOTF : Inherits DRingBaseClass
                                             End Try
                                             If UsingCoordinates Then
                                                 Try
-                                                    ' The outer test uses the row before the last for
-                                                    ' outputs, and the inner test uses the last row.
-                                                    ' Taken together, the two conditions admit only
-                                                    ' inputs on row 1.
+                                                    ' Both tests use the row before the last for
+                                                    ' outputs, so inputs on row 1 and outputs on
+                                                    ' that row are admitted.
                                                     If (row = 1 And nextNormalToken) Or (Me.PLCcode.GetUpperBound(0) - 1 = row And Not nextNormalToken) Then
                                                         'get BoxNumber
-                                                        If (row = 1 And nextNormalToken) Or (Me.PLCcode.GetUpperBound(0) = row And Not nextNormalToken) Then
+                                                        If (row = 1 And nextNormalToken) Or (Me.PLCcode.GetUpperBound(0) - 1 = row And Not nextNormalToken) Then
                                                             Dim port As New IOStructure
                                                             port.ioNumber = BPI
                                                             Dim temp1() As String
