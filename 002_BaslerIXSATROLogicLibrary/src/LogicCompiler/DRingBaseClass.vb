@@ -77,10 +77,11 @@ Namespace LogicCompiler
             Dim inputText As String
 
             Try
-                Dim inputStream As StreamReader = New StreamReader(file_name)
+                Using inputStream As StreamReader = New StreamReader(file_name)
 
-                inputText = inputStream.ReadToEnd
-                inputStream.Close()
+                    inputText = inputStream.ReadToEnd
+                    inputStream.Close()
+                End Using
                 ' Splitting on CR alone leaves the LF of each CR LF pair at the start of the next
                 ' element. The Trim calls during parsing remove it.
                 PLCcode = inputText.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).Split(Chr(13))
@@ -178,7 +179,7 @@ Namespace LogicCompiler
                             Header = gh(0)(1)     '// no..... no name!
                         Else
                             ' vb.net needs sticky fingers! to escape damnation.
-                            coorTabs = gh(0)(1).Trim.Split(New Char() {"|"})
+                            coorTabs = gh(0)(1).Trim.TrimEnd(New Char() {":"}).Split(New Char() {"|"})
                             ' Line format: node fields before the first ';', coordinate entries
                             ' after it. Nodes are separated by '|', fields within a node by ':',
                             ' and values within a field by ','. Every non-header line must contain
@@ -331,7 +332,7 @@ Namespace LogicCompiler
             Catch ex As Exception
                 Beep()
                 stdErr.WriteLine("Duplicate Point Name sorted list key!" & ex.Message)
-                stdErr.WriteLine("BPI # = " & KillMe(0).ToString & " " & KillMe(2).ToString & " key not added.")
+                If KillMe IsNot Nothing Then stdErr.WriteLine("BPI # = " & KillMe(0).ToString & " " & KillMe(2).ToString & " key not added.")
                 Throw ex
             End Try
 #End If
@@ -744,7 +745,7 @@ Namespace LogicCompiler
                                     End If
                                 Next
                             Next
-                            previousInput = CType(previousLevel.Item(p), NodeDetails)
+                            previousInput = currentOuput
                             currentPointer = CInt(previousInput.outputPortPartIDs.Item(p))
                             If Not (currentInPortID = -1) And currentPointer = 0 Then
                                 currentOuput.outputPortPartIDs(p) = currentInPortID
@@ -797,8 +798,8 @@ Namespace LogicCompiler
                             portNext = CType(scanThisLevel.nodeDetails(detailsIndex), NodeDetails)
                             For portIndex As Integer = 0 To portNext.inputPorts.Count - 1
                                 idHold = CInt(portNext.inputPorts(portIndex))
-                                layHold = CInt(portNext.outputPorts(portIndex))
                                 If (idHold = tempBPI And portNext.nodeType = "BUF") Then
+                                    layHold = CInt(portNext.outputPorts(portIndex))
                                     possibleNewPort = layHold
                                     tempBPI = layHold
                                     Exit For
@@ -1656,6 +1657,7 @@ Namespace LogicCompiler
                 ' _boundaries is shared across levels, and only entry 0 is set directly here. The
                 ' other counts change only through AlterPortBoundary.
                 _boundaries(0) = NumberOfNodeInputsThisLevel
+                NumberOfNodeInputsThisLevel = 0
 
                 ' Some of the Code below should be PLL level constrainment, and no PLL, or level constrainment should be due to increasing BPI indexes.
 
@@ -1701,6 +1703,7 @@ Namespace LogicCompiler
                         finalNodeNumber = FindSmallestNodeToPushToNextBoundary(ThisLevel, finalBoundary)
                         If finalNodeNumber < 0 Then
                             Beep()
+                            finalBoundsCheck = True
                         Else
                             ' finalNodeNumber is a NodeNumber used as a position in Nodes, so
                             ' NodeNumber must equal the node's position.
@@ -1761,7 +1764,8 @@ Namespace LogicCompiler
                         ' many times as the node has ports. A node with no ports keeps its
                         ' VirtualInputs.
                         If .VirtualPortNumbers.Count > 0 Then
-                            .VirtualInputs = ScanNodesForLinkedPorts(node)
+                            .VirtualInputs = 0
+                            ScanNodesForLinkedPorts(node)
                         Else
                             .VirtualInputs = 0
                         End If
@@ -1837,7 +1841,7 @@ NextNodeButThisTime:
                     If port.Kind = portType.input Then
                         'put this input in a boundary
                         If NumUsedUp >= BoundaryLevel Then
-                            NumUsedUp = -1  'negatize, liquidize
+                            NumUsedUp = 0  'reset for the new boundary
                             BoundaryBump += 1
                             If (BoundaryBump > .BoundaryHi) Then
                                 .BoundaryHi = BoundaryBump
@@ -2395,13 +2399,13 @@ NextNodeButThisTime:
             For nodecounter As Integer = 0 To Nodes.Count - 1
                 ThisNode = CType(Nodes.item(nodecounter), NodeStructure)
                 If ThisNode.Level > LastLevel Then
-                    LastLevel = ThisNode.Level
-                    ' The count is checked when the next level's first node is reached, after
-                    ' LastLevel has already moved on. With a limit of 10 and 12 inputs on level 0,
-                    ' the function returns 2.
+                    ' The count is checked when the next level's first node is reached, before
+                    ' LastLevel moves on. With a limit of 10 and 12 inputs on level 0,
+                    ' the function returns 1.
                     If (NumberOfInputsThisLevel > MaxPointsAllowedPerPLlevel) Then
                         Return LastLevel + 1
                     End If
+                    LastLevel = ThisNode.Level
                     NumberOfInputsThisLevel = 0
                 End If
 
@@ -2518,10 +2522,11 @@ NextNodeButThisTime:
 
                 Next
             Catch ex As Exception
-                ' Errors go to standard error and are not rethrown, so a failure leaves a partial
-                ' file in the stream.
+                ' Errors go to standard error and are rethrown; text already written stays in
+                ' the stream.
                 stdErr.WriteLine("Decoder Ring Create Output File method error.")
                 stdErr.WriteLine("Erro message was --> " & ex.Message)
+                Throw
             End Try
         End Sub
 

@@ -70,7 +70,7 @@ Namespace LogicCompiler
 
                         If ValueArray(0)(0) <> "" Then
 
-                            BPIArray = ValueArray(0)(1).Trim().Split("|"c)
+                            BPIArray = ValueArray(0)(1).Trim().TrimEnd(New Char() {":"c}).Split("|"c)
                             ValueArray(1) = ValueArray(0)(0).Trim.Split("|"c)
                             For BoxCount = 0 To ValueArray(1).GetUpperBound(0)
                                 Input_ored = False
