@@ -155,10 +155,12 @@ Namespace LogicCompiler
                                                         Dim temp_IOBox As New IOStructure()
                                                         temp_IOBox.ioNumber = BPIIndex
 
-                                                        ' The "box,x,y" entry is looked up by token index
-                                                        ' plus one, whatever BoxCount is; each entry needs
+                                                        ' The I/O "box,x,y" entries follow the one entry per
+                                                        ' box on the line, in port order; where the line has
+                                                        ' none, the box's own entry is used. Each entry needs
                                                         ' three numeric fields or CInt throws.
-                                                        IOBoxArray = BPIArray(SingleNumbers + 1).Split(","c) ' Hard coded to the 1 extra field added.
+                                                        Dim ioEntry As Integer = ValueArray(1).GetUpperBound(0) + 1 + SingleNumbers
+                                                        IOBoxArray = BPIArray(If(ioEntry <= BPIArray.GetUpperBound(0), ioEntry, BoxCount)).Split(","c)
 
 
                                                         temp_IOBox.boxNumber = CInt(IOBoxArray(0))
@@ -264,7 +266,10 @@ Namespace LogicCompiler
 
             If replace = True Then
                 Me.RemoveDuplicates()
-                Me.RemoveIODups(Me.Nodes.item(0).IOPorts)
+                For Each firstNode As NodeStructure In Me.Nodes
+                    Me.RemoveIODups(firstNode.IOPorts)
+                    Exit For
+                Next
             End If
 
             ' When replace is True this runs after duplicate removal, so the file shows the
@@ -426,9 +431,9 @@ Namespace LogicCompiler
                             End If 'LinkNodePorts
 
                         Catch except As Exception
-                            ' compilerSuccess keeps the value it had when the exception was
-                            ' thrown, possibly True from an earlier phase; in that case the syntax
-                            ' check below still decides.
+                            ' Any exception here fails the compile, whatever an earlier phase
+                            ' reported.
+                            compilerSuccess = False
                             Beep()
                             ErrorWriter.WriteLine("Compiler optimize error! " + except.Message)
                             MsgBox(MLString.ml_string(584, "Compiler optimize error! ") + except.Message, MsgBoxStyle.Critical)

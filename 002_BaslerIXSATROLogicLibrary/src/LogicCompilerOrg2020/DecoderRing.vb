@@ -206,7 +206,7 @@ Public Class DecoderRing
         ' Nodes as it stands afterward.
         If replace Then
             RemoveDuplicates()
-            RemoveIODups(Nodes.item(0).IOPorts)
+            If Nodes.Count > 0 Then RemoveIODups(Nodes.item(0).IOPorts)
         End If
         CreateOutputFile(Nodes, stream_writer)
         Return Nodes
