@@ -60,8 +60,19 @@ Public Class CompilerTests
         Dim in1 = Place(New PhysicalInput(_setup.DeviceLogicVariableList("IN1")), 10, 10)
         Dim in2 = Place(New PhysicalInput(_setup.DeviceLogicVariableList("IN2")), 10, 80)
         Dim gate = Drop(New AndGate(), 150, 40)
-        Dim out1 = Place(New PhysicalOutput(_setup.DeviceLogicVariableList("OUT1")), 300, 40)
-        ' Its connector goes on the physical outputs page (Layer4/Layer5), as the view does it.
+        Dim out1 = PlaceOutput1(300, 40)
+        Link(in1, "OutputPort", gate, "AutoLinkingPort")
+        Link(in2, "OutputPort", gate, "AutoLinkingPort")
+        Link(gate, "OutputPort", out1, "InputPort")
+        Return Compiled(compiler)
+    End Function
+
+    ''' <summary>
+    ''' Places OUT1. Its connector goes on the physical outputs page (Layer4/Layer5), as the view
+    ''' does it.
+    ''' </summary>
+    Private Function PlaceOutput1(x As Single, y As Single) As PhysicalOutput
+        Dim out1 = Place(New PhysicalOutput(_setup.DeviceLogicVariableList("OUT1")), x, y)
         Dim doc As LogicGraphDocument = _setup.GraphDoc
         Dim nodeLayer As GoLayer = doc.DefaultLayer, linksLayer As GoLayer = doc.LinksLayer
         doc.DefaultLayer = doc.Layers.Find("Layer4")
@@ -78,9 +89,10 @@ Public Class CompilerTests
         End If
         doc.DefaultLayer = nodeLayer
         doc.LinksLayer = linksLayer
-        Link(in1, "OutputPort", gate, "AutoLinkingPort")
-        Link(in2, "OutputPort", gate, "AutoLinkingPort")
-        Link(gate, "OutputPort", out1, "InputPort")
+        Return out1
+    End Function
+
+    Private Function Compiled(compiler As ILogicCompiler) As String
         compiler.Compile(_setup.GraphDoc, ILogicCompiler.CompilerModes.Normal, True)
         Return File.ReadAllText(compiler.MyFileHandler.plcCodeFileName)
     End Function
@@ -104,6 +116,48 @@ Public Class CompilerTests
         Dim code As String = CompiledCode(New LogicCompilerOrg2020.Compiler(_setup.LogicPLCCodeVersion, _setup.LogicSetupData))
 
         Assert.Equal(ExpectedCode, Lines(code))
+    End Sub
+
+    <Fact>
+    Public Sub LatestCompiler_CompilesAsManyFeedbacksAsAllowed()
+        CompilesAsManyFeedbacksAsAllowed(New LogicCompiler.Compiler(_setup.LogicPLCCodeVersion, _setup.LogicSetupData))
+    End Sub
+
+    <Fact>
+    Public Sub Original2020Compiler_CompilesAsManyFeedbacksAsAllowed()
+        CompilesAsManyFeedbacksAsAllowed(New LogicCompilerOrg2020.Compiler(_setup.LogicPLCCodeVersion, _setup.LogicSetupData))
+    End Sub
+
+    ''' <summary>
+    ''' Sixteen latches, each an OR gate fed back from an AND gate, are as many feedbacks as the
+    ''' test device allows (MaxFeedbackAllowed 16, from BPI 200), so each gets its own BPI.
+    ''' </summary>
+    Private Sub CompilesAsManyFeedbacksAsAllowed(compiler As ILogicCompiler)
+        Dim in1 = Place(New PhysicalInput(_setup.DeviceLogicVariableList("IN1")), 10, 10)
+        Dim in2 = Place(New PhysicalInput(_setup.DeviceLogicVariableList("IN2")), 10, 80)
+        Dim groups = {Drop(New OrGate(), 600, 40), Drop(New OrGate(), 600, 240)}
+        For i As Integer = 0 To 15
+            Dim latch = Drop(New OrGate(), 200, 40 + 60 * i)
+            Dim hold = Drop(New AndGate(), 400, 40 + 60 * i)
+            Link(in1, "OutputPort", latch, "AutoLinkingPort")
+            Link(latch, "OutputPort", hold, "AutoLinkingPort")
+            Link(in2, "OutputPort", hold, "AutoLinkingPort")
+            Link(hold, "OutputPort", latch, "AutoLinkingPort")
+            Link(latch, "OutputPort", groups(i \ 8), "AutoLinkingPort")
+        Next
+        Dim all = Drop(New OrGate(), 800, 40)
+        Link(groups(0), "OutputPort", all, "AutoLinkingPort")
+        Link(groups(1), "OutputPort", all, "AutoLinkingPort")
+        Link(all, "OutputPort", PlaceOutput1(1000, 40), "InputPort")
+        Dim code As String = Nothing
+        ' A background thread, so that a compile that never ends fails this test and not the run.
+        Dim compiling As New Threading.Thread(Sub() code = Compiled(compiler)) With {.IsBackground = True}
+        compiling.Start()
+        Assert.True(compiling.Join(TimeSpan.FromMinutes(2)), "compile did not end")
+
+        ' The last line buffers OUT1 (BPI 20) and the sixteen feedbacks.
+        Dim outputs = Lines(code).Last().Split(":"c)(2).Split(","c).Select(AddressOf Integer.Parse)
+        Assert.Equal(Enumerable.Range(200, 16).Concat({20}).OrderBy(Function(b) b), outputs.OrderBy(Function(b) b))
     End Sub
 
     Public Function GetMLString(stringID As Integer) As String Implements IDatabaseStrings.GetMLString

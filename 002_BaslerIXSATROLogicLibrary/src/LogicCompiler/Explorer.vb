@@ -334,13 +334,13 @@ Namespace LogicCompiler
           feedbackBPI = toPort.BinaryPointIndex
           _myFileHandler.WriteStuff(ICompilerFileHandler.Files.CalcList, "\\\\\\\ Feedback link " & fdbkLink.PartID.ToString & " already has fdbk BPI # " & feedbackBPI.ToString)
         Else
-          ' The count only ever grows. MakeList does not reset it, so repeated runs on one
-          ' Explorer keep adding to it.
+          ' The count grows during a run. MakeList resets it, so each run on one Explorer
+          ' starts from zero.
           _feedbacksNow += 1
           ' The feedback stop value is written only the first time a link is found to be feedback.
           .TraverseCount = StopTraversingFeedback
           'Limit the number of feedbacks to the maximum allowed
-          If _feedbacksNow < _logicSetupData.MaxFeedbackAllowed Then
+          If _feedbacksNow <= _logicSetupData.MaxFeedbackAllowed Then
             feedbackBPI = theDoc.FeedbackBPITracker.GetBPINumber
             _myFileHandler.WriteStuff(ICompilerFileHandler.Files.CalcList, "\\\\\\\ Feedback link " & fdbkLink.PartID.ToString & " gets BPI # " & feedbackBPI.ToString)
           Else
@@ -517,6 +517,7 @@ Namespace LogicCompiler
     Public Sub MakeList(ByVal GraphDoc As LogicGraphDocument, ByVal Quietly As Boolean)
       RecursiveTransversingCount = 0
       RecursiveBackingUpCount = 0
+      _feedbacksNow = 0
       PrepAllNodesAndLinksInDoc(GraphDoc)
       MyPathFinder.StartExploring()
 

@@ -324,14 +324,13 @@ ExitLocal:
                 bpi = fdbkTopPortZ.BinaryPointIndex
                 _myFileHandler.WriteStuff(ICompilerFileHandler.Files.CalcList, "\\\\\\\ Feedback link " & fdbkLink.PartID.ToString & " already has fdbk BPI # " & bpi.ToString)
             Else
-                ' _feedbacksNow is never reset in this class, so the count carries over between
-                ' MakeList runs on the same Explorer.
+                ' _feedbacksNow grows during a run. MakeList resets it, so each run on one
+                ' Explorer starts from zero.
                 _feedbacksNow += 1
                 .TraverseCount = StopTraversingFeedback
-                ' The test is strict. With MaxFeedbackAllowed at 8, feedbacks 1 to 7 draw a BPI
-                ' and the 8th raises the message. When the limit is hit no BPI is drawn, and bpi
-                ' stays 0.
-                If (_feedbacksNow < _logicSetupData.MaxFeedbackAllowed) Then
+                ' With MaxFeedbackAllowed at 8, feedbacks 1 to 8 draw a BPI and the 9th raises
+                ' the message. When the limit is hit no BPI is drawn, and bpi stays 0.
+                If (_feedbacksNow <= _logicSetupData.MaxFeedbackAllowed) Then
                     bpi = thisDoc.FeedbackBPITracker.GetBPINumber()
                     _myFileHandler.WriteStuff(ICompilerFileHandler.Files.CalcList, "\\\\\\\ Feedback link " & fdbkLink.PartID.ToString & " gets BPI # " & bpi.ToString)
                 Else
@@ -509,6 +508,7 @@ ExitLocal:
     Public Sub MakeList(ByVal GraphDoc As LogicGraphDocument, ByVal Quietly As Boolean)
         RecursiveTransversingCount = 0
         RecursiveBackingUpCount = 0
+        _feedbacksNow = 0
         Me.PrepAllNodesAndLinksInDoc(GraphDoc)
 
         MyPathFinder.StartExploring()
