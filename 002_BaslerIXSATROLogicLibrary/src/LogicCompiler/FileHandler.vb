@@ -975,7 +975,7 @@ Namespace LogicCompiler
                 Case 18
                     _plcIntermediate18File = New FileStream(_plcIntermediate18FileName, FileMode.Create, FileAccess.Write)
                     _plcIntermediate18Write = New StreamWriter(_plcIntermediate18File)
-                    _plcIntermediate18Write.WriteLine(";" & DeviceName & " Code:" & _logicPLCCodeVersion & ";")
+                    _plcIntermediate18Write.WriteLine(";" & DeviceName & " 18 Code:" & _logicPLCCodeVersion & ";")
                     _plcIntermediate18Write.AutoFlush = True
                     _Intermediate18FileOpenForWrite = True
                     Return _plcIntermediate18Write
@@ -1221,11 +1221,13 @@ Namespace LogicCompiler
                     If _rawCodeOpenForWrite Then
                         _plcRawCodeWrite.Flush()
                         _plcRawCodeWrite.Close()
+                        _rawCodeOpenForWrite = False
                     End If
                 Case ICompilerFileHandler.Files.PLCIntermediateCode
                     If _intermediateCodeOpenForWrite Then
                         _plcIntermediateCodeWrite.Flush()
                         _plcIntermediateCodeWrite.Close()
+                        _intermediateCodeOpenForWrite = False
                     End If
                 Case ICompilerFileHandler.Files.TouristLog
                     _touristLogWrite.Flush()
