@@ -55,10 +55,11 @@ Namespace LogicCompiler
                     _presentLevel = value
                     ' Levels are stored by number at index number - 1. A number past the stored
                     ' count starts a fresh level, and the level in progress is appended first,
-                    ' except when starting level 1. Example: with 2 stored levels, setting 3
-                    ' appends the level in progress and starts an empty level 3.
+                    ' except when starting level 1 or when it is already stored. Example: with 2
+                    ' stored levels, setting 3 appends the level in progress and starts an empty
+                    ' level 3.
                     If value > _levels.Count Then
-                        If value <> 1 Then
+                        If value <> 1 AndAlso Not IsStoredLevel(_nextLevel) Then
                             _levels.Add(_nextLevel)
                         End If
                         _nextLevel = New LevelStructure
@@ -262,6 +263,15 @@ Namespace LogicCompiler
             _nextLevel.usedOutPorts.Remove(ThisPortNumber)
         End Sub
 
+        Private Function IsStoredLevel(ByVal Level As LevelStructure) As Boolean
+            For Each storedLevel As LevelStructure In _levels
+                If storedLevel Is Level Then
+                    Return True
+                End If
+            Next
+            Return False
+        End Function
+
         Public Sub Reset()
             ' Only the level list and SubNodes are emptied. _nextLevel, the counters,
             ' _presentLevel and BPIsThisLevel stay as they were, so setting the same level number
@@ -287,7 +297,7 @@ Namespace LogicCompiler
             Dim boundary, count, listIndex, thisCount, countIndex, markIndex As Integer
             Dim markedPort As PortStructure
             Dim location As Nortex
-            ' Only boundaries already in the list are tallied. The list starts with BoundaryLo
+            ' A boundary not yet in the list is added with a tally of one. The list starts with BoundaryLo
             ' alone, with its tally starting at StartingWith. The last port is left out here and
             ' in the marking loop.
             For portIndex = StartingWith To ThisNode.ports.Count - 2
@@ -298,6 +308,9 @@ Namespace LogicCompiler
                     count = CInt(counts(listIndex))
                     count += 1
                     counts(listIndex) = count
+                Else
+                    boundaries.Add(boundary)
+                    counts.Add(1)
                 End If
             Next
             highest = -1
@@ -327,12 +340,12 @@ Namespace LogicCompiler
             Dim binn As BINNstructure
             Dim thisLevel As LevelStructure
             Dim remainderHolder As RemainderStructure
-            ' Here _levels is indexed by the level number itself. Both it and the level's
-            ' remainder list are padded with empty entries until both indexes exist.
-            Do While _levels.Count < Level + 1
+            ' Here, as elsewhere, a level is stored at index number - 1. Both _levels and the
+            ' level's remainder list are padded with empty entries until both indexes exist.
+            Do While _levels.Count < Level
                 _levels.Add(New LevelStructure)
             Loop
-            thisLevel = _levels.item(Level)
+            thisLevel = _levels.item(Level - 1)
             remainderCount = thisLevel.rems.Count
             Do While remainderCount <= Remainder
                 thisLevel.rems.Add(New RemainderStructure)
@@ -427,7 +440,7 @@ Namespace LogicCompiler
                         ' undo the trades made so far
                         For Each changedPort In ThisNode.ports
                             If changedPort.Changed Then
-                                SwapBPIs(swapBPI, changedPort.RippledBPI)
+                                SwapBPIs(changedPort.BPI, changedPort.RippledBPI)
                                 swapBPI = changedPort.RippledBPI
                                 changedPort.BPI = swapBPI
                                 changedPort.Changed = False
@@ -508,7 +521,7 @@ Namespace LogicCompiler
                         ' Only one gate is pushed per level, and the collected numbers are cleared
                         ' before the next level.
                         Dim nodeToPush As NodeStructure = PickNodeToPushToNextLevel(Nodes, _inputPortNumbersCausingBoundaryIssue)
-                        If Not PushNodeToNextLevel(nodeToPush, Nodes) Then
+                        If nodeToPush.ports.Count > 0 AndAlso Not PushNodeToNextLevel(nodeToPush, Nodes) Then
                             Beep()
                         End If
                         _inputPortNumbersCausingBoundaryIssue.Clear()
@@ -623,8 +636,11 @@ Namespace LogicCompiler
             Try
                 thisBuffer = FindBuffer(node.Level, nodes)
                 ' FindBuffer returns a new empty node when the level has no buffer. A port count
-                ' of zero is taken as that case, and the node is added to the collection.
+                ' of zero is taken as that case, and the node is made a buffer on that level and
+                ' added to the collection.
                 If thisBuffer.ports.Count < 1 Then
+                    thisBuffer.Level = node.Level
+                    thisBuffer.nodeLCM = LogicComponentMnemonics.Buffer
                     nodes.Add(thisBuffer)
                 End If
                 nextBuffer = FindBuffer(node.Level + 1, nodes)
@@ -635,6 +651,8 @@ Namespace LogicCompiler
                         Beep()
                     End If
                 ElseIf nextBuffer.ports.Count < 1 Then
+                    nextBuffer.Level = node.Level + 1
+                    nextBuffer.nodeLCM = LogicComponentMnemonics.Buffer
                     nodes.Add(nextBuffer)
                 End If
                 If MoveAllNodeInputsUpToPassThroughBuffer(node, thisBuffer) Then
@@ -774,8 +792,8 @@ Namespace LogicCompiler
                     portBPI = port.BPI
                     If port.Kind = portType.input Then
                         If IsPortInNode(portBPI, PassThroughBuffer, portType.input) Then
-                            For index = 9 To PassThroughBuffer.ports.Count \ 2 - 1
-                                If portBPI = PassThroughBuffer.ports.IndexOf(portBPI) Then
+                            For index = 0 To PassThroughBuffer.ports.Count - 1
+                                If index = FindPortInNode(portBPI, PassThroughBuffer, portType.input) Then
                                     canMove = False
                                 End If
                             Next
@@ -1062,7 +1080,7 @@ Namespace LogicCompiler
                             newNext = New Nortex
                             With newNext
                                 .NodeIndex = ThatNode.NodeNumber
-                                .PortIndex = FindPortInNode(port.BPI, ThatNode, portType.input)
+                                .PortIndex = FindPortInNode(port.BPI - 1000000, ThatNode, portType.input)
                             End With
                             previousPort.NextNodePort.Add(newNext)
                         End If
@@ -1177,10 +1195,10 @@ Namespace LogicCompiler
                                     Dim portCount As Integer = node.ports.Count
                                     portsToRemove.Add(portIndex)
                                     ' The buffer input is paired with an output by adding half the
-                                    ' port count less one. With 8 ports, input 1 pairs with index
-                                    ' 4. This depends on the buffer listing its inputs before its
+                                    ' port count. With 8 ports, input 1 pairs with index
+                                    ' 5. This depends on the buffer listing its inputs before its
                                     ' outputs.
-                                    bufferPortIndex = portIndex + portCount \ 2 - 1
+                                    bufferPortIndex = portIndex + portCount \ 2
                                     bufferOutput = CType(node.ports(bufferPortIndex), PortStructure)
                                     bufferBPI = bufferOutput.BPI
                                     movedPort = CType(ThisNode.ports(outputPortIndex), PortStructure)
