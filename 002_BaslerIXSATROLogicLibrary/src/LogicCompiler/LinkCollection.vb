@@ -212,8 +212,8 @@ Public Class LevelStructure
     Public Function ReplaceUsedInPorts(ByVal OldPortNumber As Integer, ByVal NewPortNumber As Integer) As Boolean
         Dim success As Boolean = False
         Try
-            ' The new number is added before the old one is removed. Every copy of OldPortNumber
-            ' is removed, not just one. If none was present, it only beeps and still returns True.
+            ' The new number is added before the old one is removed. Only one copy of OldPortNumber
+            ' is removed. If none was present, it only beeps and still returns True.
             usedInPorts.Add(NewPortNumber)
             Dim Count As Integer
             Dim done As Boolean = False
@@ -222,6 +222,7 @@ Public Class LevelStructure
                 If usedInPorts.Contains(OldPortNumber) Then
                     usedInPorts.Remove(OldPortNumber)
                     Count = Count + 1
+                    done = True
                 Else
                     done = True
                     If Count < 1 Then Beep()
