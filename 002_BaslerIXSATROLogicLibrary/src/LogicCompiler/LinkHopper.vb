@@ -26,8 +26,8 @@ Public Class LinkHopper
     Private NextVisibleLink As GraphLink
     Private FromNodeMarker As NodeMarker = Nothing
     ''' <summary>
-    ''' These are set only while FromNodeMarker is Nothing. Nothing here sets it back, so they come
-    ''' from the first link this instance ever sees.
+    ''' These are set only while FromNodeMarker is Nothing. HopThis sets it back, so they come
+    ''' from the first link of each walk.
     ''' </summary>
     Private SpoofedNodeMarker As NodeMarker
     Private FromPortMarker As OutputPortMarker
@@ -38,6 +38,7 @@ Public Class LinkHopper
     'entry point for link hopping
     Public Function HopThis(ByVal link As GraphLink) As GraphLink
         RecursiveTransversingCount = 1
+        FromNodeMarker = Nothing
         TraceThisLink(link)
         ' Copies the first-seen node's level, LCM, buffer index and port position onto the
         ' from-node of the last link visited.

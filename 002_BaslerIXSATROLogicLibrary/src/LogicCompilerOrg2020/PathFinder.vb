@@ -31,6 +31,7 @@ Public Class LinkHopper
     Public Function HopThis(ByVal link As GraphLink) As GraphLink
 
         Me.RecursiveTransversingCount = 1
+        Me.FromNodeMarker = Nothing
 
         Me.TraceThisLink(link)
 
@@ -231,9 +232,8 @@ Public Class LinkHopper
     Private Sub SetMarkers(ByVal thisLink As GraphLink)
 
         If Me.FromNodeMarker Is Nothing Then
-            ' FromNodeMarker starts as Nothing and is never cleared, so the spoofed markers come
-            ' from the source end of the first link this instance ever traces. Later HopThis calls
-            ' keep them.
+            ' HopThis clears FromNodeMarker, so the spoofed markers come from the source end of
+            ' the first link of each hop.
             Me.SpoofedNodeMarker = DirectCast(thisLink.FromNode.UserObject, BaslerMarkers.NodeMarker)
             Me.SpoofedPortMarker = DirectCast(thisLink.FromPort.UserObject, OutputPortMarker)
 
