@@ -160,6 +160,21 @@ Public Class CompilerTests
         Assert.Equal(Enumerable.Range(200, 16).Concat({20}).OrderBy(Function(b) b), outputs.OrderBy(Function(b) b))
     End Sub
 
+    <Fact>
+    Public Sub LatestCompiler_NetListNamesEachLinksToPort()
+        Dim compiler As New LogicCompiler.Compiler(_setup.LogicPLCCodeVersion, _setup.LogicSetupData)
+        CompiledCode(compiler)
+
+        ' After the file's header, the column names and the document name, a row per link: its
+        ' PartID first and the PartID of its to-port in the eleventh column.
+        Dim rows = File.ReadAllLines(compiler.MyFileHandler.NetListCalcFileName).Skip(3).Where(Function(r) r <> "").Select(Function(r) r.Split(","c)).ToList()
+        Assert.NotEmpty(rows)
+        For Each row In rows
+            Dim link = DirectCast(_setup.GraphDoc.FindPart(Integer.Parse(row(0))), Basler.IXSATRO.LogicLibrary2.BaslerGoObjects.GraphLink)
+            Assert.Equal(DirectCast(link.ToPort, GoPort).PartID, Integer.Parse(row(10)))
+        Next
+    End Sub
+
     Public Function GetMLString(stringID As Integer) As String Implements IDatabaseStrings.GetMLString
         Return String.Format("String {0}", stringID)
     End Function

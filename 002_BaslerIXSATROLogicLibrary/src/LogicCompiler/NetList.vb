@@ -69,7 +69,7 @@ Public Class NetList
                 writer.Write(toNodeMark.Name & ", ")
 
                 Dim toPort As GoPort = CType(TLnk.ToPort, GoPort)
-                writer.Write(fmPort.PartID & ", ")           'SAME AS FROM PORT
+                writer.Write(toPort.PartID & ", ")           'TO PORT
 
                 Dim tpm As BasePortMarker = CType(toPort.UserObject, BasePortMarker)
                 If tpm.ExitPort Then
