@@ -28,8 +28,8 @@ Public Class Optimizer
     End Sub
 
     ''' <summary>
-    ''' Returns the optimizer's result. An exception from the optimization propagates before
-    ''' CloseDownOptimizer runs, so the log stays open.
+    ''' Returns the optimizer's result. An exception from the optimization propagates after
+    ''' CloseDownOptimizer runs.
     ''' </summary>
     Public Function Optimize(ByVal deviceName As String) As Boolean
 
@@ -44,7 +44,12 @@ Public Class Optimizer
         Dim GoodToGo As Boolean = True
         _myFileHandler.WriteStuff(ICompilerFileHandler.Files.OptimizerLog, "Second OptimizePLCCode run (new deduplicate)")
         ' GoodToGo is always True here, so duplicate removal is always on.
-        OptimizerResult = OptimizePLCCodeNewer(deviceName, GoodToGo)    'deduplicate
+        Try
+            OptimizerResult = OptimizePLCCodeNewer(deviceName, GoodToGo)    'deduplicate
+        Catch
+            CloseDownOptimizer()
+            Throw
+        End Try
         If OptimizerResult Then
             CloseDownOptimizer()
             Return True
@@ -102,8 +107,8 @@ Public Class Optimizer
     End Function
 
     ''' <summary>
-    ''' Path using CompilerOTF.OptimizeNEW. The writers are closed only when OptimizeNEW returns; if
-    ''' it or GetPLCCodeWriter throws, the close calls are skipped.
+    ''' Path using CompilerOTF.OptimizeNEW. The writers are closed in the Finally, whether
+    ''' OptimizeNEW returns or it or GetPLCCodeWriter throws.
     ''' </summary>
     Private Function OptimizePLCCodeNewer(ByVal deviceName As String, ByVal RemoveDuplicates As Boolean) As Boolean
 
@@ -126,13 +131,14 @@ Public Class Optimizer
             If bigBoyISPrime.OptimizeNEW(_myFileHandler.GetPLCCodeWriter(deviceName), _logicSetupData.MaxGatesAllowedDiagram, RemoveDuplicates) Then
                 FunctionSuccessFlag = True
             End If
-            _myFileHandler.ClosePLCCodeWriter()
-            _myFileHandler.ClosePLCIntermediateWriters()
         Catch ex As Exception
             writer.WriteLine("Optimization of PLC raw code failed. Will try to close all files.")
             writer.WriteLine("Error message was --> " & ex.Message)
             _myFileHandler.WriteStuff(ICompilerFileHandler.Files.OptimizerLog, "Optimization of PLC raw code failed." & ex.Message)
             Throw ex
+        Finally
+            _myFileHandler.ClosePLCCodeWriter()
+            _myFileHandler.ClosePLCIntermediateWriters()
         End Try
 
         Return FunctionSuccessFlag
@@ -140,7 +146,7 @@ Public Class Optimizer
     End Function
 
     ''' <summary>
-    ''' Same as OptimizePLCCodeNewer, except that it calls CompilerOTF.Optimize instead of
+    ''' Like OptimizePLCCodeNewer, except that it calls CompilerOTF.Optimize instead of
     ''' OptimizeNEW.
     ''' </summary>
     Private Function OptimizePLCCodeNew(ByVal deviceName As String, ByVal RemoveDuplicates As Boolean) As Boolean
