@@ -86,25 +86,26 @@ Public Class PLCCode
             Return False
         End If
 
-        ' A difference in count alone does not make the result False.
+        ' A difference in count makes the result False.
         If _validationCodeList.Count <> pc.ValidationCodeList.Count Then
 
             Beep()
+            Return False
         End If
 
-        ' The result is decided here: True only when every code of the other instance is found in
-        ' this list.
+        ' Every code of the other instance must be found in this list.
         For i As Integer = 0 To pc.ValidationCodeList.Count - 1
             If Not _validationCodeList.Contains(pc.ValidationCodeList(i)) Then
                 Return False
             End If
         Next
 
-        ' Codes found only on this side cause a beep and do not change the result.
+        ' Codes found only on this side cause a beep and make the result False.
         For i As Integer = 0 To _validationCodeList.Count - 1
             If Not pc.ValidationCodeList.Contains(_validationCodeList(i)) Then
 
                 Beep()
+                Return False
             End If
 
         Next
@@ -286,11 +287,10 @@ Public Class PLCCode
                                                 .OutputPorts.Add(New LogicPort(MnemOutputs(tmpI)))
 
                                                 'Propogation coefficients
-                                                propIndex = tmpI * 3
+                                                propIndex = PropBuffer.Count - (splCdArry.Length * 3) + tmpI * 3
                                                 ' Entry tmpI reads triple tmpI counted from the
-                                                ' start of PropBuffer; for example, tmpI = 2 reads
-                                                ' items 6, 7 and 8. The triples match only if no
-                                                ' other entry on the line added coefficients first.
+                                                ' first triple this entry added to PropBuffer, so
+                                                ' earlier entries on the line do not shift it.
                                                 .OutputPorts(0).PropCoef(0) = PropBuffer(propIndex)
                                                 propIndex = propIndex + 1
                                                 .OutputPorts(0).PropCoef(1) = PropBuffer(propIndex)
@@ -604,7 +604,7 @@ Public Class PLCCode
             Next
         End If
 
-        Return descendantNode
+        Return Nothing
     End Function
 
     ''' <summary>
