@@ -29,6 +29,7 @@ Namespace LogicCompiler
     End Sub
 
     Protected Overrides Sub OnLayerChanged(ByVal oldlayer As GoLayer, ByVal newlayer As GoLayer, ByVal mainobj As GoObject)
+        MyBase.OnLayerChanged(oldlayer, newlayer, mainobj)
         ' This only runs when the link first enters a layer in a document. It then replaces the
         ' label text with a value from 0 to 99.
         If oldlayer Is Nothing AndAlso Not newlayer Is Nothing AndAlso newlayer.IsInDocument Then
