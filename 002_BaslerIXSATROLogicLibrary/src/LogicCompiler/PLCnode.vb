@@ -1131,8 +1131,8 @@ Namespace LogicCompiler
 
     ''' <summary>
     ''' BufferIndex counts from 0 separately on each side, in the Ports order. This class calls it
-    ''' only from Initialize, so ports added later through the menu get no Kind or BufferIndex here.
-    ''' Without a Kind they are skipped by every input search.
+    ''' from Initialize and again after a port is added through the menu, so every port gets a Kind
+    ''' and BufferIndex here.
     ''' </summary>
     Private Sub IndexAllPorts()
         ' index the input and output ports separately
@@ -1218,6 +1218,7 @@ Namespace LogicCompiler
         Me.Document.StartTransaction()
         Dim port As GoGeneralNodePort = MakePort(True)
         AddLeftPort(port)
+        Me.IndexAllPorts()
         Me.Document.FinishTransaction("Add Left Port")
     End Sub
 
@@ -1225,6 +1226,7 @@ Namespace LogicCompiler
         Me.Document.StartTransaction()
         Dim port As GoGeneralNodePort = MakePort(False)
         AddRightPort(port)
+        Me.IndexAllPorts()
         Me.Document.FinishTransaction("Add Right Port")
     End Sub
 
