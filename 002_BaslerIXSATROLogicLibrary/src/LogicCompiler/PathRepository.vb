@@ -284,22 +284,22 @@ Namespace LogicCompiler
 
             'If the current path is used up, advances the path counter up to the next complete path.
             Dim singlePath As PathsStore.SinglePath = pathColl.Item(_pathNoPLC)
-            ' Once a path's steps are used up, moves on to the next path marked complete and skips
-            ' bad paths.
-            If singlePath.TotalSteps = _stepNoPLC Then
+            ' Invisible links are stepped over and never returned.
+            While linkNumber = -1 'if pathStep returns anything but a step with invisible link, linkNumber is not longer -1
+                ' Once a path's steps are used up, moves on to the next path marked complete and skips
+                ' bad paths.
+                If singlePath.TotalSteps = _stepNoPLC Then
 
-                _pathNoPLC = _pathNoPLC + 1
-                _stepNoPLC = 0
-                singlePath = pathColl.Item(_pathNoPLC)
+                    _pathNoPLC = _pathNoPLC + 1
+                    _stepNoPLC = 0
+                    singlePath = pathColl.Item(_pathNoPLC)
+                End If
                 While Not singlePath.CompletePath
                     _pathNoPLC = _pathNoPLC + 1
                     _stepNoPLC = 0
                     singlePath = pathColl.Item(_pathNoPLC)
                 End While
-            End If
 
-            ' Invisible links are stepped over and never returned.
-            While linkNumber = -1 'if pathStep returns anything but a step with invisible link, linkNumber is not longer -1
                 Dim pathStep As PathRepository.PathStep = singlePath.Steps.Item(_stepNoPLC)
                 If pathStep.LinkType = GraphLink.GraphLinkType.Invisible Then
                     _stepNoPLC = _stepNoPLC + 1
