@@ -211,7 +211,10 @@ Namespace LogicCompiler
         ' Links leading out have all been traversed, so now find another way back
         ' to a fromnode that has another arm to traverse.
         ' Now pop the stack until a valid place to start traversing.
-        If FromNodeMarker.InLinkStack.Count < 1 Then Exit Sub
+        If FromNodeMarker.InLinkStack.Count < 1 Then
+          RecursiveBackingUpCount -= 1
+          Exit Sub
+        End If
         Link = PopTillNonFeedbackInLinkFound()
         If Not (Link Is Nothing) Then
           FromPortMarker = CType(CType(Link.FromPort, IGoGraphPart).UserObject, OutputPortMarker)
@@ -259,6 +262,7 @@ Namespace LogicCompiler
           LinksMarker.TraverseCount -= 1
           Exit For
         End If
+        PoppedLink = Nothing
       Next
 
       Return PoppedLink

@@ -196,7 +196,7 @@ Namespace LogicCompilerOrg2020
             If FindAndTraceNonTraversedOutLinks() AndAlso Not FromPortMarker.EntryPort Then
                 ' An empty InLinkStack leaves no way back from here. This check also guarantees
                 ' that the pop loop runs at least once.
-                If FromNodeMarker.InLinkStack.Count < 1 Then Exit Sub
+                If FromNodeMarker.InLinkStack.Count < 1 Then RecursiveBackingUpCount -= 1 : Exit Sub
                 Dim BuddyLink As GraphLink = PopTillNonFeedbackInLinkFound()
                 If BuddyLink IsNot Nothing Then
                     FromPortMarker = CType(BuddyLink.FromPort.UserObject, Markers.OutputPortMarker)
@@ -243,13 +243,14 @@ Namespace LogicCompilerOrg2020
 
             ' The loop bound is fixed on entry while Pop shrinks the stack, so the loop pops at
             ' most the original count and never pops an empty stack. If every popped link carries
-            ' feedback, the last one popped is returned and the stack is left empty.
+            ' feedback, Nothing is returned and the stack is left empty.
             For i As Integer = 0 To FromNodeMarker.InLinkStack.Count - 1
                 PointLink = CType(FromNodeMarker.InLinkStack.Pop(), GraphLink)
                 il = CType(PointLink.UserObject, Markers.LinkMarker)
                 ' This lowers the count on the current link (LinksMarker), not on the popped link
                 ' il.
                 If il.Feedback.Count < 1 Then LinksMarker.TraverseCount -= 1 : Exit For
+                PointLink = Nothing
             Next i
             Return (PointLink)
         End Function
