@@ -399,7 +399,7 @@ Namespace LogicCompiler
                 End If
             End With
             pls.Add(availBox)
-            Return bliForack
+            Return availBox
         End Function
 
         Private Function GetBox(ByVal index As Integer) As ProgrammableLogicBoxStore.ProgLogBoxItem
@@ -653,6 +653,7 @@ Namespace LogicCompiler
                 ' NodeLeft is passed below as the output side. -99 stops it from adding an output,
                 ' so this call records only rightNode's input.
                 .BPI = -99 'just get rid of this junk.
+                BoxMoniker = boxName
                 BoxNumber = .boxnumber
                 NodesLayer = .LayerNumber
                 NodesPosition = .UpperLeft
@@ -770,7 +771,7 @@ Namespace LogicCompiler
                 _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PLCText, ">>>Add Right Point.")
                 ' LeftBPInode is the ByRef output side of this call, so afterwards it holds this
                 ' level's new output BPI. That BPI becomes the next level's input.
-                AddRightPoint(RightBPInodeNext, boxName, levelnumFrom + 1, linkNum, BufferNodeNumber, LogicComponentMnemonics.Buffer, LeftBPInode)
+                AddRightPoint(NodeOut, boxName, levelnumFrom + 1, linkNum, BufferNodeNumber, LogicComponentMnemonics.Buffer, LeftBPInode)
                 For LevelNumber = levelnumFrom + 2 To levelnumTo - 1
                     Dim RightBPInodeLoop As New Node3D
                     ' -99 makes this an input-only call. The output is added by the AddRightPoint
@@ -779,7 +780,7 @@ Namespace LogicCompiler
                     _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PLCText, ">>>>Find or Make Sub Level.")
                     FindOrMakeSubLevel(LeftBPInode, RightBPInodeLoop)
                     _myFileHandler.WriteStuff(ICompilerFileHandler.Files.PLCText, ">>>>>Add Right Point.")
-                    AddRightPoint(RightBPInodeLoop, boxName, LevelNumber, linkNum, BufferNodeNumber, LogicComponentMnemonics.Buffer, LeftBPInode)
+                    AddRightPoint(NodeOut, boxName, LevelNumber, linkNum, BufferNodeNumber, LogicComponentMnemonics.Buffer, LeftBPInode)
                 Next
                 LevelNumber = levelnumTo
                 Dim LeftBPInodeExit As New Node3D
