@@ -143,6 +143,7 @@ Namespace LogicCompiler
             _lastNode = _node
             Node = Nothing
             Node = New PLCnode
+            _node.Level = _lastNode.Level
         End Sub
         Public Sub AddStealthNodeToDoc()
             ' The current node's pending setup is discarded; the blank node still takes a slot, so
