@@ -117,6 +117,7 @@ Public Class Compiler
                 End If
                 _myFileHandler.CloseTextFiles()
             Else
+                _myFileHandler.CloseTextFiles()
                 Return False
             End If
         Catch ex As Exception
@@ -195,7 +196,7 @@ Public Class Compiler
                         Beep()
                         MyMessageBox.CriticalOneShot = True
                         MyMessageBox.Show(ml_string(138, "Compilation exploration failed."), ml_string(139, "Compiler Phase 1 error."))
-                        MsgBox(ml_string(406, "Too many logic levels!"), MsgBoxStyle.Critical)
+                        If Not _quietMode Then MsgBox(ml_string(406, "Too many logic levels!"), MsgBoxStyle.Critical)
                     End If
                 End If ' Compiled ok
             Else
@@ -208,9 +209,9 @@ Public Class Compiler
             Beep()
             SystemFailure = True
             MyMessageBox.CriticalOneShot = True
-            ' The title shows the last completed phase, so an exception inside Phase 2 reads
-            ' "Phase 1", and -1 means Phase 0 never finished.
-            MyMessageBox.Show(ml_string(144, "Logic compiler failure."), String.Format(ml_string(143, "Compiler Phase {0} error."), _lastPhaseCompleted.ToString))
+            ' The title shows the phase after the last completed one, which is the phase that
+            ' was running when the exception occurred.
+            MyMessageBox.Show(ml_string(144, "Logic compiler failure."), String.Format(ml_string(143, "Compiler Phase {0} error."), (_lastPhaseCompleted + 1).ToString))
         Finally
             _myFileHandler.CloseTextFiles()
         End Try
@@ -225,8 +226,8 @@ Public Class Compiler
         Dim Response As Boolean = False
         Try
             _myFileHandler.OpenTextFiles()
-            Response = True
             _myFileHandler.WriteHeaderLines(DeviceName)
+            Response = True
         Catch ex As Exception
             MyMessageBox.CriticalOneShot = True
             MyMessageBox.Show(ml_string(142, "Opening of temporary files failure."), ml_string(141, "Compiler Phase 0 error."))

@@ -190,12 +190,14 @@ Namespace LogicCompilerOrg2020
                     If Phase1(graphDoc) Then
                         _lastPhaseCompleted += 1
                     Else
+                        _myFileHandler.CloseTextFiles()
                         Return False
                     End If
 
                     _myFileHandler.CloseTextFiles()
 
                 Else
+                    _myFileHandler.CloseTextFiles()
                     Return False
                 End If
 
@@ -304,7 +306,7 @@ Namespace LogicCompilerOrg2020
                                 Beep()
                                 MyMessageBox.CriticalOneShot = True
                                 MyMessageBox.Show(MLString.ml_string(138, "Compilation exploration failed."), MLString.ml_string(139, "Compiler Phase 1 error."))
-                                MsgBox(MLString.ml_string(406, "Too many logic levels!"), MsgBoxStyle.Critical)
+                                If Not _quietMode Then MsgBox(MLString.ml_string(406, "Too many logic levels!"), MsgBoxStyle.Critical)
                             End If
                         End If
                     End If
@@ -324,9 +326,9 @@ Namespace LogicCompilerOrg2020
                 Beep()
                 encounteredErrors = True
                 MyMessageBox.CriticalOneShot = True
-                ' The caption reports the last phase that passed. For example, an exception inside
-                ' Phase2 is reported as "Compiler Phase 1 error."
-                MyMessageBox.Show(MLString.ml_string(144, "Logic compiler failure."), String.Format(MLString.ml_string(143, "Compiler Phase {0} error."), LastPhaseCompleted.ToString))
+                ' The caption reports the phase after the last one that passed, which is the
+                ' phase that was running when the exception occurred.
+                MyMessageBox.Show(MLString.ml_string(144, "Logic compiler failure."), String.Format(MLString.ml_string(143, "Compiler Phase {0} error."), (LastPhaseCompleted + 1).ToString))
                 _myFileHandler.CloseTextFiles()
             Finally
 
@@ -355,10 +357,10 @@ Namespace LogicCompilerOrg2020
             Try
 
                 _myFileHandler.OpenTextFiles()
-                ' ok is set as soon as the files open, so a failure while writing the header shows
-                ' the dialog but the phase still returns True.
-                ok = True
+                ' ok is set only after the header is written, so a failure while writing the
+                ' header shows the dialog and the phase returns False.
                 _myFileHandler.WriteHeaderLines(DeviceName)
+                ok = True
 
             Catch ex As Exception
                 MyMessageBox.CriticalOneShot = True
@@ -558,8 +560,8 @@ Namespace LogicCompilerOrg2020
         'this runs the PLC decoder ring and creates a NEW PLC code file. the schmop code file is left alone
         Private Function OptimizePLCCode(ByVal deviceName As String) As Boolean
 
-            ' A read failure is reported but does not stop Optimize from running. Only the second
-            ' Try decides the result.
+            ' A read failure is reported and returns False without running Optimize. Otherwise
+            ' the second Try decides the result.
             Dim k As New DecoderRing
             With k
 
@@ -582,6 +584,7 @@ Namespace LogicCompilerOrg2020
                     )
                     myErrorWriter.WriteLine("Reading of PLC raw code failed. Will try to close all files.")
                     myErrorWriter.WriteLine("Error message was --> " & ex.Message)
+                    Return False
                 End Try
 
                 Try
