@@ -30,6 +30,7 @@ Public Class DecoderRing
     ''' </summary>
     Private nodeOrder() As Integer
     Private reOrder() As Integer
+    Private outputFailed As Boolean
 
     ' This method is called from the logic property dialog. It needs an arraylist of the 
     ' wired bpis and the logic code. It returns a collection of nodes.
@@ -126,6 +127,7 @@ Public Class DecoderRing
                                                 End If
                                             End With
                                             With MyNodeStruct
+                                                .ports.Add(MyPortStruct1)
                                                 If 1 = iLogicIndex And IsInp Or (PLCcode.GetUpperBound(0) - 1) = iLogicIndex And Not IsInp Then
                                                     MyIOStructure = New IOStructure()
                                                     MyIOStructure.ioNumber = BPI
@@ -199,7 +201,7 @@ Public Class DecoderRing
         Catch ex As Exception
             Beep()
             ErrorOut.WriteLine("Duplicate Point Name sorted list key!" + ex.Message)
-            ErrorOut.WriteLine("BPI # = " & MajorModules(0).ToString & " " & MajorModules(2).ToString & " key not added.")
+            If MajorModules IsNot Nothing Then ErrorOut.WriteLine("BPI # = " & MajorModules(0).ToString & " " & MajorModules(2).ToString & " key not added.")
             Throw ex
         End Try
         ' Duplicate removal must come before CreateOutputFile, since the file is written from
@@ -375,7 +377,7 @@ Public Class DecoderRing
         Catch ex As Exception
             Beep()
             ErrorOut.WriteLine("Duplicate Point Name sorted list key!" + ex.Message)
-            ErrorOut.WriteLine("BPI # = " & MajorModules(0).ToString & " " & MajorModules(2).ToString & " key not added.")
+            If MajorModules IsNot Nothing Then ErrorOut.WriteLine("BPI # = " & MajorModules(0).ToString & " " & MajorModules(2).ToString & " key not added.")
             Throw ex
         End Try
         Return iCounter
@@ -447,7 +449,18 @@ Public Class DecoderRing
                 MsgBox("Too many gates/nodes " + NonBufferNodes.ToString + "!  Only " + MaxGatesAllowed.ToString + " are allowed.", MsgBoxStyle.Critical)
             End If
         End If
-        If failedParse Then CreateOutputFile(Nodes, stream_writer)
+        If failedParse Then
+            stream_writer.Flush()
+            Dim startLength As Long = stream_writer.BaseStream.Length
+            CreateOutputFile(Nodes, stream_writer)
+            If outputFailed Then
+                stream_writer.Flush()
+                stream_writer.BaseStream.SetLength(startLength)
+                failedParse = False
+                Beep()
+                MsgBox("Compiler output error!", MsgBoxStyle.Critical)
+            End If
+        End If
         Return failedParse
     End Function
 
@@ -465,8 +478,8 @@ Public Class DecoderRing
         For inputPoint = 0 To Nodes.Count - 1
             Nd = Nodes.item(inputPoint)
             If Nd.Level > MustIncrementLvlCnt Then
-                MustIncrementLvlCnt = Nd.Level - 1
                 If levelCount > MaxPointsAllowedPerPLlevel Then Return MustIncrementLvlCnt
+                MustIncrementLvlCnt = Nd.Level
                 levelCount = 0
             End If
             For Each port In Nodes.item(inputPoint).ports
@@ -647,7 +660,7 @@ Public Class DecoderRing
             End If
             CurrentPortIdx = Nd.ports.Count
             LevelMaster.PortCount = CurrentPortIdx
-            For ptCounter = 0 To Nd.ports.Count
+            For ptCounter = 0 To Nd.ports.Count - 1
                 ThisPort = DirectCast(Nd.ports(ptCounter), PortStructure)
                 If ThisPort.Kind = portType.input Then
                     LevelMaster.UsedPortNumber = ThisPort.BPI
@@ -715,7 +728,7 @@ Public Class DecoderRing
                 CurrNode = Nodes.item(nodeOrder(slvl))
                 BackwardNode = Nodes.item(nodeOrder(slvl - 1))
                 If BackwardNode.Level = CurrNode.Level Then
-                    If BackwardNode.nodeLCM = LogicComponentMnemonics.Buffer Then
+                    If BackwardNode.nodeLCM = LogicComponentMnemonics.Buffer AndAlso CurrNode.nodeLCM <> LogicComponentMnemonics.Buffer Then
                         ' Buffer node level is last
                         SwapNodeOrder((slvl - 1), slvl)
                         pa = True
@@ -737,7 +750,7 @@ Public Class DecoderRing
                 CurrNode = Nodes.item(reOrder(slvl))
                 BackwardNode = Nodes.item(reOrder(slvl - 1))
                 If BackwardNode.Level = CurrNode.Level Then
-                    If BackwardNode.nodeLCM = LogicComponentMnemonics.Buffer Then
+                    If BackwardNode.nodeLCM = LogicComponentMnemonics.Buffer AndAlso CurrNode.nodeLCM <> LogicComponentMnemonics.Buffer Then
                         ' Buffer node level is last
                         SwapReOrder((slvl - 1), slvl)
                         pa = True
@@ -1004,7 +1017,7 @@ Public Class DecoderRing
             'Maybe the ioNumberDups should NOT be removed if they are
             ' ALSO wired bpis and not inputs??????
             Do While k < j
-                ionPost = iolist(g)
+                ionPost = iolist(k)
                 ' Entries are dropped only when the ioNumber at g is not in WiredBPIs, so
                 ' WiredBPIs must be set before this runs.
                 If (i.ioNumber = ionPost.ioNumber) And Not WiredBPIs.Contains(i.ioNumber) Then
@@ -1046,6 +1059,7 @@ Public Class DecoderRing
         Dim ErrorOut As IO.TextWriter
         ErrorOut = Console.Error
         ' Moves the underlying stream to its end so output is appended.
+        outputFailed = False
         Stream.BaseStream.Seek(0, IO.SeekOrigin.End)
         Try
             Dim LineStr As String = ""
@@ -1129,6 +1143,7 @@ Public Class DecoderRing
         Catch ex As Exception
             ErrorOut.WriteLine("Decoder Ring Create Output File method error.")
             ErrorOut.WriteLine("Erro message was --> " + ex.Message)
+            outputFailed = True
         End Try
     End Sub
 
@@ -1315,7 +1330,7 @@ Public Class DecoderRing
                                 End If
                             Next parpo
                         Next parNodeDetail
-                        Dim mynode As NodeDetails = DirectCast(lastNodeDetails(cpinp), NodeDetails)
+                        Dim mynode As NodeDetails = curNodeDetail
                         portno1 = CInt(mynode.outputPortPartIDs(cpinp))
                         If parPart1 <> -1 And portno1 = 0 Then
                             curNodeDetail.outputPortPartIDs(cpinp) = parPart1
@@ -1357,8 +1372,8 @@ Public Class DecoderRing
                         childNode = DirectCast(ldtlvl.nodeDetails.Item(nodeCts), NodeDetails)
                         For thePort As Integer = 0 To childNode.inputPorts.Count - 1
                             portNo = CInt(childNode.inputPorts(thePort))
-                            portNo1 = CInt(childNode.outputPorts(thePort))
                             If portNo = parentPort And childNode.nodeType = "BUF" Then
+                                portNo1 = CInt(childNode.outputPorts(thePort))
                                 portNumber = portNo1
                                 parentPort = portNo1
                                 Exit For
@@ -1410,7 +1425,7 @@ Public Class DecoderRing
                     ' link of the buffer that outputs them.
                     If portNumber > MaxBPIinFile Then
                         portNo = CInt(childNode.inputPorts(thePort))
-                        portNo1 = CInt(childNode.outputPorts(thePort))
+                        portNo1 = If(thePort < childNode.outputPorts.Count, CInt(childNode.outputPorts(thePort)), -1)
                         levelNo = CInt(childNode.layerNumber(thePort))
                         partID = -1
                         Dim lineNo As Integer = -1
@@ -1465,13 +1480,15 @@ Public Class DecoderRing
                             Next subNodeCts
                             If portNo1 <> -1 Then Exit For
                         Next lvlcount
-                        For outlink As Integer = 0 To linksColl.item(bufLevel - 1).linksList.Count - 1
-                            linksList = DirectCast(linksColl.item(bufLevel - 1).linksList.Item(outlink), LinksStructure)
-                            If linksList.portNumber = portNo1 And linksList.partId = 0 Then
-                                linksList.partId = partID
-                                linksList.nodeLevel = levelNo
-                            End If
-                        Next
+                        If bufLevel > 0 Then
+                            For outlink As Integer = 0 To linksColl.item(bufLevel - 1).linksList.Count - 1
+                                linksList = DirectCast(linksColl.item(bufLevel - 1).linksList.Item(outlink), LinksStructure)
+                                If linksList.portNumber = portNo1 And linksList.partId = 0 Then
+                                    linksList.partId = partID
+                                    linksList.nodeLevel = levelNo
+                                End If
+                            Next
+                        End If
                     End If
                 Next thePort
             Next nodeCts
