@@ -138,6 +138,7 @@ Public Class Explorer
                 ' backtracking through in-links.
                 If nodeMarker.InLinkStack.Count < 1 Then
                     _myFileHandler.WriteStuff(ICompilerFileHandler.Files.CalcList, "DANGER DANGER Will Robinson @@@@@@ From Node in Link stack has been popped too much. node # " & CType(LastLink.FromNode, GoNode).PartID.ToString)
+                    RecursiveBackingUpCount -= 1
                     Exit Sub
                 End If
                 fwdLink = Me.PopTillNonFeedbackInLinkFound(LastLink)
@@ -178,10 +179,11 @@ Public Class Explorer
                 Exit For
             Else
                 _myFileHandler.WriteStuff(ICompilerFileHandler.Files.CalcList, "Pop another in-Link off the stack. Link # " & ilink.PartID.ToString & " is a feedback link.")
+                ilink = Nothing
             End If
         Next
-        ' Nothing is returned only when the stack started empty. If every popped link is feedback,
-        ' the stack ends empty and the last feedback link popped is returned.
+        ' Nothing is returned when the stack started empty. If every popped link is feedback,
+        ' the stack ends empty and Nothing is returned.
         Return ilink
     End Function
     Private Function FindAndTraceNonTraversedOutLinks(ByVal LastLink As GraphLink) As Boolean
@@ -246,16 +248,16 @@ ExitLocal:
             '----Is not entry point, get the InLinkTraversal number.
             Dim inLinkNumber As Integer
             ' Stack.Peek throws on an empty stack. The error is reported on the console and the
-            ' walk goes on with the fixed value below.
+            ' walk goes on without recording an in-link traversal.
             Try
                 inLinkNumber = (CType(anodeMarker.InLinkStack.Peek(), GraphLink).PartID)
+                afromPortMarker.InLinkTraversals.Add(inLinkNumber)
             Catch x As Exception
                 Dim te As IO.TextWriter = Console.Error
                 te.WriteLine("Failed to peek a LinkNumber from Node in MarkAndSaveLimb in Explorer (aka CalcList[phase 1 of analyze].")
                 inLinkNumber = 2
             End Try
             afromPortMarker = CType(CType(Link.FromPort, IGoGraphPart).UserObject, OutputPortMarker)
-            afromPortMarker.InLinkTraversals.Add(inLinkNumber)
         End If
         '------------------------------------
         Dim fromGoNode As GoNode = CType(Link.ToNode, GoNode)
