@@ -67,8 +67,8 @@ Public Class FileHandler
 
     ''' <summary>
     ''' Each flag is True from OpenTextFiles until the matching reader is requested or
-    ''' CloseTextFiles has closed that file. It decides whether those methods still have a writer to
-    ''' close.
+    ''' CloseThisFile or CloseTextFiles has closed that file. It decides whether those methods still
+    ''' have a writer to close.
     ''' </summary>
     Private _rawCodeOpenForWrite As Boolean = False
     Private _intermediateCodeOpenForWrite As Boolean = False
@@ -515,34 +515,34 @@ Public Class FileHandler
 
         Try
 
-            ' Flush on a writer that was already closed, for example through CloseThisFile, throws
-            ' ObjectDisposedException. The Catch then ends the method with every later file in
-            ' this list still open.
-            Me._clWrite.Flush()
+            ' A writer that was already closed, for example through CloseThisFile, is skipped by
+            ' FlushIfOpen and Close on it does nothing, so the later files in this list are still
+            ' closed.
+            FlushIfOpen(Me._clWrite)
             Me._clWrite.Close()
 
-            Me._nlcWrite.Flush()
+            FlushIfOpen(Me._nlcWrite)
             Me._nlcWrite.Close()
 
-            Me._nlplWrite.Flush()
+            FlushIfOpen(Me._nlplWrite)
             Me._nlplWrite.Close()
 
-            Me._pf1Write.Flush()
+            FlushIfOpen(Me._pf1Write)
             Me._pf1Write.Close()
 
-            Me._pf2Write.Flush()
+            FlushIfOpen(Me._pf2Write)
             Me._pf2Write.Close()
 
-            Me._plcTextWrite.Flush()
+            FlushIfOpen(Me._plcTextWrite)
             Me._plcTextWrite.Close()
 
-            Me._prWrite.Flush()
+            FlushIfOpen(Me._prWrite)
             Me._prWrite.Close()
 
-            Me._pgsWrite.Flush()
+            FlushIfOpen(Me._pgsWrite)
             Me._pgsWrite.Close()
 
-            Me._pfOutputWrite.Flush()
+            FlushIfOpen(Me._pfOutputWrite)
             Me._pfOutputWrite.Close()
 
             ' Only the FileStream is closed here, not its writer. Because the writer has AutoFlush
@@ -561,10 +561,10 @@ Public Class FileHandler
                 Me._intermediateCodeOpenForWrite = False
             End If
 
-            Me._touristLogWrite.Flush()
+            FlushIfOpen(Me._touristLogWrite)
             Me._touristLogWrite.Close()
 
-            Me._decoratorLogWrite.Flush()
+            FlushIfOpen(Me._decoratorLogWrite)
             Me._decoratorLogWrite.Close()
 
             Me._filesAreOpen = False
@@ -580,11 +580,24 @@ Public Class FileHandler
 
     End Sub
 
+    Private Shared Sub FlushIfOpen(ByVal writer As IO.StreamWriter)
+        Try
+            writer.Flush()
+        Catch exp As System.ObjectDisposedException
+        End Try
+    End Sub
+
+    Private Shared Sub CloseQuietly(ByVal writer As IO.StreamWriter)
+        Try
+            If writer IsNot Nothing Then writer.Close()
+        Catch exp As Exception
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Writes one line to the chosen file. That file must be open: a writer never opened raises
     ''' NullReferenceException, and one already closed raises ObjectDisposedException.
-    ''' PathFinderOutput and PLCIntermediateCode have no case here, so their lines fall to Case
-    ''' Else, sound a beep and are dropped; GetFileWriter does return their writers.
+    ''' PathFinderOutput and PLCIntermediateCode write to the same writers GetFileWriter returns.
     ''' </summary>
     Public Sub WriteStuff(ByVal SourceSwitch As ICompilerFileHandler.Files, ByVal Stuff As String) Implements ICompilerFileHandler.WriteStuff
 
@@ -618,6 +631,12 @@ Public Class FileHandler
 
             Case ICompilerFileHandler.Files.PathRepository
                 Me._prWrite.WriteLine(Stuff)
+
+            Case ICompilerFileHandler.Files.PathFinderOutput
+                Me._pfOutputWrite.WriteLine(Stuff)
+
+            Case ICompilerFileHandler.Files.PLCIntermediateCode
+                Me._plcIntermediateCodeWrite.WriteLine(Stuff)
 
             Case ICompilerFileHandler.Files.PLCRawCode
                 Me._plcRawCodeWrite.WriteLine(Stuff)
@@ -1072,8 +1091,7 @@ Public Class FileHandler
     End Function
 
     ''' <summary>
-    ''' Flushes and closes intermediate writers 1 to 6, 9 to 14 and 16 to 20. Writers 7, 8 and 15
-    ''' are not touched by this method.
+    ''' Flushes intermediate writers 1 to 6, 9 to 14 and 16 to 20, then closes writers 1 to 20.
     ''' </summary>
     Public Sub ClosePLCIntermediateWriters() Implements ICompilerFileHandler.ClosePLCIntermediateWriters
 
@@ -1138,22 +1156,25 @@ Public Class FileHandler
                 Me._plcIntermediate5Write.Close()
                 Me._plcIntermediate6Write.Close()
 
-                ' Failures closing writers 9 onward are swallowed, and each one leaves the writers
-                ' after it in this list open.
+                ' Failures closing writers 7 onward are swallowed writer by writer, so one failure
+                ' does not leave the others open. Writers never obtained are skipped.
                 cleaningUpAfterError = False
 
-                Me._plcIntermediate9Write.Close()
-                Me._plcIntermediate10Write.Close()
-                Me._plcIntermediate11Write.Close()
-                Me._plcIntermediate12Write.Close()
-                Me._plcIntermediate13Write.Close()
-                Me._plcIntermediate14Write.Close()
+                CloseQuietly(Me._plcIntermediate7Write)
+                CloseQuietly(Me._plcIntermediate8Write)
+                CloseQuietly(Me._plcIntermediate9Write)
+                CloseQuietly(Me._plcIntermediate10Write)
+                CloseQuietly(Me._plcIntermediate11Write)
+                CloseQuietly(Me._plcIntermediate12Write)
+                CloseQuietly(Me._plcIntermediate13Write)
+                CloseQuietly(Me._plcIntermediate14Write)
+                CloseQuietly(Me._plcIntermediate15Write)
 
-                Me._plcIntermediate16Write.Close()
-                Me._plcIntermediate17Write.Close()
-                Me._plcIntermediate18Write.Close()
-                Me._plcIntermediate19Write.Close()
-                Me._plcIntermediate20Write.Close()
+                CloseQuietly(Me._plcIntermediate16Write)
+                CloseQuietly(Me._plcIntermediate17Write)
+                CloseQuietly(Me._plcIntermediate18Write)
+                CloseQuietly(Me._plcIntermediate19Write)
+                CloseQuietly(Me._plcIntermediate20Write)
 
             Catch exp As System.ObjectDisposedException
 
@@ -1196,9 +1217,8 @@ Public Class FileHandler
 
     ''' <summary>
     ''' Closes a single file early. Only the files listed have a case; PathsStore, CompilerLog and
-    ''' intermediate files other than 5 fall to Case Else, sound a beep and stay open. Closing one
-    ''' of the thirteen text files here makes a later CloseTextFiles fail at that file and beep, as
-    ''' described there.
+    ''' intermediate files other than 5 fall to Case Else, sound a beep and stay open. A later
+    ''' CloseTextFiles passes over a text file closed here and still closes the others.
     ''' </summary>
     Public Sub CloseThisFile(ByVal SourceSwitch As ICompilerFileHandler.Files) Implements ICompilerFileHandler.CloseThisFile
 
@@ -1245,12 +1265,14 @@ Public Class FileHandler
                 If Me._rawCodeOpenForWrite Then
                     Me._plcRawCodeWrite.Flush()
                     Me._plcRawCodeWrite.Close()
+                    Me._rawCodeOpenForWrite = False
                 End If
 
             Case ICompilerFileHandler.Files.PLCIntermediateCode
                 If Me._intermediateCodeOpenForWrite Then
                     Me._plcIntermediateCodeWrite.Flush()
                     Me._plcIntermediateCodeWrite.Close()
+                    Me._intermediateCodeOpenForWrite = False
                 End If
 
             Case ICompilerFileHandler.Files.TouristLog
