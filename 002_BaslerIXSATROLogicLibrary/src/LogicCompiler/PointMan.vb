@@ -42,6 +42,7 @@ Namespace LogicCompiler
 
       ' Remembered so the walk recognises this link when it comes back to it, and skips it.
       JustDrawnLinkPartID = StartingLink.PartID
+      TraverseNumber += 1
       ThisLink = StartingLink
       TraceThisLink()
       ' Inclusive: with the default limit of 8, depth 8 passes and 9 fails.

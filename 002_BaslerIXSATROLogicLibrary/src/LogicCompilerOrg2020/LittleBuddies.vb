@@ -45,6 +45,7 @@ Namespace LogicCompilerOrg2020
             '       It makes sure that all new/drawn/dragged links get marked 1st.
             '-------------------------------------------------------------------------------------------------
             JustDrawnLinkPartID = StartingLink.PartID
+            TraverseNumber += 1
             ' TraceThisLink works on the ThisLink field rather than a parameter, so the field must
             ' be set first.
             ThisLink = StartingLink  '2 We then call TraceThisLink to do the marking.
