@@ -244,13 +244,14 @@ Public Class LevelsKeeper
             ' match. That counter is kept between calls.
             For index = _indexToNextUsedPortNumber To _nextLevel.usedPorts.Count - 1
                 PortNumber = CInt(Me._nextLevel.usedPorts.Item(index))
-                If PortNumber <> _lastUnUsedPortNumber Then
+                If PortNumber <> _lastUnUsedPortNumber + 1 Then
                     ' Then we have found a number that has not been used
                     Exit For
                 Else
                     _lastUnUsedPortNumber += 1
                 End If
             Next
+            If PortNumber <> -1 Then PortNumber = _lastUnUsedPortNumber + 1
             ' Returns -1 when the level has no used ports.
             Return PortNumber
         End Get
@@ -299,6 +300,9 @@ Public Class LevelsKeeper
                 Dim BINCount As Integer = CType(BINs.Item(BINNum), Integer)
                 BINCount += 1
                 BINs.Item(BINNum) = BINCount
+            Else
+                Remainders.Add(PortRemainder)
+                BINs.Add(1)
             End If
         Next
         Dim PortSubStrctr As Integer = (-1)
@@ -335,13 +339,13 @@ Public Class LevelsKeeper
     Private Sub AddThisRemainder(ByVal Remainder As Integer, ByVal Level As Integer, ByVal LocatedHere As Nortex, ByVal BPI As Integer)
         Dim FoundRemainder As Integer
         Dim BINNitem As BINNstructure
-        ' Level is used directly as a zero-based index here. Missing levels are padded with empty
+        ' Level n is stored at index n - 1. Missing levels are padded with empty
         ' LevelStructure entries up to it.
-        While Me._levels.Count < (Level + 1)
+        While Me._levels.Count < Level
             Dim newLevel As New LevelStructure
             Me._levels.Add(newLevel)
         End While
-        Dim LevelToAddTo As LevelStructure = CType(Me._levels.item(Level), LevelStructure)
+        Dim LevelToAddTo As LevelStructure = CType(Me._levels.item(Level - 1), LevelStructure)
         FoundRemainder = LevelToAddTo.rems.Count
         ' Pads rems so that the remainder can be used as an index. For example, with 2 entries and
         ' remainder 5, four empty entries are added and rems(5) exists.
