@@ -546,7 +546,7 @@ Namespace LogicCompilerOrg2020
             Dim oneStep As PathStep
 
             aPath = CType(pathColl.Item(_pathNoPLC), PathsStore.SinglePath)
-            If aPath.TotalSteps = _stepNoPLC Then
+            If aPath.TotalSteps = _stepNoPLC OrElse aPath.CompletePath = False Then
                 _pathNoPLC = _pathNoPLC + 1
                 _stepNoPLC = 0
                 aPath = CType(pathColl.Item(_pathNoPLC), PathsStore.SinglePath)
@@ -561,6 +561,7 @@ Namespace LogicCompilerOrg2020
                 oneStep = CType(aPath.Steps.Item(_stepNoPLC), PathStep)
                 If oneStep.LinkType = GraphLink.GraphLinkType.Invisible Then
                     _stepNoPLC = _stepNoPLC + 1
+                    If _stepNoPLC = aPath.TotalSteps Then Return GetNextPath()
                 Else
                     linkNumber = oneStep.LinkNumber
                 End If
