@@ -488,7 +488,7 @@ Namespace LogicCompilerOrg2020
 						.InputBPIbucket.Item(NodeIn.InputPosition) = NodeIn
 						_myFileHandler.writeStuff(ICompilerFileHandler.Files.PLCText, "-> Input Bucket special LCM Mod " & NodeIn.BPI.ToString & " @ " & NodeIn.InputPosition)
 					Else
-						.InputBPIbucket.Add(BPIin)
+						.InputBPIbucket.Add(NodeIn)
 						_myFileHandler.writeStuff(ICompilerFileHandler.Files.PLCText, "-> Input Bucket Add " & NodeIn.BPI.ToString)
 					End If
 				End If
@@ -507,7 +507,7 @@ Namespace LogicCompilerOrg2020
 
 			pls.Add(newStore)
 
-			Return retStore
+			Return newStore
 		End Function 'GetSetBox
 
 #End Region
