@@ -873,9 +873,9 @@ Namespace LogicCompilerOrg2020
                         bNodeMarker.IsToNode = True
 
                         bPortMarker = CType(CType(link.ToPort, IGoGraphPart).UserObject, BasePortMarker)
-                        ' The post-hop port takes the pass-through index kept on the original from
+                        ' The post-hop port takes the buffered index kept on the original to
                         ' node.
-                        bPortMarker.BufferedToIndex = aNodeMarker.PassThroughBufferIndex
+                        bPortMarker.BufferedToIndex = outToNode3D.BPI
                     End If
                 End If
 
