@@ -24,8 +24,8 @@ Public Class LogicCounterTimerData
     Private ReadOnly _timers As List(Of LogicTimerDataItem)
 
     ''' <summary>
-    ''' This is replaced in the constructor by the loaded count, so it is 0 when nothing could
-    ''' be read.
+    ''' This is replaced in the constructor by the loaded count, so it is 0 when no rows were
+    ''' read.
     ''' </summary>
     Private ReadOnly _totalCountersAvailable As Int32 = 16
 
@@ -87,9 +87,8 @@ Public Class LogicCounterTimerData
 #Region " Constructors"
 
     ''' <summary>
-    ''' Any error while loading is discarded, so the lists may be empty or hold only the rows
-    ''' read before the failure. With no rows, every count is 0 and GetFirstAvailableCounter
-    ''' returns -1.
+    ''' Any error while loading is passed on to the caller. With no rows, every count is 0 and
+    ''' GetFirstAvailableCounter returns -1.
     ''' </summary>
     Public Sub New(ByVal databasePathandName As String)
 
@@ -219,7 +218,7 @@ Public Class LogicCounterTimerData
 
     ''' <summary>
     ''' The Name column decides the kind. Only "Counter" and "Timer" rows are kept, and other
-    ''' rows are skipped. Any exception ends the read, and rows already added stay in the lists.
+    ''' rows are skipped. Any exception ends the read and is passed on to the caller.
     ''' </summary>
     Private Sub LoadCounterTimerData(ByVal databasePathAndName As String)
 
@@ -228,6 +227,10 @@ Public Class LogicCounterTimerData
 
             Using database As MainDatabase = New MainDatabase(databasePathAndName)
                 With database
+                    ' A device database without this table has no counters or timers.
+                    If Not .CheckIfTableExists("LogicCountersTimers") Then
+                        Return
+                    End If
 
                     Using reader As IDataReader = .ReadData(.ReadAllDataFromTableOrderedCommand("LogicCountersTimers", "Number"))
 
@@ -279,7 +282,7 @@ Public Class LogicCounterTimerData
                 End With
             End Using
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
