@@ -532,6 +532,7 @@ Public Class LogicDesigner
                     printPreview.ShowPreview(GetCurrentGoView.Document, _logicSetup)
                 End Using
             Catch ex As Exception
+                MessageBox.Show(ex.Message, MLString.ml_string(248, "Printing Error"), MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 _logicSetup.GraphDoc.SkipsUndoManager = skipsUndoManager
                 _logicSetup.GraphDoc.IsModified = isModified
@@ -735,6 +736,7 @@ Public Class LogicDesigner
 
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, MLString.ml_string(240, "File Open Error"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -958,17 +960,17 @@ Public Class LogicDesigner
     ''' working directory. A failure in either step throws out of the handler.
     ''' </summary>
     Private Sub uiTestSerialize_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiTestSerialize.ItemClick
-        Dim fs As FileStream = File.Open("test.graph", FileMode.Create)
+        Using fs As FileStream = File.Open("test.graph", FileMode.Create)
 
-        ' Construct a BinaryFormatter and use it to serialize the data to the stream.
-        Dim formatter As New BinaryFormatter
-        formatter.Serialize(fs, _logicSetup.GraphDoc)
-        fs.Close()
+            ' Construct a BinaryFormatter and use it to serialize the data to the stream.
+            Dim formatter As New BinaryFormatter
+            formatter.Serialize(fs, _logicSetup.GraphDoc)
+        End Using
 
-        fs = File.Open("test.graph", FileMode.Open)
-        formatter = New BinaryFormatter
-        Dim doc As Northwoods.Go.GoDocument = CType(formatter.Deserialize(fs), Northwoods.Go.GoDocument)
-        fs.Close()
+        Using fs As FileStream = File.Open("test.graph", FileMode.Open)
+            Dim formatter As New BinaryFormatter
+            Dim doc As Northwoods.Go.GoDocument = CType(formatter.Deserialize(fs), Northwoods.Go.GoDocument)
+        End Using
 
 
     End Sub

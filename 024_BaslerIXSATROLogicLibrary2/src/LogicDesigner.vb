@@ -451,6 +451,7 @@ Public Class LogicDesigner
                     printPreview.ShowPreview(Me.GetCurrentGoView().Document, _diagramController)
                 End Using
             Catch ex As Exception
+                MessageBox.Show(ex.Message, MLString.ml_string(363, "Printing Error"), MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 'Restore the skips undo manager bit
                 _diagramController.GraphDoc.SkipsUndoManager = originalSkipsUndoManagerBit
@@ -747,15 +748,15 @@ Public Class LogicDesigner
 
     Private Sub uiTestSerialize_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) _
         Handles uiTestSerialize.ItemClick
-        Dim f As FileStream = File.Open("test.graph", FileMode.Create)
-        Dim formatter As New BinaryFormatter
-        formatter.Serialize(f, _diagramController.GraphDoc)
-        f.Close()
+        Using f As FileStream = File.Open("test.graph", FileMode.Create)
+            Dim formatter As New BinaryFormatter
+            formatter.Serialize(f, _diagramController.GraphDoc)
+        End Using
 
-        f = File.Open("test.graph", FileMode.Open)
-        formatter = New BinaryFormatter
-        Dim g As GoDocument = CType(formatter.Deserialize(f), GoDocument)
-        f.Close()
+        Using f As FileStream = File.Open("test.graph", FileMode.Open)
+            Dim formatter As New BinaryFormatter
+            Dim g As GoDocument = CType(formatter.Deserialize(f), GoDocument)
+        End Using
     End Sub
 
 #End Region

@@ -488,6 +488,7 @@ Public Class LogicDesignerController
         Catch ex As Exception
             log.Error("Error Opening Logic Library File")
             log.[Error](ex)
+            MessageBox.Show(ex.Message, ml_string(371, "File Open Error"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
