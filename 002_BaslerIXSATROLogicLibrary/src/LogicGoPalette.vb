@@ -178,8 +178,11 @@ Public Class LogicGoPalette
     Private Sub ActivatePaletteLayerTask_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ActivatePaletteLayerTask.RunWorkerCompleted
         ' This runs on the UI thread whether the work finished, was cancelled or threw.
         Me.uiGoPalette.EndUpdate()
-        Me.uiGoPalette.Enabled = True
+        Me.uiGoPalette.Enabled = (e.Error Is Nothing)
         Me.uiBusyLabel.Visible = False
+        If (e.Error IsNot Nothing) Then
+            Throw New InvalidOperationException("The logic palette could not be filled.", e.Error)
+        End If
     End Sub
 
 #End Region

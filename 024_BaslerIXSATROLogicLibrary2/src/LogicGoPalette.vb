@@ -301,13 +301,14 @@ Friend Class LogicGoPalette
 
     ''' <summary>
     ''' Runs on the UI thread after both a normal finish and a cancel. It does not check
-    ''' e.Cancelled, so the palette is always re-enabled and the busy panel hidden.
+    ''' e.Cancelled, so the busy panel is always hidden; the palette is re-enabled unless the
+    ''' fill threw, and that error is passed on.
     ''' </summary>
     Private Sub ActivatePaletteLayerTask_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ActivatePaletteLayerTask.RunWorkerCompleted
         ' Once the background worker is finished, end the update, set the busy panel to
         ' not be visible, and re-enable mouse activity.
         uiGoPalette.EndUpdate()
-        uiGoPalette.Enabled = True
+        uiGoPalette.Enabled = (e.Error Is Nothing)
 
         If _hasTreeViewItems Then
             uiTreeView.EndUpdate()
@@ -321,6 +322,9 @@ Friend Class LogicGoPalette
         End If
 
         SetBusyPanelStatus(False)
+        If (e.Error IsNot Nothing) Then
+            Throw New InvalidOperationException("The logic palette could not be filled.", e.Error)
+        End If
     End Sub
 
     Private Sub LogicGoPalette_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
