@@ -400,15 +400,15 @@ Public Class LogicHelpers
         Dim parsedValue As Integer
         Dim isValid As Boolean = False
 
-        ' Every piece is converted to Integer even after a match is found. A piece that does
-        ' not convert throws, whatever the earlier pieces gave.
+        ' Every piece other than a bare "+" is converted to Integer even after a match is found.
+        ' A piece that does not convert throws, whatever the earlier pieces gave.
         multipleRanges = checkRange.Split(","c)
 
         For Each parsedRange In multipleRanges
             ' The "+" test comes first, so a piece holding both symbols is read as a lower
             ' bound.
             If parsedRange.IndexOf(GREATER_THAN_SYMBOL) > -1 Then
-                lowerRange = parsedRange.TrimEnd(GREATER_THAN_SYMBOL)
+                lowerRange = If(parsedRange.TrimEnd(GREATER_THAN_SYMBOL).Length = 0, Integer.MinValue, CInt(parsedRange.TrimEnd(GREATER_THAN_SYMBOL)))
                 If checkValue >= lowerRange Then
                     isValid = True
                 End If

@@ -372,7 +372,7 @@ Public Class LogicHelpers
     ''' Components are comma-separated and any match wins. "n+" means n or more, "a-b" means a
     ''' to b inclusive, and anything else is an exact value. Example: "1-3,7,10+" includes 2, 7
     ''' and 12 but not 5. Values must be non-negative integers, since "-" is read as the range
-    ''' separator. Text that CInt cannot convert throws.
+    ''' separator. A bare "+" includes every value. Other text that CInt cannot convert throws.
     ''' </summary>
     Private Shared Function ValueIncludedInRange(ByVal checkValue As Integer, ByVal checkExpression As String) As Boolean
         Dim valueIncluded As Boolean = False
@@ -385,7 +385,7 @@ Public Class LogicHelpers
                 'this is a range where the end of the range is the largest on the ring.
                 'So, get the "from" value by removing the + and then convert to an integer
                 'and then check the "to" value is within the range
-                Dim fromValue As Integer = CInt(theComponent.TrimEnd(GREATER_THAN_SYMBOL))
+                Dim fromValue As Integer = If(theComponent.TrimEnd(GREATER_THAN_SYMBOL).Length = 0, Integer.MinValue, CInt(theComponent.TrimEnd(GREATER_THAN_SYMBOL)))
                 ' There is no early return, so every component is still parsed after a match.
                 If checkValue >= fromValue Then valueIncluded = True
 

@@ -58,4 +58,10 @@ Public Class LogicDataTests
         Assert.Equal("IN1B", points.DuplicateIXSATROPointNames("IN1").EmbeddedPointName)
     End Sub
 
+    <Fact>
+    Public Sub PLCCCRange_PlusAlone_IncludesEveryValue()
+        Assert.True(LogicHelpers.PLCCCIsIncludedInPLCCCRange("+", 5))
+        Assert.True(LogicHelpers.ViewIDIncludedInViewIDRange(1, "+"))
+    End Sub
+
 End Class
