@@ -205,10 +205,10 @@ Public Class HardwareOutput
 
         Dim newImage As GoImage
         Dim logicBlock As GoObject = FindChild("LogicBlock")
-        Dim _width As Single = Me.Width
+        Dim _width As Single = logicBlock.Left + logicBlock.Width - Me.Left
 
-        ' Images are placed just past the right edge of the block, using this object's Left and
-        ' Width.
+        ' Images are placed just past the right edge of the block, using the LogicBlock child's
+        ' right edge.
         If (_contactType = OutputContactType.NormallyOpen) Or (_contactType = OutputContactType.NormallyOpenandNormallyClosed) Then
             newImage = New GoImage
             newImage.Image = ResourceUtilities.GetEmbeddedImage("NOContact.gif")

@@ -243,7 +243,7 @@ Namespace LogicInOuts
 
       Dim bb As GoObject = FindChild("LogicBlock")
       Dim contactImage As GoImage
-      Dim contactX As Single = MyBase.Width
+      Dim contactX As Single = bb.Left + bb.Width - MyBase.Left
 
       If _contactType = OutputContactType.NormallyOpen Or _contactType = OutputContactType.NormallyOpenAndNormallyClosed Then
         contactImage = New GoImage()
