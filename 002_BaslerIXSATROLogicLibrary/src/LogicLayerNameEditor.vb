@@ -55,6 +55,9 @@ Public Class LogicLayerNameEditor
   Private Sub uiExitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uiExitButton.Click
     Dim ctrl As Control
 
+    'Validate the focused text box so its text is stored before the handlers are removed
+    Me.Validate()
+
     'Remove the Validated event handler for all controls
     For Each ctrl In Me.Controls
       If TypeOf (ctrl) Is TextBox Then
@@ -145,8 +148,8 @@ Public Class LogicLayerNameEditor
     Dim xSize As Integer
     Dim ySize As Integer
 
-    ' For a widest label of 100 px: 24 + 100 + 200 = 324.
-    xSize = (2 * INITIAL_X) + _maxLabelWidth + TEXTBOXWIDTH
+    ' For a widest label of 100 px: 24 + 100 + 8 + 220 = 352.
+    xSize = (2 * INITIAL_X) + _maxLabelWidth + COLUMNGAPSIZE + TEXTBOXWIDTH + 20
     ySize = uiExitButton.Bottom + ROWGAPSIZE
 
     Me.ClientSize = New Size(xSize, ySize)

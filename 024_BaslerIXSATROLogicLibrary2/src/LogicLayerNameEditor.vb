@@ -128,8 +128,8 @@ Friend Class LogicLayerNameEditor
         AddHandler currentTextBox.Validating, AddressOf TextBox_Validating
     End Sub
     Private Sub AdjustFormSize()
-        ' Example: with a widest label of 100, the width is 2 * 12 + 8 + 100 + 200 = 332.
-        Dim formWidth As Integer = 2 * INITIAL_X + COLUMNGAPSIZE + _maxLabelWidth + TEXTBOXWIDTH
+        ' Example: with a widest label of 100, the width is 2 * 12 + 8 + 100 + 220 = 352.
+        Dim formWidth As Integer = 2 * INITIAL_X + COLUMNGAPSIZE + _maxLabelWidth + TEXTBOXWIDTH + 20
         Dim formHeight As Integer = uiCancelButton.Bottom + ROWGAPSIZE
         Me.ClientSize = New Size(formWidth, formHeight)
     End Sub
