@@ -21,6 +21,7 @@ Public Class LogicPrintPreview
     Private _view As GoView
     Private _initialized As Boolean
     Private _scaleFactor As Single
+    Private _titleFont As Font = New Font(FONT_TYPE, 10.0F, FontStyle.Bold)
 #End Region
 
 #Region "Public Methods"
@@ -185,7 +186,7 @@ Public Class LogicPrintPreview
     Private Sub link_CreateDetailArea(ByVal sender As Object, ByVal e As CreateAreaEventArgs) Handles _link.CreateDetailArea
         Dim graph As BrickGraphics = e.Graph
         Dim pageSize As SizeF = e.Graph.ClientPageSize
-        Dim font As Font = New Font(FONT_TYPE, 10.0F, FontStyle.Bold)
+        Dim font As Font = _titleFont
         Dim signWidth As Single = 30.0F
         Dim borderWidth As Single = 0.0F
         Dim rowHeight As Single = 0.0F
@@ -298,6 +299,10 @@ Public Class LogicPrintPreview
 
     Private Sub uiPaperSize_SelectedValueChanged(ByVal sender As System.Object, ByVal e As EventArgs) Handles uiPaperSize.SelectedValueChanged
         _ps.PageSettings.PaperKind = CType(uiPaperSize.SelectedItem, PaperKind)
+    End Sub
+
+    Private Sub LogicPrintPreview_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        _titleFont.Dispose()
     End Sub
 #End Region
 End Class

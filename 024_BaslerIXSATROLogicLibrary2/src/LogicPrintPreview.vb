@@ -14,6 +14,7 @@ Friend Class LogicPrintPreview
     Private _view As GoView
     Private _initialized As Boolean
     Private _scaleFactor As Single
+    Private _titleFont As Font = New Font(FONT_TYPE, 10.0F, FontStyle.Bold)
 
     Public Sub ShowPreview(ByVal doc As GoDocument, ByVal diagramController As LogicDiagramController)
         _view = New GoView(doc)
@@ -161,7 +162,7 @@ Friend Class LogicPrintPreview
     Private Sub link_CreateDetailArea(ByVal sender As Object, ByVal e As CreateAreaEventArgs) Handles _link.CreateDetailArea
         Dim graph As BrickGraphics = e.Graph
         Dim clientPageSize As SizeF = e.Graph.ClientPageSize
-        Dim textFont As Font = New Font(FONT_TYPE, 10.0F, FontStyle.Bold)
+        Dim textFont As Font = _titleFont
         Dim imageSpacingX As Single = 30.0F
         Dim imageSpacingY As Single = 0.0F
         Dim maxImageHeight As Single = 0.0F
@@ -278,6 +279,10 @@ Friend Class LogicPrintPreview
 
     Private Sub uiPaperSize_SelectedValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles uiPaperSize.SelectedValueChanged
         _ps.PageSettings.PaperKind = CType(uiPaperSize.SelectedItem, PaperKind)
+    End Sub
+
+    Private Sub LogicPrintPreview_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        _titleFont.Dispose()
     End Sub
 
 End Class
