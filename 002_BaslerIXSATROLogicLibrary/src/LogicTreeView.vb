@@ -134,10 +134,11 @@ Public Class LogicTreeView
         Next
 
         'Remove all of the disabled nodes from the tree view that do not have child nodes under them
-        For Each disabledNode As TreeNode In DisabledTreeNodes
-            ' Nodes are checked in insertion order, so a parent is tested before its children are
-            ' removed. A disabled parent whose children are all removed in this loop stays in the
-            ' tree.
+        For index As Integer = DisabledTreeNodes.Count - 1 To 0 Step -1
+            Dim disabledNode As TreeNode = DisabledTreeNodes(index)
+            ' Nodes are checked in reverse insertion order, so children are tested and removed
+            ' before their parent. A disabled parent whose children are all removed in this loop
+            ' is removed as well.
             If disabledNode.Nodes Is Nothing OrElse disabledNode.Nodes.Count <= 0 Then
                 If Not disabledNode.Equals(_opInputsTreeNode) Then
                     disabledNode.Remove()
