@@ -638,10 +638,15 @@ Public Class OffPageCollection
   End Sub
 
   ''' <summary>
-  ''' Always creates a new item; Add throws if the name is already present. The item is added first,
-  ''' so on that exception no layer is recorded.
+  ''' An existing entry gains one input and the layer; otherwise a new item is created with one input.
   ''' </summary>
   Public Sub AddInput(ByVal offPageName As String, ByVal layerName As String, ByVal layerDisplayName As String, ByVal layerViewNumber As Integer)
+    If ContainsKey(offPageName) Then
+      Me(offPageName).InputCount += 1
+      Me(offPageName).WhereUsed.Add(layerName, layerDisplayName, layerViewNumber)
+      Return
+    End If
+
     Dim item As New OffPageItem
 
     With item
@@ -710,9 +715,16 @@ Public Class OffPageCollection
   ''' </summary>
   Public Sub RenameOffPageItem(ByVal newName As String, ByVal oldName As String)
     Dim oldItem As OffPageItem = Me(oldName)
+    Dim oldOutputName As String = oldItem.OutputName
     oldItem.OutputName = newName
     Remove(oldName)
-    Add(oldItem)
+    Try
+      Add(oldItem)
+    Catch ex As ArgumentException
+      oldItem.OutputName = oldOutputName
+      Add(oldItem)
+      Throw
+    End Try
   End Sub
 
   ''' <summary>

@@ -64,4 +64,33 @@ Public Class LogicDataTests
         Assert.True(LogicHelpers.ViewIDIncludedInViewIDRange(1, "+"))
     End Sub
 
+    <Fact>
+    Public Sub OffPageCollection_SecondInputOrInputToAnOutput_IsCounted()
+        Dim tracker As New OffPageCollection()
+        tracker.AddOutput("TRIP", 7, "Layer0", "Main Logic", 1)
+
+        tracker.AddInput("TRIP", "Layer2", "Page 2", 2)
+        tracker.AddInput("TRIP", "Layer2", "Page 2", 2)
+
+        Assert.Equal(2, tracker("TRIP").InputCount)
+        Assert.Equal(2, tracker("TRIP").WhereUsed("Layer2").Count)
+        Assert.Equal("Layer0", tracker("TRIP").OutputLayerName)
+    End Sub
+
+    <Fact>
+    Public Sub OffPageCollection_RenameToANameInUse_KeepsTheItem()
+        Dim tracker As New OffPageCollection()
+        tracker.AddInput("TRIP", "Layer2", "Page 2", 2)
+        tracker.AddOutput("TRIP", 7, "Layer0", "Main Logic", 1)
+        tracker.AddOutput("ALARM", 8, "Layer0", "Main Logic", 1)
+
+        Assert.Throws(Of ArgumentException)(Sub() tracker.RenameOffPageItem("ALARM", "TRIP"))
+
+        Assert.True(tracker.ContainsKey("TRIP"))
+        Assert.Equal("TRIP", tracker("TRIP").OutputName)
+        Assert.Equal(1, tracker("TRIP").InputCount)
+        Assert.True(tracker("TRIP").WhereUsed.Contains("Layer2"))
+        Assert.Equal(8, tracker("ALARM").InvisiblePortPartID)
+    End Sub
+
 End Class

@@ -74,13 +74,19 @@ Friend Class OffPageTracker
 #Region " Methods "
 
     ''' <summary>
-    ''' Always creates a new entry with one input. Add throws if the name, in any case, is already
-    ''' tracked, so this only covers a name met first as an input.
+    ''' An existing entry gains one input and the layer; otherwise a new entry is created with one
+    ''' input.
     ''' </summary>
     Public Sub AddInput(ByVal offPageName As String, _
                         ByVal layerName As String, _
                         ByVal layerDisplayName As String, _
                         ByVal layerViewNumber As Integer)
+
+        If ContainsKey(offPageName) Then
+            Me(offPageName).InputCount += 1
+            Me(offPageName).WhereUsed.Add(layerName, layerDisplayName, layerViewNumber)
+            Return
+        End If
 
         Dim item As New OffPageItem With {.OutputName = offPageName, .InputCount = 1}
         Add(item)
@@ -157,9 +163,16 @@ Friend Class OffPageTracker
     ''' </summary>
     Public Sub RenameOffPageItem(ByVal newName As String, ByVal oldName As String)
         Dim OP As OffPageItem = Item(oldName)
+        Dim oldOutputName As String = OP.OutputName
         OP.OutputName = newName
         Remove(oldName)
-        Add(OP)
+        Try
+            Add(OP)
+        Catch ex As ArgumentException
+            OP.OutputName = oldOutputName
+            Add(OP)
+            Throw
+        End Try
     End Sub
 
     ''' <summary>
