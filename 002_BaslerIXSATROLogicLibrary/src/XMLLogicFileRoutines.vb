@@ -58,6 +58,7 @@ Public Class XMLLogicFileRoutines
         'Load our xml document from the file.
         Dim inStream As System.IO.FileStream = Nothing
         Dim badNodeLayers As New List(Of XmlNode)
+        Dim newLayerView As LogicLayerView = Nothing
 
         Try
             Dim xmlDoc As XmlDocument
@@ -72,7 +73,7 @@ Public Class XMLLogicFileRoutines
             If graphDoc IsNot Nothing Then logicDocShowLockStatus = graphDoc.LogicDocumentShowLockStatus
 
             'Create our necessary document so the actual logic can be loaded into it.
-            Dim newLayerView As New LogicLayerView(_logicSetup)
+            newLayerView = New LogicLayerView(_logicSetup)
             Dim newLogicGraphDoc As New LogicGraphDocument(_logicSetup)
             newLogicGraphDoc.LogicDocumentShowLockStatus = logicDocShowLockStatus
             _logicSetup.InitLogicDocumentLayers(CInt(_logicSetup.LogicLayerMarkers.Count / 2), newLogicGraphDoc)
@@ -266,6 +267,10 @@ Public Class XMLLogicFileRoutines
                 inStream.Dispose()
                 inStream.Close()
             End If
+
+            If newLayerView IsNot Nothing Then
+                newLayerView.Dispose()
+            End If
         End Try
     End Function
 
@@ -326,13 +331,13 @@ Public Class XMLLogicFileRoutines
                 End Using
                 outStream.Close()
             End Using
-        Catch ex As Exception
-            Throw
-        Finally
+
             Dim oldSkipsUndoManager As Boolean = _logicSetup.GraphDoc.SkipsUndoManager
             _logicSetup.GraphDoc.SkipsUndoManager = True
             _logicSetup.GraphDoc.IsModified = False
             _logicSetup.GraphDoc.SkipsUndoManager = oldSkipsUndoManager
+        Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -554,7 +559,7 @@ Public Class XMLLogicFileRoutines
         Dim fromPart As IGoIdentifiablePart = graphDoc.FindPart(fromPartID)
         Dim toPart As IGoIdentifiablePart = graphDoc.FindPart(toPartID)
 
-        If (fromPart IsNot Nothing OrElse TypeOf fromPart Is GoPort) OrElse (toPart IsNot Nothing OrElse TypeOf toPart Is GoPort) Then
+        If (fromPart IsNot Nothing AndAlso TypeOf fromPart Is GoPort) AndAlso (toPart IsNot Nothing AndAlso TypeOf toPart Is GoPort) Then
             Dim fp As GoPort = DirectCast(fromPart, GoPort)
             Dim fromName As String
             Dim tp As GoPort = DirectCast(toPart, GoPort)

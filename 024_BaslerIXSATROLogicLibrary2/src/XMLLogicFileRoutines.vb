@@ -405,15 +405,15 @@ Friend Class XMLLogicFileRoutines
 
                 FileStream.Close()
             End Using
-        Catch ex As Exception
-            Throw
-        Finally
+
             ' Set the modified flag to false now
             Dim oldSkipsUndoManager As Boolean = _diagramController.GraphDoc.SkipsUndoManager
 
             _diagramController.GraphDoc.SkipsUndoManager = True
             _diagramController.GraphDoc.IsModified = False      'reset modified flag when document is saved
             _diagramController.GraphDoc.SkipsUndoManager = oldSkipsUndoManager
+        Catch ex As Exception
+            Throw
         End Try
     End Sub
 #End Region

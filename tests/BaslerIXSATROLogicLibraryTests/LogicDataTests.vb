@@ -93,4 +93,15 @@ Public Class LogicDataTests
         Assert.Equal(8, tracker("ALARM").InvisiblePortPartID)
     End Sub
 
+    <Fact>
+    Public Sub Store_ThatFails_LeavesTheDiagramModified()
+        Dim setup As New LogicSetup(Nothing, String.Empty) With {.GraphDoc = New LogicGraphDocument()}
+        setup.GraphDoc.IsModified = True
+        Dim missingFolder As String = Path.Combine(_folder, "missing")
+
+        Assert.ThrowsAny(Of IOException)(Sub() Call New XMLLogicFileRoutines(setup).Store(Path.Combine(missingFolder, "Logic.xml")))
+
+        Assert.True(setup.GraphDoc.IsModified)
+    End Sub
+
 End Class
