@@ -576,11 +576,11 @@ Public Class CommandPacket
         Dim totalSize As Integer = -1
 
         If buffer.Count >= 8 Then
-            Dim lengthList As ArrayList = buffer.GetRange(3, 2)
+            Dim lengthList As ArrayList = buffer.GetRange(6, 2)
             Dim lengthBytes(1) As Byte
             lengthList.CopyTo(lengthBytes)
             If lengthBytes.Length = 2 Then
-                totalSize = Utilities.BinaryUtils.ByteArrayToInt32(lengthBytes)
+                totalSize = Convert.ToInt32(Utilities.BinaryUtils.ByteArrayToHex(lengthBytes, False), 16)
             End If
         End If
 
@@ -1028,10 +1028,12 @@ Public Class CommandPacket
                         ' 40-byte pair, the size is 108, so the pair starts the next buffer
                         ' instead.
                         Dim packetSize As Integer = 8 + CInt(strm.Length) + length
-                        If kvPairs(j).HasOptions = True Then
-                            packetSize = packetSize + Convert.ToInt32(kvPairs(j).Options.Length)
-                        End If
                         If packetSize > maxAppTxLimit Then
+                            If j = i Then
+                                Utilities.EventUtils.AddEventToEventLog(String.Format("Key value pair {0} does not fit in a packet of {1} bytes", kvPairs(j).Key, maxAppTxLimit))
+                                DestroyMemoryStream(strm)
+                                Return False
+                            End If
                             Exit For
                         End If
                     End If
