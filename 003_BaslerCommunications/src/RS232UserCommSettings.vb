@@ -103,12 +103,15 @@ Imports System.Xml.Serialization
         Dim restored As Boolean = False
         Dim commSettings As RS232UserCommSettings = Nothing
 
-        ' Only PortName is taken from the restored object. Baud, Parity, DataBits and StopBits
-        ' keep their current values.
+        ' PortName, Baud, Parity, DataBits and StopBits are taken from the restored object.
         If _userConfig.Restore(commSettings) Then
             If Not commSettings Is Nothing Then
                 With commSettings
                     _portName = .PortName
+                    _baud = .Baud
+                    _parity = .Parity
+                    _dataBits = .DataBits
+                    _stopBits = .StopBits
                 End With
                 ' True only when the restore reported success and produced an object.
                 restored = True
