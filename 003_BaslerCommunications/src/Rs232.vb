@@ -308,6 +308,7 @@ Public Class Rs232
             Interlocked.Exchange(_connIsClosing, 0)
 
             _serialConn = New SerialPort
+            If _protoFraming Is Nothing Then _protoFraming = New SerialProtocolFraming()
             _metrics = metrics
             _implementFraming = implementFraming
 
@@ -431,8 +432,8 @@ Public Class Rs232
             DoDelay(500, False)
         Finally
             DestroyAnalyzer()
-            ' From here on _protoFraming is Nothing. Only HighLevelResetRequested checks for
-            ' that case.
+            ' From here on _protoFraming is Nothing until Initialize builds a new one.
+            ' HighLevelResetRequested checks for that case.
             _protoFraming = Nothing
             FinalizeInternalStream()
 
@@ -541,9 +542,9 @@ Public Class Rs232
                         Dim newEmptyResult(-1) As Byte
                         buffer = newEmptyResult
                         Return -1
-                    ElseIf bytesActuallyRead + bytesRead > workingBuffer.Length Then
+                    ElseIf bytesActuallyRead + bytesRead + offset > workingBuffer.Length Then
                         ' See if we have to reallocate the array of bytes
-                        ReDim Preserve workingBuffer(bytesActuallyRead + bytesRead - 1)
+                        ReDim Preserve workingBuffer(bytesActuallyRead + bytesRead + offset - 1)
                     End If
 
                     'Copy from the network stream to the receiving buffer
@@ -612,7 +613,7 @@ Public Class Rs232
             bytesWritten = _protoFraming.WriteFrame(data, offset, size, True)
         Else
             _serialConn.Write(data, offset, size)
-            bytesWritten = data.Length
+            bytesWritten = size
         End If
 
         ' Statistics on RS232
@@ -631,7 +632,7 @@ Public Class Rs232
         ' This is the same discard-before-write rule as Write.
         Flush()
         _serialConn.Write(data, offset, size)
-        bytesWritten = data.Length
+        bytesWritten = size
 
         ' Statistics on RS232
         If Not _metrics Is Nothing Then
@@ -649,9 +650,11 @@ Public Class Rs232
 
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         If Not Me.disposedValue Then
-            ' Cleanup here is limited to the internal stream. The port itself is closed by
-            ' Disconnect.
+            ' Cleanup here finalizes the internal stream, then releases the port itself.
             FinalizeInternalStream()
+            If disposing AndAlso Not _serialConn Is Nothing Then
+                _serialConn.Dispose()
+            End If
         End If
         Me.disposedValue = True
     End Sub
@@ -1133,11 +1136,11 @@ Public Class Rs232
             dataBits = CType(_userComPortSettings.DataBits, Integer)
             newStopBits = CType(_userComPortSettings.StopBits, Int32)
 
-            ' PortName is reassigned on every call, and SerialPort refuses a PortName change
-            ' while open. So this must run with the port closed, as BaudRateIsValid does by
-            ' calling ClosePort first.
+            ' PortName is reassigned only when it differs, since SerialPort refuses a PortName
+            ' change while open. So a new port name needs the port closed, as BaudRateIsValid
+            ' does by calling ClosePort first.
             With _serialConn
-                .PortName = newPortName
+                If .PortName <> newPortName Then .PortName = newPortName
                 .BaudRate = baudRate
                 .Parity = newParity
                 .DataBits = dataBits
