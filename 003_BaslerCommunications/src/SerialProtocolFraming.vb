@@ -814,8 +814,8 @@ Public Class SerialProtocolFraming
       Array.Copy(data, viData, data.Length)
     End If
 
-    ' The first attempt does not wait for data. A failed attempt is retried with waiting.
-    bytesRead = ReadUntilEndOfFrame(remainingBuffer, False, , eofFound, DATA_FRAME_DESC)
+    ' The first attempt waits for a full frame. A failed attempt is retried with waiting.
+    bytesRead = ReadUntilEndOfFrame(remainingBuffer, , , eofFound, DATA_FRAME_DESC)
 
     Do While bytesRead < 0
       ' Extra bytes were found in the stream, so keep reading...
@@ -839,15 +839,15 @@ Public Class SerialProtocolFraming
       If totalDataReceived > viData.Length Then
         extraDataSize = totalDataReceived - viData.Length
         SaveRemainingData(remainingBuffer, extraDataSize)
-        remainingBuffer = BinaryUtils.GetNewBuffer(remainingBuffer, viData.Length, 0, 0)
+        remainingBuffer = BinaryUtils.GetNewBuffer(remainingBuffer, bytesRead - extraDataSize, 0, 0)
       End If
 
       ' For example, with a 16 byte buffer, offset 4 and a 10 byte payload, the total is 14 and
       ' the payload lands at index 4.
       dataStartIndex = totalDataReceived - bytesRead
-      Dim lengthToCopy As Integer = viData.Length
+      Dim lengthToCopy As Integer = viData.Length - dataStartIndex
 
-      If bytesRead < viData.Length Then
+      If bytesRead < lengthToCopy Then
         lengthToCopy = bytesRead
       End If
 
@@ -858,7 +858,7 @@ Public Class SerialProtocolFraming
     End If
 
     data = viData
-    Return totalDataReceived
+    Return Math.Min(totalDataReceived, viData.Length)
   End Function
 
   ''' <summary>
@@ -916,13 +916,13 @@ Public Class SerialProtocolFraming
         If totalDataReceived > viData.Length Then
           extraDataSize = totalDataReceived - viData.Length
           SaveRemainingData(remainingBuffer, extraDataSize)
-          remainingBuffer = BinaryUtils.GetNewBuffer(remainingBuffer, viData.Length, 0, 0)
+          remainingBuffer = BinaryUtils.GetNewBuffer(remainingBuffer, bytesRead - extraDataSize, 0, 0)
         End If
 
         dataStartIndex = totalDataReceived - bytesRead
-        Dim lengthToCopy As Integer = viData.Length
+        Dim lengthToCopy As Integer = viData.Length - dataStartIndex
 
-        If bytesRead < viData.Length Then
+        If bytesRead < lengthToCopy Then
           lengthToCopy = bytesRead
         End If
 
