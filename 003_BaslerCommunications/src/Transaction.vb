@@ -144,8 +144,9 @@ Public Class Transaction
 
     Public Function GetRxParams() As Parameters()
         ' An empty queue gives an upper bound of -1, which is a zero-length array.
-        Dim params(_paramQueue.Count - 1) As Parameters
-        For iter As Integer = 0 To _paramQueue.Count - 1
+        Dim count As Integer = _paramQueue.Count
+        Dim params(count - 1) As Parameters
+        For iter As Integer = 0 To count - 1
             params(iter) = CType(_paramQueue.Dequeue(), Parameters)
         Next
 
