@@ -46,8 +46,10 @@ Public Class TransactionList
     Public Function AddTransaction(ByVal transaction As Transaction) As UInt16
         SyncLock _syncLock
             Dim newID As Integer = GetNewTransactionID()
-            ' If the ID is still in use after a wrap, the passed transaction is neither reset nor
-            ' stored, but the ID is still returned.
+            ' If the ID is still in use after a wrap, it is skipped and the next free ID is taken.
+            Do While _table.ContainsKey(newID)
+                newID = GetNewTransactionID()
+            Loop
             If Not _table.ContainsKey(newID) Then
                 transaction.Id = newID
                 transaction.Reset()
@@ -76,7 +78,7 @@ Public Class TransactionList
     End Function
 
     Public Function OutstandingTransactions() As Transaction()
-
+        SyncLock _table.SyncRoot
         Dim transactions(_table.Count - 1) As Transaction
         Dim iter As Integer = 0
 
@@ -87,6 +89,7 @@ Public Class TransactionList
         End While
 
         Return transactions
+        End SyncLock
     End Function
 
     Public Function SignalKeelAliveRecieved(ByVal transID As Integer) As Boolean
