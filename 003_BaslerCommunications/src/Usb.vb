@@ -12,8 +12,8 @@ Public Class Usb
     Private _isOpen As Boolean
     Private _testBuffer As IConnection.TxRxBuffer
     ''' <summary>
-    ''' Created once per instance. Disconnect and HandleConnectError set it to Nothing and nothing
-    ''' re-creates it, so a new Usb is needed to connect again.
+    ''' Created with the instance. Disconnect and HandleConnectError set it to Nothing, and
+    ''' Connect re-creates it when needed.
     ''' </summary>
     Private _usbController As UsbDeviceController = New UsbDeviceController()
     Private _deviceIndex As Integer
@@ -140,6 +140,10 @@ Public Class Usb
             ' Raised before discovery, even if discovery later fails.
             RaiseEvent StartConnectionTimer()
             _isOpen = False
+            If _usbController Is Nothing Then
+                _usbController = New UsbDeviceController()
+                _usbController.Initialize(_metrics, True, False, True)
+            End If
             If _usbController.Discover(numDevices) Then
 
                 ' Zero or several devices leave _isOpen False. The count is kept to choose the
@@ -267,8 +271,13 @@ Public Class Usb
 
     'IDisposable
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
-        ' Releases nothing; the controller is closed only by Disconnect.
+        ' Closes the controller if it is still connected.
         If Not Me.disposedValue Then
+            If disposing AndAlso _isOpen AndAlso _usbController IsNot Nothing Then
+                _usbController.Disconnect()
+                _usbController = Nothing
+                _isOpen = False
+            End If
         End If
         Me.disposedValue = True
     End Sub
