@@ -69,7 +69,6 @@ Public Class DeviceColdFireGenII
         _buildInfo = CType(info.GetValue("BuildInfo", GetType(BuildInformation)), BuildInformation)
 
 
-        AddHandler _settingsContainer.SettingAdded, AddressOf _settingsContainer_SettingAdded
         ' Points the restored container's string lookup at this instance's tables.
         _settingsContainer.GetString = AddressOf Me.GetString
 
@@ -822,9 +821,12 @@ Public Class DeviceColdFireGenII
 
     <SecurityPermission(SecurityAction.Demand, SerializationFormatter:=True)> _
     Private Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
-        ' The handler is detached before the container is written. The deserialising constructor
-        ' attaches it again.
-        RemoveHandler Me._settingsContainer.SettingAdded, AddressOf _settingsContainer_SettingAdded
+        ' The handler is detached before the container is written and attached again once
+        ' serialization completes. Assigning the field in the deserialising constructor attaches it
+        ' on the restored instance.
+        If Me._settingsContainer IsNot Nothing Then
+            RemoveHandler Me._settingsContainer.SettingAdded, AddressOf _settingsContainer_SettingAdded
+        End If
 
        ' Every key written here must match the one read in the deserialising constructor. The
        ' Modbus and DNP parsers are not stored.
@@ -840,6 +842,13 @@ Public Class DeviceColdFireGenII
       info.AddValue("DigitalPoints", _digitalPoints)
       info.AddValue("ErrorCodes", _errorCodes)
       info.AddValue("BuildInfo", _buildInfo)
+    End Sub
+
+    <OnSerialized()> _
+    Private Sub ReattachSettingAddedHandler(ByVal context As StreamingContext)
+        If Me._settingsContainer IsNot Nothing Then
+            AddHandler Me._settingsContainer.SettingAdded, AddressOf _settingsContainer_SettingAdded
+        End If
     End Sub
 
 #End Region
