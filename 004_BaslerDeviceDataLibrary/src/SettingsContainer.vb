@@ -597,7 +597,7 @@ Public Class SettingsContainer
     ''' and a unit without conversion counts as 1. Example: display 1/1000 against element 1/1
     ''' gives 0.001. Both units must be non-null; the only caller checks this.
     ''' </summary>
-    Private Sub GetConversionValues(ByVal rangeAttr As DisplayRangeAttribute, ByVal attr As ElementAttributes, ByRef conversionMult As Double, ByVal conversionAdd As Double)
+    Private Sub GetConversionValues(ByVal rangeAttr As DisplayRangeAttribute, ByVal attr As ElementAttributes, ByRef conversionMult As Double, ByRef conversionAdd As Double)
         Dim displayUnit1 As Double
         Dim displayUnit2 As Double
         Dim removeOffset1 As Double
@@ -605,7 +605,7 @@ Public Class SettingsContainer
         With rangeAttr.Unit
             If .Conversion IsNot Nothing Then
                 displayUnit1 = CType(.Conversion.ANumerator, Double) / CType(.Conversion.ADenominator, Double)
-                removeOffset1 = (CType(.Conversion.BDenominator, Double) / CType(.Conversion.BDenominator, Double))
+                removeOffset1 = (CType(.Conversion.BNumerator, Double) / CType(.Conversion.BDenominator, Double))
             Else
                 displayUnit1 = 1
                 removeOffset1 = 0
@@ -614,7 +614,7 @@ Public Class SettingsContainer
         With attr.Unit
             If .Conversion IsNot Nothing Then
                 displayUnit2 = CType(.Conversion.ANumerator, Double) / CType(.Conversion.ADenominator, Double)
-                removeOffset2 = (CType(.Conversion.BDenominator, Double) / CType(.Conversion.BDenominator, Double))
+                removeOffset2 = (CType(.Conversion.BNumerator, Double) / CType(.Conversion.BDenominator, Double))
             Else
                 displayUnit2 = 1
                 removeOffset2 = 0

@@ -137,6 +137,27 @@ Public Class DeviceArchiveTests
     End Sub
 
     <Fact>
+    Public Sub DisplayUnitWithAnOffset_CarriesTheOffset()
+        ' Pickup is set in Celsius and may be shown in Fahrenheit: F = C * 9/5 + 32/1.
+        Dim tables As Dictionary(Of String, String) = GenIITables()
+        tables("./Strings.csv") &= "C,C" & vbLf & "F,F" & vbLf
+        tables("./Units.csv") = "Name,Abbreviation,UnitBase,Conversion" & vbLf & ",,," & vbLf & "Celsius,C,," & vbLf & "Fahrenheit,F,,CtoF" & vbLf
+        tables("./ConversionFactors.csv") = "Name,Description,ANumerator,ADenominator,BNumerator,BDenominator" & vbLf & ",,,,," & vbLf & "CtoF,Celsius to Fahrenheit,9,5,32,1" & vbLf
+        tables("./DisplayRangeAttributes.csv") = "Group,Name,MinimumValue,MinimumInclusive,MaximumValue,MaximumInclusive,OutOfRange,DisplayFormats,Unit,IxsatroEncoding" & vbLf &
+                                                 ",,,,,,,,," & vbLf & "TempRange,F,50,True,302,True,False,,Fahrenheit," & vbLf
+        tables("./ElementAttributes.csv") = tables("./ElementAttributes.csv").Replace("PickupAttr,Pickup,,,,Volts,,", "PickupAttr,Pickup,,,,Celsius,TempRange,")
+        Dim parser As DataParser = Nothing
+        Assert.True(ParseGenII(tables, parser))
+        Try
+            Dim unit() As String = Setting(parser, "BRK.Pickup").DisplayUnit.Split(","c)
+            Assert.Equal("F", unit(0))
+            Assert.Equal((-32.0).ToString(), unit(2))
+        Finally
+            parser.Destroy()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ArchiveWithoutARequiredTable_IsNotParsed()
         Dim tables As Dictionary(Of String, String) = GenIITables()
         tables.Remove("./ErrorCodes.csv")
