@@ -113,6 +113,8 @@ Friend Class ConfigurationView
                     End If
                 End If
 
+                If startupMethod Is Nothing Then Return
+
                 Dim deviceDomain = startupMethod.CreateDomain()
 
                 Dim appOptions As AppOptions.DeviceSettings = Nothing
