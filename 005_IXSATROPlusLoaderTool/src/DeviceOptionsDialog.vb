@@ -61,7 +61,7 @@ Friend Class DeviceOptionsDialog
             uiOkButton.Enabled = False
         End If
 
-        Return MyBase.ShowDialog()
+        Return MyBase.ShowDialog(owner)
 
     End Function
 
