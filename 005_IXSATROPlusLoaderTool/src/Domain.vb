@@ -138,7 +138,7 @@ Friend Class Domain
         If System.IO.File.Exists(locFileInfo.FullName) Then
             ' An existing file is kept. The new name gets " - " plus the current UTC file time
             ' (100-nanosecond ticks) before the extension.
-            filePath = locFileInfo.FullName.Replace(locFileInfo.Extension, String.Format(" - {0}{1}", DateTime.Now.ToFileTimeUtc, locFileInfo.Extension))
+            filePath = Path.Combine(locFileInfo.DirectoryName, String.Format("{0} - {1}{2}", Path.GetFileNameWithoutExtension(locFileInfo.Name), DateTime.Now.ToFileTimeUtc, locFileInfo.Extension))
         End If
 
         ' Creates any folder the chosen option implies, such as a per-barcode subfolder.
@@ -346,7 +346,7 @@ Friend Class Domain
                 Dim msg As String = String.Format(MLString.ml_string(157, "Directory could not be created:  {0}"), dataFolder)
                 Dim capt As String = String.Format(MLString.ml_string(187, "{0}: File Access Error"), Me.DisplayName)
                 XtraMessageBox.Show(msg, capt, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Return False
+                Return dataFolder
             End Try
         End If
 

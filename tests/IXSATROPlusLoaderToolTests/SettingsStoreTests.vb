@@ -92,6 +92,22 @@ Public Class SettingsStoreTests
     End Sub
 
     <Fact>
+    Public Sub SavingBesideAnExistingFile_KeepsTheFolder()
+        Dim folder As String = Path.Combine(_dir, "copies.bstx")
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "one.bstx"), "")
+        Dim app As Domain = NewDomain()
+        app.ApplicationOptions("Load Share Module") = New AppOptions.DeviceSettings With {
+            .SaveSettingsFileFolderOption = AppOptions.SettingsFileFolderOptions.SingleFolder, .DefaultSettingsFileSavePath = folder}
+
+        Dim saveAs As String = app.GetSaveFileNameAndPath(Entry("Load Share Module", "LSM-001", "Gen set 1", "/data/a", "one.bstx"))
+
+        Assert.Equal(folder, Path.GetDirectoryName(saveAs))
+        Assert.StartsWith("one - ", Path.GetFileName(saveAs))
+        Assert.EndsWith(".bstx", saveAs)
+    End Sub
+
+    <Fact>
     Public Sub EditRefusesTheBarCodeOfAnotherEntryInOtherCase()
         Dim app As Domain = NewDomain()
         Assert.True(app.SettingFiles.AddNew(app, Entry("Load Share Module", "LSM-001", "Gen set 1", "/data", "one.bstx")))
