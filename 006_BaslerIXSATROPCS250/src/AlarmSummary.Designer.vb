@@ -431,8 +431,8 @@ Partial Class AlarmSummary
         Me.TableLayoutPanel1.Controls.Add(Me.uiBreakerAlarm2Mode, 1, 2)
         Me.TableLayoutPanel1.Controls.Add(Me.uiBreakerAlarm1Mode, 1, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.uiBreakerAlarm3LED, 0, 3)
-        Me.TableLayoutPanel1.Controls.Add(Me.uiBreakerAlarm1LED, 0, 2)
-        Me.TableLayoutPanel1.Controls.Add(Me.uiBreakerAlarm2LED, 0, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.uiBreakerAlarm1LED, 0, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.uiBreakerAlarm2LED, 0, 2)
         Me.TableLayoutPanel1.Controls.Add(Me.uiBreakerDutyLED, 0, 0)
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(14, 21)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"

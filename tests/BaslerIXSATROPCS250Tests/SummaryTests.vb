@@ -37,6 +37,23 @@ Public Class SummaryTests
     End Sub
 
     <Fact>
+    Public Sub AlarmSummary_EachBreakerAlarmLightSitsBesideItsOwnMode()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                Dim alarms = OpenScreen(domain, "Alarm Summary")
+                For Each n As String In {"1", "2", "3"}
+                    Dim led = Find(Of SummaryLEDAndLabel)(alarms, "uiBreakerAlarm" & n & "LED")
+                    Dim table = DirectCast(led.Parent, TableLayoutPanel)
+                    Assert.Equal(table.GetRow(Find(Of Control)(alarms, "uiBreakerAlarm" & n & "Mode")), table.GetRow(led))
+                Next
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AlarmSummary_BreakerAlarmWithATypeButNoThreshold_IsRed_AndDemandsNeedTheirInterval()
         Dim domain As Domain = OpenNew()
         Using New DialogCloser()
