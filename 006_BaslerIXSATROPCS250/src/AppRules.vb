@@ -349,8 +349,10 @@ Public Class AppRules
                     deviceStyleNumber = App.StyleNumber(SettingsCollection.SettingCollectionTypeEnum.Settings)
                 Else
                     'Add the style number to the compare collection for use in enable/disable calculations
-                    ReadStyleNumber(deviceStyleNumber)
-                    settingsCollection.Add("StyleNumber.StyleNumber", deviceStyleNumber)
+                    success = ReadStyleNumber(deviceStyleNumber)
+                    If success Then
+                        settingsCollection.Add("StyleNumber.StyleNumber", deviceStyleNumber)
+                    End If
                 End If
             End If
 

@@ -176,10 +176,11 @@ Public Class AppRules : Inherits BaseRules
                 Else
                     'settings file compare
                     'read the style number from device
-                    MyBase.ReadStyleNumber(styleNumber)
-                    ' On a compare the read result is ignored, so a failed read adds an empty
-                    ' style number.
-                    settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
+                    success = MyBase.ReadStyleNumber(styleNumber)
+                    ' On a compare a failed read adds no style number and fails the access.
+                    If success Then
+                        settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
+                    End If
                 End If
 
 

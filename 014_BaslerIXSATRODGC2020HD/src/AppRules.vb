@@ -186,8 +186,10 @@ Public Class AppRules : Inherits BaseRules
                         ' In compare mode settingsCollection must be supplied. With the default
                         ' Nothing, the Add below throws, the exception is caught, and success
                         ' becomes False.
-                        ReadStyleNumber(styleNumber)
-                        settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
+                        success = ReadStyleNumber(styleNumber)
+                        If success Then
+                            settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
+                        End If
                     End If
                 End If
 

@@ -535,8 +535,10 @@ Public Class AppRules
             Else
                ' A compare only reads the device code into the compare collection and leaves
                ' the loaded file untouched.
-               ReadStyleNumber(styleNumber)
-               settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
+               success = ReadStyleNumber(styleNumber)
+               If success Then
+                  settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
+               End If
             End If
          End If
 

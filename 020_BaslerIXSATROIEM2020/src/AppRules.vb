@@ -163,11 +163,12 @@ Partial Public Class AppRules
 
                     modeldescriptor = App.StyleNumber(IXSATRO.DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Device) ' Cache the model descriptor in case settings get switched
                 Else
-                    ' On a settings compare, settingsCollection must not be Nothing here. The
-                    ' style number is added even if the read fails and modeldescriptor stays
-                    ' empty.
-                    ReadStyleNumber(modeldescriptor)
-                    settingsCollection.Add("StyleNumber.StyleNumber", modeldescriptor)
+                    ' On a settings compare, settingsCollection must not be Nothing here. A
+                    ' failed read adds no style number and fails the access.
+                    success = ReadStyleNumber(modeldescriptor)
+                    If success Then
+                        settingsCollection.Add("StyleNumber.StyleNumber", modeldescriptor)
+                    End If
                 End If
             End If
         Catch ex As Exception

@@ -88,8 +88,10 @@ Partial Public Class AppRules
                         success = success AndAlso DownloadInfoFromModules(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.MaxSettingsDataType)
                         styleNum = App.StyleNumber(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.DevicePlusSettingsDataType)
                     Else
-                        ReadStyleNumber(styleNum)
-                        settingsCollection.Add("StyleNumber.StyleNumber", styleNum)
+                        success = ReadStyleNumber(styleNum)
+                        If success Then
+                            settingsCollection.Add("StyleNumber.StyleNumber", styleNum)
+                        End If
                     End If
                 End If
             End If

@@ -153,8 +153,10 @@ Public Class AppRules
                 Else
                     ' In compare mode settingsCollection must be supplied, because the device
                     ' style number is added to it under "StyleNumber.StyleNumber".
-                    ReadStyleNumber(styleNumber)
-                    settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
+                    success = ReadStyleNumber(styleNumber)
+                    If success Then
+                        settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
+                    End If
                 End If
             End If
 

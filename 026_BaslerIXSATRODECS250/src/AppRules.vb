@@ -151,10 +151,12 @@ Public Class AppRules
                     Else
                         ' When doing the compare, we will do a style number check when reading the SETTINGS
 
-                        ReadStyleNumber(styleNumber)
+                        success = ReadStyleNumber(styleNumber)
                         ' In compare mode the device style number is stored in the collection
-                        ' under check. If the read fails, an empty string is stored.
-                        settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
+                        ' under check. A failed read stores nothing and fails the access.
+                        If success Then
+                            settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
+                        End If
                     End If
                 End If
             End If
