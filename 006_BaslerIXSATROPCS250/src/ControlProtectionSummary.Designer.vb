@@ -411,7 +411,7 @@ Partial Class ControlProtectionSummary
         Me.uiLegend3.Margin = New System.Windows.Forms.Padding(4)
         Me.uiLegend3.Name = "uiLegend3"
         Me.uiLegend3.Size = New System.Drawing.Size(242, 16)
-        Me.uiLegend3.SummaryLEDState = Basler.IXSATRO.CustomControls.SummaryLEDState.SummaryLEDStates.DisabledBySetting
+        Me.uiLegend3.SummaryLEDState = Basler.IXSATRO.CustomControls.SummaryLEDState.SummaryLEDStates.DisabledByMode
         Me.uiLegend3.TabIndex = 2
         '
         'uiLegend2
@@ -422,7 +422,7 @@ Partial Class ControlProtectionSummary
         Me.uiLegend2.Margin = New System.Windows.Forms.Padding(4)
         Me.uiLegend2.Name = "uiLegend2"
         Me.uiLegend2.Size = New System.Drawing.Size(242, 16)
-        Me.uiLegend2.SummaryLEDState = Basler.IXSATRO.CustomControls.SummaryLEDState.SummaryLEDStates.DisabledByMode
+        Me.uiLegend2.SummaryLEDState = Basler.IXSATRO.CustomControls.SummaryLEDState.SummaryLEDStates.DisabledBySetting
         Me.uiLegend2.TabIndex = 1
         '
         'uiLegend1

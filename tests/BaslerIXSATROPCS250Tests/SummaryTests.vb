@@ -54,6 +54,22 @@ Public Class SummaryTests
     End Sub
 
     <Fact>
+    Public Sub ControlSummary_LegendColoursFollowTheirDescriptions()
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                Dim control = OpenScreen(domain, "Control Summary")
+                Assert.Equal("Disabled by Setting, Mode Enabled", Find(Of SummaryLEDAndLabel)(control, "uiLegend2").Description)
+                Assert.Equal(SummaryLEDState.SummaryLEDStates.DisabledBySetting, Led(control, "uiLegend2"))
+                Assert.Equal("Disabled by Mode, Setting Enabled", Find(Of SummaryLEDAndLabel)(control, "uiLegend3").Description)
+                Assert.Equal(SummaryLEDState.SummaryLEDStates.DisabledByMode, Led(control, "uiLegend3"))
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AlarmSummary_BreakerAlarmWithATypeButNoThreshold_IsRed_AndDemandsNeedTheirInterval()
         Dim domain As Domain = OpenNew()
         Using New DialogCloser()
