@@ -146,7 +146,7 @@ Partial Class DemandVAEditor
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Name = "DemandVAEditor"
-        Me.TabText = "DemandCurrentEditor"
+        Me.TabText = "DemandVAEditor"
         Me.Text = "Demand Apparent Power Editor"
         Me.Controls.SetChildIndex(Me.uiPositiveGroup, 0)
         Me.uiPositiveGroup.ResumeLayout(False)

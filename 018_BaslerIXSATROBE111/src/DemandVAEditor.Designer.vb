@@ -150,7 +150,7 @@ Partial Class DemandVAEditor
         Me.Controls.Add(Me.uiPositiveGroup)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Name = "DemandVAEditor"
-        Me.TabText = "DemandCurrentEditor"
+        Me.TabText = "DemandVAEditor"
         Me.Controls.SetChildIndex(Me.uiPositiveGroup, 0)
         Me.uiPositiveGroup.ResumeLayout(False)
         Me.ResumeLayout(False)
