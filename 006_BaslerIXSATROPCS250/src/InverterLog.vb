@@ -144,8 +144,8 @@ Public Class InverterLog
       Else
         pointinfo = CDate(chi.SeriesPoint.Argument).ToShortDateString
       End If
-      ' With the "#,#" format a value of zero shows as an empty string after the dash.
-      _toolTipController.ShowHint(String.Format("{0} - {1}", pointinfo, chi.SeriesPoint.Values(0).ToString("#,#")), Windows.Forms.Control.MousePosition)
+      ' With the "#,0" format a value of zero shows as 0 after the dash.
+      _toolTipController.ShowHint(String.Format("{0} - {1}", pointinfo, chi.SeriesPoint.Values(0).ToString("#,0")), Windows.Forms.Control.MousePosition)
     Else
       _toolTipController.HideHint()
     End If
