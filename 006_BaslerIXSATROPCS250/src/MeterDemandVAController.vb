@@ -15,7 +15,7 @@ Public Class MeterDemandVAController
     Private Sub EditButtonClicked(ByVal sender As Object, ByVal e As EventArgs)
         Dim pController As New DemandEditorController
         Dim pView = View
-        pController.Initialize(App, View.ViewNameSuffix, "Demand Apparent Power Editor", False, "DemandVAEditor", "MeterDemandCurrentController")
+        pController.Initialize(App, View.ViewNameSuffix, "Demand Apparent Power Editor", False, "DemandVAEditor", "DemandEditorController")
         ' Modal, owned by this view; blocks until closed.
         pController.View.ShowDialog(View)
 

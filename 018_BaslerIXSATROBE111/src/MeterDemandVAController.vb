@@ -15,7 +15,7 @@ Public Class MeterDemandVAController
         Dim editController As New DemandEditorController
         Dim pView As BaseView = Me.View
         Dim TabText As String = ml_string(214, "Demand Apparent Power Editor")
-        editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "DemandVAEditor", "MeterDemandCurrentController")
+        editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "DemandVAEditor", "DemandEditorController")
         CType(editController.View, Form).ShowDialog(Me.View)
     End Sub
 
