@@ -42,6 +42,9 @@ Public Class CurrentProtectionSummaryController
         ' The group is shown first so that a later SetupForm run can bring it back. It is hidden
         ' again below only when both differential LEDs end up hidden.
         _view.uiCurrentDifferentialGroup.Visible = True
+        ' Set when the style enables 87 or 87N. The LEDs' Visible cannot be read back for the check:
+        ' it stays False until the screen is shown.
+        Dim differentialShown As Boolean = False
 
         ' Each element's LED and mode label are shown or hidden together. The Else branch sets
         ' them visible again, so running this again after a style change restores them.
@@ -83,6 +86,7 @@ Public Class CurrentProtectionSummaryController
         Else
             _view.ui87_1LED.Visible = True
             _view.ui87_1Mode.Visible = True
+            differentialShown = True
         End If
 
         ' 87N has only an LED here and no mode label, so only the LED is toggled.
@@ -90,10 +94,11 @@ Public Class CurrentProtectionSummaryController
             _view.ui87N_1LED.Visible = False
         Else
             _view.ui87N_1LED.Visible = True
+            differentialShown = True
         End If
 
         ' This depends on the two 87 blocks above having run first.
-        If _view.ui87_1LED.Visible = False AndAlso _view.ui87N_1LED.Visible = False Then
+        If Not differentialShown Then
             _view.uiCurrentDifferentialGroup.Visible = False
         End If
     End Sub

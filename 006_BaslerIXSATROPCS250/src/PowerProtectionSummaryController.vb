@@ -32,6 +32,9 @@ Public Class PowerProtectionSummaryController
         With _view
             ' The group is made visible first and hidden again only by the check at the end.
             .uiPowerGroup.Visible = True
+            ' Set by each element the style enables. The LEDs' Visible cannot be read back for the
+            ' check: it stays False until the screen is shown.
+            Dim anyShown As Boolean = False
 
             If FDApp.IsFunctionDisabledbyStyle(_32, "32-1", DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Active) Then
                 .ui32_1LED.Visible = False
@@ -39,6 +42,7 @@ Public Class PowerProtectionSummaryController
             Else
                 .ui32_1LED.Visible = True
                 .ui32_1Mode.Visible = True
+                anyShown = True
             End If
             If FDApp.IsFunctionDisabledbyStyle(_32, "32-2", DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Active) Then
                 .ui32_2LED.Visible = False
@@ -46,25 +50,25 @@ Public Class PowerProtectionSummaryController
             Else
                 .ui32_2LED.Visible = True
                 .ui32_2Mode.Visible = True
+                anyShown = True
             End If
 
             If FDApp.IsFunctionDisabledbyStyle(_40Q, "", DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Active) Then
                 .ui40QLED.Visible = False
             Else
                 .ui40QLED.Visible = True
+                anyShown = True
             End If
 
             If FDApp.IsFunctionDisabledbyStyle(_40Z, "", DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Active) Then
                 .ui40ZLED.Visible = False
             Else
                 .ui40ZLED.Visible = True
+                anyShown = True
             End If
 
-            ' Only 32-1, 40Q and 40Z are tested here, so 32-2's visibility has no effect on
-            ' the group.
-            If Not .ui32_1LED.Visible AndAlso
-                Not .ui40QLED.Visible AndAlso
-                Not .ui40ZLED.Visible Then
+            ' The group is hidden only when 32-1, 32-2, 40Q and 40Z are all disabled.
+            If Not anyShown Then
                 .uiPowerGroup.Visible = False
             End If
         End With

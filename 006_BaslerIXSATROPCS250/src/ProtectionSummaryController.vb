@@ -41,6 +41,10 @@ Public Class ProtectionSummaryController
         ' LED inside them has been checked.
         _view.uiCurrentDifferentialGroup.Visible = True
         _view.uiPowerGroup.Visible = True
+        ' Set by each element of the group that the style enables. The LEDs' Visible cannot be read
+        ' back for the checks at the end: it stays False until the screen is shown.
+        Dim powerShown As Boolean = False
+        Dim differentialShown As Boolean = False
 
         If Me.FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.F24) Then
             _view.ui24LED.Visible = False
@@ -98,6 +102,7 @@ Public Class ProtectionSummaryController
         Else
             _view.ui32_1LED.Visible = True
             _view.ui32_1Mode.Visible = True
+            powerShown = True
         End If
         If Me.FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.F32, "32-2") Then
             _view.ui32_2LED.Visible = False
@@ -105,6 +110,7 @@ Public Class ProtectionSummaryController
         Else
             _view.ui32_2LED.Visible = True
             _view.ui32_2Mode.Visible = True
+            powerShown = True
         End If
 
         ' F37 is checked without an instance name, so the style decides for the whole function at
@@ -122,12 +128,14 @@ Public Class ProtectionSummaryController
             _view.ui40QLED.Visible = False
         Else
             _view.ui40QLED.Visible = True
+            powerShown = True
         End If
 
         If Me.FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.F40Z) Then
             _view.ui40ZLED.Visible = False
         Else
             _view.ui40ZLED.Visible = True
+            powerShown = True
         End If
 
         If Me.FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.F50, "50-6") Then
@@ -226,22 +234,24 @@ Public Class ProtectionSummaryController
         Else
             _view.ui87_1LED.Visible = True
             _view.ui87_1Mode.Visible = True
+            differentialShown = True
         End If
 
         If Me.FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.F87N) Then
             _view.ui87N_1LED.Visible = False
         Else
             _view.ui87N_1LED.Visible = True
+            differentialShown = True
         End If
 
-        ' This must stay after the checks above because it reads the visibility they set. Only
-        ' 32-1, 40Q and 40Z are consulted, so the group stays if any one of them is shown.
-        If _view.ui32_1LED.Visible = False AndAlso _view.ui40QLED.Visible = False AndAlso _view.ui40ZLED.Visible = False Then
+        ' This must stay after the checks above because it reads the flags they set. The
+        ' group is hidden only when 32-1, 32-2, 40Q and 40Z are all disabled.
+        If Not powerShown Then
             _view.uiPowerGroup.Visible = False
         End If
 
-        ' The differential group is hidden only when both 87 and 87N are hidden.
-        If _view.ui87_1LED.Visible = False AndAlso _view.ui87N_1LED.Visible = False Then
+        ' The differential group is hidden only when both 87 and 87N are disabled.
+        If Not differentialShown Then
             _view.uiCurrentDifferentialGroup.Visible = False
         End If
     End Sub

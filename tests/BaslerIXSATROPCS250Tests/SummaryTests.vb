@@ -140,4 +140,27 @@ Public Class SummaryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Summaries_NewFile_ShowThePowerAndDifferentialGroupsOfEnabledElements()
+        ' The PCS-250's style enables 32-1, 32-2 and 87, so their groups and LEDs show once the screen is open.
+        Dim domain As Domain = OpenNew()
+        Using New DialogCloser()
+            Try
+                For Each name As String In {"Power Protection Summary", "Protection Summary"}
+                    Dim controller = OpenScreen(domain, name)
+                    Assert.True(Find(Of Control)(controller, "uiPowerGroup").Visible, name)
+                    Assert.True(Find(Of SummaryLEDAndLabel)(controller, "ui32_1LED").Visible, name)
+                    Assert.True(Find(Of SummaryLEDAndLabel)(controller, "ui32_2LED").Visible, name)
+                Next
+                For Each name As String In {"Current Protection Summary", "Protection Summary"}
+                    Dim controller = OpenScreen(domain, name)
+                    Assert.True(Find(Of Control)(controller, "uiCurrentDifferentialGroup").Visible, name)
+                    Assert.True(Find(Of SummaryLEDAndLabel)(controller, "ui87_1LED").Visible, name)
+                Next
+            Finally
+                domain.MainView.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
