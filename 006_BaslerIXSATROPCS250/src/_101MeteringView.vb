@@ -165,6 +165,8 @@ Public Class _101MeteringView
                 v = ResetOrClose
                 _controller.App.SaveAndSendDataToDevice(v, x, Me, String.Format("Operate Key: {0} = Value: {1}", x, v), True, False, False, True, False, True)
                 IsCloseSelected = False
+                _blinkStateOn = False
+                UpdateSelectedLED()
                 ControlHelpers.SetControlText(uiSelectedMessage, "")
             Else
                 x = AppCommonKeys.Select101
@@ -190,6 +192,8 @@ Public Class _101MeteringView
             v = SetOrTrip
             _controller.App.SaveAndSendDataToDevice(v, x, Me, String.Format("Operate Key: {0} = Value: {1}", x, v), True, False, False, True, False, True)
             IsTripSelected = False
+            _blinkStateOn = False
+            UpdateSelectedLED()
             ControlHelpers.SetControlText(uiSelectedMessage, "")
         Else
             x = AppCommonKeys.Select101

@@ -156,6 +156,8 @@ Partial Public Class _101MeteringView
 
                 ' Deselecting stops the select timer, so the timeout cannot fire after an operate.
                 IsCloseSelected = False
+                _blinkStateOn = False
+                UpdateSelectedLED()
                 ControlHelpers.SetControlText(uiSelectedMessage, "")
             Else
                 ' Select the breaker
@@ -186,6 +188,8 @@ Partial Public Class _101MeteringView
             _controller.App.SaveAndSendDataToDevice(operateKey, operateString, Me, analyticString, True, False, False, True, False, True)
 
             IsTripSelected = False
+            _blinkStateOn = False
+            UpdateSelectedLED()
             ControlHelpers.SetControlText(uiSelectedMessage, "")
         Else
             ' Select the breaker

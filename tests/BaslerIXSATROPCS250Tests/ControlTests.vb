@@ -256,4 +256,35 @@ Public Class ControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub BreakerControl_OperatingWhileTheSelectedLightIsOn_TurnsItOff()
+        Using sim As DeviceSimulator.Simulator = StartDevice("--value", "1800000=01")
+            Dim domain As Domain = OpenNew()
+            Using closer As New DialogCloser()
+                Try
+                    JobTests.Connect(domain, sim, closer)
+                    domain.SaveRTSetting("_101.Mode", "1")
+                    Dim meter = OpenMeter(domain, "Breaker Control")
+                    Dim light = Find(Of Basler.ShapeControls.ShapeEx)(meter, "uiSelectedLED")
+                    Dim isOn = Function() light.GradiantOptions.StartColor = Drawing.Color.GreenYellow
+                    For Each name As String In {"uiTrip", "uiClose"}
+                        Dim button = Find(Of Control)(meter, name)
+                        Dim onClick = GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                        ' Selected: the light blinks; the second click operates while it is on.
+                        onClick.Invoke(button, {EventArgs.Empty})
+                        Assert.True(WaitFor(isOn), name & " selected, light never on")
+                        onClick.Invoke(button, {EventArgs.Empty})
+                        Pump(700)
+                        Assert.False(isOn(), name & " operated, light still on")
+                    Next
+                    DirectCast(meter.View, Form).Close()
+                    StopMeter(meter)
+                Finally
+                    domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                    domain.MainView.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
 End Class
