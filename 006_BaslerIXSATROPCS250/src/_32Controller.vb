@@ -66,14 +66,14 @@ Public Class _32Controller
     End Sub
 
     ''' <summary>
-    ''' Pickup takes its current ratio from the ground CT circuit and its voltage ratio from the
+    ''' Pickup takes its current ratio from the phase CT circuit and its voltage ratio from the
     ''' phase main VT. Any other control name keeps both ratios at 1.
     ''' </summary>
     Private Function PrimaryPowerConversion(ByVal controlName As String, ByVal e As SpecialConversionEventArgs) As Double
         Dim phaseCTRatio As Double = 1
         Dim phaseVTRatio As Double = 1
         If controlName = "Pickup" Then
-            phaseCTRatio = _conversionApp.GetCTRatio(IConversionHelpers.CTCircuit.GroundCT)
+            phaseCTRatio = _conversionApp.GetCTRatio(IConversionHelpers.CTCircuit.PhaseMainCT)
             phaseVTRatio = _conversionApp.GetVTRatio(IConversionHelpers.VTCircuit.PhaseMainVT)
         End If
         Return SettingDisplayFunctions.PrimaryPowerConversion(e.Value, phaseCTRatio, phaseVTRatio, e.Undo)

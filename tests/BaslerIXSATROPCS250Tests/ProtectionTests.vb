@@ -133,14 +133,14 @@ Public Class ProtectionTests
                 timed.UpdateViewControls()
                 Assert.Equal(600.0, Shown(timed, "_27RGroup_27RThreshold"))
 
-                ' 32: over/under only while the element is on; the pickup in primary watts (ground CT x phase VT).
+                ' 32: over/under only while the element is on; the pickup in primary watts (phase CT x phase VT).
                 domain.SaveSetting("_321.Pickup.Group0", "10")
                 Dim power = OpenScreen(domain, "32-1")
                 Assert.False(IsEnabled(power, "OverUnder"))
                 domain.SaveSetting("_321.Mode.Group0", "1")
                 power.UpdateViewControls()
                 Assert.True(IsEnabled(power, "OverUnder"))
-                Assert.Equal(30000.0, Shown(power, "Pickup"))
+                Assert.Equal(120000.0, Shown(power, "Pickup"))
                 Assert.Empty(closer.Texts)
             Finally
                 domain.ProgramData.InTestMode = True
