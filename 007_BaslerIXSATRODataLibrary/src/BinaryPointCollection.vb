@@ -195,14 +195,14 @@ Public Class BinaryPointCollection
             ' Some vendors use ','s in their binary point descriptions, but these would mess
             ' up the device protocol since it uses ','s to delimit binary point descriptions.
             Dim tempDesc As String = Replace(entry.Description, BPI_DELIMITER, " ")
-            ' This literal comma must stay the same as BPI_DELIMITER, which the TrimEnd below
-            ' uses.
+            ' This literal comma must stay a single character, since only the last character
+            ' is removed below.
             descriptionBuilder.Append(tempDesc & ",")
         Next
-        ' TrimEnd removes every trailing comma, not just the last one. Empty descriptions at the
-        ' end of the BPI order therefore leave no entries, and the list can be shorter than the
-        ' BPI list.
-        Return descriptionBuilder.ToString.TrimEnd(BPI_DELIMITER.ToCharArray)
+        ' Only the final comma is removed. Empty descriptions at the end of the BPI order keep
+        ' their entries, so the list has as many entries as the BPI list.
+        If descriptionBuilder.Length > 0 Then descriptionBuilder.Length -= 1
+        Return descriptionBuilder.ToString
     End Function
 
     ''' <summary>
