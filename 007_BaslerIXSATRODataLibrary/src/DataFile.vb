@@ -222,6 +222,12 @@ Public Class DataFile
             ' invalid file of the requested type.
             If Not x.WaitForExit(30000) Then
                 processError = True
+                Try
+                    x.Kill()
+                    x.WaitForExit()
+                Catch killEx As Exception
+                    log.Error(killEx)
+                End Try
             End If
 
             If Not processError Then
@@ -229,6 +235,7 @@ Public Class DataFile
                     processError = True
                 End If
             End If
+            x.Dispose()
 
             If processError Then
                 'bad file.
@@ -251,7 +258,24 @@ Public Class DataFile
             fileConverted = True
             sqlConnectionString = String.Format(CONNECTIONSTRING, tempFileList(1))
             sqlConn.ConnectionString = sqlConnectionString
-            sqlConn.Open()
+            Try
+                sqlConn.Open()
+            Catch openEx As Exception
+                _errorType = DataFileErrorType.NotValidDataFile
+                If (dataFileType = DataFileInfo.DataFileDataType.LogicLibraryFile) Then
+                    _errorMessage = String.Format(NOTAVALIDLOGICLIBRARYFILE, settingsFile, "IXSATROPlus®")
+                ElseIf (dataFileType = DataFileInfo.DataFileDataType.WindowWorkspaceFile) Then
+                    _errorMessage = String.Format(NOTAVALIDWINDOWWORKSPACEFILE, settingsFile, "IXSATROPlus®")
+                Else
+                    _errorMessage = String.Format(NOTAVALIDIXSATROFILE, settingsFile, "IXSATROPlus®")
+                End If
+                sqlConn.Dispose()
+                tempFileList.ForEach(AddressOf DeleteFile)
+                openEx.Data.Add("ErrorType", _errorType)
+                openEx.Data.Add("Error", _errorMessage)
+                log.Error(openEx)
+                Return False
+            End Try
         Catch ex As Exception
             _errorType = DataFileErrorType.NotValidDataFile
             If (dataFileType = DataFileInfo.DataFileDataType.LogicLibraryFile) Then
@@ -296,7 +320,6 @@ Public Class DataFile
             Else
                 _errorMessage = String.Format(NOTAVALIDIXSATROFILE, settingsFile, "IXSATROPlus®")
             End If
-            _errorMessage = String.Format(NOTAVALIDIXSATROFILE, settingsFile, "IXSATROPlus®")
             ex.Data.Add("ErrorType", _errorType)
             ex.Data.Add("Error", _errorMessage)
             log.Error(ex)
@@ -367,6 +390,8 @@ Public Class DataFile
         Try
             sqlConn.Open()
         Catch ex As Exception
+            sqlConn.Dispose()
+            DeleteFile(tmpFile)
             _errorType = DataFileErrorType.DataFileSaveError
             _errorMessage = MLString.ml_string(12, "Could not open a connection to the temporary file.")
             ex.Data.Add("ErrorType", _errorType)
@@ -433,15 +458,20 @@ Public Class DataFile
         sqlConn.Close()
         sqlConn.Dispose()
 
+        Dim backupFile As String = Nothing
         Try
             ' The existing file is deleted first, and the temp file is then copied over it. If the
             ' delete fails, a read-only attribute picks the message telling the user to use Save
-            ' As.
+            ' As. A copy of the existing file is kept until the new file is in place.
             If File.Exists(settingsFileData.SettingsFileInfo.SettingsFile) Then
+                backupFile = Path.GetTempFileName()
+                File.Copy(settingsFileData.SettingsFileInfo.SettingsFile, backupFile, True)
+                File.SetAttributes(backupFile, FileAttributes.Normal)
                 File.Delete(settingsFileData.SettingsFileInfo.SettingsFile)
             End If
         Catch ex As Exception
             DeleteFile(tmpFile)
+            DeleteFile(backupFile)
             _errorType = DataFileErrorType.DataFileSaveError
             If ((File.GetAttributes(settingsFileData.SettingsFileInfo.SettingsFile) And FileAttributes.ReadOnly) = FileAttributes.ReadOnly) Then
                 _errorMessage = MLString.ml_string(44, "Data file is marked ReadOnly so it can not be saved.  Use File SaveAs to save the file with a new filename")
@@ -454,8 +484,27 @@ Public Class DataFile
             Return False
         End Try
 
-        File.Copy(tmpFile, settingsFileData.SettingsFileInfo.SettingsFile, True)
+        Try
+            File.Copy(tmpFile, settingsFileData.SettingsFileInfo.SettingsFile, True)
+        Catch ex As Exception
+            If backupFile IsNot Nothing Then
+                Try
+                    File.Copy(backupFile, settingsFileData.SettingsFileInfo.SettingsFile, True)
+                    DeleteFile(backupFile)
+                Catch restoreEx As Exception
+                    log.Error(restoreEx)
+                End Try
+            End If
+            DeleteFile(tmpFile)
+            _errorType = DataFileErrorType.DataFileSaveError
+            _errorMessage = MLString.ml_string(45, "Error was generated trying to save the file")
+            ex.Data.Add("ErrorType", _errorType)
+            ex.Data.Add("Error", _errorMessage)
+            log.Error(ex)
+            Return False
+        End Try
         DeleteFile(tmpFile)
+        DeleteFile(backupFile)
         If converted Then
             Dim msg = String.Format(MLString.ml_string(46, "The settings file was converted to the new file format and saved as {0}."), settingsFileData.SettingsFileInfo.SettingsFile)
             log.VerboseFormat("SaveDataFile: {0}", msg)
