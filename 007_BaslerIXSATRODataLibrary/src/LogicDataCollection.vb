@@ -152,9 +152,8 @@ Public Class LogicDataCollection
 
                 ' Load the logic PIC file data into the logic list as byte arrays
                 Using reader As IDataReader = .ReadData(.ReadFieldsFromTableCommand({"GroupNumber", "LogicPicFile"}, defaultLogicTableName))
-                    ' The picture is stored at list index GroupNumber, so each GroupNumber must be
-                    ' a valid zero-based position from the first pass. Any other value makes Item
-                    ' throw and fails the whole load.
+                    ' The picture is stored on the item from the first pass with the same
+                    ' GroupNumber. A GroupNumber not found there fails the whole load.
                     While reader.Read
 
                         ' Get the group number
@@ -167,7 +166,7 @@ Public Class LogicDataCollection
                         reader.GetBytes(1, 0, picData, 0, picData.Length)
 
                         ' Add the pic file data to the logic data collection for the group number
-                        Me.Item(groupNumber).LogicPicFile = picData
+                        _list.Find(Function(i) i.GroupNumber = groupNumber).LogicPicFile = picData
 
                     End While
                 End Using
