@@ -91,7 +91,13 @@ Public Class MainDatabaseFileHandler : Implements IDisposable
         _databaseNamenPath = IO.Path.GetTempFileName
 
         ' Copy the original to the temp file name, overwriting the get temp file name creation
-        IO.File.Copy(_originalDatabaeNamenPath, _databaseNamenPath, True)
+        Try
+            IO.File.Copy(_originalDatabaeNamenPath, _databaseNamenPath, True)
+        Catch
+            ' Remove the empty temp file if the copy could not be made
+            File.Delete(_databaseNamenPath)
+            Throw
+        End Try
 
         ' Attributes to handle files that come out of PW with Read Only attributes
         Const readOnlyAttributePresent As FileAttributes = FileAttributes.ReadOnly
