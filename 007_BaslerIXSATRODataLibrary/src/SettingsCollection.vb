@@ -172,7 +172,7 @@ Public Class SettingsCollection
 #End Region
 
 #Region "Properties"
-    Public ReadOnly Property Count() As Integer
+    Public Overridable ReadOnly Property Count() As Integer
         Get
             Return _settingsList.Count
         End Get
@@ -228,7 +228,7 @@ Public Class SettingsCollection
     ''' <param name="name">Name of the Setting</param>
     ''' <param name="data">Data associated with the setting</param>
     ''' <remarks></remarks>
-    Public Sub Add(ByVal name As String, ByVal data As String)
+    Public Overridable Sub Add(ByVal name As String, ByVal data As String)
         ' A duplicate name throws. The setting name and value are attached to the exception
         ' data and logged before the rethrow.
         Dim settingItem As New SettingItem With {.Name = name, .Data = data}
@@ -255,7 +255,7 @@ Public Class SettingsCollection
     ''' <param name="key">key to be checked</param>
     ''' <returns>boolean value</returns>
     ''' <remarks></remarks>
-    Public Function ContainsKey(ByVal key As String) As Boolean
+    Public Overridable Function ContainsKey(ByVal key As String) As Boolean
         Return _settingsList.ContainsKey(key)
     End Function
 
@@ -392,7 +392,7 @@ Public Class SettingsCollection
     ''' <param name="name">Setting Name</param>
     ''' <param name="newData">New data to Be saved</param>
     ''' <remarks></remarks>
-    Public Sub SaveSetting(ByVal name As String, ByVal newData As String)
+    Public Overridable Sub SaveSetting(ByVal name As String, ByVal newData As String)
         ' Stored apart from the dictionary, with no event and no dirty flag.
         If name = "PrevVersionList" Then
             _previousAppVerList = newData
@@ -523,6 +523,7 @@ Public Class SettingsCollection
                 End Using
             End Using
         Catch ex As Exception
+            log.Error(ex)
             Return False
         End Try
         Return True
@@ -570,6 +571,32 @@ Public Class SettingsCollection
                 Return _settings.GetNumericSetting(name, formatStr)
             End SyncLock
         End Function
+
+        Public Overrides ReadOnly Property Count() As Integer
+            Get
+                SyncLock _settings.SettingItems.SyncRoot
+                    Return _settings.Count
+                End SyncLock
+            End Get
+        End Property
+
+        Public Overrides Sub Add(ByVal name As String, ByVal data As String)
+            SyncLock _settings.SettingItems.SyncRoot
+                _settings.Add(name, data)
+            End SyncLock
+        End Sub
+
+        Public Overrides Function ContainsKey(ByVal key As String) As Boolean
+            SyncLock _settings.SettingItems.SyncRoot
+                Return _settings.ContainsKey(key)
+            End SyncLock
+        End Function
+
+        Public Overrides Sub SaveSetting(ByVal name As String, ByVal newData As String)
+            SyncLock _settings.SettingItems.SyncRoot
+                _settings.SaveSetting(name, newData)
+            End SyncLock
+        End Sub
     End Class
 
     ''' <summary>
