@@ -62,9 +62,9 @@ Public Class AutoGenViewCollection
         Me.AddView(viewName, controlCollection, viewStyle, xMax, yMax, isHorizontal, viewResizingRules)
         Dim view = Me.Item(viewName)
 
-        ' CStr throws InvalidCastException on a null column, so Properties must hold a value.
+        ' A null column becomes empty and adds nothing.
         ' The text is "name=value" pairs joined by commas, e.g. "A=1, B=2".
-        Dim props As String = CStr(reader("Properties")).ToString()
+        Dim props As String = reader("Properties").ToString()
         If (Not String.IsNullOrWhiteSpace(props)) Then
           Dim listOfProps As String() = props.Split(","c)
           For Each strProp As String In listOfProps

@@ -136,6 +136,15 @@ Public Class ViewGenerationTests
     End Sub
 
     <Fact>
+    Public Sub ViewWithoutProperties_LoadsWithTheOthers()
+        ' A view row whose Properties column is null, as the control rows may have it.
+        Insert("AutoGenViews", "PlainView", "Standard", 0, 0, False, DBNull.Value)
+        Dim views As AutoGenViewCollection = LoadViews()
+        Assert.NotNull(views.GetAutoGenView("PlainView"))
+        Assert.NotNull(views.GetAutoGenView("SystemView"))
+    End Sub
+
+    <Fact>
     Public Sub ResizingRules_AreKeptPerViewInRuleOrder()
         Dim views As AutoGenViewCollection = LoadViews()
 
