@@ -477,8 +477,9 @@ Public Class AutoGenLayout
         CurrentX = ctl.Left
         CurrentY = ctl.Top
 
-        ' The CType throws InvalidCastException unless the parent implements IColumnContainer.
+        ' Column info is only kept when the parent implements IColumnContainer.
         ' The new column is always one past the parent's current count.
+        If Not TypeOf ctl.Parent Is IColumnContainer Then Return
         Dim column As Integer = CType(ctl.Parent, IColumnContainer).NumberOfColumns + 1
         SetControlColumn(ctl, ctl.Parent, column)
 
