@@ -252,7 +252,7 @@ Friend Class ControlFactory
             CType(ctl, BaslerLEDAndLabel).Bit = nextBit
             nextBit += 1
         ElseIf TypeOf (ctl) Is BaslerBitmappedLEDAndLabel Then
-            CType(ctl, BaslerLEDAndLabel).Bit = nextBit
+            CType(ctl, BaslerBitmappedLEDAndLabel).Bit = nextBit
             nextBit += 1
         End If
     End Function
