@@ -38,7 +38,7 @@ Public Class MeterGridGenerator
 
         ' With a blank header no heading labels are added and labelHeight stays 0, so the rows
         ' start at the top padding.
-        If IsHeaderBlank = True Then
+        If IsHeaderBlank = True AndAlso TypeOf containerControl Is IColumnContainer Then
             'set the Ignore invisible control sizing property
             CType(containerControl, IColumnContainer).IgnoreInvisibleControlSize = ContainerIgnoreInvisibleControlSizeType.HeightOnly
         End If
