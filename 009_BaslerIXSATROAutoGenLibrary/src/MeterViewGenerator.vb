@@ -28,7 +28,7 @@ Public Class MeterViewGenerator
     ''' <param name="view">The view being added to.</param>
     ''' <param name="viewText">The text that will be set to the Text property of the BaslerView/Form.</param>
     Friend Overrides Sub AddControls(ByVal autoGenViews As AutoGenViewCollection, ByVal view As Control, ByVal viewText As String, ByVal isMetering As Boolean)
-        ' Any exception ends the build with nothing reported, leaving the controls added so far.
+        ' Any exception ends the build and is passed on to the caller, leaving the controls added so far.
         Try
             ' save view for later use in initialization
             _view = view
@@ -72,6 +72,7 @@ Public Class MeterViewGenerator
             Next
             FinalizeLayout(layout)
         Catch ex As Exception
+            Throw
 
         End Try
     End Sub
