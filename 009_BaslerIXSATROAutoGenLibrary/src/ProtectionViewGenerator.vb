@@ -84,6 +84,7 @@ Public Class ProtectionViewGenerator
                     containerName = view.Name
                 Else
                     parent = box
+                    containerName = box.Name
                 End If
                 CreateControl(layout, parent, Ctrl, String.Empty, containerName, True)
             Next
