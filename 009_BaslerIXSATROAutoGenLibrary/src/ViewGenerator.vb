@@ -618,9 +618,10 @@ Public Class ViewGenerator
             End If
 
         Catch ex As Exception
-            ' On any failure a message box is shown and whatever control was built so far is
-            ' returned, which can be Nothing.
+            ' On any failure a message box is shown and the exception is passed on to the
+            ' caller.
             MsgBox("create control failed")
+            Throw
         End Try
         Return c
     End Function
