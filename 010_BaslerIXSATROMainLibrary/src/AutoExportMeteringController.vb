@@ -160,7 +160,7 @@ Public Class AutoExportMeteringController
     If _exportTimer IsNot Nothing Then
       ' Start doubles as Stop. Stopping re-enables the inputs and resets the counters and
       ' countdowns.
-      If _exportTimer.Enabled Then
+      If _exportTimer.Enabled OrElse _oldTimerState Then
         _exportTimer.Enabled = False
         _view.uiStart.Text = ml_string(4678, "Start")
         _view.uiOK.Enabled = True
@@ -251,6 +251,11 @@ Public Class AutoExportMeteringController
     If _exportTimer IsNot Nothing Then
       _exportTimer.Dispose()
     End If
+    _oldTimerState = False
+    Dim form As Form = _app.MainView
+    RemoveHandler form.FormClosing, AddressOf MainViewClosing
+    RemoveHandler _app.ConnectionCreated, AddressOf ConnectionCreated
+    RemoveHandler _app.ConnectionDestroyed, AddressOf ConnectionDestroyed
   End Sub
 
   Public Sub uiOK_Clicked()
@@ -310,7 +315,11 @@ Public Class AutoExportMeteringController
       If _view.uiUnlimited.Checked = False Then
         ' The total span is (_numExports - 1) intervals because the first export runs at Start,
         ' before the timer begins. For 4 exports at 5 minutes that is 3 * 300 = 900 s.
-        _view.uiTotalProgress.EditValue = (1 - (((_timeSpan.TotalSeconds * (_numExports - 1)) - ((Now - _startTime).TotalSeconds)) / (_timeSpan.TotalSeconds * (_numExports - 1)))) * 100
+        If _numExports > 1 Then
+          _view.uiTotalProgress.EditValue = (1 - (((_timeSpan.TotalSeconds * (_numExports - 1)) - ((Now - _startTime).TotalSeconds)) / (_timeSpan.TotalSeconds * (_numExports - 1)))) * 100
+        Else
+          _view.uiTotalProgress.EditValue = PROGRESSBAR_MAX
+        End If
         ' Splits the remaining total seconds into hours, then (next line) minutes and seconds.
         ' For 3725 s: 1 h, leaving 125 s, which is 2 min 5 s.
         _totalHoursLeft = Math.DivRem(CInt((_timeSpan.TotalSeconds * (_numExports - 1)) - ((Now - _startTime).TotalSeconds)), 3600, _totalminsLeft)
