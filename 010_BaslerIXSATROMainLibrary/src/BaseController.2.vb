@@ -40,10 +40,10 @@ Partial Public MustInherit Class BaseController
     Public Sub View_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
 
         ' Shift is not tested, so Ctrl+Alt+Shift+E also matches. The culture check compares
-        ' EnglishName exactly, so only a culture whose name is just "English" passes. Specific
-        ' cultures carry a region in parentheses and are refused.
+        ' the two-letter language code, so any English culture passes. Specific
+        ' cultures with a region are accepted as well.
         If ((_app.ProgramData.InEditMode) AndAlso ((e.Control) And (e.Alt))) And (e.KeyCode = Keys.E) Then
-            If Not System.Threading.Thread.CurrentThread.CurrentUICulture.EnglishName = "English" Then
+            If Not System.Threading.Thread.CurrentThread.CurrentUICulture.TwoLetterISOLanguageName = "en" Then
                 MessageBox.Show("The currently selected language is not English so editing of the database has been disabled.", "Database Edit Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             Else
@@ -415,7 +415,7 @@ Partial Public MustInherit Class BaseController
             With CType(ctl, IComboBox)
                 ' Nothing items return an empty string. A missing control name also returns an
                 ' empty string.
-                Dim selectedItemText = .Items(.SelectedIndex)
+                Dim selectedItemText = If(.SelectedIndex >= 0, .Items(.SelectedIndex), Nothing)
                 If selectedItemText IsNot Nothing Then
                     GetSelectedText = selectedItemText.ToString()
                 Else

@@ -50,9 +50,9 @@ Public Class EventsController
    End Sub
 
    Public Sub DatabaseEdit()
-      ' CultureInfo.EnglishName is exactly "English" only for the neutral "en" culture.
-      ' Specific cultures such as en-US have longer names, so they are refused as well.
-      If System.Threading.Thread.CurrentThread.CurrentUICulture.EnglishName <> "English" Then
+      ' The two-letter language code is compared, so any English culture, with or without a
+      ' region such as en-US, passes.
+      If System.Threading.Thread.CurrentThread.CurrentUICulture.TwoLetterISOLanguageName <> "en" Then
          MessageBox.Show("The currently selected language is not English so editing of the database has been disabled.", _
                          "Database Edit Error", _
                          MessageBoxButtons.OK, _
@@ -64,7 +64,7 @@ Public Class EventsController
    End Sub
 
    Public Sub MapControl()
-      If System.Threading.Thread.CurrentThread.CurrentUICulture.EnglishName <> "English" Then
+      If System.Threading.Thread.CurrentThread.CurrentUICulture.TwoLetterISOLanguageName <> "en" Then
          MessageBox.Show("The currently selected language is not English so editing of the database has been disabled.", _
                          "Database Edit Error", _
                          MessageBoxButtons.OK, _
