@@ -515,11 +515,12 @@ Partial Public MustInherit Class BaseController
                 'Re-initialize e.sendargs in case of aborted send
                 e.SendArgs.ErrorMessage = ""
                 'Start the sending process to the device
-                Dim DlgPleaseWait As New WaitView
+                Using DlgPleaseWait As New WaitView
                 ' The wait dialog runs the private SendDataToDevice overload, with e as its state.
                 DlgPleaseWait.Initialize(MLString.ml_string(311, "Sending Setting to Device, Please Wait..."), MLString.ml_string(312, "Sending Setting to Device"), MLString.ml_string(135, "(Please Wait...)"), False, 100, 1, True, AddressOf SendDataToDevice, e, False)
                 DlgPleaseWait.HideDisplay = SuppressSendDataToDeviceDisplay
                 DlgPleaseWait.ShowDialog(View)
+                End Using
             Else
                 ' Indicate that the data was send successfully
                 e.SendArgs.Success = True
