@@ -209,7 +209,7 @@ Partial Public MustInherit Class BaseController
 
 
                         Log.VerboseFormat("[IxsaTroPlus] Sending Value: key={0}, val={1}, settingName={2}",
-                                          key, comboDeviceDatas(com.SelectedIndex).ToString(), settingName)
+                                          key, If(com.Tag IsNot Nothing, com.Tag.ToString.Split(","c)(com.SelectedIndex), comboDeviceDatas(com.SelectedIndex).ToString()), settingName)
 
                         SendDataToDevice(args, isRealTime)
 
