@@ -151,12 +151,14 @@ Partial Public MustInherit Class BaseController
                 ' outer caller that already set it keeps it.
                 treeView.ProgramUpdating = True
 
-                UpdateTreeNodes(treeView, treeView.Nodes, bpiData)
-                ' Called after every node's Checked value is set, so it works on the complete
-                ' set of states.
-                treeView.UpdateNodeStates()
-
-                treeView.ProgramUpdating = programUpdating
+                Try
+                    UpdateTreeNodes(treeView, treeView.Nodes, bpiData)
+                    ' Called after every node's Checked value is set, so it works on the complete
+                    ' set of states.
+                    treeView.UpdateNodeStates()
+                Finally
+                    treeView.ProgramUpdating = programUpdating
+                End Try
 
                 ' Show the control with the Ok border
                 ' We currently do not have any range validator for treeview so there has not been a
@@ -201,7 +203,7 @@ Partial Public MustInherit Class BaseController
                         Exit For
                     End If
                 Catch ex As Exception
-                    ex.Data.Add("node", String.Format("Unknown bit (bitnumber={0}) for node {1}", CInt(bits(i)),
+                    ex.Data.Add("node", String.Format("Unknown bit (bitnumber={0}) for node {1}", bits(i),
                                                       node.Text))
 
                     ' Throw without an operand rethrows the same exception with its stack
@@ -415,6 +417,7 @@ Partial Public MustInherit Class BaseController
                                     False, 100, 1, True, AddressOf SendButtonData, args, False)
 
                 waitview.ShowDialog(CType(View, ContainerControl))
+                waitview.Dispose()
 
                 ' Cancel is True here after a refused login or a failed device request. An
                 ' invalid toggle option leaves it as it was.
@@ -841,7 +844,8 @@ Partial Public MustInherit Class BaseController
                                                        Optional ByVal suppressDisplay As Boolean = True,
                                                        Optional SendWhileNotInLiveMode As Boolean = False _
         ) As Boolean
-        Return SaveSettingValueToDevice(View.Name, ctrlName, val, suppressDisplay, SendWhileNotInLiveMode)
+        Return SaveSettingValueToDevice(View.Name, ctrlName, val, View.ViewNameSuffix, suppressDisplay,
+                                        SendWhileNotInLiveMode)
     End Function
 
     Protected Function SaveSettingValueToDevice(ByVal viewName As String, ByVal ctrlName As String,
