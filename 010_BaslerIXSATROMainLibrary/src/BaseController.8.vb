@@ -78,12 +78,18 @@ End Function
 ''' </summary>
 Protected Function RunUpdate(ByVal updateFunction As Func(Of Boolean)) As Boolean
 _isBusy = True
-Dim result As Boolean = updateFunction.Invoke()
+Dim result As Boolean
+Try
+result = updateFunction.Invoke()
+Finally
 _isBusy = False
 If _closeRequested Then
 CType(View, Control).BeginInvoke(Sub()
 									 CType(View, Form).Close()
 								 End Sub)
+End If
+End Try
+If _closeRequested Then
 Return False
 End If
 Return result

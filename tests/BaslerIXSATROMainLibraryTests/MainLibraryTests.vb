@@ -221,3 +221,28 @@ Public Class DeviceDatabaseTests
     End Sub
 
 End Class
+
+''' <summary>The busy state of a screen's controller, which holds off the closing of its window.</summary>
+Public Class ControllerUpdateTests
+
+    Private Class Controller
+        Inherits BaseSettingsController
+
+        Public Function Run(ByVal pass As Func(Of Boolean)) As Boolean
+            Return RunUpdate(pass)
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub AnUpdatePassThatFails_LeavesTheControllerNoLongerBusy()
+        Dim controller As New Controller()
+
+        Assert.Throws(Of InvalidOperationException)(Function() controller.Run(Function() As Boolean
+                                                                                  Throw New InvalidOperationException("bad data")
+                                                                              End Function))
+
+        ' A busy controller refuses every close of its window.
+        Assert.False(controller.IsBusy)
+        Assert.True(controller.Run(Function() True))
+    End Sub
+End Class
