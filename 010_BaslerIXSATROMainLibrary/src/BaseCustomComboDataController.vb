@@ -175,6 +175,12 @@ Public MustInherit Class BaseCustomComboDataController
             list = From item In _customComboList Where IncludeThisItem(item, _app.ApplicationOption, _app.ActiveCCData) And DoCustomCheck(item, context)
             Dim comboBoxValueArray() As String = (From item In list Select CType(item.Value, String)).ToArray()
 
+            ' Other contexts were built for the old CC data or application option
+            If (Not _ccData.Equals(_app.ActiveCCData) OrElse Not String.Equals(_appField, _app.ApplicationOption)) Then
+                _cachedComboItems.Clear()
+                _cachedComboValues.Clear()
+            End If
+
             ' Store the values in the cache
             _cachedComboItems(ctx) = comboBoxItemArray
             _cachedComboValues(ctx) = comboBoxValueArray
@@ -182,6 +188,8 @@ Public MustInherit Class BaseCustomComboDataController
             ' Make the cache valid
             _ccData = _app.ActiveCCData
             _appField = _app.ApplicationOption
+
+            ReloadCompleted()
         End If
     End Sub
     #End Region

@@ -246,3 +246,59 @@ Public Class ControllerUpdateTests
         Assert.True(controller.Run(Function() True))
     End Sub
 End Class
+
+''' <summary>The lists of a custom combo, per context, for the CC version of the settings.</summary>
+Public Class CustomComboDataTests
+    Implements IDisposable
+
+    Private ReadOnly _folder As String = Path.Combine(Path.GetTempPath(), "mainlib-" & Guid.NewGuid().ToString("N"))
+
+    Private Class Combo
+        Inherits BaseCustomComboDataController
+
+        Protected Overrides ReadOnly Property CustomComboKeyName As String
+            Get
+                Return "Source"
+            End Get
+        End Property
+    End Class
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(_folder, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AfterTheCCVersionChanges_EveryContextListsTheEntriesOfTheNewVersion()
+        Directory.CreateDirectory(_folder)
+        Dim database As String = Path.Combine(_folder, "Test.dat")
+        TestDomain.CreateDatabase(database)
+        ' One entry for CC versions up to 3, another from 4 on.
+        Using cn As New System.Data.SqlServerCe.SqlCeConnection(String.Format("Data Source={0}", database))
+            cn.Open()
+            For Each sql As String In {
+                "CREATE TABLE CustomComboData (ID INTEGER, ComboKey TEXT, Name TEXT, Value INTEGER, CCField TEXT, ApplicationField TEXT, Properties TEXT, Description TEXT, DescriptionID INTEGER, SortOrder INTEGER)",
+                "INSERT INTO CustomComboData VALUES (1, 'Source', 'Old', 1, '0-3', '', '', 'Old input', -1, 1)",
+                "INSERT INTO CustomComboData VALUES (2, 'Source', 'New', 2, '4+', '', '', 'New input', -1, 2)"}
+                Using cmd As New System.Data.SqlServerCe.SqlCeCommand(sql, cn)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        Dim domain As New TestDomain(database)
+        domain.DefaultDatabasePath = _folder
+        Dim combo As New Combo()
+        combo.Initialize(domain)
+        Assert.True(combo.Initialized)
+        Assert.Equal({"Old input"}, combo.GetComboBoxItems("First"))
+        Assert.Equal({"Old input"}, combo.GetComboBoxItems("Second"))
+
+        domain.SaveSetting("AppVersionList", "4")
+
+        Assert.Equal({"New input"}, combo.GetComboBoxItems("First"))
+        Assert.Equal({"New input"}, combo.GetComboBoxItems("Second"))
+        Assert.Equal({"2"}, combo.GetComboBoxValues("Second"))
+    End Sub
+End Class
