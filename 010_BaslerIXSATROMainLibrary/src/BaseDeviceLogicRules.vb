@@ -189,8 +189,8 @@ Public MustInherit Class BaseDeviceLogicRules
             Dim settingsFileData As SettingsFileData = App.Dac.SettingsFileData
 
             settingsFileData.LogicData(0).LogicPicFile = logicPicFile
-            ' The stored code has trailing CR/LF removed, while _plcCode below is given
-            ' logicCode as passed.
+            ' The stored code has trailing CR/LF removed, and _plcCode below is given
+            ' the same trimmed code.
             settingsFileData.LogicData(0).PLCCode = VerifyPLCCodeEnding(logicCode)
             settingsFileData.LogicData(0).PLCCodeValid = logicCodeValid
             settingsFileData.LogicData(0).LogicPLCCodeCCValue = logicPLCCodeCCValue
@@ -203,7 +203,7 @@ Public MustInherit Class BaseDeviceLogicRules
             settingsFileData.Settings.DataDirtyLiveMode = True
 
             _plcCode = New LogicPLCCodeDataItem() With {
-            .PLCCode = logicCode,
+            .PLCCode = VerifyPLCCodeEnding(logicCode),
             .PLCCodeValid = logicCodeValid,
             .LogicPLCCodeCCValue = logicPLCCodeCCValue,
             .LogicPLCCodeApplicationOption = logicPLCCodeApplicationOption
@@ -376,10 +376,11 @@ Public MustInherit Class BaseDeviceLogicRules
 #Region "Private Methods"
 
     ''' <summary>
-    ''' _tempFileNames must already have been set by LoadLogicDataFromSettingsFile. The list
-    ''' itself is not cleared, only the files are removed.
+    ''' If _tempFileNames has not been set by LoadLogicDataFromSettingsFile, nothing is deleted.
+    ''' The list itself is not cleared, only the files are removed.
     ''' </summary>
     Private Sub DeleteTempFiles()
+        If _tempFileNames Is Nothing Then Return
         For index As Integer = 0 To _tempFileNames.Count - 1
             If File.Exists(_tempFileNames(index)) Then
                 File.Delete(_tempFileNames(index))
