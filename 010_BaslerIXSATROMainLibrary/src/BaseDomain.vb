@@ -175,7 +175,7 @@ Public MustInherit Class BaseDomain
                 If String.IsNullOrWhiteSpace(DefaultDatabasePath) Then
                     ' Load the database file from the application's startup directory.
                     dbPath = String.Format("{0}\Data\", Application.StartupPath)
-                ElseIf dbPath.EndsWith("\") = True Then
+                ElseIf DefaultDatabasePath.EndsWith("\") = True Then
                     dbPath = DefaultDatabasePath
                 Else
                     dbPath = String.Concat(DefaultDatabasePath, "\")
@@ -2127,7 +2127,7 @@ Public MustInherit Class BaseDomain
 
                     ' The read-back runs only in live mode, and only after the upload.
                     If downloadSettings Then
-                        success = Me.ServiceManager.ReadAllSettings(ProgramData.LogicIsEnabled)
+                        success = Me.ServiceManager.ReadAllSettings(ProgramData.LogicIsEnabled) AndAlso success
                     End If
                 End If
             End If
@@ -2394,9 +2394,7 @@ Public MustInherit Class BaseDomain
                 MessageBox.Show("Error occurred.  Certificate was not removed.", "Remove Certificate", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 log.Error(ex)
             Finally
-                If Not certNotRemoved Then
-                    _serviceManager.PauseRealTimeService = priorState
-                End If
+                _serviceManager.PauseRealTimeService = priorState
             End Try
 
         End If
