@@ -272,7 +272,7 @@ Public MustInherit Class BaseLogicRules : Inherits BaseSettingsController : Impl
 							 ByVal logicPLCCodeCCValue As Integer, _
 							 ByVal errorMessageID As Integer) Handles _logicLibraryProxy.SaveLogicData
 
-		' Any exception is caught here and not passed on. If a step throws, the fields after it
+		' Any exception is passed on to the caller. If a step throws, the fields after it
 		' and the dirty flag are left as they were.
 		Try
 			With Me.App.Dac.SettingsFileData
@@ -287,6 +287,7 @@ Public MustInherit Class BaseLogicRules : Inherits BaseSettingsController : Impl
 				.Settings.DataDirty = True
 			End With
 		Catch ex As Exception
+			Throw
 		End Try
 	End Sub
 
