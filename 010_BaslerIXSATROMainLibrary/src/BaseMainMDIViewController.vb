@@ -809,9 +809,7 @@ Public MustInherit Class BaseMainMDIViewController
                     ' Only the check mark is set here. The rest of the live-mode UI is
                     ' switched by AllSettingsDownloadComplete_Handler, and only when it ran
                     ' during the download command above.
-                    If _allSettingsDownloadSuccess Then
-                        liveModeCtl.Checked = True
-                    End If
+                    liveModeCtl.Checked = _allSettingsDownloadSuccess
                 End If
 
             Else
@@ -1038,7 +1036,7 @@ Public MustInherit Class BaseMainMDIViewController
     Public Sub SetConnectionStatusToolTip(device As Communications.DeviceDirectory) Implements IMainMDIViewController.SetConnectionStatusToolTip
         ' If no device pass the call up the chain which can handle marshalling the UI thread
         If device Is Nothing Then
-            Return
+            SetConnectionStatusToolTip(String.Empty)
 
         ElseIf _mainMDIView.InvokeRequired Then
             _mainMDIView.Invoke(New SetTextFromDeviceDirectoryDelegate(AddressOf SetConnectionStatusToolTip), device)
@@ -1261,8 +1259,8 @@ Public MustInherit Class BaseMainMDIViewController
         Else
             SetConnectionStatus(ConnStatus.Online)
         End If
-        ' Uses whatever DeviceDirectory was last assigned; when it is Nothing the hint is left
-        ' as it was.
+        ' Uses whatever DeviceDirectory was last assigned; when it is Nothing the hint is
+        ' cleared.
         SetConnectionStatusToolTip(_deviceDirectory)
     End Sub
 
