@@ -360,10 +360,10 @@ Public Class BaseMeterController
     If (forceIfDisabled = False And DisableUpdateTimer = True) Then
       Exit Sub
     End If
-    ' With forceIfDisabled the timer is marked disabled, so the check below returns and no
+    ' With forceIfDisabled the timer is marked enabled again, so the check below passes and a
     ' thread is created. A thread starts only when DisableUpdateTimer is False.
     If (forceIfDisabled = True) Then
-      DisableUpdateTimer = True
+      DisableUpdateTimer = False
     End If
     If DisableUpdateTimer Then
       Return
@@ -1000,7 +1000,7 @@ Public Class BaseMeterController
       End If
       led.CreateToolTip(View.ToolTip, description)
 
-      led.Description = workObject.Description
+      If (led.UpdateDescription = True) Then led.Description = workObject.Description
       led.CreateToolTip(View.ToolTip, led.Description)
     End If
   End Sub
