@@ -129,7 +129,7 @@ Public MustInherit Class BaseRelationController
 
                 Dim isOkToSave As DialogResult
 
-                Dim wndAdjust = New SettingChangeDialog()
+                Using wndAdjust As New SettingChangeDialog()
                 wndAdjust.uiSettingsList.Items.AddRange(changedSettings.ToArray)
                 ' Every setting starts checked. Unchecked items are still sent, with their
                 ' unscaled value.
@@ -210,6 +210,7 @@ Public MustInherit Class BaseRelationController
                 Else
                     Return False
                 End If
+                End Using
 
             End If
         End If
