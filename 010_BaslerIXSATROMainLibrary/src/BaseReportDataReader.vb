@@ -100,6 +100,7 @@ Public Class BaseReportDataReader
     Protected Function GetSettingValues(ByVal names As String(), ByVal readType As ReadType) As Dictionary(Of String, KeyValue)
         Dim keyNames As New ArrayList
         Dim notFound As New List(Of String)
+        Dim nameKeys As New Dictionary(Of String, String)
         Dim dict As New Dictionary(Of String, KeyValue)
 
         ' first time - find key values
@@ -123,8 +124,9 @@ Public Class BaseReportDataReader
                             ' It still gets an entry, with an empty key and an empty value.
                             If String.IsNullOrEmpty(temp) Or (si.ReadAccess = ISecurity.AccessLevels.None) Then
                                 notFound.Add(name)
-                            ElseIf Not keyNames.Contains(temp) Then
-                                keyNames.Add(temp)
+                            Else
+                                nameKeys(name) = temp
+                                If Not keyNames.Contains(temp) Then keyNames.Add(temp)
                             End If
 
                         Catch ex As Exception
@@ -132,8 +134,9 @@ Public Class BaseReportDataReader
                     Else
                         notFound.Add(name)
                     End If
-                ElseIf Not (keyNames.Contains(name)) Then
-                    keyNames.Add(name)
+                Else
+                    nameKeys(name) = name
+                    If Not (keyNames.Contains(name)) Then keyNames.Add(name)
                 End If
             Next
 
@@ -158,17 +161,16 @@ Public Class BaseReportDataReader
                 End If
             End If
 
-            ' Values are matched to keys by position. The nth name that is not in notFound takes
-            ' keyNames(n) and vals(n). For example, with names {A, B, C} and B not found, A takes
-            ' index 0, B gets empty strings, and C takes index 1.
+            ' Values are matched to keys by position. Each name that is not in notFound takes the
+            ' index n of its own key in keyNames, and keyNames(n) and vals(n). For example, with
+            ' names {A, B, C} and B not found, A takes index 0, B gets empty strings, and C takes index 1.
             If vals.Length > 0 Then
-                Dim n As Integer = 0
                 For Each name In names
-                    If notFound.Contains(name) Then
+                    If notFound.Contains(name) OrElse Not nameKeys.ContainsKey(name) Then
                         dict.Add(name, New KeyValue() With {.Key = String.Empty, .Value = String.Empty})
                     Else
+                        Dim n As Integer = keyNames.IndexOf(nameKeys(name))
                         dict.Add(name, New KeyValue() With {.Key = CStr(keyNames(n)), .Value = vals(n)})
-                        n = n + 1
                     End If
                 Next
             End If

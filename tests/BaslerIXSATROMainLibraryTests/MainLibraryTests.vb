@@ -302,3 +302,56 @@ Public Class CustomComboDataTests
         Assert.Equal({"2"}, combo.GetComboBoxValues("Second"))
     End Sub
 End Class
+
+''' <summary>The values a report reads for the controls of a screen.</summary>
+Public Class ReportDataReaderTests
+    Implements IDisposable
+
+    Private ReadOnly _folder As String = Path.Combine(Path.GetTempPath(), "mainlib-" & Guid.NewGuid().ToString("N"))
+
+    Private Class Reader
+        Inherits BaseReportDataReader
+
+        Public Sub New(ByVal app As IApplication)
+            MyBase.New(app, "General", "")
+        End Sub
+
+        Public Function Values(ByVal ParamArray names As String()) As Dictionary(Of String, String)
+            Return GetSettingValues(names, ReadType.FromMemory).ToDictionary(Function(p) p.Key, Function(p) p.Value.Value)
+        End Function
+    End Class
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(_folder, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TwoControlsOfOneKey_LeaveTheNextControlItsOwnValue()
+        Directory.CreateDirectory(_folder)
+        Dim database As String = Path.Combine(_folder, "Test.dat")
+        ' Two controls of the screen show the setting of key K1.
+        TestDomain.CreateDatabase(database, {
+            {"General________:Name", "2", "General.Name", "K1", "", "Unit"},
+            {"General________:Alias", "2", "General.Alias", "K1", "", "Unit"},
+            {"General________:Mode", "2", "General.Mode", "K2", "Modes", "1"},
+            {"General________:Ver", "2", "AppVersionList", "K3", "", "3"},
+            {"General________:Style", "2", "StyleNumber.StyleNumber", "K4", "", "AB"}})
+        ' Settings a user may read.
+        Using cn As New System.Data.SqlServerCe.SqlCeConnection(String.Format("Data Source={0}", database))
+            cn.Open()
+            Using cmd As New System.Data.SqlServerCe.SqlCeCommand("UPDATE ObjectDefinitions SET ReadAccess = 1", cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim domain As New TestDomain(database)
+
+        Dim values = New Reader(domain).Values("Name", "Alias", "Mode")
+
+        Assert.Equal("Unit", values("Name"))
+        Assert.Equal("Unit", values("Alias"))
+        Assert.Equal("1", values("Mode"))
+    End Sub
+End Class
