@@ -82,6 +82,7 @@ Public Class BaseRichPrinting
                         parentTree.Add(screen.TreeAddress, screen.TreeNodeName)
                     End If
                 Else
+                    parentDesc = String.Empty
                     parentTree.Add(screen.TreeAddress, String.Empty)
                 End If
 
@@ -109,6 +110,7 @@ Public Class BaseRichPrinting
                     'Load The Controller
                     Dim controller As BaseController = _
                         _app.CreateController(screen.ControllerName, treeViewType)
+                    Try
 
                     'Initialize The Controller
                     _app.InitializeController(screen.ViewNameSuffix, screen.TreeNodeName, _
@@ -132,7 +134,9 @@ Public Class BaseRichPrinting
                         FillScreenData(controller, parentDesc)
                     End If
 
-                    controller.Destroy()
+                    Finally
+                        controller.Destroy()
+                    End Try
 
                 End If
 
@@ -746,7 +750,7 @@ AddMatchedData:
                 Dim strData As New StringBuilder
 
                 For Each col As DataGridViewColumn In list.Columns
-                    strData.Append(row.Cells(col.Index).Value.ToString & "~")
+                    strData.Append(Convert.ToString(row.Cells(col.Index).Value) & "~")
                 Next
 
                 _screenDataNonObj.Add(New PrintingControlItem(String.Empty, _

@@ -474,7 +474,7 @@ Public Class ViewReportBuilder
                 Dim dataItems As StringBuilder = New StringBuilder()
 
                 For Each col As DataGridViewColumn In list.Columns
-                    dataItems.Append(row.Cells(col.Index).Value.ToString & "~")
+                    dataItems.Append(Convert.ToString(row.Cells(col.Index).Value) & "~")
                 Next
 
                 _screenDataNonObj.Add(New Report.ControlItem(String.Empty, dataItems.ToString.TrimEnd(CType("~", Char())), Boolean.TrueString, Report.ControlType.ListData))

@@ -355,3 +355,28 @@ Public Class ReportDataReaderTests
         Assert.Equal("1", values("Mode"))
     End Sub
 End Class
+
+''' <summary>The report of a screen.</summary>
+Public Class ViewReportTests
+
+    <Fact>
+    Public Sub AGridWithAnEmptyCell_IsReportedWithTheCellBlank()
+        Using form As New Form()
+            Dim grid As New Basler.IXSATRO.CustomControls.BaslerDataGrid()
+            grid.AllowUserToAddRows = False
+            grid.Columns.Add("Setting", "Setting")
+            grid.Columns.Add("Value", "Value")
+            grid.Columns.Add("Unit", "Unit")
+            grid.Rows.Add("Mode", "On", "")
+            grid.Rows.Add("Name", Nothing, "V")
+            form.Controls.Add(grid)
+            form.Text = "General"
+
+            Dim builder As New ViewReportBuilder(Nothing, form)
+            builder.AddControlData(grid)
+            builder.CreateReportData()
+
+            Assert.Equal({"Setting~Value~Unit", "Mode~On", "Name~~V"}, builder.ViewItem.Items.Select(Function(i) i.data))
+        End Using
+    End Sub
+End Class
