@@ -184,9 +184,7 @@ Public MustInherit Class BaseRules : Implements ICustomAppRules
 
 			isCompatible = True
 			'Check that there is not a newer version available
-			If (deviceLangCompVer.Minor > langFile.Version.Minor) OrElse _
-			(deviceLangCompVer.Revision > langFile.Version.Revision) OrElse _
-			(deviceLangCompVer.Build > langFile.Version.Build) Then
+			If deviceLangCompVer.CompareTo(langFile.Version) > 0 Then
 				_app.AddEventToEventQueue(String.Format("WARNING: Newer Language File Available (ver: {0})", langFile.Version.ToStringWithCC))
 			End If
 		End If

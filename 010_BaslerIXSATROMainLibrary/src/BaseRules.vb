@@ -239,9 +239,7 @@ Partial Public MustInherit Class BaseRules
            (deviceLangCompVer.ProgramCC = langFile.Version.ProgramCC) Then
             good = True
             'log if update is available
-            If (deviceLangCompVer.Minor > langFile.Version.Minor OrElse _
-                deviceLangCompVer.Revision > langFile.Version.Revision OrElse _
-                deviceLangCompVer.Build > langFile.Version.Build) Then
+            If deviceLangCompVer.CompareTo(langFile.Version) > 0 Then
                 log.InfoFormat(String.Format("WARNING: Newer Language File Available (ver: {0})", langFile.Version.ToStringWithCC()))
             End If
         End If
