@@ -321,10 +321,11 @@ Public MustInherit Class BaseSecurity
         Dim success As Boolean
         Dim alwaysPrompt As Boolean = False
 
-        ' The only ways out are reaching requiredAccess or having e marked cancelled.
-        While (Not success) ' If Not success the user did not get the required access level and must try again
+        ' The loop ends when requiredAccess is reached, e is marked cancelled, or the prompt sequence gives up.
+        While (Not success) ' If Not success the user did not get the required access level
             success = PromptUntilRequiredAccess(requiredAccess, MLString.ml_string(4662, "Log in"), owner, alwaysPrompt, Nothing, e)
             If e IsNot Nothing AndAlso e.Cancelled Then Exit While
+            If Not success Then Exit While
             alwaysPrompt = True
         End While
         Return success
@@ -516,8 +517,7 @@ Public MustInherit Class BaseSecurity
         ' a dialog run on that thread takes the UI thread's window events (Mono), and a screen then opened never paints.
         If owner Is Nothing Then owner = App.MainView
         If owner IsNot Nothing AndAlso owner.InvokeRequired Then
-            Return owner.Invoke(New PromptAndRequestLogOnDelgate(AddressOf PromptAndRequestLogOn),
-                promptText, e, owner)
+            Return owner.Invoke(New Func(Of Boolean)(Function() PromptAndRequestLogOn(promptText, e, owner, userInfo)))
         End If
 
         Dim result As DialogResult = DialogResult.None

@@ -496,8 +496,8 @@ Public Class SimpleSecurity
 	End Function
 
 	''' <summary>
-	''' Keeps prompting until the required level is reached. When e is Nothing, reaching that
-	''' level is the only way out of the loop.
+	''' Prompts until the required level is reached, e is marked cancelled, or the prompt
+	''' sequence gives up.
 	''' </summary>
 	Public Function RequiredAccessCheck(owner As ContainerControl, requiredAccess As ISecurity.AccessLevels, Optional e As RequestEventArgs = Nothing) As Boolean Implements ISecurity.RequiredAccessCheck
 		Dim hasReqAccess As Boolean
@@ -508,6 +508,7 @@ Public Class SimpleSecurity
 			If Not (e Is Nothing) Then
 				If (e.Cancelled) Then Exit While
 			End If
+			If Not hasReqAccess Then Exit While
 			alwaysPrompt = True
 		End While
 
