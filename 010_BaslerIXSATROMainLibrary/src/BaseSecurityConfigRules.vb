@@ -269,14 +269,15 @@ Public MustInherit Class BaseSecurityConfigRules
                End If
            Loop
 
-           ' UpdateAdminStatus is raised only when Admin is gained, not when it is lost.
+           ' UpdateAdminStatus is raised both when Admin is gained and when it is lost.
            If access >= ISecurity.AccessLevels.Admin Then
 			_isAdmin = True
-			_loggedInUser = userInfo.Username
+			_loggedInUser = If(userInfo IsNot Nothing, userInfo.Username, String.Empty)
 			RaiseEvent UpdateAdminStatus(_isAdmin)
 		Else
 			_isAdmin = False
 			_loggedInUser = String.Empty
+			RaiseEvent UpdateAdminStatus(_isAdmin)
 		End If
 
 		' Restores the caller's pause state rather than forcing it off, so a pause set by an
@@ -307,9 +308,9 @@ Public MustInherit Class BaseSecurityConfigRules
 
 			.EndUpdate()
 
-               ' The list is always loaded from the stored settings here, even when a device is
-               ' connected.
-               _list = GetOfflineItemsList()
+               ' The list is read from the device when connected, otherwise from the stored
+               ' settings.
+               _list = CreateList()
                UpdateListViewFromList()
            End With
 	End Sub
