@@ -234,7 +234,7 @@ Public Class BaseSettingsController
                 App.ActiveView = Nothing
             End If
 
-            If TypeOf View.Controller Is ILogicController Then
+            If TypeOf View.Controller Is ILogicController AndAlso App.LogicController Is View.Controller Then
                 App.LogicController = Nothing
             End If
         Catch ex As Exception
