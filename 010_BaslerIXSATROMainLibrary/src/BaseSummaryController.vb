@@ -285,6 +285,7 @@ Public MustInherit Class BaseSummaryController
 
         If Not String.IsNullOrEmpty(led.NavigateViewID) Then
             Dim itm As TreeViewCollection.TreeViewItem = GetTreeItemFromID(led.NavigateViewID)
+            If itm Is Nothing Then Exit Sub
             Dim toolTipString As String = String.Format(ml_string(5031, "Jump to {0}"), itm.TreeNodeName)
             With led.Led
                 .Cursor = Cursors.Hand
