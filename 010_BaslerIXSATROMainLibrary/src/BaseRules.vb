@@ -1024,6 +1024,7 @@ Partial Public MustInherit Class BaseRules
 
                 ' Logs the length before padding or truncation.
                 Dim maskData As String = settingsCollection(Me.SOEMaskSettingName).Data
+                If String.IsNullOrWhiteSpace(maskData) Then maskData = String.Empty
                 log.VerboseFormat("Mask length before check: {0}", maskData.Length)
                 Dim requiredLength As Integer = GetRequiredBPIMaskLength(Me.App.GetSettingKey(Me.SOEMaskSettingName), mode)
 

@@ -532,6 +532,7 @@ Public MustInherit Class BaseVersionRules
         Using log.VerboseCall()
             Dim bSettingChanged = False
 
+            If String.IsNullOrWhiteSpace(soeMask) Then soeMask = String.Empty
             log.VerboseFormat("Mask length before check: {0}", soeMask.Length)
             Dim currentLength = App.CustomAppRules.GetRequiredBPIMaskLength(key, ICustomAppRules.UpdateSOEMaskMode.Normal)
 

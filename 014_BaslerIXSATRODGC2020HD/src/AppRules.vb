@@ -719,6 +719,7 @@ Public Class AppRules : Inherits BaseRules
                     If (screenObject IsNot Nothing) AndAlso
                    (CCIsIncludedInCCField(screenObject.CCField, App.ActiveCCData(FileSetting), "")) Then
                         Dim value As String = settingsCollection.Item(setting).Data
+                        If String.IsNullOrWhiteSpace(value) Then value = String.Empty
 
                         log.VerboseFormat("{0} - Mask length before check: {1}", setting, value.Length)
 

@@ -217,7 +217,7 @@ Public Class AppVersionRules
                 'Make sure it has the right length.
                 If String.IsNullOrWhiteSpace(abpMask) OrElse abpMask.Length < length Then
                     '[doc]: Expand a MESG_OR setting to the max length
-                    abpMask = If(abpMask, String.Empty).PadRight(length, "0"c)
+                    abpMask = If(String.IsNullOrWhiteSpace(abpMask), String.Empty, abpMask).PadRight(length, "0"c)
                 ElseIf abpMask.Length > length Then
                     '[doc]: Truncate a MESG_OR setting that's longer than the max length
                     abpMask = abpMask.Substring(0, length)
