@@ -142,8 +142,11 @@ Public MustInherit Class BaseView
     End Sub
 
     Private Sub BaseView_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Init()
-        LoadView()
+        ' With a controller set, OnLoad has already run Init and LoadView.
+        If Me.Controller Is Nothing Then
+            Init()
+            LoadView()
+        End If
 
     End Sub
 
