@@ -250,7 +250,7 @@ Public Class SettingInfoController
                         ' For non-numeric settings, the option list text goes into uiListData.
                         .uiListData.Text = info.ComboProgData
                         ShowHideRangeControls(False)
-                        ShowHideListControls(False)
+                        ShowHideListControls(True)
                     End If
                 End With
             Else
