@@ -57,6 +57,7 @@ Partial Public Class CertificateUploadController
         _view.uiPassword.Text = ""
         _view.uiPrivateKeyFileName.Text = ""
         _view.uiPassword2.Text = ""
+        _securePassword.Clear()
         UpdateGui(state.None)
     End Sub
 
@@ -186,6 +187,7 @@ Partial Public Class CertificateUploadController
                             ' Trusted certificates keep the dialog open; resetting the state
                             ' disables Upload until another file is chosen.
                             UpdateGui(state.None)
+                            _app.ServiceManager.PauseRealTimeService = prevOfflineState
                         Else
                             Throw New Exception()
                         End If
@@ -204,8 +206,8 @@ Partial Public Class CertificateUploadController
                             MessageBoxIcon.Error)
             Log.Error(ex)
         Finally
-            ' On any failure the earlier pause state is restored; after a successful send the
-            ' real-time service is left paused.
+            ' On any failure the earlier pause state is restored; after a successful device
+            ' certificate send the real-time service is left paused.
             If secure = False Then
                 _app.ServiceManager.PauseRealTimeService = prevOfflineState
             End If
@@ -248,14 +250,12 @@ Partial Public Class CertificateUploadController
             If e.KeyChar = ChrW(Keys.Back) Then
                 ' With no selection, backspace removes the character before the caret; at position
                 ' 0 nothing changes.
-                If tb.SelectionLength = 0 And tb.SelectionStart > 0 Then
-                    _securePassword.RemoveAt(tb.SelectionStart - 1)
+                If tb.SelectionLength = 0 Then
+                    If tb.SelectionStart > 0 Then _securePassword.RemoveAt(tb.SelectionStart - 1)
                 ElseIf tb.SelectionLength > 0 Then
                     For i = 0 To tb.SelectionLength - 1
                         _securePassword.RemoveAt(tb.SelectionStart)
                     Next
-                ElseIf tb.SelectionStart < tb.Text.Length Then
-                    _securePassword.RemoveAt(tb.SelectionStart)
                 End If
             Else
                 If Char.IsControl(e.KeyChar) = False And Char.IsHighSurrogate(e.KeyChar) = False And Char.IsLowSurrogate(e.KeyChar) = False Then
@@ -265,7 +265,7 @@ Partial Public Class CertificateUploadController
                             _securePassword.RemoveAt(tb.SelectionStart)
                         Next
                     End If
-                    If tb.SelectionLength = _securePassword.Length Then
+                    If tb.SelectionStart = _securePassword.Length Then
                         _securePassword.AppendChar(e.KeyChar)
                     Else
                         _securePassword.InsertAt(tb.SelectionStart, e.KeyChar)

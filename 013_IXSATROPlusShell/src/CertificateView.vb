@@ -33,14 +33,12 @@ Public Class CertificateView
         Dim txb As TextBox = CType(sender, TextBox)
         Dim ss As SecureString = CType(txb.Tag, SecureString)
         If e.KeyChar = ControlChars.Back Then 'backspace
-            If txb.SelectionLength = 0 And txb.SelectionStart > 0 Then 'no selection
-                ss.RemoveAt(txb.SelectionStart - 1)
+            If txb.SelectionLength = 0 Then 'no selection: the character before the caret, none at position 0
+                If txb.SelectionStart > 0 Then ss.RemoveAt(txb.SelectionStart - 1)
             ElseIf txb.SelectionLength > 0 Then 'Multiple characters selected
                 For i As Integer = 0 To txb.SelectionLength - 1
                     ss.RemoveAt(txb.SelectionStart)
                 Next
-            ElseIf txb.SelectionStart < txb.Text.Length Then 'single character 
-                ss.RemoveAt(txb.SelectionStart)
             End If
         ElseIf Not Char.IsControl(e.KeyChar) And Not Char.IsHighSurrogate(e.KeyChar) And Not Char.IsLowSurrogate(e.KeyChar) Then
             'If text is selected then all the characters in the selection should be removed from the secure string
@@ -49,7 +47,7 @@ Public Class CertificateView
                     ss.RemoveAt(txb.SelectionStart)
                 Next
             End If
-            If txb.SelectionLength = ss.Length Then 'Append Character whatever the text is selected or not
+            If txb.SelectionStart = ss.Length Then 'Append Character when the caret is at the end
                 ss.AppendChar(e.KeyChar)
             Else
                 ss.InsertAt(txb.SelectionStart, e.KeyChar)

@@ -195,4 +195,41 @@ Public Class ToolsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The certificate password box keeps the typed password as it shows it: a key typed over a selection at the start
+    ''' goes where the selection was, and backspace at the start of the box removes nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub CertificatePassword_KeepsTheTypedCharactersInPlace()
+        Using view As New CertificateView
+            Dim password As New SecureString
+            view.uiPassword.Tag = password
+            view.Show()
+            Dim box As TextBox = view.uiPassword
+            Dim press = Sub(key As Char)
+                            Dim e As New KeyPressEventArgs(key)
+                            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {e})
+                            ' What the box then does with the key.
+                            If e.Handled Then Return
+                            If key = ControlChars.Back Then
+                                If box.SelectionLength = 0 AndAlso box.SelectionStart > 0 Then box.Select(box.SelectionStart - 1, 1)
+                                box.SelectedText = ""
+                            Else
+                                box.SelectedText = e.KeyChar
+                            End If
+                        End Sub
+            Dim typed = Function() Runtime.InteropServices.Marshal.PtrToStringBSTR(Runtime.InteropServices.Marshal.SecureStringToBSTR(password))
+            For Each key As Char In "abcd"
+                press(key)
+            Next
+            box.Select(0, 2)
+            press("x"c)
+            Assert.Equal("xcd", typed())
+            box.Select(0, 0)
+            press(ControlChars.Back)
+            Assert.Equal("xcd", typed())
+            Assert.Equal(3, box.Text.Length)
+        End Using
+    End Sub
+
 End Class
