@@ -143,7 +143,8 @@ Public Class ClockConfigRules
                             days.BackColor = SystemColors.Window
                         End If
 
-                        Dim daystring As String = String.Format(MLString.ml_string(1255, "The day of the month was changed to 1 since '{0}' is an invalid day selection for '{1}'"), tempDay.ToString(), month.Text)
+                        Dim daystring As String = String.Format(MLString.ml_string(1255, "The day of the month was changed to 1 since '{0}' is an invalid day selection for '{1}'"), (tempDay + 1).ToString(), month.Text)
+                        MessageBox.Show(daystring)
                     Else
                         days.SelectedIndex = tempDay
                         days.BackColor = Color.Red 'Mark the control red to indicate the user cannot select an invalid day 
