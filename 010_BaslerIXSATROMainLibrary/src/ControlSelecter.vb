@@ -42,7 +42,7 @@ Public Class ControlSelecter
             uiScreenObject.Items.Add(ctrl.Name)
         Next ctrl
         SelectedView = myView
-        uiScreenObject.SelectedIndex = 0
+        If uiScreenObject.Items.Count > 0 Then uiScreenObject.SelectedIndex = 0
     End Sub
 
     Private Sub uiOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uiOk.Click
