@@ -60,12 +60,13 @@ Public Class CopySettingsGroupController
         Try
 
             With _view
-                ' If nothing is checked, _toSettingGroup keeps its earlier value, which is 0 on
-                ' first use.
+                ' If nothing is checked, nothing is copied and the dialog stays open.
                 If .uiGroup0.Checked Then : _toSettingGroup = 0
                 ElseIf .uiGroup1.Checked Then : _toSettingGroup = 1
                 ElseIf .uiGroup2.Checked Then : _toSettingGroup = 2
                 ElseIf .uiGroup3.Checked Then : _toSettingGroup = 3
+                Else
+                    Exit Sub
                 End If
             End With
 

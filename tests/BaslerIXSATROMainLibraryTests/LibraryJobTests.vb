@@ -157,4 +157,39 @@ Public Class LibraryJobTests
         Assert.Equal(1, logIns)
     End Sub
 
+    ''' <summary>OK with no target group chosen copies nothing: the dialog stays open and group 0 keeps its value.</summary>
+    <Fact>
+    Public Sub CopySettingsGroup_WithNoTargetChosen_CopiesNothing()
+        Dim domain As TestDomain = NewDomain({{"General________Name", "2", "General.Name", "K1", "", "Unit"},
+                                              {"General________Ver", "2", "AppVersionList", "K3", "", "3"},
+                                              {"General________Pick0", "2", "General.Pickup.Group0", "K10", "", "5"},
+                                              {"General________Pick1", "2", "General.Pickup.Group1", "K11", "", "7"}})
+        domain.SettingGroup(False) = 1
+        Dim okClicked As Boolean = False
+        Dim openAfterOK As Boolean = False
+        Using answer As New Timer With {.Interval = 200}
+            AddHandler answer.Tick, Sub()
+                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                                            If TypeOf f Is CopySettingsGroupView Then
+                                                If Not okClicked Then
+                                                    okClicked = True
+                                                    Dim ok As Button = CType(f.Controls.Find("uiOK", True).Single(), Button)
+                                                    f.BeginInvoke(New MethodInvoker(AddressOf ok.PerformClick))
+                                                Else
+                                                    openAfterOK = True
+                                                    f.DialogResult = DialogResult.Cancel
+                                                End If
+                                            Else
+                                                f.DialogResult = DialogResult.OK
+                                            End If
+                                        Next
+                                    End Sub
+            answer.Start()
+            Call New CopySettingsGroupController().Initialize(domain)
+        End Using
+
+        Assert.True(openAfterOK)
+        Assert.Equal("5", domain.GetSettingValue("General.Pickup.Group0"))
+    End Sub
+
 End Class
