@@ -70,7 +70,11 @@ Public Class CustomDataRules
                 If customDataText.StartsWith("DEFAULT") Then
                     'Customer Data was never populated
                 Else
-                    customData = GenerateCustomData(customDataText)
+                    Dim items As List(Of CustomDataItem) = GenerateCustomData(customDataText)
+                    If items IsNot Nothing Then
+                        customData.Clear()
+                        customData.AddRange(items)
+                    End If
                 End If
             Else
                 retVal = False
