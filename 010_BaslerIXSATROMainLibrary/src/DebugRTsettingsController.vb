@@ -213,7 +213,8 @@ Public Class DebugRTsettingsController
         Dim selectedView As OpenedMeteringView
 
         Try
-            selectedView = _view.cboViews.SelectedItem
+            selectedView = TryCast(_view.cboViews.SelectedItem, OpenedMeteringView)
+            If selectedView Is Nothing Then Exit Sub
             Dim counter As Integer = _app.MeterControllers.Count()
             Dim keys As List(Of String) = _app.MeterControllers.GetKeys()
             ' Create the datatable based on the selected view and the dataset "_dgDataset" 
@@ -294,6 +295,7 @@ Public Class DebugRTsettingsController
 
                     ' These flags live on the grid columns generated for the new binding, so
                     ' they are set after DataSource.
+                    .Columns("ObjectName").ReadOnly = True
                     .Columns("Description").ReadOnly = True
                     .Columns("ElementAttribute").ReadOnly = True
                     .Columns("SettingKey").ReadOnly = True
@@ -330,7 +332,7 @@ Public Class DebugRTsettingsController
     ''' </summary>
     Protected Friend Sub mnuStatusBits_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         ' Only display the context menu items if they are an allbits control
-        If _app.IsConnected Then
+        If _app.IsConnected OrElse Not _view.dgRT.Columns.Contains("ControlType") Then
             e.Cancel = True
         Else
             ' only offer the menu for bit-mapped LED controls and the AllBitsBitmap setting
@@ -368,7 +370,11 @@ Public Class DebugRTsettingsController
         'To update the datasource for SBData and all timebands
         Dim bitNumber As String = InputBox("Which bit number", "Enter binary point number", "0")
         If bitNumber <> String.Empty Then
-            UpdateBinaryPoint(CInt(bitNumber), 1)
+            Try
+                UpdateBinaryPoint(CInt(bitNumber), 1)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
         End If
     End Sub
 
@@ -378,7 +384,11 @@ Public Class DebugRTsettingsController
     Protected Friend Sub ClearBinaryPointToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim bitNumber As String = InputBox("Which bit number", "Enter binary point number", "0")
         If bitNumber <> String.Empty Then
-            UpdateBinaryPoint(CInt(bitNumber), 0)
+            Try
+                UpdateBinaryPoint(CInt(bitNumber), 0)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
         End If
     End Sub
 
@@ -388,13 +398,21 @@ Public Class DebugRTsettingsController
     Protected Friend Sub ClearBitMappedPointToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim bitNumber As String = InputBox("Which bit number", "Enter Bitmapped point number (ENUM Value)", "0")
         If bitNumber <> String.Empty Then
-            UpdateBitmappedPoint(CInt(bitNumber), 0)
+            Try
+                UpdateBitmappedPoint(CInt(bitNumber), 0)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
         End If
     End Sub
     Protected Friend Sub SetBitMappedPointToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim bitNumber As String = InputBox("Which bit number", "Enter Bitmapped point number (ENUM Value)", "0")
         If bitNumber <> String.Empty Then
-            UpdateBitmappedPoint(CInt(bitNumber), 1)
+            Try
+                UpdateBitmappedPoint(CInt(bitNumber), 1)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
         End If
     End Sub
 
