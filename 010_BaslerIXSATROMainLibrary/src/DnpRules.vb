@@ -275,9 +275,8 @@ Public Class DnpRules
             Dim trimPeriods() As Char = {"."c}
             ' Only the first returned entry is trimmed of trailing periods. Any later entry,
             ' such as the point count, is saved as read.
-            deviceData(0).Value = deviceData(0).Value.TrimEnd(trimPeriods)
-
-            If deviceData IsNot Nothing Then
+            If deviceData IsNot Nothing AndAlso deviceData.Length > 0 Then
+                deviceData(0).Value = deviceData(0).Value.TrimEnd(trimPeriods)
                 status.PerformProgressStep(-1)
                 success = SaveDeviceValues(deviceData, status, settings)
             End If
@@ -307,9 +306,8 @@ Public Class DnpRules
 
             '//Some XML getting mangled, so we account for it here
             Dim trimPeriods() As Char = {"."c}
-            deviceData(0).Value = deviceData(0).Value.TrimEnd(trimPeriods)
-
-            If deviceData IsNot Nothing Then
+            If deviceData IsNot Nothing AndAlso deviceData.Length > 0 Then
+                deviceData(0).Value = deviceData(0).Value.TrimEnd(trimPeriods)
                 status.PerformProgressStep(-1)
                 success = SaveDeviceValues(deviceData, status, settings)
             End If
@@ -463,7 +461,7 @@ Public Class DnpRules
                     userDNPIndex = CInt((tempMapValuesList(filterEnsureCounter)).Split(CChar(":"))(1))
 
                     If Me._dnp.MapContainsKey(mappingType, internalDNPIndex) Then
-                        If _app.CustomAppRules.CCIsIncludedInCCField(Me._dnp.GetMapItemCC(mappingType, userDNPIndex), _app.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.Settings), "") Then
+                        If _app.CustomAppRules.CCIsIncludedInCCField(Me._dnp.GetMapItemCC(mappingType, internalDNPIndex), _app.ActiveCCData(SettingsCollection.SettingCollectionTypeEnum.Settings), "") Then
                             newMapValuesStringList &= tempMapValuesList(filterEnsureCounter) & ","
                         End If
                     End If

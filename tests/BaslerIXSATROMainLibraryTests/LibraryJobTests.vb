@@ -192,4 +192,28 @@ Public Class LibraryJobTests
         Assert.Equal("5", domain.GetSettingValue("General.Pickup.Group0"))
     End Sub
 
+    ''' <summary>
+    ''' A mapping kept for the configuration is the one whose point (its internal index) the configuration has, whatever
+    ''' user index it is mapped to: point 5 (in every configuration) mapped to user index 1 (a point of later ones only) stays.
+    ''' </summary>
+    <Fact>
+    Public Sub DnpMapping_IsFilteredByTheCCOfItsOwnPoint()
+        Dim domain As TestDomain = NewDomain({{"General________Name", "2", "General.Name", "K1", "", "Unit"},
+                                              {"General________Ver", "2", "AppVersionList", "K3", "", "3"},
+                                              {"Dnp____________Map", "2", "DNPAnalogPointMap", "K20", "", "5:1"},
+                                              {"Dnp____________Count", "2", "DNPNumberOfActiveAIpoints", "K21", "", "1"}},
+                                             {"CREATE TABLE DnpBinaryInList (Number INTEGER, [Group] TEXT, Name TEXT, BPI INTEGER, CCField TEXT)",
+                                              "CREATE TABLE DnpAnalogInList (Number INTEGER, [Group] TEXT, Name TEXT, Description TEXT, DescriptionID INTEGER, Scale REAL, Units TEXT, CCField TEXT)",
+                                              "CREATE TABLE DnpAnalogOutList (Number INTEGER, [Group] TEXT, Name TEXT, Description TEXT, DescriptionID INTEGER, Scale REAL, Units TEXT, CCField TEXT)",
+                                              "INSERT INTO DnpAnalogInList VALUES (1, 'Meter', 'Later', 'Later', -1, 1, '', '5+')",
+                                              "INSERT INTO DnpAnalogInList VALUES (5, 'Meter', 'Always', 'Always', -1, 1, '', '0+')"})
+        Dim rules As New DnpRules(domain)
+        rules.Initialize(Path.Combine(_folder, "Test.dat"), Nothing)
+
+        rules.AdjustDNPSettingsForCC(Dnp.DnpMappingTypes.Analog)
+
+        Assert.Equal("5:1", domain.GetSettingValue("DNPAnalogPointMap"))
+        Assert.Equal("1", domain.GetSettingValue("DNPNumberOfActiveAIpoints"))
+    End Sub
+
 End Class
