@@ -37,6 +37,10 @@ Public Class EthernetController
             ' If the download was successful, show the view.
             _view.ShowDialog(owner)
         End If
+
+        _app = Nothing
+        _view.Dispose()
+        _view = Nothing
     End Sub
 
 #End Region
@@ -104,6 +108,8 @@ Public Class EthernetController
             Return True
         Catch ex As Exception
             log.Error(ex)
+            CustomMessageBoxController.ShowMessage(owner, ml_string(1214, "Error Downloading Ethernet Configuration Settings"), "", ml_string(1215, "Download Error"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, False, True)
+            _view.Close()
         Finally
             _app.ServiceManager.PauseRealTimeService = False
         End Try

@@ -87,6 +87,10 @@ Public Class EthernetConfigurationController
 
             End If
 
+            _app = Nothing
+            _view.Dispose()
+            _view = Nothing
+
         End Using
 
     End Sub
@@ -284,7 +288,7 @@ Public Class EthernetConfigurationController
     ''' <summary>
     ''' Real-time polling is paused for the read and resumed in Finally, even if reading or parsing
     ''' throws. Returns True only when all 11 values were read and applied. An exception is logged
-    ''' and returns False, possibly after some fields were already filled.
+    ''' and shown, the view is closed, and False is returned.
     ''' </summary>
     Private Function DownloadSettings(owner As ContainerControl) As Boolean
         _app.ServiceManager.PauseRealTimeService = True
@@ -354,6 +358,10 @@ Public Class EthernetConfigurationController
             End If
         Catch ex As Exception
             log.Error(ex)
+            CustomMessageBoxController.ShowMessage(owner, MLString.ml_string(11687, "Error Downloading Ethernet Configuration Settings"), _
+                                                       "", MLString.ml_string(5247, "Download Error"), MessageBoxButtons.OK, _
+                                                       MessageBoxIcon.Exclamation, False, True)
+            _view.Close()
         Finally
             _app.ServiceManager.PauseRealTimeService = False
         End Try
