@@ -72,13 +72,14 @@ Public Class EventsController
          Return
       End If
 
-      Dim controlSelecter As New ControlSelecter
+      Using controlSelecter As New ControlSelecter
       controlSelecter.Initialize(_app)
       If controlSelecter.ShowDialog = DialogResult.OK Then
          Dim editor As New ObjectEditorController(_app)
          editor.Initialize(controlSelecter.SelectedView, controlSelecter.SelectedScreenControl, True) ' DatabaseEdit
 
       End If
+      End Using
    End Sub
 
    ''' <summary>
@@ -264,8 +265,8 @@ Public Class EventsController
 
                      System.IO.Directory.CreateDirectory(mainDirectory)
 
-                     ' An exception escaping the loop stops the remaining exports without any
-                     ' message.
+                     ' An exception escaping the loop stops the remaining exports and is logged
+                     ' and shown to the user.
                      Try
 
                          For Each treeView As TreeViewCollection.TreeViewItem In _app.DAC.MeteringTreeView.Values
@@ -279,6 +280,8 @@ Public Class EventsController
                          Next
 
                      Catch ex As Exception
+                         log.Verbose("Failed to export the requested meter views to PNG. " & ex.Message)
+                         MessageBox.Show(ex.Message & ControlChars.NewLine & "Unable to export the requested meter views to PNG.")
                      End Try
                  End If
              End Using
@@ -315,6 +318,8 @@ Public Class EventsController
                              End If
                          Next
                      Catch ex As Exception
+                         log.Verbose("Failed to export the requested settings views to PNG. " & ex.Message)
+                         MessageBox.Show(ex.Message & ControlChars.NewLine & "Unable to export the requested settings views to PNG.")
                      End Try
                  End If
              End Using
@@ -352,7 +357,9 @@ Public Class EventsController
          ' Dictionary containing the English translations that corresponds with each TreeViewItem.
          Dim englishTranslationDictionary As New Dictionary(Of String, String)
 
-         ' Loop through each language and translate.
+         ' Loop through each language and translate. The original UI culture is restored afterwards.
+         Dim originalUICulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentUICulture
+         Try
          For Each culture As String In cultureList
 
              ' Change Culture
@@ -404,6 +411,11 @@ Public Class EventsController
                  End If
              Next
          Next
+         Finally
+             System.Threading.Thread.CurrentThread.CurrentUICulture = originalUICulture
+             DirectCast(_app, BaseDomain).RefreshAutoGenDatabase()
+             DirectCast(_app, BaseDomain).RefreshBaseDAC()
+         End Try
      End Sub
 
      Private Sub ExportViewToPng(ByVal treeItem As TreeViewCollection.TreeViewItem, ByVal viewType As TreeViewCollection.TreeViewLoadType, ByVal saveDirectory As String, Optional ByVal overridefilename As String = "")
