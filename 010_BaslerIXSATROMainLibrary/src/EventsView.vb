@@ -173,9 +173,9 @@ Public Class EventsView
                 For i = 0 To cnt - 1
                     ' Get the controller.
                     controller = app.MeterControllers(keys.Item(i))
-                    leddAndLbl = controller.View.ControlTable(LEDcontrolName)
-
                     If controller.View.Name = ViewName Then
+                        leddAndLbl = controller.View.ControlTable(LEDcontrolName)
+
                         ' An LED inside a container shares the container's setting, so the screen
                         ' object is looked up by the container's name rather than the LED's name.
                         If TypeOf (leddAndLbl.Parent) Is BaslerLedAndLabelContainer Then
@@ -185,7 +185,7 @@ Public Class EventsView
                             scrItem = app.GetScreenObject(controller.View.Name, leddAndLbl.Name, controller.View.ViewNameSuffix)
                         End If
 
-                        If controller.View.ControlTable.ContainsKey(leddAndLbl.Name) Then
+                        If controller.View.ControlTable.ContainsKey(leddAndLbl.Name) AndAlso Not scrItem Is Nothing Then
                             Dim arBytes() As Byte
                             arBytes = BinaryUtils.ConvertAsciiToByteArray(app.Dac.RTSettings(scrItem.SettingName).Data, scrItem.SettingDataType)
                             ' Only the LED's own bit changes. All other bits in the setting keep
