@@ -448,6 +448,7 @@ Public Class FileTransferManager
       Case FileTransferType.DownloadUnknownFile
         success = TransferUnknownFileTask(FileTransferType.DownloadUnknownFile)
     End Select
+    RestartOtherTasks()
     ' Processes pending window messages before returning to the caller.
     Application.DoEvents()
     Return success
@@ -976,7 +977,7 @@ Public Class FileTransferManager
         rp = Nothing
         rp = New RequestParameters( _
                "RequestRMFirmwareByteCount", _
-               New SendDataEventArgs.DeviceData(String.Empty, _app.CommonKeys.RMFirmwareByteCount, DeviceDataType.uint8), _
+               New SendDataEventArgs.DeviceData(String.Empty, _app.CommonKeys.RMFirmwareByteCount, _app.GetSettingDataType(_app.CommonKeys.RMFirmwareByteCount)), _
                4000, True)
         ' The same request args are reused for every read and only the Request is swapped, so
         ' each read must assign its new parameters first.
