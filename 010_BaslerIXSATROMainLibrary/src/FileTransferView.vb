@@ -126,9 +126,10 @@ Public Class FileTransferView
             ' The comparison is made on the upper-cased extension, so "data.Txt" and "DATA.TXT"
             ' both count as text. A file with no extension gives "" and is not text.
             If Path.GetExtension(filepath).ToUpper = ".TXT" Then
-                ' Only a .txt choice changes the flag. Choosing another file type leaves it as it
-                ' was.
+                ' A .txt choice sets the flag. Choosing another file type clears it.
                 _isAscii = True
+            Else
+                _isAscii = False
             End If
             Me.uiFileName.Text = filepath
             ' The folder is saved under the same key that chose the starting folder, so the next
@@ -412,8 +413,8 @@ Public Class FileTransferView
         uiProgress.Maximum = progressBarMax
         uiProgress.Step = progressBarStep
         uiProgress.Value = 0
+        _usingProgressBar = showProgressBar
         If showProgressBar Then
-            _usingProgressBar = True
             uiProgress.Visible = True
         End If
 
