@@ -784,9 +784,9 @@ Public Class FirmwareManagerEventArgs
       _metadata = metaData
 
       If Not metaData.Version Is Nothing Then
-        If Not _app.CustomAppRules.InitializePackageFile(metaData.Version, _file, _coldFireGenIFirmwareType) Then
+        If Not _app.CustomAppRules.InitializePackageFile(metaData.Version, _upgradeFile, _coldFireGenIFirmwareType) Then
 
-          _app.AddEventToEventQueue(String.Format("Error initializing package file '{0}'", _file.Name))
+          _app.AddEventToEventQueue(String.Format("Error initializing package file '{0}'", _upgradeFile.Name))
           Return False
         End If
       End If
