@@ -44,6 +44,7 @@ Public Class FirmwareManagerEventArgs2
     Public Function Initialize(ByVal selectedDevice As DeviceDirectory) As Boolean Implements IFirmwareManagerEventArgs2.Initialize
         Me.IsPreVersionCheck = False
         Me.SelectedDevice = selectedDevice
+        Return True
     End Function
 
     ''' <summary>
