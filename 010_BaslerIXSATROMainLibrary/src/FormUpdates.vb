@@ -63,7 +63,7 @@ Public Class FormUpdates
         Dim updateComplete As Boolean = False
         fileURL = Nothing
         Dim whereToDownload As String = WhereToDownloadFile(_newFileName)
-        Dim MyWebClient As New System.Net.WebClient()
+        Using MyWebClient As New System.Net.WebClient()
         If whereToDownload <> "" Then
             Try
                 fileURL = _downloadUri & _newFileName
@@ -84,6 +84,7 @@ Public Class FormUpdates
                 uiStatusPanel.Text = MLString.ml_string(650, "Downloading was NOT successfull.")
             End Try
         End If
+        End Using
         Return updateComplete
     End Function
 
@@ -93,8 +94,11 @@ Public Class FormUpdates
         With Me.WhereToSaveFolderBrowserDialog
             .Description = String.Format(MLString.ml_string(409, "Where to save new version of {0} file."), "IXSATROPlus")
             .ShowNewFolderButton = True
-            .ShowDialog()
-            whereToDl = .SelectedPath
+            If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                whereToDl = .SelectedPath
+            Else
+                whereToDl = ""
+            End If
             .Dispose()
         End With
         Return whereToDl
