@@ -513,9 +513,9 @@ Public Class GridSettingsRules
                             keyDataTypes.Add(_app.GetSettingDataType(bpiKey))
                             bpiList.Add(stateKey)
                             ' Values come from the application's current setting, not from a
-                            ' settings collection passed in. item.Index is used as the row
-                            ' position for the name lookup.
-                            states.Add(GetColumnValue(CInt(item.Index), colIndex))
+                            ' settings collection passed in. The row's position in the collection
+                            ' is used for the name lookup.
+                            states.Add(GetColumnValue(rowIndex, colIndex))
                             keyDataTypes.Add(_app.GetSettingDataType(stateKey))
                         Next
                     End If
