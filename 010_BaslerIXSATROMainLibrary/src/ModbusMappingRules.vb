@@ -272,7 +272,9 @@ Public Class ModbusMappingRules
             If newRegisterID = -1 Then
                 newRegisterID = regID
             End If
-            newItem = Me.CreateNewDestinationItem(oldBaseItem, newID, newRegisterID)
+            If oldBaseItem IsNot Nothing Then
+                newItem = Me.CreateNewDestinationItem(oldBaseItem, newID, newRegisterID)
+            End If
         End If
 
         Return newItem
@@ -449,21 +451,21 @@ Public Class ModbusMappingRules
 
         Dim firstIndex As Integer
         Dim regSize As Integer
-        For x As Integer = 0 To Me.DefaultMappingItems.Count - 1
+        For Each item As ModbusCollection.ModbusItem In Me.DefaultMappingItems.Values
             ' Only items whose base register appears in a slot are checked. A slot pointing
             ' into the middle of a multi-register item does not match.
-            If userSelectedRegisters.Contains(Me.DefaultMappingItems(x).Register) Then 'this item is selected
-                regSize = Me.DefaultMappingItems(x).RegisterSize 'how many places will the reg take?
-                If Not (Me._app.CustomAppRules.CCIsIncludedInCCField(Me.DefaultMappingItems(x).CC, Me._app.ActiveCCData, "")) Then
+            If userSelectedRegisters.Contains(item.Register) Then 'this item is selected
+                regSize = item.RegisterSize 'how many places will the reg take?
+                If Not (Me._app.CustomAppRules.CCIsIncludedInCCField(item.CC, Me._app.ActiveCCData, "")) Then
                     'the CC is not selected
-                    firstIndex = userSelectedRegisters.IndexOf(Me.DefaultMappingItems(x).Register) 'where does the item begin?
+                    firstIndex = userSelectedRegisters.IndexOf(item.Register) 'where does the item begin?
                     For y As Integer = 0 To regSize - 1 'for how many places are we here?
                         'that is the number of indexes that we will have to write reserved registers to.
                         Me._app.SaveSetting(Me._mappingNames(firstIndex + y), CStr(ModbusMappingRules.RESERVED_REG_ID))
                     Next
                 End If
             End If
-        Next ' x
+        Next ' item
     End Sub
 
 End Class ' ModbusMappingRules

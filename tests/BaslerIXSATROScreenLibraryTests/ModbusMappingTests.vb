@@ -149,4 +149,14 @@ Public Class ModbusMappingTests
         domain.MainDatabaseFileHandler.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub AdjustingForTheComputerCode_WalksTheRegistersOfTheTable_AndKeepsWhatTheCodeIncludes()
+        ' The table's registers (40, 50, 60) are not numbered from 0.
+        Dim domain As New ModbusDomain(_database)
+        domain.ModbusRules.AdjustModbusSettingsForCC()
+        Assert.Equal("40", domain.GetSettingValue("ModbusMappingsTable1.000"))
+        Assert.Equal("41", domain.GetSettingValue("ModbusMappingsTable1.001"))
+        domain.MainDatabaseFileHandler.Dispose()
+    End Sub
+
 End Class
