@@ -613,10 +613,10 @@ Public Class ObjectEditorController
         Dim objData() As DataRow
 
         ' Turns the comma list into an IN filter, so "A,B" becomes [Name] IN ('A','B').
-        aCommand = String.Format("[Name] IN ('{0}')", selectedObj("ElementAttribute").ToString.Replace(",", "','"))
+        aCommand = String.Format("[Name] IN ('{0}')", selectedObj("ElementAttribute").ToString.Replace("'", "''").Replace(",", "','"))
         dRows = _archiveData.Tables("ElementAttributes").Select(aCommand)
 
-        aCommand = String.Format("[ObjSettingName] = '{0}'", selectedObj("SettingName"))
+        aCommand = String.Format("[ObjSettingName] = '{0}'", selectedObj("SettingName").ToString.Replace("'", "''"))
         'NOTE: This only works if there is always ONLY ONE value in DefaultSettings per setting name.
         objData = _archiveData.Tables("DefaultSettings").Select(aCommand)
 
@@ -767,13 +767,13 @@ Public Class ObjectEditorController
                     If _app.Dac.RTSettings.ContainsKey(settingGroupKey) Then
                         settingValue &= _app.Dac.RTSettings.Item(settingGroupKey).Data & ","
                     Else
-                        settingValue = ""
+                        settingValue &= ","
                     End If
                 Else
                     If _app.Dac.SettingsFileData.Settings.ContainsKey(settingGroupKey) Then
                         settingValue &= _app.Dac.SettingsFileData.Settings.Item(settingGroupKey).Data & ","
                     Else
-                        settingValue = ""
+                        settingValue &= ","
                     End If
                 End If
             Next
@@ -1034,11 +1034,11 @@ Public Class ObjectEditorController
     Private Sub SetSettingInfoValues(ByVal settingGroup As Integer)
         With _settingInfo
             .Name = _view.uiSettingName.Text.Replace("#", CStr(settingGroup)).Trim
-            ' The "#" in the setting name becomes the group index, and the data is the piece at
-            ' that index. With name "Pickup#" and default "5,10,15", group 1 writes "Pickup1" =
-            ' "10". Split always returns at least one piece, so index 0 exists even when the box
-            ' is empty.
-            .Data = _view.uiDefaultValue.Text.Split(",")(settingGroup)
+            ' The "#" in the setting name becomes the group index, and a group setting's data is
+            ' the piece at that index. With name "Pickup#" and default "5,10,15", group 1 writes
+            ' "Pickup1" = "10". Split always returns at least one piece, so index 0 exists even
+            ' when the box is empty. Any other setting keeps the whole text, commas included.
+            .Data = If(_workObject.IsGroupSetting, _view.uiDefaultValue.Text.Split(",")(settingGroup), _view.uiDefaultValue.Text)
         End With
     End Sub
     ''' <summary>
@@ -1098,11 +1098,13 @@ Public Class ObjectEditorController
             ' HasValidSettingItem below reads that object.
             If WriteWorkObjectData() Then
                 saveSucceded = WriteElementAttributes()
+            Else
+                saveSucceded = False
             End If
 
-            ' Setting data is written only for objects with a valid setting item. When it is
-            ' written, its result becomes the return value.
-            If _workObject.HasValidSettingItem Then
+            ' Setting data is written only after the earlier writes succeed and only for objects
+            ' with a valid setting item. When it is written, its result becomes the return value.
+            If saveSucceded AndAlso _workObject.HasValidSettingItem Then
                 If isRTSetting Then
                     saveSucceded = WriteRTSettingData()
                 Else
