@@ -67,7 +67,7 @@ Public Class ObjectIDFinder
             aVals = _objectID.Split(".".ToCharArray)
             If aVals.Length > 1 Then
                 _settingName.ObjectName = aVals(0)
-                _settingName.ElementName = _objectID.Replace(aVals(0) & ".", "")
+                _settingName.ElementName = _objectID.Substring(aVals(0).Length + 1)
             Else
                 _isProductDataObject = False
                 _settingName.ObjectName = aVals(0)
