@@ -418,8 +418,8 @@ Public Class RealTimeThread
                     ' UpdateCustomRealTimeKeys can then change the keys during the slow device
                     ' request without blocking or changing this read.
                     SyncLock _syncObject
-                        keys.AddRange(_rtKeys)
-                        dataTypes.AddRange(_rtTypes)
+                        If _rtKeys IsNot Nothing Then keys.AddRange(_rtKeys)
+                        If _rtTypes IsNot Nothing Then dataTypes.AddRange(_rtTypes)
                     End SyncLock
                     ' The compare-exchange above has already put the flag back to 0. One read
                     ' runs each time the flag is set to 1, whether by the constructor, a pause
@@ -470,7 +470,7 @@ Public Class RealTimeThread
                 ' Holds the lock through the whole device request, so UpdateCustomRealTimeKeys
                 ' blocks until it finishes.
                 SyncLock _syncObject
-                    GetCustomReadPackets(_rtKeys, _rtTypes)
+                    If _rtKeys IsNot Nothing Then GetCustomReadPackets(_rtKeys, _rtTypes)
                 End SyncLock
             Catch ex As Exception
                 HandleException(ex)
@@ -620,7 +620,7 @@ Public Class RealTimeThread
         ' Set first, so the loop exits at its next _stopTask check whichever branch follows.
         _stopTask = True
         Try
-            If _pauseTask Then
+            If _pauseTask OrElse Not _pauseMe.Equals(0) Then
                 log.Verbose("RT Thread.StopThread: _pauseTask = True")
                 ' While paused, the worker sleeps inside WaitUntilUnpaused. The interrupt
                 ' wakes it with ThreadInterruptedException, which DoTask catches to end. If
@@ -893,6 +893,7 @@ Public Class RealTimeThread
                 ' it, so the exceptions need not come in a row.
                 _exCounter = 0
             Else
+                If Thread.CurrentThread Is ThisThread Then _subTaskInProgress = False
                 PauseTask = True
                 log.Warn("RT Thread.HandleException: calling RequestDisconnectThread")
                 ThreadPool.QueueUserWorkItem(AddressOf RequestDisconnectThread)
