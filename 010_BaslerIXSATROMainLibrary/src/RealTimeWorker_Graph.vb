@@ -48,7 +48,7 @@ Public Class RealTimeWorker_Graph
 
 #Region " Work "
     Protected Overrides Function DoWork(ByVal objUser As Object) As Integer
-        Dim data As New List(Of Basler.Utilities.ZGphPoint)
+        Dim data As New Dictionary(Of RTData, List(Of Basler.Utilities.ZGphPoint))
         Dim i As Integer = 0
 
         ' Each pass is one sample index i, also used as the X value; MaxPoints caps the number of
@@ -59,7 +59,8 @@ Public Class RealTimeWorker_Graph
             End If
 
             For Each dt As RTData In _dataEx.RTMData
-                data.AddRange(GetData(i, dt.Key))
+                If Not data.ContainsKey(dt) Then data(dt) = New List(Of Basler.Utilities.ZGphPoint)
+                data(dt).AddRange(GetData(i, dt.Key))
             Next
 
             ' Points build up from i = 0 and are pushed only when i is a nonzero multiple of
@@ -71,15 +72,15 @@ Public Class RealTimeWorker_Graph
             End If
 
             ' Each push gets a fresh copy, so clearing data below cannot empty a list a control
-            ' still holds. All mappings share this one list, which holds the points of every key.
-            Dim bkUp As New List(Of Basler.Utilities.ZGphPoint)
-
-            bkUp.AddRange(data)
-
+            ' still holds. Each mapping gets its own list, which holds only the points of its key.
             For Each dt As RTData In _dataEx.RTMData
                 If InterruptionRequested Then
                     Exit For
                 End If
+
+                Dim bkUp As New List(Of Basler.Utilities.ZGphPoint)
+                Dim pts As List(Of Basler.Utilities.ZGphPoint) = Nothing
+                If data.TryGetValue(dt, pts) Then bkUp.AddRange(pts)
 
                 dt.Values = bkUp
                 _dataEx.UpdateControl(dt.Key)
