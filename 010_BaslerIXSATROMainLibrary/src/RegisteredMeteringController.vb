@@ -367,9 +367,8 @@ Partial Public Class RegisteredMeteringController
 
                     If Not args.Cancel Then
                         log.VerboseFormat("RegisterMeteringView(View:={0})", GetViewKey(controller))
-                        ' Add throws if the view key is still present, so this relies on the
-                        ' unregister above having removed the earlier entry.
-                        _dictKeys.Add(GetViewKey(controller), tmpKeys)
+                        ' Replaces any earlier entry the unregister above could not remove.
+                        _dictKeys(GetViewKey(controller)) = tmpKeys
 
                         ' The swap runs under the same lock as the merge in UpdateBinaryPoints, so
                         ' a merge never sees a half-filled order. It only happens after the device
@@ -560,10 +559,15 @@ Partial Public Class RegisteredMeteringController
                         Dim currentBpiValue As String = _app.GetRTSettingValueByKey(_regMtrApp.ReadBinaryPointsKey)
 
                         Dim deviceBpiValue As Byte() = BinaryUtils.HexToByteArray(currentBpiValue, 0)
+                        ' A shortened reply omits trailing off points, so it is padded with zero
+                        ' bytes to one bit per registered point.
+                        Dim numBytesRegistered As Integer = CInt(Math.Ceiling(Me._sortedBpiList.Count / 8))
+                        If deviceBpiValue.Count < numBytesRegistered Then
+                            Array.Resize(deviceBpiValue, numBytesRegistered)
+                        End If
                         Dim numBitsRegistered As Integer = deviceBpiValue.Count * 8
-                        ' Merging happens only when the reply carries at least one bit per
-                        ' registered point. A shorter reply is only logged, and the field keeps
-                        ' the values read above.
+                        ' Merging happens when the reply, after padding, carries at least one bit
+                        ' per registered point.
                         If numBitsRegistered >= Me._sortedBpiList.Count Then
                             'In order to optimize transmission in low bandwidth situations, the device will only send
                             'back the requested number of bytes, therefore the hex string we get from the device should
