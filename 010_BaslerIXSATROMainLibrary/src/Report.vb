@@ -97,6 +97,8 @@ Public Class Report
 	Dim _app As IApplication
 	Dim _ShowSettingGroupHeaders As Boolean = False
 	Dim _ExportFileAsType As ExportFileTypes = ExportFileTypes.PDF
+	Dim _marginalHeaderFont As Font
+	Dim _marginalFooterFont As Font
 #End Region
 
 	''' <summary>
@@ -142,7 +144,7 @@ Public Class Report
 		' unchanged. data must not be Nothing.
 		If data.Length > Report.MAX_STRING_LENGTH Then
 			Dim words As String() = data.Substring(0, Report.MAX_STRING_LENGTH).Split(" ".ToCharArray())
-			Dim truncated As String = String.Join(" ", words, 0, words.Length - 1)
+			Dim truncated As String = If(words.Length > 1, String.Join(" ", words, 0, words.Length - 1), words(0))
 			Return String.Format("{0}...", truncated)
 		Else
 			Return data
@@ -257,7 +259,7 @@ Public Class Report
 			' When a file name is passed in, the dialog is skipped and the name's extension
 			' alone selects the format.
 			If fileName = String.Empty Then
-				Dim SaveDialog As New SaveFileDialog
+				Using SaveDialog As New SaveFileDialog
 				SaveDialog.Filter = "PDF (*.pdf)|*.pdf|Rich Text Files (*.rtf)|*.rtf|CSV (*.csv)|*.csv|XLS (*.xls)|*.xls|XLSX (*.xlsx)|*.xlsx"
 				' FilterIndex is 1-based and ExportFileTypes.PDF is 1. The enum order and the
 				' filter string order must stay the same.
@@ -301,6 +303,7 @@ Public Class Report
 					End Select
 
 				End If
+				End Using
 
 			End If
 
@@ -586,7 +589,7 @@ Public Class Report
 		Dim skipCellEnableCheck As Boolean = False
 
 		Dim row As Integer = 0
-		Dim tableGroup As Integer = Nothing
+		Dim tableGroup As Integer = -2
 		Dim tableView As ViewType = ViewType.Setting
 
 		'Initialize page settings
@@ -1134,7 +1137,8 @@ Public Class Report
 		With e.Graph
 			' Print the header text at the top center of the page.
 			Dim header As String = _header
-			.Font = New Font(FONT_TYPE, 13, FontStyle.Underline Or FontStyle.Bold)
+			If _marginalHeaderFont Is Nothing Then _marginalHeaderFont = New Font(FONT_TYPE, 13, FontStyle.Underline Or FontStyle.Bold)
+			.Font = _marginalHeaderFont
 			Dim brick As PageInfoBrick = .DrawPageInfo(PageInfo.None, header, Color.Blue, _
 								New RectangleF(0, 0, .ClientPageSize.Width, .Font.Height), 0)
 			brick.HorzAlignment = HorzAlignment.Center
@@ -1148,7 +1152,8 @@ Public Class Report
 		With e.Graph
 			' Print the page number at the center of the footer.
 			Dim footer As String = _footer & "{0}"
-			.Font = New Font(FONT_TYPE, 8, FontStyle.Italic)
+			If _marginalFooterFont Is Nothing Then _marginalFooterFont = New Font(FONT_TYPE, 8, FontStyle.Italic)
+			.Font = _marginalFooterFont
 			Dim brick As PageInfoBrick = .DrawPageInfo(PageInfo.Number, footer, Color.Black, _
 								New RectangleF(0, 0, .ClientPageSize.Width, .Font.Height), 0)
 			brick.HorzAlignment = HorzAlignment.Center
