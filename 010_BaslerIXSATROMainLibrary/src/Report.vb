@@ -698,10 +698,9 @@ Public Class Report
 									Loop Until x > headerWidth
 								Case ControlType.RichTextData
 									If Not itemEnabled AndAlso Not _includeDisabledSettings Then Continue For
-									' CR and LF each split the text separately, so every CR LF
-									' pair also yields an empty entry, which is drawn as a
-									' 20-high line.
-									Dim rowData() As String = i.data.Split(vbCrLf.ToCharArray())
+									' A CR LF pair is first made one LF, so it splits like a
+									' lone CR or LF and yields no empty entry.
+									Dim rowData() As String = i.data.Replace(vbCrLf, vbLf).Split(vbCrLf.ToCharArray())
 									Dim lastLineHeight As Single
 
 									' If 2nd or greater column, skip starting on a new line.

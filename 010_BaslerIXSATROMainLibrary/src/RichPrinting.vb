@@ -284,7 +284,7 @@ Public Class RichPrinting
             If fileName <> String.Empty Then
                 'we have a filename. get the extension
                 f = New FileInfo(fileName)
-                extension = f.Extension
+                extension = f.Extension.ToLowerInvariant()
 
                 'Based on the file extension, do a save of the appropriate type
                 If extension = ".pdf" Then
@@ -675,7 +675,7 @@ Public Class RichPrinting
 
                             Case PrintingControlType.RichTextData
                                 If isEnabled OrElse _includeDisabledSettings Then
-                                    Dim description() As String = item.data.Split(vbNewLine.ToCharArray)
+                                    Dim description() As String = item.data.Replace(vbCrLf, vbLf).Split(vbNewLine.ToCharArray)
 
                                     ' Starts a new line only if settings are already on the
                                     ' current one.
