@@ -210,7 +210,13 @@ namespace USBIOCOMInterOp
             try
             {
                 int waiting = client.Available;
-                if (waiting == 0) return client.Client.Poll(0, SelectMode.SelectRead) ? -1 : 0;
+                if (waiting == 0)
+                {
+                    // Readable with nothing waiting means closed, unless the answer came in between the two looks.
+                    if (!client.Client.Poll(0, SelectMode.SelectRead)) return 0;
+                    waiting = client.Available;
+                    if (waiting == 0) return -1;
+                }
                 return client.GetStream().Read(buffer, 0, Math.Min(waiting, Math.Min(max, buffer.Length)));
             }
             catch (Exception e) when (e is System.IO.IOException || e is ObjectDisposedException || e is SocketException || e is InvalidOperationException)
