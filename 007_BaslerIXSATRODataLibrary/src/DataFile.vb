@@ -240,13 +240,7 @@ Public Class DataFile
             If processError Then
                 'bad file.
                 _errorType = DataFileErrorType.NotValidDataFile
-                If (dataFileType = DataFileInfo.DataFileDataType.LogicLibraryFile) Then
-                    _errorMessage = String.Format(NOTAVALIDLOGICLIBRARYFILE, settingsFile, "IXSATROPlus®")
-                ElseIf (dataFileType = DataFileInfo.DataFileDataType.WindowWorkspaceFile) Then
-                    _errorMessage = String.Format(NOTAVALIDWINDOWWORKSPACEFILE, settingsFile, "IXSATROPlus®")
-                Else
-                    _errorMessage = String.Format(NOTAVALIDIXSATROFILE, settingsFile, "IXSATROPlus®")
-                End If
+                _errorMessage = NotValidFileMessage(dataFileType, settingsFile)
                 sqlConn.Dispose()
                 tempFileList.ForEach(AddressOf DeleteFile)
                 sqlEx.Data.Add("ErrorType", _errorType)
@@ -262,13 +256,7 @@ Public Class DataFile
                 sqlConn.Open()
             Catch openEx As Exception
                 _errorType = DataFileErrorType.NotValidDataFile
-                If (dataFileType = DataFileInfo.DataFileDataType.LogicLibraryFile) Then
-                    _errorMessage = String.Format(NOTAVALIDLOGICLIBRARYFILE, settingsFile, "IXSATROPlus®")
-                ElseIf (dataFileType = DataFileInfo.DataFileDataType.WindowWorkspaceFile) Then
-                    _errorMessage = String.Format(NOTAVALIDWINDOWWORKSPACEFILE, settingsFile, "IXSATROPlus®")
-                Else
-                    _errorMessage = String.Format(NOTAVALIDIXSATROFILE, settingsFile, "IXSATROPlus®")
-                End If
+                _errorMessage = NotValidFileMessage(dataFileType, settingsFile)
                 sqlConn.Dispose()
                 tempFileList.ForEach(AddressOf DeleteFile)
                 openEx.Data.Add("ErrorType", _errorType)
@@ -278,13 +266,7 @@ Public Class DataFile
             End Try
         Catch ex As Exception
             _errorType = DataFileErrorType.NotValidDataFile
-            If (dataFileType = DataFileInfo.DataFileDataType.LogicLibraryFile) Then
-                _errorMessage = String.Format(NOTAVALIDLOGICLIBRARYFILE, settingsFile, "IXSATROPlus®")
-            ElseIf (dataFileType = DataFileInfo.DataFileDataType.WindowWorkspaceFile) Then
-                _errorMessage = String.Format(NOTAVALIDWINDOWWORKSPACEFILE, settingsFile, "IXSATROPlus®")
-            Else
-                _errorMessage = String.Format(NOTAVALIDIXSATROFILE, settingsFile, "IXSATROPlus®")
-            End If
+            _errorMessage = NotValidFileMessage(dataFileType, settingsFile)
             tempFileList.ForEach(AddressOf DeleteFile)
             ex.Data.Add("ErrorType", _errorType)
             ex.Data.Add("Error", _errorMessage)
@@ -313,13 +295,7 @@ Public Class DataFile
             End If
         Catch ex As Exception
             _errorType = DataFileErrorType.NotValidDataFile
-            If (dataFileType = DataFileInfo.DataFileDataType.LogicLibraryFile) Then
-                _errorMessage = String.Format(NOTAVALIDLOGICLIBRARYFILE, settingsFile, "IXSATROPlus®")
-            ElseIf (dataFileType = DataFileInfo.DataFileDataType.WindowWorkspaceFile) Then
-                _errorMessage = String.Format(NOTAVALIDWINDOWWORKSPACEFILE, settingsFile, "IXSATROPlus®")
-            Else
-                _errorMessage = String.Format(NOTAVALIDIXSATROFILE, settingsFile, "IXSATROPlus®")
-            End If
+            _errorMessage = NotValidFileMessage(dataFileType, settingsFile)
             ex.Data.Add("ErrorType", _errorType)
             ex.Data.Add("Error", _errorMessage)
             log.Error(ex)
@@ -525,6 +501,18 @@ Public Class DataFile
                                       fileName, programName, deviceName), _
                         String.Format(MLString.ml_string(19, "New {0} Available"), programName), MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
+
+    ''' <summary>
+    ''' The "not a valid file" message for the kind of file that was being opened.
+    ''' </summary>
+    Private Function NotValidFileMessage(dataFileType As DataFileInfo.DataFileDataType, settingsFile As String) As String
+        If (dataFileType = DataFileInfo.DataFileDataType.LogicLibraryFile) Then
+            Return String.Format(NOTAVALIDLOGICLIBRARYFILE, settingsFile, "IXSATROPlus®")
+        ElseIf (dataFileType = DataFileInfo.DataFileDataType.WindowWorkspaceFile) Then
+            Return String.Format(NOTAVALIDWINDOWWORKSPACEFILE, settingsFile, "IXSATROPlus®")
+        End If
+        Return String.Format(NOTAVALIDIXSATROFILE, settingsFile, "IXSATROPlus®")
+    End Function
 
     ''' <summary>
     ''' Tolerates paths that no longer exist, so cleanup can run over the whole temp list from any
