@@ -178,6 +178,12 @@ Public Class ScreenObjectCollection
     Public Sub LoadScreenObjects(mainDatabase As DataLibrary.MainDatabase, settingKeys As SettingKeyCollection, settingNames As SettingNameCollection, databaseStrings As IDatabaseStrings, binaryPoints As DataLibrary.BinaryPointCollection)
 
         _dictionary.Clear()
+        _strings.Clear()
+        _settingTypes.Clear()
+        _configOptions.Clear()
+        _displayFormats.Clear()
+        _conversionFactors.Clear()
+        _units.Clear()
         _displayRangeAttributes.Clear()
         _listMappings.Clear()
         _elementAttributes.Clear()

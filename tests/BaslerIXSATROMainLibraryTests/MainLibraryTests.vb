@@ -220,6 +220,19 @@ Public Class DeviceDatabaseTests
         Assert.Empty(lacking)
     End Sub
 
+    <Fact>
+    Public Sub LoadingTheScreenObjectsAgain_KeepsOneEntryPerUnit()
+        Dim file As String = Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data"), "*.dat").First()
+        Dim objects As New ScreenObjectCollection
+        Using database As New MainDatabase(file)
+            objects.LoadScreenObjects(database, New SettingKeyCollection, New SettingNameCollection, Nothing, Nothing)
+            Dim units As Integer = objects.Units.Count
+            Assert.NotEqual(0, units)
+            objects.LoadScreenObjects(database, New SettingKeyCollection, New SettingNameCollection, Nothing, Nothing)
+            Assert.Equal(units, objects.Units.Count)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>The busy state of a screen's controller, which holds off the closing of its window.</summary>
