@@ -83,7 +83,7 @@ Public NotInheritable Class ScreenUtils
         End If
 
         ' The walk stops at the first Form. Only GroupBoxes with non-empty text add entries.
-        Do While TypeOf par IsNot Form
+        Do While par IsNot Nothing AndAlso TypeOf par IsNot Form
             If TypeOf (par) Is GroupBox Then
                 If par.Text <> String.Empty Then
                     parentList.Add(par.Text)
@@ -149,7 +149,7 @@ Public NotInheritable Class ScreenUtils
         If Not String.IsNullOrEmpty(objectID) AndAlso objectID.Contains(":") Then
             Dim info = objectID.Split(":"c)
 
-            If info.Length > 1 Then
+            If info.Length > 1 AndAlso info(0).Length >= VIEW_NAME_LENGTH Then
                 Dim result As New ObjectIDParsed
 
                 result.ObjectName = info(1)

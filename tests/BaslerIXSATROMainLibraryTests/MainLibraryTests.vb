@@ -393,3 +393,19 @@ Public Class ViewReportTests
         End Using
     End Sub
 End Class
+
+''' <summary>The descriptions of the group boxes around a control.</summary>
+Public Class ScreenUtilsTests
+
+    <Fact>
+    Public Sub AControlOutsideAnyForm_GetsTheTextsOfItsGroupBoxes()
+        Using outer As New GroupBox With {.Text = "Protection"}
+            Dim inner As New GroupBox With {.Text = "Pickup"}
+            Dim box As New TextBox()
+            inner.Controls.Add(box)
+            outer.Controls.Add(inner)
+
+            Assert.Equal({"Protection", "Pickup"}, ScreenUtils.GetParentDescriptions(box))
+        End Using
+    End Sub
+End Class
