@@ -138,7 +138,7 @@ Public Class BaseControllerFormatResizeAndLayout
     End Function
 
     Public Sub RunResizingRules()
-        ' Any exception from a rule ends the loop at that point. The catch swallows it, so the
+        ' Any exception from a rule ends the loop at that point. The catch logs it, and the
         ' later rules, the container refresh and the default fallback are all skipped.
         Try
             Dim slu As ScreenLayoutUtils = CreateScreenLayoutUtils(_view)
@@ -422,6 +422,7 @@ Public Class BaseControllerFormatResizeAndLayout
                                     SetToFreezeRows(controls, True)
                                 Case LayoutRules.UnFreeze
                                     SetToFreezeRows(controls, False)
+                                    SetToFreezeColumns(controls, False)
                                 Case LayoutRules.SetVerticalLayoutTypeToNone
                                     For Each ctl In controls
                                         If TypeOf ctl Is IColumnContainer Then
@@ -475,7 +476,7 @@ Public Class BaseControllerFormatResizeAndLayout
             ' The defaults also run when the view has no rules collection or an empty one.
             If Not layoutOccurred Then RunDefaultResizingRules()
         Catch ex As Exception
-
+            log.Error("Resizing rules for view ", _view.Name, " stopped: ", ex)
         End Try
     End Sub
 
@@ -527,10 +528,10 @@ Public Class BaseControllerFormatResizeAndLayout
     End Function
 
     Public Shared Sub SetColumnsToMaxWidth(ByVal ctls As List(Of Control))
-        ' Column numbers are sorted, then the widths are taken in that order and their positions
-        ' are used as column indexes. For example, containers with columns {0:50, 1:80} and {0:70,
-        ' 2:40} give [70, 80, 40]. If only columns 0 and 2 exist, they give [70, 40], so column
-        ' 2's width lands at index 1.
+        ' Column numbers start at 1 and are sorted, then each width is placed at index column
+        ' number - 1, with 0 for column numbers that no container has. For example, containers
+        ' with columns {1:50, 2:80} and {1:70, 3:40} give [70, 80, 40]. If only columns 1 and 3
+        ' exist, they give [70, 0, 40].
         Dim colMaxWidths As New SortedDictionary(Of Int32, Int32)
         For Each ctl As Control In ctls
             If TypeOf ctl Is IColumnContainer Then
@@ -550,8 +551,11 @@ Public Class BaseControllerFormatResizeAndLayout
             End If
         Next
         Dim colWidths As New List(Of Int32)
-        For Each width As Int32 In colMaxWidths.Values
-            colWidths.Add(width)
+        For Each kvp As KeyValuePair(Of Int32, Int32) In colMaxWidths
+            While colWidths.Count < kvp.Key - 1
+                colWidths.Add(0)
+            End While
+            colWidths.Add(kvp.Value)
         Next
         ' The same width list becomes both the widths and the minimum widths of every container,
         ' whatever each container's own column count. The containers are then refreshed.
