@@ -570,7 +570,7 @@ Public Class ServiceManager : Implements IServiceManager
                         Me.GetCustomRealTimeKeys()
 
                         Me.StartThreads()
-                        _rtThread.PauseTask = False
+                        _rtThread.PauseTask = _disableRT
                         _rtThread.AutoReconnect = selectedDevice.AutoReconnectEnable
                         _autoReconnectMaxAttempts = selectedDevice.AutoReconnectMaxAttempts
 
