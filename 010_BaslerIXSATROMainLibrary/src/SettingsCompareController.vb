@@ -497,11 +497,13 @@ Public Class SettingsCompareController
                         ' matches the register and CC.
                         Dim finalItem = items.SingleOrDefault
 
-                        If finalItem IsNot Nothing Then
-                            modbusItem = finalItem
-                        End If
+                        modbusItem = finalItem
 
-                        newSettingName.Data = String.Format("{0} - {1}", setting.Data, modbusItem.Description)
+                        If modbusItem IsNot Nothing Then
+                            newSettingName.Data = String.Format("{0} - {1}", setting.Data, modbusItem.Description)
+                        Else
+                            newSettingName.Data = setting.Data
+                        End If
                     End If
 
                     comparisonList.Add(newSettingName)
