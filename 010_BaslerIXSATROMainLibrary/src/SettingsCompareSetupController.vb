@@ -286,6 +286,8 @@ Public Class SettingsCompareSetupController
         Catch ex As Exception
             log.Error(ex)
             settingsFileData = Nothing
+        Finally
+            _serviceManager = Nothing
         End Try
         Return settingsFileData
     End Function
