@@ -655,9 +655,9 @@ Public Class LogicDesigner
                     Exit Sub
                 End If
 
-                ' The comparison is case-sensitive. Any other extension gets ".bslx" appended, so
+                ' The comparison ignores case. Any other extension gets ".bslx" appended, so
                 ' "logic.txt" becomes "logic.txt.bslx".
-                If Path.GetExtension(saveDialog.FileName) <> ".bslx" Then
+                If Not String.Equals(Path.GetExtension(saveDialog.FileName), ".bslx", StringComparison.OrdinalIgnoreCase) Then
                     fileName = String.Format("{0}.bslx", saveDialog.FileName)
                 Else
                     fileName = saveDialog.FileName

@@ -109,7 +109,7 @@ Public Class ShellCommands
 
                 ' Any other extension is kept and .bstx is appended, so "relay.txt" becomes
                 ' "relay.txt.bstx".
-                If Path.GetExtension(.FileName) <> ".bstx" Then
+                If Not String.Equals(Path.GetExtension(.FileName), ".bstx", System.StringComparison.OrdinalIgnoreCase) Then
                     saveAsFileName = String.Format("{0}.bstx", .FileName) 'Add the extension so the save works correctly
                 Else
                     saveAsFileName = .FileName

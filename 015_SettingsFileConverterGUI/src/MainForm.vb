@@ -118,7 +118,7 @@ Public Class MainForm
 
             ' A missing or different extension gets the new one added, e.g. "out" gives
             ' "out.bstx".
-            If tempext <> newextension Then
+            If Not String.Equals(tempext, newextension, System.StringComparison.OrdinalIgnoreCase) Then
                 newfile = String.Format("{0}{1}", sfd.FileName, newextension)
             Else
                 newfile = sfd.FileName

@@ -585,9 +585,9 @@ Public Class LogicDesignerController
             ' '''Get the database file name that will be used
             If saveFileDialog1.ShowDialog() = DialogResult.Cancel Then Exit Sub
 
-            ' Path.GetExtension includes the dot and compares case-sensitively: "logic" becomes
-            ' "logic.bslx", "a.txt" becomes "a.txt.bslx", and "x.BSLX" becomes "x.BSLX.bslx".
-            If Path.GetExtension(saveFileDialog1.FileName) <> ".bslx" Then
+            ' Path.GetExtension includes the dot and the case is ignored: "logic" becomes
+            ' "logic.bslx", "a.txt" becomes "a.txt.bslx", and "x.BSLX" stays "x.BSLX".
+            If Not String.Equals(Path.GetExtension(saveFileDialog1.FileName), ".bslx", StringComparison.OrdinalIgnoreCase) Then
                 fileName = $"{saveFileDialog1.FileName}.bslx"
             Else
                 fileName = saveFileDialog1.FileName
