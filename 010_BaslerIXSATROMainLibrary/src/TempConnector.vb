@@ -88,7 +88,7 @@ Public Class TempConnector
 			Dim fileEvent As New RequestEventArgs(Nothing, False)
 			' The timeout is fixed at 5000 ms, and statusMessage is used for both status
 			' texts.
-			If (_proto.SendFile(fileEvent, key, value, False, 5000, statusMessage, statusMessage, view, Nothing, False, False) = False) Then
+			If (_proto.SendFile(fileEvent, key, value, False, 5000, statusMessage, statusMessage, view, Nothing, sendSave, sendActivate) = False) Then
 				Return False
 			End If
 		Catch ex As Exception
