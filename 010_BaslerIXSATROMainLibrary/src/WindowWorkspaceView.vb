@@ -144,10 +144,15 @@ Public Class WindowWorkspaceView
     If Not _workspaceDataFile Is Nothing Then
       Try
         Dim ds As DataFile.DataFileStatus = WorkSpaceDataFile.CheckWindowWorkspaceFileVersion(_mainMDIController.App.ProgramData.WindowWorkspaceFileVersion, Nothing)
-        ' This returns without touching the check boxes or Apply, so they keep their previous
-        ' state.
+        ' This clears the check boxes and disables Apply before returning, as LoadFailed does.
         If ds = DataFile.DataFileStatus.UpgradeNeeded Then
           DataFile.NewIXSATROMessage(WorkSpaceDataFile.SettingsFileData.SettingsFileInfo.SettingsFileName, "IXSATROPlus®", _mainMDIController.App.ProgramData.DeviceName)
+          uiMeteringPanelCheck.Checked = False
+          uiMeteringPanelCheck.Enabled = False
+          uiSettingsPanelCheck.Checked = False
+          uiSettingsPanelCheck.Enabled = False
+          uiComments.Text = ""
+          uiApply.Enabled = False
           Return
         ElseIf ds = DataFile.DataFileStatus.LoadFailed Then
           ' The reset below clears values left over from an earlier successful load. Otherwise
