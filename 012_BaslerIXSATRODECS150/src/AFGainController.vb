@@ -326,7 +326,7 @@ Public Class AFGainController
 
             If Me.View.ControlTable("AutoTune") IsNot Nothing Then
                 Dim autoTune As BaslerButton = DirectCast(Me.View.ControlTable("AutoTune"), BaslerButton)
-                RemoveHandler autoTune.Click, AddressOf Me.ClickEvent
+                RemoveHandler autoTune.Click, AddressOf AutoTuneButtonHandler
             End If
 
         End If

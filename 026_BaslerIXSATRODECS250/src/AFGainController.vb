@@ -385,7 +385,7 @@ Public Class AFGainController
                 RemoveHandler DirectCast(Me.View.ControlTable("PIDSecCalcButton"), BaslerButton).Click, AddressOf ClickEvent
             End If
             If Me.View.ControlTable("AutoTune") IsNot Nothing Then
-                RemoveHandler DirectCast(Me.View.ControlTable("AutoTune"), BaslerButton).Click, AddressOf ClickEvent
+                RemoveHandler DirectCast(Me.View.ControlTable("AutoTune"), BaslerButton).Click, AddressOf AutoTuneButtonHandler
             End If
         End If
     End Sub
