@@ -268,6 +268,7 @@ Public Class Domain
 
                 Catch ex As Exception
                    
+                    log.Error(ex)
                     Return retValue
                 End Try
             End With

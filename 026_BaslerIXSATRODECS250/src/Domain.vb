@@ -316,6 +316,7 @@ Public Class Domain : Inherits Basler.IXSATRO.MainLibrary.BaseDomain
                     End Using
                 Catch ex As Exception
                     ' Any read error returns the rows gathered so far instead of raising.
+                    log.Error(ex)
                     Return paramList
                 End Try
             End With
