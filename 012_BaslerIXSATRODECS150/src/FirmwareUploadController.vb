@@ -276,7 +276,7 @@ Public Class FirmwareUploadController
       ElseIf strResponse <> "*" Then
         hadErrorResponseWhileWritingPackets = True
         _view.Status = IStatusView.StatusMessages.Error
-        log.VerboseFormat("Received invalid response '{0}' while sending the file.", response)
+        log.VerboseFormat("Received invalid response '{0}' while sending the file.", strResponse)
         retVal = successfullyWroteAllPackets AndAlso (Not hadErrorResponseWhileWritingPackets)
         Return retVal
       End If
