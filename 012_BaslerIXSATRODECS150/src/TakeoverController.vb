@@ -307,8 +307,8 @@ Public Class TakeoverController
         Dim pointList As New ZedGraph.PointPairList()
         Dim m As Double = 0
         Dim maxNumPoints As Integer = 100
-        Dim currentMult(maxNumPoints) As Double
-        Dim timeResult(maxNumPoints) As Double
+        Dim currentMult(maxNumPoints - 1) As Double
+        Dim timeResult(maxNumPoints - 1) As Double
         Dim i As Integer
 
 
@@ -372,10 +372,11 @@ Public Class TakeoverController
         'The start SHOULD be zero
         interval = 0.01 * maxThreshold
         ' With the ratio term equal to ASYMPT, maxThreshold is about 2447 times the time dial. The
-        ' interval is 1% of it, so the count is always 105 for a nonzero dial, and x runs from 20
-        ' to 2100 s in steps of 20. A zero dial makes this 0/0, the Integer conversion throws, and
-        ' GenerateGraphPoints logs the error and draws nothing.
-        maxPointCount = CType(maxThreshold * 1.05 / interval, Integer)
+        ' interval is 1% of it, so the count is at least 105 for a nonzero dial, and x runs from 20
+        ' in steps of 20, extended as needed to reach 1.05 times maxThreshold. A zero dial makes
+        ' this 0/0, the Integer conversion throws, and GenerateGraphPoints logs the error and
+        ' draws nothing.
+        maxPointCount = Max(CType(maxThreshold * 1.05 / interval, Integer), CType(maxThreshold * 1.05 / CurveConstants.DELTA, Integer))
 
         'Declare two arrays. 
         Dim mults(maxPointCount) As Double, currentLevels(maxPointCount) As Double
@@ -566,8 +567,8 @@ Public Class TakeoverController
             'The maximum high threshold is based on the pickup.
 
             'The increment determines the number of decimal places
-            decimalPlaces = HighLevelCtl.DeviceNumIncrement.Length - _
-                InStr(HighLevelCtl.DeviceNumIncrement, ".")
+            decimalPlaces = If(InStr(HighLevelCtl.DeviceNumIncrement, ".") = 0, 0, HighLevelCtl.DeviceNumIncrement.Length - _
+                InStr(HighLevelCtl.DeviceNumIncrement, "."))
             ' The decimal count is the increment length minus the 1-based position of the point;
             ' for "0.01" that is 4 - 2 = 2.
             If decimalPlaces < 0 Then
@@ -576,10 +577,9 @@ Public Class TakeoverController
 
             'set the maximum high threshold.
             HighLevelCtl.DeviceNumMin = CStr(pickupLevel)
-            ' Rounding ten times the value to one fewer place and dividing by ten keeps the
-            ' increment's places. For example, pickup 1.234 with "0.01" gives 3.06032, then 30.6 /
-            ' 10 = 3.06.
-            HighLevelCtl.DeviceNumMax = CStr(Round(pickupLevel * CurveConstants.MAX_IMAX_IMIN_RATIO * 10, decimalPlaces - 1) / 10)
+            ' Rounding to the increment's places. For example, pickup 1.234 with "0.01" gives
+            ' 3.06032, rounded to 3.06.
+            HighLevelCtl.DeviceNumMax = CStr(Round(pickupLevel * CurveConstants.MAX_IMAX_IMIN_RATIO, decimalPlaces))
         Else
             'The Pickup is not a valid number, set the Thresholds back to the 
             'default max 

@@ -264,9 +264,10 @@ Public Class TakeoverController
         pickupLevel = lowLevel / CurveConstants.ASYMPT
         deltaTime = CSng(CurveConstants.A_TERM * timeDial / (CurveConstants.B_TERM + Math.Sqrt(CurveConstants.C_TERM + CurveConstants.D_TERM * CurveConstants.ASYMPT)))
         timeStep = CSng(0.01 * deltaTime)
-        ' Because timeStep is 1% of deltaTime, tmax is 105 for any time dial. A time dial of 0
-        ' makes this 0/0. The exception is caught in GenerateGraphPoints and nothing is drawn.
-        tmax = CInt(deltaTime * 1.05 / timeStep)
+        ' Because timeStep is 1% of deltaTime, tmax is at least 105 for any time dial, extended as
+        ' needed for the DELTA steps to reach 1.05 times deltaTime. A time dial of 0 makes this
+        ' 0/0. The exception is caught in GenerateGraphPoints and nothing is drawn.
+        tmax = Math.Max(CInt(deltaTime * 1.05 / timeStep), CInt(deltaTime * 1.05 / CurveConstants.DELTA))
         ReDim xPu(tmax), DataY(tmax)
 
         ' A low level of 0 would divide highLevel by zero. Lockout is therefore set to 0, so no
@@ -362,14 +363,14 @@ Public Class TakeoverController
         ' If the low level is non-numeric or 0, the high level gets the attribute's full range.
         If Double.TryParse(LowlevelCtl.DeviceData, lowerDevData) AndAlso lowerDevData <> 0 Then
             ' Decimals of the increment: for "0.01" this is 4 − 2 = 2.
-            decimalPlacesOfInc = HighLevelCtl.DeviceNumIncrement.Length - InStr(HighLevelCtl.DeviceNumIncrement, ".")
+            decimalPlacesOfInc = If(InStr(HighLevelCtl.DeviceNumIncrement, ".") = 0, 0, HighLevelCtl.DeviceNumIncrement.Length - InStr(HighLevelCtl.DeviceNumIncrement, "."))
             If decimalPlacesOfInc < 0 Then
                 decimalPlacesOfInc = 0
             End If
             HighLevelCtl.DeviceNumMin = lowerDevData
-            ' Example: a low of 4.0 with increment "0.1" gives 4.0 × 2.48 × 10 = 99.2, which
-            ' rounds to 99, so the max is 9.9. The result is capped at the attribute maximum.
-            HighLevelCtl.DeviceNumMax = Math.Min(highLevelAttribute.Maximum.Value, (Math.Round(lowerDevData * CurveConstants.MAX_IMAX_IMIN_RATIO * 10, decimalPlacesOfInc - 1)) / 10)
+            ' Example: a low of 4.0 with increment "0.1" gives 4.0 × 2.48 = 9.92, which rounds
+            ' to 9.9. The result is capped at the attribute maximum.
+            HighLevelCtl.DeviceNumMax = Math.Min(highLevelAttribute.Maximum.Value, Math.Round(lowerDevData * CurveConstants.MAX_IMAX_IMIN_RATIO, decimalPlacesOfInc))
         Else
             HighLevelCtl.DeviceNumMin = highLevelAttribute.Minimum.ToString()
             HighLevelCtl.DeviceNumMax = highLevelAttribute.Maximum.ToString()

@@ -242,8 +242,8 @@ Public Class TakeoverController
         Dim points As New PointPairList
         Dim currentPerUnit As Double = 0.0
         Dim POINTCOUNT As Integer = 100
-        Dim xPUpoints(POINTCOUNT) As Double
-        Dim yTimeSecs(POINTCOUNT) As Double
+        Dim xPUpoints(POINTCOUNT - 1) As Double
+        Dim yTimeSecs(POINTCOUNT - 1) As Double
 
         Select Case resetMethod
             Case ResetType.Inverse
@@ -292,9 +292,10 @@ Public Class TakeoverController
         ' at lowLevel.
         Dim MaxCurvePoints As Single = CurveConstants.A_TERM * timeDial / (CurveConstants.B_TERM + Math.Sqrt(CurveConstants.C_TERM + CurveConstants.D_TERM * CurveConstants.ASYMPT))
         Dim deltaT As Single = 0.01 * MaxCurvePoints
-        ' deltaT is 1% of MaxCurvePoints, so n is 105 (points 0 to 105) for any nonzero time dial.
-        ' The x step itself is DELTA (20 s), so x runs from 20 to 2100 s.
-        Dim n As Integer = MaxCurvePoints * 1.05 / deltaT
+        ' deltaT is 1% of MaxCurvePoints, so n is at least 105 (points 0 to 105) for any nonzero
+        ' time dial. The x step itself is DELTA (20 s), so x runs from 20 s on, extended as needed
+        ' to reach 1.05 times MaxCurvePoints.
+        Dim n As Integer = Math.Max(CInt(MaxCurvePoints * 1.05 / deltaT), CInt(MaxCurvePoints * 1.05 / CurveConstants.DELTA))
 
         Dim xArray(n) As Double
         Dim yArray(n) As Double
@@ -447,14 +448,14 @@ Public Class TakeoverController
         If Double.TryParse(LowlevelCtl.DeviceData, LowLevelDbl) AndAlso LowLevelDbl <> 0 Then
 
             ' Counts the decimal places of the high level increment: "0.01" gives 4 - 2 = 2.
-            Increment = HighLevelCtl.DeviceNumIncrement.Length - InStr(HighLevelCtl.DeviceNumIncrement, ".")
+            Increment = If(InStr(HighLevelCtl.DeviceNumIncrement, ".") = 0, 0, HighLevelCtl.DeviceNumIncrement.Length - InStr(HighLevelCtl.DeviceNumIncrement, "."))
             If Increment < 0 Then Increment = 0
 
             ' The high level may not be set below the low level.
             StdMin = LowLevelDbl
-            ' Rounds ten times the value at Increment - 1 decimals, which is Increment decimals
-            ' overall. Example: lowLevel 1.5 with increment "0.01" gives 37.2, so the max is 3.72.
-            StdMax = Math.Round(LowLevelDbl * CurveConstants.MAX_IMAX_IMIN_RATIO * 10, Increment - 1) / 10
+            ' Rounds to the increment's decimals. Example: lowLevel 1.5 with increment "0.01"
+            ' gives 3.72.
+            StdMax = Math.Round(LowLevelDbl * CurveConstants.MAX_IMAX_IMIN_RATIO, Increment)
         Else
             Dim defaultAttribute As ElementAttribute = HighLevelCtl.ElementAttributes(HighLevelCtl.ConfigurationMembership)
             StdMin = defaultAttribute.Minimum.ToString

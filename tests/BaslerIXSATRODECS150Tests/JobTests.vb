@@ -128,6 +128,22 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Takeover_InverseResetCurveEndsAtItsLastMultiple()
+        Using New DialogCloser()
+            Dim domain As Domain = StartDomain()
+            Dim controller = OpenScreen(domain, "Takeover")
+            Find(Of BaslerComboBoxAndLabel)(controller, "uiPriOffResetMethod").SelectedIndex = TakeoverController.ResetType.Inverse
+            Find(Of RadioButton)(controller, "uiDisplayReset").PerformClick()
+            Pump()
+            ' Multiples 0 to 0.99 in steps of 0.01, with no point back at the origin.
+            Dim points As ZedGraph.IPointList = Find(Of ZedGraph.ZedGraphControl)(controller, "ZedGraph").GraphPane.CurveList(0).Points
+            Assert.Equal(100, points.Count)
+            Assert.InRange(points(points.Count - 1).X, 0.98, 1.0)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FieldOvercurrent_CurveFollowsTheTimingModeOfTheShownGroup()
         Using New DialogCloser()
             Dim domain As Domain = StartDomain()
