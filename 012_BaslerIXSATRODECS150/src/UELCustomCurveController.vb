@@ -397,11 +397,16 @@ Public Class UELCustomCurveController
           GraphError = ErrorType.None
           _curveInfo.ChangeMsgLbl.Invoke("", False)
           RefreshGraph(True)
+          ppl = _curveInfo.PointPairList.Clone
+          _customCurvePoints = ppl.Clone
         ElseIf MessageBox.Show(MLString.ml_string(7040, "The current values can not be saved.  Do you want to revert to the last correct values saved?"),
                                MLString.ml_string(7039, "Custom UEL Curve Data"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
           GraphError = ErrorType.None
           _curveInfo.ChangeMsgLbl.Invoke("", False)
           LoadCurveFromMemory()
+        End If
+        If ppl.Count = 0 Then
+          Exit Sub
         End If
       Else 'insures save "_internalCurvePoints" when a custom curve is saved
         ' The grid points are kept as the custom set, so switching to internal and back restores
@@ -521,7 +526,7 @@ Public Class UELCustomCurveController
             GraphError = GraphError And (Not ErrorType.Order)
 
             For index As Integer = 1 To _curveView.CurveDataTable.Rows.Count - 1
-              If CInt(_curveInfo.Table.Rows(index)(.XColName)) < CInt(_curveInfo.Table.Rows(index - 1)(.XColName)) Then
+              If CDbl(_curveInfo.Table.Rows(index)(.XColName)) < CDbl(_curveInfo.Table.Rows(index - 1)(.XColName)) Then
                 GraphError = ErrorType.Order Or GraphError
                 Exit For
               End If

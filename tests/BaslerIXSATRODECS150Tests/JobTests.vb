@@ -211,6 +211,24 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub UelCurve_PointsOutOfOrder_SavedInOrderOnceTheUserAgrees()
+        Using New DialogCloser()
+            Dim domain As Domain = StartDomain()
+            Dim secondary = OpenScreen(domain, "UEL Custom Curve 2")
+            secondary.Initialized = True
+            ' Point 2 typed as 60 kW, past point 3 (50 kW); Save Curve asks to order the points and is answered Yes.
+            Dim grid As DataGridView = Find(Of DataGridView)(secondary, "uiDataGrid")
+            grid.CurrentCell = grid.Rows(1).Cells(1)
+            DirectCast(secondary.View, ICustomCurveView).CurveDataTable.Rows(1)(1) = "60"
+            grid.CurrentCell = grid.Rows(2).Cells(1)
+            DirectCast(secondary, UELCustomCurveController).Save()
+            Assert.Equal({0.0, 50.0, 60.0, 75.0, 100.0},
+                         Enumerable.Range(1, 5).Select(Function(i) CDbl(domain.GetSettingValue("DecsLimiters.UelSecCurveX" & i))).ToArray())
+            DirectCast(secondary.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UelCurve_NewFile_SwitchedToCustom_ShowsItsPoints()
         Using New DialogCloser()
             Dim primary = OpenScreen(StartDomain(), "UEL Custom Curve")
