@@ -21,11 +21,18 @@ Public Class AcceptedCertificatesView
         Try
             ' An empty grid skips the confirmation prompt.
             If uiAcceptedCertsList.RowCount > 0 AndAlso Confirm() Then
+                Dim previousCerts As New List(Of String)
+                For Each cert As String In _certs.CertFingerPrints
+                    previousCerts.Add(cert)
+                Next
                 _certs.CertFingerPrints.Clear()
                 ' The grid is reloaded only after a successful save.
                 If _certs.Save() Then
                     LoadCertData()
                 Else
+                    For Each cert As String In previousCerts
+                        _certs.CertFingerPrints.Add(cert)
+                    Next
                     ShowErrorMessage()
                 End If
             End If
