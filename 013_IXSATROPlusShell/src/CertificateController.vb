@@ -65,9 +65,8 @@ Public Class CertificateController
             Dim subj As New System.Text.StringBuilder
             Dim altN As New List(Of String)
             Dim email As String = ""
-            ' C, ST, L and O are only tested against Nothing, so an empty box still appends its
-            ' key. OU and e-mail are skipped when empty.
-            If v.uiC.Text IsNot Nothing Then
+            ' C, ST, L, O, OU and e-mail are skipped when empty.
+            If v.uiC.Text <> "" Then
                 If v.uiC.Text.Contains(",") Then
                     MessageBox.Show(MLString.ml_string(1040, "Country contains invalid ,"), _msgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
@@ -75,7 +74,7 @@ Public Class CertificateController
                     subj.AppendFormat("C={0}, ", v.uiC.Text.Split(" "c)(0))
                 End If
             End If
-            If v.uiST.Text IsNot Nothing Then
+            If v.uiST.Text <> "" Then
                 If v.uiST.Text.Contains(",") Then
                     MessageBox.Show(MLString.ml_string(1041, "State contains invalid ,"), _msgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
@@ -83,7 +82,7 @@ Public Class CertificateController
                     subj.AppendFormat("ST={0}, ", v.uiST.Text)
                 End If
             End If
-            If v.uiL.Text IsNot Nothing Then
+            If v.uiL.Text <> "" Then
                 If v.uiL.Text.Contains(",") Then
                     MessageBox.Show(MLString.ml_string(1042, "Locality contains invalid ,"), _msgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
@@ -91,7 +90,7 @@ Public Class CertificateController
                     subj.AppendFormat("L={0}, ", v.uiL.Text)
                 End If
             End If
-            If v.uiO.Text IsNot Nothing Then
+            If v.uiO.Text <> "" Then
                 If v.uiO.Text.Contains(",") Then
                     MessageBox.Show(MLString.ml_string(1043, "Organization contains invalid ,"), _msgCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
@@ -222,14 +221,14 @@ Public Class CertificateController
         _certificateGenerator.SetIssuerDN(_subjectDN) '(self signed so issuer is the subject)
 
         ' Set the validity period for the certificate
-        Dim _notBefore As DateTime = Date.Now.Date   'valid from midnight of today
+        Dim _notBefore As DateTime = start.Date   'valid from midnight of the start date
         ' Example: endTime 15 June 14:00 gives a NotAfter of 15 June 23:59:59.9999999.
         Dim _notAfter As DateTime = endTime.Date.AddDays(1).AddTicks(-1) 'end date should end at the last moment of the day
         _certificateGenerator.SetNotBefore(_notBefore)
         _certificateGenerator.SetNotAfter(_notAfter)
 
-        ' email is Nothing only when a caller passes Nothing. Generate always passes a string.
-        If email IsNot Nothing Then
+        ' An empty or missing e-mail adds no e-mail extension.
+        If Not String.IsNullOrEmpty(email) Then
             _certificateGenerator.AddExtension(X509Name.EmailAddress, False, New Asn1.DerIA5String(email))
         End If
 

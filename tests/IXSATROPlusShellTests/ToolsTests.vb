@@ -46,6 +46,15 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub GeneratedCertificate_IsValidFromTheChosenStartDate()
+        Dim controller = CType(FormatterServices.GetUninitializedObject(GetType(CertificateController)), CertificateController)
+        Dim start As Date = Date.Today.AddDays(10)
+        Dim cert As X509Certificate2 = controller.GenerateSelfSignedCertificate(
+            "CN=device.local", {"device.local"}, start, start.AddDays(30), 1024, Secure("secret"), "")
+        Assert.Equal(start, cert.NotBefore)
+    End Sub
+
+    <Fact>
     Public Sub GenerateCertificate_Cancel_GivesTheMainWindowBack()
         Using shell As MainShell = NewShell(FindTestPlugins())
             shell.Show()
