@@ -515,7 +515,7 @@ Public Class MainShell
 
         Try
             'Launch BEST61850
-            Dim regKey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Basler Electric\BEST61850", False)
+            Using regKey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Basler Electric\BEST61850", False)
             If Not regKey Is Nothing Then
                 ' If the "Install Path" value is missing, GetValue returns Nothing and ToString
                 ' throws; the Catch then shows the failure message.
@@ -528,6 +528,7 @@ Public Class MainShell
                     Shell(exaPath, AppWinStyle.NormalFocus)
                 End If
             End If
+            End Using
         Catch ex As Exception
             Success = False
         End Try
@@ -1377,12 +1378,13 @@ Public Class MainShell
                     uiLaunchBEST61850.Visibility = BarItemVisibility.Never
                     'Query the local machine for the BEST61850 application. 
                     'The BEST61850 registry key is added by its installer
-                    Dim regKey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Basler Electric\BEST61850", False)
+                    Using regKey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Basler Electric\BEST61850", False)
                     ' Shown only when both the registry key and the file named by "Install Path"
                     ' exist. The String.Empty default keeps a missing value from throwing.
                     If Not regKey Is Nothing AndAlso File.Exists(regKey.GetValue("Install Path", String.Empty).ToString) Then
                         uiLaunchBEST61850.Visibility = BarItemVisibility.Always
                     End If
+                    End Using
                 Else
                     uiLaunchBEST61850.Visibility = BarItemVisibility.Never
                 End If
