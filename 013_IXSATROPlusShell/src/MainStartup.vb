@@ -192,8 +192,8 @@ Module MainStartup
                 ' confusion when a technical issue has a symptom of logged information missing.
                 ' 
                 If _disableVerboseLogging = True Then
-                    UserSettings.Get.Core.VerboseLoggingEnabled = False
-                    log.Info("Verbose logging disabled.")
+                    UserSettings.Get.Core.VerboseLoggingEnabled = _mainForm.uiToolsEnableVerboseLogging.Checked
+                    log.Info("Verbose logging restored.")
                 End If
 
                 'Log information
@@ -291,7 +291,7 @@ Module MainStartup
         If UserSettings.Get.Core.VerboseLoggingEnabled Then
             TracerX.Logger.Root.BinaryFileTraceLevel = TracerX.TraceLevel.Verbose
             ' Set only when verbose logging is on at startup. After the main window closes,
-            ' StartUp then writes VerboseLoggingEnabled = False.
+            ' StartUp then writes back the Tools menu's verbose logging choice.
             _disableVerboseLogging = True
         End If
         TracerX.Logger.DefaultBinaryFile.Open()
