@@ -219,11 +219,17 @@ Public MustInherit Class AppController
 
         ' Shown modally with this screen's view as owner, so the code below runs only after
         ' the calculator closes.
-        CType(controller.View, Form).ShowDialog(View)
+        Dim calcForm As Form = CType(controller.View, Form)
+        Try
+            calcForm.ShowDialog(View)
 
-        If controller.DialogResult = DialogResult.OK Then
-            _params = controller.Params
-        End If
+            If controller.DialogResult = DialogResult.OK Then
+                _params = controller.Params
+            End If
+        Finally
+            controller.Destroy()
+            calcForm.Dispose()
+        End Try
 
     End Sub
 

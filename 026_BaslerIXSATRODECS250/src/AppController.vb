@@ -159,10 +159,16 @@ Public MustInherit Class AppController
         Dim title As String = MLString.ml_string(4684, "PID Calculator")
         c.Initialize(App, "", title, False, "PidCalcView", "PidCalcController")
 
-        DirectCast(c.View, Form).ShowDialog(View)
-        If c.DialogResult = DialogResult.OK Then
-            _params = c.Params
-        End If
+        Dim calcForm As Form = DirectCast(c.View, Form)
+        Try
+            calcForm.ShowDialog(View)
+            If c.DialogResult = DialogResult.OK Then
+                _params = c.Params
+            End If
+        Finally
+            c.Destroy()
+            calcForm.Dispose()
+        End Try
     End Sub
 
     Protected Overrides Function UseSpecialDisplayUnit(ctl As INumericControl) As Boolean
