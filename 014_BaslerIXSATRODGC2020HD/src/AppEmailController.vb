@@ -54,6 +54,7 @@ Public Class AppEMailController
                     newItem.ID = id
                     newItem.ParentID = parentID
                     newItem.Description = description
+                    newItem.DescriptionID = descriptionID
                     newItem.CCField = ccField
                     newItem.ApplicationField = applicationField
                     newItem.Properties = properties
