@@ -165,7 +165,7 @@ Public Class AppRules : Inherits BaseRules
                     If accessType = ISecurity.AccessType.WriteAccess Then
                         ' The style check, device info read and device info save are chained with
                         ' AndAlso, so each step runs only if the one before it succeeded.
-                        success = CheckStyleNumber(status, False)
+                        success = success AndAlso CheckStyleNumber(status, False)
                         success = success AndAlso App.ServiceManager.ReadDeviceInfo()
                         success = success AndAlso RequestExtraDeviceInfo(FileSetting)
                         success = success AndAlso SaveDeviceInfo(FileSetting)
@@ -176,7 +176,7 @@ Public Class AppRules : Inherits BaseRules
                         ' styleNumber is captured only after the device info has been saved.
                         styleNumber = App.StyleNumber(FileSetting)
                     ElseIf Not isSettingsCompare Then
-                        success = UpdateStyleNumber(FileSetting)
+                        success = success AndAlso UpdateStyleNumber(FileSetting)
                         success = success AndAlso App.ServiceManager.ReadDeviceInfo()
                         success = success AndAlso RequestExtraDeviceInfo(FileSetting)
                         success = success AndAlso SaveDeviceInfo(FileSetting)
@@ -186,7 +186,7 @@ Public Class AppRules : Inherits BaseRules
                         ' In compare mode settingsCollection must be supplied. With the default
                         ' Nothing, the Add below throws, the exception is caught, and success
                         ' becomes False.
-                        success = ReadStyleNumber(styleNumber)
+                        success = success AndAlso ReadStyleNumber(styleNumber)
                         If success Then
                             settingsCollection.Add("StyleNumber.StyleNumber", styleNumber)
                         End If
