@@ -199,9 +199,13 @@ Public Class MeterRunStatisticsController
                 Else
                     _editorIsOpen = True
                     _currentEditor = editController.View
-                    CType(editController.View, Form).ShowDialog(_view)
-                    _currentEditor = Nothing
-                    _editorIsOpen = False
+                    Try
+                        CType(editController.View, Form).ShowDialog(_view)
+                    Finally
+                        _currentEditor = Nothing
+                        _editorIsOpen = False
+                        CType(editController.View, Form).Dispose()
+                    End Try
                 End If
             Catch ex As Exception
                 Log.Error(ex)

@@ -145,10 +145,13 @@ Public Class MeterAnalogNumInputsController
 
             ' ShowDialog blocks until the editor closes, so the open flag stays set for the whole
             ' time the dialog is up.
-            contr.View.ShowDialog(Me.View)
-
-            _currentEditor = Nothing
-            _editorIsOpen = False
+            Try
+                contr.View.ShowDialog(Me.View)
+            Finally
+                _currentEditor = Nothing
+                _editorIsOpen = False
+                contr.View.Dispose()
+            End Try
 
         Catch
             Throw

@@ -63,10 +63,14 @@ Public Class MeterVrmRtdValuesController
             Else
                 _editorIsOpen = True
                 _currentEditor = controller.View
-                controller.View.ShowDialog(View)
-                ' Cleared after the dialog closes, so the next click opens a fresh one.
-                _currentEditor = Nothing
-                _editorIsOpen = False
+                Try
+                    controller.View.ShowDialog(View)
+                Finally
+                    ' Cleared after the dialog closes, so the next click opens a fresh one.
+                    _currentEditor = Nothing
+                    _editorIsOpen = False
+                    controller.View.Dispose()
+                End Try
             End If
         Catch ex As Exception
             Throw

@@ -37,6 +37,7 @@ Public Class MeterRunStatisticsController
     _editorIsOpen = True
     _currentEditor = editor.View
     editor.View.ShowDialog(_view)
+    editor.View.Dispose()
 
     ' ShowDialog is modal, so these are cleared only after the dialog closes.
     _currentEditor = Nothing
@@ -71,9 +72,13 @@ Public Class MeterRunStatisticsController
               End If
               _editorIsOpen = True
               _currentEditor = ComDateEdit
-              ComDateEdit.ShowDialog(_view)
-              _currentEditor = Nothing
-              _editorIsOpen = False
+              Try
+                  ComDateEdit.ShowDialog(_view)
+              Finally
+                  _currentEditor = Nothing
+                  _editorIsOpen = False
+                  ComDateEdit.Dispose()
+              End Try
 
           Catch ex As Exception
               ' Errors are logged, not rethrown, so execution continues to the line that

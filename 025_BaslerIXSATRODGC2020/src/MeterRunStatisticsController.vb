@@ -35,9 +35,13 @@ Public Class MeterRunStatisticsController
         Else
             _editorIsOpen = True
             _currentEditor = editorController.View
-            editorController.View.ShowDialog(Me._view)
-            _currentEditor = Nothing
-            _editorIsOpen = False
+            Try
+                editorController.View.ShowDialog(Me._view)
+            Finally
+                _currentEditor = Nothing
+                _editorIsOpen = False
+                editorController.View.Dispose()
+            End Try
         End If
     End Sub
 
@@ -68,9 +72,13 @@ Public Class MeterRunStatisticsController
             Else
                 _editorIsOpen = True
                 _currentEditor = editor
-                editor.ShowDialog(Me._view)
-                _currentEditor = Nothing
-                _editorIsOpen = False
+                Try
+                    editor.ShowDialog(Me._view)
+                Finally
+                    _currentEditor = Nothing
+                    _editorIsOpen = False
+                    editor.Dispose()
+                End Try
             End If
         Catch ex As Exception
             ' Errors are logged and not rethrown, so the pause state below is still restored.
