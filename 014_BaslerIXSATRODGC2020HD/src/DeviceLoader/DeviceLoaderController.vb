@@ -168,7 +168,7 @@ Namespace DeviceLoader
                 packageNameAndPath = openFileDialog.FileName
                 ' Remembered only for the next dialog from this controller, not written to the MRU
                 ' list here.
-                _initialDirectory = openFileDialog.InitialDirectory
+                _initialDirectory = Path.GetDirectoryName(packageNameAndPath)
             End Using
             Return packageNameAndPath
         End Function
