@@ -9,9 +9,11 @@ Friend Class DeviceLoaderOptions
     Public Property ShowFileNameOnly As Boolean
 
     Private Sub uiClose_Click(sender As Object, e As EventArgs) Handles uiClose.Click
-        ' CInt throws on empty or non-numeric text, so DialogResult stays unset and the dialog
+        ' Empty or non-numeric text leaves DialogResult unset, so the dialog
         ' stays open.
-        WaitTime = CInt(uiWaitForComplete.Text)
+        Dim waitValue As Integer
+        If Not Integer.TryParse(uiWaitForComplete.Text, waitValue) Then Exit Sub
+        WaitTime = waitValue
         ' Index 0 is full path, and the Shown handler must use the same mapping.
         If uiFileNameOptions.SelectedIndex = 0 Then
             ShowFileNameOnly = False
