@@ -135,4 +135,43 @@ Public Class DeviceLoaderTests
         End Using
     End Sub
 
+    ''' <summary>A unit given a settings file keeps it when its name is edited.</summary>
+    <Fact>
+    Public Sub EditUnit_KeepsItsSettingsFile()
+        Dim settingsFile As String = Path.Combine(Path.GetTempPath(), "loader-unit.bstx")
+        File.WriteAllText(settingsFile, "")
+        Dim kept As String = Nothing
+        Using layout As New ProgramLayout(), closer As New DialogCloser()
+            Dim startup As Startup = Nothing
+            Dim domain As Domain = OpenNew(startup)
+            Try
+                closer.Handle("AddDeviceDialog", Sub(f)
+                                                     Find(Of TextBox)(f, "uiDevice").Text = "Unit 1"
+                                                     Find(Of Control)(f, "uiAddress").Text = "127.0.0.1"
+                                                     f.BeginInvoke(New Action(Sub() Click(Find(Of Button)(f, "uiOK"))))
+                                                 End Sub)
+                closer.Handle("DeviceLoaderView", Sub(f)
+                                                      f.BeginInvoke(New Action(
+                                                        Sub()
+                                                            Click(Find(Of Button)(f, "uiAdd"))
+                                                            Dim list = Find(Of DevExpress.XtraTreeList.TreeList)(f, "uiDeviceList")
+                                                            list.FocusedNode = Nothing
+                                                            list.FocusedNode = list.Nodes(0)
+                                                            ' The settings file cell's button: the file picked in the open dialog.
+                                                            closer.FileName = settingsFile
+                                                            f.GetType().GetMethod("SettingsFilenameEdit1_ButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, Nothing})
+                                                            Click(Find(Of Button)(f, "uiEdit"))
+                                                            kept = CStr(list.Nodes(0).GetValue(list.Columns("SettingsFileNameAndPath")))
+                                                            Click(Find(Of Button)(f, "uiClose"))
+                                                        End Sub))
+                                                  End Sub)
+                domain.TestMethods.Single(Function(t) t.Name = "Device Firmware Loader").Test.Invoke(Nothing, Nothing)
+            Finally
+                domain.MainView.Close()
+                File.Delete(settingsFile)
+            End Try
+        End Using
+        Assert.Equal(settingsFile, kept)
+    End Sub
+
 End Class

@@ -272,6 +272,7 @@ Friend Class DeviceLoaderView
                     ' that Update keeps the same identity and check state.
                     apdlg.Device.Guid = _selectedDevice.Guid
                     apdlg.Device.Selected = _selectedDevice.Selected
+                    apdlg.Device.SettingsFileName = _selectedDevice.SettingsFileNameAndPath
                     _controller.Devices.Update(apdlg.Device)
                     InitializeTreeList()
                 End If
