@@ -400,7 +400,7 @@ Partial Public Class Domain
                                 returnValue = True
                         End Select
                     Else
-                        returnValue = True
+                        returnValue = False
                     End If
             End Select
 
