@@ -163,9 +163,11 @@ Public Class AnalogInputsController : Inherits AppController
             Case AnalogInputMode.Voltage
                 SetEnabledAllControls(_allControls, True)
                 SetEnabled(_currentControls, False)
+                CheckBreakerConfiguration()
             Case AnalogInputMode.Current
                 SetEnabledAllControls(_allControls, True)
                 SetEnabled(_voltageControls, False)
+                CheckBreakerConfiguration()
         End Select
 
     End Sub
