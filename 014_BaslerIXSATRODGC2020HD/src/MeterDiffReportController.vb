@@ -416,7 +416,7 @@ Public Class MeterDiffReportController
     ' The zero test runs on the F3 text, not the raw value. So 0.0004 formats as "0.000" and
     ' prints "0.000 @ 0.0" whatever angle the device reported.
     If dataAng.Valid Then
-      If Not IsMagZero(samag) Then
+      If Not dataMag.Valid OrElse Not IsMagZero(samag) Then
         saang = (CDbl(dataAng.Value)).ToString("F1")
       Else
         saang = "0.0"
@@ -439,7 +439,7 @@ Public Class MeterDiffReportController
     End If
 
     If dataAng.Valid Then
-      If Not IsMagZero(samag) Then
+      If Not dataMag.Valid OrElse Not IsMagZero(samag) Then
         saang = (CDbl(dataAng.Value)).ToString("F1")
       Else
         saang = "0.0"
