@@ -90,12 +90,14 @@ Public Class MeterRunStatisticsEditorController
         MyBase.Initialize(app, viewNameSuffix, viewText)
 
         Dim date0 As DateTime
-        ' The parse uses en-US so the result does not depend on the PC's culture. The result is
-        ' not checked, so on failure date0 keeps DateTime.MinValue and the picker receives that.
-        DateTime.TryParseExact(_runStats.CommissionDate, _plugin.DeviceDateFormat(SettingsCollection.SettingCollectionTypeEnum.DeviceValues), _
+        ' The parse uses en-US so the result does not depend on the PC's culture. On failure the
+        ' picker keeps its own default value.
+        Dim dateParsed As Boolean = DateTime.TryParseExact(_runStats.CommissionDate, _plugin.DeviceDateFormat(SettingsCollection.SettingCollectionTypeEnum.DeviceValues), _
                                New CultureInfo("en-US"), DateTimeStyles.None, date0)
         _view = Me.View
-        _view.uiComDate.Value = date0
+        If dateParsed Then
+            _view.uiComDate.Value = date0
+        End If
 
         _view.uiComDate.CustomFormat = _plugin.DeviceDateFormat(SettingsCollection.SettingCollectionTypeEnum.DeviceValues)
 
@@ -154,7 +156,7 @@ Public Class MeterRunStatisticsEditorController
                 Dim settingNames As New ArrayList
                 ' Hours and minutes are sent as total minutes, e.g. 12 h 30 min gives 750. 1000000
                 ' h gives 60,000,000, which still fits in an Integer. Non-numeric text makes CInt
-                ' throw, and the Catch below only logs it.
+                ' throw, and the Catch below logs it and reports the failure.
                 Dim totalEngineMins As Integer = CInt(_view.uiTotalTimeHr.Text) * 60 + CInt(_view.uiTotalTimeMin.Text)
                 Dim loadedRunMins As Integer = CInt(_view.uiLoadedTimeHr.Text) * 60 + CInt(_view.uiLoadedTimeMin.Text)
                 Dim unloadedRunMins As Integer = CInt(_view.uiUnloadedTimeHr.Text) * 60 + CInt(_view.uiUnloadedTimeMin.Text)
@@ -166,7 +168,7 @@ Public Class MeterRunStatisticsEditorController
                 settingValues.Add(_view.uiComDate.Value.Day)
                 settingValues.Add(CInt(_view.uiNumberOfStarts.Text).ToString)
                 ' The kWh entry is multiplied by 1000 before sending, e.g. 12 becomes 12000.
-                settingValues.Add((CSng(_view.uiTotalKwh.Text) * 1000).ToString)
+                settingValues.Add((CDbl(_view.uiTotalKwh.Text) * 1000).ToString)
                 settingValues.Add(totalEngineMins.ToString)
                 settingValues.Add(loadedRunMins.ToString)
                 settingValues.Add(unloadedRunMins.ToString)
@@ -210,6 +212,8 @@ Public Class MeterRunStatisticsEditorController
             End If
         Catch ex As Exception
             Log.Error(ex)
+            MessageBox.Show(_view, MLString.ml_string(1202, "An error occur while trying to upload settings"),
+                MLString.ml_string(1203, "Upload Failed"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             ' The view is re-enabled on every path, including a failed upload or a lost
             ' connection.
