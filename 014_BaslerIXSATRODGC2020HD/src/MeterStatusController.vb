@@ -83,7 +83,7 @@ Public Class MeterStatusController
 		ElseIf ctl.Name.StartsWith("BkrStatTie") Then
 			printable = Plugin.TieBreakerConfigured(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.DeviceCollectionType)
 		ElseIf ctl.Name.StartsWith("Vrm") Then
-			printable = Plugin.TieBreakerConfigured(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.DeviceCollectionType)
+			printable = Not Plugin.TieBreakerConfigured(DataLibrary.SettingsCollection.SettingCollectionTypeEnum.DeviceCollectionType)
 		End If
 
 		'	report the control name and printable state
