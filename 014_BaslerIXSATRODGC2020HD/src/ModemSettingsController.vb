@@ -89,6 +89,7 @@ Public Class ModemSettingsController : Inherits AppController
                     dialOutItem.ID = ID
                     dialOutItem.ParentID = ParentID
                     dialOutItem.Description = description
+                    dialOutItem.DescriptionID = descriptionID
                     dialOutItem.CCField = CC
                     dialOutItem.ApplicationField = application
                     dialOutItem.Properties = properties
