@@ -78,6 +78,8 @@ Public Class PhaseDiffLineCalulator
 
     Private Sub SetType()
 
+        _gphDefines.Clear()
+
         ' A setting counts only when strictly positive; zero or negative leaves that line out.
         If Me.MinRestraintPU_Iop > 0 Then
             _gphDefines.Add(GraphDefines.MRP)
@@ -239,7 +241,7 @@ Public Class PhaseDiffLineCalulator
             Me.RestraintedTripPts.Add(New PointPair(Me.MaxX, y3_mrp))
 
             ' reset
-            y3_mrp = Me.MaxX * Me.RestraintSlope1 / 100
+            y3_mrp = Math.Max(y3_mrp, Me.MaxX * Me.RestraintSlope1 / 100)
         End If
 
         ' plot alarm line.
