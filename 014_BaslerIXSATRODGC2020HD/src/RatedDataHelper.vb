@@ -503,6 +503,7 @@ Public Class RatedDataHelper
                             passedFilters = (From filterValue In item.FilterRight.Split(","c) Where filterValue = value2 Select filterValue).ToArray.Length > 0
                         Case Else '  no action needed.
                     End Select
+                    If Not passedFilters Then Exit For
                 Next
                 'exit if we did not pass the filters.
                 If passedFilters Then
