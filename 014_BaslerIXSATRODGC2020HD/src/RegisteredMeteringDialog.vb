@@ -72,6 +72,9 @@ Public Class RegisteredMeteringDialog
             args.Cancel = False
             If keys.Count > 0 Then
                 SendKeysToDevice(settings, keys, args, "Registering global keys")
+                If args.Cancel Then
+                    System.Windows.Forms.MessageBox.Show(Me, "Registering global keys failed.", Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                End If
             End If
         End If
     End Sub
