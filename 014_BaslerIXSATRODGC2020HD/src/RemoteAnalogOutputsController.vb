@@ -100,9 +100,9 @@ Public Class RemoteAnalogOutputsController
         Dim _screenObject As ScreenObjectCollection.ScreenObjectItem = App.GetScreenObject(View.Name, _
                                                                     _parameterControl, _
                                                                     View.ViewNameSuffix)
-        ' This is a substring test on a comma-prefixed value. A selection of 1 also counts as
-        ' present when the data contains ",12".
-        If _screenObject.RawComboDeviceData.Contains(String.Format(",{0}", _parameterValue)) = False Then
+        ' This is a whole-value test on the comma-joined values, so a selection of 1 does not
+        ' count as present when the data contains only 12.
+        If Array.IndexOf(_screenObject.RawComboDeviceData.Split(","c), _parameterValue) < 0 Then
             ' Current selection is not in the list of available analog selections
             ' Force the selection to Volts/Module 1 and send a change to the device.
             Dim _control As Control = Nothing
