@@ -174,7 +174,7 @@ Public Class SystemSettingsController
                     showMessage = True
                 End If
 
-                If showMessage AndAlso Not New BreakerConfigurationHelper(App).UpdateDependentControls(View, BreakerConfigurationHelper.ChangeDirection.ToTieBreaker) Then
+                If showMessage AndAlso Not New BreakerConfigurationHelper(App).UpdateDependentControls(View, If(newBreakerConfig.Equals(IDGC2020HD.SystemBreakerConfigurationModes.TieBreakerControl), BreakerConfigurationHelper.ChangeDirection.ToTieBreaker, BreakerConfigurationHelper.ChangeDirection.FromTieBreaker)) Then
                     e.Cancel = True 'abort save
                     ' Reloads the controls so the combo shows the stored value again.
                     UpdateAllControls()
