@@ -222,8 +222,8 @@ Public Class TakeoverController
 
         'Create array
         Dim pointCount As Integer = 100
-        Dim xPu(pointCount) As Double
-        Dim DataX(pointCount) As Double
+        Dim xPu(pointCount - 1) As Double
+        Dim DataX(pointCount - 1) As Double
 
         Select Case resetMethod
             Case ResetType.Inverse
