@@ -509,9 +509,8 @@ Public Class UELCustomCurveController
                 GraphError = GraphError And (Not ErrorType.Order)
 
                 For index As Integer = 1 To _curveView.CurveDataTable.Rows.Count - 1
-                    ' CInt rounds, so X values that round to the same whole number count as in
-                    ' order. For example, 10.2 after 10.4 passes.
-                    If CInt(_curveInfo.Table.Rows(index).Item(.XColName)) < CInt(_curveInfo.Table.Rows(index - 1).Item(.XColName)) Then
+                    ' X values are compared as entered, so 10.2 after 10.4 is out of order.
+                    If CDbl(_curveInfo.Table.Rows(index).Item(.XColName)) < CDbl(_curveInfo.Table.Rows(index - 1).Item(.XColName)) Then
                         GraphError = ErrorType.Order Or GraphError
                         Exit For
                     End If
@@ -519,9 +518,9 @@ Public Class UELCustomCurveController
 
                 _curveInfo.SavePoint(thisrow, x, y)
             Else
-                ' Non-numeric text replaces all flags with Range, which drops any order flag,
-                ' and the point is not stored.
-                GraphError = ErrorType.Range
+                ' Non-numeric text adds the Range flag, keeping any order flag, and the point
+                ' is not stored.
+                GraphError = GraphError Or ErrorType.Range
             End If
 
             If GraphError = ErrorType.None Then
@@ -621,9 +620,16 @@ Public Class UELCustomCurveController
 
             Dim fields() As String
             For Idx As Integer = 0 To pasteRows.Length - 1
+                If pasteRows(Idx).Split(vbTab.ToCharArray).Length < 3 Then
+                    _curveInfo.ChangeMsgLbl.Invoke(MLString.ml_string(18297, "Incorrect format of data to paste"), True)
+                    Return False
+                End If
+            Next
+
+            For Idx As Integer = 0 To pasteRows.Length - 1
                 ' Column 0 is the point number and is skipped, and columns 1 and 2 are kW and
-                ' kvar. A row with fewer than three fields throws after the earlier rows have
-                ' already been overwritten.
+                ' kvar. Rows with fewer than three fields are rejected above, before any row
+                ' is written.
                 fields = pasteRows(Idx).Split(vbTab.ToCharArray) ' White space is denoted by vbTab
                 _curveInfo.Table.Rows(Idx).Item(_curveInfo.XColName) = fields(1)
                 _curveInfo.Table.Rows(Idx).Item(_curveInfo.YColName) = fields(2)
