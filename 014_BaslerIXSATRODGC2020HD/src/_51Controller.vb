@@ -704,9 +704,9 @@ Public Class _51Controller
     Private Sub UpdatePCurveConstants()
         Dim curve As TimeCurve.DefaultCurve = _defaultCurvesList("P")
 
-        ' The single-phase constants are used only when the single-phase pickup radio button
-        ' is checked. Empty or non-numeric text throws, and DrawCurve's handler logs it.
-        If _view.uiDisplayPickup1P.Checked Then
+        ' The single-phase constants are used only when the single-phase pickup or reset
+        ' display is selected. Empty or non-numeric text throws, and DrawCurve's handler logs it.
+        If PhaseMode = PhaseType.SinglePhase Then
             curve.a = Convert.ToDouble(_view.uiAConstant1P.Text)
             curve.b = Convert.ToDouble(_view.uiBConstant1P.Text)
             curve.c = Convert.ToDouble(_view.uiCConstant1P.Text)
