@@ -130,6 +130,8 @@ Public Class MainForm
         uiNewSettingsFile.Tag = newfile
         If uiNewSettingsFile.Text.Contains("...") Then
             ToolTip.SetToolTip(uiNewSettingsFile, newfile)
+        Else
+            ToolTip.SetToolTip(uiNewSettingsFile, "")
         End If
 
     End Sub
