@@ -1215,6 +1215,12 @@ Partial Public Class AnalysisViewController
             _scrollTimer = Nothing
         End If
 
+        If Not _graphPoints Is Nothing Then
+            ' Stop the collector thread and detach its events before the view goes away.
+            _graphPoints.Abort = True
+            _graphPoints = Nothing
+        End If
+
         MyBase.Destroy()
     End Sub
 
