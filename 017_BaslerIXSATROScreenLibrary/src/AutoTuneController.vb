@@ -339,7 +339,7 @@ Public Class AutoTuneController
                 End If
                 Me._currentState = AutoTuneSubState.None
             Case AutoTuneSubState.SWARM
-                ' DoSwarm checks for Termination before each iteration.
+                ' DoSwarm stops at its next iteration once the state is no longer SWARM.
                 Me._currentState = AutoTuneSubState.Termination
         End Select
         StopAutoTuneGUI()
@@ -444,7 +444,7 @@ Public Class AutoTuneController
         If Not Me.SaveSettingValueToDevice("SelfTuneMode", CType(AutoTune_SelfTuneMode.FindSystemLoopGain, Integer).ToString("d"), True, True) Then
             Return AutoTune_Result.NoLoopGainMode
         Else
-            Do While resultData Is Nothing
+            Do
                 resultData = Me._app.ReadDataFromDevice(dataKeys, String.Empty)
                 ' Modes are compared as decimal strings, the same format used when writing them.
                 If StrComp(resultData(0).Value, waitFor) = 0 Then
@@ -720,8 +720,8 @@ Public Class AutoTuneController
         ZGphUtils.RemoveCurve(GetGraph_TC2, _DEFAULTCURVENAME)
 
         'now plot the data again so that the data set is all in the same curve for accurate processing
-        ZGphUtils.Line.AddPoints(GetGraph_TC1, _vtGraphPoints.GetRange(_stepModeStartIndex, _vtGraphPoints.Count - _stepModeStartIndex - 1), _DEFAULTCURVENAME, 0)
-        ZGphUtils.Line.AddPoints(GetGraph_TC2, _vrGraphPoints.GetRange(_stepModeStartIndex, _vrGraphPoints.Count - _stepModeStartIndex - 1), _DEFAULTCURVENAME, 0)
+        ZGphUtils.Line.AddPoints(GetGraph_TC1, _vtGraphPoints.GetRange(_stepModeStartIndex, _vtGraphPoints.Count - _stepModeStartIndex), _DEFAULTCURVENAME, 0)
+        ZGphUtils.Line.AddPoints(GetGraph_TC2, _vrGraphPoints.GetRange(_stepModeStartIndex, _vrGraphPoints.Count - _stepModeStartIndex), _DEFAULTCURVENAME, 0)
     End Sub
 
 #Region "TC Calculation on SWARM"
@@ -783,10 +783,10 @@ Public Class AutoTuneController
             'call swarm analysis for teTime to find Best TE for each swarm member.
             Dim iResult As AutoTuneSwarmAnalysis.AnalysisResults
             ' The bound is inclusive, so 300 configured iterations mean 301 calls to Analyze.
-            ' Termination is checked before each call, so a stop request takes effect between
+            ' The state is checked before each call, so a stop request takes effect between
             ' iterations.
             For i As Integer = 0 To _swarmiterations
-                If _currentState = AutoTuneSubState.Termination Then
+                If _currentState <> AutoTuneSubState.SWARM Then
                     iResult = AutoTuneSwarmAnalysis.AnalysisResults.Aborted
 
                     Exit For
@@ -813,6 +813,8 @@ Public Class AutoTuneController
 
         Catch ex As Exception
             Log.Error(ex)
+            ' A view already closed has nothing left to re-enable.
+            If Not _view.IsDisposed Then StopAutoTuneGUI()
         End Try
 
     End Sub
@@ -1257,8 +1259,8 @@ Public Class AutoTuneController
         Basler.Utilities.ZGphUtilsRptIO.Export(GetImportExportGraphs, "")
     End Sub
     Private Sub Print() Handles _view.Print
-        Dim gphs As List(Of ZedGraph.ZedGraphControl) = GetImportExportGraphs()
-        Basler.Utilities.ZGphUtilsRptIO.GenerateReport(String.Format(ml_string(8212, "Auto Tune Graphs"), GetPrintGraphs), gphs, False)
+        Dim gphs As List(Of ZedGraph.ZedGraphControl) = GetPrintGraphs()
+        Basler.Utilities.ZGphUtilsRptIO.GenerateReport(ml_string(8212, "Auto Tune Graphs"), gphs, False)
     End Sub
     Private Function GetImportExportGraphs() As List(Of ZedGraph.ZedGraphControl)
         Return New List(Of ZedGraph.ZedGraphControl) From
