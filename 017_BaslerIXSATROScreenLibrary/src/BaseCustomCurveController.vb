@@ -332,11 +332,11 @@ Public MustInherit Class BaseCustomCurveController
         ' Disabled while the curve is being sent so it cannot be started a second time.
         _curveView.SaveCurveButton.Enabled = False
         Try
-            ' Subclasses convert display units to device units here before sending, and back after it; the base
-            ' implementation leaves the points unchanged.
-            ConvertToBaseUnits(_curveInfo.PointPairList)
-            success = _customCurveApp.SendAndSaveCurve(TableType, TableNumber, _curveInfo.PointPairList, AddressOf SaveAndSendDataToDevice, MAX_NUM_POINTS, "0")
-            ConvertToSystemUnits(_curveInfo.PointPairList)
+            ' Subclasses convert display units to device units here before sending, on a copy, so the displayed
+            ' points stay in display units; the base implementation leaves the points unchanged.
+            Dim sendPoints As New PointPairList(_curveInfo.PointPairList)
+            ConvertToBaseUnits(sendPoints)
+            success = _customCurveApp.SendAndSaveCurve(TableType, TableNumber, sendPoints, AddressOf SaveAndSendDataToDevice, MAX_NUM_POINTS, "0")
             If success Then
                 ' DataDirty is cleared only on a successful send, so a failed save or an exception
                 ' leaves the changes marked unsaved.
@@ -346,7 +346,7 @@ Public MustInherit Class BaseCustomCurveController
         Catch ex As Exception
             Log.Error(ex)
         Finally
-            _curveView.SaveCurveButton.Enabled = True
+            SetSaveState()
         End Try
     End Sub
 
