@@ -108,6 +108,7 @@ Public Class BaseSOEConfigController
                     myItem.ID = ID
                     myItem.ParentID = parentID
                     myItem.Description = description
+                    myItem.DescriptionID = descriptionID
                     myItem.CCField = ccField
                     myItem.ApplicationField = appField
                     myItem.Properties = properties
