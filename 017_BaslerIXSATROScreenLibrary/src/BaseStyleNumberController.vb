@@ -510,7 +510,7 @@ Public MustInherit Class BaseStyleNumberController
                 combo.Description = stylePart.OptionName
                 If item IsNot Nothing Then
                     ' The current style option is valid and exists as a visible item in the combo box, so let the user change it
-                    Dim index As Integer = stylePart.Options.IndexOf(item)
+                    Dim index As Integer = Array.IndexOf(visibleStyleOptions, item)
                     combo.SelectedIndex = index
                     combo.OldState = index
                     combo.ContainsHiddenStyleOption = False

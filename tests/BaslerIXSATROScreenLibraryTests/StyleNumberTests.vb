@@ -94,4 +94,29 @@ Public Class StyleNumberTests
         domain.MainDatabaseFileHandler.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub AChoiceOutsideTheDevicesCcDoesNotShiftTheSelection()
+        ' "None" is not offered to this device, so the Comm part offers only "M".
+        Using cn As New SqlCeConnection(String.Format("Data Source={0}", _database))
+            cn.Open()
+            Using cmd As New SqlCeCommand("UPDATE ListMapping SET CCField = '90-99' WHERE Name = 'StyleNumber.Comm' AND Abbreviation = 'N'", cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim domain As New ScreenDomain(_database)
+        domain.SaveSetting("StyleNumber.Comm", "1")
+        Dim controller As New StyleController()
+        Using view As New StyleNumber()
+            controller.Initialize(domain, "NA", "Style Number", False, view, "StyleController")
+            view.Show()
+            Application.DoEvents()
+
+            Dim commCombo = Combo(view, "Comm_1")
+            Assert.Equal(New String() {"M"}, commCombo.Items.Cast(Of Object)().Select(Function(i) CStr(i)).ToArray())
+            Assert.Equal("M", commCombo.Text)
+            view.Close()
+        End Using
+        domain.MainDatabaseFileHandler.Dispose()
+    End Sub
+
 End Class
