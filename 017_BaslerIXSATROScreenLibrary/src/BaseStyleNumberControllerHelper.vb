@@ -279,7 +279,7 @@ Public MustInherit Class BaseStyleNumberControllerHelper
             For Each identfierName In allIdentifiers
                 If Not vctrl.TopCbo.Items.Contains(identfierName) Then
                     Dim frm = FindByOptionNameIdentifierName(optionName, identfierName)
-                    If frm IsNot Nothing Then vctrl.InfoPanelItems(frm.OptionIdentifierID).Visible = False
+                    If frm IsNot Nothing Then BaseShowIdentifier(frm.OptionIdentifierID, False)
                 End If
             Next
         End If
