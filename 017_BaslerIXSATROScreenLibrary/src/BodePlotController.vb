@@ -90,7 +90,7 @@ Friend Class BodePlotController
   End Sub
 
   Public Sub PlotData(Optional ByVal autoscaleYAxis As Boolean = False)
-    ' Any failure below is swallowed, leaving the graphs cleared or only partly drawn.
+    ' Any failure below is logged; the graphs may be left cleared or only partly drawn.
     Try
       ZGphUtils.ClearAll(_view.uiMagnitudeGraph)
       ZGphUtils.ClearAll(_view.uiPhaseGraph)
@@ -126,7 +126,8 @@ Friend Class BodePlotController
       ZGphUtils.OffsetYZeroAxis(_view.uiPhaseGraph, 0.001F)
 
     Catch ex As Exception
-      'chart setup prob 
+      'chart setup prob (logged, not shown: this runs on every 250 ms refresh tick)
+      Basler.TracerX.Logger.GetLogger("Basler.IXSATRO.ScreenLibrary.BodePlotController").Error(ex)
     End Try
   End Sub
 #End Region
