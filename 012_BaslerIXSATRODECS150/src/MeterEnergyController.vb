@@ -33,6 +33,7 @@ Public Class MeterEnergyController
         Dim energyEditController As New MeterEnergyEditorController()
         energyEditController.Initialize(App, "", "Meter Energy Editor", False, "MeterEnergyEditor", "MeterEnergyEditorController")
         energyEditController.View.ShowDialog(View)
+        energyEditController.View.Dispose()
     End Sub
 
 

@@ -78,6 +78,7 @@ Public Class MeterEnergyController
         ' The suffix ("Gen", "Bus1" or "Bus2") tells the editor which source it edits.
         c.Initialize(App, viewNameSuffix, caption, False, "MeterEnergyEditor", "MeterEnergyEditorController")
         CType(CType(c, BaseController).View, Form).ShowDialog(CType(Me.View, IWin32Window))
+        CType(CType(c, BaseController).View, Form).Dispose()
     End Sub
 
     ''' <summary> Set the titles for the generator, bus1, and bus2 group boxes in this screen </summary>

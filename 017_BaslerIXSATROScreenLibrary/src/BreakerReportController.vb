@@ -26,6 +26,7 @@ Public Class BreakerReportController
         ' Shown modal and owned by this view, so the handler waits here until the editor
         ' closes.
         controller.View.ShowDialog(View)
+        controller.View.Dispose()
     End Sub
 End Class
 

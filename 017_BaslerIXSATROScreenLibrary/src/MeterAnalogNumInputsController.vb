@@ -46,6 +46,7 @@ Public Class MeterAnalogNumInputsController
             controller.View.ShowDialog(View)
             Me._currentEditor = Nothing
             Me._editorIsOpen = False
+            controller.View.Dispose()
         End If
     End Sub
 
