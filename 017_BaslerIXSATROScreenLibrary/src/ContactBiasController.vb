@@ -78,9 +78,9 @@ Public Class ContactBiasController
 
             Dim index As Int32 = GetSelectedIndex("ContactType")
 
-            ' Pulse settings apply only to Continuous contacts. The comparison assumes the
+            ' Pulse settings apply only to Proportional contacts. The comparison assumes the
             ' combo lists Continuous first.
-            SetEnabled(pulseControls, index = ContactType.Continuous)
+            SetEnabled(pulseControls, index = ContactType.Proportional)
         End If
     End Sub
 
