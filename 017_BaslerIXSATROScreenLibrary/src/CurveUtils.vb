@@ -1439,10 +1439,11 @@ Partial Public NotInheritable Class CurveUtils
 		ElseIf curvePt.X = modifiedX Then
 			'The modified X is the same as the X of the item
 			adjustmentMade = True
-			' Two points may not share an X. The curve point is pushed to modifiedX +
-			' adjustmentValue, for example X 4 with ValueInc 0.1 becomes 4.1.
+			' Two points may not share an X. The curve point is pushed adjustmentValue past
+			' modifiedX on the side its index requires, for example a later point at X 4 with
+			' ValueInc 0.1 becomes 4.1 and an earlier one 3.9.
 			adjustedPt = GetAdjustedPoint( _
-			 modifiedX + adjustmentValue, allowYValuesToIncreaseAndDecrease,
+			 If(curvePtPointNumber < modifiedPointNumber, modifiedX - adjustmentValue, modifiedX + adjustmentValue), allowYValuesToIncreaseAndDecrease,
 			 modifiedY, curvePtPointNumber, modifiedPointNumber, _
 			 curvePt, adjustmentValueY, isSlopePositive, _
 			 adjustmentMade)
@@ -1458,10 +1459,10 @@ Partial Public NotInheritable Class CurveUtils
 			'The value needs to be adjusted to open up an X value
 			'for the modified point
 			adjustmentMade = True
-			' When the X order disagrees with the index order, the curve point is also moved
-			' to modifiedX + adjustmentValue, whichever side of the modified point it is on.
+			' When the X order disagrees with the index order, the curve point is moved
+			' adjustmentValue past modifiedX on the side that its index requires.
 			adjustedPt = GetAdjustedPoint( _
-			 modifiedX + adjustmentValue, allowYValuesToIncreaseAndDecrease,
+			 If(curvePtPointNumber < modifiedPointNumber, modifiedX - adjustmentValue, modifiedX + adjustmentValue), allowYValuesToIncreaseAndDecrease,
 			 modifiedY, curvePtPointNumber, modifiedPointNumber, _
 			 curvePt, adjustmentValueY, isSlopePositive, _
 			 adjustmentMade)
@@ -1499,13 +1500,12 @@ Partial Public NotInheritable Class CurveUtils
 			Return adjustedPt
 		End If
 
-		' With equal Y values the curve point is pushed by adjustmentValue in the slope's
-		' direction, up for positive and down for negative, whichever side of the modified
-		' point it lies on.
+		' With equal Y values the curve point is pushed by adjustmentValue to the side that
+		' the slope requires for its position relative to the modified point.
 		If curvePt.Y = modifiedY Then
 			'The Y values are the same
 			adjustmentMade = True
-			If isSlopePositive Then
+			If isSlopePositive Xor curvePtPointNumber < modifiedPointNumber Then
 				adjustedPt = New PointPair(x, _
 				 modifiedY + adjustmentValue)
 			Else

@@ -165,4 +165,18 @@ Public Class CurveUtilsTests
         Assert.Contains(Math.Sqrt(2).ToString("0.0") & "," & Math.Sqrt(200).ToString("0.0"), points)
     End Sub
 
+    <Fact>
+    Public Sub AnEarlierPointMakesWayToTheLeftOfAndBelowTheEditedPoint()
+        ' Point 1 at (2, 20) before the edited point 2 on a rising curve.
+        Dim pt As PointPair = Nothing
+        ' Point 2 moved to X 1.5: point 1 goes just left of it, not to its right.
+        Assert.True(CurveUtils.AdjustPoint(1.5, 35, 2, New PointPair(2, 20), 1, True, 0.1, pt, False))
+        Assert.Equal(1.4, pt.X, 6)
+        Assert.Equal(20.0, pt.Y, 6)
+        ' Point 2 moved to Y 20: point 1 goes just below it, not above.
+        Assert.True(CurveUtils.AdjustPoint(2.5, 20, 2, New PointPair(2, 20), 1, True, 0.1, pt, False))
+        Assert.Equal(2.0, pt.X, 6)
+        Assert.Equal(19.9, pt.Y, 6)
+    End Sub
+
 End Class
