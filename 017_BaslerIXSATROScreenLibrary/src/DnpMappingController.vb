@@ -223,7 +223,7 @@ Public MustInherit Class DnpMappingController
         ' Remove items from the source list that are current in the destination list
 
         Dim newSourceItems As New List(Of DnpItem)
-        ' Removal works on a copy so _sourceItems keeps its positions while it is indexed by
+        ' Removal works on a copy so _sourceItems keeps its entries while it is searched by
         ' destination ID below.
         newSourceItems.AddRange(_sourceItems)
 
@@ -239,7 +239,7 @@ Public MustInherit Class DnpMappingController
 
             Else
 
-                Dim sourceDnpItem As DnpItem = _sourceItems(destnDnpItem.ID)
+                Dim sourceDnpItem As DnpItem = _sourceItems.Find(Function(s) s.ID = destnDnpItem.ID)
                 newSourceItems.Remove(sourceDnpItem)
 
             End If

@@ -47,7 +47,12 @@ Public Class DnpMappingTests
     Private Class BinaryMappingController
         Inherits DnpMappingController
 
-        Private ReadOnly _points As List(Of DnpItem) = Enumerable.Range(0, 4).Select(Function(i) New DnpItem(i, "BI" & i, "Point " & i, "0+")).ToList()
+        Private ReadOnly _points As List(Of DnpItem)
+
+        ''' <summary>Point 1 gets the given CC expression.</summary>
+        Public Sub New(Optional ByVal point1CC As String = "0+")
+            _points = Enumerable.Range(0, 4).Select(Function(i) New DnpItem(i, "BI" & i, "Point " & i, If(i = 1, point1CC, "0+"))).ToList()
+        End Sub
 
         Protected Overrides Sub Initialize()
         End Sub
@@ -122,6 +127,24 @@ Public Class DnpMappingTests
             view.Close()
         End Using
         ' The screen read a temporary copy of the database.
+        domain.MainDatabaseFileHandler.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub APointHiddenByTheCcLeavesOnlyTheUnmappedPointsInTheSource()
+        Dim domain As New DnpDomain(_database)
+        ' Point 1 is not in this device's CC, so the source list holds points 0, 2 and 3.
+        Dim controller As New BinaryMappingController("90-99")
+        Using view As New MappingView()
+            controller.Initialize(domain, "NA", "DNP Binary Mapping", False, view, "BinaryMappingController")
+            view.Show()
+            Application.DoEvents()
+
+            ' Points 2 and 0 are mapped, so only point 3 is left to map.
+            Assert.Equal(New String() {"Point 3"}, Column(view.uiSourceList, 1))
+            controller.IsDirty = False
+            view.Close()
+        End Using
         domain.MainDatabaseFileHandler.Dispose()
     End Sub
 
