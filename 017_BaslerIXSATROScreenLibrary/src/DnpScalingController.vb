@@ -33,8 +33,7 @@ Public MustInherit Class DnpScalingController
     ''' </summary>
     Private _selectedItemValue As String = String.Empty
     ''' <summary>
-    ''' Holds the selected item's ID, which is reused as a row index to restore the selection after
-    ''' a reload.
+    ''' Holds the selected item's row index, used to restore the selection after a reload.
     ''' </summary>
     Private _selectedItemIndex As Integer
 
@@ -322,12 +321,12 @@ Public MustInherit Class DnpScalingController
 
     Private Sub SetupSelectedItemControls(ByVal selectedAnalogItem As AnalogItem)
         Dim ctlNTBL As NumericTextBoxAndLabel = _view.uiScaleFactor
-        ' Indexes _sourceItems by ID, so IDs must equal list positions.
-        ctlNTBL.Text = GetFormatedValue(_sourceItems(selectedAnalogItem.ID).Scale)
+        ' The selected item is the same object held in _sourceItems.
+        ctlNTBL.Text = GetFormatedValue(selectedAnalogItem.Scale)
         _selectedItemValue = ctlNTBL.Text
-        _selectedItemIndex = selectedAnalogItem.ID
+        _selectedItemIndex = _sourceItems.IndexOf(selectedAnalogItem)
 
-        _view.uiSelectedScaleFactor.Text = GetFormatedDescription(_selectedItemIndex)
+        _view.uiSelectedScaleFactor.Text = GetFormatedDescription(selectedAnalogItem.ID)
 
         ResizeAndLayoutScreen()
     End Sub
@@ -368,7 +367,7 @@ Public MustInherit Class DnpScalingController
 
     Private Function GetFormatedDescription(ByVal id As Integer) As String
         Dim description As String = String.Empty
-        Dim item As AnalogItem = _sourceItems(id)
+        Dim item As AnalogItem = (From itm In _sourceItems Where itm.ID = id).First
         Dim matchedUnit As Unit = (From unt In App.Dac.ScreenObjects.Units Where unt.Name = item.Unit).FirstOrDefault
         ' Without a matching unit abbreviation only the description is shown; otherwise it reads
         ' "Description (Abbreviation)".
