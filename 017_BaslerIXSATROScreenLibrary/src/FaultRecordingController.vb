@@ -266,6 +266,11 @@ Public Class FaultRecordingController
   End Property
 
   Private Sub AppConnectionCreated_Handler() Handles MyBase.AppConnectionCreated
+    If _view.InvokeRequired Then
+      _view.Invoke(New MethodInvoker(AddressOf AppConnectionCreated_Handler))
+      Exit Sub
+    End If
+
     ' Update the records within the list
     UpdateViewControls()
   End Sub
@@ -512,6 +517,9 @@ Public Class FaultRecordingController
     Finally
       Me.App.ServiceManager.PauseRealTimeService = wasPaused
       SetButtonState(_locallyHandledControls, True)
+      If _view.uiFaultRecords.SelectedItems.Count = 0 Then
+        SetEnabled(_view.uiDownload, False)
+      End If
     End Try
   End Sub
 
