@@ -565,7 +565,9 @@ Public Class FrequencyResponseController
                 TestStatusThread = New Thread(AddressOf UntilFrequencyTestDone)
 
                 _testFrequency = _freqTests(i).ToString
-                StartTest(CSng(_testFrequency))
+                If Not StartTest(CSng(_testFrequency)) Then
+                    Exit For
+                End If
                 UpdateTestInfo() 'Show the user which frequency is currently being tested in the gage.
 
                 TestStatusThread.Start()
@@ -595,7 +597,9 @@ Public Class FrequencyResponseController
 
         'Initialise the device to measure the specified frequency.
 
-        _FRState = FRStateType.Started
+        If _FRState <> FRStateType.StopRequested Then
+            _FRState = FRStateType.Started
+        End If
 
         Dim tempFreq As String = CStr(freq)
 
