@@ -92,13 +92,14 @@ Public Class RTMGraphPoints
   Private ReadOnly _xincrement As Single
   Private ReadOnly _graphPoints() As List(Of Utilities.ZGphPoint)    'real data that is accumualted
   ''' <summary>
-  ''' Only True is passed on to the reader, and setting False does not restart it. Both setters need
-  ''' rtmData, which exists only between StartGettingGraphPoints and ReadTerminated.
+  ''' Only True is passed on to the reader, and setting False does not restart it. Both setters reach
+  ''' rtmData only between StartGettingGraphPoints and ReadTerminated, and do nothing to it otherwise.
   ''' </summary>
   Friend WriteOnly Property Abort As Boolean
     Set(value As Boolean)
-      If value Then
-        rtmData.AbortRTMRead = True
+      Dim reader As ReadRTMData = rtmData
+      If value AndAlso reader IsNot Nothing Then
+        reader.AbortRTMRead = True
       End If
       _abort = value
     End Set
@@ -106,8 +107,9 @@ Public Class RTMGraphPoints
   Private _abort As Boolean
   Friend WriteOnly Property DataConsumed As Boolean
     Set(value As Boolean)
-      If value Then
-        rtmData.DataConsumed = True
+      Dim reader As ReadRTMData = rtmData
+      If value AndAlso reader IsNot Nothing Then
+        reader.DataConsumed = True
       End If
       _dataConsumed = value
     End Set
@@ -177,6 +179,8 @@ Public Class RTMGraphPoints
 
     Catch ex As Exception
       log.Error(ex)
+      ' The batch is dropped, and the reader is let go on to the next one.
+      DataConsumed = True
       Return False
     End Try
     Return True
@@ -200,9 +204,8 @@ Public Class RTMGraphPoints
       Array.Reverse(bytes)
       Return BitConverter.ToSingle(bytes, 0)
     Catch ex As Exception
-      ' Bad hex, odd length or more than 8 chars all end here and yield 0, which looks the same as
-      ' a real zero.
-      Return 0.0F
+      ' Bad hex, odd length or more than 8 chars all end here and are passed on to the caller.
+      Throw
     End Try
   End Function
 
