@@ -104,7 +104,7 @@ Public MustInherit Class GridSettingsController
    'Set the ComboEdit
    For i = 1 To .Columns.Count - 1
     ' Starts at 1 so the name column gets no combo editor.
-    .Columns(i).ColumnEdit = .RepositoryItems.Item("ComboEdit")
+    .Columns(i).ColumnEdit = cboReset
    Next
   End With
  End Sub
