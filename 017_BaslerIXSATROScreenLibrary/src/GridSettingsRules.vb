@@ -234,7 +234,7 @@ Public Class GridSettingsRules
 
     ''' <summary>
     ''' Index is the item's own index, separate from its position in the collection. It is shown
-    ''' in request texts and used as the row by GetColumnValue in the edit path.
+    ''' in request texts.
     ''' </summary>
     Public ReadOnly Property GetIndex(ByVal rowIndex As Integer) As Integer
         Get
@@ -562,7 +562,7 @@ Public Class GridSettingsRules
                             requestTypes.Add(_app.GetSettingDataType(stateKey))
 
                             requestKeys.Add(stateStateKey)
-                            requestValues.Add(GetColumnValue(itemAtIndex.Index, j))
+                            requestValues.Add(GetColumnValue(i, j))
                             requestTypes.Add(_app.GetSettingDataType(stateStateKey))
                         Next
                     End If
