@@ -722,6 +722,9 @@ Public Class LimiterController
 		ElseIf isPositive = positive Then
 			divider = 1 - _voltageVariationFactor
 		End If
+		If divider = 0.0 Then
+			Return New PointPair(solvingValue, 0.0)
+		End If
 
 		' Derived point: X is the base point's X. Y is the base curve read at X / d^n, then scaled
 		' back by d^n. Here d is 1 - factor for the positive variant and 1 + factor for the
