@@ -37,6 +37,7 @@ Public MustInherit Class LogicControllerBase
                 logicView.uiLogicDesigner.Initialize(App.LogicRules.LogicSetup, _selectViewNumber, _logicLibraryProxy)
                 logicView.uiLogicDesigner.Visible = True
                 logicView.uiInitializing.Visible = False
+                _logicSetupInitialized = True
             Catch ex As Exception
                 Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
                 logicView.uiInitializing.Text = MLString.ml_string(4186, "Error loading logic file.")
@@ -62,8 +63,6 @@ Public MustInherit Class LogicControllerBase
         End If
 
         MyBase.ViewActivated()
-
-        _logicSetupInitialized = True
 
     End Sub
 
