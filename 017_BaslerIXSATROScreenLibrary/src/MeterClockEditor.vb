@@ -16,10 +16,9 @@ Public Class MeterClockEditor
             _app = app
             uiDate.Value = rtDate
             uiTime.Value = rtTime
-            ' The timer raises Elapsed on a thread-pool thread, and that handler writes the
-            ' pickers directly, so the cross-thread check is turned off. The setting applies to
-            ' every control in the process.
-            Control.CheckForIllegalCrossThreadCalls = False
+            ' The timer raises Elapsed through this form, so the handler runs on the UI thread
+            ' and can write the pickers directly.
+            _clockTimer.SynchronizingObject = Me
             _clockTimer.Start()
         Catch ex As Exception
             log.Error(ex)
@@ -95,6 +94,7 @@ Public Class MeterClockEditor
             End If
         Catch ex As Exception
             log.Error(ex)
+            MessageBox.Show(MLString.ml_string(533, "An error occur while trying to upload settings"), MLString.ml_string(534, "Upload Failed"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             Me.Enabled = True
         End Try
