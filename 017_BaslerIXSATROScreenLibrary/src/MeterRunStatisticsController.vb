@@ -50,6 +50,7 @@ Public Class MeterRunStatisticsController
             _currentEditor = CType(runStatsEditor.View, Form)
             ' ShowDialog blocks until the editor closes. The flags are cleared only after that.
             CType(runStatsEditor.View, Form).ShowDialog(_view)
+            CType(runStatsEditor.View, Form).Dispose()
             _currentEditor = Nothing
             _editorIsOpen = False
         End With
@@ -79,6 +80,7 @@ Public Class MeterRunStatisticsController
             _editorIsOpen = True
             _currentEditor = editor
             editor.ShowDialog(_view)
+            editor.Dispose()
             _currentEditor = Nothing
             _editorIsOpen = False
         Catch ex As Exception
