@@ -246,16 +246,20 @@ Public Class ModbusMappingController
                     ' The item is inserted before the first entry with a larger BaseRegister, so
                     ' _sourceItems stays in ascending BaseRegister order. If no entry is larger,
                     ' it is appended on the last pass.
-                    For x As Integer = 0 To _sourceItems.Count - 1
-                        If defaultSourceItem.BaseRegister < _sourceItems(x).BaseRegister Then
-                            _sourceItems.Insert(x, defaultSourceItem)
-                            Exit For
-                        Else
-                            If x = _sourceItems.Count - 1 Then
-                                _sourceItems.Add(defaultSourceItem)
+                    If _sourceItems.Count = 0 Then
+                        _sourceItems.Add(defaultSourceItem)
+                    Else
+                        For x As Integer = 0 To _sourceItems.Count - 1
+                            If defaultSourceItem.BaseRegister < _sourceItems(x).BaseRegister Then
+                                _sourceItems.Insert(x, defaultSourceItem)
+                                Exit For
+                            Else
+                                If x = _sourceItems.Count - 1 Then
+                                    _sourceItems.Add(defaultSourceItem)
+                                End If
                             End If
-                        End If
-                    Next
+                        Next
+                    End If
                 End If
             Next
 
@@ -576,10 +580,10 @@ Public Class ModbusMappingController
                 Dim indexStarts As Integer = 0
                 Dim indexEnds As Integer = 0
 
-                ' Locates the item's first slot by Register. indexEnds is its last slot, so a
+                ' Locates the item's first slot by BaseRegister. indexEnds is its last slot, so a
                 ' size-2 item at slot 7 ends at 8.
                 For x As Integer = 0 To _destinationItems.Count - 1
-                    If _destinationItems(x).Register = selectedModbusItem.Register Then
+                    If _destinationItems(x).BaseRegister = selectedModbusItem.BaseRegister Then
                         indexStarts = x
                         indexEnds = x + (selectedModbusItem.RegisterSize - 1)
                         Exit For

@@ -150,6 +150,39 @@ Public Class ModbusMappingTests
     End Sub
 
     <Fact>
+    Public Sub ARegisterRemovedWhenEveryRegisterIsMappedGoesBackToTheSourceOnce()
+        Dim domain As New ModbusDomain(_database)
+        Dim controller As New ModbusMappingController()
+        Using view As New MappingView()
+            controller.Initialize(domain, "NA", "Modbus Mapping", False, view, "ModbusMappingController")
+            view.Show()
+            Application.DoEvents()
+
+            ' The current goes to slot 2 and the frequency to slots 3-4: the source is empty.
+            For Each slot As Integer In {2, 3}
+                view.uiSourceList.SelectedItems.Clear()
+                view.uiDestinationList.SelectedItems.Clear()
+                view.uiSourceList.Items(0).Selected = True
+                view.uiDestinationList.Items(slot).Selected = True
+                view.uiAddButton.PerformClick()
+                Application.DoEvents()
+            Next
+            Assert.Empty(Column(view.uiSourceList, 1))
+
+            ' Removing the current puts it back, and only once.
+            view.uiDestinationList.SelectedItems.Clear()
+            view.uiDestinationList.Items(2).Selected = True
+            view.uiRemoveButton.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("[Empty]", Column(view.uiDestinationList, 1)(2))
+            Assert.Equal(New String() {"Current"}, Column(view.uiSourceList, 1))
+            controller.IsDirty = False
+            view.Close()
+        End Using
+        domain.MainDatabaseFileHandler.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub AdjustingForTheComputerCode_WalksTheRegistersOfTheTable_AndKeepsWhatTheCodeIncludes()
         ' The table's registers (40, 50, 60) are not numbered from 0.
         Dim domain As New ModbusDomain(_database)
