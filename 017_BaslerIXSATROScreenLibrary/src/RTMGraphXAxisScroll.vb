@@ -15,8 +15,8 @@ Public Class RTMGraphXAxisScroll
 
     Public Sub Configure(ByVal xMin As Integer, ByVal xMax As Integer, ByVal maxNumPts As Integer, ByVal CurrentLeftXPoint As Integer)
         Dim XMaxUpDownRange As Integer = xMax
-        If xMax < maxNumPts Then
-            XMaxUpDownRange = xMax
+        If xMax > maxNumPts Then
+            XMaxUpDownRange = maxNumPts
         End If
         uiRange.Text = Format$(xMin, "####0") & " - " & Format$(XMaxUpDownRange, "####0")
         uiXAxisLeftPoint.Minimum = xMin
