@@ -356,7 +356,7 @@ Public MustInherit Class ReportController
     ''' <summary>
     ''' Filters out of range columns
     ''' </summary>
-    ''' <param name="columnFilter">The column indexes to keep.</param>
+    ''' <param name="columnFilter">The column indexes to ignore.</param>
     ''' <param name="strArr">The values of one row.</param>
     ''' <returns>The filtered values.</returns>
     Private Shared Function Filter(columnFilter() As Integer, strArr As String()) As String()
@@ -370,11 +370,11 @@ Public MustInherit Class ReportController
         Else
             Dim resultStrList As New List(Of String)
             For i = 0 To strArr.Length - 1
-                ' A field is kept only when its zero-based index is listed in columnFilter, so
-                ' the filter lists the columns to keep. Output follows row order, not filter
+                ' A field is kept only when its zero-based index is not listed in columnFilter,
+                ' so the filter lists the columns to ignore. Output follows row order, not filter
                 ' order. Indexes past the end of the row are ignored, and duplicates in the
-                ' filter add nothing. For example, filter {3, 0} on a,b,c,d gives a,d.
-                If (Array.IndexOf(columnFilter, i) > -1) Then
+                ' filter add nothing. For example, filter {3, 0} on a,b,c,d gives b,c.
+                If (Array.IndexOf(columnFilter, i) = -1) Then
                     resultStrList.Add(strArr(i))
                     arrayIndex += 1
                 End If
@@ -490,8 +490,8 @@ Public MustInherit Class ReportController
         takeSetting = App.ServiceManager.PauseRealTimeService
         App.ServiceManager.PauseRealTimeService = True
 
+        Dim waitForm As WaitView = Nothing
         Try
-            Dim waitForm As WaitView
             waitForm = New WaitView
             Dim key As String = ""
             key = _readAllKey
@@ -504,6 +504,8 @@ Public MustInherit Class ReportController
             waitForm.ShowDialog(_view)
         Catch ex As Exception
             Log.Error(ex)
+        Finally
+            If waitForm IsNot Nothing Then waitForm.Dispose()
         End Try
         App.ServiceManager.PauseRealTimeService = takeSetting
         _WaitingForDownload = False
@@ -980,12 +982,12 @@ Public MustInherit Class ReportController
     Private Sub DownloadReportFromDevice(ByVal key As String, ByVal description As String, Optional ByVal statusView As IStatusView = Nothing)
         Try
             Dim transferManager As FileTransferManager = _fileTransferManager
-            ' The access check asks for LevelThree. When it fails, the login error is shown
+            ' The access check asks for the configured level. When it fails, the login error is shown
             ' unless the user cancelled, and the method returns before the buffer is created,
             ' so the list keeps its contents.
             If _accessCheckRequired Then
                 Dim args = New RequestEventArgs(Nothing, True, "*EMPTY*")
-                If App.ServiceManager.Protocol.RequiredAccessCheck(ISecurity.AccessLevels.LevelThree, View, args) = False Then
+                If App.ServiceManager.Protocol.RequiredAccessCheck(_requiredAccess, View, args) = False Then
                     If Not args.Cancelled Then
                         ShowLoginErrorMessage()
                     End If

@@ -155,7 +155,8 @@ Public Class ReportAndModuleMeterTests
                 Assert.True(refresh.Enabled)
                 Click(refresh)
                 Assert.True(WaitFor(Function() list.Items.Count >= 2), String.Join(" | ", closer.Texts))
-                Assert.Equal({"Gen1", "Gen2"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
+                ' Columns 10 and 13 are left out of the list.
+                Assert.Equal({"1", "2"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
             Finally
                 domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
                 domain.MainView.Close()

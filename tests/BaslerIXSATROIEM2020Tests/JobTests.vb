@@ -535,8 +535,8 @@ Public Class DeviceJobTests
 
     <Fact>
     Public Sub SystemTableReport_WhileConnected_IsReadFromTheDevice()
-        ' The system table is read only while the load share module is enabled and connected; the list keeps column 10.
-        Assert.Equal({"Gen1", "Gen2"}, ReadReport("9.5", 2, "589849=01", "983079=FFFFFFFF", "14745606=" & Ascii("A,B,C,D,E,F,G,H,I,J,Name,L" & vbCrLf & "1,0,0,0,0,0,0,0,0,0,Gen1,0" & vbCrLf & "2,0,0,0,0,0,0,0,0,0,Gen2,0" & vbCrLf)))
+        ' The system table is read only while the load share module is enabled and connected; the list leaves out column 10.
+        Assert.Equal({"1", "2"}, ReadReport("9.5", 2, "589849=01", "983079=FFFFFFFF", "14745606=" & Ascii("A,B,C,D,E,F,G,H,I,J,Name,L" & vbCrLf & "1,0,0,0,0,0,0,0,0,0,Gen1,0" & vbCrLf & "2,0,0,0,0,0,0,0,0,0,Gen2,0" & vbCrLf)))
     End Sub
 
     <Fact>
