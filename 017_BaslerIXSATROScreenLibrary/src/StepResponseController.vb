@@ -307,7 +307,7 @@ Friend Class StepResponseController
         PauseSetpointRefresh()
         ' Reset sends the original setpoint, then recenters the raise and lower values on it
         ' without clamping.
-        If SaveSetPoint(_view.uiAVRSetPoint, CDbl(_view.uiAVROriginalSetpoint.Text), _view.uiTriggerDataLog.Checked, 1, True) Then
+        If SaveSetPoint(_view.uiAVRSetPoint, CDbl(_view.uiAVROriginalSetpoint.Text), _view.uiTriggerDataLog.Checked, 1, _OriginalSetpointdisplayMode = DisplayModeType.Perunit) Then
             _view.uiAVRSetPoint.DeviceData = _view.uiAVROriginalSetpoint.Text
             'set the new min and max
             SetAVRMinMax(0)
@@ -335,7 +335,7 @@ Friend Class StepResponseController
     End Sub
     Private Sub FCRReset() Handles _view.FCRReset
         PauseSetpointRefresh()
-        If SaveSetPoint(_view.uiFCRSetPoint, CDbl(_view.uiFCROriginalSetpoint.Text), _view.uiTriggerDataLog.Checked, 1, True) Then
+        If SaveSetPoint(_view.uiFCRSetPoint, CDbl(_view.uiFCROriginalSetpoint.Text), _view.uiTriggerDataLog.Checked, 1, _OriginalSetpointdisplayMode = DisplayModeType.Perunit) Then
             _view.uiFCRSetPoint.DeviceData = _view.uiFCROriginalSetpoint.Text
             'set the new min and max
             SetFCRMinMax(0)
@@ -363,7 +363,7 @@ Friend Class StepResponseController
     End Sub
     Private Sub FVRReset() Handles _view.FVRReset
         PauseSetpointRefresh()
-        If SaveSetPoint(_view.uiFVRSetPoint, CDbl(_view.uiFVROriginalSetpoint.Text), _view.uiTriggerDataLog.Checked, 1, True) Then
+        If SaveSetPoint(_view.uiFVRSetPoint, CDbl(_view.uiFVROriginalSetpoint.Text), _view.uiTriggerDataLog.Checked, 1, _OriginalSetpointdisplayMode = DisplayModeType.Perunit) Then
             _view.uiFVRSetPoint.DeviceData = _view.uiFVROriginalSetpoint.Text
             'set the new min and max
             SetFVRMinMax(0)
@@ -398,7 +398,7 @@ Friend Class StepResponseController
     End Sub
     Private Sub VARReset() Handles _view.VARReset
         PauseSetpointRefresh()
-        If SaveSetPoint(_view.uiVarSetPoint, CDbl(_view.uiVAROriginalSetpoint.Text), _view.uiTriggerDataLog.Checked, _VARMultiplier, True) Then
+        If SaveSetPoint(_view.uiVarSetPoint, CDbl(_view.uiVAROriginalSetpoint.Text), _view.uiTriggerDataLog.Checked, _VARMultiplier, _OriginalSetpointdisplayMode = DisplayModeType.Perunit) Then
             _view.uiVarSetPoint.DeviceData = _view.uiVAROriginalSetpoint.Text
         End If
         UnPauseSetpointRefresh()
@@ -426,7 +426,7 @@ Friend Class StepResponseController
     Private Sub PFReset() Handles _view.PFReset
         PauseSetpointRefresh()
         If SaveSetPoint(_view.uiPFSetPoint, CDbl(_view.uiPFOriginalSetpoint.Text), _view.uiTriggerDataLog.Checked, 1, True) Then
-            _view.uiPFSetPoint.DeviceData = _view.uiPFSetPoint.Text
+            _view.uiPFSetPoint.DeviceData = _view.uiPFOriginalSetpoint.Text
         End If
         UnPauseSetpointRefresh()
     End Sub
@@ -694,6 +694,7 @@ Friend Class StepResponseController
                 SaveSetPoint = True
             End If
         Catch ex As Exception
+            Log.Error(ex)
         End Try
     End Function
 
