@@ -21,6 +21,8 @@ Friend MustInherit Class SwarmAnalysis
     Private _PSOBetaS As Single = 1.0F
     Private _PSOBetaG As Single = 1.0F
 
+    Private _SWARMPTS As Integer = 10
+
     Private _xSelfBest(SWARMPTS - 1, 1) As Double
     Private _JSelfBest(SWARMPTS - 1) As Double
     Private _JGroupBest As Double
@@ -33,8 +35,6 @@ Friend MustInherit Class SwarmAnalysis
     Protected _J As Double = 0.0# 'Residual Error Cost
     Protected _xGroupBest(1) As Double
     Protected _JGroupBestScaled As Double
-
-    Private _SWARMPTS As Integer = 10
 
     Protected MustOverride Function SimulateResults() As Boolean
     Protected MustOverride Function CalculateCostFunction() As Double
