@@ -3,7 +3,7 @@ Imports Basler.Utilities
 'Filter the input Y values
 Friend Class TCFilter
 
-    Private alpha As Single = 1
+    Private alpha As Single = 0
 
     Public Property SampleRate() As Single
 
@@ -16,7 +16,7 @@ Friend Class TCFilter
     Public Sub SetFilter(ByVal newFilterValue As Single)
         Dim FilterFreq As Single = newFilterValue
         If FilterFreq = 0 Then
-            alpha = 1
+            alpha = 0
         Else
             Dim samprate As Single = SampleRate
             Dim RC As Single = CSng(1.0 / FilterFreq / (2 * Math.PI))

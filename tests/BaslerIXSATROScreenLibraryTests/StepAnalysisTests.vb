@@ -41,6 +41,17 @@ Public Class StepAnalysisTests
     End Sub
 
     <Fact>
+    Public Sub AZeroFilterFrequencyLeavesTheRecordedResponseAsItIs()
+        Dim pts = StepResponse()
+        Dim before = pts.Select(Function(p) p.Y).ToArray()
+        ' The analysis screen's filter box set to 0: no filtering, the step and its peak stay.
+        Dim f As New TCFilter(0.01F)
+        f.SetFilter(0)
+        f.FilterPoints(pts)
+        Assert.Equal(before, pts.Select(Function(p) p.Y).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub TheSettledLevelBelowAThresholdIsFoundSearchingBackwards()
         ' Settled near 0.5 up to index 119, then 1.0 from index 120 on.
         Dim pts As New List(Of ZGphPoint)
