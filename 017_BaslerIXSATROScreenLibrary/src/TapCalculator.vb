@@ -80,7 +80,7 @@ Public Class TapCalculator
     Public Function CalculateTaps(ByVal ckt1 As CTSpecs, ByVal ckt2 As CTSpecs, _
                                     ByVal ckt3 As CTSpecs, ByVal ckt4 As CTSpecs, _
                                     ByRef tap1 As Double, ByRef tap2 As Double, _
-                                    ByRef tap3 As Double, ByVal tap4 As Double) As Boolean
+                                    ByRef tap3 As Double, ByRef tap4 As Double) As Boolean
 
         ' An absent circuit gets a blank info (Valid False, tap 0), which the min, max and
         ' equality checks below all skip.
@@ -145,25 +145,25 @@ Public Class TapCalculator
             If ckt1Info.Equals(tapInfo) Then
                 tap1 = newValue
             Else
-                tap1 = (ckt1Info.CalculatedTap * difference)
+                tap1 = If(ckt1Info.Valid, ckt1Info.CalculatedTap * difference, MinTapValue)
             End If
 
             If ckt2Info.Equals(tapInfo) Then
                 tap2 = newValue
             Else
-                tap2 = (ckt2Info.CalculatedTap * difference)
+                tap2 = If(ckt2Info.Valid, ckt2Info.CalculatedTap * difference, MinTapValue)
             End If
 
             If ckt3Info.Equals(tapInfo) Then
                 tap3 = newValue
             Else
-                tap3 = (ckt3Info.CalculatedTap * difference)
+                tap3 = If(ckt3Info.Valid, ckt3Info.CalculatedTap * difference, MinTapValue)
             End If
 
             If ckt4Info.Equals(tapInfo) Then
                 tap4 = newValue
             Else
-                tap4 = (ckt4Info.CalculatedTap * difference)
+                tap4 = If(ckt4Info.Valid, ckt4Info.CalculatedTap * difference, MinTapValue)
             End If
 
         End If
