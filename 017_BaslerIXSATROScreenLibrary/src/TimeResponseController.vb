@@ -221,8 +221,8 @@ Public Class TimeResponseController
         If View.InvokeRequired Then
             View.Invoke(New MethodInvoker(AddressOf AnalysisViewController_AppConnectionCreated))
         Else
-            ' Unlike Initialize, live mode is not checked here.
-            _view.uiStart.Enabled = True
+            ' As in Initialize, live mode is checked here.
+            _view.uiStart.Enabled = MyBase.App.IsConnected And MyBase.App.IsLiveMode
         End If
     End Sub
 
