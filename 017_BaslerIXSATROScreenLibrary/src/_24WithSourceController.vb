@@ -61,7 +61,7 @@ Public Class _24WithSourceController
         _24App = DirectCast(app, I24WithSourceApp)
 
         Me.App = app
-        View = New _24View()
+        View = New _24WithSourceView()
         View.ViewNameSuffix = viewNameSuffix
         View.Initialize(Me)
 
