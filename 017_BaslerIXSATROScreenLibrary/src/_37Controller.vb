@@ -144,7 +144,9 @@ Public Class _37Controller
     End Sub
 
     Private Sub _37Controller_ControlsUpdated(ByVal initializedState As Boolean) Handles MyBase.ControlsUpdated
-        _mode = ModeStrings(GetSelectedIndex("Mode"))
+        If GetSelectedIndex("Mode") >= 0 Then
+            _mode = ModeStrings(GetSelectedIndex("Mode"))
+        End If
         RenameGroupBox()
     End Sub
 
