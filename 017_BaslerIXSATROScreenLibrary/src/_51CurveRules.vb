@@ -59,9 +59,9 @@ Public Class _51CurveRules
         status.UpdateMessage1(String.Format(ml_string(572, "Accessing Table Curves ({0})"), accessType.ToString))
         status.ResetProgressIndication()
         status.UpdateProgressStep(1)
-        ' Each curve number takes two progress steps, pickup then reset, so the fixed maximum
-        ' of 8 is reached exactly when _numCurves is 4.
-        status.UpdateProgressMax(8)
+        ' Each curve number takes two progress steps, pickup then reset, so the maximum is
+        ' twice _numCurves.
+        status.UpdateProgressMax(2 * _numCurves)
         If accessType = ISecurity.AccessType.View Then
             ' With no settings collection given, the curves are read against the application's
             ' own settings file data.
