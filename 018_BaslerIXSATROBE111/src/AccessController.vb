@@ -21,11 +21,17 @@ Public Class AccessController
 
     Protected Overrides Sub Initialize(ByVal app As Basler.IXSATRO.MainLibrary.IApplication, ByVal viewNameSuffix As String, ByVal viewText As String)
         Me.App = app
+        Me._app = app
         ' The rules object is created before base initialization so it exists when the base class
         ' starts raising update events.
         Me._rules = New AccessControlConfigRules(app)
 
         MyBase.Initialize(app, viewNameSuffix, viewText)
+    End Sub
+
+    Public Overrides Sub Destroy()
+        MyBase.Destroy()
+        Me._app = Nothing
     End Sub
 
     Private Sub _app_ConnectionDestroyed1(e As DisconnectedEventArgs) Handles _app.ConnectionDestroyed

@@ -123,6 +123,21 @@ Public Class JoinedScreenTests
     End Sub
 
     <Fact>
+    Public Sub Access_ShutWhileLive_OpensForTheAdministratorOnceTheConnectionCloses()
+        Using sim = StartDevice("--login", "A|A=7"), closer As New DialogCloser() With {.UserName = "A", .Password = "A"}
+            Dim domain As Domain = NewStarted()
+            Assert.True(JobTests.Connect(domain, sim), String.Join(" | ", closer.Texts))
+            domain.IsLiveMode = True
+            Dim controller = JobTests.OpenScreen(domain, "Access")
+            Assert.False(Find(Of Control)(controller, "Timeout").Enabled)
+            domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            Pump()
+            Assert.True(Find(Of Control)(controller, "Timeout").Enabled)
+            DirectCast(controller.View, Form).Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ContactOutputs_EachRowShowsItsLabelAndTheOnOrOffLabelOfItsPoint_TheExpansionOutputsShut()
         ' OUT1's label and energized label on the device, read at connect; its binary point (from the database) lit.
         Using sim = StartDevice("--value", "600390021=" & Ascii("TRIP 52"), "--value", "600390031=" & Ascii("TRIPPED")), closer As New DialogCloser()
