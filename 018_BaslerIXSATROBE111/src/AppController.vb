@@ -82,11 +82,17 @@ Public Class BestsrvrController
     End Sub
     Protected Overrides Sub Initialize(app As IApplication, viewNameSuffix As String, viewText As String)
         MyBase.App = app
+        _app = app
         ' _rules must exist before MyBase.Initialize, because the update handlers read it.
         _rules = New AccessControlConfigRules(app)
 
         MyBase.Initialize(app, viewNameSuffix, viewText)
 
+    End Sub
+
+    Public Overrides Sub Destroy()
+        MyBase.Destroy()
+        _app = Nothing
     End Sub
 
     Protected Sub Me_InitViewUpdate() Handles MyBase.InitViewUpdated
