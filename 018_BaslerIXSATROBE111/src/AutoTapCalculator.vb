@@ -118,7 +118,7 @@ Public Class AutoTapCalculator
         Return CalculateTaps(ckt1, ckt2, ckt3, Nothing, tap1, tap2, tap3, Nothing)
     End Function
 
-    Public Function CalculateTaps(ByVal ckt1 As CircuitData, ByVal ckt2 As CircuitData, ByVal ckt3 As CircuitData, ByVal ckt4 As CircuitData, ByRef tap1 As Double, ByRef tap2 As Double, ByRef tap3 As Double, ByVal tap4 As Double) As Boolean
+    Public Function CalculateTaps(ByVal ckt1 As CircuitData, ByVal ckt2 As CircuitData, ByVal ckt3 As CircuitData, ByVal ckt4 As CircuitData, ByRef tap1 As Double, ByRef tap2 As Double, ByRef tap3 As Double, ByRef tap4 As Double) As Boolean
         'Get the tap info on the circuit data for each CT
         Dim tapInfo1 As CircuitTapInfo = If(ckt1 IsNot Nothing, CalculateTap(ckt1), New CircuitTapInfo())
         Dim tapInfo2 As CircuitTapInfo = If(ckt2 IsNot Nothing, CalculateTap(ckt2), New CircuitTapInfo())
@@ -180,25 +180,25 @@ Public Class AutoTapCalculator
             If tapInfo1.Equals(extremeInfo) Then
                 tap1 = extremeTap
             Else
-                tap1 = tapInfo1.CalculatedTap * muliplier
+                tap1 = If(tapInfo1.Valid, tapInfo1.CalculatedTap * muliplier, _minTap)
             End If
 
             If tapInfo2.Equals(extremeInfo) Then
                 tap2 = extremeTap
             Else
-                tap2 = tapInfo2.CalculatedTap * muliplier
+                tap2 = If(tapInfo2.Valid, tapInfo2.CalculatedTap * muliplier, _minTap)
             End If
 
             If tapInfo3.Equals(extremeInfo) Then
                 tap3 = extremeTap
             Else
-                tap3 = tapInfo3.CalculatedTap * muliplier
+                tap3 = If(tapInfo3.Valid, tapInfo3.CalculatedTap * muliplier, _minTap)
             End If
 
             If tapInfo4.Equals(extremeInfo) Then
                 tap4 = extremeTap
             Else
-                tap4 = tapInfo4.CalculatedTap * muliplier
+                tap4 = If(tapInfo4.Valid, tapInfo4.CalculatedTap * muliplier, _minTap)
             End If
 
         End If
@@ -226,7 +226,7 @@ Public Class AutoTapCalculator
                 End If
             Else
                 tapInfo.Valid = False
-                tapInfo.CalculationError = True
+                tapInfo.CalculationError = (kv = 0 OrElse ctRatio = 0)
                 If ctRatio = 0 AndAlso kv = 0 Then
                     tapInfo.ErrorMessage = ml_string(4288, "The CT Ratio and KVRating are 0.")
                 ElseIf ctRatio = 0 Then

@@ -45,6 +45,17 @@ Public Class AutoTapTests
         Assert.Equal(0.4, tap1)
     End Sub
 
+    <Fact>
+    Public Sub FourCircuits_ScaledTogether_ReturnTheFourthTap_AndACircuitOutOfTheDifferentialGetsTheMinimum()
+        Dim calc As New AutoTapCalculator("10", AutoTapCalculator.CircuitType._5A)
+        Dim tap1, tap2, tap3, tap4 As Double
+        Assert.True(calc.CalculateTaps(Circuit("13.8", "120"), Circuit("69", "80"), Circuit("13.8", "120", role:=AutoTapCalculator.DiffCircuitType.None),
+                                       Circuit("69", "40", role:=AutoTapCalculator.DiffCircuitType.Secondary), tap1, tap2, tap3, tap4))
+        Assert.Equal(2.0, tap2)
+        Assert.Equal(4.0, tap4, 6)
+        Assert.Equal(2.0, tap3)
+    End Sub
+
 End Class
 
 ''' <summary>The IEC vector group of the transformer's two windings (IECCommon, used by the IEC setup screen).</summary>
