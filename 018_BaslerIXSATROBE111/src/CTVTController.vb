@@ -117,6 +117,7 @@ Public Class CTVTController
         If Not IsPhaseConnection_4Wire() Then
             ' For all other than Phase VT connection of 4 Wire, 
             ' set the 27/59 mode to the same as 27R mode
+            Dim wasActive As Boolean = ViewActive
             ViewActive = False
             ' Phase VT choices 3, 4 and 5 (the an+bn+cn group) map to mode index 0, and every
             ' other non-4-wire choice maps to 1. Both the 27/59 mode and the 27R mode get the
@@ -128,7 +129,7 @@ Public Class CTVTController
 
             CType(Me.View.ControlTable(UI27RMODE), BaslerComboBoxAndLabel).SelectedIndex = index
             Me.App.SaveSetting("System_Configure.PHASE-TO_PHASE27R", index.ToString())
-            ViewActive = True
+            ViewActive = wasActive
         End If
 
 
@@ -176,6 +177,7 @@ Public Class CTVTController
         If Not IsPhaseConnection_4Wire() Then
             ' For all other than Phase VT connection of 4 Wire, 
             ' set the 27/59 mode to the same as 27R mode
+            Dim wasActive As Boolean = ViewActive
             ViewActive = False
             Dim index As Integer = If(IsPhaseConnection_AN_BN_CN, 0, 1)
 
@@ -184,7 +186,7 @@ Public Class CTVTController
 
             CType(Me.View.ControlTable(UI27RMODE), BaslerComboBoxAndLabel).SelectedIndex = index
             Me.App.SaveSetting("System_Configure.PHASE-TO_PHASE27R", index.ToString())
-            ViewActive = True
+            ViewActive = wasActive
         End If
 
 
