@@ -54,7 +54,7 @@ Public Class DiffReport
     ' Displays a SaveFileDialog so the user can pick the text file 
     ' the report is saved to.
     Private Function GetSaveFilename() As String
-        Dim saveFile1Dialog As New SaveFileDialog()
+        Using saveFile1Dialog As New SaveFileDialog()
 
         ' Initialize the SaveFileDialog to specify text files 
         ' (*.txt) as the file format.
@@ -76,5 +76,6 @@ Public Class DiffReport
         ' FileName stays empty when the dialog is cancelled, which the caller treats as nothing to
         ' save.
         Return saveFile1Dialog.FileName
+        End Using
     End Function
 End Class
