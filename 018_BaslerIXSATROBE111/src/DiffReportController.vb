@@ -213,7 +213,7 @@ Public Class DiffReportController
             ' Note: The Settings group ID will be included in the report if the no Settings group option is not selected.
             ' If AppSettingsGroupId = -1 in Global code, no Settings group is included in the report (i.e. IXSATRO software when there is no file/device connection).
             ' For all other cases (IXSATRO software connected to a device or a settings file) the value of the AppSettingGroupId (0-3) is included in the report.
-            If (CInt(activeSettingsGroup) = -1) Then
+            If (Not IsNumeric(activeSettingsGroup)) OrElse (CInt(activeSettingsGroup) = -1) Then
                 _mySettings.Option_UseAppSettingGroupId = False
             Else
                 _mySettings.SettingsGroupId = CInt(activeSettingsGroup)
@@ -229,7 +229,7 @@ Public Class DiffReportController
             _ignoreKeyDisplay = True
 
             ' read validity flag and don't report if false
-            If GetValue(MySettings.RptValid) = "0" Then
+            If GetValue(MySettings.RptValid).Trim() = "0" Then
                 _view.UpdateReport(MLString.ml_string(4304, "Report is invalid"))
                 Return
             End If
@@ -726,7 +726,7 @@ Public Class DiffReportController
     ''' counts as zero. "0.001" does not, because 0.001 is not below the threshold.
     ''' </summary>
     Private Function IsMagZero(ByVal s As String) As Boolean
-        If Math.Abs(CType(s, Double)) < 0.001 Then
+        If IsNumeric(s) AndAlso Math.Abs(CType(s, Double)) < 0.001 Then
             Return True
         End If
         Return False
