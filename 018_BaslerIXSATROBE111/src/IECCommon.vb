@@ -304,7 +304,7 @@ Friend Class IECCommon
                         Dim commIdx As Integer = si.FindFirstSelectedSecondaryIndex()
                         Dim dst As DeltaSelectionType = iec.DM.GetDeltaType(commIdx)
                         SetPrimary(ToWN(x), si.PrimaryIndex.Item(x), iec.IECD, iec.DM, dst)
-                    ElseIf si.IsAnySecondarySelected Then
+                    ElseIf si.SecondaryIndex.Item(x) >= 0 Then
                         Dim vmap As DataMap.ValueMap = iec.DM.GetSecondaryMap(si.SecondaryIndex.Item(x))
                         iec.IECD.Connection.Item(x) = vmap.Connection
                         iec.IECD.PhaseRelationship.Item(x) = vmap.PhaseRelationship
@@ -313,9 +313,11 @@ Friend Class IECCommon
                         iec.IECD.IECString.Item(x) = vmap.IECSubString
                     Else
                         iec.IECD.CircuitType.Item(x) = DifferentialCircuitType.None
+                        iec.IECD.IECString.Item(x) = String.Empty
                     End If
                 Next
             Catch ex As Exception
+                Return False
             End Try
             Return True
         End Function

@@ -96,6 +96,18 @@ Public Class VectorGroupTests
         Assert.Null(blank.GetSelectedInfo())
     End Sub
 
+    <Fact>
+    Public Sub DisablingTheFirstWinding_ClearsIt_AndStillSavesTheSecondarysNewGroup()
+        Dim iec As IECCommon = DeltaPrimaryWith(11)
+        Dim si As New IECCommon.SelectedInfo()
+        si.PrimaryIndex(1) = PrimaryWindingType.None
+        si.SecondaryIndex(1) = 15
+        iec.SaveSelectedInfo(si)
+        Assert.Equal(String.Empty, iec.GetIECString(0))
+        Assert.Equal(CInt(DifferentialCircuitType.None), iec.GetCircuitType(0))
+        Assert.Equal("y11", iec.GetIECString(1))
+    End Sub
+
 End Class
 
 ''' <summary>Style-number parsing and the hardware and application rules read from it.</summary>
