@@ -12,7 +12,9 @@ Public Class MeterDemandWattController
         Dim demandeditor As New DemandEditorController
         demandeditor.Initialize(App, Me.View.ViewNameSuffix, "Demand Real Power Editor", False, "DemandWattEditor", "DemandEditorController")
         ' Modal and owned by this view, so the meter screen is blocked until the editor closes.
-        CType(demandeditor.View, Form).ShowDialog(Me.View)
+        Using editForm As Form = CType(demandeditor.View, Form)
+            editForm.ShowDialog(Me.View)
+        End Using
 
     End Sub
 End Class

@@ -23,6 +23,8 @@ Public Class MeterEnergyController
         Dim MeterEnergyEditor As New MeterEnergyEditorController
         ' Passes an empty view suffix, unlike the demand editor, which passes this view's suffix.
         MeterEnergyEditor.Initialize(App, "", "Meter Energy Editor", False, "MeterEnergyEditor", "MeterEnergyEditorController")
-        CType(MeterEnergyEditor.View, Form).ShowDialog(Me.View)
+        Using editForm As Form = CType(MeterEnergyEditor.View, Form)
+            editForm.ShowDialog(Me.View)
+        End Using
     End Sub
 End Class

@@ -16,7 +16,9 @@ Public Class MeterDemandVAController
         Dim pView As BaseView = Me.View
         Dim TabText As String = ml_string(214, "Demand Apparent Power Editor")
         editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "DemandVAEditor", "DemandEditorController")
-        CType(editController.View, Form).ShowDialog(Me.View)
+        Using editForm As Form = CType(editController.View, Form)
+            editForm.ShowDialog(Me.View)
+        End Using
     End Sub
 
 End Class

@@ -15,7 +15,9 @@ Public Class MeterDemandVarController
         Dim pView As BaseView = Me.View
         Dim TabText As String = ml_string(220, "Demand Reactive Power Editor")
         editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "DemandVarEditor", "DemandEditorController")
-        CType(editController.View, Form).ShowDialog(Me.View)
+        Using editForm As Form = CType(editController.View, Form)
+            editForm.ShowDialog(Me.View)
+        End Using
     End Sub
 
 End Class

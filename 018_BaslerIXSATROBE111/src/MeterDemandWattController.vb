@@ -16,7 +16,9 @@ Public Class MeterDemandWattController
         Dim pView As BaseView = Me.View
         Dim TabText As String = ml_string(223, "Demand Real Power Editor")
         editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "DemandWattEditor", "DemandEditorController")
-        CType(editController.View, Form).ShowDialog(Me.View)
+        Using editForm As Form = CType(editController.View, Form)
+            editForm.ShowDialog(Me.View)
+        End Using
     End Sub
 
 End Class

@@ -30,7 +30,9 @@ Public Class MeterEnergyController
         Dim pView As BaseView = Me.View
         Dim TabText As String = ml_string(299, "Meter Energy Editor")
         editController.Initialize(Me.App, "", TabText, False, "MeterEnergyEditor", "MeterEnergyEditorController")
-        CType(editController.View, Form).ShowDialog(Me.View)
+        Using editForm As Form = CType(editController.View, Form)
+            editForm.ShowDialog(Me.View)
+        End Using
     End Sub
 
 End Class

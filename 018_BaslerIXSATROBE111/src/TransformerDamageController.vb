@@ -22,7 +22,9 @@ Public Class TransformerDamageController
         Dim pView As BaseView = Me.View
         Dim TabText As String = "Transformer Damage Editor"
         editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "TransDamageEditorView", "TransDamageEditorController")
-        CType(editController.View, Form).ShowDialog(Me.View)
+        Using editForm As Form = CType(editController.View, Form)
+            editForm.ShowDialog(Me.View)
+        End Using
     End Sub
 
 End Class

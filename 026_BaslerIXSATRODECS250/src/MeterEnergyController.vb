@@ -15,7 +15,9 @@ Public Class MeterEnergyController
                 "MeterEnergyEditorController")
             ' Shown modally, with this view as owner, so the view is blocked until the editor
             ' closes.
-            .View.ShowDialog(View)
+            Using editForm As Form = CType(.View, Form)
+                editForm.ShowDialog(View)
+            End Using
         End With
     End Sub
 
