@@ -135,8 +135,10 @@ Public Class MeterIndicatorStatusController
         ' DisplayFunctionDisabledMessage.
         If style = "M" Then
             _fdInfo = New Domain.FunctionDisabledInfo(Domain.FDType.DisabledByApp, "", SettingCollectionTypeEnum.DataFile, "")
+            result = True
         ElseIf BE1_11StyleChartRules.IsCaseJ(styleNo) Then
             _fdInfo = New Domain.FunctionDisabledInfo(Domain.FDType.DisabledByStyle, Domain.GetFunctionDisabledByStyleMsg_Metering(), SettingCollectionTypeEnum.DataFile, "")
+            result = True
         End If
         Return result
     End Function
