@@ -140,9 +140,10 @@ Public Class OutputOverrideController
 
     Private Sub MeterInputsController_AppStyleNumberChanged(ByVal dataType As SettingCollectionTypeEnum) Handles MyBase.AppStyleNumberChanged
 
-        ' Only meter style changes are handled. UpdateStyleOptions still chooses the meter or
-        ' data file style by the comms state.
-        If dataType = SettingCollectionTypeEnum.Meter Then
+        ' Meter style changes are handled, and data file style changes when comms are not valid.
+        ' UpdateStyleOptions still chooses the meter or data file style by the comms state.
+        If dataType = SettingCollectionTypeEnum.Meter OrElse _
+           (dataType = SettingCollectionTypeEnum.DataFile AndAlso Not App.ServiceManager.IsValidComms) Then
             UpdateStyleOptions()
         End If
     End Sub
