@@ -17,8 +17,7 @@ Public Class PhaseDiffLineCalulator
     End Enum
 
     ''' <summary>
-    ''' Only Contains is ever read, so repeated SetType calls that add duplicates do not change
-    ''' any result.
+    ''' Only Contains is ever read. SetType clears and refills it on each call.
     ''' </summary>
     Private _gphDefines As New List(Of PhaseDiffLineCalulator.GraphDefines)
 
@@ -166,6 +165,7 @@ Public Class PhaseDiffLineCalulator
     ''' ShowUnrestrainedGraph.
     ''' </summary>
     Private Sub SetType()
+        _gphDefines.Clear()
         If MinRestraintPU_Iop > 0 Then
             _gphDefines.Add(PhaseDiffLineCalulator.GraphDefines.MRP)
         End If
@@ -302,7 +302,7 @@ Public Class PhaseDiffLineCalulator
             y4 = Me.MaxX * Me.RestraintSlope2 / 100 + SS2A
             RestraintedTripPts.Add(New PointPair(x2, y3))
             RestraintedTripPts.Add(New PointPair(Me.MaxX, y4))
-            y4 = Me.MaxX * Me.RestraintSlope1 / 100
+            y4 = Math.Max(y4, Me.MaxX * Me.RestraintSlope1 / 100)
         End If
 
         ' The alarm line here follows slope 1 only, not the slope-2 segment.
