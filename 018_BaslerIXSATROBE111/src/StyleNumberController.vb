@@ -59,6 +59,7 @@ Public Class StyleNumberController
 
 
     Protected Overrides Sub StyleComboIndexChanged(ByVal workControl As StyleOptionComboBox, ByVal e As System.ComponentModel.CancelEventArgs)
+        Dim previousCtrl As Control = _ignoreIndexChangeCtrl
         Try
             ' Re-entry guard: while this handler runs for a combo, a nested index change from
             ' the same combo returns at once, with no validation or prompts. The match is by
@@ -92,9 +93,9 @@ Public Class StyleNumberController
             ' explicit e.Cancel paths above.
             Log.Error(ex)
         Finally
-            ' Cleared on every exit path, including the two cancel returns, so the next change
-            ' is always handled.
-            _ignoreIndexChangeCtrl = Nothing
+            ' Restored to its value on entry on every exit path, including the two cancel
+            ' returns, so the next change is always handled.
+            _ignoreIndexChangeCtrl = previousCtrl
         End Try
     End Sub
 
@@ -164,9 +165,9 @@ Public Class StyleNumberController
                         Global.System.Windows.Forms.MessageBox.Show(ml_string(12670, "The selected Case is not valid with the selected Option 2 "), errorCaption, Global.System.Windows.Forms.MessageBoxButtons.OK, Global.System.Windows.Forms.MessageBoxIcon.Error)
                         result = False
                     End If
-                ' Select Case True takes the first Case that is True. These rules therefore
-                ' run only when CCValue is 8 or more and the control is not in the Ethernet,
-                ' Option2 or Case category, which are matched above.
+            End Select
+            Select Case True
+                ' These rules run only when CCValue is 8 or more.
                 Case App.ActiveCCData.CCValue >= 8
                     Select Case True
                         Case .IsCategory(workcontrol, BE1_11StyleCategory.Option1)
@@ -205,11 +206,6 @@ Public Class StyleNumberController
                                 result = False
                                 Exit Select
                             End If
-                            If (.IsCategory(workcontrol, BE1_11StyleCategory.[Case]) AndAlso .IsAnyOptionSelected(BE1_11Style.Application_G_Generator, BE1_11Style.Application_M_Motor) AndAlso Not .IsStyle(workcontrol, BE1_11Style.Case_J_VerticalMount) And .IsAnyOptionSelected(BE1_11Style.Option1_P_PhaseDifferential, BE1_11Style.Option1_T_SynchronizerDifferential)) Then
-                                Global.System.Windows.Forms.MessageBox.Show(ml_string(4482, "The selected Case is not valid with the selected Option 1 "), errorCaption, Global.System.Windows.Forms.MessageBoxButtons.OK, Global.System.Windows.Forms.MessageBoxIcon.Error)
-                                result = False
-                                Exit Select
-                            End If
                         Case .IsCategory(workcontrol, BE1_11StyleCategory.AlarmContact)
                             ' Contact I/O [3] and [4] need Case [J]. This is checked only at
                             ' CCValue 8 or more.
@@ -224,6 +220,11 @@ Public Class StyleNumberController
                                 Exit Select
                             End If
                         Case .IsCategory(workcontrol, BE1_11StyleCategory.[Case])
+                            If (.IsCategory(workcontrol, BE1_11StyleCategory.[Case]) AndAlso .IsAnyOptionSelected(BE1_11Style.Application_G_Generator, BE1_11Style.Application_M_Motor) AndAlso Not .IsStyle(workcontrol, BE1_11Style.Case_J_VerticalMount) And .IsAnyOptionSelected(BE1_11Style.Option1_P_PhaseDifferential, BE1_11Style.Option1_T_SynchronizerDifferential)) Then
+                                Global.System.Windows.Forms.MessageBox.Show(ml_string(4482, "The selected Case is not valid with the selected Option 1 "), errorCaption, Global.System.Windows.Forms.MessageBoxButtons.OK, Global.System.Windows.Forms.MessageBoxIcon.Error)
+                                result = False
+                                Exit Select
+                            End If
                             If (.IsAnyOptionSelected(BE1_11Style.AlarmContact_3_NormallyOpen10Inputs, BE1_11Style.AlarmContact_4_NormallyCLosed10Inputs) AndAlso Not .IsStyle(workcontrol, BE1_11Style.Case_J_VerticalMount)) Then
                                 Global.System.Windows.Forms.MessageBox.Show(ml_string(12940, "The selected Case is not valid with the selected Contact I/O Option"), errorCaption, Global.System.Windows.Forms.MessageBoxButtons.OK, Global.System.Windows.Forms.MessageBoxIcon.Error)
                                 result = False
@@ -337,9 +338,9 @@ Public Class StyleNumberController
                         caption = ml_string(4496, "Ethernet Protocol Change")
                         buttons = MessageBoxButtons.OK
                     End If
-                ' This prompt applies only when App.ApplicationOption is "T" and Option1 [P]
-                ' is selected.
-                Case .IsCategory(workControl, BE1_11StyleCategory.Option1) AndAlso App.ApplicationOption = "T" AndAlso .IsOptionSelected(BE1_11Style.Option1_P_PhaseDifferential)
+                ' This prompt applies only when App.ApplicationOption is "T" and the new
+                ' Option1 value is not [B].
+                Case .IsCategory(workControl, BE1_11StyleCategory.Option1) AndAlso App.ApplicationOption = "T" AndAlso Not .IsStyle(workControl, BE1_11Style.Option1_B_EnhancedTransformer)
                     msg = "Changing this option will affect Setting Group Monitor Settings.  Do you want to continue with this change?"
                     caption = "Option 1 Change"
             End Select
@@ -361,10 +362,13 @@ Public Class StyleNumberController
             Select Case True
                 Case .IsCategory(workcontrol, BE1_11StyleCategory.Application)
                     ' While ApplicationLoadDefaults runs, ControlsUpdatedSpecialCases returns
-                    ' at once. The flag is cleared only after ApplicationLoadDefaults returns.
+                    ' at once. The flag is cleared once ApplicationLoadDefaults returns or throws.
                     _ignoreControlsUpdated = True
-                    ApplicationLoadDefaults(workcontrol)
-                    _ignoreControlsUpdated = False
+                    Try
+                        ApplicationLoadDefaults(workcontrol)
+                    Finally
+                        _ignoreControlsUpdated = False
+                    End Try
                 Case .IsCategory(workcontrol, BE1_11StyleCategory.PhaseCT)
                     ' Phase CT [1] or [5] forces Bus1.PhaseCurrSource to "0". The setting is
                     ' written only when it differs, so an unchanged value causes no save.
