@@ -243,6 +243,8 @@ Public Class TransSetupController
                 End If
             End Using
         Catch ex As Exception
+            Log.Error("TransSetupControl: error updating IEC settings")
+            Log.Error(ex)
         Finally
             ' Cleared here too, so an exception from the dialog or the save cannot leave
             ' syncing switched off.
