@@ -78,8 +78,6 @@ Public Class _27XController
             Select Case CType(sender, Windows.Forms.Control).Name
                 Case "Display", "PCurveGroupAConstant", "PCurveGroupBConstant", "PCurveGroupCConstant", "PCurveGroupNConstant", "PCurveGroupRConstant", "CurveIndex"
                     UpdateGraph()
-                Case Else
-                    MyBase.ControlSaved(sender, e)
             End Select
         End If
     End Sub

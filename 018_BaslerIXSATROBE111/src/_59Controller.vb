@@ -90,8 +90,6 @@ Public Class _59Controller
                 Case "Display", "PCurveGroupAConstant", "PCurveGroupBConstant", "PCurveGroupCConstant",
                     "PCurveGroupNConstant", "PCurveGroupRConstant", "CurveIndex"
                     UpdateGraph()
-                Case Else
-                    MyBase.ControlSaved(sender, e)
             End Select
         End If
     End Sub

@@ -101,8 +101,6 @@ Public Class _59XController
                         "PCurveGroupNConstant", "PCurveGroupRConstant", "CurveIndex",
                         "Display"
                     UpdateGraph()
-                Case Else
-                    MyBase.ControlSaved(sender, e)
             End Select
         End If
     End Sub
