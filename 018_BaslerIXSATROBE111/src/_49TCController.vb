@@ -289,7 +289,7 @@ Public Class _49TCController
     End Sub
 
     Private Function IsGraphValid() As Boolean
-        Return GetSelectedIndex(MODE) = Modes.Disable
+        Return GetSelectedIndex(MODE) <> Modes.Disable
     End Function
 
     Private Function StyleGraph(ByVal gph As ZedGraph.GraphPane) As ZedGraph.GraphPane
@@ -570,7 +570,7 @@ Public Class _49TCController
 
 
             If R1 And R2 Then Return RTDModuleEnabledType.Disabled
-            If Not (R1 And R2) Then Return RTDModuleEnabledType.Enabled
+            If Not (R1 Or R2) Then Return RTDModuleEnabledType.Enabled
             Return RTDModuleEnabledType.PartialEnabled
         End Function
 
