@@ -422,11 +422,11 @@ Public Class _49TCCustomCurveController
             ' Cleared first so lists from an earlier build do not linger.
             .Clear()
 
-            If state.CurveBEnabled = True Then
+            If TableNumber = 2 OrElse TableNumber = 3 OrElse state.CurveBEnabled = True Then
                 .Add(pts)
             End If
 
-            If state.CurveCEnabled = True Then
+            If (TableNumber = 3 AndAlso state.CurveBEnabled = True) OrElse (TableNumber <> 3 AndAlso state.CurveCEnabled = True) Then
                 .Add(pts2)
             End If
 
@@ -567,17 +567,23 @@ Public Class _49TCCustomCurveController
 
             .Clear()
 
-            ' The B and C radios follow the same flags, so a disabled curve cannot be
+            If TableNumber = 2 OrElse TableNumber = 3 OrElse state.CurveBEnabled = True Then
+                .Add(pts)
+            End If
+
+            If (TableNumber = 3 AndAlso state.CurveBEnabled = True) OrElse (TableNumber <> 3 AndAlso state.CurveCEnabled = True) Then
+                .Add(pts2)
+            End If
+
+            ' The B and C radios follow the enabled flags, so a disabled curve cannot be
             ' reselected.
             If state.CurveBEnabled = True Then
-                .Add(pts)
                 _curveView.uiCurve2.Enabled = True
             Else
                 _curveView.uiCurve2.Enabled = False
             End If
 
             If state.CurveCEnabled = True Then
-                .Add(pts2)
                 _curveView.uiCurve3.Enabled = True
             Else
                 _curveView.uiCurve3.Enabled = False
