@@ -316,6 +316,7 @@ Public Class _51TFController
             graphPane.XAxis.Scale.Max = _pointPairList(_pointPairList.Count - 1).X * 1.25
             ' The lower time limit is the time at the largest multiple, less 20% margin.
             graphPane.YAxis.Scale.Min = _pointPairList(_pointPairList.Count - 1).Y * 0.8
+            graphPane.YAxis.Scale.MaxAuto = True
 
             Dim g As Graphics = Me.View.CreateGraphics()
             graphPane.AxisChange(g)
