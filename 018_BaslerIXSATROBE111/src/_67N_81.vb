@@ -374,7 +374,7 @@ Public Class _67NController
                 xPoint = maxX * 1.5 * Cos(revAngleLo)
                 revPoints.Add(xPoint, maxY * 1.5 * Sin(revAngleLo))
                 ' Make sure negative data series will be drawn outside of positive data series (but does not need to be to the max x range)
-                If xPoint < maxX + 1.0 Then
+                If xPoint > minX - 1.0 Then
                     revPoints.Add(minX - 1.0, maxY * 1.5 * Sin(revAngleLo))
                 End If
 
