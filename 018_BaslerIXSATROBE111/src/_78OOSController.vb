@@ -331,12 +331,12 @@ Public Class _78OOSController
                 ' Try to center graph around the circle and rotated lines - use the max R variable from each
                 ' then the max X variable from each.
                 Dim maxRValue As Double = Math.Max((uiGraph.GraphPane.XAxis.Scale.Max), GetBlinderBOffset)
-                Dim minXValueR As Double = Math.Min(uiGraph.GraphPane.YAxis.Scale.Min, -1.0 * GetBlinderAOffset)
-                Dim diffR As Double = Math.Abs(maxRValue - uiGraph.GraphPane.XAxis.Scale.Min)
-                Dim diffX1 As Double = Math.Abs(uiGraph.GraphPane.YAxis.Scale.Max - minXValueR)
+                Dim minXValueR As Double = Math.Min(uiGraph.GraphPane.XAxis.Scale.Min, -1.0 * GetBlinderAOffset)
+                Dim diffR As Double = Math.Abs(maxRValue - minXValueR)
+                Dim diffX1 As Double = Math.Abs(uiGraph.GraphPane.YAxis.Scale.Max - uiGraph.GraphPane.YAxis.Scale.Min)
                 Dim maxDiff As Double = Math.Max(diffR, diffX1)
 
-                minX = uiGraph.GraphPane.XAxis.Scale.Min - maxDiff / 4.0
+                minX = minXValueR - maxDiff / 4.0
                 maxX = minX + maxDiff + maxDiff / 2.0
                 minY = uiGraph.GraphPane.YAxis.Scale.Min - maxDiff / 4.0
                 maxY = minY + maxDiff + maxDiff / 2.0
