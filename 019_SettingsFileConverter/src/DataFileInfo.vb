@@ -151,6 +151,7 @@ Imports System.Text
     Public Sub SetFilePassword(ByVal password As String)
         _password = GenerateMD5Key(password)
         _passwordSet = True
+        _passwordStatusChanged = True
     End Sub
 
     ''' <summary>
@@ -210,6 +211,7 @@ Imports System.Text
             'password is correct
             _password = "NA"
             _passwordSet = False
+            _passwordStatusChanged = True
             Return True
         Else
             'incorrect password
