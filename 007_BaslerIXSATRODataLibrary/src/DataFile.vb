@@ -356,6 +356,7 @@ Public Class DataFile
             tmpFile = Path.GetTempFileName
             ResourceUtilities.GetEmbeddedFile("blankdatafile.dat", tmpFile)
         Catch ex As Exception
+            DeleteFile(tmpFile)
             _errorType = DataFileErrorType.DataFileSaveError
             _errorMessage = MLString.ml_string(39, "Could not create temporary settings file.")
             Return False

@@ -80,6 +80,7 @@ Imports System.IO
             tempFileName = System.IO.Path.GetTempFileName()
             ResourceUtilities.GetEmbeddedFile("blankdatafile.dat", tempFileName)
         Catch ex As Exception
+            DeleteFile(tempFileName)
             _errorType = DataFileErrorType.DataFileSaveError
             _errorMessage = "Could not create temporary settings file."
             Return False
@@ -91,6 +92,8 @@ Imports System.IO
         Try
             conn.Open()
         Catch ex As Exception
+            conn.Dispose()
+            DeleteFile(tempFileName)
             _errorType = DataFileErrorType.DataFileSaveError
             _errorMessage = "Could not open a connection to the temporary file."
             Return False
@@ -163,7 +166,14 @@ Imports System.IO
             Return False
         End Try
 
-        File.Copy(tempFileName, settingsFileData.SettingsFileInfo.SettingsFile, True)
+        Try
+            File.Copy(tempFileName, settingsFileData.SettingsFileInfo.SettingsFile, True)
+        Catch ex As Exception
+            DeleteFile(tempFileName)
+            _errorType = DataFileErrorType.DataFileSaveError
+            _errorMessage = "Error was generated trying to save the file"
+            Return False
+        End Try
         DeleteFile(tempFileName)
         Return True
     End Function
