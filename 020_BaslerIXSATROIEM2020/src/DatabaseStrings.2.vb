@@ -114,7 +114,7 @@ Partial Public Class DatabaseStrings
             Case 34
                 Return MLString.ml_string(431, "Hours")
             Case 35
-                Return MLString.ml_string(4558, "Minuets")
+                Return MLString.ml_string(4558, "Minutes")
             Case 36
                 Return MLString.ml_string(4559, "Seconds")
             ' IDs 37 and 38 are the two sensing source names, with keys 45 and 39.
@@ -966,11 +966,11 @@ Partial Public Class DatabaseStrings
                 Return MLString.ml_string(3793, "RTD 5 Under 1")
             Case 402
                 Return MLString.ml_string(3795, "RTD 5 Under 2")
-            ' The text for ID 403 reads "RTD 51" while its key 3797 falls between RTD 5 Under
+            ' The text for ID 403 reads "RTD 5" and its key 3797 falls between RTD 5 Under
             ' 2 (3795) and RTD 6 Over 1 (3799), the slot the five-per-RTD pattern gives to RTD
             ' 5 Out Of Range.
             Case 403
-                Return MLString.ml_string(3797, "RTD 51 Out Of Range")
+                Return MLString.ml_string(3797, "RTD 5 Out Of Range")
             Case 404
                 Return MLString.ml_string(3799, "RTD 6 Over 1")
             Case 405
