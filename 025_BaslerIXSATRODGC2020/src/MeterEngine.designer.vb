@@ -118,7 +118,7 @@ Partial Class MeterEngine
         Me.uiCumEngRunMin.Name = "uiCumEngRunMin"
         Me.uiCumEngRunMin.Strings = Nothing
         Me.uiCumEngRunMin.TabStop = False
-        Me.uiCumEngRunMin.Units = "Hrs"
+        Me.uiCumEngRunMin.Units = "Min"
         Me.uiCumEngRunMin.UseDescription = True
         Me.uiCumEngRunMin.Value = ""
         Me.uiCumEngRunMin.ValueLength = 100
