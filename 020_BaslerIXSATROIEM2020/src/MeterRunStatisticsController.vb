@@ -48,6 +48,7 @@ Public Class MeterRunStatisticsController
                 controller.View.ShowDialog(_view)
                 _currentEditor = Nothing
                 _editorIsOpen = False
+                controller.View.Dispose()
             End If
 
 
@@ -86,9 +87,13 @@ Public Class MeterRunStatisticsController
             Else
                 _editorIsOpen = True
                 _currentEditor = view
-                view.ShowDialog(_view)
-                _currentEditor = Nothing
-                _editorIsOpen = False
+                Try
+                    view.ShowDialog(_view)
+                Finally
+                    _currentEditor = Nothing
+                    _editorIsOpen = False
+                    view.Dispose()
+                End Try
             End If
 
         Catch ex As Exception
