@@ -171,8 +171,8 @@ Public Class MeterRunStatisticsEditorController
             hrNumCtl.IsValidObject = True
             hrNumCtl.DeviceFormat = "#0"
 
-            ' The minute box accepts 0 to 60 whatever the device limits are.
-            minNumCtl.DeviceNumMax = "60"
+            ' The minute box accepts 0 to 59 whatever the device limits are.
+            minNumCtl.DeviceNumMax = "59"
             minNumCtl.DeviceNumMin = "0"
             minNumCtl.DeviceNumIncrement = "1"
             minNumCtl.IsValidObject = True

@@ -238,8 +238,8 @@ Public Class MeterRunStatisticsEditorController
             hrNumCtl.DeviceData = "0"
             CType(hrNumCtl, NumericTextBoxAndLabel).ResetControlDataDirty()
 
-            'Setting the screen for min (00..60), note that a devName was created doing that display
-            minNumCtl.DeviceNumMax = "60"
+            'Setting the screen for min (00..59), note that a devName was created doing that display
+            minNumCtl.DeviceNumMax = "59"
             ' The minutes field range is fixed here and does not come from the setting.
             minNumCtl.DeviceNumMin = "0"
             minNumCtl.DeviceNumIncrement = "1"

@@ -196,8 +196,8 @@ Public Class MeterRunStatisticsEditorController
             hrNumCtl.DeviceData = "0"
             DirectCast(hrNumCtl, NumericTextBox).ResetControlDataDirty()
 
-            ' The minute box accepts 0 to 60 inclusive. On upload, 60 counts as a full hour.
-            minNumCtl.DeviceNumMax = "60"
+            ' The minute box accepts 0 to 59 inclusive.
+            minNumCtl.DeviceNumMax = "59"
             minNumCtl.DeviceNumMin = "0"
             minNumCtl.DeviceNumIncrement = "1"
             minNumCtl.IsValidObject = True

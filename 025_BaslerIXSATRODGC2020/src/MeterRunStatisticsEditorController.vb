@@ -188,8 +188,8 @@ Public Class MeterRunStatisticsEditorController
                 hrNumCtl.DeviceData = "0"
                 CType(hrNumCtl, NumericTextBox).ResetControlDataDirty()
 
-                ' The minutes box allows 0 to 60 whatever the setting's range is.
-                minNumCtl.DeviceNumMax = "60"
+                ' The minutes box allows 0 to 59 whatever the setting's range is.
+                minNumCtl.DeviceNumMax = "59"
                 minNumCtl.DeviceNumMin = "0"
                 minNumCtl.DeviceNumIncrement = "1"
                 minNumCtl.IsValidObject = True
