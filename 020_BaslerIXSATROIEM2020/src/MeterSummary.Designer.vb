@@ -65,7 +65,7 @@ Partial Class MeterSummary
         Me.uiEngRuntimeMin.Name = "uiEngRuntimeMin"
         Me.uiEngRuntimeMin.Strings = Nothing
         Me.uiEngRuntimeMin.TabStop = False
-        Me.uiEngRuntimeMin.Units = "Hrs"
+        Me.uiEngRuntimeMin.Units = "Min"
         Me.uiEngRuntimeMin.UseDescription = True
         Me.uiEngRuntimeMin.Value = ""
         Me.uiEngRuntimeMin.ValueLength = 150
