@@ -110,9 +110,9 @@ Public Class ProgramData
     Private _displayBetaString As Boolean = True
     Private _inEditMode As Boolean = False
     ''' <summary>
-    ''' Test mode starts on and edit mode starts off until the suite sets them.
+    ''' Test mode and edit mode start off until the suite sets them.
     ''' </summary>
-    Private _inTestMode As Boolean = True
+    Private _inTestMode As Boolean = False
 #End Region
 
 #Region "Interface Implementation"

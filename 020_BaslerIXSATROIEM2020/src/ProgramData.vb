@@ -103,7 +103,7 @@ Public Class ProgramData
     Private _inEditMode As Boolean = False
 
     ' True if IXSATRO is in the "test mode".
-    Private _inTestMode As Boolean = True
+    Private _inTestMode As Boolean = False
 
 #End Region
 

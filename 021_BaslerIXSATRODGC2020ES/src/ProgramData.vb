@@ -153,11 +153,11 @@ Public Class ProgramData
     Private _displayBetaString As Boolean = True
 
     ''' <summary>
-    ''' A new instance starts outside edit mode but inside test mode.
+    ''' A new instance starts outside edit mode and outside test mode.
     ''' </summary>
     Private _inEditMode As Boolean = False
 
-    Private _inTestMode As Boolean = True
+    Private _inTestMode As Boolean = False
 
 
 #End Region 'Properties

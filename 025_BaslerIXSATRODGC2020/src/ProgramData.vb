@@ -97,9 +97,9 @@ Public Class ProgramData
     Private _displayBetaString As Boolean = True
     Private _inEditMode As Boolean = False
     ''' <summary>
-    ''' Test mode starts on. Edit mode starts off.
+    ''' Test mode and edit mode start off.
     ''' </summary>
-    Private _inTestMode As Boolean = True
+    Private _inTestMode As Boolean = False
 
     Property InternalVersion() As Integer Implements IProgramData.InternalVersion
         Get

@@ -90,9 +90,9 @@ Public Class ProgramData
     Private _displayBetaString As Boolean = True
     Private _inEditMode As Boolean = False
     ''' <summary>
-    ''' InTestMode starts True until a caller sets it.
+    ''' InTestMode starts False until a caller sets it.
     ''' </summary>
-    Private _inTestMode As Boolean = True
+    Private _inTestMode As Boolean = False
 
     Public Property InternalVersion() As Integer Implements IProgramData.InternalVersion
         Get

@@ -284,7 +284,7 @@ Public Class ProgramData
     End Property
 
     ''' <summary>
-    ''' Defaults to True and is settable. It is separate from the beta and edit flags.
+    ''' Defaults to False and is settable. It is separate from the beta and edit flags.
     ''' </summary>
     Public Property InTestMode() As Boolean Implements IProgramData.InTestMode
         Get
@@ -294,7 +294,7 @@ Public Class ProgramData
             _inTestMode = Value
         End Set
     End Property
-    Private _inTestMode As Boolean = True
+    Private _inTestMode As Boolean = False
 
     Public ReadOnly Property LogicIsEnabled() As Boolean Implements IProgramData.LogicIsEnabled
         Get

@@ -210,6 +210,7 @@ Public Class SettingsAndMeterNodeTests
     <Fact>
     Public Sub ConfigurableProtection_AParameterNotInTheListFallsBackToTheFirst_TelnetShownOnlyInTestMode()
         Dim domain As Domain = StartDomain()
+        domain.ProgramData.InTestMode = True
         Using New DialogCloser()
             domain.SaveSetting("ConfigProt1.ParamSelection", "99")
             Dim element = OpenScreen(domain, "Configurable Protection 1")
@@ -419,6 +420,7 @@ Public Class SettingsAndMeterNodeTests
     <Fact>
     Public Sub DeviceInfoMeter_VersionsInFullOnlyInTestMode()
         Dim domain As Domain = StartDomain()
+        domain.ProgramData.InTestMode = True
         Using New DialogCloser()
             domain.SaveSetting("AppVersionInfo", "1.08.02.03.8", SettingsCollection.SettingCollectionTypeEnum.RealTime)
             Dim info = OpenMeter(domain, "Device Info")

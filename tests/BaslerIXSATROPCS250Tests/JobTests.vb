@@ -412,6 +412,8 @@ Public Class JobTests
         Using sim As DeviceSimulator.Simulator = StartDevice("--value", "2147549225=" & String.Concat(Text.Encoding.ASCII.GetBytes("P0000042").Select(Function(b) b.ToString("X2"))),
                                                             "--value", "500000004=43160000")
             Dim domain As Domain = OpenNew()
+            ' Started with the shell's "testmode" argument: connecting asks whether to read all, and the closer says yes.
+            domain.ProgramData.InTestMode = True
             Using closer As New DialogCloser()
                 Try
                     Connect(domain, sim, closer)
