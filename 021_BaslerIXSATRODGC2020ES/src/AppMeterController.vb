@@ -61,14 +61,14 @@ Public MustInherit Class AppMeterController
     Protected Overrides Sub UpdateStringValue(ByVal meterControl As CustomControls.BaslerMeterValue, ByVal data As String)
         ' This check comes first, so a power factor string ending in " F" or " C" never
         ' reaches the temperature branches. Data must hold a space splitting number from text,
-        ' e.g. "0.85 LAG" gives "0.85" and "LAG"; without a space, Substring throws.
+        ' e.g. "0.85 LAG" gives "0.85" and "LAG"; without a space, the whole string is the number.
         If DirectCast(meterControl, Control).Name = "uiGenPf" AndAlso data.Length > 0 Then
             App.GetScreenObject(View, DirectCast(meterControl, Control), DataLibrary.SettingsCollection.SettingCollectionTypeEnum.Current)
             'exception in case when Generator PF is too small to be formated correctly (0.0% instead of 0%LAG)
             'it happens when data of string type not in defined format, or even not possible to understand at all
             Dim valueStartsAt As Integer = data.IndexOf(" "c)
-            Dim numericPart As String = data.Substring(0, valueStartsAt)
-            Dim stringPart As String = data.Substring(valueStartsAt + 1)
+            Dim numericPart As String = If(valueStartsAt < 0, data, data.Substring(0, valueStartsAt))
+            Dim stringPart As String = If(valueStartsAt < 0, String.Empty, data.Substring(valueStartsAt + 1))
 
             meterControl.UpdateValue(numericPart, True)
 

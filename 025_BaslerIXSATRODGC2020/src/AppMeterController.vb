@@ -23,8 +23,7 @@ Public MustInherit Class AppMeterController
     End Sub
 
     ''' <summary>
-    ''' Power factor data must contain a space. Without one, IndexOf returns -1 and Substring(0,
-    ''' -1) throws ArgumentOutOfRangeException.
+    ''' Power factor data without a space is taken whole as the value, with no unit text.
     ''' </summary>
     Protected Overrides Sub UpdateStringValue(meterControl As BaslerMeterValue, data As String)
         ' Special handling for Power Factor
@@ -33,8 +32,8 @@ Public MustInherit Class AppMeterController
 
             ' For example, "0.95 Lag" splits into the value "0.95" and the unit "Lag".
             Dim delimeterIndex As Integer = data.IndexOf(" "c)
-            Dim meterValue = data.Substring(0, delimeterIndex)
-            Dim meterUnit = data.Substring(delimeterIndex + 1)
+            Dim meterValue = If(delimeterIndex < 0, data, data.Substring(0, delimeterIndex))
+            Dim meterUnit = If(delimeterIndex < 0, String.Empty, data.Substring(delimeterIndex + 1))
 
             meterControl.UpdateValue(meterValue, True)
             ' The unit text is appended directly after the updated value with no separator,
