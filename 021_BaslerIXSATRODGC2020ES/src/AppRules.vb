@@ -435,7 +435,7 @@ Partial Public Class AppRules
     Private Function IsRMEnabled(readDataDelegate As ReadDataFromDeviceDelegate, _
                                  infoSettings As RMDeviceInfoSettings) As Boolean
         'First make sure the DGC-2020ES is communicating with the RM
-        If Not IsDgcToRMCommsFail(readDataDelegate, infoSettings) Then
+        If IsDgcToRMCommsFail(readDataDelegate, infoSettings) Then
             Return False
         End If
 

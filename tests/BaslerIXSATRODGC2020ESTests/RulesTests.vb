@@ -87,6 +87,22 @@ Public Class RulesTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub Cem_EnabledInTheUnitAndCommunicating_IsEnabledAndActive()
+        ' CEM enabled (589854 = 1), its comm-fail alarm bit clear (983084 = 0).
+        Using sim As DeviceSimulator.Simulator = StartDevice("--value", "589854=01", "--value", "983084=00000000"), closer As New DialogCloser()
+            Dim domain As Domain = OpenNew()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Assert.True(domain.IsRMEnabledAndActive(AppRules.RemoteModules.CEM))
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+                domain.MainView.Close()
+                Pump()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>The logic designer's device data as LogicDiagramController loads it, with the plug-in's DeviceLogicRules applied.</summary>
     Private Shared Function LogicData(domain As Domain) As Basler.IXSATRO.LogicLibrary2.LogicDeviceData
         Dim data = DirectCast(Activator.CreateInstance(GetType(Basler.IXSATRO.LogicLibrary2.LogicDeviceData), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing,
