@@ -104,7 +104,7 @@ Public Class CoolantTempCurveController
     Protected Overrides Sub DisplayFunctionDisabledMessage()
         ' Order matters. The style-number message wins over the changed-minimum message, and
         ' the base message is used only when neither applies.
-        If Not FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.CoolantTempSenderCurves, "", SettingsCollection.SettingCollectionTypeEnum.Main) Then
+        If FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.CoolantTempSenderCurves, "", SettingsCollection.SettingCollectionTypeEnum.Main) Then
             Dim message As String = MLString.ml_string(5196, "This function is disabled by the current style number.")
             Me.View.ShowFunctionDisabledMessage(message, "", True)
         ElseIf Not (X_MIN = _intial_X_MIN) Then
