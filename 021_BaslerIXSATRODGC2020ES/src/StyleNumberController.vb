@@ -156,11 +156,11 @@ Public Class StyleNumberController
 
     Protected Overrides Sub StyleComboIndexChanged(workControl As StyleOptionComboBox, e As System.ComponentModel.CancelEventArgs)
 
+        ' Avoid unintentional recursive calls
+        If Not _ignoreIndexChangeCtrl Is Nothing AndAlso _ignoreIndexChangeCtrl.Name = workControl.Name Then
+            Exit Sub
+        End If
         Try
-            ' Avoid unintentional recursive calls
-            If Not _ignoreIndexChangeCtrl Is Nothing AndAlso _ignoreIndexChangeCtrl.Name = workControl.Name Then
-                Exit Sub
-            End If
             _ignoreIndexChangeCtrl = workControl
 
             ' When _displayMessages is False, both checks are skipped and the change always
