@@ -12,6 +12,8 @@ Imports Basler.IXSATRO.ScreenLibrary
 Friend Class StyleNumberControllerHelper
     Inherits BaseStyleNumberControllerHelper
 
+    Private ReadOnly widenedPanels As New List(Of Panel)
+
     ''' <summary>
     ''' Every wrapper below passes the base class plain integers cast from DeviceStyleCategory and
     ''' DeviceStyle. The order of the members in those enums is therefore part of the contract.
@@ -229,6 +231,7 @@ Friend Class StyleNumberControllerHelper
         ' All panels are reset to regular first, so a panel that is no longer selected loses its
         ' bold. The second pass then bolds only the selected panels.
         For Each panel As Panel In GetAllInfoPanels()
+            If widenedPanels.Remove(panel) Then panel.Width -= 10
             For Each ctl As Control In panel.Controls
                 ' Building the new Font from the existing one keeps its family and size and
                 ' changes only the style.
@@ -238,8 +241,8 @@ Friend Class StyleNumberControllerHelper
             Next
         Next
 
-        ' Each call widens every selected panel by 10 more pixels. The first pass does not reset
-        ' widths.
+        ' Each selected panel is widened by 10 pixels. The first pass restores the widths of
+        ' panels widened by an earlier call.
         For Each panel As Panel In GetSelectedInfoPanels()
             For Each ctl As Control In panel.Controls
                 ctl.Font = New Drawing.Font(ctl.Font, Drawing.FontStyle.Bold)
@@ -248,6 +251,7 @@ Friend Class StyleNumberControllerHelper
             Next
             ' make sure the panel aligns with the device style number
             panel.Width += 10
+            widenedPanels.Add(panel)
         Next
 
     End Sub
