@@ -276,7 +276,10 @@ Public Class LogicDataFileViewer
                     Dim line As String = reader.ReadLine()
                     While Not line Is Nothing
                         'Get width for horizontal scrollbar
-                        Dim stringSize As SizeF = uiDataListBox.CreateGraphics().MeasureString(line, uiDataListBox.Font)
+                        Dim stringSize As SizeF
+                        Using g As Graphics = uiDataListBox.CreateGraphics()
+                            stringSize = g.MeasureString(line, uiDataListBox.Font)
+                        End Using
                         uiDataListBox.Items.Add(line)
                         line = reader.ReadLine()
                         maxWidth = Math.Max(maxWidth, stringSize.Width)
@@ -312,7 +315,10 @@ Public Class LogicDataFileViewer
             Dim DecodedString As String = DecodePLC(FileContents)
             ' The decoded text is split at carriage returns into list box lines.
             For Each line As String In DecodedString.Split(vbCr.ToCharArray)
-                Dim stringSize As SizeF = uiDataListBox.CreateGraphics().MeasureString(line, uiDataListBox.Font)
+                Dim stringSize As SizeF
+                Using g As Graphics = uiDataListBox.CreateGraphics()
+                    stringSize = g.MeasureString(line, uiDataListBox.Font)
+                End Using
                 uiDataListBox.Items.Add(line)
                 maxWidth = Math.Max(maxWidth, stringSize.Width)
             Next

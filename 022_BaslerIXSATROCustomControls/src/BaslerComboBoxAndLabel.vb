@@ -10,7 +10,7 @@ Public Class BaslerComboBoxAndLabel
 #Region " Windows Form Designer generated code "
 
     Public Sub New()
-        ' IntegralHeight is turned off only when all three version checks pass. It lets the
+        ' IntegralHeight is turned off only when the version checks pass. It lets the
         ' drop-down list keep its set height instead of snapping to a whole number of item
         ' heights.
         MyBase.New()
@@ -20,8 +20,8 @@ Public Class BaslerComboBoxAndLabel
         '8-26-15 temp revert
         '   8-26-15 set integral height to false for win7+
         If (Environment.OSVersion.Version.Build >= 7600) And _
-            (Environment.OSVersion.Version.Major >= 6) And _
-            (Environment.OSVersion.Version.Minor >= 1) Then
+            ((Environment.OSVersion.Version.Major > 6) Or _
+            ((Environment.OSVersion.Version.Major = 6) And (Environment.OSVersion.Version.Minor >= 1))) Then
             'don't want combo boxes to resize the the displayed list size to integral multiple of item height.
             Me.uiComboBox.IntegralHeight = False
         End If
@@ -160,7 +160,7 @@ Public Class BaslerComboBoxAndLabel
         End Set
     End Property
 
-    <Category("Basler Properties"), DefaultValue(120), _
+    <Category("Basler Properties"), DefaultValue(100), _
     Description("Combo Box minimum width")> _
     Public Property ComboBoxMinWidth() As Integer
         Set(ByVal Value As Integer)
@@ -194,10 +194,11 @@ Public Class BaslerComboBoxAndLabel
         ' it. With no items the loop does not run.
         Dim maxWidth As Integer = _comboBoxMinWidth, width As Integer
         Dim maxString As String = String.Empty
+        Using g As System.Drawing.Graphics = Me.CreateGraphics()
         For i As Integer = 0 To (uiComboBox.Items.Count - 1)
             ' Each item is measured in pixels using the combo box font. Only items wider than the
             ' current maximum replace it.
-            width = CInt(Me.CreateGraphics.MeasureString(uiComboBox.Items(i).ToString(), uiComboBox.Font).Width)
+            width = CInt(g.MeasureString(uiComboBox.Items(i).ToString(), uiComboBox.Font).Width)
             If width > maxWidth Then
                 maxWidth = width
                 maxString = uiComboBox.Items(i).ToString()
@@ -206,7 +207,8 @@ Public Class BaslerComboBoxAndLabel
         ' 6-4-09 calculate scroll bar width
         Dim scrollBarWidth As Integer = Math.Max(SystemInformation.VerticalScrollBarThumbHeight, SystemInformation.VerticalScrollBarWidth)
         'was the longest string, but we need a little bit of space for the drop down scroll bar to show
-        uiComboBox.Width = maxWidth + CInt(Me.CreateGraphics.MeasureString("X", uiComboBox.Font).Width) + scrollBarWidth + uiComboBox.Margin.Left
+        uiComboBox.Width = maxWidth + CInt(g.MeasureString("X", uiComboBox.Font).Width) + scrollBarWidth + uiComboBox.Margin.Left
+        End Using
         ' The outer control must grow or shrink to follow the new combo box width.
         ResizeControl()
 

@@ -362,7 +362,10 @@ Friend Class PLCCodeDataView
         With _feedbacksView.uiListBox
             .BeginUpdate()
             For Each aPath As DiagramData.PathDetails In feedbackPaths
-                Dim curSize As SizeF = .CreateGraphics().MeasureString(aPath.ToString, .Font)
+                Dim curSize As SizeF
+                Using g As Graphics = .CreateGraphics()
+                    curSize = g.MeasureString(aPath.ToString, .Font)
+                End Using
                 .Items.Add(aPath.ToString)
                 maxWidth = Math.Max(maxWidth, curSize.Width)
             Next
