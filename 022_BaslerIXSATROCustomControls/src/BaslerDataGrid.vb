@@ -185,7 +185,8 @@ Partial Public Class BaslerDataGrid
         Try
             ' WParam carries the virtual key code. The events fire after the base processing, so
             ' handlers see the cell the key moved to.
-            Select Case m.WParam.ToInt32
+            ' Only key-down messages (WM_KEYDOWN) raise the arrow events.
+            Select Case If(m.Msg = &H100, m.WParam.ToInt32, 0)
                 Case Keys.Right
                     RaiseEvent RightPressed()
                 Case Keys.Left
@@ -205,7 +206,7 @@ Partial Public Class BaslerDataGrid
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keydata As System.Windows.Forms.Keys) As Boolean
         ' Masking with KeyCode drops the modifier bits, so Shift+Enter and Ctrl+Enter are treated
         ' the same as Enter.
-        If (keydata And Keys.KeyCode) = Keys.Return Then
+        If (keydata And Keys.KeyCode) = Keys.Return AndAlso Me.CurrentCell IsNot Nothing Then
             ' On the last row, Tab moves on to the next cell. Otherwise Down moves to the same
             ' column one row lower.
             If Me.CurrentCell.RowIndex = Me.RowCount - 1 Then
