@@ -128,10 +128,10 @@ Public Class BaslerDataTree
         ' Unbound load brackets the appends so the tree updates once at EndUnboundLoad.
         BeginUnboundLoad()
 
-        AppendNode(New Object() {evntTable.Columns(0).ToString, "one", "Two"}, -1, 0, 0, -1)
-        ' Needs a table with at least two columns. Parent ID 0 refers to the first node only
-        ' when the tree was empty before this call.
-        AppendNode(New Object() {evntTable.Columns(1).ToString, "2", "two"}, 0, 0, 0, -1)
+        Dim parentNode As DevExpress.XtraTreeList.Nodes.TreeListNode = AppendNode(New Object() {evntTable.Columns(0).ToString, "one", "Two"}, -1, 0, 0, -1)
+        ' Needs a table with at least two columns. The second node is a child of the node
+        ' appended just above.
+        AppendNode(New Object() {evntTable.Columns(1).ToString, "2", "two"}, parentNode.Id, 0, 0, -1)
         EndUnboundLoad()
 
     End Sub
@@ -165,6 +165,10 @@ Public Class BaslerDataTree
         Try
             ' WParam of a key message holds the virtual-key code, so it compares directly with
             ' Keys values.
+            Const WM_KEYDOWN As Integer = &H100
+            If m.Msg <> WM_KEYDOWN Then
+                Return argBool
+            End If
             Select Case m.WParam.ToInt32
                 Case Keys.Right
                     RaiseEvent RightPressed()
