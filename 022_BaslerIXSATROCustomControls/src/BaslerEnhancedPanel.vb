@@ -278,7 +278,7 @@ Public Class BaslerEnhancedPanel
         Next
         ' This leaves one pixel of slack instead of the group box's 4. For example, a bottom of 80
         ' with top and bottom padding of 3 gives a client height of 87.
-        Me.ClientSize = New Size(Me.Width, Me.Padding.Top + bottom + Me.Padding.Bottom + 1)
+        Me.ClientSize = New Size(Me.ClientSize.Width, Me.Padding.Top + bottom + Me.Padding.Bottom + 1)
         Me.Refresh()
     End Sub
 

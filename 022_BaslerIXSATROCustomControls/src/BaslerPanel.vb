@@ -274,7 +274,7 @@ Public Class BaslerPanel
         ' compared with the current height. For example, a lowest child with Bottom 100 and
         ' Margin.Bottom 3, and padding 5 top and 5 bottom, gives a client height of 114. With no
         ' children it is Padding.Top + Padding.Bottom + 1.
-        Me.ClientSize = New Size(Me.Width, Me.Padding.Top + height + Me.Padding.Bottom + 1)
+        Me.ClientSize = New Size(Me.ClientSize.Width, Me.Padding.Top + height + Me.Padding.Bottom + 1)
 
         ' Refresh repaints at once, so the new size shows before this call returns.
         Me.Refresh()
