@@ -284,7 +284,7 @@ Public Property LEDFixedSize() As Boolean
     End Property
 
     <Category("Basler Properties"), _
-    DefaultValue(True)> _
+    DefaultValue(False)> _
     Public Property DisableUpdates() As Boolean
         Get
             Return Me._disableUpdates
@@ -404,8 +404,8 @@ Public Property IsCompatible() As Boolean Implements ICompatibilityControl.IsCom
 
     ''' <summary>
     ''' Returns True when applied or when nothing was done (updates disabled, same state). Returns
-    ''' False for a state outside 0..2. When marshalled, only the state crosses threads, so that
-    ''' call runs with override False.
+    ''' False for a state outside 0..2. When marshalled, the state and override both cross
+    ''' threads.
     ''' </summary>
     Public Function SetLEDState(ByVal state As Int32, Optional ByVal override As Boolean = False) As Boolean
         Dim result As Boolean = True
@@ -422,7 +422,7 @@ Public Property IsCompatible() As Boolean Implements ICompatibilityControl.IsCom
             If Me.InvokeRequired Then
                 ' Invoke blocks until the UI thread has run the call. Its boxed Boolean result is
                 ' returned here.
-                Return CBool(Me.Invoke(New SetLEDStateDelegate(AddressOf SetLEDState), state))
+                Return CBool(Me.Invoke(New Func(Of Boolean)(Function() SetLEDState(state, override))))
             Else
                 If state = 0 Then
                     Me.uiBaslerLED.GradiantOptions.StartColor = Me._LEDState1.StartColor
@@ -528,6 +528,7 @@ Public Property IsCompatible() As Boolean Implements ICompatibilityControl.IsCom
             End If
 
             If Me.UseDescription = True Then
+                Me.uiDescription.Visible = True
                 ' Width is LED + 8 + caption + 4. For a 12 px LED and a 60 px caption that is 84.
                 Me.Size = New Size(Me.uiBaslerLED.Size.Width + 8 + uiDescription.Size.Width + 4, maxHeight)
             Else

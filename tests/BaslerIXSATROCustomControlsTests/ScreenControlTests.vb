@@ -40,6 +40,23 @@ Public Class ScreenControlTests
     End Sub
 
     <Fact>
+    Public Sub LED_OverrideFromTheUpdateThread_ChangesItWhileUpdatesAreDisabled()
+        Using form As New Form
+            Dim led As New BaslerLEDAndLabel With {.Description = "ECU Lamp", .DisableUpdates = True}
+            form.Controls.Add(led)
+            form.Show()
+
+            Dim update As Task(Of Boolean) = Task.Run(Function() led.SetLEDState(1, True))
+            Dim giveUp As Date = Date.Now.AddSeconds(10)
+            While Not update.IsCompleted AndAlso Date.Now < giveUp
+                Application.DoEvents()
+            End While
+            Assert.True(update.Result)
+            Assert.Equal(1, led.LEDState)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LedColourScheme_GivesItsColoursWhateverNameTheScreenUses()
         Dim state As New LEDState
         state.LEDColor = LEDState.ColorScheme.Red
