@@ -128,6 +128,7 @@ Public Class BaslerLine
             End If
         End If
         DrawLine()
+        MyBase.OnResize(e)
     End Sub
 #End Region
 
