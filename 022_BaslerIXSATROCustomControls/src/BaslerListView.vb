@@ -116,12 +116,12 @@ Partial Public Class BaslerListView
         For i As Integer = 0 To subitem.Length - 1
             item.SubItems.Insert(i, subitem(i))
         Next
-        Items.Add(item)
         ' The list stored under the key is the live _subItems reference, not a copy. Call
         ' CreateNewBaslerSubItems before building the next row, or AddBaslerSubItem will also
         ' change the row already stored here. Hashtable.Add throws if another row already has
         ' the same first sub-item text.
         _items.Add(subitem(0).Text, _subItems)
+        Items.Add(item)
 
         Return item
     End Function
@@ -192,8 +192,10 @@ Partial Public Class BaslerListView
             maxSubItemWidth = 0
             For Each item As ListViewItem In Items
                 'get the subitem width
-                subItemWidth = Basler.Utilities.FormUtils.MeasureTextWidth(Me, item.SubItems(Col).Text)
-                maxSubItemWidth = Math.Max(maxSubItemWidth, subItemWidth)
+                If Col < item.SubItems.Count Then
+                    subItemWidth = Basler.Utilities.FormUtils.MeasureTextWidth(Me, item.SubItems(Col).Text)
+                    maxSubItemWidth = Math.Max(maxSubItemWidth, subItemWidth)
+                End If
             Next
             ' The header wins only when it is wider than the widest cell by more than 2
             ' pixels. For example, header 60 and widest cell 80 gives 62 > 80, which is false,

@@ -128,6 +128,22 @@ Public Class ScreenControlTests
     End Sub
 
     <Fact>
+    Public Sub ListView_SizesItsColumns_WhenARowHasFewerCells()
+        Using form As New Form
+            Dim list As New BaslerListView With {.View = View.Details}
+            list.Columns.Add("Register")
+            list.Columns.Add("Description")
+            list.Columns.Add("Scale")
+            form.Controls.Add(list)
+            list.Items.Add(New ListViewItem({"40001", "Generator Voltage Phase A"}))
+            form.Show()
+
+            list.AutoResizeColumns()
+            Assert.True(list.Columns(2).Width >= 20, list.Columns(2).Width.ToString())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ComboBox_WheelScrollsItsFormAndKeepsItsItem()
         Using form As New Form With {.AutoScroll = True, .Size = New Size(300, 200)}
             Dim combo As New ComboBox_wScrollOption With {.DisableMouseWheelScrool = True}
