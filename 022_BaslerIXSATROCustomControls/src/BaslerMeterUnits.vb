@@ -15,6 +15,7 @@ Public Class BaslerMeterUnits
         End Get
         Set(ByVal value As BaslerLabel)
             _descriptionLabel = value
+            If value IsNot Nothing Then _descriptionLabel_AutoSizeChanged(Me, EventArgs.Empty)
         End Set
     End Property
     ''' <summary>
@@ -23,10 +24,10 @@ Public Class BaslerMeterUnits
     ''' </summary>
     Private WithEvents _descriptionLabel As New BaslerLabel
     ''' <summary>
-    ''' This runs only when the description label's AutoSize setting changes, not on every move or
-    ''' resize.
+    ''' This runs when the description label is assigned, when its AutoSize setting changes, and
+    ''' on every move or resize.
     ''' </summary>
-    Private Sub _descriptionLabel_AutoSizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _descriptionLabel.AutoSizeChanged
+    Private Sub _descriptionLabel_AutoSizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _descriptionLabel.AutoSizeChanged, _descriptionLabel.LocationChanged, _descriptionLabel.SizeChanged
         With _descriptionLabel
             ' This places the units flush right of the description on the same top. For example, a
             ' Left of 10 and a Width of 80 gives a Left of 90.
