@@ -84,9 +84,9 @@ Public Class BaslerMeterValue
             Return _useDescription
         End Get
         Set(ByVal value As Boolean)
-            ' Toggling this only changes the layout width; the caption label's text is left as it
-            ' is.
+            ' Toggling this shows or blanks the caption label's text and changes the layout width.
             _useDescription = value
+            uiDescription.Text = If(value, _description, String.Empty)
             ResizeControl()
         End Set
     End Property
@@ -133,9 +133,8 @@ Public Class BaslerMeterValue
         Get
             Dim attr As ElementAttribute
             If ElementAttributes IsNot Nothing Then
-                ' SortedList.Item throws KeyNotFoundException when the membership key has no
-                ' entry.
-                attr = ElementAttributes.Item(ConfigurationMembership)
+                ' TryGetValue yields Nothing when the membership key has no entry.
+                ElementAttributes.TryGetValue(ConfigurationMembership, attr)
             Else
                 attr = Nothing
             End If
