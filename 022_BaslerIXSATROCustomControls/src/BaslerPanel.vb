@@ -238,7 +238,7 @@ Public Class BaslerPanel
     End Sub
 
     Public Sub Reset(Optional ByVal recursive As Boolean = True) Implements IColumnContainer.Reset
-        _colInfo.Reset(True)
+        _colInfo.Reset(recursive)
     End Sub
 
     ''' <summary>
