@@ -363,7 +363,10 @@ Public Class BaslerResizingGroupBox
         Dim totalWidth As Integer
         Dim additionalWidth As Integer
         'Note: this line of code says the groupbox width can not be less than just the title size + margins
-        Dim sFontSize As SizeF = CreateGraphics().MeasureString(Text, Font)
+        Dim sFontSize As SizeF
+        Using g As Graphics = CreateGraphics()
+            sFontSize = g.MeasureString(Text, Font)
+        End Using
         ' The caption sets a floor: a title measuring 150 pixels keeps the box at least 174 wide,
         ' even when the columns need less.
         additionalWidth = 12 + 12 + CInt(sFontSize.Width)
