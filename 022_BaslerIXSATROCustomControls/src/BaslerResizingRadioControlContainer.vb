@@ -331,10 +331,10 @@ Partial Public Class BaslerResizingRadioControlContainer
 
         columnDetails = DirectCast(_columnDetails(index), ColumnDetailsData)
 
-        ' The comparison uses the bare width, but the stored width adds the error provider room.
+        ' The comparison and the stored width both add the error provider room.
         ' For example, a 100 pixel control that needs it records 140, so a later 120 pixel control
-        ' does not replace it.
-        If ctl.Width > columnDetails.MaxControlWidth Then
+        ' that needs it replaces it with 160.
+        If ctl.Width + errorProviderRoom > columnDetails.MaxControlWidth Then
 
             columnDetails.MaxControlWidth = ctl.Width + errorProviderRoom
 
@@ -414,7 +414,9 @@ Partial Public Class BaslerResizingRadioControlContainer
 
         ' The header text width plus 24 is a floor, so the caption fits even when the columns are
         ' narrow.
-        headerSize = Me.CreateGraphics().MeasureString(Me.Text, Me.Font)
+        Using g As Graphics = Me.CreateGraphics()
+            headerSize = g.MeasureString(Me.Text, Me.Font)
+        End Using
 
         headerWidth = 24 + CInt((headerSize.Width))
 
