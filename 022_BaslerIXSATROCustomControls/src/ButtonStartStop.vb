@@ -39,6 +39,7 @@ Public Class ButtonStartStop
     Private _delayedEnabledFn As ButtonStartStopDelayedEnabledDelegate
     Private _delayedEnabledStatusText As String
     Private _delayTimeout As Integer
+    Private _delayPending As Boolean = False
 
     Public Sub New()
 
@@ -64,6 +65,7 @@ Public Class ButtonStartStop
     End Sub
 
     Public Sub EnableButton(ByVal enable As Boolean)
+        _delayPending = False
         If enable Then
             'We are turning the acquire on
             uiStatus.Image = Nothing
@@ -96,6 +98,7 @@ Public Class ButtonStartStop
     End Sub
 
     Private Sub ToggleStartStop()
+        If _delayPending Then Exit Sub
 
         ' The designer starts Tag as the string "0", which CType also converts to 0.
         If CType(Me.Tag, Integer) = 0 Then
@@ -111,6 +114,7 @@ Public Class ButtonStartStop
                 ' A background thread does not keep the application alive if it closes while
                 ' waiting.
                 t.IsBackground = True
+                _delayPending = True
                 t.Start()
             Else
                 EnableStartButton()
@@ -138,10 +142,10 @@ Public Class ButtonStartStop
         ' This function checks the delayed enabled function first. If the first check comes back false,
         ' retry four times a second. 
 
-        For x As Integer = 0 To 4 * (_delayTimeout - 1)
+        For x As Integer = 0 To 4 * _delayTimeout - 1
 
-            ' With the default timeout of 10, x runs from 0 to 36. That gives 37 calls with 250 ms
-            ' sleeps, about 9 seconds. A timeout of 0 or less skips the loop entirely.
+            ' With the default timeout of 10, x runs from 0 to 39. That gives 40 calls with 250 ms
+            ' sleeps, about 10 seconds. A timeout of 0 or less skips the loop entirely.
             If _delayedEnabledFn() Then
 
                 ' Got the delayed enable answer, enable the button
