@@ -126,7 +126,7 @@ Public Class ColumnContainerLayout
 
     Dim colNum As Integer = GetControlColumnNumber(ctl)
     ' Controls numbered past the column count are ignored.
-    If colNum > NumberofColumns Then Return
+    If colNum < 1 OrElse colNum > NumberofColumns Then Return
 
     '// UpdateColWidth can flow-through!
     TryUpdateColWidth(colNum - 1, ctl)
@@ -350,7 +350,7 @@ Public Class ColumnContainerLayout
     ' Records the widest GroupBox or Panel in the column and the control that set it.
     ' LayoutHorizontally sizes the column's containers to this width.
     If IsContainer(ctl) Then
-      If CtlErrorProviderSpace > _details(colIdx).MaxGroupBoxWidth Then
+      If ctl.Width > _details(colIdx).MaxGroupBoxWidth Then
         _details(colIdx).MaxGroupBoxWidth = ctl.Width
         _details(colIdx).MaxGroupBoxWidthCtl = ctl
       End If
@@ -533,7 +533,9 @@ Public Class ColumnContainerLayout
     Dim col As List(Of Control)
     For row As Integer = 0 To grid.Count - 1
       col = grid(row)
-      maxY = Math.Max(col(colIdx).Bottom, maxY)
+      For Each item As Control In col
+        maxY = Math.Max(item.Bottom, maxY)
+      Next
     Next
 
     Return maxY
@@ -673,7 +675,7 @@ Public Class ColumnContainerLayout
       Dim hasChangedSize As Boolean
       If _GrowOnly Then
         If _ctl.Width < MinWidth Then
-          resizeWidth = totalWidth
+          resizeWidth = MinWidth
           hasChangedSize = True
         Else
           resizeWidth = _ctl.Width
@@ -712,8 +714,8 @@ Public Class ColumnContainerLayout
         If TypeOf (c) Is BaslerLine Then Continue For
 
         Dim colnum As Integer = GetControlColumnNumber(c)
-        ' Controls numbered past the column count keep their position.
-        If (colnum > _details.Count) Then Continue For
+        ' Controls numbered outside 1 to the column count keep their position.
+        If (colnum < 1 OrElse colnum > _details.Count) Then Continue For
 
         Dim cd As ContainerColumnDetail = _details(colnum - 1)
 
@@ -743,9 +745,9 @@ Public Class ColumnContainerLayout
           Case ColumnControlAlignment.ParentLeft
             c.Left = X
           Case ColumnControlAlignment.ParentCenter
-            c.Left = cd.X + CInt((_ctl.Width - c.Width) / 2)
+            c.Left = CInt((_ctl.Width - c.Width) / 2)
           Case ColumnControlAlignment.ParentRight
-            c.Left = cd.X + ((_ctl.Width) - (c.Width))
+            c.Left = ((_ctl.Width) - (c.Width))
           Case Else
         End Select
 
