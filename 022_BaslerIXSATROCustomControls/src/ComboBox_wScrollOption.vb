@@ -137,9 +137,10 @@ Public Class ComboBox_wScrollOption
         If (m.Msg = WM_PAINT) Then
             ' A border color equal to SystemColors.Window draws no border at all.
             If (borderColor <> SystemColors.Window) Then
-                Dim g As Graphics = Graphics.FromHwnd(Handle)
-                Using p As New Pen(borderColor, 2)
-                    g.DrawRectangle(p, 1, 1, Width - 2, Height - 2)
+                Using g As Graphics = Graphics.FromHwnd(Handle)
+                    Using p As New Pen(borderColor, 2)
+                        g.DrawRectangle(p, 1, 1, Width - 2, Height - 2)
+                    End Using
                 End Using
             End If
         End If
