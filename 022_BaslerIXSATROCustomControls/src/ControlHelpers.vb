@@ -297,6 +297,7 @@ Public Class ControlHelpers
                 ' if only one decimal allowed and already exists, don't allow another
                 If originalText.IndexOf(localDecimalSeparator) <> -1 Then
                     ' Ding!
+                    e.Handled = True
                 ElseIf (sender.ConfigurationMembership Is Nothing OrElse sender.ElementAttributes(sender.ConfigurationMembership).NumFormat <> "") AndAlso Not CheckAllowDecimalPoint(sender.ElementAttributes(sender.ConfigurationMembership).NumFormat) Then
                     e.Handled = True
                 ElseIf (sender.ConfigurationMembership Is Nothing OrElse sender.ElementAttributes(sender.ConfigurationMembership).NumFormat <> "") AndAlso Not sender.AllowDecimalPoint Then
