@@ -118,6 +118,7 @@ Public Class HMICheckedTreeView
                 Case CheckedState.Mixed
                     CheckBoxRenderer.DrawCheckBox(_graphics, New Point(0, 0), Windows.Forms.VisualStyles.CheckBoxState.MixedNormal)
             End Select
+            _graphics.Dispose()
 
             Me.StateImageList.Images.Add(_bitmap)
         Next
@@ -341,11 +342,13 @@ Public Class HMICheckedTreeView
             Try
                 database.Open()
             Catch ex As Exception
+                database.Dispose()
                 Throw New Exception(MLString.ml_string(126, "Connection Open Error"), ex)
             End Try
         Else
             ' A missing file returns Nothing instead of throwing. The cache then stays empty, so
             ' the next LoadNodes call tries again.
+            database.Dispose()
             Return Nothing
         End If
 
