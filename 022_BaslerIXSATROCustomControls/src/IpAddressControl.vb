@@ -545,9 +545,10 @@ Public Class IpAddressControl
     ''' </returns>
     ''' <remarks></remarks>
     Public Function ValidateIpAddress() As Boolean
-        ' Range-checks uiIP1 only. It also rebuilds _deviceData from all four texts and updates
-        ' the dirty state.
-        Return ValidateSection(uiIP1)
+        ' Range-checks the four address sections in order. It also rebuilds _deviceData from all
+        ' four texts and updates the dirty state.
+        Return ValidateSection(uiIP1) AndAlso ValidateSection(uiIP2) AndAlso _
+            ValidateSection(uiIP3) AndAlso ValidateSection(uiIP4)
     End Function
 
     ''' <summary>
@@ -708,8 +709,10 @@ Public Class IpAddressControl
         result += CLng(256 ^ 2 * ConvertTextToInt(uiIP2))
         result += CLng(256 ^ 3 * ConvertTextToInt(uiIP1))
 
-        ' Set the device data.
-        _deviceData = New System.Net.IPAddress(result)
+        ' Set the device data when the sections form a valid 32-bit address.
+        If result >= 0 AndAlso result <= UInteger.MaxValue Then
+            _deviceData = New System.Net.IPAddress(result)
+        End If
 
     End Sub
     ' Converts the text in the control to int.
