@@ -27,11 +27,11 @@ Public Class NumericTextBoxHandler
         ' a space.
         If (Not (Char.IsDigit(e.KeyChar))) Then
             If (strKey.Equals(symbolDec)) Then
-                If Not (allowDec) Then e.Handled = True
+                If Not (allowDec) OrElse txt.Contains(symbolDec) Then e.Handled = True
                 Return
             ElseIf Not (strKey.Equals(symbolGrp)) Then
                 If (strKey.Equals(symbolNeg)) Then
-                    If Not (allowNeg) Then e.Handled = True
+                    If Not (allowNeg) OrElse txt.Contains(symbolNeg) Then e.Handled = True
                     Return
                 ElseIf (e.KeyChar <> vbBack) Then    ' If not a back key -> kill input
                     If Not bSpaceOk Then

@@ -55,7 +55,9 @@ Public Class NumericTextBoxInputManager
     ''' </summary>
     Public Sub KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         Dim ctrl As Control = CType(sender, Control)
-        NumericTextBoxHandler.OnKeyPress(ctrl.Text, e, AllowNegative, AllowDecimal)
+        ' The selected text is replaced by the key, so it is left out of the symbol checks.
+        Dim box As TextBox = CType(ctrl, TextBox)
+        NumericTextBoxHandler.OnKeyPress(box.Text.Remove(box.SelectionStart, box.SelectionLength), e, AllowNegative, AllowDecimal)
         SetText(ctrl)
         _selStart = CType(ctrl, TextBox).SelectionStart
     End Sub
