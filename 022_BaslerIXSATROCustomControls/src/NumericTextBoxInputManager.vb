@@ -146,7 +146,6 @@ Public Class NumericTextBoxInputManager
 
             ' Runs the same check as KeyUp, so pasted or code-set text is also caught. It is
             ' skipped while a revert is in progress.
-            _selStart = CType(sender, TextBox).SelectionStart
             KeyUp(sender)
             Return
 
