@@ -335,6 +335,7 @@ Partial Public Class ParamGraphUC
             ' and the value differs from the text held since entry.
             If e.KeyCode = Keys.Enter AndAlso _ntbSM.isDirty(sender) Then
                 ' user pressed enter and the value has changed.
+                _ntbSM.SetText(sender)
                 RaiseEvent FilterChanged(Me, e)
             End If
         End If
