@@ -54,7 +54,9 @@ Public Class RTMUCAlarm
             ' Stops at index 1 so the designer's uiLabelTemplate at index 0 stays; CreateAlarm
             ' copies its look.
             For idx As Integer = uiLayout.Controls.Count - 1 To 1 Step -1
+                Dim removed As Control = uiLayout.Controls(idx)
                 uiLayout.Controls.RemoveAt(idx)
+                removed.Dispose()
             Next
             uiLayout.ResumeLayout()
         Catch ex As Exception
