@@ -628,6 +628,8 @@ Public Class ZGraph
 
     Private Sub uiZGphContextMenuSetYScale_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Call ZGphUtils.SetGraphScale(uiGph, 1, 0)
+        ResizeCursor1()
+        ResizeCursor2()
         ' Hosts receive the Y range that the scale dialog left on the axis.
         RaiseEvent ParameterYAxisChanged(uiGph.GraphPane.YAxis.Scale.Min, uiGph.GraphPane.YAxis.Scale.Max)
     End Sub
@@ -644,15 +646,14 @@ Public Class ZGraph
 
   ''' <summary>
   ''' Each curve's last point is taken as its largest X, so points are expected in ascending X
-  ''' order. Returns 0 when there are no curves. An empty curve makes the index Count - 1 equal to
-  ''' -1.
+  ''' order. Returns 0 when there are no curves. Curves with no points are skipped.
   ''' </summary>
   Private Function GetMaxScrollX() As Single
     Dim curve_list = ZGphUtils.GetCurveList(uiGph, True)
     Dim max_scroll_x As Single = 0
     For Each c As ZedGraph.CurveItem In curve_list
       ' find the largest last x value
-      If (CType(c.Points(c.Points.Count - 1).X, Single) > max_scroll_x) Then
+      If c.Points.Count > 0 AndAlso (CType(c.Points(c.Points.Count - 1).X, Single) > max_scroll_x) Then
         max_scroll_x = CType(c.Points(c.Points.Count - 1).X, Single)
       End If
     Next
