@@ -103,6 +103,8 @@ Public Class _43Button
         uiSwitchType.Items.Add(MLString.ml_string(369, "Switch"))
         uiSwitchType.Items.Add(MLString.ml_string(370, "Pulse"))
         uiSwitchType.SelectedIndex = 0
+        _selectTimer.SynchronizingObject = Me
+        _ledBlinkTimer.SynchronizingObject = Me
     End Sub
 
 #End Region
@@ -352,6 +354,7 @@ Public Class _43Button
                 End If
             End If
         Catch ex As Exception
+            Windows.Forms.MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Cleared in Finally so an exception cannot leave every later click ignored.
             _clickHandlerInProcess = False
@@ -374,7 +377,7 @@ Public Class _43Button
 
     ''' <summary>
     ''' System.Timers.Timer raises Elapsed on a thread-pool thread unless SynchronizingObject is
-    ''' set, hence the marshalled combo box update.
+    ''' set. The constructor sets it to this control, so Elapsed runs on the UI thread.
     ''' </summary>
     Private Sub _selectTimer_Elapsed(ByVal sender As System.Object, _
         ByVal e As System.Timers.ElapsedEventArgs) Handles _selectTimer.Elapsed
@@ -389,6 +392,9 @@ Public Class _43Button
         ' The timer is stopped and restarted only while selected, so blinking ends once selection
         ' is dropped.
         _ledBlinkTimer.Stop()
+        If Not Me.IsSelected Then
+            Exit Sub
+        End If
         If State = ButtonState.Energized Then
             led = uiEnergizedLED
         Else
