@@ -35,4 +35,24 @@ Public Class SimulationTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Simulation_Stopped_LeavesAnAutoLogicLinkUnselectable()
+        Using device As New LogicTestDevice()
+            Dim in1 = device.PlaceInput("IN1", 10, 10)
+            Dim out1 = device.PlaceOutput("OUT1", 300, 10)
+            Dim autoLink As New GraphLink(GraphLink.GraphLinkType.AutoLogic)
+            device.Doc.StartTransaction()
+            Assert.True(autoLink.SetupLink(device.Doc, LogicTestDevice.OutPort(in1).PartID, LogicTestDevice.InPort(out1).PartID))
+            device.Doc.Add(autoLink)
+            device.Doc.FinishTransaction("New Link")
+            device.Controller.SetupSimulationUserSettings()
+            Dim simulator As New LogicSimulator()
+
+            simulator.StartSimulation(device.Doc)
+            simulator.StopSimulation()
+
+            Assert.False(autoLink.Selectable)
+        End Using
+    End Sub
+
 End Class

@@ -551,7 +551,7 @@ Namespace BaslerGoObjects
                 ' colour changes only take effect on the next entry. Entering simulation requires
                 ' a BaslerGoDocument.
                 _simulationMode = value
-                Selectable = Not value  'Disable ability to select this link.
+                Selectable = Not value AndAlso _linkType <> GraphLinkType.AutoLogic  'Disable ability to select this link.
 
                 If SimulationMode Then
                     'Setup Simulation mode.
@@ -561,7 +561,7 @@ Namespace BaslerGoObjects
                 Else
                     If _linkType = GraphLinkType.Invisible Then
                         'Reset Visible Pen for Invisible link.
-                        Pen = New Pen(Color.Red)
+                        Pen = New Pen(Color.Red) With {.DashStyle = Drawing2D.DashStyle.Dash}
                     Else
                         'Reset back to normal link (non simulation state).
                         Pen = New Pen(Color.Black)
