@@ -229,7 +229,7 @@ Namespace BaslerGoObjects
         Dim toolTipTextLocal As String = MyBase.ToolTipText
         ' "{LS_" placeholders are resolved from the document's logic user settings. Detached nodes
         ' return the raw text.
-        If (toolTipTextLocal.Contains("{LS_")) AndAlso (Me.Document IsNot Nothing) Then
+        If (toolTipTextLocal IsNot Nothing) AndAlso (toolTipTextLocal.Contains("{LS_")) AndAlso (Me.Document IsNot Nothing) Then
           Dim doc As BaslerGoDocument = CType(Me.Document, BaslerGoDocument)
           Return StringExtensions.ReplaceLogicStringID(toolTipTextLocal, doc.LogicUserSettings)
         Else
