@@ -454,10 +454,10 @@ Namespace BaslerGoObjects
                 TypeOf newLogicIOObject Is _61850Output Then
                 Dim theLogicIOBase As LogicInOutsBase = CType(newLogicIOObject, LogicInOutsBase)
 
-                ' Refuses the drop once this point name already has as many connectors as
+                ' Refuses the drop once this point name already has at least as many connectors as
                 ' MultiPortGateMaxInputLimit. With a limit of 4 and four connectors placed, the
                 ' fifth drop shows the message and adds nothing.
-                If CType(Document, BaslerGoDocument).HardwareOutputs(theLogicIOBase.PointName).OutputConnectors.Count = DiagramController.DeviceData.LogicConstraints.MultiPortGateMaxInputLimit Then
+                If CType(Document, BaslerGoDocument).HardwareOutputs(theLogicIOBase.PointName).OutputConnectors.Count >= DiagramController.DeviceData.LogicConstraints.MultiPortGateMaxInputLimit Then
                     Dim outputName As String
                     If TypeOf newLogicIOObject Is RemoteOutput Then
                         outputName = MLString.ml_string(243, "Remote Output")
