@@ -159,11 +159,11 @@ Namespace DeviceData
 #Region " Private Variables "
 
         ''' <summary>
-        ''' Field initializers do not run during binary deserialization, so on a deserialized
-        ''' instance this field is Nothing.
+        ''' Field initializers do not run during binary deserialization, so this field is shared
+        ''' and is set once for the type, including for deserialized instances.
         ''' </summary>
         <NonSerialized()> _
-        Private ReadOnly log As Logger = Logger.GetLogger("Basler.IXSATRO.LogicLibrary2.DeviceData.LogicConstraints")
+        Private Shared ReadOnly log As Logger = Logger.GetLogger("Basler.IXSATRO.LogicLibrary2.DeviceData.LogicConstraints")
 
         Private _logicConstraints As List(Of LogicConstraint)
 
