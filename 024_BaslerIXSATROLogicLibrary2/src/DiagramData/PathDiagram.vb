@@ -200,7 +200,7 @@ Namespace DiagramData
                   Next
 
                   If insertFeedbackPaths Then
-                     For Each path As PathDetails In From x As PathDetails In pathFinder.Paths Where Not x.PathProcessed
+                     For Each path As PathDetails In From x As PathDetails In _feedbackPaths Where Not x.PathProcessed
                         log.DebugFormat("Feedback Path: {0}", path.ToString)
                      Next
                   End If
