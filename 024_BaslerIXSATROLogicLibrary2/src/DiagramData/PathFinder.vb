@@ -130,7 +130,7 @@ Namespace DiagramData
             Dim outPort As IGoPort = glnk.FromPort
             ' A link leaving a pass-thru node is traced back to that node's valid output port, so
             ' the path starts at the real source.
-            If TypeOf outPort.Node Is LogicPassThruNode Then
+            If outPort IsNot Nothing AndAlso TypeOf outPort.Node Is LogicPassThruNode Then
                 outPort = CType(outPort.Node, LogicPassThruNode).GetValidOutputPort
             End If
 
