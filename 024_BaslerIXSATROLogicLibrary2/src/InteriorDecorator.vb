@@ -326,9 +326,8 @@ Class InteriorDecorator
 
         Next
 
-        ' Links get the End style and overlapping links are divided before the layout runs.
+        ' Links get the End style before the layout runs; overlapping links are divided after it.
         ResetAllLinksAdjustingStyle()
-        DivideLinkBundles(view)
 
         With _layout
             .Document = view.Document
@@ -337,6 +336,7 @@ Class InteriorDecorator
             .LayerSpacing = _layoutRowSpacing
             .PerformLayout()
         End With
+        DivideLinkBundles(view)
     End Sub
     ''' <summary>
     ''' Stacks three kinds of node in columns at X 10, 200 and 400, 50 units apart, starting at Y
