@@ -239,14 +239,8 @@ Public Class DataFile
 
             If processError Then
                 'bad file.
-                _errorType = DataFileErrorType.NotValidDataFile
-                _errorMessage = NotValidFileMessage(dataFileType, settingsFile)
                 sqlConn.Dispose()
-                tempFileList.ForEach(AddressOf DeleteFile)
-                sqlEx.Data.Add("ErrorType", _errorType)
-                sqlEx.Data.Add("Error", _errorMessage)
-                log.Error(sqlEx)
-                Return False
+                Return NotValidFile(sqlEx, dataFileType, settingsFile, tempFileList)
             End If
 
             fileConverted = True
@@ -255,23 +249,11 @@ Public Class DataFile
             Try
                 sqlConn.Open()
             Catch openEx As Exception
-                _errorType = DataFileErrorType.NotValidDataFile
-                _errorMessage = NotValidFileMessage(dataFileType, settingsFile)
                 sqlConn.Dispose()
-                tempFileList.ForEach(AddressOf DeleteFile)
-                openEx.Data.Add("ErrorType", _errorType)
-                openEx.Data.Add("Error", _errorMessage)
-                log.Error(openEx)
-                Return False
+                Return NotValidFile(openEx, dataFileType, settingsFile, tempFileList)
             End Try
         Catch ex As Exception
-            _errorType = DataFileErrorType.NotValidDataFile
-            _errorMessage = NotValidFileMessage(dataFileType, settingsFile)
-            tempFileList.ForEach(AddressOf DeleteFile)
-            ex.Data.Add("ErrorType", _errorType)
-            ex.Data.Add("Error", _errorMessage)
-            log.Error(ex)
-            Return False
+            Return NotValidFile(ex, dataFileType, settingsFile, tempFileList)
         End Try
 
         ' The steps run in this order, and each runs only while _errorType is still NoErrors.
@@ -513,6 +495,21 @@ Public Class DataFile
             Return String.Format(NOTAVALIDWINDOWWORKSPACEFILE, settingsFile, "IXSATROPlus®")
         End If
         Return String.Format(NOTAVALIDIXSATROFILE, settingsFile, "IXSATROPlus®")
+    End Function
+
+    ''' <summary>
+    ''' Ends an open of a file that is not valid: sets the error, deletes the temp files and logs
+    ''' ex with the error attached. Always returns False.
+    ''' </summary>
+    Private Function NotValidFile(ex As Exception, dataFileType As DataFileInfo.DataFileDataType, settingsFile As String,
+                                  tempFileList As List(Of String)) As Boolean
+        _errorType = DataFileErrorType.NotValidDataFile
+        _errorMessage = NotValidFileMessage(dataFileType, settingsFile)
+        tempFileList.ForEach(AddressOf DeleteFile)
+        ex.Data.Add("ErrorType", _errorType)
+        ex.Data.Add("Error", _errorMessage)
+        log.Error(ex)
+        Return False
     End Function
 
     ''' <summary>
