@@ -416,6 +416,15 @@ Public Class _49TCCustomCurveController
         myCurve(1).Symbol.Size = 8.0F
         myCurve(1).Symbol.Fill.Type = ZedGraph.FillType.Solid
 
+        SetOtherPointPairLists(pts, pts2, state)
+
+    End Sub
+
+    ''' <summary>
+    ''' Puts the other two curves' points in OtherPointPairLists, each only when that curve is
+    ''' loaded.
+    ''' </summary>
+    Private Sub SetOtherPointPairLists(ByVal pts As PointPairList, ByVal pts2 As PointPairList, ByVal state As CurveState)
         With _curveInfo.OtherPointPairLists
 
 
@@ -431,7 +440,6 @@ Public Class _49TCCustomCurveController
             End If
 
         End With
-
     End Sub
 
     ''' <summary>
@@ -563,45 +571,33 @@ Public Class _49TCCustomCurveController
 
         End With
 
-        With _curveInfo.OtherPointPairLists
+        SetOtherPointPairLists(pts, pts2, state)
 
-            .Clear()
+        ' The B and C radios follow the enabled flags, so a disabled curve cannot be
+        ' reselected.
+        If state.CurveBEnabled = True Then
+            _curveView.uiCurve2.Enabled = True
+        Else
+            _curveView.uiCurve2.Enabled = False
+        End If
 
-            If TableNumber = 2 OrElse TableNumber = 3 OrElse state.CurveBEnabled = True Then
-                .Add(pts)
-            End If
+        If state.CurveCEnabled = True Then
+            _curveView.uiCurve3.Enabled = True
+        Else
+            _curveView.uiCurve3.Enabled = False
+        End If
 
-            If (TableNumber = 3 AndAlso state.CurveBEnabled = True) OrElse (TableNumber <> 3 AndAlso state.CurveCEnabled = True) Then
-                .Add(pts2)
-            End If
-
-            ' The B and C radios follow the enabled flags, so a disabled curve cannot be
-            ' reselected.
-            If state.CurveBEnabled = True Then
-                _curveView.uiCurve2.Enabled = True
-            Else
-                _curveView.uiCurve2.Enabled = False
-            End If
-
-            If state.CurveCEnabled = True Then
-                _curveView.uiCurve3.Enabled = True
-            Else
-                _curveView.uiCurve3.Enabled = False
-            End If
-
-            ' Same copy rule as SetSaveState, applied again because this path re-reads the
-            ' flags.
-            If state.CurveBEnabled = True OrElse state.CurveCEnabled = True Then
-                If _curveInfo.DataDirty = False AndAlso Not Me.App.IsLiveMode Then
-                    _curveView.uiCopyCurveTo.Enabled = True
-                Else
-                    _curveView.uiCopyCurveTo.Enabled = False
-                End If
+        ' Same copy rule as SetSaveState, applied again because this path re-reads the
+        ' flags.
+        If state.CurveBEnabled = True OrElse state.CurveCEnabled = True Then
+            If _curveInfo.DataDirty = False AndAlso Not Me.App.IsLiveMode Then
+                _curveView.uiCopyCurveTo.Enabled = True
             Else
                 _curveView.uiCopyCurveTo.Enabled = False
             End If
-
-        End With
+        Else
+            _curveView.uiCopyCurveTo.Enabled = False
+        End If
 
         ' Axis types are reapplied before the base redraw so they follow the current CCValue.
         SetAxisType()
