@@ -58,7 +58,7 @@ Namespace LogicCompiler2
                                          Integer)
 
             ' Loops until the input count is valid every level.
-            Do
+            Do Until Me.InputCountValid
                 ' The counts are rebuilt from level 0 on each pass, because level 0 is the only
                 ' level that nodes leave. Each pass moves one node.
                 uniqueInputs.Clear()
@@ -69,7 +69,7 @@ Namespace LogicCompiler2
 
                 ' Move a node.
                 ShuffleANode(uniqueInputs)
-            Loop Until Me.InputCountValid
+            Loop
 
             ' Generate internal nodes for each level.
             For levelIndex As Integer = 0 To _nodeList.Count - 1
