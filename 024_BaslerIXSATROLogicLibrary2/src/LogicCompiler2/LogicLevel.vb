@@ -126,6 +126,7 @@ Friend Class LogicLevel
                         _internalLogicNodes.ContainsKey(newNodeName) Then
                         'The node has already been created so simply request the node index
                         outputNodeIndex = _outputIndexTracker.GetNodeIndex(newNodeName)
+                        nodeName = newNodeName
                     Else
                         ' In the input level the copy is a buffer item that reads the same input
                         ' index as the original. It is inserted right after the original in
