@@ -511,7 +511,7 @@ Public Class LogicDataFileViewer
                 ' Splitting after the trailing ';' leaves an empty last element, so Length - 2 is
                 ' the last real record. Records 0 and 1 are never decoded.
                 For i As Integer = plc.Split(";"c).Length - 2 To 2 Step -1
-                    If plc.Split(";"c)(i)(0) = ";" Then Continue For
+                    If plc.Split(";"c)(i) = "" OrElse plc.Split(";"c)(i)(0) = ";" Then Continue For
                     ' The last record maps outputs: fields 2 and 1 are comma lists paired by
                     ' position. For record 7 holding "x:5,6:10,11" this seeds " 7_10 = 7_5 " and "
                     ' 7_11 = 7_6 ".

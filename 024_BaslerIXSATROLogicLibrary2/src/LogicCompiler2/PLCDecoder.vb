@@ -52,7 +52,7 @@ Namespace LogicCompiler2
                     ' The lines relevant to tracking nodes start at line 3 (2 in a base 0 array) with the last line 0 to (total number of line -2) 
                     For i As Integer = plc.Split(";"c).Length - 2 To 2 Step -1
                         ' Because comments also start with a semicolon, the split function will make these blank lines. We"re not interested in them.
-                        If plc.Split(";"c)(i)(0) <> ";" Then
+                        If plc.Split(";"c)(i) <> "" AndAlso plc.Split(";"c)(i)(0) <> ";" Then
                             ' Check to see if the last line is the output.
                             If i = plc.Split(";"c).Length - 2 Then
                                 ' This line will be an output line which has different formatting.
