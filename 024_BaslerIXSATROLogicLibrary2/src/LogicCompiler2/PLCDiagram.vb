@@ -105,25 +105,25 @@ Friend Class PLCDiagram
             Dim errorLevels As List(Of String)
             Dim errorLevelStr As String
 
+            errorLevels = New List(Of String)
+
+            ' Each buffer counts as a full 32 points, e.g. 3 buffers count as 96.
+            If (_inputLevel.Numberof32BitBuffers * 32) > logicConstraints.MaxPointsAllowedPerPLLevel Then errorLevels.Add(MLString.ml_string(523, "Inputs"))
             For index As Integer = 0 To _internalLevels.Count - 1
-                errorLevels = New List(Of String)
-
-                ' Each buffer counts as a full 32 points, e.g. 3 buffers count as 96.
-                If (_inputLevel.Numberof32BitBuffers * 32) > logicConstraints.MaxPointsAllowedPerPLLevel Then errorLevels.Add(MLString.ml_string(523, "Inputs"))
                 If (_internalLevels(index).Numberof32BitBuffers * 32) > logicConstraints.MaxPointsAllowedPerPLLevel Then errorLevels.Add((index + 1).ToString)
-                If (_outputLevel.Numberof32BitBuffers * 32) > logicConstraints.MaxPointsAllowedPerPLLevel Then errorLevels.Add(MLString.ml_string(524, "Outputs"))
-
-                If errorLevels.Count > 0 Then
-                    validLogic = False
-                    If errorLevels.Count = 1 Then
-                        errorLevelStr = errorLevels(0).ToString
-                    Else
-                        errorLevelStr = String.Join(",", errorLevels.ToArray)
-                    End If
-                    If errorMessage.Length > 0 Then errorMessage.AppendLine("")
-                    errorMessage.AppendLine(String.Format(MLString.ml_string(525, "Error - The following logic levels have too many logic points - ({0})"), errorLevelStr))
-                End If
             Next
+            If (_outputLevel.Numberof32BitBuffers * 32) > logicConstraints.MaxPointsAllowedPerPLLevel Then errorLevels.Add(MLString.ml_string(524, "Outputs"))
+
+            If errorLevels.Count > 0 Then
+                validLogic = False
+                If errorLevels.Count = 1 Then
+                    errorLevelStr = errorLevels(0).ToString
+                Else
+                    errorLevelStr = String.Join(",", errorLevels.ToArray)
+                End If
+                If errorMessage.Length > 0 Then errorMessage.AppendLine("")
+                errorMessage.AppendLine(String.Format(MLString.ml_string(525, "Error - The following logic levels have too many logic points - ({0})"), errorLevelStr))
+            End If
         End If
 
         If logicConstraints.OverallNodeCountLimit <> -1 Then
