@@ -538,7 +538,7 @@ Namespace LogicComponents
         ' element name is also the XML node name when encoded into the device, whereas the 
         ' nodeMarker name is the displayed name on the block and is named by the user.
         If _logicCompMnemonic = LogicComponentMnemonics.FunctionBlock Then
-            xmlWriter.WriteAttributeString("ElementName", nodeMarker.Name)
+            xmlWriter.WriteAttributeString("ElementName", ElementName)
         End If
 
         xmlWriter.WriteAttributeString("Ver", XmlConvert.ToString(_logicBlockData.Version))
