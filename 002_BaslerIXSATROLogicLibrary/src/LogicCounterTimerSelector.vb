@@ -131,10 +131,10 @@ Public Class LogicCounterTimerSelector
 
     Private Sub uiOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uiOK.Click
 
-        ' OK reports DialogResult.OK only when the chosen number differs from the one passed in.
-        ' Picking the same row again, or pressing OK with nothing new checked, returns Cancel, so
+        ' OK reports DialogResult.OK only when a number is chosen and differs from the one passed
+        ' in. Picking the same row again, or pressing OK with nothing checked, returns Cancel, so
         ' callers act only on OK.
-        If _startNumber <> _selectedNumber Then
+        If _selectedNumber <> 0 AndAlso _startNumber <> _selectedNumber Then
             Me.DialogResult = DialogResult.OK
         Else
             Me.DialogResult = DialogResult.Cancel

@@ -106,7 +106,7 @@ Partial Friend Class LogicCounterTimerSelector
   Private Sub uiOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uiOK.Click
     ' Reopening the dialog checks the start slot, which sets _selectedNumber to _startNumber.
     ' Pressing OK without a new pick therefore returns Cancel.
-    If _startNumber <> _selectedNumber Then
+    If _selectedNumber <> -1 AndAlso _startNumber <> _selectedNumber Then
       Me.DialogResult = DialogResult.OK
     Else
       Me.DialogResult = DialogResult.Cancel
@@ -283,8 +283,8 @@ Partial Friend Class LogicCounterTimerSelector
 #Region "Private Functions"
 
   ''' <summary>
-  ''' Redraws all sixteen rows for the current page. Rows past the page's count only have their
-  ''' button hidden.
+  ''' Redraws all sixteen rows for the current page. Rows past the page's count have their
+  ''' button hidden and their labels cleared.
   ''' </summary>
   Private Sub UpdateFormState()
     Dim maxIndex As Integer
@@ -380,6 +380,8 @@ Partial Friend Class LogicCounterTimerSelector
         SetFunctionName(i, FunKey)
       Else            
         radio.Visible = False
+        SetFunctionLevel(i, String.Empty)
+        SetFunctionName(i, String.Empty)
       End If
     Next
   End Sub
