@@ -26,9 +26,10 @@ Partial Class LogicDataFileViewer
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.uiToolTip = New System.Windows.Forms.ToolTip
+        Me.components = New System.ComponentModel.Container
+        Me.uiToolTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.uiDataListView = New System.Windows.Forms.ListView
-        Me.BarManager = New DevExpress.XtraBars.BarManager
+        Me.BarManager = New DevExpress.XtraBars.BarManager(Me.components)
         Me.uiMainToolBar = New DevExpress.XtraBars.Bar
         Me.uiSaveToFile = New DevExpress.XtraBars.BarButtonItem
         Me.uiCopyToClipboard = New DevExpress.XtraBars.BarButtonItem
