@@ -51,7 +51,7 @@ Public Class LogicDataFileViewer
 
 #Region "Event Handlers"
     Private Sub uiCopyToClipboard_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCopyToClipboard.ItemClick
-        Clipboard.SetDataObject(Me.GetDataString())
+        Clipboard.SetDataObject(Me.GetDataString(), True)
     End Sub
 
     ''' <summary>
@@ -331,8 +331,8 @@ Public Class LogicDataFileViewer
 
         If Not data Is Nothing Then
             If data.DeviceFileDataLoaded Then
-                ' Rows come out ordered by device index. SortedList.Add throws on a key already
-                ' present, so two points sharing a device index stop this view.
+                ' Rows come out ordered by device index. When two points share a device index,
+                ' only the first is listed.
                 Dim sortedList As New SortedList
                 For Each bpiDataItem As BPICollection.BPIDataItem In data.BPIDataItems
                     Dim bpiItem As BPICollection.BPIItem = bpiDataItem.DeviceFileData
@@ -341,7 +341,9 @@ Public Class LogicDataFileViewer
                         Dim deviceItem As New DeviceFileDataItem
                         deviceItem.PointName = bpiDataItem.PointName
                         deviceItem.DeviceFileData = bpiItem
-                        sortedList.Add(bpiItem.BinaryPointIndex, deviceItem)
+                        If Not sortedList.ContainsKey(bpiItem.BinaryPointIndex) Then
+                            sortedList.Add(bpiItem.BinaryPointIndex, deviceItem)
+                        End If
                     End If
                 Next
                 uiDataListBox.Items.Add("BinaryPointIndex,PointName,Description,IsOutput")

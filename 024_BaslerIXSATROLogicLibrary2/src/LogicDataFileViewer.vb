@@ -83,7 +83,7 @@ Friend Class LogicDataFileViewer
     Private Sub uiCopyToClipboard_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles uiCopyToClipboard.ItemClick
         ' Without the copy flag, the data is removed from the clipboard when the application
         ' exits.
-        Clipboard.SetDataObject(GetDataString())
+        Clipboard.SetDataObject(GetDataString(), True)
     End Sub
 
     Private Sub uiDataListView_ColumnClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles uiDataListView.ColumnClick
@@ -396,10 +396,11 @@ Friend Class LogicDataFileViewer
                         Dim dfd As DeviceFileDataItem
                         dfd.PointName = item.PointName
                         dfd.DeviceFileData = newItem
-                        ' SortedList.Add throws ArgumentException when two device file entries
-                        ' share a BinaryPointIndex, and nothing here catches it. Keys sort
-                        ' ascending, so the listing runs in index order.
-                        deviceFileData.Add(newItem.BinaryPointIndex, dfd)
+                        ' When two device file entries share a BinaryPointIndex, only the first
+                        ' is listed. Keys sort ascending, so the listing runs in index order.
+                        If Not deviceFileData.ContainsKey(newItem.BinaryPointIndex) Then
+                            deviceFileData.Add(newItem.BinaryPointIndex, dfd)
+                        End If
                     End If
                 Next
                 ' The header line makes the list box content, and therefore the export, CSV.
