@@ -191,6 +191,8 @@ Friend Class LogicDiagramController
       Else
         result = VerifyResultType.CompileError
       End If
+    ElseIf result <> VerifyResultType.LoadError AndAlso verifyLevel = VerifyLevelType.LoadOnly Then
+      result = VerifyResultType.Success
     End If
 
     Return result
@@ -236,6 +238,7 @@ Friend Class LogicDiagramController
       plcCode = ""
       plcCodeHash = "NA"
       plcCodeValid = False
+      GraphDoc.ValidPLCCodeGenerated = False
     End If
 
     Dim fileRoutines As New XMLLogicFileRoutines(Me)

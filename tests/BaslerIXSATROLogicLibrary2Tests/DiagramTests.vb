@@ -103,6 +103,32 @@ Public Class DiagramTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Diagram_SavedAndReopenedForLoadOnly_Verifies()
+        Using device As New LogicTestDevice()
+            BuildTwoInputDiagram(device, New AndGate())
+            device.Controller.SaveLogicDiagram(Nothing, False)
+
+            Assert.Equal(LogicDiagramController.VerifyResultType.Success, device.Controller.VerifyLogicDiagram(LogicDiagramController.VerifyLevelType.LoadOnly))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Diagram_MadeInvalidAfterAValidSave_NoLongerHasValidCode()
+        Using device As New LogicTestDevice()
+            BuildTwoInputDiagram(device, New AndGate())
+            device.Controller.SaveLogicDiagram(Nothing, False)
+            Assert.True(device.Doc.ValidPLCCodeGenerated)
+
+            ' An output left unlinked makes the diagram invalid.
+            device.PlaceOutput("OUT2", 300, 120)
+            device.Controller.SaveLogicDiagram(Nothing, False)
+
+            Assert.False(device.SavedCodeValid)
+            Assert.False(device.Doc.ValidPLCCodeGenerated)
+        End Using
+    End Sub
+
     ''' <summary>Builds and saves a diagram on a device of its own; returns its PLC code and a copy of its diagram file.</summary>
     Private Shared Function SavedDiagram(gate As GoObject, folder As String, name As String) As Tuple(Of String, String)
         Using device As New LogicTestDevice()
