@@ -52,8 +52,8 @@ Friend Class LogicFindDialog
 
         Try
             RaiseEvent FindNextClicked()
-        Catch
-
+        Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(Me, ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
 
     End Sub
