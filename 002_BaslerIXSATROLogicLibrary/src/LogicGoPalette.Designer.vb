@@ -26,7 +26,8 @@ Partial Class LogicGoPalette
         Me.uiGoPalette = New Northwoods.Go.GoPalette
         Me.uiBusyLabel = New Basler.IXSATRO.CustomControls.BaslerLabel
         Me.ActivatePaletteLayerTask = New System.ComponentModel.BackgroundWorker
-        Me.BarManager = New DevExpress.XtraBars.BarManager
+        Me.components = New System.ComponentModel.Container
+        Me.BarManager = New DevExpress.XtraBars.BarManager(Me.components)
         Me.uiViewMenuToolBar = New DevExpress.XtraBars.Bar
         Me.ViewMenu = New DevExpress.XtraBars.BarSubItem
         Me.ViewMenuLogicPalette = New DevExpress.XtraBars.BarCheckItem
@@ -36,7 +37,7 @@ Partial Class LogicGoPalette
         Me.barDockControlLeft = New DevExpress.XtraBars.BarDockControl
         Me.barDockControlRight = New DevExpress.XtraBars.BarDockControl
         Me.uiTreeView = New System.Windows.Forms.TreeView
-        Me.ImageList = New System.Windows.Forms.ImageList
+        Me.ImageList = New System.Windows.Forms.ImageList(Me.components)
         CType(Me.BarManager, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
