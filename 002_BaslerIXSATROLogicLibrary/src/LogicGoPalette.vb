@@ -87,6 +87,7 @@ Public Class LogicGoPalette
         End If
 
         'Check status of logic function blocks
+        Dim hiddenBlocks As New List(Of Northwoods.Go.GoObject)
         For Each goObj As Northwoods.Go.GoObject In Me.uiGoPalette.Document
             ' Counters, timers and latches must be tested before the general IObjectEnabledStatus
             ' branch. CheckLogicComponentStatus casts them to that interface, so the general
@@ -136,14 +137,17 @@ Public Class LogicGoPalette
             ElseIf (TypeOf (goObj) Is IObjectEnabledStatus) Then
                 If (TypeOf (goObj) Is LogicFunctionBlock) Then
                     Dim logicFunction As LogicFunctionBlock = DirectCast(goObj, LogicFunctionBlock)
-                    'Check the logic function status - if true, insert the new logic function
-                    If (CheckLogicFunctionStatus(logicFunction)) Then
-                        Me.uiGoPalette.Document.Add(logicFunction)
+                    'Check the logic function status - hidden blocks are removed after the loop
+                    If Not (CheckLogicFunctionStatus(logicFunction)) Then
+                        hiddenBlocks.Add(logicFunction)
                     End If
                 Else
                     CheckLogicComponentStatus(goObj)
                 End If
             End If
+        Next
+        For Each hiddenBlock As Northwoods.Go.GoObject In hiddenBlocks
+            Me.uiGoPalette.Document.Remove(hiddenBlock)
         Next
 
         'Clear selection

@@ -180,6 +180,7 @@ Friend Class LogicGoPalette
 
             ' This just goes through and updates what display is currently rendered for our current palette.
             Dim objectEnumerator As Northwoods.Go.GoLayerCollectionObjectEnumerator = uiGoPalette.Document.GetEnumerator
+            Dim hiddenBlocks As New List(Of Northwoods.Go.GoObject)
 
             While objectEnumerator.MoveNext
 
@@ -259,8 +260,8 @@ Friend Class LogicGoPalette
 
                     If TypeOf logicObject Is LogicFunctions.LogicFunctionBlock Then
                         Dim logicFunctionBlock As LogicFunctions.LogicFunctionBlock = CType(logicObject, LogicFunctions.LogicFunctionBlock)
-                        If CheckLogicFunctionStatus(logicFunctionBlock) Then
-                            uiGoPalette.Document.Add(logicFunctionBlock)
+                        If Not CheckLogicFunctionStatus(logicFunctionBlock) Then
+                            hiddenBlocks.Add(logicFunctionBlock)
                         End If
                     Else
                         ' The remaining logic items (gates, for example)
@@ -272,6 +273,11 @@ Friend Class LogicGoPalette
             End While
 
             objectEnumerator.Dispose()
+
+            ' Remove hidden blocks once the enumeration is finished.
+            For Each hiddenBlock As Northwoods.Go.GoObject In hiddenBlocks
+                uiGoPalette.Document.Remove(hiddenBlock)
+            Next
 
         End If
 
