@@ -189,14 +189,16 @@ Public Class LogicHelpers
             Dim graphLinkObjects As New ArrayList
             For Each obj In view.Selection
                 If TypeOf obj Is ILogicLockObject Then
-                    ' Links are collected so they can be handled again after the loop.
-                    If TypeOf obj Is GraphLink Then graphLinkObjects.Add(obj)
-                    lockObj = obj
-                    lockObj.LockObject()
+                    ' Links are collected and locked after the loop, once every other object is.
+                    If TypeOf obj Is GraphLink Then
+                        graphLinkObjects.Add(obj)
+                    Else
+                        lockObj = obj
+                        lockObj.LockObject()
+                    End If
                 End If
             Next
-            ' Every selected GraphLink has LockObject called a second time here, after all
-            ' selected objects have been locked once.
+            ' Every selected GraphLink is locked here, after all other selected objects.
             For linkIdx As Integer = 0 To graphLinkObjects.Count - 1
                 Dim graphLinkObj As ILogicLockObject = graphLinkObjects.Item(linkIdx)
                 graphLinkObj.LockObject()

@@ -159,18 +159,19 @@ Public Class LogicHelpers
 
             Dim linksLockStatusChange As New ArrayList
 
-            ' First pass: every lockable object in the selection is locked in selection order,
-            ' and the selected links are also collected.
+            ' First pass: every lockable object in the selection other than a link is locked in
+            ' selection order, and the selected links are collected.
             For Each go As GoObject In view.Selection
                 If TypeOf go Is ILogicLockObject Then
                     If TypeOf go Is GraphLink Then
                         linksLockStatusChange.Add(go)
+                    Else
+                        CType(go, ILogicLockObject).LockObject()
                     End If
-                    CType(go, ILogicLockObject).LockObject()
                 End If
             Next
 
-            ' Second pass: the collected links are locked again only after every other
+            ' Second pass: the collected links are locked only after every other
             ' selected object has been handled. Keep this order (see the note above).
             For lockCount As Integer = 0 To linksLockStatusChange.Count - 1
                 CType(linksLockStatusChange.Item(lockCount), ILogicLockObject).LockObject()
