@@ -121,6 +121,7 @@ Friend Class CtrlRelayOutput
             Changed(BaslerSubHints.LogicInputStateChanged, 0, 0,
                                             RectangleF.Empty,
                                             If(newLogicState, 1, 0), Me.PointName.Replace("OUTPUT", "INPUT"), RectangleF.Empty)
+            _simulationInitialized = True
 
         End If
     End Sub
