@@ -16,10 +16,10 @@ Namespace LogicInOuts
       Inherits LogicInOutsBase
 
       ''' <summary>
-      ''' Kept out of serialization; a deserialized copy has Nothing in this field.
+      ''' Kept out of serialization; shared, so a deserialized copy still has it.
       ''' </summary>
       <NonSerialized()> _
-      Private ReadOnly log As Logger = Logger.GetLogger("Basler.IXSATRO.LogicLibrary2.LogicInOuts.LogicPassThruNode")
+      Private Shared ReadOnly log As Logger = Logger.GetLogger("Basler.IXSATRO.LogicLibrary2.LogicInOuts.LogicPassThruNode")
 
       Public MustOverride Function GetInputPort() As IGoPort
 
@@ -134,9 +134,10 @@ Namespace LogicInOuts
                Next
 
             ElseIf inputPort.SourceLinksCount > 1 Then
-               ' More than one link is logged, and nextPort keeps the value from the previous
-               ' step.
+               ' More than one link is logged, and the walk ends with no port.
                log.ErrorFormat("The input port on node '{0}' with partID ({1}) has {2} graph links connected to it.", BaslerGoNode.GetPortNodeName(Me, DirectCast(inputPort.UserObject, PortMarker)), Me.PartID, inputPort.SourceLinksCount)
+               nextPort = Nothing
+               foundNextPassThru = True
             Else
                nextPort = Nothing
                foundNextPassThru = True
