@@ -56,6 +56,7 @@ Partial Class LogicLayerNameEditor
         '
         'uiCancelButton
         '
+        Me.uiCancelButton.CausesValidation = False
         Me.uiCancelButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
         resources.ApplyResources(Me.uiCancelButton, "uiCancelButton")
         Me.uiCancelButton.Name = "uiCancelButton"
