@@ -56,7 +56,7 @@ Friend Class LogicSimulator
         End If
 
         ' Based on what is in these paths, update the logic in-out objects.
-        If _pathDiagram.InputNodes.ContainsKey(inputName) Then
+        If _pathDiagram IsNot Nothing AndAlso _pathDiagram.InputNodes.ContainsKey(inputName) Then
             For Each pdtl In _pathDiagram.InputNodes(inputName).OutputPaths
                 Dim lio = TryCast(_graphDoc.FindPart(pdtl.FromNode.NodePartID), LogicInOutsBase)
                 If lio IsNot Nothing Then
