@@ -24,8 +24,9 @@ Partial Class PLCCodeDataView
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(PLCCodeDataView))
-        Me.BarManager = New DevExpress.XtraBars.BarManager()
+        Me.BarManager = New DevExpress.XtraBars.BarManager(Me.components)
         Me.Bar1 = New DevExpress.XtraBars.Bar()
         Me.uiSaveData = New DevExpress.XtraBars.BarButtonItem()
         Me.uiCopyClipboard = New DevExpress.XtraBars.BarButtonItem()
@@ -33,7 +34,7 @@ Partial Class PLCCodeDataView
         Me.barDockControlBottom = New DevExpress.XtraBars.BarDockControl()
         Me.barDockControlLeft = New DevExpress.XtraBars.BarDockControl()
         Me.barDockControlRight = New DevExpress.XtraBars.BarDockControl()
-        Me.DocumentManager = New DevExpress.XtraBars.Docking2010.DocumentManager()
+        Me.DocumentManager = New DevExpress.XtraBars.Docking2010.DocumentManager(Me.components)
         Me.uiDockPanel = New DevExpress.XtraBars.Docking2010.Views.Tabbed.TabbedView()
         CType(Me.BarManager, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DocumentManager, System.ComponentModel.ISupportInitialize).BeginInit()

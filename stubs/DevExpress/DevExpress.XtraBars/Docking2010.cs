@@ -18,6 +18,7 @@ namespace DevExpress.XtraBars.Docking2010
         bool initializing;
 
         public DocumentManager() { }
+        public DocumentManager(IContainer container) : this() { container?.Add(this); }
 
         public Control MdiParent { get => mdiParent; set { mdiParent = value; Attach(); } }
         public BarManager MenuManager { get; set; }
