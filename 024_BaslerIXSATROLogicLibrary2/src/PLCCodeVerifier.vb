@@ -27,7 +27,7 @@ Public Class PLCCodeVerifier
             Try
                 Dim document = New XmlDocument
                 document.XmlResolver = Nothing
-                stream = New FileStream(deviceLogicRules.XMLPicFile_FileName, FileMode.Open)
+                stream = New FileStream(deviceLogicRules.XMLPicFile_FileName, FileMode.Open, FileAccess.Read, FileShare.Read)
                 document.Load(stream)
                 Dim root As XmlElement = document.DocumentElement
 

@@ -227,4 +227,18 @@ Public Class DiagramTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Verification_OfAlteredCode_FailsWhileTheDiagramIsOpenForReading()
+        Using device As New LogicTestDevice()
+            BuildTwoInputDiagram(device, New AndGate())
+            device.Controller.SaveLogicDiagram(Nothing, False)
+            device.PLCCode.PLCCode = device.SavedCode.Replace("AND:", "ORG:")
+
+            ' Another reader has the diagram open and shares it for reading only.
+            Using reader As New FileStream(device.XMLPicFile_FileName, FileMode.Open, FileAccess.Read, FileShare.Read)
+                Assert.False(PLCCodeVerifier.VerifyPLCCode(device))
+            End Using
+        End Using
+    End Sub
+
 End Class
