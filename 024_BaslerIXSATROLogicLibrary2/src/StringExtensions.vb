@@ -6,9 +6,9 @@ Public Module StringExtensions
     ''' <returns>The logic string ID string instance.</returns>
     <System.Runtime.CompilerServices.Extension()>
     Public Function GetLogicStringID(text As String) As String
-        ' Uses the first match only; the greedy capture ends at the last "}" reachable without
-        ' crossing ")". With no match, the ID is empty.
-        Return System.Text.RegularExpressions.Regex.Match(text, "{LS_([^)]*)}").Groups(1).Value
+        ' Uses the first match only; the capture ends at the first "}" after "{LS_".
+        ' With no match, the ID is empty.
+        Return System.Text.RegularExpressions.Regex.Match(text, "{LS_([^}]*)}").Groups(1).Value
     End Function
 
     <System.Runtime.CompilerServices.Extension()>
