@@ -210,7 +210,7 @@ Friend Class UserOptionsView
 
     Private Sub ValidatingHandler(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs, ByVal min As Integer, ByVal max As Integer)
         Dim tb As TextBox = DirectCast(sender, TextBox)
-        ' IsNumeric also accepts text such as "99.5". CInt then rounds it, for example "99.5"
+        ' IsNumeric also accepts text such as "99.5". It is then rounded, for example "99.5"
         ' becomes 100, which passes a 1 to 100 range.
         If Not IsNumeric(tb.Text) Then
             MessageBox.Show(String.Format(MLString.ml_string(478, "The value entered is not numeric.  Valid range is from {0} to {1}."), CStr(min), CStr(max)), MLString.ml_string(437, "Entry Error"))
@@ -219,7 +219,7 @@ Friend Class UserOptionsView
             tb.SelectAll()
             Exit Sub
         End If
-        Dim numValue As Integer = CInt(tb.Text)
+        Dim numValue As Double = Math.Round(CDbl(tb.Text))
         If numValue < CInt(min) OrElse numValue > CInt(max) Then
             MessageBox.Show(String.Format(MLString.ml_string(479, "The value entered is outside the valid range.  Valid range is from {0} to {1}."), CStr(min), CStr(max)), MLString.ml_string(437, "Entry Error"))
             e.Cancel = True
