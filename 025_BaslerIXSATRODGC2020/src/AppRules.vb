@@ -451,7 +451,7 @@ Public Class AppRules
                             fmArgs.InitialDeviceVersion = New VersionUtils.BaslerVersion(New Version($"{_uploadVersion}.0.0.0"), IDeviceData.ColdFireGenIFirmwareTypes.Original)
                         Else
                             'Upload to let user pick boot version
-                            Dim formResult As New FirmwareUploadVersionPrompt
+                            Using formResult As New FirmwareUploadVersionPrompt
                             If formResult.ShowDialog(owner) = DialogResult.OK Then
                                 ' The list index is zero-based, so index 0 means version 1 and
                                 ' index 2 means version 3. A cancelled prompt aborts the
@@ -461,6 +461,7 @@ Public Class AppRules
                             Else
                                 result = False
                             End If
+                            End Using
                         End If
                     End If
 
