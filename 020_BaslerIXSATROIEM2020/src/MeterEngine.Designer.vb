@@ -228,7 +228,7 @@ Partial Class MeterEngine
         Me.uiDefTank1Level.Name = "uiDefTank1Level"
         Me.uiDefTank1Level.Strings = Nothing
         Me.uiDefTank1Level.TabStop = False
-        Me.uiDefTank1Level.Units = "Hrs"
+        Me.uiDefTank1Level.Units = "%"
         Me.uiDefTank1Level.UseDescription = True
         Me.uiDefTank1Level.Value = ""
         Me.uiDefTank1Level.ValueLength = 150
