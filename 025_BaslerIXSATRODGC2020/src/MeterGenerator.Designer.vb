@@ -373,7 +373,7 @@ Partial Class MeterGenerator
         Me.uiVoltDiff.Name = "uiVoltDiff"
         Me.uiVoltDiff.Strings = Nothing
         Me.uiVoltDiff.TabStop = False
-        Me.uiVoltDiff.Units = "Amps"
+        Me.uiVoltDiff.Units = "Volts"
         Me.uiVoltDiff.UseDescription = True
         Me.uiVoltDiff.Value = ""
         Me.uiVoltDiff.ValueLength = 150
@@ -385,7 +385,7 @@ Partial Class MeterGenerator
         Me.uiSlipAngle.Name = "uiSlipAngle"
         Me.uiSlipAngle.Strings = Nothing
         Me.uiSlipAngle.TabStop = False
-        Me.uiSlipAngle.Units = "Amps"
+        Me.uiSlipAngle.Units = "Degrees"
         Me.uiSlipAngle.UseDescription = True
         Me.uiSlipAngle.Value = ""
         Me.uiSlipAngle.ValueLength = 150
@@ -397,7 +397,7 @@ Partial Class MeterGenerator
         Me.uiSlipFreq.Name = "uiSlipFreq"
         Me.uiSlipFreq.Strings = Nothing
         Me.uiSlipFreq.TabStop = False
-        Me.uiSlipFreq.Units = "Amps"
+        Me.uiSlipFreq.Units = "Hz"
         Me.uiSlipFreq.UseDescription = True
         Me.uiSlipFreq.Value = ""
         Me.uiSlipFreq.ValueLength = 150
