@@ -285,7 +285,7 @@ Public Class _51Controller
 
             ' Returns without drawing when no curve is selected or the pane has no curve yet.
             ' The pane only has a curve once CreateGraph has run.
-            If curveIndex <> -1 AndAlso zg.GraphPane.CurveList.Count > 0 AndAlso Not timeDial = Double.NaN Then
+            If curveIndex <> -1 AndAlso zg.GraphPane.CurveList.Count > 0 AndAlso Not Double.IsNaN(timeDial) Then
                 ' Index 17 is DefaultCurves.P. Its shape comes from the A, B, C, N and R
                 ' constant boxes rather than from the table.
                 If curveIndex = 17 Then
