@@ -720,9 +720,9 @@ Public Class AppRules : Inherits BaseRules
 
 
         Catch ex As Exception
-            ' An exception stops the loop. Entries not yet read stay Nothing and the partial
-            ' array is returned.
+            ' An exception stops the loop and Nothing is returned, so callers see a failed read.
             log.Error(ex)
+            deviceDataArray = Nothing
         End Try
 
         Return deviceDataArray

@@ -697,6 +697,7 @@ Partial Public Class AppRules
 
         Catch ex As Exception
             log.Error(ex)
+            keyData = Nothing
         End Try
 
         Return keyData

@@ -531,8 +531,7 @@ Partial Public Class AppRules
     ''' <remarks></remarks>
     Private Function ReadFmArgData(ByVal keys As ArrayList, ByVal description As String) As SendDataEventArgs.DeviceData()
         ' Sized to keys.Count, so an empty list returns an empty array. If a read throws, it
-        ' is logged, and the entries not yet filled stay Nothing. Callers that read entry 0
-        ' then throw, and PreFirmwareUploadRules turns that into a failed check.
+        ' is logged and Nothing is returned, which callers treat as a failed read.
         Dim results(keys.Count - 1) As SendDataEventArgs.DeviceData
 
         Try
@@ -548,6 +547,7 @@ Partial Public Class AppRules
 
         Catch ex As Exception
             log.Error(ex)
+            results = Nothing
         End Try
 
         Return results

@@ -977,6 +977,7 @@ Public Class AppRules
             Next
         Catch ex As Exception
             log.Error(ex)
+            devData = Nothing
         End Try
 
         Return devData

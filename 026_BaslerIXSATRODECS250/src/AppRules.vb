@@ -655,7 +655,7 @@ Public Class AppRules
     ''' <summary>
     ''' Reads each key over the firmware manager connection in _tempFmArgs, so it can only be used
     ''' while PreFirmwareUploadRules holds those arguments. The array is sized to the key count and
-    ''' is returned even after an exception, with unfilled entries left at their default.
+    ''' is returned when every key was read; after an exception Nothing is returned instead.
     ''' </summary>
     Private Function ReadFmArgData(ByVal keys As ArrayList, ByVal description As String) As SendDataEventArgs.DeviceData()
 
@@ -678,6 +678,7 @@ Public Class AppRules
 
         Catch exc As Exception
             log.Error(exc)
+            dataBuffer = Nothing
         End Try
 
         Return dataBuffer

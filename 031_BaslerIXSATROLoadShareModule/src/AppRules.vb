@@ -67,8 +67,7 @@ Public Class AppRules
     Private Delegate Function ReadDataFromDeviceDelegate(ByVal keys As ArrayList, ByVal description As String) As SendDataEventArgs.DeviceData()
     Private Function ReadFmArgData(ByVal keys As ArrayList, description As String) As SendDataEventArgs.DeviceData()
 
-        ' There is one entry per key, in key order. If a read throws, the remaining entries stay
-        ' Nothing and the array is still returned.
+        ' There is one entry per key, in key order. If a read throws, Nothing is returned.
         Dim deviceData(keys.Count - 1) As SendDataEventArgs.DeviceData
         Dim i As Integer
         Try
@@ -88,6 +87,7 @@ Public Class AppRules
 
         Catch ex As Exception
             log.Error(ex)
+            deviceData = Nothing
         End Try
         Return deviceData
     End Function
