@@ -34,9 +34,9 @@ Public Class BrkrMngmtConfigSettingsController
         SetEnabled("MainsBkrPanel", configured)
         SetEnabled("MainsBkrContactType", configured)
         ' The pulse times are enabled only when the breaker is configured and its contact type
-        ' is Continuous. Every other combination disables them.
+        ' is Pulse. Every other combination disables them.
         If configured Then
-            If DirectCast(Me.View.ControlTable("MainsBkrContactTypeContinuous"), CustomControls.BaslerRadioControl).Checked Then
+            If DirectCast(Me.View.ControlTable("MainsBkrContactTypePulse"), CustomControls.BaslerRadioControl).Checked Then
                 SetEnabled("MainsBkrPanelOpenPulseTime", True)
                 SetEnabled("MainsBkrPanelClosePulseTime", True)
             Else
@@ -63,7 +63,7 @@ Public Class BrkrMngmtConfigSettingsController
         ' which follows the Configured state.
         SetEnabled("GenBkrDeadGen", configured)
         If configured Then
-            If DirectCast(Me.View.ControlTable("GenBkrContactTypeContinuous"), CustomControls.BaslerRadioControl).Checked Then
+            If DirectCast(Me.View.ControlTable("GenBkrContactTypePulse"), CustomControls.BaslerRadioControl).Checked Then
                 SetEnabled("GenBkrPanelOpenPulseTime", True)
                 SetEnabled("GenBkrPanelClosePulseTime", True)
             Else

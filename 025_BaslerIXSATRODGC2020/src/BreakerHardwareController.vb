@@ -30,9 +30,9 @@ Public Class BreakerHardwareController
             'set children enable
             SetEnabled("MainsBkr", True)
             SetEnabled("MainsBkrContactType", True)
-            ' Pulse times are enabled only for the continuous contact type. Otherwise both
+            ' Pulse times are enabled only for the pulse contact type. Otherwise both
             ' stay disabled even while the breaker is configured.
-            If CType(View.ControlTable("MainsBkrContactTypeContinuous"), Global.Basler.IXSATRO.CustomControls.BaslerRadioControl).Checked = True Then
+            If CType(View.ControlTable("MainsBkrContactTypePulse"), Global.Basler.IXSATRO.CustomControls.BaslerRadioControl).Checked = True Then
                 SetEnabled("MainsBkrOpenPulseTime", True)
                 SetEnabled("MainsBkrClosePulseTime", True)
             Else
@@ -59,7 +59,7 @@ Public Class BreakerHardwareController
             ' type.
             SetEnabled("GenBkrDeadBusClose", True)
             SetEnabled("GenBkrDeadGen", True)
-            If CType(View.ControlTable("GenBkrContactTypeContinuous"), Global.Basler.IXSATRO.CustomControls.BaslerRadioControl).Checked = True Then
+            If CType(View.ControlTable("GenBkrContactTypePulse"), Global.Basler.IXSATRO.CustomControls.BaslerRadioControl).Checked = True Then
                 SetEnabled("GenBkrOpenPulseTime", True)
                 SetEnabled("GenBkrClosePulseTime", True)
             Else

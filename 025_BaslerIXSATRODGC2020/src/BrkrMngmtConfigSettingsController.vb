@@ -20,11 +20,11 @@ Public Class BrkrMngmtConfigSettingsController
         'main bkr contact, if contact type set to continuous, disable open and close pulse time
         AddDataBinding(New String() {"MainsBkrPanelOpenPulseTime", _
              "MainsBkrPanelClosePulseTime"}, "Enabled", _
-             AutoGenView.ControlTable.Item("MainsBkrContactTypeContinuous"), "Checked")
+             AutoGenView.ControlTable.Item("MainsBkrContactTypePulse"), "Checked")
         ' Generator breaker pulse times use the same binding as the mains breaker above.
         AddDataBinding(New String() {"GenBkrPanelOpenPulseTime", _
              "GenBkrPanelClosePulseTime"}, "Enabled", _
-             AutoGenView.ControlTable.Item("GenBkrContactTypeContinuous"), "Checked")
+             AutoGenView.ControlTable.Item("GenBkrContactTypePulse"), "Checked")
 
         'main bkr if not configured disable contact type
         AddDataBinding(New String() {"MainsBkrPanel", _

@@ -35,9 +35,9 @@ Public Class BrkrMngmtConfigSettingsController
     AutoGenView.ControlTable("GenBkrConfiguredNotConfigured").Text = ml_string(4729, "NOT Configured")
     SetEnabled("GenBkrConfiguredNotConfigured", False)
 
-    ' Both pulse-time fields take their Enabled state from the Checked state of the Continuous
+    ' Both pulse-time fields take their Enabled state from the Checked state of the Pulse
     ' contact-type option, so they update as that option changes.
-    AddDataBinding(New String() {"GenBkrPanelOpenPulseTime", "GenBkrPanelClosePulseTime"}, "Enabled", AutoGenView.ControlTable("GenBkrContactTypeContinuous"), "Checked")
+    AddDataBinding(New String() {"GenBkrPanelOpenPulseTime", "GenBkrPanelClosePulseTime"}, "Enabled", AutoGenView.ControlTable("GenBkrContactTypePulse"), "Checked")
   End Sub
   '---------------------------------------------------------------------------------------
   'This event is called after the controls have been updated with new settings.

@@ -100,6 +100,24 @@ Public Class SettingsAndMeterNodeTests
     End Sub
 
     <Fact>
+    Public Sub BreakerHardware_PulseTimesOpenOnlyForAPulseContact()
+        Dim domain As Domain = StartDomain()
+        Using New DialogCloser()
+            domain.ProgramData.InTestMode = False
+            Dim breaker = OpenScreen(domain, "Breaker Hardware")
+            Assert.True(Find(Of BaslerRadioControl)(breaker, "GenBkrContactTypePulse").Checked)
+            Assert.True(Find(Of Control)(breaker, "GenBkrPanelOpenPulseTime").Enabled)
+            Assert.True(Find(Of Control)(breaker, "GenBkrPanelClosePulseTime").Enabled)
+            Close(breaker)
+            domain.SaveSetting("GenBreaker.ContactType", "1")
+            breaker = OpenScreen(domain, "Breaker Hardware")
+            Assert.False(Find(Of Control)(breaker, "GenBkrPanelOpenPulseTime").Enabled)
+            Assert.False(Find(Of Control)(breaker, "GenBkrPanelClosePulseTime").Enabled)
+            Close(breaker)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Bridge_PowerInputSettingsOpenOnThe250E_DcPhasesOnlyOnTheBaseModel()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()

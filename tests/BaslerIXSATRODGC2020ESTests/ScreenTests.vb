@@ -179,7 +179,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub BreakerManagement_AnUnconfiguredBreakerDisablesItsSettings_PulseTimesOnlyForAContinuousContact()
+    Public Sub BreakerManagement_AnUnconfiguredBreakerDisablesItsSettings_PulseTimesOnlyForAPulseContact()
         Dim domain As Domain = OpenNew()
         ' Out of test mode, so the screen's rules decide (BaseController.SetEnabled enables everything in test mode).
         domain.ProgramData.InTestMode = False
@@ -189,14 +189,14 @@ Public Class ScreenTests
                 ' style 1 (Detect).
                 Dim view As Control = DirectCast(OpenScreen(domain, "Breaker Hardware").View, Control)
                 Dim enabled = Function(names As String()) names.Select(Function(n) Find(Of Control)(view, n).Enabled).ToArray()
-                Assert.Equal({True, True, False}, enabled({"GenBkrContactType", "GenBkrDeadGen", "GenBkrPanelOpenPulseTime"}))
+                Assert.Equal({True, True, True}, enabled({"GenBkrContactType", "GenBkrDeadGen", "GenBkrPanelOpenPulseTime"}))
                 Assert.Equal({False, False}, enabled({"MainsBkrContactType", "MainsBkrPanelOpenPulseTime"}))
                 Assert.True(Find(Of Control)(view, "MainsFail").Enabled, "mains fail")
-                ' A continuous contact enables the pulse times.
+                ' A continuous contact disables the pulse times.
                 DirectCast(view, Form).Close()
                 domain.SaveSetting("breakerGroup.genBreakerContactType", "1")
                 view = DirectCast(OpenScreen(domain, "Breaker Hardware").View, Control)
-                Assert.True(Find(Of Control)(view, "GenBkrPanelOpenPulseTime").Enabled, "pulse time")
+                Assert.False(Find(Of Control)(view, "GenBkrPanelOpenPulseTime").Enabled, "pulse time")
             Finally
                 domain.MainView.Close()
             End Try

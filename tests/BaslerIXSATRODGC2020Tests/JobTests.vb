@@ -210,16 +210,16 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Breakers_AnUnconfiguredBreakerDisablesItsSettings_PulseTimesOnlyForContinuousContacts()
+    Public Sub Breakers_AnUnconfiguredBreakerDisablesItsSettings_PulseTimesOnlyForPulseContacts()
         Using New DialogCloser()
             Dim domain As Domain = Started("breakerGroup.GenBkrContactType", "1")
             Dim controller = OpenScreen(domain, "Breaker Hardware")
-            Assert.Equal({True, True, True}, Enabled(controller, "GenBkrContactType", "GenBkrOpenPulseTime", "GenBkrDeadBusClose"))
+            Assert.Equal({True, False, True}, Enabled(controller, "GenBkrContactType", "GenBkrOpenPulseTime", "GenBkrDeadBusClose"))
             Assert.Equal({False, False}, Enabled(controller, "MainsBkrContactType", "MainsBkrOpenPulseTime"))
             Close(controller)
             domain.SaveSetting("breakerGroup.GenBkrContactType", "0")
             controller = OpenScreen(domain, "Breaker Hardware")
-            Assert.Equal({True, False}, Enabled(controller, "GenBkrContactType", "GenBkrOpenPulseTime"))
+            Assert.Equal({True, True}, Enabled(controller, "GenBkrContactType", "GenBkrOpenPulseTime"))
             Close(controller)
             Assert.True(domain.GenBreakerConfigured)
             domain.SaveSetting("breakerGroup.GenBkrConfigured", "0")
@@ -552,7 +552,7 @@ Public Class JobTests
             Dim domain As Domain = Started("breakerGroup.GenBkrContactType", "1")
             Dim controller = OpenScreen(domain, "Breaker Management Configuration")
             Assert.True(Find(Of RadioButton)(controller, "GenBkrConfiguredConfigured").Checked)
-            Assert.Equal({False, True, False, False}, Enabled(controller, "GenBkrConfiguredNotConfigured", "GenBkrPanelOpenPulseTime", "MainsBkrPanel", "MainsBkrContactType"))
+            Assert.Equal({False, False, False, False}, Enabled(controller, "GenBkrConfiguredNotConfigured", "GenBkrPanelOpenPulseTime", "MainsBkrPanel", "MainsBkrContactType"))
             Assert.Equal({True, False}, Enabled(controller, "MainsFailTransferPanelParallelTime", "MainsFailTransferPanelPhaseMonitor"))
 
             ' Configuring the mains breaker on this screen sets the Breaker Hardware setting and enables its settings.
