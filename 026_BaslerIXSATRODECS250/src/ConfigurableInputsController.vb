@@ -23,8 +23,8 @@ Public Class ConfigurableInputsController
     ' 1-based, or the cast fails on Nothing. When the style allows every input, all of them are
     ' shown.
     If _decs250.NumInputsByStyle < _IogenApp.NumInputs Then
-      For i As Integer = _decs250.NumInputsByStyle + 1 To _IogenApp.NumInputs
-        CType(Me.AutoGenView.ControlTable(String.Format("Input{0}", i)), BaslerGroupBox).Visible = False
+      For i As Integer = 1 To _IogenApp.NumInputs
+        CType(Me.AutoGenView.ControlTable(String.Format("Input{0}", i)), BaslerGroupBox).Visible = (i <= _decs250.NumInputsByStyle)
       Next
     Else
       For i As Integer = 1 To _IogenApp.NumInputs
