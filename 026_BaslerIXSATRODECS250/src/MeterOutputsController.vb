@@ -34,11 +34,9 @@ Public Class MeterOutputsController
 
   Private Sub MeterOutputsController_ControlsUpdated(ByVal init As Boolean) Handles Me.ControlsUpdated
     ' Outputs above NumOutputsByStyle are hidden.
-    If _decs250.NumOutputsByStyle < IoGenApp.NumOutputs Then
-      For i As Integer = _decs250.NumOutputsByStyle + 1 To IoGenApp.NumOutputs
-        CType(AutoGenView.ControlTable(String.Format("Output{0}", i)), BaslerLEDAndLabel).Visible = False
-      Next
-    End If
+    For i As Integer = 1 To IoGenApp.NumOutputs
+      CType(AutoGenView.ControlTable(String.Format("Output{0}", i)), BaslerLEDAndLabel).Visible = (i <= _decs250.NumOutputsByStyle)
+    Next
   End Sub
 #End Region
 End Class
