@@ -15,6 +15,7 @@ Public Class VMController
     Inherits AppController
 
     Private _vmApp As ISynchronizerApp
+    Private _bandDefaultMin As String = Nothing
 
     Sub New()
         MyBase.New()
@@ -39,7 +40,7 @@ Public Class VMController
         If Not FDApp.IsFunctionDisabledbyStyle(FunctionListEnum.F34_SYNCHRONIZER, "", SettingsCollection.SettingCollectionTypeEnum.Default) And autoSync = 1 Then
             SetMinMax(VMBand, True)
         Else
-            ' With False, SetMinMax changes nothing, so the band keeps its current minimum.
+            ' With False, SetMinMax restores the band minimum held before it was raised.
             SetMinMax(VMBand, False)
         End If
 
@@ -56,8 +57,12 @@ Public Class VMController
 
     Private Sub SetMinMax(ByRef VMBand As NumericTextBoxAndLabel, autoSync As Boolean)
         If (autoSync) Then
+            If _bandDefaultMin Is Nothing Then _bandDefaultMin = CStr(VMBand.DeviceNumMin)
             ' DeviceNumMin takes a string, so the window value is converted with CStr.
             VMBand.DeviceNumMin = CStr(_vmApp.GetSyncVoltageWindow())
+        ElseIf _bandDefaultMin IsNot Nothing Then
+            VMBand.DeviceNumMin = _bandDefaultMin
+            _bandDefaultMin = Nothing
         End If
     End Sub
 
