@@ -18,8 +18,8 @@ Public Class PidCalcController
         _app = app
         _regApp = app
         MyBase.Initialize(app, viewNameSuffix, viewText)
-        ' The record heading is built only here and is not rebuilt in ControlsUpdated. A later
-        ' mode change leaves the old mode title in this heading.
+        ' The record heading is built here and rebuilt in ControlsUpdated. A later
+        ' mode change updates the mode title in this heading.
         _View.uiRecordTitle.Text = GetOperatingModeString() & "            Kp      Ki" & _
         "       Kd      Td    Ka       T'do   Te"
     End Sub
@@ -29,6 +29,8 @@ Public Class PidCalcController
     ''' </summary>
     Private Sub PidCalcController_ControlsUpdated(ByVal initializedState As Boolean) Handles MyBase.ControlsUpdated
         _view.uiGeneratorInfo.Description = GetOperatingModeString()
+        _view.uiRecordTitle.Text = GetOperatingModeString() & "            Kp      Ki" & _
+        "       Kd      Td    Ka       T'do   Te"
         Select Case _app.OperatingGroup
             Case IDECS_250.OperatingGroupMode.Generator
                 _view.uiTdo.Description = MLString.ml_string(7898, "T'do - Gen. Time Constant")
