@@ -59,6 +59,10 @@ Public Class PoleRatioController
     ''' </summary>
     Public Sub ok_handler()
         'check for possible errors in the input parameters
+        If Not IsNumeric(_view.uiGeneratorPoles.Text) OrElse Not IsNumeric(_view.uiExciterPoles.Text) Then
+            MsgBox(MLString.ml_string(4758, "Pole Ratio Error"), MsgBoxStyle.Information, MLString.ml_string(4758, "Pole Ratio Error"))
+            Exit Sub
+        End If
         If CInt(_view.uiGeneratorPoles.Text) = 0 Then
             MsgBox(MLString.ml_string(7890, "Generator Poles = 0. Cannot divide by 0."), MsgBoxStyle.Information, MLString.ml_string(4758, "Pole Ratio Error"))
             Exit Sub

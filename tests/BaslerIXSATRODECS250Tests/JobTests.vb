@@ -392,6 +392,23 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub PoleRatio_AnEmptyPoleCountIsRefusedWithAMessage()
+        Using closer As New DialogCloser()
+            Dim domain As Domain = StartDomain()
+            Dim c As New PoleRatioController()
+            DirectCast(c, AppController).Initialize(domain, "", "Pole Ratio Calculator", False, "PoleRatioCalculator", "PoleRatioController")
+            Dim view As PoleRatioCalculator = DirectCast(c.View, PoleRatioCalculator)
+            view.Show()
+            view.uiGeneratorPoles.Text = ""
+            view.uiExciterPoles.Text = "10"
+            c.ok_handler()
+            Assert.Equal(DialogResult.None, c.DialogResult)
+            Assert.Contains(closer.Texts, Function(t) t.Contains("Pole Ratio Error"))
+            view.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PidCalculator_UsesTheMotorWordingInMotorMode()
         Using New DialogCloser()
             Dim domain As Domain = StartDomain()
