@@ -111,8 +111,8 @@ Public Class StyleNumberController
                         SaveAndSendDataToDevice(CStr(currentVoltWindow), "200050032", True, False)
                     End If
 
-                    message = MLString.ml_string(4783, "Changing the Device Type will force default settings to be loaded.  Do you want to continue with this change?")
-                    header = MLString.ml_string(4784, "Device Type Change")
+                    message = "Changing the Auto Sync option may cause default settings to be loaded.  Do you want to continue with this change?"
+                    header = "Auto Sync Option Change"
                 Case "PSS"
                     header = MLString.ml_string(7946, "PSS Option Change")
                     ' Yes saves the style and PSS setting directly and leaves the message
