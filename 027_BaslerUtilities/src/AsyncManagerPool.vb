@@ -123,7 +123,7 @@ Public Class AsyncManagerPool
             ' dependent work.
 
             ' Add the results to the results dictionary
-            _results.Add(e.Identity, e)
+            _results(e.Identity) = e
 
             ' We now have to scan through our list of dependencies and start/stop anyone
             ' who has a dependency where the important work gets done via a job done callback
@@ -139,7 +139,7 @@ Public Class AsyncManagerPool
                         End If
 
                         Dim wk = GetManager(req.IdWk2)
-                        If wk.IsWorkerBusy Then
+                        If wk IsNot Nothing AndAlso wk.IsWorkerBusy Then
                             wk.StopWorker()
                         End If
                     End If
@@ -157,7 +157,7 @@ Public Class AsyncManagerPool
                         End If
 
                         Dim wk = GetManager(req.IdWk2)
-                        If Not wk.IsWorkerBusy Then
+                        If wk IsNot Nothing AndAlso Not wk.IsWorkerBusy Then
                             wk.StartWorker(True)
                         End If
                     End If
@@ -170,7 +170,7 @@ Public Class AsyncManagerPool
             For Each wk In _amgrs
                 ' The finishing worker itself is skipped. Any other busy manager, including
                 ' one just started above, means this is not the last completion.
-                If e.Identity <> wk.Mgr.Identity Then
+                If wk.Mgr IsNot sender Then
                     If wk.Mgr.IsWorkerBusy Then
                         Return
                     End If
@@ -196,7 +196,7 @@ Public Class AsyncManagerPool
                 If req.DependType = DependencyType.StartWhenAllJobsComplete_Async Then
                     ' Find the manager for the worker that needs to be started.
                     Dim wk = GetManager(req.IdWk2)
-                    If Not wk.IsWorkerBusy Then
+                    If wk IsNot Nothing AndAlso Not wk.IsWorkerBusy Then
                         wk.StartWorker(True)
                     End If
                 End If
