@@ -1051,8 +1051,8 @@ Public Class BinaryUtils
     ' ----------------------------------
     Public Shared Sub AppendDataToByteArray(ByVal data() As Byte, ByRef buffer() As Byte)
 
-        ' buffer must not be Nothing, because its Length is read; an empty array is accepted.
-        Dim oldLhsBuffer() As Byte = buffer
+        ' buffer may be Nothing or an empty array; either is treated as empty.
+        Dim oldLhsBuffer() As Byte = If(buffer, New Byte() {})
         ' The new array is sized for both parts: {1,2} with data {3} gives {1,2,3}. buffer is
         ' replaced and the old array is left as it was.
         Dim totalBytes(oldLhsBuffer.Length + data.Length - 1) As Byte
@@ -1081,9 +1081,9 @@ Public Class BinaryUtils
                                         Optional ByVal srcIndex As Integer = 0,
                                         Optional ByVal destIndex As Integer = 0) As Byte()
         Dim newBuffer(newSize - 1) As Byte
-        ' Exactly newSize bytes are copied from srcIndex onward, so srcIndex + newSize must not
-        ' exceed oldBuffer.Length or Array.Copy throws.
-        Array.Copy(oldBuffer, srcIndex, newBuffer, destIndex, newSize)
+        ' Exactly newSize - destIndex bytes are copied from srcIndex onward, so srcIndex + newSize
+        ' - destIndex must not exceed oldBuffer.Length or Array.Copy throws.
+        Array.Copy(oldBuffer, srcIndex, newBuffer, destIndex, newSize - destIndex)
         Return newBuffer
     End Function
 

@@ -38,4 +38,11 @@ Public Class BinaryUtilsTests
         Assert.Equal(New Byte() {0, &H40}, BinaryUtils.ToggleBitInByteArray(New Byte() {0, 0}, 9, BinaryUtils.BitOrderingEnum.Bit0LocationOnLeft))
     End Sub
 
+    ' Buffer copies.
+
+    <Fact>
+    Public Sub NewBufferPutsTheCopyAtTheDestinationIndex()
+        Assert.Equal(New Byte() {0, 0, 7, 8}, BinaryUtils.GetNewBuffer(New Byte() {7, 8}, 4, 0, 2))
+    End Sub
+
 End Class
