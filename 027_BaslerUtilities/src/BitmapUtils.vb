@@ -91,16 +91,21 @@ Public NotInheritable Class BitmapUtils
             'Create a new Bitmap of the desired PixelFormat
             Dim returnValue As Bitmap = New Bitmap(image.Width, image.Height, toFormat)
 
-            'Copy the input image into the return copy
-            Using g As Graphics = Graphics.FromImage(returnValue)
+            Try
+                'Copy the input image into the return copy
+                Using g As Graphics = Graphics.FromImage(returnValue)
 
-                'Draw the original image on the copy image (returnValue), rendering the copy
-                'image with the assigned PixelFormat
-                g.DrawImage(image, New Rectangle(0, 0, returnValue.Width, returnValue.Height))
+                    'Draw the original image on the copy image (returnValue), rendering the copy
+                    'image with the assigned PixelFormat
+                    g.DrawImage(image, New Rectangle(0, 0, returnValue.Width, returnValue.Height))
 
-                'Return the copied image with the correct Pixel format
-                Return returnValue
-            End Using
+                    'Return the copied image with the correct Pixel format
+                    Return returnValue
+                End Using
+            Catch
+                returnValue.Dispose()
+                Throw
+            End Try
         Else
             'The given Bitmap's PixelFormat already matches the target format, so
             'just leave the input bmp unchanged
