@@ -69,7 +69,7 @@ Public Class CommandLineParser
                     '
                     '  we've started a new parameter here...handle last command
                     '
-                    _parameters.Add(parameter, "True")
+                    If Not _parameters.ContainsKey(parameter) Then _parameters.Add(parameter, "True")
                 End If
                 parameter = m.Groups("name").Value
                 ' A value attached with ":" or "=" is stored at once; otherwise the name waits for
@@ -98,7 +98,7 @@ Public Class CommandLineParser
 
         ' A trailing switch with no value becomes "True".
         If Not (parameter Is Nothing) Then
-            _parameters.Add(parameter, "True")
+            If Not _parameters.ContainsKey(parameter) Then _parameters.Add(parameter, "True")
         End If
 
     End Sub
