@@ -149,7 +149,7 @@ Public Class ComtradeParser
 
                 ReDim digitalData(i)(digitalValue.Length - 1)
                 For j As Integer = 0 To digitalDataByteArray.Length - 1 Step 2
-                    Dim z As Integer = 0
+                    Dim z As Integer = j \ 2
                     For l As Integer = 0 To 1
                         If j + l < digitalDataByteArray.Length Then
                             digitalValArray(l) = digitalDataByteArray(j + l)
@@ -201,7 +201,7 @@ Public Class ComtradeParser
             Next
 
             For j As Integer = 0 To CInt(_digitalVal) - 1
-                row(j + CInt(_analogVal) + 1) = DataFile.CompleteDigital(j)(0)
+                row(j + CInt(_analogVal) + 1) = DataFile.CompleteDigital(i)(j \ 16)
             Next
 
             myDable.Rows.Add(row)
@@ -385,7 +385,7 @@ Public Class ComtradeParser
         Dim s As String = BinaryUtils.HexToBinary(t)
         Dim r As String = StrReverse(s.TrimStart("0"))
 
-        Return t
+        Return r
 
     End Function
 
