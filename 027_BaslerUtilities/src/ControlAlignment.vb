@@ -111,14 +111,14 @@ Public Class ControlAlignment
 
         Public Sub UpdateLeft(hGap As Integer)
             If (HorzDependency IsNot Nothing) And ProcessedHorz Then
-                Ctl.Left = HorzDependency.Rect.Right + Ctl.Margin.Left
+                Ctl.Left = HorzDependency.Rect.Right + hGap + Ctl.Margin.Left
                 Rect = GetControlRectWMargins(Ctl)
             End If
         End Sub
 
         Public Sub UpdateTop(vGap As Integer)
             If (VertDependency IsNot Nothing) And ProcessedVert Then
-                Ctl.Top = VertDependency.Rect.Bottom + Ctl.Margin.Top
+                Ctl.Top = VertDependency.Rect.Bottom + vGap + Ctl.Margin.Top
                 Rect = GetControlRectWMargins(Ctl)
             End If
         End Sub
