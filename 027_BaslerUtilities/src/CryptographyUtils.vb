@@ -64,6 +64,13 @@ Public NotInheritable Class CryptographyUtils : Implements IDisposable
 
       Dim keyBytes As Byte() = BinaryUtils.AsciiToByteArray(key)
       ValidateByteLength(keyBytes, _crypto.LegalKeySizes(0).MinSize \ 8, _crypto.LegalKeySizes(0).MaxSize \ 8)
+      Dim keyStep As Integer = _crypto.LegalKeySizes(0).SkipSize \ 8
+      If keyStep > 0 Then
+         Dim keyRemainder As Integer = (keyBytes.Length - _crypto.LegalKeySizes(0).MinSize \ 8) Mod keyStep
+         If keyRemainder <> 0 Then
+            ValidateByteLength(keyBytes, keyBytes.Length + keyStep - keyRemainder, _crypto.LegalKeySizes(0).MaxSize \ 8)
+         End If
+      End If
       _crypto.Key = keyBytes
 
       Dim ivBytes As Byte() = BinaryUtils.AsciiToByteArray(iv)
