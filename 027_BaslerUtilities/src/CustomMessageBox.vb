@@ -203,7 +203,7 @@ Public Class CustomMessageBox
                     ' Room is added for a scroll bar, and Max keeps the box from ever shrinking
                     ' below its designer size.
                     Dim extraWidth = CType(Math.Max(textSize.Width + SystemInformation.VerticalScrollBarWidth, .Width), Integer)
-                    Dim extraHeight = CType(Math.Max(textSize.Height + SystemInformation.HorizontalScrollBarArrowWidth, .Height), Integer)
+                    Dim extraHeight = CType(Math.Max(textSize.Height + SystemInformation.HorizontalScrollBarHeight, .Height), Integer)
 
                     ' For example, Top 60, text height 200 plus 17 for the scroll bar, and a
                     ' bottom margin of 40 give a height of 317.
