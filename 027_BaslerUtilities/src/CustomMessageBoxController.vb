@@ -22,7 +22,7 @@ Public Class CustomMessageBoxController
          If owner.InvokeRequired Then
             ' Invoke runs the call again on the owner's UI thread and blocks this thread until the
             ' dialog closes. It then returns that dialog's result.
-            Return owner.Invoke(New ShowMessageDelegate(Function(a, b, c, d, e, f, g) ShowMessage(a, b, c, d, e, f, g)), owner, message, messageDetails, caption, buttons, icon, wrapMessageDetails)
+            Return owner.Invoke(New ShowMessageDelegate(Function(a, b, c, d, e, f, g) ShowMessage(a, b, c, d, e, f, g, sizeToFitDetails)), owner, message, messageDetails, caption, buttons, icon, wrapMessageDetails)
          End If
       End If
 
@@ -42,7 +42,7 @@ Public Class CustomMessageBoxController
       End If
 
       ' Load the dialog we want
-      Dim msgBox As New CustomMessageBox()
+      Using msgBox As New CustomMessageBox()
       msgBox.Initialize(message, messageDetails, caption, buttons, icon, wrapMessageDetails, sizeToFitDetails)
       msgBox.BringToFront()
       If owner Is Nothing Then
@@ -50,6 +50,7 @@ Public Class CustomMessageBoxController
       Else
          Return msgBox.ShowDialog(owner)
       End If
+      End Using
    End Function
 
    Public Shared Function ShowMessage(ByVal message As String, Optional ByVal messageDetails As String = "", Optional ByVal caption As String = DEFAULT_CAPTION, Optional ByVal buttons As MessageBoxButtons = MessageBoxButtons.OK, Optional ByVal icon As MessageBoxIcon = MessageBoxIcon.Information, Optional ByVal wrapMessageDetails As Boolean = False, Optional ByVal sizeToFitDetails As Boolean = True) As DialogResult
