@@ -13,13 +13,14 @@ Public Class Development
    Public Shared Function RunningOnDevMachine() As Boolean
       Dim devMachine As Boolean = False
       Try
-         Dim regKey As RegistryKey = Registry.LocalMachine.OpenSubKey(I_AM_DEVELOPING_KEY, False)
+         Using regKey As RegistryKey = Registry.LocalMachine.OpenSubKey(I_AM_DEVELOPING_KEY, False)
          ' A missing key or value gives False. Data that CBool cannot convert throws and is caught
          ' below.
          If Not (regKey Is Nothing) AndAlso CBool(regKey.GetValue(I_AM_DEVELOPING_KEY_ITEM)) = True Then
             devMachine = True
             RaiseEvent UpdateEventLog("RunningOnDevMachine = True")
          End If
+         End Using
       Catch ex As Exception
          ' Any failure is logged and reported as not a development machine.
          RaiseEvent UpdateEventLog("RunningOnDevMachine Error ==> " & ex.Message & vbNewLine & ex.StackTrace)
