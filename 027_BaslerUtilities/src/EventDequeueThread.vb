@@ -50,13 +50,18 @@ Public Class EventDequeueThread
                 If _stopTask Then
                     Exit Do
                 End If
-                CheckForAvailableEvents()
+                Try
+                    CheckForAvailableEvents()
+                Catch pollEx As Exception
+                    _exCounter += 1
+                    System.Diagnostics.Trace.TraceError("EventDequeueThread poll failed (" & _exCounter.ToString() & "): " & pollEx.ToString())
+                End Try
             Loop Until _stopTask
             ' _running is cleared here so that StopTask's wait loop can return.
             _running = False
             Thread.Sleep(75)
         Catch ex As Exception
-            ' Any exception ends the loop for good. Clearing _running keeps StopTask from
+            ' An exception outside a poll ends the loop for good. Clearing _running keeps StopTask from
             ' waiting forever.
             _running = False
         End Try
