@@ -146,6 +146,7 @@ Public Class EventLogFile
         Dim successful As Boolean = False
         ' Path and state are set before saving so the saved copy holds the new name. If the
         ' save fails, both are replaced by a temp file and the chosen name is dropped.
+        If newFileName <> _fileNameAndPath Then DeleteTempFile()
         _fileNameAndPath = newFileName
         _eventLogFileNameState = EventLogFileNameState.UserFileUsed
         If _userConfig.Save(Me) Then
@@ -224,7 +225,7 @@ Public Class EventLogFile
     End Sub
 
     ''' <summary>
-    ''' Called by the Destroy() sub
+    ''' Called by the Destroy() sub and by Save() before the path is replaced
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub DeleteTempFile()
