@@ -16,6 +16,7 @@ Public Class FileUtils
             ' The stream is closed before the timestamps are set, so no later write through it can
             ' change them.
             DisposeFileStream(fStream)
+            fStream = Nothing
 
             '... set the file dates so that they reflect the date and time that this file was written
             File.SetLastWriteTime(fileNameAndPath, Date.Now)
@@ -65,6 +66,8 @@ Public Class FileUtils
         ' below.
         If defaultExtension = "" Then
             defaultExtension = ".txt"
+        ElseIf Not defaultExtension.StartsWith(".") Then
+            defaultExtension = "." & defaultExtension
         End If
         Try
             If fileNameAndPath = "" Then
@@ -100,10 +103,9 @@ Public Class FileUtils
             ' ... by the user or was specified in the save file dialog.
             ' ... Do appropriate cleanup for user convenience.
             Dim info As New FileInfo(fileNameAndPath)
-            ' FileInfo.Extension includes the dot and the compare ignores case. A different
-            ' extension gets the default appended rather than replaced: "data.csv" becomes
-            ' "data.csv.txt", and "a.txt" with defaultExtension "txt" becomes "a.txttxt".
-            If (info.Extension.ToLower() <> defaultExtension.ToLower()) Then
+            ' FileInfo.Extension includes the dot. A name without an extension gets the default
+            ' appended; a name that already has an extension is kept as it is.
+            If (info.Extension = "") Then
                 fileNameAndPath = String.Format("{0}{1}", fileNameAndPath, defaultExtension)
             End If
 
@@ -203,6 +205,9 @@ Public Class FileUtils
         ' OpenTextFile updates fileNameAndPath ByRef, so the caption below shows the chosen path.
         ' Exceptions propagate before any viewer is created.
         Dim viewText As String = OpenTextFile(fileNameAndPath, showFilePathInFormTitle, initialDirectory)
+        If fileNameAndPath = "" Then
+            Return
+        End If
         Dim viewer As New TextFileViewer
         viewer.WriteToOutput(viewText)
         If showFilePathInFormTitle Then
