@@ -34,10 +34,10 @@ Public Module ImageExtensions
     Public Sub FromCompressedString(ByRef img As Image, ByVal value As String)
         Dim count As Integer
         Dim b As Byte() = ZipTools.DecompressByteArray(BinaryUtils.HexToByteArray(value, count))
-        Using ms As New System.IO.MemoryStream
-            ms.Write(b, 0, b.Length)
-            img = Image.FromStream(ms)
-        End Using
+        Dim ms As New System.IO.MemoryStream
+        ms.Write(b, 0, b.Length)
+        ms.Position = 0
+        img = Image.FromStream(ms)
     End Sub
 
     ''' <summary>
