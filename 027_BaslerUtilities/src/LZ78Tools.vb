@@ -65,13 +65,16 @@ Public NotInheritable Class LZ78Tools
                     End If
                     character = ReadByte(reader)
                 Loop
-                output_code(writer, stringCode)
+                If stringCode <> -1 Then
+                    output_code(writer, stringCode)
+                End If
                 ' The end marker lets Expand stop without relying on the stream length.
                 output_code(writer, MAX_VALUE)
                 ' The last partial byte is padded with zero bits.
                 FlushOutput(writer)
                 ResetVariables()
-                Return output
+                writer.Flush()
+                Return New MemoryStream(output.ToArray())
             End Using
         End Using
     End Function
@@ -88,6 +91,10 @@ Public NotInheritable Class LZ78Tools
                 Dim code, newCode, stackIndex As Integer
 
                 oldCode = input_code(reader)
+                If oldCode = MAX_VALUE Then
+                    ResetVariables()
+                    Return New MemoryStream()
+                End If
                 character = CByte(oldCode)
                 WriteByte(writer, CByte(oldCode))
                 newCode = input_code(reader)
@@ -133,7 +140,8 @@ Public NotInheritable Class LZ78Tools
                     newCode = input_code(reader)
                 Loop
                 ResetVariables()
-                Return output
+                writer.Flush()
+                Return New MemoryStream(output.ToArray())
             End Using
         End Using
     End Function
@@ -213,7 +221,7 @@ Public NotInheritable Class LZ78Tools
     Private Shared Function input_code(ByRef reader As BinaryReader) As Integer
         ' Refills until more than 24 bits are buffered, so a full 9-bit code is always available.
         Do While _input_bit_count <= 24
-            _input_bit_buffer = (_input_bit_buffer Or (ReadByte(reader) << (24 - _input_bit_count))) And &HFFFFFFFFL
+            _input_bit_buffer = (_input_bit_buffer Or (Math.Max(ReadByte(reader), 0) << (24 - _input_bit_count))) And &HFFFFFFFFL
             _input_bit_count += 8
         Loop
         Dim returnValue As Long = (_input_bit_buffer >> (32 - BITS)) And &HFFFFFFFFL
