@@ -37,10 +37,12 @@ Public Class ListViewItemComparer
 			If _sortType = SortType.Integer Then
 				xObj = DirectCast(x, ListViewItem).SubItems(_col).Text
 				yObj = DirectCast(y, ListViewItem).SubItems(_col).Text
-				' Non-numeric texts sort after numeric ones. When both are non-numeric, x counts
-				' as greater.
+				' Non-numeric texts sort after numeric ones. When both are non-numeric, they
+				' count as equal.
 				If IsNumeric(xObj) AndAlso IsNumeric(yObj) Then
 					compareResult = Math.Sign(CInt(xObj) - CInt(yObj))
+				ElseIf Not IsNumeric(xObj) AndAlso Not IsNumeric(yObj) Then
+					compareResult = 0
 				ElseIf Not IsNumeric(xObj) Then
 					compareResult = 1
 				ElseIf Not IsNumeric(yObj) Then
@@ -123,9 +125,11 @@ Public Class ListViewItemComparer
 
 			If _sortType = SortType.Integer Then
 				' Non-numeric texts sort before numeric ones here, the reverse of the ascending
-				' rule.
+				' rule. Two non-numeric texts count as equal.
 				If IsNumeric(x.ToString) AndAlso IsNumeric(y.ToString) Then
 					compareResult = Math.Sign((CInt(y) - CInt(x)))
+				ElseIf Not IsNumeric(x) AndAlso Not IsNumeric(y) Then
+					compareResult = 0
 				ElseIf Not IsNumeric(x) Then
 					compareResult = -1
 				ElseIf Not IsNumeric(y) Then
