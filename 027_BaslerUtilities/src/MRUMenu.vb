@@ -170,7 +170,7 @@ Public Class MRUMenu
 	  _firstMenuItem = _recentFileMenuItem
 	Else
 	  _recentFileMenuItem.Enabled = False
-	  _recentFileMenuItem.Owner.Items.RemoveAt(0)
+	  MenuItems.RemoveAt(0)
 	End If
   End Sub
 
@@ -340,7 +340,7 @@ Public Class MRUMenu
 	' "C:\aa\...\bb\f.txt", 18 characters.
 	Dim len2 As Integer = 0
 	Dim count2 As Integer = 0
-	For i As Integer = 0 To lenLastPart
+	For i As Integer = 0 To lenLastPart - 1
 	  If parts(i).Length > len2 Then
 		count2 = i
 		len2 = parts(i).Length
@@ -416,7 +416,10 @@ Public Class MRUMenu
 	Else
 	  ' When the list is full, the item of the last entry is given the new label and file name.
 	  If _numEntries > 1 Then
-		Dim item As MruMenuItem = DirectCast(MenuItems(StartIndex + _numEntries - 1), MruMenuItem)
+		Dim lastIndex As Integer = StartIndex + _numEntries - 1
+		Dim item As MruMenuItem = DirectCast(MenuItems(lastIndex), MruMenuItem)
+		MenuItems.RemoveAt(lastIndex)
+		MenuItems.Insert(StartIndex, item)
 		item.Text = FixupEntryname(0, entryname)
 		item.Filename = filename
 		SetFirstFile(item)
