@@ -449,7 +449,7 @@ Public Class MRUMenuDX
 
             Dim maxCompressedPieceLength As Integer = 0
             Dim maxCompressedPiece As Integer = 0
-            For i As Integer = 0 To endOfPathParts
+            For i As Integer = 0 To endOfPathParts - 1
                 If parts(i).Length > maxCompressedPieceLength Then
                     maxCompressedPiece = i
                     maxCompressedPieceLength = parts(i).Length
@@ -532,7 +532,7 @@ Public Class MRUMenuDX
         Dim result As Boolean = False
         If _mruItemsList.Count > 0 Then
             For index As Integer = 0 To _mruItemsList.Count - 1
-                If _mruItemsList(index).Filename = filename Then
+                If String.Compare(_mruItemsList(index).Filename, filename, True) = 0 Then
                     SetFirstFile(index)
                     result = True
                 End If
@@ -660,6 +660,7 @@ Public Class MRUMenuDX
             End If
         Next
         key.Close()
+        RefreshMRUMenuList()
     End Sub
 
     ''' <summary>
