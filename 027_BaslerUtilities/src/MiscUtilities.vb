@@ -58,7 +58,7 @@ Public Class MiscUtilities
 
       For location As Integer = 0 To 0
          location = text.IndexOf(numbers.Value)
-         If location > -1 Then
+         If location > -1 AndAlso numbers.Success Then
             text = text.Insert(location, New String("0", minimumCharLengthNumber - numbers.Value.Length))
          End If
       Next
@@ -73,8 +73,8 @@ Public Class MiscUtilities
    Public Shared Function GetScreenshotBitmap(ctrl As Control) As Bitmap
       Dim img = New Bitmap(ctrl.Width, ctrl.Height)
       Dim clearColor = Color.FromArgb(255, 255, 255)
-      img.MakeTransparent(clearColor)
       ctrl.DrawToBitmap(img, New Rectangle(0, 0, ctrl.Width, ctrl.Height))
+      img.MakeTransparent(clearColor)
       Return img
    End Function
 
@@ -85,8 +85,9 @@ Public Class MiscUtilities
    ''' <param name="filepath">The filepath to write to (e.g. C:\screenshot.png)</param>
    ''' <param name="format">A valid <see cref="ImageFormat"/> for the file</param>
    Public Shared Sub CreateScreenshot(ctrl As Control, filepath As String, format As ImageFormat)
-      Dim img As Bitmap = GetScreenshotBitmap(ctrl)
-      img.Save(filepath, format)
+      Using img As Bitmap = GetScreenshotBitmap(ctrl)
+         img.Save(filepath, format)
+      End Using
    End Sub
 
    Public Shared Function GetBytes(bmp As Bitmap) As Byte()
@@ -102,7 +103,9 @@ Public Class MiscUtilities
    Public Shared Function GetBitmap(bytes() As Byte) As Bitmap
       Dim bmp As Bitmap = Nothing
       Using new_ms = New MemoryStream(bytes)
-         bmp = Bitmap.FromStream(new_ms)
+         Using loaded = Bitmap.FromStream(new_ms)
+            bmp = New Bitmap(loaded)
+         End Using
       End Using
       Return bmp
    End Function
