@@ -24,7 +24,7 @@ Public Class MonitorUtils
 
         ' Get the screen number and location within the screen from which the calling code wants to save a rect.
         data.ScreenNum = GetScreenNumber(control)
-        Dim currentPosition As Point = control.PointToScreen(control.Location)
+        Dim currentPosition As Point = control.PointToScreen(Point.Empty)
         data.LocationX = currentPosition.X
         data.LocationY = currentPosition.Y
 
