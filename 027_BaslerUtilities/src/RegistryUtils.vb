@@ -28,7 +28,11 @@ Public Class RegistryUtils
 			appReg = Registry.CurrentUser.CreateSubKey(basereg)
 		End If
 
-		appReg.SetValue(keyName, settingValue)
+		Try
+			appReg.SetValue(keyName, settingValue)
+		Finally
+			appReg.Close()
+		End Try
 	End Sub
 
 	''' <summary>
@@ -61,6 +65,8 @@ Public Class RegistryUtils
 			settingValue = appReg.GetValue(keyName).ToString
 		Catch
 			SaveSetting(sectionName, keyName, "")
+		Finally
+			appReg.Close()
 		End Try
 		Return settingValue
 	End Function
