@@ -88,9 +88,6 @@ Public Class ResourceUtilities
         ' Files\default.xml.
         Dim srIn As Stream = refAssembly.GetManifestResourceStream(String.Format("{0}.{1}", assName, resourceName))
 
-        ' File.Create overwrites an existing file.
-        Dim br As FileStream = File.Create(fileName)
-
         ' CInt throws OverflowException for resources of 2 GB or more, and the whole resource
         ' is held in memory.
         Dim iFileLength As Integer = CInt(srIn.Length)
@@ -98,6 +95,9 @@ Public Class ResourceUtilities
         Dim bytData As Byte() = New [Byte](iFileLength) {}
 
         srIn.Read(bytData, 0, iFileLength)
+
+        ' File.Create overwrites an existing file.
+        Dim br As FileStream = File.Create(fileName)
         br.Write(bytData, 0, iFileLength)
         br.Close()
 
