@@ -341,10 +341,9 @@ Public Class ScreenLayoutUtils
                     grid(rowIdx)(colidx).Height = maxHeight
                 Next
 
-                ' Every control in the row now has the same Top and Height, so the first
-                ' control's Bottom is the row's bottom. Row 0 keeps its Tops. Each later row
-                ' starts VerticalSpacing below the row above.
-                previousMaxBottom = grid(rowIdx)(0).Bottom
+                ' The lowest Bottom in the row is the row's bottom. Row 0 keeps its Tops. Each
+                ' later row starts VerticalSpacing below the row above.
+                previousMaxBottom = GetMaxBottom(grid(rowIdx))
 
             Next
         Catch ex As Exception
@@ -413,6 +412,7 @@ Public Class ScreenLayoutUtils
                 Dim width = GetMaxWidth(grid(colIdx))
 
                 For rowIdx As Integer = 0 To grid(colIdx).Count - 1
+                    TurnOffAutoSize(grid(colIdx)(rowIdx))
                     grid(colIdx)(rowIdx).Width = width
                     If (colIdx <> 0) Then
                         grid(colIdx)(rowIdx).Left = maxRight + HorzizontalSpacing
@@ -420,9 +420,9 @@ Public Class ScreenLayoutUtils
                 Next
 
                 ' All controls in a column now share one width, and after the first column
-                ' they also share one Left. So the first control's Right marks where the next
+                ' they also share one Left. So the column's greatest Right marks where the next
                 ' column starts.
-                maxRight = grid(colIdx)(0).Right
+                maxRight = GetMaxRight(grid(colIdx))
 
             Next
         Catch ex As Exception
@@ -446,7 +446,7 @@ Public Class ScreenLayoutUtils
 
     Private Function StretchToMaxBottomsByType(ByVal gtype As GridType) As List(Of Control)
         If _view.InvokeRequired Then
-            _view.Invoke(New StretchToMaxBottomsByTypeDelegate(AddressOf StretchToMaxBottomsByType), New Object() {gtype})
+            Return DirectCast(_view.Invoke(New StretchToMaxBottomsByTypeDelegate(AddressOf StretchToMaxBottomsByType), New Object() {gtype}), List(Of Control))
         Else
             Dim lst As New List(Of Control)
 
@@ -471,6 +471,7 @@ Public Class ScreenLayoutUtils
                 Dim maxBottom = GetMaxBottom(lst)
 
                 For Each ctl As Control In lst
+                    TurnOffAutoSize(ctl)
                     ctl.Height = maxBottom - ctl.Top
                 Next
                 Return lst
@@ -503,13 +504,12 @@ Public Class ScreenLayoutUtils
                 If (colIdx <> 0) Then
 
                     ' The previous column has already been moved in the earlier pass, so its
-                    ' first Left is the new position and the columns cascade to the right. The
+                    ' greatest Right is the new edge and the columns cascade to the right. The
                     ' first column is never moved.
-                    Dim maxWidth = GetMaxWidth(grid(colIdx - 1))
-                    Dim prevLeft = grid(colIdx - 1)(0).Left
+                    Dim maxRight = GetMaxRight(grid(colIdx - 1))
 
                     For rowIdx As Integer = 0 To grid(colIdx).Count - 1
-                        grid(colIdx)(rowIdx).Left = prevLeft + maxWidth + HorzizontalSpacing
+                        grid(colIdx)(rowIdx).Left = maxRight + HorzizontalSpacing
                     Next
 
                 End If
@@ -588,7 +588,7 @@ Public Class ScreenLayoutUtils
                     ctl.Parent.Width = ctl.Right + Me._HorizontalSpacing
                 End If
 
-                If ctl.Right > previousTotalWidth Then
+                If ctl.Right + Me._HorizontalSpacing > previousTotalWidth Then
                     previousTotalWidth = ctl.Right + Me._HorizontalSpacing
                 End If
             Next
@@ -864,6 +864,7 @@ Public Class ScreenLayoutUtils
                 ' to 300, left 10, three controls gives (500 - 300 - 20) / 2 = 90 pixels
                 ' between each pair. The first control's Left is used as the margin on both
                 ' sides.
+                If grid(rowIdx).Count <= 1 Then Continue For
                 Dim deltaX As Integer = (width - sumOfWidths - (2 * left)) / (grid(rowIdx).Count - 1)
 
                 For colIdx = 0 To grid(rowIdx).Count - 1
@@ -886,7 +887,7 @@ Public Class ScreenLayoutUtils
     Public Function SetToMaxWidth() As Integer
 
         If _view.InvokeRequired Then
-            _view.Invoke(New MethodInvoker(AddressOf SetToMaxWidth))
+            Return CInt(_view.Invoke(New Func(Of Integer)(AddressOf SetToMaxWidth)))
         Else
             Try
                 Dim max As Integer = GetMaxWidth(_controls)
@@ -905,7 +906,7 @@ Public Class ScreenLayoutUtils
     Public Function SetToMaxHeight() As Integer
 
         If _view.InvokeRequired Then
-            _view.Invoke(New MethodInvoker(AddressOf SetToMaxHeight))
+            Return CInt(_view.Invoke(New Func(Of Integer)(AddressOf SetToMaxHeight)))
         Else
             Try
                 Dim max As Integer = GetMaxHeight(_controls)
@@ -983,7 +984,7 @@ Public Class ScreenLayoutUtils
     Public Function AlignTops(Optional y As Integer = -1) As Integer
 
         If _view.InvokeRequired Then
-            _view.Invoke(New AlignTopsDelegate(AddressOf AlignTops), New Object() {y})
+            Return CInt(_view.Invoke(New AlignTopsDelegate(AddressOf AlignTops), New Object() {y}))
         Else
             Try
                 If _controls.Count = 0 Then
@@ -1009,7 +1010,7 @@ Public Class ScreenLayoutUtils
     Public Function AlignToFirstTop() As Integer
 
         If _view.InvokeRequired Then
-            _view.Invoke(New MethodInvoker(AddressOf AlignToFirstTop))
+            Return CInt(_view.Invoke(New AlignToFirstTopDelegate(AddressOf AlignToFirstTop)))
         Else
             Try
                 If _controls.Count = 0 Then
@@ -1033,7 +1034,7 @@ Public Class ScreenLayoutUtils
     Public Function AlignToMaxHeightTop() As Integer
 
         If _view.InvokeRequired Then
-            _view.Invoke(New MethodInvoker(AddressOf AlignToMaxHeightTop))
+            Return CInt(_view.Invoke(New AlignToMaxHeightTopDelegate(AddressOf AlignToMaxHeightTop)))
         Else
             Try
                 If _controls.Count = 0 Then
@@ -1059,7 +1060,7 @@ Public Class ScreenLayoutUtils
     Public Function AlignToMaxTop() As Integer
 
         If _view.InvokeRequired Then
-            _view.Invoke(New MethodInvoker(AddressOf AlignToMaxTop))
+            Return CInt(_view.Invoke(New AlignToMaxTopDelegate(AddressOf AlignToMaxTop)))
         Else
             Try
                 If _controls.Count = 0 Then
@@ -1082,7 +1083,7 @@ Public Class ScreenLayoutUtils
 
     Public Function AlignMaxBottoms() As Integer
         If _view.InvokeRequired Then
-            _view.Invoke(New MethodInvoker(AddressOf AlignMaxBottoms))
+            Return CInt(_view.Invoke(New Func(Of Integer)(AddressOf AlignMaxBottoms)))
         Else
             Try
                 Dim maxBottom As Integer = GetMaxBottom(_controls)
@@ -1103,7 +1104,7 @@ Public Class ScreenLayoutUtils
 
     Public Function StretchToMaxBottoms() As Integer
         If _view.InvokeRequired Then
-            _view.Invoke(New MethodInvoker(AddressOf StretchToMaxBottoms))
+            Return CInt(_view.Invoke(New Func(Of Integer)(AddressOf StretchToMaxBottoms)))
         Else
             Try
                 Dim maxBottom As Integer = GetMaxBottom(_controls)
