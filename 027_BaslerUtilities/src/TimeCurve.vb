@@ -192,7 +192,7 @@ Public Class TimeCurve
             If curveKind.HasFlag(CurveType.Over) Then
                 ' Reset uses t = r·TD / |m² - 1| and ignores a, b, c, n, q and k. Over walks m
                 ' down toward 0.1; Under walks up toward 40.
-                mLog = 0.95R
+                mLog = 0.999R
                 vDenom = Math.Abs(mLog ^ 2 - 1)
                 logDelta = -0.001
             Else

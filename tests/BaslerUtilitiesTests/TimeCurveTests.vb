@@ -25,7 +25,8 @@ Public Class TimeCurveTests
         Assert.Equal(1, clamped(clamped.Count - 1).Y)
 
         Dim reset = TimeCurve.GetCurvePoints(_curve, 1, TimeCurve.CurveType.ResetOver)
-        Assert.Equal(1 / Math.Abs(0.95 ^ 2 - 1), reset(0).Y, 6)
+        Assert.Equal(1 / Math.Abs(0.999 ^ 2 - 1), reset(0).Y, 6)
+        Assert.True(reset(1).X < reset(0).X)
         Dim instant = TimeCurve.GetCurvePoints(_curve, 1, TimeCurve.CurveType.ResetOver, isInstantResetTime:=True, minT:=0.5)
         Assert.All(instant, Sub(p) Assert.Equal(0.5, p.Y))
     End Sub
