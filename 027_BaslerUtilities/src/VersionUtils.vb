@@ -25,6 +25,8 @@ Public Class VersionUtils
             If splitNum.Length = 5 Then
                 _version = New Version(CInt(splitNum(0)), CInt(splitNum(1)), CInt(splitNum(2)), CInt(splitNum(3)))
                 _progCC = CInt(splitNum(4))
+            ElseIf splitNum.Length = 4 Then
+                _version = New Version(CInt(splitNum(0)), CInt(splitNum(1)), CInt(splitNum(2)), CInt(splitNum(3)))
             End If
         End Sub
 

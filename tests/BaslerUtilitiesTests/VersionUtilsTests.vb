@@ -30,4 +30,12 @@ Public Class VersionUtilsTests
         Assert.False(VersionUtils.IsValidVersion("1.2.3", False))
     End Sub
 
+    <Fact>
+    Public Sub AVersionWithoutCCCanBeReadAndCompared()
+        Dim version As New VersionUtils.BaslerVersion("1.02.03.04")
+        Assert.Equal(1, version.Major)
+        Assert.Equal(-1, version.ProgramCC)
+        Assert.True(version.CompareTo(New VersionUtils.BaslerVersion("1.02.10.00.01")) < 0)
+    End Sub
+
 End Class
