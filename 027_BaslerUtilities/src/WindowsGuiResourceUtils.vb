@@ -160,6 +160,8 @@ Public NotInheritable Class WindowsGuiResourceUtils
                 result = Convert.ToUInt32(regKey.GetValue(keyName).ToString())
             Catch ex As Exception
                 log.Error(ex)
+            Finally
+                regKey.Close()
             End Try
         End If
         Return result
@@ -176,8 +178,10 @@ Public NotInheritable Class WindowsGuiResourceUtils
         Try
             ' Errors are logged and 0 is returned. A failure therefore reads as zero usage, and
             ' ExceedsLimit then reports False.
-            returnValue = GetGuiResources(Process.GetCurrentProcess.Handle, _
+            Using proc As Process = Process.GetCurrentProcess()
+                returnValue = GetGuiResources(proc.Handle, _
                                         uiFlags)
+            End Using
         Catch ex As Exception
             log.Error(ex)
         End Try
