@@ -8,6 +8,8 @@ Imports ZedGraph
 
 Imports System.Windows.Forms
 Imports System.Runtime.Serialization.Formatters.Binary
+Imports System.Runtime.Serialization
+Imports System.Reflection
 
 Public NotInheritable Class ZGphUtilsRptIO
     Private Shared ReadOnly log As Logger = Logger.GetLogger("Basler.Utilities.ZGphUtilsRptIO")
@@ -93,7 +95,20 @@ Public NotInheritable Class ZGphUtilsRptIO
         Next
 
         ' Finally show it
-        rpt.ShowPreviewDialog()
+        Try
+            rpt.ShowPreviewDialog()
+        Finally
+            For Each ctrl As XRControl In band2.Controls
+                If TypeOf ctrl Is XRPictureBox Then
+                    Dim img As System.Drawing.Image = DirectCast(ctrl, XRPictureBox).Image
+                    If img IsNot Nothing Then img.Dispose()
+                ElseIf TypeOf ctrl Is XRLabel Then
+                    ctrl.Font.Dispose()
+                End If
+            Next
+            lblTitle.Font.Dispose()
+            rpt.Dispose()
+        End Try
 
     End Sub
 
@@ -225,8 +240,21 @@ Public NotInheritable Class ZGphUtilsRptIO
         End Try
     End Sub
 
+    Private NotInheritable Class GraphBinder
+        Inherits SerializationBinder
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            Dim asmName As String = New AssemblyName(assemblyName).Name
+            If (asmName = "ZedGraph" OrElse asmName = "System.Drawing" OrElse _
+                (asmName = "mscorlib" AndAlso typeName.StartsWith("System.Collections.Generic."))) Then
+                Return Type.GetType(typeName & ", " & assemblyName, True)
+            End If
+            Throw New SerializationException("Type not allowed in graph file: " & typeName)
+        End Function
+    End Class
+
     Private Shared Function Deserialize(ByVal fullFileName As String) As Object
         Dim formatter As BinaryFormatter = New BinaryFormatter()
+        formatter.Binder = New GraphBinder()
         Dim stream As Stream = Nothing
         Try
             stream = New FileStream(fullFileName, FileMode.Open)
