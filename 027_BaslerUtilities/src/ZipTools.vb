@@ -78,7 +78,7 @@ Public Class ZipTools
         Using ms As New MemoryStream
             Try
 
-                fs = New FileStream(fileName, FileMode.Open)
+                fs = New FileStream(fileName, FileMode.Open, FileAccess.Read)
 
                 ' Read the file into a byte array.
                 Dim bytes(CInt(fs.Length - 1)) As Byte
@@ -131,6 +131,7 @@ Public Class ZipTools
     Public Shared Sub CreateZipFile(ByVal outPathname As String, ByVal contents As String())
         Dim fsOut As FileStream = File.Create(outPathname)
         Dim zipStream As New ZipOutputStream(fsOut)
+        Try
 
         zipStream.SetLevel(3)       '0-9, 9 being the highest level of compression
 
@@ -153,9 +154,11 @@ Public Class ZipTools
             zipStream.CloseEntry()
         Next
 
+        Finally
         ' Set the output stream to be closed when the zip file is closed.
         zipStream.IsStreamOwner = True
         zipStream.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -197,6 +200,8 @@ Public Class ZipTools
             If zf IsNot Nothing Then
                 zf.IsStreamOwner = True
                 zf.Close()
+            ElseIf fs IsNot Nothing Then
+                fs.Close()
             End If
 
         End Try

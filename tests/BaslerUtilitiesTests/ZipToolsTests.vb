@@ -56,4 +56,13 @@ Public Class ZipToolsTests
         Assert.False(File.Exists(Path.Combine(outFolder, "escaped.txt")))
     End Sub
 
+    <Fact>
+    Public Sub AFileThatAnotherReaderHasOpenIsRead()
+        Dim source As String = Path.Combine(_dir, "open.txt")
+        File.WriteAllText(source, "Key=1")
+        Using File.Open(source, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.Equal(Encoding.ASCII.GetBytes("Key=1"), ZipTools.ReadFileToByteArray(source))
+        End Using
+    End Sub
+
 End Class
