@@ -59,8 +59,9 @@ Friend Class AdvancedConnectionPropertiesView
         AutoReconnectEnable = uiAutoReconnectEnable.Checked
         ' Both spin edits hold whole numbers only. Their maxima (99999 seconds, 999999999
         ' attempts) fit in an Integer, and attempts has a minimum of 1.
-        AutoReconnectDelay = CInt(uiAutoReconnectDelay.Text)
-        AutoReconnectAttempts = CInt(uiAutoReconnectAttempts.Text)
+        ' An empty field keeps the current property value.
+        If Not String.IsNullOrWhiteSpace(uiAutoReconnectDelay.Text) Then AutoReconnectDelay = CInt(uiAutoReconnectDelay.Text)
+        If Not String.IsNullOrWhiteSpace(uiAutoReconnectAttempts.Text) Then AutoReconnectAttempts = CInt(uiAutoReconnectAttempts.Text)
         DownloadAfterReconnect = uiDownloadAfterReconnect.Checked
         DownloadAfterInitConnect = uiDownloadAfterInitConnect.Checked
         ' uiOKButton sets no DialogResult of its own, so ShowDialog returns OK only through this
