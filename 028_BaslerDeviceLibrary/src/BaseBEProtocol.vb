@@ -228,7 +228,7 @@ Public MustInherit Class BaseBEProtocol
         Dim waitView As Utilities.IStatusView = Nothing
         Try
             Dim readData As DeviceData = New DeviceData(Utilities.BinaryUtils.GetNullBuffer, key, Utilities.DeviceDataType.File)
-            Dim request As New RequestParameters(requestDesc, readData, 10000, True)
+            Dim request As New RequestParameters(requestDesc, readData, packetWaitTimeMs, True)
             e.Request = request
             ' From here on, a failed read leaves the caller with an empty array rather than
             ' its old bytes.
@@ -257,6 +257,7 @@ Public MustInherit Class BaseBEProtocol
                 End If
             End If
 
+            If view Is Nothing AndAlso waitView IsNot Nothing Then waitView.ThisForm.Dispose()
             ' Return Success variable and buffer bytes
             success = transferParams.Success
             If success Then
@@ -341,6 +342,7 @@ Public MustInherit Class BaseBEProtocol
             Else
                 waitView.Status = Utilities.IStatusView.StatusMessages.Failed
             End If
+            If view Is Nothing Then waitView.ThisForm.Dispose()
         Catch ex As Exception
             'Return false.
             log.Error(ex)
