@@ -130,6 +130,7 @@ Public Class BaseCommunications
 
     Public Function SetDeviceInfo(ByVal info As DeviceInfo) As Boolean Implements IBEProtocolService.SetDeviceInfo
         _deviceInfo = info
+        Return True
     End Function
 
     ''' <summary>
