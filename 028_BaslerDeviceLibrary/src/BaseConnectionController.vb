@@ -683,6 +683,7 @@ Public MustInherit Class BaseConnectionController
 
             ' Saves and refreshes whatever the dialog result.
             view.ShowDialog()
+            view.Dispose()
             SaveDeviceDirectory()
             RaiseEvent UpdateViewListView()
             RaiseEvent UpdateViewControlStates()
@@ -708,6 +709,7 @@ Public MustInherit Class BaseConnectionController
         End With
 
         view.ShowDialog()
+        view.Dispose()
         SaveDeviceDirectory()
         RaiseEvent UpdateViewListView()
         RaiseEvent UpdateViewControlStates()
@@ -817,6 +819,7 @@ Public MustInherit Class BaseConnectionController
 
         Catch ex As Exception
             log.Error(ex)
+            _devices = Nothing
             Return False
         End Try
         Return True
@@ -920,6 +923,7 @@ Public MustInherit Class BaseConnectionController
                               selectedDevice, _pluginName)
         ' Saves and refreshes after the dialog closes, whatever its result.
         controller.View.ShowDialog()
+        controller.View.Dispose()
         SaveDeviceDirectory()
         UpdateListViewFromDeviceDirectory(lstView)
         RaiseEvent UpdateViewControlStates()
