@@ -282,6 +282,7 @@ Partial Public MustInherit Class BaseConnectionHandler
                     .AnotherDeviceConnected = _comm.AnotherDeviceIsConnected
                 Catch ex As Exception
                     EventUtils.AddExceptionToEventLog(ex, True)
+                    .Success = False
                 End Try
             End With
         Finally
@@ -584,10 +585,10 @@ Partial Public MustInherit Class BaseConnectionHandler
             ' Raised while _destroyingConnection is still True, so handlers that call
             ' DestroyConnection get False.
             RaiseEvent ConnectionDestroyed(e)
-            _destroyingConnection = False
         Catch ex As Exception
             EventUtils.AddExceptionToEventLog(ex, True)
         Finally
+            _destroyingConnection = False
             If closeFormDelegate IsNot Nothing Then closeFormDelegate()
         End Try
     End Sub
@@ -842,7 +843,7 @@ Partial Public MustInherit Class BaseConnectionHandler
 
         ' make sure base is cleaned up.  
         ' Routine checks for nothing as the _comm class may not yet be initialized
-        DestroyConnection(_disConnectedArgs)
+        DestroyConnection(If(_disConnectedArgs, New DisConnectedEventArgs()))
 
     End Sub
 
