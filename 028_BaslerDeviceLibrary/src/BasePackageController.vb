@@ -603,7 +603,7 @@ Public MustInherit Class BasePackageController
 			status = IStatusView.StatusMessages.FirmwareIncompatibleFail
 		End If
 
-		Return True
+		Return False
 	End Function
 
 	'InitFileList
