@@ -731,13 +731,13 @@ Public Class BasePackageController2
 				Dim found As Boolean = False
 				While pkgEnum.MoveNext()
 					pkg = DirectCast(pkgEnum.Current, PackageFile)
-					If pkg.Name = e.Node.Name AndAlso pkg.FileType = PackageFileTypes.Language Then
+					If (pkg.Text = e.Node.Text OrElse pkg.Name = e.Node.Text) AndAlso pkg.FileType = PackageFileTypes.Language Then
 						found = True
 						Exit While
 					End If
 				End While
 
-				If found Then
+				If found AndAlso e.Node.Checked Then
 					' we found our language package that needs updated.
 					' Turn off any other checked language packages
 					Dim nodeList As List(Of TreeNode) = checkedTreeView.GetListOfAllNodes(True)
@@ -749,7 +749,7 @@ Public Class BasePackageController2
 							pkgEnum.Reset()
 							While pkgEnum.MoveNext()
 								Dim p As PackageFile = DirectCast(pkgEnum.Current, PackageFile)
-								If p.Name = nodeList(i).Text AndAlso p.FileType = PackageFileTypes.Language Then
+								If (p.Text = nodeList(i).Text OrElse p.Name = nodeList(i).Text) AndAlso p.FileType = PackageFileTypes.Language Then
 									nodeList(i).Checked = False
 									Exit While
 								End If

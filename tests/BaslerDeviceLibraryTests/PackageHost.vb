@@ -96,7 +96,7 @@ Friend Class TestPackageControllerHelper
         Return AppMethods
     End Function
     Public Function AllowMultipleFirmwareFileSelection(Optional ByRef fileFilter As String() = Nothing) As Boolean Implements IPackageControllerHelper.AllowMultipleFirmwareFileSelection
-        Throw New NotSupportedException("AllowMultipleFirmwareFileSelection")
+        Return False
     End Function
     Public Function GetMetadataParser() As FirmwareMetaDataParser Implements IPackageControllerHelper.GetMetadataParser
         Return New FirmwareMetaDataParser()

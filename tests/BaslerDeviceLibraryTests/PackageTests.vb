@@ -183,4 +183,55 @@ Public Class PackageTests
         Assert.Equal(language, arrived)
     End Sub
 
+    ''' <summary>Lets a test run the uploader's handler for a check box the user changed.</summary>
+    Private Class CheckingPackageController
+        Inherits TestPackageController
+
+        Public Sub New(ByVal appName As String)
+            MyBase.New(appName)
+        End Sub
+
+        Public Sub UserChecks(ByVal list As HMICheckedTreeView, ByVal node As TreeNode, ByVal checked As Boolean)
+            node.Checked = checked
+            _view_ItemCheckChanged(list, New TreeViewEventArgs(node, TreeViewAction.ByMouse))
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Of a package's language files only one is selected at a time: checking a second one clears
+    ''' the first, whether it is listed by its text or by its file name, and a language file can
+    ''' still be unchecked.
+    ''' </summary>
+    <Fact>
+    Public Sub CheckingALanguageFileClearsTheOtherLanguageFile()
+        Dim appName As String = "DeviceLibraryTests_" & Guid.NewGuid().ToString("N")
+        Dim package As String = Path.Combine(Path.GetTempPath(), appName & BasePackageController2.PACKAGE_FILE_EXT)
+        Dim manifest As String = String.Join(vbCrLf,
+            "<package>",
+            "  <metadata><product>" & MODEL & "</product><package_version>2.1.0.0.3</package_version></metadata>",
+            "  <file name=""fr.bin"" text=""French""><type>Language</type><language>fr</language><version>2.0.0.0.3</version></file>",
+            "  <file name=""de.bin""><type>Language</type><language>de</language><version>2.0.0.0.3</version></file>",
+            "</package>")
+        Using output As New GZipOutputStream(File.Create(package)), tar As New TarOutputStream(output, Text.Encoding.ASCII)
+            AddEntry(tar, BasePackageController2.MANIFEST_FILENAME, Text.Encoding.ASCII.GetBytes(manifest))
+            AddEntry(tar, "fr.bin", Text.Encoding.ASCII.GetBytes("bonjour"))
+            AddEntry(tar, "de.bin", Text.Encoding.ASCII.GetBytes("guten tag"))
+        End Using
+        Try
+            Using uploader As New CheckingPackageController(appName), list As New HMICheckedTreeView()
+                Assert.True(uploader.Open(package, list))
+                Dim french As TreeNode = list.Nodes(0), german As TreeNode = list.Nodes(1)
+                uploader.UserChecks(list, french, True)
+                uploader.UserChecks(list, german, True)
+                Assert.Equal({german}, list.CheckedItems().ToArray())
+                uploader.UserChecks(list, french, True)
+                Assert.Equal({french}, list.CheckedItems().ToArray())
+                uploader.UserChecks(list, french, False)
+                Assert.Empty(list.CheckedItems())
+            End Using
+        Finally
+            File.Delete(package)
+        End Try
+    End Sub
+
 End Class
