@@ -14,12 +14,14 @@ Public Class ComPort
 
         Dim comPorts As List(Of String) = New List(Of String)()
         Dim win32Serial As String = "SELECT * FROM Win32_SerialPort"
-        Dim searcher As ManagementObjectSearcher = New ManagementObjectSearcher(win32Serial)
+        Using searcher As ManagementObjectSearcher = New ManagementObjectSearcher(win32Serial)
         Dim p As ManagementObject
         Dim descMatch As Match
         Dim nameMatch As Match
 
-        For Each p In searcher.Get()
+        Using results As ManagementObjectCollection = searcher.Get()
+        For Each p In results
+            Try
             ' Entries without a DeviceID are skipped rather than added as empty.
             If p.Item("DeviceID") IsNot Nothing AndAlso p.Properties IsNot Nothing Then
                 Dim dIDVal As System.Management.PropertyData = p.Properties("DeviceID")
@@ -48,7 +50,12 @@ Public Class ComPort
                     comPorts.Add(dIDStr)
                 End If
             End If
+            Finally
+                p.Dispose()
+            End Try
         Next p
+        End Using
+        End Using
 
         Return comPorts.ToArray()
     End Function
