@@ -36,7 +36,7 @@ Public Class ConnectMethodsWithCustomControls
     Public Sub InitializeDevices() Implements ISimpleConnectMethods.InitializeDevices
         ' Skipped when no connection list is set, and any device list passed to the constructor
         ' then stays.
-        If Not CurrentConnectMethod = Nothing Then
+        If Not CurrentConnectMethod Is Nothing Then
             ' Replaces any device list passed to the constructor.
             m_availableDevices = New AvailableDevices(CurrentConnectMethod.ProductTypes)
         End If
