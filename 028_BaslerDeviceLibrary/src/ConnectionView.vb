@@ -408,9 +408,12 @@ Public Class ConnectionView
             If (isRs232 AndAlso uiSerial.Checked) Then
                 'Only CP210x device Ids are accepted here.
                 Const orderByClause As String = "DeviceID" 'NON-NLS
-                Dim managementObjectQuery = New ManagementObjectSearcher("SELECT * FROM WIN32_SerialPort WHERE Caption LIKE '%CP210x%'") 'NON-NLS
-                ' The DeviceID property of each matching port supplies the port name, e.g. "COM4".
-                comports = managementObjectQuery.[Get]().Cast(Of ManagementObject)().Select(Function(mgmtObj) CStr(mgmtObj(orderByClause))).ToArray()
+                Using managementObjectQuery = New ManagementObjectSearcher("SELECT * FROM WIN32_SerialPort WHERE Caption LIKE '%CP210x%'") 'NON-NLS
+                    Using queryResults = managementObjectQuery.[Get]()
+                        ' The DeviceID property of each matching port supplies the port name, e.g. "COM4".
+                        comports = queryResults.Cast(Of ManagementObject)().Select(Function(mgmtObj) CStr(mgmtObj(orderByClause))).ToArray()
+                    End Using
+                End Using
             Else
                 comports = SerialPort.GetPortNames()
             End If
@@ -588,6 +591,7 @@ Public Class ConnectionView
                             uiIpAddress.Enabled = False
                             uiGatewayConnection.Enabled = False
                             uiGatewayAddress.Enabled = False
+                            uiGatewayDiscovery.Enabled = False
                         Case uiSerialModemDirect.Name
                             uiSerialModemGroup.Enabled = False
                         Case uiAllowUserToSelectFromDirectory.Name
@@ -710,6 +714,9 @@ Public Class ConnectionView
 
             Dim validIO As Boolean = False
             site = GetDeviceInfoFromSettings(validIO)
+            If Not validIO Then
+                Return
+            End If
             connectionMethod = 0
             RaiseEvent SetSelectedDevice(site)
             RaiseEvent GetConnectMethodByIndex(connectionMethod, uiConnectMethod.SelectedIndex)
@@ -1087,6 +1094,9 @@ Public Class ConnectionView
         Catch ex As Exception
             log.Error(ex)
         Finally
+            If _connectedUSB IsNot Nothing Then
+                _connectedUSB.Dispose()
+            End If
             _connectedUSB = Nothing
             Me.Cursor = Cursors.Default
         End Try

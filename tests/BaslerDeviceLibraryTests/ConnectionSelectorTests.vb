@@ -67,4 +67,43 @@ Public Class ConnectionSelectorTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' With a gateway checked under Ethernet, switching the dialog to serial turns the gateway
+    ''' discovery button off along with the other gateway fields.
+    ''' </summary>
+    <Fact>
+    Public Sub GatewayDiscoveryIsOffAfterLeavingEthernet()
+        Dim plugin As String = "DeviceLibraryTests_" & Guid.NewGuid().ToString("N")
+        Dim devices As New AvailableDevices()
+        devices.Add(plugin, "2102")
+        Dim underEthernet As Boolean = False, underSerial As Boolean = True
+
+        Using watch As New Timer With {.Interval = 200}
+            AddHandler watch.Tick, Sub()
+                                       Dim view As ConnectionView = Application.OpenForms.OfType(Of ConnectionView)().FirstOrDefault(Function(f) f.Visible)
+                                       If view Is Nothing Then Return
+                                       watch.Stop()
+                                       Dim ethernet As RadioButton = CType(view.Controls.Find("uiEthernetDirect", True).Single(), RadioButton)
+                                       Dim discovery As Control = view.Controls.Find("uiGatewayDiscovery", True).Single()
+                                       ethernet.Checked = True
+                                       CType(view.Controls.Find("uiGatewayConnection", True).Single(), CheckBox).Checked = True
+                                       ethernet.Checked = False
+                                       ethernet.Checked = True
+                                       underEthernet = discovery.Enabled
+                                       CType(view.Controls.Find("uiSerialModemDirect", True).Single(), RadioButton).Checked = True
+                                       underSerial = discovery.Enabled
+                                       view.DialogResult = DialogResult.Cancel
+                                   End Sub
+            watch.Start()
+            Try
+                Assert.Null(New NewConnectionSelector(plugin).GetSelectedDevice(IConnection.ConnectionMethod.CONN_ALL, devices, New CommSettings With {.ConnIPPort = "2102"}))
+            Finally
+                DeleteUserSettings(plugin)
+            End Try
+        End Using
+
+        Assert.True(underEthernet)
+        Assert.False(underSerial)
+    End Sub
+
 End Class
