@@ -123,11 +123,11 @@ Public Class Connector
             ' with no timeout, for ConnectionDestroyed.
             If _connectedToDevice Then
                 _connector.DestroyConnection(New DisconnectedEventArgs, True, view)
+                While Not _connectionDestroyed
+                    Application.DoEvents()
+                    Thread.Sleep(50)
+                End While
             End If
-            While Not _connectionDestroyed
-                Application.DoEvents()
-                Thread.Sleep(50)
-            End While
             ' Cleared so the next Connect waits for a fresh DeviceConnected.
             _connectedToDevice = False
         Catch ex As Exception

@@ -56,4 +56,23 @@ Public Class ConnectionTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Disconnect on a connector that has not connected returns at once, as when the firmware
+    ''' upload releases the program's link before opening its own.
+    ''' </summary>
+    <Fact>
+    Public Sub ConnectorNotConnectedDisconnectsAtOnce()
+        Using owner As New Form
+            owner.CreateControl()
+            Dim comm As New BaseCommunications(512)
+            Dim proto As New TestProtocol(Nothing)
+            proto.Initialize(comm)
+            Dim connector As New Connector(New TestConnector(comm, proto, owner))
+
+            Dim disconnect As Task(Of Boolean) = Task.Run(Function() connector.Disconnect())
+            Assert.True(disconnect.Wait(10000))
+            Assert.True(disconnect.Result)
+        End Using
+    End Sub
+
 End Class
