@@ -47,6 +47,7 @@ Public Class CustomLanguageUploader
     ''' </summary>
     Public Sub Initialize(ByVal language As String, ByVal fmArgs As IFirmwareManagerEventArgs)
         _fmArgs = fmArgs
+        _uploadSuccess = False
         _uploadCanceled = True
         _moduleIsActive = False
         Me.uiActivateAlternate.Checked = True
