@@ -21,6 +21,10 @@ Public Class EthernetView
         RaiseEvent UseDhcpCheckedChanged()
     End Sub
 
+    Private Sub EthernetView_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        _errorProvider.Dispose()
+    End Sub
+
     Private Sub uiSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uiSend.Click
         Dim ok As Boolean = True
 

@@ -47,6 +47,10 @@ Partial Public Class EthernetConfigurationView
         RaiseEvent UseDhcpCheckedChanged(sender, e)
     End Sub
 
+    Private Sub EthernetConfigurationView_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        _errorProvider.Dispose()
+    End Sub
+
     Private Sub uiSend_Click(ByVal sender As Object, ByVal e As EventArgs) Handles uiSend.Click
         ' AndAlso stops at the first control that fails, so only that one is marked and focused.
         ' Subnets are never checked, and a port set to DHCP is skipped.

@@ -87,6 +87,10 @@ Public Class DiscoveryConfigureView
         Me.Close()
     End Sub
 
+    Private Sub DiscoveryConfigureView_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        _errorProvider.Dispose()
+    End Sub
+
     Private Sub uiSend_Click(sender As Object, e As EventArgs) Handles uiSend.Click
         Dim isValid As Boolean = True
         ' With DHCP checked, no address is checked before sending.
