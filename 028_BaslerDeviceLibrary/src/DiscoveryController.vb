@@ -141,8 +141,10 @@ Public Class DiscoveryController
         ' otherwise let them be clicked again during the scan.
         SetFormControlButtonsState(False)
         SetDeviceButtonsState(False)
+        _view.uiDeviceList.Enabled = False
         DiscoverDevices(_view)
         UpdateDiscoveryList()
+        _view.uiDeviceList.Enabled = True
         SetFormControlButtonsState(True)
 
     End Sub
@@ -418,7 +420,7 @@ Public Class DiscoveryController
 
                 ' Advanced connection properties are copied only when a plugin name filter
                 ' narrows discovery to one model.
-                If _pluginNameFilter <> FILTER_ALLOW_ALL Then
+                If _pluginNameFilter <> FILTER_ALLOW_ALL AndAlso _advancedProperties IsNot Nothing Then
                     'If provided, transfer advanced connection properties
                     device.HasAdvancedConnectProp = True
                     _advancedProperties.CopyTo(device)
