@@ -258,7 +258,7 @@ Public Class EthernetUsbConnectionView
             Dim device As DeviceDirectory = GetDeviceInfoFromSettings(isValidDevice)
 
             'copy advanced properties to device selected from dir
-            _advancedProperties.CopyTo(device)
+            If device IsNot Nothing Then _advancedProperties.CopyTo(device)
 
             ' Setting DialogResult to None below keeps the dialog open so the user can correct the
             ' entry. Connect has no DialogResult of its own, so the form closes only on the OK
