@@ -196,6 +196,7 @@ Public Class FirmwareManager : Implements Basler.Utilities.IEventExecutor
       success = False
     End If
     If statusView IsNot Nothing Then
+      statusView.ThisForm.Dispose()
       statusView = Nothing
     End If
     Return success
@@ -349,7 +350,9 @@ Public Class FirmwareManager : Implements Basler.Utilities.IEventExecutor
                 Exit Do
               End If
               RaiseEvent AddEventToLog(String.Format("Model is not a {0}", _fmArgs.DeviceName))
+              _fmArgs.Connector.Disconnect(view)
               _fmArgs.DestroyConnectMethods()
+              _fmArgs.DestroyConnector()
               status = IStatusView.StatusMessages.InvalidDevice
               Exit Do
             End If
@@ -358,8 +361,8 @@ Public Class FirmwareManager : Implements Basler.Utilities.IEventExecutor
             _fmArgs.DestroyConnector()
             comm = Nothing
             requestArgs = Nothing
-            attempts += 1
           End If
+          attempts += 1
           ' A failed Connect counts as one attempt. Two attempts end with ConnectionFailed. With
           ' waitPriorToConnect, each attempt first waits 10000 ms, so two failures cost at least
           ' 20 s.
@@ -419,6 +422,7 @@ Public Class FirmwareManager : Implements Basler.Utilities.IEventExecutor
       ' _fmArgs is destroyed here rather than in Destroy(), as the note above Destroy()
       ' explains.
       _fmArgs.Destroy()
+      Return True
     Catch ex As Exception
       RaiseEvent AddExceptionToLog(ex, True)
     End Try
@@ -447,7 +451,8 @@ Public Class FirmwareManager : Implements Basler.Utilities.IEventExecutor
         ' fileSize is ByRef. A literal is passed here, so the size it reports is discarded.
         success = Me.GetFileAndSend(view, statusMessage, -1, owner)
       Catch ex As Exception
-        ' The exception stops here, so the caller sees only False.
+        ' The exception is logged and stops here, so the caller sees only False.
+        RaiseEvent AddExceptionToLog(ex, True)
         success = False
       End Try
     End If
@@ -551,7 +556,7 @@ Public Class FirmwareManager : Implements Basler.Utilities.IEventExecutor
             Dim metrics As New Basler.Communications.CommMetrics
             ' Recovery path. RS232 opens directly at 9600 baud, no parity, 8 data bits and one
             ' stop bit, and only the pre-upload rules decide success. There is no login and no
-            ' REPROGRAM request. RS422 always fails.
+            ' REPROGRAM request. RS422, TCP and USB always fail.
             Select Case device.DefaultConnectMethod
             Case ConnectionMethod.Rs232
               connection = New Basler.Communications.Rs232(device.ComPort, _
@@ -569,7 +574,9 @@ Public Class FirmwareManager : Implements Basler.Utilities.IEventExecutor
             Case ConnectionMethod.Rs422
               success = False
             Case ConnectionMethod.Tcp
+              success = False
             Case ConnectionMethod.Usb
+              success = False
             End Select
             device = Nothing
           End If

@@ -55,6 +55,7 @@ Public Class FirmwareManager2
       Try
          status = GetFileAndSend(view, statusMess)
       Catch ex As Exception
+         log.Error(ex)
          status = IStatusView.StatusMessages.InternalError
       End Try
       Return status
@@ -310,6 +311,7 @@ Public Class FirmwareManager2
       ' is what gets returned.
       view.ThisForm.ShowDialog(owner)
       fmArgs.AppRules.PostFirmwareUploadRules(Me, fmArgs, view.Status = FirmwareSendSuccess)
+      view.ThisForm.Dispose()
       Return view.Status
    End Function
 

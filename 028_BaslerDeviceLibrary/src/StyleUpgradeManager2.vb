@@ -96,6 +96,7 @@ Public Class StyleUpgradeManager2
     view.ThisForm.ShowDialog(owner)
 
     result = view.Status
+    view.ThisForm.Dispose()
 
     Return result
   End Function
