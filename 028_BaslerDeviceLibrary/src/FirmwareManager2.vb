@@ -65,7 +65,7 @@ Public Class FirmwareManager2
       Dim status As IStatusView.StatusMessages = IStatusView.StatusMessages.Success
 
       Dim isInBoot = False
-      ConnectAndSetConnector(isInBoot, status, Nothing, Nothing)
+      If Not ConnectAndSetConnector(isInBoot, status, Nothing, Nothing) Then Return status
 
       If Not Login(owner, False) Then
          Return IStatusView.StatusMessages.PasswordFailure
@@ -177,7 +177,7 @@ Public Class FirmwareManager2
                End If
             End If
          Else
-            view.Status = SystemError
+            status = SystemError
          End If
       Catch ex As PackageException
          log.Error(ex)

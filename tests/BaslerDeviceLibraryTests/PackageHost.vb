@@ -85,6 +85,8 @@ Friend Class TestPackageControllerHelper
     Public Property AppConnector As Connector
     Public Property AppMethods As ISimpleConnectMethods
     Public Property FileKey As String
+    ' The form that owns a link the uploader opens itself (the program's main view).
+    Public Property Owner As ContainerControl
 
     Public Function GetWriteAccess(key As String) As ISecurity.AccessLevels Implements IPackageControllerHelper.GetWriteAccess
         Return ISecurity.AccessLevels.Admin
@@ -102,7 +104,12 @@ Friend Class TestPackageControllerHelper
         Return New FirmwareMetaDataParser()
     End Function
     Public Function CreateNewConnector(ByVal comm As ICommunications, ByVal connMethod As Basler.IXSATRO.Communications.IConnection.ConnectionMethod, ByVal keys As IFirmwareManagerKeys, ByRef outConnectMethods As ISimpleConnectMethods) As Connector Implements IPackageControllerHelper.CreateNewConnector
-        Throw New NotSupportedException("CreateNewConnector")
+        ' As the main library's helper does: a protocol and a connection handler of this link's own.
+        Dim proto As New TestProtocol(Nothing)
+        proto.Initialize(CType(comm, IBEProtocolService))
+        Dim handler As New TestConnector(comm, proto, Owner)
+        outConnectMethods = handler
+        Return New Connector(handler)
     End Function
     Public Sub AppDisconnect(ByVal description As String, Optional ByVal requested As Boolean = False, Optional ByVal displayMessage As Boolean = True, Optional ByVal finalizeWithDevice As Boolean = True) Implements IPackageControllerHelper.AppDisconnect
         AppConnector.Disconnect()

@@ -234,4 +234,35 @@ Public Class PackageTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The language file of a package goes to a device the program is not connected to and that
+    ''' does not answer: the uploader reports the device not connected and tries no logon.
+    ''' </summary>
+    <Fact>
+    Public Sub LanguageFileForADeviceThatDoesNotAnswerReportsItNotConnected()
+        ' A port on this machine that nothing listens on.
+        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start()
+        Dim port As Integer = CType(free.LocalEndpoint, Net.IPEndPoint).Port
+        free.Stop()
+        Dim appName As String = "DeviceLibraryTests_" & Guid.NewGuid().ToString("N")
+        Dim package As String = MakePackage(appName, New Byte() {1, 2, 3}, Text.Encoding.ASCII.GetBytes("bonjour"))
+        Try
+            Using owner As New Form
+                owner.CreateControl()
+                Dim device As New DeviceDirectory With {.Description = "Stand-in", .Model = MODEL, .IPAddress = "127.0.0.1", .IPPort = port.ToString(), .DefaultConnectMethod = IConnection.ConnectionMethod.Ethernet}
+                Dim helper As New TestPackageControllerHelper With {.Owner = owner, .FileKey = FILE_KEY}
+                Dim makeArgs As Func(Of IFirmwareManagerEventArgs2) =
+                    Function() New TestFirmwareManagerArgs(MODEL, 3, New TestKeys("2001", "2002", "2003", "1005")) With {
+                        .ConnectionNeedsInitialized = False, .SelectedDevice = device, .ConnMethod = IConnection.ConnectionMethod.Ethernet, .UserName = "ADMIN", .Password = "xyz"}
+                Using uploader As New TestPackageController(appName, helper, makeArgs), list As New HMICheckedTreeView()
+                    Assert.True(uploader.Open(package, list))
+                    Assert.Equal(IStatusView.StatusMessages.expDevNotConnected, uploader.Upload(uploader.Files(1)))
+                End Using
+            End Using
+        Finally
+            File.Delete(package)
+        End Try
+    End Sub
+
 End Class
