@@ -126,11 +126,12 @@ Public Class Multicaster
             _client = New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.IP)
 
             ' Bind the socket to the UDP client
-            _client.Bind(localEp)
             _client.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, 1)
+            _client.Bind(localEp)
             ' Socket.Ttl is a Short, so a timeToLive above 32767 makes CShort throw before the
             ' wait view is set up.
             _client.Ttl = CShort(_timeToLive)
+            _client.SetSocketOption(SocketOptionLevel.IP, SocketOptionName.MulticastTimeToLive, _timeToLive)
 
             If showWaitView Then
                 ' An empty description falls back to the localized default text.
@@ -178,6 +179,9 @@ Public Class Multicaster
             ' Set the timer to the 0, then enable it to start the 
             ' timeout.
             _currentTime = 0
+            SyncLock (_finishedLock)
+                _isFinished = False
+            End SyncLock
             ' The timer fires on a thread-pool thread. _currentTime is reset first so each
             ' call gets the full timeout.
             _multiCastTimer.Start()
@@ -242,6 +246,9 @@ Public Class Multicaster
             ' Set the timer to the 0, then enable it to start the 
             ' timeout.
             _currentTime = 0
+            SyncLock (_finishedLock)
+                _isFinished = False
+            End SyncLock
             _multiCastTimer.Start()
 
             ' Wait for the response here before sending back a list
