@@ -50,8 +50,8 @@ Public Class NewConnectionSelector
                 connectMethods = connectMethods And Not IConnection.ConnectionMethod.Modem
             End If
 
-            connController = New NewConnectionController(_pluginName, connList, commSettings)
-            Dim connMethodList As IConnection.ConnectionMethod() = BaseConnectionController.GetConnectMethodsList(connList)
+            connController = New NewConnectionController(_pluginName, connectMethods, commSettings)
+            Dim connMethodList As IConnection.ConnectionMethod() = BaseConnectionController.GetConnectMethodsList(connectMethods)
             ' The first method in the list becomes the default selection; an empty list throws
             ' here and is handled like a cancel.
             connController.Initialize(connMethodList(0), availableDevices, viewTitle, connectButtonText, allowModem)
@@ -68,7 +68,9 @@ Public Class NewConnectionSelector
             retval = connController.SelectedDevice
         End If
 
-        connController.Destroy()
+        If connController IsNot Nothing Then
+            connController.Destroy()
+        End If
         Return retval
     End Function
 End Class

@@ -106,4 +106,39 @@ Public Class ConnectionSelectorTests
         Assert.False(underSerial)
     End Sub
 
+    ''' <summary>
+    ''' Where the caller allows no modem (the package uploader's device selection), the dialog offers
+    ''' none, though the plug-in's list holds it.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectorWithoutModemOffersNoModem()
+        Dim settings As New CommSettings With {.ConnIPPort = "2102"}
+        Dim plugin As String = "DeviceLibraryTests_" & Guid.NewGuid().ToString("N")
+        Dim devices As New AvailableDevices()
+        devices.Add(plugin, "2102")
+        Dim modemOffered As Boolean = True
+        Dim shown As Boolean = False
+
+        Using watch As New Timer With {.Interval = 200}
+            AddHandler watch.Tick, Sub()
+                                       Dim view As ConnectionView = Application.OpenForms.OfType(Of ConnectionView)().FirstOrDefault(Function(f) f.Visible)
+                                       If view Is Nothing Then Return
+                                       watch.Stop()
+                                       shown = True
+                                       modemOffered = view.Controls.Find("uiModem", True).Single().Visible
+                                       view.DialogResult = DialogResult.Cancel
+                                   End Sub
+            watch.Start()
+            Dim selector As New NewConnectionSelector(plugin)
+            Try
+                Assert.Null(selector.GetSelectedDevice(IConnection.ConnectionMethod.CONN_ALL, devices, settings, allowModem:=False))
+            Finally
+                DeleteUserSettings(plugin)
+            End Try
+        End Using
+
+        Assert.True(shown)
+        Assert.False(modemOffered)
+    End Sub
+
 End Class
