@@ -355,7 +355,6 @@ Partial Public Class NewConnectionView
 
         Try
             deviceInfo = GetDeviceInfoFromSettings(isValidDevice)
-            _advancedProperties.CopyTo(deviceInfo)
 
             'Ensure that the device info is valid so we don't start the communication device
             'with an incorrect config.
@@ -364,6 +363,7 @@ Partial Public Class NewConnectionView
                 ' Leaves the Try without notifying the controller, so the form stays open below.
                 Exit Try
             End If
+            _advancedProperties.CopyTo(deviceInfo)
 
             Dim connMethod As ConnectionMethod = ConnectionMethod.None
             RaiseEvent SetSelectedDevice(deviceInfo)
