@@ -164,6 +164,7 @@ Public MustInherit Class PackageUploadManager
 
     Protected Function CheckBootVersion(owner As Form) As Boolean
         Dim deviceBootVersion As BaslerVersion = ReadVersionFromDevice(FMArgs.Keys.BootVersionInfo)
+        If deviceBootVersion Is Nothing Then Return False
         ' Only ProgramCC is compared. A boot version in the file that is equal or newer passes
         ' without a prompt. An older one is refused, with no option to proceed.
         If FMArgs.File.BootVersion.ProgramCC < deviceBootVersion.ProgramCC Then
@@ -349,6 +350,8 @@ Public MustInherit Class PackageUploadManager
                             numOfConnectAttempts += 1
                         End If
 
+                    Else
+                        numOfConnectAttempts += 1
                     End If
 
                     ' With the limit at 2, the second failed Connect ends the loop.
