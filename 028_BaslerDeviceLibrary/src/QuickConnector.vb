@@ -33,6 +33,7 @@ Public Class QuickConnector
             ' Create the connection manager.
             Dim conn As IConnection = New Basler.IXSATRO.Communications.Comm(_connectionMethod, deviceParams)
 
+            Try
             conn.Initialize(New CommMetrics, 0, True)
 
 
@@ -40,6 +41,7 @@ Public Class QuickConnector
             conn.Connect()
             ' Read while still connected, before Disconnect.
             ModelName = conn.GetModelName
+            Finally
             ' Disconnect from the device and destroyed the communication object.
             conn.Disconnect()
             conn.Destroy()
@@ -47,6 +49,7 @@ Public Class QuickConnector
             ' IDisposable.
             CType(conn, IDisposable).Dispose()
             conn = Nothing
+            End Try
 
             ' Closed here, before the Using block disposes it.
             wv.Close()
