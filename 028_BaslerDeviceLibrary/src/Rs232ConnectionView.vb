@@ -38,7 +38,9 @@ Public Class Rs232ConnectionView
             Dim curDevice As DeviceDirectory = GetDeviceInfoFromSettings(isInitialized)
             ' Advanced settings are copied before validation so the device handed to
             ' SetSelectedDevice carries them.
-            _advancedProperties.CopyTo(curDevice)
+            If curDevice IsNot Nothing Then
+                _advancedProperties.CopyTo(curDevice)
+            End If
 
             ' If Settings are broken then set isValid = false
             If Not isInitialized Then
@@ -165,7 +167,10 @@ Public Class Rs232ConnectionView
     Private Sub Set_uiComPort_SelectedIndex(ByVal comName As String)
 
         ' Find and select appropriate com port from name
-        Dim index As Integer = uiComPort.Items.IndexOf(comName)
+        Dim index As Integer = -1
+        If comName IsNot Nothing Then
+            index = uiComPort.Items.IndexOf(comName)
+        End If
         If index > -1 Then
             uiComPort.SelectedIndex = index
         ElseIf uiComPort.Items.Count > 0 Then
