@@ -195,7 +195,7 @@ Public Class StyleUpgradeManager2
   End Function
 
   Private Function WriteStyleNumber(ByVal newStyleNumber As String) As Boolean
-    If FMArgs.ConnectMethods.RequestEditKey(FMArgs.Keys.StyleNumber, newStyleNumber, DeviceDataType.DataString, Nothing, 5000) AndAlso
+    If Not FMArgs.ConnectMethods.RequestEditKey(FMArgs.Keys.StyleNumber, newStyleNumber, DeviceDataType.DataString, Nothing, 5000) OrElse
         Not FMArgs.ConnectMethods.RequestEditKey(FMArgs.Keys.Save, "1", DeviceDataType.DataByte, Nothing, 5000) Then
       Throw New BasePackageController2.PackageException(IStatusView.StatusMessages.PackageGetInfoError)
     End If
