@@ -359,10 +359,10 @@ Public Class USBViaRS232EthernetConnectionView
 
         Try
             deviceInfo = GetDeviceInfoFromSettings(isDeviceValid)
-            'We copy the advanced properties to the settings here incase Advanced button was never open in this dialog
-            _advancedProperties.CopyTo(deviceInfo)
-
             If isDeviceValid Then
+                'We copy the advanced properties to the settings here incase Advanced button was never open in this dialog
+                _advancedProperties.CopyTo(deviceInfo)
+
                 RaiseEvent SetSelectedDevice(deviceInfo)
 
                 ' This relies on GetDeviceInfoFromSettings having already moved uiConnectMethod to
