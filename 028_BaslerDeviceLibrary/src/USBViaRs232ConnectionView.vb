@@ -316,7 +316,6 @@ Partial Public Class USBViaRs232ConnectionView : Inherits Form : Implements ICon
     Try
       'Get the device info based upon the current view settings
       Dim currentDevice As Basler.IXSATRO.DeviceDataLibrary.DeviceDirectory = GetDeviceInfoFromSettings(isValid)
-      _advancedProperties.CopyTo(currentDevice)
 
       If isValid = False Then
         'An exception has been shown by GetDeviceInfoFromSettings()
@@ -325,6 +324,7 @@ Partial Public Class USBViaRs232ConnectionView : Inherits Form : Implements ICon
         ' open for correction.
         Exit Try
       End If
+      _advancedProperties.CopyTo(currentDevice)
 
       'Notify the presenter to set the view info to our device
       RaiseEvent SetSelectedDevice(currentDevice)
