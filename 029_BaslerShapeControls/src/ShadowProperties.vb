@@ -16,7 +16,7 @@ Public Class ShadowProperties
 
     <Browsable(True), _
        Description("Set the border width for shadow"), _
-       DefaultValue(5), _
+       DefaultValue(CShort(5)), _
        NotifyParentProperty(True)> _
     Public Property ShadowWidth() As Int16
         Get
