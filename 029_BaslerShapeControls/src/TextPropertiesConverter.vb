@@ -120,10 +120,15 @@ Public Class TextPropertiesConverter
                     If (culture Is Nothing) Then
                         culture = System.Globalization.CultureInfo.CurrentCulture
                     End If
-                    ' Splitting happens at every comma, so neither the text nor the font field may
-                    ' contain one, or later fields shift. All four positions must be present:
+                    ' Splitting happens at every comma, so the text field may not contain one, or
+                    ' later fields shift; commas inside the font field are joined back below.
+                    ' All four positions must be present:
                     ' "Hi,,,2" gives "Hi", no font, Color.Empty and TopCenter.
                     Dim values() As String = strValue.Split(",")
+                    If values.Length > 4 Then
+                        values = New String() {values(0), String.Join(",", values, 1, values.Length - 3), _
+                                               values(values.Length - 2), values(values.Length - 1)}
+                    End If
                     Dim Text As String
                     Dim TextFont As Font
                     Dim TextColor As Color

@@ -162,4 +162,18 @@ Public Class ScreenControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TextProperties_WithAFont_ReadBackFromTheTextTheyWriteAsTheSame()
+        Dim converter As TypeConverter = TypeDescriptor.GetConverter(GetType(TextProperties))
+        Using font As New Font(FontFamily.GenericSansSerif, 9.0F, FontStyle.Bold)
+            Dim written As String = converter.ConvertToInvariantString(New TextProperties("On", font, Color.Red, ContentAlignment.MiddleLeft))
+            Dim back As TextProperties = CType(converter.ConvertFromInvariantString(written), TextProperties)
+
+            Assert.Equal("On", back.Text)
+            Assert.Equal(font, back.TextFont)
+            Assert.Equal(Color.Red.ToArgb(), back.TextColor.ToArgb())
+            Assert.Equal(ContentAlignment.MiddleLeft, back.TextAlignment)
+        End Using
+    End Sub
+
 End Class
