@@ -303,7 +303,7 @@ Public Class LogicComparer
 
         'Get the node counter, but set it to be something that is improper for use in the first iteration of the for loop
 
-        Dim currentLevel As Int32 = -1
+        Dim currentLevel As Int32 = Int32.MinValue
 
         'Code level variable
         Dim CodeLevel As New Levels
@@ -543,11 +543,9 @@ Public Class LogicComparer
 
         Catch ex As Exception
             _totalNodes.Clear()
-            ' Decoding errors are shown to the user and not rethrown, so Compare2Files carries
-            ' on. If decoding fails before CreatePathsList runs, filePaths keeps whatever it
-            ' held before.
+            ' Decoding errors are shown to the user and then rethrown, so Compare2Files stops.
             MsgBox(MLString.ml_string(130, "Error in Decoding Paths and Loading PLC : ") & ex.Message)
-            Return
+            Throw
 
         End Try
 
