@@ -315,8 +315,8 @@ Public Class LogicDesigner
 
     Private Sub LogicDesigner_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         'Redo the busy panel to be centered in the form
-        uiBusyPanel.Left = CInt(Left + ((Me.Width - uiBusyPanel.Width) / 2))
-        uiBusyPanel.Top = CInt(Top + ((Me.Height - uiBusyPanel.Height) / 2))
+        uiBusyPanel.Left = CInt((Me.ClientSize.Width - uiBusyPanel.Width) / 2)
+        uiBusyPanel.Top = CInt((Me.ClientSize.Height - uiBusyPanel.Height) / 2)
     End Sub
 
 
