@@ -226,7 +226,7 @@ Public Class CompareSettings
     End Sub
 
     Private Sub LoadPLCFiles(ByVal nodes As ArrayList, ByVal paths As ArrayList)
-        Dim levelNum As Integer = -1
+        Dim levelNum As Integer = Integer.MinValue
         Dim lvl As New Levels
 
         Dim tmpNode As NodeStructure
@@ -369,9 +369,9 @@ Public Class CompareSettings
 
         Catch ex As Exception
             _totalNodes.Clear()
-            ' Decode errors are shown in a message box and not rethrown, so the caller goes on
-            ' with whatever the paths list holds.
+            ' Decode errors are shown in a message box and then rethrown, so Compare2Files stops.
             MsgBox(MLString.ml_string(130, "Error in Decoding Paths and Loading PLC : ") & ex.Message)
+            Throw
         End Try
     End Sub
 
