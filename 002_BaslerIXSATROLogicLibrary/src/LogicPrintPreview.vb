@@ -244,7 +244,7 @@ Public Class LogicPrintPreview
                 ' Wraps to a new row when the scaled right edge would pass the page width. The
                 ' first view in a row never wraps, and option 1 never wraps, so it builds a single
                 ' row and shrinks it afterwards.
-                If Not sameScale AndAlso Not currentLeft = 0.0F AndAlso (currentLeft + imageWidth + leftOffset) * Convert.ToSingle((uiScalePercentValue.Value / New Decimal(100))) > pageSize.Width Then
+                If Not sameScale AndAlso Not currentLeft = 0.0F AndAlso (currentLeft + imageWidth + leftOffset) * If(customScale, Convert.ToSingle((uiScalePercentValue.Value / New Decimal(100))), 1.0F) > pageSize.Width Then
                     currentLeft = 0.0F
                     currentTop = currentTop + rowHeight + signWidth
                 End If

@@ -218,10 +218,10 @@ Friend Class LogicPrintPreview
                 imageCellHeight = (imageHeight + imageCellTopLeftHeight)
             End If
 
-            ' A view wraps to a new row only if it is not first in its row and its scaled right
-            ' edge passes the page. At 50%, an edge of 1200 is 600, which still fits a width of
+            ' A view wraps to a new row only if it is not first in its row and its right edge,
+            ' scaled only at a fixed percent, passes the page. At 50%, an edge of 1200 is 600, which still fits a width of
             ' 700.
-            If Not onePageAtAScale AndAlso currentPositionX <> 0.0F AndAlso (currentPositionX + imageWidth + borderWidth) * ((Convert.ToSingle(Decimal.Divide(uiScalePercentValue.Value, 100)))) > clientPageSize.Width Then
+            If Not onePageAtAScale AndAlso currentPositionX <> 0.0F AndAlso (currentPositionX + imageWidth + borderWidth) * If(fixedScale, Convert.ToSingle(Decimal.Divide(uiScalePercentValue.Value, 100)), 1.0F) > clientPageSize.Width Then
                 currentPositionX = 0.0F
                 currentPositionY = currentPositionY + maxImageHeight + imageSpacingX
             End If
