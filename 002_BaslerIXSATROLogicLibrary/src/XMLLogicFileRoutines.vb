@@ -84,7 +84,7 @@ Public Class XMLLogicFileRoutines
             'Setup the logic document's properties.
             xmlDoc = New XmlDocument
             xmlDoc.XmlResolver = Nothing
-            inStream = New System.IO.FileStream(fileName, IO.FileMode.Open)
+            inStream = New System.IO.FileStream(fileName, IO.FileMode.Open, IO.FileAccess.Read)
             xmlDoc.Load(inStream)
 
             rootNode = xmlDoc.DocumentElement

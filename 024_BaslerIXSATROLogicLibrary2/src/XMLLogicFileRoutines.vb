@@ -88,7 +88,7 @@ Friend Class XMLLogicFileRoutines
                 ' Open the file
                 ' Parent node to the start of the document
                 Dim logicDocument As XmlDocument = New XmlDocument()
-                logicFileStream = New FileStream(fileName, FileMode.Open)
+                logicFileStream = New FileStream(fileName, FileMode.Open, FileAccess.Read)
                 logicDocument.Load(logicFileStream)
                 Dim logicGraphRoot As XmlNode = logicDocument.DocumentElement
 
@@ -168,8 +168,8 @@ Friend Class XMLLogicFileRoutines
                                 If Not ProcessLayer(layerNode, baslerDoc, invisibleLinks, standardGraphLinks) Then
                                     If showMessages Then
                                         MessageBox.Show(MLString.ml_string(484, "An error occurred while loading the logic graph file."), MLString.ml_string(485, "Load Graph Error"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                                        graphDoc = CreateBlankDocument(_diagramController)
                                     End If
+                                    graphDoc = CreateBlankDocument(_diagramController)
                                     Return LogicDiagramController.XMLPicFileLoadStatus.Failed
                                 End If
                             End If
