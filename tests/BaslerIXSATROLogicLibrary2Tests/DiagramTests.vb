@@ -241,4 +241,34 @@ Public Class DiagramTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Diagram_OpenForReadingElsewhere_Loads()
+        Using device As New LogicTestDevice()
+            BuildTwoInputDiagram(device, New AndGate())
+            device.Controller.SaveLogicDiagram(Nothing, False)
+            Dim verification As String = String.Empty
+
+            ' Another reader has the diagram open and shares it for reading only.
+            Using reader As New FileStream(device.XMLPicFile_FileName, FileMode.Open, FileAccess.Read, FileShare.Read)
+                Assert.Equal(LogicDiagramController.XMLPicFileLoadStatus.Success, device.Controller.LoadDiagram(device.XMLPicFile_FileName, verification, False))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Diagram_WhoseFirstPageHasAnotherName_LoadsAsABlankDiagram()
+        Using device As New LogicTestDevice()
+            BuildTwoInputDiagram(device, New AndGate())
+            device.Controller.SaveLogicDiagram(Nothing, False)
+            ' The stored diagram names its first page differently from the device.
+            Dim diagram As String = File.ReadAllText(device.XMLPicFile_FileName)
+            Dim firstName As Integer = diagram.IndexOf("LayerName=""")
+            File.WriteAllText(device.XMLPicFile_FileName, diagram.Insert(firstName + "LayerName=""".Length, "Old "))
+            Dim verification As String = String.Empty
+
+            Assert.Equal(LogicDiagramController.XMLPicFileLoadStatus.Failed, device.Controller.LoadDiagram(device.XMLPicFile_FileName, verification, False))
+            Assert.Empty(device.Doc.OfType(Of Basler.IXSATRO.LogicLibrary2.LogicInOuts.PhysicalInput)())
+        End Using
+    End Sub
+
 End Class
