@@ -239,7 +239,9 @@ Public Class AFGainController
         Dim uc As New AutoTuneController
         Dim autoTuneText As String = "Auto Tuning"
         CType(uc, BaseMeterController).Initialize(Me.App, "", autoTuneText, "AutoTuneView", "AutoTuneController")
-        CType(CType(uc, BaseController).View, Form).ShowDialog(Me.View)
+        Using autoTuneForm = CType(CType(uc, BaseController).View, Form)
+            autoTuneForm.ShowDialog(Me.View)
+        End Using
         UpdateViewControls()
     End Sub
 

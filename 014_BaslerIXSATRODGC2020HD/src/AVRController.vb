@@ -56,7 +56,9 @@ Public Class AVRController
         tempController.Initialize(Me.App, "", "Auto Tuning", "AutoTuneView", "AppAutoTuneController")
 
         ' The dialog is modal, so the refresh below runs only after auto-tuning closes.
-        tempController.View.ShowDialog(Me.View)
+        Using autoTuneForm = tempController.View
+            autoTuneForm.ShowDialog(Me.View)
+        End Using
         UpdateViewControls()
     End Sub
 

@@ -267,7 +267,9 @@ Public Class AFGainController
         Dim autoTuneController As New AppAutoTuneController
         Dim viewName As String = ml_string(4677, "Auto Tuning")
         autoTuneController.Initialize(App, "", viewName, "AutoTuneView", "AppAutoTuneController")
-        DirectCast(autoTuneController.View, Windows.Forms.Form).ShowDialog(Me.View)
+        Using autoTuneForm = DirectCast(autoTuneController.View, Windows.Forms.Form)
+            autoTuneForm.ShowDialog(Me.View)
+        End Using
         UpdateViewControls()
 
     End Sub
