@@ -132,8 +132,9 @@ Public Class MeterRunStatisticsEditorController
                 MessageBox.Show(MLString.ml_string(1204, "Settings cannot be uploaded because the connection with the device has been lost."), MLString.ml_string(1203, "Upload Failed"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Catch ex As Exception
-            ' catch all exceptions and log them as errors
+            ' catch all exceptions, log them as errors and tell the user the upload failed
             Me.Log.Error(ex)
+            MessageBox.Show(Me._view, MLString.ml_string(1202, "An error occur while trying to upload settings"), MLString.ml_string(1203, "Upload Failed"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             ' This runs on success, on failure and after an exception, so the form is always
             ' re-enabled and the pause state restored.

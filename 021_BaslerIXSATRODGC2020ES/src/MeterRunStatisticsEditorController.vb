@@ -114,8 +114,9 @@ Public Class MeterRunStatisticsEditorController
                 MessageBox.Show(MLString.ml_string(1204, "Settings cannot be uploaded because the connection with the device has been lost."), MLString.ml_string(1203, "Upload Failed"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Catch ex As Exception
-            ' Exceptions are logged only; the user sees no message for them.
+            ' Exceptions are logged and the user is told the upload failed.
             Log.Error(ex)
+            MessageBox.Show(_view, MLString.ml_string(1202, "An error occur while trying to upload settings"), MLString.ml_string(1203, "Upload Failed"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             ' Runs on every path, including when not connected or after an error, so the view is
             ' never left disabled.

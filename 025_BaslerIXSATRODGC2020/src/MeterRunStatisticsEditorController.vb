@@ -112,8 +112,9 @@ Public Class MeterRunStatisticsEditorController
                 MessageBox.Show(MLString.ml_string(1204, "Settings cannot be uploaded because the connection with the device has been lost."), MLString.ml_string(1203, "Upload Failed"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Catch ex As Exception
-            ' Errors are only logged; no message is shown to the user.
+            ' Errors are logged and the user is told the upload failed.
             Log.Error(ex)
+            MessageBox.Show(_view, MLString.ml_string(1202, "An error occur while trying to upload settings"), MLString.ml_string(1203, "Upload Failed"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             ' Runs on success, failure and lost connection, so the view is never left disabled.
             _view.Enabled = True
