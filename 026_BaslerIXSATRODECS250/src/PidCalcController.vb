@@ -11,6 +11,8 @@ Public Class PidCalcController
     Private _view As PidCalcView
     Private _app As IDECS_250
     Private _regApp As IRegulation
+    ''' <summary>The column headings that follow the mode title in the record heading.</summary>
+    Private Const RECORD_COLUMNS As String = "            Kp      Ki       Kd      Td    Ka       T'do   Te"
     Protected Overrides Sub Initialize(ByVal app As MainLibrary.IApplication, ByVal viewNameSuffix As String, ByVal viewText As String)
         ' The typed fields are set before MyBase.Initialize, so a ControlsUpdated raised during
         ' base initialization finds _view and _app already assigned.
@@ -20,8 +22,7 @@ Public Class PidCalcController
         MyBase.Initialize(app, viewNameSuffix, viewText)
         ' The record heading is built here and rebuilt in ControlsUpdated. A later
         ' mode change updates the mode title in this heading.
-        _View.uiRecordTitle.Text = GetOperatingModeString() & "            Kp      Ki" & _
-        "       Kd      Td    Ka       T'do   Te"
+        _View.uiRecordTitle.Text = GetOperatingModeString() & RECORD_COLUMNS
     End Sub
     ''' <summary>
     ''' This runs on every control refresh. If the group is neither generator nor motor, the T'do
@@ -29,8 +30,7 @@ Public Class PidCalcController
     ''' </summary>
     Private Sub PidCalcController_ControlsUpdated(ByVal initializedState As Boolean) Handles MyBase.ControlsUpdated
         _view.uiGeneratorInfo.Description = GetOperatingModeString()
-        _view.uiRecordTitle.Text = GetOperatingModeString() & "            Kp      Ki" & _
-        "       Kd      Td    Ka       T'do   Te"
+        _view.uiRecordTitle.Text = GetOperatingModeString() & RECORD_COLUMNS
         Select Case _app.OperatingGroup
             Case IDECS_250.OperatingGroupMode.Generator
                 _view.uiTdo.Description = MLString.ml_string(7898, "T'do - Gen. Time Constant")
