@@ -11,7 +11,7 @@ Partial Public MustInherit Class BaseController
 
 #Region "Events"
 #Region "Delegates"
-    ' The event delegates are declared in BaseController.8.vb.
+    ' The event delegates are declared in BaseController.LayoutAndDelegates.vb.
 #End Region
 
     Protected Event SetCtlEnabledState As SetCtlEnabledStateEventHandler
