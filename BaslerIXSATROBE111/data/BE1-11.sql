@@ -3,25 +3,25 @@
 -- reads through the SQL CE stand-in. The pattern: README.md, "Device databases".
 -- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
 -- A setting of each settings group is named <name>.Group# (# is the group, 0-3), as the code names them and as
--- Tools > Copy Settings Group (010 CopySettingsGroupController) finds them.
+-- Tools > Copy Settings Group (BaslerIXSATROMainLibrary CopySettingsGroupController) finds them.
 
 -- The shared tables are in BaslerIXSATROMainLibrary/data/DeviceTables.sql; this file adds the
 -- plug-in's own tables and its rows.
 
--- Plug-in tables. 007 BinaryPointCollection and Domain's binary-point CSV export (BPI order; points whose
+-- Plug-in tables. BaslerIXSATRODataLibrary BinaryPointCollection and Domain's binary-point CSV export (BPI order; points whose
 -- IMApplicationField holds the application letter are left out of that letter's file).
 CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NULL, Description TEXT NOT NULL,
     DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
     IMApplicationField TEXT NOT NULL DEFAULT '');
--- Default logic of the motor application (007 LogicDataCollection: DefaultLogicData_<app>_V<logic version>).
+-- Default logic of the motor application (BaslerIXSATRODataLibrary LogicDataCollection: DefaultLogicData_<app>_V<logic version>).
 CREATE TABLE DefaultLogicData_M_V1 (GroupNumber INTEGER NOT NULL, PLCCode TEXT NOT NULL, PLCCodeCCValue INTEGER NOT NULL,
     PLCCodeApplicationOption TEXT NOT NULL DEFAULT '', LogicPicFile BLOB);
--- 017 BaseStyleNumberController: the style chart (one row per option of a style character).
+-- BaslerIXSATROScreenLibrary BaseStyleNumberController: the style chart (one row per option of a style character).
 CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
     OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
     AlwaysDisabled bit NOT NULL DEFAULT 0, Editable bit NOT NULL DEFAULT 1, SettingAndListMapping TEXT NOT NULL DEFAULT '',
     CCField TEXT NOT NULL DEFAULT '0+');
--- 010 GridSettingsCollection (Domain.InitializeAlarmRules / InitializeTargetRules): the alarm and target lists,
+-- BaslerIXSATROMainLibrary GridSettingsCollection (Domain.InitializeAlarmRules / InitializeTargetRules): the alarm and target lists,
 -- one row a binary point (NodeAddress dotted, parents first; Description empty takes the binary point's name).
 CREATE TABLE AlarmSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NOT NULL, BinaryPoint INTEGER NOT NULL DEFAULT 0,
     DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
@@ -105,7 +105,7 @@ INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('BkrAlarmTypeList', 0, '0', 'Disabled'), ('BkrAlarmTypeList', 1, '1', 'Duty'), ('BkrAlarmTypeList', 2, '2', 'Operations'),
     ('BkrAlarmTypeList', 3, '3', 'Clearing Time');
 
--- Generated screens (009 AutoGen): DeviceInfoView (DeviceInfoController) and CTVTView (CTVTController); a control's
+-- Generated screens (BaslerIXSATROAutoGenLibrary): DeviceInfoView (DeviceInfoController) and CTVTView (CTVTController); a control's
 -- name is the part after the dot.
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DeviceInfoView', '', 1, 1, 0),
     ('CTVTView', '', 2, 3, 0);
@@ -209,7 +209,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('Demand.Current2NegSeq', '0'), ('Demand.RealPowerForward', '0'), ('Demand.RealPowerReverse', '0'), ('Demand.ReactivePowerForward', '0'), ('Demand.ReactivePowerReverse', '0'), ('Demand.ApparentPowerSPos', '0'),
     ('Remote_Module_1.Enable_Module', '0'), ('Remote_Module_2.Enable_Module', '0');
 
--- 24 volts/hertz (017 _24View, _24Controller; group settings, key G + 0100xxx).
+-- 24 volts/hertz (BaslerIXSATROScreenLibrary _24View, _24Controller; group settings, key G + 0100xxx).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('_24View________:uiMode', 3, '_24.Mode.Group#', '10100000,20100000,30100000,40100000', 'List', '24 Mode', 1, 6, 'OnOffList', 1),
     ('_24View________:uiITPickup', 3, '_24.ITPickup.Group#', '10100001,20100001,30100001,40100001', 'VoltsPerHertz', 'Inverse Time Pickup', 1, 6, '', 1),
@@ -388,7 +388,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('BuildConfig.MOverlayStyle', 1, 'BuildConfig.MOverlayStyle', '', 'OnOff', 'Motor Overlay Style', 1, 1, '', 0);
 
 -- The firmware file of a device package (manifest id UploadFirmware, AppRules.DeviceFirmware), looked up by the uploader
--- (028 PackageUploadManager.SetFMArgsKeys): ControlSpecificData = file key, post-upload reboot and status requests
+-- (BaslerDeviceLibrary PackageUploadManager.SetFMArgsKeys): ControlSpecificData = file key, post-upload reboot and status requests
 -- (none), their keys; no pre-upload version key. Nothing in the code names the file key: a free number beside the
 -- command keys.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting) VALUES
@@ -413,9 +413,9 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '14'
     ('AppVersionInfo', ''), ('AppBuildInfo', ''), ('BootVersionInfo', ''), ('AppPartNum', ''), ('ModelNum', ''), ('SerialNum', ''),
     ('StyleNum', ''), ('LanguageModuleVersion', ''), ('LanguageModulePartNum', '');
 
--- Default logic of a new file (007 LogicDataCollection: DefaultLogicData_<application>_V<logic version>, else
+-- Default logic of a new file (BaslerIXSATRODataLibrary LogicDataCollection: DefaultLogicData_<application>_V<logic version>, else
 -- DefaultLogicData): no PLC code yet.
--- Its picture is the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated as 027
+-- Its picture is the plainest diagram the logic readers load (BaslerIXSATROLogicLibrary2 XMLLogicFileRoutines.Load), zlib-deflated as BaslerUtilities
 -- ZipTools.CompressByteArray stores it: <LogicGraph Device="BE1-11 Logic" Version="VER=05" />; its logic version is the
 -- one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (14 -> 8), and its application option the default
 -- style's (Domain.ApplicationOption: the eighth character, 'F'), else the designer loads it as changed.
@@ -526,7 +526,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('1.1.1', 'Digital Points', '', 'MeterDigitalPointsController'),
     ('1.2', 'Differential Report', 'DiffReport', 'DiffReportController');
 
--- Alarm and target lists (Domain.InitializeAlarmRules / InitializeTargetRules, 010 GridSettingsRules): a row per binary
+-- Alarm and target lists (Domain.InitializeAlarmRules / InitializeTargetRules, BaslerIXSATROMainLibrary GridSettingsRules): a row per binary
 -- point, its columns' values kept in the file as "<table>.<Name>" = one comma-separated value a column. The grid keys
 -- (row BPI, state, queue BPI, queue state) of each column: Minor 60030000x, Major 60029000x, Logic 60033000x (CC 10+),
 -- target Mode 60031000x.
@@ -552,7 +552,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DynamicAlarms.IN1', '0,0,0'), ('DynamicAlarms.IN2', '0,0,0'),
     ('DynamicTargets.OUT1', '0'), ('AlarmMinor.QueueState', '0'), ('AlarmMajor.QueueState', '0'), ('AlarmLogic.QueueState', '0'),
     ('Target.QueueState', '0');
--- Their screens (017 GridSettingsView with TargetSettingsController / AlarmListSettingsController): each cell a state
+-- Their screens (BaslerIXSATROScreenLibrary GridSettingsView with TargetSettingsController / AlarmListSettingsController): each cell a state
 -- of the column's state key list, as DECS-250's alarm grid.
 UPDATE ObjectDefinitions SET ListMapping = 'OnOffList' WHERE SettingKey IN ('600300000', '600290000', '600330000', '600310000');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
@@ -560,7 +560,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('1.33', 'Alarm Settings', 'GridSettingsView', 'AlarmListSettingsController', 0);
 
 
--- 51 table curves and thermal curves (AppRules: 017 _51CurveRules / ThermalCurveRules): start-transmission keys, then
+-- 51 table curves and thermal curves (AppRules: BaslerIXSATROScreenLibrary _51CurveRules / ThermalCurveRules): start-transmission keys, then
 -- 40 point pairs a curve read from / written to one key each; the file keeps each axis as 40 comma-separated values.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('CurvePoint', 'CurvePoint', 'Single', '0', '100000', '0.001', 'None', 'None');
@@ -631,7 +631,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 -- The device's point keys start at 0 (the stand-in starts a key from its default).
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('TableCurve.TripMop', '0'), ('TableCurve.TripTime', '0'), ('TableCurve.ResetMop', '0'),
     ('TableCurve.ResetTime', '0'), ('ThermalCurve.XPoint', '0'), ('ThermalCurve.YPoint', '0');
--- The 51 table curve screens (017 CustomCurve with the plug-in's CustomCurveControllerPickup/Reset, the table number
+-- The 51 table curve screens (BaslerIXSATROScreenLibrary CustomCurve with the plug-in's CustomCurveControllerPickup/Reset, the table number
 -- from the suffix "nP"/"nR"), after Time Overcurrent (51-9).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.581', 'Table Curve 1 Pickup (51)', 'CustomCurve', '1P', 'CustomCurveControllerPickup', 0),
@@ -643,7 +643,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.587', 'Table Curve 4 Pickup (51)', 'CustomCurve', '4P', 'CustomCurveControllerPickup', 0),
     ('2.588', 'Table Curve 4 Reset (51)', 'CustomCurve', '4R', 'CustomCurveControllerReset', 0);
 
--- Logic (010 CommonKeys.LogicSettings / LogicSettingsPic): the PLC code and its picture as file keys.
+-- Logic (BaslerIXSATROMainLibrary CommonKeys.LogicSettings / LogicSettingsPic): the PLC code and its picture as file keys.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('File', 'File', 'FileStream', '', '', '', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('LogicSettings', 0, 'LogicSettings', '600800000', 'File', 'Logic', 1, 6, '', 0),
@@ -662,7 +662,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('UdpPortForResponse', 1, 'UdpPortForResponse', '', 'OnOff', 'UDP Port For Response', 1, 1, 'OnOffList', 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('dst port other resp', '0'), ('UdpPortForResponse', '0');
 
--- Time-source priorities (010 CommonKeys.Clock*Priority; AppRules.VerifyTimePrioritySettings keeps them 1-4 with the RTC last).
+-- Time-source priorities (BaslerIXSATROMainLibrary CommonKeys.Clock*Priority; AppRules.VerifyTimePrioritySettings keeps them 1-4 with the RTC last).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES ('Priority', 'Priority', 'Byte', '0', '5', '1', '');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('ClockNtpPriority', 2, 'ClockNtpPriority', '600150000', 'Priority', 'NTP Priority', 1, 6, '', 1),
@@ -705,8 +705,8 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1.3', 'Currents', 'MeterCurrent', 'MeterCurrentController');
 
--- Loss of excitation 40Z (018 _40ZController on 017's: two offset mho circles, a blinder and voltage supervision;
--- group settings, key G + 0400xxx). The view names its parts as the controller and 017 _40ZRules read them.
+-- Loss of excitation 40Z (BaslerIXSATROBE111 _40ZController on BaslerIXSATROScreenLibrary's: two offset mho circles, a blinder and voltage supervision;
+-- group settings, key G + 0400xxx). The view names its parts as the controller and BaslerIXSATROScreenLibrary _40ZRules read them.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('_40ZModeList', 0, '0', 'Disabled'),
     ('_40ZModeList', 1, '1', 'Enabled'), ('_40ZModeList', 2, '2', 'Voltage Controlled');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_40ZView', '', 2, 3, 0);
@@ -796,7 +796,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.7', 'Loss of Excitation (40Z)', '_40ZView', '_40ZController', 1);
 
--- Out of step 78OOS (018 _78OOSController: a mho circle with two blinders drawn beside the element's group; group
+-- Out of step 78OOS (BaslerIXSATROBE111 _78OOSController: a mho circle with two blinders drawn beside the element's group; group
 -- settings, key G + 0410xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_78OOSView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -866,7 +866,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.8', 'Out of Step (78OOS)', '_78OOSView', '_78OOSController', 1);
 
--- Distance 21 (018 _21Controller: two mho zones drawn beside their groups; the delta compensation group opens while a
+-- Distance 21 (BaslerIXSATROBE111 _21Controller: two mho zones drawn beside their groups; the delta compensation group opens while a
 -- zone is enabled in any settings group; group settings, key G + 0420xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_21View', '', 1, 3, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -943,7 +943,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.9', 'Distance (21)', '_21View', '_21Controller', 1);
 
--- Instantaneous overcurrent 50 (018 _50Controller on 017's: Source and Direction Source follow the CT sets the style gives; the ground mode names Source IG1/IG2; group settings, key G + 0700xxx).
+-- Instantaneous overcurrent 50 (BaslerIXSATROBE111 _50Controller on BaslerIXSATROScreenLibrary's: Source and Direction Source follow the CT sets the style gives; the ground mode names Source IG1/IG2; group settings, key G + 0700xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_50ModeList', 0, '0', 'Disabled'),
     ('_50ModeList', 1, '1', 'Phase A (IA)'),
@@ -1003,7 +1003,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.46', 'Instantaneous Overcurrent (50-7)', '_50View', '7', '_50Controller', 1),
     ('2.47', 'Instantaneous Overcurrent (50-8)', '_50View', '8', '_50Controller', 1),
     ('2.48', 'Instantaneous Overcurrent (50-9)', '_50View', '9', '_50Controller', 1);
--- Directional power 32 (018 _32Controller: a 3W-D phase VT leaves the modes Disabled and Total; Over/Under opens while enabled without 61850; group settings, key G + 0500xxx, the Over/Under G + 0500005).
+-- Directional power 32 (BaslerIXSATROBE111 _32Controller: a 3W-D phase VT leaves the modes Disabled and Total; Over/Under opens while enabled without 61850; group settings, key G + 0500xxx, the Over/Under G + 0500005).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_32ModeList', 0, '0', 'Disabled'),
     ('_32ModeList', 1, '1', '1 of 3'),
@@ -1043,7 +1043,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_322.TimeDelay.Group0', '0'), ('_322.TimeDelay.Group1', '0'), ('_322.TimeDelay.Group2', '0'), ('_322.TimeDelay.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.37', 'Directional Power (32-2)', '_32View', '2', '_32Controller', 1);
--- Sync check 25 (018 _25Controller on 017's: the settings of the domain's 25 enable list open with the mode; group settings, key G + 0200xxx).
+-- Sync check 25 (BaslerIXSATROBE111 _25Controller on BaslerIXSATROScreenLibrary's: the settings of the domain's 25 enable list open with the mode; group settings, key G + 0200xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_25View', '', 2, 2, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('_25View', 'MainGroup', 'GroupBox', 0, 'Sync Check', -1, 'M', ''),
@@ -1090,7 +1090,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_25.VoltMonLogicGroupLPhase_DAux.Group0', '0'), ('_25.VoltMonLogicGroupLPhase_DAux.Group1', '0'), ('_25.VoltMonLogicGroupLPhase_DAux.Group2', '0'), ('_25.VoltMonLogicGroupLPhase_DAux.Group3', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.12', 'Sync Check (25)', '_25View', '', '_25Controller', 1);
--- Auxiliary undervoltage 27X (018 _27XController on 017's: definite or inverse timing, the programmable curve and its graph; the pickup reads Vpp for a Vx mode on a phase-to-phase aux VT; group settings, key G + 0300xxx).
+-- Auxiliary undervoltage 27X (BaslerIXSATROBE111 _27XController on BaslerIXSATROScreenLibrary's: definite or inverse timing, the programmable curve and its graph; the pickup reads Vpp for a Vx mode on a phase-to-phase aux VT; group settings, key G + 0300xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_27XModeList', 0, '0', 'Disabled'),
     ('_27XModeList', 1, '1', '3V0'),
@@ -1190,7 +1190,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_27X4.Mode.Group0', '0'), ('_27X4.Mode.Group1', '0'), ('_27X4.Mode.Group2', '0'), ('_27X4.Mode.Group3', '0'),
     ('_27X4.Pickup.Group0', '100'), ('_27X4.Pickup.Group1', '100'), ('_27X4.Pickup.Group2', '100'), ('_27X4.Pickup.Group3', '100');
 
--- Time overcurrent 51 (018 _51Controller on 017's: as the 50 screen, with its direction shut in the motor application; group settings, key G + 0800xxx).
+-- Time overcurrent 51 (BaslerIXSATROBE111 _51Controller on BaslerIXSATROScreenLibrary's: as the 50 screen, with its direction shut in the motor application; group settings, key G + 0800xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_51CurveList', 0, '0', 'S1'),
     ('_51CurveList', 1, '1', 'S2'),
@@ -1261,7 +1261,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.56', 'Time Overcurrent (51-7)', '_51View', '7', '_51Controller', 1),
     ('2.57', 'Time Overcurrent (51-8)', '_51View', '8', '_51Controller', 1),
     ('2.58', 'Time Overcurrent (51-9)', '_51View', '9', '_51Controller', 1);
--- Phase overvoltage 59 (018 _59Controller on 017's 27 screen: the 27X screen's timing, programmable curve and graph, an over curve; group settings, key G + 0450xxx).
+-- Phase overvoltage 59 (BaslerIXSATROBE111 _59Controller on BaslerIXSATROScreenLibrary's 27 screen: the 27X screen's timing, programmable curve and graph, an over curve; group settings, key G + 0450xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_59ModeList', 0, '0', 'Disabled'),
     ('_59ModeList', 1, '1', '1 of 3'),
@@ -1375,7 +1375,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_593.Pickup.Group0', '100'), ('_593.Pickup.Group1', '100'), ('_593.Pickup.Group2', '100'), ('_593.Pickup.Group3', '100'),
     ('_594.Mode.Group0', '0'), ('_594.Mode.Group1', '0'), ('_594.Mode.Group2', '0'), ('_594.Mode.Group3', '0'),
     ('_594.Pickup.Group0', '100'), ('_594.Pickup.Group1', '100'), ('_594.Pickup.Group2', '100'), ('_594.Pickup.Group3', '100');
--- Auxiliary overvoltage 59X (018 _59XController on 017's 27X screen; group settings, key G + 0900xxx).
+-- Auxiliary overvoltage 59X (BaslerIXSATROBE111 _59XController on BaslerIXSATROScreenLibrary's 27X screen; group settings, key G + 0900xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_59XView', '', 2, 3, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('_59XView', 'GroupBox', 'GroupBox', 0, '59X Element', -1, 'M', ''),
@@ -1460,7 +1460,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_59X3.Pickup.Group0', '100'), ('_59X3.Pickup.Group1', '100'), ('_59X3.Pickup.Group2', '100'), ('_59X3.Pickup.Group3', '100'),
     ('_59X4.Mode.Group0', '0'), ('_59X4.Mode.Group1', '0'), ('_59X4.Mode.Group2', '0'), ('_59X4.Mode.Group3', '0'),
     ('_59X4.Pickup.Group0', '100'), ('_59X4.Pickup.Group1', '100'), ('_59X4.Pickup.Group2', '100'), ('_59X4.Pickup.Group3', '100');
--- Frequency 81 (017 _81Controller: the element's settings open with its mode; group settings, key G + 1100xxx).
+-- Frequency 81 (BaslerIXSATROScreenLibrary _81Controller: the element's settings open with its mode; group settings, key G + 1100xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_81ModeList', 0, '0', 'Disabled'),
     ('_81ModeList', 1, '1', 'Over'),
@@ -1548,7 +1548,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.65', 'Frequency (81-6)', '_81View', '6', '_81Controller', 1),
     ('2.66', 'Frequency (81-7)', '_81View', '7', '_81Controller', 1),
     ('2.67', 'Frequency (81-8)', '_81View', '8', '_81Controller', 1);
--- The settings the IEC 61850 check on upload reads and mends (018 AppRules.SetupSettingsFor61850, by key over the four
+-- The settings the IEC 61850 check on upload reads and mends (BaslerIXSATROBE111 AppRules.SetupSettingsFor61850, by key over the four
 -- groups) that no screen of the tree shows: 32-2 Over/Under, the 51-1 to 51-9 voltage restraint modes and the 81-2 to 81-8 modes.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('VoltageControlList', 0, '0', 'Disabled'), ('VoltageControlList', 1, '1', 'Voltage Control'), ('VoltageControlList', 2, '2', 'Voltage Restraint');
@@ -1595,7 +1595,7 @@ INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusiv
     ('Hertz', 'R7', '-1000000', 1, '1000000', 1, 0, 'R7', 'R7', 'Hertz');
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES ('Frequency', 'Frequency', 'Single', '15', '70', '0.01', 'Hertz', 'Hertz');
 
--- 59/59X and 27/27X table curves (017 _51CurveRules with the OverVoltTableCurve / UnderVoltTableCurve headers, read by the
+-- 59/59X and 27/27X table curves (BaslerIXSATROScreenLibrary _51CurveRules with the OverVoltTableCurve / UnderVoltTableCurve headers, read by the
 -- voltage screens' graphs): each axis as 40 comma-separated values, as the 51 table curves; five points of a new file's
 -- curve inside the domain's axis ranges, the unused points 0.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -1664,7 +1664,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('UnderVoltTableCurve4.Pickup.Y', '0.5,1,2,4,10,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
     ('UnderVoltTableCurve4.Reset.X', '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0'),
     ('UnderVoltTableCurve4.Reset.Y', '10,4,2,1,0.5,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0');
--- Their screens (017 CustomCurve; suffix "nUVP"/"nUVR" after Auxiliary Undervoltage (27X-4), "nOVP"/"nOVR" after
+-- Their screens (BaslerIXSATROScreenLibrary CustomCurve; suffix "nUVP"/"nUVR" after Auxiliary Undervoltage (27X-4), "nOVP"/"nOVR" after
 -- Overvoltage (59-4)), and the keys of their transfers (AppRules: 59 810200-810205, 27 810100-810105; Save Curve sends
 -- through them as the 51 tables do). Upload and Download carry them only from CC 15 (AppRules.AccessSettings); the CC 14
 -- this database knows leaves them to the settings file.
@@ -1703,7 +1703,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.767', 'Table Curve 4 Pickup (59)', 'CustomCurve', '4OVP', 'CustomOverVoltageCurveControllerPickup', 0),
     ('2.768', 'Table Curve 4 Reset (59)', 'CustomCurve', '4OVR', 'CustomOverVoltageCurveControllerReset', 0);
 
--- Transformer setup (018 TransSetupController: winding connections with their IEC vector group, taps entered or
+-- Transformer setup (BaslerIXSATROBE111 TransSetupController: winding connections with their IEC vector group, taps entered or
 -- calculated by Domain.CalculateTaps from the rating, the circuits' kV, CT ratios and connections; AppCommonKeys
 -- names the keys: circuit 1 in 50300xxxx, circuit 2 in 50301xxxx, the rating and calculation mode in 5002000xx; the CT ratios
 -- 500000005 and 503010001 are the CT/VT screen's phase CT ratios).
@@ -1796,7 +1796,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('1.6', 'Transformer Setup', 'TransSetupView', 'TransSetupController', 0);
 
--- The logic designer's tables (024 DeviceData readers, with the columns they order by; as 021/025/026).
+-- The logic designer's tables (BaslerIXSATROLogicLibrary2 DeviceData readers, with the columns they order by; as BaslerIXSATRODGC2020ES/BaslerIXSATRODGC2020/BaslerIXSATRODECS250).
 CREATE TABLE LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
     PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
@@ -1810,8 +1810,8 @@ CREATE TABLE LogicElementsTreeList (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeN
 CREATE TABLE LogicSetupData (ID INTEGER NOT NULL DEFAULT 0, PropertyName TEXT NOT NULL, PropertyData TEXT NOT NULL DEFAULT '', logicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
 CREATE TABLE LogicUserSettings (UserSettingName TEXT NOT NULL, LogicStringID INTEGER NOT NULL DEFAULT -1, IsComboBoxString TEXT NOT NULL DEFAULT 'False');
 CREATE TABLE LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName TEXT NOT NULL DEFAULT '', ViewNameID INTEGER NOT NULL DEFAULT -1, ViewDescription TEXT NOT NULL DEFAULT '', ViewDescriptionID INTEGER NOT NULL DEFAULT -1, ViewType TEXT NOT NULL DEFAULT '', UserChangeableName TEXT NOT NULL DEFAULT 'False', DisplayOrderID INTEGER NOT NULL DEFAULT 0);
--- Programmable logic: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic designer), its
--- pages, the compiler's limits (024 LogicConstraints), its gates, and a physical input and output to wire (the local
+-- Programmable logic: BaslerIXSATROScreenLibrary's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (BaslerIXSATROLogicLibrary2 logic designer), its
+-- pages, the compiler's limits (BaslerIXSATROLogicLibrary2 LogicConstraints), its gates, and a physical input and output to wire (the local
 -- contact points IN1 and OUT1 of AllBinaryPoints).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('4', 'Programmable Logic', -1, 'LogicView2', 'LogicController2');
@@ -1837,7 +1837,7 @@ INSERT INTO LogicInputsOutputs (TreeAddress, TreeNodeName, Description, PointNam
     ('9', 'Status', 'Status', 'STATUS', 'STATUS', 'NA', -1, 'False');
 INSERT INTO LogicHardwareOutputs (OutputName, OutputType, OutputContacts) VALUES ('OUT1', '0', '1');
 
--- Phase differential 87 (018 _87Controller: the mode opens the slopes or the flux balance settings, the harmonic, unrestrained-trip and transient groups follow the application, the pickup characteristic is drawn beside; the circuit taps are the transformer setup's; group settings, key G + 0600xxx).
+-- Phase differential 87 (BaslerIXSATROBE111 _87Controller: the mode opens the slopes or the flux balance settings, the harmonic, unrestrained-trip and transient groups follow the application, the pickup characteristic is drawn beside; the circuit taps are the transformer setup's; group settings, key G + 0600xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_87ModeList', 0, '0', 'Disabled'),
     ('_87ModeList', 1, '1', 'Phase Differential'),
@@ -1916,7 +1916,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_87View________:_87GroupCT2Tap', 2, 'TransDiff2.Tap', '503010008', 'Tap', 'Circuit 2 Tap', 1, 6, '', 1),
     ('ShowUnrestrainedGraph', 1, 'ShowUnrestrainedGraph', '', 'OnOff', 'Show Unrestrained Graph', 1, 1, 'OnOffList', 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ShowUnrestrainedGraph', '0');
--- Undercurrent 37 (018 _37Controller on 017's: the element's settings open with its mode, the CT source with the style's second CT set; group settings, key G + 1200xxx).
+-- Undercurrent 37 (BaslerIXSATROBE111 _37Controller on BaslerIXSATROScreenLibrary's: the element's settings open with its mode, the CT source with the style's second CT set; group settings, key G + 1200xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_37ModeList', 0, '0', 'Disabled'),
     ('_37ModeList', 1, '4', '3 Phase');
@@ -1943,7 +1943,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.19', 'Undercurrent (37-1)', '_37View', '1', '_37Controller', 1);
 
--- Logic timers 62 (018 _62Controller: a timer's T1 opens with any mode, its T2 with any but Latched; keys 6005nn00x).
+-- Logic timers 62 (BaslerIXSATROBE111 _62Controller: a timer's T1 opens with any mode, its T2 with any but Latched; keys 6005nn00x).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_62ModeList', 0, '0', 'Disabled'),
     ('_62ModeList', 1, '1', 'Pickup/Dropout'),
@@ -2032,9 +2032,9 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('2.20', 'Logic Timers (62)', '_62View', '_62Controller', 0);
 
--- Fault recording. Settings (017 FaultRecordController, the domain's IFaultRecordApp keys: the record length in
--- cycles is MaxSamples / (samples a cycle x records)); records read from the device (017 FaultRecordingController:
--- the list, the selected record's report, its oscillography files; 010 CommonKeys by these setting names).
+-- Fault recording. Settings (BaslerIXSATROScreenLibrary FaultRecordController, the domain's IFaultRecordApp keys: the record length in
+-- cycles is MaxSamples / (samples a cycle x records)); records read from the device (BaslerIXSATROScreenLibrary FaultRecordingController:
+-- the list, the selected record's report, its oscillography files; BaslerIXSATROMainLibrary CommonKeys by these setting names).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
     ('OscSamples', 'OscSamples', 'UINT16', '4', '64', '1', 'None'), ('OscRecords', 'OscRecords', 'UINT16', '1', '32', '1', 'None');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('FaultRecordView', '', 1, 1, 0);
@@ -2086,7 +2086,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1.4', 'Fault Records', 'FaultRecordingView', 'FaultRecordingController');
 
--- Load profile (017's LoadProfileController and MeterLoadProfileController on the domain's ILoadProfileApp; generated
+-- Load profile (BaslerIXSATROScreenLibrary's LoadProfileController and MeterLoadProfileController on the domain's ILoadProfileApp; generated
 -- LoadProfileView and MeterLoadProfile): its mode and logging interval (keys not named by the code), the log period
 -- worked out from them (the interval times the device's 4000 records, in days; kept in the file only), and the
 -- download of the device's log as a COMTRADE configuration and data file (file keys 401200003 and 401200004).
@@ -2114,7 +2114,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.30', 'Load Profile', 'MeterLoadProfile', '', 'MeterLoadProfileController');
 
--- Differential check record (018 DiffReportController, a metering screen: its MySettings names are the screen's
+-- Differential check record (BaslerIXSATROBE111 DiffReportController, a metering screen: its MySettings names are the screen's
 -- objects, read from the device when connected, else from the file; 323000003 is the device's active-group flag,
 -- 323000001 the record's validity, read with the live values).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES ('DiffValue', 'DiffValue', 'Single', '-100000', '100000', '0.001', 'None', 'None');
@@ -2250,7 +2250,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DiffReport.ActiveGroup'
     ('DiffReport.SlopeC2', '0');
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('DiffReport.RptValid', '0', 1, '0+');
 
--- Virtual control switches 43 (018 _43SetupController: a switch's name and state labels open with its mode; keys 6043nn00x).
+-- Virtual control switches 43 (BaslerIXSATROBE111 _43SetupController: a switch's name and state labels open with its mode; keys 6043nn00x).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_43ModeList', 0, '0', 'Disabled'), ('_43ModeList', 1, '1', 'On/Off/Pulse'), ('_43ModeList', 2, '2', 'On/Off'), ('_43ModeList', 3, '3', 'Off/Momentary On');
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_43SetupView', '', 1, 1, 0);
@@ -2347,8 +2347,8 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('1.27', 'Breaker Control', '_101MeteringView', '', '_101Controller'),
     ('1.28', 'Virtual Switches', '_43View', '', '_43Controller');
 
--- Modbus register mapping (017 ModbusMappingController on 010 ModbusMappingRules, the domain's IModbusMappingApp; the
--- style's communication characters enable it): the registers a user may map (ModbusMappingItems, 010 ModbusCollection)
+-- Modbus register mapping (BaslerIXSATROScreenLibrary ModbusMappingController on BaslerIXSATROMainLibrary ModbusMappingRules, the domain's IModbusMappingApp; the
+-- style's communication characters enable it): the registers a user may map (ModbusMappingItems, BaslerIXSATROMainLibrary ModbusCollection)
 -- and the 125 poll-block slots from register 9875, each holding the register mapped to it (9874 = free).
 CREATE TABLE ModbusMappingItems (ID INTEGER NOT NULL PRIMARY KEY, RegID INTEGER NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
     DescriptionID INTEGER NOT NULL DEFAULT -1, RegSize INTEGER NOT NULL DEFAULT 1, SizeInBytes INTEGER NOT NULL DEFAULT 2, Type TEXT NOT NULL DEFAULT '',
@@ -2515,7 +2515,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, UsesSettingGroups) VALUES
     ('1.8', 'Modbus Mapping', 'MappingView', 'ModbusMappingController', 0);
 
--- Loss of excitation 40Q (018 _40QController on 017 ProtectionController: the element's settings open with its mode; group settings, key G + 1300xxx).
+-- Loss of excitation 40Q (BaslerIXSATROBE111 _40QController on BaslerIXSATROScreenLibrary ProtectionController: the element's settings open with its mode; group settings, key G + 1300xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_40QModeList', 0, '0', 'Disabled'),
     ('_40QModeList', 1, '1', 'Enabled');
@@ -2536,7 +2536,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.22', 'Loss of Excitation (40Q)', '_40QView', '', '_40QController', 1);
 
--- Vector shift 78V (018 _78VController on 017 ProtectionController: the element's settings open with its mode; group settings, key G + 1400xxx).
+-- Vector shift 78V (BaslerIXSATROBE111 _78VController on BaslerIXSATROScreenLibrary ProtectionController: the element's settings open with its mode; group settings, key G + 1400xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_78VModeList', 0, '0', 'Disabled'),
     ('_78VModeList', 1, '1', 'Enabled');
@@ -2557,7 +2557,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.23', 'Vector Shift (78V)', '_78VView', '', '_78VController', 1);
 
--- Motor starts 66 (018 _66Controller on 017 ProtectionController: the starts, the period and the time between starts open with its mode; group settings, key G + 1500xxx).
+-- Motor starts 66 (BaslerIXSATROBE111 _66Controller on BaslerIXSATROScreenLibrary ProtectionController: the starts, the period and the time between starts open with its mode; group settings, key G + 1500xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_66ModeList', 0, '0', 'Disabled'),
     ('_66ModeList', 1, '1', 'Enabled');
@@ -2581,7 +2581,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.24', 'Motor Starts (66)', '_66View', '', '_66Controller', 1);
 
--- Motor records (018 MotorDataRecordingController on 017 FaultRecordingController with MotorRecordProcessor: the list,
+-- Motor records (BaslerIXSATROBE111 MotorDataRecordingController on BaslerIXSATROScreenLibrary FaultRecordingController with MotorRecordProcessor: the list,
 -- the selected record's values at the domain's IMotorReportApp keys (their wire types there), its oscillography set).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES ('MotorRecordSingle', 'MotorRecordSingle', 'Single', '-1000000', '1000000', '0.01', 'None', 'None'),
     ('MotorRecordSeconds', 'MotorRecordSeconds', 'UINT16', '0', '59', '1', 'None', 'None');
@@ -2624,7 +2624,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1.5', 'Motor Records', 'FaultRecordingView', 'MotorDataRecordingController');
 
--- RTD thermal 49RTD (018 _49RTDController on 017 ProtectionController: Over shuts the under pickup, Under the over pickup;
+-- RTD thermal 49RTD (BaslerIXSATROBE111 _49RTDController on BaslerIXSATROScreenLibrary ProtectionController: Over shuts the under pickup, Under the over pickup;
 -- the RTD block choices are rebuilt on each refresh; group settings, key G + 1600xxx).
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('DegreesC', 'C', 'C');
 INSERT INTO Strings (Name, English) VALUES ('C', 'C');
@@ -2691,7 +2691,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_49RTD13.Mode.Group0', '0'), ('_49RTD13.Mode.Group1', '0'), ('_49RTD13.Mode.Group2', '0'), ('_49RTD13.Mode.Group3', '0'),
     ('_49RTD14.Mode.Group0', '0'), ('_49RTD14.Mode.Group1', '0'), ('_49RTD14.Mode.Group2', '0'), ('_49RTD14.Mode.Group3', '0');
 
--- Motor configuration (018 MotorConfigController: the second nominal current opens only with two CT sets, the aux
+-- Motor configuration (BaslerIXSATROBE111 MotorConfigController: the second nominal current opens only with two CT sets, the aux
 -- voltage is named by the aux VT connection; device settings, key 5000002xx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MotorConfigView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -2710,7 +2710,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.9', 'Motor Configuration', 'MotorConfigView', '', 'MotorConfigController', 0);
 
--- Motor restart (018 MotorRestartController: the group box shows no caption; device settings, key 5000002xx).
+-- Motor restart (BaslerIXSATROBE111 MotorRestartController: the group box shows no caption; device settings, key 5000002xx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('MotorRestartInhibitList', 0, '0', 'Disabled'),
     ('MotorRestartInhibitList', 1, '1', 'Enabled');
@@ -2727,7 +2727,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.10', 'Motor Restart', 'MotorRestartView', '', 'MotorRestartController', 0);
 
--- Incomplete sequence 48 (018 _48Controller on 017 ProtectionController: the delay opens with the mode; group settings, key G + 1700xxx).
+-- Incomplete sequence 48 (BaslerIXSATROBE111 _48Controller on BaslerIXSATROScreenLibrary ProtectionController: the delay opens with the mode; group settings, key G + 1700xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_48View', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('_48View', 'GroupBox', 'GroupBox', 0, '48 Element', -1, 'M', ''),
@@ -2742,7 +2742,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.26', 'Incomplete Sequence (48)', '_48View', '', '_48Controller', 1);
 
--- Transformer through fault 51TF (018 _51TFController: three threshold/N/K pieces of the time curve K/(M-1)^N drawn log-log beside them while enabled; a curve setting tagged PLOT51TFGRAPH redraws it; group settings, key G + 1800xxx).
+-- Transformer through fault 51TF (BaslerIXSATROBE111 _51TFController: three threshold/N/K pieces of the time curve K/(M-1)^N drawn log-log beside them while enabled; a curve setting tagged PLOT51TFGRAPH redraws it; group settings, key G + 1800xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_51TFView', '', 2, 3, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
     ('_51TFView', 'GroupBox', 'GroupBox', 0, '51TF Element', -1, 'M', ''),
@@ -2791,7 +2791,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.27', 'Through Fault (51TF)', '_51TFView', '', '_51TFController', 1);
 
--- Motor thermal curve 49TC (018 _49TCController: the standard curve's time dial or the IEC curves' settings open with the mode, RTD biasing with a remote RTD module, the curve drawn beside from the motor's full load amps and service factor; group settings named <element>.<setting>.Group<n> as its MySettings reads them, key G + 1900xxx).
+-- Motor thermal curve 49TC (BaslerIXSATROBE111 _49TCController: the standard curve's time dial or the IEC curves' settings open with the mode, RTD biasing with a remote RTD module, the curve drawn beside from the motor's full load amps and service factor; group settings named <element>.<setting>.Group<n> as its MySettings reads them, key G + 1900xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_49TCModeList', 0, '0', 'Disabled'),
     ('_49TCModeList', 1, '1', 'Standard Curve'),
@@ -2835,7 +2835,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.28', 'Thermal Curve (49TC)', '_49TCView', '', '_49TCController', 1);
 
--- Remote RTD/analog module setup (018 RemoteModulesSetupController: a module's communication type and RS-485 address open
+-- Remote RTD/analog module setup (BaslerIXSATROBE111 RemoteModulesSetupController: a module's communication type and RS-485 address open
 -- while it is enabled; device settings, module 1 in 6006000xx, module 2 in 6006010xx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('RemoteModuleCommList', 0, '0', 'Ethernet'),
@@ -2883,7 +2883,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('1.11', 'Remote Module Setup', 'RemoteModulesSetupView', '', 'RemoteModulesSetupController', 0),
     ('1.12', 'Remote Analog Input 1', 'RemAnalogInputsView', '1', 'RemAnalogInputsController', 0);
 
--- DNP (018 DnpMiscSettingsController on 017's: every setting shut without a DNP style; the port group open only with DNP over
+-- DNP (BaslerIXSATROBE111 DnpMiscSettingsController on BaslerIXSATROScreenLibrary's: every setting shut without a DNP style; the port group open only with DNP over
 -- Ethernet and no RS-485 option; choosing RS-485 warns while a remote module uses it; the UDP response port opens with its
 -- option). The port number is the response port above.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -2906,7 +2906,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('dnpPhysicalPortSelectio
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.13', 'DNP', 'DnpMiscSettingsView', '', 'DnpMiscSettingsController', 0);
 
--- IEC 61850 control points' defaults (018 CTLGGIODefaultController: the group caption takes the screen's number, a note that
+-- IEC 61850 control points' defaults (BaslerIXSATROBE111 CTLGGIODefaultController: the group caption takes the screen's number, a note that
 -- these values go with settings, not logic, heads the screen; device settings, key 6006100nx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('CTLGGIODefaultView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -2920,8 +2920,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('CTLGGIO1.SPCSO1', '0'),
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.14', 'IEC 61850 CTLGGIO 1 Defaults', 'CTLGGIODefaultView', '1', 'CTLGGIODefaultController', 0);
 
--- Motor curve screens (017 BaseCustomCurveController over the domain's thermal curve tables, ICustomCurveApp: table 4 the
--- locked rotor curve, 5 the RTD bias curve in degrees of the system units; 018 _49TCCustomCurveController draws the 49TC
+-- Motor curve screens (BaslerIXSATROScreenLibrary BaseCustomCurveController over the domain's thermal curve tables, ICustomCurveApp: table 4 the
+-- locked rotor curve, 5 the RTD bias curve in degrees of the system units; BaslerIXSATROBE111 _49TCCustomCurveController draws the 49TC
 -- user curves A to C, B and C while their voltage setting is not 0). The points are the ThermalCurve.* settings above.
 -- The system units (AppCommonKeys.SystemUnits; BaseDomain.SystemUnits: "1" metric, else English).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('SystemUnitsList', 0, '0', 'English'), ('SystemUnitsList', 1, '1', 'Metric');
@@ -2940,7 +2940,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.30', 'RTD Bias Curve (49TC)', 'CustomCurve', '', 'RTDBiasCurveController', 0),
     ('2.31', 'User Curves (49TC)', '_49TCCustomCurve', '', '_49TCCustomCurveController', 0);
 
--- Remote analog output 1 (018 RemAnalogOutputsController: shut while remote module 1 is off; the parameters it may carry
+-- Remote analog output 1 (BaslerIXSATROBE111 RemAnalogOutputsController: shut while remote module 1 is off; the parameters it may carry
 -- follow the second CT set, the remote modules and the motor application; device settings, key 6006030xx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('AnalogOutputParamList', 0, '0', 'Phase A Current'),
@@ -2971,7 +2971,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.15', 'Remote Analog Output 1', 'RemAnalogOutputsView', '1', 'RemAnalogOutputsController', 0);
 
--- Remote RTD modules' RTD types (018 RTDTypeConfigController: a module's types open while it is enabled, the screen shuts
+-- Remote RTD modules' RTD types (BaslerIXSATROBE111 RTDTypeConfigController: a module's types open while it is enabled, the screen shuts
 -- with neither; Domain's RTD function rule; device settings, module 1 in 6006000xx, module 2 in 6006010xx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('RTDTypeList', 0, '0', '100 Ohm Platinum'), ('RTDTypeList', 1, '1', '100 Ohm Nickel'), ('RTDTypeList', 2, '2', '120 Ohm Nickel'), ('RTDTypeList', 3, '3', '10 Ohm Copper');
@@ -3033,8 +3033,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.16', 'Remote RTD Types', 'RTDTypeConfigView', '', 'RTDTypeConfigController', 0);
 
--- DNP binary input mapping (017 MappingView with 018 DnpBinaryInputMapController over 010 DnpRules, the domain's IDnpApp:
--- a programmable alarm's, logic label's or target's point shows its user label; 007 Dnp reads the three point lists at
+-- DNP binary input mapping (BaslerIXSATROScreenLibrary MappingView with BaslerIXSATROBE111 DnpBinaryInputMapController over BaslerIXSATROMainLibrary DnpRules, the domain's IDnpApp:
+-- a programmable alarm's, logic label's or target's point shows its user label; BaslerIXSATRODataLibrary Dnp reads the three point lists at
 -- start, the user map "slot:point,..." and its active point count from the file).
 CREATE TABLE DnpBinaryInList (Number INTEGER NOT NULL, "Group" TEXT NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
     DescriptionID INTEGER NOT NULL DEFAULT -1, BPI INTEGER NOT NULL, CCField TEXT NOT NULL DEFAULT '0+');
@@ -3055,7 +3055,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DNPBinaryPointMap', '0:
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.17', 'DNP Binary Input Mapping', 'MappingView', '', 'DnpBinaryInputMapController', 0);
 
--- Auto synchronizer 25A (018 _25AController: the mode opens its settings, phase-locked or anticipatory each shutting the
+-- Auto synchronizer 25A (BaslerIXSATROBE111 _25AController: the mode opens its settings, phase-locked or anticipatory each shutting the
 -- other's; a pulsed correction output opens its pulse width and interval; device settings, key 6004500xx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_25AModeList', 0, '0', 'Disabled'), ('_25AModeList', 1, '1', 'Phase Lock Loop'), ('_25AModeList', 2, '2', 'Anticipatory'),
@@ -3101,7 +3101,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_25AView_______:SettingsGroupVoltMaxErrPer', 2, '_25A.VoltMaxErrPer', '600450013', 'Number', 'Maximum Voltage Difference', 1, 6, '', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('_25A.VoltMaxErrPer', '0');
 
--- Neutral differential 87N (018 _87NController on 017 ProtectionController: the element's settings open with its mode;
+-- Neutral differential 87N (BaslerIXSATROBE111 _87NController on BaslerIXSATROScreenLibrary ProtectionController: the element's settings open with its mode;
 -- group settings, key G + 2000xxx).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_87NView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -3131,7 +3131,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_87NView_______1:Iop_Minimum', 3, '_87N1.Pickup.Group#', '12000001,22000001,32000001,42000001', 'Pickup', 'Pickup', 1, 6, '', 1),
     ('_87NView_______2:Iop_Minimum', 3, '_87N2.Pickup.Group#', '12000101,22000101,32000101,42000101', 'Pickup', 'Pickup', 1, 6, '', 1);
 
--- 49TC configuration (018 _49TCConfigController: a screen the style never shuts; device settings): the voltages that
+-- 49TC configuration (BaslerIXSATROBE111 _49TCConfigController: a screen the style never shuts; device settings): the voltages that
 -- open the user curves B and C of the 49TC user curve screen (the ThermalTableCurveConfig1 settings above).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_49TCConfigView', '', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength, Properties) VALUES
@@ -3144,7 +3144,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.34', 'Thermal Curve Configuration (49TC)', '_49TCConfigView', '', '_49TCConfigController', 0);
 
--- Analog input protection (018 AnalogInputProtController: shut while neither remote module is enabled; the source lists
+-- Analog input protection (BaslerIXSATROBE111 AnalogInputProtController: shut while neither remote module is enabled; the source lists
 -- only the analog inputs of the enabled modules, 0-3 module 1 and 4-7 module 2; the inhibit level opens with the inhibit
 -- mode from CC 12 on; group settings, key G + 2700xxx).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -3218,7 +3218,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.86', 'Analog Input Protection (AIP-7)', 'AnalogInputProtView', '7', 'AnalogInputProtController', 1),
     ('2.87', 'Analog Input Protection (AIP-8)', 'AnalogInputProtView', '8', 'AnalogInputProtController', 1);
 
--- RTD input editor (018 RTDInputEditorController, a 017 BaseEditController: its group takes the dialog's caption; each of
+-- RTD input editor (BaslerIXSATROBE111 RTDInputEditorController, a BaslerIXSATROScreenLibrary BaseEditController: its group takes the dialog's caption; each of
 -- the twelve RTD inputs has an English (degrees F, first) and a metric (degrees C) range, picked by the system units; an edit dialog, opened by its controller as the meters open theirs, no tree screen).
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('DegreesF', 'F', 'F');
 INSERT INTO Strings (Name, English) VALUES ('F', 'F');
@@ -3258,7 +3258,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('RTDInputEditor_:uiRTD12', 2, 'RTDInputEditor.RTD12', '600720011', 'RTDInput', 'RTD Input 12', 1, 6, '', 0);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RTDInputEditor.RTD1', '0'), ('RTDInputEditor.RTD2', '0'), ('RTDInputEditor.RTD3', '0'), ('RTDInputEditor.RTD4', '0'), ('RTDInputEditor.RTD5', '0'), ('RTDInputEditor.RTD6', '0'), ('RTDInputEditor.RTD7', '0'), ('RTDInputEditor.RTD8', '0'), ('RTDInputEditor.RTD9', '0'), ('RTDInputEditor.RTD10', '0'), ('RTDInputEditor.RTD11', '0'), ('RTDInputEditor.RTD12', '0');
 
--- DNP analog input mapping (017 MappingView with 017 DnpAnalogInputMappingController over 010 DnpRules: shut while the
+-- DNP analog input mapping (BaslerIXSATROScreenLibrary MappingView with BaslerIXSATROScreenLibrary DnpAnalogInputMappingController over BaslerIXSATROMainLibrary DnpRules: shut while the
 -- style has no DNP; the analog points of DnpAnalogInList, the user map "slot:point,..." and its active point count).
 INSERT INTO DnpAnalogInList (Number, "Group", Name, Scale, Units) VALUES
     (0, 'Current', 'IA', 1, 'A'), (1, 'Current', 'IB', 1, 'A'), (2, 'Current', 'IC', 1, 'A');
@@ -3269,7 +3269,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DNPAnalogPointMap', '0:
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.19', 'DNP Analog Input Mapping', 'MappingView', '', 'DnpAnalogInputMappingController', 0);
 
--- RTD group configuration 49RTD (018 _49RTDConfigController: the RTDs of each remote module open while the module is
+-- RTD group configuration 49RTD (BaslerIXSATROBE111 _49RTDConfigController: the RTDs of each remote module open while the module is
 -- enabled, as on the RTD types screen, and the group's name can be set; RTDConfiguration_n.RTD1 holds the group's RTDs
 -- as bits, 0-11 module 1 and 12-23 module 2, each a BinaryCheckBox by its SelectedListMapping bit).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('RTDBitList', 0, '0', 'Bit 0'), ('RTDBitList', 1, '1', 'Bit 1'), ('RTDBitList', 2, '2', 'Bit 2'), ('RTDBitList', 3, '3', 'Bit 3'), ('RTDBitList', 4, '4', 'Bit 4'), ('RTDBitList', 5, '5', 'Bit 5'), ('RTDBitList', 6, '6', 'Bit 6'), ('RTDBitList', 7, '7', 'Bit 7'), ('RTDBitList', 8, '8', 'Bit 8'), ('RTDBitList', 9, '9', 'Bit 9'), ('RTDBitList', 10, '10', 'Bit 10'), ('RTDBitList', 11, '11', 'Bit 11'), ('RTDBitList', 12, '12', 'Bit 12'), ('RTDBitList', 13, '13', 'Bit 13'), ('RTDBitList', 14, '14', 'Bit 14'), ('RTDBitList', 15, '15', 'Bit 15'), ('RTDBitList', 16, '16', 'Bit 16'), ('RTDBitList', 17, '17', 'Bit 17'), ('RTDBitList', 18, '18', 'Bit 18'), ('RTDBitList', 19, '19', 'Bit 19'), ('RTDBitList', 20, '20', 'Bit 20'), ('RTDBitList', 21, '21', 'Bit 21'), ('RTDBitList', 22, '22', 'Bit 22'), ('RTDBitList', 23, '23', 'Bit 23');
@@ -3333,7 +3333,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RTDGroup1.Label', 'RTD 
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('2.36', 'RTD Group Configuration (49RTD-1)', '_49RTDConfigView', '1', '_49RTDConfigController', 0);
 
--- DNP analog input scaling (017 DnpScalingView with 017 DnpAnalogInputScalingController: shut while the style has no DNP;
+-- DNP analog input scaling (BaslerIXSATROScreenLibrary DnpScalingView with BaslerIXSATROScreenLibrary DnpAnalogInputScalingController: shut while the style has no DNP;
 -- each analog point's scale factor, "point:factor,..." in DNPDefaultAIScalingFactor, a point left out keeps its table scale).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('DNPDefaultAIScalingFactor', 2, 'DNPDefaultAIScalingFactor', '600170004', 'Text', 'DNP Analog Input Scale Factors', 1, 7, '', 0);
@@ -3365,7 +3365,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.20', 'IP Settings', 'EthernetView', '', 'EthernetController', 0);
 
--- Clock (017 ClockView, the plug-in's ClockController): NTP, IRIG-B and DNP ranked for time updates (the priorities
+-- Clock (BaslerIXSATROScreenLibrary ClockView, the plug-in's ClockController): NTP, IRIG-B and DNP ranked for time updates (the priorities
 -- above), three NTP servers, the IRIG standard, the time and date formats, UTC offset
 -- and the DST rule.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
@@ -3423,7 +3423,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.22', 'Access', 'AccessView', '', 'AccessController', 0);
 
--- Sequence of events (017 SOEConfigView, the plug-in's SOEConfigController over 017 BaseSOEConfigController): the
+-- Sequence of events (BaslerIXSATROScreenLibrary SOEConfigView, the plug-in's SOEConfigController over BaslerIXSATROScreenLibrary BaseSOEConfigController): the
 -- points it may record under their headers (SOEFilterList, names of AllBinaryPoints), checked by the record mask bits.
 CREATE TABLE SOEFilterList (ID INTEGER NOT NULL PRIMARY KEY, ParentID INTEGER NOT NULL DEFAULT 0, Name TEXT NOT NULL,
     CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '', Properties TEXT NOT NULL DEFAULT '',
@@ -3522,7 +3522,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 
 -- Small live meters (generated views; each value a text read live, keys 4090xxxxx): device info, demands (their Edit
 -- buttons open the demand editors), energy (its Edit button opens the energy editor), power quality dips and swells,
--- harmonic currents of CT circuit 1 and 2 (017-style current meters: CT 2 only where the application and style give
+-- harmonic currents of CT circuit 1 and 2 (BaslerIXSATROScreenLibrary-style current meters: CT 2 only where the application and style give
 -- a second CT set), recloser, sync, breaker and lockout status.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
     ('MeterText', 'MeterText', 'String', '', '', '', 'None');
@@ -3936,7 +3936,7 @@ INSERT INTO DefaultSettings (SettingName, Data)
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange)
     SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'ContactInputs.%' OR SettingName LIKE 'ContactOutputs.%';
 
--- Contact inputs meter (generated MeterInputs, the plug-in's MeterInputsController over 017's): a row per input (its
+-- Contact inputs meter (generated MeterInputs, the plug-in's MeterInputsController over BaslerIXSATROScreenLibrary's): a row per input (its
 -- number, live label, LED on its binary point from AppCommonBinaryPoints.InputBits, on/off label), all in the view's LED
 -- container on the live bit field. Case J shuts inputs 5-7, and 8-10 too with contact I/O option 3 or 4.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -3953,7 +3953,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     UNION ALL SELECT 'MeterInputs', 'Input' || i || 'Status', 'LED', 4 * i + 2, '', -1, 'M' FROM n
     UNION ALL SELECT 'MeterInputs', 'Input' || i || 'StateLabel', 'Label', 4 * i + 3, '', -1, 'M' FROM n;
 
--- Alarms and targets (017's designer MeterAlarms and MeterTargets, the plug-in's MeterAlarmsController and
+-- Alarms and targets (BaslerIXSATROScreenLibrary's designer MeterAlarms and MeterTargets, the plug-in's MeterAlarmsController and
 -- MeterTargetsController): each list reads its group's queue key (the next active binary point on each read, 0 after
 -- the last) and shows the point's description; the logic alarm group only from logic CC 10. The device answers the
 -- queue keys 0 until an alarm is active.
@@ -3988,7 +3988,7 @@ INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.22', 'Output Override', 'OutputOverrideMeterView', '', 'OutputOverrideController');
 
--- Current phasors (017's designer MeterPhasorView, the plug-in's MeterCurrentPhasorController; Domain's IMeterPhasorApp
+-- Current phasors (BaslerIXSATROScreenLibrary's designer MeterPhasorView, the plug-in's MeterCurrentPhasorController; Domain's IMeterPhasorApp
 -- names the keys by view suffix): CT circuit 1 primary (PriC) and secondary (SecC) magnitudes with their angles, CT
 -- circuit 2 likewise (Pr2C, Se2C; shut outside the motor application); full scale from the nominal current and CT ratio
 -- read live at connect (ThreePhaseBus1.Irated, as the code names the nominal current; ThreePhaseBus1.CtPrimary).
@@ -4012,7 +4012,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('1.23.3', 'Current Phasors CT 2 Primary', 'MeterPhasorView', 'Pr2C', 'MeterCurrentPhasorController'),
     ('1.23.4', 'Current Phasors CT 2 Secondary', 'MeterPhasorView', 'Se2C', 'MeterCurrentPhasorController');
 
--- Voltage and power phasors (017's designer MeterPhasorView with its MeterPriVoltagePhasorController,
+-- Voltage and power phasors (BaslerIXSATROScreenLibrary's designer MeterPhasorView with its MeterPriVoltagePhasorController,
 -- MeterSecVoltagePhasorController and MeterPowerPhasorController; Domain's IMeterPhasorApp names the keys): the phase,
 -- line and sequence voltages of the phase VT, primary (_Pri) and secondary (_Mag), with their angles, the auxiliary
 -- voltage (bus meter 2, phase A), and each phase's and the total watts and vars; full scale from the nominal voltages,
@@ -4136,7 +4136,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups, PrintScreen) VALUES
     ('1.29', 'BESTsrvr', 'BestsrvrView', '', 'BestsrvrController', 0, 0);
 
--- Style number (017's designer StyleNumber, the plug-in's StyleNumberController): a part a character of the style after
+-- Style number (BaslerIXSATROScreenLibrary's designer StyleNumber, the plug-in's StyleNumberController): a part a character of the style after
 -- "BE1-11" and its family letter (StyleIndex counts from character 7, StyleNumberController.StyleNumberFirstIndex); the
 -- parts are the categories of BE1_11StyleCategory, their options the members of BE1_11Style (Category_Identifier); an
 -- option marked hidden there has its identifier after "*" (kept in the style, not offered).
@@ -4195,7 +4195,7 @@ INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) 
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.30', 'Style Number', 'StyleNumber', '', 'StyleNumberController', 0);
 
--- Contact outputs meter (generated MeterOutputs, the plug-in's MeterOutputsController over 017's): a row per output (OUTA,
+-- Contact outputs meter (generated MeterOutputs, the plug-in's MeterOutputsController over BaslerIXSATROScreenLibrary's): a row per output (OUTA,
 -- then OUT1-OUT8: its name, live label, LED on its binary point from AppCommonBinaryPoints.OutputBits, on/off label), the
 -- LEDs on the live bit field; the expansion outputs (rows 7-9) shown blank and shut. The on and off labels
 -- (AppCommonKeys.OutputOnLabels/OutputOffLabels) are device settings read live at connect.
@@ -4231,7 +4231,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.1.8', 'Contact Outputs', 'MeterOutputs', '', 'MeterOutputsController');
 
--- Event log and security log (017's designer ReportView, the plug-in's ReportController by suffix: SOE the event log, SL
+-- Event log and security log (BaslerIXSATROScreenLibrary's designer ReportView, the plug-in's ReportController by suffix: SOE the event log, SL
 -- the security log, an administrator's): each read from the device's report file, cleared with its reset command.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('EventLog.ReadAll', 0, 'EventLog.ReadAll', '401000001', 'File', 'Event Log', 1, 0, '', 0),

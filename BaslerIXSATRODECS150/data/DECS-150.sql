@@ -11,13 +11,13 @@ CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeNa
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
     ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
     IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
--- 017 BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
+-- BaslerIXSATROScreenLibrary BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
 -- the ListMapping list of its options (Abbreviation = the option's character).
 CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
     OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
     AlwaysDisabled bit NOT NULL DEFAULT 0, Editable bit NOT NULL DEFAULT 1, SettingAndListMapping TEXT NOT NULL);
 
--- 010 GridSettingsCollection (Domain.InitializeAlarmRules / InitializeTargetRules): the alarm and target lists,
+-- BaslerIXSATROMainLibrary GridSettingsCollection (Domain.InitializeAlarmRules / InitializeTargetRules): the alarm and target lists,
 -- one row a binary point (NodeAddress dotted, parents first; Description empty takes the binary point's name).
 CREATE TABLE AlarmSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NOT NULL, BinaryPoint INTEGER NOT NULL DEFAULT 0,
     DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
@@ -26,19 +26,19 @@ CREATE TABLE TargetSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NO
     DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
     CCField TEXT NOT NULL DEFAULT '0+');
 
--- 007 BinaryPointCollection (BaseDac at start; AppCommonBinaryPoints, alarms): the device's binary points by name.
+-- BaslerIXSATRODataLibrary BinaryPointCollection (BaseDac at start; AppCommonBinaryPoints, alarms): the device's binary points by name.
 CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NULL, Description TEXT NOT NULL,
     DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
     IMApplicationField TEXT NOT NULL DEFAULT '');
 
--- 024 LogicIOData / DeviceBPIData / DeviceLogicVariables: the logic designer's inputs and outputs.
+-- BaslerIXSATROLogicLibrary2 LogicIOData / DeviceBPIData / DeviceLogicVariables: the logic designer's inputs and outputs.
 CREATE TABLE LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
     PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
     GoObjectName TEXT NOT NULL DEFAULT 'NA', HasGoPort TEXT NOT NULL DEFAULT 'False', BinaryPointIndex INTEGER NOT NULL DEFAULT -1,
     IsLogicVariable TEXT NOT NULL DEFAULT 'False', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '');
 
--- The rest of the logic designer's tables (024 DeviceData readers, with the columns they order by); no logic
+-- The rest of the logic designer's tables (BaslerIXSATROLogicLibrary2 DeviceData readers, with the columns they order by); no logic
 -- elements are listed here.
 CREATE TABLE LogicHardwareOutputs (OutputName TEXT NOT NULL, OutputType TEXT NOT NULL DEFAULT '', OutputContacts TEXT NOT NULL DEFAULT '');
 CREATE TABLE LogicComponents (ID INTEGER NOT NULL DEFAULT 0, Component TEXT NOT NULL, ClassName TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
@@ -63,7 +63,7 @@ INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('A', 'A'), ('Hz', 'Hz'),
 
 -- Display of the numeric settings: a range group per unit (ElementAttributes.DisplayRangeAttribute), shown in
 -- that unit with up to 7 significant digits (FormatUtils "R7"). Every numeric attribute and range names a Units
--- row (022 NumericTextBoxAndLabel reads the unit's multiplier and abbreviation); 'None' is the unitless one.
+-- row (BaslerIXSATROCustomControls NumericTextBoxAndLabel reads the unit's multiplier and abbreviation); 'None' is the unitless one.
 INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('R7', 'Up to 7 significant digits', 'R7');
 INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
                                     DisplayFormats, IxsatroEncoding, Unit) VALUES
@@ -122,7 +122,7 @@ INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) 
     ('StyleNumber.Option8', 0, '1', '1', 'No RTD inputs'), ('StyleNumber.Option8', 1, '2', '2', 'RTD inputs'),
     ('StyleNumber.Option9', 0, 'S', 'S', 'Standard field current'), ('StyleNumber.Option9', 1, 'R', 'R', 'Reduced field current');
 
--- 017 BaseStyleNumberController: the options of "DECS-150-ccccccccc" (StyleIndex counts the characters after
+-- BaslerIXSATROScreenLibrary BaseStyleNumberController: the options of "DECS-150-ccccccccc" (StyleIndex counts the characters after
 -- the second dash from 1; Domain.STYLE_NUMBER_NAMES holds them in this order).
 INSERT INTO StyleChart (ID, OptionName, OptionText, StyleIndex, PartLength, SettingAndListMapping) VALUES
     (1, 'CT', 'CT Secondary', 1, 1, 'StyleNumber.CT'),
@@ -197,20 +197,20 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     -- Security passwords (AppSecurity)
     ('OEMPassword', 4, 'OEMPassword', '600070001', 'Password', 'OEM Password', 6, 6, '', 0),
     ('EngineerPassword', 4, 'EngineerPassword', '600070004', 'Password', 'Engineer Password', 7, 7, '', 0),
-    -- Command keys (010 CommonKeys; no setting of the file)
+    -- Command keys (BaslerIXSATROMainLibrary CommonKeys; no setting of the file)
     ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
     ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
     ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
     ('PortConnection', 0, 'PortConnection', '2147483652', 'Command', 'Port Connection', 0, 1, '', 0),
     ('Save', 0, 'Save', '2147549185', 'Command', 'Save', 0, 1, '', 0),
     ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', 0, 1, '', 0),
-    -- The device's logic (PLC code text) and its picture, file keys (010 BEProtocol.AccessLogicItem); a new device's
+    -- The device's logic (PLC code text) and its picture, file keys (BaslerIXSATROMainLibrary BEProtocol.AccessLogicItem); a new device's
     -- picture key holds "DEFAULT" (hex in DefaultSettings, as file keys are): the picture of DefaultLogicData.
     ('LogicSettings', 0, 'LogicSettings', '600800000', 'File', 'Logic', 1, 6, '', 0),
     ('LogicSettingsPic', 0, 'LogicSettingsPic', '600800001', 'File', 'Logic Picture', 1, 6, '', 0);
 
 -- The application firmware file of a device package (manifest id UploadFirmware, AppRules.PreFirmwareUploadRules),
--- looked up by the uploader (028 PackageUploadManager.SetFMArgsKeys): no keys of its own, as the image goes to the
+-- looked up by the uploader (BaslerDeviceLibrary PackageUploadManager.SetFMArgsKeys): no keys of its own, as the image goes to the
 -- boot loader over USB (FirmwareUploadController), and no post-upload status or reboot requests.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
     ('UploadFirmware', 0, 'UploadFirmware', '', 'Command', 'Application Firmware', 0, 6, 0);
@@ -377,7 +377,7 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
     (43, 'VIRTUALSWITCH_VIRTUALSWITCH5', 'Virtualswitch Virtualswitch5', 'VIRTUALSWITCH'),
     (44, 'VIRTUALSWITCH_VIRTUALSWITCH6', 'Virtualswitch Virtualswitch6', 'VIRTUALSWITCH');
 
--- Alarm list (Domain.InitializeAlarmRules, 010 GridSettingsRules): one row a binary point, its Report column kept in
+-- Alarm list (Domain.InitializeAlarmRules, BaslerIXSATROMainLibrary GridSettingsRules): one row a binary point, its Report column kept in
 -- the file as DynamicAlarms.<Name> and exchanged with the device through the queue keys (BPI, then state).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('BPI', 'BPI', 'UINT16', '0', '65535', '1', 'None', '');
@@ -568,8 +568,8 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '3')
     ('AppVersionInfo', ''), ('AppBuildInfo', ''), ('BootVersionInfo', ''), ('AppPartNum', ''), ('ModelNum', ''), ('SerialNum', ''),
     ('RealTimeMonitor.RealTimeMonitorSampleTime_GG', '1'), ('InUsbMode', '0');
 
--- The default logic picture: the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated
--- as 027 ZipTools.CompressByteArray stores it: <LogicGraph Device="DECS-150 Logic" Version="VER=01" />
+-- The default logic picture: the plainest diagram the logic readers load (BaslerIXSATROLogicLibrary2 XMLLogicFileRoutines.Load), zlib-deflated
+-- as BaslerUtilities ZipTools.CompressByteArray stores it: <LogicGraph Device="DECS-150 Logic" Version="VER=01" />
 -- Its logic version is the one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (3 -> 3).
 INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 3,
     X'789CB3F1C94FCF4C762F4A2CC85070492DCB4C4EB5557271750ED63534355000CB292984A5161567E6E7D92A85B906D91A182A29E8DB0100EFB9109D');
@@ -639,8 +639,8 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('4', 'Protection', '', '', '', 0),
     ('4.1', 'Field Overcurrent', 'FieldOCView', '', 'FieldOCController', 0);
 
--- Programmable logic: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic designer), its
--- pages, the compiler's limits (024 LogicConstraints), its gates, and a contact input and output to wire
+-- Programmable logic: BaslerIXSATROScreenLibrary's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (BaslerIXSATROLogicLibrary2 logic designer), its
+-- pages, the compiler's limits (BaslerIXSATROLogicLibrary2 LogicConstraints), its gates, and a contact input and output to wire
 -- (binary points CONTACTINPUTS_INPUT1 and CONTACTOUTPUTS_OUTPUT1).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('5', 'Programmable Logic', 'LogicView2', '', 'LogicController2', 0);
@@ -838,7 +838,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SCL.PrimaryHighLevel', '180'), ('SCL.PrimaryLowLevel', '132'), ('SCL.SecondaryHighLevel', '180'), ('SCL.SecondaryLowLevel', '132');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES ('3.11', 'SCL', 'SCLLimiterView', '', 'SCLLimiterController', 0);
 
--- Underfrequency limiter (generated UFLimiterView, this plug-in's UfLimiterController over 017's): the second corner
+-- Underfrequency limiter (generated UFLimiterView, this plug-in's UfLimiterController over BaslerIXSATROScreenLibrary's): the second corner
 -- frequency may not exceed the first, the V/Hz high limit not go below the low one; the mode picks the group.
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('UFLimiterView', '', 3, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
@@ -943,7 +943,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- its CC field '-1' includes no CC, so the explorer leaves it out (TreeItemEnabled) and lists the panel under '2' only.
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES
     ('00.09.00', 'Control Panel', 'ControlView', 'ControlViewController', '-1');
--- Its command buttons (010 BaseController.SendButton): each writes its list value (SelectedListMapping) to its command
+-- Its command buttons (BaslerIXSATROMainLibrary BaseController.SendButton): each writes its list value (SelectedListMapping) to its command
 -- key (start/stop, manual and PF/var as AppCommonKeys names them), the device then showing it in the binary points the
 -- lights read: start/stop, AVR/manual, off/var/PF, preposition 1-3, raise/lower of the active setpoint, virtual
 -- switches 1-6 open/close; the setpoints it shows as the device meters them.
@@ -1081,7 +1081,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('1.32', 'Data Log Logic Triggers', 'DataLogLogicTrigView', '', 'DataLogLogicTrigController', 0),
     ('1.33', 'Data Log Mode Triggers', 'DataLogModeTrigView', '', 'DataLogModeTrigController', 0);
 
--- Sequence of events (017 SOEConfigView, the plug-in's SOEConfigController over 017 BaseSOEConfigController): the
+-- Sequence of events (BaslerIXSATROScreenLibrary SOEConfigView, the plug-in's SOEConfigController over BaslerIXSATROScreenLibrary BaseSOEConfigController): the
 -- points it may record under their headers (SOEFilterList, names of AllBinaryPoints), checked by the bits of the
 -- record mask (bit n = binary point n, the most significant bit of each byte first).
 CREATE TABLE SOEFilterList (ID INTEGER NOT NULL PRIMARY KEY, ParentID INTEGER NOT NULL DEFAULT 0, Name TEXT NOT NULL,
@@ -1145,7 +1145,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PSSOutput.LimitUpper', 
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('3.171', 'PSS Output Limiter', 'PSSOutputView', '', 'PSSOutputController', 0);
 
--- Sync check (25) (generated _25View, the plug-in's _25Controller; 017's over I25App._25EnableList is not used):
+-- Sync check (25) (generated _25View, the plug-in's _25Controller; BaslerIXSATROScreenLibrary's over I25App._25EnableList is not used):
 -- Mode Disabled disables the other settings of its group (AppController.ModeChanged).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('SlipFreq', 'SlipFreq', 'Single', '0.01', '0.5', '0.01', 'Hertz', 'Hertz'),
@@ -1227,7 +1227,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('4', 'PSS', 'MeterPSS', 'MeterPSSController'),
     ('5', 'Synchronizer', 'MeterSync', 'MeterSyncController');
 
--- Data log metering (017 MeterDataLogView, the plug-in's MeterDataLogController): the summary report read from the
+-- Data log metering (BaslerIXSATROScreenLibrary MeterDataLogView, the plug-in's MeterDataLogController): the summary report read from the
 -- device (401800005, a blank line between the summary and the record table), the record chosen (401800000), the
 -- commands (reset, trigger, stop, new-log counter, COMTRADE format) and the chosen record's files (COMTRADE .cfg/.dat,
 -- ASCII log); opening it writes the user-interface language to the device (600191303).
@@ -1578,7 +1578,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('10', 'Energy', 'MeterEnergy', 'MeterEnergyController');
 
--- Clock (017 ClockView, the plug-in's ClockController): no NTP, time update priority, IRIG or IP address; the UTC
+-- Clock (BaslerIXSATROScreenLibrary ClockView, the plug-in's ClockController): no NTP, time update priority, IRIG or IP address; the UTC
 -- offset as hours and minutes, the time and date display formats, the DST rule (Disabled, Floating, Fixed) with
 -- its start, end and bias, and the time reference.
 INSERT INTO Types (Name, EnumValue) VALUES ('INT16', 3);
@@ -1705,7 +1705,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 -- Tracking and the per-unit summary (generated MeterTracking and MeterSummaryPU, the plug-in's MeterTrackingController
 -- and MeterSummaryPUController): On/Off of external and internal tracking and null balance (and the stabilizer),
 -- each from its binary point, as on the summary; and the network load share meter (generated MeterNLS, the plug-in's
--- MeterNLSController over 010 BaseMeterController: shown whatever the power mode).
+-- MeterNLSController over BaslerIXSATROMainLibrary BaseMeterController: shown whatever the power mode).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('MeterCount', 'MeterCount', 'UINT16', '', '', '', 'None', 'None');
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, PrintSetting) VALUES
@@ -1728,7 +1728,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterNLS', 'NLS.NLSStatusNumGen', 'MeterValue', 1, 'Generators Online', -1, 'M');
 
 -- Contact inputs and outputs, configurable elements and configurable protection metering (generated MeterInputs,
--- MeterOutputs, MeterConfigElements, MeterConfigProtection; the plug-in's controllers over 017's): LED containers
+-- MeterOutputs, MeterConfigElements, MeterConfigProtection; the plug-in's controllers over BaslerIXSATROScreenLibrary's): LED containers
 -- on the live bit field (AllBitsBitmap), each LED given its binary point by its controller (inputs, outputs,
 -- CONFIGELEMENTn_OUTPUT/_ALARM, each protection element's threshold n trip two points after threshold n - 1's, on
 -- the element's own eight points from 64) and its label: inputs, outputs and protection elements read live
@@ -1782,7 +1782,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     UNION ALL SELECT 'MeterConfigProtection', 'Element' || i || '.Element' || i || 'Threshold' || t, 'LED', 10 * i + t, 'Threshold ' || t
         FROM n, (SELECT 1 AS t UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4);
 
--- Sequence of events report (017 ReportView, the plug-in's ReportController, suffix SOE): the event log read from
+-- Sequence of events report (BaslerIXSATROScreenLibrary ReportView, the plug-in's ReportController, suffix SOE): the event log read from
 -- the device's report file (a row per event: time, binary point, state; the point shown by its description),
 -- cleared with its reset command; opening it writes the user-interface language to the device (600191303). The same
 -- screen with suffix LS shows the network load share status report (read only, unsorted).
@@ -1852,7 +1852,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('3.20', 'Startup', 'StartupView', '', 'StartupController', 0);
 
--- Real-time monitor (017 AnalysisView and AnalysisViewController on the Domain's IRTM, from the metering explorer), as
+-- Real-time monitor (BaslerIXSATROScreenLibrary AnalysisView and AnalysisViewController on the Domain's IRTM, from the metering explorer), as
 -- the DECS-250's: its time-per-division list (uiTimePerDivValue); four graphs, graph n plotting the parameter its
 -- uiParameter(n-1) selects (ParameterSelection1-4, Domain.GetRTMParamSettingValue; RTMParameterList, the ID the device
 -- streams), power factor (17) on the folded axis on its fixed Y range (the others auto-scale); the samples read from

@@ -12,25 +12,25 @@ CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeNa
     ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
     IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
 
--- 010 GridSettingsCollection (Domain.InitializeAlarmRules): the alarm list, one row a binary point (NodeAddress
+-- BaslerIXSATROMainLibrary GridSettingsCollection (Domain.InitializeAlarmRules): the alarm list, one row a binary point (NodeAddress
 -- dotted, parents first; Description empty takes the binary point's name).
 CREATE TABLE AlarmSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NOT NULL, BinaryPoint INTEGER NOT NULL DEFAULT 0,
     DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
     CCField TEXT NOT NULL DEFAULT '0+');
 
--- 007 BinaryPointCollection: the device's binary points (logic, alarms, metering LEDs; AppCommonBinaryPoints).
+-- BaslerIXSATRODataLibrary BinaryPointCollection: the device's binary points (logic, alarms, metering LEDs; AppCommonBinaryPoints).
 CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NULL, Description TEXT NOT NULL,
     DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
     IMApplicationField TEXT NOT NULL DEFAULT '');
 
--- 024 LogicIOData / DeviceBPIData / DeviceLogicVariables: the logic designer's inputs and outputs (none listed here).
+-- BaslerIXSATROLogicLibrary2 LogicIOData / DeviceBPIData / DeviceLogicVariables: the logic designer's inputs and outputs (none listed here).
 CREATE TABLE LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
     PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
     GoObjectName TEXT NOT NULL DEFAULT 'NA', HasGoPort TEXT NOT NULL DEFAULT 'False', BinaryPointIndex INTEGER NOT NULL DEFAULT -1,
     IsLogicVariable TEXT NOT NULL DEFAULT 'False', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '');
 
--- The rest of the logic designer's tables (024 DeviceData readers, with the columns they order by), empty: no logic
+-- The rest of the logic designer's tables (BaslerIXSATROLogicLibrary2 DeviceData readers, with the columns they order by), empty: no logic
 -- elements are listed here.
 CREATE TABLE LogicHardwareOutputs (OutputName TEXT NOT NULL, OutputType TEXT NOT NULL DEFAULT '', OutputContacts TEXT NOT NULL DEFAULT '');
 CREATE TABLE LogicComponents (ID INTEGER NOT NULL DEFAULT 0, Component TEXT NOT NULL, ClassName TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
@@ -48,7 +48,7 @@ CREATE TABLE LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName TEXT NOT NULL D
 INSERT INTO Types (Name, EnumValue) VALUES ('Byte', 0), ('UINT16', 2), ('UINT32', 4), ('Single', 6), ('String', 8),
     ('FileStream', 9), ('IPAddress', 11);
 
--- Units by the name ElementAttributes.Unit gives (010 ScreenObjectCollection looks them up by Name); every numeric
+-- Units by the name ElementAttributes.Unit gives (BaslerIXSATROMainLibrary ScreenObjectCollection looks them up by Name); every numeric
 -- attribute names one, the unitless ones 'NoUnit'.
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('V', 'V', 'V'), ('A', 'A', 'A'), ('Hz', 'Hz', 'Hz'),
     ('kVA', 'kVA', 'kVA'), ('kW', 'kW', 'kW'), ('kvar', 'kvar', 'kvar'), ('%', '%', '%'),
@@ -269,7 +269,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     -- Security passwords (AppSecurity)
     ('OEMPassword', 4, 'OEMPassword', '600070001', 'Password', 'OEM Password', 6, 6, '', 0),
     ('EngineerPassword', 4, 'EngineerPassword', '600070004', 'Password', 'Engineer Password', 7, 7, '', 0),
-    -- Command keys (010 CommonKeys; no setting of the file)
+    -- Command keys (BaslerIXSATROMainLibrary CommonKeys; no setting of the file)
     ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
     ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
     ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
@@ -342,7 +342,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '8')
     ('SystemConfig.SystemUnits', '0'), ('SystemConfig.NOM_FREQ', '60'),
     ('GenMetering.Vab', '0'), ('GenMetering.Ia', '0'), ('GenMetering.Frequency', '0'),
     ('GenMetering.VabPU', '0'), ('GenMetering.IaPU', '0'), ('GenMetering.FrequencyPU', '0');
--- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- The live collection: the device info the settings report's header reads while connected (BaslerIXSATROMainLibrary Report.AddHeaderData),
 -- kept from the device by the live custom read.
 UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+'
     WHERE SettingName IN ('AppVersionInfo', 'BootVersionInfo', 'AppBuildInfo', 'SerialNum', 'AppPartNum');
@@ -361,8 +361,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('MeterGeneratorP:GenIaPU', 2, 'GenMetering.IaPU', '300000103', 'MeterPU', 'Ia', 1, 0, 1),
     ('MeterGeneratorP:GenFrequencyPU', 2, 'GenMetering.FrequencyPU', '300000110', 'MeterPU', 'Frequency', 1, 0, 1);
 
--- The default logic picture: the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated
--- as 027 ZipTools.CompressByteArray stores it: <LogicGraph Device="DECS-250 Logic" Version="VER=03" />
+-- The default logic picture: the plainest diagram the logic readers load (BaslerIXSATROLogicLibrary2 XMLLogicFileRoutines.Load), zlib-deflated
+-- as BaslerUtilities ZipTools.CompressByteArray stores it: <LogicGraph Device="DECS-250 Logic" Version="VER=03" />
 -- Its logic version is the one AppVersionRules.GetCompatibleLogicCCValue gives the newest CC (8 -> 5), and its application
 -- option the default style's (Domain.ApplicationOption: characters 5-8), else the designer loads it as changed.
 INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, PLCCodeApplicationOption, LogicPicFile) VALUES (0, '', 5, '250-',
@@ -459,7 +459,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewNam
 -- field '-1' includes no CC, so the explorer leaves it out (TreeItemEnabled) and lists the panel under '2' only.
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES
     ('00.09.00', 'Control Panel', 'ControlView', 'ControlViewController', '-1');
--- Its command buttons (010 BaseController.SendButton): each writes its list value (SelectedListMapping) to its command
+-- Its command buttons (BaslerIXSATROMainLibrary BaseController.SendButton): each writes its list value (SelectedListMapping) to its command
 -- key (free numbers, those the DECS-150's AppCommonKeys names where it names one), the device then showing it in the binary points the lights read: start/stop, AVR/manual, off/var/PF,
 -- preposition 1-3, raise/lower of the active setpoint, virtual switches 1-6 open/close; the setpoints it shows as the
 -- device meters them.
@@ -596,7 +596,7 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
     (91, 'VIRTUALSWITCH_VIRTUALSWITCH5', 'Virtualswitch Virtualswitch5', 'VIRTUALSWITCH'),
     (92, 'VIRTUALSWITCH_VIRTUALSWITCH6', 'Virtualswitch Virtualswitch6', 'VIRTUALSWITCH');
 
--- The alarm grid (Domain.InitializeAlarmRules, 010 GridSettingsRules): one row an alarm binary point, its Report
+-- The alarm grid (Domain.InitializeAlarmRules, BaslerIXSATROMainLibrary GridSettingsRules): one row an alarm binary point, its Report
 -- state kept in the setting DynamicAlarms.<Name>; the grid's keys move the states in bulk (BPI list written to
 -- the queue key, states read back from the queue state key).
 INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
@@ -636,7 +636,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('DeviceInfoView', 'Modules.CemAppVersion', 'ReadOnlyTextBox', 12, 'CEM Application Version', -1, 'M'),
     ('DeviceInfoView', 'Modules.CemBootVersion', 'ReadOnlyTextBox', 13, 'CEM Boot Version', -1, 'M');
 
--- The device's logic (PLC code text) and its picture, file keys (010 BEProtocol.AccessLogicItem; looked up by name, so
+-- The device's logic (PLC code text) and its picture, file keys (BaslerIXSATROMainLibrary BEProtocol.AccessLogicItem; looked up by name, so
 -- free numbers clear of AppCommonKeys.AEMOutputParameters); a new device's
 -- picture key holds "DEFAULT" (hex, as file keys are): the picture of DefaultLogicData.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
@@ -938,8 +938,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('LoadShare.WashoutFilterGain', 2, 'LoadShare.WashoutFilterGain', '300050004', 'Gain', 'Load Share Washout Filter Gain', 1, 6, 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('LoadShare.WashoutFilterTimeConst', '0'), ('LoadShare.WashoutFilterGain', '0');
 
--- Programmable logic: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic designer), its
--- pages, the compiler's limits (024 LogicConstraints), its gates, and a physical input and output to wire.
+-- Programmable logic: BaslerIXSATROScreenLibrary's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (BaslerIXSATROLogicLibrary2 logic designer), its
+-- pages, the compiler's limits (BaslerIXSATROLogicLibrary2 LogicConstraints), its gates, and a physical input and output to wire.
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('5', 'Programmable Logic', -1, 'LogicView2', 'LogicController2');
 INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
@@ -1056,7 +1056,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Prot81.PrimaryMode', '0
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('4.3', 'Frequency (81)', -1, '_81View', '_81Controller');
 
--- Style number screen (017 StyleNumber view, the plug-in's StyleNumberController): the style chart's parts, their
+-- Style number screen (BaslerIXSATROScreenLibrary StyleNumber view, the plug-in's StyleNumberController): the style chart's parts, their
 -- options the ListMapping lists named in SettingAndListMapping (Abbreviation = the option's characters); an option's
 -- StyleIndex is its place, from 1, in the number's third field, where StyleNumberController writes a choice.
 CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
@@ -1414,7 +1414,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DataLogSettings.logEnab
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('1.3', 'Data Log', -1, 'DataLogConfigView', 'DataLogConfigController');
 
--- Real-time monitor (017 AnalysisView and AnalysisViewController on the Domain's IRTM, from the metering explorer):
+-- Real-time monitor (BaslerIXSATROScreenLibrary AnalysisView and AnalysisViewController on the Domain's IRTM, from the metering explorer):
 -- its time-per-division list (uiTimePerDivValue); six graphs, each plotting the parameter its uiParameterN selects (RTMParameterList, the ID the device streams);
 -- power factor (17) is plotted on the folded axis (Domain.SpecialPointsProcessing / GetSpecialScaleLabel), on its fixed
 -- Y range; a parameter without a row here auto-scales (AnalysisViewController.GraphParameterChangeHandler: a row's
@@ -1459,7 +1459,7 @@ INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES ('RTMTi
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RealTimeMonitor.ParameterSelection0', '1'), ('RealTimeMonitor.ParameterSelection1', '4'), ('RealTimeMonitor.ParameterSelection2', '7'), ('RealTimeMonitor.ParameterSelection3', '8'), ('RealTimeMonitor.ParameterSelection4', '10'), ('RealTimeMonitor.ParameterSelection5', '17'), ('RealTimeMonitor.TimeDiv', '1');
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('4', 'Real Time Monitor', -1, 'AnalysisView', 'AnalysisViewController');
--- Its Step Response (017 StepResponseView, StepResponseController): a page a regulation mode steps the device's
+-- Its Step Response (BaslerIXSATROScreenLibrary StepResponseView, StepResponseController): a page a regulation mode steps the device's
 -- setpoint (ranges from Domain.UpdateSetpointRange) to its raise or lower value, the setpoint plus or minus a percent
 -- of the rating (kept in the file), or (var, PF) to one of two step points; the PF bands from the PF limits; Trigger
 -- Data Log first starts a data log record (uiStartLogging). Meters: the generator's average voltage, var and PF and the
@@ -1509,7 +1509,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('StepResponse.AVRRaisePe
     ('StepResponse.PFPoint1', '1'), ('StepResponse.PFPoint2', '-1');
 INSERT INTO DefaultRTSettings (SettingName, Data) SELECT SettingName, '0' FROM ObjectDefinitions WHERE ObjectID LIKE 'StepResponseVie:uiMeter%' AND ObjectID NOT LIKE '%PFPU'
     UNION ALL SELECT SettingName, Data FROM DefaultSettings WHERE SettingName IN ('AVR.Setpoint', 'FCR.Setpoint', 'FVR.Setpoint', 'VAR.Setpoint', 'PF.Setpoint');
--- Its Frequency Response (017 FrequencyResponseView, FrequencyResponseController): the test's mode and the frequencies
+-- Its Frequency Response (BaslerIXSATROScreenLibrary FrequencyResponseView, FrequencyResponseController): the test's mode and the frequencies
 -- it tests (kept in the file; the auto test steps down from the highest to the lowest), and where the device injects
 -- the test signal and the transfer function's signals (the quantities the monitor plots), the test signal's magnitude
 -- (per unit, shown in volts in primary display) and the manual test's delay, written to the device as typed.
@@ -1553,7 +1553,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SystemTest.SysTestEnable', '0'), ('SystemTest.TestMode', '0'),
     ('FreqResponse.TestFrequency', '1'), ('FreqResponse.FreqRespCalMagAndPhaseReady', '0'), ('FreqResponse.ResultMag', '0'),
     ('FreqResponse.ResultPhase', '0'), ('FreqResponse.ResultFreq', '0');
--- Its Time Response (017 TimeResponseView, TimeResponseController): where the test signal goes in, the signal (none,
+-- Its Time Response (BaslerIXSATROScreenLibrary TimeResponseView, TimeResponseController): where the test signal goes in, the signal (none,
 -- step, sine, swept sine), its magnitude (per unit, shown in percent), frequency, offset (V), duration, the sweep, and
 -- the delay before it; the device applies it until the test ends. uiTriggerStepEnabled 2 first starts a data log record.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
@@ -1589,7 +1589,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('TimeResponse.InputAVRSu
     ('TimeResponse.SweepType', '0'), ('TimeResponse.SweepStartFreq', '1'), ('TimeResponse.SweepStopFreq', '10'),
     ('TimeResponse.SweepFreqStep', '0.5'), ('TimeResponse.TestTimeDelay', '2'), ('TimeResponse.TriggerStepEnabled', '0');
 
--- Sequence of events (017 SOEConfigView, the plug-in's SOEConfigController over 017 BaseSOEConfigController): the
+-- Sequence of events (BaslerIXSATROScreenLibrary SOEConfigView, the plug-in's SOEConfigController over BaslerIXSATROScreenLibrary BaseSOEConfigController): the
 -- points it may record, headers and their binary points (SOEFilterList), checked by the bits of the record mask
 -- (one bit a binary point index, the most significant bit first).
 CREATE TABLE SOEFilterList (ID INTEGER NOT NULL PRIMARY KEY, ParentID INTEGER NOT NULL DEFAULT 0, Name TEXT NOT NULL,
@@ -1762,7 +1762,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('Profibus.Address', '1'), ('Profibus.ByteOrder', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('1.6', 'PROFIBUS', -1, 'ProfibusView', 'ProfibusController');
--- The alarm grid (017 GridSettingsView): one row per alarm of AlarmSettings, its report state per column.
+-- The alarm grid (BaslerIXSATROScreenLibrary GridSettingsView): one row per alarm of AlarmSettings, its report state per column.
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('1.7', 'Alarm Configuration', -1, 'GridSettingsView', 'AlarmListSettingsController');
 -- Its cells name an alarm's report state (GridSettingsRules.GetComboNames: the state key's list).
@@ -1784,7 +1784,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('PSS.Enable', '0');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewName, ControllerName) VALUES
     ('3.15', 'PSS Control', -1, 'PSSControlView', 'PSSControlController');
 
--- Auto-tune (017 AutoTuneController through the plug-in's AppAutoTuneController, opened from AVR Gains): the
+-- Auto-tune (BaslerIXSATROScreenLibrary AutoTuneController through the plug-in's AppAutoTuneController, opened from AVR Gains): the
 -- device's self-tune mode, its Vt and Vr sample streams (hex text, IEEE 754 big-endian singles), the loop gain
 -- estimate, where the step starts counted back from the end, the step's voltage reference, the rising time and
 -- the PID design method the gains are worked out with, the field type (IRegulation.FieldSelection) and power input
@@ -2307,7 +2307,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterEnergyEditor', 'Energy', 'GroupBox', 0, 'Energy', -1, 'M'),
     ('MeterEnergyEditor', 'Energy.EnergyKWH', 'NumericTextBox', 1, 'kWh', -1, 'M');
 
--- Data log metering (017 MeterDataLogView, MeterDataLogController): the device's summary report, record choice,
+-- Data log metering (BaslerIXSATROScreenLibrary MeterDataLogView, MeterDataLogController): the device's summary report, record choice,
 -- commands and record files (keys 4018000nn the controller names).
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('RecordNumber', 'RecordNumber', 'UINT16', '0', '65535', '1', 'NoUnit', 'NoUnit');
@@ -2373,7 +2373,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
         CAST(SettingKey AS INTEGER) - 710003000, substr(Description, 15), -1, 'M'
     FROM ObjectDefinitions WHERE ObjectID LIKE 'DataLogLogicTri:%';
 
--- Clock (017 ClockView, ClockController): NTP and IRIG-B ranked for time updates (ClockNtpPriority,
+-- Clock (BaslerIXSATROScreenLibrary ClockView, ClockController): NTP and IRIG-B ranked for time updates (ClockNtpPriority,
 -- ClockIrigBPriority), the IRIG standard, the time and date formats, UTC offset and DST rule.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('UtcHour', 'UtcHour', 'Single', '-12', '14', '1', 'NoUnit', 'NoUnit'),
@@ -2424,7 +2424,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, TreeNodeNameID, ViewNam
     ('1.16', 'Front Panel', -1, 'FrontPanelView', '', 'FrontPanelSettingsController');
 
 -- Expansion module meters (generated MeterAnalogInputs, MeterRTDInputs, MeterAnalogOutputs, MeterRemoteInputs,
--- MeterRemoteOutputs; their controllers over 017's): per AEM input its value and a status container of the
+-- MeterRemoteOutputs; their controllers over BaslerIXSATROScreenLibrary's): per AEM input its value and a status container of the
 -- out-of-range light and the four threshold lights of its protection (threshold n two points after n - 1, each
 -- protection on eight points of its own from 256 of the 512-point field), named by their points (**ALLBINARYPOINTS**)
 -- and labelled by the input's label setting (AppCommonKeys.AEMInputLabels, AEMRTDLabels); per AEM output its value,

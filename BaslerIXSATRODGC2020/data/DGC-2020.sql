@@ -1,6 +1,6 @@
 -- Device database of the DGC-2020 plug-in (ProgramData.DATABASE_FILENAME = DGC-2020.dat).
 -- The build runs this text through sqlite3 into bin/Data/DGC-2020.dat (Directory.Build.targets), which the
--- plug-in reads through the SQL CE stand-in. Pattern, table by table: the 031 plug-in's data/LoadShareModule.sql.
+-- plug-in reads through the SQL CE stand-in. Pattern, table by table: the BaslerIXSATROLoadShareModule plug-in's data/LoadShareModule.sql.
 -- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
 
 -- The shared tables are in BaslerIXSATROMainLibrary/data/DeviceTables.sql; this file adds the
@@ -11,7 +11,7 @@ CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeNa
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
     ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
     IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
--- 017 BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
+-- BaslerIXSATROScreenLibrary BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
 -- the ListMapping list of its options (Abbreviation = the option's character).
 CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
     OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
@@ -169,7 +169,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('aemInfo.AppPartNum', 2, 'aemInfo.AppPartNum', '13369371', 'Text', 'AEM AppPartNum', 1, 0, '', 0),
     ('aemInfo.ModelNum', 2, 'aemInfo.ModelNum', '13369374', 'Text', 'AEM ModelNum', 1, 0, '', 0),
     ('RMConnected', 5, 'RMConnected', '983084', 'Bitmap', 'Remote Module Communication', 1, 0, '', 0),
-    -- Language module keys of a firmware upload (010 FirmwareManagerKeys, CC above 1: Domain.UseLanguageInfo)
+    -- Language module keys of a firmware upload (BaslerIXSATROMainLibrary FirmwareManagerKeys, CC above 1: Domain.UseLanguageInfo)
     ('ActiveGraphicsModule', 0, 'ActiveGraphicsModule', '13369355', 'List', 'Active Graphics Module', 1, 6, '', 0),
     ('Language1', 0, 'Language1', '13369356', 'List', 'Language 1', 1, 6, '', 0),
     ('DefaultGraphicsModuleLoad', 0, 'DefaultGraphicsModuleLoad', '13369357', 'Command', 'Default Graphics Module Load', 0, 6, '', 0),
@@ -242,7 +242,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     -- Logic (PLC code and picture as file keys)
     ('LogicSettings', 0, 'LogicSettings', '34603009', 'File', 'Logic', 1, 6, '', 0),
     ('LogicSettingsPic', 0, 'LogicSettingsPic', '34603010', 'File', 'Logic Picture', 1, 6, '', 0),
-    -- Command keys (010 CommonKeys; no setting of the file)
+    -- Command keys (BaslerIXSATROMainLibrary CommonKeys; no setting of the file)
     ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
     ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
     ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
@@ -273,7 +273,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     -- The device's logic picture until one is uploaded: the text DEFAULT (as the device stand-in's file key holds it).
     ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54');
 
--- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- The live collection: the device info the settings report's header reads while connected (BaslerIXSATROMainLibrary Report.AddHeaderData),
 -- kept from the device by the live custom read.
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('AppVersionInfo', '', 1, '0+'),
     ('BootVersionInfo', '', 1, '0+'), ('AppBuildInfo', '', 1, '0+'), ('SerialNum', '', 1, '0+'), ('AppPartNum', '', 1, '0+'),
@@ -305,7 +305,7 @@ INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (7, 'OTHER RESTRICTED USER ONLINE', 'Another user with restricted access is online.');
 
 -- ===================================================================================================
--- Generated screens (009 AutoGen): each view, its controls (the names its controller uses), their settings and defaults
+-- Generated screens (BaslerIXSATROAutoGenLibrary): each view, its controls (the names its controller uses), their settings and defaults
 -- ===================================================================================================
 -- DeviceInfoView (DeviceInfoController)
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('DeviceInfoView', '', 1, 1, 0);
@@ -905,7 +905,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('modbusMetering4Group.genExerciserSessionDurationData', '0'),
     ('modbusMetering4Group.genExerciserSessionElapsedSecondsData', '0'), ('modbusMetering4Group.genExerciserSecondsToNextStartData', '0');
 
--- Dial-out modem (017 ModemSettingsView and BaseModemSettingsController; the dial-out conditions are four 32-bit masks,
+-- Dial-out modem (BaslerIXSATROScreenLibrary ModemSettingsView and BaseModemSettingsController; the dial-out conditions are four 32-bit masks,
 -- each bit named by its list: EnumValue = bit number; keys as AppCommonKeys.ModemDialoutConditions)
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('ModemSettingsVi:uiRingsToAnswer', 2, 'modemGroup.ringsToAnswer', '589839', 'Rings', 'Rings to Answer', 1, 6, '', 1),
@@ -939,7 +939,7 @@ INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) 
     ('DialoutConditions4', 0, '', '0', 'LSM Communication Fail'), ('DialoutConditions4', 1, '', '1', 'CEM Communication Fail');
 
 -- ===================================================================================================
--- Settings explorer: a node for each screen (the plug-in's views and controllers, 017's, or generated)
+-- Settings explorer: a node for each screen (the plug-in's views and controllers, BaslerIXSATROScreenLibrary's, or generated)
 -- ===================================================================================================
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1', 'General Settings', '', '', ''),
@@ -987,12 +987,12 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('9', 'Timer Exercise', 'TimerExerciseView', 'TimerExerciseController');
 
 -- ===================================================================================================
--- Programmable logic: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic designer)
+-- Programmable logic: BaslerIXSATROScreenLibrary's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (BaslerIXSATROLogicLibrary2 logic designer)
 -- ===================================================================================================
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('8', 'Programmable Logic', 'LogicView2', '', 'LogicController2');
 
--- The logic designer's tables (024 DeviceData readers; columns as they read them).
+-- The logic designer's tables (BaslerIXSATROLogicLibrary2 DeviceData readers; columns as they read them).
 CREATE TABLE IF NOT EXISTS LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
     PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
@@ -1214,7 +1214,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('3.8', 'Bus Status Detection', 'BusStatusDetectionView', '', 'BusStatusDetectionSettingsController');
 
 -- ===================================================================================================
--- Sender curves (017 SenderCurveView; CoolantTempCurveController): eleven points, X and Y keys interleaved
+-- Sender curves (BaslerIXSATROScreenLibrary SenderCurveView; CoolantTempCurveController): eleven points, X and Y keys interleaved
 -- (AppCommonKeys.CoolantTempSendersDegrees/Ohms); the first point's screen object gives the lowest temperature.
 -- ===================================================================================================
 CREATE TABLE IF NOT EXISTS DefaultSenderCurves (CurveType TEXT NOT NULL, CurveName TEXT NOT NULL, XValues TEXT NOT NULL,
@@ -1236,11 +1236,11 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('7.2', 'Coolant Temperature Sender', 'SenderCurveView', '', 'CoolantTempCurveController');
 
 -- ===================================================================================================
--- Rated data (RatedDataController, a 010 BaseRelationController): the generator's ratings, its CT and frequency
+-- Rated data (RatedDataController, a BaslerIXSATROMainLibrary BaseRelationController): the generator's ratings, its CT and frequency
 -- style (the style-number settings, answered through ObjectCompatibility, whose object IDs end in ';' and their CC
 -- field) and the values worked out from them.
 -- ===================================================================================================
--- 010 BaseRelationController: settings another control's value sets (columns in the reader's order; none listed).
+-- BaslerIXSATROMainLibrary BaseRelationController: settings another control's value sets (columns in the reader's order; none listed).
 CREATE TABLE IF NOT EXISTS ControlRelations (ControlRelationName TEXT NOT NULL PRIMARY KEY, ControlDependencies TEXT NOT NULL DEFAULT '');
 CREATE TABLE IF NOT EXISTS ControlSettingRelations (ControlSettingRelationID INTEGER NOT NULL PRIMARY KEY, ControlRelationName TEXT NOT NULL,
     AffectedSetting TEXT NOT NULL DEFAULT '', SettingDependency TEXT NOT NULL DEFAULT '', SettingDependencyValues TEXT NOT NULL DEFAULT '');
@@ -1292,7 +1292,7 @@ INSERT INTO DefaultSettings (SettingName, Data)
     UNION ALL SELECT 'logicTimerGroup.timer' || i || '_Seconds', '0' FROM n;
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.92', 'Logic Timers', 'LogicTimersView', '', 'LogicTimersController');
--- Clock setup (017 ClockView; the plug-in's ClockController picks its parts: one UTC offset, no NTP).
+-- Clock setup (BaslerIXSATROScreenLibrary ClockView; the plug-in's ClockController picks its parts: one UTC offset, no NTP).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1.93', 'Clock Setup', 'ClockView', '', 'ClockController');
 
@@ -1393,7 +1393,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     SELECT '2.9.' || i, 'Configurable Element ' || i, 'ConfigProtectionView', CAST(i AS TEXT), 'ConfigProtectionController' FROM n;
 
 -- ===================================================================================================
--- Oil pressure and fuel level sender curves (017 SenderCurveView; OilPressureController, PercentFuelController):
+-- Oil pressure and fuel level sender curves (BaslerIXSATROScreenLibrary SenderCurveView; OilPressureController, PercentFuelController):
 -- eleven points each, X and Y keys interleaved (AppCommonKeys.OilPressureSendersPSI/Ohms, PercentFuelSendersPercent/Ohms).
 -- ===================================================================================================
 INSERT INTO DefaultSenderCurves (CurveType, CurveName, XValues, YValues, IsSlopePositive) VALUES
@@ -1567,12 +1567,12 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- tree = the metering tree); its CC field '-1' includes no CC, so the metering explorer does not list it (TreeItemEnabled;
 -- its Control node is '8').
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES ('00.17', 'Control', 'ControlView', 'ControlViewController', '-1');
--- Each breaker group (a 022 BaslerLedAndLabelContainer) reads its status bits from a live binary value (hex text; the
+-- Each breaker group (a BaslerIXSATROCustomControls BaslerLedAndLabelContainer) reads its status bits from a live binary value (hex text; the
 -- generator breaker's LED is bit 8, the mains breaker's bit 7); ControlViewController keeps an unconfigured breaker's
 -- light in its disabled state.
 INSERT INTO Types (Name, EnumValue) VALUES ('ByteArray', 10);
 INSERT INTO ElementAttributes ("Group", Name, DataType) VALUES ('BreakerStatus', 'BreakerStatus', 'ByteArray');
--- The control view's lights (each its own live on/off value, which the device meters) and command buttons (010
+-- The control view's lights (each its own live on/off value, which the device meters) and command buttons (BaslerIXSATROMainLibrary
 -- BaseController SendButton writes the button's key; the device acts on it and its lights follow).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('ControlView____:uiGenBrkrGroup', 5, 'controlGroup.genBreakerStatus', '786718', 'BreakerStatus', 'Generator Breaker Status', 1, 0, '', 0),
@@ -1613,7 +1613,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genStatus', '');
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genBreakerStatus', '0000'),
     ('controlGroup.mainsBreakerStatus', '0000');
--- Device security (017 SecurityViewGen1; SecurityController names the four password keys). Not in the settings
+-- Device security (BaslerIXSATROScreenLibrary SecurityViewGen1; SecurityController names the four password keys). Not in the settings
 -- report: the screen asks for a log-on and its passwords are not printed (PrintSetting 0).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, PrintScreen) VALUES
     ('1.94', 'Device Security Setup', 'SecurityViewGen1', '', 'SecurityController', 0);
@@ -2069,7 +2069,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('lsmMeterGroup.inputVolts', '0'), ('lsmMeterGroup.inputCurrent', '0');
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('20', 'LSM Inputs', 'MeterLsmInputs', 'MeterLsmInputsController');
 
--- CEM contact inputs metering (generated view MeterRemoteInputs, MeterRemoteInputsController over 017
+-- CEM contact inputs metering (generated view MeterRemoteInputs, MeterRemoteInputsController over BaslerIXSATROScreenLibrary
 -- BaseMeterRemoteInputsController): the CEM's ten inputs are numbered after the sixteen local ones (inputs 17-26), one
 -- LED each in the status, alarm and pre-alarm words (LED containers, CEM input n bit n-1), under the CEM's labels read live (ICEM.RemoteInputLabels).
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterRemoteInputs', '', 1, 1, 0);
@@ -2091,7 +2091,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRa
     SELECT SettingName, Data, 1, '0+' FROM DefaultSettings WHERE SettingName LIKE 'cemLabelGroup.inputLabel%';
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('22', 'CEM Inputs', 'MeterRemoteInputs', 'MeterRemoteInputsController');
 
--- CEM contact outputs metering (generated view MeterRemoteOutputs, MeterRemoteOutputsController over 017
+-- CEM contact outputs metering (generated view MeterRemoteOutputs, MeterRemoteOutputsController over BaslerIXSATROScreenLibrary
 -- BaseMeterRemoteOutputsController): the CEM's 24 outputs are numbered after the twelve local ones (outputs 13-36), one
 -- LED each in the CEM output word (CEM output n bit n-1) under the CEM's labels read live (ICEM.RemoteOutputLabels);
 -- all are greyed with the CEM off, outputs 31-36 with the 18-output CEM (cem1OutputsData 0).
@@ -2112,7 +2112,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRa
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('23', 'CEM Outputs', 'MeterRemoteOutputs', 'MeterRemoteOutputsController');
 
 -- ===================================================================================================
--- Configurable elements metering (generated view MeterConfigElements, MeterConfigElementsController over 017
+-- Configurable elements metering (generated view MeterConfigElements, MeterConfigElementsController over BaslerIXSATROScreenLibrary
 -- BaseMeterConfigElementsController): one LED per element in each of the status, alarm and pre-alarm words (LED
 -- containers, element n bit n-1) under the element's label read live (IConfigElement.ConfigurableElementLabels);
 -- the alarm and pre-alarm LEDs light red.
@@ -2137,7 +2137,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRa
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('24', 'Configurable Elements', 'MeterConfigElements', 'MeterConfigElementsController');
 
 -- ===================================================================================================
--- AEM analog outputs metering (generated view MeterAnalogOutputs, MeterAnalogOutputsController over 017
+-- AEM analog outputs metering (generated view MeterAnalogOutputs, MeterAnalogOutputsController over BaslerIXSATROScreenLibrary
 -- BaseMeterAnalogOutputsController): per output its value, raw value and an out-of-range word (status, pre-alarm,
 -- alarm: bits 0-2), all named by the parameter the output puts out (AppCommonKeys.AEMOutputParameters, read live);
 -- all greyed with the AEM off.
@@ -2169,7 +2169,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRa
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('25', 'AEM Analog Outputs', 'MeterAnalogOutputs', 'MeterAnalogOutputsController');
 
 -- ===================================================================================================
--- AEM thermocouple inputs metering (generated view MeterThermoInputs, MeterThermoInputsController over 017
+-- AEM thermocouple inputs metering (generated view MeterThermoInputs, MeterThermoInputsController over BaslerIXSATROScreenLibrary
 -- BaseMeterAnalogController): per input its value and a status, pre-alarm and alarm container of over and under LEDs
 -- (no out-of-range LED; input 1 from bit 21, input 2 from bit 26 of the AEM's words), named by the input's label
 -- read live (AppCommonKeys.AEMThermoLabels); all greyed with the AEM off.
@@ -2197,7 +2197,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 
 -- ===================================================================================================
 -- AEM RTD and analog inputs metering (generated views MeterRTDInputs, MeterAnalogInputs; MeterRTDInputsController,
--- MeterAnalogInputsController over 017 BaseMeterAnalogController): per input its value and a status, pre-alarm and
+-- MeterAnalogInputsController over BaslerIXSATROScreenLibrary BaseMeterAnalogController): per input its value and a status, pre-alarm and
 -- alarm container of out-of-range, over and under LEDs (five bits from the input's start bit, set by the controller),
 -- named by the input's label read live (AppCommonKeys.AEMRTDLabels, AEMInputLabels); all greyed with the AEM off.
 -- The RTD values are AppCommonKeys.AEMRTDMeterInputs.
@@ -2228,7 +2228,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('27', 'RTD Inputs', 'MeterRTDInputs', 'MeterRTDInputsController'), ('28', 'AEM Analog Inputs', 'MeterAnalogInputs', 'MeterAnalogInputsController');
 
 -- ===================================================================================================
--- Configurable protection metering (generated view MeterConfigProtection, MeterConfigProtectionController over 017
+-- Configurable protection metering (generated view MeterConfigProtection, MeterConfigProtectionController over BaslerIXSATROScreenLibrary
 -- BaseMeterConfigProtectionController): per element a status, pre-alarm and alarm container of over and under LEDs
 -- (four bits from the element's start bit, elements four bits apart), the element named by its label read live
 -- (AppCommonKeys.ConfigProtectionLabels).
@@ -2269,7 +2269,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('31', 'Draleria Engine Status', 'MeterDraleriaEngStatus', 'MeterDraleriaEngStatusController');
 
 -- ===================================================================================================
--- Reports (017 ReportView, ReportController by suffix): each report's read key is a file the device sends (CSV rows),
+-- Reports (BaslerIXSATROScreenLibrary ReportView, ReportController by suffix): each report's read key is a file the device sends (CSV rows),
 -- its reset keys commands. The DTC reports need the unit's DTC support (read live); the system table is read only
 -- with the LSM enabled and communicating, after its setup command (ST keeps the LSM columns 10 and 13, STF all).
 -- ===================================================================================================

@@ -1,6 +1,6 @@
 -- Device database of the DGC-2020ES plug-in (ProgramData.DATABASE_FILENAME = DGC-2020ES.dat).
 -- The build runs this text through sqlite3 into bin/Data/DGC-2020ES.dat (Directory.Build.targets), which the
--- plug-in reads through the SQL CE stand-in. Pattern, table by table: the 031 plug-in's data/LoadShareModule.sql.
+-- plug-in reads through the SQL CE stand-in. Pattern, table by table: the BaslerIXSATROLoadShareModule plug-in's data/LoadShareModule.sql.
 -- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
 
 -- The shared tables are in BaslerIXSATROMainLibrary/data/DeviceTables.sql; this file adds the
@@ -11,25 +11,25 @@ CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeNa
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
     ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
     IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
--- 017 BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
+-- BaslerIXSATROScreenLibrary BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
 -- the ListMapping list of its options (Abbreviation = the option's character).
 CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
     OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
     AlwaysDisabled bit NOT NULL DEFAULT 0, Editable bit NOT NULL DEFAULT 1, SettingAndListMapping TEXT NOT NULL);
 
--- 007 BinaryPointCollection: the device's binary points (logic, alarms, metering LEDs; AppCommonBinaryPoints).
+-- BaslerIXSATRODataLibrary BinaryPointCollection: the device's binary points (logic, alarms, metering LEDs; AppCommonBinaryPoints).
 CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NULL, Description TEXT NOT NULL,
     DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
     IMApplicationField TEXT NOT NULL DEFAULT '');
 
--- 024 LogicIOData / DeviceBPIData / DeviceLogicVariables: the logic designer's inputs and outputs.
+-- BaslerIXSATROLogicLibrary2 LogicIOData / DeviceBPIData / DeviceLogicVariables: the logic designer's inputs and outputs.
 CREATE TABLE LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
     PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
     GoObjectName TEXT NOT NULL DEFAULT 'NA', HasGoPort TEXT NOT NULL DEFAULT 'False', BinaryPointIndex INTEGER NOT NULL DEFAULT -1,
     IsLogicVariable TEXT NOT NULL DEFAULT 'False', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '');
 
--- The rest of the logic designer's tables (024 DeviceData readers, with the columns they order by), empty: no logic
+-- The rest of the logic designer's tables (BaslerIXSATROLogicLibrary2 DeviceData readers, with the columns they order by), empty: no logic
 -- elements are listed here.
 CREATE TABLE LogicHardwareOutputs (OutputName TEXT NOT NULL, OutputType TEXT NOT NULL DEFAULT '', OutputContacts TEXT NOT NULL DEFAULT '');
 CREATE TABLE LogicComponents (ID INTEGER NOT NULL DEFAULT 0, Component TEXT NOT NULL, ClassName TEXT NOT NULL DEFAULT '', LogicPLCCodeCCRange TEXT NOT NULL DEFAULT '0+');
@@ -217,7 +217,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     -- Logic (PLC code and picture as file keys)
     ('LogicSettings', 2, 'LogicSettings', '34603009', 'File', 'Logic', 1, 6, '', 0),
     ('LogicSettingsPic', 2, 'LogicSettingsPic', '34603010', 'File', 'Logic Picture', 1, 6, '', 0),
-    -- Command keys (010 CommonKeys; no setting of the file)
+    -- Command keys (BaslerIXSATROMainLibrary CommonKeys; no setting of the file)
     ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
     ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
     ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
@@ -255,7 +255,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('EngineerPassword', 'ENG'), ('OEMPassword', 'OEM'), ('SettingsPassword', 'SET'), ('OperatorPassword', 'OP'),
     ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54');
 
--- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- The live collection: the device info the settings report's header reads while connected (BaslerIXSATROMainLibrary Report.AddHeaderData),
 -- kept from the device by the live custom read.
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('AppVersionInfo', '', 1, '0+'),
     ('BootVersionInfo', '', 1, '0+'), ('AppBuildInfo', '', 1, '0+'), ('SerialNum', '', 1, '0+'), ('AppPartNum', '', 1, '0+'),
@@ -307,7 +307,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 -- and CEM (inputs 8-17 and outputs 5-28 are the CEM's).
 INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
     (0, 'Main Logic', 'Main Logic View', '0', 'True', 1), (1, 'Physical Output Logic', 'Physical Output Logic', '1', 'False', 2);
--- The compiler's limits (024 LogicConstraints).
+-- The compiler's limits (BaslerIXSATROLogicLibrary2 LogicConstraints).
 INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
     (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '8'),
     (4, 'LogicTimersAvailable', '10'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
@@ -407,7 +407,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('runStatsGroup.sessionKwh', '0');
 
 -- ===================================================================================================
--- Settings explorer: a node for each screen with a view (the plug-in's own, or 017's)
+-- Settings explorer: a node for each screen with a view (the plug-in's own, or BaslerIXSATROScreenLibrary's)
 -- ===================================================================================================
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1', 'General Settings', '', ''),
@@ -515,7 +515,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('2.5', 'Overvoltage (59)', '_59View', '_59Controller');
 
 -- ===================================================================================================
--- Rated data (RatedDataController, a 010 BaseRelationController): the generator's ratings, its transformers and
+-- Rated data (RatedDataController, a BaslerIXSATROMainLibrary BaseRelationController): the generator's ratings, its transformers and
 -- CT style (StyleNumber.CT, answered through ObjectCompatibility, whose object IDs end in ';' and their CC field), and
 -- the values worked out from them.
 -- ===================================================================================================
@@ -626,7 +626,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('4', 'Engine', 'MeterEngine', 'MeterEngineController'),
     ('5', 'Mains', 'MeterMains', 'MeterMainsController');
 
--- Control view breaker lights: each breaker group (a 022 BaslerLedAndLabelContainer) reads its status bits from a
+-- Control view breaker lights: each breaker group (a BaslerIXSATROCustomControls BaslerLedAndLabelContainer) reads its status bits from a
 -- live binary value (hex text; the generator breaker's LED is bit 8, the mains breaker's bit 7). ControlViewController
 -- keeps the light of a breaker that is not configured in its disabled state.
 INSERT INTO Types (Name, EnumValue) VALUES ('ByteArray', 10);
@@ -636,7 +636,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('ControlView____:uiMainsBrkrGroup', 5, 'controlGroup.mainsBreakerStatus', '852101', 'BreakerStatus', 'Mains Breaker Status', 1, 0, 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genBreakerStatus', '0000'), ('controlGroup.mainsBreakerStatus', '0000');
 -- The mode and emergency stop lights (each its own live on/off value, which the device meters) and the command buttons
--- (010 BaseController SendButton writes the button's key; the device acts on it and its lights follow).
+-- (BaslerIXSATROMainLibrary BaseController SendButton writes the button's key; the device acts on it and its lights follow).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('ControlView____:uiOffModeLed', 5, 'controlGroup.offModeStatus', '852120', 'OnOff', 'Off Mode', 1, 0, 'OnOffList', 0),
     ('ControlView____:uiRunModeLed', 5, 'controlGroup.runModeStatus', '852121', 'OnOff', 'Run Mode', 1, 0, 'OnOffList', 0),
@@ -773,7 +773,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 
 -- ===================================================================================================
 -- CEM (RemoteSetupController: its J1939 address and outputs only while the CEM is enabled) and crank settings
--- (CrankSettingsController on 017's BaseCrankSettingsController: an NFPA level locks the cranking style's times)
+-- (CrankSettingsController on BaslerIXSATROScreenLibrary's BaseCrankSettingsController: an NFPA level locks the cranking style's times)
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit) VALUES
     ('Address', 'Address', 'Byte', '0', '253', '1', 'None'),
@@ -823,9 +823,9 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('5.1', 'Crank Settings', 'CrankSettingsView', 'CrankSettingsController');
 
 -- ===================================================================================================
--- Coolant temperature sender curve (017 SenderCurveView; CoolantTempCurveController): eleven points, X and Y keys
+-- Coolant temperature sender curve (BaslerIXSATROScreenLibrary SenderCurveView; CoolantTempCurveController): eleven points, X and Y keys
 -- interleaved (AppCommonKeys.CoolantTempSendersDegrees/Ohms); the first point's screen object gives the lowest
--- temperature. Sender failure alarms (017 SenderFailSettingsView; AppSenderFailSettingsController: the coolant and
+-- temperature. Sender failure alarms (BaslerIXSATROScreenLibrary SenderFailSettingsView; AppSenderFailSettingsController: the coolant and
 -- oil pressure senders only with engine sensing A or B, the fuel level sender only for the fuel level function).
 -- ===================================================================================================
 CREATE TABLE DefaultSenderCurves (CurveType TEXT NOT NULL, CurveName TEXT NOT NULL, XValues TEXT NOT NULL,
@@ -983,7 +983,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('5.5', 'CANbus Setup', 'CanbusSettingsView', 'CanbusSettingsController');
 
 -- ===================================================================================================
--- J1939 ECU (AppCanbusEcuController on 017's CanbusEcuController: disabled by engine sensing "A"; the ECU type, its
+-- J1939 ECU (AppCanbusEcuController on BaslerIXSATROScreenLibrary's CanbusEcuController: disabled by engine sensing "A"; the ECU type, its
 -- list order the controller's EcuType enum, enables the Volvo, diesel and MTU settings; the MTU module types pick
 -- the MTU functions). The ECU type is the setting Domain.IsDraleriaSpeedDemandSwitchEnabled reads.
 -- ===================================================================================================
@@ -1233,7 +1233,7 @@ DROP TABLE m;
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('9', 'Summary', 'MeterSummary', 'MeterSummaryController');
 
 -- ===================================================================================================
--- Clock setup (017 ClockView; the plug-in's ClockController shows one UTC offset box, the DST setup and clock-not-set,
+-- Clock setup (BaslerIXSATROScreenLibrary ClockView; the plug-in's ClockController shows one UTC offset box, the DST setup and clock-not-set,
 -- no display setup, NTP or time update priority): the UTC offset in minutes (signed), the DST rule (None, Floating,
 -- Fixed) with its start and end and its bias; the time reference and clock-not-set radio groups (index of the button).
 -- ===================================================================================================
@@ -1276,7 +1276,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('ClockView______:uiClockNotSetGroup', 2, 'clockGroup.ClockNotSet', '589900', 'List', 'Clock Not Set', 1, 6, 'ClockNotSetList', 1);
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('clockGroup.TimeReference', '0'), ('clockGroup.ClockNotSet', '0');
 
--- Device security setup (017 SecurityViewGen1; SecurityController gives it the four password keys of AppCommonKeys).
+-- Device security setup (BaslerIXSATROScreenLibrary SecurityViewGen1; SecurityController gives it the four password keys of AppCommonKeys).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('1.9', 'Device Security Setup', 'SecurityViewGen1', 'SecurityController'),
     ('1.10', 'Clock Setup', 'ClockView', 'ClockController');
@@ -1325,7 +1325,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 
 -- ===================================================================================================
 -- Contact inputs and outputs metering (generated views MeterInputs, MeterOutputs; MeterInputsController,
--- MeterOutputsController over 017 BaseMeterInputsGenController / BaseMeterOutputsGenController): one LED per input
+-- MeterOutputsController over BaslerIXSATROScreenLibrary BaseMeterInputsGenController / BaseMeterOutputsGenController): one LED per input
 -- (IIoGenApp.NumInputs 7) in each of the status, alarm and pre-alarm words, one per output (NumOutputs 4) in the output
 -- word (each word an LED container, input or output n bit n-1), each under its label read live (AppCommonKeys.InputLabels,
 -- OutputLabels); the alarm and pre-alarm LEDs light red.
@@ -1364,7 +1364,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 
 -- ===================================================================================================
 -- CEM contact inputs and outputs metering (generated views MeterRemoteInputs, MeterRemoteOutputs;
--- MeterRemoteInputsController, MeterRemoteOutputsController over 017's bases): the CEM's ten inputs numbered after
+-- MeterRemoteInputsController, MeterRemoteOutputsController over BaslerIXSATROScreenLibrary's bases): the CEM's ten inputs numbered after
 -- the seven local ones (inputs 8-17) in status, alarm and pre-alarm words, its 24 outputs after the four local ones
 -- (outputs 5-28) in one word, under the CEM's labels (the CEM contact screens' settings, read live); all greyed with
 -- the CEM off, outputs 23-28 with the 18-output CEM (cem1OutputsData 0, read live).
@@ -1393,7 +1393,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('13', 'CEM Inputs', 'MeterRemoteInputs', 'MeterRemoteInputsController'), ('14', 'CEM Outputs', 'MeterRemoteOutputs', 'MeterRemoteOutputsController');
 
 -- ===================================================================================================
--- Configurable elements metering (generated view MeterConfigElements, MeterConfigElementsController over 017
+-- Configurable elements metering (generated view MeterConfigElements, MeterConfigElementsController over BaslerIXSATROScreenLibrary
 -- BaseMeterConfigElementsController): one LED per element (eight) in each of the status, alarm and pre-alarm words
 -- (LED containers, element n bit n-1) under the element's label read live (AppCommonKeys.ConfigurableElementLabels);
 -- the alarm and pre-alarm LEDs light red.
@@ -1432,7 +1432,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('draleriaStatusGroup.l
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES ('16', 'MTU Status', 'MeterDraleriaStatus', 'MeterDraleriaStatusController');
 
 -- ===================================================================================================
--- Reports (017 ReportView, ReportController by suffix): each report's read key is a file the device sends (CSV rows),
+-- Reports (BaslerIXSATROScreenLibrary ReportView, ReportController by suffix): each report's read key is a file the device sends (CSV rows),
 -- its reset keys commands; the DTC reports need the device's DTC support (read live).
 -- ===================================================================================================
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES

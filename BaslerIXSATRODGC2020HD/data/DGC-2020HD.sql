@@ -1,7 +1,7 @@
 -- Device database of the DGC-2020HD plug-in (ProgramData.DATABASE_FILENAME = DGC-2020HD.dat).
 -- The build runs BaslerIXSATROMainLibrary/data/DeviceTables.sql and then this text through sqlite3 into
 -- bin/Data/DGC-2020HD.dat (Directory.Build.targets, MakeDeviceDatabase), which the plug-in reads through the
--- SQL CE stand-in. Pattern, table by table: the 031 plug-in's data/LoadShareModule.sql.
+-- SQL CE stand-in. Pattern, table by table: the BaslerIXSATROLoadShareModule plug-in's data/LoadShareModule.sql.
 -- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
 
 -- The metering explorer (same columns as SettingsTreeView).
@@ -91,7 +91,7 @@ INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) 
     ('StyleNumber.Senders', 0, 'A', 'A', 'Analog'), ('StyleNumber.Senders', 1, 'R', 'R', 'Resistive'),
     ('StyleNumber.AVR', 0, 'N', 'N', 'None');
 
--- 017 BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
+-- BaslerIXSATROScreenLibrary BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
 -- the ListMapping list of its options. "DGC-2020HD-" + the parts at IDGC2020HD.StyleNumberPart's indexes.
 CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
     OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
@@ -257,7 +257,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     -- Logic (PLC code and picture as file keys)
     ('LogicSettings', 2, 'LogicSettings', '34603009', 'File', 'Logic', 1, 6, '', 0),
     ('LogicSettingsPic', 2, 'LogicSettingsPic', '34603010', 'File', 'Logic Picture', 1, 6, '', 0),
-    -- Command keys (010 CommonKeys; no setting of the file)
+    -- Command keys (BaslerIXSATROMainLibrary CommonKeys; no setting of the file)
     ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
     ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
     ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
@@ -548,7 +548,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 -- 51 time overcurrent (designer _51View, _51Controller): three-phase and single-phase elements, each with its
 -- mode, source, pickup, time dial, curve (CurveIndices order: S1 ... T4), reset type, voltage restraint, alarm
 -- configuration, scale factor and the programmable curve's constants; the curve of the element the display
--- buttons pick is drawn (017 TimeCurve; T1-T4 from the TableCurve settings).
+-- buttons pick is drawn (BaslerIXSATROScreenLibrary TimeCurve; T1-T4 from the TableCurve settings).
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('Pickup51', 'Pickup51', 'Single', '0', '16', '0.01', 'A', 'A'),
@@ -640,7 +640,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('_51.CConstant1P', '1'), ('_51.NConstant1P', '1.2969'), ('_51.RConstant1P', '0.5'), ('_51.QConstant1P', '0.028');
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('2.4', 'Time Overcurrent (51)', '_51View', '_51Controller');
--- The table curve screens beside it (017 CustomCurve with the plug-in's CustomCurveControllerPickup/Reset, the table
+-- The table curve screens beside it (BaslerIXSATROScreenLibrary CustomCurve with the plug-in's CustomCurveControllerPickup/Reset, the table
 -- number from the suffix "nP"/"nR"); a new file's tables start from five points inside the domain's ranges (the screens
 -- add, move and delete points from there), the unused points 0.
 UPDATE DefaultSettings SET Data = '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' WHERE SettingName GLOB 'TableCurve[1-4].Pickup.X';
@@ -658,12 +658,12 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.48', 'Table Curve 4 Reset (51)', 'CustomCurve', '4R', 'CustomCurveControllerReset');
 
 -- ===================================================================================================
--- Programmable logic data for 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (024 logic
+-- Programmable logic data for BaslerIXSATROScreenLibrary's LogicView2/LogicController2 over Domain.GetDeviceLogicRules (BaslerIXSATROLogicLibrary2 logic
 -- designer). DeviceLogicRules switches the elements and variables below by style and settings; it names each one.
 -- ===================================================================================================
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName) VALUES
     ('4', 'Programmable Logic', 'LogicView2', 'LogicController2');
--- The logic designer's tables (024 DeviceData readers; columns as they read them).
+-- The logic designer's tables (BaslerIXSATROLogicLibrary2 DeviceData readers; columns as they read them).
 CREATE TABLE IF NOT EXISTS LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
     PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
@@ -758,7 +758,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('EcuConfig.J1939startStopConfig', '0');
 
 -- ===================================================================================================
--- Crank settings (generated CrankSettingsView, CrankSettingsController over 017's BaseCrankSettingsController):
+-- Crank settings (generated CrankSettingsView, CrankSettingsController over BaslerIXSATROScreenLibrary's BaseCrankSettingsController):
 -- the cranking style chooses its times, the oil pressure disconnect its pressure; an NFPA level (600810030)
 -- locks the style and cool-down in Off mode. The disconnect pressure shows in the pressure units (500000002).
 -- ===================================================================================================
@@ -806,7 +806,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('5.1', 'Crank Settings', 'CrankSettingsView', 'CrankSettingsController');
 
 -- ===================================================================================================
--- Coolant temperature sender (017 SenderCurveView, CoolantTempCurveController): eleven points, X and Y keys
+-- Coolant temperature sender (BaslerIXSATROScreenLibrary SenderCurveView, CoolantTempCurveController): eleven points, X and Y keys
 -- interleaved (AppCommonKeys.CoolantTempSendersDegrees/Ohms). The sender source (1908805) picks the Y units:
 -- 0 is the resistive sender (Ohms); other sources come from CustomComboData 'SenderSource' and SenderSourceLookup.
 -- ===================================================================================================
@@ -923,7 +923,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('5.3', 'Sender Fail', 'SenderFailView', 'SenderFailSettingsController');
 
 -- ===================================================================================================
--- Oil pressure sender (017 SenderCurveView, OilPressureController): eleven points stored in PSI against Ohms
+-- Oil pressure sender (BaslerIXSATROScreenLibrary SenderCurveView, OilPressureController): eleven points stored in PSI against Ohms
 -- (AppCommonKeys.OilPressureSendersPSI/Ohms), shown in the pressure units of metric files (500000002);
 -- sender source 1908806 (0 = resistive).
 -- ===================================================================================================
@@ -1509,7 +1509,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.11', 'Configurable Protection 1', 'ConfigProtView', '1', 'ConfigProtectionController');
 
 -- ===================================================================================================
--- User-based security (017 SecurityView and SecurityController over AppSecurity): 26 user slots of name,
+-- User-based security (BaslerIXSATROScreenLibrary SecurityView and SecurityController over AppSecurity): 26 user slots of name,
 -- password, highest access level and expiration days (AppCommonKeys.UserNames/Passwords/MaxAccessLevels/
 -- ExpirationDays), secured and unsecured access per port, access control. A settings file is logged on to by
 -- the first slot whose name and password match (AppSecurity.RequestOfflineLogon). A new file has one
@@ -1537,7 +1537,7 @@ INSERT INTO DefaultSettings (SettingName, Data)
 -- Not in the settings report (it would ask for a log-on, and holds the passwords).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, PrintScreen) VALUES
     ('6.5', 'Device Security Setup', 'SecurityView', 'SecurityController', 0);
--- Port access (017 PortAccessView, PortAccessController over 010 PortAccessConfigRules): each port's unsecured and
+-- Port access (BaslerIXSATROScreenLibrary PortAccessView, PortAccessController over BaslerIXSATROMainLibrary PortAccessConfigRules): each port's unsecured and
 -- secured access level, the Security.UnsecuredAccess/SecuredAccess settings above (AppSecurity.GetUnsecuredAccessKey).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, PrintScreen) VALUES
     ('6.7', 'Port Access', 'PortAccessView', 'PortAccessController', 0);
@@ -1572,7 +1572,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
 INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) VALUES ('AppVersionList', 1, '', '4', '1.04.00');
 
 -- ===================================================================================================
--- Status reports (017 ReportView, ReportController by suffix): each report's read key is a file the device sends
+-- Status reports (BaslerIXSATROScreenLibrary ReportView, ReportController by suffix): each report's read key is a file the device sends
 -- (CSV rows), its reset keys commands (AppCommonKeys). The DTC reports need the file's DTC support and no tie-breaker.
 -- ===================================================================================================
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
@@ -1607,7 +1607,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('3.6', 'Security Log', 'ReportView', 'SL', 'ReportController');
 
 -- ===================================================================================================
--- E-mail dial-out (generated EmailView, AppEMailController over 017 EmailController): an alert's address fields
+-- E-mail dial-out (generated EmailView, AppEMailController over BaslerIXSATROScreenLibrary EmailController): an alert's address fields
 -- and its mail domain only when its mode is not Disabled; the dial-out conditions tree as on the modem screen,
 -- its bits in Email.SelectedEmailOutConditions.
 -- ===================================================================================================
@@ -2116,8 +2116,8 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- screens (each gated by its style function), the AVR gains (AVRController: 20 preset gain rows and Custom, which
 -- alone unlocks the gains; droop and line drop exclude each other), the underfrequency limiter (Corner2 limited
 -- by Corner, the high limiter by the low one), loss of sensing (each phase's settings follow its mode), the summing
--- point (dv/dt level follows its enable); the 017 UELCustomCurve view (internal curve from its constant, or five
--- custom kW/kvar points) and the VRM style number (017 StyleNumber view over VRM_StyleChart). Keys: AppCommonKeys
+-- point (dv/dt level follows its enable); the BaslerIXSATROScreenLibrary UELCustomCurve view (internal curve from its constant, or five
+-- custom kW/kvar points) and the VRM style number (BaslerIXSATROScreenLibrary StyleNumber view over VRM_StyleChart). Keys: AppCommonKeys
 -- (VRM setup 1920000-1920106, VRM RTD labels 604740015-22), others 1920200 on.
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
@@ -2223,7 +2223,7 @@ WITH f(Field, Offset) AS (VALUES ('AppBuildDate', 0), ('AppPartNum', 1), ('AppVe
         ('SerialNum', 5), ('StyleNumber', 6))
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting)
     SELECT 'VrmInfoView____:VrmInfo' || Field, 5, 'VRM1_DeviceInfo.' || Field, CAST(612100000 + Offset AS TEXT), 'Text', 'VRM1 ' || Field, 1, 0, '', 1 FROM f;
--- UEL curve (017 UELCustomCurve view): the internal curve's constant (uiKVar), the Internal/Custom choice kept in
+-- UEL curve (BaslerIXSATROScreenLibrary UELCustomCurve view): the internal curve's constant (uiKVar), the Internal/Custom choice kept in
 -- the file, and the five custom points; the first point's object gives the curve's number format.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('UELCustomCurve_:uiKVar', 2, 'VrmControllerSettings.UelInternalCurveConstant', '1920216', 'VrmPower', 'UEL Internal Curve kvar', 1, 6, '', 1),
@@ -3284,9 +3284,9 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('7.3', 'VRM RTD Values', 'MeterVrmRtdValues', 'MeterVrmRtdValuesController');
 -- (mta) Status and log meters: alarms (designer MeterAlarmsView; the last soft alarm as a binary point index), device
 -- info (generated MeterDeviceInfo: style, device, station and user IDs, versions), run statistics (designer
--- MeterRunStatistics; the session the device shows is picked relative to its current one), data log (017
+-- MeterRunStatistics; the session the device shows is picked relative to its current one), data log (BaslerIXSATROScreenLibrary
 -- MeterDataLogView; AppCommonKeys.DataLogEnable is the data log screen's enable) and the differential check record
--- (017 MeterDiffReportView; built only once the device marks its report valid).
+-- (BaslerIXSATROScreenLibrary MeterDiffReportView; built only once the device marks its report valid).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('MeterAlarmsView:uiSoftAlarmReason', 5, 'Alarms.LastSoftAlarm', '408700950', 'MtaWhole', 'Last Soft Alarm', 1, 0, '', 0),
     ('UserProgrammableLabels.StationNameLabel', 2, 'UserProgrammableLabels.StationNameLabel', '600390001', 'Text', 'Station ID', 1, 6, '', 1),
@@ -3742,7 +3742,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
 WITH m(i) AS (VALUES (1), (2), (3), (4))
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName)
     SELECT '9.13' || i, 'CEM ' || i || ' Outputs', 'MeterRemoteOutputs', CAST(i AS TEXT), 'MeterRemoteOutputsController' FROM m;
--- vrm: real-time monitor (metering tree 7.5, 017 AnalysisView with AppAnalysisViewController on the Domain's IRTM).
+-- vrm: real-time monitor (metering tree 7.5, BaslerIXSATROScreenLibrary AnalysisView with AppAnalysisViewController on the Domain's IRTM).
 -- Six graphs, each plotting the parameter its selection names (the device data IDs of
 -- IDGC2020HD.ConfigProtectionParams; the power factors 33-35 on the folded axis, Domain.GetSpecialScaleLabel);
 -- data points read from 401900002 (GetReadDataPointsKey), time per division 401900003 (GetTimeDivisionKey).
@@ -3813,13 +3813,13 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName)
         UNION ALL SELECT 14, 'VIRTUALSWITCH_VIRTUALSWITCH6');
 
 -- ===================================================================================================
--- sys (4): the designer screens of 017 and the plug-in (ClockView: ClockController with NTP and IRIG-B ranked,
+-- sys (4): the designer screens of BaslerIXSATROScreenLibrary and the plug-in (ClockView: ClockController with NTP and IRIG-B ranked,
 -- the IRIG standard and clock-not-set choices; SOEConfigView: the points the sequence of events records, the warning
 -- from CC 3 on; TakeoverView: the OEL takeover pickup and reset curves), the front panel (generated FrontPanelView:
 -- the scrolling screens tree, touch screen settings only for a touch screen style, the battery charger display only
--- at NFPA level 0), auto tracking (017 AutoTrackingController: delay and traverse rate with internal tracking on),
+-- at NFPA level 0), auto tracking (BaslerIXSATROScreenLibrary AutoTrackingController: delay and traverse rate with internal tracking on),
 -- analog input 1 (AnalogInputsController: the mode picks the voltage or current range; no arming delay for a tie
--- breaker), the fuel level sender (017 SenderCurveView, PercentFuelController: AppCommonKeys.PercentFuelSenders*,
+-- breaker), the fuel level sender (BaslerIXSATROScreenLibrary SenderCurveView, PercentFuelController: AppCommonKeys.PercentFuelSenders*,
 -- source 1908803) and the diagnostics meter (DiagnosticsController: the load share contacts LED on its binary point).
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
@@ -3843,7 +3843,7 @@ INSERT INTO ListMapping (Name, SortOrder, Abbreviation, EnumValue, Description) 
     ('SysTimeRefList', 0, '', '0', 'Local'), ('SysTimeRefList', 1, '', '1', 'UTC'),
     ('SysIrigList', 0, '', '0', 'Without Year'), ('SysIrigList', 1, '', '1', 'With Year'),
     ('SysAnalogModeList', 0, '', '0', 'Voltage'), ('SysAnalogModeList', 1, '', '1', 'Current');
--- Clock (017 ClockView): each radio its own object on its group's setting (SelectedListMapping = its value).
+-- Clock (BaslerIXSATROScreenLibrary ClockView): each radio its own object on its group's setting (SelectedListMapping = its value).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, SelectedListMapping, PrintSetting) VALUES
     ('ClockView______:uiTimeFormat', 2, 'Clock.TimeFormat', '601117000', 'List', 'Time Format', 1, 6, 'SysTimeFormatList', '', 1),
     ('ClockView______:uiDateFormat', 2, 'Clock.DateFormat', '600060028', 'List', 'Date Format', 1, 6, 'SysDateFormatList', '', 1),
@@ -4926,7 +4926,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data)
     SELECT SettingName, '0' FROM ObjectDefinitions WHERE SettingName LIKE '\_32\_%.Group_' ESCAPE '\' OR SettingName LIKE '\_81\_%.Mode.Group_' ESCAPE '\';
 
--- alarms: the AVR screen's auto-tune (017 AutoTuneController through AppAutoTuneController): the VRM's self-tune mode
+-- alarms: the AVR screen's auto-tune (BaslerIXSATROScreenLibrary AutoTuneController through AppAutoTuneController): the VRM's self-tune mode
 -- under the dialog's name, its Vt and Vr sample streams, loop gain estimate, step offset and reference, rising time
 -- and PID design method, the generator's exciter (the VRM's field: its exciter's, as Domain.FieldSelection) and power
 -- input type (the VRM's keys 4321001nn), and the gains "Apply Gain Parameters" writes: the AVR gains
@@ -4956,7 +4956,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('SelfTuningData.Vt_Data_
     ('SelfTuningParams.RisingTime', '0.2'), ('SelfTuningParams.DesignMethod', '0'), ('SelfTuningParams.FieldType', '0'), ('SelfTuningParams.PowerInputType', '0');
 
 -- Device loader: the unit's firmware file of a device package (manifest id UploadFirmware), looked up by the uploader
--- (028 PackageUploadManager.SetFMArgsKeys): ControlSpecificData = file key, post-upload reboot and status requests
+-- (BaslerDeviceLibrary PackageUploadManager.SetFMArgsKeys): ControlSpecificData = file key, post-upload reboot and status requests
 -- (none), their keys; no pre-upload version key.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting) VALUES
     ('UploadFirmware', 0, 'UploadFirmware', '', 'Command', 'Application Firmware', 0, 6, '600000100,0,0,,', 0);

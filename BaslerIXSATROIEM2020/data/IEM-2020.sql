@@ -1,6 +1,6 @@
 -- Device database of the IEM-2020 plug-in (ProgramData.DATABASE_FILENAME = IEM-2020.dat).
 -- The build runs this text through sqlite3 into bin/Data/IEM-2020.dat (Directory.Build.targets), which the
--- plug-in reads through the SQL CE stand-in. Pattern, table by table: the 031 plug-in's data/LoadShareModule.sql.
+-- plug-in reads through the SQL CE stand-in. Pattern, table by table: the BaslerIXSATROLoadShareModule plug-in's data/LoadShareModule.sql.
 -- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
 
 -- The shared tables are in BaslerIXSATROMainLibrary/data/DeviceTables.sql; this file adds the
@@ -11,7 +11,7 @@ CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeNa
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
     ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
     IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
--- 017 BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
+-- BaslerIXSATROScreenLibrary BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
 -- the ListMapping list of its options (Abbreviation = the option's character).
 CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
     OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
@@ -30,7 +30,7 @@ INSERT INTO Strings (Name, English) VALUES ('V', 'V'), ('s', 's'), ('%', '%'), (
 
 -- Display of the numeric settings: a range group per unit (ElementAttributes.DisplayRangeAttribute), shown in
 -- that unit with up to 7 significant digits (FormatUtils "R7"). Every numeric attribute and range names a Units
--- row (022 NumericTextBoxAndLabel reads the unit's multiplier and abbreviation); 'None' is the unitless one.
+-- row (BaslerIXSATROCustomControls NumericTextBoxAndLabel reads the unit's multiplier and abbreviation); 'None' is the unitless one.
 INSERT INTO DisplayFormats (Name, Description, PlatformEncoding) VALUES ('R7', 'Up to 7 significant digits', 'R7');
 INSERT INTO DisplayRangeAttributes ("Group", Name, MinimumValue, MinimumInclusive, MaximumValue, MaximumInclusive, OutOfRange,
                                     DisplayFormats, IxsatroEncoding, Unit)
@@ -107,7 +107,7 @@ INSERT INTO StyleChart (ID, OptionName, OptionText, StyleIndex, PartLength, Sett
     (4, 'BatteryBackup', 'Battery Backup', 4, 1, 'StyleNumber.BatteryBackup'),
     (5, 'Modem', 'Internal Dial-Out Modem Port', 5, 1, 'StyleNumber.Modem');
 
--- 017 BaseSenderCurveController "Load" menu: the curves a sender screen can start from.
+-- BaslerIXSATROScreenLibrary BaseSenderCurveController "Load" menu: the curves a sender screen can start from.
 CREATE TABLE DefaultSenderCurves (CurveType TEXT NOT NULL, CurveName TEXT NOT NULL, XValues TEXT NOT NULL,
     YValues TEXT NOT NULL, IsSlopePositive bit NOT NULL DEFAULT 0);
 INSERT INTO DefaultSenderCurves (CurveType, CurveName, XValues, YValues, IsSlopePositive) VALUES
@@ -137,7 +137,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('reportGroup.dtcPreviousReset', 0, 'reportGroup.dtcPreviousReset', '34078785', 'Command', 'Reset Previous DTC', 0, 6, '', 0),
     ('reportGroup.eventLogReset', 0, 'reportGroup.eventLogReset', '36175872', 'Command', 'Reset Event Log', 0, 6, '', 0),
     ('reportGroup.eventLogResetSelected', 0, 'reportGroup.eventLogResetSelected', '37486596', 'Command', 'Reset Selected Events', 0, 6, '', 0),
-    -- Language module keys (010 FirmwareManagerKeys, the plug-in having device languages)
+    -- Language module keys (BaslerIXSATROMainLibrary FirmwareManagerKeys, the plug-in having device languages)
     ('Language1', 0, 'Language1', '13369353', 'File', 'Language File', 1, 6, '', 0),
     ('DefaultGraphicsModuleLoad', 0, 'DefaultGraphicsModuleLoad', '13369354', 'Command', 'Load Default Language', 0, 6, '', 0),
     ('LanguageCompatibilityVer', 2, 'LanguageCompatibilityVer', '13369355', 'Text', 'Language Compatibility Version', 1, 0, '', 0),
@@ -207,7 +207,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('ProgrammableFun:LoCoolInput', 2, 'inputFunctionGroup.lowCoolantLevel', '393317', 'List', 'Low Coolant Level', 1, 6, 'InputList', 1),
     ('ProgrammableFun:FuelLeakInput', 2, 'inputFunctionGroup.fuelLeakDetect', '393323', 'List', 'Fuel Leak Detect', 1, 6, 'InputList', 1),
     ('ProgrammableFun:AutoStartInput', 2, 'inputFunctionGroup.autoStart', '393297', 'List', 'Auto Start', 1, 6, 'InputList', 1),
-    -- Crank settings (017 BaseCrankSettingsController)
+    -- Crank settings (BaslerIXSATROScreenLibrary BaseCrankSettingsController)
     ('CrankSettingsVi:CrankStyle', 2, 'crankGroup.crankStyle', '458800', 'List', 'Cranking Style', 1, 6, 'CrankStyleList', 1),
     ('CrankSettingsVi:Cycle', 2, 'crankGroup.cycleCrankTime', '458801', 'Seconds', 'Cycle Crank Time', 1, 6, '', 1),
     ('CrankSettingsVi:Continuous', 2, 'crankGroup.continuousCrankTime', '458802', 'Seconds', 'Continuous Crank Time', 1, 6, '', 1),
@@ -280,7 +280,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     -- Logic (PLC code and picture as file keys)
     ('LogicSettings', 2, 'LogicSettings', '34603009', 'File', 'Logic', 1, 6, '', 0),
     ('LogicSettingsPic', 2, 'LogicSettingsPic', '34603010', 'File', 'Logic Picture', 1, 6, '', 0),
-    -- Command keys (010 CommonKeys; no setting of the file)
+    -- Command keys (BaslerIXSATROMainLibrary CommonKeys; no setting of the file)
     ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
     ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
     ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
@@ -364,7 +364,7 @@ INSERT INTO DefaultSettings (SettingName, Data)
     UNION ALL SELECT 'senderGroup.oilOhms' || (i + 1), CAST(184 - 17 * i AS TEXT) FROM n
     UNION ALL SELECT 'senderGroup.fuelPercent' || (i + 1), CAST(f AS TEXT) FROM n
     UNION ALL SELECT 'senderGroup.fuelOhms' || (i + 1), CAST(180 - 18 * i AS TEXT) FROM n;
--- Dial-out modem (017 ModemSettingsView), RS485 port (017 RS485) and sender failure alarms (017
+-- Dial-out modem (BaslerIXSATROScreenLibrary ModemSettingsView), RS485 port (BaslerIXSATROScreenLibrary RS485) and sender failure alarms (BaslerIXSATROScreenLibrary
 -- SenderFailSettingsView; the fuel level group only for the fuel level function, no voltage sensing): their boxes.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('LongDelay', 'LongDelay', 'UINT16', '0', '1800', '1', 'Seconds', 'Seconds'),
@@ -400,7 +400,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('modemGroup.ringsToAnswe
     ('senderFailGroup.OilPresAlarmConfig', '1'), ('senderFailGroup.FuelLvlAlarmConfig', '1'),
     ('senderFailGroup.CoolTempDelay', '10'), ('senderFailGroup.OilPresDelay', '10'), ('senderFailGroup.FuelLvlDelay', '10'), ('senderFailGroup.SpeedDelay', '10');
 
--- Clock setup (017 ClockView; the plug-in's ClockController shows one UTC offset box, the DST setup and clock-not-set):
+-- Clock setup (BaslerIXSATROScreenLibrary ClockView; the plug-in's ClockController shows one UTC offset box, the DST setup and clock-not-set):
 -- the UTC offset in minutes (signed), the DST rule (None, Floating, Fixed) with its start and end and its bias.
 INSERT INTO Types (Name, EnumValue) VALUES ('INT16', 3);
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
@@ -514,7 +514,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '4')
 INSERT OR IGNORE INTO DefaultRTSettings (SettingName, Data)
     SELECT SettingName, CASE WHEN ElementAttribute IN ('Text', 'Password', 'File') THEN '' ELSE '0' END
     FROM ObjectDefinitions WHERE ObjectType IN (2, 5);
--- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- The live collection: the device info the settings report's header reads while connected (BaslerIXSATROMainLibrary Report.AddHeaderData),
 -- kept from the device by the live custom read.
 UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+' WHERE SettingName IN ('AppVersionInfo', 'BootVersionInfo',
     'AppBuildInfo', 'SerialNum', 'AppPartNum', 'LanguageModuleVersion', 'LanguageModulePartNum');
@@ -527,7 +527,7 @@ UPDATE DefaultRTSettings SET CustomReadItem = 1, CustomReadCCRange = '0+' WHERE 
 INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, LogicPicFile) VALUES (0, '', 2,
     X'78DAB3F1C94FCF4C762F4A2CC85070492DCB4C4EB555F274F5D5353230325000CB292984A5161567E6E7D92A85B906D91A182A2904F83803C532D33293134BC0127E8E4A0A3E89C525018945259E2EB64ABA8610BE7F6949412958C4404941DF0E00650621B3');
 
--- The logic designer's tables (024 DeviceData readers; columns as they read them).
+-- The logic designer's tables (BaslerIXSATROLogicLibrary2 DeviceData readers; columns as they read them).
 CREATE TABLE IF NOT EXISTS LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,
     PointName TEXT NOT NULL DEFAULT '', PointType TEXT NOT NULL DEFAULT '', EmbeddedPointName TEXT NOT NULL DEFAULT '',
@@ -544,7 +544,7 @@ CREATE TABLE IF NOT EXISTS LogicViews (ViewIDNumber INTEGER NOT NULL, ViewName T
 
 INSERT INTO LogicViews (ViewIDNumber, ViewName, ViewDescription, ViewType, UserChangeableName, DisplayOrderID) VALUES
     (0, 'Main Logic', 'Main Logic View', '0', 'True', 1), (1, 'Physical Output Logic', 'Physical Output Logic', '1', 'False', 2);
--- The compiler's limits (024 LogicConstraints).
+-- The compiler's limits (BaslerIXSATROLogicLibrary2 LogicConstraints).
 INSERT INTO LogicSetupData (ID, PropertyName, PropertyData) VALUES
     (1, 'FeedbackStartingBPI', '900'), (2, 'LogicCountersAvailable', '0'), (3, 'LogicLatchesAvailable', '8'),
     (4, 'LogicTimersAvailable', '10'), (5, 'MaxFeedbackAllowed', '16'), (6, 'MaxGatesAllowedPerDiagram', '100'),
@@ -743,7 +743,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     UNION ALL SELECT 'LogicTimersView', 'LogicTimersPanel.LogicTimersPanelTimer' || i || 'Time', 'NumericTextBox', 2 * i, 'Timer ' || i || ' Delay' FROM n;
 
 -- ===================================================================================================
--- Settings explorer: a node for each screen (the plug-in's views, 017's, or the generated ones above)
+-- Settings explorer: a node for each screen (the plug-in's views, BaslerIXSATROScreenLibrary's, or the generated ones above)
 -- ===================================================================================================
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
     ('1', 'General Settings', '', '', ''),
@@ -788,7 +788,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 UPDATE SettingsTreeView SET PrintScreen = 0 WHERE TreeAddress = '1.3';
 
 -- ===================================================================================================
--- Metering explorer: the plug-in's meter views and the device reports (017 ReportView, ReportController by suffix);
+-- Metering explorer: the plug-in's meter views and the device reports (BaslerIXSATROScreenLibrary ReportView, ReportController by suffix);
 -- the Control screen at 00.12, which MainMDIViewController.AppSpecificLayout opens docked right at start
 -- ===================================================================================================
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES
@@ -808,7 +808,7 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('9.5', 'System Table', 'ReportView', 'ST', 'ReportController');
 -- The Control screen's CC field '-1' includes no CC: the explorer leaves it out (TreeItemEnabled), the start opens it by address.
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerName, CCField) VALUES ('00.12', 'Control', 'ControlView', 'ControlViewController', '-1');
--- The control view's lights (each its own live on/off value, which the device meters) and command buttons (010
+-- The control view's lights (each its own live on/off value, which the device meters) and command buttons (BaslerIXSATROMainLibrary
 -- BaseController SendButton writes the button's key; the device acts on it and its lights follow).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     ('ControlView____:uiOffModeLed', 5, 'controlGroup.offModeStatus', '983120', 'OnOff', 'Off Mode', 1, 0, 'OnOffList', 0),
@@ -842,7 +842,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('ControlView____:uiGenStatus', 5, 'controlGroup.genStatus', '983128', 'MeterText', 'Gen Status', 1, 0, 0);
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('controlGroup.genStatus', '');
 -- The meters the plug-in's own controllers drive: generated views (the LSM status is the plug-in's form MeterLSM),
--- control names as the controllers and their 017 bases look them up.
+-- control names as the controllers and their BaslerIXSATROScreenLibrary bases look them up.
 INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES
     ('MeterConfigElements', 3, 1), ('MeterConfigProtection', 2, 4), ('MeterLsmInputs', 1, 1), ('MeterInputs', 3, 1), ('MeterOutputs', 1, 1);
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 16), g(name, text, pos) AS (VALUES ('Status', 'Status', 0), ('Alarm', 'Alarm', 1), ('PreAlarm', 'Pre-Alarm', 2))
@@ -868,7 +868,7 @@ INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, Contr
     ('MeterDeviceInfo', 'AEMGroup', 'GroupBox', 30, 'Analog Expansion Module'),
     ('MeterDeviceInfo', 'AEMGroup.AemAppVersion', 'MeterValue', 31, 'Application Version'),
     ('MeterDeviceInfo', 'AEMGroup.AemBootVersion', 'MeterValue', 32, 'Boot Code Version');
--- Analog inputs (017 BaseMeterAnalogController): per input its label group with the value and a status, pre-alarm and
+-- Analog inputs (BaslerIXSATROScreenLibrary BaseMeterAnalogController): per input its label group with the value and a status, pre-alarm and
 -- alarm container of out-of-range, over and under LEDs.
 INSERT INTO AutoGenViews (ViewName, X_Max, Y_Max) VALUES ('MeterLocalAnalogInputs', 2, 1), ('MeterAnalogInputs', 2, 4),
     ('MeterRTDInputs', 2, 4), ('MeterThermoInputs', 2, 1);

@@ -45,7 +45,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     -- The file's application version (CC), a program setting shown by both version lists
     ('DeviceInfoView_:uiAppVerList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 6, 1, 1, 'AppVersionList', 1),
     ('DeviceInfoView_:uiAppVerListTestMode', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 6, 1, 1, 'AppVersionListTestMode', 0),
-    -- IP settings (generated view EthernetView, 017 EthernetController; also Comm > Configure Ethernet)
+    -- IP settings (generated view EthernetView, BaslerIXSATROScreenLibrary EthernetController; also Comm > Configure Ethernet)
     ('EthernetView___:UseDHCP', 2, 'UseDHCP', '2147549203', 'OnOff', 'Use DHCP', 13, 1, 6, 'OnOff', 1),
     ('EthernetView___:IP', 2, 'IPAddress', '2147549200', 'IPAddress', 'IP Address', 11, 1, 6, '', 1),
     ('EthernetView___:Subnet', 2, 'SubnetMask', '2147549202', 'IPAddress', 'Subnet Mask', 12, 1, 6, '', 1),
@@ -53,7 +53,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     -- Security (AppSecurity, SecurityController): the passwords, readable and writable at their own level
     ('OEMPassword', 4, 'OEMPassword', '2147483656', 'Password', 'OEM Password', -1, 6, 6, '', 0),
     ('EngineerPassword', 4, 'EngineerPassword', '2147483655', 'Password', 'Engineer Password', -1, 7, 7, '', 0),
-    -- Command keys (010 CommonKeys; no setting of the file)
+    -- Command keys (BaslerIXSATROMainLibrary CommonKeys; no setting of the file)
     ('Login', 0, 'Login', '2147483649', 'Password', 'Login', -1, 0, 1, '', 0),
     ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', -1, 0, 1, '', 0),
     ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', -1, 0, 0, '', 0),
@@ -62,8 +62,8 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('Activate', 0, 'Activate', '2147549186', 'Command', 'Activate', -1, 0, 1, '', 0),
     ('Reboot', 0, 'Reboot', '2147549187', 'Command', 'Reboot', -1, 0, 1, '', 0);
 
--- The firmware file of a device package (manifest id UploadFirmware, the name 010 CommonKeys.UploadFirmware reads),
--- looked up by the uploader (028 PackageUploadManager.SetFMArgsKeys): ControlSpecificData = file key, post-upload
+-- The firmware file of a device package (manifest id UploadFirmware, the name BaslerIXSATROMainLibrary CommonKeys.UploadFirmware reads),
+-- looked up by the uploader (BaslerDeviceLibrary PackageUploadManager.SetFMArgsKeys): ControlSpecificData = file key, post-upload
 -- reboot and status requests (none), their keys; no pre-upload version key (the application version is read). Nothing
 -- in the code names the file key: a free number beside the command keys.
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description, ReadAccess, WriteAccess, ControlSpecificData, PrintSetting) VALUES
@@ -90,7 +90,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '1');
--- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- The live collection: the device info the settings report's header reads while connected (BaslerIXSATROMainLibrary Report.AddHeaderData),
 -- kept from the device by the live custom read.
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('AppVersionInfo', '', 1, '0+'),
     ('BootVersionInfo', '', 1, '0+'), ('AppBuildInfo', '', 1, '0+'), ('SerialNum', '', 1, '0+'), ('AppPartNum', '', 1, '0+');

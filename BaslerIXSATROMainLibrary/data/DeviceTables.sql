@@ -4,11 +4,11 @@
 -- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
 
 
--- 010 ScreenObjectCollection.LoadScreenObjects. ObjectID = view name cut or padded with "_" to 15
--- characters + view name suffix + ":" + control name (010 ScreenUtils.GetObjectID); a setting no screen
+-- BaslerIXSATROMainLibrary ScreenObjectCollection.LoadScreenObjects. ObjectID = view name cut or padded with "_" to 15
+-- characters + view name suffix + ":" + control name (BaslerIXSATROMainLibrary ScreenUtils.GetObjectID); a setting no screen
 -- shows has its setting name as ObjectID. ObjectType: 0 HelpMessageOnly (a key only), 1 ProgramSetting (kept
 -- in the file, never sent), 2 GlobalDeviceSetting (downloaded and uploaded), 3 GroupDeviceSetting, 4
--- SecuritySetting (passwords), 5 ProgramRTSetting. Access levels (028 ISecurity.AccessLevels): 0 none, 1 read,
+-- SecuritySetting (passwords), 5 ProgramRTSetting. Access levels (BaslerDeviceLibrary ISecurity.AccessLevels): 0 none, 1 read,
 -- 6 OEM, 7 engineer; write access 0 = never written. Orders of 32767 = no order. CCField like "0+".
 -- A DescriptionID >= 0 takes the text from the plug-in's DatabaseStrings.GetMLString.
 CREATE TABLE ObjectDefinitions (
@@ -21,11 +21,11 @@ CREATE TABLE ObjectDefinitions (
     ReadAccess INTEGER NOT NULL DEFAULT 1, WriteAccess INTEGER NOT NULL DEFAULT 0, CCField TEXT NOT NULL DEFAULT '0+',
     DownloadOrder INTEGER NOT NULL DEFAULT 32767, UploadOrder INTEGER NOT NULL DEFAULT 32767,
     PrintSetting bit NOT NULL DEFAULT 1, ListMapping TEXT NOT NULL DEFAULT '', SelectedListMapping TEXT NOT NULL DEFAULT '');
--- 010 CompatibilityObjectCollection: an old control ID answered by another object ID.
+-- BaslerIXSATROMainLibrary CompatibilityObjectCollection: an old control ID answered by another object ID.
 CREATE TABLE ObjectCompatibility (ControlID TEXT NOT NULL, ObjectID TEXT NOT NULL);
 -- Names (Units.Abbreviation) -> English text, or EnglishStringID >= 0 for DatabaseStrings.
 CREATE TABLE Strings (Name TEXT NOT NULL, English TEXT NOT NULL, EnglishStringID INTEGER NOT NULL DEFAULT -1);
--- ElementAttributes.DataType names -> 027 DeviceDataType values (the wire format of a key's value).
+-- ElementAttributes.DataType names -> BaslerUtilities DeviceDataType values (the wire format of a key's value).
 CREATE TABLE Types (Name TEXT NOT NULL, EnumValue INTEGER NOT NULL);
 CREATE TABLE ConfigOptions (Name TEXT NOT NULL);
 CREATE TABLE DisplayFormats (Name TEXT NOT NULL, Description TEXT NOT NULL, PlatformEncoding TEXT NOT NULL);
@@ -46,9 +46,9 @@ CREATE TABLE ElementAttributes ("Group" TEXT NOT NULL, Name TEXT NOT NULL, DataT
 CREATE TABLE ListMapping (Name TEXT NOT NULL, SortOrder INTEGER NOT NULL, Abbreviation TEXT NOT NULL DEFAULT '',
     EnumValue TEXT NOT NULL, Description TEXT NOT NULL, DescriptionID INTEGER NOT NULL DEFAULT -1, CCField TEXT NOT NULL DEFAULT '0+');
 CREATE TABLE UserSettingNames (SettingName TEXT NOT NULL, UserSettingName TEXT NOT NULL, UserSettingNameID INTEGER NOT NULL DEFAULT -1);
--- 028 ErrorCodeCollection: the codes of a device's error replies.
+-- BaslerDeviceLibrary ErrorCodeCollection: the codes of a device's error replies.
 CREATE TABLE ErrorCodes (Code INTEGER NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL);
--- 007 SettingsCollection: the settings of a new file (every setting a screen or rule reads) and their defaults.
+-- BaslerIXSATRODataLibrary SettingsCollection: the settings of a new file (every setting a screen or rule reads) and their defaults.
 CREATE TABLE DefaultSettings (SettingName TEXT NOT NULL PRIMARY KEY, Data TEXT NOT NULL);
 CREATE TABLE DefaultRTSettings (SettingName TEXT NOT NULL PRIMARY KEY, Data TEXT NOT NULL,
     CustomReadItem bit NOT NULL DEFAULT 0, CustomReadCCRange TEXT NOT NULL DEFAULT '');
@@ -56,7 +56,7 @@ CREATE TABLE DefaultLogicData (GroupNumber INTEGER NOT NULL, PLCCode TEXT NOT NU
     PLCCodeApplicationOption TEXT NOT NULL DEFAULT '', LogicPicFile BLOB NOT NULL DEFAULT X'');
 -- Settings-file upgrades: Operation ADD | REMOVE | RENAME | COMMACHECK, OldVersion the file version it applies from.
 CREATE TABLE DataFileUpdate (SettingName TEXT NOT NULL, Data TEXT NOT NULL DEFAULT '', Operation TEXT NOT NULL, OldVersion INTEGER NOT NULL);
--- 009 AutoGen: generated screens (a tree ViewName found here opens a generated view). ControlName
+-- BaslerIXSATROAutoGenLibrary: generated screens (a tree ViewName found here opens a generated view). ControlName
 -- "Container.Control" places a control in a container; ControlTextID >= 0 takes DatabaseStrings text;
 -- ControlLength XS|S|M|L|XL; Properties "name=value, ...".
 CREATE TABLE AutoGenViews (ViewName TEXT NOT NULL PRIMARY KEY, ViewStyle TEXT NOT NULL DEFAULT '', X_Max INTEGER NOT NULL,
@@ -75,9 +75,9 @@ CREATE TABLE AutoGenCompositeControls (CompositeName TEXT NOT NULL, ControlName 
     ControlLength TEXT NOT NULL DEFAULT 'M', Properties TEXT NOT NULL DEFAULT '');
 CREATE TABLE AutoGenMeterGrids (MeterGridName TEXT NOT NULL, ColumnNames TEXT NOT NULL, ColumnNamesID INTEGER NOT NULL DEFAULT -1,
     RowNames TEXT NOT NULL, RowNamesID INTEGER NOT NULL DEFAULT -1, ColumnLengths TEXT NOT NULL, ControlNameSuffix TEXT NOT NULL DEFAULT '');
--- 010 TreeViewCollection: the settings explorer (MeteringTreeView, same columns, for devices with metering).
+-- BaslerIXSATROMainLibrary TreeViewCollection: the settings explorer (MeteringTreeView, same columns, for devices with metering).
 -- TreeAddress is a dotted path ("1", "1.2"); a node without ViewName is a folder. TreeNodeNameID >= 0 takes
--- DatabaseStrings text. ViewName/ControllerName: class names in the plug-in, else in 017 ScreenLibrary, or an
+-- DatabaseStrings text. ViewName/ControllerName: class names in the plug-in, else in BaslerIXSATROScreenLibrary, or an
 -- AutoGenViews name; the controller is the plug-in's, else ScreenLibrary's, else a plain BaseSettingsController.
 CREATE TABLE SettingsTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',

@@ -1,9 +1,9 @@
 -- Device database of the PCS-250 plug-in (ProgramData.DATABASE_FILENAME = PCS-250.dat).
 -- The build runs this text through sqlite3 into bin/Data/PCS-250.dat (Directory.Build.targets), which the
--- plug-in reads through the SQL CE stand-in. Pattern, table by table: the 031 plug-in's data/LoadShareModule.sql.
+-- plug-in reads through the SQL CE stand-in. Pattern, table by table: the BaslerIXSATROLoadShareModule plug-in's data/LoadShareModule.sql.
 -- Bit columns hold 1/0; text is compared case-sensitively, so names are written in the code's case.
 -- A setting of each settings group is named <name>.Group# (# is the group, 0-3), as Tools > Copy Settings Group
--- (010 CopySettingsGroupController) finds them.
+-- (BaslerIXSATROMainLibrary CopySettingsGroupController) finds them.
 
 -- The shared tables are in BaslerIXSATROMainLibrary/data/DeviceTables.sql; this file adds the
 -- plug-in's own tables and its rows.
@@ -13,13 +13,13 @@ CREATE TABLE MeteringTreeView (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeNa
     TreeNodeNameID INTEGER NOT NULL DEFAULT -1, ViewName TEXT NOT NULL DEFAULT '', ViewNameSuffix TEXT NOT NULL DEFAULT '',
     ControllerName TEXT NOT NULL DEFAULT '', CCField TEXT NOT NULL DEFAULT '0+', ApplicationField TEXT NOT NULL DEFAULT '',
     IsScreenReady bit NOT NULL DEFAULT 1, PrintScreen bit NOT NULL DEFAULT 1, UsesSettingGroups bit NOT NULL DEFAULT 0);
--- 017 BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
+-- BaslerIXSATROScreenLibrary BaseStyleNumberController: the style-number parts; SettingAndListMapping names both the setting and
 -- the ListMapping list of its options (Abbreviation = the option's character).
 CREATE TABLE StyleChart (ID INTEGER NOT NULL PRIMARY KEY, OptionName TEXT NOT NULL, OptionText TEXT NOT NULL,
     OptionTextID INTEGER NOT NULL DEFAULT -1, StyleIndex INTEGER NOT NULL, PartLength INTEGER NOT NULL DEFAULT 1,
     AlwaysDisabled bit NOT NULL DEFAULT 0, Editable bit NOT NULL DEFAULT 1, SettingAndListMapping TEXT NOT NULL);
 
--- 010 GridSettingsCollection (Domain.InitializeAlarmRules / InitializeTargetRules): the alarm and target lists,
+-- BaslerIXSATROMainLibrary GridSettingsCollection (Domain.InitializeAlarmRules / InitializeTargetRules): the alarm and target lists,
 -- one row a binary point (NodeAddress dotted, parents first; Description empty takes the binary point's name).
 CREATE TABLE AlarmSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NOT NULL, BinaryPoint INTEGER NOT NULL DEFAULT 0,
     DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
@@ -28,7 +28,7 @@ CREATE TABLE TargetSettings (NodeAddress TEXT NOT NULL PRIMARY KEY, Name TEXT NO
     DescriptionID INTEGER NOT NULL DEFAULT -1, Description TEXT NOT NULL DEFAULT '', ApplicationField TEXT NOT NULL DEFAULT '',
     CCField TEXT NOT NULL DEFAULT '0+');
 
--- 007 ModbusCollection and Dnp: the Modbus and DNP point lists (010 ModbusMappingRules, DnpRules read them at
+-- BaslerIXSATRODataLibrary ModbusCollection and Dnp: the Modbus and DNP point lists (BaslerIXSATROMainLibrary ModbusMappingRules, DnpRules read them at
 -- start). The default style has neither protocol (Domain.ModEnableByStyleNumber / DnpEnableByStyleNumber), so
 -- they are empty here.
 CREATE TABLE ModbusMappingItems (ID INTEGER NOT NULL, RegID INTEGER NOT NULL, Name TEXT NOT NULL, Description TEXT NOT NULL DEFAULT '',
@@ -134,7 +134,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('HMIAppPartNum', 2, 'HMIAppPartNum', '600704008', 'Text', 'HMI Application Part Number', 1, 0, '', 0),
     ('HMIAppBuildInfo', 2, 'HMIAppBuildInfo', '600704009', 'Text', 'HMI Application Build Date', 1, 0, '', 0),
     ('StyleNum', 2, 'StyleNum', '2147549226', 'Text', 'Style Number', 1, 0, '', 0),
-    -- Language module (010 BaseRules.RequestExtraDeviceInfo reads both on every download)
+    -- Language module (BaslerIXSATROMainLibrary BaseRules.RequestExtraDeviceInfo reads both on every download)
     ('LanguageModuleVersion', 2, 'LanguageModuleVersion', '2147549227', 'Text', 'Language Version', 1, 0, '', 0),
     ('LanguageModulePartNum', 2, 'LanguageModulePartNum', '2147549228', 'Text', 'Language Part Number', 1, 0, '', 0),
     ('DeviceInfoView_:DeviceInfoAppVersionList', 1, 'AppVersionList', '', 'Text', 'Version Number Info', 1, 1, 'AppVersionList', 1),
@@ -153,7 +153,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('DeviceName', 2, 'DeviceName', '600000001', 'Text', 'Device ID', 1, 6, '', 1),
     ('UserProgrammableLabels.StationNameLabel', 2, 'UserProgrammableLabels.StationNameLabel', '600000002', 'Text', 'Station ID', 1, 6, '', 1),
     ('UserProgrammableLabels.UserID', 2, 'UserProgrammableLabels.UserID', '600000003', 'Text', 'User ID', 1, 6, '', 1),
-    -- IP settings (Domain IEthernetApp keys; generated EthernetView, 017 EthernetController)
+    -- IP settings (Domain IEthernetApp keys; generated EthernetView, BaslerIXSATROScreenLibrary EthernetController)
     ('EthernetView___:UseDHCP', 2, 'UseDHCP', '600110003', 'OnOff', 'Use DHCP', 1, 6, 'OnOffList', 1),
     ('EthernetView___:IP', 2, 'IPAddress', '600110000', 'IPAddress', 'IP Address', 1, 6, '', 1),
     ('EthernetView___:Subnet', 2, 'SubnetMask', '600110002', 'IPAddress', 'Subnet Mask', 1, 6, '', 1),
@@ -190,7 +190,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('_50BFView______1:uiGroundPickup', 2, '_50BF.NeutralPickup', '1500003', 'Pickup', 'Neutral Pickup', 1, 6, '', 1),
     ('_50BFView______1:uiDelayTimer', 2, '_50BF.DelayTimer', '1500004', 'Time', 'Delay Timer', 1, 6, '', 1),
     ('_50BFView______1:uiControlTimer', 2, '_50BF.ControlTimer', '1500005', 'Time', 'Control Timer', 1, 6, '', 1),
-    -- 24 volts/hertz (017 _24View, _24Controller; group settings, key G FF III PP, FF 01)
+    -- 24 volts/hertz (BaslerIXSATROScreenLibrary _24View, _24Controller; group settings, key G FF III PP, FF 01)
     ('_24View________:uiMode', 3, '_24.Mode.Group#', '10100000,20100000,30100000,40100000', 'List', '24 Mode', 1, 6, 'OnOffList', 1),
     ('_24View________:uiITPickup', 3, '_24.ITPickup.Group#', '10100001,20100001,30100001,40100001', 'VoltsPerHertz', 'Inverse Time Pickup', 1, 6, '', 1),
     ('_24View________:uiDTPickup1', 3, '_24.DTPickup1.Group#', '10100002,20100002,30100002,40100002', 'VoltsPerHertz', 'Definite Time Pickup 1', 1, 6, '', 1),
@@ -216,7 +216,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     ('InverterLog.Config', 0, 'InverterLog.Config', '401200003', 'File', 'Inverter Log Configuration', 1, 0, '', 0),
     ('InverterLog.Data', 0, 'InverterLog.Data', '401200004', 'File', 'Inverter Log Data', 1, 0, '', 0),
     ('InverterLog.Debug', 0, 'InverterLog.Debug', '600704000', 'File', 'Inverter Debug Log', 1, 0, '', 0),
-    -- Command keys (010 CommonKeys; no setting of the file)
+    -- Command keys (BaslerIXSATROMainLibrary CommonKeys; no setting of the file)
     ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
     ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
     ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
@@ -238,7 +238,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     UNION ALL SELECT 'Access_Control.UnsecuredAccess' || (i + 1), 4, 'Access_Control.UnsecuredAccess' || (i + 1), CAST(600070081 + 2 * i AS TEXT), 'AccessLevel', 'Unsecured Access ' || (i + 1), 6, 6, 0 FROM n WHERE i < 15
     UNION ALL SELECT 'Access_Control.SecuredAccess' || (i + 1), 4, 'Access_Control.SecuredAccess' || (i + 1), CAST(600070082 + 2 * i AS TEXT), 'AccessLevel', 'Secured Access ' || (i + 1), 6, 6, 0 FROM n WHERE i < 15;
 
--- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- The live collection: the device info the settings report's header reads while connected (BaslerIXSATROMainLibrary Report.AddHeaderData),
 -- kept from the device by the live custom read.
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('AppVersionInfo', '', 1, '0+'),
     ('BootVersionInfo', '', 1, '0+'), ('AppBuildInfo', '', 1, '0+'), ('SerialNum', '', 1, '0+'), ('AppPartNum', '', 1, '0+');
@@ -293,8 +293,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
         '2026-01-15 12:00:00,3.5,0' || char(13, 10) || '2026-01-15 15:00:00,2.5,4' || char(13, 10))),
     ('InverterLog.Debug', hex('PCS-250 INVERTER DEBUG LOG' || char(13, 10)));
 
--- The default logic picture: the plainest diagram the logic readers load (024 XMLLogicFileRoutines.Load), zlib-deflated
--- as 027 ZipTools.CompressByteArray stores it: <LogicGraph Device="PCS-250 Logic" Version="VER=01" />
+-- The default logic picture: the plainest diagram the logic readers load (BaslerIXSATROLogicLibrary2 XMLLogicFileRoutines.Load), zlib-deflated
+-- as BaslerUtilities ZipTools.CompressByteArray stores it: <LogicGraph Device="PCS-250 Logic" Version="VER=01" />
 -- (ProgramData.LOGIC_XML_FILE_VERSION); logic CC 1 is the one AppVersionRules.GetCompatibleLogicCCValue gives, and
 -- its application option the default style's ninth character (Domain.ApplicationOption), else the designer loads it as changed.
 INSERT INTO DefaultLogicData (GroupNumber, PLCCode, PLCCodeCCValue, PLCCodeApplicationOption, LogicPicFile) VALUES (0, '', 1, 'U',
@@ -310,7 +310,7 @@ INSERT INTO ErrorCodes (Code, Name, Description) VALUES
     (7, 'OTHER RESTRICTED USER ONLINE', 'Another user with restricted access is online.');
 
 -- ===================================================================================================
--- Generated screens (009 AutoGen): each view, its controls, their settings and defaults
+-- Generated screens (BaslerIXSATROAutoGenLibrary): each view, its controls, their settings and defaults
 -- ===================================================================================================
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('_27View', 'protection', 1, 1, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
@@ -1011,8 +1011,8 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES ('ThresholdDisplayMode', 
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('DeviceName', 'PCS-250'), ('UserProgrammableLabels.StationNameLabel', 'STATION'),
     ('UserProgrammableLabels.UserID', 'USER'), ('StyleNumber.StyleNumber', 'PCS-250-U1511AN1E00');
 
--- The timing curve of the 27/59 screens (017 _27Controller, _27XController: TimingMode, TMS, ZedGraph; the side
--- descriptions also name InhibitLevel), and the 27R threshold 006 _51Controller shows in primary volts.
+-- The timing curve of the 27/59 screens (BaslerIXSATROScreenLibrary _27Controller, _27XController: TimingMode, TMS, ZedGraph; the side
+-- descriptions also name InhibitLevel), and the 27R threshold BaslerIXSATROPCS250 _51Controller shows in primary volts.
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('TMS', 'TMS', 'Single', '0', '9.9', '0.01', 'NoUnit', 'NoUnit');
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
@@ -1053,7 +1053,7 @@ INSERT INTO DefaultSettings (SettingName, Data)
        OR d.SettingName GLOB '_59XX[0-9].Mode.Group[0-9]' AND c.Names = '_59XX*'
        OR d.SettingName GLOB '_51[0-9].Mode.Group[0-9]' AND c.Names = '_51*';
 
--- 007 BinaryPointCollection: the binary points the plug-in names (AppCommonBinaryPoints), numbered in name order.
+-- BaslerIXSATRODataLibrary BinaryPointCollection: the binary points the plug-in names (AppCommonBinaryPoints), numbered in name order.
 CREATE TABLE AllBinaryPoints (BPI INTEGER NOT NULL PRIMARY KEY, Name TEXT NOT NULL, Description TEXT NOT NULL,
     DescriptionID INTEGER NOT NULL DEFAULT -1, CategoryName TEXT NOT NULL DEFAULT '', AttributeNames TEXT NOT NULL DEFAULT '',
     IMApplicationField TEXT NOT NULL DEFAULT '');
@@ -1098,11 +1098,11 @@ INSERT INTO AllBinaryPoints (BPI, Name, Description, CategoryName) VALUES
 -- What a download reads besides the settings (AppRules.PreAccessSettingsRules): the alarm and target grids
 -- (Domain.InitializeAlarmRules / InitializeTargetRules: one row a binary point, its states queued through the
 -- grid keys), the 51 table curves (AppRules: _51CurveRules keys 810000-810005) and the program's custom data
--- file (010 CustomDataRules, file key 10: deflated "DEFAULT" = never written); the logic files a device holds before
+-- file (BaslerIXSATROMainLibrary CustomDataRules, file key 10: deflated "DEFAULT" = never written); the logic files a device holds before
 -- any logic is sent (no PLC code; picture "DEFAULT" = the DefaultLogicData one).
 INSERT INTO AlarmSettings (NodeAddress, Name, BinaryPoint) SELECT '1', Name, BPI FROM AllBinaryPoints WHERE Name = 'LOCAL_CONTACTS_IN1';
 INSERT INTO TargetSettings (NodeAddress, Name, BinaryPoint) SELECT '1', Name, BPI FROM AllBinaryPoints WHERE Name = 'LOCAL_CONTACTS_IN1';
--- Their screens (017 GridSettingsView with TargetSettingsController / AlarmListSettingsController): a row a binary
+-- Their screens (BaslerIXSATROScreenLibrary GridSettingsView with TargetSettingsController / AlarmListSettingsController): a row a binary
 -- point, each cell a state of the column's state key list (OnOffList).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.10', 'Target Settings', 'GridSettingsView', '', 'TargetSettingsController', 0),
@@ -1141,7 +1141,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     SELECT 'TableCurve' || i || '.' || c.Part, 1, 'TableCurve' || i || '.' || c.Part, '', 'Text', 'Table Curve ' || i || ' ' || c.Part, 1, 6, 0
     FROM n, (SELECT 'Pickup.X' AS Part UNION ALL SELECT 'Pickup.Y' UNION ALL SELECT 'Reset.X' UNION ALL SELECT 'Reset.Y') c;
 INSERT INTO DefaultSettings (SettingName, Data) SELECT SettingName, '0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' FROM ObjectDefinitions WHERE SettingName GLOB 'TableCurve[0-9].*';
--- The table curve screens (017 CustomCurve with 017 CustomCurveControllerPickup/Reset, the table number from the
+-- The table curve screens (BaslerIXSATROScreenLibrary CustomCurve with BaslerIXSATROScreenLibrary CustomCurveControllerPickup/Reset, the table number from the
 -- suffix "nP"/"nR"), in a folder beside the 51 elements that draw them; a new file's tables start from five points
 -- inside the domain's ranges (the screens add, move and delete points from there), the unused points 0.
 UPDATE DefaultSettings SET Data = '1.1,1.5,2,2.5,3,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0' WHERE SettingName GLOB 'TableCurve[1-4].Pickup.X';
@@ -1169,11 +1169,11 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('TableCurve.ResetMop', '0'), ('TableCurve.ResetTime', '0'), ('DNP.dst_port_other_resp', '0'), ('UdpPortForResponse', '0'), ('LogicSettings', ''), ('LogicSettingsPic', '44454641554C54'), ('CustomData', '78DA737175730CF509010007CE0206');
 
 -- ===================================================================================================
--- Settings explorer: a node for each screen (the plug-in's views and controllers, 017's, or generated)
+-- Settings explorer: a node for each screen (the plug-in's views and controllers, BaslerIXSATROScreenLibrary's, or generated)
 -- ===================================================================================================
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     -- The operation view at AppRules.OPERATION_VIEW_TREE_ADDR (0.08), which MainMDIViewController opens at start
-    -- (docked right where the view allows it, else as a document): the logic, 017's LogicView2/LogicController2
+    -- (docked right where the view allows it, else as a document): the logic, BaslerIXSATROScreenLibrary's LogicView2/LogicController2
     -- over Domain.GetDeviceLogicRules (the plug-in's LogicController, a LogicControllerBase, needs App.LogicRules,
     -- which the Domain leaves Nothing).
     ('0', 'Operation', '', '', '', 0),
@@ -1283,9 +1283,9 @@ INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ControllerNam
     ('9.7', 'Lockout Status', 'MeterLockoutStatusView', 'MeterLockoutStatusController');
 
 -- ===================================================================================================
--- Programmable logic (tree node 0.08: 017's LogicView2/LogicController2 over Domain.GetDeviceLogicRules, the 024
--- logic designer): the designer's tables (024 DeviceData readers, with the columns they order by), its pages, the
--- compiler's limits (024 LogicConstraints), its gates, and a physical input and output to wire (the contact
+-- Programmable logic (tree node 0.08: BaslerIXSATROScreenLibrary's LogicView2/LogicController2 over Domain.GetDeviceLogicRules, the BaslerIXSATROLogicLibrary2
+-- logic designer): the designer's tables (BaslerIXSATROLogicLibrary2 DeviceData readers, with the columns they order by), its pages, the
+-- compiler's limits (BaslerIXSATROLogicLibrary2 LogicConstraints), its gates, and a physical input and output to wire (the contact
 -- input IN1 and output OUT1 of AllBinaryPoints).
 -- ===================================================================================================
 CREATE TABLE LogicInputsOutputs (TreeAddress TEXT NOT NULL PRIMARY KEY, TreeNodeName TEXT NOT NULL DEFAULT '',
@@ -1375,7 +1375,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 -- 101 breaker control's metering screen (_101Controller) reads its mode from the live settings.
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('_101.Mode', '0');
 
--- 24 volts/hertz: the rest of 017 _24View's boxes (inverse-time curve, time and reset dials, definite and alarm
+-- 24 volts/hertz: the rest of BaslerIXSATROScreenLibrary _24View's boxes (inverse-time curve, time and reset dials, definite and alarm
 -- times), group settings keyed after its pickups (key G FF III PP: FF 01, PP 05-10).
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('_24CurveList', 0, '0', '(M-1)^0.5'), ('_24CurveList', 1, '1', '(M-1)^1'), ('_24CurveList', 2, '2', '(M-1)^2');
@@ -1400,7 +1400,7 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
     ('MeterText', 'MeterText', 'String', '', '', '', 'NoUnit', 'NoUnit');
 
 -- ===================================================================================================
--- Modbus mapping (tree node 1.5: 017 MappingView/ModbusMappingController over 010 ModbusMappingRules, enabled by a
+-- Modbus mapping (tree node 1.5: BaslerIXSATROScreenLibrary MappingView/ModbusMappingController over BaslerIXSATROMainLibrary ModbusMappingRules, enabled by a
 -- style with "3" at index 15): the source registers, and the 125 poll block slots ModbusMappingsTable1.000-124
 -- (registers 9875-9999), each holding the register mapped to it or 9874 (free).
 -- ===================================================================================================
@@ -1426,9 +1426,9 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('1.5', 'Modbus Mapping', 'MappingView', '', 'ModbusMappingController', 0);
 
 -- ===================================================================================================
--- DNP (tree nodes 1.6.x: 017 MappingView with the DNP mapping controllers, DnpScalingView with the scaling ones, over
--- 010 DnpRules; enabled by the same style character as Modbus): the points, and the user maps "slot:point,..."
--- with their active point counts and the "point:scale,..." factors (007 Dnp setting names).
+-- DNP (tree nodes 1.6.x: BaslerIXSATROScreenLibrary MappingView with the DNP mapping controllers, DnpScalingView with the scaling ones, over
+-- BaslerIXSATROMainLibrary DnpRules; enabled by the same style character as Modbus): the points, and the user maps "slot:point,..."
+-- with their active point counts and the "point:scale,..." factors (BaslerIXSATRODataLibrary Dnp setting names).
 -- ===================================================================================================
 INSERT INTO DnpBinaryInList (Number, "Group", Name, BPI) VALUES
     (0, 'Contacts', 'IN1', 7), (1, 'Contacts', 'IN2', 8), (2, 'Contacts', 'OUT1', 1), (3, 'Contacts', 'OUT2', 2);
@@ -1459,7 +1459,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
 -- ===================================================================================================
 -- Demand current editor (DemandEditorController over DemandCurrentEditor, opened by the Current demand meter's Edit
 -- button): the peak demand currents the user presets; an edit is kept as "<setting>_edit" and uploaded from the dialog
--- (017 BaseEditController).
+-- (BaslerIXSATROScreenLibrary BaseEditController).
 -- ===================================================================================================
 INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increment, Unit, DisplayRangeAttribute) VALUES
     ('DemandPreset', 'DemandPreset', 'Single', '0', '99999', '0.01', 'A', 'A');
@@ -1473,17 +1473,17 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('DemandCurrentEditor.IA', '0'), ('DemandCurrentEditor.IB', '0'),
     ('DemandCurrentEditor.IC', '0'), ('DemandCurrentEditor.IG', '0'), ('DemandCurrentEditor.I2', '0'), ('DemandCurrentEditor.3I0', '0');
 
--- Device security setup (017 SecurityView/SecurityController over AppSecurity's 26 users; the Access_Control settings above).
+-- Device security setup (BaslerIXSATROScreenLibrary SecurityView/SecurityController over AppSecurity's 26 users; the Access_Control settings above).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
     ('1.7', 'Device Security Setup', 'SecurityView', '', 'SecurityController', 0);
--- Port access (017 PortAccessView, PortAccessController over 010 PortAccessConfigRules): each port's unsecured and
+-- Port access (BaslerIXSATROScreenLibrary PortAccessView, PortAccessController over BaslerIXSATROMainLibrary PortAccessConfigRules): each port's unsecured and
 -- secured access level, the Access_Control.UnsecuredAccess/SecuredAccess settings above (AppSecurity.GetUnsecuredAccessKey).
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, PrintScreen) VALUES
     ('1.9', 'Port Access', 'PortAccessView', '', 'PortAccessController', 0);
 
 
 -- ===================================================================================================
--- RTD input editor (RTDInputEditorController over RTDInputEditor, a 017 BaseEditController dialog): the twelve RTD
+-- RTD input editor (RTDInputEditorController over RTDInputEditor, a BaslerIXSATROScreenLibrary BaseEditController dialog): the twelve RTD
 -- input temperatures; each has an English (degF, first) and a metric (degC) range, picked by System_Configure.SystemUnits.
 -- ===================================================================================================
 INSERT INTO Units (Name, Abbreviation, UnitBase) VALUES ('degF', 'degF', 'degF'), ('degC', 'degC', 'degC');
@@ -1510,7 +1510,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultSettings (SettingName, Data) VALUES ('RTDInputEditor.RTD1', '0'), ('RTDInputEditor.RTD2', '0'), ('RTDInputEditor.RTD3', '0'), ('RTDInputEditor.RTD4', '0'), ('RTDInputEditor.RTD5', '0'), ('RTDInputEditor.RTD6', '0'), ('RTDInputEditor.RTD7', '0'), ('RTDInputEditor.RTD8', '0'), ('RTDInputEditor.RTD9', '0'), ('RTDInputEditor.RTD10', '0'), ('RTDInputEditor.RTD11', '0'), ('RTDInputEditor.RTD12', '0');
 
 -- ===================================================================================================
--- Outputs meter (PviMeterOutputsController over 017 MeterOutputsController): each output's name, label, state light
+-- Outputs meter (PviMeterOutputsController over BaslerIXSATROScreenLibrary MeterOutputsController): each output's name, label, state light
 -- (its binary point) and on/off label; the outputs after OUTA show only in diagnostics mode.
 -- ===================================================================================================
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterOutputsView', '', 0, 0, 0);
@@ -1572,7 +1572,7 @@ INSERT INTO DefaultRTSettings (SettingName, Data) VALUES
     ('OutputOnLabels.Out4', 'ENERGIZED'), ('OutputOffLabels.Out4', 'DE-ENERGIZED'),
     ('OutputOnLabels.Out5', 'ENERGIZED'), ('OutputOffLabels.Out5', 'DE-ENERGIZED');
 
--- Lockout status meter (MeterLockoutStatusController, a plain 010 BaseMeterController): the relay's lockout state.
+-- Lockout status meter (MeterLockoutStatusController, a plain BaslerIXSATROMainLibrary BaseMeterController): the relay's lockout state.
 INSERT INTO AutoGenViews (ViewName, ViewStyle, X_Max, Y_Max, IsHorizontalAlignment) VALUES ('MeterLockoutStatusView', '', 0, 0, 0);
 INSERT INTO AutoGenControls (ViewName, ControlName, ControlType, Taborder, ControlText, ControlTextID, ControlLength) VALUES
     ('MeterLockoutStatusView', 'MeterLockoutStatusView', 'GroupBox', 0, 'Lockout Status', -1, 'M'),
@@ -1582,7 +1582,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('MeterLockoutStatusView.Lockout', '0');
 
 -- ===================================================================================================
--- Email (PviEmailController over 017 EmailController): eight messages, each with a priority (Disabled locks its
+-- Email (PviEmailController over BaslerIXSATROScreenLibrary EmailController): eight messages, each with a priority (Disabled locks its
 -- addresses and subject), To, CC and subject; emails 3 to 8 show only in diagnostics mode.
 -- ===================================================================================================
 INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName, UsesSettingGroups) VALUES
@@ -1675,7 +1675,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
     ('Email8.Mode', '0'), ('Email8.To', '0'), ('Email8.CC', '0'), ('Email8.Subject', '0');
 
 -- ===================================================================================================
--- Event log (the plug-in's ReportController over 017 ReportView, suffix SOE): read from the device's report file,
+-- Event log (the plug-in's ReportController over BaslerIXSATROScreenLibrary ReportView, suffix SOE): read from the device's report file,
 -- cleared with its reset command.
 -- ===================================================================================================
 INSERT INTO MeteringTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffix, ControllerName) VALUES

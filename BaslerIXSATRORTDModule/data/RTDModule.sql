@@ -29,11 +29,11 @@ INSERT INTO ElementAttributes ("Group", Name, DataType, Minimum, Maximum, Increm
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('AppVersionList', 0, '1', '1.00.00'),
     ('AppVersionListTestMode', 0, '1', '1.00.00.00.01'),
-    -- A check box's two values, unchecked then checked (010 BaseController.SetupBaslerCheckBox)
+    -- A check box's two values, unchecked then checked (BaslerIXSATROMainLibrary BaseController.SetupBaslerCheckBox)
     ('OnOff', 0, '0', 'Off'),
     ('OnOff', 1, '1', 'On');
 
--- Device info keys as the expansion modules on port 2103 number them (020 AppRules.vb:42-56).
+-- Device info keys as the expansion modules on port 2103 number them (BaslerIXSATROIEM2020 AppRules.vb:42-56).
 INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, ElementAttribute, Description,
                                ReadAccess, WriteAccess, ListMapping, PrintSetting) VALUES
     -- Device Info (DeviceInfoView, read from the device, never written)
@@ -49,7 +49,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     -- The file's application version (CC), a program setting shown by both version lists
     ('DeviceInfoView_:uiAppVerList', 1, 'AppVersionList', '', 'Text', 'Application Version', 1, 1, 'AppVersionList', 1),
     ('DeviceInfoView_:uiAppVerListTestMode', 1, 'AppVersionList', '', 'Text', 'Application Version', 1, 1, 'AppVersionListTestMode', 0),
-    -- IP settings (generated view EthernetView, 017 EthernetController; Domain IEthernetApp keys, AppCommonKeys)
+    -- IP settings (generated view EthernetView, BaslerIXSATROScreenLibrary EthernetController; Domain IEthernetApp keys, AppCommonKeys)
     ('EthernetView___:UseDHCP', 2, 'UseDHCP', '2147549203', 'OnOff', 'Use DHCP', 1, 6, 'OnOff', 1),
     ('EthernetView___:IP', 2, 'IPAddress', '2147549200', 'IPAddress', 'IP Address', 1, 6, '', 1),
     ('EthernetView___:Subnet', 2, 'SubnetMask', '2147549202', 'IPAddress', 'Subnet Mask', 1, 6, '', 1),
@@ -57,7 +57,7 @@ INSERT INTO ObjectDefinitions (ObjectID, ObjectType, SettingName, SettingKey, El
     -- Security (AppSecurity, SecurityController): the passwords, readable and writable at their own level
     ('OEMPassword', 4, 'OEMPassword', '2147483656', 'Password', 'OEM Password', 6, 6, '', 0),
     ('EngineerPassword', 4, 'EngineerPassword', '2147483655', 'Password', 'Engineer Password', 7, 7, '', 0),
-    -- Command keys (010 CommonKeys; no setting of the file)
+    -- Command keys (BaslerIXSATROMainLibrary CommonKeys; no setting of the file)
     ('Login', 0, 'Login', '2147483649', 'Password', 'Login', 0, 1, '', 0),
     ('Logout', 0, 'Logout', '2147483650', 'Command', 'Logout', 0, 1, '', 0),
     ('PortAccess', 0, 'PortAccess', '2147483651', 'AccessLevel', 'Port Access', 0, 0, '', 0),
@@ -86,7 +86,7 @@ INSERT INTO DefaultSettings (SettingName, Data) VALUES
 
 -- The live (device) collection: its AppVersionList holds the connected device's CC (BaseDomain.ActiveCCData).
 INSERT INTO DefaultRTSettings (SettingName, Data) VALUES ('AppVersionList', '1');
--- The live collection: the device info the settings report's header reads while connected (010 Report.AddHeaderData),
+-- The live collection: the device info the settings report's header reads while connected (BaslerIXSATROMainLibrary Report.AddHeaderData),
 -- kept from the device by the live custom read.
 INSERT INTO DefaultRTSettings (SettingName, Data, CustomReadItem, CustomReadCCRange) VALUES ('AppVersionInfo', '', 1, '0+'),
     ('BootVersionInfo', '', 1, '0+'), ('AppBuildInfo', '', 1, '0+'), ('SerialNum', '', 1, '0+'), ('AppPartNum', '', 1, '0+');
