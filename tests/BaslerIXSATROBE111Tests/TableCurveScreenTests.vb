@@ -1,6 +1,6 @@
 Imports Basler.IXSATRO.ScreenLibrary
 
-''' <summary>The table curve screens (017 CustomCurve with the plug-in's curve controllers) as the settings tree opens them.</summary>
+''' <summary>The table curve screens (BaslerIXSATROScreenLibrary CustomCurve with the plug-in's curve controllers) as the settings tree opens them.</summary>
 Public Class TableCurveScreenTests
 
     ''' <summary>Opens the tree's node, types point 2's multiple of pickup and leaves it for the next row, then Save Curve.</summary>

@@ -1,7 +1,7 @@
 Imports Basler.IXSATRO.CustomControls
 
 ''' <summary>
-''' The target and alarm lists (General Settings > Target Settings, Alarm Settings: 017 GridSettingsView with
+''' The target and alarm lists (General Settings > Target Settings, Alarm Settings: BaslerIXSATROScreenLibrary GridSettingsView with
 ''' TargetSettingsController / AlarmListSettingsController on the Domain's grid rules), opened from the settings tree.
 ''' </summary>
 Public Class TargetAlarmScreenTests

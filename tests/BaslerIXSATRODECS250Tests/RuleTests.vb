@@ -113,7 +113,7 @@ Public Class RuleTests
     Public Sub AlarmGrid_RowsFromTheAlarmList_ReportStateSavedPerAlarm()
         Dim domain As Domain = StartDomain()
         Using New DialogCloser()
-            ' The grid screen of the tree (017 GridSettingsController) shows one row an alarm of AlarmSettings.
+            ' The grid screen of the tree (BaslerIXSATROScreenLibrary GridSettingsController) shows one row an alarm of AlarmSettings.
             Dim screen = OpenScreen(domain, "Alarm Configuration")
             Dim tree As Object = DirectCast(screen.View, Form).Controls.Find("BaslerDataTree1", True).Single()
             Dim table = DirectCast(tree.DataSource, DataTable)

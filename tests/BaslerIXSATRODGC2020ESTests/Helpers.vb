@@ -26,7 +26,7 @@ Friend Module Dgc
         Return domain.MainView.uiSettingsExplorer.uiTreeView
     End Function
 
-    ''' <summary>Opens a screen of the settings tree as the explorer does on Enter (010 MainMDITreeView).</summary>
+    ''' <summary>Opens a screen of the settings tree as the explorer does on Enter (BaslerIXSATROMainLibrary MainMDITreeView).</summary>
     Friend Function OpenScreen(domain As Domain, text As String) As BaseController
         Dim tree As TreeView = SettingsTree(domain)
         tree.SelectedNode = AllNodes(tree.Nodes).First(Function(n) n.Text = text)

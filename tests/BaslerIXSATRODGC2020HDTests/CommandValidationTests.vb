@@ -1,5 +1,5 @@
 ''' <summary>
-''' The check before a shell command (010 BaseDomain.ProcessShellCommand) on a new file with Generator Protection >
+''' The check before a shell command (BaslerIXSATROMainLibrary BaseDomain.ProcessShellCommand) on a new file with Generator Protection >
 ''' Phase Sequence (47) open in the main window, as its tree opens it: only the box being edited is checked. Save As
 ''' goes on when it shows the file's properties, its first step (then its file dialog, left unanswered, is cancelled).
 ''' </summary>

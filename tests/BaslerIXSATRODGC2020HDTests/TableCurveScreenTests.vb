@@ -1,4 +1,4 @@
-''' <summary>The 51 table curve screens (017 CustomCurve with the plug-in's pickup/reset controllers) as the settings tree opens them.</summary>
+''' <summary>The 51 table curve screens (BaslerIXSATROScreenLibrary CustomCurve with the plug-in's pickup/reset controllers) as the settings tree opens them.</summary>
 Public Class TableCurveScreenTests
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports Basler.IXSATRO.CustomControls
 
 ''' <summary>
-''' The PCS-250's Modbus and DNP screens (opened from its settings tree, 017's mapping controllers over 010's rules),
+''' The PCS-250's Modbus and DNP screens (opened from its settings tree, BaslerIXSATROScreenLibrary's mapping controllers over BaslerIXSATROMainLibrary's rules),
 ''' enabled by a style number with "3" (Modbus and DNP) at index 15: the device stand-in on 127.0.0.1 has that style.
 ''' </summary>
 Public Class CommunicationTests

@@ -393,7 +393,7 @@ Public Class JobTests
     End Sub
 
     Friend Shared Function Connect(domain As Domain, sim As DeviceSimulator.Simulator, closer As DialogCloser) As Boolean
-        ' File > New opens the logic view, whose designer builds its diagram 500 ms after activation (024
+        ' File > New opens the logic view, whose designer builds its diagram 500 ms after activation (BaslerIXSATROLogicLibrary2
         ' LogicDesignerController.ViewActivated); as a user does, the connection waits for it, so the jobs after it
         ' find the diagram built.
         Dim logic = domain.SettingControllers.Controllers.OfType(Of LogicController2)().First()
@@ -429,7 +429,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Device_ConnectedAsTheDocumentOpens_ItsLogicLoadsAfter()
-        ' Communications > New Connection > PCS-250 opens the document and connects at once (013 MainShell.LaunchPlugin),
+        ' Communications > New Connection > PCS-250 opens the document and connects at once (IXSATROPlusShell MainShell.LaunchPlugin),
         ' before the logic view's designer sets itself up (500 ms after its activation): the refresh after the read threw
         ' in LogicController2.RefreshLogicDiagram and the connection failed ("Failed to initialize connection with device").
         Using sim As DeviceSimulator.Simulator = StartDevice(), closer As New DialogCloser()

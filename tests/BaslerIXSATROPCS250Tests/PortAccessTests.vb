@@ -2,7 +2,7 @@ Imports System.IO
 Imports Basler.IXSATRO.CustomControls
 
 ''' <summary>
-''' The port access screen (017 PortAccessView/PortAccessController over the plug-in's AppSecurity ports), opened from
+''' The port access screen (BaslerIXSATROScreenLibrary PortAccessView/PortAccessController over the plug-in's AppSecurity ports), opened from
 ''' the settings tree, logged on to the file as its user A.
 ''' </summary>
 Public Class PortAccessTests

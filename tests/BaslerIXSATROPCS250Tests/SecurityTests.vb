@@ -1,7 +1,7 @@
 Imports Basler.IXSATRO.CustomControls
 
 ''' <summary>
-''' The device security setup screen (017 SecurityView/SecurityController over the plug-in's AppSecurity, 26 users), opened
+''' The device security setup screen (BaslerIXSATROScreenLibrary SecurityView/SecurityController over the plug-in's AppSecurity, 26 users), opened
 ''' from the settings tree while connected to the stand-in, logged on as its user A (full manufacture access, which Upload Security asks for).
 ''' </summary>
 Public Class SecurityTests

@@ -1,4 +1,4 @@
-''' <summary>The 51 table curve screens (017 CustomCurve and its pickup/reset controllers) as the settings tree opens them.</summary>
+''' <summary>The 51 table curve screens (BaslerIXSATROScreenLibrary CustomCurve and its pickup/reset controllers) as the settings tree opens them.</summary>
 Public Class TableCurveScreenTests
 
     <Fact>

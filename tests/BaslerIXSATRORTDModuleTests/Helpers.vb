@@ -20,7 +20,7 @@ Friend Module Rtd
     Friend Function OpenScreen(domain As Domain, text As String) As BaseController
         Dim tree As TreeView = domain.MainView.uiSettingsExplorer.uiTreeView
         tree.SelectedNode = AllNodes(tree.Nodes).First(Function(n) n.Text = text)
-        ' The explorer opens a screen on a click or on Enter (010 MainMDITreeView): Enter is pressed here.
+        ' The explorer opens a screen on a click or on Enter (BaslerIXSATROMainLibrary MainMDITreeView): Enter is pressed here.
         GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {New KeyEventArgs(Keys.Enter)})
         Pump(500)
         ' The tree picks the node from a 100 ms timer, which a busy machine may hold back past the pump.

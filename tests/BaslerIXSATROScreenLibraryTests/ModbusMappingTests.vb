@@ -2,7 +2,7 @@ Imports System.Data.SqlServerCe
 Imports System.IO
 
 ''' <summary>
-''' Modbus register mapping (ModbusMappingController on 010's ModbusMappingRules): the 125 poll block
+''' Modbus register mapping (ModbusMappingController on BaslerIXSATROMainLibrary's ModbusMappingRules): the 125 poll block
 ''' slots read from the settings show the mapped registers, a source register added to a free slot takes
 ''' as many slots as its size, and saving offline stores each slot's register.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.IO
 
 ''' <summary>
 ''' Old-format (Access) data files turned into new ones by the converter program, and read back by
-''' the new-format reader (007 DataFile).
+''' the new-format reader (BaslerIXSATRODataLibrary DataFile).
 ''' </summary>
 Public Class ConverterTests
     Implements IDisposable
