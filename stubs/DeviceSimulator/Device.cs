@@ -629,7 +629,7 @@ namespace DeviceSimulator
             return rows;
         }
 
-        /// <summary>A value's text as the suite puts it on the wire for its type (027 DeviceDataType): numbers big-endian.</summary>
+        /// <summary>A value's text as the suite puts it on the wire for its type (BaslerUtilities DeviceDataType): numbers big-endian.</summary>
         public static byte[] Encode(string text, int type)
         {
             if (string.IsNullOrEmpty(text)) return new byte[0];

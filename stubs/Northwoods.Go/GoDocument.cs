@@ -1,5 +1,5 @@
 // Stand-in for Northwoods GoDiagram (no registry serves it): documents with layers and part IDs, change
-// events, collections and selections, written from the calls parts 002 and 024 make.
+// events, collections and selections, written from the calls parts BaslerIXSATROLogicLibrary and BaslerIXSATROLogicLibrary2 make.
 using System;
 using System.Collections;
 using System.Collections.Generic;

@@ -1,5 +1,5 @@
 // Stand-in for Northwoods GoDiagram (no registry serves it): groups, nodes and the enumerators over
-// their children, ports and links, written from the calls parts 002 and 024 make.
+// their children, ports and links, written from the calls parts BaslerIXSATROLogicLibrary and BaslerIXSATROLogicLibrary2 make.
 using System;
 using System.Collections;
 using System.Collections.Generic;

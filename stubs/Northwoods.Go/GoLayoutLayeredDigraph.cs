@@ -1,5 +1,5 @@
 // Stand-in for Northwoods GoDiagram (no registry serves it): a layered (Sugiyama-style) layout of a
-// directed graph, flowing left to right, written from the calls in 002's and 024's InteriorDecorator.
+// directed graph, flowing left to right, written from the calls in BaslerIXSATROLogicLibrary's and BaslerIXSATROLogicLibrary2's InteriorDecorator.
 using System;
 using System.Collections.Generic;
 using System.Drawing;

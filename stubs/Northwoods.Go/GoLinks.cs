@@ -1,5 +1,5 @@
 // Stand-in for Northwoods GoDiagram (no registry serves it): graph interfaces, ports, strokes and links,
-// written from the calls parts 002 and 024 make.
+// written from the calls parts BaslerIXSATROLogicLibrary and BaslerIXSATROLogicLibrary2 make.
 using System;
 using System.Collections.Generic;
 using System.Drawing;

@@ -1,5 +1,5 @@
 // Stand-in for Northwoods GoDiagram (no registry serves it): general nodes with labelled side ports,
-// node icons and comments, written from the calls parts 002 and 024 make.
+// node icons and comments, written from the calls parts BaslerIXSATROLogicLibrary and BaslerIXSATROLogicLibrary2 make.
 using System;
 using System.Collections.Generic;
 using System.Drawing;

@@ -1,4 +1,4 @@
-// Stand-in for Northwoods GoDiagram (no registry serves it): written from the calls that parts 002 and 024
+// Stand-in for Northwoods GoDiagram (no registry serves it): written from the calls that parts BaslerIXSATROLogicLibrary and BaslerIXSATROLogicLibrary2
 // make, holding only what they use. GoObject is the base of everything drawn in a GoDocument.
 using System;
 using System.Collections;

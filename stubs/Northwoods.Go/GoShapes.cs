@@ -1,5 +1,5 @@
 // Stand-in for Northwoods GoDiagram (no registry serves it): shapes, text and images drawn with GDI+,
-// written from the calls parts 002 and 024 make.
+// written from the calls parts BaslerIXSATROLogicLibrary and BaslerIXSATROLogicLibrary2 make.
 using System;
 using System.Drawing;
 using System.Drawing.Drawing2D;

@@ -1,5 +1,5 @@
 // Stand-in for Northwoods GoDiagram (no registry serves it): the mouse tools of a GoView (click-select,
-// drag-move, rubber-band, draw a new link, relink), written from the calls parts 002 and 024 make.
+// drag-move, rubber-band, draw a new link, relink), written from the calls parts BaslerIXSATROLogicLibrary and BaslerIXSATROLogicLibrary2 make.
 using System;
 using System.Collections.Generic;
 using System.Drawing;

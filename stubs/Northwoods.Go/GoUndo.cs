@@ -1,5 +1,5 @@
 // Stand-in for Northwoods GoDiagram (no registry serves it): transactions, undo/redo and the view's
-// selection with its handles, written from the calls parts 002 and 024 make.
+// selection with its handles, written from the calls parts BaslerIXSATROLogicLibrary and BaslerIXSATROLogicLibrary2 make.
 using System;
 using System.Collections.Generic;
 using System.Drawing;

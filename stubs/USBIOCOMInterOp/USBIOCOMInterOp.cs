@@ -3,7 +3,7 @@
 // When the environment variable USBIO_STANDIN_IMAGE_BYTES holds a byte count, one device is present: a boot
 // loader (BootLoaderStandIn) waiting for a firmware image of that many bytes. Otherwise, when USBIO_STANDIN_DEVICE
 // names the device stand-in as address:port, one device is present that hands its bulk transfers on to it
-// (DeviceLinkStandIn). Only the members that 003's UsbIoDeviceInstance calls are here, plus BootLoaderStandIn.Received
+// (DeviceLinkStandIn). Only the members that BaslerCommunications' UsbIoDeviceInstance calls are here, plus BootLoaderStandIn.Received
 // for a test to read back.
 using System;
 using System.Collections.Generic;
@@ -42,7 +42,7 @@ namespace USBIOCOMInterOp
     public delegate void USBIOEventHandler(object obj);
 
     /// <summary>
-    /// The one device offered when USBIO_STANDIN_IMAGE_BYTES is set: a boot loader answering as 012's firmware
+    /// The one device offered when USBIO_STANDIN_IMAGE_BYTES is set: a boot loader answering as BaslerIXSATRODECS150's firmware
     /// upload expects. "?text" + LF is echoed as "text" + LF; "V" gives the loader version with "BOOT" in it;
     /// "E" (erase) is answered "*"; "P" (program) is answered "*" and starts the image, whose 132-byte records
     /// are each answered "*", the one completing the image ":"; "R" (reboot) has no answer. Other bytes are
