@@ -1,5 +1,5 @@
 ''' <summary>
-''' ColdFire Gen I data: the product read by 001 from the archive.
+''' ColdFire Gen I data: the product read by BaslerAppColdFireGenI from the archive.
 ''' </summary>
 Public Interface IColdFireGenI
 

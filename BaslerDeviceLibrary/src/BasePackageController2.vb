@@ -136,7 +136,7 @@ Public Class BasePackageController2
 		PreUploadVersion = 1
 		PostUploadStatus = 2
 		PostUploadReboot = 3
-		' The names 010's PackageControllerHelper reads the screen object's key fields by.
+		' The names BaslerIXSATROMainLibrary's PackageControllerHelper reads the screen object's key fields by.
 		State = PreUploadVersion
 		BitPosition = UploadFile
 		Supplemental = PostUploadStatus

@@ -1,6 +1,6 @@
 Imports Basler.IXSATRO.Communications
 
-' The device entry the program uses is Basler.IXSATRO.Communications.DeviceDirectory (003), which
+' The device entry the program uses is Basler.IXSATRO.Communications.DeviceDirectory (BaslerCommunications), which
 ' holds every field below and the serial, USB, modem and gateway ones; this first version stays out.
 #If False Then
 ''' <summary>Serializable class to hold all the information that defines a device in the device directory.</summary>

@@ -47,8 +47,8 @@ Public Interface ISecurity
         AccessEngineer = 7
         Manufacture = 7
         ReleaseBoot = 7
-        ' Above every level a device numbers: port access offers the levels below it (017 PortAccessController) and
-        ' shows a port without access as the remote user's (010 PortAccessConfigRules), which has no name of its own.
+        ' Above every level a device numbers: port access offers the levels below it (BaslerIXSATROScreenLibrary PortAccessController) and
+        ' shows a port without access as the remote user's (BaslerIXSATROMainLibrary PortAccessConfigRules), which has no name of its own.
         Diagnostic = 8
         DiagnosticOnly = 8
         RemoteUser = 8

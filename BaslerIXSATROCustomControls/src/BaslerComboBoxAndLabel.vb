@@ -355,7 +355,7 @@ Public Class BaslerComboBoxAndLabel
     End Property
 
     ''' <summary>
-    ''' The combo box text (the selected entry's display text), as the 014 51 screen reads it.
+    ''' The combo box text (the selected entry's display text), as the BaslerIXSATRODGC2020HD 51 screen reads it.
     ''' </summary>
     <Browsable(False)> _
     Public ReadOnly Property Text1() As String

@@ -312,7 +312,7 @@ Public Class Dnp
         Analog
         BinaryInputMapping = Binary
         AnalogInputMapping = Analog
-        ' 018's name for its binary point mapping.
+        ' BaslerIXSATROBE111's name for its binary point mapping.
         BinaryOutputStatus = Binary
     End Enum
 
@@ -324,7 +324,7 @@ Public Class Dnp
     Public Enum DnpScalingTypes
         AnalogInput
         AnalogOutput
-        ' 018's names for its two scaling lists.
+        ' BaslerIXSATROBE111's names for its two scaling lists.
         MethodLegacy = AnalogInput
         MethodIndexed = AnalogOutput
     End Enum

@@ -149,7 +149,7 @@ Public MustInherit Class BaseDeviceLogicRules
         TranslatedString
         LogicTimer = CustomSettingName
         LogicTimers = CustomSettingName
-        ' 026's name for its fixed threshold names, given as translated strings.
+        ' BaslerIXSATRODECS250's name for its fixed threshold names, given as translated strings.
         ThresholdEnum = TranslatedString
     End Enum
 

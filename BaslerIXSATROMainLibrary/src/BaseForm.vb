@@ -1,5 +1,5 @@
 ''' <summary>
-''' The plain dialog form that plug-in dialogs (018 _49TCCopyCurveToView) inherit from.
+''' The plain dialog form that plug-in dialogs (BaslerIXSATROBE111 _49TCCopyCurveToView) inherit from.
 ''' </summary>
 Public Class BaseForm
     Inherits System.Windows.Forms.Form

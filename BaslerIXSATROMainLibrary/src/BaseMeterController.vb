@@ -45,7 +45,7 @@ Public Class BaseMeterController
     Offline = [False]
     DisabledWithoutColorChange = [False]
     Invisible = Hidden
-    ' Names the 026 control screens use.
+    ' Names the BaslerIXSATRODECS250 control screens use.
     EnabledByType = [True]
     Connected = [True]
     DisabledAndClear = [False]
@@ -61,7 +61,7 @@ Public Class BaseMeterController
     Custom3 = [False]
     NotPresent = Hidden
     NotUsed = Hidden
-    ' Names 018 uses: points without access are hidden, outputs the style lacks are shown blank and disabled.
+    ' Names BaslerIXSATROBE111 uses: points without access are hidden, outputs the style lacks are shown blank and disabled.
     NoAccess = Hidden
     BlankTextbox = [False]
     BlankDropDown = [False]

@@ -9,7 +9,7 @@ Public MustInherit Class BaseSummaryController
         ' Names plug-ins use: Enabled checks the mode alone, ModeAndValue the mode and its setting.
         Enabled = ModeOnly
         ModeAndValue = ModeAndSetting
-        ' Names 018 uses. With a mode and a setting they check both; with no setting control
+        ' Names BaslerIXSATROBE111 uses. With a mode and a setting they check both; with no setting control
         ' (NoCheck, SettingValueMatchChecking, StyleNumberDisabled) the mode alone; with no mode
         ' control (CheckNotEqualTo0) the setting alone.
         Normal = ModeAndSetting
@@ -26,7 +26,7 @@ Public MustInherit Class BaseSummaryController
     Public Enum RequirementType
         Any = 0
         All
-        ' 018: enabled when at least one setting is.
+        ' BaslerIXSATROBE111: enabled when at least one setting is.
         One = Any
     End Enum
 

@@ -11,7 +11,7 @@ Public Enum FunctionListEnum
     AEM4
     AEMX1
     AEMX2
-    SYS_CONFIG ' 8: the PCS-250 matches its list by number (006 Domain.IsFunctionDisabledbyStyle)
+    SYS_CONFIG ' 8: the PCS-250 matches its list by number (BaslerIXSATROPCS250 Domain.IsFunctionDisabledbyStyle)
     AEMX4
     ALARM_SETTINGS
     ANALOG_EXPANSION_MODULE
@@ -352,11 +352,11 @@ Public Enum FunctionListEnum
     v_21
     v_40Z
     v_78OOS
-    ' 018's CT source choices.
+    ' BaslerIXSATROBE111's CT source choices.
     POWERTRANSDISBLECTSRCPWRPHSUN
     BRK1FAILCTSRCPWRPHUSL
     IMPEDANCECTSRCPWRPHIMPEDANC
-    ' 014's bias control screens (CanbusEcuController, BiasOutputController).
+    ' BaslerIXSATRODGC2020HD's bias control screens (CanbusEcuController, BiasOutputController).
     BiasControl
     ' Names plug-ins use for the functions above.
     [_32] = F32

@@ -53,7 +53,7 @@ Public Class Report
 		[Default] = Setting
 		ListBox = ListColumns
 		RowHeaderIndex = ListData
-		' 018's alarm and target lists: one row item per entry after the ListBox header.
+		' BaslerIXSATROBE111's alarm and target lists: one row item per entry after the ListBox header.
 		ListBoxItem = ListData
 	End Enum
 

@@ -151,7 +151,7 @@ End Class
             End Set
         End Property
 
-        ''' <summary>The name under the name 026's element-attribute helper reads.</summary>
+        ''' <summary>The name under the name BaslerIXSATRODECS250's element-attribute helper reads.</summary>
         Public Property SettingName() As String
             Get
                 Return _SettingName

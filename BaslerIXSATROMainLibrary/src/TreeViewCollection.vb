@@ -16,13 +16,13 @@ Public Class TreeViewCollection
         Metering
         ' Names the plug-ins give the settings tree when they open their control view from it
         ' (OpenNewView(CONTROL_VIEW_TREE_ADDR, ..., DockRight)) and when they load it (InitTreeView).
-        Base = Metering ' 020 opens its control view (a metering screen) from the metering tree at start
+        Base = Metering ' BaslerIXSATROIEM2020 opens its control view (a metering screen) from the metering tree at start
         Defined = Settings
-        Edit = Metering ' 012 opens its control panel (a metering screen) from the metering tree at start
+        Edit = Metering ' BaslerIXSATRODECS150 opens its control panel (a metering screen) from the metering tree at start
         FunctionBlockLogic = Settings
-        LiveMode = Metering ' 014 opens its control panel (a metering screen) from the metering tree at start
+        LiveMode = Metering ' BaslerIXSATRODGC2020HD opens its control panel (a metering screen) from the metering tree at start
         Protection = Settings
-        UserTree = Metering ' 025 opens its control view (a metering screen) from the metering tree at start
+        UserTree = Metering ' BaslerIXSATRODGC2020 opens its control view (a metering screen) from the metering tree at start
     End Enum
 
     ''' <summary>One screen of the tree.</summary>

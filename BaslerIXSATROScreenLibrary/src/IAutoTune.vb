@@ -13,7 +13,7 @@ Public Enum AutoTune_SelfTuneMode
   StopOperation = 4
   FindSystemLoopGain = 6
   Diagnostic = 8
-  ' The 026 control screens' names for the idle mode their Stop button writes (012 writes InitializeParameters).
+  ' The BaslerIXSATRODECS250 control screens' names for the idle mode their Stop button writes (BaslerIXSATRODECS150 writes InitializeParameters).
   Off = InitializeParameters
   Disabled = InitializeParameters
   Over_Off = InitializeParameters

@@ -51,7 +51,7 @@ Public Interface ICustomCurveApp
     OverVoltResetCurve
     UnderVoltPickupCurve
     UnderVoltResetCurve
-    ' 018's names for the tables above (its ground 51 table and auxiliary voltage curves are the reset tables).
+    ' BaslerIXSATROBE111's names for the tables above (its ground 51 table and auxiliary voltage curves are the reset tables).
     Ground51Curve = _51ResetCurve
     OverVoltageAuxiliaryCurve = OverVoltResetCurve
     UnderVoltageAuxiliaryCurve = UnderVoltResetCurve
@@ -74,7 +74,7 @@ Public Interface ICustomCurveApp
     ' Names plug-ins use for the 51 tables: the pickup curve, and the reset curve below pickup.
     Curve51 = _51PickupCurve
     MinCurve51 = _51ResetCurve
-    ' Names the 014 domain and 51 screen use: protection (pickup) and TDC (reset) tables.
+    ' Names the BaslerIXSATRODGC2020HD domain and 51 screen use: protection (pickup) and TDC (reset) tables.
     Pickup = _51PickupCurve
     ProtectionCurves = _51PickupCurve
     Reset = _51ResetCurve

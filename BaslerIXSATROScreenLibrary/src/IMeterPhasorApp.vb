@@ -55,7 +55,7 @@ Public Interface IMeterPhasorApp
     Polar = NominalTimesSqrt3
     Cartesian = AuxNominal
     Power = NominalTimes3
-    ' 018's names: phase-to-neutral and sequence voltages, phase-to-phase voltages, auxiliary voltages.
+    ' BaslerIXSATROBE111's names: phase-to-neutral and sequence voltages, phase-to-phase voltages, auxiliary voltages.
     Voltage = Nominal
     LargeVoltage = NominalTimesSqrt3
     SmallVoltage = AuxNominal

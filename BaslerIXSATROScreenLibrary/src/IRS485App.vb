@@ -24,7 +24,7 @@ Public Interface IRS485App
     ASCII_SERIAL_PORT = R
     Mode1 = R
     SerialPort = ASCII_SERIAL_PORT
-    ' 018: its port is always a plain serial port.
+    ' BaslerIXSATROBE111: its port is always a plain serial port.
     OneWire = R
   End Enum
 

@@ -26,7 +26,7 @@ Public Interface IRatedApp
     CTCircuit1 = 0
     ''' <summary>Phase Rated Current 2</summary>
     CTCircuit2 = 1
-    ' 018's names: rated primary and rated secondary current.
+    ' BaslerIXSATROBE111's names: rated primary and rated secondary current.
     Primary = CTCircuit1
     Secondary = CTCircuit2
   End Enum

@@ -95,7 +95,7 @@ Public Interface IRegulation
     Internal = ExciterField
     GenField = MainField
     dc = ExciterField
-    ' The 026 gain screen's name for the main field (no derivative gain).
+    ' The BaslerIXSATRODECS250 gain screen's name for the main field (no derivative gain).
     SerIEEEtfdv = MainField
   End Enum
 
@@ -107,7 +107,7 @@ Public Interface IRegulation
     Generator
     Bus
     Field
-    ' Names the 026 screens use: the generator's base, primary and source ratings, the field's continuous rating.
+    ' Names the BaslerIXSATRODECS250 screens use: the generator's base, primary and source ratings, the field's continuous rating.
     BaseVoltage = Generator
     Primary = Generator
     Source = Generator
@@ -143,7 +143,7 @@ Public Interface IRegulation
     PF_PP1
     PF_PP2
     PF_PP3
-    ' Names the 026 screens and domain use: setpoint, then prepositions 1 to 3 (the domain's
+    ' Names the BaslerIXSATRODECS250 screens and domain use: setpoint, then prepositions 1 to 3 (the domain's
     ' AutoCA, ManualCA and Secondary setpoints).
     AVRMode = AVR
     AVRSetpoint = AVR
@@ -185,7 +185,7 @@ Public Interface IRegulation
     MODE_VAR_SETPOINT_PF2 = PF_PP2
     SecondaryPFMode = PF_PP3
     MODE_VAR_SETPOINT_PF3 = PF_PP3
-    ' Names the 014 domain uses: manual mode, then the five auto-mode control points. Its PF
+    ' Names the BaslerIXSATRODGC2020HD domain uses: manual mode, then the five auto-mode control points. Its PF
     ' modes have five control points, so the last two take new values after PF_PP3.
     Voltage_Manual_Mode = AVR
     Voltage_Auto_Mode_Control_Point_1 = AVR_PP1

@@ -15,7 +15,7 @@ Public Class _50Controller
     Protected Enum Modes
         Disable = 0
         IGT = 7
-        ' 018's names (50 and 51 screens): Unknown is no selection (-1), the ground modes relabel Source IG1/IG2.
+        ' BaslerIXSATROBE111's names (50 and 51 screens): Unknown is no selection (-1), the ground modes relabel Source IG1/IG2.
         Disabled = Disable
         _50Disabled = Disable
         Unknown = -1
@@ -27,7 +27,7 @@ Public Class _50Controller
     Protected Enum CTSource
         CT1
         CT2
-        ' 018's name for the second CT circuit.
+        ' BaslerIXSATROBE111's name for the second CT circuit.
         _51_2 = CT2
     End Enum
 #End Region

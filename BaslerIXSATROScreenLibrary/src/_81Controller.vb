@@ -17,7 +17,7 @@ Public Class _81Controller
         FrequencyTracking
         FrequencyDecay
         Latching
-        ' 018's mode list: Disabled, Over, Under and the three rate-of-change modes.
+        ' BaslerIXSATROBE111's mode list: Disabled, Over, Under and the three rate-of-change modes.
         Over_Frequency1 = 1
         Under_Frequency1 = 2
         DF_DT_Rate_Of_Change_of_Frequency_3 = 3

@@ -41,11 +41,11 @@ Public Class TimeCurve
         Selectable_Voltage_Curve_Shape = 32
         UndervoltageU1 = PickupUnder
         ProgrammableNotInvertedTime = PickupOver
-        ' Names the 014 51 screen uses for the 46, 51 pickup and 51 reset curves.
+        ' Names the BaslerIXSATRODGC2020HD 51 screen uses for the 46, 51 pickup and 51 reset curves.
         [_46Pickup] = Pickup Or [_46]
         [_51Pickup] = PickupOver
         [_51Reset] = ResetOver
-        ' Names 018's 27X, 59 and 59X screens use.
+        ' Names BaslerIXSATROBE111's 27X, 59 and 59X screens use.
         Element27_Pickup = PickupUnder
         Element27_Reset = ResetUnder
         PUCurve = PickupOver
