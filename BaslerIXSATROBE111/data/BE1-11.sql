@@ -1548,7 +1548,7 @@ INSERT INTO SettingsTreeView (TreeAddress, TreeNodeName, ViewName, ViewNameSuffi
     ('2.65', 'Frequency (81-6)', '_81View', '6', '_81Controller', 1),
     ('2.66', 'Frequency (81-7)', '_81View', '7', '_81Controller', 1),
     ('2.67', 'Frequency (81-8)', '_81View', '8', '_81Controller', 1);
--- The settings the IEC 61850 check on upload reads and mends (BaslerIXSATROBE111 AppRules.SetupSettingsFor61850, by key over the four
+-- The settings the IEC 61850 check on upload reads and changes (BaslerIXSATROBE111 AppRules.SetupSettingsFor61850, by key over the four
 -- groups) that no screen of the tree shows: 32-2 Over/Under, the 51-1 to 51-9 voltage restraint modes and the 81-2 to 81-8 modes.
 INSERT INTO ListMapping (Name, SortOrder, EnumValue, Description) VALUES
     ('VoltageControlList', 0, '0', 'Disabled'), ('VoltageControlList', 1, '1', 'Voltage Control'), ('VoltageControlList', 2, '2', 'Voltage Restraint');

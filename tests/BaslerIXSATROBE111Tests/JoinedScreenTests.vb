@@ -2,7 +2,7 @@ Imports System.IO
 Imports Basler.IXSATRO.CustomControls
 
 ''' <summary>
-''' The BE1-11 screens issue 78 joins to its trees (Power System's controller, BESTsrvr, Style Number, Contact Outputs,
+''' The BE1-11 screens joined to its trees (Power System's controller, BESTsrvr, Style Number, Contact Outputs,
 ''' Event and Security Log), each opened as the main window's tree opens it, on a new file, a file saved and opened
 ''' again, and the device stand-in.
 ''' </summary>
