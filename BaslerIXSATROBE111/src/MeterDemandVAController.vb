@@ -16,7 +16,7 @@ Public Class MeterDemandVAController
         Dim pView As BaseView = Me.View
         Dim TabText As String = ml_string(214, "Demand Apparent Power Editor")
         editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "DemandVAEditor", "DemandEditorController")
-        Using editForm As Form = CType(editController.View, Form)
+        Using editForm As Form = editController.View
             editForm.ShowDialog(Me.View)
         End Using
     End Sub

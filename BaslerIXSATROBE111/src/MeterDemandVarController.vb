@@ -15,7 +15,7 @@ Public Class MeterDemandVarController
         Dim pView As BaseView = Me.View
         Dim TabText As String = ml_string(220, "Demand Reactive Power Editor")
         editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "DemandVarEditor", "DemandEditorController")
-        Using editForm As Form = CType(editController.View, Form)
+        Using editForm As Form = editController.View
             editForm.ShowDialog(Me.View)
         End Using
     End Sub

@@ -16,7 +16,7 @@ Public Class MeterDemandWattController
         Dim pView As BaseView = Me.View
         Dim TabText As String = ml_string(223, "Demand Real Power Editor")
         editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "DemandWattEditor", "DemandEditorController")
-        Using editForm As Form = CType(editController.View, Form)
+        Using editForm As Form = editController.View
             editForm.ShowDialog(Me.View)
         End Using
     End Sub

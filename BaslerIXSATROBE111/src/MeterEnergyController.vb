@@ -30,7 +30,7 @@ Public Class MeterEnergyController
         Dim pView As BaseView = Me.View
         Dim TabText As String = ml_string(299, "Meter Energy Editor")
         editController.Initialize(Me.App, "", TabText, False, "MeterEnergyEditor", "MeterEnergyEditorController")
-        Using editForm As Form = CType(editController.View, Form)
+        Using editForm As Form = editController.View
             editForm.ShowDialog(Me.View)
         End Using
     End Sub

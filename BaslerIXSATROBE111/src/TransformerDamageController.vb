@@ -22,7 +22,7 @@ Public Class TransformerDamageController
         Dim pView As BaseView = Me.View
         Dim TabText As String = "Transformer Damage Editor"
         editController.Initialize(Me.App, Me.View.ViewNameSuffix, TabText, False, "TransDamageEditorView", "TransDamageEditorController")
-        Using editForm As Form = CType(editController.View, Form)
+        Using editForm As Form = editController.View
             editForm.ShowDialog(Me.View)
         End Using
     End Sub
