@@ -159,7 +159,7 @@ Public MustInherit Class AppController
         Dim title As String = MLString.ml_string(4684, "PID Calculator")
         c.Initialize(App, "", title, False, "PidCalcView", "PidCalcController")
 
-        Dim calcForm As Form = DirectCast(c.View, Form)
+        Dim calcForm As Form = c.View
         Try
             calcForm.ShowDialog(View)
             If c.DialogResult = DialogResult.OK Then

@@ -15,7 +15,7 @@ Public Class MeterEnergyController
                 "MeterEnergyEditorController")
             ' Shown modally, with this view as owner, so the view is blocked until the editor
             ' closes.
-            Using editForm As Form = CType(.View, Form)
+            Using editForm As Form = .View
                 editForm.ShowDialog(View)
             End Using
         End With
