@@ -57,7 +57,7 @@ Public Class VMController
 
     Private Sub SetMinMax(ByRef VMBand As NumericTextBoxAndLabel, autoSync As Boolean)
         If (autoSync) Then
-            If _bandDefaultMin Is Nothing Then _bandDefaultMin = CStr(VMBand.DeviceNumMin)
+            If _bandDefaultMin Is Nothing Then _bandDefaultMin = VMBand.DeviceNumMin
             ' DeviceNumMin takes a string, so the window value is converted with CStr.
             VMBand.DeviceNumMin = CStr(_vmApp.GetSyncVoltageWindow())
         ElseIf _bandDefaultMin IsNot Nothing Then
