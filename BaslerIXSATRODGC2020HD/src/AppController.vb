@@ -219,7 +219,7 @@ Public MustInherit Class AppController
 
         ' Shown modally with this screen's view as owner, so the code below runs only after
         ' the calculator closes.
-        Dim calcForm As Form = CType(controller.View, Form)
+        Dim calcForm As Form = controller.View
         Try
             calcForm.ShowDialog(View)
 

@@ -200,11 +200,11 @@ Public Class MeterRunStatisticsController
                     _editorIsOpen = True
                     _currentEditor = editController.View
                     Try
-                        CType(editController.View, Form).ShowDialog(_view)
+                        editController.View.ShowDialog(_view)
                     Finally
                         _currentEditor = Nothing
                         _editorIsOpen = False
-                        CType(editController.View, Form).Dispose()
+                        editController.View.Dispose()
                     End Try
                 End If
             Catch ex As Exception
