@@ -11,7 +11,7 @@ Public Class DiagnosticsModeSetupController
     ''' open screen, anything else is refused with a message.
     ''' </summary>
     Public Sub EnableDiagnostics()
-        Dim found() As Control = CType(View, Control).Controls.Find("uiPassword", True)
+        Dim found() As Control = View.Controls.Find("uiPassword", True)
         Dim password As String = If(found.Length > 0, found(0).Text, String.Empty)
         If TryEnableDiagnostics(password) Then
             App.RefreshActiveSettingsScreen(False, False)

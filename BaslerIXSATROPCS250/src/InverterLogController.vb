@@ -140,7 +140,7 @@ Public Class InverterLogController
                                             closeForm.Invoke()
                                         End Try
                                     End Sub, Nothing, False)
-                waitForm.ShowDialog(CType(View, ContainerControl))
+                waitForm.ShowDialog(View)
             End Using
             If Not ok Then
                 MessageBox.Show("There was an error downloading the inverter log.", App.ProgramData.DeviceName, MessageBoxButtons.OK, MessageBoxIcon.Warning)

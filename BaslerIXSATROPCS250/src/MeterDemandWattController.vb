@@ -12,7 +12,7 @@ Public Class MeterDemandWattController
         Dim demandeditor As New DemandEditorController
         demandeditor.Initialize(App, Me.View.ViewNameSuffix, "Demand Real Power Editor", False, "DemandWattEditor", "DemandEditorController")
         ' Modal and owned by this view, so the meter screen is blocked until the editor closes.
-        Using editForm As Form = CType(demandeditor.View, Form)
+        Using editForm As Form = demandeditor.View
             editForm.ShowDialog(Me.View)
         End Using
 

@@ -23,7 +23,7 @@ Public Class MeterEnergyController
         Dim MeterEnergyEditor As New MeterEnergyEditorController
         ' Passes an empty view suffix, unlike the demand editor, which passes this view's suffix.
         MeterEnergyEditor.Initialize(App, "", "Meter Energy Editor", False, "MeterEnergyEditor", "MeterEnergyEditorController")
-        Using editForm As Form = CType(MeterEnergyEditor.View, Form)
+        Using editForm As Form = MeterEnergyEditor.View
             editForm.ShowDialog(Me.View)
         End Using
     End Sub
