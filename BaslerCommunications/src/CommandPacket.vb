@@ -576,7 +576,7 @@ Public Class CommandPacket
         Dim totalSize As Integer = -1
 
         If buffer.Count >= 8 Then
-            Dim lengthList As ArrayList = buffer.GetRange(6, 2)
+            Dim lengthList As ArrayList = buffer.GetRange(NumOfBytes.COMMAND_AND_TRANSID, NumOfBytes.LENGTH)
             Dim lengthBytes(1) As Byte
             lengthList.CopyTo(lengthBytes)
             If lengthBytes.Length = 2 Then
