@@ -513,7 +513,7 @@ Namespace LogicCompiler
 
             rightMost = New Node3D
             With rightMost
-                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(Thisfromnode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                CurLayerNumber = workingDoc.LogicLayerMarkers(Thisfromnode.Layer.Identifier).LayerNumber
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
                 .UpperLeft = Point.Round(Thisfromnode.Location)
@@ -539,7 +539,7 @@ Namespace LogicCompiler
             'make a "dummy" node for the fake FBO
             rightMost = New Node3D
             With rightMost
-                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                CurLayerNumber = workingDoc.LogicLayerMarkers(ThisToNode.Layer.Identifier).LayerNumber
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
                 .UpperLeft = Point.Round(ThisToNode.Location)
@@ -582,7 +582,7 @@ Namespace LogicCompiler
 
             rightMost = New Node3D
             With rightMost
-                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                CurLayerNumber = workingDoc.LogicLayerMarkers(ThisToNode.Layer.Identifier).LayerNumber
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
                 .UpperLeft = Point.Round(ThisToNode.Location)
@@ -605,7 +605,7 @@ Namespace LogicCompiler
             Dim RightMostSideFinal As Node3D
             RightMostSideFinal = New Node3D
             With RightMostSideFinal
-                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                CurLayerNumber = workingDoc.LogicLayerMarkers(ThisToNode.Layer.Identifier).LayerNumber
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
                 .UpperLeft = Point.Round(ThisToNode.Location)
@@ -742,7 +742,7 @@ Namespace LogicCompiler
                     'in the other part, the RMS is retrieved from a previous traversed link, i.e. the last 'link before a string
                     ' of links normal to this block, the previous link goes into an entry port, the /next/ link is an exitport
                     ' and the buffer indices can come from either the "out" or "to" data members
-                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisFromNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                    CurLayerNumber = workingDoc.LogicLayerMarkers(ThisFromNode.Layer.Identifier).LayerNumber
                     'i.e. the "from" point (the first signal, if you will)
                     .boxnumber = BOXNumber
                     .LayerNumber = CurLayerNumber
@@ -762,7 +762,7 @@ Namespace LogicCompiler
                 'make these nodes the left - most point
                 RightMostSignal = New Node3D
                 With RightMostSignal '(This.First, This.Current)
-                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                    CurLayerNumber = workingDoc.LogicLayerMarkers(ThisToNode.Layer.Identifier).LayerNumber
                     .boxnumber = BOXNumber
                     .LayerNumber = CurLayerNumber
                     .UpperLeft = Point.Round(ThisToNode.Location)
@@ -789,7 +789,7 @@ Namespace LogicCompiler
             Else
                 RightMostSignal = New Node3D
                 With RightMostSignal
-                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisFromNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                    CurLayerNumber = workingDoc.LogicLayerMarkers(ThisFromNode.Layer.Identifier).LayerNumber
                     .LayerNumber = CurLayerNumber
                     .UpperLeft = Point.Round(ThisFromNode.Location)
                     .BPI = ThisFromPort.BinaryPointIndex
@@ -840,7 +840,7 @@ Namespace LogicCompiler
 
                     RightMostSigFinal = New Node3D
                     With RightMostSigFinal
-                        CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                        CurLayerNumber = workingDoc.LogicLayerMarkers(ThisToNode.Layer.Identifier).LayerNumber
                         .boxnumber = BOXNumber
                         .LayerNumber = CurLayerNumber
                         .UpperLeft = Point.Round(ThisToNode.Location)
@@ -861,7 +861,7 @@ Namespace LogicCompiler
 
                     Dim RMS As New Node3D
                     With RMS
-                        CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                        CurLayerNumber = workingDoc.LogicLayerMarkers(ThisToNode.Layer.Identifier).LayerNumber
                         .boxnumber = BOXNumber
                         .LayerNumber = CurLayerNumber
                         .UpperLeft = Point.Round(ThisToNode.Location)
@@ -952,7 +952,7 @@ Namespace LogicCompiler
             'next automic block) is also NOW the {control_device_input}.
             LeftMostSignal = New Node3D
             With LeftMostSignal '(This.First, This.Current)
-                CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                CurLayerNumber = workingDoc.LogicLayerMarkers(ThisToNode.Layer.Identifier).LayerNumber
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
                 .UpperLeft = Point.Round(ThisToNode.Location)
@@ -1015,7 +1015,7 @@ Namespace LogicCompiler
             Dim RightMostSignalNext As Node3D
 
             RightMostSignalNext = New Node3D
-            CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+            CurLayerNumber = workingDoc.LogicLayerMarkers(ThisToNode.Layer.Identifier).LayerNumber
             With RightMostSignalNext
                 .boxnumber = BOXNumber
                 .LayerNumber = CurLayerNumber
@@ -1116,7 +1116,7 @@ Namespace LogicCompiler
             If ThisFromPort.EntryPort Then
                 With RightMostSignal '(This.First, This.Current)
                     Dim CurLayerNumber As Integer
-                    CurLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                    CurLayerNumber = workingDoc.LogicLayerMarkers(ThisToNode.Layer.Identifier).LayerNumber
                     .boxnumber = BOXNumber
                     .LayerNumber = CurLayerNumber
                     .UpperLeft = Point.Round(ThisToNode.Location)
@@ -1139,7 +1139,7 @@ Namespace LogicCompiler
                     'do nuthin, nope, nothing, nuthin
                 Else
                     Dim curLayerNumber As Integer
-                    curLayerNumber = CType(workingDoc.LogicLayerMarkers(CType(ThisFromNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                    curLayerNumber = workingDoc.LogicLayerMarkers(ThisFromNode.Layer.Identifier).LayerNumber
                     With RightMostSignal '(This.Previous, This.Current)
                         .LayerNumber = curLayerNumber
                         .UpperLeft = Point.Round(ThisFromNode.Location)
@@ -1165,7 +1165,7 @@ Namespace LogicCompiler
                 End If
 
                 Dim curlayer As Integer
-                curlayer = CType(workingDoc.LogicLayerMarkers(CType(ThisToNode, GoObject).Layer.Identifier), BaslerMarkers.LayerMarker).LayerNumber
+                curlayer = workingDoc.LogicLayerMarkers(ThisToNode.Layer.Identifier).LayerNumber
                 ' The same Node3D objects given to AddRightPoint are filled again here for the
                 ' exit point on the to node.
                 With RightMostSignal

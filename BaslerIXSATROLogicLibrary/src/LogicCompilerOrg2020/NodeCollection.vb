@@ -345,7 +345,7 @@ Public Class LevelsKeeper
             Dim newLevel As New LevelStructure
             Me._levels.Add(newLevel)
         End While
-        Dim LevelToAddTo As LevelStructure = CType(Me._levels.item(Level - 1), LevelStructure)
+        Dim LevelToAddTo As LevelStructure = Me._levels.item(Level - 1)
         FoundRemainder = LevelToAddTo.rems.Count
         ' Pads rems so that the remainder can be used as an index. For example, with 2 entries and
         ' remainder 5, four empty entries are added and rems(5) exists.

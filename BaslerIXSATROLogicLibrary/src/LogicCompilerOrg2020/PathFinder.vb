@@ -76,7 +76,7 @@ Public Class LinkHopper
         Links = "Out Links-> "
         For Each l In ThisLink.ToNode.DestinationLinks
             Dim ThisLink2 As GraphLink = DirectCast(l, GraphLink)
-            Links = Links & DirectCast(ThisLink2, GraphLink).PartID & ", "
+            Links = Links & ThisLink2.PartID & ", "
         Next
 
         Me.TraceAnOutLink(ThisLink)
