@@ -225,7 +225,7 @@ Public Class BaseMeterController
       Dim viewTypeToGenerate As AutoGenLibrary.ViewGeneratorFactory.ViewGeneratedType = AutoGenLibrary.ViewGeneratorFactory.ViewGeneratedType.None
       AutoGenLibrary.ViewGeneratorFactory.Create(app.AutoGenViews, View, viewTypeToGenerate, viewType, viewText)
       IsAutoGen = True
-      AutoGenView = TryCast(View, IView)
+      AutoGenView = View
       View.ControlTable.Init(View)
     Else
       View.ControlTable = New AutoGenLibrary.ControlTable
