@@ -35,7 +35,7 @@ Public Class ManifestTests
         Assert.Equal(2, files.Count)
         With files(0)
             Assert.Equal(BasePackageController2.PackageFileTypes.Firmware, .FileType)
-            Assert.Equal(Basler.DeviceDataLibrary.IDeviceData.ProductTypes.ColdFireGenII, CType(.FirmwareType, Basler.DeviceDataLibrary.IDeviceData.ProductTypes))
+            Assert.Equal(Basler.DeviceDataLibrary.IDeviceData.ProductTypes.ColdFireGenII, .FirmwareType)
             Assert.Equal("Application", .Text)
             Assert.EndsWith("app.s19", .NameAndPath)
         End With
@@ -71,7 +71,7 @@ Public Class ManifestTests
 
         Assert.True(ok)
         Assert.Equal(BasePackageController2.PackageFileTypes.System, files(0).FileType)
-        Assert.Equal(Basler.DeviceDataLibrary.IDeviceData.ProductTypes.BoardSystem, CType(files(0).FirmwareType, Basler.DeviceDataLibrary.IDeviceData.ProductTypes))
+        Assert.Equal(Basler.DeviceDataLibrary.IDeviceData.ProductTypes.BoardSystem, files(0).FirmwareType)
         Assert.Equal(BasePackageController2.PackageFileTypes.Language, files(1).FileType)
         Assert.Equal("de", files(1).Language)
         Assert.Equal(BasePackageController2.PackageFileTypes.TccFile, files(2).FileType)

@@ -46,7 +46,7 @@ Friend Module PluginTestSupport
     End Function
 
     Friend Function Find(Of T As Control)(controller As Basler.IXSATRO.MainLibrary.BaseController, name As String) As T
-        Return Find(Of T)(DirectCast(controller.View, Control), name)
+        Return Find(Of T)(controller.View, name)
     End Function
 
     ''' <summary>Clicks a control as the user does (its Click event, a check box toggling).</summary>
