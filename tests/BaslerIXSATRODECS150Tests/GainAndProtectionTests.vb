@@ -1,5 +1,5 @@
-''' <summary>The FCR gains and field overvoltage screens of the settings tree.</summary>
-Public Class FcrGainTests
+''' <summary>The gain, protection and limiter screens of the settings tree: FCR gains, field overvoltage, 27/59/81, configurable protection and the UEL limiter.</summary>
+Public Class GainAndProtectionTests
 
     <Fact>
     Public Sub FcrGains_RecommendedKaFollowsTheFieldAndPowerInputVoltages()
