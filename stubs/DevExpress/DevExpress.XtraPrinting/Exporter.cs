@@ -242,20 +242,20 @@ namespace DevExpress.XtraPrinting
                 using (var fs = new FileStream(path, FileMode.Create, FileAccess.Write))
                 {
                     var offsets = new List<long>();
-                    void W(string s) { var b = Encoding.ASCII.GetBytes(s); fs.Write(b, 0, b.Length); }
-                    W("%PDF-1.4\n");
+                    void WriteAscii(string s) { var b = Encoding.ASCII.GetBytes(s); fs.Write(b, 0, b.Length); }
+                    WriteAscii("%PDF-1.4\n");
                     fs.Write(new byte[] { 0x25, 0xE2, 0xE3, 0xCF, 0xD3, 0x0A }, 0, 6);
                     for (int i = 0; i < all.Count; i++)
                     {
                         offsets.Add(fs.Position);
-                        W($"{i + 1} 0 obj\n");
+                        WriteAscii($"{i + 1} 0 obj\n");
                         fs.Write(all[i], 0, all[i].Length);
-                        W("\nendobj\n");
+                        WriteAscii("\nendobj\n");
                     }
                     long xref = fs.Position;
-                    W($"xref\n0 {all.Count + 1}\n0000000000 65535 f \n");
-                    foreach (var o in offsets) W(o.ToString("0000000000") + " 00000 n \n");
-                    W($"trailer\n<< /Size {all.Count + 1} /Root {catalog} 0 R >>\nstartxref\n{xref}\n%%EOF\n");
+                    WriteAscii($"xref\n0 {all.Count + 1}\n0000000000 65535 f \n");
+                    foreach (var o in offsets) WriteAscii(o.ToString("0000000000") + " 00000 n \n");
+                    WriteAscii($"trailer\n<< /Size {all.Count + 1} /Root {catalog} 0 R >>\nstartxref\n{xref}\n%%EOF\n");
                 }
             }
 
