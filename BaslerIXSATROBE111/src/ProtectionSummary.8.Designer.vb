@@ -1,4 +1,0 @@
-Partial Class ProtectionSummary
-    Inherits Basler.IXSATRO.MainLibrary.BaseSettingsView
-
-End Class
