@@ -1,4 +1,0 @@
-Partial Public Class SystemSummary
-    Inherits MainLibrary.BaseSettingsView
-
-End Class
