@@ -1,4 +1,0 @@
-Partial Class SystemSummary
-    Inherits Basler.IXSATRO.MainLibrary.BaseSettingsView
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class SystemSummary
-    Inherits IXSATRO.MainLibrary.BaseSettingsView
-
-End Class
