@@ -15,7 +15,7 @@ Colors, icons, chars and images are left out (GetObject gives Nothing, which set
 the image of a control without a caption (a plain framed picture) and ImageList streams (plain pictures,
 as many as Images.SetKeyName names).
 For net48 the SDK names Foo.resx "<RootNamespace>.Foo.resources" (VB adds no folders, and the DependentUpon
-convention is off); where the form's class is not <RootNamespace>.Foo (a Namespace block, a Foo.2.Designer.vb),
+convention is off); where the form's class is not <RootNamespace>.Foo (a Namespace block, a Foo.Layout.Designer.vb),
 the script prints the <EmbeddedResource Update=... LogicalName=...> line the vbproj needs.
 """
 import base64, glob, os, re, struct, sys
