@@ -1,0 +1,4 @@
+Partial Class SystemSummary
+    Inherits IXSATRO.MainLibrary.BaseSettingsView
+
+End Class
