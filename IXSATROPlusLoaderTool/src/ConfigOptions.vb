@@ -333,6 +333,8 @@ Friend Class ConfigOptions
 
     Private Sub uiModem_CheckedChanged(sender As Object, e As EventArgs) Handles uiModem.CheckedChanged
         UpdateSerialModemConnectMode()
+        ' Any change of the modem radio, the user's or ApplyDeviceDefaults' (made after uiSerialModemDirect), sets the setting.
+        If uiSerialModemDirect.Checked Then DeviceSettings.DefaultConnectionMethod = If(uiModem.Checked, AppOptions.ConnectionMethod.Modem, AppOptions.ConnectionMethod.Serial)
     End Sub
 
     ''' <summary>

@@ -134,4 +134,34 @@ Public Class MainFormTests
         Assert.True(app.ApplicationOptions(device).SaveAfterUploadEnabled)
     End Sub
 
+    ''' <summary>
+    ''' Configure for a device that offers serial and modem, whose saved default is Modem: OK with no edit
+    ''' keeps Modem.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigureKeepsASavedModemDefault()
+        Dim app As Domain = _store.NewDomain()
+        app.AvailablePlugins = Basler.IXSATRO.MainShellLibrary.ShellPlugins.FindPlugins(Path.GetDirectoryName(GetType(MainFormTests).Assembly.Location), 1)
+        app.ApplicationOptions.Initialize(app.AvailablePlugins)
+        Dim device As String = "DGC-2020HD"
+        app.ApplicationOptions.LastDeviceConfiguredTypeIndex = app.AvailablePlugins.PluginItems.FindIndex(Function(p) p.DeviceName = device)
+        app.ApplicationOptions(device).DefaultConnectionMethod = AppOptions.ConnectionMethod.Modem
+
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim view = Application.OpenForms.OfType(Of ConfigurationView)().FirstOrDefault()
+                If view Is Nothing OrElse Not view.Visible Then Return
+                timer.Stop()
+                DirectCast(view.Controls.Find("uiOK", True).Single(), Button).PerformClick()
+            End Sub
+        timer.Start()
+        Using view As New ConfigurationView()
+            Assert.Equal(DialogResult.OK, view.ShowDialog(Nothing, app))
+        End Using
+        timer.Dispose()
+
+        Assert.Equal(AppOptions.ConnectionMethod.Modem, app.ApplicationOptions(device).DefaultConnectionMethod)
+    End Sub
+
 End Class
