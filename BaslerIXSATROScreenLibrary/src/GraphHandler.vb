@@ -99,8 +99,9 @@ Public Class GraphHandler
   Dim maxX As Double = pointPairList(pointPairList.Count - 1).X * 1.1
 
   ' Widens the x range to cover every curve already on the pane, each padded 10% either side;
-  ' those curves must have points too.
+  ' an empty curve, such as the first one CreateGraph adds, is passed over.
   For Each curveItem As CurveItem In graphControl.GraphPane.CurveList
+   If curveItem.Points.Count = 0 Then Continue For
    minX = Math.Min(curveItem.Points(0).X * 0.9, minX)
    maxX = Math.Max(curveItem.Points(curveItem.Points.Count - 1).X * 1.1, maxX)
   Next
