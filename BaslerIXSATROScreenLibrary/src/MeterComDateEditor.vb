@@ -22,11 +22,10 @@ Public Class MeterComDateEditor
     Public Sub Initialize(ByVal day As Integer, ByVal month As Integer, ByVal year As Integer, ByVal app As IApplication)
         Try
             _runStatsApp = app
-            ' A date that does not exist, or one outside the picker's 1900 to 2099 range, throws
-            ' here. _app is then never set, so a later upload logs a null reference instead of
-            ' sending.
-            uiComDate.Value = New Date(year, month, day)
             _app = app
+            ' A date that does not exist, or one outside the picker's 1900 to 2099 range, throws
+            ' here, and the picker keeps its previous date.
+            uiComDate.Value = New Date(year, month, day)
 
         Catch ex As Exception
             Basler.Utilities.EventUtils.AddExceptionToEventLog(ex, True)
