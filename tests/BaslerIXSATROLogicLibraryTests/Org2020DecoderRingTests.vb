@@ -22,4 +22,12 @@ Public Class Org2020DecoderRingTests
     Public Sub Optimize_TwoBuffersNextToEachOtherOnOneLevel_Returns()
         Assert.True(Optimize(";LOGICTEST Logic raw code;", "BUF:10,11:0,1:;", "BUF:0:2:|BUF:1:3:;", "AND:2,3:4:;", "BUF:4:20:;"))
     End Sub
+
+    <Fact>
+    Public Sub Surfer_LevelAdded_IsReadBack()
+        Dim surfer As New Surfer()
+        Dim level As New LevelStructure()
+        surfer.Add(level)
+        Assert.Same(level, surfer.item(0))
+    End Sub
 End Class

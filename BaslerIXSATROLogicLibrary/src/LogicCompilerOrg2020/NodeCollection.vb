@@ -109,10 +109,10 @@ Public Class Surfer
         List.Clear()
     End Sub
 
-    Public Function item(ByVal index As Integer) As NodeStructure
+    Public Function item(ByVal index As Integer) As LevelStructure
         ' Return a reference to this node which is used when accessing elements in the collection by an index.
-        Dim node As NodeStructure
-        node = CType(List.Item(index), NodeStructure)
+        Dim node As LevelStructure
+        node = CType(List.Item(index), LevelStructure)
         Return node
     End Function
 
