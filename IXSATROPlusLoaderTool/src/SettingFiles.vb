@@ -106,7 +106,7 @@ Friend Class SettingFiles
             Return False
         End If
 
-        Dim entry = (From fileInfo In _files Where fileInfo.BarCode = info.BarCode Select fileInfo).First()
+        Dim entry = (From fileInfo In _files Where fileInfo.Guid = info.Guid Select fileInfo).First()
 
         entry.DeviceType = info.DeviceType
         entry.BarCode = info.BarCode

@@ -126,4 +126,16 @@ Public Class SettingsStoreTests
         Assert.Equal({"LSM-001", "LSM-002"}, app.SettingFiles.Files.Select(Function(f) f.BarCode).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub EditTakesANewBarCode()
+        Dim app As Domain = NewDomain()
+        Assert.True(app.SettingFiles.AddNew(app, Entry("Load Share Module", "LSM-001", "Gen set 1", "/data", "one.bstx")))
+        Dim edited As SettingFiles.FileInformation = app.SettingFiles("LSM-001")
+
+        Assert.True(app.SettingFiles.Edit(app, New SettingFiles.FileInformation With {
+            .DeviceType = edited.DeviceType, .BarCode = "LSM-101", .Description = edited.Description,
+            .FullPath = edited.FullPath, .FileName = edited.FileName, .Guid = edited.Guid}))
+        Assert.Equal({"LSM-101"}, app.SettingFiles.Files.Select(Function(f) f.BarCode).ToArray())
+    End Sub
+
 End Class
