@@ -137,7 +137,7 @@ Public MustInherit Class BaseRules : Implements ICustomAppRules
   ByVal simpleConnMethods As ISimpleConnectMethods, ByVal langCompVerKey As String, _
   ByRef status As IStatusView.StatusMessages, _
   ByRef uploadMethod As LanguageUploadMethods, _
-  ByVal deviceLangCompVersion As BaslerVersion) As Boolean
+  ByRef deviceLangCompVersion As BaslerVersion) As Boolean
 
 		Dim tempValue As String = String.Empty
 		uploadMethod = Nothing

@@ -201,7 +201,7 @@ Partial Public MustInherit Class BaseRules
                                                                   ByVal langCompVerKey As String, _
                                                                   ByRef status As IStatusView.StatusMessages, _
                                                                   ByRef uploadMethod As BasePackageController2.LanguageUploadMethods, _
-                                                                  ByVal deviceLangCompVersion As VersionUtils.BaslerVersion) As Boolean
+                                                                  ByRef deviceLangCompVersion As VersionUtils.BaslerVersion) As Boolean
         Dim deviceLangString As String = String.Empty
 
         'Do not attempt to send a language file unless it has a valid version.

@@ -193,6 +193,47 @@ Public Class PackageKeyTests
 
 End Class
 
+''' <summary>The language compatibility version read from a device for a language file.</summary>
+Public Class LanguageVersionTests
+
+    ''' <summary>A device that answers every read with the one value it was given.</summary>
+    Private Class Device
+        Implements Basler.DeviceLibrary.ISimpleConnectMethods
+        Private ReadOnly _value As String
+        Public Sub New(ByVal value As String)
+            _value = value
+        End Sub
+        Public Function RequestReadKey(key As String, ByRef value As String, type As Basler.Utilities.DeviceDataType, Optional waitTimeMs As Integer = 5000) As Boolean Implements Basler.DeviceLibrary.ISimpleConnectMethods.RequestReadKey
+            value = _value
+            Return True
+        End Function
+        Public Function RequestEditKey(key As String, value As String, type As Basler.Utilities.DeviceDataType, Optional saveArgs As Basler.DeviceLibrary.BaseBEProtocol.RequestSaveArgs = Nothing, Optional waitTimeMs As Integer = 5000) As Boolean Implements Basler.DeviceLibrary.ISimpleConnectMethods.RequestEditKey
+            Return False
+        End Function
+        Public Function SendFile(key As String, value As Byte(), Optional view As Basler.Utilities.IStatusView = Nothing, Optional statusMessage As String = "*EMPTY*", Optional sendSave As Boolean = False, Optional sendActivate As Boolean = False) As Boolean Implements Basler.DeviceLibrary.ISimpleConnectMethods.SendFile
+            Return False
+        End Function
+        Public ReadOnly Property Security As Basler.DeviceLibrary.ISecurity Implements Basler.DeviceLibrary.ISimpleConnectMethods.Security
+        Public ReadOnly Property BaseProtocol As Basler.DeviceLibrary.BaseBEProtocol Implements Basler.DeviceLibrary.ISimpleConnectMethods.BaseProtocol
+        Public ReadOnly Property IsConnected As Boolean = True Implements Basler.DeviceLibrary.ISimpleConnectMethods.IsConnected
+    End Class
+
+    <Fact>
+    Public Sub TheVersionReadFromTheDevice_ReachesTheCaller()
+        Dim file As New Basler.DeviceLibrary.BasePackageController2.PackageFile()
+        file.Version = New Basler.Utilities.VersionUtils.BaslerVersion("1.02.03.04.05")
+        Dim status As Basler.Utilities.IStatusView.StatusMessages
+        Dim uploadMethod As Basler.DeviceLibrary.BasePackageController2.LanguageUploadMethods
+        Dim deviceVersion As Basler.Utilities.VersionUtils.BaslerVersion = Nothing
+
+        Assert.True(BaseRules.GetLangFileCompVersionFromCommonDevice(file, New Device("2.05.06.07"), "LangVer", status, uploadMethod, deviceVersion))
+
+        Assert.NotNull(deviceVersion)
+        Assert.Equal("2.05.06.07", deviceVersion.ToStringWithCC())
+    End Sub
+
+End Class
+
 ''' <summary>The plug-ins' device databases the build made (bin/Data/*.dat), read as the program reads them.</summary>
 Public Class DeviceDatabaseTests
 
