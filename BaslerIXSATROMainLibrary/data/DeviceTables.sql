@@ -10,10 +10,13 @@
 -- in the file, never sent), 2 GlobalDeviceSetting (downloaded and uploaded), 3 GroupDeviceSetting, 4
 -- SecuritySetting (passwords), 5 ProgramRTSetting. Access levels (BaslerDeviceLibrary ISecurity.AccessLevels): 0 none, 1 read,
 -- 6 OEM, 7 engineer; write access 0 = never written. Orders of 32767 = no order. CCField like "0+".
--- A DescriptionID >= 0 takes the text from the plug-in's DatabaseStrings.GetMLString.
+-- A DescriptionID >= 0 takes the text from the plug-in's DatabaseStrings.GetMLString. SettingDataType and the Combo*
+-- columns are written by the object editor's save (BaslerIXSATROMainLibrary ObjectEditorController) and read by nothing.
 CREATE TABLE ObjectDefinitions (
     ObjectID TEXT NOT NULL PRIMARY KEY, ObjectType INTEGER NOT NULL, SettingName TEXT NOT NULL,
     SettingKey TEXT NOT NULL, ElementAttribute TEXT NOT NULL,
+    SettingDataType INTEGER NOT NULL DEFAULT 0, ComboProgramData TEXT NOT NULL DEFAULT '',
+    ComboProgramDataID INTEGER NOT NULL DEFAULT -1, ComboDeviceData TEXT NOT NULL DEFAULT '',
     HelpAreaShortDescription TEXT NOT NULL DEFAULT '', HelpAreaShortDescriptionID INTEGER NOT NULL DEFAULT -1,
     HelpFileID INTEGER NOT NULL DEFAULT 0, ControlSpecificData TEXT NOT NULL DEFAULT '',
     Description TEXT NOT NULL DEFAULT '', DescriptionID INTEGER NOT NULL DEFAULT -1,

@@ -888,11 +888,10 @@ Public Class ObjectEditorController
 #Region "Private Database I/O methods"
 
     Private Sub SetWorkObjectValues()
-        ' In add mode, the object is taken from ScreenObjects.Item for the trimmed ID before
-        ' values are copied in, since the code below dereferences it.
+        ' In add mode there is no object for the ID yet, so a new one is made before values are
+        ' copied in, since the code below dereferences it.
         If _workObject Is Nothing Then
-            MessageBox.Show(MLString.ml_string(5010, "Save is not currently implemented!  Please try again later."))
-            _workObject = _app.Dac.ScreenObjects.Item(_view.uiObjectID.Text.Trim, _app.ActiveCCData)
+            _workObject = New ScreenObjectCollection.ScreenObjectItem
 
         End If
         With _workObject

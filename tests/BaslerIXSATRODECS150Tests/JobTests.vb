@@ -316,6 +316,43 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' In edit mode the object editor (Ctrl+Alt+E on a screen) adds a new object to the device database the build
+    ''' made (here a copy): the save writes every column the editor has, and the next start reads the object.
+    ''' </summary>
+    <Fact>
+    Public Sub ObjectEditor_AddsANewObjectToTheDeviceDatabase()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "decs150-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        File.Copy(Path.Combine(DataFolder, "DECS-150.dat"), Path.Combine(folder, "DECS-150.dat"))
+        Try
+            Using closer As New DialogCloser()
+                Dim startup As New Startup
+                startup.Initialize(Nothing, "DECS", "DECS-150")
+                Dim domain As Domain = DirectCast(startup.Domain, Domain)
+                domain.DefaultDatabasePath = folder
+                ' In edit mode the database itself is opened, not a copy.
+                domain.ProgramData.InEditMode = True
+                domain.BaseStartup()
+                closer.Handle("ObjectEditorView", Sub(f) f.BeginInvoke(Sub()
+                                                                          Find(Of Button)(f, "uiSaveButton").PerformClick()
+                                                                          f.Close()
+                                                                      End Sub))
+                Call New ObjectEditorController(domain).Initialize(False, "DeviceInfoView_:NewObject")
+                Assert.True(closer.Texts.Count = 1 AndAlso closer.Texts(0).Contains("create the new entry"), String.Join(" | ", closer.Texts))
+
+                Dim again As New Startup
+                again.Initialize(Nothing, "DECS", "DECS-150")
+                Dim reopened As Domain = DirectCast(again.Domain, Domain)
+                reopened.DefaultDatabasePath = folder
+                reopened.BaseStartup()
+                Assert.True(reopened.Dac.ScreenObjects.ObjectDefinitions.ContainsKey("DeviceInfoView_:NewObject"))
+            End Using
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>The DECS-150 connected over USB: the USB driver stand-in hands the transfers on to the device stand-in.</summary>
