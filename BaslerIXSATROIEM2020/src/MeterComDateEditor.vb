@@ -29,11 +29,11 @@ Public Class MeterComDateEditor
     Public Sub Initialize(ByVal day As Integer, ByVal month As Integer, ByVal year As Integer, ByVal app As MainLibrary.IApplication)
 
         Try
-            ' A date outside the picker's range, or an invalid day or month, throws here and is
-            ' only logged, and _app is then left unassigned.
-            Me.uiComDate.Value = New Date(year, month, day)
-
             _app = app
+
+            ' A date outside the picker's range, or an invalid day or month, throws here and is
+            ' only logged; the picker keeps its previous date.
+            Me.uiComDate.Value = New Date(year, month, day)
 
         Catch ex As Exception
             Me.Log.Error(ex)

@@ -764,6 +764,27 @@ Public Class RunStatisticsJobTests
         End Using
     End Sub
 
+    ''' <summary>The dialog given a date that does not exist (all zeros) still sends the date the user picks.</summary>
+    <Fact>
+    Public Sub CommissioningDate_PickedAfterADateThatDoesNotExist_IsSent()
+        Using sim = StartDevice("--login", "ENG=7"), closer As New DialogCloser() With {.Password = "ENG"}
+            Dim domain As Domain = NewDomain()
+            Try
+                Assert.True(Connect(domain, sim), String.Join(" | ", closer.Texts))
+                Using editor As New Basler.IXSATRO.IEM_2020.MeterComDateEditor()
+                    editor.Initialize(0, 0, 0, domain)
+                    editor.Show()
+                    DirectCast(editor.Controls.Find("uiComDate", True).First(), DateTimePicker).Value = New Date(2031, 3, 4)
+                    DirectCast(editor.Controls.Find("uiUploadData", True).First(), Button).PerformClick()
+                    Pump()
+                End Using
+                Assert.Equal({31UI, 3UI, 4UI}, {786452UI, 786450UI, 786451UI}.Select(Function(k) UInt(sim.Device.GetValue(k))).ToArray())
+            Finally
+                domain.ProcessShellCommand(ShellCommands.Command.CommCloseConnection)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RunStatistics_EditedStartsAndRunTime_AreSentWithTheRunTimeInMinutes()
         Using sim = StartDevice("--login", "ENG=7"), closer As New DialogCloser() With {.Password = "ENG"}

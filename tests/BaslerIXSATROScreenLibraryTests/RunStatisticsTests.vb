@@ -79,7 +79,7 @@ Public Class RunStatisticsTests
         TestDomain.CreateDatabase(database)
         Dim app As New RunStatsDomain(database)
         Using editor As New MeterComDateEditor()
-            ' An uncommissioned unit reports all zeros.
+            ' A date that does not exist (all zeros).
             editor.Initialize(0, 0, 0, app)
             editor.Show()
             editor.uiComDate.Value = New Date(2024, 3, 5)
