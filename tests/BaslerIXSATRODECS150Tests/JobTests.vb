@@ -334,11 +334,17 @@ Public Class JobTests
                 ' In edit mode the database itself is opened, not a copy.
                 domain.ProgramData.InEditMode = True
                 domain.BaseStartup()
-                closer.Handle("ObjectEditorView", Sub(f) f.BeginInvoke(Sub()
-                                                                          Find(Of Button)(f, "uiSaveButton").PerformClick()
-                                                                          f.Close()
-                                                                      End Sub))
+                Dim editor As Form = Nothing
+                closer.Handle("ObjectEditorView", Sub(f)
+                                                      editor = f
+                                                      f.BeginInvoke(Sub()
+                                                                        Find(Of Button)(f, "uiSaveButton").PerformClick()
+                                                                        f.Close()
+                                                                    End Sub)
+                                                  End Sub)
                 Call New ObjectEditorController(domain).Initialize(False, "DeviceInfoView_:NewObject")
+                ' A dialog closed after ShowDialog is not disposed; left to the finalizer, Mono's drawing fails at unload.
+                editor.Dispose()
                 Assert.True(closer.Texts.Count = 1 AndAlso closer.Texts(0).Contains("create the new entry"), String.Join(" | ", closer.Texts))
 
                 Dim again As New Startup
