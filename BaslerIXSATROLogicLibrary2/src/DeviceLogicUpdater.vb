@@ -86,6 +86,7 @@ Public Class DeviceLogicUpdater
         ' returned with a False result.
         If ret Then
             _plcCode = lController.DeviceRules.PLCCode.PLCCode
+            _plcCode_Decoded = lController.PLCDecoder.GenerateEquations(_plcCode)
         Else
             _plcCode = String.Empty
             _plcCode_Decoded = String.Empty

@@ -104,6 +104,18 @@ Public Class DiagramTests
     End Sub
 
     <Fact>
+    Public Sub Updater_AfterASuccessfulUpdate_GivesTheDecodedCode()
+        Using device As New LogicTestDevice()
+            BuildTwoInputDiagram(device, New AndGate())
+            device.Controller.SaveLogicDiagram(Nothing, False)
+
+            Dim updater As New DeviceLogicUpdater(device, device.DatabaseHandler, device)
+            Assert.True(updater.UpdateLogic(False))
+            Assert.Equal("OUT1 = ( IN1 * IN2 )", String.Join(" ", updater.PLCCode_Decoded.Split({" "c, vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Diagram_SavedAndReopenedForLoadOnly_Verifies()
         Using device As New LogicTestDevice()
             BuildTwoInputDiagram(device, New AndGate())
