@@ -43,14 +43,14 @@ Public MustInherit Class AnalogInputsController
   ''' </summary>
   ''' <remarks></remarks>
   Private Sub InputSetupModeChanged()
-    ' Exactly one group is enabled at a time. Index 0 enables the voltage controls; any other
-    ' index, including -1 for no selection, enables the current controls.
+    ' Exactly one group is enabled at a time. Index 0 enables the current controls; any other
+    ' index, including -1 for no selection, enables the voltage controls.
     If Me.GetSelectedIndex(InputModeControl) = 0 Then ' 4 -20 ma
-      Me.SetEnabled(CurrentControls, False)
-      Me.SetEnabled(VoltageControls, True)
-    Else ' 0-5 Volts
       Me.SetEnabled(CurrentControls, True)
       Me.SetEnabled(VoltageControls, False)
+    Else ' 0-5 Volts
+      Me.SetEnabled(CurrentControls, False)
+      Me.SetEnabled(VoltageControls, True)
     End If
   End Sub
 

@@ -246,6 +246,22 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
+    Public Sub LsmInputs_TheCurrentMode_EnablesTheCurrentRange_AndTheVoltageModeTheVoltageRange()
+        Using New DialogCloser()
+            Dim domain As Domain = NewDomain()
+            domain.ProgramData.InTestMode = False
+            domain.SaveSettingByKey(AppCommonKeys.LoadSharingEnabled, "1")
+            For Each mode In {"0", "1"}
+                domain.SaveSetting("lsmInputGroup.inputSetupMode", mode)
+                Dim controller = OpenScreen(domain, "LSM Inputs")
+                ' Mode 0 is 4-20 mA, mode 1 is 0-5 V.
+                Assert.Equal({mode = "0", mode = "1"}, {"Input1CurrMin", "Input1VoltMin"}.Select(Function(n) Find(Of Control)(controller, n).Enabled).ToArray())
+                DirectCast(controller.View, Form).Close()
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LocalAnalogInputs_AreDisabledByStyle_N()
         Using New DialogCloser()
             Dim domain As Domain = NewDomain()
