@@ -134,8 +134,11 @@ Public Class ZGphUtils
 
                 ' add points to grid
                 Line.AddPoints(zGph, pts, "curve" & cv)
+                pts.Clear()
 
             Next
+
+            Return True
 
         Catch ex As System.Exception
             ' Any failure is logged and not rethrown, including an empty file where strs(0) does
