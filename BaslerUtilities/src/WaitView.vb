@@ -279,6 +279,7 @@ Public Class WaitView
                 ' A null delegate keeps any delegate already set, so a later call cannot clear it.
                 _delegate = theDelegate
                 _delegateState = delegateState
+                _delegateHasRun = False
             End If
 
         End If ' InvokeRequired 
