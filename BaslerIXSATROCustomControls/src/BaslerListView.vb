@@ -134,13 +134,12 @@ Partial Public Class BaslerListView
     Public Function GetBaslerSubItems(ByVal key As Object) As BaslerListViewSubItem()
         Dim subitems As ArrayList = Nothing
         ' With an empty table, subitems stays Nothing. A key that is not in the table also
-        ' gives Nothing from the Hashtable. The ArrayList overload reads Count, so it needs a
-        ' list that is not Nothing.
+        ' gives Nothing from the Hashtable. Either way an empty array is returned.
         If _items.Count > 0 Then
             subitems = CType(_items(key), ArrayList)
         End If
 
-        Return GetBaslerSubItems(subitems)
+        Return GetBaslerSubItems(If(subitems, New ArrayList))
 
     End Function
     Public Function GetBaslerSubItems(ByVal item As ListViewItem) As BaslerListViewSubItem()

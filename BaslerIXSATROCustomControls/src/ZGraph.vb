@@ -185,10 +185,10 @@ Public Class ZGraph
   End Function
 
   ''' <summary>
-  ''' Returns True when at least one curve is listed.
+  ''' Returns True when no curve is listed.
   ''' </summary>
   Public Function IsGraphEmpty() As Boolean
-    Return ZGphUtils.GetCurveList(uiGph, True).Count > 0
+    Return ZGphUtils.GetCurveList(uiGph, True).Count = 0
   End Function
 
   Private Sub UpdateZGraphInfo(ByVal zgphinfo As ZGraphInfo)

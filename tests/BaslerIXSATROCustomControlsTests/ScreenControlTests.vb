@@ -144,6 +144,26 @@ Public Class ScreenControlTests
     End Sub
 
     <Fact>
+    Public Sub ListView_GivesNoSubItems_ForARowItDoesNotHold()
+        Using list As New BaslerListView
+            Assert.Empty(list.GetBaslerSubItems("40001"))
+            list.CreateNewBaslerSubItems()
+            list.AddBaslerSubItem("40001", 1)
+            list.AddItemWithBaslerSubItems(New ListViewItem)
+            Assert.Empty(list.GetBaslerSubItems(New ListViewItem("40002")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Graph_IsEmptyOnlyUntilACurveIsPlotted()
+        Using graph As New ZGraph
+            Assert.True(graph.IsGraphEmpty())
+            graph.uiGph.GraphPane.AddCurve("Volts", New Double() {0, 1, 2}, New Double() {30, 10, 50}, Color.Blue)
+            Assert.False(graph.IsGraphEmpty())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ComboBox_WheelScrollsItsFormAndKeepsItsItem()
         Using form As New Form With {.AutoScroll = True, .Size = New Size(300, 200)}
             Dim combo As New ComboBox_wScrollOption With {.DisableMouseWheelScrool = True}
