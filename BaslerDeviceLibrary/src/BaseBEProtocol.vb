@@ -693,6 +693,8 @@ Public MustInherit Class BaseBEProtocol
             ' attempt starts from a clean request state.
             Me.InitRequest(e.Request, CommandPacket.Commands.Edit, e.DeviceDescription, bypassSecurity)
             If e.Request.ResponseHadError Then Exit Do
+            ' An earlier attempt's device errors are dropped, so HandleErrors reads this reply's.
+            e.Diagnostics.ClearDeviceErrors()
 
             Dim resp As IConnection.ResponseParameters = Me.GetPacket(e.Request, showTxEvents)
             ' A request timeout restarts the comm threads and ends the loop, because

@@ -84,6 +84,25 @@ Public Class LogonTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' An edit answered first with a save in progress and then refused for access prompts for a
+    ''' logon, and after it is sent again and taken.
+    ''' </summary>
+    <Fact>
+    Public Sub AccessErrorAfterASaveInProgressPromptsForLogon()
+        Using sim As Simulator = StartSimulator()
+            Dim proto As TestProtocol = Nothing
+            Dim comm As BaseCommunications = OpenLink(sim, proto)
+            proto.LogonText = LOGIN
+            proto.SavingReplies = 1
+
+            Assert.True(proto.RequestEditKey(Args("Edit", Pair("3001", "7", DeviceDataType.INT32)), New BaseBEProtocol.RequestSaveArgs()))
+            Assert.Equal(1, proto.PromptCount)
+            Assert.Equal(New Byte() {0, 0, 0, 7}, sim.Device.GetValue(3001))
+            comm.Disconnect()
+        End Using
+    End Sub
+
     ''' <summary>A read of a key the device does not have fails, and the reply's code is named.</summary>
     <Fact>
     Public Sub ReadOfAnUnknownKeyFails()

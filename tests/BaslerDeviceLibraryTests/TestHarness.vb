@@ -76,6 +76,8 @@ Friend Class TestProtocol
     Private ReadOnly _errorCodes As New ErrorCodeCollection
     Public Property LogonText As String
     Public Property PromptCount As Integer
+    ''' <summary>How many of the next edit replies are taken as the device's SAVING IN PROGRESS.</summary>
+    Public Property SavingReplies As Integer
 
     Public Sub New(ByVal sim As Simulator)
         If sim Is Nothing Then Return
@@ -94,6 +96,13 @@ Friend Class TestProtocol
 
     Public Overrides Sub SaveDataToMemory(ByVal data() As SendDataEventArgs.DeviceData)
     End Sub
+
+    Public Overrides Function HandleEditResponse(ByVal response As IConnection.ResponseParameters, ByVal e As RequestEventArgs) As Boolean
+        If SavingReplies = 0 Then Return MyBase.HandleEditResponse(response, e)
+        SavingReplies -= 1
+        e.Diagnostics.AddDeviceError(_errorCodes.Codes.Cast(Of ErrorCodeCollection.ErrorCode)().First(Function(c) c.Name = "SAVING IN PROGRESS"))
+        Return False
+    End Function
 
     Public Overrides Function PromptForLogOn(ByVal owner As ContainerControl, ByVal e As RequestEventArgs, Optional ByVal promptText As String = "*EMPTY*") As Boolean
         PromptCount += 1
