@@ -581,7 +581,11 @@ Public Class EthernetConnectionView
 
             'raise event so connection controller picks it up
             RaiseEvent SetSelectedDevice(rspDevice)
-            RaiseEvent SetConnectMethod(Basler.Communications.IConnection.ConnectionMethod.Direct)
+            ' GetDeviceInfoFromSettings moved the combo box to Direct in direct mode; in directory
+            ' mode it holds the method the user picked.
+            Dim connectMethod As Basler.Communications.IConnection.ConnectionMethod = 0
+            RaiseEvent GetConnectMethodByIndex(connectMethod, uiConnectMethod.SelectedIndex)
+            RaiseEvent SetConnectMethod(connectMethod)
 
         Catch ex As Exception
             RaiseEvent AddExceptionToLog(ex, True)
