@@ -76,12 +76,12 @@ Public Class SecurityLevelComparer
         'Compare the two items
         Select Case _sortOrder
             Case SortOrder.Ascending
-                ' Ascending puts the higher level first: when y has the larger level value, level2
-                ' - level1 is positive and x sorts after y. Math.Sign keeps the result in -1..1.
-                Return Math.Sign(level2 - level1)
-            Case SortOrder.Descending
-                ' The operands are swapped, so the lower level comes first.
+                ' Ascending puts the lower level first: when x has the larger level value, level1
+                ' - level2 is positive and x sorts after y. Math.Sign keeps the result in -1..1.
                 Return Math.Sign(level1 - level2)
+            Case SortOrder.Descending
+                ' The operands are swapped, so the higher level comes first.
+                Return Math.Sign(level2 - level1)
         End Select
     End Function
 End Class

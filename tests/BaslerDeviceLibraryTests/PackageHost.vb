@@ -192,7 +192,7 @@ Friend Class TestSecurity
         Throw New NotSupportedException("ConvertEnumToString")
     End Function
     Public Function ConvertStringToEnum(ByVal str As String) As ISecurity.AccessLevels Implements ISecurity.ConvertStringToEnum
-        Throw New NotSupportedException("ConvertStringToEnum")
+        Return CType([Enum].Parse(GetType(ISecurity.AccessLevels), str), ISecurity.AccessLevels)
     End Function
     Public Function GetMaxAccessLevelKey(ByVal index As Integer) As String Implements ISecurity.GetMaxAccessLevelKey
         Throw New NotSupportedException("GetMaxAccessLevelKey")
