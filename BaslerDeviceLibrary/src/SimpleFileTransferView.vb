@@ -149,6 +149,7 @@ Public Class SimpleFileTransferView
 
             TopMost = isTopMost
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+            If showCancelButton Then uiCancelButton.Enabled = True
 
             ' A Nothing delegate keeps any previously stored delegate and state.
             If theDelegate IsNot Nothing Then

@@ -73,4 +73,14 @@ Public Class FileTransferTests
         End Using
     End Sub
 
+    ''' <summary>A transfer window asked for a cancel button has its Cancel button enabled.</summary>
+    <Fact>
+    Public Sub TransferWindowAskedForACancelButtonEnablesIt()
+        Using view As New SimpleFileTransferView()
+            view.Initialize()
+            view.InitializeStatus(showCancelButton:=True)
+            Assert.True(view.uiCancelButton.Enabled)
+        End Using
+    End Sub
+
 End Class
