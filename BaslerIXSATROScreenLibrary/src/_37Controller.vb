@@ -128,7 +128,7 @@ Public Class _37Controller
     ''' Don't access the App until the Initialize function is called, because the app isn't set until then (the controller is constructed first).
     ''' </remarks>
     Protected Overrides Function FunctionDisabledCheck() As Boolean
-        Return FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.Directional_Time_Overcurrent, _elementNumber)
+        Return FDApp.IsFunctionDisabledbyStyle(MainLibrary.FunctionListEnum.Undercurrent, _elementNumber)
     End Function
 
     Protected Overrides Sub ModeChanged()
