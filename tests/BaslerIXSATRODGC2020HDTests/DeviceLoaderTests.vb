@@ -116,6 +116,22 @@ Public Class DeviceLoaderTests
         End Using
     End Sub
 
+    ''' <summary>A package whose only file is no firmware upload sends nothing, and the unit's row says so instead of going on to "Complete".</summary>
+    <Fact>
+    Public Sub Upload_PackageWithoutFirmware_CancelledNotComplete()
+        Dim package As String = DevicePackage.MakePackage("DGC-2020HD", "notes.txt", "Notes", "<type>EXE</type><id>ReleaseNotes</id>", {1, 2, 3})
+        Using layout As New ProgramLayout(), sim = StartDevice("--file-key", FirmwareKey.ToString(), "--login", "A|A=7")
+            Try
+                Dim statuses As New List(Of String)
+                Assert.True(Upload("127.0.0.1:" & sim.Server.Port, package, statuses))
+                Assert.Equal("Error uploading firmware.  Cancelled.", statuses.Last())
+                Assert.DoesNotContain("Complete", statuses)
+            Finally
+                File.Delete(package)
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>A unit that does not answer is cancelled before anything is sent, and the loader is free again.</summary>
     <Fact>
     Public Sub Upload_UnitNotAnswering_CancelledAndLoaderFree()

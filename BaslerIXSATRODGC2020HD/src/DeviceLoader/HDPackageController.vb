@@ -38,14 +38,14 @@ Namespace DeviceLoader
 
         ''' <summary>
         ''' Returns the outcome of the last valid package file processed; files that are not valid
-        ''' are skipped. The Finally block disposes this instance.
+        ''' are skipped, and a package with no valid file returns False. The Finally block disposes
+        ''' this instance.
         ''' </summary>
         Public Function SendFirmware(fileNameAndPath As String) As Boolean
             Using log.VerboseCall
                 Dim result As Boolean = False
                 Try
-                    result = OpenPackage(fileNameAndPath)
-                    If result Then
+                    If OpenPackage(fileNameAndPath) Then
                         For Each pkg As BasePackageController2.PackageFile In PackageFiles
                             If IsValidPackageFile(pkg) Then
                                 ' Reset so that an exception inside ProcessPackage leaves False.
