@@ -82,6 +82,7 @@ Public Class SplashScreenController
                     End If
                     Using imgStream As New FileStream(dlg.FileName, FileMode.Open, FileAccess.Read, FileShare.Read)
                         _view.LoadImage(imgStream)
+                        imgStream.Position = 0
                         Using bm As Image = Image.FromStream(imgStream)
                             ' Keep the caller's pause state. Real-time service is paused only when
                             ' connected and live. The Finally block restores the prior state even
