@@ -260,9 +260,11 @@ Public Class ClockConfigRules
                 ' The values are saved to memory as well as sent. With no subscriber, nothing
                 ' is saved.
                 RaiseEvent SaveAndSendDataToDevice(success, valueList, keyList, True)
+                ' A refused send saved nothing, so the lists show the saved priorities again.
+                If Not success Then PopulatePrioritiesLists(disabledList, enabledList, priorityList)
 
             Catch ex As Exception
-                ' Any failure is only logged. The caller gets no signal and the lists keep
+                ' An exception is only logged. The caller gets no signal and the lists keep
                 ' what the user arranged.
                 log.Error(ex)
             End Try

@@ -450,3 +450,51 @@ Public Class ScreenUtilsTests
         End Using
     End Sub
 End Class
+
+''' <summary>The time source priorities of the clock screen.</summary>
+Public Class ClockConfigRulesTests
+    Implements IDisposable
+
+    Private ReadOnly _folder As String = Path.Combine(Path.GetTempPath(), "mainlib-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(_folder, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+    ''' <summary>The controller's send, refused by the device.</summary>
+    Private Shared Sub Refuse(ByRef success As Boolean, ByVal values As ArrayList, ByVal keys As ArrayList, ByVal saveToMemory As Boolean)
+        success = False
+    End Sub
+
+    <Fact>
+    Public Sub AnOrderTheDeviceRefuses_ListsTheSavedOrderAgain()
+        Directory.CreateDirectory(_folder)
+        Dim database As String = Path.Combine(_folder, "Test.dat")
+        ' NTP first, IRIG-B second, DNP off.
+        TestDomain.CreateDatabase(database, {
+            {"General________Ntp", "2", "Clock.NtpPriority", "K1", "", "1"},
+            {"General________IrigB", "2", "Clock.IrigBPriority", "K2", "", "2"},
+            {"General________Dnp", "2", "Clock.DnpPriority", "K3", "", "0"},
+            {"General________Ver", "2", "AppVersionList", "K4", "", "3"}})
+        Dim priorities As New SortedList(Of String, ClockConfigRules.TimeUpdatePriority) From {
+            {"Ntp", New ClockConfigRules.TimeUpdatePriority("Ntp", "K1")},
+            {"IrigB", New ClockConfigRules.TimeUpdatePriority("IrigB", "K2")},
+            {"Dnp", New ClockConfigRules.TimeUpdatePriority("Dnp", "K3")}}
+        Dim rules As New ClockConfigRules(New TestDomain(database), True)
+        AddHandler rules.SaveAndSendDataToDevice, AddressOf Refuse
+        Dim disabled As New Basler.IXSATRO.CustomControls.BaslerListBox(), enabled As New Basler.IXSATRO.CustomControls.BaslerListBox()
+        rules.PopulatePrioritiesLists(disabled, enabled, priorities)
+        Assert.Equal({"Ntp", "IrigB"}, enabled.Items.Cast(Of String)())
+
+        ' The user moves IRIG-B up (as the screen's Move Up does) and the send is refused.
+        enabled.Items.RemoveAt(1)
+        enabled.Items.Insert(0, "IrigB")
+        rules.SavePriorities(disabled, enabled, priorities)
+
+        Assert.Equal({"Ntp", "IrigB"}, enabled.Items.Cast(Of String)())
+        Assert.Equal({"Dnp"}, disabled.Items.Cast(Of String)())
+    End Sub
+End Class
