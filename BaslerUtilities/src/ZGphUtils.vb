@@ -132,7 +132,8 @@ Public Class ZGphUtils
 
                 Next
 
-                ' add points to grid
+                ' add points to grid, in place of an earlier import's curve of that name
+                RemoveCurve(zGph, "curve" & cv)
                 Line.AddPoints(zGph, pts, "curve" & cv)
                 pts.Clear()
 

@@ -14,6 +14,11 @@ Public Class ZGphUtilsTests
                 Assert.True(ZGphUtils.ImportPoints(graph, file))
                 Assert.Equal({1.0F, 2.0F}, ZGphUtils.GetPoints(graph, "curve0").Select(Function(p) p.Y))
                 Assert.Equal({5.0F, 6.0F}, ZGphUtils.GetPoints(graph, "curve1").Select(Function(p) p.Y))
+
+                ' A second import takes the curves' place instead of adding to them.
+                IO.File.WriteAllLines(file, {"X1" & vbTab & "Y1" & vbTab, "0" & vbTab & "9" & vbTab})
+                Assert.True(ZGphUtils.ImportPoints(graph, file))
+                Assert.Equal({9.0F}, ZGphUtils.GetPoints(graph, "curve0").Select(Function(p) p.Y))
             End Using
         Finally
             IO.File.Delete(file)
