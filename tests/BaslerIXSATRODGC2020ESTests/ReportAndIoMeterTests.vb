@@ -38,6 +38,8 @@ Public Class ReportAndIoMeterTests
                 Assert.Equal({LEDState.ColorScheme.Red}, {"AlarmInput1", "PreAlarmInput7"}.Select(Function(n) Find(Of BaslerLEDAndLabel)(inputs, n).LEDState2ColorScheme).Distinct().ToArray())
                 Assert.Equal("PUMP ON", Find(Of BaslerLEDAndLabel)(OpenMeter(domain, "Outputs"), "StatusOutput4").Description)
                 Dim elements = OpenMeter(domain, "Configurable Elements")
+                ' The first pass sets each bit-mapped LED up (no lookup list: "not found"); the screen's next pass writes the labels.
+                elements.UpdateViewControls()
                 Assert.Equal({"FUEL LEAK"}, Descriptions(elements, "StatusElement2", "AlarmElement2", "PreAlarmElement2"))
                 Assert.Equal(LEDState.ColorScheme.Red, Find(Of BaslerLEDAndLabel)(elements, "PreAlarmElement8").LEDState2ColorScheme)
             Finally
