@@ -279,7 +279,9 @@ Public Class WaitView
                 ' A null delegate keeps any delegate already set, so a later call cannot clear it.
                 _delegate = theDelegate
                 _delegateState = delegateState
-                _delegateHasRun = False
+                SyncLock (_lock)
+                    _delegateHasRun = False
+                End SyncLock
             End If
 
         End If ' InvokeRequired 
