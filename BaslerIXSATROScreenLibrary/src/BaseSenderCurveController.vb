@@ -914,12 +914,11 @@ Public MustInherit Class BaseSenderCurveController
 	End Function
 
 	''' <summary>
-	''' The factory list instance itself is used, not a copy, so later edits also change
-	''' _factoryCurve.
+	''' A copy of _factoryCurve is put in the table and graph, so later edits leave _factoryCurve
+	''' as it was.
 	''' </summary>
 	Protected Sub ResetCurve()
-		_pointPairList = _factoryCurve
-		RefreshGraph()
+		SetCurves(_factoryCurve, _isPositiveSlope)
 	End Sub
 
 	''' <summary>

@@ -1,5 +1,6 @@
 Imports System.Data.SqlServerCe
 Imports System.IO
+Imports ZedGraph
 
 ''' <summary>
 ''' Sender curve screens (BaseSenderCurveController): the curves a device ships with are read from
@@ -47,6 +48,12 @@ Public Class SenderCurveTests
                 Return Enumerable.Range(1, 11).Select(Function(i) "Y" & i).ToArray()
             End Get
         End Property
+
+        ''' <summary>Resets the screen to the given factory curve.</summary>
+        Public Sub Reset(ByVal factory As PointPairList)
+            _factoryCurve = factory
+            ResetCurve()
+        End Sub
     End Class
 
     Private ReadOnly _folder As String = Path.Combine(Path.GetTempPath(), "screenlib-" & Guid.NewGuid().ToString("N"))
@@ -121,6 +128,32 @@ Public Class SenderCurveTests
             view.Close()
         End Using
         ' The screen read a temporary copy of the database.
+        domain.MainDatabaseFileHandler.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ResettingAgainAfterAGridEditShowsTheFactoryCurve()
+        Dim domain As New ScreenDomain(_database)
+        Dim controller As New CoolantController()
+        Using view As New SenderCurveView()
+            controller.Initialize(domain, "NA", "Coolant Temperature", False, view, "CoolantController")
+            view.Show()
+            Application.DoEvents()
+            Dim factory As New PointPairList(StandardX.Split(","c).Reverse().Select(AddressOf Double.Parse).ToArray(), StandardY.Split(","c).Reverse().Select(AddressOf Double.Parse).ToArray())
+
+            controller.Reset(factory)
+            ' The top row (the largest X) is edited in the grid, then Tab is pressed.
+            view.DataTable1.Rows(0)(2) = "290"
+            controller.uiDataGrid_TabPressed()
+            Assert.Equal(290.0, CDbl(view.DataTable1.Rows(0)(2)))
+            controller.Reset(factory)
+
+            Dim rows = view.DataTable1.Rows.Cast(Of DataRow)().ToList()
+            Assert.Equal(StandardX.Split(","c), rows.Select(Function(r) CStr(CDbl(r(2)))).ToArray())
+            Assert.Equal(StandardY.Split(","c), rows.Select(Function(r) CStr(CDbl(r(1)))).ToArray())
+            controller.IsDirty = False
+            view.Close()
+        End Using
         domain.MainDatabaseFileHandler.Dispose()
     End Sub
 
