@@ -374,6 +374,7 @@ Public MustInherit Class BaseRules : Implements ICustomAppRules
 		' Update PLC since the variables have changed underneath it.
 		App.MainView.UpdateTreeViews()
 
+		Return DialogResult.OK
 	End Function
 
 	Public Overridable Function GetLangFileUploadMethod(ByVal deviceAppVer As BaslerVersion) As LanguageUploadMethods Implements ICustomAppRules.GetLangFileUploadMethod
@@ -516,9 +517,8 @@ Public MustInherit Class BaseRules : Implements ICustomAppRules
 					' runs, so that the rules and tree views see the new version.
 					App.ActiveCCNumber(IApplication.SettingCollectionEnum.SettingsData) = Convert.ToInt32(devCCField)
 					result = AppCCVerChangedRules(True)
-					' The base AppCCVerChangedRules never assigns its result, so it returns
-					' DialogResult.None; this branch reaches doUpdate only when an override
-					' returns Yes or OK, otherwise the version switch is reported as declined.
+					' The base rules, which ask nothing, return OK; an override that asks about
+					' the changed settings returns Yes or No. No reports the switch as declined.
 					If result = DialogResult.Yes Or result = DialogResult.OK Then
 						doUpdate = True
 					Else

@@ -506,6 +506,7 @@ Partial Public MustInherit Class BaseRules
 
         App.UpdateTreeViews()
 
+        Return DialogResult.OK
     End Function
 
     Public Overridable Function GetLangFileUploadMethod(ByVal deviceAppVer As VersionUtils.BaslerVersion) As BasePackageController2.LanguageUploadMethods Implements ICustomAppRules.GetLangFileUploadMethod
@@ -716,10 +717,8 @@ Partial Public MustInherit Class BaseRules
                     ' change to the app version on the device.
                     App.ActiveCCData(SettingCollectionTypeEnum.Settings) = New DeviceCCData(CInt(deviceCC))
                     success1 = AppCCVerChangedRules(True)
-                    ' The base AppCCVerChangedRules never sets a return value, so it yields
-                    ' DialogResult.None. With the base rules this branch always clears success;
-                    ' only an override that returns Yes or OK lets the CC change lead to a logic
-                    ' upgrade.
+                    ' The base rules, which ask nothing, return OK; an override that asks about
+                    ' the changed settings returns Yes or No. No stops the upload.
                     If (success1 = DialogResult.Yes Or success1 = DialogResult.OK) Then
                         newLogicVerIfLogicUsed = True
                     Else

@@ -216,4 +216,13 @@ Public Class LibraryJobTests
         Assert.Equal("1", domain.GetSettingValue("DNPNumberOfActiveAIpoints"))
     End Sub
 
+    ''' <summary>An upload switched to the device's version goes on only on Yes or OK; the base CC change rules ask nothing.</summary>
+    <Fact>
+    Public Sub CCChangeRules_WithNothingToAsk_LetTheUploadGoOn()
+        Dim domain As TestDomain = NewDomain(Nothing, {"CREATE TABLE DefaultRTSettings (SettingName TEXT, Data TEXT)",
+                                                      "INSERT INTO DefaultRTSettings VALUES ('AppVersionList', '1')"})
+
+        Assert.Equal(DialogResult.OK, domain.CustomAppRules.AppCCVerChangedRules(True))
+    End Sub
+
 End Class
