@@ -175,6 +175,31 @@ Public Class CompilerTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Below the last buffer, eleven gates share the output of one gate and have 34 inputs
+    ''' between them, more than a bin holds, so one gate is pushed up beside the last buffer and
+    ''' the last buffer moves up a level. It must read the BPIs the level below it writes.
+    ''' </summary>
+    <Fact>
+    Public Sub Optimizer_LastBufferMovedUpReadsTheLevelBelow()
+        Dim numbers = Function(first As Integer, count As Integer) String.Join(",", Enumerable.Range(first, count))
+        Dim gates = Enumerable.Range(0, 11).Select(Function(k) String.Format("AND:0,{0}:{1}:", numbers(3 * k + 1, 3), k))
+        Dim raw As String = String.Join(vbCrLf, {";LOGICTEST Logic Code:1.0;",
+            "BUF:" & numbers(100, 36) & ":" & numbers(0, 36) & ":;",
+            "AND:0,1:0:|BUF:" & numbers(2, 34) & ":" & numbers(1, 34) & ":;",
+            String.Join("|", gates) & "|BUF:34:11:;",
+            "BUF:" & numbers(0, 12) & ":" & numbers(20, 12) & ":;"})
+        Dim handler As New LogicCompiler.FileHandler(_setup.LogicPLCCodeVersion)
+        Dim optimizer As New LogicCompiler.CompilerOTF(handler, _setup.LogicSetupData)
+        optimizer.StreamToString(New StreamReader(New MemoryStream(Text.Encoding.ASCII.GetBytes(raw))))
+        Assert.True(optimizer.OptimizeNEW(handler.GetPLCCodeWriter(_setup.DeviceName), -1, True))
+        handler.ClosePLCCodeWriter()
+
+        Dim code As String() = Lines(File.ReadAllText(handler.plcCodeFileName))
+        Dim written = code(code.Length - 2).Split("|"c).SelectMany(Function(node) node.Split(":"c)(2).Split(","c))
+        Assert.All(code.Last().Split(":"c)(1).Split(","c), Sub(bpi) Assert.Contains(bpi, written))
+    End Sub
+
     Public Function GetMLString(stringID As Integer) As String Implements IDatabaseStrings.GetMLString
         Return String.Format("String {0}", stringID)
     End Function

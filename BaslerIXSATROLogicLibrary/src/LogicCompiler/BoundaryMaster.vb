@@ -1489,9 +1489,9 @@ Namespace LogicCompiler
 
         ''' <summary>
         ''' Places NewLastBuffer one level above OldLastBuffer and gives it copies of the old
-        ''' buffer's inputs and outputs. Each old output then swaps to a spare BPI from the stealth
-        ''' buffer and gets a new link to the new buffer's input with that BPI. The result is
-        ''' NewLastBuffer.CheckInputs.
+        ''' buffer's inputs and outputs. Each old output not marked for deletion then swaps to a
+        ''' spare BPI from the stealth buffer, and the new buffer's input paired with that output's
+        ''' copy takes the same BPI and a new link from it. The result is NewLastBuffer.CheckInputs.
         ''' </summary>
         Private Function ReWireLastBuffer(ByVal OldLastBuffer As PLCnode, ByVal NewLastBuffer As PLCnode) As Boolean
 
@@ -1518,18 +1518,19 @@ Namespace LogicCompiler
                     Next
 
                     For Each oldPort As PLCnodePort In OldLastBuffer.Ports
-                        If oldPort.Kind = PLCnodePort.portType.output Then
+                        If oldPort.Kind = PLCnodePort.portType.output AndAlso Not oldPort.MarkForDeletion Then
 
+                            ' The input paired with this output's copy, found while the copy still shares its BPI
+                            Dim newInput As PLCnodePort = FindBufferOutputsInput(NewLastBuffer, FindPortByBPI(NewLastBuffer, PLCnodePort.portType.output, oldPort.BPI))
                             oldPort.BPI = StealPortFromStealthNode(portType.output, OldLastBuffer.Level)    ' 'BPI changed to stealth BPI from the stealth buffer
+                            newInput.BPI = oldPort.BPI
                             Dim thisLink As New PLCgraphLink
 
                             With thisLink
                                 .BPI = oldPort.BPI
                                 .Level = NewLastBuffer.Level
                                 .FromPort = oldPort
-                                ' FindPortByBPI returns a new unattached port when nothing
-                                ' matches.
-                                .ToPort = FindPortByBPI(NewLastBuffer, PLCnodePort.portType.input, oldPort.BPI)
+                                .ToPort = newInput
                                 .Visible = True
                                 .Relinkable = False
                                 .PenWidth = 1
