@@ -496,7 +496,7 @@ Public Class DeviceColdFireGenII
             ret = False
             RaiseEvent AddExceptionToLog(ex, True)
         End Try
-        Return True
+        Return ret
     End Function
 
     ''' <summary>
