@@ -69,6 +69,18 @@ Public Class DiagramTests
     End Sub
 
     <Fact>
+    Public Sub Decode_OfAGateWithoutItsOutput_GivesTheErrorInPlaceOfEquations()
+        Using device As New LogicTestDevice()
+            BuildTwoInputDiagram(device, New AndGate())
+            device.Controller.SaveLogicDiagram(Nothing, False)
+
+            Dim equations As String = device.Controller.PLCDecoder.GenerateEquations(device.SavedCode.Replace("AND:0,1:0:", "AND:0,1"))
+
+            Assert.StartsWith(New IndexOutOfRangeException().Message, equations)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Diagram_WithUnlinkedOutput_IsRefusedAndStoresNoCode()
         Using device As New LogicTestDevice()
             Dim in1 = device.PlaceInput("IN1", 10, 10)

@@ -154,9 +154,8 @@ Namespace LogicCompiler2
                     outputPLCCode += item & vbCrLf
                 Next
             Catch ex As Exception
-                ' The message is stored in plc only; the returned text is empty when parsing
-                ' fails, because outputPLCCode is built after parsing.
-                plc = ex.Message & vbCrLf & ex.StackTrace
+                ' Code that cannot be parsed returns the error in place of the equations.
+                outputPLCCode = ex.Message & vbCrLf & ex.StackTrace
             End Try
             Return outputPLCCode
         End Function
