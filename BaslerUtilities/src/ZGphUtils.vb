@@ -670,18 +670,20 @@ Optional curveName As String = "curve") As Boolean
         Dim min As Single
         Dim max As Single
         Dim offset As Single
+        Dim nPoints As Integer
 
 
         For Each ci In GetCurveList(zGph)
             If ci IsNot Nothing Then
+                nPoints = PointsFromEnd
                 If PointsFromEnd = 0 Then
-                    PointsFromEnd = ci.Points.Count
+                    nPoints = ci.Points.Count
                 ElseIf ci.Points.Count - PointsFromEnd < 0 Then
-                    PointsFromEnd = ci.Points.Count
+                    nPoints = ci.Points.Count
                 End If
-                ' PointsFromEnd of 0, or more than a curve holds, means all points are scanned.
-                ' The value is a ByRef local that keeps what the first curve set it to.
-                Line.GetYMinMax(ci, PointsFromEnd, min, max, offset)
+                ' PointsFromEnd of 0, or more than a curve holds, means all of that curve's points
+                ' are scanned.
+                Line.GetYMinMax(ci, nPoints, min, max, offset)
                 ' Each end is widened by 10 % of its own magnitude, e.g. min -20 and max 50 become
                 ' -22 and 55. Every curve overwrites the Y limits, so the last curve in the list
                 ' decides them.
@@ -1055,7 +1057,8 @@ Optional curveName As String = "curve") As Boolean
             Return x
         End If
 
-        'match or out of range: point to the next point
+        'match or out of range: point to the next point, or to the last one when x is past them all
+        If matchType < 0 AndAlso x > pts(pts.Count - 1).X Then Return pts(pts.Count - 1).X
         Return pts(posNext).X
     End Function
 
@@ -1420,9 +1423,9 @@ Optional curveName As String = "curve") As Boolean
                 Return Nothing
             End If
 
-            ' A factor of zero or less is computed here and handed back ByRef, so it can be passed
-            ' in for a second curve to scale both curves alike.
-            If scaleFactor <= 0 Then
+            ' A factor of zero is computed here and handed back ByRef, so it can be passed in for
+            ' a second curve to scale both curves alike.
+            If scaleFactor = 0 Then
                 scaleFactor = GetScaleFactor(zGph, name, yScaleOffset)
             End If
 
