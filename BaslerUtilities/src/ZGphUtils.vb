@@ -88,7 +88,11 @@ Public Class ZGphUtils
             RemoveCurve(zGph, "curve")
 
             Dim c As Integer            'count
-
+            ' an earlier import's curves go first, so the file's curves take their place
+            Do While FindCurve(zGph, "curve" & c) IsNot Nothing
+                RemoveCurve(zGph, "curve" & c)
+                c += 1
+            Loop
 
             Dim strs() As String
             strs = File.ReadAllLines(filename)
@@ -132,8 +136,7 @@ Public Class ZGphUtils
 
                 Next
 
-                ' add points to grid, in place of an earlier import's curve of that name
-                RemoveCurve(zGph, "curve" & cv)
+                ' add points to grid
                 Line.AddPoints(zGph, pts, "curve" & cv)
                 pts.Clear()
 

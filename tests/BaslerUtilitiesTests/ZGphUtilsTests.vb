@@ -19,6 +19,7 @@ Public Class ZGphUtilsTests
                 IO.File.WriteAllLines(file, {"X1" & vbTab & "Y1" & vbTab, "0" & vbTab & "9" & vbTab})
                 Assert.True(ZGphUtils.ImportPoints(graph, file))
                 Assert.Equal({9.0F}, ZGphUtils.GetPoints(graph, "curve0").Select(Function(p) p.Y))
+                Assert.Null(ZGphUtils.FindCurve(graph, "curve1"))
             End Using
         Finally
             IO.File.Delete(file)
